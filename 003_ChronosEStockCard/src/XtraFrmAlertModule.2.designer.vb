@@ -1,0 +1,57 @@
+Partial Class XtraFrmAlertModule
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Friend WithEvents dm As DevExpress.XtraBars.Docking.DockManager
+    Friend WithEvents dpnl As DevExpress.XtraBars.Docking.DockPanel
+    Friend WithEvents DockPanel1_Container As DevExpress.XtraBars.Docking.ControlContainer
+    Friend WithEvents cmdDeleteEvent As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdAddAlert As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents gcAlertEmail As DevExpress.XtraGrid.GridControl
+    Friend WithEvents gvEmail As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents user_id As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents email As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcItemDetails As DevExpress.XtraGrid.GridControl
+    Friend WithEvents gvItem As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents item_code As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents item_desc As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents uom As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents item_max_level As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents item_reorder_level As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents item_min_level As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents item_shelf_life As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents GridView3 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents cmdConfig As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdAddress As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdClose As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdSave As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents lycSummary As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents LayoutControlGroup1 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LayoutControlItem2 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem3 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycMain As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents LayoutControlGroup2 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents lyItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlGroup3 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LayoutControlItem8 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem9 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem10 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem11 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem12 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lygItem As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents lygEmail As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents cmdAddItem As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents lycAddItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents item_id As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcAlertSum As DevExpress.XtraGrid.GridControl
+    Friend WithEvents gvAlertSum As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents LayoutControlItem1 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents check As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents alert_id As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents event_code As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents event_name As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents creator_user As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents update_datetime As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RepCheck As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
+    Friend WithEvents lblEventDesc As System.Windows.Forms.Label
+    Friend WithEvents lyEventDesc As DevExpress.XtraLayout.LayoutControlItem
+End Class

@@ -1,0 +1,4 @@
+Partial Class XtraFrmCashSalesOrder
+    Inherits DevExpress.XtraEditors.XtraForm
+
+End Class

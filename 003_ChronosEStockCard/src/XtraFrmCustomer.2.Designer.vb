@@ -1,0 +1,4 @@
+Partial Class XtraFrmCustomer
+    Inherits DevExpress.XtraEditors.XtraForm
+
+End Class

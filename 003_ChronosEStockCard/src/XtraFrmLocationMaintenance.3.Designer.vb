@@ -1,0 +1,4 @@
+Partial Class XtraFrmLocationMaintenance
+    Inherits DevExpress.XtraEditors.XtraForm
+
+End Class

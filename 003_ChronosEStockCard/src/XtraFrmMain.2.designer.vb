@@ -1,0 +1,49 @@
+Partial Class XtraFrmMain
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Friend WithEvents tvUtil As System.Windows.Forms.TreeView
+    Friend WithEvents imgUtil As System.Windows.Forms.ImageList
+    Friend WithEvents NavBarGrpContainerOp As DevExpress.XtraNavBar.NavBarGroupControlContainer
+    Friend WithEvents NavBarGrpContainerReport As DevExpress.XtraNavBar.NavBarGroupControlContainer
+    Friend WithEvents lyReportMain As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents LayoutControlGroup3 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents imgReport As System.Windows.Forms.ImageList
+    Friend WithEvents cmdPreview As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents pnlReportControl As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents XtraTabControlMain As DevExpress.XtraTab.XtraTabControl
+    Private WithEvents cmdSaveLayout As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents NavBarGroupOperation As DevExpress.XtraNavBar.NavBarGroup
+    Friend WithEvents nvAboutDialog As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents cmdRefresh As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdClose As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents SimpleButton1 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents nvTutorial As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents NavBarGroupSales As DevExpress.XtraNavBar.NavBarGroup
+    Friend WithEvents NavBarGroupControlContainerSales As DevExpress.XtraNavBar.NavBarGroupControlContainer
+    Friend WithEvents NavBarGroupPurchasing As DevExpress.XtraNavBar.NavBarGroup
+    Friend WithEvents NavBarGroupControlContainerPurchase As DevExpress.XtraNavBar.NavBarGroupControlContainer
+    Friend WithEvents LayoutControlSales As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents tvSales As System.Windows.Forms.TreeView
+    Friend WithEvents LayoutControlGroup2 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LayoutControlItem5 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlPurchasing As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents tvPurchasing As System.Windows.Forms.TreeView
+    Friend WithEvents LayoutControlGroup5 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LayoutControlItem7 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents tvreport As System.Windows.Forms.TreeView
+    Friend WithEvents LayoutControlItem1 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lyReportTree As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents LayoutControlGroup1 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LayoutControlItem6 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlGroup4 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents nvDeactivate As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents cmdMaxView As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents nvInstallSampleDatabase As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents tvOperation As System.Windows.Forms.TreeView
+    Friend WithEvents chkPrintDetail As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents chkPrintAll As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents nvKnowledgeBase As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents bgServerCon As System.ComponentModel.BackgroundWorker
+    Friend WithEvents lycBottomLicense As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents LayoutControlGroup6 As DevExpress.XtraLayout.LayoutControlGroup
+End Class

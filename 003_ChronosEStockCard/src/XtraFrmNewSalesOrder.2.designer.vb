@@ -1,0 +1,55 @@
+Partial Class XtraFrmNewSalesOrder
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Friend WithEvents glkServices As DevExpress.XtraEditors.GridLookUpEdit
+    Friend WithEvents GridView5 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents cmdConvertTo As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdDup As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdMultipleItem As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents glkItem As DevExpress.XtraEditors.GridLookUpEdit
+    Friend WithEvents GridView10 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents txtStatus As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents glkCurrency As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents txtTxnNo As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtCustPo As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents MemoBilLTo As DevExpress.XtraEditors.MemoEdit
+    Friend WithEvents txtCustTelNo As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents glkPaymentTerm As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents spnReserveCol12 As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents spnReserveCol11 As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents dtpReserveCol10 As DevExpress.XtraEditors.DateEdit
+    Friend WithEvents txtReserveCol8 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtReserveCol7 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtReserveCol6 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtReserveCol5 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents cmdEditColName As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents txtReserveCol4 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtReserveCol3 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtReserveCol2 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtReserveCol1 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents cmdConfirm As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdVoid As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdSave As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdCustomerFilter As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdClose As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents txtNetAmount As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents cboAttentionTo As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents cmdPrint As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents glkCustomer As DevExpress.XtraEditors.GridLookUpEdit
+    Friend WithEvents GridLookUpEdit1View As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents cmdClear As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents lycR14 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycR13 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycR12 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycR8 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycR7 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycR6 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycR5 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycR4 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycR3 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycR2 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycR1 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem1 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlGroup1 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents lycClear As DevExpress.XtraLayout.LayoutControlItem
+End Class

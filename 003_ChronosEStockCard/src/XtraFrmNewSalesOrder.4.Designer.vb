@@ -1,0 +1,55 @@
+Partial Class XtraFrmNewSalesOrder
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Friend WithEvents lycItemBtnASearch As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycItemSearchSO As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycListing As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents LayoutControlGroup7 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents BarAndDockingController1 As DevExpress.XtraBars.BarAndDockingController
+    Friend WithEvents EmptySpaceItem2 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents glkSONo As DevExpress.XtraEditors.GridLookUpEdit
+    Friend WithEvents GridLookUpEdit2View As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents LayoutControlItem46 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents cmdMultipleServices As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents txtRevision As DevExpress.XtraEditors.ButtonEdit
+    Friend WithEvents LayoutControlItem48 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem10 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents cmbSearchBy As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents LayoutControlItem11 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents HyperLinkAddMoreInfo As DevExpress.XtraEditors.HyperLinkEdit
+    Friend WithEvents LayoutControlItem15 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents EmptySpaceItem5 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents HyperLinkEditAttachment As DevExpress.XtraEditors.HyperLinkEdit
+    Friend WithEvents LayoutControlItem22 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents gcTxnList As DevExpress.XtraGrid.GridControl
+    Friend WithEvents GridViewTxnList As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents gcTxnNo As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcSoNo As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcStatus As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcTxnDateTime As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcRevTxnNo As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RepositoryItemCheckEdit2 As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
+    Friend WithEvents RepositoryItemButtonEdit2 As DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit
+    Friend WithEvents RepositoryItemDateEdit2 As DevExpress.XtraEditors.Repository.RepositoryItemDateEdit
+    Friend WithEvents RepositoryItemGridLookUpEdit2 As DevExpress.XtraEditors.Repository.RepositoryItemGridLookUpEdit
+    Friend WithEvents GridView7 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents LayoutControlItem8 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents gc As DevExpress.XtraGrid.GridControl
+    Friend WithEvents gv As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents gcDelete As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RepcmdDelete As DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit
+    Friend WithEvents gcItem As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcItemDesc As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcItemUOM As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RepUOM As DevExpress.XtraEditors.Repository.RepositoryItemGridLookUpEdit
+    Friend WithEvents RepositoryItemGridLookUpEdit1View As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents gcQty As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcItemPrice As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcDiscount As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcLineTotal As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcDeliveryQty As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcReserveCol1 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcReserveCol2 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcReserveCol3 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcReserveCol4 As DevExpress.XtraGrid.Columns.GridColumn
+End Class

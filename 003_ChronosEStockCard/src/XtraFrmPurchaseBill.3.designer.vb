@@ -1,0 +1,62 @@
+Partial Class XtraFrmPurchaseBill
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Friend WithEvents gcSuppInvoiceNo As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcSuppDoNo As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents BarAndDockingController1 As DevExpress.XtraBars.BarAndDockingController
+    Friend WithEvents glkBillNo As DevExpress.XtraEditors.GridLookUpEdit
+    Friend WithEvents GridView2 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents LayoutControlItem16 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents cmbSearchBy As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents LayoutControlItem17 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents HyperLinkAddMoreInfo As DevExpress.XtraEditors.HyperLinkEdit
+    Friend WithEvents lycItemHyperLinkAddInfo As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents HyperLinkEditAttachment As DevExpress.XtraEditors.HyperLinkEdit
+    Friend WithEvents lycItemHyperLinkAttachment As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents gcTxnList As DevExpress.XtraGrid.GridControl
+    Friend WithEvents GridViewTxnList As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents gcTxnNo As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcTSONO As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcStatus As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcTxnDateTime As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcRevTxnNo As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RepositoryItemCheckEdit2 As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
+    Friend WithEvents RepositoryItemButtonEdit2 As DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit
+    Friend WithEvents RepositoryItemDateEdit2 As DevExpress.XtraEditors.Repository.RepositoryItemDateEdit
+    Friend WithEvents RepositoryItemGridLookUpEdit2 As DevExpress.XtraEditors.Repository.RepositoryItemGridLookUpEdit
+    Friend WithEvents GridView7 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents lycItemGridTxnList As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents gcLocalLineTotal As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcfromCurr As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcToCurr As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcRatio As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcReserveCol1 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcReserveCol2 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcReserveCol3 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcReserveCol4 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcReserveCol5 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents dtpReserveCol9 As DevExpress.XtraEditors.DateEdit
+    Friend WithEvents lycItemDateTime1 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents MemoReserveCol15 As DevExpress.XtraEditors.MemoEdit
+    Friend WithEvents spnReserveCol14 As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents spnReserveCol13 As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents lycItemSpinEdit3 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycItemSpinEdit4 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycItemMemoEdit15 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem19 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents glkPaymentTerm As DevExpress.XtraEditors.GridLookUpEdit
+    Friend WithEvents GridView6 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents lycItemPaymentTerm As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents gcPONo As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents EmptySpaceItem2 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents txtPaidAmount As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents lycPaidAmount As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents TxtBalance As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LayoutControlItem10 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents gcInvoiceDate As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents txtCreatedBy As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents lycCreatedBy As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents EmptySpaceItem4 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents gcInvoiceAmount As DevExpress.XtraGrid.Columns.GridColumn
+
+End Class

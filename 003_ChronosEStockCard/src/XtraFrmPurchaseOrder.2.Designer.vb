@@ -1,0 +1,55 @@
+Partial Class XtraFrmPurchaseOrder
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Friend WithEvents cmdEditColName As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents txtReserveCol4 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtReserveCol3 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtReserveCol2 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtReserveCol1 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents cmdConfirm As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdVoid As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdSave As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdSupplierFil As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdClose As DevExpress.XtraEditors.SimpleButton
+    Private WithEvents cmdShowCustForm As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents txtNetAmount As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents cboAttentionTo As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents cmdPrint As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents glkSupplier As DevExpress.XtraEditors.GridLookUpEdit
+    Friend WithEvents GridLookUpEdit1View As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents gc As DevExpress.XtraGrid.GridControl
+    Friend WithEvents gv As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents gcDelete As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RepcmdDelete As DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit
+    Friend WithEvents gcItem As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcItemDesc As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcItemUOM As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RepUOM As DevExpress.XtraEditors.Repository.RepositoryItemGridLookUpEdit
+    Friend WithEvents RepositoryItemGridLookUpEdit1View As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents gcQty As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcItemPrice As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcLineTotal As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents Repcheck As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
+    Friend WithEvents RepDate As DevExpress.XtraEditors.Repository.RepositoryItemDateEdit
+    Friend WithEvents cmdClear As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents lycR14 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycR13 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycR12 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycR8 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycR7 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycR6 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycR5 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycR4 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycR3 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycR2 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycR1 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem1 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlGroup1 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LayoutControlItem24 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem4 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem13 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem42 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem12 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem39 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycSuppName As DevExpress.XtraLayout.LayoutControlItem
+End Class

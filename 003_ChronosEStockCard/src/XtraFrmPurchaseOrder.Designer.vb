@@ -1,0 +1,57 @@
+Partial Class XtraFrmPurchaseOrder
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Friend WithEvents LayoutControlItem28 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents DockManager1 As DevExpress.XtraBars.Docking.DockManager
+    Friend WithEvents DockPanelSearch As DevExpress.XtraBars.Docking.DockPanel
+    Friend WithEvents DockPanel1_Container As DevExpress.XtraBars.Docking.ControlContainer
+    Friend WithEvents EmptySpaceItem7 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents LayoutControlGroup4 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LayoutControlGroup5 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LayoutControlGroup6 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents GridColumn18 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents sccQuotation As DevExpress.XtraEditors.SplitContainerControl
+    Friend WithEvents lycSearch As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents cmdASearch As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdSearch As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cboStatus As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents glkSearchSupplier As DevExpress.XtraEditors.GridLookUpEdit
+    Friend WithEvents GridView4 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents LayoutControlGroup3 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents lycitemSearchCust As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycItemSearchStatus As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycItembtnSearch As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycItemBtnASearch As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycListing As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents LayoutControlGroup7 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents lycMain As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents txtRevision As DevExpress.XtraEditors.ButtonEdit
+    Friend WithEvents cmdMultipleServices As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents txtFaxNo As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents ChkShipSameBill As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents LabelControl4 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblLine As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents MemoRemark As DevExpress.XtraEditors.MemoEdit
+    Friend WithEvents dtpReqDelivery As DevExpress.XtraEditors.DateEdit
+    Friend WithEvents glkServices As DevExpress.XtraEditors.GridLookUpEdit
+    Friend WithEvents GridView5 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents cmdConvertTo As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdDup As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdMultipleItem As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents glkItem As DevExpress.XtraEditors.GridLookUpEdit
+    Friend WithEvents GridView1 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents dtTxnDate As DevExpress.XtraEditors.DateEdit
+    Friend WithEvents txtStatus As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents glkCurrency As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents txtPoNo As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents MemoAddress As DevExpress.XtraEditors.MemoEdit
+    Friend WithEvents txtSuppTelNo As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents glkPaymentTerm As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents spnReserveCol12 As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents spnReserveCol11 As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents dtpReserveCol9 As DevExpress.XtraEditors.DateEdit
+    Friend WithEvents txtReserveCol8 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtReserveCol7 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtReserveCol6 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtReserveCol5 As DevExpress.XtraEditors.TextEdit
+End Class

@@ -1,0 +1,54 @@
+Partial Class XtraFrmSalesQuotation
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Friend WithEvents lycMain As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents LayoutControlGroup1 As DevExpress.XtraLayout.LayoutControlGroup
+    Private WithEvents cmdShowCustForm As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdClose As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents gc As DevExpress.XtraGrid.GridControl
+    Friend WithEvents gv As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents gcItem As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcItemDesc As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcQty As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcItemUOM As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcItemPrice As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcDiscount As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcLineTotal As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents GlkCustomer As DevExpress.XtraEditors.GridLookUpEdit
+    Friend WithEvents GridLookUpEdit1View As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents cmdPrint As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cboAttentionTo As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents txtNetAmount As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents cmdClear As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents LayoutControlItem4 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem24 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem13 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem5 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem28 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents DockManager1 As DevExpress.XtraBars.Docking.DockManager
+    Friend WithEvents cmdCustomerFilter As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdSave As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents LayoutControlItem12 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents gcDelete As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RepcmdDelete As DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit
+    Friend WithEvents EmptySpaceItem7 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents cmdConfirm As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdVoid As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents LayoutControlItem9 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem42 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlGroup4 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LayoutControlGroup5 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LayoutControlGroup6 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents GridColumn18 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents txtReserveCol1 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents lycR1 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents txtReserveCol7 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtReserveCol6 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtReserveCol5 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtReserveCol4 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtReserveCol3 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtReserveCol2 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents lycR2 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycR3 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycR4 As DevExpress.XtraLayout.LayoutControlItem
+End Class

@@ -1,0 +1,54 @@
+Partial Class XtraFrmSalesReceivePayment
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Friend WithEvents lycMain As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents MemoReserveCol15 As DevExpress.XtraEditors.MemoEdit
+    Friend WithEvents spnReserveCol14 As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents spnReserveCol13 As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents dtpReserveCol9 As DevExpress.XtraEditors.DateEdit
+    Friend WithEvents glkPayType As DevExpress.XtraEditors.GridLookUpEdit
+    Friend WithEvents GridView6 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents HyperLinkEditAttachment As DevExpress.XtraEditors.HyperLinkEdit
+    Friend WithEvents txtRevision As DevExpress.XtraEditors.ButtonEdit
+    Friend WithEvents txtFaxNo As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents lblLine As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtLessCredit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents MemoRemark As DevExpress.XtraEditors.MemoEdit
+    Friend WithEvents dtTxnDate As DevExpress.XtraEditors.DateEdit
+    Friend WithEvents txtStatus As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtTxnNo As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtCheqRefNo As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents MemoBillTo As DevExpress.XtraEditors.MemoEdit
+    Friend WithEvents txtCustTelNo As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents spnReserveCol12 As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents spnReserveCol11 As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents dtpReserveCol10 As DevExpress.XtraEditors.DateEdit
+    Friend WithEvents txtReserveCol8 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtReserveCol7 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtReserveCol6 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtReserveCol5 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents cmdEditColName As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents txtReserveCol4 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtReserveCol3 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtReserveCol2 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtReserveCol1 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents cmdConfirm As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdVoid As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdSave As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdCustomerFilter As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdClose As DevExpress.XtraEditors.SimpleButton
+    Private WithEvents cmdShowCustForm As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents txtNetAmount As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents cboAttentionTo As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents cmdPrint As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents glkCustomer As DevExpress.XtraEditors.GridLookUpEdit
+    Friend WithEvents GridLookUpEdit1View As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents gc As DevExpress.XtraGrid.GridControl
+    Friend WithEvents gv As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents gcDelete As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RepcmdDelete As DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit
+    Friend WithEvents gcInvDate As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcInvno As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcLessDeposit As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RepUOM As DevExpress.XtraEditors.Repository.RepositoryItemGridLookUpEdit
+End Class

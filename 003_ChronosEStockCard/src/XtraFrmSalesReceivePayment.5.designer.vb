@@ -1,0 +1,57 @@
+Partial Class XtraFrmSalesReceivePayment
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Friend WithEvents SplitContainerControl1 As DevExpress.XtraEditors.SplitContainerControl
+    Friend WithEvents LayoutControl1 As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents cbSearchBy As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents btnAdvSearch As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents btnSearch As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cbStatus As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents glkCust As DevExpress.XtraEditors.GridLookUpEdit
+    Friend WithEvents GridView7 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents glkPayNo As DevExpress.XtraEditors.GridLookUpEdit
+    Friend WithEvents GridView8 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents LayoutControlGroup2 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LayoutControlItem11 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem22 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem28 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem30 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem33 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem39 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControl3 As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents gcSearch As DevExpress.XtraGrid.GridControl
+    Friend WithEvents gvSearch As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents GridColumn1 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents GridColumn2 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents GridColumn3 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents GridColumn4 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents GridColumn5 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RepositoryItemCheckEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
+    Friend WithEvents RepositoryItemButtonEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit
+    Friend WithEvents RepositoryItemDateEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemDateEdit
+    Friend WithEvents RepositoryItemGridLookUpEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemGridLookUpEdit
+    Friend WithEvents GridView14 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents LayoutControlGroup5 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LayoutControlItem53 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents txtReceiveAmt As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents lycReceivePay As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents txtDueAmt As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LayoutControlItem8 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents EmptySpaceItem1 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents RepCheck As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
+    Friend WithEvents glkBankName As DevExpress.XtraEditors.GridLookUpEdit
+    Friend WithEvents GridView5 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents lycBankName As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents gcRevTxn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents EmptySpaceItem4 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents EmptySpaceItem2 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents cmdAutoFill As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents lycAutoFilButton As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents RepTextEdit As DevExpress.XtraEditors.Repository.RepositoryItemTextEdit
+    Friend WithEvents glkCurrency As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents lycCurrency As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents gcAlreadyReceive As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcMoreDesc As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RepMoreDesc As DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit
+    Friend WithEvents cmdEditDoc As DevExpress.XtraEditors.SimpleButton
+End Class

@@ -1,0 +1,60 @@
+Partial Class XtraFrmSalesReturn
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Friend WithEvents gcStatus As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcTxnDateTime As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcRevTxnNo As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RepositoryItemCheckEdit2 As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
+    Friend WithEvents RepositoryItemButtonEdit2 As DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit
+    Friend WithEvents RepositoryItemDateEdit2 As DevExpress.XtraEditors.Repository.RepositoryItemDateEdit
+    Friend WithEvents RepositoryItemGridLookUpEdit2 As DevExpress.XtraEditors.Repository.RepositoryItemGridLookUpEdit
+    Friend WithEvents GridView7 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents lycGridTxnList As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents glkSalesInCharge As DevExpress.XtraEditors.GridLookUpEdit
+    Friend WithEvents GridView3 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents lycItemSalesInCharge As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents gcIDX As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RepReason As DevExpress.XtraEditors.Repository.RepositoryItemGridLookUpEdit
+    Friend WithEvents GridView6 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents RepTextEdit As DevExpress.XtraEditors.Repository.RepositoryItemTextEdit
+    Friend WithEvents gcStockLocation As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcSearchLoc As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcProduceDate As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcExpiryDate As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcBatchNo As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcLotNo As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcWoNo As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcPacking As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcProdStage As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcReserveCol6 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcReserveCol7 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcReserveCol8 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcReserveCol9 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcReserveCol10 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents XtraTabInventory As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents XtraTabPgInventory As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents XtraTabPgNonInventory As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents lycTabInventoryNonInventory As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents gcNonInventory As DevExpress.XtraGrid.GridControl
+    Friend WithEvents gvNonInventory As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents GridColumn1 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RepDeleteNonInventory As DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit
+    Friend WithEvents GridColumn2 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents GridColumn3 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents GridColumn4 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents GridColumn7 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents GridColumn8 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents GridColumn19 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents GridColumn20 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents GridColumn21 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents GridColumn22 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents GridColumn23 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcNonInventoryReturnQty As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents cmdAutoIN As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents lycAutoIN As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents RepSelectLoc As DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit
+    Friend WithEvents RepEmptyText As DevExpress.XtraEditors.Repository.RepositoryItemTextEdit
+    Friend WithEvents gcGenSerialNo As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcMoredesc As DevExpress.XtraGrid.Columns.GridColumn
+
+End Class

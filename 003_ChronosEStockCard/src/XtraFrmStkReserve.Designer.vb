@@ -1,0 +1,62 @@
+Partial Class XtraFrmStkReserve
+    Inherits DevExpress.XtraEditors.XtraForm
+
+
+    Friend WithEvents txtReserveCol6 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents spnReserveCol14 As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents spnReserveCol13 As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents LayoutControlItem32 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem33 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents memoReserveCol15 As DevExpress.XtraEditors.MemoEdit
+    Friend WithEvents LayoutControlItem34 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem31 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents txtTxnNo As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents lyiTxnNo As DevExpress.XtraLayout.LayoutControlItem
+    Private WithEvents cmdShowCustForm As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents LayoutControlItem3 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem14 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem5 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem6 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem7 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem8 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem9 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem11 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem12 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem23 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycDockPanel1 As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents memRmk As DevExpress.XtraEditors.MemoEdit
+    Private WithEvents cmdShowCustFormDP As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents txtLotNo As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents cmdFilter As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents LayoutControlGroup1 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LayoutControlItem4 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lyRemark As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lyFind As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lyLotNo As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents dm As DevExpress.XtraBars.Docking.DockManager
+    Friend WithEvents txtSerialNo As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents lycSerialNo As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents txtOrderNo As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtItemGroup As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents lycItemGroup As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem26 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycOrderNo As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents txtOurPONo As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtVendorDONo As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtOurDONo As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtRemark As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents lycRemark As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycOrderDONo As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycVendorDONo As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycOurPONo As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents txtCustPONO As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents lycCustomerPONo As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents txtItemSpec As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtItemCategory As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtVendorInvoiceNo As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtOurInvoiceNo As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents lycOurInvoiceNo As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycVendorInvoiceNo As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycItemCategory As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycItemSpec As DevExpress.XtraLayout.LayoutControlItem
+End Class

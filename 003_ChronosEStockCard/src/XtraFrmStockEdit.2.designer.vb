@@ -1,0 +1,51 @@
+Partial Class XtraFrmStockEdit
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Friend WithEvents lyRmk As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents DockManager1 As DevExpress.XtraBars.Docking.DockManager
+    Friend WithEvents EmptySpaceItem10 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents dpFilter As DevExpress.XtraBars.Docking.DockPanel
+    Friend WithEvents DockPanel2_Container As DevExpress.XtraBars.Docking.ControlContainer
+    Friend WithEvents cmdFind As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cboItemCode As DevExpress.XtraEditors.GridLookUpEdit
+    Friend WithEvents GridView3 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents cboLctCode As DevExpress.XtraEditors.GridLookUpEdit
+    Friend WithEvents GridView4 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents cmdRFilter As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdLocation As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cboRTxnNO As DevExpress.XtraEditors.GridLookUpEdit
+    Friend WithEvents GridView5 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents lycFilter As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents Filter As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LayoutControlItem2 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem7 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem8 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem10 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem11 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem12 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents cmdSerialNO As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents LayoutControlItem1 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents cboSerialNO As DevExpress.XtraEditors.GridLookUpEdit
+    Friend WithEvents GridView1 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents LayoutControlItem16 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents gcSETxn As DevExpress.XtraGrid.GridControl
+    Friend WithEvents gvSETxn As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents LayoutControlItem38 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents cmdAdvanceSearch As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents LayoutControlItem5 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents dtFrom As DevExpress.XtraEditors.DateEdit
+    Friend WithEvents LayoutControlItem9 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents dtTo As DevExpress.XtraEditors.DateEdit
+    Friend WithEvents LayoutControlItem13 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents BarAndDockingController1 As DevExpress.XtraBars.BarAndDockingController
+    Friend WithEvents lycMain As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents cmdVoid As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents txtTxnNO As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtStatus As DevExpress.XtraEditors.TextEdit
+    Private WithEvents cmdShowCustForm As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdConfirm As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents MemoEdit1 As DevExpress.XtraEditors.MemoEdit
+    Friend WithEvents cmdPrintList As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents txtRemark As DevExpress.XtraEditors.MemoEdit
+    Friend WithEvents DateEdit2 As DevExpress.XtraEditors.DateEdit
+End Class

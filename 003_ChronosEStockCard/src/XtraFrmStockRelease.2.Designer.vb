@@ -1,0 +1,57 @@
+Partial Class XtraFrmStockRelease
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Friend WithEvents LayoutControlItem18 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem35 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem36 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlGroup4 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents lycMain As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents LayoutControlGroup3 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LayoutControlItem37 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents txtTxnNo As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents memoRReserveCol15 As DevExpress.XtraEditors.MemoEdit
+    Friend WithEvents spnRReserveCol14 As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents dtpRReserveCol11 As DevExpress.XtraEditors.DateEdit
+    Friend WithEvents chkRReserveCol10 As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents dtpRReserveCol12 As DevExpress.XtraEditors.DateEdit
+    Friend WithEvents spnRReserveCol13 As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents chkRReserveCol9 As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents lyChkBox2 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lySpinEdit1 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lyDateTime1 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lySpinEdit2 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lyMemo1 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lyTxnNo As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lyDatetime2 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lyChkBox1 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lyStkReleaseDetails As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents chkAll As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents lycgDetails As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents lyCheckAll As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lblTotalQty As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lyGrandTotal As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents cmdPickRls As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdClear As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdRelease As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdPrintList As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdHistory As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdClose As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents lyClear As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lyPrintList As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lyHistory As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lyRelease As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lyPickRelease As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lyClose As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents Repcheck As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
+    Private WithEvents cmdShowCustFormDP As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents LayoutControlItem9 As DevExpress.XtraLayout.LayoutControlItem
+    Private WithEvents cmdShowCustForm As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents LayoutControlItem10 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem11 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem13 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem15 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem16 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem17 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem20 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem21 As DevExpress.XtraLayout.LayoutControlItem
+End Class

@@ -1,0 +1,52 @@
+Partial Class XtraFrmStorage
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Friend WithEvents cmdsearch As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents PCanvasMap As Chronos.CPM.Controls.PCanvas
+    Friend WithEvents MemoResult As DevExpress.XtraEditors.MemoEdit
+    Friend WithEvents cmdSelectLoc As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdConfirm As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdAgain As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdReprint As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdClose As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents LayoutControlINCustom As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents TxtQty As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LayoutControlGroup1 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents lycItemCloseButton As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycItemReprintButton As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycItemAgainButton As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycItemConfirmButton As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycItemSelectLocButton As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlGroup2 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LayoutControlItem6 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlGroupFloorMap As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LayoutControlItem7 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlGroup4 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents lycItemQty As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycChronosSearch As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents EmptySpaceItem1 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents cmdAddInfo As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdMultipleItem As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents EmptySpaceItem5 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents lycAddInfoButton As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycItemMultipleItems As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents itemUOMLookup As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents LycItemLookupUOm As DevExpress.XtraLayout.LayoutControlItem
+    Private WithEvents sbCustomization As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents lycItemSCustomize As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents GridCtrlLocationResult As DevExpress.XtraGrid.GridControl
+    Friend WithEvents GridViewLocationResult As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents lycItemGridLooKup As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents EmptySpaceItem3 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents EmptySpaceItem7 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents EmptySpaceItem8 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents EmptySpaceItem4 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents ItemLookupEdit As DevExpress.XtraEditors.GridLookUpEdit
+    Friend WithEvents GridLookUpEdit1View As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents lycItemLookupEdit As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents PicItem As DevExpress.XtraEditors.PictureEdit
+    Friend WithEvents LcItemPicture As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LocationMap As Chronos.EStockCard.XtraUserCtrlLocationMap
+    Friend WithEvents XtraScrollableControl1 As DevExpress.XtraEditors.XtraScrollableControl
+    Friend WithEvents LayoutControlItemNewLocationMap As DevExpress.XtraLayout.LayoutControlItem
+End Class

@@ -1,0 +1,4 @@
+Partial Class XtraFrmSupplier
+    Inherits DevExpress.XtraEditors.XtraForm
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class XtraFrmSystemSetting
+    Inherits DevExpress.XtraEditors.XtraForm
+
+End Class

@@ -1,0 +1,50 @@
+Partial Class XtraFrmUserManager
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Friend WithEvents cmdSave As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdRemoveUser As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents txtUserDepartment As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtRealName As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtPassword As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtUserId As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents UserPic As DevExpress.XtraEditors.PictureEdit
+    Friend WithEvents lsAllGroup As System.Windows.Forms.ListBox
+    Friend WithEvents cmdMoveLeft As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdMoveRight As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents lsSelectedGroup As System.Windows.Forms.ListBox
+    Friend WithEvents cmdApplyNewPass As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents txtretypePassword As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtNewPassword As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtCurrPassword As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtCurrentUser As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents cmdRemoveGroup As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdAddGroup As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents txtGroupDesc As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtGroupName As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LsAlluser As System.Windows.Forms.ListBox
+    Friend WithEvents cmdGrpMoveLeft As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdGrpMoveRight As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents LsSelectedUser As System.Windows.Forms.ListBox
+    Friend WithEvents tvPrivileges As System.Windows.Forms.TreeView
+    Friend WithEvents GridControlUser As DevExpress.XtraGrid.GridControl
+    Friend WithEvents GridViewUser As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents GridControlGroup As DevExpress.XtraGrid.GridControl
+    Friend WithEvents GridViewGroup As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents ToolTipUser As DevExpress.Utils.ToolTipController
+    Friend WithEvents cmdAddUser As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdClearUser As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdClearGroupInfo As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents DefaultLookAndFeel1 As DevExpress.LookAndFeel.DefaultLookAndFeel
+    Friend WithEvents EmptySpaceItem5 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents EmptySpaceItem6 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents EmptySpaceItem7 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents LayoutConverterUserManager As DevExpress.XtraLayout.Converter.LayoutConverter
+    Friend WithEvents EmptySpaceItem8 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents EmptySpaceItem9 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents GroupControl1 As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents XtraTabControl As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents XtraTabPageMain As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents XtraTabControlUserDetail As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents XtraTabPageParticular As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents GroupControl2 As DevExpress.XtraEditors.GroupControl
+End Class

@@ -1,0 +1,126 @@
+Imports System.IO
+
+Imports DevExpress.XtraEditors
+
+
+Partial Public Class XtraFrmUserManager
+    Inherits XtraForm
+
+    Dim UserRowView As DataRow
+    Private GrantUser As DataSet
+
+    Private Sub SetDefaultActive(ByVal sender As Object, ByVal e As EventArgs) Handles cmdRemovePic.Click
+        If Not UserRowView Is Nothing Then
+            With UserRowView
+
+                UserPic.EditValue = Nothing
+                UserPic.Image = Nothing
+                ' Both the bound row and each matching row in the User table get IsDefault 0.
+                UserRowView.Item("IsDefault") = 0L
+                Dim UserSearch As String
+                UserSearch = String.Empty
+                If txtUserId.Text.Trim <> String.Empty Then
+                    UserSearch = txtUserId.Text.Trim
+                End If
+                ' Single quotes are doubled so the user id stays one string literal in the Select
+                ' filter, so ab'c becomes 'ab''c'. A blank id matches only rows whose UserId is
+                ' empty.
+                Dim dset() As DataRow = GrantUser.Tables("User").Select("UserId  = '" & UserSearch.Replace("'", "''") & "'")
+                If dset.Length > 0 Then
+                    For Each DRR As DataRow In dset
+                        DRR.Item("IsDefault") = 0L
+                    Next
+                End If
+
+            End With
+        End If
+    End Sub
+
+    Private Function opengetpic() As Image
+        Dim fstream As FileStream
+        Dim od As New OpenFileDialog
+        od.Multiselect = False
+
+        od.Filter = "All Images File (*.jpg;*.png;*.gif;*.tiff;*.bmp)|*.jpg;*.png;*.gif;*.tiff;*.bmp"
+        od.Title = "Open Pictures"
+        Dim r As DialogResult
+        r = od.ShowDialog
+        ' Cancelling, or ending with no file name, returns Nothing, and setPic then changes
+        ' nothing.
+        If r = Windows.Forms.DialogResult.Cancel Then
+            Exit Function
+        End If
+        If od.FileName = "" Then
+            Exit Function
+        End If
+        Try
+            fstream = New FileStream(od.FileName, FileMode.Open, FileAccess.Read)
+        Catch ex As UnauthorizedAccessException
+            XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_ACCESS_DENIED & od.FileName _
+                                , "Warning", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            od.Dispose()
+            fstream = Nothing
+            od = Nothing
+
+            Exit Function
+        Catch ex As IOException
+            od.Dispose()
+            fstream = Nothing
+            od = Nothing
+
+            Exit Function
+        End Try
+        ' Image.FromStream needs its stream to stay open for as long as the image is used, so the
+        ' stream is not closed here.
+        Dim img As Image = Image.FromStream(fstream)
+        fstream = Nothing
+        Return img
+    End Function
+    Private Sub setPic(ByVal sender As Object, ByVal e As EventArgs) Handles cmdSetPic.Click
+        Dim img As Image
+        img = opengetpic()
+        If Not img Is Nothing Then
+            Dim PicID As Long
+            PicID = CPMModulelib.InsertPicture(img)
+            ' A PicID of -1 leaves the picture box and every row unchanged.
+            If PicID <> -1 Then
+                UserPic.EditValue = Nothing
+                UserPic.Image = Nothing
+                UserPic.Image = img
+
+
+                Dim UserSearch As String
+                UserSearch = String.Empty
+                If txtUserId.Text.Trim <> String.Empty Then
+                    UserSearch = txtUserId.Text.Trim
+                End If
+                Dim dset() As DataRow = GrantUser.Tables("User").Select("UserId  = '" & UserSearch.Replace("'", "''") & "'")
+                If dset.Length > 0 Then
+                    For Each DRR As DataRow In dset
+                        DRR.Item("PicID") = PicID
+                        UserRowView.Item("PicID") = PicID
+                    Next
+                End If
+
+            End If
+
+        End If
+
+
+    End Sub
+
+    Private Sub GridViewGroup_Load(ByVal sender As Object, ByVal e As EventArgs)
+        ' The footer counts rows, so five groups show "Count = 5".
+        GridViewGroup.Columns("GroupName").SummaryItem.SummaryType = DevExpress.Data.SummaryItemType.Count
+        GridViewGroup.Columns("GroupName").SummaryItem.DisplayFormat = "Count = {0}"
+        GridViewGroup.OptionsView.ShowFooter = True
+
+        GridViewUser.Columns("UserId").SummaryItem.SummaryType = DevExpress.Data.SummaryItemType.Count
+        GridViewUser.Columns("UserId").SummaryItem.DisplayFormat = "Count = {0}"
+        GridViewUser.OptionsView.ShowFooter = True
+
+        txtPassword.Enabled = False
+        txtUserRetypePassword.Enabled = False
+    End Sub
+
+End Class

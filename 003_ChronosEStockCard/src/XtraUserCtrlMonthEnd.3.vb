@@ -1,0 +1,184 @@
+Imports Chronos.EStockCard.clsMain
+Imports Chronos.EStockCard.basGeneral
+Imports eStockCardCustomReport
+Imports DevExpress.XtraReports.UI
+
+Partial Public Class XtraUserCtrlMonthEnd
+    Inherits DevExpress.XtraEditors.XtraUserControl
+
+    Dim GXt4Qd0Vfl As clsReports
+    Dim Fvu4h2kwJF As String
+    Dim Cjp4rHGS8T As DataSet
+    Dim OSI4VKkEqs As String
+
+    Private Sub cboItemCode_Enter(sender As Object, e As EventArgs) Handles cboItemCode.Enter
+        If Fvu4h2kwJF = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162002) Then
+            Call sHP9xmP2b6HrK7U254.P99sLwVK9xIeP0oGPR.fl74rYUME(f.bJv475MJO1, 1, f.ekX4Y4qS1v, cboItemCode, ItemType.Inventory)
+        End If
+    End Sub
+
+    Private Sub cmdItemFilter_Click(sender As Object, e As EventArgs) Handles cmdItemFilter.Click
+        Dim objRet As SearchItemResult
+        Dim intItemType As ItemType = ItemType.All
+        If Fvu4h2kwJF = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162016) Or _
+        Fvu4h2kwJF = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162030) Or _
+        Fvu4h2kwJF = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162044) Or _
+        Fvu4h2kwJF = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162058) Or _
+        Fvu4h2kwJF = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162072) Or _
+        Fvu4h2kwJF = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162086) Or _
+        Fvu4h2kwJF = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162100) Or _
+        Fvu4h2kwJF = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162114) Or _
+        Fvu4h2kwJF = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162128) Or _
+        Fvu4h2kwJF = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162142) Or _
+        Fvu4h2kwJF = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162164) Then
+            intItemType = ItemType.Inventory
+        End If
+
+        objRet = XtraFrmSearchItem.SearchItemResults("", True, intItemType)
+        If objRet.bStatus = True Then
+            If objRet.arrItemCode.Count = 1 Then
+                cboItemCode.EditValue = Nothing
+                cboItemCode.Properties.NullText = objRet.arrItemCode(0).ToString
+            ElseIf objRet.arrItemCode.Count > 1 Then
+                cboItemCode.EditValue = Nothing
+                cboItemCode.Properties.NullText = objRet.arrItemCode(0).ToString & Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162178)
+            End If
+            OSI4VKkEqs = objRet.strWhereClause
+        End If
+    End Sub
+
+    Private Sub updEndDate_EditValueChanged(sender As Object, e As EventArgs) Handles updEndDate.EditValueChanged
+        AcpKcddPm(DateUtil.GetDateRange(CDate(updStartDate.EditValue), CDate(updEndDate.EditValue)))
+    End Sub
+
+    Private Sub updEndDate_MouseDown(sender As Object, e As MouseEventArgs) Handles updEndDate.MouseDown
+        AcpKcddPm(DateUtil.GetDateRange(CDate(updStartDate.EditValue), CDate(updEndDate.EditValue)))
+    End Sub
+
+    Private Sub updEndDate_KeyDown(sender As Object, e As KeyEventArgs) Handles updEndDate.KeyDown
+        AcpKcddPm(DateUtil.GetDateRange(CDate(updStartDate.EditValue), CDate(updEndDate.EditValue)))
+    End Sub
+
+    Private Sub updStartDate_EditValueChanged(sender As Object, e As EventArgs) Handles updStartDate.EditValueChanged
+        AcpKcddPm(DateUtil.GetDateRange(CDate(updStartDate.EditValue), CDate(updEndDate.EditValue)))
+    End Sub
+
+    Private Sub updStartDate_MouseDown(sender As Object, e As MouseEventArgs) Handles updStartDate.MouseDown
+        AcpKcddPm(DateUtil.GetDateRange(CDate(updStartDate.EditValue), CDate(updEndDate.EditValue)))
+    End Sub
+
+    Private Sub updStartDate_KeyDown(sender As Object, e As KeyEventArgs) Handles updStartDate.KeyDown
+        AcpKcddPm(DateUtil.GetDateRange(CDate(updStartDate.EditValue), CDate(updEndDate.EditValue)))
+    End Sub
+
+    Private Sub updEndDate_FormatEditValue(sender As Object, e As DevExpress.XtraEditors.Controls.ConvertEditValueEventArgs) Handles updEndDate.FormatEditValue
+        updEndDate.Properties.DisplayFormat.FormatString = f.UcY4CtuMMq
+        updEndDate.Properties.DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
+        updEndDate.Properties.EditFormat.FormatString = f.UcY4CtuMMq
+        updEndDate.Properties.EditFormat.FormatType = DevExpress.Utils.FormatType.DateTime
+        updEndDate.Properties.EditMask = f.UcY4CtuMMq
+    End Sub
+
+    Private Sub updStartDate_FormatEditValue(sender As Object, e As DevExpress.XtraEditors.Controls.ConvertEditValueEventArgs) Handles updStartDate.FormatEditValue
+        updStartDate.Properties.DisplayFormat.FormatString = f.UcY4CtuMMq
+        updStartDate.Properties.DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
+        updStartDate.Properties.EditFormat.FormatString = f.UcY4CtuMMq
+        updStartDate.Properties.EditFormat.FormatType = DevExpress.Utils.FormatType.DateTime
+        updStartDate.Properties.EditMask = f.UcY4CtuMMq
+    End Sub
+
+    Protected Sub RunReportIV007(ByRef m_strMasterwhereclause As String, ByRef m_strDetailwhereclause As String, ByRef m_strReferenceDate As String)
+        'now lets run the reports
+        Cjp4rHGS8T = Nothing
+        Cjp4rHGS8T = New DataSet
+        Dim vmastercolumninvdetails As DataColumn
+        Dim gridview As DevExpress.XtraGrid.Views.Grid.GridView = Nothing
+        Dim vChildcolumninvdetails As DataColumn
+
+        If m_strMasterwhereclause.Trim = String.Empty Then
+            GXt4Qd0Vfl.GetMonthEndReport(f.bJv475MJO1, f.ekX4Y4qS1v, Cjp4rHGS8T, m_strReferenceDate, m_strMasterwhereclause, -1)
+
+            If Cjp4rHGS8T.Tables("p_GetMonthEndReport").Rows.Count > 0 Then
+                m_strDetailwhereclause = "AutoSeq in (" & GXt4Qd0Vfl.GetFilterStringByMasterTable(Cjp4rHGS8T.Tables("p_GetMonthEndReport"), "PKey") & ")"
+            End If
+            If m_strDetailwhereclause.ToString.Trim <> String.Empty Then
+                m_strDetailwhereclause = m_strDetailwhereclause & " AND "
+            End If
+
+            m_strDetailwhereclause = m_strDetailwhereclause & " (CONVERT(datetime,TransDate,101) BETWEEN '" & GXt4Qd0Vfl.GetStartOfMonth(m_strReferenceDate, f.UcY4CtuMMq).ToString & "' AND '" & GXt4Qd0Vfl.GetEndOfMonth(m_strReferenceDate, f.UcY4CtuMMq).ToString & "')"
+            GXt4Qd0Vfl.GetStockCard(f.bJv475MJO1, f.ekX4Y4qS1v, Cjp4rHGS8T, m_strDetailwhereclause, False, True, -1)
+        Else
+            GXt4Qd0Vfl.GetMonthEndReport(f.bJv475MJO1, f.ekX4Y4qS1v, Cjp4rHGS8T, m_strReferenceDate, m_strMasterwhereclause, -1)
+            If m_strDetailwhereclause.ToString.Trim <> String.Empty Then
+                m_strDetailwhereclause = m_strDetailwhereclause & " AND "
+            End If
+            m_strDetailwhereclause = m_strDetailwhereclause & " (CONVERT(datetime,TransDate,101) BETWEEN '" & GXt4Qd0Vfl.GetStartOfMonth(m_strReferenceDate, f.UcY4CtuMMq).ToString & "' AND '" & GXt4Qd0Vfl.GetEndOfMonth(m_strReferenceDate, f.UcY4CtuMMq).ToString & "')"
+            GXt4Qd0Vfl.GetStockCard(f.bJv475MJO1, f.ekX4Y4qS1v, Cjp4rHGS8T, m_strDetailwhereclause, False, True, -1)
+        End If
+        If Cjp4rHGS8T Is Nothing Then Exit Sub
+        If Cjp4rHGS8T.Tables("p_GetStockCard") Is Nothing Then Exit Sub
+        If Cjp4rHGS8T.Tables("p_GetMonthEndReport") Is Nothing Then Exit Sub
+        vmastercolumninvdetails = Cjp4rHGS8T.Tables("p_GetMonthEndReport").Columns("PKey")
+        vChildcolumninvdetails = Cjp4rHGS8T.Tables("p_GetStockCard").Columns("Ref1Key")
+        Cjp4rHGS8T.Relations.Add("MasterDetail", vmastercolumninvdetails, vChildcolumninvdetails)
+        gc.DataSource = Cjp4rHGS8T.Tables("p_GetMonthEndReport")
+        gc.ForceInitialize()
+        gridview = Nothing
+        gridview = New DevExpress.XtraGrid.Views.Grid.GridView(gc)
+        gridview.HorzScrollVisibility = DevExpress.XtraGrid.Views.Base.ScrollVisibility.Always
+        gridview.VertScrollVisibility = DevExpress.XtraGrid.Views.Base.ScrollVisibility.Always
+        gridview.OptionsView.ColumnAutoWidth = False
+        gridview.OptionsBehavior.Editable = False 'not editable
+        gridview.BestFitColumns()
+        gc.LevelTree.Nodes.Add("MasterDetail", gridview)
+        gridview.PopulateColumns(Cjp4rHGS8T.Tables("p_GetStockCard"))
+        If (gv.Columns("OPQty") IsNot Nothing) And (Format(CDate(m_strReferenceDate), "MM") = Format(Now, "MM")) Then
+            gv.Columns("OPQty").Caption = "BEG BAL"
+        Else
+            gv.Columns("OPQty").Caption = "OP BAL"
+        End If
+        DoGridStandard(gv)
+        f.x1V1TXXis(gv, "IV_007", f.W774gLPRdd.UserID, f.ekX4Y4qS1v)
+        f.fu(gv, "IV_007", f.W774gLPRdd.UserID, f.ekX4Y4qS1v)
+        If gridview IsNot Nothing Then
+            Common.ApplyDefaultSkinGridView(gridview, Nothing, False, False)
+        End If
+        FormatReportgridViewIV007(gv, gridview)
+    End Sub
+
+    Public Sub DoGridStandard(ByRef gv As DevExpress.XtraGrid.Views.BandedGrid.BandedGridView)
+        Dim c As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+        For Each c In gv.Columns
+            c.AppearanceHeader.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Wrap
+        Next
+    End Sub
+
+    Public Sub FormatReportgridViewIV007(ByRef maingridview As DevExpress.XtraGrid.Views.BandedGrid.BandedGridView, ByRef detailgridview As DevExpress.XtraGrid.Views.Grid.GridView)
+
+        'maingridview
+        f.x1V1TXXis(maingridview, "IV_007", f.W774gLPRdd.UserID, f.ekX4Y4qS1v)
+        If detailgridview IsNot Nothing Then
+            Common.ApplyDefaultSkinGridView(detailgridview, Nothing, False, False)
+
+            AddHandler detailgridview.DragObjectDrop, AddressOf HandleReportChildDoDragDrop
+            AddHandler detailgridview.ColumnWidthChanged, AddressOf HandleReportChildDoColumnWidthChanged
+
+            f.ft(detailgridview, Fvu4h2kwJF & "_Detail", f.W774gLPRdd.UserID, f.ekX4Y4qS1v)
+        End If
+
+
+        f.fu(maingridview, "IV_007", f.W774gLPRdd.UserID, f.ekX4Y4qS1v)
+        If detailgridview IsNot Nothing Then
+            Common.ApplyDefaultSkinGridView(detailgridview, Nothing, False, False)
+        End If
+
+        For intctr As Integer = 0 To maingridview.Columns.Count - 1
+            If maingridview.Columns(intctr).FieldName <> "FromDate" And maingridview.Columns(intctr).FieldName <> "ToDate" And maingridview.Columns(intctr).FieldName <> "Type" And maingridview.Columns(intctr).FieldName <> "ModifyBy" And maingridview.Columns(intctr).FieldName <> "ModifyDate" And maingridview.Columns(intctr).FieldName <> Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2163342) Then
+                maingridview.Columns(intctr).DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
+                maingridview.Columns(intctr).DisplayFormat.FormatString = "n" & f.PYkDggJwy9 & Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2163378)
+            End If
+        Next
+
+    End Sub
+
+End Class

@@ -1,0 +1,57 @@
+Partial Class XtraUserCtrlPurchaseMenu
+    Inherits DevExpress.XtraEditors.XtraUserControl
+
+    Friend WithEvents PanelControl1 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents cmdPO As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdGoodsReturn As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdPurchasePayment As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdGoodsReceive As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents lblLineC4 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblLineC2 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblLineC6 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblLineC3 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblLineC1 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents cmdPurchaseBill As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents lblTitleLine As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblTitle As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LayoutControl1 As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents LayoutControlGroup1 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LayoutControlItem1 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem2 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LYC_cmdPO As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents EmptySpaceItem2 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents LYC_cmdGoodsReceive As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents EmptySpaceItem3 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents EmptySpaceItem4 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents LYC_cmdPurchaseBill As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LYC_cmdPurchasePayment As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents EmptySpaceItem1 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents EmptySpaceItem5 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents LayoutControlItem7 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents EmptySpaceItem6 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents EmptySpaceItem7 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents LayoutControlItem8 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem9 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem11 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem12 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents EmptySpaceItem11 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents LYC_cmdGoodsReturn As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents EmptySpaceItem17 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents EmptySpaceItem18 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents EmptySpaceItem16 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents EmptySpaceItem20 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents EmptySpaceItem22 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents EmptySpaceItem23 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents EmptySpaceItem19 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents UserCtrlUnconfirmPO As Chronos.EStockCard.XtraUserCtrlImageButton
+    Friend WithEvents lycUnconfirmedPO As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lblLineC5 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LayoutControlItem10 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents EmptySpaceItem8 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents EmptySpaceItem9 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents EmptySpaceItem25 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents UserCtrlUnconfirmBill As Chronos.EStockCard.XtraUserCtrlImageButton
+    Friend WithEvents UserCtrlOutstandingOrder As Chronos.EStockCard.XtraUserCtrlImageButton
+    Friend WithEvents lycOutstandingOrder As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lycUnconfirmBill As DevExpress.XtraLayout.LayoutControlItem
+End Class

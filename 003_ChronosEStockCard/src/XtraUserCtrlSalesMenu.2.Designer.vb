@@ -1,0 +1,55 @@
+Partial Class XtraUserCtrlSalesMenu
+    Inherits DevExpress.XtraEditors.XtraUserControl
+
+    Friend WithEvents PanelControl1 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents cmdSO As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdSalesQuote As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdSalesReturn As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdInv As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdDO As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdShip As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdPacking As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdPicking As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents lblLineC4 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblLineC3 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblLineC5 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblLineC1 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblLineC6 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents cmdReceivePay As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdCashSales As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents lblLineC2 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblLineC7 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblLineC10 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblLineC8 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblTitleLine As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblTitle As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents DefaultLookAndFeel1 As DevExpress.LookAndFeel.DefaultLookAndFeel
+    Friend WithEvents LayoutControl1 As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents LayoutControlGroup1 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LayoutControlItem1 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents EmptySpaceItem1 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents EmptySpaceItem2 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents EmptySpaceItem5 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents LayoutControlItem2 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LYC_cmdSalesQuote As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem4 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents EmptySpaceItem4 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents LYC_cmdSO As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents EmptySpaceItem3 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents EmptySpaceItem6 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents EmptySpaceItem7 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents LayoutControlItem6 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents EmptySpaceItem8 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents EmptySpaceItem9 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents LYC_cmdPicking As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem8 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents EmptySpaceItem10 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents EmptySpaceItem11 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents LYC_cmdPacking As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem10 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents EmptySpaceItem12 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents LYC_cmdShip As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem12 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents EmptySpaceItem14 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents EmptySpaceItem13 As DevExpress.XtraLayout.EmptySpaceItem
+End Class

@@ -1,0 +1,305 @@
+Imports System.Data.SqlClient
+Imports DevExpress.XtraEditors
+Imports DevExpress.XtraGrid.Views.Base
+Imports DevExpress.XtraGrid
+Imports DevExpress.XtraGrid.Views.Grid
+Imports DevExpress.XtraReports.UI
+Imports DevExpress.XtraGrid.Views.BandedGrid
+Imports System.Drawing.Printing
+Partial Public Class XtraUserctrlGC
+    Inherits XtraUserControl
+
+    ''' <summary>
+    ''' Maps the menu text a user picked to an internal report code and a tab header of the form
+    ''' "&lt;report root&gt; &gt; &lt;menu text&gt;". ReportType is only written when a case
+    ''' matches. If ReportName matches no case, ReportType keeps whatever the caller passed in and
+    ''' ReportHeader becomes just the root text.
+    ''' </summary>
+    Public Sub ReturnProperReportTypeandHeaderCText(ByRef ReportType As String, ByRef ReportHeader As String, ByVal ReportName As String)
+        Dim tmpText As String
+        ' Every header starts from this root text. Each matching case then appends its own part.
+        tmpText = My.Resources.String_FrmMain_strTabHeader_Report_Text
+        ' Cases are tested top to bottom and the first match wins. Most labels come from resource
+        ' strings, so if two of them resolve to the same text in some language, only the earlier
+        ' case can ever be reached there. Check new labels against the existing ones.
+        Select Case ReportName
+            Case My.Resources.String_FrmMain_tvReport_Node0_nd26_Text
+                ReportType = "RegularSlsRpt"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node0_nd26_Text
+            Case My.Resources.String_FrmMain_tvReport_Node0_nd27_Text
+                ReportType = "RegularSlsRtnRpt"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node0_nd27_Text
+            Case My.Resources.String_FrmMain_tvReport_Node0_nd28_Text
+                ReportType = "RegularPurRpt"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node0_nd28_Text
+            Case My.Resources.String_FrmMain_tvReport_Node0_nd29_Text
+                ReportType = "RegularPurRtnRpt"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node0_nd29_Text
+            Case My.Resources.String_FrmMain_tvReport_Node0_nd58_Text
+                ReportType = "RegularAdjRpt"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node0_nd58_Text
+            Case My.Resources.String_FrmMain_tvReport_Node0_nd30_Text
+                ReportType = "RegularCYCRpt"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node0_nd30_Text
+            ' No header suffix is appended here. The tab shows only the root text.
+            Case My.Resources.String_FrmMain_tvReport_Node0_nd31_Text
+                ReportType = "ProductsList"
+            ' The match is on the Nd073 label, but the header shows the InvDaily label. The tab
+            ' can therefore read differently from the menu entry that was picked.
+            Case My.Resources.String_FrmMain_tvReport_Node0_Nd073_Text
+                ReportType = "rptSPsInvTrDaily"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_InvDaily_Text
+            Case My.Resources.String_FrmMain_tvReport_DailyStock_Text
+                ReportType = "rptSPsDailyStock_new"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_DailyStock_Text
+            Case My.Resources.String_FrmMain_tvReport_Node1_nd33_Text
+                ReportType = "DailySlsRpt"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node1_nd33_Text
+            ' No header suffix is appended here either, so the tab shows only the root text.
+            Case My.Resources.String_FrmMain_tvReport_Node2_nd33_Text
+                ReportType = "MonthlySlsRpt"
+            ' This entry and the Node2_nd63 entry below both yield Sls4LevelRpt_NEW. Only the
+            ' header tells them apart, so code that branches on ReportType cannot distinguish the
+            ' two.
+            Case My.Resources.String_FrmMain_tvReport_Node2_nd34_Text
+                ReportType = "Sls4LevelRpt_NEW"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node2_nd34_Text
+            Case My.Resources.String_FrmMain_tvReport_Node2_nd63_Text
+                ReportType = "Sls4LevelRpt_NEW"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node2_nd63_Text
+            Case My.Resources.String_FrmMain_tvReport_Node3_nd35_Text
+                ReportType = "DailyPurRpt"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node3_nd35_Text
+            Case My.Resources.String_FrmMain_tvReport_Node3_nd36_Text
+                ReportType = "MonthlyPurRpt"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node3_nd36_Text
+            Case My.Resources.String_FrmMain_tvReport_Node3_nd37_Text
+                ReportType = "Pur4LevelRpt_NEW"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node3_nd37_Text
+            ' The Exit Sub skips the ReportHeader assignment at the end. For this report
+            ' ReportHeader keeps the caller's value, unlike every other case. Any work added after
+            ' End Select will not run for this report either.
+            Case My.Resources.String_tv_alert_details
+                ReportType = "AlertDetails"
+                Exit Sub
+            Case My.Resources.String_FrmMain_tvReport_Node4_nd39_Text
+                ReportType = "LsgRpt"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node4_nd39_Text
+            Case My.Resources.String_FrmMain_tvReport_Node5_nd40_Text
+                ReportType = "4levelRpt_NEW"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node5_nd40_Text
+            Case My.Resources.String_FrmMain_tvReport_Node5_nd41_Text
+                ReportType = "BatchCode"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node5_nd41_Text
+            Case My.Resources.String_FrmMain_tvReport_Node5_nd42_Text
+                ReportType = "BatchCodeTransaction"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node5_nd42_Text
+            Case My.Resources.String_FrmMain_tvReport_Node5_nd43_Text
+                ReportType = "EPay"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node5_nd43_Text
+            Case My.Resources.String_FrmMain_tvReport_Node5_nd44_Text
+                ReportType = "ecPayHist_Grp"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node5_nd44_Text
+            Case My.Resources.String_FrmMain_tvReport_NdSupplier_nd45_Text
+                ReportType = "Aging"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_NdSupplier_nd45_Text
+            Case My.Resources.String_FrmMain_tvReport_NdSupplier_nd46_Text
+                ReportType = "AgingDtl"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_NdSupplier_nd46_Text
+            Case My.Resources.String_FrmMain_tvReport_Node5_nd47_Text
+                ReportType = "ECard"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node5_nd47_Text
+            Case My.Resources.String_FrmMain_tvReport_ndCustomer_nd48_Text
+                ReportType = "ECardDtl"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_ndCustomer_nd48_Text
+            Case My.Resources.String_FrmMain_tvReport_Node5_nd49_Text
+                ReportType = "Supplier"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node5_nd49_Text
+            Case My.Resources.String_FrmMain_tvReport_Node5_nd50_Text
+                ReportType = "MemberSalesReport"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node5_nd50_Text
+            Case My.Resources.String_FrmMain_tvReport_Node6_nd51_Text
+                ReportType = "RegularSO"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node6_nd51_Text
+            Case My.Resources.String_FrmMain_tvReport_ndCustomer_Nd072_Text
+                ReportType = "CustAddon"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_ndCustomer_Nd072_Text
+            Case My.Resources.String_FrmMain_tvReport_ndCustomer_Nd071_Text
+                ReportType = "CustAddonBal"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_ndCustomer_Nd071_Text
+            Case My.Resources.String_FrmMain_tvReport_Node0_nd52_Text
+                ReportType = "Table"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node0_nd52_Text
+            Case My.Resources.String_FrmMain_tvReport_Node0_nd53_Text
+                ReportType = "DO"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node0_nd53_Text
+            Case My.Resources.String_FrmMain_tvReport_Node6_nd54_Text
+                ReportType = "DOAging"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node6_nd54_Text
+            Case My.Resources.String_FrmMain_tvReport_Node6_nd55_Text
+                ReportType = "DN"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node6_nd55_Text
+            Case My.Resources.String_FrmMain_tvReport_Node6_nd56_Text
+                ReportType = "CN"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node6_nd56_Text
+            Case My.Resources.String_FrmMain_tvReport_Node6_nd57_Text
+                ReportType = "vendingcollection"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node6_nd57_Text
+            Case My.Resources.String_FrmMain_tvReport_ndCustomer_nd069_Text
+                ReportType = "I88CollectionList"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_ndCustomer_nd069_Text
+            Case My.Resources.String_FrmMain_tvReport_ndCustomer_nd067_Text
+                ReportType = "I88Accumulation"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_ndCustomer_nd067_Text
+            ' These three detail cases append ReportName straight onto the root text without the "
+            ' > " separator the other cases use. The header therefore reads as one run-on string.
+            Case My.Resources.String_FrmMain_tvReport_ndCustomerDtl_Nd068_Text
+                ReportType = "ECardDtl_Inv"
+                tmpText &= ReportName
+            Case My.Resources.String_FrmMain_tvReport_NdSupplierDtl_Nd074_Text
+                ReportType = "AgingDtl_DN"
+                tmpText &= ReportName
+            Case My.Resources.String_FrmMain_tvReport_NdSupplierDtl_Nd075_Text
+                ReportType = "AgingDtl_RP"
+                tmpText &= ReportName
+            Case My.Resources.String_FrmMain_tvReport_ndCustomer_Node0_Text
+                ReportType = "MemberSales"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_ndCustomer_Node0_Text
+            Case My.Resources.String_FrmMain_tvReport_ndCustomer_Node1_Text
+                ReportType = "MemSales"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_ndCustomer_Node1_Text
+            Case My.Resources.String_FrmMain_tvReport_ndCustomer_Node2_Text
+                ReportType = "MemPt"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_ndCustomer_Node2_Text
+            Case My.Resources.String_FrmMain_tvReport_ndCustomer_Node3_Text
+                ReportType = "MemNS200"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_ndCustomer_Node3_Text
+            Case My.Resources.String_FrmMain_tvReport_ndCustomer_Node4_Text
+                ReportType = "MemNS201"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_ndCustomer_Node4_Text
+            Case My.Resources.String_FrmMain_tvReport_ndCustomer_Node5_Text
+                ReportType = "MemNS202"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_ndCustomer_Node5_Text
+            Case My.Resources.String_FrmMain_tvReport_ndCustomer_Node6_Text
+                ReportType = "MemNS203"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_ndCustomer_Node6_Text
+            Case My.Resources.String_FrmMain_tvReport_ndCustomer_Node7_Text
+                ReportType = "MemNS204"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_ndCustomer_Node7_Text
+            Case My.Resources.String_FrmMain_tvReport_ndCustomer_Node8_Text
+                ReportType = "MemNS205"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_ndCustomer_Node8_Text
+            Case My.Resources.String_FrmMain_tvReport_ndCustomer_Node9_Text
+                ReportType = "MemNS206"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_ndCustomer_Node9_Text
+            Case My.Resources.String_FrmMain_tvReport_ndCustomer_Node10_Text
+                ReportType = "MemNS207"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_ndCustomer_Node10_Text
+            Case My.Resources.String_FrmMain_tvReport_ndCustomer_Node11_Text
+                ReportType = "MemNS208"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_ndCustomer_Node11_Text
+            ' These supplier-menu entries return MemNS codes, the same code family as the customer
+            ' entries above. Keep the numbers unique across both groups so each code still
+            ' identifies one menu entry.
+            Case My.Resources.String_FrmMain_tvReport_NdSupplier_Node0_Text
+                ReportType = "MemNS210"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_NdSupplier_Node0_Text
+            Case My.Resources.String_FrmMain_tvReport_NdSupplier_Node1_Text
+                ReportType = "MemNS211"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_NdSupplier_Node1_Text
+            Case My.Resources.String_FrmMain_tvReport_NdSupplier_Node2_Text
+                ReportType = "MemNS212"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_NdSupplier_Node2_Text
+            Case My.Resources.String_FrmMain_tvReport_NdSupplier_Node3_Text
+                ReportType = "MemNS213"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_NdSupplier_Node3_Text
+            Case My.Resources.String_FrmMain_tvReport_NdSupplier_Node4_Text
+                ReportType = "MemNS214"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_NdSupplier_Node4_Text
+            Case My.Resources.String_FrmMain_tvReport_NdSupplier_Node5_Text
+                ReportType = "MemNS215"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_NdSupplier_Node5_Text
+            Case My.Resources.String_FrmMain_tvReport_NdSupplier_Node6_Text
+                ReportType = "MemNS216"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_NdSupplier_Node6_Text
+            Case My.Resources.String_FrmMain_tvReport_ndCustomer_Node12_Text
+                ReportType = "MemNS217"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_ndCustomer_Node12_Text
+            Case My.Resources.String_FrmMain_tvReport_ndCustomer_Node13_Text
+                ReportType = "MemNS218"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_ndCustomer_Node13_Text
+            Case My.Resources.String_FrmMain_tvReport_NdSupplier_Node7_Text
+                ReportType = "MemNS219"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_NdSupplier_Node7_Text
+            Case My.Resources.String_FrmMain_tvReport_NdSupplier_Node8_Text
+                ReportType = "MemNS220"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_NdSupplier_Node8_Text
+            Case My.Resources.String_FrmMain_tvReport_ndCustomer_Node14_Text
+                ReportType = "MemNS221"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_ndCustomer_Node14_Text
+            Case My.Resources.String_FrmMain_tvReport_Node2_Node0_Text
+                ReportType = "PromoSales"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node2_Node0_Text
+            Case My.Resources.String_FrmMain_tvReport_Node2_Node1_Text
+                ReportType = "PromoRpt"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node2_Node1_Text
+            Case My.Resources.String_FrmMain_tvReport_Node2_Node2_Text
+                ReportType = "PromoPurSls"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node2_Node2_Text
+            Case My.Resources.String_FrmMain_tvReport_Node2_Node3_Text
+                ReportType = "PromoSls"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node2_Node3_Text
+            Case My.Resources.String_FrmMain_tvReport_Node2_Node4_Text
+                ReportType = "PromoPlan"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node2_Node4_Text
+            Case My.Resources.String_FrmMain_tvReport_Node2_Node5_Text
+                ReportType = "PromoSmry"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node2_Node5_Text
+            Case My.Resources.String_FrmMain_tvReport_Node2_Node6_Text
+                ReportType = "PromoFocTl"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node2_Node6_Text
+            Case My.Resources.String_FrmMain_tvReport_Node2_Node7_Text
+                ReportType = "PrmPrdt"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node2_Node7_Text
+            Case My.Resources.String_FrmMain_tvReport_Node2_Node8_Text
+                ReportType = "PvmPrdt"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node2_Node8_Text
+            Case My.Resources.String_FrmMain_tvReport_NdYear_nd106_Text
+                ReportType = "PromoRplcSum"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_NdYear_nd106_Text
+            Case My.Resources.String_FrmMain_tvReport_NdPromo_nd107_Text
+                ReportType = "PromoRplcDtl"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_NdPromo_nd107_Text
+            Case My.Resources.String_FrmMain_tvReport_NdPromoSum_nd108_Text
+                ReportType = "PromoRplcSundrySum"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_NdPromoSum_nd108_Text
+
+            Case My.Resources.String_FrmMain_tvReport_NdPromoDtl_nd109_Text
+                ReportType = "PromoRplcSundryDtl"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_NdPromoDtl_nd109_Text
+
+            ' These three labels are literal text rather than resources. They only match when the
+            ' caller passes exactly this wording, so a translated menu entry would fall through to
+            ' no match.
+            Case "Batch Stock Aging Report"
+                ReportType = "BatchStockAging"
+                tmpText &= " > " & "Batch Stock Aging Report"
+
+            Case "Daily Sell Batch Transaction Report"
+                ReportType = "DSTR_NEW"
+                tmpText &= " > " & "Daily Sell Batch Transaction Report"
+
+            Case "Time Product Level Report"
+                ReportType = "4LTR_NEW"
+                tmpText &= " > " & "Time Product Level Report"
+            Case My.Resources.String_FrmMain_tvReport_Node0_1_nd24_List_Text
+                ReportType = "DSTR_PRODUCT_TIME"
+                tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node0_1_nd24_List_Text
+
+        End Select
+        ' This runs on every path except AlertDetails, including the no-match path, where the
+        ' header is just the root text.
+        ReportHeader = tmpText
+    End Sub
+
+End Class

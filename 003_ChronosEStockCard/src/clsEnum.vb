@@ -1,0 +1,47 @@
+Public Enum CustomizeTable
+    IN_MAIN
+    OUT_L
+    OUT_R
+    OUT_L_EXCLUDELIST
+    OUT_R_EXCLUDELIST
+End Enum
+
+Public Enum DataSetOperation
+    Delete
+    Added
+    Modified
+End Enum
+
+Public Enum ItemType
+    All
+    Inventory
+    Services
+    NonInventoryItems
+    NonInventoryAndServices
+End Enum
+
+''' <summary>
+''' Members carry no explicit values, so they number from 0 in declaration order; inserting or
+''' reordering changes the value of any stored or cast member.
+''' </summary>
+Public Enum ReturnStockResultList
+    Simple
+    FullStockTable
+    ForPickingList
+    ForPickingListWithConvertQty
+    SimpleWithConvertQty
+    StockTransferTable
+    ForLabelReprint
+    ForLabelReprintEmptyStock
+End Enum
+
+Public Enum ScreenMode
+    View
+    Edit
+    Normal
+End Enum
+
+Public Enum clsEnumGeneralMessageBox
+    Activate
+    FreeEdition
+End Enum
