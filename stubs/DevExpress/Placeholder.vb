@@ -1,0 +1,4 @@
+Namespace DevExpress.Utils
+    Friend Module Placeholder
+    End Module
+End Namespace
