@@ -72,20 +72,26 @@ Public Class EStockCardSrvScheduler
         ' EventAction matches ParameterizedThreadStart, and Start() passes no argument, so sender
         ' is always Nothing.
         t = New Thread(AddressOf Me.EventAction)
-        ' A background thread doesn't keep the process alive, so the process can exit without
-        ' stopping this loop.
+        ' A background thread doesn't keep the process alive; OnStop ends the loop.
         t.IsBackground = True
         t.Start()
     End Sub
 
     Protected Overloads Overrides Sub OnStop()
         EventLog.WriteEntry("EStockSchedular Log", "This is log off", EventLogEntryType.Information)
+        ' Wakes the worker from its pause (again, if a pass took the first wake) so it ends before
+        ' the service stops.
+        Do While t IsNot Nothing AndAlso t.IsAlive
+            t.Interrupt()
+            t.Join(1000)
+        Loop
     End Sub
 
     Private Sub EventAction(ByVal sender As Object)
 
-        ' The loop never exits; every path through it either sleeps or is followed by another
-        ' check.
+        ' The loop runs until OnStop interrupts a pause; every path through it either sleeps or is
+        ' followed by another check.
+        Try
         While True
             Try
                 Dim objSchApp As Chronos.EStockCard.ClsLibraryEStockCardService.clsEStockScheduler
@@ -184,7 +190,7 @@ Public Class EStockCardSrvScheduler
                 End If
 
                 objSchApp = Nothing
-            Catch ex As Exception
+            Catch ex As Exception When Not TypeOf ex Is ThreadInterruptedException
                 ' Exceptions are logged and then the loop continues, so one failing pass never
                 ' ends the thread.
                 EventLog.WriteEntry("EStockSchedular Log", "Run Exception" + ex.Message, EventLogEntryType.Information)
@@ -192,6 +198,8 @@ Public Class EStockCardSrvScheduler
 
             End Try
         End While
+        Catch ex As ThreadInterruptedException
+        End Try
 
     End Sub
 

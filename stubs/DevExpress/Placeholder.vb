@@ -1,4 +1,0 @@
-Namespace DevExpress.Utils
-    Friend Module Placeholder
-    End Module
-End Namespace
