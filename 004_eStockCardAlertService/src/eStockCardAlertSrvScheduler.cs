@@ -73,6 +73,7 @@ namespace eStockCardAlertService
 			
 			// Start a thread to do work
 			t = new System.Threading.Thread(new System.Threading.ParameterizedThreadStart(EventAction));
+			t.IsBackground = true;
 			t.Start();
 			
 		
@@ -87,7 +88,7 @@ namespace eStockCardAlertService
 
 		private void EventAction(object sender)
 		{
-            // The loop has no exit. OnStop only writes a log entry and does not end this thread.
+            // The loop has no exit. OnStop only writes a log entry; the thread is a background thread, so it ends with the service.
             while (true) {
                 try {
                     // A new scanner is built on every pass of the loop, so its settings, such as
