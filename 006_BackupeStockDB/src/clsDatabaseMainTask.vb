@@ -331,4 +331,74 @@ Public Class clsDatabaseMainTask
         Return DBTaskStatus.Success
     End Function
 
+    ''' <summary>
+    ''' Restores the database of the settings from a backup file through SMO, moving each file of the
+    ''' backup into the server's default data folder. Carried over from 003's copy of this class;
+    ''' like RestoreDatabase here, a failed login to master is reported by the status alone.
+    ''' </summary>
+    Public Function RestoreDatabaseSMO(ByVal directoryname As String, ByVal filename As String) As DBTaskStatus
+        Dim Conn As New SqlClient.SqlConnection
+        Dim ccm As SqlClient.SqlCommand
+        Dim srv As New Microsoft.SqlServer.Management.Smo.Server(New Microsoft.SqlServer.Management.Common.ServerConnection(General.g_dbSetting.SQLServerName, General.g_dbSetting.LoginUser, General.g_dbSetting.Password))
+        ' Ends the sessions on the database before the restore, which needs exclusive access.
+        srv.KillAllProcesses(General.g_dbSetting.DatabaseName)
+
+        Try
+
+            Conn.ConnectionString = "Data Source=" & m_dbSet.SQLServerName & ";" & _
+                                    "Initial Catalog=master;" & _
+                                    "MultipleActiveResultSets=true;" & _
+                                    "Connection Timeout=0;" & _
+                                    "user id = " & m_dbSet.LoginUser & ";" & _
+                                    "password=" & m_dbSet.Password
+            Conn.Open()
+        Catch ex As SqlClient.SqlException
+            Return DBTaskStatus.Fail
+        End Try
+
+        ccm = New SqlClient.SqlCommand
+        ccm.CommandType = CommandType.Text
+        ccm.Connection = Conn
+        ccm.CommandTimeout = General.g_TimeOut
+
+        Try
+
+            ccm.CommandText = "ALTER DATABASE [" & Replace(m_dbSet.DatabaseName, "]", "]]") & "] SET  SINGLE_USER with rollback immediate"
+            ccm.ExecuteNonQuery()
+
+            Dim restoredb As New Microsoft.SqlServer.Management.Smo.Restore()
+            ' The two names are joined as given, so directoryname must end with a separator.
+            restoredb.Devices.AddDevice(directoryname & filename, Microsoft.SqlServer.Management.Smo.DeviceType.File)
+            restoredb.Database = m_dbSet.DatabaseName
+            restoredb.Action = Microsoft.SqlServer.Management.Smo.RestoreActionType.Database
+            restoredb.ReplaceDatabase = True
+            ' Keeps the replication settings stored in the backup.
+            restoredb.KeepReplication = True
+            Dim defaultdata As String = srv.Settings.DefaultFile
+
+            ' Each logical file is moved to the server's default data folder and named after the
+            ' database with its original extension. For example, "Stock_log.ldf" for database
+            ' "EStock" becomes "<DefaultFile>\EStock.ldf".
+            For Each drow As DataRow In restoredb.ReadFileList(srv).Rows()
+                Dim logicalname As String = drow("LogicalName").ToString
+                Dim physicalname As String = drow("PhysicalName").ToString
+                Dim ext As String = IO.Path.GetExtension(physicalname)
+                Dim fullext As String = IO.Path.Combine(defaultdata, m_dbSet.DatabaseName & ext)
+                Dim relocateFile As New Microsoft.SqlServer.Management.Smo.RelocateFile(logicalname, fullext)
+                restoredb.RelocateFiles.Add(relocateFile)
+            Next
+            restoredb.SqlRestore(srv)
+
+            ccm.CommandText = "ALTER DATABASE [" & Replace(m_dbSet.DatabaseName, "]", "]]") & "] SET  MULTI_USER with rollback immediate"
+            ccm.ExecuteNonQuery()
+
+
+        Catch ex As Exception
+            ccm.CommandText = "ALTER DATABASE [" & Replace(m_dbSet.DatabaseName, "]", "]]") & "] SET  MULTI_USER with rollback immediate"
+            ccm.ExecuteNonQuery()
+            Conn.Close()
+            Conn.Close()
+        End Try
+    End Function
+
 End Class
