@@ -118,10 +118,12 @@ Public Class clsDatabaseMainTask
             Dim strValue As String = CStr(regKey.GetValue("BackupDirectory"))
             If strValue IsNot Nothing Then
                 Dim strDefaultBackupFileName As String = String.Empty
-                strDefaultBackupFileName = strValue & "\" & BackupFileName & ".bak "
+                strDefaultBackupFileName = strValue & "\" & BackupFileName & ".bak"
                 If IO.File.Exists(strDefaultBackupFileName) Then
                     Try
-                        My.Computer.FileSystem.DeleteFile(strDefaultBackupFileName, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently)
+                        ' One-argument DeleteFile (also permanent, no dialog): Mono's runtime sends the
+                        ' UIOption overload to DeleteDirectory, which fails on a file.
+                        My.Computer.FileSystem.DeleteFile(strDefaultBackupFileName)
                     Catch ex As UnauthorizedAccessException
                         m_dbSet.CloseDB()
                         Return DBTaskStatus.UnauthorizedPermission
@@ -186,7 +188,7 @@ Public Class clsDatabaseMainTask
                         ' Overwrite is True, so a file of the same name in the target folder is
                         ' replaced. The server copy is deleted afterwards.
                         My.Computer.FileSystem.CopyFile(strValue & "\" & BackupFileName & ".bak", BackupDirectory & BackupFileName & ".bak", True)
-                        My.Computer.FileSystem.DeleteFile(strValue & "\" & BackupFileName & ".bak ", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently)
+                        My.Computer.FileSystem.DeleteFile(strValue & "\" & BackupFileName & ".bak")
                     Else
                         Return DBTaskStatus.BackupFileNotFound
                     End If
