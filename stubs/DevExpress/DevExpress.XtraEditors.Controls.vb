@@ -107,6 +107,110 @@ Namespace DevExpress.XtraEditors.Controls
         Skinned
     End Enum
 
+    Public Enum StringId
+        BarAndDockControlLocalizationHideCaption
+        BarAndDockingLocalizationCustomizeCaption
+        BarAndDockingLocalizationCustomizeCommandsPage
+        BarAndDockingLocalizationCustomizeOptionsPage
+        BarAndDockingLocalizationCustomizeToolbarPages
+        BarAndDockingLocalizationMenuAnimation
+        BarAndDockingLocalizationMenuAnimationFade
+        BarAndDockingLocalizationMenuAnimationNone
+        BarAndDockingLocalizationMenuAnimationSlide
+        BarAndDockingLocalizationMenuAnimationSystem
+        BarAndDockingLocalizationMenuAnimationUnfold
+        BarAndDockingLocalizationResetUsageDataCaption
+        BarAndDockingLocalizationResetUsageDataQuestion
+        BarAndDockingLocalizationShowFullMenusAfterDelay
+        CancelButton
+        ColorPickCustomText
+        ColorPickDefaultText
+        ColorPickNoColorText
+        EditTableCellCornerTooltip
+        GridColumnsCustomizationText
+        GridGroupByControlRemoveColumn
+        GridGroupPanelText
+        InplaceTextEditSelectVisibleObjectsWhereClauseCaption
+        InplaceTextEditSelectVisibleObjectsWhereClauseNoFields
+        InplaceTextEditSelectVisibleObjectsWhereClauseText
+        LookUpEditValueIsNull
+        MessageBoxDefaultButtonCaption1
+        MessageBoxDefaultButtonCaption2
+        MessageBoxDefaultButtonCaption3
+        NavPaneMoreButtonText
+        NavPaneOverflowPanelAddRemoveButtons
+        NavPaneOverflowPanelShowFewerButtons
+        NavPaneOverflowPanelShowMoreButtons
+        NoButton
+        OKButton
+        PictureEditMenuCopy
+        PictureEditMenuCut
+        PictureEditMenuDelete
+        PictureEditMenuLoad
+        PictureEditMenuPaste
+        PictureEditMenuSave
+        RatingBetterThanAverage
+        RatingFifth
+        RatingFirst
+        RatingFourth
+        RatingOf
+        RatingSecond
+        RatingThird
+        RatingWorseThanAverage
+        RatingWorst
+        RichEditAllCommandsMenuBorderAndShading
+        RichEditAllCommandsMenuDateAndTime
+        RichEditAllCommandsMenuFont
+        RichEditAllCommandsMenuPageSetup
+        RichEditCannotDirectlyModifyProtectedDocument
+        RichEditCellOverlapWith
+        RichEditCommandMenuCopy
+        RichEditCommandMenuCut
+        RichEditCommandMenuPaste
+        RichEditDocumentProtectedByMacro
+        RichEditEditTableCellsTooltip
+        RichEditFieldCanNotBeCreated
+        RichEditHyperlinkMustHaveInterval
+        RichEditHyperlinkTooltipFormat
+        RichEditMailMergeIncorrectQuotes
+        RichEditNewTableMenuColumnsCount
+        RichEditNewTableMenuRowsCount
+        RichEditParagraphNewAlarm
+        RichEditStringTooLong
+        RichEditTableOperationNotAllowed
+        SchedulerAllDayEvent
+        SchedulerDateTimeOverlap
+        SchedulerFmtHours
+        SchedulerFmtMinute
+        SchedulerFmtMinutes
+        SchedulerFmtOneHour
+        SchedulerHour
+        SchedulerHourAny
+        SchedulerHourNone
+        SchedulerLessonSubjectIsTooLong
+        SchedulerMinute
+        SchedulerMinuteAny
+        SchedulerMinuteNone
+        SchedulerRecurrenceInvalidDailyPeriodicity
+        XtraFileImportWizardCsvFilter
+        XtraFileImportWizardExcelFilter
+        XtraFileImportWizardFixWidthTextFilter
+        XtraFileImportWizardTabTextFilter
+        XtraMessageBoxAbortButtonText
+        XtraMessageBoxCancelButtonText
+        XtraMessageBoxIgnoreButtonText
+        XtraMessageBoxNoButtonText
+        XtraMessageBoxOkButtonText
+        XtraMessageBoxRetryButtonText
+        XtraMessageBoxYesButtonText
+        YesButton
+    End Enum
+
+    ''' <summary>Texts of the editors (the product supplies its own through Active).</summary>
+    Public Class Localizer
+        Inherits DevExpress.Utils.Localization.XtraLocalizer(Of StringId)
+    End Class
+
     ''' <summary>One button of a button edit.</summary>
     Public Class EditorButton
         Public Sub New()

@@ -1873,6 +1873,13 @@ Namespace DevExpress.XtraEditors
         Public ReadOnly Property Appearance As New AppearanceObject
     End Class
 
+    ''' <summary>The record navigator of a grid: a plain panel (navigation buttons are not shown).</summary>
+    Public Class ControlNavigator
+        Inherits Panel
+        Public ReadOnly Property Appearance As New AppearanceObject
+        Public ReadOnly Property LookAndFeel As New UserLookAndFeel(Me)
+    End Class
+
     Public Class XtraScrollableControl
         Inherits ScrollableControl
         Public Sub New()
