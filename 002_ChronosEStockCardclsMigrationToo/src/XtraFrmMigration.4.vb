@@ -15,17 +15,17 @@ Partial Public Class XtraFrmMigration
     Private Sub MigrateV2SalesPicking(ByRef _sqlcommand As SqlClient.SqlCommand, _
                                       ByRef _sqlconn As SqlClient.SqlConnection)
         ' Add column picking.latest_rev_no 
-        If Not IsColumnExists(_sqlconn, "picking", "latest_rev_no") Then
+        If Not IsColumnExists(_sqlconn, "picking", "latest_rev_no", False) Then
             AlterTable(_sqlconn, "picking", "latest_rev_no", "bigint")
         End If
 
         ' Add column picking.picking_no 
-        If Not IsColumnExists(_sqlconn, "picking", "picking_no") Then
+        If Not IsColumnExists(_sqlconn, "picking", "picking_no", False) Then
             AlterTable(_sqlconn, "picking", "picking_no", "nvarchar(30)")
         End If
 
         ' Add column picking.convert_sales 
-        If Not IsColumnExists(_sqlconn, "picking", "convert_sales") Then
+        If Not IsColumnExists(_sqlconn, "picking", "convert_sales", False) Then
             AlterTable(_sqlconn, "picking", "convert_sales", "nvarchar(10)")
         End If
 
@@ -74,7 +74,7 @@ Partial Public Class XtraFrmMigration
         _sqlcommand.ExecuteNonQuery()
 
         ' Add column picking.cust_name
-        If Not IsColumnExists(_sqlconn, "picking", "cust_name") Then
+        If Not IsColumnExists(_sqlconn, "picking", "cust_name", False) Then
             AlterTable(_sqlconn, "picking", "cust_name", "NVARCHAR(400) ")
         End If
 
@@ -84,7 +84,7 @@ Partial Public Class XtraFrmMigration
         _sqlcommand.ExecuteNonQuery()
 
         ' Add column picking.sales_order_no
-        If Not IsColumnExists(_sqlconn, "picking", "sales_order_no") Then
+        If Not IsColumnExists(_sqlconn, "picking", "sales_order_no", False) Then
             AlterTable(_sqlconn, "picking", "sales_order_no", "NVARCHAR(200) ")
         End If
 
@@ -246,7 +246,7 @@ Partial Public Class XtraFrmMigration
         End If
 
         ' Add column picking_invoice.convert_sales_invoice 
-        If Not IsColumnExists(_sqlconn, "picking_invoice", "convert_sales_invoice") Then
+        If Not IsColumnExists(_sqlconn, "picking_invoice", "convert_sales_invoice", False) Then
             AlterTable(_sqlconn, "picking_invoice", "convert_sales_invoice", "nvarchar(10)")
         End If
 
@@ -255,7 +255,7 @@ Partial Public Class XtraFrmMigration
         _sqlcommand.ExecuteNonQuery()
 
         ' Add column picking_invoice.convert_sales_do 
-        If Not IsColumnExists(_sqlconn, "picking_invoice", "convert_sales_do") Then
+        If Not IsColumnExists(_sqlconn, "picking_invoice", "convert_sales_do", False) Then
             AlterTable(_sqlconn, "picking_invoice", "convert_sales_do", "nvarchar(10)")
         End If
 

@@ -411,6 +411,13 @@ Partial Public Class XtraFrmMigration
     End Function
 
     ''' <summary>
+    ''' Adds a nullable column on the caller's open connection and leaves it open.
+    ''' </summary>
+    Public Function AlterTable(ByRef sqlconn As SqlClient.SqlConnection, ByVal TableName As String, ByVal ColName As String, ByVal DataType As String) As Boolean
+        Return AlterTable(sqlconn, TableName, ColName, DataType, -1, False)
+    End Function
+
+    ''' <summary>
     ''' The names are concatenated into the statement. SQL Server refuses to drop a column that a
     ''' constraint or index still uses, and that error is only shown in a message box.
     ''' </summary>

@@ -271,9 +271,4 @@ Partial Class XtraFrmMigration
     Friend WithEvents LabelControl3 As DevExpress.XtraEditors.LabelControl
     Friend WithEvents btnDestServerConnection As DevExpress.XtraEditors.ButtonEdit
     Friend WithEvents GridColumn5 As DevExpress.XtraGrid.Columns.GridColumn
-    Private m_HSMigrateTable As Hashtable
-    Private m_dsTableList As DataSet
-    Private Run As Boolean
-    Private m_MigrataTable As DataSet
-    Private m_threadpool As Integer
 End Class

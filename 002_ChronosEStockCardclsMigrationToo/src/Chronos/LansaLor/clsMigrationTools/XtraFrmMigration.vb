@@ -2,17 +2,8 @@ Imports Chronos.EStockCard.clsMigrationTools
 Imports DevExpress.XtraEditors
 Imports System.Data.SqlClient
 Imports System.Threading
-Namespace Global.Chronos.LansaLor.clsMigrationTools
 Partial Public Class XtraFrmMigration
     Inherits DevExpress.XtraEditors.XtraForm
-
-    Friend WithEvents gcMigrateList As DevExpress.XtraGrid.GridControl
-    Friend WithEvents gvMigrateList As DevExpress.XtraGrid.Views.Grid.GridView
-    Friend WithEvents cmdCancel As DevExpress.XtraEditors.SimpleButton
-    Friend WithEvents cmdMigrate As DevExpress.XtraEditors.SimpleButton
-    Friend WithEvents cmdSaveError As DevExpress.XtraEditors.SimpleButton
-    Friend WithEvents btnServerConnection As DevExpress.XtraEditors.ButtonEdit
-    Friend WithEvents btnDestServerConnection As DevExpress.XtraEditors.ButtonEdit
 
     Dim m_HSMigrateTable As Hashtable = Nothing
     Dim m_dsTableList As New DataSet
@@ -657,4 +648,3 @@ Partial Public Class XtraFrmMigration
 
     End Sub
 End Class
-End Namespace
