@@ -131,9 +131,9 @@ Namespace DevExpress.Xpo
         <Key(True)> Public Oid As Integer
     End Class
 
-    ' The loaded objects of a class; ITypedList gives grids the persistent fields as columns.
+    ' The loaded objects of a class; ITypedList gives grids the persistent fields as columns, a reload resets bindings.
     Public Class XPCollection
-        Inherits List(Of Object)
+        Inherits BindingList(Of Object)
         Implements ITypedList
 
         Private _loaded As Boolean
@@ -151,9 +151,12 @@ Namespace DevExpress.Xpo
         Public Property Criteria As CriteriaOperator
 
         Public Sub Reload()
+            RaiseListChangedEvents = False
             Clear()
-            AddRange(Session.Load(ClassInfo, Criteria))
+            For Each o In Session.Load(ClassInfo, Criteria) : Add(o) : Next
+            RaiseListChangedEvents = True
             _loaded = True
+            ResetBindings()
         End Sub
 
         Friend Sub EnsureLoaded()
