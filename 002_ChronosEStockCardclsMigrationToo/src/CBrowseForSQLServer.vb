@@ -142,7 +142,7 @@ Public Class CBrowseForSQLServer
 
     End Sub
 
-    Private Sub cmdManuallyBrowsePc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdManuallyBrowsePc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LabelControl1.Click
         OpenWkstnFolder.ShowDialog()
     End Sub
 

@@ -169,4 +169,11 @@ Public Class XtraFrmSetupforFirst
         m_dbset = dbset
     End Sub
 
+    ''' <summary>
+    ''' 003's first-run and "DB setup" use: the dialog edits a DBsetting of its own.
+    ''' </summary>
+    Public Sub New()
+        Me.New(New DBsetting)
+    End Sub
+
 End Class
