@@ -667,7 +667,13 @@ Namespace DevExpress.XtraReports.UI
             Dim bar As New ToolStrip With {.Dock = DockStyle.Top}
             Dim ps = report.PrintingSystem
             If ps.GetCommandVisibility(PrintingSystemCommand.Print) <> CommandVisibility.None Then
-                bar.Items.Add("Print", Nothing, Sub() report.Print())
+                bar.Items.Add("Print", Nothing, Sub()
+                                                    Try
+                                                        report.Print()
+                                                    Catch ex As Exception
+                                                        MessageBox.Show(Me, ex.Message, Text)
+                                                    End Try
+                                                End Sub)
             End If
             If ps.GetCommandVisibility(PrintingSystemCommand.ExportFile) <> CommandVisibility.None Then
                 bar.Items.Add("Export...", Nothing,
