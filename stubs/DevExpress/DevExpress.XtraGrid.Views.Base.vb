@@ -497,9 +497,10 @@ Namespace DevExpress.XtraGrid.Views.Base
             SetRowCellValue(_focused, column, value)
         End Sub
 
-        ''' <summary>Called by the grid control after the user typed a cell value into a row.</summary>
-        Friend Sub OnUserCellChanged(rowHandle As Integer, col As GridColumn)
+        ''' <summary>Called by the grid control when the user typed a cell value: it goes into the row.</summary>
+        Friend Sub OnUserCellChanged(rowHandle As Integer, col As GridColumn, value As Object)
             Dim row As Object = GetRow(rowHandle)
+            WriteValue(row, col.FieldName, value)
             If TypeOf row Is DataRowView Then DirectCast(row, DataRowView).EndEdit()
             RowModified = True
             RaiseEvent CellValueChanged(Me, New CellValueChangedEventArgs(rowHandle, col, GetRowCellValue(rowHandle, col)))
@@ -616,7 +617,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             If _focused >= RowCount Then _focused = RowCount - 1
             If _focused < 0 Then _focused = If(RowCount > 0, 0, DevExpress.XtraGrid.GridControl.InvalidRowHandle)
             LayoutChanged()
-            RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(prev, _focused))
+            If prev <> _focused Then RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(prev, _focused))
         End Sub
 
         Public Sub CancelUpdateCurrentRow()

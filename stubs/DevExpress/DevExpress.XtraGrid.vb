@@ -433,7 +433,7 @@ Namespace DevExpress.XtraGrid
             If c Is Nothing Then Return
             _syncing = True
             Try
-                View.OnUserCellChanged(e.RowIndex, c)
+                View.OnUserCellChanged(e.RowIndex, c, _grid(e.ColumnIndex, e.RowIndex).Value)
             Finally
                 _syncing = False
             End Try
