@@ -6,27 +6,27 @@ Imports DevExpress.Utils
 
 Namespace DevExpress.XtraEditors.Controls
     Public Enum ButtonPredefines
-        Glyph = 0
-        Close
-        Right
-        Left
-        Up
+        Glyph
         Down
+        Up
+        Left
+        Right
         Ellipsis
+        Delete
+        OK
+        Plus
+        Minus
+        Redo
+        Undo
         Combo
         SpinUp
         SpinDown
-        SpinRight
         SpinLeft
-        Minus
-        Plus
-        Redo
-        Undo
-        Delete
-        OK
-        Clear
-        Search
+        SpinRight
+        Close
         DropDown
+        Search
+        Clear
     End Enum
     Public Enum TextEditStyles
         Standard
@@ -222,19 +222,18 @@ Namespace DevExpress.XtraEditors.Controls
         Public Sub New(kind As ButtonPredefines, caption As String)
             Me.Kind = kind : Me.Caption = caption
         End Sub
-        Public Sub New(kind As ButtonPredefines, caption As String, width As Integer, enabled As Boolean, visible As Boolean, isLeft As Boolean, imageLocation As ImageLocation, image As Image, shortcut As DevExpress.Utils.KeyShortcut, appearance As DevExpress.Utils.AppearanceObject, toolTip As String, tag As Object, superTip As DevExpress.Utils.SuperToolTip, enableImageTransparency As Boolean)
+        Public Sub New(kind As ButtonPredefines, caption As String, width As Integer, enabled As Boolean, visible As Boolean, isLeft As Boolean, imageLocation As ImageLocation, image As Image)
             Me.Kind = kind : Me.Caption = caption : Me.Width = width : Me.Enabled = enabled : Me.Visible = visible : Me.IsLeft = isLeft
-            Me.ImageLocation = imageLocation : Me.Image = image : Me.Shortcut = shortcut : If appearance IsNot Nothing Then Me.Appearance.Assign(appearance)
+            Me.ImageLocation = imageLocation : Me.Image = image
+        End Sub
+        Public Sub New(kind As ButtonPredefines, caption As String, width As Integer, enabled As Boolean, visible As Boolean, isLeft As Boolean, imageLocation As ImageLocation, image As Image, shortcut As KeyShortcut, appearance As AppearanceObject)
+            Me.New(kind, caption, width, enabled, visible, isLeft, imageLocation, image)
+            Me.Shortcut = shortcut
+            If appearance IsNot Nothing Then Me.Appearance.Assign(appearance)
+        End Sub
+        Public Sub New(kind As ButtonPredefines, caption As String, width As Integer, enabled As Boolean, visible As Boolean, isLeft As Boolean, imageLocation As ImageLocation, image As Image, shortcut As KeyShortcut, appearance As AppearanceObject, toolTip As String, tag As Object, superTip As SuperToolTip, enableImageTransparency As Boolean)
+            Me.New(kind, caption, width, enabled, visible, isLeft, imageLocation, image, shortcut, appearance)
             Me.ToolTip = toolTip : Me.Tag = tag : Me.SuperTip = superTip
-        End Sub
-        Public Sub New(kind As ButtonPredefines, caption As String, width As Integer, enabled As Boolean, visible As Boolean, isLeft As Boolean, imageAlignment As HorzAlignment, image As Image, shortcut As DevExpress.Utils.KeyShortcut, appearance As DevExpress.Utils.AppearanceObject, toolTip As String, tag As Object, superTip As DevExpress.Utils.SuperToolTip, enableImageTransparency As Boolean)
-            Me.New(kind, caption, width, enabled, visible, isLeft, ImageLocation.MiddleCenter, image, shortcut, appearance, toolTip, tag, superTip, enableImageTransparency)
-        End Sub
-        Public Sub New(kind As ButtonPredefines, caption As String, width As Integer, enabled As Boolean, visible As Boolean, isLeft As Boolean, imageAlignment As HorzAlignment, image As Image, shortcut As DevExpress.Utils.KeyShortcut, appearance As DevExpress.Utils.AppearanceObject, toolTip As String)
-            Me.New(kind, caption, width, enabled, visible, isLeft, ImageLocation.MiddleCenter, image, shortcut, appearance, toolTip, Nothing, Nothing, True)
-        End Sub
-        Public Sub New(kind As ButtonPredefines, caption As String, width As Integer, enabled As Boolean, visible As Boolean, isLeft As Boolean, imageAlignment As HorzAlignment, image As Image)
-            Me.New(kind, caption, width, enabled, visible, isLeft, ImageLocation.MiddleCenter, image, Nothing, Nothing, "", Nothing, Nothing, True)
         End Sub
         Public Property Kind As ButtonPredefines
         Public Property Caption As String = ""

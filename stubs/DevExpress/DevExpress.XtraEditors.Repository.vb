@@ -169,14 +169,18 @@ Namespace DevExpress.XtraEditors.Repository
         End Function
     End Class
 
-    Public Class RepositoryItemCollection
+    Public Class RepositoryItems
         Inherits NotifyingItemCollection(Of RepositoryItem)
+    End Class
+
+    Public Class RepositoryItemCollection
+        Inherits RepositoryItems
         Default Public Overloads ReadOnly Property Item(name As String) As RepositoryItem
             Get
                 Return Me.FirstOrDefault(Function(r) r.Name = name)
             End Get
         End Property
-        Public Function Add(editorTypeName As String) As RepositoryItem
+        Public Overloads Function Add(editorTypeName As String) As RepositoryItem
             Dim t = GetType(RepositoryItem).Assembly.GetType("DevExpress.XtraEditors.Repository.RepositoryItem" & editorTypeName.Replace("Edit", "") & "Edit")
             If t Is Nothing Then t = GetType(RepositoryItemTextEdit)
             Dim r = DirectCast(Activator.CreateInstance(t), RepositoryItem)
@@ -730,6 +734,48 @@ Namespace DevExpress.XtraEditors.Repository
         End Property
         Public Overrides Function CreateEditor() As BaseEdit
             Dim ed As New LookUpEdit
+            ed.UseProperties(Me)
+            Return ed
+        End Function
+    End Class
+
+    ''' <summary>A lookup whose rows the grid view View holds (its columns say what the drop-down shows).</summary>
+    Public Class RepositoryItemGridLookUpEditBase
+        Inherits RepositoryItemLookUpEditBase
+        Private _view As DevExpress.XtraGrid.Views.Grid.GridView
+        Public Property View As DevExpress.XtraGrid.Views.Grid.GridView
+            Get
+                If _view Is Nothing Then _view = New DevExpress.XtraGrid.Views.Grid.GridView : BindView()
+                Return _view
+            End Get
+            Set(value As DevExpress.XtraGrid.Views.Grid.GridView)
+                _view = value : BindView()
+            End Set
+        End Property
+        Public Property PopupFilterMode As PopupFilterMode
+        Public Property ShowFooter As Boolean
+        Public Property AutoComplete As Boolean
+        Protected Overrides Sub OnDataSourceChanged()
+            BindView()
+            MyBase.OnDataSourceChanged()
+        End Sub
+        Private Sub BindView()
+            If _view IsNot Nothing Then _view.SetDataSource(DataSource, "")
+        End Sub
+        Public Sub PopulateViewColumns()
+            View.PopulateColumns()
+        End Sub
+    End Class
+
+    Public Class RepositoryItemGridLookUpEdit
+        Inherits RepositoryItemGridLookUpEditBase
+        Public Overrides ReadOnly Property EditorTypeName As String
+            Get
+                Return "GridLookUpEdit"
+            End Get
+        End Property
+        Public Overrides Function CreateEditor() As BaseEdit
+            Dim ed As New GridLookUpEdit
             ed.UseProperties(Me)
             Return ed
         End Function

@@ -163,11 +163,20 @@ Namespace DevExpress.XtraEditors
         Public Shared Function Show(lookAndFeel As UserLookAndFeel, text As String, caption As String) As DialogResult
             Return MessageBox.Show(text, caption)
         End Function
+        Public Shared Function Show(lookAndFeel As UserLookAndFeel, text As String, caption As String, buttons As MessageBoxButtons) As DialogResult
+            Return MessageBox.Show(text, caption, buttons)
+        End Function
         Public Shared Function Show(lookAndFeel As UserLookAndFeel, text As String, caption As String, buttons As MessageBoxButtons, icon As MessageBoxIcon) As DialogResult
             Return MessageBox.Show(text, caption, buttons, icon)
         End Function
+        Public Shared Function Show(lookAndFeel As UserLookAndFeel, text As String, caption As String, buttons As MessageBoxButtons, icon As MessageBoxIcon, defaultButton As MessageBoxDefaultButton) As DialogResult
+            Return MessageBox.Show(text, caption, buttons, icon, defaultButton)
+        End Function
         Public Shared Function Show(lookAndFeel As UserLookAndFeel, owner As IWin32Window, text As String, caption As String, buttons As MessageBoxButtons, icon As MessageBoxIcon) As DialogResult
             Return MessageBox.Show(owner, text, caption, buttons, icon)
+        End Function
+        Public Shared Function Show(lookAndFeel As UserLookAndFeel, owner As IWin32Window, text As String, caption As String, buttons As MessageBoxButtons, icon As MessageBoxIcon, defaultButton As MessageBoxDefaultButton) As DialogResult
+            Return MessageBox.Show(owner, text, caption, buttons, icon, defaultButton)
         End Function
     End Class
 
@@ -195,6 +204,7 @@ Namespace DevExpress.XtraEditors
         Public Property ShowFocusRect As DefaultBoolean
         Public Property AutoWidthInLayoutControl As Boolean
         Public Property AllowHtmlDraw As DefaultBoolean
+        Public Property AllowHtmlTextInToolTip As DefaultBoolean
         Public Property ImageToTextAlignment As ImageAlignToText
         Public Property ImageToTextIndent As Integer
         Public Property SuperTip As SuperToolTip
@@ -245,6 +255,7 @@ Namespace DevExpress.XtraEditors
         Public ReadOnly Property AppearancePressed As New AppearanceObject
         Public Property StyleController As IStyleController
         Public Property LineVisible As Boolean
+        Public Property LineColor As Color
         Public Property LineLocation As LineLocation
         Public Property LineOrientation As LabelLineOrientation
         Public Property LineStyle As Drawing2D.DashStyle
@@ -716,7 +727,7 @@ Namespace DevExpress.XtraEditors
                 Return Box
             End Get
         End Property
-        Public Sub [Select](start As Integer, length As Integer)
+        Public Overloads Sub [Select](start As Integer, length As Integer)
             Box.Select(start, length)
         End Sub
         Public Sub DeselectAll()
@@ -1156,6 +1167,13 @@ Namespace DevExpress.XtraEditors
         Public Function GetSelectedDataRow() As Object
             Return Properties.GetDataSourceRowByKeyValue(EditValue)
         End Function
+        ''' <summary>True when the shown text is empty or the text of a data source row.</summary>
+        Public ReadOnly Property IsDisplayTextValid As Boolean
+            Get
+                Dim t = Box.Text
+                Return t = "" OrElse t = MyBase.Properties.NullText OrElse Properties.GetDataSourceRowByDisplayValue(t) IsNot Nothing
+            End Get
+        End Property
         Public Function GetColumnValue(fieldName As String) As Object
             Return RepositoryItemLookUpEditBase.GetFieldValue(GetSelectedDataRow(), fieldName)
         End Function
@@ -1178,6 +1196,30 @@ Namespace DevExpress.XtraEditors
         Public Shadows ReadOnly Property Properties As RepositoryItemLookUpEdit
             Get
                 Return TryCast(MyBase.Properties, RepositoryItemLookUpEdit)
+            End Get
+        End Property
+    End Class
+
+    Public Class GridLookUpEditBase
+        Inherits LookUpEditBase
+        Protected Overrides Function CreateRepositoryItem() As RepositoryItem
+            Return New RepositoryItemGridLookUpEditBase
+        End Function
+        Public Shadows ReadOnly Property Properties As RepositoryItemGridLookUpEditBase
+            Get
+                Return TryCast(MyBase.Properties, RepositoryItemGridLookUpEditBase)
+            End Get
+        End Property
+    End Class
+
+    Public Class GridLookUpEdit
+        Inherits GridLookUpEditBase
+        Protected Overrides Function CreateRepositoryItem() As RepositoryItem
+            Return New RepositoryItemGridLookUpEdit
+        End Function
+        Public Shadows ReadOnly Property Properties As RepositoryItemGridLookUpEdit
+            Get
+                Return TryCast(MyBase.Properties, RepositoryItemGridLookUpEdit)
             End Get
         End Property
     End Class
@@ -1260,6 +1302,11 @@ Namespace DevExpress.XtraEditors
     ''' <summary>A number editor: Value is a Decimal; the buttons and Up/Down keys step it.</summary>
     Public Class SpinEdit
         Inherits ButtonEdit
+        Public Event ValueChanged As EventHandler
+        Protected Overrides Sub OnEditValueChanged()
+            MyBase.OnEditValueChanged()
+            RaiseEvent ValueChanged(Me, EventArgs.Empty)
+        End Sub
         Public Sub New()
             MyBase.EditValue = 0D
             AddHandler Box.KeyDown, Sub(s, e)
@@ -1688,7 +1735,60 @@ Namespace DevExpress.XtraEditors
 
     Public Class ImageListBoxControl
         Inherits ListBoxControl
+        Public Sub New()
+            Items = New ImageListBoxItemCollection(MyBase.Items)
+        End Sub
         Public Property ImageList As Object
+        Public Shadows ReadOnly Property Items As ImageListBoxItemCollection
+    End Class
+
+    ''' <summary>The items of an ImageListBoxControl, typed, over the list box's own item list.</summary>
+    Public Class ImageListBoxItemCollection
+        Implements IEnumerable
+        Private ReadOnly _items As ListBox.ObjectCollection
+        Public Sub New(items As ListBox.ObjectCollection)
+            _items = items
+        End Sub
+        Default Public Property Item(index As Integer) As ImageListBoxItem
+            Get
+                Return TryCast(_items(index), ImageListBoxItem)
+            End Get
+            Set(value As ImageListBoxItem)
+                _items(index) = value
+            End Set
+        End Property
+        Public ReadOnly Property Count As Integer
+            Get
+                Return _items.Count
+            End Get
+        End Property
+        Public Function Add(item As ImageListBoxItem) As Integer
+            Return _items.Add(item)
+        End Function
+        Public Function Add(value As Object, imageIndex As Integer) As Integer
+            Return _items.Add(New ImageListBoxItem(value, imageIndex))
+        End Function
+        Public Sub AddRange(items As ImageListBoxItem())
+            _items.AddRange(items)
+        End Sub
+        Public Sub Insert(index As Integer, item As ImageListBoxItem)
+            _items.Insert(index, item)
+        End Sub
+        Public Sub Remove(item As ImageListBoxItem)
+            _items.Remove(item)
+        End Sub
+        Public Sub RemoveAt(index As Integer)
+            _items.RemoveAt(index)
+        End Sub
+        Public Sub Clear()
+            _items.Clear()
+        End Sub
+        Public Function IndexOf(item As ImageListBoxItem) As Integer
+            Return _items.IndexOf(item)
+        End Function
+        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
+            Return _items.GetEnumerator()
+        End Function
     End Class
 
     Public Class BaseCheckedListBoxControl
@@ -1704,6 +1804,13 @@ Namespace DevExpress.XtraEditors
         Public Property CheckStyle As CheckStyles
         Public Property SortOrder As SortOrder
         Public Property ToolTip As String
+        Public Event ItemChecking As ItemCheckingEventHandler
+        Protected Overrides Sub OnItemCheck(ice As System.Windows.Forms.ItemCheckEventArgs)
+            Dim e As New ItemCheckingEventArgs(ice.Index, ice.NewValue, ice.CurrentValue)
+            RaiseEvent ItemChecking(Me, e)
+            ice.NewValue = If(e.Cancel, ice.CurrentValue, e.NewValue)
+            MyBase.OnItemCheck(ice)
+        End Sub
         Public Sub CheckAll()
             For i = 0 To Items.Count - 1 : SetItemChecked(i, True) : Next
         End Sub

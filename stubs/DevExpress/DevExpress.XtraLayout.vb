@@ -284,6 +284,9 @@ Namespace DevExpress.XtraLayout
         Private _control As Control
         Public Sub New()
         End Sub
+        Public Sub New(parent As LayoutControlGroup)
+            If parent IsNot Nothing Then parent.AddItem(Me)
+        End Sub
         Public Sub New(layoutControl As LayoutControl, control As Control)
             Me.Control = control
             If layoutControl IsNot Nothing Then layoutControl.Root.AddItem(Me)
@@ -382,6 +385,22 @@ Namespace DevExpress.XtraLayout
         Inherits LayoutItem
         Private _bordersVisible As Boolean = True
         Private _expanded As Boolean = True
+        Private _enabled As Boolean = True
+        ''' <summary>Enables or disables the controls of the group's items.</summary>
+        Public Property Enabled As Boolean
+            Get
+                Return _enabled
+            End Get
+            Set(value As Boolean)
+                _enabled = value
+                For Each i In Items
+                    Dim lc = TryCast(i, LayoutControlItem)
+                    If lc IsNot Nothing AndAlso lc.Control IsNot Nothing Then lc.Control.Enabled = value
+                    Dim g = TryCast(i, LayoutControlGroup)
+                    If g IsNot Nothing Then g.Enabled = value
+                Next
+            End Set
+        End Property
         Friend _owner As LayoutControl
         Friend Frame As GroupBox
         Public Sub New()
@@ -594,6 +613,9 @@ Namespace DevExpress.XtraLayout
 
     Public Class HiddenItemsCollection
         Inherits Collection(Of BaseLayoutItem)
+        Public Function FindByName(name As String) As BaseLayoutItem
+            Return Me.FirstOrDefault(Function(i) i.Name = name)
+        End Function
         Public Sub AddRange(items As BaseLayoutItem())
             For Each i In items : Add(i) : Next
         End Sub
@@ -625,7 +647,18 @@ Namespace DevExpress.XtraLayout
         End Property
         Public ReadOnly Property HiddenItems As New HiddenItemsCollection
         Public ReadOnly Property LookAndFeel As New UserLookAndFeel(Me) Implements IStyleController.LookAndFeel
-        Public ReadOnly Property Appearance As New AppearanceObject Implements IStyleController.Appearance
+        Public ReadOnly Property Appearance As New LayoutAppearanceCollection
+        Private ReadOnly Property StyleAppearance As AppearanceObject Implements IStyleController.Appearance
+            Get
+                Return Appearance.Control
+            End Get
+        End Property
+        ''' <summary>No customization form is shown; this is Nothing.</summary>
+        Public ReadOnly Property CustomizationForm As Form
+            Get
+                Return Nothing
+            End Get
+        End Property
         Public ReadOnly Property OptionsView As New OptionsView
         Public ReadOnly Property OptionsItemText As New OptionsItemText
         Public ReadOnly Property OptionsCustomizationForm As New OptionsCustomizationForm
@@ -651,6 +684,10 @@ Namespace DevExpress.XtraLayout
                 If TypeOf i Is LayoutControlGroup Then Collect(DirectCast(i, LayoutControlGroup), l)
             Next
         End Sub
+        Public Function GetControlByName(name As String) As Control
+            Dim found = Controls.Find(name, True)
+            Return If(found.Length > 0, found(0), Nothing)
+        End Function
         Public Function GetItemByControl(control As Control) As LayoutControlItem
             Return Items.OfType(Of LayoutControlItem).FirstOrDefault(Function(i) i.Control Is control)
         End Function
@@ -817,6 +854,16 @@ Namespace DevExpress.XtraLayout
             t.Strip.Visible = visible
             t.Strip.SendToBack()
         End Sub
+    End Class
+
+    Public Class LayoutAppearanceCollection
+        Public ReadOnly Property Control As New AppearanceObject
+        Public ReadOnly Property ControlFocused As New AppearanceObject
+        Public ReadOnly Property ControlDisabled As New AppearanceObject
+        Public ReadOnly Property ControlReadOnly As New AppearanceObject
+        Public ReadOnly Property ControlDropDown As New AppearanceObject
+        Public ReadOnly Property DisabledLayoutItem As New AppearanceObject
+        Public ReadOnly Property DisabledLayoutGroupCaption As New AppearanceObject
     End Class
 
     Public Class LayoutControlItemCollection

@@ -183,6 +183,7 @@ Namespace DevExpress.XtraNavBar
         End Sub
         Public ReadOnly Property ItemLinks As NavLinkCollection
         Public Property GroupStyle As NavBarGroupStyle
+        Public Property NavigationPaneVisible As Boolean = True
         Public Property ControlContainer As NavBarGroupControlContainer
         Public Property GroupClientHeight As Integer = 100
         Public Property GroupCaptionUseImage As Integer

@@ -193,6 +193,7 @@ Namespace DevExpress.XtraTab
         Public Property ShowHeaderFocus As DefaultBoolean
         Public Property MultiLine2 As DefaultBoolean
         Public Property BorderStyle As Integer
+        Public Property PaintStyleName As String
         Public Property BorderStylePage As Integer
         Public Property TabPageWidth As Integer
         Public Property Images As Object
