@@ -285,7 +285,8 @@ Namespace DevExpress.XtraGrid
             Try
                 Dim cols As IList(Of GridColumn) = v.VisibleColumns
                 Dim shown = _grid.Columns.Cast(Of DataGridViewColumn)().OrderBy(Function(c) c.DisplayIndex).Select(Function(c) c.Tag).ToList()
-                If Not shown.SequenceEqual(cols.Cast(Of Object)()) Then
+                If _grid.DataSource IsNot v.DataSource OrElse Not shown.SequenceEqual(cols.Cast(Of Object)()) Then
+                    _grid.DataSource = Nothing
                     _grid.Columns.Clear()
                     For Each c In cols
                         _grid.Columns.Add(MakeColumn(v, c))
@@ -381,6 +382,7 @@ Namespace DevExpress.XtraGrid
                 e.Value = v.GetRowCellDisplayText(e.RowIndex, c)
                 e.FormattingApplied = True
             End If
+            ApplyStyle(c.AppearanceCell, e.CellStyle)
             For Each fc As StyleFormatCondition In v.FormatConditions
                 If fc.Column IsNot Nothing AndAlso (fc.ApplyToRow OrElse fc.Column Is c) AndAlso fc.Meets(v.GetRowCellValue(e.RowIndex, fc.Column)) Then ApplyStyle(fc.Appearance, e.CellStyle)
             Next
@@ -389,9 +391,9 @@ Namespace DevExpress.XtraGrid
 
         Private Shared Sub ApplyStyle(a As DevExpress.Utils.AppearanceObject, style As DataGridViewCellStyle)
             If a Is Nothing Then Return
-            If Not a.BackColor.IsEmpty Then style.BackColor = a.BackColor
-            If Not a.ForeColor.IsEmpty Then style.ForeColor = a.ForeColor
-            If a.Font IsNot Nothing Then style.Font = a.Font
+            If a.Options.UseBackColor AndAlso Not a.BackColor.IsEmpty Then style.BackColor = a.BackColor
+            If a.Options.UseForeColor AndAlso Not a.ForeColor.IsEmpty Then style.ForeColor = a.ForeColor
+            If a.Options.UseFont Then style.Font = a.Font
         End Sub
 
         Private Sub Grid_CellBeginEdit(sender As Object, e As DataGridViewCellCancelEventArgs)
