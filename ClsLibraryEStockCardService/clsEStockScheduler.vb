@@ -3,8 +3,8 @@ Imports System.IO
 
 ''' <summary>
 ''' The daily work of the scheduler service (005): the automatic backup plan that 003's data task
-''' wizard stores in tb_LogMethod (AutomaticType = 1), and the hit-rank tables and their history,
-''' counted from the transaction lines the way 003's hit-ranking reports count them.
+''' wizard stores in tb_LogMethod (AutomaticType = 1), and the hit-rank tables (and their archive)
+''' ranked from the hits that IN confirmation counts into INV_Inventory.Inv_HitTotal.
 ''' </summary>
 Public Class clsEStockScheduler
 
@@ -93,36 +93,36 @@ Public Class clsEStockScheduler
         End If
 
         ' Items ranked by hits within each location.
-        If Not RunStep(strError, "DELETE FROM item_lct_hit_rank",
-                       "INSERT INTO item_lct_hit_rank (company_id, item_id, lct_id, hit_count, hit_rank) " &
-                       "SELECT company_id, item_id, lct_id, COUNT(*), 0 FROM txn_transaction_item_lct GROUP BY company_id, item_id, lct_id",
-                       "UPDATE item_lct_hit_rank SET hit_rank = 1 + (SELECT COUNT(*) FROM item_lct_hit_rank r " &
-                       "WHERE r.company_id = item_lct_hit_rank.company_id AND r.lct_id = item_lct_hit_rank.lct_id AND r.hit_count > item_lct_hit_rank.hit_count)") Then
+        If Not RunStep(strError, "DELETE FROM item_hitrank_perloc",
+                       "INSERT INTO item_hitrank_perloc (company_id, item_code, item_uom, lct_code, hit_count, hit_rank) " &
+                       "SELECT inv_companyid, inv_itemId, inv_uom, inv_locId, ISNULL(SUM(Inv_HitTotal), 0), 0 FROM INV_Inventory GROUP BY inv_companyid, inv_itemId, inv_uom, inv_locId",
+                       "UPDATE item_hitrank_perloc SET hit_rank = 1 + (SELECT COUNT(*) FROM item_hitrank_perloc r " &
+                       "WHERE r.company_id = item_hitrank_perloc.company_id AND r.lct_code = item_hitrank_perloc.lct_code AND r.hit_count > item_hitrank_perloc.hit_count)") Then
             Return MaintenanceTaskStatus.UpdateItemPerLocRank_FAILED
         End If
 
-        ' Items ranked by hits within each company.
+        ' Items ranked by their hits in all locations, within each company.
         If Not RunStep(strError, "DELETE FROM item_hit_rank",
-                       "INSERT INTO item_hit_rank (company_id, item_id, hit_count, hit_rank) " &
-                       "SELECT company_id, item_id, COUNT(*), 0 FROM txn_transaction_item_lct GROUP BY company_id, item_id",
+                       "INSERT INTO item_hit_rank (company_id, item_code, item_uom, hit_count, hit_rank) " &
+                       "SELECT inv_companyid, inv_itemId, inv_uom, ISNULL(SUM(Inv_HitTotal), 0), 0 FROM INV_Inventory GROUP BY inv_companyid, inv_itemId, inv_uom",
                        "UPDATE item_hit_rank SET hit_rank = 1 + (SELECT COUNT(*) FROM item_hit_rank r " &
                        "WHERE r.company_id = item_hit_rank.company_id AND r.hit_count > item_hit_rank.hit_count)") Then
             Return MaintenanceTaskStatus.UpdateSupplyRank_FAILED
         End If
 
-        ' Locations ranked by hits within each company.
-        If Not RunStep(strError, "DELETE FROM lct_hit_rank",
-                       "INSERT INTO lct_hit_rank (company_id, lct_id, hit_count, hit_rank) " &
-                       "SELECT company_id, lct_id, COUNT(*), 0 FROM txn_transaction_item_lct GROUP BY company_id, lct_id",
-                       "UPDATE lct_hit_rank SET hit_rank = 1 + (SELECT COUNT(*) FROM lct_hit_rank r " &
-                       "WHERE r.company_id = lct_hit_rank.company_id AND r.hit_count > lct_hit_rank.hit_count)") Then
+        ' Locations ranked by the hits of all their items.
+        If Not RunStep(strError, "DELETE FROM location_hit_rank",
+                       "INSERT INTO location_hit_rank (lct_code, hit_count, hit_rank) " &
+                       "SELECT inv_locId, ISNULL(SUM(Inv_HitTotal), 0), 0 FROM INV_Inventory GROUP BY inv_locId",
+                       "UPDATE location_hit_rank SET hit_rank = 1 + (SELECT COUNT(*) FROM location_hit_rank r " &
+                       "WHERE r.hit_count > location_hit_rank.hit_count)") Then
             Return MaintenanceTaskStatus.UpdateSupplyLocRank_FAILED
         End If
 
-        ' Today's item-per-location ranking kept as history; a retry the same day replaces it.
-        If Not RunStep(strError, "DELETE FROM hit_rank_history WHERE hist_date = @HistDate",
-                       "INSERT INTO hit_rank_history (hist_date, company_id, item_id, lct_id, hit_count, hit_rank) " &
-                       "SELECT @HistDate, company_id, item_id, lct_id, hit_count, hit_rank FROM item_lct_hit_rank") Then
+        ' Today's item ranks kept in the archive; a retry the same day replaces them.
+        If Not RunStep(strError, "DELETE FROM item_hit_rank_archive WHERE archive_date = @HistDate",
+                       "INSERT INTO item_hit_rank_archive (archive_date, company_id, item_code, item_uom, hit_count, hit_rank) " &
+                       "SELECT @HistDate, company_id, item_code, item_uom, hit_count, hit_rank FROM item_hit_rank") Then
             Return MaintenanceTaskStatus.GenerateHist_FAILED
         End If
 

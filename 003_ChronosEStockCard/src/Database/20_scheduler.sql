@@ -17,35 +17,37 @@ CREATE TABLE tb_BackupHistory (
     BackupDirectory nvarchar(260) NULL
 );
 
--- Hit ranks counted from txn_transaction_item_lct (1 = most hits).
-CREATE TABLE item_lct_hit_rank (
-    company_id int NOT NULL,
-    item_id int NOT NULL,
-    lct_id int NOT NULL,
-    hit_count int NOT NULL,
-    hit_rank int NOT NULL
+-- The hit ranks the scheduler rebuilds each day from INV_Inventory.Inv_HitTotal (1 = most hits);
+-- the key columns are those the v2.16 migration copies by (002 XtraFrmMigration).
+CREATE TABLE item_hitrank_perloc (
+    company_id int NULL,
+    item_code nvarchar(100) NULL,
+    item_uom nvarchar(50) NULL,
+    lct_code nvarchar(50) NULL,
+    hit_count float NULL,
+    hit_rank int NULL
 );
 
 CREATE TABLE item_hit_rank (
-    company_id int NOT NULL,
-    item_id int NOT NULL,
-    hit_count int NOT NULL,
-    hit_rank int NOT NULL
+    company_id int NULL,
+    item_code nvarchar(100) NULL,
+    item_uom nvarchar(50) NULL,
+    hit_count float NULL,
+    hit_rank int NULL
 );
 
-CREATE TABLE lct_hit_rank (
-    company_id int NOT NULL,
-    lct_id int NOT NULL,
-    hit_count int NOT NULL,
-    hit_rank int NOT NULL
+CREATE TABLE location_hit_rank (
+    lct_code nvarchar(50) NULL,
+    hit_count float NULL,
+    hit_rank int NULL
 );
 
--- The item-per-location ranks of each day.
-CREATE TABLE hit_rank_history (
-    hist_date datetime NOT NULL,
-    company_id int NOT NULL,
-    item_id int NOT NULL,
-    lct_id int NOT NULL,
-    hit_count int NOT NULL,
-    hit_rank int NOT NULL
+-- The item ranks of each day.
+CREATE TABLE item_hit_rank_archive (
+    archive_date datetime NULL,
+    company_id int NULL,
+    item_code nvarchar(100) NULL,
+    item_uom nvarchar(50) NULL,
+    hit_count float NULL,
+    hit_rank int NULL
 );
