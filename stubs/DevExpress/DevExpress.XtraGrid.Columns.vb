@@ -140,16 +140,10 @@ Namespace DevExpress.XtraGrid.Columns
             If _view IsNot Nothing Then _view.LayoutChanged()
         End Sub
 
-        ''' <summary>The value as the column's display format shows it.</summary>
+        ''' <summary>The value as the column's editor and display format show it.</summary>
         Friend Function FormatValue(value As Object) As String
-            If value Is Nothing OrElse value Is DBNull.Value Then Return ""
-            Dim f As String = DisplayFormat.FormatString
-            If String.IsNullOrEmpty(f) OrElse DisplayFormat.FormatType = DevExpress.Utils.FormatType.None Then Return value.ToString()
-            Try
-                Return If(f.Contains("{"), String.Format(f, value), String.Format("{0:" & f & "}", value))
-            Catch ex As FormatException
-                Return value.ToString()
-            End Try
+            If ColumnEdit IsNot Nothing Then Return ColumnEdit.GetDisplayText(If(String.IsNullOrEmpty(DisplayFormat.FormatString), Nothing, DisplayFormat), value)
+            Return DisplayFormat.GetDisplayText(value)
         End Function
 
         Public Overrides Function ToString() As String

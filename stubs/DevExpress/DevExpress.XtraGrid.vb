@@ -148,10 +148,11 @@ Namespace DevExpress.XtraGrid
             Controls.Add(_footer)
             AddHandler _grid.CurrentCellChanged, AddressOf Grid_CurrentCellChanged
             AddHandler _grid.CellFormatting, AddressOf Grid_CellFormatting
+            AddHandler _grid.CellPainting, AddressOf Grid_CellPainting
             AddHandler _grid.CellBeginEdit, AddressOf Grid_CellBeginEdit
             AddHandler _grid.CellValidating, AddressOf Grid_CellValidating
             AddHandler _grid.CellValueChanged, AddressOf Grid_CellValueChanged
-            AddHandler _grid.CurrentCellDirtyStateChanged, AddressOf Grid_DirtyStateChanged
+            AddHandler _grid.CellContentClick, Sub(s, e) ToggleCheck(e.RowIndex, e.ColumnIndex)
             AddHandler _grid.RowValidating, AddressOf Grid_RowValidating
             AddHandler _grid.DataError, AddressOf Grid_DataError
             AddHandler _grid.EditingControlShowing, AddressOf Grid_EditingControlShowing
@@ -298,7 +299,7 @@ Namespace DevExpress.XtraGrid
                     Dim c As GridColumn = DirectCast(dc.Tag, GridColumn)
                     dc.HeaderText = c.GetCaption()
                     dc.Width = Math.Max(c.Width, 5)
-                    dc.ReadOnly = Not editable OrElse Not c.OptionsColumn.AllowEdit OrElse c.OptionsColumn.ReadOnly
+                    dc.ReadOnly = Not editable OrElse Not c.OptionsColumn.AllowEdit OrElse c.OptionsColumn.ReadOnly OrElse TypeOf dc Is DataGridViewCheckBoxColumn
                     dc.SortMode = DataGridViewColumnSortMode.Programmatic
                     dc.HeaderCell.SortGlyphDirection = If(c.SortOrder = DevExpress.Data.ColumnSortOrder.Ascending, SortOrder.Ascending, If(c.SortOrder = DevExpress.Data.ColumnSortOrder.Descending, SortOrder.Descending, SortOrder.None))
                 Next
@@ -317,7 +318,13 @@ Namespace DevExpress.XtraGrid
 
         Private Shared Function MakeColumn(v As ColumnView, c As GridColumn) As DataGridViewColumn
             Dim t As Type = v.FieldType(c.FieldName)
-            Dim dc As DataGridViewColumn = If(t Is GetType(Boolean), New DataGridViewCheckBoxColumn(), CType(New DataGridViewTextBoxColumn(), DataGridViewColumn))
+            Dim check = TryCast(c.ColumnEdit, DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit)
+            Dim dc As DataGridViewColumn = New DataGridViewTextBoxColumn()
+            If check IsNot Nothing AndAlso t IsNot Nothing Then
+                dc = New DataGridViewCheckBoxColumn()
+            ElseIf t Is GetType(Boolean) Then
+                dc = New DataGridViewCheckBoxColumn()
+            End If
             If t IsNot Nothing Then dc.DataPropertyName = c.FieldName
             dc.Name = If(c.Name <> "", c.Name, c.FieldName)
             dc.Tag = c
@@ -389,6 +396,18 @@ Namespace DevExpress.XtraGrid
             If GridView() IsNot Nothing Then ApplyStyle(GridView().GetCellStyle(e.RowIndex, c), e.CellStyle)
         End Sub
 
+        ''' <summary>Check cells are drawn from the row's value as the column's check editor reads it.</summary>
+        Private Sub Grid_CellPainting(sender As Object, e As DataGridViewCellPaintingEventArgs)
+            Dim c As GridColumn = ColumnOf(e.ColumnIndex)
+            If View Is Nothing OrElse c Is Nothing OrElse e.RowIndex < 0 OrElse Not TypeOf _grid.Columns(e.ColumnIndex) Is DataGridViewCheckBoxColumn Then Return
+            Dim check = If(TryCast(c.ColumnEdit, DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit), New DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit())
+            Dim state As CheckState = check.CheckStateOf(View.GetRowCellValue(e.RowIndex, c))
+            e.PaintBackground(e.CellBounds, _grid.CurrentCell IsNot Nothing AndAlso _grid.CurrentCell.RowIndex = e.RowIndex AndAlso _grid.CurrentCell.ColumnIndex = e.ColumnIndex)
+            Dim box As New Rectangle(e.CellBounds.X + (e.CellBounds.Width - 13) \ 2, e.CellBounds.Y + (e.CellBounds.Height - 13) \ 2, 13, 13)
+            ControlPaint.DrawCheckBox(e.Graphics, box, If(state = CheckState.Checked, ButtonState.Checked, ButtonState.Normal) Or ButtonState.Flat)
+            e.Handled = True
+        End Sub
+
         Private Shared Sub ApplyStyle(a As DevExpress.Utils.AppearanceObject, style As DataGridViewCellStyle)
             If a Is Nothing Then Return
             If a.Options.UseBackColor AndAlso Not a.BackColor.IsEmpty Then style.BackColor = a.BackColor
@@ -425,8 +444,17 @@ Namespace DevExpress.XtraGrid
             End If
         End Sub
 
-        Private Sub Grid_DirtyStateChanged(sender As Object, e As EventArgs)
-            If _grid.IsCurrentCellDirty AndAlso TypeOf _grid.CurrentCell Is DataGridViewCheckBoxCell Then _grid.CommitEdit(DataGridViewDataErrorContexts.Commit)
+        ''' <summary>Check cells are not edited in place: a click (or the space key) on one flips the row's value.</summary>
+        Private Sub ToggleCheck(rowIndex As Integer, columnIndex As Integer)
+            Dim c As GridColumn = ColumnOf(columnIndex)
+            Dim gv As GridView = GridView()
+            If View Is Nothing OrElse c Is Nothing OrElse rowIndex < 0 OrElse Not TypeOf _grid.Columns(columnIndex) Is DataGridViewCheckBoxColumn Then Return
+            If (gv IsNot Nothing AndAlso Not gv.OptionsBehavior.Editable) OrElse Not c.OptionsColumn.AllowEdit OrElse c.OptionsColumn.ReadOnly OrElse Not View.OnShowingEditor() Then Return
+            Dim check = If(TryCast(c.ColumnEdit, DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit), New DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit())
+            Dim isChecked As Boolean = check.CheckStateOf(View.GetRowCellValue(rowIndex, c)) = CheckState.Checked
+            View.OnUserCellChanged(rowIndex, c, If(isChecked, check.ValueUnchecked, check.ValueChecked))
+            _grid.InvalidateCell(columnIndex, rowIndex)
+            UpdateFooter()
         End Sub
 
         Private Sub Grid_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs)
