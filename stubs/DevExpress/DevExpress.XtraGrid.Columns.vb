@@ -140,9 +140,9 @@ Namespace DevExpress.XtraGrid.Columns
             If _view IsNot Nothing Then _view.LayoutChanged()
         End Sub
 
-        ''' <summary>The value as the column's editor and display format show it.</summary>
-        Friend Function FormatValue(value As Object) As String
-            If ColumnEdit IsNot Nothing Then Return ColumnEdit.GetDisplayText(If(String.IsNullOrEmpty(DisplayFormat.FormatString), Nothing, DisplayFormat), value)
+        ''' <summary>The value as the cell's editor and the column's display format show it.</summary>
+        Friend Function FormatValue(value As Object, editor As DevExpress.XtraEditors.Repository.RepositoryItem) As String
+            If editor IsNot Nothing Then Return editor.GetDisplayText(If(String.IsNullOrEmpty(DisplayFormat.FormatString), Nothing, DisplayFormat), value)
             Return DisplayFormat.GetDisplayText(value)
         End Function
 
@@ -194,17 +194,6 @@ Namespace DevExpress.XtraGrid.Columns
             Return c
         End Function
 
-        Public Function AddField(fieldName As String) As GridColumn
-            Dim c As New GridColumn() With {.FieldName = fieldName, .Name = "col" & fieldName}
-            Add(c)
-            Return c
-        End Function
-        Public Function AddVisible(fieldName As String, caption As String) As GridColumn
-            Dim c As GridColumn = AddField(fieldName)
-            c.Caption = caption : c.Visible = True
-            Return c
-        End Function
-
         Protected Overrides Sub InsertItem(index As Integer, item As GridColumn)
             MyBase.InsertItem(index, item)
             item.SetView(_view)
@@ -235,10 +224,6 @@ Namespace DevExpress.XtraGrid.Columns
     ''' <summary>Sorting of a view: adding infos sorts the columns in that order.</summary>
     Public Class GridColumnSortInfoCollection
         Inherits System.Collections.ObjectModel.Collection(Of GridColumnSortInfo)
-        Private ReadOnly _view As ColumnView
-        Public Sub New(view As ColumnView)
-            _view = view
-        End Sub
         Public Sub AddRange(sortInfos() As GridColumnSortInfo)
             For Each s In sortInfos
                 Add(s)
@@ -248,10 +233,6 @@ Namespace DevExpress.XtraGrid.Columns
             MyBase.InsertItem(index, item)
             item.Column.SortIndex = Count - 1
             item.Column.SortOrder = item.SortOrder
-        End Sub
-        Protected Overrides Sub ClearItems()
-            MyBase.ClearItems()
-            _view.ClearSorting()
         End Sub
     End Class
 

@@ -38,7 +38,6 @@ Namespace DevExpress.XtraGrid.Views.BandedGrid
         Public Property Width As Integer = 75
         Public Property MinWidth As Integer
         Public ReadOnly Property Columns As BandedGridColumnCollection
-        Public ReadOnly Property Children As New GridBandCollection()
         Public ReadOnly Property OptionsBand As New OptionsBand()
         Public ReadOnly Property AppearanceHeader As New DevExpress.Utils.AppearanceObject()
         Public Overrides Function ToString() As String

@@ -129,7 +129,6 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Event KeyUp As KeyEventHandler
         Public Event KeyPress As KeyPressEventHandler
         Public Event MouseDown As MouseEventHandler
-        Public Event MouseUp As MouseEventHandler
         Public Event LayoutUpgrade As DevExpress.Utils.LayoutUpgadeEventHandler
 
         Friend Sub RaiseClick(e As EventArgs)
@@ -155,9 +154,6 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Sub
         Friend Sub RaiseMouseDown(e As MouseEventArgs)
             RaiseEvent MouseDown(Me, e)
-        End Sub
-        Friend Sub RaiseMouseUp(e As MouseEventArgs)
-            RaiseEvent MouseUp(Me, e)
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
@@ -193,11 +189,6 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Function Focus() As Boolean
             Return _grid IsNot Nothing AndAlso _grid.Focus()
         End Function
-        Public ReadOnly Property IsFocusedView As Boolean
-            Get
-                Return _grid IsNot Nothing AndAlso _grid.FocusedView Is Me
-            End Get
-        End Property
 
         Public Overridable ReadOnly Property RowCount As Integer
             Get
@@ -225,7 +216,6 @@ Namespace DevExpress.XtraGrid.Views.Base
         Private _focusedColumn As GridColumn
         Private _filter As String = ""
         Private ReadOnly _selected As New List(Of Integer)
-        Private ReadOnly _errors As New Dictionary(Of GridColumn, String)
         Friend RowModified As Boolean
 
         Public Sub New()
@@ -239,8 +229,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Property
         Public ReadOnly Property OptionsBehavior As New DevExpress.XtraGrid.Views.Grid.GridOptionsBehavior()
         Public ReadOnly Property FormatConditions As New StyleFormatConditionCollection()
-        Public ReadOnly Property SortInfo As New GridColumnSortInfoCollection(Me)
-        Public Property ActiveFilterEnabled As Boolean = True
+        Public ReadOnly Property SortInfo As New GridColumnSortInfoCollection()
 
         Public Event CellValueChanged As CellValueChangedEventHandler
         Public Event CellValueChanging As CellValueChangedEventHandler
@@ -252,8 +241,6 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Event ShowingEditor As CancelEventHandler
         Public Event CustomColumnDisplayText As CustomColumnDisplayTextEventHandler
         Public Event DragObjectDrop As DragObjectDropEventHandler
-        Public Event ColumnFilterChanged As EventHandler
-        Public Event SelectionChanged As EventHandler
 
         ' ---- data ----
 
@@ -345,28 +332,17 @@ Namespace DevExpress.XtraGrid.Views.Base
                 _filter = If(value, "")
                 ApplyFilterAndSort()
                 LayoutChanged()
-                RaiseEvent ColumnFilterChanged(Me, EventArgs.Empty)
             End Set
         End Property
 
-        Public Sub ClearColumnsFilter()
-            ActiveFilterString = ""
-        End Sub
 
-        Public Sub ClearSorting()
-            For Each c As GridColumn In _columns
-                c.SetSort(DevExpress.Data.ColumnSortOrder.None)
-            Next
-            ApplyFilterAndSort()
-            LayoutChanged()
-        End Sub
 
         ''' <summary>Sets the DataView's RowFilter and Sort from the filter string and the columns' sort orders.</summary>
         Friend Sub ApplyFilterAndSort()
             If _dv Is Nothing Then Return
             Dim parts As New List(Of String)
             If _sourceFilter <> "" Then parts.Add("(" & _sourceFilter & ")")
-            If _filter <> "" AndAlso ActiveFilterEnabled Then parts.Add("(" & _filter & ")")
+            If _filter <> "" Then parts.Add("(" & _filter & ")")
             Try
                 _dv.RowFilter = String.Join(" AND ", parts)
             Catch ex As Exception
@@ -392,18 +368,6 @@ Namespace DevExpress.XtraGrid.Views.Base
             If rowHandle = DevExpress.XtraGrid.GridControl.NewItemRowHandle Then Return _newRow IsNot Nothing OrElse _newItem IsNot Nothing
             Return rowHandle >= 0 AndAlso rowHandle < RowCount
         End Function
-        Public Function IsNewItemRow(rowHandle As Integer) As Boolean
-            Return rowHandle = DevExpress.XtraGrid.GridControl.NewItemRowHandle
-        End Function
-        Public Function IsDataRow(rowHandle As Integer) As Boolean
-            Return rowHandle >= 0
-        End Function
-        Public Function GetVisibleRowHandle(rowVisibleIndex As Integer) As Integer
-            Return If(rowVisibleIndex >= 0 AndAlso rowVisibleIndex < RowCount, rowVisibleIndex, DevExpress.XtraGrid.GridControl.InvalidRowHandle)
-        End Function
-        Public Function GetVisibleIndex(rowHandle As Integer) As Integer
-            Return If(IsValidRowHandle(rowHandle), rowHandle, -1)
-        End Function
 
         ''' <summary>The row object of a handle: a DataRowView, the pending new DataRow, or the list item.</summary>
         Public Function GetRow(rowHandle As Integer) As Object
@@ -418,9 +382,6 @@ Namespace DevExpress.XtraGrid.Views.Base
             Return TryCast(r, DataRow)
         End Function
 
-        Public Function GetFocusedRow() As Object
-            Return GetRow(_focused)
-        End Function
         Public Function GetFocusedDataRow() As DataRow
             Return GetDataRow(_focused)
         End Function
@@ -469,7 +430,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Function GetRowCellDisplayText(rowHandle As Integer, column As Object) As String
             Dim col As GridColumn = FindColumn(column)
             Dim v As Object = GetRowCellValue(rowHandle, column)
-            Dim text As String = If(col Is Nothing, If(v Is Nothing OrElse v Is DBNull.Value, "", v.ToString()), col.FormatValue(v))
+            Dim text As String = If(col Is Nothing, If(v Is Nothing OrElse v Is DBNull.Value, "", v.ToString()), col.FormatValue(v, GetCellEditor(rowHandle, col)))
             If col IsNot Nothing Then
                 Dim e As New CustomColumnDisplayTextEventArgs(rowHandle, col, v, text)
                 RaiseEvent CustomColumnDisplayText(Me, e)
@@ -477,8 +438,9 @@ Namespace DevExpress.XtraGrid.Views.Base
             End If
             Return text
         End Function
-        Public Function GetFocusedDisplayText() As String
-            Return GetRowCellDisplayText(_focused, _focusedColumn)
+        ''' <summary>The editor that shows a cell: the column's own.</summary>
+        Friend Overridable Function GetCellEditor(rowHandle As Integer, column As GridColumn) As DevExpress.XtraEditors.Repository.RepositoryItem
+            Return column.ColumnEdit
         End Function
 
         ''' <summary>Writes a cell into its row and raises CellValueChanged, as the library does.</summary>
@@ -537,11 +499,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             Else
                 Return
             End If
-            OnInitNewRow(DevExpress.XtraGrid.GridControl.NewItemRowHandle)
             SetFocus(DevExpress.XtraGrid.GridControl.NewItemRowHandle)
-        End Sub
-
-        Protected Overridable Sub OnInitNewRow(rowHandle As Integer)
         End Sub
 
         Private Sub CommitNewRow()
@@ -566,19 +524,6 @@ Namespace DevExpress.XtraGrid.Views.Base
             Return DevExpress.XtraGrid.GridControl.InvalidRowHandle
         End Function
 
-        ''' <summary>Handle of a row given by its position in the data source (DataTable row index or list index).</summary>
-        Public Function GetRowHandle(dataSourceIndex As Integer) As Integer
-            If _dv IsNot Nothing Then
-                If dataSourceIndex < 0 OrElse dataSourceIndex >= _dv.Table.Rows.Count Then Return DevExpress.XtraGrid.GridControl.InvalidRowHandle
-                Return IndexOfRow(_dv.Table.Rows(dataSourceIndex))
-            End If
-            Return If(dataSourceIndex >= 0 AndAlso dataSourceIndex < RowCount, dataSourceIndex, DevExpress.XtraGrid.GridControl.InvalidRowHandle)
-        End Function
-        Public Function GetDataSourceRowIndex(rowHandle As Integer) As Integer
-            Dim r As DataRow = GetDataRow(rowHandle)
-            If r IsNot Nothing Then Return r.Table.Rows.IndexOf(r)
-            Return If(IsValidRowHandle(rowHandle), rowHandle, -1)
-        End Function
 
         ''' <summary>Finds the first row from startRowHandle on whose column holds the value.</summary>
         Public Function LocateByValue(startRowHandle As Integer, column As GridColumn, value As Object) As Integer
@@ -620,9 +565,6 @@ Namespace DevExpress.XtraGrid.Views.Base
             If prev <> _focused Then RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(prev, _focused))
         End Sub
 
-        Public Sub CancelUpdateCurrentRow()
-            CancelNewRow()
-        End Sub
         Private Sub CancelNewRow()
             If _newItem IsNot Nothing AndAlso TypeOf _newItem Is IEditableObject Then DirectCast(_newItem, IEditableObject).CancelEdit()
             _newRow = Nothing : _newItem = Nothing
@@ -716,39 +658,17 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Sub SelectRow(rowHandle As Integer)
             If Not _selected.Contains(rowHandle) Then _selected.Add(rowHandle)
             If GridControl IsNot Nothing AndAlso GridControl.MainView Is Me Then GridControl.WriteSelection(_selected)
-            RaiseEvent SelectionChanged(Me, EventArgs.Empty)
-        End Sub
-        Public Sub UnselectRow(rowHandle As Integer)
-            _selected.Remove(rowHandle)
-            If GridControl IsNot Nothing AndAlso GridControl.MainView Is Me Then GridControl.WriteSelection(_selected)
-            RaiseEvent SelectionChanged(Me, EventArgs.Empty)
-        End Sub
-        Public Sub ClearSelection()
-            _selected.Clear()
-            If GridControl IsNot Nothing AndAlso GridControl.MainView Is Me Then GridControl.WriteSelection(_selected)
-            RaiseEvent SelectionChanged(Me, EventArgs.Empty)
-        End Sub
-        Public Sub SelectAll()
-            _selected.Clear() : _selected.AddRange(Enumerable.Range(0, RowCount))
-            If GridControl IsNot Nothing AndAlso GridControl.MainView Is Me Then GridControl.WriteSelection(_selected)
-            RaiseEvent SelectionChanged(Me, EventArgs.Empty)
         End Sub
         Public Sub SelectCell(rowHandle As Integer, column As GridColumn)
             SelectRow(rowHandle)
             FocusedRowHandle = rowHandle
             FocusedColumn = column
         End Sub
-        Public Function IsRowSelected(rowHandle As Integer) As Boolean
-            Return GetSelectedRows().Contains(rowHandle)
-        End Function
 
         ' ---- editor ----
 
         Public Sub ShowEditor()
             If GridControl IsNot Nothing Then GridControl.BeginEdit()
-        End Sub
-        Public Sub HideEditor()
-            If GridControl IsNot Nothing Then GridControl.CancelEdit()
         End Sub
         Public Function PostEditor() As Boolean
             If GridControl IsNot Nothing Then GridControl.PostEdit()
@@ -763,40 +683,18 @@ Namespace DevExpress.XtraGrid.Views.Base
             End Get
         End Property
 
+        ''' <summary>Marks a cell of the focused row (the whole row when column is Nothing) with an error text.</summary>
         Public Sub SetColumnError(column As GridColumn, errorText As String, Optional errorType As DevExpress.XtraEditors.DXErrorProvider.ErrorType = DevExpress.XtraEditors.DXErrorProvider.ErrorType.Default)
-            If column Is Nothing Then column = FocusedColumn
-            If column Is Nothing Then Return
-            If String.IsNullOrEmpty(errorText) Then _errors.Remove(column) Else _errors(column) = errorText
+            If GridControl IsNot Nothing AndAlso GridControl.MainView Is Me Then GridControl.SetCellError(_focused, column, errorText)
         End Sub
-        Public Function GetColumnError(column As GridColumn) As String
-            Dim s As String = Nothing
-            Return If(column IsNot Nothing AndAlso _errors.TryGetValue(column, s), s, "")
-        End Function
         Public Sub ClearColumnErrors()
-            _errors.Clear()
+            If GridControl IsNot Nothing AndAlso GridControl.MainView Is Me Then GridControl.SetCellError(_focused, Nothing, Nothing, True)
         End Sub
-        Public ReadOnly Property HasColumnErrors As Boolean
-            Get
-                Return _errors.Count > 0
-            End Get
-        End Property
 
         Public Sub RefreshRow(rowHandle As Integer)
             If GridControl IsNot Nothing AndAlso GridControl.MainView Is Me Then GridControl.RefreshRows()
         End Sub
 
-        Public Sub MoveFirst()
-            FocusedRowHandle = 0
-        End Sub
-        Public Sub MoveLast()
-            FocusedRowHandle = RowCount - 1
-        End Sub
-        Public Sub MoveNext()
-            If _focused + 1 < RowCount Then FocusedRowHandle = _focused + 1
-        End Sub
-        Public Sub MovePrev()
-            If _focused > 0 Then FocusedRowHandle = _focused - 1
-        End Sub
 
         Public Overrides Sub RefreshData()
             ApplyFilterAndSort()

@@ -205,7 +205,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Property
 
         ''' <summary>The editor for a cell: the column's, unless CustomRowCellEdit gives another.</summary>
-        Friend Function GetCellEditor(rowHandle As Integer, column As GridColumn) As DevExpress.XtraEditors.Repository.RepositoryItem
+        Friend Overrides Function GetCellEditor(rowHandle As Integer, column As GridColumn) As DevExpress.XtraEditors.Repository.RepositoryItem
             Dim e As New CustomRowCellEditEventArgs(rowHandle, column, column.ColumnEdit)
             RaiseEvent CustomRowCellEdit(Me, e)
             Return e.RepositoryItem

@@ -104,7 +104,6 @@ Namespace DevExpress.XtraGrid
 
         Public Const InvalidRowHandle As Integer = Integer.MinValue
         Public Const NewItemRowHandle As Integer = Integer.MinValue + 1
-        Public Const AutoFilterRowHandle As Integer = Integer.MinValue + 2
 
         Private ReadOnly _grid As New DataGridView()
         Private ReadOnly _footer As New Label()
@@ -171,10 +170,7 @@ Namespace DevExpress.XtraGrid
                                             OnMouseDown(e)
                                             If _mainView IsNot Nothing Then _mainView.RaiseMouseDown(e)
                                         End Sub
-            AddHandler _grid.MouseUp, Sub(s, e)
-                                          OnMouseUp(e)
-                                          If _mainView IsNot Nothing Then _mainView.RaiseMouseUp(e)
-                                      End Sub
+            AddHandler _grid.MouseUp, Sub(s, e) OnMouseUp(e)
             AddHandler _grid.KeyDown, Sub(s, e)
                                           OnKeyDown(e)
                                           If _mainView IsNot Nothing Then _mainView.RaiseKeyDown(e)
@@ -204,11 +200,6 @@ Namespace DevExpress.XtraGrid
             End Set
         End Property
 
-        Public ReadOnly Property DefaultView As BaseView
-            Get
-                Return _mainView
-            End Get
-        End Property
         Public ReadOnly Property FocusedView As BaseView
             Get
                 Return _mainView
@@ -249,10 +240,6 @@ Namespace DevExpress.XtraGrid
 
         Private Sub BindView()
             If View IsNot Nothing AndAlso _initLock = 0 Then View.SetDataSource(_dataSource, _dataMember)
-        End Sub
-
-        Public Sub RefreshDataSource()
-            BindView()
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
@@ -564,8 +551,13 @@ Namespace DevExpress.XtraGrid
         Friend Sub BeginEdit()
             _grid.BeginEdit(True)
         End Sub
-        Friend Sub CancelEdit()
-            _grid.CancelEdit()
+        Friend Sub SetCellError(rowHandle As Integer, column As GridColumn, errorText As String, Optional clearRow As Boolean = False)
+            If rowHandle < 0 OrElse rowHandle >= _grid.Rows.Count Then Return
+            Dim row As DataGridViewRow = _grid.Rows(rowHandle)
+            If column Is Nothing OrElse clearRow Then row.ErrorText = If(clearRow, "", errorText)
+            For Each cell As DataGridViewCell In row.Cells
+                If clearRow OrElse cell.OwningColumn.Tag Is column Then cell.ErrorText = If(clearRow, "", errorText)
+            Next
         End Sub
         Friend Sub PostEdit()
             If _grid.IsCurrentCellInEditMode Then _grid.EndEdit()
