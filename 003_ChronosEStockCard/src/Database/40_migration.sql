@@ -6,8 +6,9 @@
 -- has them). The v2 sales tables (sales_order, picking, picking_invoice and details) get the
 -- conversion columns from the migration itself.
 
--- The tables the migration copies (XtraFrmMigration.GetTableListWithKeyForV216To301);
--- item_hit_rank is the scheduler's (20_scheduler.sql).
+-- The tables the migration copies (XtraFrmMigration.GetTableListWithKeyForV216To301); the
+-- scheduler's file (20_scheduler.sql) has item_hit_rank, item_hit_rank_archive,
+-- item_hitrank_perloc and location_hit_rank.
 
 CREATE TABLE alert_archive_msg_inventory (
     id int IDENTITY(1,1)
@@ -204,12 +205,6 @@ CREATE TABLE item_group (
     company_id int NULL
 );
 
-CREATE TABLE item_hit_rank_archive (
-    item_code nvarchar(100) NULL,
-    item_uom nvarchar(50) NULL,
-    company_id int NULL
-);
-
 CREATE TABLE item_packing (
     id int IDENTITY(1,1),
     item_id int NULL,
@@ -289,16 +284,6 @@ CREATE TABLE location_fixed_item (
     lct_code nvarchar(50) NULL,
     item_code nvarchar(100) NULL,
     company_id int NULL
-);
-
-CREATE TABLE item_hitrank_perloc (
-    item_code nvarchar(100) NULL,
-    item_uom nvarchar(50) NULL,
-    company_id int NULL
-);
-
-CREATE TABLE location_hit_rank (
-    lct_code nvarchar(50) NULL
 );
 
 CREATE TABLE location_product (
