@@ -87,18 +87,6 @@ Namespace DevExpress.XtraGrid.Views.Base
     End Class
     Public Delegate Sub DragObjectDropEventHandler(sender As Object, e As DragObjectDropEventArgs)
 
-    Public Class CustomColumnDisplayTextEventArgs
-        Inherits EventArgs
-        Public Sub New(rowHandle As Integer, column As GridColumn, value As Object, displayText As String)
-            Me.RowHandle = rowHandle : Me.Column = column : Me.Value = value : Me.DisplayText = displayText
-        End Sub
-        Public ReadOnly Property RowHandle As Integer
-        Public ReadOnly Property Column As GridColumn
-        Public ReadOnly Property Value As Object
-        Public Property DisplayText As String
-    End Class
-    Public Delegate Sub CustomColumnDisplayTextEventHandler(sender As Object, e As CustomColumnDisplayTextEventArgs)
-
     ''' <summary>Any view of a grid control: holds its grid, name and update state.</summary>
     Public MustInherit Class BaseView
         Inherits Component
@@ -121,39 +109,19 @@ Namespace DevExpress.XtraGrid.Views.Base
             End Set
         End Property
 
-        Public Event Click As EventHandler
-        Public Event DoubleClick As EventHandler
         Public Event GotFocus As EventHandler
-        Public Event LostFocus As EventHandler
         Public Event KeyDown As KeyEventHandler
         Public Event KeyUp As KeyEventHandler
-        Public Event KeyPress As KeyPressEventHandler
-        Public Event MouseDown As MouseEventHandler
         Public Event LayoutUpgrade As DevExpress.Utils.LayoutUpgadeEventHandler
 
-        Friend Sub RaiseClick(e As EventArgs)
-            RaiseEvent Click(Me, e)
-        End Sub
-        Friend Sub RaiseDoubleClick(e As EventArgs)
-            RaiseEvent DoubleClick(Me, e)
-        End Sub
         Friend Sub RaiseGotFocus(e As EventArgs)
             RaiseEvent GotFocus(Me, e)
-        End Sub
-        Friend Sub RaiseLostFocus(e As EventArgs)
-            RaiseEvent LostFocus(Me, e)
         End Sub
         Friend Sub RaiseKeyDown(e As KeyEventArgs)
             RaiseEvent KeyDown(Me, e)
         End Sub
         Friend Sub RaiseKeyUp(e As KeyEventArgs)
             RaiseEvent KeyUp(Me, e)
-        End Sub
-        Friend Sub RaiseKeyPress(e As KeyPressEventArgs)
-            RaiseEvent KeyPress(Me, e)
-        End Sub
-        Friend Sub RaiseMouseDown(e As MouseEventArgs)
-            RaiseEvent MouseDown(Me, e)
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
@@ -206,7 +174,6 @@ Namespace DevExpress.XtraGrid.Views.Base
         Inherits BaseView
 
         Private ReadOnly _columns As GridColumnCollection
-        Private _source As Object
         Private _sourceFilter As String = ""
         Private _list As IList
         Private _dv As DataView
@@ -239,7 +206,6 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Event ValidatingEditor As DevExpress.XtraEditors.Controls.BaseContainerValidateEditorEventHandler
         Public Event InvalidValueException As DevExpress.XtraEditors.Controls.InvalidValueExceptionEventHandler
         Public Event ShowingEditor As CancelEventHandler
-        Public Event CustomColumnDisplayText As CustomColumnDisplayTextEventHandler
         Public Event DragObjectDrop As DragObjectDropEventHandler
 
         ' ---- data ----
@@ -252,7 +218,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Property
 
         Friend Sub SetDataSource(source As Object, member As String)
-            _source = source : _newRow = Nothing : _newItem = Nothing : _sourceFilter = ""
+            _newRow = Nothing : _newItem = Nothing : _sourceFilter = ""
             Dim list As Object = source
             If TypeOf list Is BindingSource Then list = DirectCast(list, BindingSource).List
             If TypeOf list Is DataSet Then
@@ -278,7 +244,7 @@ Namespace DevExpress.XtraGrid.Views.Base
                 If TypeOf list Is IListSource Then list = DirectCast(list, IListSource).GetList()
                 _list = TryCast(list, IList)
             End If
-            If _columns.Count = 0 AndAlso AutoPopulate() Then PopulateColumns()
+            If _columns.Count = 0 AndAlso OptionsBehavior.AutoPopulateColumns Then PopulateColumns()
             ApplyFilterAndSort()
             _selected.Clear()
             Dim prev As Integer = _focused
@@ -286,10 +252,6 @@ Namespace DevExpress.XtraGrid.Views.Base
             LayoutChanged()
             If prev <> _focused OrElse _focused = 0 Then RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(prev, _focused))
         End Sub
-
-        Protected Overridable Function AutoPopulate() As Boolean
-            Return True
-        End Function
 
         ''' <summary>Names of the fields the source rows offer, with their types.</summary>
         Friend Function SourceFields() As List(Of KeyValuePair(Of String, Type))
@@ -334,8 +296,6 @@ Namespace DevExpress.XtraGrid.Views.Base
                 LayoutChanged()
             End Set
         End Property
-
-
 
         ''' <summary>Sets the DataView's RowFilter and Sort from the filter string and the columns' sort orders.</summary>
         Friend Sub ApplyFilterAndSort()
@@ -430,14 +390,9 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Function GetRowCellDisplayText(rowHandle As Integer, column As Object) As String
             Dim col As GridColumn = FindColumn(column)
             Dim v As Object = GetRowCellValue(rowHandle, column)
-            Dim text As String = If(col Is Nothing, If(v Is Nothing OrElse v Is DBNull.Value, "", v.ToString()), col.FormatValue(v, GetCellEditor(rowHandle, col)))
-            If col IsNot Nothing Then
-                Dim e As New CustomColumnDisplayTextEventArgs(rowHandle, col, v, text)
-                RaiseEvent CustomColumnDisplayText(Me, e)
-                text = e.DisplayText
-            End If
-            Return text
+            Return If(col Is Nothing, If(v Is Nothing OrElse v Is DBNull.Value, "", v.ToString()), col.FormatValue(v, GetCellEditor(rowHandle, col)))
         End Function
+
         ''' <summary>The editor that shows a cell: the column's own.</summary>
         Friend Overridable Function GetCellEditor(rowHandle As Integer, column As GridColumn) As DevExpress.XtraEditors.Repository.RepositoryItem
             Return column.ColumnEdit

@@ -195,9 +195,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public Event CellMerge As CellMergeEventHandler
         Public Event ColumnWidthChanged As ColumnEventHandler
 
-        Protected Overrides Function AutoPopulate() As Boolean
-            Return OptionsBehavior.AutoPopulateColumns
-        End Function
         Protected Overrides ReadOnly Property MultiSelect As Boolean
             Get
                 Return OptionsSelection.MultiSelect

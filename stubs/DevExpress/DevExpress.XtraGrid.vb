@@ -158,18 +158,11 @@ Namespace DevExpress.XtraGrid
             AddHandler _grid.ColumnHeaderMouseClick, AddressOf Grid_ColumnHeaderMouseClick
             AddHandler _grid.ColumnWidthChanged, AddressOf Grid_ColumnWidthChanged
             AddHandler _grid.ColumnDisplayIndexChanged, AddressOf Grid_ColumnDisplayIndexChanged
-            AddHandler _grid.Click, Sub(s, e)
-                                        OnClick(e)
-                                        If _mainView IsNot Nothing Then _mainView.RaiseClick(e)
-                                    End Sub
+            AddHandler _grid.Click, Sub(s, e) OnClick(e)
             AddHandler _grid.MouseDoubleClick, Sub(s, e)
                                                    OnMouseDoubleClick(e) : OnDoubleClick(e)
-                                                   If _mainView IsNot Nothing Then _mainView.RaiseDoubleClick(e)
                                                End Sub
-            AddHandler _grid.MouseDown, Sub(s, e)
-                                            OnMouseDown(e)
-                                            If _mainView IsNot Nothing Then _mainView.RaiseMouseDown(e)
-                                        End Sub
+            AddHandler _grid.MouseDown, Sub(s, e) OnMouseDown(e)
             AddHandler _grid.MouseUp, Sub(s, e) OnMouseUp(e)
             AddHandler _grid.KeyDown, Sub(s, e)
                                           OnKeyDown(e)
@@ -179,12 +172,8 @@ Namespace DevExpress.XtraGrid
                                         OnKeyUp(e)
                                         If _mainView IsNot Nothing Then _mainView.RaiseKeyUp(e)
                                     End Sub
-            AddHandler _grid.KeyPress, Sub(s, e)
-                                           OnKeyPress(e)
-                                           If _mainView IsNot Nothing Then _mainView.RaiseKeyPress(e)
-                                       End Sub
+            AddHandler _grid.KeyPress, Sub(s, e) OnKeyPress(e)
             AddHandler _grid.GotFocus, Sub(s, e) If _mainView IsNot Nothing Then _mainView.RaiseGotFocus(e)
-            AddHandler _grid.LostFocus, Sub(s, e) If _mainView IsNot Nothing Then _mainView.RaiseLostFocus(e)
         End Sub
 
         Public Property MainView As BaseView
@@ -305,13 +294,8 @@ Namespace DevExpress.XtraGrid
 
         Private Shared Function MakeColumn(v As ColumnView, c As GridColumn) As DataGridViewColumn
             Dim t As Type = v.FieldType(c.FieldName)
-            Dim check = TryCast(c.ColumnEdit, DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit)
             Dim dc As DataGridViewColumn = New DataGridViewTextBoxColumn()
-            If check IsNot Nothing AndAlso t IsNot Nothing Then
-                dc = New DataGridViewCheckBoxColumn()
-            ElseIf t Is GetType(Boolean) Then
-                dc = New DataGridViewCheckBoxColumn()
-            End If
+            If t IsNot Nothing AndAlso (TypeOf c.ColumnEdit Is DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit OrElse t Is GetType(Boolean)) Then dc = New DataGridViewCheckBoxColumn()
             If t IsNot Nothing Then dc.DataPropertyName = c.FieldName
             dc.Name = If(c.Name <> "", c.Name, c.FieldName)
             dc.Tag = c
