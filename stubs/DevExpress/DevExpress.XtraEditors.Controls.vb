@@ -259,8 +259,8 @@ Namespace DevExpress.XtraEditors.Controls
         Public Function DisplayText() As String
             If Caption <> "" Then Return Caption
             Select Case Kind
-                Case ButtonPredefines.Combo, ButtonPredefines.Down, ButtonPredefines.DropDown : Return "▼"
-                Case ButtonPredefines.Up : Return "▲"
+                Case ButtonPredefines.Combo, ButtonPredefines.Down, ButtonPredefines.DropDown : Return "v"
+                Case ButtonPredefines.Up : Return "^"
                 Case ButtonPredefines.Left, ButtonPredefines.SpinLeft : Return "<"
                 Case ButtonPredefines.Right, ButtonPredefines.SpinRight : Return ">"
                 Case ButtonPredefines.Plus, ButtonPredefines.SpinUp : Return "+"

@@ -241,9 +241,27 @@ Namespace DevExpress.XtraEditors.Repository
 
     Public Class RepositoryItemButtonEdit
         Inherits RepositoryItemTextEdit
+        Private _defaultButton As EditorButton
         Public Sub New()
-            Buttons.Add(New EditorButton(ButtonPredefines.Ellipsis))
+            _defaultButton = New EditorButton(ButtonPredefines.Ellipsis)
+            Buttons.Add(_defaultButton)
+            AddHandler Buttons.CollectionChanged, AddressOf ButtonsChanged
         End Sub
+        ''' <summary>Buttons given while loading (designer code) take the place of the default button.</summary>
+        Private Sub ButtonsChanged(sender As Object, e As CollectionChangeEventArgs)
+            If _defaultButton Is Nothing OrElse e.Action <> CollectionChangeAction.Add OrElse e.Element Is _defaultButton Then Return
+            Dim d = _defaultButton
+            _defaultButton = Nothing
+            If IsLoading Then Buttons.Remove(d)
+        End Sub
+        Protected Friend Property DefaultButtonKind As ButtonPredefines
+            Get
+                Return If(_defaultButton Is Nothing, ButtonPredefines.Ellipsis, _defaultButton.Kind)
+            End Get
+            Set(value As ButtonPredefines)
+                If _defaultButton IsNot Nothing Then _defaultButton.Kind = value
+            End Set
+        End Property
         Public ReadOnly Property Buttons As New EditorButtonCollection
         Public Property TextEditStyle As TextEditStyles = TextEditStyles.Standard
         Public Property ButtonsStyle As BorderStyles
@@ -270,7 +288,7 @@ Namespace DevExpress.XtraEditors.Repository
     Public Class RepositoryItemPopupBase
         Inherits RepositoryItemButtonEdit
         Public Sub New()
-            Buttons(0).Kind = ButtonPredefines.Combo
+            DefaultButtonKind = ButtonPredefines.Combo
         End Sub
         Public Property PopupFormSize As Size
         Public Property PopupFormMinSize As Size
@@ -403,7 +421,7 @@ Namespace DevExpress.XtraEditors.Repository
     Public Class RepositoryItemTimeEdit
         Inherits RepositoryItemButtonEdit
         Public Sub New()
-            Buttons(0).Kind = ButtonPredefines.SpinUp
+            DefaultButtonKind = ButtonPredefines.SpinUp
             DisplayFormat.FormatType = FormatType.DateTime : DisplayFormat.FormatString = "T"
             EditFormat.FormatType = FormatType.DateTime : EditFormat.FormatString = "T"
         End Sub
@@ -424,7 +442,7 @@ Namespace DevExpress.XtraEditors.Repository
     Public Class RepositoryItemSpinEdit
         Inherits RepositoryItemButtonEdit
         Public Sub New()
-            Buttons(0).Kind = ButtonPredefines.SpinUp
+            DefaultButtonKind = ButtonPredefines.SpinUp
         End Sub
         Public Property MinValue As Decimal
         Public Property MaxValue As Decimal
@@ -491,7 +509,15 @@ Namespace DevExpress.XtraEditors.Repository
 
     Public Class RepositoryItemCheckEdit
         Inherits RepositoryItem
-        Public Property Caption As String = "Check"
+        Private _caption As String = "Check"
+        Public Property Caption As String
+            Get
+                Return _caption
+            End Get
+            Set(value As String)
+                _caption = value : OnPropertiesChanged()
+            End Set
+        End Property
         Public Property ValueChecked As Object = True
         Public Property ValueUnchecked As Object = False
         Public Property ValueGrayed As Object

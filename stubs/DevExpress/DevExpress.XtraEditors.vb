@@ -838,21 +838,23 @@ Namespace DevExpress.XtraEditors
             _buttonPanel.Controls.Clear()
             Dim hide = Properties.TextEditStyle = TextEditStyles.HideTextEditor
             Box.Visible = Not hide
-            Dim total = 0
             For Each eb In Properties.Buttons.Reverse()
-                If Not eb.Visible Then Continue For
-                Dim b As New Button With {.Text = eb.DisplayText(), .Image = eb.Image, .Tag = eb, .TabStop = False, .Enabled = eb.Enabled AndAlso Not Properties.ReadOnly,
-                                          .Width = If(eb.Width > 0, eb.Width, 20), .Dock = If(hide, DockStyle.Fill, DockStyle.Right), .FlatStyle = FlatStyle.Standard}
-                If eb.ToolTip <> "" Then ToolTips.Tip.SetToolTip(b, eb.ToolTip)
-                AddHandler b.Click, AddressOf ButtonControlClick
-                _buttonPanel.Controls.Add(b)
-                total += b.Width
+                If eb.Visible Then AddButtonControls(eb, hide)
             Next
             _buttonPanel.Dock = If(hide, DockStyle.Fill, DockStyle.Right)
-            _buttonPanel.Width = total
+            _buttonPanel.Width = _buttonPanel.Controls.Cast(Of Control).Sum(Function(c) c.Width)
         End Sub
-        Private Sub ButtonControlClick(sender As Object, e As EventArgs)
-            PerformClick(DirectCast(DirectCast(sender, Control).Tag, EditorButton))
+        ''' <summary>Adds the plain button(s) that show one editor button.</summary>
+        Protected Overridable Sub AddButtonControls(eb As EditorButton, fill As Boolean)
+            AddButtonControl(eb, eb.DisplayText(), fill, Sub() PerformClick(eb))
+        End Sub
+        Protected Sub AddButtonControl(eb As EditorButton, text As String, fill As Boolean, click As Action)
+            Dim b As New SideButton With {.Text = text, .Image = eb.Image, .Tag = eb, .TabStop = False, .Enabled = eb.Enabled AndAlso Not Properties.ReadOnly, .Padding = Padding.Empty,
+                                      .Dock = If(fill, DockStyle.Fill, DockStyle.Right), .FlatStyle = FlatStyle.Standard, .Font = New Font(FontFamily.GenericSansSerif, 7)}
+            b.Width = If(eb.Width > 0, eb.Width, Math.Max(20, TextRenderer.MeasureText(text, b.Font).Width + 8))
+            If eb.ToolTip <> "" Then ToolTips.Tip.SetToolTip(b, eb.ToolTip)
+            AddHandler b.Click, Sub() click()
+            _buttonPanel.Controls.Add(b)
         End Sub
         ''' <summary>Acts as if the user pressed the button.</summary>
         Public Sub PerformClick(button As EditorButton)
@@ -868,10 +870,34 @@ Namespace DevExpress.XtraEditors
         End Sub
     End Class
 
+    ''' <summary>An editor's side button: clicking it leaves the focus in the editor.</summary>
+    Friend Class SideButton
+        Inherits Button
+        Public Sub New()
+            SetStyle(ControlStyles.Selectable, False)
+        End Sub
+    End Class
+
+    ''' <summary>The borderless window a drop-down shows in; it does not take the focus from the editor.</summary>
+    Friend Class PopupWindow
+        Inherits Form
+        Public Sub New()
+            FormBorderStyle = FormBorderStyle.None
+            ShowInTaskbar = False
+            StartPosition = FormStartPosition.Manual
+            KeyPreview = True
+        End Sub
+        Protected Overrides ReadOnly Property ShowWithoutActivation As Boolean
+            Get
+                Return True
+            End Get
+        End Property
+    End Class
+
     ''' <summary>A button editor that drops a list (or calendar) down under itself.</summary>
     Public Class PopupBaseEdit
         Inherits ButtonEdit
-        Private _drop As ToolStripDropDown
+        Private _drop As PopupWindow
         Public Event Popup As EventHandler
         Public Event QueryPopUp As CancelEventHandler
         Public Event QueryCloseUp As CancelEventHandler
@@ -879,6 +905,7 @@ Namespace DevExpress.XtraEditors
         Public Event Closed As ClosedEventHandler
         Public Sub New()
             AddHandler Box.KeyDown, Sub(s, e)
+                                        If ListKey(e.KeyCode) Then e.Handled = True : e.SuppressKeyPress = True : Return
                                         If (e.KeyCode = Keys.Down AndAlso e.Alt) OrElse e.KeyCode = Keys.F4 Then ShowPopup() : e.Handled = True
                                     End Sub
             AddHandler Box.Click, Sub()
@@ -915,23 +942,34 @@ Namespace DevExpress.XtraEditors
             RaiseEvent QueryPopUp(Me, q)
             Properties.RaiseQueryPopUp(Me, q)
             If q.Cancel Then Return
+            CloseDrop()
             Dim content = CreatePopupControl()
             If content Is Nothing Then Return
             If Not Properties.PopupFormMinSize.IsEmpty Then content.Size = New Size(Math.Max(content.Width, Properties.PopupFormMinSize.Width), Math.Max(content.Height, Properties.PopupFormMinSize.Height))
             If Not Properties.PopupFormSize.IsEmpty Then content.Size = Properties.PopupFormSize
-            _drop = New ToolStripDropDown With {.AutoClose = True, .Padding = Padding.Empty}
-            Dim host As New ToolStripControlHost(content) With {.AutoSize = False, .Size = content.Size, .Margin = Padding.Empty, .Padding = Padding.Empty}
-            _drop.Items.Add(host)
-            AddHandler _drop.Closed, Sub(s, e) RaiseClosed()
+            _drop = New PopupWindow With {.ClientSize = content.Size, .Location = PointToScreen(New Point(0, Height))}
+            content.Dock = DockStyle.Fill
+            _drop.Controls.Add(content)
+            Dim f = FindForm()
+            If f IsNot Nothing Then _drop.Owner = f
+            AddHandler _drop.Deactivate, Sub() CheckPopupFocus()
             RaiseEvent Popup(Me, EventArgs.Empty)
             Properties.RaisePopup(Me)
-            _drop.Show(Me, New Point(0, Height))
-            content.Focus()
+            _drop.Show()
+            If TypeOf content Is ListBox Then Box.Focus() Else content.Focus()
         End Sub
-        Private Sub RaiseClosed()
-            Dim ce As New ClosedEventArgs(PopupCloseMode.Normal)
-            RaiseEvent Closed(Me, ce)
-            Properties.RaiseClosed(Me, ce)
+        ''' <summary>Closes the drop-down once the focus is neither in it nor in the editor.</summary>
+        Private Sub CheckPopupFocus()
+            If _drop Is Nothing OrElse Not IsHandleCreated Then Return
+            BeginInvoke(New Action(Sub()
+                                       If _drop Is Nothing Then Return
+                                       If _drop.ContainsFocus OrElse ContainsFocus OrElse Form.ActiveForm Is _drop Then Return
+                                       CloseDrop()
+                                   End Sub))
+        End Sub
+        Protected Overrides Sub OnLeave(e As EventArgs)
+            MyBase.OnLeave(e)
+            CheckPopupFocus()
         End Sub
         ''' <summary>Closes the drop-down taking the value chosen in it (CloseUp may refuse it).</summary>
         Protected Sub AcceptPopupValue(value As Object)
@@ -943,11 +981,15 @@ Namespace DevExpress.XtraEditors
             Box.Focus()
         End Sub
         Private Sub CloseDrop()
+            _list = Nothing
             If _drop Is Nothing Then Return
             Dim d = _drop
             _drop = Nothing
             d.Close()
             d.Dispose()
+            Dim ce As New ClosedEventArgs(PopupCloseMode.Normal)
+            RaiseEvent Closed(Me, ce)
+            Properties.RaiseClosed(Me, ce)
         End Sub
         Public Overrides Sub ClosePopup()
             CloseDrop()
@@ -957,20 +999,34 @@ Namespace DevExpress.XtraEditors
         End Sub
         ''' <summary>A plain list for a drop-down: Enter or a click picks.</summary>
         Protected Function CreateListPopup(items As IEnumerable, selected As Integer, pick As Action(Of Integer)) As ListBox
-            Dim lb As New ListBox With {.IntegralHeight = False, .BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle}
+            Dim lb As New ListBox With {.IntegralHeight = False, .BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle, .Font = Font}
             For Each i In items : lb.Items.Add(If(i, "")) : Next
             lb.Width = Math.Max(Width, 120)
-            lb.Height = Math.Min(Math.Max(lb.Items.Count, 1), 10) * lb.ItemHeight + 4
+            Dim rowHeight = Math.Max(lb.ItemHeight, TextRenderer.MeasureText("Ag", lb.Font).Height + 2)
+            lb.Height = Math.Min(Math.Max(lb.Items.Count, 1), 10) * rowHeight + 6
             If selected >= 0 AndAlso selected < lb.Items.Count Then lb.SelectedIndex = selected
             AddHandler lb.MouseClick, Sub(s, e)
                                           Dim i = lb.IndexFromPoint(e.Location)
                                           If i >= 0 Then pick(i)
                                       End Sub
-            AddHandler lb.KeyDown, Sub(s, e)
-                                       If e.KeyCode = Keys.Enter AndAlso lb.SelectedIndex >= 0 Then pick(lb.SelectedIndex) : e.Handled = True
-                                       If e.KeyCode = Keys.Escape Then ClosePopup() : e.Handled = True
-                                   End Sub
+            AddHandler lb.KeyDown, Sub(s, e) e.Handled = ListKey(e.KeyCode)
+            _list = lb
+            _pick = pick
             Return lb
+        End Function
+        Private _list As ListBox
+        Private _pick As Action(Of Integer)
+        ''' <summary>Keys for an open list (also typed in the editor, which keeps the focus): arrows move, Enter picks, Escape closes.</summary>
+        Private Function ListKey(key As Keys) As Boolean
+            If _list Is Nothing OrElse Not IsPopupOpen Then Return False
+            Select Case key
+                Case Keys.Down : If _list.SelectedIndex < _list.Items.Count - 1 Then _list.SelectedIndex += 1
+                Case Keys.Up : If _list.SelectedIndex > 0 Then _list.SelectedIndex -= 1
+                Case Keys.Enter : If _list.SelectedIndex >= 0 Then _pick(_list.SelectedIndex) Else ClosePopup()
+                Case Keys.Escape : ClosePopup()
+                Case Else : Return False
+            End Select
+            Return True
         End Function
         Protected Overrides Sub Dispose(disposing As Boolean)
             If disposing Then CloseDrop()
@@ -1316,12 +1372,18 @@ Namespace DevExpress.XtraEditors
                                     End Sub
         End Sub
         Protected Overrides Function CreateRepositoryItem() As RepositoryItem
-            Dim r As New RepositoryItemSpinEdit
-            r.Buttons.Clear()
-            r.Buttons.Add(New EditorButton(ButtonPredefines.SpinUp))
-            r.Buttons.Add(New EditorButton(ButtonPredefines.SpinDown))
-            Return r
+            Return New RepositoryItemSpinEdit
         End Function
+        ''' <summary>The first button is the spin pair (up and down), whatever its kind.</summary>
+        Protected Overrides Sub AddButtonControls(eb As EditorButton, fill As Boolean)
+            If Properties.Buttons.IndexOf(eb) <> 0 Then MyBase.AddButtonControls(eb, fill) : Return
+            AddButtonControl(eb, "-", False, Sub() SpinByUser(eb, -1))
+            AddButtonControl(eb, "+", False, Sub() SpinByUser(eb, 1))
+        End Sub
+        Private Sub SpinByUser(eb As EditorButton, direction As Integer)
+            If Not eb.Enabled OrElse MyBase.Properties.ReadOnly Then Return
+            Spin(direction)
+        End Sub
         Public Shadows ReadOnly Property Properties As RepositoryItemSpinEdit
             Get
                 Return TryCast(MyBase.Properties, RepositoryItemSpinEdit)
@@ -1346,13 +1408,6 @@ Namespace DevExpress.XtraEditors
             If Decimal.TryParse(text, Globalization.NumberStyles.Any, Nothing, d) Then Return Properties.CheckValue(d)
             Return If(text.Trim() = "", Nothing, EditValue)
         End Function
-        Protected Overrides Sub OnButtonPressed(e As ButtonPressedEventArgs)
-            MyBase.OnButtonPressed(e)
-            Select Case e.Button.Kind
-                Case ButtonPredefines.SpinUp, ButtonPredefines.Plus, ButtonPredefines.Up, ButtonPredefines.SpinRight : Spin(1)
-                Case ButtonPredefines.SpinDown, ButtonPredefines.Minus, ButtonPredefines.Down, ButtonPredefines.SpinLeft : Spin(-1)
-            End Select
-        End Sub
         Private Sub Spin(direction As Integer)
             SetEditValue(Properties.CheckValue(Value + direction * Properties.Increment), True, True)
         End Sub

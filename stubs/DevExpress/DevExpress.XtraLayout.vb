@@ -740,6 +740,10 @@ Namespace DevExpress.XtraLayout
                 Dim grow As New Size(ClientSize.Width - _root.Width, ClientSize.Height - _root.Height)
                 If _root.Width <= 0 OrElse _root.Height <= 0 Then grow = Size.Empty
                 Arrange(_root, New Rectangle(AutoScrollPosition, _root.Size + grow), True)
+                For Each h In HiddenItems.OfType(Of LayoutControlItem)()
+                    If h.Control IsNot Nothing AndAlso h.Control.Parent Is Me Then h.Control.Visible = False
+                    If h.CaptionLabel IsNot Nothing Then h.CaptionLabel.Visible = False
+                Next
             Finally
                 _arranging = False
             End Try

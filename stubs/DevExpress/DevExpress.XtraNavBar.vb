@@ -397,7 +397,7 @@ Namespace DevExpress.XtraNavBar
                 End If
                 For Each l In g.ItemLinks.Where(Function(x) x.Item.Visible)
                     Dim link = l
-                    Dim ll As New LinkLabel With {.Text = l.Caption, .Width = w, .Height = 20, .Enabled = l.Item.Enabled, .Tag = l, .Padding = New Padding(12, 0, 0, 0)}
+                    Dim ll As New LinkLabel With {.Text = l.Caption, .Width = w - 12, .Height = 20, .Enabled = l.Item.Enabled, .Tag = l, .Margin = New Padding(12, 0, 0, 0), .TextAlign = ContentAlignment.MiddleLeft}
                     AddHandler ll.LinkClicked, Sub() link.PerformClick()
                     _stack.Controls.Add(ll)
                 Next
