@@ -181,6 +181,10 @@ Namespace DevExpress.XtraEditors
     End Class
 
     Public Class SimpleButton
+        Inherits BaseButton
+    End Class
+
+    Public Class BaseButton
         Inherits Button
         Public Sub New()
             UseVisualStyleBackColor = True

@@ -178,8 +178,32 @@ Namespace DevExpress.XtraTab
         Public Event CloseButtonClick As EventHandler
         Public Sub New()
             TabPages = New XtraTabPageCollection(Me)
+            Dim closeItem As New ToolStripMenuItem("Close")
+            AddHandler closeItem.Click, Sub() PerformCloseButtonClick()
+            _closeMenu.Items.Add(closeItem)
         End Sub
+        Private ReadOnly _closeMenu As New ContextMenuStrip
         Public Shadows ReadOnly Property TabPages As XtraTabPageCollection
+        ''' <summary>The page close button: a right-click (menu "Close") or middle-click on a tab closes through CloseButtonClick.</summary>
+        Private ReadOnly Property ShowsCloseButton As Boolean
+            Get
+                Return ClosePageButtonShowMode <> ClosePageButtonShowMode.Default OrElse (HeaderButtons And TabButtons.Close) <> 0
+            End Get
+        End Property
+        Public Sub PerformCloseButtonClick()
+            Dim p = SelectedTabPage
+            RaiseEvent CloseButtonClick(Me, New DevExpress.XtraTab.ViewInfo.ClosePageButtonEventArgs(p, p))
+        End Sub
+        Protected Overrides Sub OnMouseUp(e As MouseEventArgs)
+            MyBase.OnMouseUp(e)
+            If Not ShowsCloseButton Then Return
+            For i = 0 To MyBase.TabPages.Count - 1
+                If Not GetTabRect(i).Contains(e.Location) Then Continue For
+                MyBase.SelectedIndex = i
+                If e.Button = MouseButtons.Middle Then PerformCloseButtonClick()
+                If e.Button = MouseButtons.Right Then _closeMenu.Show(Me, e.Location)
+            Next
+        End Sub
         Public ReadOnly Property LookAndFeel As New UserLookAndFeel(Me)
         Public ReadOnly Property Appearance As New AppearanceObject
         Public ReadOnly Property AppearancePage As New PageAppearance
