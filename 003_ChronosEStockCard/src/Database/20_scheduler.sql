@@ -51,3 +51,19 @@ CREATE TABLE item_hit_rank_archive (
     hit_count float NULL,
     hit_rank int NULL
 );
+GO
+
+-- The hits IN confirmation counts (003 clsIN.UpdateItemHitRankTable / UpdateLocationHitRank), which
+-- the ranks above are built from; created here unless an earlier file has it.
+IF OBJECT_ID('INV_Inventory') IS NULL
+CREATE TABLE INV_Inventory (
+    inv_locId nvarchar(50) NULL,
+    inv_itemId nvarchar(100) NULL,
+    inv_uom nvarchar(50) NULL,
+    Inv_HitTotal float NULL,
+    inv_LastAccess datetime NULL,
+    inv_updatedBy nvarchar(50) NULL,
+    inv_updatedDate datetime NULL,
+    inv_companyid int NULL,
+    inv_qty float NULL
+);
