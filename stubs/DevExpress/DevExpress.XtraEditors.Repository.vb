@@ -20,10 +20,34 @@ Namespace DevExpress.XtraEditors.Repository
         End Sub
         Public Property Name As String = ""
         Public Property AutoHeight As Boolean = True
+        Private _readOnly As Boolean
         Public Property [ReadOnly] As Boolean
-        Public Property Enabled As Boolean = True
+            Get
+                Return _readOnly
+            End Get
+            Set(value As Boolean)
+                _readOnly = value : OnPropertiesChanged()
+            End Set
+        End Property
+        Private _enabled As Boolean = True
+        Public Property Enabled As Boolean
+            Get
+                Return _enabled
+            End Get
+            Set(value As Boolean)
+                _enabled = value : OnPropertiesChanged()
+            End Set
+        End Property
         Public Property AllowFocused As Boolean = True
-        Public Property NullText As String = ""
+        Private _nullText As String = ""
+        Public Property NullText As String
+            Get
+                Return _nullText
+            End Get
+            Set(value As String)
+                _nullText = value : OnPropertiesChanged()
+            End Set
+        End Property
         Public Property BorderStyle As BorderStyles
         Public Property Tag As Object
         Public Property ExportMode As ExportMode
@@ -201,8 +225,24 @@ Namespace DevExpress.XtraEditors.Repository
 
     Public Class RepositoryItemTextEdit
         Inherits RepositoryItem
+        Private _maxLength As Integer
         Public Property MaxLength As Integer
+            Get
+                Return _maxLength
+            End Get
+            Set(value As Integer)
+                _maxLength = value : OnPropertiesChanged()
+            End Set
+        End Property
+        Private _passwordChar As Char
         Public Property PasswordChar As Char
+            Get
+                Return _passwordChar
+            End Get
+            Set(value As Char)
+                _passwordChar = value : OnPropertiesChanged()
+            End Set
+        End Property
         Public Property UseSystemPasswordChar As Boolean
         Public Property CharacterCasing As CharacterCasing = CharacterCasing.Normal
         Public Property ValidateOnEnterKey As Boolean
@@ -263,7 +303,15 @@ Namespace DevExpress.XtraEditors.Repository
             End Set
         End Property
         Public ReadOnly Property Buttons As New EditorButtonCollection
-        Public Property TextEditStyle As TextEditStyles = TextEditStyles.Standard
+        Private _textEditStyle As TextEditStyles = TextEditStyles.Standard
+        Public Property TextEditStyle As TextEditStyles
+            Get
+                Return _textEditStyle
+            End Get
+            Set(value As TextEditStyles)
+                _textEditStyle = value : OnPropertiesChanged()
+            End Set
+        End Property
         Public Property ButtonsStyle As BorderStyles
         Public Event ButtonClick As ButtonPressedEventHandler
         Public Event ButtonPressed As ButtonPressedEventHandler
@@ -381,8 +429,24 @@ Namespace DevExpress.XtraEditors.Repository
         Public ReadOnly Property Items As New NotifyingItemCollection(Of CheckedListBoxItem)
         Public Property SeparatorChar As Char = ","c
         Public Property DataSource As Object
-        Public Property DisplayMember As String = ""
-        Public Property ValueMember As String = ""
+        Private _displayMember As String = ""
+        Public Property DisplayMember As String
+            Get
+                Return _displayMember
+            End Get
+            Set(value As String)
+                _displayMember = value : OnPropertiesChanged()
+            End Set
+        End Property
+        Private _valueMember As String = ""
+        Public Property ValueMember As String
+            Get
+                Return _valueMember
+            End Get
+            Set(value As String)
+                _valueMember = value : OnPropertiesChanged()
+            End Set
+        End Property
     End Class
 
     Public Class RepositoryItemDateEdit

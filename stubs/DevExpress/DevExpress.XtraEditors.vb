@@ -368,8 +368,19 @@ Namespace DevExpress.XtraEditors
         Protected Overridable Sub OnPropertiesChanged()
             If _props Is Nothing Then Return
             _props.Appearance.ApplyTo(Me)
-            UpdateDisplay()
+            If Not IsEditingText Then UpdateDisplay()
         End Sub
+        ''' <summary>True while the user types in the editor (its text is then left as typed).</summary>
+        Protected Overridable ReadOnly Property IsEditingText As Boolean
+            Get
+                Return False
+            End Get
+        End Property
+        Protected ReadOnly Property IsNullValue As Boolean
+            Get
+                Return _value Is Nothing OrElse _value Is DBNull.Value
+            End Get
+        End Property
         Public Overridable ReadOnly Property EditorTypeName As String
             Get
                 Return _props.EditorTypeName
@@ -491,6 +502,7 @@ Namespace DevExpress.XtraEditors
         <Browsable(True)>
         Public Overrides Property Text As String
             Get
+                If _props Is Nothing OrElse IsNullValue Then Return ""
                 Return GetDisplayText()
             End Get
             Set(value As String)
@@ -602,6 +614,11 @@ Namespace DevExpress.XtraEditors
             Forward(Box)
             AddHandler Box.TextChanged, AddressOf BoxTextChanged
             AddHandler Box.Leave, Sub() CommitText()
+            AddHandler Box.Enter, Sub()
+                                      If IsNullValue AndAlso Box.Text <> "" AndAlso Box.Text = MyBase.Properties.NullText Then
+                                          _showing += 1 : Box.Text = "" : _showing -= 1
+                                      End If
+                                  End Sub
             AddHandler Box.KeyDown, Sub(s, e)
                                         If e.KeyCode = Keys.Enter AndAlso Not Box.Multiline Then CommitText()
                                     End Sub
@@ -618,6 +635,11 @@ Namespace DevExpress.XtraEditors
         Protected Overrides Function InnerControl() As Control
             Return Box
         End Function
+        Protected Overrides ReadOnly Property IsEditingText As Boolean
+            Get
+                Return Box IsNot Nothing AndAlso Box.Focused
+            End Get
+        End Property
         ''' <summary>When typed text turns into the value at once (True), or only when the editor is left.</summary>
         Protected Overridable ReadOnly Property TakesTextAtOnce As Boolean
             Get
