@@ -1,0 +1,166 @@
+Imports System.Threading
+Imports Chronos.EStockCard.clsMigrationTools
+Imports TestSupport
+
+Public Class MigrationTests
+
+    ' Job M1: a v2.16 database (every table of the form's own list, shaped like the v3 tables,
+    ' with customers, items and an admin group in it) is migrated into a v3 database by the
+    ' "Migrate Data Now." button; the form reports success.
+    <Fact>
+    Public Sub MigrateButtonCopiesTheV2RowsAndReportsDone()
+        Using v3 As New SqlServerStandIn(), v2 As New SqlServerStandIn(withSchema:=False)
+            Dim frm As XtraFrmMigration = Nothing
+            Dim boxes = RunForm(
+                Function()
+                    frm = New XtraFrmMigration(Login(v2, "DATASTOCKCARD"), Login(v3, "eStock"), False, "Money Twins")
+                    AddHandler frm.Shown,
+                        Sub()
+                            Dim list = CType(frm.gcMigrateList.DataSource, DataView).ToTable()
+                            For Each r As DataRow In list.Select("tbl_type='straight'")
+                                CopyShape(v3, v2, r("tbl_name_real").ToString())
+                            Next
+                            Exec(v2, "INSERT INTO customer (cust_code, cust_name, company_id) VALUES ('C1', 'First', 1), ('C2', 'Second', 1)")
+                            Exec(v2, "INSERT INTO item_master (item_code, item_desc, company_id) VALUES ('I1', 'Bolt', 1), ('I2', 'Nut', 1)")
+                            Exec(v2, "INSERT INTO um_group (group_name, company_id) VALUES ('admin', 1)")
+                            Exec(v3, "INSERT INTO um_privileges (privileges_name) VALUES ('a'), ('b'), ('c')")
+                            frm.cmdMigrate.PerformClick()
+                        End Sub
+                    Return frm
+                End Function,
+                Function(caption) caption = "Info" OrElse caption = "Error")
+
+            ' One box: "Migrated data successfull, ..." (any SQL error would have shown its own box).
+            Dim failed = CType(frm.gcMigrateList.DataSource, DataView).ToTable().Select("process_status='not ok'").Select(Function(r) r("tbl_name_real").ToString() & ": " & r("failed_message").ToString())
+            Assert.True(boxes.Count = 1 AndAlso boxes(0).StartsWith("Info: Migrated data successfull"), String.Join(" | ", boxes.Concat(failed)))
+            Assert.Equal({"C1", "C2"}, Column(v3, "SELECT cust_code FROM customer ORDER BY cust_code"))
+            Assert.Equal({"Bolt", "Nut"}, Column(v3, "SELECT item_desc FROM item_master ORDER BY item_code"))
+            ' Every admin group holds every privilege.
+            Assert.Equal({"3"}, Column(v3, "SELECT COUNT(*) FROM um_group_privileges"))
+        End Using
+    End Sub
+
+    ' Free edition: a company over 100 items, customers and suppliers keeps 60 items (the 20
+    ' customer and 20 supplier slots are full), and the extra customers lose their sub rows.
+    <Fact>
+    Public Sub FreeEditionTrimsACompanyOverTheLimit()
+        Using v3 As New SqlServerStandIn()
+            Exec(v3, "INSERT INTO company_profile (company_name) VALUES ('Co')")
+            Dim companyId = Column(v3, "SELECT id FROM company_profile")(0)
+            For i = 1 To 30
+                Exec(v3, String.Format("INSERT INTO customer (cust_code, cust_name, company_id) VALUES ('C{0:00}', 'C{0:00}', {1})", i, companyId))
+                Exec(v3, String.Format("INSERT INTO supplier (supp_code, supp_name, company_id) VALUES ('S{0:00}', 'S{0:00}', {1})", i, companyId))
+            Next
+            Exec(v3, "INSERT INTO customer_sub (cust_id) SELECT id FROM customer")
+            For i = 1 To 70
+                Exec(v3, String.Format("INSERT INTO item_master (item_code, item_desc, company_id) VALUES ('I{0:00}', 'I{0:00}', {1})", i, companyId))
+            Next
+            Exec(v3, "INSERT INTO item_uom (item_id, uom_id) SELECT id, 1 FROM item_master")
+
+            Dim boxes = RunForm(
+                Function()
+                    Dim frm As New XtraFrmMigration(Login(v3, "eStock"), Login(v3, "eStock"), True, "Money Twins")
+                    AddHandler frm.Shown,
+                        Sub()
+                            frm.RemoveDataIfIsFreeVersion()
+                            frm.Close()
+                        End Sub
+                    Return frm
+                End Function,
+                Function(caption) False)
+
+            Assert.True(boxes.Count = 0, String.Join(" | ", boxes))
+            Assert.Equal({"60"}, Column(v3, "SELECT COUNT(*) FROM item_master"))
+            Assert.Equal({"60"}, Column(v3, "SELECT COUNT(*) FROM item_uom"))
+            Assert.Equal({"30"}, Column(v3, "SELECT COUNT(*) FROM customer"))
+            Assert.Equal({"20"}, Column(v3, "SELECT COUNT(*) FROM customer_sub"))
+        End Using
+    End Sub
+
+    Private Shared Function Login(server As SqlServerStandIn, database As String) As DBsetting
+        Return New DBsetting With {.SQLServerName = server.ServerName, .DatabaseName = database,
+                                   .LoginUser = server.Login, .Password = server.Password, .DataBaseAuthentication = "SQL"}
+    End Function
+
+    Private Shared Sub Exec(server As SqlServerStandIn, sql As String)
+        Using conn As New SqlConnection(server.ConnectionString()), cmd As New SqlCommand(sql, conn)
+            conn.Open()
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    Private Shared Function Column(server As SqlServerStandIn, sql As String) As String()
+        Dim values As New List(Of String)
+        Using conn As New SqlConnection(server.ConnectionString()), cmd As New SqlCommand(sql, conn)
+            conn.Open()
+            Using r = cmd.ExecuteReader()
+                While r.Read()
+                    values.Add(r(0).ToString())
+                End While
+            End Using
+        End Using
+        Return values.ToArray()
+    End Function
+
+    ' The v2.16 table gets the columns (names, types, identity) of the v3 table of that name.
+    Private Shared Sub CopyShape(fromServer As SqlServerStandIn, toServer As SqlServerStandIn, table As String)
+        Dim cols As New List(Of String)
+        Using conn As New SqlConnection(fromServer.ConnectionString()), cmd As New SqlCommand("SELECT * FROM " & table & " WHERE 1=2", conn)
+            conn.Open()
+            Using r = cmd.ExecuteReader()
+                For Each c As DataRow In r.GetSchemaTable().Rows
+                    Dim type = c("DataTypeName").ToString()
+                    Select Case type.ToLowerInvariant()
+                        Case "nvarchar", "varchar", "nchar", "char", "varbinary"
+                            Dim size = CInt(c("ColumnSize"))
+                            type &= If(size <= 0 OrElse size > 4000, "(max)", "(" & size & ")")
+                        Case "decimal", "numeric"
+                            type &= "(" & c("NumericPrecision").ToString() & "," & c("NumericScale").ToString() & ")"
+                    End Select
+                    cols.Add(c("ColumnName").ToString() & " " & type & If(CBool(c("IsIdentity")), " IDENTITY(1,1)", " NULL"))
+                Next
+            End Using
+        End Using
+        Exec(toServer, "CREATE TABLE " & table & " (" & String.Join(", ", cols) & ")")
+    End Sub
+
+    ' Runs the form on a window thread of its own. Every message box that opens (also those the
+    ' migration worker shows) is noted as "caption: text" and closed with its default button;
+    ' the form closes once a box whose caption ends the run has shown.
+    Private Shared Function RunForm(start As Func(Of Form), ends As Func(Of String, Boolean)) As List(Of String)
+        Dim boxes As New List(Of String)
+        Dim failure As Exception = Nothing
+        Dim ui As New Thread(
+            Sub()
+                Try
+                    Dim main = start()
+                    Dim seen As New HashSet(Of Form)
+                    Dim ended As Boolean = False
+                    Dim answer As New System.Windows.Forms.Timer With {.Interval = 200}
+                    AddHandler answer.Tick,
+                        Sub()
+                            For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(f) f IsNot main AndAlso Not seen.Contains(f)).ToList()
+                                seen.Add(box)
+                                Dim textField = box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                boxes.Add(box.Text & ": " & If(textField Is Nothing, "", CStr(textField.GetValue(box))))
+                                box.BeginInvoke(New Action(AddressOf box.Close))
+                                ended = ended OrElse ends(box.Text)
+                            Next
+                            ' The form closes once the last box has gone.
+                            If ended AndAlso Application.OpenForms.Count = 1 Then main.Close()
+                        End Sub
+                    answer.Start()
+                    Application.Run(main)
+                    answer.Stop()
+                Catch ex As Exception
+                    failure = ex
+                End Try
+            End Sub)
+        ui.SetApartmentState(ApartmentState.STA)
+        ui.Start()
+        If Not ui.Join(TimeSpan.FromMinutes(5)) Then Throw New TimeoutException("form still open; boxes: " & String.Join(" | ", boxes))
+        If failure IsNot Nothing Then Throw New Exception("form failed; boxes: " & String.Join(" | ", boxes), failure)
+        Return boxes
+    End Function
+
+End Class
