@@ -140,7 +140,7 @@ Namespace DevExpress.XtraBars.Docking
             If TypeOf e.Control Is ControlContainer Then e.Control.Dock = System.Windows.Forms.DockStyle.Fill : e.Control.BringToFront()
         End Sub
         Protected Overrides Sub OnLayout(levent As LayoutEventArgs)
-            If _close IsNot Nothing Then _close.Visible = Options.ShowCloseButton
+            If _close IsNot Nothing Then _close.Visible = Options.ShowCloseButton : _caption.Height = _caption.Font.Height + 6
             MyBase.OnLayout(levent)
         End Sub
         ''' <summary>Hides the panel (ClosingPanel may refuse; ClosedPanel follows).</summary>
@@ -228,11 +228,18 @@ Namespace DevExpress.XtraBars.Docking
                 If value Is Nothing Then Return
                 For Each p In RootPanels : Attach(p) : Next
                 Dim f = TryCast(value, Form)
-                If f IsNot Nothing Then AddHandler f.Load, Sub() RaiseEvent Load(Me, EventArgs.Empty)
+                If f IsNot Nothing Then AddHandler f.Load, Sub()
+                                                               For Each p In RootPanels : PlaceOnForm(p) : Next
+                                                               RaiseEvent Load(Me, EventArgs.Empty)
+                                                           End Sub
             End Set
         End Property
         Friend Sub Attach(p As DockPanel)
             p.DockManager = Me
+            If _form IsNot Nothing AndAlso TypeOf _form IsNot Form Then PlaceOnForm(p)
+        End Sub
+        ''' <summary>A root panel the form's own code did not add goes onto the form, docked before the other controls.</summary>
+        Private Sub PlaceOnForm(p As DockPanel)
             If _form Is Nothing OrElse p.Parent IsNot Nothing Then Return
             _form.Controls.Add(p)
             p.SendToBack()
@@ -247,6 +254,7 @@ Namespace DevExpress.XtraBars.Docking
             Dim p As New DockPanel With {.Dock = style}
             p.Controls.Add(New ControlContainer)
             RootPanels.Add(p)
+            PlaceOnForm(p)
             Return p
         End Function
         Public Sub RemovePanel(p As DockPanel)

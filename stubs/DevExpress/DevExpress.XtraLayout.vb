@@ -729,6 +729,24 @@ Namespace DevExpress.XtraLayout
         End Sub
         Public Sub RestoreLayoutFromRegistry(path As String)
         End Sub
+        ''' <summary>Form scaling (AutoScale) scales the items' positions and sizes with the controls.</summary>
+        Protected Overrides Sub ScaleControl(factor As SizeF, specified As BoundsSpecified)
+            MyBase.ScaleControl(factor, specified)
+            If (factor.Width = 1.0F AndAlso factor.Height = 1.0F) OrElse (specified And BoundsSpecified.Size) = 0 Then Return
+            _arranging = True
+            Try
+                Dim all = Items
+                If _root IsNot Nothing AndAlso Not all.Contains(_root) Then all.Add(_root)
+                For Each i In all
+                    i.Location = New Point(CInt(i.X * factor.Width), CInt(i.Y * factor.Height))
+                    i.Size = New Size(CInt(i.Width * factor.Width), CInt(i.Height * factor.Height))
+                    If Not i.TextSize.IsEmpty Then i.TextSize = New Size(CInt(i.TextSize.Width * factor.Width), CInt(i.TextSize.Height * factor.Height))
+                Next
+            Finally
+                _arranging = False
+            End Try
+            RequestLayout()
+        End Sub
         Friend Sub RequestLayout()
             If _init = 0 AndAlso Not _arranging Then PerformLayout()
         End Sub
