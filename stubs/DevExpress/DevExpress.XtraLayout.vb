@@ -312,6 +312,7 @@ Namespace DevExpress.XtraLayout
         Public Property HighlightFocusedItem As DefaultBoolean
         ''' <summary>The label that shows this item's text (made by the layout control).</summary>
         Friend CaptionLabel As Label
+        Friend LastShown As Boolean?
     End Class
 
     Public Class EmptySpaceItem
@@ -759,7 +760,7 @@ Namespace DevExpress.XtraLayout
                 If _root.Width <= 0 OrElse _root.Height <= 0 Then grow = Size.Empty
                 Arrange(_root, New Rectangle(AutoScrollPosition, _root.Size + grow), True)
                 For Each h In HiddenItems.OfType(Of LayoutControlItem)()
-                    If h.Control IsNot Nothing AndAlso h.Control.Parent Is Me Then h.Control.Visible = False
+                    If h.Control IsNot Nothing AndAlso h.Control.Parent Is Me Then h.Control.Visible = False : h.LastShown = False
                     If h.CaptionLabel IsNot Nothing Then h.CaptionLabel.Visible = False
                 Next
             Finally
@@ -839,7 +840,12 @@ Namespace DevExpress.XtraLayout
             If ctl.Parent Is Nothing Then Controls.Add(ctl)
             If ctl.Parent IsNot Me Then Return
             ctl.Bounds = c
-            ctl.Visible = shown AndAlso item.ContentVisible
+            ' Visible is set only when the item's own visibility changes, so code that hides the control itself is obeyed.
+            Dim want = shown AndAlso item.ContentVisible
+            If item.LastShown Is Nothing OrElse item.LastShown.Value <> want Then
+                If item.LastShown IsNot Nothing OrElse Not want Then ctl.Visible = want
+                item.LastShown = want
+            End If
         End Sub
         Private Sub ShowGroupFrame(g As LayoutControlGroup, area As Rectangle, visible As Boolean)
             Dim want = g.Parent IsNot Nothing AndAlso g.GroupBordersVisible AndAlso Not TypeOf g.Parent Is TabbedControlGroup AndAlso Not TypeOf g Is TabbedControlGroup
