@@ -1,0 +1,60 @@
+-- Core of the eStock database: users, groups and privileges that the login reads and the user
+-- manager writes (ClsUserManager: VerifyUserName, ReadPrivileges, IsAdministratorGroup, SaveData),
+-- and the password check the login query calls. Each *.sql file of this folder runs in name order
+-- on a new database; GO separates batches.
+
+-- A user of one company; UserID is the login name, UserPasswd the password as typed.
+CREATE TABLE [User] (
+    RowPointer int IDENTITY(1,1) PRIMARY KEY,
+    UserID nvarchar(50) NOT NULL,
+    UserName nvarchar(100) NULL,
+    UserPasswd nvarchar(100) NULL,
+    RealName nvarchar(100) NULL,
+    Department nvarchar(100) NULL,
+    PictureID bigint NULL,
+    CompanyID int NOT NULL,
+    FirmID int NULL
+);
+
+-- A group of one company.
+CREATE TABLE UserGroup (
+    GroupName nvarchar(50) NOT NULL,
+    GroupDesc nvarchar(200) NULL,
+    CompanyID int NOT NULL
+);
+
+-- The privilege codes the program knows (Code is what IsPrivilegesCodeAllowed checks).
+CREATE TABLE Privileges (
+    Code nvarchar(50) NOT NULL PRIMARY KEY,
+    Name nvarchar(200) NULL
+);
+
+-- The privileges granted to a group.
+CREATE TABLE GroupPrivilege (
+    CompanyID int NOT NULL,
+    OwnerCompanyID int NULL,
+    GroupName nvarchar(50) NOT NULL,
+    PrivilegesCode nvarchar(50) NOT NULL
+);
+
+-- A user's membership of a group, one row per privilege of the group
+-- (written as: select [User].UserID, company, GroupName, Privileges.Name, Privileges.Code).
+CREATE TABLE VerifyGroupForUser (
+    UserID nvarchar(50) NOT NULL,
+    CompanyID int NOT NULL,
+    GroupName nvarchar(50) NOT NULL,
+    Name nvarchar(200) NULL,
+    Code nvarchar(50) NULL
+);
+GO
+
+-- 1 when the typed password is the stored one (exact, case-sensitive), else 0.
+CREATE FUNCTION dbo.VerifyPassword (@StoredPassword nvarchar(100), @TypedPassword nvarchar(100))
+RETURNS int
+AS
+BEGIN
+    IF @StoredPassword IS NULL OR @TypedPassword IS NULL RETURN 0
+    IF CONVERT(varbinary(200), @StoredPassword) = CONVERT(varbinary(200), @TypedPassword) RETURN 1
+    RETURN 0
+END
+GO
