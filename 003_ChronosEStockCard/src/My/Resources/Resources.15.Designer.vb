@@ -1,8 +1,6 @@
 Namespace My.Resources
 
-    Friend Module Resources
-
-        Private resourceCulture As Global.System.Globalization.CultureInfo
+    Partial Friend Module Resources
 
         Friend ReadOnly Property String_COM_gv_ModifiedBy_Caption() As String
             Get

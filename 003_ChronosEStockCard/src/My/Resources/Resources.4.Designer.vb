@@ -1,8 +1,6 @@
 Namespace My.Resources
 
-    Friend Module Resources
-
-        Private resourceCulture As Global.System.Globalization.CultureInfo
+    Partial Friend Module Resources
 
         Friend ReadOnly Property Msg_COM_NO_AUTHOR_CONFIRM() As String
             Get

@@ -1,0 +1,14 @@
+' Stands in for the product's string-protection decoder ChrStr: the string tables it reads are
+' not in the repository. It decodes nothing: each call returns the number it is given, as text.
+
+Namespace Global
+
+    Friend Class ChrStr
+        Friend Class StringTable
+            Friend Shared Function GetString(ByVal id As Integer) As String
+                Return CStr(id)
+            End Function
+        End Class
+    End Class
+
+End Namespace

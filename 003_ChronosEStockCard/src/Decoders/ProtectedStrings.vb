@@ -1,0 +1,15 @@
+' Stands in for the product's string-protection decoder ProtectedStrings: the string tables it reads are
+' not in the repository. It decodes nothing: each call returns the number it is given, as text.
+
+Friend Class ProtectedStrings
+    Friend Class StringTable
+        Friend Shared Function GetString(ByVal id As Integer) As String
+            Return CStr(id)
+        End Function
+    End Class
+    Friend Class StringStore
+        Friend Shared Function GetString(ByVal id As Integer) As String
+            Return CStr(id)
+        End Function
+    End Class
+End Class

@@ -1,0 +1,10 @@
+' Stands in for the product's string-protection decoder ResourceText: the string tables it reads are
+' not in the repository. It decodes nothing: each call returns the number it is given, as text.
+
+Friend Class ResourceText
+    Friend Class Store
+        Friend Shared Function GetText(ByVal id As Integer) As String
+            Return CStr(id)
+        End Function
+    End Class
+End Class

@@ -1,0 +1,8 @@
+' Stands in for the product's string-protection decoder StringDecoder: the string tables it reads are
+' not in the repository. It decodes nothing: each call returns the number it is given, as text.
+
+Friend Class StringDecoder
+    Friend Shared Function Decode(ByVal id As Integer) As String
+        Return CStr(id)
+    End Function
+End Class

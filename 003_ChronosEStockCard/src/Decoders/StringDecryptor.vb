@@ -1,0 +1,13 @@
+' Stands in for the product's string-protection decoder StringDecryptor: the string tables it reads are
+' not in the repository. It decodes nothing: each call returns the number it is given, as text.
+
+Friend Class StringDecryptor
+    Friend Shared Function Decrypt(ByVal id As Integer) As String
+        Return CStr(id)
+    End Function
+    Friend Class Strings
+        Friend Shared Function GetString(ByVal id As Integer) As String
+            Return CStr(id)
+        End Function
+    End Class
+End Class
