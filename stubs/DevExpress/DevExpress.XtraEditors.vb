@@ -545,10 +545,31 @@ Namespace DevExpress.XtraEditors
         Protected Overridable Function InnerControl() As Control
             Return Nothing
         End Function
+        Private _redirecting As Boolean
+        ''' <summary>Focus given to the editor goes on to its inner control; GotFocus/LostFocus are those of the inner control.</summary>
         Protected Overrides Sub OnGotFocus(e As EventArgs)
-            MyBase.OnGotFocus(e)
             Dim inner = InnerControl()
-            If inner IsNot Nothing AndAlso inner.CanFocus Then inner.Focus()
+            If inner IsNot Nothing AndAlso inner.CanFocus Then
+                _redirecting = True
+                Try
+                    inner.Focus()
+                Finally
+                    _redirecting = False
+                End Try
+                Return
+            End If
+            MyBase.OnGotFocus(e)
+        End Sub
+        Protected Overrides Sub OnLostFocus(e As EventArgs)
+            Dim inner = InnerControl()
+            If _redirecting OrElse (inner IsNot Nothing AndAlso inner.Focused) Then Return
+            MyBase.OnLostFocus(e)
+        End Sub
+        Private Sub InnerGotFocus(sender As Object, e As EventArgs)
+            MyBase.OnGotFocus(e)
+        End Sub
+        Private Sub InnerLostFocus(sender As Object, e As EventArgs)
+            MyBase.OnLostFocus(e)
         End Sub
         Protected Overrides Sub OnEnter(e As EventArgs)
             MyBase.OnEnter(e)
@@ -599,6 +620,8 @@ Namespace DevExpress.XtraEditors
                                           OnMouseUp(e)
                                           _props.RaiseMouseUp(Me, e)
                                       End Sub
+            AddHandler inner.GotFocus, AddressOf InnerGotFocus
+            AddHandler inner.LostFocus, AddressOf InnerLostFocus
             AddHandler inner.MouseMove, Sub(s, e) OnMouseMove(e)
             AddHandler inner.MouseEnter, Sub(s, e) OnMouseEnter(e)
             AddHandler inner.MouseLeave, Sub(s, e) OnMouseLeave(e)
@@ -652,8 +675,9 @@ Namespace DevExpress.XtraEditors
             End Get
         End Property
         Private Sub BoxTextChanged(sender As Object, e As EventArgs)
-            If _showing > 0 OrElse Box Is Nothing Then Return
+            If Box Is Nothing Then Return
             OnTextChanged(EventArgs.Empty)
+            If _showing > 0 Then Return
             If TakesTextAtOnce Then SetEditValue(ParseText(Box.Text), False, True)
         End Sub
         ''' <summary>Takes the typed text as the value (for editors that don't take it at once), then shows the value formatted.</summary>
@@ -904,26 +928,18 @@ Namespace DevExpress.XtraEditors
         End Sub
     End Class
 
-    ''' <summary>The borderless window a drop-down shows in; it does not take the focus from the editor.</summary>
-    Friend Class PopupWindow
-        Inherits Form
+    ''' <summary>The list of a drop-down: clicking it leaves the focus (and the keyboard) in the editor.</summary>
+    Friend Class PopupList
+        Inherits ListBox
         Public Sub New()
-            FormBorderStyle = FormBorderStyle.None
-            ShowInTaskbar = False
-            StartPosition = FormStartPosition.Manual
-            KeyPreview = True
+            SetStyle(ControlStyles.Selectable, False)
         End Sub
-        Protected Overrides ReadOnly Property ShowWithoutActivation As Boolean
-            Get
-                Return True
-            End Get
-        End Property
     End Class
 
     ''' <summary>A button editor that drops a list (or calendar) down under itself.</summary>
     Public Class PopupBaseEdit
         Inherits ButtonEdit
-        Private _drop As PopupWindow
+        Private _drop As Panel
         Public Event Popup As EventHandler
         Public Event QueryPopUp As CancelEventHandler
         Public Event QueryCloseUp As CancelEventHandler
@@ -973,15 +989,26 @@ Namespace DevExpress.XtraEditors
             If content Is Nothing Then Return
             If Not Properties.PopupFormMinSize.IsEmpty Then content.Size = New Size(Math.Max(content.Width, Properties.PopupFormMinSize.Width), Math.Max(content.Height, Properties.PopupFormMinSize.Height))
             If Not Properties.PopupFormSize.IsEmpty Then content.Size = Properties.PopupFormSize
-            _drop = New PopupWindow With {.ClientSize = content.Size, .Location = PointToScreen(New Point(0, Height))}
+            Dim f = FindForm()
+            If f Is Nothing Then Return
+            ' The drop-down is a panel on top of the form, under (or above) the editor, kept inside the form.
+            Dim area = f.ClientRectangle
+            Dim at = f.PointToClient(PointToScreen(Point.Empty))
+            Dim sz As New Size(Math.Min(content.Width, area.Width), content.Height)
+            Dim below = area.Bottom - (at.Y + Height), above = at.Y - area.Top
+            Dim y As Integer
+            If sz.Height <= below OrElse below >= above Then
+                sz.Height = Math.Min(sz.Height, below) : y = at.Y + Height
+            Else
+                sz.Height = Math.Min(sz.Height, above) : y = at.Y - sz.Height
+            End If
+            _drop = New Panel With {.Size = sz, .Location = New Point(Math.Max(area.Left, Math.Min(at.X, area.Right - sz.Width)), y)}
             content.Dock = DockStyle.Fill
             _drop.Controls.Add(content)
-            Dim f = FindForm()
-            If f IsNot Nothing Then _drop.Owner = f
-            AddHandler _drop.Deactivate, Sub() CheckPopupFocus()
+            f.Controls.Add(_drop)
+            _drop.BringToFront()
             RaiseEvent Popup(Me, EventArgs.Empty)
             Properties.RaisePopup(Me)
-            _drop.Show()
             If TypeOf content Is ListBox Then Box.Focus() Else content.Focus()
         End Sub
         ''' <summary>Closes the drop-down once the focus is neither in it nor in the editor.</summary>
@@ -989,7 +1016,7 @@ Namespace DevExpress.XtraEditors
             If _drop Is Nothing OrElse Not IsHandleCreated Then Return
             BeginInvoke(New Action(Sub()
                                        If _drop Is Nothing Then Return
-                                       If _drop.ContainsFocus OrElse ContainsFocus OrElse Form.ActiveForm Is _drop Then Return
+                                       If _drop.ContainsFocus OrElse ContainsFocus Then Return
                                        CloseDrop()
                                    End Sub))
         End Sub
@@ -1011,7 +1038,7 @@ Namespace DevExpress.XtraEditors
             If _drop Is Nothing Then Return
             Dim d = _drop
             _drop = Nothing
-            d.Close()
+            If d.Parent IsNot Nothing Then d.Parent.Controls.Remove(d)
             d.Dispose()
             Dim ce As New ClosedEventArgs(PopupCloseMode.Normal)
             RaiseEvent Closed(Me, ce)
@@ -1025,7 +1052,7 @@ Namespace DevExpress.XtraEditors
         End Sub
         ''' <summary>A plain list for a drop-down: Enter or a click picks.</summary>
         Protected Function CreateListPopup(items As IEnumerable, selected As Integer, pick As Action(Of Integer)) As ListBox
-            Dim lb As New ListBox With {.IntegralHeight = False, .BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle, .Font = Font}
+            Dim lb As New PopupList With {.IntegralHeight = False, .BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle, .Font = Font}
             For Each i In items : lb.Items.Add(If(i, "")) : Next
             lb.Width = Math.Max(Width, 120)
             Dim rowHeight = Math.Max(lb.ItemHeight, TextRenderer.MeasureText("Ag", lb.Font).Height + 2)
