@@ -275,7 +275,10 @@ Public Class Exec
             If a >= 0 Then nm = m.Substring(a + 6).Replace(" already exists", "").Trim().Trim(""""c)
             Return New TsqlError(2714, "There is already an object named '" & nm & "' in the database.")
         End If
-        If m.Contains("syntax error") OrElse m.Contains("incomplete input") Then Return New TsqlError(102, "Incorrect syntax near '" & detail & "'.", 15)
+        If m.Contains("syntax error") OrElse m.Contains("incomplete input") Then
+            Dim near = Text.RegularExpressions.Regex.Match(m, "near ""(.*)""")
+            Return New TsqlError(102, "Incorrect syntax near '" & If(near.Success, near.Groups(1).Value, "end of input") & "'.", 15)
+        End If
         Return New TsqlError(50000, m)
     End Function
 
@@ -649,7 +652,7 @@ Public Class Exec
         Dim schema As System.Collections.ObjectModel.ReadOnlyCollection(Of DbColumn) = Nothing
         For i = 0 To n - 1
             names(i) = r.GetName(i)
-            If names(i).Contains("("c) Then names(i) = ""
+            If LooksLikeExpression(names(i)) Then names(i) = ""
             Dim decl As String = Nothing
             Try
                 decl = r.GetDataTypeName(i)
@@ -710,6 +713,14 @@ Public Class Exec
             Next
         Next
         Return rows.Count
+    End Function
+
+    ''' <summary>SQLite names an unaliased expression column by its text; SQL Server leaves it unnamed.</summary>
+    Private Shared Function LooksLikeExpression(name As String) As Boolean
+        If name.Length = 0 Then Return False
+        If name.IndexOfAny({"("c, "'"c, "+"c, "*"c, "/"c, "="c, "<"c, ">"c, """"c}) >= 0 Then Return True
+        If Char.IsDigit(name(0)) OrElse name(0) = "@"c OrElse name(0) = "-"c Then Return True
+        Return name.Equals("NULL", StringComparison.OrdinalIgnoreCase)
     End Function
 
     Private Shared Function NeedsFullDecl(decl As String) As Boolean

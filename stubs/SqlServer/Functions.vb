@@ -189,6 +189,7 @@ Public Module TsqlFunctions
     Private Function TypeLen(decl As Object) As Object
         If IsNull(decl) Then Return Nothing
         Dim d = SqlType.ToText(decl)
+        If Not d.ToLowerInvariant().Contains("char") AndAlso Not d.ToLowerInvariant().Contains("binary") Then Return Nothing
         Dim p = d.IndexOf("("c)
         If p < 0 Then Return Nothing
         Dim inner = d.Substring(p + 1).TrimEnd(")"c).Split(","c)(0).Trim()

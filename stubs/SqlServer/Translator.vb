@@ -194,8 +194,13 @@ Public Class Translator
                     Select Case t.Text
                         Case "("
                             Dim j = MatchParen(tk, i, b)
-                            items.Add(New Item("(" & Emit(tk, i + 1, j) & ")", IK.Atom))
+                            Dim xml = ForXmlPath(tk, i + 1, j)
+                            items.Add(New Item("(" & If(xml, Emit(tk, i + 1, j)) & ")", IK.Atom))
                             i = j + 1
+                            ' (...).value('.', 'NVARCHAR(MAX)') after FOR XML PATH
+                            If xml IsNot Nothing AndAlso i + 2 < b AndAlso tk(i).IsOp(".") AndAlso tk(i + 1).IsWord("value") AndAlso tk(i + 2).IsOp("(") Then
+                                i = MatchParen(tk, i + 2, b) + 1
+                            End If
                             Continue While
                         Case "+", "-", "/", "%"
                             items.Add(New Item(t.Text, IK.Op))
@@ -287,6 +292,35 @@ Public Class Translator
         End While
         If pendingLimit IsNot Nothing Then items.Add(New Item("LIMIT " & pendingLimit, IK.Other))
         Return JoinWithPlus(items)
+    End Function
+
+    ''' <summary>SELECT x FROM ... FOR XML PATH('') [, TYPE] inside parentheses -> SELECT group_concat(x, '') FROM ...</summary>
+    Private Function ForXmlPath(tk As List(Of Tok), a As Integer, b As Integer) As String
+        If b - a < 6 OrElse Not tk(a).IsWord("SELECT") Then Return Nothing
+        Dim forIdx = -1, depth = 0
+        For k = a To b - 1
+            If tk(k).IsOp("(") Then depth += 1
+            If tk(k).IsOp(")") Then depth -= 1
+            If depth = 0 AndAlso tk(k).IsWord("FOR") AndAlso k + 2 < b AndAlso tk(k + 1).IsWord("XML") AndAlso tk(k + 2).IsWord("PATH") Then forIdx = k : Exit For
+        Next
+        If forIdx < 0 Then Return Nothing
+        Dim fromIdx = forIdx
+        depth = 0
+        For k = a + 1 To forIdx - 1
+            If tk(k).IsOp("(") Then depth += 1
+            If tk(k).IsOp(")") Then depth -= 1
+            If depth = 0 AndAlso tk(k).IsWord("FROM") Then fromIdx = k : Exit For
+        Next
+        Dim listEnd = fromIdx
+        ' drop a trailing alias such as "text()" or AS x
+        If listEnd - 1 > a AndAlso (tk(listEnd - 1).Kind = TokKind.Name OrElse tk(listEnd - 1).Kind = TokKind.QIdent) AndAlso Not tk(listEnd - 2).IsOp(".") Then
+            listEnd -= 1
+            If tk(listEnd - 1).IsWord("AS") Then listEnd -= 1
+        ElseIf listEnd - 2 > a AndAlso tk(listEnd - 2).IsWord("AS") Then
+            listEnd -= 2
+        End If
+        Dim expr = Emit(tk, a + 1, listEnd)
+        Return "SELECT group_concat(" & expr & ", '') " & Emit(tk, fromIdx, forIdx)
     End Function
 
     ''' <summary>Joins items, rewriting additive chains that hold a "+" into tsql_add calls.</summary>
