@@ -663,6 +663,16 @@ Namespace DevExpress.XtraEditors
                 Return Box IsNot Nothing AndAlso Box.Focused
             End Get
         End Property
+        ''' <summary>While the user types into an editor that takes the text only when left, Text is the typed text.</summary>
+        Public Overrides Property Text As String
+            Get
+                If Box IsNot Nothing AndAlso Not TakesTextAtOnce AndAlso IsEditingText Then Return Box.Text
+                Return MyBase.Text
+            End Get
+            Set(value As String)
+                MyBase.Text = value
+            End Set
+        End Property
         ''' <summary>When typed text turns into the value at once (True), or only when the editor is left.</summary>
         Protected Overridable ReadOnly Property TakesTextAtOnce As Boolean
             Get
