@@ -1,10 +1,6 @@
-' Plain stand-in for the DevExpress.UserSkins namespace (bonus/Office skin registration): registering does nothing.
+' Plain stand-in for the DevExpress.UserSkins namespace (Office skin registration): registering does nothing.
 Namespace DevExpress.UserSkins
     Public Class OfficeSkins
-        Public Shared Sub Register()
-        End Sub
-    End Class
-    Public Class BonusSkins
         Public Shared Sub Register()
         End Sub
     End Class
