@@ -197,19 +197,19 @@ Namespace DevExpress.XtraWizard
                 Return SelectedPageIndex = Pages.Count - 1 OrElse TypeOf SelectedPage Is CompletionWizardPage
             End Get
         End Property
-        ''' <summary>Next: NextClick (may handle it), page validation, then the next page; on the last page, Finish.</summary>
+        ''' <summary>Next: NextClick (may handle it), page validation, then the next page; on the last page FinishClick, then the form closes.</summary>
         Public Sub GoNext()
             Dim page = SelectedPage
             If page Is Nothing Then Return
             Dim e As New WizardCommandButtonClickEventArgs(page)
+            RaiseEvent NextClick(Me, e)
+            If e.Handled OrElse Not page.Validate(Direction.Forward) Then Return
             If OnLastPage Then
                 Dim f As New CancelEventArgs
                 RaiseEvent FinishClick(Me, f)
                 If Not f.Cancel Then CloseForm(DialogResult.OK)
                 Return
             End If
-            RaiseEvent NextClick(Me, e)
-            If e.Handled OrElse Not page.Validate(Direction.Forward) Then Return
             MoveTo(Pages(SelectedPageIndex + 1), Direction.Forward)
         End Sub
         Public Sub GoBack()
