@@ -17,6 +17,7 @@ Namespace DevExpress.XtraEditors.Repository
         Inherits Component
         Implements ISupportInitialize
         Public Sub New()
+            AddHandler Appearance.Changed, Sub() OnPropertiesChanged()
         End Sub
         Public Property Name As String = ""
         Public Property AutoHeight As Boolean = True
