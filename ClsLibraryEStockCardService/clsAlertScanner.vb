@@ -12,12 +12,34 @@ Imports System.Text
 ''' </summary>
 Public Class clsAlertScanner
 
-    ' The service works on the named instance of this machine, as the backup tool does.
-    Private Const c_DBInstanceName As String = "ESTOCKCARD3"
-    Private Const c_ConnectionString As String = "Data Source=LOCALHOST\" & c_DBInstanceName & ";Initial Catalog=eStock;User ID=sa;Password=<DB_PASSWORD>"
+    Private m_dbSet As DBsetting
 
     ''' <summary>Windows service name of the SQL Server instance the alerts live in.</summary>
-    Public g_SQLServerServiceName As String = "MSSQL$" & c_DBInstanceName
+    Public g_SQLServerServiceName As String = "MSSQL$" & General.g_DBInstanceName
+
+    ''' <summary>
+    ''' Uses the shared setting; the first object builds it for the local eStockCard instance the
+    ''' same way the backup tool does.
+    ''' </summary>
+    Public Sub New()
+        If General.g_dbSetting Is Nothing Then
+            Dim setting As New DBsetting
+            setting.SQLServerName = "LOCALHOST\" & General.g_DBInstanceName
+            setting.DataBaseAuthentication = "SQL"
+            setting.LoginUser = "sa"
+            setting.Password = "<DB_PASSWORD>"
+            setting.DatabaseName = "eStock"
+            General.g_dbSetting = setting
+        End If
+        m_dbSet = General.g_dbSetting
+    End Sub
+
+    ''' <summary>An open connection through the shared setting; its login error when it fails.</summary>
+    Private Function OpenConnection() As SqlConnection
+        Dim cn As SqlConnection = m_dbSet.LoginDB()
+        If cn Is Nothing Then Throw New InvalidOperationException(m_dbSet.TestLogin())
+        Return cn
+    End Function
 
     ''' <summary>One alert message written by this scan, kept for the e-mail.</summary>
     Private Structure AlertMessage
@@ -40,8 +62,7 @@ Public Class clsAlertScanner
     ''' True when no active alert event is left that has not been scanned today.
     ''' </summary>
     Public Function IsTodayEventScanned() As Boolean
-        Using cn As New SqlConnection(c_ConnectionString)
-            cn.Open()
+        Using cn As SqlConnection = OpenConnection()
             Dim cmd As New SqlCommand("SELECT COUNT(*)" & c_DueAlerts, cn)
             cmd.Parameters.AddWithValue("@today", Now.Date)
             Return CInt(cmd.ExecuteScalar()) = 0
@@ -53,8 +74,7 @@ Public Class clsAlertScanner
     ''' its time part counts. Without alert options it is midnight.
     ''' </summary>
     Public Function GetScanDateTime() As DateTime
-        Using cn As New SqlConnection(c_ConnectionString)
-            cn.Open()
+        Using cn As SqlConnection = OpenConnection()
             Dim cmd As New SqlCommand("SELECT TOP 1 dtmScanTime FROM tbleStockAlertOption WHERE dtmScanTime IS NOT NULL ORDER BY intCompanyId", cn)
             Dim value As Object = cmd.ExecuteScalar()
             If value Is Nothing OrElse IsDBNull(value) Then Return Nothing
@@ -66,8 +86,7 @@ Public Class clsAlertScanner
     ''' True when some company has e-mail alerts switched on.
     ''' </summary>
     Public Function IsEmailMsgEnable() As Boolean
-        Using cn As New SqlConnection(c_ConnectionString)
-            cn.Open()
+        Using cn As SqlConnection = OpenConnection()
             Dim cmd As New SqlCommand("SELECT COUNT(*) FROM tbleStockAlertOption WHERE bEnableMailSend = 1", cn)
             Return CInt(cmd.ExecuteScalar()) > 0
         End Using
@@ -82,8 +101,7 @@ Public Class clsAlertScanner
     ''' </summary>
     Public Function ScanAlertEvents() As Boolean
         Try
-            Using cn As New SqlConnection(c_ConnectionString)
-                cn.Open()
+            Using cn As SqlConnection = OpenConnection()
                 Dim dtAlert As New DataTable
                 Dim cmdAlert As New SqlCommand("SELECT Alert_ID, EventCode, EventName, Company_ID" & c_DueAlerts & " ORDER BY Alert_ID", cn)
                 cmdAlert.Parameters.AddWithValue("@today", Now.Date)
@@ -186,8 +204,7 @@ Public Class clsAlertScanner
             If Not arrAlertIDs.Contains(msg.intAlertID) Then arrAlertIDs.Add(msg.intAlertID)
         Next
 
-        Using cn As New SqlConnection(c_ConnectionString)
-            cn.Open()
+        Using cn As SqlConnection = OpenConnection()
             For Each intAlertID As Integer In arrAlertIDs
                 Try
                     Dim sbBody As New StringBuilder
