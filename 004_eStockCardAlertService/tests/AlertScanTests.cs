@@ -103,6 +103,7 @@ namespace eStockCardAlertService.Tests
         {
             _smtp.Dispose();
             _sql.Dispose();
+            SqlConnection.ClearAllPools(); // the next test's stand-in answers under the same instance name
         }
     }
 }
