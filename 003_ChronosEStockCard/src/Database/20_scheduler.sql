@@ -10,12 +10,14 @@ CREATE TABLE tb_LogMethod (
     StartTime nvarchar(50) NULL,
     AutomaticType int NULL
 );
+GO
 
 -- One row per finished daily pass; BackupDirectory is set when the pass wrote a backup.
 CREATE TABLE tb_BackupHistory (
     BackupTime datetime NOT NULL,
     BackupDirectory nvarchar(260) NULL
 );
+GO
 
 -- The hit ranks the scheduler rebuilds each day from INV_Inventory.Inv_HitTotal (1 = most hits);
 -- the key columns are those the v2.16 migration copies by (002 XtraFrmMigration).
@@ -27,6 +29,7 @@ CREATE TABLE item_hitrank_perloc (
     hit_count float NULL,
     hit_rank int NULL
 );
+GO
 
 CREATE TABLE item_hit_rank (
     company_id int NULL,
@@ -35,12 +38,14 @@ CREATE TABLE item_hit_rank (
     hit_count float NULL,
     hit_rank int NULL
 );
+GO
 
 CREATE TABLE location_hit_rank (
     lct_code nvarchar(50) NULL,
     hit_count float NULL,
     hit_rank int NULL
 );
+GO
 
 -- The item ranks of each day.
 CREATE TABLE item_hit_rank_archive (
