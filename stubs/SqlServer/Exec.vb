@@ -337,6 +337,7 @@ Public Class Exec
                 End If
                 Select Case u1
                     Case "NOCOUNT" : If Sess IsNot Nothing Then Sess.NoCount = tk(2).IsWord("ON")
+                    Case "FMTONLY" : If Sess IsNot Nothing Then Sess.FmtOnly = tk(2).IsWord("ON")
                     Case "DATEFORMAT" : If Sess IsNot Nothing Then Sess.DateFormat = tk(2).Text.ToLowerInvariant() : SqlType.DateFormatOrder = Sess.DateFormat
                 End Select
                 Return
@@ -650,6 +651,7 @@ Public Class Exec
         Dim names(n - 1) As String
         Dim types(n - 1) As SqlType
         Dim schema As System.Collections.ObjectModel.ReadOnlyCollection(Of DbColumn) = Nothing
+        Dim identityCol(n - 1) As Boolean
         For i = 0 To n - 1
             names(i) = r.GetName(i)
             If LooksLikeExpression(names(i)) Then names(i) = ""
@@ -659,6 +661,8 @@ Public Class Exec
             Catch
             End Try
             ' Microsoft.Data.Sqlite reports the storage class when there is no declared type
+            ' identity columns are declared INTEGER PRIMARY KEY AUTOINCREMENT (Translator.CreateTable)
+            If decl = "INTEGER" AndAlso IsDeclared(r, i, schema) Then identityCol(i) = True
             If decl IsNot Nothing AndAlso (decl = "INTEGER" OrElse decl = "REAL" OrElse decl = "TEXT" OrElse decl = "BLOB") AndAlso Not IsDeclared(r, i, schema) Then decl = Nothing
             If decl IsNot Nothing AndAlso Not decl.Contains("("c) AndAlso NeedsFullDecl(decl) Then decl = FullDecl(r, i, schema, decl)
             If decl IsNot Nothing Then types(i) = SqlType.FromDeclared(decl)
@@ -695,10 +699,11 @@ Public Class Exec
         Out.U16(n)
         For i = 0 To n - 1
             Out.U32(0)
-            Out.U16(&H9)   ' nullable, updatable unknown
+            Out.U16(If(identityCol(i), &H19, &H9))   ' nullable, updatable unknown, identity
             types(i).WriteTypeInfo(Out)
             Out.BVarChar(names(i))
         Next
+        If Sess IsNot Nothing AndAlso Sess.FmtOnly Then rows.Clear()
         For Each row In rows
             Out.U8(&HD1)
             For i = 0 To n - 1
@@ -836,10 +841,11 @@ Public Class Exec
             RowCount = inner.RowCount
             Return
         End If
-        Dim name = tk(k).Text
-        k += 1
-        While k + 1 < tk.Count AndAlso tk(k).IsOp(".")
-            name = tk(k + 1).Text : k += 2
+        ' [server.][db.][schema.]name, also db..name
+        Dim name = ""
+        While k < tk.Count AndAlso (tk(k).IsOp(".") OrElse (tk(k).IsIdent AndAlso (name = "" OrElse tk(k - 1).IsOp("."))) OrElse (tk(k).Kind = TokKind.Var AndAlso name = ""))
+            If Not tk(k).IsOp(".") Then name = tk(k).Text
+            k += 1
         End While
         If k < tk.Count AndAlso tk(k).IsOp(";") Then k += 2
         If name.StartsWith("@") Then
@@ -932,6 +938,12 @@ Public Class Exec
         If Not Srv.Routines.TryGetValue(name, rt) OrElse rt.Kind <> "P" Then
             Select Case name.ToLowerInvariant()
                 Case "sp_reset_connection", "sp_addlogin", "sp_adduser", "sp_addsrvrolemember", "sp_configure", "sp_dboption", "sp_detach_db", "sp_attach_db", "sp_grantdbaccess", "sp_changedbowner", "sp_defaultdb", "sp_password", "sp_dropuser", "sp_droplogin", "sp_updatestats", "sp_recompile", "sp_refreshview"
+                    LastReturn = 0L
+                    Return res
+                Case "sp_tablecollations_100", "sp_tablecollations_90"
+                    ' what SqlBulkCopy asks before INSERT BULK: one row per column, collation name in column 4
+                    Dim tname = SqlType.ToText(args(0).Value).Split("."c).Last().Trim("["c, "]"c)
+                    RunOne("SELECT cid + 1 AS colid, name, NULL AS tds_collation, CASE WHEN lower(type) LIKE '%char%' OR lower(type) LIKE '%text%' THEN 'SQL_Latin1_General_CP1_CI_AS' END AS collation_name FROM pragma_table_info('" & tname.Replace("'", "''") & "')", New String() {}, CMD_SELECT)
                     LastReturn = 0L
                     Return res
                 Case "sp_rename"

@@ -203,6 +203,7 @@ Public Class Parser
                 If t0.IsOp(";") Then P += 1 : Exit While
                 If t0.Kind = TokKind.Word Then
                     Dim u = t0.Upper
+                    If u = "VALUES" AndAlso u0 = "INSERT" Then allowSelect = False
                     If u = "CASE" Then
                         caseDepth += 1
                     ElseIf u = "END" Then

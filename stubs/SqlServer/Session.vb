@@ -13,6 +13,7 @@ Public Class Session
     Public Db As String = "master"
     Private m_loginDb As String = "master"
     Public NoCount As Boolean
+    Public FmtOnly As Boolean
     Public DateFormat As String = "mdy"
     Private ReadOnly m_prepared As New Dictionary(Of Integer, (String, String))
     Private m_nextHandle As Integer = 1
@@ -87,6 +88,7 @@ Public Class Session
     Private Sub ResetSession(rollback As Boolean)
         Db = m_loginDb
         NoCount = False
+        FmtOnly = False
         DateFormat = "mdy"
         If rollback Then
             SyncLock Srv.Lock
