@@ -1,0 +1,676 @@
+Imports System.Globalization
+Imports System.Data.SqlClient
+Imports System.IO
+Imports Chronos.EStockCard
+
+' The program's globals: the state every screen reads (database connection, company, user, main
+' window, number and date formats, edition and licence), the modules the code names (Globals,
+' modMain, modSystemInfo, SystemLogging, ...) and the small shared helpers they call.
+' One declaration per thing: the code reads several of them under more than one name; those names
+' are properties that read and write the one field.
+Namespace Global
+
+    ''' <summary>
+    ''' State of the running program. The start-up module and the login fill it; every screen reads it.
+    ''' </summary>
+    Public Module Globals
+
+#Region "Database connection"
+        ''' <summary>The company database the program works on; the login sets it.</summary>
+        Public g_DbConnection As DBsetting
+
+        Public Property g_DB As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+            Set(ByVal value As DBsetting)
+                g_DbConnection = value
+            End Set
+        End Property
+
+        Public Property gdbSetting As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+            Set(ByVal value As DBsetting)
+                g_DbConnection = value
+            End Set
+        End Property
+
+        Public Property DBsetting As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+            Set(ByVal value As DBsetting)
+                g_DbConnection = value
+            End Set
+        End Property
+
+        Public ReadOnly Property oDBEngine As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        Public ReadOnly Property DB_SETTING As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        Public ReadOnly Property g_CompDBsetting As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        Public ReadOnly Property MainDBSet As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        Public ReadOnly Property gc_dbSet As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        Public ReadOnly Property mydbsettings As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        Public ReadOnly Property dbConn As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        Public ReadOnly Property gcon As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        Public ReadOnly Property objDBSetting As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        Public ReadOnly Property gConnection As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        Public ReadOnly Property goDBCon As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        Public ReadOnly Property g_DBConfig As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        ''' <summary>Seconds a long query may run (reports, schema upgrade, transactions).</summary>
+        Public g_CommandTimeout As Integer = 3600
+
+        Public ReadOnly Property CommandTimeOut As Integer
+            Get
+                Return g_CommandTimeout
+            End Get
+        End Property
+
+        Public ReadOnly Property gintCommandTimeOut As Integer
+            Get
+                Return g_CommandTimeout
+            End Get
+        End Property
+#End Region
+
+#Region "Company"
+        ''' <summary>ID of the company the user logged in to; the login sets it.</summary>
+        Public g_CompanyID As Integer
+
+        ''' <summary>Name of the company the user logged in to.</summary>
+        Public g_CompanyName As String = String.Empty
+
+        Public ReadOnly Property gCompanyName As String
+            Get
+                Return g_CompanyName
+            End Get
+        End Property
+
+        Public Property gintCompanyID As Integer
+            Get
+                Return g_CompanyID
+            End Get
+            Set(ByVal value As Integer)
+                g_CompanyID = value
+            End Set
+        End Property
+
+        Public ReadOnly Property gCompanyID As Integer
+            Get
+                Return g_CompanyID
+            End Get
+        End Property
+
+        Public ReadOnly Property g_intCompanyID As Integer
+            Get
+                Return g_CompanyID
+            End Get
+        End Property
+
+        Public ReadOnly Property gn_company_id As Integer
+            Get
+                Return g_CompanyID
+            End Get
+        End Property
+
+        Public ReadOnly Property CurrentCompanyId As Integer
+            Get
+                Return g_CompanyID
+            End Get
+        End Property
+
+        Public ReadOnly Property gintCurrentCompanyID As Integer
+            Get
+                Return g_CompanyID
+            End Get
+        End Property
+
+        Public ReadOnly Property g_intUserCompanyKey As Integer
+            Get
+                Return g_CompanyID
+            End Get
+        End Property
+
+        Public ReadOnly Property gsCompanyID As Integer
+            Get
+                Return g_CompanyID
+            End Get
+        End Property
+
+        ''' <summary>The company's base currency code (Company Profile [Base Currency]).</summary>
+        Public g_BaseCurrency As String = String.Empty
+#End Region
+
+#Region "Current user"
+        ''' <summary>The logged-in user with the privileges read for the company; the login sets it.</summary>
+        Public g_CurrentUser As ClsUserManager
+
+        ''' <summary>Type of the logged-in user, shown in the main window's title.</summary>
+        Public g_CurrentUserType As String = String.Empty
+
+        Public Property g_CurrentUserID As ClsUserManager
+            Get
+                Return g_CurrentUser
+            End Get
+            Set(ByVal value As ClsUserManager)
+                g_CurrentUser = value
+            End Set
+        End Property
+
+        Public ReadOnly Property CurrentUser As ClsUserManager
+            Get
+                Return g_CurrentUser
+            End Get
+        End Property
+
+        Public ReadOnly Property UserInfo As ClsUserManager
+            Get
+                Return g_CurrentUser
+            End Get
+        End Property
+
+        Public ReadOnly Property gUserInfo As ClsUserManager
+            Get
+                Return g_CurrentUser
+            End Get
+        End Property
+
+        Public ReadOnly Property g_objCurrentUser As ClsUserManager
+            Get
+                Return g_CurrentUser
+            End Get
+        End Property
+
+        Public ReadOnly Property gobjUser As ClsUserManager
+            Get
+                Return g_CurrentUser
+            End Get
+        End Property
+
+        Public ReadOnly Property gCurrentUser As ClsUserManager
+            Get
+                Return g_CurrentUser
+            End Get
+        End Property
+
+        Public ReadOnly Property gUser As ClsUserManager
+            Get
+                Return g_CurrentUser
+            End Get
+        End Property
+
+        Public ReadOnly Property goCurrentUser As ClsUserManager
+            Get
+                Return g_CurrentUser
+            End Get
+        End Property
+
+        Public ReadOnly Property gobjCurrentUser As ClsUserManager
+            Get
+                Return g_CurrentUser
+            End Get
+        End Property
+
+        Public ReadOnly Property g_CHUser As ClsUserManager
+            Get
+                Return g_CurrentUser
+            End Get
+        End Property
+
+        Public ReadOnly Property gc_User As ClsUserManager
+            Get
+                Return g_CurrentUser
+            End Get
+        End Property
+
+        ''' <summary>User name and full name of the company's administrator, read by Common.GetExistAdmin for the free edition's automatic login.</summary>
+        Public gn_get_exist_username As String = String.Empty
+        Public gn_getexist_loginName As String = String.Empty
+#End Region
+
+#Region "Main window"
+        ''' <summary>The main window; the start-up module creates and shows it.</summary>
+        Public g_MainForm As XtraFrmMain
+
+        Public ReadOnly Property g_DevXtraMain As XtraFrmMain
+            Get
+                Return g_MainForm
+            End Get
+        End Property
+
+        Public ReadOnly Property goMain As XtraFrmMain
+            Get
+                Return g_MainForm
+            End Get
+        End Property
+
+        Public ReadOnly Property g_frmMain As XtraFrmMain
+            Get
+                Return g_MainForm
+            End Get
+        End Property
+
+        Public ReadOnly Property gFrmMain As XtraFrmMain
+            Get
+                Return g_MainForm
+            End Get
+        End Property
+
+        Public ReadOnly Property MainForm As XtraFrmMain
+            Get
+                Return g_MainForm
+            End Get
+        End Property
+#End Region
+
+#Region "Number and date formats"
+        ''' <summary>The machine's own culture, taken at start-up before the program sets its own.</summary>
+        Public g_SystemFormatInfo As CultureInfo = CultureInfo.CurrentCulture
+        ''' <summary>The culture the program formats and parses with (settings language, decimal places, date format).</summary>
+        Public g_USFormatInfo As CultureInfo = CultureInfo.CurrentCulture
+        ''' <summary>The same culture with the currency decimal places for every number.</summary>
+        Public g_MalaysiaFormatInfo As CultureInfo = CultureInfo.CurrentCulture
+
+        ''' <summary>Decimal places of quantities and unit prices (setting decimalallowed).</summary>
+        Public g_DecimalPlace As Integer = 2
+        ''' <summary>Decimal places of amounts (setting CurrencyPlaces).</summary>
+        Public g_CurrencyPlace As Integer = 2
+        ''' <summary>Display format of unit prices, "N" and the decimal places.</summary>
+        Public g_UnitPrice As String = "N2"
+        ''' <summary>Display format of amounts, "C" and the currency places.</summary>
+        Public g_CurrencyPrice As String = "C2"
+        ''' <summary>Short date pattern; the Date_Format setting replaces it when set.</summary>
+        Public g_DateFormat As String = "dd/MM/yyyy"
+
+        Public ReadOnly Property g_intDecimalPlaces As Integer
+            Get
+                Return g_DecimalPlace
+            End Get
+        End Property
+
+        Public ReadOnly Property gintDecimalPlaces As Integer
+            Get
+                Return g_DecimalPlace
+            End Get
+        End Property
+
+        Public ReadOnly Property g_strDateFormat As String
+            Get
+                Return g_DateFormat
+            End Get
+        End Property
+
+        Public ReadOnly Property gs_DateFormat As String
+            Get
+                Return g_DateFormat
+            End Get
+        End Property
+
+        Public ReadOnly Property AppCulture As CultureInfo
+            Get
+                Return g_USFormatInfo
+            End Get
+        End Property
+#End Region
+
+#Region "Product, edition and licence"
+        ''' <summary>Folder under the user's local application data that holds the user settings.</summary>
+        Public ReadOnly g_CompanyFolderName As String = My.Application.Info.CompanyName
+        Public ReadOnly g_AppCompanyName As String = My.Application.Info.CompanyName
+        Public ReadOnly g_AppProductName As String = My.Application.Info.ProductName
+        ''' <summary>Caption of the edition that package_module selects.</summary>
+        Public g_ProductEdition As String = String.Empty
+        ''' <summary>True for the free edition (the licence reader sets it).</summary>
+        Public gFCversion As Boolean
+        ''' <summary>True when a registration file exists.</summary>
+        Public gfieldRegistered As Boolean
+        ''' <summary>True when this machine runs the database server.</summary>
+        Public g_IsServer As Boolean
+        Public g_LicenseManager As Licensing.clsLicenseManager
+        Public g_ProductArray As ProductEditionLimitControl
+#End Region
+
+#Region "Paths and devices"
+        ''' <summary>Folder of the report layouts.</summary>
+        Public gPathConfig As String = String.Empty
+        ''' <summary>Program data folders for all users and for this user.</summary>
+        Public gUserProgramData As String = String.Empty
+        Public gUserProgramDataDef As String = String.Empty
+        ''' <summary>Printer of the over-bar labels (setting overbarprinter).</summary>
+        Public g_overbarprinter As String = String.Empty
+        ''' <summary>Windows service of the program's database server.</summary>
+        Public g_strServiceName As String = "MSSQL$ESTOCKCARD3"
+#End Region
+
+#Region "SQL text"
+        ''' <summary>
+        ''' Makes text safe to put between single quotes in SQL text: each ' becomes ''. Nothing gives "".
+        ''' </summary>
+        Public Function FixQuote(ByVal value As Object) As String
+            If value Is Nothing OrElse Convert.IsDBNull(value) Then Return String.Empty
+            Return value.ToString.Replace("'", "''")
+        End Function
+
+        ''' <summary>The text as an SQL string literal, quotes included: O'Neil gives 'O''Neil'.</summary>
+        Public Function QuotedStr(ByVal value As Object) As String
+            Return "'" & FixQuote(value) & "'"
+        End Function
+
+        Public Function CPMEncStr(ByVal value As Object) As String
+            Return FixQuote(value)
+        End Function
+
+        Public Function sqlSafe(ByVal value As Object) As String
+            Return FixQuote(value)
+        End Function
+
+        Public Function SQLString(ByVal value As Object) As String
+            Return QuotedStr(value)
+        End Function
+
+        Public Function AddSingleWord(ByVal value As Object) As String
+            Return QuotedStr(value)
+        End Function
+#End Region
+
+    End Module
+
+    ''' <summary>String helpers the SQL text is built with.</summary>
+    Public Module StringSqlExtensions
+        ''' <summary>The text with each ' doubled, for use between quotes.</summary>
+        <System.Runtime.CompilerServices.Extension()>
+        Public Function Clean(ByVal value As String) As String
+            Return FixQuote(value)
+        End Function
+
+        ''' <summary>The text as an SQL string literal, quotes included.</summary>
+        <System.Runtime.CompilerServices.Extension()>
+        Public Function ToSQL(ByVal value As String) As String
+            Return QuotedStr(value)
+        End Function
+    End Module
+
+    ''' <summary>Error handling of the program's windows.</summary>
+    Public Module modMain
+
+        ' Report types of the company and vendor reports whose name cells open the record.
+        Public Const COMP_VEND_REPORT1 As String = "COMP_VEND_REPORT1"
+        Public Const COMP_VEND_REPORT6 As String = "COMP_VEND_REPORT6"
+        Public Const COMP_VEND_REPORT8 As String = "COMP_VEND_REPORT8"
+        Public Const COMP_VEND_REPORT11 As String = "COMP_VEND_REPORT11"
+        Public Const COMP_VEND_REPORT12 As String = "COMP_VEND_REPORT12"
+        Public Const COMP_VEND_REPORT14 As String = "COMP_VEND_REPORT14"
+
+        ''' <summary>
+        ''' Handles an exception no window caught: writes it to the log and shows its message; the
+        ''' program goes on.
+        ''' </summary>
+        Public Sub GlobalExceptionHandler(ByVal sender As Object, ByVal e As Threading.ThreadExceptionEventArgs)
+            SystemLogging.WriteLog("Unhandled exception: " & e.Exception.ToString)
+            MessageBox.Show(e.Exception.Message, My.Application.Info.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Sub
+
+        ''' <summary>
+        ''' True when the program may write into its folder under the common application data (all
+        ''' users); the report layouts go there, otherwise under the user's own application data.
+        ''' </summary>
+        Public Function HasWritePermissionOnDir() As Boolean
+            Dim folder As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), My.Application.Info.CompanyName, My.Application.Info.ProductName)
+            Try
+                Directory.CreateDirectory(folder)
+                Dim probe As String = Path.Combine(folder, Guid.NewGuid.ToString("N") & ".tmp")
+                File.WriteAllText(probe, String.Empty)
+                File.Delete(probe)
+                Return True
+            Catch ex As Exception
+                Return False
+            End Try
+        End Function
+    End Module
+
+    ''' <summary>The program's log file, one line per entry with its time.</summary>
+    Public Module SystemLogging
+        ''' <summary>Log file under the user's local application data.</summary>
+        Public ReadOnly Property LogFile As String
+            Get
+                Return Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), My.Application.Info.CompanyName, My.Application.Info.ProductName, "eStockCard.log")
+            End Get
+        End Property
+
+        ''' <summary>Appends a line to the log; a log that can't be written is skipped.</summary>
+        Public Sub WriteLog(ByVal message As String)
+            Try
+                Directory.CreateDirectory(Path.GetDirectoryName(LogFile))
+                File.AppendAllText(LogFile, Now.ToString("yyyy-MM-dd HH:mm:ss") & " " & message & Environment.NewLine)
+            Catch ex As Exception
+            End Try
+        End Sub
+    End Module
+
+    ''' <summary>Writes the machine and program facts to the log at start-up.</summary>
+    Public Module modSystemInfo
+        Public Sub LogSystemInfo()
+            With My.Application.Info
+                SystemLogging.WriteLog(.ProductName & " " & .Version.ToString & " starts")
+            End With
+            SystemLogging.WriteLog("OS: " & Environment.OSVersion.ToString & ", 64-bit: " & Environment.Is64BitOperatingSystem & ", CLR: " & Environment.Version.ToString)
+            SystemLogging.WriteLog("Machine: " & Environment.MachineName & ", user: " & Environment.UserName & ", culture: " & CultureInfo.CurrentCulture.Name)
+        End Sub
+    End Module
+
+    ''' <summary>Document types a transaction's revision, attachment and pick checks are made for.</summary>
+    Public NotInheritable Class DocType
+        Public Const BudgetUtilization As String = "BU"
+        Public Const PurchaseRequisition As String = "PR"
+        Public Const Quotation As String = "QT"
+        Public Const SalesOrder As String = "SO"
+        Public Const DeliveryOrder As String = "DO"
+        Public Const CashSales As String = "CS"
+        Public Const Invoice As String = "SI"
+        Public Const CreditNote As String = "CN"
+        Public Const AutoPicking As String = "AP"
+        Public Const Picking As String = "PK"
+        Public Const Packing As String = "PA"
+        Public Const PLAccount As String = "PL"
+        Public Const StockIn As String = "IN"
+        Public Const StockOut As String = "OUT"
+        Public Const Transfer As String = "TR"
+        Public Const StockReturn As String = "RT"
+        Public Const StockTake As String = "ST"
+        ' Master files the main window's navigation opens.
+        Public Const Customer As String = "Customer"
+        Public Const Supplier As String = "Supplier"
+        Public Const Product As String = "Product"
+        Public Const UOM As String = "UOM"
+        Public Const TransactionType As String = "TransactionType"
+        Public Const CompanyProfile As String = "CompanyProfile"
+    End Class
+
+    ''' <summary>Status texts of a document (the Status column of the document tables).</summary>
+    Public NotInheritable Class EnumDocStatus
+        Public Const Closed As String = "Closed"
+        Public Const Cancelled As String = "Cancelled"
+        Public Const Replaced As String = "Replaced"
+    End Class
+
+    ''' <summary>SQL text helpers under the names the code calls them by.</summary>
+    Public NotInheritable Class SqlHelper
+        Public Shared Function EscapeQuote(ByVal value As Object) As String
+            Return FixQuote(value)
+        End Function
+
+        Public Shared Function EscapeQuotes(ByVal value As Object) As String
+            Return FixQuote(value)
+        End Function
+    End Class
+
+    Public NotInheritable Class clsUtilities
+        Public Shared Function AddSingleWord(ByVal value As Object) As String
+            Return QuotedStr(value)
+        End Function
+    End Class
+
+    Public NotInheritable Class Functions
+        ''' <summary>Smallest size of a lookup's drop-down.</summary>
+        Public Shared ReadOnly _MinimumLookupPopUpSize As New Size(400, 300)
+
+        Public Shared Function MakeSafeQuery(ByVal value As Object) As String
+            Return FixQuote(value)
+        End Function
+    End Class
+
+    ''' <summary>The session as the shared lookups read it: connection, company, user, timeouts.</summary>
+    Public NotInheritable Class GlobalVar
+        Public Shared ReadOnly Property Sync As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property vTimeOut As Integer
+            Get
+                Return g_CommandTimeout
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property iCmdTimeOut As Integer
+            Get
+                Return g_CommandTimeout
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property CompanyID As Integer
+            Get
+                Return g_CompanyID
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property CurrencyCode As String
+            Get
+                Return g_BaseCurrency
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property sDateFormat As String
+            Get
+                Return g_DateFormat
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property UserInfo As ClsUserManager
+            Get
+                Return g_CurrentUser
+            End Get
+        End Property
+    End Class
+
+    ''' <summary>The master database and company that the item and purchase-order helpers work on.</summary>
+    Public NotInheritable Class ClsSystem
+        Public Shared ReadOnly Property db_MngSetting As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property strCurBranch As Integer
+            Get
+                Return g_CompanyID
+            End Get
+        End Property
+
+        ''' <summary>Item type of items added on the fly: an inventory item.</summary>
+        Public Shared ReadOnly Property i_InventoryTypeDef As String
+            Get
+                Return ItemType.Inventory.ToString
+            End Get
+        End Property
+
+        ''' <summary>The picture stored under this ID (table pictures, file kfilename), or Nothing.</summary>
+        Public Shared Function GetItemImagebyID(ByVal id As Long) As Byte()
+            Using conn As New SqlConnection(g_DbConnection.DBConnectionString)
+                conn.Open()
+                Using cmd As New SqlCommand("SELECT kfilename FROM pictures WHERE id = @id", conn)
+                    cmd.Parameters.AddWithValue("@id", id)
+                    Dim fileName As String = Common.GetString(cmd.ExecuteScalar)
+                    If fileName <> String.Empty AndAlso File.Exists(fileName) Then Return File.ReadAllBytes(fileName)
+                End Using
+            End Using
+            Return Nothing
+        End Function
+    End Class
+
+    ''' <summary>Look of the lookups: caption prefixes, drop-down sizes, amount format.</summary>
+    Public NotInheritable Class piGlobal
+        Public Shared TaxCaptionPrefix As String = String.Empty
+        Public Shared fcMaterialReq As New Size(600, 400)
+        Public Shared DefaultPopupMinSize As New Size(400, 300)
+
+        Public Shared ReadOnly Property AmountDisplayFormat As String
+            Get
+                Return g_CurrencyPrice
+            End Get
+        End Property
+    End Class
+
+End Namespace
