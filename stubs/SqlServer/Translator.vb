@@ -186,6 +186,7 @@ Public Class Translator
     Public Function Emit(tk As List(Of Tok), a As Integer, b As Integer) As String
         Dim items As New List(Of Item)
         Dim pendingLimit As String = Nothing
+        Dim topSelectIdx = -1
         Dim i = a
         While i < b
             Dim t = tk(i)
@@ -250,11 +251,16 @@ Public Class Translator
                         Dim percent = False
                         If j < b AndAlso tk(j).IsWord("PERCENT") Then percent = True : j += 1
                         If j + 1 < b AndAlso tk(j).IsWord("WITH") AndAlso tk(j + 1).IsWord("TIES") Then j += 2
-                        If Not percent Then pendingLimit = lim
+                        If Not percent Then
+                            pendingLimit = lim
+                            topSelectIdx = items.FindLastIndex(Function(it) it.Text.Equals("SELECT", StringComparison.OrdinalIgnoreCase))
+                        End If
                         i = j
                         Continue While
                     ElseIf (u = "UNION" OrElse u = "EXCEPT" OrElse u = "INTERSECT") AndAlso pendingLimit IsNot Nothing Then
-                        items.Add(New Item("LIMIT " & pendingLimit, IK.Other))
+                        ' SQLite takes LIMIT only after the whole compound: the first query becomes a subquery
+                        If topSelectIdx >= 0 Then items(topSelectIdx) = New Item("SELECT * FROM (SELECT", IK.Other)
+                        items.Add(New Item("LIMIT " & pendingLimit & If(topSelectIdx >= 0, ")", ""), IK.Other))
                         pendingLimit = Nothing
                         items.Add(New Item(t.Text, IK.Other))
                     ElseIf u = "NULL" Then
