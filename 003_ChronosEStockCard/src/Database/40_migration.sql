@@ -2,6 +2,7 @@
 -- old tables into (the form's own list, keys and identity columns as that list gives them), the
 -- tables its other steps read and write on the v3 database (admin privileges, free-edition
 -- trimming, sales documents converted to revisions), and the customer statement procedure.
+-- One batch per table, so a table another file makes does not stop the rest.
 -- Columns: those the migration names, plus those the v2 upgrade step gives the old tables (v3
 -- has them). The v2 sales tables (sales_order, picking, picking_invoice and details) get the
 -- conversion columns from the migration itself.
@@ -13,70 +14,85 @@
 CREATE TABLE alert_archive_msg_inventory (
     id int IDENTITY(1,1)
 );
+GO
 
 CREATE TABLE alert_archive_msg_reserve (
     id int IDENTITY(1,1)
 );
+GO
 
 CREATE TABLE alert_archive_msg_shelf_life (
     id int IDENTITY(1,1)
 );
+GO
 
 CREATE TABLE alert_configuration (
     company_id int NULL
 );
+GO
 
 CREATE TABLE alert_item_filter (
     alert_id int NULL,
     item_id int NULL
 );
+GO
 
 CREATE TABLE alert_parameter (
     alert_id int NULL,
     parameter1 float NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE alert_sel_event (
     alert_id int IDENTITY(1,1)
 );
+GO
 
 CREATE TABLE alert_statistic_details (
     id int IDENTITY(1,1)
 );
+GO
 
 CREATE TABLE alert_trigger_msg_inventory (
     id int IDENTITY(1,1)
 );
+GO
 
 CREATE TABLE alert_trigger_msg_reserve (
     id int IDENTITY(1,1)
 );
+GO
 
 CREATE TABLE alert_trigger_msg_shelf_life (
     id int IDENTITY(1,1)
 );
+GO
 
 CREATE TABLE alert_user_email (
     alert_id int NULL,
     email nvarchar(100) NULL,
     userid nvarchar(50) NULL
 );
+GO
 
 CREATE TABLE chronos_system (
     company_id int NULL,
     currency_code nvarchar(100) NULL
 );
+GO
 
 CREATE TABLE company_profile (
     id int IDENTITY(1,1),
     company_name nvarchar(100) NULL
 );
+GO
 
 CREATE TABLE customize_reports (
     report_name nvarchar(100) NULL,
     company_name nvarchar(100) NULL
 );
+GO
 
 CREATE TABLE customer (
     id int IDENTITY(1,1),
@@ -98,10 +114,12 @@ CREATE TABLE customer (
     s_postcode nvarchar(50) NULL,
     sameasaddress char(1) NULL
 );
+GO
 
 CREATE TABLE customer_sub (
     cust_id int NULL
 );
+GO
 
 CREATE TABLE item_master (
     id int IDENTITY(1,1),
@@ -116,6 +134,7 @@ CREATE TABLE item_master (
     item_warranty int NULL,
     supp_item_code nvarchar(50) NULL
 );
+GO
 
 CREATE TABLE item_sub (
     item_id int NULL,
@@ -140,32 +159,39 @@ CREATE TABLE item_sub (
     cost9 float NULL,
     cost9_currency nvarchar(50) NULL
 );
+GO
 
 CREATE TABLE edit_audit (
     txn_no int NULL
 );
+GO
 
 CREATE TABLE edit_sr_movement (
     txn_no int NULL
 );
+GO
 
 CREATE TABLE edit_stock (
     txn_no int NULL
 );
+GO
 
 CREATE TABLE hit_rank (
     rank_code nvarchar(50) NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE IN_original (
     field_name nvarchar(100) NULL
 );
+GO
 
 CREATE TABLE IN_setting (
     field_name nvarchar(100) NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE inventory (
     id int IDENTITY(1,1),
@@ -173,6 +199,7 @@ CREATE TABLE inventory (
     uom nvarchar(50) NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE inventory_detail (
     id int IDENTITY(1,1),
@@ -180,30 +207,35 @@ CREATE TABLE inventory_detail (
     uom nvarchar(50) NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE inventory_detail_hist (
     item_code nvarchar(100) NULL,
     uom nvarchar(50) NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE inventory_hist (
     item_code nvarchar(100) NULL,
     uom nvarchar(50) NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE item_category (
     id int IDENTITY(1,1),
     code nvarchar(50) NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE item_group (
     id int IDENTITY(1,1),
     code nvarchar(50) NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE item_packing (
     id int IDENTITY(1,1),
@@ -211,6 +243,7 @@ CREATE TABLE item_packing (
     packing int NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE item_uom (
     item_id int NULL,
@@ -236,6 +269,7 @@ CREATE TABLE item_uom (
     cost9 float NULL,
     cost9_currency nvarchar(50) NULL
 );
+GO
 
 CREATE TABLE item_uom_matrix (
     item_id int NULL,
@@ -243,34 +277,40 @@ CREATE TABLE item_uom_matrix (
     uom_y int NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE label_format (
     label_name nvarchar(100) NULL,
     company_id int NULL,
     label_id int NULL
 );
+GO
 
 CREATE TABLE label_operation_rel (
     label_id int NULL,
     print_function_id int NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE label_print_function_type (
     id int IDENTITY(1,1),
     code nvarchar(50) NULL
 );
+GO
 
 CREATE TABLE label_print_item_type (
     id int IDENTITY(1,1),
     code nvarchar(50) NULL,
     print_func_type nvarchar(50) NULL
 );
+GO
 
 CREATE TABLE location_drawing (
     draw_id int NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE location_main (
     id int IDENTITY(1,1),
@@ -279,37 +319,44 @@ CREATE TABLE location_main (
     lct_mix_serial_no int NULL,
     sr_no_limit int NULL
 );
+GO
 
 CREATE TABLE location_fixed_item (
     lct_code nvarchar(50) NULL,
     item_code nvarchar(100) NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE location_product (
     lct_id int NULL,
     item_id int NULL
 );
+GO
 
 CREATE TABLE OUT_original (
     field_name nvarchar(100) NULL
 );
+GO
 
 CREATE TABLE OUT_setting (
     field_name nvarchar(100) NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE Packing (
     id int IDENTITY(1,1),
     code nvarchar(50) NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE payment_term (
     id int IDENTITY(1,1),
     code nvarchar(50) NULL
 );
+GO
 
 CREATE TABLE item_purchase_label (
     id int IDENTITY(1,1),
@@ -318,27 +365,32 @@ CREATE TABLE item_purchase_label (
     cost5_currency_label nvarchar(50) NULL,
     cost5_label nvarchar(50) NULL
 );
+GO
 
 CREATE TABLE item_selling_label (
     id int IDENTITY(1,1)
 );
+GO
 
 CREATE TABLE pictures (
     id int IDENTITY(1,1),
     kfilename nvarchar(200) NULL
 );
+GO
 
 CREATE TABLE shipping_method (
     id int IDENTITY(1,1),
     code nvarchar(50) NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE shipping_term (
     id int IDENTITY(1,1),
     code nvarchar(50) NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE sr_movement (
     txn_no int NULL,
@@ -353,6 +405,7 @@ CREATE TABLE sr_movement (
     total_selling_cost decimal(18,5) NULL,
     total_balance_cost decimal(18,5) NULL
 );
+GO
 
 CREATE TABLE stock (
     serial_no nvarchar(50) NULL,
@@ -376,45 +429,54 @@ CREATE TABLE stock (
     warranty_start datetime NULL,
     warranty_end datetime NULL
 );
+GO
 
 CREATE TABLE stock_release (
     txn_no int NULL
 );
+GO
 
 CREATE TABLE stock_release_detail (
     txn_no int NULL,
     serial_no nvarchar(50) NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE stock_reserve (
     txn_no int NULL
 );
+GO
 
 CREATE TABLE stock_reserve_detail (
     txn_no int NULL,
     serial_no nvarchar(50) NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE stock_take_detail (
     txn_no int NULL,
     serial_no nvarchar(50) NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE stock_take_summ (
     txn_no int NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE stock_take (
     txn_no int NULL
 );
+GO
 
 CREATE TABLE stock_transfer_master (
     txn_no int NULL
 );
+GO
 
 CREATE TABLE stock_transfer_before (
     txn_no int NULL,
@@ -426,12 +488,14 @@ CREATE TABLE stock_transfer_before (
     reserve_col4 nvarchar(max) NULL,
     reserve_col5 nvarchar(max) NULL
 );
+GO
 
 CREATE TABLE stock_transfer_after (
     txn_no int NULL,
     serial_no nvarchar(50) NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE storage (
     lct_id int NULL,
@@ -439,6 +503,7 @@ CREATE TABLE storage (
     sr_seq_no int NULL,
     lct_code nvarchar(50) NULL
 );
+GO
 
 CREATE TABLE supplier (
     id int IDENTITY(1,1),
@@ -460,22 +525,26 @@ CREATE TABLE supplier (
     s_postcode nvarchar(50) NULL,
     sameasaddress char(1) NULL
 );
+GO
 
 CREATE TABLE supplier_sub (
     supp_id int NULL
 );
+GO
 
 CREATE TABLE UOM (
     id int IDENTITY(1,1),
     code nvarchar(50) NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE txn_task (
     id int IDENTITY(1,1),
     code nvarchar(50) NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE sales_order (
     sales_order_no nvarchar(50) NULL,
@@ -509,6 +578,7 @@ CREATE TABLE sales_order (
     update_datetime datetime NULL,
     update_user nvarchar(50) NULL
 );
+GO
 
 CREATE TABLE sales_order_detail (
     id int IDENTITY(1,1),
@@ -521,6 +591,7 @@ CREATE TABLE sales_order_detail (
     unit_price float NULL,
     uom nvarchar(100) NULL
 );
+GO
 
 CREATE TABLE picking (
     txn_no int NULL,
@@ -533,6 +604,7 @@ CREATE TABLE picking (
     update_datetime datetime NULL,
     update_user nvarchar(50) NULL
 );
+GO
 
 CREATE TABLE picking_detail (
     id int IDENTITY(1,1),
@@ -548,6 +620,7 @@ CREATE TABLE picking_detail (
     serial_no nvarchar(50) NULL,
     stock_uom nvarchar(100) NULL
 );
+GO
 
 CREATE TABLE picking_invoice (
     invoice_no nvarchar(50) NULL,
@@ -560,6 +633,7 @@ CREATE TABLE picking_invoice (
     update_datetime datetime NULL,
     update_user nvarchar(50) NULL
 );
+GO
 
 CREATE TABLE picking_invoice_detail (
     id int IDENTITY(1,1),
@@ -569,29 +643,34 @@ CREATE TABLE picking_invoice_detail (
     item_desc nvarchar(100) NULL,
     uom nvarchar(100) NULL
 );
+GO
 
 CREATE TABLE um_user (
     id int IDENTITY(1,1),
     userid nvarchar(50) NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE um_group (
     group_id int IDENTITY(1,1),
     group_name nvarchar(50) NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE um_user_group (
     userid nvarchar(50) NULL,
     group_id int NULL
 );
+GO
 
 CREATE TABLE um_group_privileges (
     group_id int NULL,
     privileges_id int NULL,
     company_id int NULL
 );
+GO
 
 -- Read and written by the other migration steps on the v3 database.
 
@@ -599,21 +678,25 @@ CREATE TABLE um_privileges (
     id int IDENTITY(1,1),
     privileges_name nvarchar(100) NULL
 );
+GO
 
 CREATE TABLE item_sell (
     cust_id int NULL,
     item_id int NULL
 );
+GO
 
 CREATE TABLE item_supplier (
     item_id int NULL,
     supp_id int NULL
 );
+GO
 
 CREATE TABLE chronos_currency (
     id int IDENTITY(1,1),
     currency_code nvarchar(100) NULL
 );
+GO
 
 CREATE TABLE chronos_currency_conversion (
     ratio float NULL,
@@ -623,14 +706,17 @@ CREATE TABLE chronos_currency_conversion (
     to_curr int NULL,
     to_date datetime NULL
 );
+GO
 
 CREATE TABLE sequences (
     seq nvarchar(50) NULL,
     sequence_id int NULL
 );
+GO
 
 -- Revision numbers of converted documents are drawn from this row.
 INSERT INTO sequences (seq, sequence_id) VALUES ('rev_no', 0);
+GO
 
 CREATE TABLE sales_relations (
     company_id int NULL,
@@ -644,6 +730,7 @@ CREATE TABLE sales_relations (
     update_datetime datetime NULL,
     update_user nvarchar(50) NULL
 );
+GO
 
 -- Documents by revision: master (latest revision), revision header, revision lines.
 
@@ -652,80 +739,95 @@ CREATE TABLE purchase_order_master (
     company_id int NULL,
     latest_rev_no int NULL
 );
+GO
 
 CREATE TABLE purchase_order_rev_rel (
     rev_txn_no int NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE purchase_order_rev_rel_detail (
     rev_txn_no int NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE goods_receiving_master (
     idx int IDENTITY(1,1),
     company_id int NULL,
     latest_rev_no int NULL
 );
+GO
 
 CREATE TABLE goods_receiving_rev_rel (
     rev_txn_no int NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE goods_receiving_rev_rel_detail (
     rev_txn_no int NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE goods_return_master (
     idx int IDENTITY(1,1),
     company_id int NULL,
     latest_rev_no int NULL
 );
+GO
 
 CREATE TABLE goods_return_rev_rel (
     rev_txn_no int NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE goods_return_rev_rel_detail (
     rev_txn_no int NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE purchase_bill_master (
     idx int IDENTITY(1,1),
     company_id int NULL,
     latest_rev_no int NULL
 );
+GO
 
 CREATE TABLE purchase_bill_rev_rel (
     rev_txn_no int NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE purchase_bill_rev_rel_detail (
     rev_txn_no int NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE purchase_payment_master (
     idx int IDENTITY(1,1),
     company_id int NULL,
     latest_rev_no int NULL
 );
+GO
 
 CREATE TABLE purchase_payment_rev_rel (
     rev_txn_no int NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE purchase_payment_rev_rel_detail (
     rev_txn_no int NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE sales_order_master (
     idx int IDENTITY(1,1),
@@ -733,6 +835,7 @@ CREATE TABLE sales_order_master (
     latest_rev_no int NULL,
     so_no nvarchar(100) NULL
 );
+GO
 
 CREATE TABLE sales_order_rev_rel (
     bill_to nvarchar(400) NULL,
@@ -781,6 +884,7 @@ CREATE TABLE sales_order_rev_rel (
     txn_datetime datetime NULL,
     txn_tax_amount float NULL
 );
+GO
 
 CREATE TABLE sales_order_rev_rel_detail (
     bal_to_invoice float NULL,
@@ -809,22 +913,26 @@ CREATE TABLE sales_order_rev_rel_detail (
     uom nvarchar(100) NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE sales_quote_master (
     idx int IDENTITY(1,1),
     company_id int NULL,
     latest_rev_no int NULL
 );
+GO
 
 CREATE TABLE sales_quote_rev_rel (
     rev_txn_no int NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE sales_quote_rev_rel_detail (
     rev_txn_no int NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE sales_picking_master (
     idx int IDENTITY(1,1),
@@ -832,6 +940,7 @@ CREATE TABLE sales_picking_master (
     latest_rev_no int NULL,
     picking_no nvarchar(100) NULL
 );
+GO
 
 CREATE TABLE sales_picking_rev_rel (
     bill_to nvarchar(400) NULL,
@@ -875,6 +984,7 @@ CREATE TABLE sales_picking_rev_rel (
     txn_datetime datetime NULL,
     txn_task_id int NULL
 );
+GO
 
 CREATE TABLE sales_picking_rev_rel_detail (
     actual_qty float NULL,
@@ -923,38 +1033,45 @@ CREATE TABLE sales_picking_rev_rel_detail (
     txn_no int NULL,
     wo_no nvarchar(50) NULL
 );
+GO
 
 CREATE TABLE sales_packing_master (
     idx int IDENTITY(1,1),
     company_id int NULL,
     latest_rev_no int NULL
 );
+GO
 
 CREATE TABLE sales_packing_rev_rel (
     rev_txn_no int NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE sales_packing_rev_rel_detail (
     rev_txn_no int NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE sales_shipping_master (
     idx int IDENTITY(1,1),
     company_id int NULL,
     latest_rev_no int NULL
 );
+GO
 
 CREATE TABLE sales_shipping_rev_rel (
     rev_txn_no int NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE sales_shipping_rev_rel_detail (
     rev_txn_no int NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE sales_delivery_order_master (
     idx int IDENTITY(1,1),
@@ -962,6 +1079,7 @@ CREATE TABLE sales_delivery_order_master (
     do_no nvarchar(100) NULL,
     latest_rev_no int NULL
 );
+GO
 
 CREATE TABLE sales_delivery_order_rev_rel (
     bill_to nvarchar(400) NULL,
@@ -1005,6 +1123,7 @@ CREATE TABLE sales_delivery_order_rev_rel (
     tel nvarchar(100) NULL,
     txn_datetime datetime NULL
 );
+GO
 
 CREATE TABLE sales_delivery_order_rev_rel_detail (
     batch_no nvarchar(100) NULL,
@@ -1027,6 +1146,7 @@ CREATE TABLE sales_delivery_order_rev_rel_detail (
     serial_no nvarchar(50) NULL,
     uom nvarchar(100) NULL
 );
+GO
 
 CREATE TABLE sales_invoice_master (
     idx int IDENTITY(1,1),
@@ -1034,6 +1154,7 @@ CREATE TABLE sales_invoice_master (
     invoice_no nvarchar(100) NULL,
     latest_rev_no int NULL
 );
+GO
 
 CREATE TABLE sales_invoice_rev_rel (
     bill_to nvarchar(400) NULL,
@@ -1085,6 +1206,7 @@ CREATE TABLE sales_invoice_rev_rel (
     txn_tax_amount float NULL,
     txn_tax_scheme float NULL
 );
+GO
 
 CREATE TABLE sales_invoice_rev_rel_detail (
     company_id int NULL,
@@ -1111,72 +1233,85 @@ CREATE TABLE sales_invoice_rev_rel_detail (
     unit_price float NULL,
     uom nvarchar(100) NULL
 );
+GO
 
 CREATE TABLE sales_receive_pay_master (
     idx int IDENTITY(1,1),
     company_id int NULL,
     latest_rev_no int NULL
 );
+GO
 
 CREATE TABLE sales_receive_pay_rev_rel (
     rev_txn_no int NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE sales_receive_pay_rev_rel_detail (
     rev_txn_no int NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE sales_return_master (
     idx int IDENTITY(1,1),
     company_id int NULL,
     latest_rev_no int NULL
 );
+GO
 
 CREATE TABLE sales_return_rev_rel (
     rev_txn_no int NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE sales_return_rev_rel_detail (
     rev_txn_no int NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE sales_cash_master (
     idx int IDENTITY(1,1),
     company_id int NULL,
     latest_rev_no int NULL
 );
+GO
 
 CREATE TABLE sales_cash_rev_rel (
     rev_txn_no int NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE sales_cash_rev_rel_detail (
     rev_txn_no int NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE sales_to_packing (
     so_no nvarchar(50) NULL,
     to_txn_no nvarchar(50) NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE sales_to_invoice (
     so_no nvarchar(50) NULL,
     to_txn_no nvarchar(50) NULL,
     company_id int NULL
 );
+GO
 
 CREATE TABLE sales_to_deliver (
     so_no nvarchar(50) NULL,
     to_txn_no nvarchar(50) NULL,
     company_id int NULL
 );
+GO
 
 -- A customer's statement: its invoices (latest revision), oldest first, with the running balance.
 CREATE TABLE customer_statement (
