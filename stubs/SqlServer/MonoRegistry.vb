@@ -51,6 +51,8 @@ Public Module MonoRegistry
             End If
             existing(v.Item1) = x.ToString()
         Next
-        IO.File.WriteAllText(file, "<values>" & vbLf & String.Join(vbLf, existing.Values) & vbLf & "</values>" & vbLf)
+        Dim tmp = file & "." & Environment.ProcessId & ".tmp"
+        IO.File.WriteAllText(tmp, "<values>" & vbLf & String.Join(vbLf, existing.Values) & vbLf & "</values>" & vbLf)
+        IO.File.Move(tmp, file, True)
     End Sub
 End Module
