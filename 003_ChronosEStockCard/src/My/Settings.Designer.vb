@@ -981,7 +981,7 @@ Namespace My
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("http://localhost/eStockCardOnlineActivation/Activation.asmx")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:18731/eStockCardOnlineActivation/Activation.asmx")>  _
         Public ReadOnly Property eStockCard3_eStockCardOnlineActivation_Activation() As String
             Get
                 Return CType(Me("eStockCard3_eStockCardOnlineActivation_Activation"),String)
@@ -991,7 +991,7 @@ Namespace My
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("http://localhost/eStockCardMobileWebSrv/Service.asmx")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:18732/eStockCardMobileWebSrv/Service.asmx")>  _
         Public ReadOnly Property eStockCard3_eStockCardMobileWebSrv_Service() As String
             Get
                 Return CType(Me("eStockCard3_eStockCardMobileWebSrv_Service"),String)
