@@ -3,6 +3,12 @@ Imports Chronos.EStockCard.clsMigrationTools
 Imports TestSupport
 
 Public Class MigrationTests
+    Implements IDisposable
+
+    ' Pooled connections would outlive the stand-ins of this test.
+    Public Sub Dispose() Implements IDisposable.Dispose
+        SqlConnection.ClearAllPools()
+    End Sub
 
     ' Job M1: a v2.16 database (every table of the form's own list, shaped like the v3 tables,
     ' with customers, items and an admin group in it) is migrated into a v3 database by the
