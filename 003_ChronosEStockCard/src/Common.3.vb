@@ -192,7 +192,7 @@ Partial Public Class Common
     End Function
 
     ''' <summary>
-    ''' Formats with "n" plus frmmain.g_intDecimalPlaces. Example: 1234.5 with 2 places gives
+    ''' Formats with "n" plus g_DecimalPlace. Example: 1234.5 with 2 places gives
     ''' "1,234.50" under en-US. Nothing, DBNull and non-numeric input give "".
     ''' </summary>
     Public Shared Function GetCurrencyString(ByVal value As Object) As String
@@ -207,7 +207,7 @@ Partial Public Class Common
         If IsNumeric(value) Then
             Dim decNumber As Double
             decNumber = CDbl(value)
-            Return Double.Parse(decNumber.ToString()).ToString("n" & CStr(frmmain.g_intDecimalPlaces))
+            Return Double.Parse(decNumber.ToString()).ToString("n" & CStr(g_DecimalPlace))
         End If
 
         Return ""
@@ -430,10 +430,10 @@ Partial Public Class Common
 
     End Function
     ''' <summary>
-    ''' True only while the service named by frmmain.g_strServiceName is running on this machine.
+    ''' True only while the service named by g_strServiceName is running on this machine.
     ''' </summary>
     Public Shared Function IsServer() As Boolean
-        If IsServiceAvailable(frmmain.g_strServiceName) Then
+        If IsServiceAvailable(g_strServiceName) Then
             Return True
         Else
             Return False
@@ -450,7 +450,7 @@ Partial Public Class Common
         DbSet.OpenDB()
         Sqlcmd.CommandType = CommandType.Text
         Sqlcmd.Connection = DbSet.DBConnection
-        Sqlcmd.CommandText = "SELECT fbintStockItemID FROM setStockItem WHERE fbstrLocation = " & frmmain.SqlQuote(LocationCode) & " AND fbintDeleted = 0 "
+        Sqlcmd.CommandText = "SELECT fbintStockItemID FROM setStockItem WHERE fbstrLocation = " & QuotedStr(LocationCode) & " AND fbintDeleted = 0 "
         Dim dr As SqlDataReader
         dr = Sqlcmd.ExecuteReader
         If dr.HasRows Then
@@ -475,7 +475,7 @@ Partial Public Class Common
         DbSet.OpenDB()
         Sqlcmd.CommandType = CommandType.Text
         Sqlcmd.Connection = DbSet.DBConnection
-        Sqlcmd.CommandText = "SELECT fbintStockItemID FROM setStockItem WHERE fbstrRacking = " & frmmain.SqlQuote(RackingName) & " AND fbintDeleted = 0 "
+        Sqlcmd.CommandText = "SELECT fbintStockItemID FROM setStockItem WHERE fbstrRacking = " & QuotedStr(RackingName) & " AND fbintDeleted = 0 "
         Dim dr As SqlDataReader
         dr = Sqlcmd.ExecuteReader
         If dr.HasRows Then
@@ -499,7 +499,7 @@ Partial Public Class Common
     Public Shared Function IsEnoughLocation(ByRef DbSet As DBsetting) As Boolean
         Dim Sqlcmd As New SqlCommand
         Dim dr As SqlDataReader
-        Dim Connection As New SqlConnection(frmmain.g_clsDeclareDB.DBConnectionString)
+        Dim Connection As New SqlConnection(g_DbConnection.DBConnectionString)
 
         Try
             Connection.Open()
@@ -553,7 +553,7 @@ Partial Public Class Common
     End Function
     ''' <summary>
     ''' Returns -1 when a non-deleted label with the upper-cased, trimmed name exists, and 0
-    ''' otherwise. The company filter uses frmmain.g_intCurrentCompanyId, not the CompanyID
+    ''' otherwise. The company filter uses g_CompanyID, not the CompanyID
     ''' argument.
     ''' </summary>
     Public Shared Function CheckLabelNameDuplicate(ByRef Dbset As DBsetting, ByVal Value As String, ByVal CompanyID As Integer) As Integer
@@ -563,7 +563,7 @@ Partial Public Class Common
         sqlcmd.CommandType = CommandType.Text
         sqlcmd.Connection = Dbset.DBConnection
         sqlcmd.CommandText = "Select count(*) from setLabel where fbstrLabelName = " &
-            frmmain.SqlQuote(Value.ToUpper.ToString.Trim) & "and fbintCompanyID = " & frmmain.g_intCurrentCompanyId & " and fbintDeleted = 0"
+            QuotedStr(Value.ToUpper.ToString.Trim) & "and fbintCompanyID = " & g_CompanyID & " and fbintDeleted = 0"
         dr = sqlcmd.ExecuteReader
         dr.Read()
         If dr.HasRows AndAlso GetInteger(dr(0)) > 0 Then

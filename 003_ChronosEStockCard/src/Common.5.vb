@@ -256,7 +256,7 @@ Partial Public Class Common
                 If (ds.Tables(0).Rows(0).Item("Company_Logo").ToString().Trim() <> String.Empty) Then
                     ' The logo column must hold text convertible to Int64. Anything else throws
                     ' and ends in Nothing.
-                    Dim logo As Byte() = ge(Convert.ToInt64(ds.Tables(0).Rows(0).Item("Company_Logo").ToString().Trim()))
+                    Dim logo As Byte() = ClsSystem.GetItemImagebyID(Convert.ToInt64(ds.Tables(0).Rows(0).Item("Company_Logo").ToString().Trim()))
                     If (Not logo Is Nothing) Then
                         ' The stream is left open because an Image from FromStream needs its
                         ' stream for as long as the image is used.

@@ -83,7 +83,7 @@ Partial Public Class Common
         ' Only columns that exist at call time are wrapped. Columns added later keep their own
         ' header setting.
         For Each c In gv.Columns
-            c.AppearanceHeader.TextOptions.WordWrap = Utils.WordWrap.Wrap
+            c.AppearanceHeader.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Wrap
         Next
     End Sub
 

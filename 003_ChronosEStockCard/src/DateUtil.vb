@@ -305,22 +305,22 @@ Public Class DateUtil
         End If
 
         'check if date range is: This Month
-        If m_StartDate = clsRep.GetStartOfMonth(Now.Date.ToString, clsReports.Period.Monthly) Then
-            If m_EndDate = clsRep.GetEndOfMonth(Now.Date.ToString, clsReports.Period.Monthly) Then
+        If m_StartDate = clsRep.GetStartOfMonth(Now.Date.ToString, g_DateFormat) Then
+            If m_EndDate = clsRep.GetEndOfMonth(Now.Date.ToString, g_DateFormat) Then
                 Return My.Resources.String_COM_cbRange_ThisMonth_Text
             End If
         End If
 
         'check if date range is: This Month To Date
-        If m_StartDate = clsRep.GetStartOfMonth(Now.Date.ToString, clsReports.Period.Monthly) Then
+        If m_StartDate = clsRep.GetStartOfMonth(Now.Date.ToString, g_DateFormat) Then
             If m_EndDate = Now.Date Then
                 Return My.Resources.String_COM_cbRange_ThisMonthToDate_Text
             End If
         End If
 
         'check if date range is: Last Month
-        If m_StartDate = clsRep.GetStartOfMonth(Now.Date.AddMonths(-1).ToString, clsReports.Period.Monthly) Then
-            If m_EndDate = clsRep.GetEndOfMonth(Now.Date.AddMonths(-1).ToString, clsReports.Period.Monthly) Then
+        If m_StartDate = clsRep.GetStartOfMonth(Now.Date.AddMonths(-1).ToString, g_DateFormat) Then
+            If m_EndDate = clsRep.GetEndOfMonth(Now.Date.AddMonths(-1).ToString, g_DateFormat) Then
                 Return My.Resources.String_COM_cbRange_LastMonth_Text
             End If
         End If

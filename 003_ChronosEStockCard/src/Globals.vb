@@ -322,6 +322,15 @@ Namespace Global
                 Return g_MainForm
             End Get
         End Property
+
+        Public ReadOnly Property frmMain As XtraFrmMain
+            Get
+                Return g_MainForm
+            End Get
+        End Property
+
+        ''' <summary>The session's shared objects as one object (connection, company, user, main window).</summary>
+        Public ReadOnly f As New GlobalObjects
 #End Region
 
 #Region "Number and date formats"
@@ -436,6 +445,65 @@ Namespace Global
 
     End Module
 
+    ''' <summary>
+    ''' The session's shared objects under the names the code reads them by: each property reads the
+    ''' one global.
+    ''' </summary>
+    Public NotInheritable Class GlobalObjects
+        Public ReadOnly Property clsDB As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        Public ReadOnly Property DbConn As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        Public ReadOnly Property CompanyID As Integer
+            Get
+                Return g_CompanyID
+            End Get
+        End Property
+
+        ''' <summary>The logged-in user, whose privileges decide what a screen allows.</summary>
+        Public ReadOnly Property acPin As ClsUserManager
+            Get
+                Return g_CurrentUser
+            End Get
+        End Property
+
+        Public ReadOnly Property UserAccess As ClsUserManager
+            Get
+                Return g_CurrentUser
+            End Get
+        End Property
+
+        Public ReadOnly Property frmMain As XtraFrmMain
+            Get
+                Return g_MainForm
+            End Get
+        End Property
+
+        Public ReadOnly Property frmXtraMain As XtraFrmMain
+            Get
+                Return g_MainForm
+            End Get
+        End Property
+    End Class
+
+    ''' <summary>The user's preferences the item lookups are ordered by.</summary>
+    Public NotInheritable Class usercontext
+        Public Shared ReadOnly CurrentContext As New UserContextInfo
+
+        Public NotInheritable Class UserContextInfo
+            ''' <summary>ORDER BY list of the item lookups.</summary>
+            Public ItemSortOrder As String = "ItemCode"
+        End Class
+    End Class
+
     ''' <summary>String helpers the SQL text is built with.</summary>
     Public Module StringSqlExtensions
         ''' <summary>The text with each ' doubled, for use between quotes.</summary>
@@ -448,6 +516,24 @@ Namespace Global
         <System.Runtime.CompilerServices.Extension()>
         Public Function ToSQL(ByVal value As String) As String
             Return QuotedStr(value)
+        End Function
+
+        ''' <summary>Caption of a location's first level (its code).</summary>
+        <System.Runtime.CompilerServices.Extension()>
+        Public Function LocationDescriptor1(ByVal dbset As DBsetting) As String
+            Return "Code"
+        End Function
+
+        ''' <summary>Caption of a location's second level (its description).</summary>
+        <System.Runtime.CompilerServices.Extension()>
+        Public Function LocationDescriptor2(ByVal dbset As DBsetting) As String
+            Return "Description"
+        End Function
+
+        ''' <summary>Caption of a location's third level (its second description).</summary>
+        <System.Runtime.CompilerServices.Extension()>
+        Public Function LocationDescriptor3(ByVal dbset As DBsetting) As String
+            Return "Description 2"
         End Function
     End Module
 
@@ -669,6 +755,316 @@ Namespace Global
         Public Shared ReadOnly Property AmountDisplayFormat As String
             Get
                 Return g_CurrencyPrice
+            End Get
+        End Property
+    End Class
+
+    ''' <summary>
+    ''' The company profile and session values the main window reads at log-in (XtraFrmMain), and the
+    ''' session globals under the names the report, sales and warehouse screens use.
+    ''' </summary>
+    Public NotInheritable Class GlobalVariables
+        Public Shared CompanyProfileLastUpdatedDate As Date
+        Public Shared TaxProfileLastUpdatedDate As Date
+        Public Shared ModuleCollectionLastUpdatedDate As Date
+        Public Shared ModuleColetionLastUpdateDate As Date
+        Public Shared CompanyAddress As String = String.Empty
+        Public Shared CompanyProfileHasPrintBranch As Boolean
+        Public Shared CompanyProfileHasPrintDate As Boolean
+        Public Shared CompanyProfileHasPrintTime As Boolean
+        Public Shared CompanyProfileHasPrintPageNumber As Boolean
+        Public Shared CompanyProfileHasPrintCompanyName As Boolean
+        Public Shared CompanyProfileHasPrintByUserLogin As Boolean
+        Public Shared TermOfPayment As Integer
+        Public Shared TaxRate As Double
+        Public Shared CompanyTaxNumber As String = String.Empty
+        Public Shared HasShowBarcode As Boolean
+        Public Shared HasShowOffcialName As Boolean
+        Public Shared HasShowFullName As Boolean
+        Public Shared CustomReportPrintingOption As String = String.Empty
+        Public Shared SignatureCurrency As String = String.Empty
+        Public Shared LatestBatchOption As Integer
+        Public Shared BranchCode As String = String.Empty
+        Public Shared EnableAutoGenerateForMovement As Boolean
+        Public Shared AllowGroupPickingToInventory As Boolean
+        Public Shared UseTreeLoc As Boolean
+        Public Shared Lbl1Header As String = String.Empty
+        Public Shared Lbl1Display As String = String.Empty
+        Public Shared Lbl2Header As String = String.Empty
+        Public Shared Lbl2Display As String = String.Empty
+        Public Shared Lbl5Header As String = String.Empty
+        Public Shared Lbl5Display As String = String.Empty
+        Public Shared Lbl6Header As String = String.Empty
+        Public Shared Lbl6Display As String = String.Empty
+        Public Shared Lbl8Header As String = String.Empty
+        Public Shared Lbl8Display As String = String.Empty
+        Public Shared Lbl9Header As String = String.Empty
+        Public Shared Lbl9Display As String = String.Empty
+        Public Shared Lbl11Header As String = String.Empty
+        Public Shared Lbl11Display As String = String.Empty
+        Public Shared Lbl12Header As String = String.Empty
+        Public Shared Lbl12Display As String = String.Empty
+        Public Shared Lbl21Header As String = String.Empty
+        Public Shared Lbl21Display As String = String.Empty
+        Public Shared Lbl22Header As String = String.Empty
+        Public Shared Lbl22Display As String = String.Empty
+        Public Shared Lbl32Header As String = String.Empty
+        Public Shared Lbl32Display As String = String.Empty
+        Public Shared Lbl33Header As String = String.Empty
+        Public Shared Lbl33Display As String = String.Empty
+        Public Shared Lbl35Header As String = String.Empty
+        Public Shared Lbl35Display As String = String.Empty
+        Public Shared Lbl70Header As String = String.Empty
+        Public Shared Lbl70Display As String = String.Empty
+        ''' <summary>The company's currency format: a copy of the program's culture with the profile's currency sign.</summary>
+        Public Shared ReadOnly CompanyProfileSign As CultureInfo = CType(CultureInfo.CurrentCulture.Clone, CultureInfo)
+
+        Public Shared Property CompanyName As String
+            Get
+                Return g_CompanyName
+            End Get
+            Set(ByVal value As String)
+                g_CompanyName = value
+            End Set
+        End Property
+
+        Public Shared Property decimalallowed As Integer
+            Get
+                Return g_DecimalPlace
+            End Get
+            Set(ByVal value As Integer)
+                g_DecimalPlace = value
+            End Set
+        End Property
+
+        Public Shared Property CurrencyPlaces As Integer
+            Get
+                Return g_CurrencyPlace
+            End Get
+            Set(ByVal value As Integer)
+                g_CurrencyPlace = value
+            End Set
+        End Property
+
+        Public Shared ReadOnly Property gdbConfig As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property gConnection As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property DbControllerClass As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property gv_CPMServerName As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property gv_strUserId As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property gCompanyID As Integer
+            Get
+                Return g_CompanyID
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property gv_strCurrentFinYear As Integer
+            Get
+                Return g_CompanyID
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property gv_intUserDBID As Integer
+            Get
+                Return g_CompanyID
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property gintDefaultLocID As Integer
+            Get
+                Return g_CompanyID
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property gv_objUser As ClsUserManager
+            Get
+                Return g_CurrentUser
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property UserProfileInfo As ClsUserManager
+            Get
+                Return g_CurrentUser
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property gv_PrvReportAccount As ClsUserManager
+            Get
+                Return g_CurrentUser
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property CorePrivileges As ClsUserManager
+            Get
+                Return g_CurrentUser
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property gv_frmMain As XtraFrmMain
+            Get
+                Return g_MainForm
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property gv_InvokeMDIEventObject As XtraFrmMain
+            Get
+                Return g_MainForm
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property CurrentCulture As CultureInfo
+            Get
+                Return g_USFormatInfo
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property gSystemDateFormat As String
+            Get
+                Return g_DateFormat
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property gv_strCurrCode As String
+            Get
+                Return g_BaseCurrency
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property gv_strCurrSymbolText As String
+            Get
+                Return g_USFormatInfo.NumberFormat.CurrencySymbol
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property gv_strStringFormatCurrency As String
+            Get
+                Return g_CurrencyPrice
+            End Get
+        End Property
+
+        Public Shared Function FixSQLString(ByVal value As Object) As String
+            Return FixQuote(value)
+        End Function
+
+        Public Shared Function RemoveSQLInjection(ByVal value As Object) As String
+            Return FixQuote(value)
+        End Function
+    End Class
+
+End Namespace
+
+Namespace Global.RAFramework.eStockCard
+
+    ''' <summary>
+    ''' Table names of the master-file lookups and the session values under the names the lookups,
+    ''' reports and sales screens use (the code imports it as GlobalVariable).
+    ''' </summary>
+    Public NotInheritable Class GlobalVariable
+        ' Tables of the master files, and the names of the DataSet tables the lookups fill.
+        Public Const tbTaxScheme As String = "tax_scheme"
+        Public Const strTaxScheme As String = "TaxScheme"
+        Public Const tbShippingTerm As String = "shipping_term"
+        Public Const strShippingTerm As String = "ShippingTerm"
+        Public Const tbShippingMethod As String = "shipping_method"
+        Public Const strShippingMethod As String = "ShippingMethod"
+        Public Const tbCustomer As String = "customer"
+        Public Const strCustomer As String = "Customer"
+        Public Const tbCustomerContact As String = "customer_contact"
+        Public Const strCustomerContact As String = "CustomerContact"
+        Public Const tbItemGroup As String = "item_group"
+        Public Const strItemGroup As String = "ItemGroup"
+        Public Const tbItemCategory As String = "item_category"
+        Public Const strItemCategory As String = "ItemCategory"
+        Public Const tbUOM As String = "uom"
+        Public Const strUOM As String = "UOM"
+        Public Const tbItemPackage As String = "item_package"
+        Public Const strItemPackage As String = "ItemPackage"
+
+        ''' <summary>Format of dates written into report SQL.</summary>
+        Public Const DBDateFormat As String = "yyyy-MM-dd"
+        ''' <summary>Line break between the parts of a report's SQL text.</summary>
+        Public Const ep As String = vbCrLf
+        ''' <summary>Set when a report query failed.</summary>
+        Public Shared ev As Boolean
+
+        Public Shared ReadOnly Property gcon As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property g_CompDBsetting As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        Public Shared Property gintCompanyID As Integer
+            Get
+                Return Globals.g_CompanyID
+            End Get
+            Set(ByVal value As Integer)
+                Globals.g_CompanyID = value
+            End Set
+        End Property
+
+        Public Shared ReadOnly Property g_CompanyId As Integer
+            Get
+                Return Globals.g_CompanyID
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property TransCommandTimeOut As Integer
+            Get
+                Return g_CommandTimeout
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property gstrdefaultCurrencyCode As String
+            Get
+                Return g_BaseCurrency
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property gcslueQtyFiguresFormat As String
+            Get
+                Return g_UnitPrice
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property g_UserPrivileges As ClsUserManager
+            Get
+                Return g_CurrentUser
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property eStock As XtraFrmMain
+            Get
+                Return g_MainForm
             End Get
         End Property
     End Class
