@@ -74,10 +74,20 @@ Public Class SqlServerStandIn
     End Function
 
     Private Shared Function FindRepoRoot() As String
-        Dim d As DirectoryInfo = New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        Do While d IsNot Nothing AndAlso Not Directory.Exists(Path.Combine(d.FullName, "stubs"))
-            d = d.Parent
-        Loop
-        Return If(d Is Nothing, Directory.GetCurrentDirectory(), d.FullName)
+        ' From the test's folder, else from the current folder (builds with --artifacts-path put
+        ' the test outside the repository).
+        Dim built As String = Nothing
+        For Each a As Reflection.AssemblyMetadataAttribute In GetType(SqlServerStandIn).Assembly.GetCustomAttributes(GetType(Reflection.AssemblyMetadataAttribute), False)
+            If a.Key = "RepoRoot" Then built = a.Value
+        Next
+        For Each start In {AppDomain.CurrentDomain.BaseDirectory, Directory.GetCurrentDirectory(), built}
+            If String.IsNullOrEmpty(start) OrElse Not Directory.Exists(start) Then Continue For
+            Dim d As DirectoryInfo = New DirectoryInfo(start)
+            Do While d IsNot Nothing AndAlso Not File.Exists(Path.Combine(d.FullName, "stubs", "SqlServer", "SqlServer.vbproj"))
+                d = d.Parent
+            Loop
+            If d IsNot Nothing Then Return d.FullName
+        Next
+        Return Directory.GetCurrentDirectory()
     End Function
 End Class
