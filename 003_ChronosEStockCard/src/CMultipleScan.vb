@@ -1,6 +1,6 @@
 Option Strict On
 Imports DevExpress.XtraEditors
-Public Class CMultipleScan
+Partial Public Class CMultipleScan
     Inherits DevExpress.XtraEditors.XtraUserControl
 
     Private MultipleScanITEMDs As DataSet

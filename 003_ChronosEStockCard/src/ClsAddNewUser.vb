@@ -1,7 +1,7 @@
 Imports Chronos.EStockCard.ClsUserManager
 Imports DevExpress.XtraEditors
 
-Public Class ClsAddNewUser
+Partial Public Class ClsAddNewUser
 
     Dim rbResult As New clsResultCreateNewUser
     ''' <summary>

@@ -2,7 +2,7 @@ Imports DevExpress.XtraEditors
 Imports DevExpress.XtraEditors.Repository
 Imports DevExpress.XtraEditors.Controls
 
-Public Class ClsAssignDefaultOperationTask
+Partial Public Class ClsAssignDefaultOperationTask
 
     Public m_Operation As String
     Public m_ReturnOperationTask As String

@@ -6,7 +6,7 @@ Imports DevExpress.XtraEditors
 ''' SelectedLocationList according to DataReturnType, plus strLocationCode and
 ''' strDisplayLocationCode.
 ''' </summary>
-Public Class ClsLocationTree
+Partial Public Class ClsLocationTree
   Public Enum ReturnType
     DataSet
     ArrayList

@@ -1,5 +1,5 @@
 Imports Chronos.Shared
-Public Class ClsRenameLocationTab
+Partial Public Class ClsRenameLocationTab
 
     ''' <summary>
     ''' Nothing until Load runs.

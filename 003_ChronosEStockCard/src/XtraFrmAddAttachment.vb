@@ -9,7 +9,7 @@ Imports System.IO
 Imports DevExpress.XtraEditors
 
 
-Public Class XtraFrmAddAttachment
+Partial Public Class XtraFrmAddAttachment
 
     Public Property AttachmentInfo() As CheckAttachmentInfo
         Get

@@ -1,4 +1,4 @@
-Public Class XtraFrmAddCustomInfo
+Partial Public Class XtraFrmAddCustomInfo
 
     Private Sub XtraFrmAddCustomInfo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim objLoc As clsChronosLocalization

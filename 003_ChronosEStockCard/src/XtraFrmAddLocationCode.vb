@@ -1,6 +1,6 @@
 Imports DevExpress.XtraEditors
 Imports Chronos.CPM.Controls
-Public Class XtraFrmAddLocationCode
+Partial Public Class XtraFrmAddLocationCode
     ''' <summary>
     ''' Both counters stay 0 unless the rack settings hold integer values for them.
     ''' </summary>

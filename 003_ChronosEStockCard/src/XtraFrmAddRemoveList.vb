@@ -10,7 +10,7 @@ Imports clsMigrationTools.clsMigrationTools
 ''' right grid). Nothing is committed until Accept calls AcceptChanges or Cancel calls
 ''' RejectChanges.
 ''' </summary>
-Public Class XtraFrmAddRemoveList
+Partial Public Class XtraFrmAddRemoveList
 
    Private m_ShowTable As String = String.Empty
    Private m_Condition As String

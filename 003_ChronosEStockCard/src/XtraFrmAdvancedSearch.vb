@@ -1,6 +1,6 @@
 Imports DevExpress.XtraEditors
 
-Public Class XtraFrmAdvancedSearch
+Partial Public Class XtraFrmAdvancedSearch
     Private DataSource As DataSet = New DataSet
     Private oDS As DataSet
     Private oSRtxntype As DataSet

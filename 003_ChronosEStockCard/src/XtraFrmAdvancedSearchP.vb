@@ -1,5 +1,5 @@
 Imports DevExpress.XtraEditors
-Public Class XtraFrmAdvancedSearchP
+Partial Public Class XtraFrmAdvancedSearchP
     Dim m_CriteriaInfo As clsResultAdvancedSearchPurchase = Nothing
     Dim objNw As DataSet = Nothing
 

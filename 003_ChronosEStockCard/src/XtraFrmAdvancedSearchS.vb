@@ -3,7 +3,7 @@ Imports DevExpress.XtraEditors
 
 Imports Microsoft.SqlServer
 Imports System.Data.SqlClient
-Public Class XtraFrmAdvancedSearchS
+Partial Public Class XtraFrmAdvancedSearchS
 
     Private m_c As clsResultAdvancedSearchSales = Nothing
     Private m_dsCustomer As DataSet = Nothing

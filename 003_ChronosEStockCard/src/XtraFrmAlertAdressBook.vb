@@ -1,6 +1,6 @@
 Imports DevExpress.XtraEditors
 
-Public Class XtraFrmAlertAdressBook
+Partial Public Class XtraFrmAlertAdressBook
 
     Dim m_obj As clsAlertModule = Nothing
 

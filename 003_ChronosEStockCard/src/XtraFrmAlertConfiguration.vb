@@ -1,6 +1,6 @@
 Imports DevExpress.XtraEditors
 
-Public Class XtraFrmAlertConfiguration
+Partial Public Class XtraFrmAlertConfiguration
     Inherits DevExpress.XtraEditors.XtraForm
     Public Property FromScreen As String
     Private AlertConfigObj As clsAlertConfiguration

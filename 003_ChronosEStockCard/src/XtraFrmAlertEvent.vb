@@ -1,7 +1,7 @@
 Option Strict On
 Option Explicit On
 
-Public Class XtraFrmAlertEvent
+Partial Public Class XtraFrmAlertEvent
 
     Private AlertModule As clsAlertModule = Nothing
 

@@ -5,7 +5,7 @@ Imports DevExpress.XtraEditors
 ''' Alert viewer with three tabs: quantity levels, shelf-life expiry and item reservations. The
 ''' constructor only builds controls, and the grids stay empty until InitScreen runs.
 ''' </summary>
-Public Class XtraFrmAlertMessageViewer
+Partial Public Class XtraFrmAlertMessageViewer
 
     Private objClsAlertMsg As clsAlertMsg = Nothing
     Private dsAlertMessageInventory As DataSet = Nothing

@@ -1,7 +1,7 @@
 Imports DevExpress.XtraEditors
 Imports DevExpress.XtraGrid
 
-Public Class XtraFrmChangeGridName
+Partial Public Class XtraFrmChangeGridName
     Private gView As DevExpress.XtraGrid.Views.Grid.GridView
     Private objTable As New DataSet
     Private localize As LocalizeText = New LocalizeText()

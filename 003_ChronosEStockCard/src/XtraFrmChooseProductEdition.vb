@@ -1,5 +1,5 @@
 Imports DevExpress.XtraEditors
-Public Class XtraFrmChooseProductEdition
+Partial Public Class XtraFrmChooseProductEdition
     Inherits DevExpress.XtraEditors.XtraForm
     Dim isActivated As Boolean = False
 

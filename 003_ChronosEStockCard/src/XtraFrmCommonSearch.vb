@@ -1,6 +1,6 @@
 Imports DevExpress.XtraEditors.Controls
 
-Public Class XtraFrmCommonSearch
+Partial Public Class XtraFrmCommonSearch
     Public m_SearchResult As New SearchRecordResult
     Private m_AllowSMR As Boolean = True
     Public m_TableName As String = ""

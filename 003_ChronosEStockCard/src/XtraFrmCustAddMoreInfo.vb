@@ -1,4 +1,4 @@
-Public Class XtraFrmCustAddMoreInfo
+Partial Public Class XtraFrmCustAddMoreInfo
     Private DS_NewCustomer As System.Data.DataSet
     Public Shared Function AddMoreInfo(ByRef dsCust As System.Data.DataSet, ByVal Status As String) As DataSet
         Dim frm As New XtraFrmCustAddMoreInfo

@@ -8,7 +8,7 @@ Imports System.IO
 Imports System.ServiceProcess
 Imports clsMigrationTools
 
-Public Class XtraFrmDataTask
+Partial Public Class XtraFrmDataTask
     ''' <summary>
     ''' Replaced at load by the plan stored in glb.INI_DB_AUTO_BACKUP_PLAN.
     ''' </summary>

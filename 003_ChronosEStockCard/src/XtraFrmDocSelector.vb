@@ -1,7 +1,7 @@
 Imports System.Data.SqlClient
 Imports DevExpress.XtraEditors
 
-Public Class XtraFrmDocSelector
+Partial Public Class XtraFrmDocSelector
 
     Dim rptDocList As New DataSet
     Dim rptAdapter As New SqlDataAdapter

@@ -9,7 +9,7 @@ Imports DevExpress.XtraLayout
 
 Imports Chronos
 
-Public Class XtraFrmEditColumnName
+Partial Public Class XtraFrmEditColumnName
 
 
     Private daLabel As New SqlDataAdapter

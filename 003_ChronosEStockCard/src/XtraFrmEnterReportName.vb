@@ -1,7 +1,7 @@
 Imports DevExpress.LookAndFeel
 Imports System.Data.SqlClient
 
-Public Class XtraFrmEnterReportName
+Partial Public Class XtraFrmEnterReportName
 
     ''' <summary>
     ''' These fields are the dialog's result, read after it closes; bcanceled stays True unless OK

@@ -10,7 +10,7 @@ Imports eStockCardCustomReport
 ''' Export wizard. Four panels act as steps (file type, table, column, settings), and exactly one is
 ''' visible at a time. Next and Back work out the current step from which panel is visible.
 ''' </summary>
-Public Class XtraFrmExport
+Partial Public Class XtraFrmExport
 
     ' ++ Add Select option    11-04-11
 

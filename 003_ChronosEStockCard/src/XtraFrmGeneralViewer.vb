@@ -1,6 +1,6 @@
 Imports DevExpress.Utils
 
-Public Class XtraFrmGeneralViewer
+Partial Public Class XtraFrmGeneralViewer
     Public Sub New(ByVal TableName As String)
 
         ' This call is required by the Windows Form Designer.

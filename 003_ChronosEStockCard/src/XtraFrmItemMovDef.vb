@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Read-only dialog showing the moving frequency definition image.
 ''' </summary>
-Public Class XtraFrmItemMovDef
+Partial Public Class XtraFrmItemMovDef
 
 #Region "Form event"
     Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click

@@ -1,4 +1,4 @@
-Public Class XtraFrmKnowledgeBase
+Partial Public Class XtraFrmKnowledgeBase
     Private Sub XtraFrmKnowledgeBase_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Only these four package names load a page; any other setting leaves the browser blank.
         Select Case My.Settings.package_module

@@ -4,7 +4,7 @@ Imports System.Data.SqlClient
 ''' multi-select buttons, and they are read only when Search is pressed. The print option decides
 ''' both the query path and the print event.
 ''' </summary>
-Public Class XtraFrmLabelReprint
+Partial Public Class XtraFrmLabelReprint
   ''' <summary>
   ''' Each filter holds either a single escaped code or a where clause returned by a multi-select
   ''' search form, and the search accepts both forms. An empty string means no filter.

@@ -10,7 +10,7 @@ Imports DevExpress.XtraGrid.Views.Base
 Imports Chronos.Localization
 Imports Chronos.CPM.Localization
 
-Public Class XtraFrmLocationProperties
+Partial Public Class XtraFrmLocationProperties
     Private _RackingCollection As TextBoxCollection
     Private _Canceled As Boolean
     Private _LocationGridView As GridView

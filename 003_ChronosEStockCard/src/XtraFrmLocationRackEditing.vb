@@ -1,7 +1,7 @@
 Imports Chronos.CPM.Controls
 Imports DevExpress.XtraEditors
 
-Public Class XtraFrmLocationRackEditing
+Partial Public Class XtraFrmLocationRackEditing
 
 #Region "Declaration"
 

@@ -11,7 +11,7 @@ Imports clsActivationManager
 Imports LibCPMControl
 
 
-Public Class XtraFrmLogin
+Partial Public Class XtraFrmLogin
 
     Dim ds As System.Data.DataSet = New System.Data.DataSet
     ''' <summary>

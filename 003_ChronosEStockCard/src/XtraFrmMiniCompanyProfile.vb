@@ -5,7 +5,7 @@ Imports DevExpress.XtraEditors
 ''' Setup form for the company profile. Canceled and DiagResult keep their cancel defaults unless
 ''' btnCreate_Click runs to the end, so closing the form any other way reads as cancelled.
 ''' </summary>
-Public Class XtraFrmMiniCompanyProfile
+Partial Public Class XtraFrmMiniCompanyProfile
     Private m_TableMode As String = re.StringLiteral_3252
     Private m_FocusedRow As DataRow
     Private m_OriginalDs As DataSet

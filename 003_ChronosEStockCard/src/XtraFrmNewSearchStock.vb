@@ -9,7 +9,7 @@ Imports DevExpress.XtraGrid.Views.Base
 ''' closes; the flag becomes True only through OK, and Cancel or a failed search leaves
 ''' m_dsSelectedStock as Nothing.
 ''' </summary>
-Public Class XtraFrmNewSearchStock
+Partial Public Class XtraFrmNewSearchStock
     Public m_dsSelectedStock As DataSet = Nothing
     Public g_isSelectedStockProceed As Boolean = False
     Public g_isNeedToSaveLayout As Boolean = True

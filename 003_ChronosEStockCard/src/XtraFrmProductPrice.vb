@@ -2,7 +2,7 @@
 ''' Edits either purchase or selling prices, chosen by TableName. Callers set TableName, ItemCode,
 ''' ItemUOM and FromScreen, then call StartInitScreen; nothing is loaded before that call.
 ''' </summary>
-Public Class XtraFrmProductPrice
+Partial Public Class XtraFrmProductPrice
 
     ''' <summary>
     ''' Picks purchase or selling mode, and is also the key under which the grid layout is saved,

@@ -1,4 +1,4 @@
-Public Class XtraFrmQuestion
+Partial Public Class XtraFrmQuestion
     ''' <summary>
     ''' Stays True unless the upgrade form reports success, so closing by Later or the title bar
     ''' counts as cancelled.

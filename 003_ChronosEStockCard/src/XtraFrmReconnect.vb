@@ -1,7 +1,7 @@
 Imports DevExpress.XtraEditors
 Imports Chronos.V4SecureCore
 
-Public Class XtraFrmReconnect
+Partial Public Class XtraFrmReconnect
 
     Private Sub cmdEndApplication_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEndApplication.Click
         ' End stops the process at once, without the remaining close events.

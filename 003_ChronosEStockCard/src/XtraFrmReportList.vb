@@ -5,7 +5,7 @@ Imports DevExpress.XtraEditors
 ''' Dialog that lists the reports the user is allowed to see, lets them tick up to five, and saves
 ''' the choice to an XML file per menu, user and company.
 ''' </summary>
-Public Class XtraFrmReportList
+Partial Public Class XtraFrmReportList
  
 #Region "Declaration"
 

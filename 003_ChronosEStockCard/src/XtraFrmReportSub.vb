@@ -7,7 +7,7 @@ Imports DevExpress.XtraReports.UI
 ''' Grid window for one report's data. A non-empty ReportType picks how the data is shaped and which
 ''' saved layout is used.
 ''' </summary>
-Public Class XtraFrmReportSub
+Partial Public Class XtraFrmReportSub
     Dim rpt As clsReports = Nothing
     Private _MasterDataset As DataSet
     Private _ReportType As String

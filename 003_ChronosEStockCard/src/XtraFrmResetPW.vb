@@ -4,7 +4,7 @@ Imports DevExpress.XtraNavBar
 Imports DevExpress.XtraCharts
 Imports DevExpress.XtraPivotGrid
 
-Public Class XtraFrmResetPW
+Partial Public Class XtraFrmResetPW
 #Region "Variables"
     Public UpdateStatus As Boolean = False
     Public CloseExit As Boolean = False

@@ -8,7 +8,7 @@ Imports DevExpress.Utils
 ''' TableMode, and in modes other than "PICKING" also AdditionalDataset, before showing it, then
 ''' reads AdditionalDataset back afterwards.
 ''' </summary>
-Public Class XtraFrmRetrieveAddInfo
+Partial Public Class XtraFrmRetrieveAddInfo
     Dim dsAdditionalInfo As DataSet = Nothing
     Dim ds_SRTxnType As DataSet = Nothing
 

@@ -1,6 +1,6 @@
 Imports DevExpress.XtraEditors
 
-Public Class XtraFrmSampleDatabaseContainer
+Partial Public Class XtraFrmSampleDatabaseContainer
 
     Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
         ' Passes through FormClosing, so this button is refused during installation too.

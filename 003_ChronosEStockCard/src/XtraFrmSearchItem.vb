@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 Imports System.Text
 Imports Chronos.EStockCard.MySetting
 
-Public Class XtraFrmSearchItem
+Partial Public Class XtraFrmSearchItem
 
     Public m_SearchItemResult As New SearchItemResult
     Dim m_AllowSelectMultipleRecord As Boolean = True

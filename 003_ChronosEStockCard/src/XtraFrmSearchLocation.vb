@@ -5,7 +5,7 @@ Imports System.Windows.Forms
 Imports DevExpress.XtraTab
 Imports DevExpress.XtraEditors.Controls
 
-Public Class XtraFrmSearchLocation
+Partial Public Class XtraFrmSearchLocation
 
     ''' <summary>
     ''' Rack IDs picked on the map. It is empty after a keyword search or Clear.

@@ -1,6 +1,6 @@
 Imports DevExpress.XtraEditors
 
-Public Class XtraFrmSetupWhenNewInstallation
+Partial Public Class XtraFrmSetupWhenNewInstallation
   ''' <summary>
   ''' Stays True until setup is finished or express setup runs; while True, FormClosing cancels any
   ''' user close.

@@ -1,6 +1,6 @@
 Imports DevExpress.XtraEditors
 
-Public Class XtraFrmSplitQuestionBox
+Partial Public Class XtraFrmSplitQuestionBox
 
     Dim currentResult As clsSplitResult = Nothing
 

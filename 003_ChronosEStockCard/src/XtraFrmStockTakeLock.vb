@@ -1,5 +1,5 @@
 Imports System.Math
-Public Class XtraFrmStockTakeLock
+Partial Public Class XtraFrmStockTakeLock
     Public m_ReLockResult As New ReLockResult
     Public dsRelock As New DataSet
     Public Shared Function StockTakeRelock(ByRef dsReLockIn As DataSet, ByVal sReLockQty As String) As ReLockResult

@@ -13,7 +13,7 @@ Imports ChrStr
 ''' StoreQty, SerialNoRequired and LocationRequired after Accept. The item and unit picked in the
 ''' dialog are not copied back to ItemCode or ItemUOM.
 ''' </summary>
-Public Class XtraFrmStorageAddInfo
+Partial Public Class XtraFrmStorageAddInfo
 
 #Region "Public Variable"
     '******************For Item Packing*******************************************

@@ -1,4 +1,4 @@
-Public Class XtraFrmTryRemaining
+Partial Public Class XtraFrmTryRemaining
     ''' <summary>
     ''' Result read by the caller: 1 means try, 0 means activate, -1 means cancel or closed.
     ''' </summary>

@@ -1,7 +1,7 @@
 Imports DevExpress.XtraEditors
 Imports Chronos.EStockCard.Licensing
 
-Public Class XtraFrmUpgrade
+Partial Public Class XtraFrmUpgrade
 
     ''' <summary>
     ''' Stays True unless activation succeeds, so Cancel or closing the window counts as canceled.

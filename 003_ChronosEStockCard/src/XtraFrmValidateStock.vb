@@ -7,7 +7,7 @@ Imports DevExpress.Data
 Imports DevExpress.XtraEditors.Repository
 Imports System.Data.SqlClient
 
-Public Class XtraFrmValidateStock
+Partial Public Class XtraFrmValidateStock
 
 #Region "Private Variable"
     Private m_printCaption As String = String.Empty

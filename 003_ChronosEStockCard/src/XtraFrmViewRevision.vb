@@ -8,7 +8,7 @@ Imports DevExpress.XtraGrid.Columns
 Imports DevExpress.XtraGrid.Views.Base
 Imports DevExpress.XtraGrid.Views.Grid
 
-Public Class XtraFrmViewRevision
+Partial Public Class XtraFrmViewRevision
     Private _RevisionInfo As CheckRevisionInfo
     Property RevisionInfo() As CheckRevisionInfo
         Get

@@ -1,4 +1,4 @@
-Public Class XtraUserCtrlBackupNow
+Partial Public Class XtraUserCtrlBackupNow
 
     Private Sub txtDestDirectory_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles txtDestDirectory.ButtonClick
         Dim DRes As DialogResult

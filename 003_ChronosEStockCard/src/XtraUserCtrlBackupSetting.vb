@@ -1,6 +1,6 @@
 Imports DevExpress.XtraEditors
 
-Public Class XtraUserCtrlBackupSetting
+Partial Public Class XtraUserCtrlBackupSetting
 
     Private Sub txtBackupDirectory_ButtonClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles txtBackupDirectory.ButtonClick
         Dim objResult As DialogResult

@@ -1,7 +1,7 @@
 Imports DevExpress.XtraEditors
 Imports System.Data
 
-Public Class XtraUserCtrlDataArchiveSet
+Partial Public Class XtraUserCtrlDataArchiveSet
 
     Private Sub XtraUserControl1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim lc As clsChronosLocalization = New clsChronosLocalization(Me, False)

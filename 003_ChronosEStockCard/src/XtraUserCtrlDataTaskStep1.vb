@@ -1,6 +1,6 @@
 Imports DevExpress.XtraEditors
 
-Public Class XtraUserCtrlDataTaskStep1
+Partial Public Class XtraUserCtrlDataTaskStep1
     Public rdselected As String = String.Empty
 
     Private Sub RGtaskSelect_EditValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RGtaskSelect.EditValueChanged

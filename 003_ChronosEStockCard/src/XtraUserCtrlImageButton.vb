@@ -1,5 +1,5 @@
 Imports System.Data.SqlClient
-Public Class XtraUserCtrlImageButton
+Partial Public Class XtraUserCtrlImageButton
     Dim mRecordCount As Integer = 0
     Private ManualResetEvents_New As Threading.ManualResetEvent = New Threading.ManualResetEvent(False)  'to avoid calling the thread while the current thread is doing something
     Private CloseThread As Threading.ManualResetEvent = New Threading.ManualResetEvent(False) 'to stop the thread

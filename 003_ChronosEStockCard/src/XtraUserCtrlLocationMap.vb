@@ -1,7 +1,7 @@
 Imports System.Drawing
 Imports System.Windows.Forms
 
-Public Class XtraUserCtrlLocationMap
+Partial Public Class XtraUserCtrlLocationMap
 
     ''' <summary>
     ''' Rebuilt by InitLocationDrawing with one DrawingIDNew per row, including rows whose image

@@ -1,5 +1,5 @@
 Imports DevExpress.XtraEditors
-Public Class XtraUserCtrlMthEndMaxView
+Partial Public Class XtraUserCtrlMthEndMaxView
     ''' <summary>
     ''' Controls gc and gv exist only after InitializeComponent runs.
     ''' </summary>

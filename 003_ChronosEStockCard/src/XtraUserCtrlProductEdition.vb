@@ -2,7 +2,7 @@ Imports System
 Imports System.Data
 Imports DevExpress.XtraGrid
 
-Public Class XtraUserCtrlProductEdition
+Partial Public Class XtraUserCtrlProductEdition
 
     Private oProduct As ClsProductEdition = Nothing
     Private dsProductEdition As New Data.DataSet

@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports DevExpress.Utils
 Imports DevExpress.XtraEditors.Controls
 
-Public Class XtraUserCtrlRestoreDatabase
+Partial Public Class XtraUserCtrlRestoreDatabase
 
     Public Sub ReadBackupFileList()
         Dim isValid As Boolean

@@ -3,7 +3,7 @@ Imports System.Xml
 Imports CPMConstantLib
 Imports System.Net
 
-Public Class XtraUserCtrlSampleDBInstall
+Partial Public Class XtraUserCtrlSampleDBInstall
     Public m_processstate As String
     Private ds As New DataSet
     Private strSampleFile As String = String.Empty

@@ -3,7 +3,7 @@ Imports DevExpress.XtraBars
 ''' <summary>
 ''' Read-only grid whose columns bind to data fields by FieldName.
 ''' </summary>
-Public Class XtraUserCtrlStkTakeMaxView
+Partial Public Class XtraUserCtrlStkTakeMaxView
     Inherits DevExpress.XtraEditors.XtraUserControl
     ''' <summary>
     ''' Grid controls exist only after InitializeComponent.

@@ -1,4 +1,4 @@
-Public Class XtrafrmProgress
+Partial Public Class XtrafrmProgress
 
     ''' <summary>
     ''' This is centred vertically on the parent. With ExcludeMainMenuSize the right edge is flush

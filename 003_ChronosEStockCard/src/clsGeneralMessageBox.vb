@@ -1,7 +1,7 @@
 Imports DevExpress.XtraEditors
 Imports DevExpress.Skins
 Imports DevExpress.LookAndFeel
-Public Class clsGeneralMessageBox
+Partial Public Class clsGeneralMessageBox
     Inherits DevExpress.XtraEditors.XtraForm
     ''' <summary>
     ''' Stays FreeEdition unless Activate is clicked, so closing with the title-bar button reads as

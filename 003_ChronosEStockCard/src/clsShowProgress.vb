@@ -2,7 +2,7 @@ Imports DevExpress.XtraEditors.Repository
 ''' <summary>
 ''' Borderless splash that fills a combo box list from a named table while a marquee runs.
 ''' </summary>
-Public Class ClsShowProgress
+Partial Public Class ClsShowProgress
     Private _TableName As String = String.Empty
     Private _lookup As RepositoryItemComboBox = Nothing
 

@@ -1,4 +1,4 @@
-Public Class frmSecondLife
+Partial Public Class frmSecondLife
 
     Dim m_boolIsOKClicked As Boolean = False
 
