@@ -492,6 +492,71 @@ Namespace Global
                 Return g_MainForm
             End Get
         End Property
+
+        Public ReadOnly Property DBConnection As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        Public ReadOnly Property Connection As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        Public ReadOnly Property ClientConnection As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        Public ReadOnly Property DBSetting As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        Public ReadOnly Property DatabaseName As String
+            Get
+                Return g_DbConnection.DatabaseName
+            End Get
+        End Property
+
+        Public ReadOnly Property CompanyCode As Integer
+            Get
+                Return g_CompanyID
+            End Get
+        End Property
+
+        Public ReadOnly Property RegID As Integer
+            Get
+                Return g_CompanyID
+            End Get
+        End Property
+
+        Public ReadOnly Property CurrentUser As ClsUserManager
+            Get
+                Return g_CurrentUser
+            End Get
+        End Property
+
+        Public ReadOnly Property BaseCurrency As String
+            Get
+                Return g_BaseCurrency
+            End Get
+        End Property
+
+        ''' <summary>Decimal places of quantities typed in.</summary>
+        Public ReadOnly Property InputQtyDecimalPoint As Integer
+            Get
+                Return g_DecimalPlace
+            End Get
+        End Property
+
+        Public Function EscapeSqlString(ByVal value As Object) As String
+            Return FixQuote(value)
+        End Function
     End Class
 
     ''' <summary>The user's preferences the item lookups are ordered by.</summary>
@@ -707,6 +772,12 @@ Namespace Global
         Public Shared ReadOnly Property UserInfo As ClsUserManager
             Get
                 Return g_CurrentUser
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property AppSession As GlobalObjects
+            Get
+                Return Globals.f
             End Get
         End Property
     End Class
@@ -973,6 +1044,401 @@ Namespace Global
         Public Shared Function RemoveSQLInjection(ByVal value As Object) As String
             Return FixQuote(value)
         End Function
+    End Class
+
+    ''' <summary>
+    ''' The database task globals the backup, restore and shrink class reads (006's clsDatabaseMainTask,
+    ''' the one copy, built here too): connection, timeout, server instance and its registry key.
+    ''' </summary>
+    Public NotInheritable Class General
+        ''' <summary>Name of the program's SQL Server instance.</summary>
+        Public Const g_DBInstanceName As String = "ESTOCKCARD3"
+
+        Public Shared ReadOnly Property g_dbSetting As DBsetting
+            Get
+                Return Globals.g_DbConnection
+            End Get
+        End Property
+
+        ''' <summary>Seconds a backup, restore or shrink may run (setting DatabaseTimeout).</summary>
+        Public Shared ReadOnly Property g_TimeOut As Integer
+            Get
+                Return My.Settings.DatabaseTimeout
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' Registry key under HKEY_LOCAL_MACHINE where SQL Server lists its instances: the 32-bit view
+        ''' when the program's instance is registered there, else the native one.
+        ''' </summary>
+        Public Shared Function GetSQLServerRegistryPath() As String
+            Const nativeKey As String = "SOFTWARE\Microsoft\Microsoft SQL Server"
+            Const wowKey As String = "SOFTWARE\Wow6432Node\Microsoft\Microsoft SQL Server"
+            Try
+                Using key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(wowKey)
+                    If key IsNot Nothing Then
+                        Dim instances As String() = TryCast(key.GetValue("InstalledInstances"), String())
+                        If instances IsNot Nothing AndAlso Array.IndexOf(instances, g_DBInstanceName) >= 0 Then Return wowKey
+                    End If
+                End Using
+            Catch ex As Exception
+            End Try
+            Return nativeKey
+        End Function
+    End Class
+
+    ''' <summary>The session under the names the report and purchase screens use.</summary>
+    Public NotInheritable Class MainModule
+        Public Shared ReadOnly Property f As GlobalObjects
+            Get
+                Return Globals.f
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property ConnectionStr As DBsetting
+            Get
+                Return Globals.g_DbConnection
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property M_DB_Connection As DBsetting
+            Get
+                Return Globals.g_DbConnection
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property MainForm As XtraFrmMain
+            Get
+                Return Globals.g_MainForm
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property g_UserInfo As ClsUserManager
+            Get
+                Return Globals.g_CurrentUser
+            End Get
+        End Property
+    End Class
+
+    ''' <summary>The session object as the sales and start-up screens name it.</summary>
+    Public NotInheritable Class clsMain
+        Public Shared ReadOnly Property f As GlobalObjects
+            Get
+                Return Globals.f
+            End Get
+        End Property
+    End Class
+
+    ''' <summary>The session under the names the master-file, report and sales screens use.</summary>
+    Public NotInheritable Class AppGlobals
+        ''' <summary>The session's shared objects (connection, company, user, currency).</summary>
+        Public Shared ReadOnly Property Current As GlobalObjects
+            Get
+                Return Globals.f
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Main As GlobalObjects
+            Get
+                Return Globals.f
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property CurrentUser As ClsUserManager
+            Get
+                Return Globals.g_CurrentUser
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property WSConnection As DBsetting
+            Get
+                Return Globals.g_DbConnection
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property CurrentCompanyID As Integer
+            Get
+                Return Globals.g_CompanyID
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property BaseCurrencyCode As String
+            Get
+                Return Globals.g_BaseCurrency
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property QuantityDecimalPlaces As Integer
+            Get
+                Return Globals.g_DecimalPlace
+            End Get
+        End Property
+
+        Public Shared Function EscapeSql(ByVal value As Object) As String
+            Return FixQuote(value)
+        End Function
+    End Class
+
+    ''' <summary>The session under the names the delivery order and main window use.</summary>
+    Public NotInheritable Class modGeneral
+        ''' <summary>Format of dates written into SQL text.</summary>
+        Public Const SQLDateFormat As String = "yyyy-MM-dd"
+
+        Public Shared ReadOnly Property g_DBConfig As DBsetting
+            Get
+                Return Globals.g_DbConnection
+            End Get
+        End Property
+
+        ''' <summary>Name of the company database.</summary>
+        Public Shared ReadOnly Property g_DBName As String
+            Get
+                Return Globals.g_DbConnection.DatabaseName
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property g_CurrentUser As ClsUserManager
+            Get
+                Return Globals.g_CurrentUser
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property CurrentCompanyID As Integer
+            Get
+                Return Globals.g_CompanyID
+            End Get
+        End Property
+
+        ''' <summary>What the edition allows (package module limits).</summary>
+        Public Shared ReadOnly Property g_EditionLimit As ProductEditionLimitControl
+            Get
+                Return Globals.g_ProductArray
+            End Get
+        End Property
+
+        ''' <summary>Program data folder of all users.</summary>
+        Public Shared ReadOnly Property g_AllUserApplicationData As String
+            Get
+                Return Globals.gUserProgramData
+            End Get
+        End Property
+
+        ''' <summary>Program data folder of this user.</summary>
+        Public Shared ReadOnly Property g_ApplicationData As String
+            Get
+                Return Globals.gUserProgramDataDef
+            End Get
+        End Property
+
+        ''' <summary>Text made safe to put between quotes in SQL text.</summary>
+        Public Shared Function ParseString(ByVal value As Object) As String
+            Return FixQuote(value)
+        End Function
+    End Class
+
+    ''' <summary>Keys, column and table names of the sales screens.</summary>
+    Public NotInheritable Class clsConstant
+        Public Const BCT_ATTENTION_TO As String = "BCT_ATTENTION_TO"
+        Public Const BCT_BILL_TO As String = "BCT_BILL_TO"
+        Public Const BCT_CURR_CD As String = "BCT_CURR_CD"
+        Public Const BCT_CUST_CD As String = "BCT_CUST_CD"
+        Public Const BCT_CUST_SHIP_TO As String = "BCT_CUST_SHIP_TO"
+        Public Const BCT_DATE As String = "BCT_DATE"
+        Public Const BCT_FAX_NO As String = "BCT_FAX_NO"
+        Public Const BCT_OPER_TASK_CD As String = "BCT_OPER_TASK_CD"
+        Public Const BCT_PT_CD As String = "BCT_PT_CD"
+        Public Const BCT_REMARK As String = "BCT_REMARK"
+        Public Const BCT_RESERVE_COL_1 As String = "BCT_RESERVE_COL_1"
+        Public Const BCT_RESERVE_COL_10 As String = "BCT_RESERVE_COL_10"
+        Public Const BCT_RESERVE_COL_11 As String = "BCT_RESERVE_COL_11"
+        Public Const BCT_RESERVE_COL_12 As String = "BCT_RESERVE_COL_12"
+        Public Const BCT_RESERVE_COL_13 As String = "BCT_RESERVE_COL_13"
+        Public Const BCT_RESERVE_COL_14 As String = "BCT_RESERVE_COL_14"
+        Public Const BCT_RESERVE_COL_15 As String = "BCT_RESERVE_COL_15"
+        Public Const BCT_RESERVE_COL_16 As String = "BCT_RESERVE_COL_16"
+        Public Const BCT_RESERVE_COL_2 As String = "BCT_RESERVE_COL_2"
+        Public Const BCT_RESERVE_COL_3 As String = "BCT_RESERVE_COL_3"
+        Public Const BCT_RESERVE_COL_4 As String = "BCT_RESERVE_COL_4"
+        Public Const BCT_RESERVE_COL_5 As String = "BCT_RESERVE_COL_5"
+        Public Const BCT_RESERVE_COL_6 As String = "BCT_RESERVE_COL_6"
+        Public Const BCT_RESERVE_COL_7 As String = "BCT_RESERVE_COL_7"
+        Public Const BCT_RESERVE_COL_8 As String = "BCT_RESERVE_COL_8"
+        Public Const BCT_RESERVE_COL_9 As String = "BCT_RESERVE_COL_9"
+        Public Const BCT_REV As String = "BCT_REV"
+        Public Const BCT_SALES_RETURN_NO As String = "BCT_SALES_RETURN_NO"
+        Public Const BCT_SHIP_SAME_AS_BILL As String = "BCT_SHIP_SAME_AS_BILL"
+        Public Const BCT_SI_CD As String = "BCT_SI_CD"
+        Public Const BCT_SO_NO As String = "BCT_SO_NO"
+        Public Const BCT_STATUS As String = "BCT_STATUS"
+        Public Const BCT_TEL_NO As String = "BCT_TEL_NO"
+        Public Const BCT_UOM_CD As String = "BCT_UOM_CD"
+        Public Const CODE_STATUS_BILLING As String = "CODE_STATUS_BILLING"
+        Public Const CODE_STATUS_CLOSED As String = "CODE_STATUS_CLOSED"
+        Public Const CODE_STATUS_OPEN As String = "CODE_STATUS_OPEN"
+        Public Const CODE_STATUS_RETURN As String = "CODE_STATUS_RETURN"
+        Public Const COMPANY_ID As String = "COMPANY_ID"
+        Public Const CURRENCY_CODE As String = "CURRENCY_CODE"
+        Public Const CURRENCY_DESC As String = "CURRENCY_DESC"
+        Public Const DBT_SALES_RETURN_DETAIL As String = "DBT_SALES_RETURN_DETAIL"
+        Public Const DBT_SALES_RETURN_NON_INVENTORY_DETAIL As String = "DBT_SALES_RETURN_NON_INVENTORY_DETAIL"
+        Public Const SALES_ORDER_SEARCH_ALL_SALES_RETURN As String = "SALES_ORDER_SEARCH_ALL_SALES_RETURN"
+        Public Const SALES_ORDER_SEARCH_CLOSE_SALES_RETURN_SOB As String = "SALES_ORDER_SEARCH_CLOSE_SALES_RETURN_SOB"
+        Public Const SALES_ORDER_SEARCH_DO_SALES_RETURN_SOB As String = "SALES_ORDER_SEARCH_DO_SALES_RETURN_SOB"
+        Public Const SALES_ORDER_SEARCH_OPEN_SALES_RETURN_SOB As String = "SALES_ORDER_SEARCH_OPEN_SALES_RETURN_SOB"
+        Public Const SALES_ORDER_SEARCH_RETURN As String = "SALES_ORDER_SEARCH_RETURN"
+        Public Const SalesOrder As String = "SalesOrder"
+        Public Const SalesQuotation As String = "SalesQuotation"
+        Public Const TXNTYPE_CODE As String = "TXNTYPE_CODE"
+        Public Const TXNTYPE_DESC As String = "TXNTYPE_DESC"
+        Public Const WG_SALES_RETURN_NO_SEARCH_GRID As String = "WG_SALES_RETURN_NO_SEARCH_GRID"
+
+        Public NotInheritable Class Others
+            Public Const Dash As String = "-"
+        End Class
+
+        Public NotInheritable Class ScreenModule
+            Public Const DeliveryOrder As String = "DeliveryOrder"
+            Public Const RevisionNo As String = "RevisionNo"
+            Public Const SalesDeliveryOrder As String = "SalesDeliveryOrder"
+            Public Const SalesOrder As String = "SalesOrder"
+        End Class
+    End Class
+
+    ''' <summary>Tags of the main window's tree nodes, by group.</summary>
+    Public NotInheritable Class TagNameConstants
+        Public Const REPORT_CENTER_NODE_ID As String = "REPORT_CENTER_NODE_ID"
+
+        Public NotInheritable Class OperationGroupNodes
+            Public Const ACCRUAL_BENEFIT As String = "ACCRUAL_BENEFIT"
+            Public Const ISSUANCE_BENEFIT As String = "ISSUANCE_BENEFIT"
+            Public Const OPERATION_ALERT_MSG_SETTING_ADVANCED_G2 As String = "OPERATION_ALERT_MSG_SETTING_ADVANCED_G2"
+            Public Const OPERATION_ALERT_MSG_VIEWER As String = "OPERATION_ALERT_MSG_VIEWER"
+            Public Const STOCK_TRANSFER As String = "STOCK_TRANSFER"
+            Public Const STOCKTAKE As String = "STOCKTAKE"
+        End Class
+
+        Public NotInheritable Class PurchasingGroupNodes
+            Public Const GOOD_RECEIVING As String = "GOOD_RECEIVING"
+            Public Const GOOD_RETURN As String = "GOOD_RETURN"
+            Public Const PURCHASE_BILL As String = "PURCHASE_BILL"
+            Public Const PURCHASE_ORDER As String = "PURCHASE_ORDER"
+            Public Const PURCHASE_PAYMENT As String = "PURCHASE_PAYMENT"
+        End Class
+
+        Public NotInheritable Class RCGroupNodes
+            Public Const ALERT_EVENT_LOG As String = "ALERT_EVENT_LOG"
+            Public Const ALERT_EVENT_SETTING As String = "ALERT_EVENT_SETTING"
+            Public Const DASHBOARD_SETTING As String = "DASHBOARD_SETTING"
+            Public Const DATA_EXTEND_SELECTION As String = "DATA_EXTEND_SELECTION"
+            Public Const DATA_SETTING As String = "DATA_SETTING"
+            Public Const EVENT_SETTING As String = "EVENT_SETTING"
+            Public Const MESSAGE_TEMPLATE_SETTING As String = "MESSAGE_TEMPLATE_SETTING"
+            Public Const OPERATION_ALERT_MSG_PATCHED As String = "OPERATION_ALERT_MSG_PATCHED"
+            Public Const OPERATION_ALERT_MSG_RULE_ENGINE As String = "OPERATION_ALERT_MSG_RULE_ENGINE"
+            Public Const OPERATION_ALERT_MSG_SETTING As String = "OPERATION_ALERT_MSG_SETTING"
+            Public Const OPERATION_ALERT_MSG_SETTING_ADVANCED As String = "OPERATION_ALERT_MSG_SETTING_ADVANCED"
+            Public Const OPERATION_ALERT_MSG_VIEWER As String = "OPERATION_ALERT_MSG_VIEWER"
+            Public Const REPORT_DATA_SETTING As String = "REPORT_DATA_SETTING"
+            Public Const REPORT_DICTIONARY As String = "REPORT_DICTIONARY"
+            Public Const REPORT_GENERATOR_SETTING As String = "REPORT_GENERATOR_SETTING"
+            Public Const REPORT_GENERATOR_SETTING_CUST As String = "REPORT_GENERATOR_SETTING_CUST"
+            Public Const REPORT_GENERATOR_SETTING_G2 As String = "REPORT_GENERATOR_SETTING_G2"
+            Public Const REPORT_TEMPLATE_SETTING As String = "REPORT_TEMPLATE_SETTING"
+            Public Const SYNCH_SETTING As String = "SYNCH_SETTING"
+            Public Const SYSTEM_ALERT_SETTING As String = "SYSTEM_ALERT_SETTING"
+            Public Const TRIGGER_SETTING As String = "TRIGGER_SETTING"
+        End Class
+
+        Public NotInheritable Class SalesGroupNodes
+            Public Const CASH_SALES As String = "CASH_SALES"
+            Public Const PACKING_LIST As String = "PACKING_LIST"
+            Public Const RECEIVE_PAY As String = "RECEIVE_PAY"
+            Public Const SALES_DELIVERY As String = "SALES_DELIVERY"
+            Public Const SALES_INVOICE As String = "SALES_INVOICE"
+            Public Const SALES_ORDER As String = "SALES_ORDER"
+            Public Const SALES_PICKING As String = "SALES_PICKING"
+            Public Const SALES_QUOTATION As String = "SALES_QUOTATION"
+            Public Const SALES_RETURN As String = "SALES_RETURN"
+            Public Const SHIPPING_LIST As String = "SHIPPING_LIST"
+        End Class
+
+        Public NotInheritable Class UtilitiesGroupNodes
+            Public Const BARCODE_CONFIG As String = "BARCODE_CONFIG"
+            Public Const DATA_MIGRATION As String = "DATA_MIGRATION"
+            Public Const FTC_SYSTEM_TOOLS As String = "FTC_SYSTEM_TOOLS"
+            Public Const LABEL_REPRINT As String = "LABEL_REPRINT"
+            Public Const LABEL_TEMPLATE As String = "LABEL_TEMPLATE"
+            Public Const LBL_DESIGNER As String = "LBL_DESIGNER"
+            Public Const PAYMENT As String = "PAYMENT"
+            Public Const QUICK_ACTIONS As String = "QUICK_ACTIONS"
+            Public Const SQLMANAGER As String = "SQLMANAGER"
+            Public Const STOCK_EDIT As String = "STOCK_EDIT"
+            Public Const STOCKCARD_BARCODE As String = "STOCKCARD_BARCODE"
+            Public Const UTIL As String = "UTIL"
+        End Class
+    End Class
+
+    ''' <summary>Column, table and key names of the sales documents' grids and data sets.</summary>
+    Public NotInheritable Class Constants
+        Public Const cF10 As String = "{F10}"
+        Public Const GridNote As String = "GridNote"
+        Public Const IsStocked As String = "IsStocked"
+        Public Const REVISION_ZERO As Integer = 0
+        Public Const SeqNo As String = "SeqNo"
+        Public Const ShipSameAsBill As String = "IsSameAsBill"
+        Public Const STATUS_VOID As String = "Void"
+        Public Const Table1 As String = "Table1"
+        Public Const Table10 As String = "Table10"
+        Public Const Table11 As String = "Table11"
+        Public Const Table5 As String = "Table5"
+        Public Const Table6 As String = "Table6"
+        Public Const Table7 As String = "Table7"
+        Public Const Table9 As String = "Table9"
+        Public Const TableCashSalesOrderMasterDetail As String = "TableCashSalesOrderMasterDetail"
+        Public Const TableSalesOrderMasterDetail As String = "TableSalesOrderMasterDetail"
+        Public Const TableSalesPickingOrderMasterDetail As String = "TableSalesPickingOrderMasterDetail"
+        Public Const TableSalesReturnMasterDetail As String = "TableSalesReturnMasterDetail"
+
+        Public NotInheritable Class ConstantColumn
+            Public Const CASH_SALES_ORDER_MASTER As String = "CASH_SALES_ORDER_MASTER"
+            Public Const SALES_DO_MASTER As String = "SALES_DO_MASTER"
+            Public Const SALES_PICKING_MASTER As String = "SALES_PICKING_MASTER"
+            Public Const SALES_RETURN_MASTER As String = "SALES_RETURN_MASTER"
+        End Class
+
+        Public NotInheritable Class ConstantTable
+            Public Const CashSales_Order_Master As String = "CashSales_Order_Master"
+            Public Const Sales_DO_Master As String = "Sales_DO_Master"
+            Public Const Sales_Return_Master As String = "Sales_Return_Master"
+            Public Const SalesPicking_Master As String = "SalesPicking_Master"
+        End Class
+
+        Public NotInheritable Class Master
+            Public Const Customer As String = "Customer"
+            Public Const Product As String = "Product"
+            Public Const Supplier As String = "Supplier"
+        End Class
+
+        ''' <summary>The main window's texts the operation menu selects nodes by.</summary>
+        Public NotInheritable Class Resources
+            Public Shared ReadOnly Property String_FrmMain_tvOperation_ndStockTransfer_Text As String
+                Get
+                    Return My.Resources.ResourceManager.GetString("String_FrmMain_tvOperation_ndStockTransfer_Text")
+                End Get
+            End Property
+
+            Public Shared ReadOnly Property String_FrmMain_tvOperation_ndStockTransfer_Text_Out As String
+                Get
+                    Return My.Resources.ResourceManager.GetString("String_FrmMain_tvOperation_ndStockTransfer_Text_Out")
+                End Get
+            End Property
+        End Class
+
+        Public NotInheritable Class SalesInvoiceList
+            Public Const PickingSeqNo As String = "PickingSeqNo"
+            Public Const ReceiveOrderQtyBal As String = "ReceiveOrderQtyBal"
+            Public Const SOTxnNo As String = "SOTxnNo"
+        End Class
     End Class
 
 End Namespace
