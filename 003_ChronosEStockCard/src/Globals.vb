@@ -441,6 +441,58 @@ Namespace Global
         Public Function AddSingleWord(ByVal value As Object) As String
             Return QuotedStr(value)
         End Function
+
+        Public Function EscapeQuote(ByVal value As Object) As String
+            Return FixQuote(value)
+        End Function
+
+        Public Function ReplaceQuote(ByVal value As Object) As String
+            Return FixQuote(value)
+        End Function
+
+        Public Function ReplaceSingleQuote(ByVal value As Object) As String
+            Return FixQuote(value)
+        End Function
+
+        Public Function SafeSqlLiteral(ByVal value As Object) As String
+            Return FixQuote(value)
+        End Function
+
+        Public Function FixApostrophes(ByVal value As Object) As String
+            Return FixQuote(value)
+        End Function
+
+        Public Function SQLEscape(ByVal value As Object) As String
+            Return FixQuote(value)
+        End Function
+
+        Public Function QuoteFilter(ByVal value As Object) As String
+            Return FixQuote(value)
+        End Function
+
+        Public Function SplitApostrophe(ByVal value As Object) As String
+            Return FixQuote(value)
+        End Function
+
+        Public Function EscapeSQL(ByVal value As Object) As String
+            Return FixQuote(value)
+        End Function
+
+        Public Function EscapeSingleQuote(ByVal value As Object) As String
+            Return FixQuote(value)
+        End Function
+
+        Public Function FilterString(ByVal value As Object) As String
+            Return QuotedStr(value)
+        End Function
+
+        Public Function SafeSQL(ByVal value As Object) As String
+            Return QuotedStr(value)
+        End Function
+
+        Public Function FormatSQLString(ByVal value As Object) As String
+            Return QuotedStr(value)
+        End Function
 #End Region
 
     End Module

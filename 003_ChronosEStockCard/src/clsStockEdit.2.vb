@@ -8,6 +8,8 @@ Imports Chronos.eStockCard.clsStockEdit.EditStockTable
 Imports Chronos.eStockCard.clsStockEdit.EditAuditTable
 
 Partial Public Class clsStockEdit
+    ' SQL text of the edit-audit rows that UpdateMaster builds and runs in one batch.
+    Dim strEditAudit As StringBuilder
 
     Public Function UpdateMaster(ByRef dbconn As DBsetting) As Boolean
         Try
