@@ -6,7 +6,7 @@ Imports DevExpress.XtraEditors
 ''' used for that. Every helper catches SqlException, shows it in a message box and returns instead
 ''' of rethrowing.
 ''' </summary>
-Public Class ClsProcessDDL
+Partial Public Class ClsProcessDDL
 
     ''' <summary>
     ''' Event data for ProcessDDLStage. State is its only field.

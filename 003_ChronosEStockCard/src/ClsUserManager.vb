@@ -1,6 +1,6 @@
 Imports System.Data.SqlClient
 Imports System.Text
-Public Class ClsUserManager
+Partial Public Class ClsUserManager
 	Private _DBsetting As DBsetting
 	Private _userName As String
 	Private _strUserID As String

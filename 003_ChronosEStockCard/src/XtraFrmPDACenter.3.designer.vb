@@ -55,6 +55,8 @@ Partial Class XtraFrmPDACenter
     Friend WithEvents lblIseStockInstalled2 As DevExpress.XtraEditors.LabelControl
     Friend WithEvents lblIseStockInstalled As DevExpress.XtraEditors.LabelControl
     Friend WithEvents btnInstalleStock As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents btnUninstalleStock As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents btnDeactivateLicense As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents SimpleButton6 As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents SimpleButton5 As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents btnInstallDeskCom As DevExpress.XtraEditors.SimpleButton

@@ -202,10 +202,10 @@ Partial Public Class XtraFrmPDACenter
             clsSDFOp.AddAddInfoToHash(dsStkTrans.Tables(0))
             clsSDFOp.AddAddInfoToHash(dsCycleCount.Tables(0))
 
-            clsSDFOp.CreateINOffline2(clsSDFOp.GenerateCreateTable(clsSDFOp.GetINOfflineList()))
-            clsSDFOp.CreateOUTOffline2(clsSDFOp.GenerateCreateTable(clsSDFOp.GetOUTOfflineList()))
-            clsSDFOp.CreateStockTransferOffline2(clsSDFOp.GenerateCreateTable(clsSDFOp.GetStockTransferOfflineList()))
-            clsSDFOp.CreateCycleCountOffline2(clsSDFOp.GenerateCreateTable(clsSDFOp.GetCycleCountOfflineList()))
+            clsSDFOp.CreateINOffline2("(" & clsSDFOp.GenerateCreateTable(clsSDFOp.GetINOfflineList()))
+            clsSDFOp.CreateOUTOffline2("(" & clsSDFOp.GenerateCreateTable(clsSDFOp.GetOUTOfflineList()))
+            clsSDFOp.CreateStockTransferOffline2("(" & clsSDFOp.GenerateCreateTable(clsSDFOp.GetStockTransferOfflineList()))
+            clsSDFOp.CreateCycleCountOffline2("(" & clsSDFOp.GenerateCreateTable(clsSDFOp.GetCycleCountOfflineList()))
         Else
             XtraMessageBox.Show("No settings were specified. Set transactions properly and try again.")
         End If

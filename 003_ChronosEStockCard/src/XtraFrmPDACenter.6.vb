@@ -18,10 +18,7 @@ Partial Public Class XtraFrmPDACenter
 
 #Region "Control Event(s)"
 
-    ''' <summary>
-    ''' This handler has no Handles clause, so it only runs if wired to a button elsewhere.
-    ''' </summary>
-    Private Sub btnDeactivateLicense_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub btnDeactivateLicense_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnDeactivateLicense.Click
 
         If XtraMessageBox.Show(LookAndFeel, StringTable.GetString(862000), StringTable.GetString(862222), MessageBoxButtons.OKCancel) = System.Windows.Forms.DialogResult.OK Then
 
@@ -55,7 +52,7 @@ Partial Public Class XtraFrmPDACenter
 
     End Sub
 
-    Private Sub btnUninstalleStock_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub btnUninstalleStock_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnUninstalleStock.Click
         ProcesseStockComponent(StringTable.GetString(862674))
     End Sub
 

@@ -15,6 +15,8 @@ Partial Class XtraFrmPDACenter
         Me.btnChkDevStatus = New DevExpress.XtraEditors.SimpleButton()
         Me.btnInstallDeskCom = New DevExpress.XtraEditors.SimpleButton()
         Me.btnInstalleStock = New DevExpress.XtraEditors.SimpleButton()
+        Me.btnUninstalleStock = New DevExpress.XtraEditors.SimpleButton()
+        Me.btnDeactivateLicense = New DevExpress.XtraEditors.SimpleButton()
         Me.lblIseStockInstalled2 = New DevExpress.XtraEditors.LabelControl()
         Me.lblIseStockInstalled = New DevExpress.XtraEditors.LabelControl()
         Me.lblSQLC = New System.Windows.Forms.Label()
@@ -263,6 +265,7 @@ Partial Class XtraFrmPDACenter
         Me.lycDevMgr.Controls.Add(Me.btnExportLicense)
         Me.lycDevMgr.Controls.Add(Me.btnImportLicense)
         Me.lycDevMgr.Controls.Add(Me.btnActivateLicense)
+        Me.lycDevMgr.Controls.Add(Me.btnDeactivateLicense)
         Me.lycDevMgr.Controls.Add(Me.gcDevMgr)
         Me.lycDevMgr.Controls.Add(Me.grpSystemInformation)
         Me.lycDevMgr.Dock = System.Windows.Forms.DockStyle.Fill
@@ -300,6 +303,15 @@ Partial Class XtraFrmPDACenter
         Me.btnActivateLicense.TabIndex = 5
         Me.btnActivateLicense.Text = "Activate via web"
         '
+        'btnDeactivateLicense
+        '
+        Me.btnDeactivateLicense.Location = New System.Drawing.Point(665, 425)
+        Me.btnDeactivateLicense.Name = "btnDeactivateLicense"
+        Me.btnDeactivateLicense.Size = New System.Drawing.Size(160, 22)
+        Me.btnDeactivateLicense.StyleController = Me.lycDevMgr
+        Me.btnDeactivateLicense.TabIndex = 6
+        Me.btnDeactivateLicense.Text = "Deactivate"
+        '
         'gcDevMgr
         '
         Me.gcDevMgr.Location = New System.Drawing.Point(499, 25)
@@ -321,6 +333,7 @@ Partial Class XtraFrmPDACenter
         Me.grpSystemInformation.Controls.Add(Me.btnChkDevStatus)
         Me.grpSystemInformation.Controls.Add(Me.btnInstallDeskCom)
         Me.grpSystemInformation.Controls.Add(Me.btnInstalleStock)
+        Me.grpSystemInformation.Controls.Add(Me.btnUninstalleStock)
         Me.grpSystemInformation.Controls.Add(Me.lblIseStockInstalled2)
         Me.grpSystemInformation.Controls.Add(Me.lblIseStockInstalled)
         Me.grpSystemInformation.Controls.Add(Me.lblSQLC)
@@ -361,6 +374,14 @@ Partial Class XtraFrmPDACenter
         Me.btnInstalleStock.Size = New System.Drawing.Size(91, 22)
         Me.btnInstalleStock.TabIndex = 15
         Me.btnInstalleStock.Text = "Install eStock"
+        '
+        'btnUninstalleStock
+        '
+        Me.btnUninstalleStock.Location = New System.Drawing.Point(229, 236)
+        Me.btnUninstalleStock.Name = "btnUninstalleStock"
+        Me.btnUninstalleStock.Size = New System.Drawing.Size(91, 22)
+        Me.btnUninstalleStock.TabIndex = 18
+        Me.btnUninstalleStock.Text = "Uninstall eStock"
         '
         'lblIseStockInstalled2
         '

@@ -7,7 +7,7 @@ Imports DevExpress.XtraEditors
 ''' Shared existence checks against the inventory tables, all filtered by CompanyID. Each method
 ''' opens the connection through DBsetting and closes it before returning.
 ''' </summary>
-Public Class clsDataChecking
+Partial Public Class clsDataChecking
 
 #Region "Checking"
 
