@@ -155,10 +155,6 @@ Partial Public Class XtraFrmSalesQuotation
         Timer1.Enabled = False
     End Sub
 
-    Private Sub XtraFrmSalesQuotation_Load(ByVal sender As Object, e As EventArgs)
-        Timer1.Enabled = True
-    End Sub
-
     Private Sub glkCurrency_EditValueChanged(ByVal sender As Object, e As EventArgs) Handles glkCurrency.EditValueChanged
         If Not glkCurrency.EditValue Is Nothing Then
             ' The local currency needs no rate, so only a foreign currency is checked for a rate

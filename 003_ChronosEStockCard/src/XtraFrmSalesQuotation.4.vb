@@ -40,6 +40,7 @@ Partial Public Class XtraFrmSalesQuotation
         ' This runs after InitCustomLabel, so the custom items are already in lycMain when the
         ' saved layout is attached.
         attachUserColumnSetting(lycMain, ScreenID.GetText(3207230), GlobalUser.UserID, GlobalCompanyCode)
+        Timer1.Enabled = True
     End Sub
 
     ''' <summary>

@@ -153,18 +153,18 @@ Partial Public Class XtraFrmSalesQuotation
         dtpExpiryDate.EditValue = Today
         cmbValidFor.EditValue = 30
         ' The handler is detached while the price scheme is reset so the reset does not run
-        ' PriceSchemeEditValueChanged. It is reattached afterwards, leaving one subscription after
+        ' glkPriceScheme_EditValueChanged. It is reattached afterwards, leaving one subscription after
         ' each call.
-        RemoveHandler glkPriceScheme.EditValueChanged, AddressOf PriceSchemeEditValueChanged
+        RemoveHandler glkPriceScheme.EditValueChanged, AddressOf glkPriceScheme_EditValueChanged
         glkPriceScheme.EditValue = Nothing
         glkPriceScheme.EditValue = String.Empty
         glkPriceScheme.EditValue = giPriceScheme
-        AddHandler glkPriceScheme.EditValueChanged, AddressOf PriceSchemeEditValueChanged
+        AddHandler glkPriceScheme.EditValueChanged, AddressOf glkPriceScheme_EditValueChanged
         ' 14Nov07 Tax Scheme
-        RemoveHandler glkTaxScheme.EditValueChanged, AddressOf TaxSchemeEditValueChanged
+        RemoveHandler glkTaxScheme.EditValueChanged, AddressOf glkTaxScheme_EditValueChanged
         glkTaxScheme.EditValue = Nothing
         glkTaxScheme.EditValue = String.Empty
-        AddHandler glkTaxScheme.EditValueChanged, AddressOf TaxSchemeEditValueChanged
+        AddHandler glkTaxScheme.EditValueChanged, AddressOf glkTaxScheme_EditValueChanged
         MemoRemark.Text = String.Empty
         txtDeliveryCharges.Text = String.Empty
         txtLessDeposit.Text = String.Empty

@@ -54,9 +54,9 @@ Partial Public Class XtraFrmSalesQuotation
 
         ' Removing before adding keeps exactly one ProcessNewValue handler attached. RemoveHandler
         ' does nothing if none was attached.
-        RemoveHandler Me.glkSalesInCharge.ProcessNewValue, AddressOf ProcessNewValue
+        RemoveHandler Me.glkSalesInCharge.ProcessNewValue, AddressOf glkSalesInCharge_ProcessNewValue
         Me.glkSalesInCharge.Properties.TextEditStyle = TextEditStyles.Standard
-        AddHandler Me.glkSalesInCharge.ProcessNewValue, AddressOf ProcessNewValue
+        AddHandler Me.glkSalesInCharge.ProcessNewValue, AddressOf glkSalesInCharge_ProcessNewValue
 
         glkCurrency.EditValue = Nothing
         ' A cleared quote defaults to the local currency, so added lines are priced in it until it

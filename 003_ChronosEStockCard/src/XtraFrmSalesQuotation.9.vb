@@ -13,8 +13,8 @@ Partial Public Class XtraFrmSalesQuotation
     Inherits DevExpress.XtraEditors.XtraForm
 
     Dim dsData, dsSalesInCharge, dsCustomers As DataSet
-    Dim intTxnNo As Integer 'the selected item txn no
-    Dim strQuoteNo As String '-- the selected item quote no
+    Dim intTxnNo As Integer = -1 'the selected item txn no
+    Dim strQuoteNo As String = "NEW" '-- the selected item quote no
     Dim strRevision As String '-- the selected item revision 
     Dim dtAttachment As DataTable '-- the selected item attachment
     Dim intMaxSeqNo As Integer

@@ -70,7 +70,7 @@ Public Class clsDataLookupThread
         ' Matching is by runtime type, so any instance of these form classes qualifies and
         ' other forms are ignored. Reading My.Forms creates the default instance if none
         ' exists.
-        If m_oTreeActiveNode.GetType() Is My.Forms.frmNewSalesOrder.GetType() Then
+        If m_oTreeActiveNode.GetType() Is My.Forms.XtraFrmNewSalesOrder.GetType() Then
             Dim clstSCol As New clsNewSalesOrder(gobjEx)
             Dim ds As DataSet = Nothing
             Select Case m_sLookUpName
@@ -89,7 +89,7 @@ Public Class clsDataLookupThread
                     End If
             End Select
 
-        ElseIf m_oTreeActiveNode.GetType() Is My.Forms.frmNewSalesPicking.GetType() Then
+        ElseIf m_oTreeActiveNode.GetType() Is My.Forms.XtraFrmNewPickingList.GetType() Then
             Dim clstSCol As New clsNewSalesPicking(gobjEx)
             Dim ds As DataSet = Nothing
             Select Case m_sLookUpName
@@ -103,7 +103,7 @@ Public Class clsDataLookupThread
                     End If
             End Select
 
-        ElseIf m_oTreeActiveNode.GetType() Is My.Forms.frmNewSalesInvoice.GetType() Then
+        ElseIf m_oTreeActiveNode.GetType() Is My.Forms.XtraFrmInvoiceNo.GetType() Then
             Dim clstSCol As New clsNewSalesInvoice(gobjEx)
             Dim ds As DataSet = Nothing
             Select Case m_sLookUpName

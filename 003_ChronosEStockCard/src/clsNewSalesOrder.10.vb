@@ -1,7 +1,6 @@
 Imports System.Data.SqlClient
 Imports System.Text
 Partial Public Class clsNewSalesOrder
-    Dim DBSetting As DBsetting
 #Region "类"
 
 #End Region

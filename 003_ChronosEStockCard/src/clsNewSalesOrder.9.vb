@@ -6,13 +6,7 @@ Imports Microsoft.SqlServer.Management.Smo
 
 Partial Public Class clsNewSalesOrder
 
-    ''' <summary>
-    ''' m_DBSetting is the connection every save step shares, so each step's commands run on the one
-    ''' connection that Save opens.
-    ''' </summary>
-    Private m_DBSetting As DBsetting
     Private m_MasterTable As SalesOrderMasterTable
-    Private m_AttachmentTable As DataTable
     Private m_ConvertInfo As SalesModuleConvertToInfo
     Private m_RevRelList As ArrayList
     Private m_RevRelDetailList As ArrayList

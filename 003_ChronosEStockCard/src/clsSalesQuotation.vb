@@ -3,7 +3,7 @@ Imports System.Text
 Imports Chronos.EStockCard.Common
 
 
-Public Class clsSalesQuotation
+Partial Public Class clsSalesQuotation
 
 #Region "Vriables and Structure"
 
