@@ -383,4 +383,19 @@ Public Class PurchaseComm
         Return ReturnValue
     End Function
 
+#Region "Members the checks use"
+    ''' <summary>Size of the reference parameters (primary-key text).</summary>
+    Private Const MaxLenPrimaryKey As Integer = 50
+
+    ''' <summary>Seconds the purchase-order check may run.</summary>
+    Private Shared ReadOnly Property TimeOut As Integer
+        Get
+            Return g_CommandTimeout
+        End Get
+    End Property
+
+    ''' <summary>The voided purchase order's status as an SQL literal.</summary>
+    Private Const POStatusVoid As String = "'VOID'"
+#End Region
+
 End Class

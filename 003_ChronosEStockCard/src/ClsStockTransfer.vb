@@ -1266,4 +1266,32 @@ Public Class ClsStockTransfer
         ds.Tables("StockTransferNewDt").Columns.Add("TxnNo")
     End Sub
 
+#Region "Members the queries and postings use"
+    ''' <summary>Text for a quoted SQL value: each ' doubled.</summary>
+    Private Shared Function oPS(ByVal value As String) As String
+        Return FixQuote(value)
+    End Function
+
+    ''' <summary>The connection the operation-task lookups run on: this transfer's.</summary>
+    Private ReadOnly Property arrTxnTask As DBsetting
+        Get
+            Return DBSetng
+        End Get
+    End Property
+
+    ''' <summary>The company whose field set and operation tasks are read: the logged-in company.</summary>
+    Private ReadOnly Property iEnumTaskPrior As Integer
+        Get
+            Return g_CompanyID
+        End Get
+    End Property
+
+    ''' <summary>The logged-in user, who posts the transfer's OUT.</summary>
+    Private ReadOnly Property gsUsrIDBackOffice As ClsUserManager
+        Get
+            Return g_CurrentUser
+        End Get
+    End Property
+#End Region
+
 End Class

@@ -4,7 +4,7 @@ Imports DevExpress.XtraEditors
 Partial Public Class XtraFrmStkReserve
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Dim clsStockReservation As clsStockReserve
+    Dim clsStockReservation As New clsStockReserve
     Dim strWhere As StringBuilder
     Dim strCriteria As String
 

@@ -521,7 +521,7 @@ Partial Class XtraFrmStkReserve
         'check
         Me.check.Caption = ""
         Me.check.ColumnEdit = Me.Repcheck
-        Me.check.FieldName = "Checked"
+        Me.check.FieldName = "Chk"
         Me.check.Name = "check"
         Me.check.Visible = True
         Me.check.VisibleIndex = 0

@@ -142,4 +142,221 @@ Partial Public Class XtraFrmStkReserve
         ' container is disposed, so the form's own handle and child controls are released last.
         MyBase.Dispose(disposing)
     End Sub
+
+#Region "Members the other pieces use"
+    ''' <summary>Grid fields the checks, totals and colours read (the stock rows of Get_Stock_Info plus the tick and the quantity to reserve).</summary>
+    Private Const COM_FieldName_Checked As String = "Chk"
+    Private Const COM_FieldName_lot_number As String = "strSerialNo"
+    Private Const COM_FieldName_Abbr_Sug_Quantity As String = "ReservedQtyB"
+    Private Const COM_FieldName_Abbr_QuantityReserveable As String = "dblAvailableQty"
+    Private Const FieldName_lot_number As String = COM_FieldName_lot_number
+    Private Const FieldName_Abbr_Sug_Quantity As String = COM_FieldName_Abbr_Sug_Quantity
+    Private Const FieldName_Note As String = "strItemRemark"
+
+    ''' <summary>Name the screen's layouts and grid colours are saved under.</summary>
+    Private Const REPORT_STOCK_RESERVE As String = "stkreserve"
+    ''' <summary>The language whose captions are the designer's own.</summary>
+    Private Const PKG As String = "en"
+    ''' <summary>Padding the layout upgrade gives the items.</summary>
+    Private Const c_PadWidth As Integer = 2
+    ''' <summary>Sub-folder of the template folder that holds the customized layouts.</summary>
+    Private Const _TemplatesCustomFolder As String = "\Custom"
+
+    Private objSR As clsStockReserve
+    Private strCustomerCode As String = String.Empty
+
+    ''' <summary>The session's connection, company and user under the names the pieces use.</summary>
+    Private ReadOnly Property objGB As DBsetting
+        Get
+            Return g_DbConnection
+        End Get
+    End Property
+    Private ReadOnly Property gp_strLoginCode As DBsetting
+        Get
+            Return g_DbConnection
+        End Get
+    End Property
+    Private ReadOnly Property strCompCode As Integer
+        Get
+            Return g_CompanyID
+        End Get
+    End Property
+    Private ReadOnly Property gp_strUserLocation As Integer
+        Get
+            Return g_CompanyID
+        End Get
+    End Property
+    Private ReadOnly Property _PARAGroupID As Integer
+        Get
+            Return g_CompanyID
+        End Get
+    End Property
+    Private ReadOnly Property _USER As ClsUserManager
+        Get
+            Return g_CurrentUser
+        End Get
+    End Property
+    Private ReadOnly Property gp_objLoginUser As ClsUserManager
+        Get
+            Return g_CurrentUser
+        End Get
+    End Property
+    Private ReadOnly Property m_frmMain As XtraFrmMain
+        Get
+            Return g_MainForm
+        End Get
+    End Property
+    ''' <summary>Decimal places of the total quantity.</summary>
+    Private ReadOnly Property k_x5Txt As Integer
+        Get
+            Return g_DecimalPlace
+        End Get
+    End Property
+    ''' <summary>Folder of the report and layout templates.</summary>
+    Private ReadOnly Property g_strTemplatePath As String
+        Get
+            Return IO.Path.Combine(Application.StartupPath, "Templates")
+        End Get
+    End Property
+
+    ''' <summary>Report and search names of the history report and the customer search.</summary>
+    Private NotInheritable Class clsDocSigningHeader
+        Public Const SRM001 As String = "SR001"
+        Public Const MSCuM001 As String = "Customer"
+        Public Const Common_Search_Form_Section_CrCD As String = "CustomerCode"
+    End Class
+    ''' <summary>Sequence and table names of a reservation (master SR, details SRD).</summary>
+    Private NotInheritable Class strStockCtrlOperationTable
+        Public Const SR As String = "SR"
+    End Class
+    Private NotInheritable Class strStockCtrlOperationSubTable
+        Public Const SRD As String = "SRD"
+    End Class
+    ''' <summary>Label operation of a reservation.</summary>
+    Private NotInheritable Class strMrk_Op_CodeTable
+        Public Const strScan_LIT As String = "STOCKRESERVE"
+    End Class
+
+    ''' <summary>The reservation checks (isValidXND) before saving.</summary>
+    Private Function chkData() As Boolean
+        Return isValidXND()
+    End Function
+
+    ''' <summary>Recounts the total of the ticked rows (sumQty).</summary>
+    Private Sub colReservedQtyB_Calculation()
+        Call sumQty()
+    End Sub
+
+    ''' <summary>Lists the company's stock in the grid with a tick and a quantity to reserve per row.</summary>
+    Private Sub GetRecord(ByVal sender As Object, ByVal e As EventArgs)
+        Dim ds As DataSet = clsStockReservation.Get_Stock_Info(objGB, strCompCode, "")
+        gc.DataSource = Nothing
+        If ds Is Nothing OrElse ds.Tables.Count = 0 Then Exit Sub
+        Dim dt As DataTable = ds.Tables(0)
+        If Not dt.Columns.Contains(COM_FieldName_Checked) Then dt.Columns.Add(COM_FieldName_Checked, GetType(Boolean)).DefaultValue = False
+        If Not dt.Columns.Contains(COM_FieldName_Abbr_Sug_Quantity) Then dt.Columns.Add(COM_FieldName_Abbr_Sug_Quantity, GetType(Double)).DefaultValue = 0
+        For Each dr As DataRow In dt.Rows
+            dr(COM_FieldName_Checked) = False
+            dr(COM_FieldName_Abbr_Sug_Quantity) = 0
+        Next
+        gc.DataSource = dt
+    End Sub
+
+    ''' <summary>Reloads the grid after the operation task of a row changed.</summary>
+    Private Sub ReserveGrid()
+        Call GetRecord(Me, EventArgs.Empty)
+        Call sumQty()
+    End Sub
+
+    Private Sub GoToFirstRecord()
+        If gv.RowCount > 0 Then gv.FocusedRowHandle = 0
+    End Sub
+
+    ''' <summary>Empties the search boxes before an advanced search.</summary>
+    Private Sub ClearSearch()
+        For Each t As DevExpress.XtraEditors.TextEdit In New DevExpress.XtraEditors.TextEdit() {txtSerialNo, txtLotNo, txtBatchNo, txtOrderNo, txtOurDONo, txtVendorDONo, txtOurPONo, _
+                txtCustPONO, txtOurInvoiceNo, txtVendorInvoiceNo, txtItemGroup, txtItemCategory, txtItemSpec, txtItemEPC, txtRemark}
+            t.Text = ""
+        Next
+        cboItemCode.EditValue = Nothing
+    End Sub
+
+    ''' <summary>After a saved reservation: the entry boxes are emptied and the grid locked (lockScreen) until Clear.</summary>
+    Private Sub clearForm()
+        For Each t As DevExpress.XtraEditors.TextEdit In New DevExpress.XtraEditors.TextEdit() {txtReserveCol1, txtReserveCol2, txtReserveCol3, txtReserveCol4, txtReserveCol5, txtReserveCol6, txtReserveCol7, txtReserveCol8}
+            t.Text = ""
+        Next
+        chkReserveCol9.Checked = False
+        chkReserveCol10.Checked = False
+        dtpReserveCol11.EditValue = Nothing
+        dtpReserveCol12.EditValue = Nothing
+        spnReserveCol13.EditValue = Nothing
+        spnReserveCol14.EditValue = Nothing
+        memoReserveCol15.Text = ""
+        memRmk.Text = ""
+        Call lockScreen()
+    End Sub
+
+    ''' <summary>Opens the drop-down of the customer box when it is entered.</summary>
+    Private Sub CBoxKeyPressEvent()
+        cboCustomerID.ShowPopup()
+    End Sub
+
+    ''' <summary>Escape closes the screen.</summary>
+    Private Sub XtraFrmStkReserve_KeyDown(ByVal sender As Object, ByVal e As EventArgs)
+        Call cmdClose_Click(sender, e)
+    End Sub
+
+    ''' <summary>Converts Vietnamese text typed in a legacy encoding to Unicode; other text stays as it is.</summary>
+    Private Shared Function ConvertVNtoUnicodeChar(ByVal value As String) As String
+        Return value.Normalize(System.Text.NormalizationForm.FormC)
+    End Function
+
+    ''' <summary>True when the user may change screen layouts (an administrator).</summary>
+    Private Shared Function isUserSModule(ByVal user As ClsUserManager) As Boolean
+        Return user IsNot Nothing AndAlso user.IsAdministratorGroup(user.UserID)
+    End Function
+
+    ''' <summary>Opens the layout's customization window.</summary>
+    Private Sub ShowCustForm(ByVal lyc As DevExpress.XtraLayout.LayoutControl, ByVal cmd As DevExpress.XtraEditors.SimpleButton, ByVal strCaption As String)
+        lyc.ShowCustomizationForm()
+    End Sub
+
+    Private Function LayoutFile(ByVal strName As String, ByVal strUserID As String, ByVal intGroupID As Integer) As String
+        Return IO.Path.Combine(g_strTemplatePath & _TemplatesCustomFolder, strName & "_" & strUserID & "_" & intGroupID & ".xml")
+    End Function
+
+    ''' <summary>Restores the layout the user saved for this screen; True when there was one.</summary>
+    Private Function SetCustomizationLayoutForReport(ByVal lyc As DevExpress.XtraLayout.LayoutControl, ByVal strReport As String, ByVal strUserID As String, ByVal intGroupID As Integer) As Boolean
+        Dim strFile As String = LayoutFile(strReport & "_" & lyc.Name, strUserID, intGroupID)
+        If Not IO.File.Exists(strFile) Then Return False
+        lyc.RestoreLayoutFromXml(strFile)
+        Return True
+    End Function
+
+    ''' <summary>Keeps the grid's column layout for the user after a search.</summary>
+    Private Sub SaveLayoutModified(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal strName As String, ByVal strUserID As String, ByVal intGroupID As Integer)
+        Dim strFile As String = LayoutFile(strName & "_" & view.Name, strUserID, intGroupID)
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(strFile))
+        view.SaveLayoutToXml(strFile)
+    End Sub
+
+    ''' <summary>Colours the editable columns of the grid.</summary>
+    Private Sub FillColor(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal strReport As String, ByVal strUserID As String, ByVal intGroupID As Integer)
+        For Each strField As String In New String() {COM_FieldName_Checked, COM_FieldName_Abbr_Sug_Quantity}
+            If view.Columns(strField) IsNot Nothing Then view.Columns(strField).AppearanceCell.BackColor = Color.LightGoldenrodYellow
+        Next
+    End Sub
+
+    ''' <summary>Fills an item box with the company's items of the given type.</summary>
+    Private Sub FillItemCodeGridLookUpEdit(ByVal db As DBsetting, ByVal intCompanyID As Integer, ByVal intGroupID As Integer, ByVal cbo As DevExpress.XtraEditors.GridLookUpEdit, ByVal type As ItemType)
+        Call LoadItemCombo()
+    End Sub
+
+    ''' <summary>Shows the grid's print preview (the list of the reservation SR with its details SRD).</summary>
+    Private Sub ReportPrepare(ByVal grid As DevExpress.XtraGrid.GridControl, ByVal strMaster As String, ByVal strDetail As String, ByVal bLandscape As Boolean, ByVal bPrintDirect As Boolean)
+        grid.ShowPrintPreview()
+    End Sub
+#End Region
+
 End Class

@@ -18,6 +18,7 @@ Partial Class XtraFrmStockTransfer
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
+        Me.BarAndDockingController1 = New DevExpress.XtraBars.BarAndDockingController(Me.components)
         Me.dm = New DevExpress.XtraBars.Docking.DockManager(Me.components)
         Me.dpnlTransfer = New DevExpress.XtraBars.Docking.DockPanel
         Me.DockPanel1_Container = New DevExpress.XtraBars.Docking.ControlContainer

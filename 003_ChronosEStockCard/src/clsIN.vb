@@ -119,5 +119,160 @@ Partial Public Class clsIN
 
 #End Region
 
+#Region "Names the postings and the import use"
+    ''' <summary>Quoted SQL text value: 'O''Neil' for O'Neil.</summary>
+    Private Shared Function SQLs(ByVal value As String) As String
+        Return QuotedStr(value)
+    End Function
+
+    ''' <summary>Text for a quoted SQL value: each ' doubled.</summary>
+    Private Shared Function SafeSqlLiteral(ByVal value As String) As String
+        Return FixQuote(value)
+    End Function
+
+    ''' <summary>Seconds the average-cost update may run.</summary>
+    Private Shared ReadOnly Property TIMEOUT_VALUE As Integer
+        Get
+            Return g_CommandTimeout
+        End Get
+    End Property
+
+    ''' <summary>The company whose container costs are updated: the logged-in company.</summary>
+    Private Shared ReadOnly Property CompanyId As Integer
+        Get
+            Return g_CompanyID
+        End Get
+    End Property
+
+    ''' <summary>Alert quantity text that means "no limit".</summary>
+    Private Const C_NOLIMIT As String = "NOLIMIT"
+
+    ''' <summary>Option (OptionDescp) whose OptionSelection names a serial number to store beside.</summary>
+    Private Const cOPTION_USE_SERIALNO_SEARCHLOCATION As String = "UseSerialNoSearchLocation"
+
+    ''' <summary>Date format of the dates written into the SQL text.</summary>
+    Private Const gc_ShortDateFormat As String = "yyyy-MM-dd"
+
+    ''' <summary>Names InsertINTransactionBySerialNo reads: the location rows (as ValidateLoc leaves them), the sequences and the option columns.</summary>
+    Private Const VI_INTRANS_DT As String = "SearchResults"
+    Private Const VC_LOCATION_CODE As String = "LocationCode"
+    Private Const VC_MATERIAL_NO As String = "SerialNo"
+    Private Const VC_ITEMCODE As String = "ItemCode"
+    Private Const VC_ITEMUOM As String = "ItemUOM"
+    Private Const VC_KEY_VALUE As String = "Value"
+    Private Const VD_TXN_NO As String = "TXN"
+    Private Const VD_INTRANS_SEQNO As String = "INV"
+
+    ''' <summary>The edition's transaction limit, counted by the import (the edition limit of the session).</summary>
+    Private Shared ReadOnly Property g_clsLicense As ProductEditionLimitControl
+        Get
+            Return g_ProductArray
+        End Get
+    End Property
+
+    Private Shared ReadOnly Property g_bIsTransactionLimit As Boolean
+        Get
+            Return g_ProductArray.IsTransactionLimit
+        End Get
+    End Property
+
+    ''' <summary>The connection the import checks codes on: the session's.</summary>
+    Private Shared ReadOnly Property g_dbop As DBsetting
+        Get
+            Return g_DbConnection
+        End Get
+    End Property
+
+    ''' <summary>The logged-in user, who owns the imported stock.</summary>
+    Private Shared ReadOnly Property g_clsLogin As ClsUserManager
+        Get
+            Return g_CurrentUser
+        End Get
+    End Property
+
+    Private Shared ReadOnly Property g_strCompanyID As Integer
+        Get
+            Return g_CompanyID
+        End Get
+    End Property
+
+    ''' <summary>Folder of the import's log of rejected lines (IN_*.txt).</summary>
+    Private Shared ReadOnly Property g_DelFilePath As String
+        Get
+            Return IO.Path.GetTempPath.TrimEnd("\"c, "/"c)
+        End Get
+    End Property
+
+    ''' <summary>Date formats of the values written into the SQL text.</summary>
+    Public NotInheritable Class FormatString
+        Public Const DateFormat As String = "yyyy-MM-dd"
+        Public Const DateTimeFormat As String = "yyyy-MM-dd HH:mm:ss"
+    End Class
+
+    ''' <summary>Stock-table columns and flag values UpdateStockTable writes.</summary>
+    Public NotInheritable Class DBField
+        Public Const bSet_Fld As String = "SetItem"
+        Public Const bItemCon_Fld As String = "ItemCon"
+        Public Const bSalesWas_Fld As String = "SalesWas"
+        Public Const sLastModified_Fld As String = "LastModified"
+        Public Const sExpiryinDays_Fld As String = "ExpiryDays"
+        Public Const sExpiry_Fld As String = "Expiry"
+        Public Const yesString As String = "Y"
+        Public Const noString As String = "N"
+    End Class
+
+    ''' <summary>Columns of the additional-information rows (Field, Type, Value) and their flag values.</summary>
+    Private NotInheritable Class clsUtilPublic
+        Public NotInheritable Class CommentField
+            Public Const FieldCode As String = "Field"
+            Public Const FieldValue As String = "Value"
+            Public Const ControlType As String = "Type"
+            Public Const Comment_fld As String = "Field"
+        End Class
+        Public NotInheritable Class BooleanField
+            Public Const YesValue As String = "Y"
+        End Class
+        Public NotInheritable Class CommentItem
+            Public Const KIV_ITEM As String = "KIV"
+        End Class
+    End Class
+
+    ''' <summary>Item master columns UpdateStockTable reads.</summary>
+    Private NotInheritable Class clsItemMasterV1
+        Public NotInheritable Class BaseField
+            Public Const sItemCode_Fld As String = "ItemCode"
+            Public Const sExpiry_Fld As String = "Expiry"
+            Public Const sExpiryDateAsDefault_Fld As String = "ExpiryDateasDefault"
+        End Class
+        Public NotInheritable Class DBField
+            Public Const sLastModified_Fld As String = "LastModified"
+        End Class
+        Public NotInheritable Class CommentField
+            Public Const Comment_fld As String = "Field"
+        End Class
+    End Class
+
+    ''' <summary>Kinds of additional-information editor (the rows' Type).</summary>
+    Private NotInheritable Class clsDataCapturer
+        Public NotInheritable Class CaptureData
+            Public Const Text As String = "Text"
+            Public Const CheckBox As String = "CheckBox"
+            Public Const ComboBox As String = "ComboBox"
+            Public Const DateTimePicker As String = "DateTimePicker"
+        End Class
+    End Class
+
+    Private NotInheritable Class clsTreasureReport
+        ''' <summary>Quoted SQL text value.</summary>
+        Public Shared Function ConvSqlStr(ByVal value As String) As String
+            Return QuotedStr(value)
+        End Function
+    End Class
+
+    Private NotInheritable Class clsStockBalanceReport
+        ''' <summary>Expiry days written for stock that is not kept in stores.</summary>
+        Public Const DefaultNumber As Integer = 0
+    End Class
+#End Region
 
 End Class

@@ -38,7 +38,7 @@ Partial Public Class clsIN
         SearchCriteria.BalanceSerialNoRequired = SearchCriteria.SerialNoRequired
 
         If SearchCriteria.SerialNoRequired = 1 Then
-            SerialNoQuery(SearchCriteria, result, OptionInfo, Dbset)
+            SearchLocationBySerialRequired(SearchCriteria, result, OptionInfo, Dbset)
             If AlreadyProposed IsNot Nothing Then
                 TrimResultViaProposedResult(SearchCriteria, result, AlreadyProposed)
             End If
@@ -49,7 +49,7 @@ Partial Public Class clsIN
                 Exit Sub
             End If
 
-            LocationQuery(SearchCriteria, result, OptionInfo, Dbset)
+            SearchLocationByItem(SearchCriteria, result, OptionInfo, Dbset)
             If AlreadyProposed IsNot Nothing Then
                 TrimResultViaProposedResult(SearchCriteria, result, AlreadyProposed)
             End If
@@ -60,7 +60,7 @@ Partial Public Class clsIN
                 Exit Sub
             End If
 
-            TrimReturnQuery(SearchCriteria, result, OptionInfo, Dbset)
+            ItemSRCI(SearchCriteria, result, OptionInfo, Dbset)
             If SearchCriteria.LocationRequired <= 0 Then
                 If AlreadyProposed IsNot Nothing Then
                     ReduceBalanceViaProposedResult(SearchCriteria, result, AlreadyProposed)
@@ -68,7 +68,7 @@ Partial Public Class clsIN
                 Exit Sub
             End If
         ElseIf SearchCriteria.SerialNoRequired > 1 Then
-            BatchNoQuery(SearchCriteria, result, OptionInfo, Dbset)
+            SearchLocationBySerialRequiredByItem(SearchCriteria, result, OptionInfo, Dbset)
             If AlreadyProposed IsNot Nothing Then
                 TrimResultViaProposedResult(SearchCriteria, result, AlreadyProposed)
             End If
@@ -79,7 +79,7 @@ Partial Public Class clsIN
                 Exit Sub
             End If
 
-            ExpireDateQuery(SearchCriteria, result, OptionInfo, Dbset)
+            ItemIndicator(SearchCriteria, result, OptionInfo, Dbset)
             If AlreadyProposed IsNot Nothing Then
                 TrimResultViaProposedResult(SearchCriteria, result, AlreadyProposed)
             End If
@@ -90,7 +90,7 @@ Partial Public Class clsIN
                 Exit Sub
             End If
 
-            TrimReturnQuery(SearchCriteria, result, OptionInfo, Dbset)
+            ItemSRCI(SearchCriteria, result, OptionInfo, Dbset)
             If SearchCriteria.LocationRequired <= 0 Then
                 If AlreadyProposed IsNot Nothing Then
                     ReduceBalanceViaProposedResult(SearchCriteria, result, AlreadyProposed)

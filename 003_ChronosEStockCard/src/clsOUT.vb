@@ -1465,4 +1465,24 @@ Public Class clsOUT
         Return OUTConfirmResult
     End Function
 
+#Region "Members the searches and postings use"
+    ''' <summary>Text for a quoted SQL value: each ' doubled.</summary>
+    Private Shared Function EncodeString(ByVal value As String) As String
+        Return FixQuote(value)
+    End Function
+
+    ''' <summary>Date format of the dates written into the SQL text and parameters.</summary>
+    Private Const FORMAT_SHORT_DATE As String = "yyyy-MM-dd"
+
+    ''' <summary>Size of the text parameters.</summary>
+    Private Const NVARCHAR_SIZE As Integer = 255
+
+    ''' <summary>The company (depot) whose stock is searched: the logged-in company.</summary>
+    Private Shared ReadOnly Property depotCode As Integer
+        Get
+            Return g_CompanyID
+        End Get
+    End Property
+#End Region
+
 End Class

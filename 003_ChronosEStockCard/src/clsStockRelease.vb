@@ -824,5 +824,31 @@ Public Class clsStockRelease
         Return ds
     End Function
 
+#Region "Members the SQL builders use"
+    ''' <summary>Text for a quoted SQL value: each ' doubled.</summary>
+    Private Shared Function Replacesinglequote(ByVal value As String) As String
+        Return FixQuote(value)
+    End Function
+
+    ''' <summary>Date format of the dates written into the SQL text.</summary>
+    Private Const gsFormatDatetoString As String = "yyyy-MM-dd"
+
+    ''' <summary>Size of the text parameters.</summary>
+    Private Const gdAutoStrSize As Integer = 255
+
+    ''' <summary>Decimal places the released quantities are rounded to.</summary>
+    Private Shared ReadOnly Property gintDecimalPlace As Integer
+        Get
+            Return g_DecimalPlace
+        End Get
+    End Property
+
+    ''' <summary>The logged-in user, who releases the stock.</summary>
+    Private Shared ReadOnly Property gCurUserEnt As ClsUserManager
+        Get
+            Return g_CurrentUser
+        End Get
+    End Property
+#End Region
 
 End Class

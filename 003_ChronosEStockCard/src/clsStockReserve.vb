@@ -520,4 +520,21 @@ Public Class clsStockReserve
         Return sSQL.ToString
     End Function
 
+#Region "Members the SQL builders use"
+    ''' <summary>Text for a quoted SQL value: each ' doubled.</summary>
+    Private Shared Function SplitApostrophe(ByVal value As String) As String
+        Return FixQuote(value)
+    End Function
+
+    ''' <summary>Date format of the dates written into the SQL text.</summary>
+    Private Const FORMAT_ISODATE As String = "yyyy-MM-dd"
+
+    ''' <summary>The time of the reservation as SQL date text.</summary>
+    Private Shared ReadOnly Property CurrentDateTime As String
+        Get
+            Return Format(Now, "yyyy-MM-dd HH:mm:ss")
+        End Get
+    End Property
+#End Region
+
 End Class

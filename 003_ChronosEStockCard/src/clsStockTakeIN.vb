@@ -241,4 +241,18 @@ Public Class clsStockTakeIN
         Return ConfirmResult
 
     End Function
+
+#Region "Names the bookings use"
+    ''' <summary>Table of the location search result the bookings read (one row per booking).</summary>
+    Private Const TABLE_ITEMSERIAL As String = "SearchResults"
+    Private Const TABLE_LOCATION As String = "SearchResults"
+    Private Const LOCATION_CODE As String = "LocationCode"
+    ''' <summary>Sequences of the transaction number, serial number and record number (as clsIN draws them).</summary>
+    Private Const TXN_NO As String = "TXN"
+    Private Const SERIAL_NO As String = "SN"
+    Private Const RCD_SEQ_NO As String = "INV"
+    ''' <summary>Transaction type of a stock-in booking.</summary>
+    Private Const STOCK_IN As String = "IN"
+#End Region
+
 End Class
