@@ -69,6 +69,119 @@ Public Class Exec
         Return "NULL"
     End Function
 
+    Public Function TableFunction(name As String) As Routine Implements ITranslateContext.TableFunction
+        Dim rt As Routine = Nothing
+        If Srv.Routines.TryGetValue(name, rt) AndAlso (rt.Kind = "IF" OrElse rt.Kind = "TF") Then Return rt
+        Return Nothing
+    End Function
+
+    Private ReadOnly m_tvfTables As New List(Of String)
+    Private Shared s_tvfSeq As Integer
+
+    Public Function Materialize(rt As Routine, argSql As List(Of String), fromSql As String, used As IEnumerable(Of String)) As String Implements ITranslateContext.Materialize
+        s_tvfSeq += 1
+        Dim name = "#tvf" & s_tvfSeq
+        Dim tmp = Translator.Q(name)
+        Dim tr As New Translator(Me)
+        Dim defs As List(Of Tok) = Nothing, sel As String = Nothing
+        Dim cols As New List(Of String), names As New List(Of String)
+        If rt.Kind = "TF" Then
+            ' the columns of its RETURNS @t TABLE (...)
+            defs = tr.Normalize(rt.TableDefs)
+            For Each part In Translator.SplitArgs(defs, 0, defs.Count)
+                If part.Item1 >= part.Item2 OrElse defs(part.Item1).IsWord("CONSTRAINT", "PRIMARY", "UNIQUE", "FOREIGN", "CHECK", "INDEX") Then Continue For
+                Dim cd = tr.ColumnDefinition(defs, part.Item1, part.Item2, True)
+                cols.Add(cd.Sql) : names.Add(Translator.Q(cd.Name))
+            Next
+        Else
+            ' the columns of its SELECT, with the declared types of the table columns they come from
+            sel = tr.Statement(tr.Normalize(rt.InlineSelect))(0)
+            Using c = CallScope(rt, New Object() {}).MakeCommand("SELECT * FROM (" & sel & ") WHERE 0", tr.UsedVars)
+                Using r = c.ExecuteReader()
+                    Dim schema = r.GetColumnSchema()
+                    For n = 0 To r.FieldCount - 1
+                        Dim decl = If(String.IsNullOrEmpty(schema(n).BaseColumnName), Nothing, Srv.DeclaredType(schema(n).BaseTableName, schema(n).BaseColumnName))
+                        cols.Add(Translator.Q(r.GetName(n)) & If(decl Is Nothing, "", " " & decl) & " COLLATE NOCASE")
+                        names.Add(Translator.Q(r.GetName(n)))
+                    Next
+                End Using
+            End Using
+        End If
+        ' the argument columns that an APPLY joins on
+        Dim keys = If(fromSql Is Nothing, 0, argSql.Count)
+        For n = 1 To keys
+            cols.Add(Translator.Q("__arg" & n))
+        Next
+        Srv.Exec0("CREATE TEMP TABLE " & tmp & " (" & String.Join(", ", cols) & ")")
+        m_tvfTables.Add(name)
+        ' one run per distinct argument row
+        Dim argRows As New List(Of Object())
+        If argSql.Count = 0 Then
+            argRows.Add(New Object() {})
+        Else
+            Dim sql = "SELECT " & If(fromSql Is Nothing, "", "DISTINCT ") & String.Join(", ", argSql) & If(fromSql Is Nothing, "", " FROM " & fromSql)
+            Using c = MakeCommand(sql, used)
+                Using r = c.ExecuteReader()
+                    While r.Read()
+                        Dim vals(r.FieldCount - 1) As Object
+                        r.GetValues(vals)
+                        argRows.Add(vals)
+                    End While
+                End Using
+            End Using
+        End If
+        Dim keyList = String.Join("", Enumerable.Range(1, keys).Select(Function(n) ", @__arg" & n))
+        For Each vals In argRows
+            Dim inner = CallScope(rt, vals)
+            Dim c As SqliteCommand
+            If rt.Kind = "TF" Then
+                Dim tv = rt.TableVar.ToLowerInvariant()
+                inner.TableVars.Add(rt.TableVar)
+                Srv.Exec0("DROP TABLE IF EXISTS temp." & Translator.Q(tv))
+                Srv.Exec0(tr.CreateTableFromDefs(tv, defs, 0, defs.Count))
+                Try
+                    inner.RunStmts(rt.Body)
+                Catch
+                    inner.DropTableVars()
+                    Throw
+                End Try
+                c = Srv.Conn.CreateCommand()
+                c.CommandText = "INSERT INTO " & tmp & " SELECT " & String.Join(", ", names) & keyList & " FROM temp." & Translator.Q(tv)
+            Else
+                c = inner.MakeCommand("INSERT INTO " & tmp & " SELECT *" & keyList & " FROM (" & sel & ")", tr.UsedVars)
+            End If
+            Using c
+                For n = 0 To keys - 1
+                    c.Parameters.AddWithValue("@__arg" & (n + 1), If(vals(n), DBNull.Value))
+                Next
+                c.ExecuteNonQuery()
+            End Using
+            inner.DropTableVars()
+        Next
+        Return name
+    End Function
+
+    ''' <summary>A scope for one call of a routine: its parameters set from the values given, else their defaults.</summary>
+    Private Function CallScope(rt As Routine, vals As Object()) As Exec
+        Dim inner As New Exec(Srv, Sess, Nothing, True)
+        For n = 0 To rt.Params.Count - 1
+            Dim p = rt.Params(n)
+            inner.Declare(p.Name, p.Type, If(n < vals.Length, vals(n), If(p.DefaultToks IsNot Nothing, EvalScalar(p.DefaultToks), DBNull.Value)))
+        Next
+        Return inner
+    End Function
+
+    ''' <summary>Drops the temp tables that table functions of the last statement filled.</summary>
+    Private Sub DropTvfTables()
+        For Each t In m_tvfTables
+            Try
+                Srv.Exec0("DROP TABLE IF EXISTS temp." & Translator.Q(t))
+            Catch
+            End Try
+        Next
+        m_tvfTables.Clear()
+    End Sub
+
     ' ================= variables =================
     Public Sub [Declare](name As String, type As String, value As Object)
         Vars(name) = New VarSlot() With {.Type = type, .Value = Coerce(type, value)}
@@ -217,6 +330,8 @@ Public Class Exec
                 HandleError(New TsqlError(8115, "Arithmetic overflow error converting expression to data type int."), ss.ToString())
             Catch ex As Exception
                 HandleError(New TsqlError(50000, ex.Message), ss.ToString())
+            Finally
+                DropTvfTables()
             End Try
         End If
     End Sub
@@ -291,9 +406,13 @@ Public Class Exec
 
     Public Function EvalCond(toks As List(Of Tok)) As Boolean
         Dim tr As New Translator(Me)
-        Dim sql = "SELECT CASE WHEN " & tr.EmitAll(tr.Normalize(toks)) & " THEN 1 ELSE 0 END"
-        Dim v = QueryScalar(sql, tr.UsedVars)
-        Return v IsNot Nothing AndAlso Not TypeOf v Is DBNull AndAlso SqlType.ToLong(v) = 1
+        Try
+            Dim sql = "SELECT CASE WHEN " & tr.EmitAll(tr.Normalize(toks)) & " THEN 1 ELSE 0 END"
+            Dim v = QueryScalar(sql, tr.UsedVars)
+            Return v IsNot Nothing AndAlso Not TypeOf v Is DBNull AndAlso SqlType.ToLong(v) = 1
+        Finally
+            DropTvfTables()
+        End Try
     End Function
 
     Private Function MakeCommand(sql As String, used As IEnumerable(Of String)) As SqliteCommand

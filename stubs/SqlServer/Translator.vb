@@ -1,7 +1,8 @@
 ' Stands in for SQL Server's query compiler: rewrites one T-SQL statement (tokens) into SQLite SQL.
 ' Names: [x] -> "x", db.dbo.t / dbo.t -> t, #t -> "#t", sys.x -> sys_x views; table hints and
 ' COLLATE dropped; TOP -> LIMIT; T-SQL functions -> tsql_* functions (Functions.vb); string "+" ->
-' tsql_add (numbers add, strings join); CREATE/ALTER TABLE column definitions made SQLite's.
+' tsql_add (numbers add, strings join); table functions and CROSS/OUTER APPLY -> joins;
+' CREATE/ALTER TABLE column definitions made SQLite's.
 Imports System.Text
 
 Public Interface ITranslateContext
@@ -9,6 +10,12 @@ Public Interface ITranslateContext
     Function IsTableVar(name As String) As Boolean
     Function SysVarSql(upperName As String) As String
     Function DbName() As String
+    ''' <summary>The inline or multi-statement table function of that name, else Nothing.</summary>
+    Function TableFunction(name As String) As Routine
+    ''' <summary>Runs a multi-statement table function for each row of SELECT [DISTINCT] args [FROM fromSql]
+    ''' into a temp table; returns its name. With fromSql (an APPLY) the table also holds the
+    ''' arguments in __arg1..n, to join on.</summary>
+    Function Materialize(rt As Routine, argSql As List(Of String), fromSql As String, used As IEnumerable(Of String)) As String
 End Interface
 
 Public Class Translator
@@ -184,6 +191,8 @@ Public Class Translator
     End Function
 
     Public Function Emit(tk As List(Of Tok), a As Integer, b As Integer) As String
+        Dim rw = RewriteApply(tk, a, b)
+        If rw IsNot Nothing Then Return Emit(rw, 0, rw.Count)
         Dim items As New List(Of Item)
         Dim pendingLimit As String = Nothing
         Dim topSelectIdx = -1
@@ -406,6 +415,258 @@ Public Class Translator
             Return prefix & items(q).Text
         End If
         Return Nothing
+    End Function
+
+    ' ================= table functions and APPLY =================
+    ''' <summary>What the select list of an applied subquery gives its alias: named columns and t.* / *.</summary>
+    Private Class ApplyColumns
+        Public ReadOnly Named As New Dictionary(Of String, List(Of Tok))(StringComparer.OrdinalIgnoreCase)
+        Public ReadOnly Stars As New List(Of String)     ' "t" of t.*, Nothing for *
+        Public ReadOnly Items As New List(Of List(Of Tok))   ' the select list, for alias.*
+    End Class
+
+    Private Shared ReadOnly AggregateWords As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {
+        "COUNT", "COUNT_BIG", "SUM", "AVG", "MIN", "MAX", "STDEV", "VAR"}
+
+    Private Function IsTvfCall(tk As List(Of Tok), k As Integer, a As Integer, b As Integer) As Boolean
+        Return k > a AndAlso k + 1 < b AndAlso tk(k).IsIdent AndAlso tk(k + 1).IsOp("(") AndAlso
+               (tk(k - 1).IsWord("FROM", "JOIN") OrElse tk(k - 1).IsOp(",")) AndAlso Ctx.TableFunction(tk(k).Text) IsNot Nothing
+    End Function
+
+    ''' <summary>
+    ''' Rewrites, at one query level, what SQLite lacks: table functions in FROM/JOIN and CROSS/OUTER
+    ''' APPLY. An inline function in FROM/JOIN becomes its SELECT with the arguments in place of its
+    ''' parameters; a multi-statement function, and any function in an APPLY, is run into a temp
+    ''' table (Ctx.Materialize), once per distinct argument row of the tables before the APPLY, and
+    ''' joined on those arguments. APPLY of a plain SELECT ... FROM ... [WHERE ...] becomes a join on
+    ''' its WHERE; other subqueries join as derived tables. Returns Nothing when [a,b) holds none.
+    ''' </summary>
+    Private Function RewriteApply(tk As List(Of Tok), a As Integer, b As Integer) As List(Of Tok)
+        Dim found = False, depth = 0
+        For k = a To b - 1
+            If tk(k).IsOp("(") Then depth += 1
+            If tk(k).IsOp(")") Then depth -= 1
+            If depth = 0 AndAlso (tk(k).IsWord("APPLY") OrElse IsTvfCall(tk, k, a, b)) Then found = True : Exit For
+        Next
+        If Not found Then Return Nothing
+        Dim r As New List(Of Tok)
+        Dim fromAt = -1
+        Dim aliases As New Dictionary(Of String, ApplyColumns)(StringComparer.OrdinalIgnoreCase)
+        Dim i = a
+        While i < b
+            Dim t = tk(i)
+            If t.IsOp("(") Then
+                Dim c = Math.Min(MatchParen(tk, i, b), b - 1)
+                r.AddRange(tk.GetRange(i, c - i + 1))
+                i = c + 1
+                Continue While
+            End If
+            If t.IsWord("FROM") Then fromAt = r.Count
+            Dim isApply = t.IsWord("CROSS", "OUTER") AndAlso i + 1 < b AndAlso tk(i + 1).IsWord("APPLY")
+            If Not isApply AndAlso Not IsTvfCall(tk, i, a, b) Then
+                r.Add(t) : i += 1
+                Continue While
+            End If
+            Dim outerJoin = t.IsWord("OUTER")
+            Dim s = If(isApply, i + 2, i)
+            Dim subq As List(Of Tok) = Nothing
+            Dim fnName As String = Nothing
+            Dim k As Integer
+            If s < b AndAlso tk(s).IsOp("(") Then
+                Dim c = Math.Min(MatchParen(tk, s, b), b - 1)
+                subq = tk.GetRange(s + 1, c - s - 1)
+                k = c + 1
+            ElseIf s + 1 < b AndAlso tk(s).IsIdent AndAlso tk(s + 1).IsOp("(") Then
+                fnName = tk(s).Text
+                Dim rt = Ctx.TableFunction(fnName)
+                If rt Is Nothing Then Throw New TsqlError(208, "Invalid object name '" & fnName & "'.")
+                Dim c = Math.Min(MatchParen(tk, s + 1, b), b - 1)
+                Dim argRanges = SplitArgs(tk, s + 2, c)
+                If c = s + 2 Then argRanges.Clear()
+                k = c + 1
+                If rt.Kind = "IF" AndAlso Not isApply Then
+                    subq = InlineBody(rt, tk, argRanges)
+                Else
+                    Dim argSql = argRanges.Select(Function(x) Emit(tk, x.Item1, x.Item2)).ToList()
+                    Dim fromSql As String = Nothing
+                    Dim itemsStart = If(fromAt >= 0, fromAt + 1, 0)
+                    If isApply AndAlso itemsStart < r.Count Then fromSql = Emit(r, itemsStart, r.Count)
+                    Dim tmp = Ctx.Materialize(rt, argSql, fromSql, UsedVars)
+                    Dim al = ReadAlias(tk, k, b)
+                    If al Is Nothing Then al = fnName
+                    If isApply Then
+                        Dim conds = argSql.Select(Function(x, n) Q(al) & "." & Q("__arg" & (n + 1)) & " IS (" & x & ")").ToList()
+                        If fromSql Is Nothing Then conds.Clear()
+                        r.Add(New Tok(TokKind.Raw, If(outerJoin, "LEFT JOIN ", "JOIN ") & Q(tmp) & " AS " & Q(al) & " ON " & If(conds.Count = 0, "1", String.Join(" AND ", conds))))
+                    Else
+                        r.Add(New Tok(TokKind.Raw, Q(tmp) & " AS " & Q(al)))
+                    End If
+                    i = k
+                    Continue While
+                End If
+            Else
+                r.Add(t) : i += 1
+                Continue While
+            End If
+            Dim aliasName = ReadAlias(tk, k, b)
+            If aliasName Is Nothing AndAlso fnName IsNot Nothing Then aliasName = fnName
+            i = k
+            If Not isApply Then
+                ' an inline function in FROM/JOIN: a derived table
+                r.Add(New Tok(TokKind.Op, "(")) : r.AddRange(subq) : r.Add(New Tok(TokKind.Op, ")"))
+                r.Add(New Tok(TokKind.Word, "AS")) : r.Add(New Tok(TokKind.Name, aliasName))
+                Continue While
+            End If
+            Dim cols As ApplyColumns = Nothing
+            Dim items As List(Of Tok) = Nothing, cond As List(Of Tok) = Nothing
+            If FlattenSelect(subq, items, cond, cols) Then
+                r.Add(New Tok(TokKind.Word, If(outerJoin, "LEFT", "INNER"))) : r.Add(New Tok(TokKind.Word, "JOIN"))
+                Dim oneItem = SplitArgs(items, 0, items.Count).Count = 1 AndAlso FindTopWord(items, "JOIN", 0) < 0
+                If oneItem Then
+                    r.AddRange(items)
+                Else
+                    r.Add(New Tok(TokKind.Op, "(")) : r.AddRange(items) : r.Add(New Tok(TokKind.Op, ")"))
+                End If
+                r.Add(New Tok(TokKind.Word, "ON"))
+                If cond.Count = 0 Then
+                    r.Add(New Tok(TokKind.Num, "1"))
+                Else
+                    r.Add(New Tok(TokKind.Op, "(")) : r.AddRange(cond) : r.Add(New Tok(TokKind.Op, ")"))
+                End If
+                If aliasName IsNot Nothing Then aliases(aliasName) = cols
+            Else
+                r.Add(New Tok(TokKind.Raw, If(outerJoin, "LEFT JOIN", "CROSS JOIN")))
+                r.Add(New Tok(TokKind.Op, "(")) : r.AddRange(subq) : r.Add(New Tok(TokKind.Op, ")"))
+                If aliasName IsNot Nothing Then r.Add(New Tok(TokKind.Word, "AS")) : r.Add(New Tok(TokKind.Name, aliasName))
+                If outerJoin Then r.Add(New Tok(TokKind.Raw, "ON 1"))
+            End If
+        End While
+        If aliases.Count = 0 Then Return r
+        ' alias.col and alias.* of a flattened subquery name what its select list gives
+        Dim res As New List(Of Tok)
+        Dim selectList = True
+        depth = 0
+        For x = 0 To r.Count - 1
+            Dim t = r(x)
+            If t.IsOp("(") Then depth += 1
+            If t.IsOp(")") Then depth -= 1
+            If depth = 0 AndAlso t.IsWord("FROM") Then selectList = False
+            Dim m = If(t.Kind = TokKind.Raw, Text.RegularExpressions.Regex.Match(t.Text, "^""((?:[^""]|"""")*)""\.(\*|""((?:[^""]|"""")*)"")$"), Nothing)
+            Dim cols As ApplyColumns = Nothing
+            If m Is Nothing OrElse Not m.Success OrElse Not aliases.TryGetValue(m.Groups(1).Value.Replace("""""", """"), cols) Then
+                res.Add(t)
+                Continue For
+            End If
+            If m.Groups(2).Value = "*" Then
+                For n = 0 To cols.Items.Count - 1
+                    If n > 0 Then res.Add(New Tok(TokKind.Op, ","))
+                    res.AddRange(cols.Items(n))
+                Next
+                Continue For
+            End If
+            Dim col = m.Groups(3).Value.Replace("""""", """")
+            Dim expr As List(Of Tok) = Nothing
+            If cols.Named.TryGetValue(col, expr) Then
+                If expr.Count = 1 Then
+                    res.Add(expr(0))
+                Else
+                    res.Add(New Tok(TokKind.Op, "(")) : res.AddRange(expr) : res.Add(New Tok(TokKind.Op, ")"))
+                End If
+                ' a select item keeps the name the subquery gave it
+                If selectList AndAlso depth = 0 AndAlso x > 0 AndAlso (r(x - 1).IsOp(",") OrElse r(x - 1).IsWord("SELECT", "DISTINCT")) AndAlso
+                   (x + 1 = r.Count OrElse r(x + 1).IsOp(",") OrElse r(x + 1).IsWord("FROM")) Then
+                    res.Add(New Tok(TokKind.Word, "AS")) : res.Add(New Tok(TokKind.Name, col))
+                End If
+            ElseIf cols.Stars.Count = 1 AndAlso cols.Stars(0) IsNot Nothing Then
+                res.Add(New Tok(TokKind.Raw, cols.Stars(0) & "." & Q(col)))
+            ElseIf cols.Stars.Count = 1 Then
+                res.Add(New Tok(TokKind.Name, col))
+            Else
+                res.Add(t)
+            End If
+        Next
+        Return res
+    End Function
+
+    ''' <summary>[AS] alias at k (k moves past it), else Nothing.</summary>
+    Private Shared Function ReadAlias(tk As List(Of Tok), ByRef k As Integer, b As Integer) As String
+        Dim j = k
+        If j < b AndAlso tk(j).IsWord("AS") Then j += 1
+        If j < b AndAlso tk(j).IsIdent AndAlso Not (tk(j).Kind = TokKind.Word AndAlso Keywords.Contains(tk(j).Text)) Then
+            k = j + 1
+            Return tk(j).Text
+        End If
+        Return Nothing
+    End Function
+
+    ''' <summary>An inline function's SELECT with each parameter replaced by its argument (or default).</summary>
+    Private Function InlineBody(rt As Routine, tk As List(Of Tok), argRanges As List(Of (Integer, Integer))) As List(Of Tok)
+        Dim r As New List(Of Tok)
+        For Each t In Normalize(rt.InlineSelect)
+            Dim name = t.Text
+            Dim idx = If(t.Kind = TokKind.Var, rt.Params.FindIndex(Function(p) p.Name.Equals(name, StringComparison.OrdinalIgnoreCase)), -1)
+            If idx < 0 Then r.Add(t) : Continue For
+            r.Add(New Tok(TokKind.Op, "("))
+            If idx < argRanges.Count AndAlso Not (argRanges(idx).Item2 - argRanges(idx).Item1 = 1 AndAlso tk(argRanges(idx).Item1).IsWord("DEFAULT")) Then
+                r.AddRange(tk.GetRange(argRanges(idx).Item1, argRanges(idx).Item2 - argRanges(idx).Item1))
+            ElseIf rt.Params(idx).DefaultToks IsNot Nothing Then
+                r.AddRange(Normalize(rt.Params(idx).DefaultToks))
+            Else
+                r.Add(New Tok(TokKind.Word, "NULL"))
+            End If
+            r.Add(New Tok(TokKind.Op, ")"))
+        Next
+        Return r
+    End Function
+
+    ''' <summary>
+    ''' SELECT list FROM items [WHERE cond] with no DISTINCT, TOP, grouping, aggregate, ordering or
+    ''' set operator: its FROM items, its WHERE and what its select list names.
+    ''' </summary>
+    Private Shared Function FlattenSelect(subq As List(Of Tok), ByRef items As List(Of Tok), ByRef cond As List(Of Tok), ByRef cols As ApplyColumns) As Boolean
+        If subq.Count < 4 OrElse Not subq(0).IsWord("SELECT") OrElse subq(1).IsWord("DISTINCT", "TOP") Then Return False
+        Dim fromIdx = FindTopWord(subq, "FROM", 1)
+        If fromIdx < 0 Then Return False
+        Dim whereIdx = FindTopWord(subq, "WHERE", fromIdx + 1)
+        Dim depth = 0
+        For k = 1 To subq.Count - 1
+            If subq(k).IsOp("(") Then depth += 1
+            If subq(k).IsOp(")") Then depth -= 1
+            If depth <> 0 Then Continue For
+            If subq(k).IsWord("GROUP", "HAVING", "ORDER", "UNION", "EXCEPT", "INTERSECT", "FOR", "INTO", "OVER") Then Return False
+            If k < fromIdx AndAlso k + 1 < subq.Count AndAlso subq(k + 1).IsOp("(") AndAlso subq(k).Kind = TokKind.Word AndAlso AggregateWords.Contains(subq(k).Text) Then Return False
+        Next
+        cols = New ApplyColumns()
+        For Each part In SplitArgs(subq, 1, fromIdx)
+            Dim it = subq.GetRange(part.Item1, part.Item2 - part.Item1)
+            If it.Count = 0 Then Continue For
+            Dim last = it(it.Count - 1)
+            If it.Count >= 3 AndAlso it(it.Count - 2).IsWord("AS") AndAlso (last.IsIdent OrElse last.Kind = TokKind.Str) Then
+                cols.Named(last.Text) = it.GetRange(0, it.Count - 2)
+                cols.Items.Add(New List(Of Tok)(it))
+            ElseIf it.Count >= 2 AndAlso last.IsIdent AndAlso Not (last.Kind = TokKind.Word AndAlso Keywords.Contains(last.Text)) Then
+                cols.Named(last.Text) = it.GetRange(0, it.Count - 1)
+                cols.Items.Add(New List(Of Tok)(it))
+            ElseIf it.Count = 1 AndAlso last.Kind = TokKind.Raw AndAlso last.Text.EndsWith(".*") Then
+                cols.Stars.Add(last.Text.Substring(0, last.Text.Length - 2))
+                cols.Items.Add(it)
+            ElseIf it.Count = 1 AndAlso last.IsOp("*") Then
+                cols.Stars.Add(Nothing)
+                cols.Items.Add(it)
+            Else
+                Dim m = If(it.Count = 1 AndAlso last.Kind = TokKind.Raw, Text.RegularExpressions.Regex.Match(last.Text, "\.""((?:[^""]|"""")*)""$"), Nothing)
+                If m IsNot Nothing AndAlso m.Success Then
+                    cols.Named(m.Groups(1).Value.Replace("""""", """")) = it
+                ElseIf it.Count = 1 AndAlso last.IsIdent Then
+                    cols.Named(last.Text) = it
+                End If
+                cols.Items.Add(it)
+            End If
+        Next
+        Dim itemsEnd = If(whereIdx > 0, whereIdx, subq.Count)
+        items = subq.GetRange(fromIdx + 1, itemsEnd - fromIdx - 1)
+        cond = If(whereIdx > 0, subq.GetRange(whereIdx + 1, subq.Count - whereIdx - 1), New List(Of Tok))
+        Return True
     End Function
 
     ' ================= functions =================
