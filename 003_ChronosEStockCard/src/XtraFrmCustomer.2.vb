@@ -20,7 +20,7 @@ Partial Public Class XtraFrmCustomer
         Me.WindowState = FormWindowState.Normal
     End Sub
 
-    Private Sub XtraFrmCustomer_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub XtraFrmCustomer_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ToolTipCustomer.HideHint()
 
         ' The key "CustomerCustomInfo" and the user and company IDs must match the ones Load
@@ -29,7 +29,7 @@ Partial Public Class XtraFrmCustomer
     End Sub
 
 
-    Private Sub XtraFrmCustomer_Load(sender As Object, e As EventArgs)
+    Private Sub XtraFrmCustomer_Load(sender As Object, e As EventArgs) Handles Me.Load
 
         ' For ZH-CHS, the button's tooltip is not replaced by these resource strings.
         If My.Settings.language <> "ZH-CHS" Then
@@ -41,6 +41,8 @@ Partial Public Class XtraFrmCustomer
         ResourceCommon.PopulateCustomerGroupLookup(App.DB, App.CompanyID, LookUpCustGroup, dsCustGroup)
         ResourceCommon.PopulatePaymentTermLookup(App.DB, LookUpPaymentTerm)
         ResourceCommon.PopulateSalesInChargeLookup(App.DB, App.CompanyID, glkSalesPerson, New DataSet)
+        ' The lookups are filled first, so the customer's values can be selected in them.
+        InitializeData()
 
         ' Removing first keeps exactly one subscription if Load runs again. RemoveHandler on a
         ' handler that is not attached does nothing.

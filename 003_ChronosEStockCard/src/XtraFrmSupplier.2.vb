@@ -215,7 +215,7 @@ Partial Public Class XtraFrmSupplier
     End Sub
 
 
-    Private Sub XtraFrmSupplier_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub XtraFrmSupplier_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         ' The hint is hidden before closing so it does not stay on screen after the form is gone.
         ToolTipSupplier.HideHint()

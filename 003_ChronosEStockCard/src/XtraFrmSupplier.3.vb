@@ -2,7 +2,7 @@ Partial Public Class XtraFrmSupplier
     Inherits DevExpress.XtraEditors.XtraForm
 
 
-    Private Sub XtraFrmSupplier_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub XtraFrmSupplier_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim blnCusLayout As Boolean
 
         ApplyDefaultSkin(Me)

@@ -188,7 +188,7 @@ Partial Public Class XtraUserCtrlGeneralViewer
                 'Add primary key to dataset for IsExistingRow() query
                 Dim Column(1) As DataColumn
                 'Primary Key
-                Column(0) = dsGItemLookup.Tables(Tables.LookupCompany).Columns(LookupCompany.CompanyId)
+                Column(0) = dsGItemLookup.Tables(Tables.LookupCompany).Columns(LookupCompanyCols.CompanyId)
                 ' Setting the key throws if CompanyId repeats in the loaded rows.
                 dsGItemLookup.Tables(Tables.LookupCompany).PrimaryKey = Column
                 Dim dmGItemLookup As New DataViewManager(dsGItemLookup)
@@ -209,7 +209,7 @@ Partial Public Class XtraUserCtrlGeneralViewer
                 'Void Item
                 Dim ColumnVoid(1) As DataColumn
                 'Primary Key
-                ColumnVoid(0) = dsVItemLookup.Tables(Tables.LookupCompany).Columns(LookupCompany.CompanyId)
+                ColumnVoid(0) = dsVItemLookup.Tables(Tables.LookupCompany).Columns(LookupCompanyCols.CompanyId)
                 dsVItemLookup.Tables(Tables.LookupCompany).PrimaryKey = ColumnVoid
                 Dim dmVItemLookup As New DataViewManager(dsVItemLookup)
                 Dim dvVItemLookup As DataView = dmVItemLookup.CreateDataView(dsVItemLookup.Tables(Tables.LookupCompany))
@@ -255,7 +255,7 @@ Partial Public Class XtraUserCtrlGeneralViewer
                 'Add primary key to dataset for IsExistingRow() query
                 Dim Column(1) As DataColumn
                 'Primary Key
-                Column(0) = dsGItemLookup.Tables(Tables.LookupPacking).Columns(LookupPacking.packingTypeId)
+                Column(0) = dsGItemLookup.Tables(Tables.LookupPacking).Columns(LookupPackingCols.packingTypeId)
                 ' Setting the key throws if packingTypeId repeats in the loaded rows.
                 dsGItemLookup.Tables(Tables.LookupPacking).PrimaryKey = Column
                 Dim dmGItemLookup As New DataViewManager(dsGItemLookup)
@@ -278,7 +278,7 @@ Partial Public Class XtraUserCtrlGeneralViewer
                 'Void Item
                 Dim ColumnVoid(1) As DataColumn
                 'Primary Key
-                ColumnVoid(0) = dsVItemLookup.Tables(Tables.LookupPacking).Columns(LookupPacking.packingTypeId)
+                ColumnVoid(0) = dsVItemLookup.Tables(Tables.LookupPacking).Columns(LookupPackingCols.packingTypeId)
                 dsVItemLookup.Tables(Tables.LookupPacking).PrimaryKey = ColumnVoid
                 Dim dmVItemLookup As New DataViewManager(dsVItemLookup)
                 Dim dvVItemLookup As DataView = dmVItemLookup.CreateDataView(dsVItemLookup.Tables(Tables.LookupPacking))
@@ -488,7 +488,7 @@ Partial Public Class XtraUserCtrlGeneralViewer
                 'Add primary key to dataset for IsExistingRow() query
                 Dim Column(1) As DataColumn
                 'Primary Key
-                Column(0) = dsGItemLookup.Tables(Tables.LookupSrTxnType).Columns(LookupSrTxnType.srTxnTypeId)
+                Column(0) = dsGItemLookup.Tables(Tables.LookupSrTxnType).Columns(LookupSrTxnTypeCols.srTxnTypeId)
                 ' Setting the key throws if srTxnTypeId repeats in the loaded rows.
                 dsGItemLookup.Tables(Tables.LookupSrTxnType).PrimaryKey = Column
                 Dim dmGItemLookup As New DataViewManager(dsGItemLookup)
@@ -510,7 +510,7 @@ Partial Public Class XtraUserCtrlGeneralViewer
                 'Void Item
                 Dim ColumnVoid(1) As DataColumn
                 'Primary Key
-                ColumnVoid(0) = dsVItemLookup.Tables(Tables.LookupSrTxnType).Columns(LookupSrTxnType.srTxnTypeId)
+                ColumnVoid(0) = dsVItemLookup.Tables(Tables.LookupSrTxnType).Columns(LookupSrTxnTypeCols.srTxnTypeId)
                 dsVItemLookup.Tables(Tables.LookupSrTxnType).PrimaryKey = ColumnVoid
                 Dim dmVItemLookup As New DataViewManager(dsVItemLookup)
                 Dim dvVItemLookup As DataView = dmVItemLookup.CreateDataView(dsVItemLookup.Tables(Tables.LookupSrTxnType))
@@ -544,7 +544,7 @@ Partial Public Class XtraUserCtrlGeneralViewer
                 'Add primary key to dataset for IsExistingRow() query
                 Dim Column(1) As DataColumn
                 'Primary Key
-                Column(0) = dsGItemLookup.Tables(Tables.LookupUom).Columns(LookupUom.uomId)
+                Column(0) = dsGItemLookup.Tables(Tables.LookupUom).Columns(LookupUomCols.uomId)
                 ' Setting the key throws if uomId repeats in the loaded rows.
                 dsGItemLookup.Tables(Tables.LookupUom).PrimaryKey = Column
                 Dim dmGItemLookup As New DataViewManager(dsGItemLookup)
@@ -566,7 +566,7 @@ Partial Public Class XtraUserCtrlGeneralViewer
                 'Void Item
                 Dim ColumnVoid(1) As DataColumn
                 'Primary Key
-                ColumnVoid(0) = dsVItemLookup.Tables(Tables.LookupUom).Columns(LookupUom.uomId)
+                ColumnVoid(0) = dsVItemLookup.Tables(Tables.LookupUom).Columns(LookupUomCols.uomId)
                 dsVItemLookup.Tables(Tables.LookupUom).PrimaryKey = ColumnVoid
                 Dim dmVItemLookup As New DataViewManager(dsVItemLookup)
                 Dim dvVItemLookup As DataView = dmVItemLookup.CreateDataView(dsVItemLookup.Tables(Tables.LookupUom))
@@ -604,7 +604,7 @@ Partial Public Class XtraUserCtrlGeneralViewer
                 'Add primary key to dataset for IsExistingRow() query
                 Dim Column(1) As DataColumn
                 'Primary Key
-                Column(0) = dsGItemLookup.Tables(Tables.LookupSupplier).Columns(LookupSupplier.supplierId)
+                Column(0) = dsGItemLookup.Tables(Tables.LookupSupplier).Columns(LookupSupplierCols.supplierId)
                 ' Setting the key throws if supplierId repeats in the loaded rows.
                 dsGItemLookup.Tables(Tables.LookupSupplier).PrimaryKey = Column
                 Dim dmGItemLookup As New DataViewManager(dsGItemLookup)
@@ -635,7 +635,7 @@ Partial Public Class XtraUserCtrlGeneralViewer
                 'Void Item
                 Dim ColumnVoid(1) As DataColumn
                 'Primary Key
-                ColumnVoid(0) = dsVItemLookup.Tables(Tables.LookupSupplier).Columns(LookupSupplier.supplierId)
+                ColumnVoid(0) = dsVItemLookup.Tables(Tables.LookupSupplier).Columns(LookupSupplierCols.supplierId)
                 dsVItemLookup.Tables(Tables.LookupSupplier).PrimaryKey = ColumnVoid
                 Dim dmVItemLookup As New DataViewManager(dsVItemLookup)
                 Dim dvVItemLookup As DataView = dmVItemLookup.CreateDataView(dsVItemLookup.Tables(Tables.LookupSupplier))
@@ -676,7 +676,7 @@ Partial Public Class XtraUserCtrlGeneralViewer
                 'Add primary key to dataset for IsExistingRow() query
                 Dim Column(1) As DataColumn
                 'Primary Key
-                Column(0) = dsGItemLookup.Tables(Tables.LookupCustomer).Columns(LookupCustomer.customerId)
+                Column(0) = dsGItemLookup.Tables(Tables.LookupCustomer).Columns(LookupCustomerCols.customerId)
                 ' Setting the key throws if customerId repeats in the loaded rows.
                 dsGItemLookup.Tables(Tables.LookupCustomer).PrimaryKey = Column
                 Dim dmGItemLookup As New DataViewManager(dsGItemLookup)
@@ -705,7 +705,7 @@ Partial Public Class XtraUserCtrlGeneralViewer
                 'Void Item
                 Dim ColumnVoid(1) As DataColumn
                 'Primary Key
-                ColumnVoid(0) = dsVItemLookup.Tables(Tables.LookupCustomer).Columns(LookupCustomer.customerId)
+                ColumnVoid(0) = dsVItemLookup.Tables(Tables.LookupCustomer).Columns(LookupCustomerCols.customerId)
                 dsVItemLookup.Tables(Tables.LookupCustomer).PrimaryKey = ColumnVoid
                 Dim dmVItemLookup As New DataViewManager(dsVItemLookup)
                 Dim dvVItemLookup As DataView = dmVItemLookup.CreateDataView(dsVItemLookup.Tables(Tables.LookupCustomer))
@@ -744,7 +744,7 @@ Partial Public Class XtraUserCtrlGeneralViewer
                 'Add primary key to dataset for IsExistingRow() query
                 Dim Column(1) As DataColumn
                 'Primary Key
-                Column(0) = dsGItemLookup.Tables(Tables.LookupShippingMethod).Columns(LookupShippingMethod.shippingMethodId)
+                Column(0) = dsGItemLookup.Tables(Tables.LookupShippingMethod).Columns(LookupShippingMethodCols.shippingMethodId)
                 ' Setting the key throws if shippingMethodId repeats in the loaded rows.
                 dsGItemLookup.Tables(Tables.LookupShippingMethod).PrimaryKey = Column
                 Dim dmGItemLookup As New DataViewManager(dsGItemLookup)
@@ -772,7 +772,7 @@ Partial Public Class XtraUserCtrlGeneralViewer
                 'Void Item
                 Dim ColumnVoid(1) As DataColumn
                 'Primary Key
-                ColumnVoid(0) = dsVItemLookup.Tables(Tables.LookupShippingMethod).Columns(LookupShippingMethod.shippingMethodId)
+                ColumnVoid(0) = dsVItemLookup.Tables(Tables.LookupShippingMethod).Columns(LookupShippingMethodCols.shippingMethodId)
                 dsVItemLookup.Tables(Tables.LookupShippingMethod).PrimaryKey = ColumnVoid
                 Dim dmVItemLookup As New DataViewManager(dsVItemLookup)
                 Dim dvVItemLookup As DataView = dmVItemLookup.CreateDataView(dsVItemLookup.Tables(Tables.LookupShippingMethod))
@@ -809,7 +809,7 @@ Partial Public Class XtraUserCtrlGeneralViewer
                 'Add primary key to dataset for IsExistingRow() query
                 Dim Column(1) As DataColumn
                 'Primary Key
-                Column(0) = dsGItemLookup.Tables(Tables.LookupShippingTerm).Columns(LookupShippingTerm.shippingTermId)
+                Column(0) = dsGItemLookup.Tables(Tables.LookupShippingTerm).Columns(LookupShippingTermCols.shippingTermId)
                 ' Setting the key throws if shippingTermId repeats in the loaded rows.
                 dsGItemLookup.Tables(Tables.LookupShippingTerm).PrimaryKey = Column
                 Dim dmGItemLookup As New DataViewManager(dsGItemLookup)
@@ -837,7 +837,7 @@ Partial Public Class XtraUserCtrlGeneralViewer
                 'Void Item
                 Dim ColumnVoid(1) As DataColumn
                 'Primary Key
-                ColumnVoid(0) = dsVItemLookup.Tables(Tables.LookupShippingTerm).Columns(LookupShippingTerm.shippingTermId)
+                ColumnVoid(0) = dsVItemLookup.Tables(Tables.LookupShippingTerm).Columns(LookupShippingTermCols.shippingTermId)
                 dsVItemLookup.Tables(Tables.LookupShippingTerm).PrimaryKey = ColumnVoid
                 Dim dmVItemLookup As New DataViewManager(dsVItemLookup)
                 Dim dvVItemLookup As DataView = dmVItemLookup.CreateDataView(dsVItemLookup.Tables(Tables.LookupShippingTerm))
@@ -876,7 +876,7 @@ Partial Public Class XtraUserCtrlGeneralViewer
                 'Add primary key to dataset for IsExistingRow() query
                 Dim Column(1) As DataColumn
                 'Primary Key
-                Column(0) = dsGItemLookup.Tables(Tables.LookupTaxScheme).Columns(LookupTaxScheme.taxSchemeId)
+                Column(0) = dsGItemLookup.Tables(Tables.LookupTaxScheme).Columns(LookupTaxSchemeCols.taxSchemeId)
                 ' Setting the key throws if taxSchemeId repeats in the loaded rows.
                 dsGItemLookup.Tables(Tables.LookupTaxScheme).PrimaryKey = Column
                 Dim dmGItemLookup As New DataViewManager(dsGItemLookup)
@@ -896,14 +896,14 @@ Partial Public Class XtraUserCtrlGeneralViewer
 
                 ' Captions are set by field name after the saved format. g_strTaxName is joined to
                 ' the text with no separator, so any space must come from the value itself.
-                GridViewData.Columns(LookupTaxScheme.taxSchemeCode).Caption = g_strTaxName + "Tax Scheme Code"
-                GridViewData.Columns(LookupTaxScheme.taxSchemeName).Caption = g_strTaxName + "Tax Scheme Name"
-                GridViewData.Columns(LookupTaxScheme.taxRate).Caption = g_strTaxName + "Tax Rate"
+                GridViewData.Columns(LookupTaxSchemeCols.taxSchemeCode).Caption = g_strTaxName + "Tax Scheme Code"
+                GridViewData.Columns(LookupTaxSchemeCols.taxSchemeName).Caption = g_strTaxName + "Tax Scheme Name"
+                GridViewData.Columns(LookupTaxSchemeCols.taxRate).Caption = g_strTaxName + "Tax Rate"
 
                 'Void Item
                 Dim ColumnVoid(1) As DataColumn
                 'Primary Key
-                ColumnVoid(0) = dsVItemLookup.Tables(Tables.LookupTaxScheme).Columns(LookupTaxScheme.taxSchemeId)
+                ColumnVoid(0) = dsVItemLookup.Tables(Tables.LookupTaxScheme).Columns(LookupTaxSchemeCols.taxSchemeId)
                 dsVItemLookup.Tables(Tables.LookupTaxScheme).PrimaryKey = ColumnVoid
                 Dim dmVItemLookup As New DataViewManager(dsVItemLookup)
                 Dim dvVItemLookup As DataView = dmVItemLookup.CreateDataView(dsVItemLookup.Tables(Tables.LookupTaxScheme))
@@ -919,9 +919,9 @@ Partial Public Class XtraUserCtrlGeneralViewer
                 ApplyGridColumnSummary(GridViewVoidItemList, m_strScreenName, g_CurrentUser.UserID, CurrentConnectionString)
 
                 ' The void grid uses the same tax-name captions as the active grid.
-                GridViewVoidItemList.Columns(LookupTaxScheme.taxSchemeCode).Caption = g_strTaxName + "Tax Scheme Code"
-                GridViewVoidItemList.Columns(LookupTaxScheme.taxSchemeName).Caption = g_strTaxName + "Tax Scheme Name"
-                GridViewVoidItemList.Columns(LookupTaxScheme.taxRate).Caption = g_strTaxName + "Tax Rate"
+                GridViewVoidItemList.Columns(LookupTaxSchemeCols.taxSchemeCode).Caption = g_strTaxName + "Tax Scheme Code"
+                GridViewVoidItemList.Columns(LookupTaxSchemeCols.taxSchemeName).Caption = g_strTaxName + "Tax Scheme Name"
+                GridViewVoidItemList.Columns(LookupTaxSchemeCols.taxRate).Caption = g_strTaxName + "Tax Rate"
 
                 'Copy and New button will only be enabled when user create new item and void item is selected
                 EnableCopyNewReuseButton(False, False)
@@ -938,7 +938,7 @@ Partial Public Class XtraUserCtrlGeneralViewer
                 'Add primary key to dataset for IsExistingRow() query
                 Dim Column(1) As DataColumn
                 'Primary Key
-                Column(0) = dsGItemLookup.Tables(Tables.LookupCostCenter).Columns(LookupCostCenter.costCenterId)
+                Column(0) = dsGItemLookup.Tables(Tables.LookupCostCenter).Columns(LookupCostCenterCols.costCenterId)
                 ' Setting the key throws if costCenterId repeats in the loaded rows.
                 dsGItemLookup.Tables(Tables.LookupCostCenter).PrimaryKey = Column
                 Dim dmGItemLookup As New DataViewManager(dsGItemLookup)
@@ -971,7 +971,7 @@ Partial Public Class XtraUserCtrlGeneralViewer
                 'Void Item
                 Dim ColumnVoid(1) As DataColumn
                 'Primary Key
-                ColumnVoid(0) = dsVItemLookup.Tables(Tables.LookupCostCenter).Columns(LookupCostCenter.costCenterId)
+                ColumnVoid(0) = dsVItemLookup.Tables(Tables.LookupCostCenter).Columns(LookupCostCenterCols.costCenterId)
                 dsVItemLookup.Tables(Tables.LookupCostCenter).PrimaryKey = ColumnVoid
                 Dim dmVItemLookup As New DataViewManager(dsVItemLookup)
                 Dim dvVItemLookup As DataView = dmVItemLookup.CreateDataView(dsVItemLookup.Tables(Tables.LookupCostCenter))

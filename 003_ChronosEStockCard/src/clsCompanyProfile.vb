@@ -390,4 +390,14 @@ Public Class clsCompanyProfile
         Return ds
     End Function
 
+
+    ''' <summary>The value as an SQL string literal, quotes included.</summary>
+    Private Shared Function ES(ByVal value As Object) As String
+        Return QuotedStr(value)
+    End Function
+
+    ''' <summary>The columns of the master list the viewer shows (RUN_NO: the record's ID, which Void takes).</summary>
+    Public NotInheritable Class Column
+        Public Const RUN_NO As String = "ID"
+    End Class
 End Class

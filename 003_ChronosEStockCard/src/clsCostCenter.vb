@@ -227,4 +227,9 @@ Public Class clsCostCenter
         Public StrReserveCol14 As Double
         Public StrReserveCol15 As String
     End Structure
+
+    ''' <summary>The columns of the master list the viewer shows (RUN_NO: the record's ID, which Void takes).</summary>
+    Public NotInheritable Class Column
+        Public Const RUN_NO As String = "CostCenterID"
+    End Class
 End Class

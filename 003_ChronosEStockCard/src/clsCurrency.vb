@@ -387,4 +387,14 @@ Public Class clsCurrency
 
 #End Region
 
+
+    ''' <summary>The currency the reports are kept in: the company's base currency.</summary>
+    Private Shared ReadOnly Property REPORT_CURRENCY As String
+        Get
+            Return g_BaseCurrency
+        End Get
+    End Property
+
+    ''' <summary>How a date is written into the SQL text: yyyyMMdd, which SQL Server reads the same under every language.</summary>
+    Private Const CmsDateFormat As String = "yyyyMMdd"
 End Class

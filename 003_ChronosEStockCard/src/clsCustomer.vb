@@ -486,4 +486,14 @@ Public Class clsCustomer
         Public intCompanyID As Integer
         Public strType As String
     End Structure
+
+    ''' <summary>The text with each apostrophe doubled, for a value inside quotes in SQL.</summary>
+    Private Shared Function FixApostrophes(ByVal value As Object) As String
+        Return FixQuote(value)
+    End Function
+
+    ''' <summary>The columns of the master list the viewer shows (RUN_NO: the record's ID, which Void takes).</summary>
+    Public NotInheritable Class Column
+        Public Const RUN_NO As String = "customer_id"
+    End Class
 End Class

@@ -290,4 +290,14 @@ Public Class clsItemCategory
             Return ""
         End If
     End Function
+
+    ''' <summary>The text with each apostrophe doubled, for a value inside quotes in SQL.</summary>
+    Private Shared Function fSecureThenUnsecure(ByVal value As Object) As String
+        Return FixQuote(value)
+    End Function
+
+    ''' <summary>The columns of the master list the viewer shows (RUN_NO: the record's ID, which Void takes).</summary>
+    Public NotInheritable Class Column
+        Public Const RUN_NO As String = "item_category_id"
+    End Class
 End Class

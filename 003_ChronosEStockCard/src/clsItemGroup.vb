@@ -370,4 +370,9 @@ Public Class clsItemGroup
         Dim StrReserveCol15 As String
     End Structure
 
+
+    ''' <summary>The columns of the master list the viewer shows (RUN_NO: the record's ID, which Void takes).</summary>
+    Public NotInheritable Class Column
+        Public Const RUN_NO As String = "item_group_id"
+    End Class
 End Class

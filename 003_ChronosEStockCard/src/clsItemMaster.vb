@@ -1192,4 +1192,14 @@ Public Class clsItemMaster
 
     End Function
 
+
+    ''' <summary>The value as an SQL string literal, quotes included.</summary>
+    Private Shared Function FilterString(ByVal value As Object) As String
+        Return QuotedStr(value)
+    End Function
+
+    ''' <summary>The columns of the master list the viewer shows (RUN_NO: the record's ID, which Void takes).</summary>
+    Public NotInheritable Class Column
+        Public Const RUN_NO As String = "productid"
+    End Class
 End Class

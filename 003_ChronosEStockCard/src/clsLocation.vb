@@ -520,4 +520,13 @@ Public Class clsLocation
         Return QuotedStr(value)
     End Function
 
+
+    ''' <summary>Settings of the handheld (PDA) location queries.</summary>
+    Private NotInheritable Class PDAEstockCard
+        Public Shared ReadOnly Property SqlQueryTimeOut As Integer
+            Get
+                Return g_CommandTimeout
+            End Get
+        End Property
+    End Class
 End Class

@@ -260,4 +260,9 @@ Public Class clsPacking
         End If
 
     End Function
+
+    ''' <summary>The columns of the master list the viewer shows (RUN_NO: the record's ID, which Void takes).</summary>
+    Public NotInheritable Class Column
+        Public Const RUN_NO As String = "PackID"
+    End Class
 End Class

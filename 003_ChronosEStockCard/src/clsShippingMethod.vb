@@ -330,4 +330,15 @@ Public Class clsShippingMethod
         cmd.Parameters.AddWithValue(name, If(value, String.Empty))
         Return name
     End Function
+
+    ''' <summary>Record status IDs: 1 active, 0 void.</summary>
+    Private NotInheritable Class ClsStatus
+        Public Const intIDForActive As Integer = 1
+        Public Const intIDForVoid As Integer = 0
+    End Class
+
+    ''' <summary>The columns of the master list the viewer shows (RUN_NO: the record's ID, which Void takes).</summary>
+    Public NotInheritable Class Column
+        Public Const RUN_NO As String = "shipping_method_id"
+    End Class
 End Class

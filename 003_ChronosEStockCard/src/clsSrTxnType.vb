@@ -282,4 +282,9 @@ Public Class clsSrTxnType
         dbSetting.CloseDB()
         Return gc_strReturn
     End Function
+
+    ''' <summary>The columns of the master list the viewer shows (RUN_NO: the record's ID, which Void takes).</summary>
+    Public NotInheritable Class Column
+        Public Const RUN_NO As String = "RowNum"
+    End Class
 End Class

@@ -600,4 +600,9 @@ Public Class clsSupplier
 
     End Function
 
+
+    ''' <summary>The columns of the master list the viewer shows (RUN_NO: the record's ID, which Void takes).</summary>
+    Public NotInheritable Class Column
+        Public Const RUN_NO As String = "intSupplierID"
+    End Class
 End Class

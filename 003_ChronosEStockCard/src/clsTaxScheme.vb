@@ -380,4 +380,9 @@ Public Class clsTaxScheme
         Return "done update TaxScheme"
     End Function
 
+
+    ''' <summary>The columns of the master list the viewer shows (RUN_NO: the record's ID, which Void takes).</summary>
+    Public NotInheritable Class Column
+        Public Const RUN_NO As String = "intTaxSchemeID"
+    End Class
 End Class
