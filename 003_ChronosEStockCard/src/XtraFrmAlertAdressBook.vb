@@ -116,9 +116,9 @@ Partial Public Class XtraFrmAlertAdressBook
 
             For i As Integer = 0 To ds.Tables(0).Rows.Count - 1
 
-                ' Each entry is Name, g_sDelimiter, Email; data row i is list item i + 1 because
-                ' ALL is item 0.
-                chklstEmailAddress.Items.Add(ds.Tables(0).Rows(i).Item("Name").ToString + g_sDelimiter + ds.Tables(0).Rows(i).Item("Email").ToString)
+                ' Each entry is Email, g_sDelimiter, UserID (the order the alert module splits it
+                ' in); data row i is list item i + 1 because ALL is item 0.
+                chklstEmailAddress.Items.Add(ds.Tables(0).Rows(i).Item("Email").ToString + g_sDelimiter + ds.Tables(0).Rows(i).Item("UserID").ToString)
 
             Next
 
@@ -173,5 +173,44 @@ Partial Public Class XtraFrmAlertAdressBook
     Private Sub chklstEmailAddress_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chklstEmailAddress.SelectedIndexChanged
         chkOnCheck2(chklstEmailAddress)
     End Sub
+
+#Region "Session, layout and text helpers the screen reads"
+    ''' <summary>The company database the users' alert addresses are read from.</summary>
+    Private ReadOnly Property g_sUserName As DBsetting
+        Get
+            Return g_DbConnection
+        End Get
+    End Property
+
+    ''' <summary>The company whose users are listed, and whose layout is kept.</summary>
+    Private ReadOnly Property g_DBNetName As Integer
+        Get
+            Return g_CompanyID
+        End Get
+    End Property
+
+    ''' <summary>The padding the layout upgrade applies.</summary>
+    Private ReadOnly Property g_DBName As Integer
+        Get
+            Return gLayoutPadding
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Between the address and the user in a list entry; the alert module splits the entry at its
+    ''' "|" (XtraFrmAlertModule.GlobalSpacing).
+    ''' </summary>
+    Private Const g_sDelimiter As String = " | "
+
+    ''' <summary>Keeps the screen's layout for the user and company.</summary>
+    Private Sub updateLayout(ByVal layout As DevExpress.XtraLayout.LayoutControl, ByVal key As String, ByVal userID As String, ByVal companyID As Integer)
+        UserLayoutFile.Save(layout, key, userID, companyID)
+    End Sub
+
+    ''' <summary>Applies the kept layout; True when there was one.</summary>
+    Private Function restoreLayout(ByVal layout As DevExpress.XtraLayout.LayoutControl, ByVal key As String, ByVal userID As String, ByVal companyID As Integer) As Boolean
+        Return UserLayoutFile.Restore(layout, key, userID, companyID)
+    End Function
+#End Region
 
 End Class

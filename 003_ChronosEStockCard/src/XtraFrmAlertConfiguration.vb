@@ -275,4 +275,59 @@ Partial Public Class XtraFrmAlertConfiguration
             XtraMessageBox.Show(Me.LookAndFeel, ex.Message, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
+#Region "Session, layout and text helpers the screen reads"
+    ''' <summary>The company database the settings are kept in (the program's one connection).</summary>
+    Private ReadOnly Property Conn As DBsetting
+        Get
+            Return g_DbConnection
+        End Get
+    End Property
+
+    ''' <summary>The company the settings belong to.</summary>
+    Private ReadOnly Property strCompanyID As Integer
+        Get
+            Return g_CompanyID
+        End Get
+    End Property
+
+    ''' <summary>The logged-in user, whose layout is kept.</summary>
+    Private ReadOnly Property UserGlb As ClsUserManager
+        Get
+            Return g_CurrentUser
+        End Get
+    End Property
+
+    ''' <summary>The main window whose tab shows this screen.</summary>
+    Private ReadOnly Property AdminConsoleGlb As XtraFrmMain
+        Get
+            Return g_MainForm
+        End Get
+    End Property
+
+    ''' <summary>The padding the layout upgrade applies.</summary>
+    Private ReadOnly Property TABLE_NAME As Integer
+        Get
+            Return gLayoutPadding
+        End Get
+    End Property
+
+    ''' <summary>How the scan time is shown: hours and minutes.</summary>
+    Private Const gc_dtefmdisplay As String = "HH:mm"
+
+    ''' <summary>The stored mail password as typed (the reverse of clsAlertConfiguration's encoding).</summary>
+    Private Function DecryptText(ByVal value As String) As String
+        Return New clsEncode_Decode().Decode(value)
+    End Function
+
+    ''' <summary>Keeps the screen's layout for the user and company.</summary>
+    Private Sub SetUserFormLayoutByRowState(ByVal layout As DevExpress.XtraLayout.LayoutControl, ByVal key As String, ByVal userID As String, ByVal companyID As Integer)
+        UserLayoutFile.Save(layout, key, userID, companyID)
+    End Sub
+
+    ''' <summary>Applies the kept layout; True when there was one.</summary>
+    Private Function GetUserFormLayoutByRowState(ByVal layout As DevExpress.XtraLayout.LayoutControl, ByVal key As String, ByVal userID As String, ByVal companyID As Integer) As Boolean
+        Return UserLayoutFile.Restore(layout, key, userID, companyID)
+    End Function
+#End Region
+
 End Class

@@ -185,4 +185,63 @@ Partial Public Class XtraFrmAlertEvent
         Next
 
     End Sub
+#Region "Session, layout and text helpers the screen reads"
+    ''' <summary>The company database the alert events are kept in.</summary>
+    Private ReadOnly Property WCurrentDB As DBsetting
+        Get
+            Return g_DbConnection
+        End Get
+    End Property
+
+    ''' <summary>The company the events belong to.</summary>
+    Private ReadOnly Property nCompanyID As Integer
+        Get
+            Return g_CompanyID
+        End Get
+    End Property
+
+    ''' <summary>The logged-in user: the events' creator, and whose layout is kept.</summary>
+    Private ReadOnly Property WUserInfo As ClsUserManager
+        Get
+            Return g_CurrentUser
+        End Get
+    End Property
+
+    ''' <summary>The padding the layout upgrade applies.</summary>
+    Private ReadOnly Property nUpgradePadding As Integer
+        Get
+            Return gLayoutPadding
+        End Get
+    End Property
+
+    ''' <summary>Status_ID of the rows in use (the alert tables read Status_ID = 1).</summary>
+    Private Enum ProcessStatus
+        Inactive = 0
+        Active = 1
+    End Enum
+
+    ''' <summary>Value of strSMSAlertValue for an event that also alerts by SMS.</summary>
+    Private Const flag_Yes As String = "Y"
+
+    ''' <summary>Between the event code and name in a list entry; Split_Char splits the entry again.</summary>
+    Private Const Split_Str As String = " | "
+    Private Const Split_Char As Char = "|"c
+
+    ''' <summary>Text as it goes to the database: trimmed, and empty for none.</summary>
+    Private Function GetDBString(ByVal value As String) As String
+        If value Is Nothing Then Return String.Empty
+        Return value.Trim
+    End Function
+
+    ''' <summary>Keeps the screen's layout for the user and company.</summary>
+    Private Sub SaveLayoutGridControlCommon(ByVal layout As DevExpress.XtraLayout.LayoutControl, ByVal key As String, ByVal userID As String, ByVal companyID As Integer)
+        UserLayoutFile.Save(layout, key, userID, companyID)
+    End Sub
+
+    ''' <summary>Applies the kept layout; True when there was one.</summary>
+    Private Function LoadLayoutGridControlCommon(ByVal layout As DevExpress.XtraLayout.LayoutControl, ByVal key As String, ByVal userID As String, ByVal companyID As Integer) As Boolean
+        Return UserLayoutFile.Restore(layout, key, userID, companyID)
+    End Function
+#End Region
+
 End Class

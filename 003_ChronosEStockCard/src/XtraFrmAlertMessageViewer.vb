@@ -75,7 +75,7 @@ Partial Public Class XtraFrmAlertMessageViewer
         If objClsAlertMsg.IsWkstnMsgEnable(gUserID) Then
             ' Builds a "between" clause from seven days ago to today, both ends inclusive. For
             ' example, on day 10 it covers day 3 to day 10, eight calendar days.
-            dateParam = "between '" _
+            dateParam = "last_update between '" _
               + Format(Now.Date.AddDays(-7), gs_DATE_LOOK) _
                + "' and '" _
                + Format(Now.Date, gs_DATE_LOOK) _
@@ -343,5 +343,66 @@ Partial Public Class XtraFrmAlertMessageViewer
         If gvShelfLife.CustomizationForm IsNot Nothing Then gvShelfLife.CustomizationForm.Hide()
         If gvItemReserve.CustomizationForm IsNot Nothing Then gvItemReserve.CustomizationForm.Hide()
     End Sub
+
+#Region "Session, layout and formats the viewer reads"
+    ''' <summary>The company database the messages are read from.</summary>
+    Private ReadOnly Property gUserID As DBsetting
+        Get
+            Return g_DbConnection
+        End Get
+    End Property
+
+    ''' <summary>The company whose messages are shown (also the company of the kept layouts).</summary>
+    Private ReadOnly Property gUserType As Integer
+        Get
+            Return g_CompanyID
+        End Get
+    End Property
+
+    ''' <summary>The logged-in user.</summary>
+    Private ReadOnly Property gClsCurrUser As ClsUserManager
+        Get
+            Return g_CurrentUser
+        End Get
+    End Property
+
+    ''' <summary>Keys of the viewer's kept layouts.</summary>
+    Private NotInheritable Class names
+        Public Const FRM_ALERT_MSG_VIEWER As String = "XtraFrmAlertMessageViewer"
+        Public Const GV_INV As String = "|gvInv"
+        Public Const GV_SHELF As String = "|gvShelfLife"
+        Public Const GV_ITEMRESERVE As String = "|gvItemReserve"
+    End Class
+
+    ''' <summary>Name the grids are logged under when they are filled.</summary>
+    Private Const LAYOUT_CURR As String = "Current"
+
+    ''' <summary>Date format of the window in the SQL text, and of the dates shown.</summary>
+    Private Const gs_DATE_LOOK As String = "yyyy-MM-dd"
+
+    ''' <summary>Display format of quantities.</summary>
+    Private Const gs_NUM_MASK As String = "#,##0.00"
+
+    ''' <summary>Applies the user's kept column layout of a grid.</summary>
+    Private Sub ChkUpgGridLayout(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As String, ByVal userID As String, ByVal companyID As Integer)
+        UserLayoutFile.Restore(view, key, userID, companyID)
+    End Sub
+
+    ''' <summary>Applies the user's kept screen layout; True when there was one.</summary>
+    Private Function ChkUpgLayout(ByVal layout As DevExpress.XtraLayout.LayoutControl, ByVal key As String, ByVal userID As String, ByVal companyID As Integer) As Boolean
+        Return UserLayoutFile.Restore(layout, key, userID, companyID)
+    End Function
+
+    ''' <summary>Writes to the program's log which messages a grid shows to whom.</summary>
+    Private Sub AddISLog(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal layoutName As String, ByVal userID As String, ByVal companyID As Integer)
+        SystemLogging.WriteLog(String.Format("Alert messages {0} ({1}): {2} rows shown to {3}, company {4}", view.Name, layoutName, view.RowCount, userID, companyID))
+    End Sub
+
+    ''' <summary>True when the user belongs to the administrators' group.</summary>
+    Private Function IsUserAdmin(ByVal user As ClsUserManager) As Boolean
+        If user Is Nothing Then Return False
+        Return user.IsAdministratorGroup(user.UserID)
+    End Function
+#End Region
 
 End Class

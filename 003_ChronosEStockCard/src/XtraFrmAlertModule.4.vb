@@ -114,8 +114,7 @@ Partial Public Class XtraFrmAlertModule
             With udtAlertSel_EventItem
                 .intAlertID = nAlertID
                 .intItemID = CInt(gvItem.GetRowCellValue(iRow, "ITEM_ID"))
-                ' Item codes and e-mail values are passed already wrapped by SqlQuote.
-                .strItemCode = SqlQuote(CStr(gvItem.GetRowCellValue(iRow, "ITEM_CODE")))
+                .strItemCode = CStr(gvItem.GetRowCellValue(iRow, "ITEM_CODE"))
                 .intStatusID = 1
                 .intCompanyID = GlobalCoID
             End With
@@ -128,8 +127,8 @@ Partial Public Class XtraFrmAlertModule
 
             With udtAlertSel_EventEmail
                 .intAlertID = nAlertID
-                .struserid = SqlQuote(CStr(gvEmail.GetRowCellValue(iRow, "USERID")))
-                .stremail = SqlQuote(CStr(gvEmail.GetRowCellValue(iRow, "EMAIL")))
+                .struserid = CStr(gvEmail.GetRowCellValue(iRow, "USERID"))
+                .stremail = CStr(gvEmail.GetRowCellValue(iRow, "EMAIL"))
                 .intStatusID = 1
                 .intCompanyID = GlobalCoID
             End With

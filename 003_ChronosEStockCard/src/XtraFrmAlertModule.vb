@@ -70,4 +70,166 @@ Partial Public Class XtraFrmAlertModule
 
 #End Region
 
+#Region " Session, layout and helpers the screen reads "
+
+    ''' <summary>The company database the alert events are kept in.</summary>
+    Private ReadOnly Property gComCode As DBsetting
+        Get
+            Return g_DbConnection
+        End Get
+    End Property
+
+    ''' <summary>The company the events belong to (also the company of the kept layouts).</summary>
+    Private ReadOnly Property gDBConnectionString As Integer
+        Get
+            Return g_CompanyID
+        End Get
+    End Property
+
+    Private ReadOnly Property GlobalCoID As Integer
+        Get
+            Return g_CompanyID
+        End Get
+    End Property
+
+    ''' <summary>The connection and company the detail panel reads the focused event's rows with.</summary>
+    Private ReadOnly Property SP As AlertSession
+        Get
+            Return New AlertSession
+        End Get
+    End Property
+
+    Private NotInheritable Class AlertSession
+        Public ReadOnly Property UserDBLicense As AlertSession
+            Get
+                Return Me
+            End Get
+        End Property
+        Public ReadOnly Property ConnectionString As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+        Public ReadOnly Property PublisherSetupConnectionString As Integer
+            Get
+                Return g_CompanyID
+            End Get
+        End Property
+    End Class
+
+    ''' <summary>Entries and keys of the address book and the grids.</summary>
+    Private NotInheritable Class AppMsg
+        ''' <summary>The address book's first entry, which stands for every address listed.</summary>
+        Public Const MSG0285 As String = "ALL"
+        Public Const MSG0287 As String = "XtraFrmAlertModule.gvEmail"
+        Public Const MSG0288 As String = "XtraFrmAlertModule.gvItem"
+    End Class
+
+    ''' <summary>Where an address book entry is split into address and user (XtraFrmAlertAdressBook.g_sDelimiter).</summary>
+    Private Const GlobalSpacing As Char = "|"c
+
+    ''' <summary>Display format of amounts and of the PROMOTEXPIRY threshold.</summary>
+    Private Const gs_FORMAT_VALUE As String = "#,##0.00"
+    Private Const LookupDataGridMaskFormat As String = "#,##0.00"
+
+    ''' <summary>The text as a quoted literal for a DataTable filter.</summary>
+    Private Function SqlQuote(ByVal value As Object) As String
+        Return QuotedStr(value)
+    End Function
+
+    ''' <summary>Grid set-up after rows were added: the user's kept columns for the grid.</summary>
+    Private NotInheritable Class ModLibrary
+        Public Shared Sub SetGridProperty(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As String, ByVal userID As String, ByVal companyID As Integer)
+            UserLayoutFile.Restore(view, key, userID, companyID)
+            view.BestFitColumns()
+        End Sub
+    End Class
+
+    ''' <summary>
+    ''' Every recipient row needs an e-mail address that is well formed; the first one that is not
+    ''' is reported and focused.
+    ''' </summary>
+    Private Function ValidateEmailAddress() As Boolean
+        For i As Integer = 0 To gvEmail.RowCount - 1
+            Dim address As String = Common.GetString(gvEmail.GetRowCellValue(i, "EMAIL")).Trim
+            Dim valid As Boolean = address <> String.Empty
+            If valid Then
+                Try
+                    valid = (New System.Net.Mail.MailAddress(address).Address = address)
+                Catch ex As FormatException
+                    valid = False
+                End Try
+            End If
+            If Not valid Then
+                DevExpress.XtraEditors.XtraMessageBox.Show(LookAndFeel, My.Resources.msg_0051, My.Resources.Msg_Title_DATA_VALIDATION, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                gvEmail.FocusedRowHandle = i
+                gvEmail.Focus()
+                Return False
+            End If
+        Next
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Shows the focused event (nAlertID, sEventCode) in the detail panel, and keeps its items and
+    ''' addresses as the lists the add buttons check for repeats.
+    ''' </summary>
+    Private Sub AlertDetail()
+        StrEvent = sEventCode
+        IntEventID = nAlertID
+        ClearScreen()
+
+        sDisplayedItemCodesDS = DsAlertItem
+        AlertEmailMasterDataSet = New DataSet
+        AlertEmailMasterDataSet.Tables.Add("EmailAddress")
+        AlertEmailMasterDataSet.Tables(0).Columns.Add("EMAIL_ADDRESS")
+        AlertEmailMasterDataSet.Tables(0).Columns.Add("NAME")
+        If DsAlertParam IsNot Nothing AndAlso DsAlertParam.Tables.Count > 0 Then
+            For Each row As DataRow In DsAlertParam.Tables(0).Rows
+                AlertEmailMasterDataSet.Tables(0).Rows.Add(row("email"), row("userid"))
+            Next
+        End If
+        _getParam = txtParameter.Text.Trim
+        _ParamCheck = True
+    End Sub
+
+    ''' <summary>Saves the settings as the Save button does; the close goes on when they were saved.</summary>
+    Private Sub cmdSave_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        g_bNeedReloadAlert = False
+        SaveAllSettings(sender, e)
+        _ParamCheck = g_bNeedReloadAlert
+        If _ParamCheck Then _getParam = txtParameter.Text.Trim
+    End Sub
+
+    Private Function LoadLayoutControlInfo(ByVal layout As DevExpress.XtraLayout.LayoutControl, ByVal key As String, ByVal userID As String, ByVal companyID As Integer) As Boolean
+        Return UserLayoutFile.Restore(layout, Me.Name & "|" & layout.Name & key, userID, companyID)
+    End Function
+
+    Private Sub SaveLayoutControlInfo(ByVal layout As DevExpress.XtraLayout.LayoutControl, ByVal key As String, ByVal userID As String, ByVal companyID As Integer)
+        UserLayoutFile.Save(layout, key & "|" & layout.Name, userID, companyID)
+    End Sub
+
+    Private Sub LoadDockPanelInfo(ByVal panel As DevExpress.XtraBars.Docking.DockPanel, ByVal key As String, ByVal userID As String, ByVal companyID As Integer)
+        UserLayoutFile.Restore(panel, key & "|" & panel.Name, userID, companyID)
+    End Sub
+
+    Private Sub SaveDockPanelInfo(ByVal panel As DevExpress.XtraBars.Docking.DockPanel, ByVal key As String, ByVal userID As String, ByVal companyID As Integer)
+        UserLayoutFile.Save(panel, key & "|" & panel.Name, userID, companyID)
+    End Sub
+
+    Private Sub LoadColumnsWidthOfGridView(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As String, ByVal userID As String, ByVal companyID As Integer)
+        UserLayoutFile.Restore(view, Me.Name & "|" & view.Name & key, userID, companyID)
+    End Sub
+
+    Private Sub SaveColumnsWidthOfGridView(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As String, ByVal userID As String, ByVal companyID As Integer)
+        UserLayoutFile.Save(view, key & "|" & view.Name, userID, companyID)
+    End Sub
+
+    ''' <summary>Applies the kept column widths once the grid holds its rows.</summary>
+    Private Sub Load_Save_Grid_ColumnsWidth(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As String, ByVal userID As String, ByVal companyID As Integer)
+        UserLayoutFile.Restore(view, key & "|" & view.Name, userID, companyID)
+    End Sub
+
+#End Region
+
 End Class

@@ -31,7 +31,7 @@ Partial Public Class XtraFrmLabelDesigner
 
     Public Property FocusedRow As DataRow
 
-    Private lookupLabelOpe As DataSet
+    Private lookupLabelOpe As New DataSet
     Private Sub GetLabelOperation()
 
         lookupLabelOpe.Tables.Clear()

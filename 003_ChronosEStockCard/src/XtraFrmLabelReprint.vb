@@ -743,4 +743,41 @@ Partial Public Class XtraFrmLabelReprint
     txtPacking.EditValue = String.Empty
     ClearSearchGrid()
   End Sub
+#Region " Layout, captions and search keys the screen reads "
+
+  ''' <summary>Keeps the layout of the grid or of the screen for the user and company.</summary>
+  Private Sub SaveLayout(ByVal target As Object, ByVal key As String, ByVal userID As String, ByVal companyID As Integer)
+    UserLayoutFile.Save(target, key, userID, companyID)
+  End Sub
+
+  ''' <summary>Applies the kept layout; True when there was one.</summary>
+  Private Function restoreLayout(ByVal target As Object, ByVal key As String, ByVal userID As String, ByVal companyID As Integer) As Boolean
+    Return UserLayoutFile.Restore(target, key, userID, companyID)
+  End Function
+
+  ''' <summary>
+  ''' Caption of a result column: its text among the program's strings (String_&lt;field&gt;_Text),
+  ''' else the field name with spaces for underscores.
+  ''' </summary>
+  Private Function utp_DescLanguage(ByVal fieldName As String) As String
+    Dim text As String = My.Resources.ResourceManager.GetString("String_" & fieldName & "_Text", My.Resources.Culture)
+    If String.IsNullOrEmpty(text) Then text = fieldName.Replace("_", " ")
+    Return text
+  End Function
+
+  ''' <summary>Date and time as the reprint shows them.</summary>
+  Private ReadOnly Property UserDateTimeFormat As String
+    Get
+      Return g_DateFormat & " HH:mm:ss"
+    End Get
+  End Property
+
+  ''' <summary>The common search's list of serial numbers, and the title of its window.</summary>
+  Private NotInheritable Class LookupSerialNoIN
+    Public Const SearchTable As String = "SERIAL"
+    Public Const SearchReturnField As String = "Serial No"
+  End Class
+
+#End Region
+
 End Class

@@ -838,4 +838,80 @@ NEXTLOOP:
 
 #End Region
 
+#Region " Session, captions and layout helpers the screen reads "
+
+    ''' <summary>The company database the labels are kept in.</summary>
+    Private ReadOnly Property g_CHQL As DBsetting
+        Get
+            Return g_DbConnection
+        End Get
+    End Property
+
+    ''' <summary>What the edition allows.</summary>
+    Private ReadOnly Property g_ProductEditionLimit As ProductEditionLimitControl
+        Get
+            Return g_ProductArray
+        End Get
+    End Property
+
+    ''' <summary>The padding the layout upgrade applies.</summary>
+    Private ReadOnly Property TranslationControls As Integer
+        Get
+            Return gLayoutPadding
+        End Get
+    End Property
+
+    ''' <summary>Column captions of the two grids.</summary>
+    Private Const display_LabelName As String = "Label Name"
+    Private Const display_DisplayName As String = "Display Name"
+    Private Const display_LabelDesc As String = "Description"
+    Private Const display_LastModifiedby As String = "Last Modified"
+    Private Const display_LabelOperation As String = "Operation"
+    Private Const display_LabelEvent As String = "Event"
+
+    ''' <summary>Text safe inside a quoted DataTable filter value.</summary>
+    Private Function ConvertSQLString(ByVal value As String) As String
+        Return FixQuote(value)
+    End Function
+
+    ''' <summary>Applies the user's kept columns of the grid (order, width, which are shown).</summary>
+    Private Sub lock_DisplayColumns(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As String, ByVal userID As String, ByVal companyID As Integer)
+        UserLayoutFile.Restore(view, "XtraFrmLabelSummary|" & key, userID, companyID)
+    End Sub
+
+    ''' <summary>The grids only show: no column takes input.</summary>
+    Private Sub lock_ReadOnlyColumns(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As String, ByVal userID As String, ByVal companyID As Integer)
+        For Each col As DevExpress.XtraGrid.Columns.GridColumn In view.Columns
+            col.OptionsColumn.AllowEdit = False
+        Next
+    End Sub
+
+    Private Sub SaveGridLayout(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As String, ByVal userID As String, ByVal companyID As Integer)
+        UserLayoutFile.Save(view, "XtraFrmLabelSummary|" & key, userID, companyID)
+    End Sub
+
+    Private Sub SaveLayoutControlLayout(ByVal layout As DevExpress.XtraLayout.LayoutControl, ByVal key As String, ByVal userID As String, ByVal companyID As Integer)
+        UserLayoutFile.Save(layout, key, userID, companyID)
+    End Sub
+
+    Private Function RestoreLayoutControlLayout(ByVal layout As DevExpress.XtraLayout.LayoutControl, ByVal key As String, ByVal userID As String, ByVal companyID As Integer) As Boolean
+        Return UserLayoutFile.Restore(layout, key, userID, companyID)
+    End Function
+
+    ''' <summary>A company without any label gets the default one, so the list has a label to assign.</summary>
+    Private Sub InsertDefaultLabelIfDinHave()
+        Using cn As New SqlClient.SqlConnection(g_DbConnection.DBConnectionString)
+            cn.Open()
+            Using cmd As New SqlClient.SqlCommand("IF NOT EXISTS (SELECT * FROM IN_REPLABEL WHERE CompanyID = @company) " & _
+                                                  "INSERT INTO IN_REPLABEL (LabelID, LABEL_NAME, DISPLAY_NAME, LABEL_DESC, LAST_MODIFIED, dispname, CompanyID) " & _
+                                                  "VALUES (1, 'DEFAULT', 'Default', 'Default label', @today, 'DEFAULT', @company)", cn)
+                cmd.Parameters.AddWithValue("@company", g_CompanyID)
+                cmd.Parameters.AddWithValue("@today", Today)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+#End Region
+
 End Class

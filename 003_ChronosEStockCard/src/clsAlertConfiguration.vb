@@ -259,4 +259,17 @@ Public Class clsAlertConfiguration
             Return False
         End Try
     End Function
+    ''' <summary>
+    ''' Format of the scan time in the SQL text: one SQL Server reads whatever the language setting.
+    ''' </summary>
+    Private Const DateTimeFormat As String = "yyyy-MM-dd HH:mm:ss"
+
+    ''' <summary>
+    ''' The mail password as it is stored: the program's own text encoding (clsEncode_Decode), which
+    ''' the configuration screen decodes again when it shows the settings.
+    ''' </summary>
+    Private Function EncryptString(ByVal value As String) As String
+        Return New clsEncode_Decode().Encode(value)
+    End Function
+
 End Class

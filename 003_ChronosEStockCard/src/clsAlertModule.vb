@@ -85,6 +85,7 @@ Public Class clsAlertModule
 
                 For i = 0 To Me.arrSelEventTable.Count - 1
                     datRow = CType(arrSelEventTable(i), AlertSelEventTable)
+                    If i > 0 Then Me.strSQL.Append(",")
                     Me.strSQL.Append("('")
                     ' Boolean.ToString gives "True" or "False", so True is written as '1' and
                     ' False as '0'.
@@ -130,7 +131,7 @@ Public Class clsAlertModule
                     End If
                     Me.strSQL.Append(",'")
                     If datRow.intStatusID.ToString <> String.Empty Then
-                        Me.strSQL.Append(datRow.intStatusID)
+                        Me.strSQL.Append(datRow.intStatusID & "'")
                     Else
                         Me.strSQL.Append("1' ")
                     End If
@@ -148,7 +149,7 @@ Public Class clsAlertModule
                 Me.objAdapter.InsertCommand = New SqlClient.SqlCommand()
                 Me.objAdapter.InsertCommand.Connection = dbconn.DBConnection
                 Me.objAdapter.InsertCommand.CommandType = CommandType.Text
-                Me.objAdapter.InsertCommand.CommandText = "INSERT INTO tbl_Alert (Activate,EventCode,EventName,CreatorUserID,CreatorDatetime,UpdateDatetime,Status_ID,Company_ID) VALUES " & Me.strSQL.ToString
+                Me.objAdapter.InsertCommand.CommandText = "BEGIN TRAN INSERT INTO tbl_Alert (Activate,EventCode,EventName,CreatorUserID,CreatorDatetime,UpdateDatetime,Status_ID,Company_ID) VALUES " & Me.strSQL.ToString
                 intResult = Me.objAdapter.InsertCommand.ExecuteNonQuery()
                 ' ExecuteNonQuery returns the number of rows affected, so success means at least
                 ' one row was inserted.
@@ -160,7 +161,7 @@ Public Class clsAlertModule
                     Me.strSQL = Nothing
                     SaveSelectedEvents = True
                 Else
-                    Me.objAdapter.InsertCommand.CommandText = "ROOLBACK TRAN"
+                    Me.objAdapter.InsertCommand.CommandText = "ROLLBACK TRAN"
                     Me.objAdapter.InsertCommand.ExecuteNonQuery()
 
                     Me.objAdapter.Dispose()
@@ -219,7 +220,7 @@ Public Class clsAlertModule
                 dbconn.CloseDB()
                 strSQLStatement = Nothing
             Else
-                Me.objAdapter.InsertCommand.CommandText = "ROOLBACK TRAN"
+                Me.objAdapter.InsertCommand.CommandText = "ROLLBACK TRAN"
                 Me.objAdapter.InsertCommand.ExecuteNonQuery()
                 Me.objAdapter.Dispose()
                 dbconn.CloseDB()
@@ -242,8 +243,9 @@ Public Class clsAlertModule
         Dim datRow As AlertSelEventItemTable
         Try
             Me.strSQL = New System.Text.StringBuilder
-            ' alert_id is an Integer, so CStr yields bare digits and needs no quoting.
-            Me.strSQL.Append("INSERT INTO tbl_AlertItem (Alert_ID,Item_ID,ItemCode,Status_ID,Company_ID) VALUES (" & CStr(alert_id) & ",")
+            ' Each queued row carries its own Alert_ID; no rows gives no statement.
+            If Me.arrSelEventItemTable.Count = 0 Then Return String.Empty
+            Me.strSQL.Append("INSERT INTO tbl_AlertItem (Alert_ID,Item_ID,ItemCode,Status_ID,Company_ID) VALUES ")
             For i = 0 To Me.arrSelEventItemTable.Count - 1
                 datRow = CType(arrSelEventItemTable(i), AlertSelEventItemTable)
                 Me.strSQL.Append("(")
@@ -281,6 +283,8 @@ Public Class clsAlertModule
                 End If
                 Me.strSQL.Append("),")
             Next
+            Me.strSQL.Length -= 1
+            Me.strSQL.Append(";")
         Catch ex As Exception
         End Try
 
@@ -295,7 +299,8 @@ Public Class clsAlertModule
         Dim datRow As AlertSelEventParameterTable
         Try
             Me.strSQL = New System.Text.StringBuilder
-            Me.strSQL.Append("INSERT INTO tbl_AlertParameter (Alert_ID,Parameter1,Status_ID,Company_ID) VALUES (" & CStr(alert_id) & ",")
+            If Me.arrSelEventParameterTable.Count = 0 Then Return String.Empty
+            Me.strSQL.Append("INSERT INTO tbl_AlertParameter (Alert_ID,Parameter1,Status_ID,Company_ID) VALUES ")
             For i = 0 To Me.arrSelEventParameterTable.Count - 1
                 datRow = CType(arrSelEventParameterTable(i), AlertSelEventParameterTable)
                 Me.strSQL.Append("(")
@@ -327,6 +332,8 @@ Public Class clsAlertModule
                 End If
                 Me.strSQL.Append("),")
             Next
+            Me.strSQL.Length -= 1
+            Me.strSQL.Append(";")
         Catch ex As Exception
         End Try
 
@@ -338,7 +345,8 @@ Public Class clsAlertModule
         Dim datRow As AlertSelEventEmailTable
         Try
             Me.strSQL = New System.Text.StringBuilder
-            Me.strSQL.Append("INSERT INTO tbl_AlertUserEmailLink (Alert_ID,userid,email,Status_ID,Company_ID) VALUES (" & CStr(alert_id) & ",")
+            If Me.arrSelEventEmailTable.Count = 0 Then Return String.Empty
+            Me.strSQL.Append("INSERT INTO tbl_AlertUserEmailLink (Alert_ID,userid,email,Status_ID,Company_ID) VALUES ")
             For i = 0 To Me.arrSelEventEmailTable.Count - 1
                 datRow = CType(arrSelEventEmailTable(i), AlertSelEventEmailTable)
                 Me.strSQL.Append("(")
@@ -378,6 +386,8 @@ Public Class clsAlertModule
                 End If
                 Me.strSQL.Append("),")
             Next
+            Me.strSQL.Length -= 1
+            Me.strSQL.Append(";")
         Catch ex As Exception
         End Try
 
@@ -484,7 +494,6 @@ Public Class clsAlertModule
             Me.objAdapter = New SqlClient.SqlDataAdapter
             Me.objData = New DataSet
             Me.strSQL = New System.Text.StringBuilder
-            Me.strSQL.Append("(")
             Me.strSQL.Append("DELETE FROM tbl_Alert" & _
                              " WHERE Alert_ID IN (" & s_strAlertID & ");")
             dbconn.OpenDB()
@@ -576,7 +585,7 @@ Public Class clsAlertModule
                 Me.objAdapter.Dispose()
                 dbconn.CloseDB()
             Else
-                Me.objAdapter.UpdateCommand.CommandText = "ROOLBACK TRAN"
+                Me.objAdapter.UpdateCommand.CommandText = "ROLLBACK TRAN"
                 Me.objAdapter.UpdateCommand.ExecuteNonQuery()
                 Me.objAdapter.Dispose()
                 dbconn.CloseDB()

@@ -710,4 +710,28 @@ Public Class clsAlertMsg
 
     End Function
 
+#Region "Session and constants the message counts read"
+    ''' <summary>The company database the messages are kept in.</summary>
+    Private ReadOnly Property goDB As DBsetting
+        Get
+            Return g_DbConnection
+        End Get
+    End Property
+
+    ''' <summary>The company whose messages are counted.</summary>
+    Private ReadOnly Property gnCurrentCompany As Integer
+        Get
+            Return g_CompanyID
+        End Get
+    End Property
+
+    ''' <summary>Date format of the window in the SQL text: one SQL Server reads whatever the language setting.</summary>
+    Private Const gc_strDateFormatLongYear As String = "yyyy-MM-dd"
+
+    ''' <summary>The three kinds of message, as AlertMsgNumber is asked for them (the alert service's alert_kind).</summary>
+    Public Const gc_str_Alert_Inventory As String = "Inventory"
+    Public Const gc_str_Alert_LotShelflife As String = "ShelfLife"
+    Public Const gc_str_Alert_InventoryReserve As String = "Reserve"
+#End Region
+
 End Class

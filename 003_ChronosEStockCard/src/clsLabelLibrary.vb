@@ -97,9 +97,10 @@ Public Class clsLabelLibrary
 
         dbComm.CommandType = CommandType.Text
         dbComm.Connection = dbConn.DBConnection
-        ' This runs alone before any queued row. After Save, every row in CPLABELLIBRARY comes
-        ' from a row queued with an insert type in this call, even when a later batch fails.
-        dbComm.CommandText = "delete from CPLABELLIBRARY"
+        ' This runs alone before any queued row and opens the transaction that the commit or
+        ' rollback below ends. After Save, every row in CPLABELLIBRARY comes from a row queued
+        ' with an insert type in this call.
+        dbComm.CommandText = "begin tran delete from CPLABELLIBRARY"
         dbComm.ExecuteNonQuery()
 
         '////////////////////////////////////////////////////////////////////////
@@ -394,5 +395,21 @@ Public Class clsLabelLibrary
         Return String.Empty
 
     End Function
+
+    ''' <summary>Text safe between single quotes in the SQL text.</summary>
+    Private Function SQLEscape(ByVal value As Object) As String
+        Return FixQuote(value)
+    End Function
+
+    ''' <summary>
+    ''' What Save returns: the empty text when every batch ran, else the message naming the batch
+    ''' that failed (relationship, active or format rows).
+    ''' </summary>
+    Public NotInheritable Class EditState
+        Public Const Success As String = ""
+        Public Const Duplicate As String = "Fail to update Label relationship Table."
+        Public Const DataExists As String = "Fail to update Label Active Table."
+        Public Const Failed As String = "Fail to update Label Format Table."
+    End Class
 
 End Class

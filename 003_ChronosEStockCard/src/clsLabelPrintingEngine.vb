@@ -83,7 +83,7 @@ Public Class clsLabelPrintingEngine
             Dim ds As New DataSet
             Dim da As New SqlDataAdapter
             da.SelectCommand = cmd
-            da.SelectCommand.CommandText = "Select strLabelType,strLabelText,intPositionX,intPositionY,strFont_Name,intFont_Size,bolBold,strUnderLine,intLeftChar,bolShowBorder,strPrintBarCodeValue,isnull(lngEPDID,0) as lngEPDID From tblLabelFormat WHERE Upper(strLabelName)=@strLabelName And intCompanyID=@intCompanyID And strOperation=@strOperation Order By intPriority"
+            da.SelectCommand.CommandText = "Select strLabelType,strLabelText,intPositionX,intPositionY,strFont_Name,intFont_Size,bolBold,strUnderLine,intLeftChar,bolShowBorder,strPrintBarCodeValue,isnull(lngEPDID,0) as lngEPDID,strPrinterName,bolPrinterLandscape,strPrinterPaper,intPrinterPaperHeight,intPrinterPaperWidth From tblLabelFormat WHERE Upper(strLabelName)=@strLabelName And intCompanyID=@intCompanyID And strOperation=@strOperation Order By intPriority"
             da.SelectCommand.Parameters.Clear()
             da.SelectCommand.Parameters.AddWithValue("@strLabelName", strLabelName.ToUpper.Trim)
             da.SelectCommand.Parameters.AddWithValue("@intCompanyID", PrintLabelInfo.intCompanyID)
@@ -200,7 +200,7 @@ Public Class clsLabelPrintingEngine
         Dim ds As New DataSet
         Dim da As New SqlDataAdapter
         da.SelectCommand = cmd
-        da.SelectCommand.CommandText = "Select strLabelType,strLabelText,intPositionX,intPositionY,strFont_Name,intFont_Size,bolBold,strUnderLine,intLeftChar,bolShowBorder,strPrintBarCodeValue,isnull(lngEPDID,0) as lngEPDID From tblLabelFormat WHERE Upper(strLabelName)=@strLabelName And intCompanyID=@intCompanyID And strOperation=@strOperation Order By intPriority"
+        da.SelectCommand.CommandText = "Select strLabelType,strLabelText,intPositionX,intPositionY,strFont_Name,intFont_Size,bolBold,strUnderLine,intLeftChar,bolShowBorder,strPrintBarCodeValue,isnull(lngEPDID,0) as lngEPDID,strPrinterName,bolPrinterLandscape,strPrinterPaper,intPrinterPaperHeight,intPrinterPaperWidth From tblLabelFormat WHERE Upper(strLabelName)=@strLabelName And intCompanyID=@intCompanyID And strOperation=@strOperation Order By intPriority"
         da.SelectCommand.Parameters.Clear()
         da.SelectCommand.Parameters.AddWithValue("@strLabelName", PrintLabelInfo.strLabelName.ToUpper.Trim)
         da.SelectCommand.Parameters.AddWithValue("@intCompanyID", PrintLabelInfo.intCompanyID)
@@ -399,6 +399,22 @@ Public Class clsLabelPrintingEngine
         Next
 
     End Sub
+
+    ''' <summary>
+    ''' The label printer set for this workstation (setting overbarprinter); when set it prints
+    ''' every label instead of the printer stored with the label.
+    ''' </summary>
+    Private ReadOnly Property gsStockCardFormType As String
+        Get
+            Return If(g_overbarprinter, String.Empty)
+        End Get
+    End Property
+
+    ''' <summary>The picture stored under this number (the label designer's BlobStore), or Nothing.</summary>
+    Private Function fromDBContent(ByVal id As Long) As Byte()
+        If id = 0 Then Return Nothing
+        Return BlobStore.GetBlobData(g_DbConnection, id)
+    End Function
 
 End Class
 ''' <summary>
