@@ -47,6 +47,7 @@ Public Module TsqlFunctions
         c.CreateFunction(Of Object, Object)("tsql_isdate", Function(v) CObj(If(Not IsNull(v) AndAlso SqlType.TryParseDate(SqlType.ToText(v), New DateTime()), 1L, 0L)), True)
         c.CreateFunction("tsql_object_id", Function(a As Object()) srv.ObjectId(SqlType.ToText(a(0))), False)
         c.CreateFunction(Of Object, Object)("tsql_object_name", Function(id) srv.ObjectName(id), False)
+        c.CreateFunction(Of Object, Object, Object)("tsql_objectproperty", Function(id, p) srv.ObjectProperty(id, SqlType.ToText(p)), False)
         c.CreateFunction(Of Object, Object, Object)("tsql_col_length", Function(t, col) srv.ColLength(SqlType.ToText(t), SqlType.ToText(col)), False)
         c.CreateFunction(Of Object, Object)("tsql_ident_current", Function(t) srv.IdentCurrent(SqlType.ToText(t)), False)
         c.CreateFunction(Of Object, Object)("tsql_serverproperty", Function(p) ServerProperty(SqlType.ToText(p)), True)

@@ -73,7 +73,11 @@ Public Class ServerState
             "CREATE TEMP VIEW IF NOT EXISTS INFORMATION_SCHEMA_ROUTINES AS SELECT 'eStock' AS ROUTINE_CATALOG, 'dbo' AS ROUTINE_SCHEMA, name AS ROUTINE_NAME, name AS SPECIFIC_NAME, CASE kind WHEN 'P' THEN 'PROCEDURE' ELSE 'FUNCTION' END AS ROUTINE_TYPE, definition AS ROUTINE_DEFINITION FROM __tsql_routines",
             "CREATE TEMP VIEW IF NOT EXISTS sys_databases AS SELECT 'master' AS name, 1 AS database_id, 'SQL_Latin1_General_CP1_CI_AS' AS collation_name, 0 AS state UNION ALL SELECT 'tempdb', 2, 'SQL_Latin1_General_CP1_CI_AS', 0 UNION ALL SELECT 'model', 3, 'SQL_Latin1_General_CP1_CI_AS', 0 UNION ALL SELECT 'msdb', 4, 'SQL_Latin1_General_CP1_CI_AS', 0 UNION ALL SELECT 'eStock', 5, 'SQL_Latin1_General_CP1_CI_AS', 0",
             "CREATE TEMP VIEW IF NOT EXISTS sysdatabases AS SELECT name, database_id AS dbid, '' AS filename FROM sys_databases",
-            "CREATE TEMP VIEW IF NOT EXISTS sys_sysdatabases AS SELECT * FROM sysdatabases"}
+            "CREATE TEMP VIEW IF NOT EXISTS sys_sysdatabases AS SELECT * FROM sysdatabases",
+            "CREATE TEMP VIEW IF NOT EXISTS sysaltfiles AS SELECT 5 AS dbid, 1 AS fileid, 'eStock' AS name, p.page_count * s.page_size / 8192 AS size FROM pragma_page_count('main') p, pragma_page_size('main') s",
+            "CREATE TEMP VIEW IF NOT EXISTS sys_fn_helpcollations AS SELECT 'SQL_Latin1_General_CP1_CI_AS' AS name, 'Latin1-General, case-insensitive, accent-sensitive, code page 1252 for non-Unicode data' AS description " &
+                "UNION ALL SELECT 'Latin1_General_CI_AS', 'Latin1-General, case-insensitive, accent-sensitive' UNION ALL SELECT 'Latin1_General_CS_AS', 'Latin1-General, case-sensitive, accent-sensitive' " &
+                "UNION ALL SELECT 'Chinese_PRC_CI_AS', 'Chinese-PRC, case-insensitive, accent-sensitive' UNION ALL SELECT 'Thai_CI_AS', 'Thai, case-insensitive, accent-sensitive'"}
         For Each v In views
             Exec0(v)
         Next
@@ -154,6 +158,18 @@ Public Class ServerState
             c.CommandText = "SELECT name FROM __tsql_objs WHERE id = @i"
             c.Parameters.AddWithValue("@i", SqlType.ToLong(id))
             Return c.ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>OBJECTPROPERTY(id, 'IsTable'): 1 for a table, 0 for another object, NULL for no object.</summary>
+    Public Function ObjectProperty(id As Object, prop As String) As Object
+        If TsqlFunctions.IsNull(id) OrElse Not prop.Equals("IsTable", StringComparison.OrdinalIgnoreCase) Then Return Nothing
+        Using c = Conn.CreateCommand()
+            c.CommandText = "SELECT xtype FROM __tsql_objs WHERE id = @i"
+            c.Parameters.AddWithValue("@i", SqlType.ToLong(id))
+            Dim t = c.ExecuteScalar()
+            If t Is Nothing OrElse TypeOf t Is DBNull Then Return Nothing
+            Return If(CStr(t) = "U", 1L, 0L)
         End Using
     End Function
 

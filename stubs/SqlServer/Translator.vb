@@ -208,7 +208,7 @@ Public Class Translator
                             items.Add(New Item("(" & If(xml, Emit(tk, i + 1, j)) & ")", IK.Atom))
                             i = j + 1
                             ' (...).value('.', 'NVARCHAR(MAX)') after FOR XML PATH
-                            If xml IsNot Nothing AndAlso i + 2 < b AndAlso tk(i).IsOp(".") AndAlso tk(i + 1).IsWord("value") AndAlso tk(i + 2).IsOp("(") Then
+                            If xml IsNot Nothing AndAlso i + 2 < b AndAlso tk(i).IsOp(".") AndAlso tk(i + 1).IsWord("VALUE") AndAlso tk(i + 2).IsOp("(") Then
                                 i = MatchParen(tk, i + 2, b) + 1
                             End If
                             Continue While
@@ -704,7 +704,7 @@ Public Class Translator
             Case "SUBSTRING" : Return "substr(" & String.Join(", ", Args(tk, a, b)) & ")"
             Case "LEFT", "RIGHT", "STUFF", "REPLICATE", "SPACE", "STR", "REVERSE", "CEILING", "FLOOR", "ROUND", "POWER", "SQRT",
                  "ISNUMERIC", "ISDATE", "OBJECT_ID", "OBJECT_NAME", "COL_LENGTH", "SERVERPROPERTY", "IDENT_CURRENT", "NEWID",
-                 "EOMONTH", "SQUARE", "LOG", "EXP", "PI", "CHAR", "NCHAR", "ASCII", "UNICODE", "REPLACE"
+                 "EOMONTH", "SQUARE", "LOG", "EXP", "PI", "CHAR", "NCHAR", "ASCII", "UNICODE", "REPLACE", "OBJECTPROPERTY"
                 Return "tsql_" & u.ToLowerInvariant() & "(" & String.Join(", ", Args(tk, a, b)) & ")"
             Case "CONVERT", "TRY_CONVERT"
                 Dim parts = SplitArgs(tk, a, b)
@@ -730,6 +730,7 @@ Public Class Translator
             Case "YEAR", "MONTH", "DAY"
                 Return "tsql_datepart(" & Lit(u.ToLowerInvariant()) & ", " & Emit(tk, a, b) & ")"
             Case "SCOPE_IDENTITY" : Return "last_insert_rowid()"
+            Case "SYS_FN_HELPCOLLATIONS" : Return Q(name)   ' a catalog view (ServerState)
             Case "COUNT_BIG" : Return "count(" & Emit(tk, a, b) & ")"
             Case "DB_NAME" : Return Lit(Ctx.DbName())
             Case "DB_ID" : Return "5"
