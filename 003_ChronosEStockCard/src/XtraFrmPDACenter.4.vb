@@ -17,7 +17,11 @@ Partial Public Class XtraFrmPDACenter
 #Region "Variables"
     Dim Xg7Db3M426, pz, GgKD7NvEdH, iSZD5xoyy9 As DataSet
     Dim fv4DAsAHaE As DataSet
-    Dim ZvhDyTe2Lg As XtrafrmProgress
+    Private ReadOnly Property ZvhDyTe2Lg As XtrafrmProgress
+        Get
+            Return f_progress
+        End Get
+    End Property
 #End Region
 
 #Region "Controls"

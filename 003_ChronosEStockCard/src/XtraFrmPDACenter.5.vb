@@ -20,7 +20,11 @@ Partial Public Class XtraFrmPDACenter
     Inherits DevExpress.XtraEditors.XtraForm
 
 #Region "Class_Level_Variables"
-    Private devMngr As RemoteDevice
+    Private ReadOnly Property devMngr As RemoteDevice
+        Get
+            Return newDev
+        End Get
+    End Property
     Private strMobilePW As String
     Private strDatabase_PDA As String
 
@@ -528,7 +532,7 @@ Partial Public Class XtraFrmPDACenter
     End Sub
 
     Private Sub btnRestoreDefault_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRestoreDefault.Click
-        ResetDefault()
+        SetCheckOnGridForms()
     End Sub
 
 #End Region

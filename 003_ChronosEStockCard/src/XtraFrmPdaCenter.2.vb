@@ -175,7 +175,7 @@ Partial Public Class XtraFrmPDACenter
         Dim myConfig As Config
         Common.ApplyDefaultSkin(Me)
         Common.setActiveBackColor(Me)
-        myConfig = Read_Config()
+        myConfig = ReadConfig()
         ' If there is no config, the fields keep their designer values.
         If Not myConfig Is Nothing Then
             Me.cmbIP.Text = myConfig.ServerIP

@@ -9,7 +9,7 @@ Imports System.Windows.Forms
 Partial Public Class XtraFrmSystemSetting
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Private Sub XtraFrmSystemSetting_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub XtraFrmSystemSetting_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
     End Sub
 
@@ -17,7 +17,7 @@ Partial Public Class XtraFrmSystemSetting
     ''' Only a user-initiated close asks about unsaved changes. Closes from Windows shutdown, the
     ''' owner form or Application.Exit go through without a prompt.
     ''' </summary>
-    Private Sub XtraFrmSystemSetting_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub XtraFrmSystemSetting_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If e.CloseReason = CloseReason.UserClosing Then
             If IsDataChanged Then
                 Dim r As DialogResult
@@ -51,7 +51,7 @@ Partial Public Class XtraFrmSystemSetting
         End If
     End Sub
 
-    Private Sub XtraFrmSystemSetting_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub XtraFrmSystemSetting_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Common.ApplyDefaultSkin(Me)
         Common.setActiveBackColor(Me)
 

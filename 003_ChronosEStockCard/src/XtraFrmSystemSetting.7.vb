@@ -17,7 +17,7 @@ Partial Public Class XtraFrmSystemSetting
 
     Private Sub SaveSystemSetting()
         ' Nothing is saved unless validSavingSetting returns 0.
-        If validSavingSetting() = 0 Then
+        If valInput() = 0 Then
             'check if the package is changed, if yes, need to conclude the setup
             If Not My.Settings.package_module.Trim.Equals(lkProductEdition.EditValue.ToString.ToUpper()) Then
                 ' Stored upper-case because the check above compares against the upper-cased edit

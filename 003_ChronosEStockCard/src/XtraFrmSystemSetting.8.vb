@@ -5,7 +5,11 @@ Imports System.IO
 Partial Public Class XtraFrmSystemSetting
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Private objPdtEdition As ClsProductEdition
+    Private ReadOnly Property objPdtEdition As ClsProductEdition
+        Get
+            Return objProEd
+        End Get
+    End Property
 
     Private Sub cmdOUTAddInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOUTAddInfo.Click
         Dim frm As XtraFrmStorageAddInfoSetupScreen

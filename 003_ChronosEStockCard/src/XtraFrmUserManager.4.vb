@@ -332,7 +332,7 @@ Partial Public Class XtraFrmUserManager
                 Dim result As DialogResult = XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_COM_DISCARD, My.Resources.Msg_Title_QUES, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
                 If (result = Windows.Forms.DialogResult.Yes) Then
                     ' If saving fails the form stays open, so the edits are not lost.
-                    If Not UpdateUserManager() Then e.Cancel = True
+                    If Not SaveUserManager() Then e.Cancel = True
                 ElseIf (result = Windows.Forms.DialogResult.Cancel) Then
                     e.Cancel = True
                 End If

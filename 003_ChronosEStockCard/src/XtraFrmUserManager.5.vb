@@ -15,7 +15,7 @@ Partial Public Class XtraFrmUserManager
 
     Public Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
         If cmdClose.Text = My.Resources.String_COM_cmdSave2_Text Then
-            CallSave()
+            SaveUserManager()
         ElseIf cmdClose.Text = My.Resources.String_COM_cmdClose2_Text Then
             FrmMain.XtraTabControlMain_CloseButtonClick(Me, e)
         End If

@@ -44,7 +44,7 @@ Public Class clsSequence
                     ' ISNULL turns a NULL CurrentSequence into 0. That has no "/", so it yields
                     ' run number 0.
                     s.SeqRunNo = GetRunNoFromDocNo(Common.GetString(cmd.ExecuteScalar))
-                    SplitSequenceForCompany(SplitSequenceForCompany.Length - 1) = s
+                    SplitSequenceForCompany.SetValue(s, SplitSequenceForCompany.Length - 1)
                     ReDim Preserve SplitSequenceForCompany(SplitSequenceForCompany.Length)
 
 
@@ -52,91 +52,91 @@ Public Class clsSequence
                     s = New SeqResult
                     s.Seq = "SELECT ISNULL(CurrentSequence,0) as ReceiveCurSeq From SequenceRef Where Type='HDR-RECEIVE'"
                     s.SeqRunNo = GetRunNoFromDocNo(Common.GetString(cmd.ExecuteScalar))
-                    SplitSequenceForCompany(SplitSequenceForCompany.Length - 1) = s
+                    SplitSequenceForCompany.SetValue(s, SplitSequenceForCompany.Length - 1)
                     ReDim Preserve SplitSequenceForCompany(SplitSequenceForCompany.Length)
 
                     cmd.CommandText = "SELECT ISNULL(CurrentSequence,0) as ReturnCurSeq From SequenceRef WHERE Type = 'HDR-RETURN'" + IIf(UseDiffSequence = "FALSE", " and CompanyId=" + CompanyId.ToString + "", "").ToString + ""
                     s = New SeqResult
                     s.Seq = "SELECT ISNULL(CurrentSequence,0) as ReturnCurSeq From SequenceRef Where Type='HDR-RETURN'"
                     s.SeqRunNo = GetRunNoFromDocNo(Common.GetString(cmd.ExecuteScalar))
-                    SplitSequenceForCompany(SplitSequenceForCompany.Length - 1) = s
+                    SplitSequenceForCompany.SetValue(s, SplitSequenceForCompany.Length - 1)
                     ReDim Preserve SplitSequenceForCompany(SplitSequenceForCompany.Length)
 
                     cmd.CommandText = "SELECT ISNULL(CurrentSequence,0) as CommuteCurSeq From SequenceRef WHERE Type = 'HDR-COMMUTE'" + IIf(UseDiffSequence = "FALSE", " and CompanyId=" + CompanyId.ToString + "", "").ToString + ""
                     s = New SeqResult
                     s.Seq = "SELECT ISNULL(CurrentSequence,0) as CommuteCurSeq From SequenceRef Where Type='HDR-COMMUTE'"
                     s.SeqRunNo = GetRunNoFromDocNo(Common.GetString(cmd.ExecuteScalar))
-                    SplitSequenceForCompany(SplitSequenceForCompany.Length - 1) = s
+                    SplitSequenceForCompany.SetValue(s, SplitSequenceForCompany.Length - 1)
                     ReDim Preserve SplitSequenceForCompany(SplitSequenceForCompany.Length)
 
                     cmd.CommandText = "SELECT ISNULL(CurrentSequence,0) as TrnsaltionCurSeq From SequenceRef WHERE Type = 'HDR-TRANSLATION'" + IIf(UseDiffSequence = "FALSE", " and CompanyId=" + CompanyId.ToString + "", "").ToString + ""
                     s = New SeqResult
                     s.Seq = "SELECT ISNULL(CurrentSequence,0) as TrnsaltionCurSeq From SequenceRef Where Type='HDR-TRANSLATION'"
                     s.SeqRunNo = GetRunNoFromDocNo(Common.GetString(cmd.ExecuteScalar))
-                    SplitSequenceForCompany(SplitSequenceForCompany.Length - 1) = s
+                    SplitSequenceForCompany.SetValue(s, SplitSequenceForCompany.Length - 1)
                     ReDim Preserve SplitSequenceForCompany(SplitSequenceForCompany.Length)
 
                     cmd.CommandText = "SELECT ISNULL(CurrentSequence,0) as StockOnHandAdjCurSeq From SequenceRef WHERE Type = 'HDR-AJD'" + IIf(UseDiffSequence = "FALSE", " and CompanyId=" + CompanyId.ToString + "", "").ToString + ""
                     s = New SeqResult
                     s.Seq = "SELECT ISNULL(CurrentSequence,0) as StockOnHandAdjCurSeq From SequenceRef Where Type='HDR-AJD'"
                     s.SeqRunNo = GetRunNoFromDocNo(Common.GetString(cmd.ExecuteScalar))
-                    SplitSequenceForCompany(SplitSequenceForCompany.Length - 1) = s
+                    SplitSequenceForCompany.SetValue(s, SplitSequenceForCompany.Length - 1)
                     ReDim Preserve SplitSequenceForCompany(SplitSequenceForCompany.Length)
 
                     cmd.CommandText = "SELECT ISNULL(CurrentSequence,0) as StockOnHandAdjApprovalCurSeq From SequenceRef WHERE Type = 'HDR-AJD-Approval'" + IIf(UseDiffSequence = "FALSE", " and CompanyId=" + CompanyId.ToString + "", "").ToString + ""
                     s = New SeqResult
                     s.Seq = "SELECT ISNULL(CurrentSequence,0) as StockOnHandAdjApprovalCurSeq From SequenceRef Where Type='HDR-AJD-Approval'"
                     s.SeqRunNo = GetRunNoFromDocNo(Common.GetString(cmd.ExecuteScalar))
-                    SplitSequenceForCompany(SplitSequenceForCompany.Length - 1) = s
+                    SplitSequenceForCompany.SetValue(s, SplitSequenceForCompany.Length - 1)
                     ReDim Preserve SplitSequenceForCompany(SplitSequenceForCompany.Length)
 
                     cmd.CommandText = "SELECT ISNULL(CurrentSequence,0) as StockOnHandTransferCurSeq From SequenceRef WHERE Type = 'HDR-STT'" + IIf(UseDiffSequence = "FALSE", " and CompanyId=" + CompanyId.ToString + "", "").ToString + ""
                     s = New SeqResult
                     s.Seq = "SELECT ISNULL(CurrentSequence,0) as StockOnHandTransferCurSeq From SequenceRef Where Type='HDR-STT'"
                     s.SeqRunNo = GetRunNoFromDocNo(Common.GetString(cmd.ExecuteScalar))
-                    SplitSequenceForCompany(SplitSequenceForCompany.Length - 1) = s
+                    SplitSequenceForCompany.SetValue(s, SplitSequenceForCompany.Length - 1)
                     ReDim Preserve SplitSequenceForCompany(SplitSequenceForCompany.Length)
 
                     cmd.CommandText = "SELECT ISNULL(CurrentSequence,0) as StockOnHandTransferApprovalCurSeq From SequenceRef WHERE Type = 'HDR-STT-Approval'" + IIf(UseDiffSequence = "FALSE", " and CompanyId=" + CompanyId.ToString + "", "").ToString + ""
                     s = New SeqResult
                     s.Seq = "SELECT ISNULL(CurrentSequence,0) as StockOnHandTransferApprovalCurSeq From SequenceRef Where Type='HDR-STT-Approval'"
                     s.SeqRunNo = GetRunNoFromDocNo(Common.GetString(cmd.ExecuteScalar))
-                    SplitSequenceForCompany(SplitSequenceForCompany.Length - 1) = s
+                    SplitSequenceForCompany.SetValue(s, SplitSequenceForCompany.Length - 1)
                     ReDim Preserve SplitSequenceForCompany(SplitSequenceForCompany.Length)
 
                     cmd.CommandText = "SELECT ISNULL(CurrentSequence,0) as StockOnHandUsageCurSeq From SequenceRef WHERE Type = 'HDR-STU'" + IIf(UseDiffSequence = "FALSE", " and CompanyId=" + CompanyId.ToString + "", "").ToString + ""
                     s = New SeqResult
                     s.Seq = "SELECT ISNULL(CurrentSequence,0) as StockOnHandUsageCurSeq From SequenceRef Where Type='HDR-STU'"
                     s.SeqRunNo = GetRunNoFromDocNo(Common.GetString(cmd.ExecuteScalar))
-                    SplitSequenceForCompany(SplitSequenceForCompany.Length - 1) = s
+                    SplitSequenceForCompany.SetValue(s, SplitSequenceForCompany.Length - 1)
                     ReDim Preserve SplitSequenceForCompany(SplitSequenceForCompany.Length)
 
                     cmd.CommandText = "SELECT ISNULL(CurrentSequence,0) as StockOnHandUsageApprovalCurSeq From SequenceRef WHERE Type = 'HDR-STU-Approval'" + IIf(UseDiffSequence = "FALSE", " and CompanyId=" + CompanyId.ToString + "", "").ToString + ""
                     s = New SeqResult
                     s.Seq = "SELECT ISNULL(CurrentSequence,0) as StockOnHandUsageApprovalCurSeq From SequenceRef Where Type='HDR-STU-Approval'"
                     s.SeqRunNo = GetRunNoFromDocNo(Common.GetString(cmd.ExecuteScalar))
-                    SplitSequenceForCompany(SplitSequenceForCompany.Length - 1) = s
+                    SplitSequenceForCompany.SetValue(s, SplitSequenceForCompany.Length - 1)
                     ReDim Preserve SplitSequenceForCompany(SplitSequenceForCompany.Length)
 
                     cmd.CommandText = "SELECT ISNULL(CurrentSequence,0) as StockOnHandQuarantineCurSeq From SequenceRef WHERE Type = 'HDR-SOQUA'" + IIf(UseDiffSequence = "FALSE", " and CompanyId=" + CompanyId.ToString + "", "").ToString + ""
                     s = New SeqResult
                     s.Seq = "SELECT ISNULL(CurrentSequence,0) as StockOnHandQuarantineCurSeq From SequenceRef Where Type='HDR-SOQUA'"
                     s.SeqRunNo = GetRunNoFromDocNo(Common.GetString(cmd.ExecuteScalar))
-                    SplitSequenceForCompany(SplitSequenceForCompany.Length - 1) = s
+                    SplitSequenceForCompany.SetValue(s, SplitSequenceForCompany.Length - 1)
                     ReDim Preserve SplitSequenceForCompany(SplitSequenceForCompany.Length)
 
                     cmd.CommandText = "SELECT ISNULL(CurrentSequence,0) as StockOnHandQuarantineApprovalCurSeq From SequenceRef WHERE Type = 'HDR-SOQUA-Approval'" + IIf(UseDiffSequence = "FALSE", " and CompanyId=" + CompanyId.ToString + "", "").ToString + ""
                     s = New SeqResult
                     s.Seq = "SELECT ISNULL(CurrentSequence,0) as StockOnHandQuarantineApprovalCurSeq From SequenceRef Where Type='HDR-SOQUA-Approval'"
                     s.SeqRunNo = GetRunNoFromDocNo(Common.GetString(cmd.ExecuteScalar))
-                    SplitSequenceForCompany(SplitSequenceForCompany.Length - 1) = s
+                    SplitSequenceForCompany.SetValue(s, SplitSequenceForCompany.Length - 1)
                     ReDim Preserve SplitSequenceForCompany(SplitSequenceForCompany.Length)
 
                     cmd.CommandText = "SELECT ISNULL(CurrentSequence,0) as Other1CurSeq From SequenceRef WHERE Type = 'HDR-OTHER1'" + IIf(UseDiffSequence = "FALSE", " and CompanyId=" + CompanyId.ToString + "", "").ToString + ""
                     s = New SeqResult
                     s.Seq = "SELECT ISNULL(CurrentSequence,0) as Other1CurSeq From SequenceRef Where Type='HDR-OTHER1'"
                     s.SeqRunNo = GetRunNoFromDocNo(Common.GetString(cmd.ExecuteScalar))
-                    SplitSequenceForCompany(SplitSequenceForCompany.Length - 1) = s
+                    SplitSequenceForCompany.SetValue(s, SplitSequenceForCompany.Length - 1)
                     ReDim Preserve SplitSequenceForCompany(SplitSequenceForCompany.Length)
 
                     cmd.CommandText = "SELECT ISNULL(CurrentSequence,0) as Other2CurSeq From SequenceRef WHERE Type = 'HDR-OTHER2'" + IIf(UseDiffSequence = "FALSE", " and CompanyId=" + CompanyId.ToString + "", "").ToString + ""
@@ -144,7 +144,7 @@ Public Class clsSequence
                     s.Seq = "SELECT ISNULL(CurrentSequence,0) as Other2CurSeq From SequenceRef Where Type='HDR-OTHER2'"
                     s.SeqRunNo = GetRunNoFromDocNo(Common.GetString(cmd.ExecuteScalar))
                     ' No ReDim here, so a full run returns 15 entries with no empty slot.
-                    SplitSequenceForCompany(SplitSequenceForCompany.Length - 1) = s
+                    SplitSequenceForCompany.SetValue(s, SplitSequenceForCompany.Length - 1)
 
                 Catch ex As Exception
                     MsgBox(ex.Message) 'SKIP ERROR
