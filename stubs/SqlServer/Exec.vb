@@ -244,6 +244,10 @@ Public Class Exec
         Try
             RunStmts(stmts, True)
         Catch ex As BatchAbort
+        Catch ex As Exception
+            ' what no statement reported ends the batch with an error, not the connection
+            Srv.Log(sql, ex.ToString())
+            WriteError(New TsqlError(50000, ex.Message))
         Finally
             DropTableVars()
         End Try
@@ -281,6 +285,8 @@ Public Class Exec
                 ok = EvalCond(f.Cond)
             Catch ex As TsqlError
                 HandleError(ex, String.Join(" ", f.Cond)) : Return
+            Catch ex As SqliteException
+                HandleError(MapError(ex), String.Join(" ", f.Cond)) : Return
             End Try
             If ok Then
                 If f.Thens IsNot Nothing Then RunStmt(f.Thens)
@@ -290,7 +296,7 @@ Public Class Exec
         ElseIf TypeOf s Is WhileStmt Then
             Dim w = CType(s, WhileStmt)
             Dim guard = 0
-            While EvalCond(w.Cond)
+            While WhileCond(w)
                 guard += 1
                 If guard > 1000000 Then Exit While
                 RunStmt(w.Body)
@@ -337,6 +343,18 @@ Public Class Exec
     End Sub
 
     Private m_inTry As Integer
+
+    ''' <summary>A WHILE condition; one that fails is reported as an error and ends the loop.</summary>
+    Private Function WhileCond(w As WhileStmt) As Boolean
+        Try
+            Return EvalCond(w.Cond)
+        Catch ex As TsqlError
+            HandleError(ex, String.Join(" ", w.Cond))
+        Catch ex As SqliteException
+            HandleError(MapError(ex), String.Join(" ", w.Cond))
+        End Try
+        Return False
+    End Function
 
     Private Class CaughtError
         Inherits Exception
