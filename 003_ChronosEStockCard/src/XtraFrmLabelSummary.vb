@@ -898,13 +898,18 @@ NEXTLOOP:
         Return UserLayoutFile.Restore(layout, key, userID, companyID)
     End Function
 
-    ''' <summary>A company without any label gets the default one, so the list has a label to assign.</summary>
+    ''' <summary>
+    ''' Every label designed for the company (its format rows) that the library has no entry for yet
+    ''' gets one, under its operation and today's date, so the list shows it.
+    ''' </summary>
     Private Sub InsertDefaultLabelIfDinHave()
         Using cn As New SqlClient.SqlConnection(g_DbConnection.DBConnectionString)
             cn.Open()
-            Using cmd As New SqlClient.SqlCommand("IF NOT EXISTS (SELECT * FROM IN_REPLABEL WHERE CompanyID = @company) " & _
-                                                  "INSERT INTO IN_REPLABEL (LabelID, LABEL_NAME, DISPLAY_NAME, LABEL_DESC, LAST_MODIFIED, dispname, CompanyID) " & _
-                                                  "VALUES (1, 'DEFAULT', 'Default', 'Default label', @today, 'DEFAULT', @company)", cn)
+            Using cmd As New SqlClient.SqlCommand("INSERT INTO CPLABELLIBRARYMaster (strLabelName, strName, strOperation, dtLastModified, intCompanyID) " & _
+                                                  "SELECT f.strName, f.strName, MIN(f.strPrintFuncType), @today, f.intCompanyID FROM CPLABELLIBRARYFORMAT f " & _
+                                                  "WHERE f.intCompanyID = @company AND NOT EXISTS (SELECT * FROM CPLABELLIBRARYMaster m " & _
+                                                  "WHERE m.intCompanyID = f.intCompanyID AND UPPER(m.strLabelName) = UPPER(f.strName)) " & _
+                                                  "GROUP BY f.strName, f.intCompanyID", cn)
                 cmd.Parameters.AddWithValue("@company", g_CompanyID)
                 cmd.Parameters.AddWithValue("@today", Today)
                 cmd.ExecuteNonQuery()

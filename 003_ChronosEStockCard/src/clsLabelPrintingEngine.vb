@@ -326,10 +326,10 @@ Public Class clsLabelPrintingEngine
                         positionY = CInt(row("intPositionY").ToString)
                     End If
                     If row("intFont_Size").ToString.Trim <> String.Empty Then
-                        left_CHAR = CInt(row("intFont_Size").ToString.Trim)
+                        fontSize = CInt(row("intFont_Size").ToString.Trim)
                     End If
                     If row("intLeftChar").ToString.Trim <> String.Empty Then
-                        fontSize = CInt(row("intLeftChar").ToString)
+                        left_CHAR = CInt(row("intLeftChar").ToString)
                     End If
 
                     ' "2" prints strLabelText as fixed text. Otherwise strLabelText is a key into

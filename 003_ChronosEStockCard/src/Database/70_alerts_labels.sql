@@ -1,0 +1,149 @@
+-- Alerts and labels (J49-J54): what the alert screens read besides 30_alerts.sql, the label
+-- designer's library (clsLabelLibrary), the printing engine's views of it (clsLabelPrintingEngine)
+-- and the designer's lookups. Where the code names one thing under several names, the other names
+-- are views over the one table.
+
+-- J51: the workstation alert switch the message viewer reads (clsAlertMsg.IsWkstnMsgEnable) is the
+-- one the alert configuration keeps (J49, tbleStockAlertOption.bEnableWkstnSend).
+CREATE VIEW configuration AS
+SELECT 'advise_alert_message_enable' AS field_name, bEnableWkstnSend AS boolean_value, intCompanyId AS company_id
+FROM tbleStockAlertOption;
+GO
+
+-- J50 address book (clsAlertModule.GetAlertUserEmailAddress): the company's users and their alert
+-- addresses. [User] keeps no address yet, so none is listed.
+CREATE VIEW tbl_User AS
+SELECT UserID AS UserCode, UserName, CAST(NULL AS nvarchar(200)) AS AlertEmailAddress, 1 AS Status_ID, CompanyID AS Company_ID
+FROM [User];
+GO
+
+-- J52: the binary objects of the label designer (BlobStore): a label's saved canvas and picture.
+CREATE TABLE tblBlob (
+    BlobID bigint IDENTITY(1,1) PRIMARY KEY,
+    BlobData varbinary(max) NULL
+);
+GO
+
+-- J52: one row per field (TEXTBOX) or picture (PICTURE) of a designed label (clsLabelLibrary.Save).
+-- strName is the label, strPrintFuncType its operation, lngLabelOID the saved canvas.
+CREATE TABLE CPLABELLIBRARYFORMAT (
+    intLabelID int NULL,
+    intPosX real NULL,
+    intPosY real NULL,
+    intFontSize int NULL,
+    intPaperWidth real NULL,
+    intPaperHeight real NULL,
+    intCharLimit real NULL,
+    strOrientation nvarchar(50) NULL,
+    intPictureOid bigint NULL,
+    strFreeText nvarchar(400) NULL,
+    bPrintbarCode bit NULL,
+    strName nvarchar(100) NULL,
+    strFontType nvarchar(100) NULL,
+    strLabelType nvarchar(50) NULL,
+    intCompanyID int NULL,
+    strPrinterName nvarchar(200) NULL,
+    strPrintFuncType nvarchar(100) NULL,
+    lngLabelOID bigint NULL,
+    strPaperSource nvarchar(100) NULL,
+    strPaperOrientation nvarchar(50) NULL,
+    strPrintItemType nvarchar(100) NULL
+);
+GO
+
+-- Pictures named after an operation; a label save removes its operation's one.
+CREATE TABLE CPLABELLIBRARYPICTURE (
+    strName nvarchar(100) NULL,
+    lngPictureOID bigint NULL,
+    intCompanyID int NULL
+);
+GO
+
+-- J53: which label prints for an operation (clsLabelLibrary relationship rows).
+CREATE TABLE CPLABELLIBRARY (
+    strLabelName nvarchar(100) NULL,
+    intCompanyID int NULL,
+    intStatus int NULL,
+    strOperation nvarchar(100) NULL
+);
+GO
+
+-- J53: the label library (clsLabelLibrary active rows): a label, the operation it shows under
+-- (strOperation) and when it was last changed.
+CREATE TABLE CPLABELLIBRARYMaster (
+    intLabelID int IDENTITY(1,1) PRIMARY KEY,
+    strLabelName nvarchar(100) NULL,
+    strName nvarchar(100) NULL,
+    strOperation nvarchar(100) NULL,
+    strLabelDesc nvarchar(200) NULL,
+    dtLastModified datetime NULL,
+    intCompanyID int NULL
+);
+GO
+
+-- J53: the library as the label summary lists it (Common.LookupLabelActive,
+-- LookupLabelFormatByLabelName, GetLabelDesignCount).
+CREATE VIEW IN_REPLABEL AS
+SELECT intLabelID AS LabelID, strLabelName AS LABEL_NAME, strOperation AS DISPLAY_NAME, strLabelDesc AS LABEL_DESC,
+       dtLastModified AS LAST_MODIFIED, UPPER(strLabelName) AS dispname, intCompanyID AS CompanyID
+FROM CPLABELLIBRARYMaster;
+GO
+
+-- J53: the label names in use (Common.CheckLabelNameDuplicate, LookupLabelRelation).
+CREATE VIEW setLabel AS
+SELECT intLabelID AS fbintLabelID, UPPER(strLabelName) AS fbstrLabelName, intCompanyID AS fbintCompanyID, 0 AS fbintDeleted
+FROM CPLABELLIBRARYMaster;
+GO
+
+-- J52/J54: the label layout as the printing engine reads it: text fields (TEXT) and the picture.
+-- strLabelText is the field's free text (printed as it is, strPrintBarCodeValue '2') or else the
+-- print item whose value is printed; bolBold prints it as a barcode.
+CREATE VIEW tblLabelFormat AS
+SELECT strName AS strLabelName, intCompanyID, strPrintFuncType AS strOperation, intLabelID AS intEPC,
+       CASE WHEN strLabelType = 'TEXTBOX' THEN 'TEXT' ELSE strLabelType END AS strLabelType,
+       CASE WHEN strFreeText IS NOT NULL AND strFreeText <> '' THEN strFreeText ELSE strPrintItemType END AS strLabelText,
+       CASE WHEN strFreeText IS NOT NULL AND strFreeText <> '' THEN '2' ELSE '1' END AS strPrintBarCodeValue,
+       intPosX AS intPositionX, intPosY AS intPositionY, strFontType AS strFont_Name, intFontSize AS intFont_Size,
+       bPrintbarCode AS bolBold, strOrientation AS strUnderLine, intCharLimit AS intLeftChar, CAST(0 AS bit) AS bolShowBorder,
+       intPictureOid AS lngEPDID, 0 AS intPriority, strPrinterName, strPaperOrientation AS bolPrinterLandscape,
+       strPaperSource AS strPrinterPaper, intPaperHeight AS intPrinterPaperHeight, intPaperWidth AS intPrinterPaperWidth
+FROM CPLABELLIBRARYFORMAT;
+GO
+
+-- J52/J54: the label an operation prints (clsLabelPrintingEngine without a label name; the
+-- designer's xtdbLabelPrinter columns).
+CREATE VIEW tblLabelPrinterConfig AS
+SELECT r.strOperation, r.strLabelName, r.intCompanyID,
+       (SELECT MAX(f.strPrinterName) FROM CPLABELLIBRARYFORMAT f WHERE f.strName = r.strLabelName AND f.intCompanyID = r.intCompanyID) AS strPrinterName,
+       (SELECT MAX(m.dtLastModified) FROM CPLABELLIBRARYMaster m WHERE m.strLabelName = r.strLabelName AND m.intCompanyID = r.intCompanyID) AS dtModifiedDate
+FROM CPLABELLIBRARY r;
+GO
+
+-- J52: the operations a label can be designed for (Common.LookupLabelOperation) and the items each
+-- prints (Common.LookupLabelPrintItemByOperation): the operations the program prints labels in.
+CREATE TABLE PDA_OPERATION (
+    Operation nvarchar(100) NOT NULL,
+    TextOperation nvarchar(200) NULL,
+    orderseq int NULL
+);
+GO
+INSERT INTO PDA_OPERATION (Operation, TextOperation, orderseq) VALUES ('STORAGEIN', 'Stock IN', 1);
+INSERT INTO PDA_OPERATION (Operation, TextOperation, orderseq) VALUES ('OUT', 'Stock OUT', 2);
+INSERT INTO PDA_OPERATION (Operation, TextOperation, orderseq) VALUES ('Location', 'Location', 3);
+INSERT INTO PDA_OPERATION (Operation, TextOperation, orderseq) VALUES ('SO', 'Sales order', 4);
+GO
+
+CREATE TABLE PDA_PRINT (
+    Operation nvarchar(100) NOT NULL,
+    ItemCode nvarchar(100) NULL,
+    PrintItem nvarchar(100) NULL,
+    PrintItemName nvarchar(200) NULL,
+    ValueMember nvarchar(100) NULL,
+    orderseq int NULL
+);
+GO
+INSERT INTO PDA_PRINT (Operation, ItemCode, PrintItem, PrintItemName, ValueMember, orderseq)
+SELECT Operation, 'Free Text', 'Free Text', 'Free Text', 'Free Text', 1 FROM PDA_OPERATION;
+INSERT INTO PDA_PRINT (Operation, ItemCode, PrintItem, PrintItemName, ValueMember, orderseq)
+SELECT Operation, 'Blank', 'Blank', 'Blank', 'Blank', 2 FROM PDA_OPERATION;
+GO
