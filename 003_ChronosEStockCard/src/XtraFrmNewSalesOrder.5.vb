@@ -78,12 +78,12 @@ Partial Public Class XtraFrmNewSalesOrder
     Protected Sub ClearGridDetail()
         gc.DataSource = Nothing
         mdsSQ = Nothing 'dump formation of Table
-        Call clsSalesQuotation.FillSalesQuoteMasterScheme(sender:=mdsSQ) 'form a blank table 
+        Call clsSalesQuotation.FillSalesQuoteMasterScheme(mdsSQ) 'form a blank table 
 
         Dim SQMRow As DataRow = mdsSQ.Tables(0).NewRow
         ' The call above must have built mdsSQ with at least one table, or this line fails on a
         ' null reference.
-        Call AddDBNullValueIntoDataRow(sender:=SQMRow) 'add DBNull value into all int and dec column so that mdsSQ.GetChange works fine
+        Call AddDBNullValueIntoDataRow(SQMRow) 'add DBNull value into all int and dec column so that mdsSQ.GetChange works fine
         SQMRow("SalesQuoteNo") = String.Empty
         ' The blank master row starts as not a revision.
         SQMRow("Revision") = False
@@ -91,7 +91,7 @@ Partial Public Class XtraFrmNewSalesOrder
         mdsSQ.Tables(0).Rows.Add(SQMRow)
 
         m_dsSalesOrderDetail = Nothing
-        Call clsNewSalesOrder.FillSalesQuoteDetailScheme(sender:=m_dsSalesOrderDetail)
+        Call clsNewSalesOrder.FillSalesQuoteDetailScheme(m_dsSalesOrderDetail)
         Call AddFormatToGridColumn()
     End Sub
 
@@ -128,19 +128,19 @@ Partial Public Class XtraFrmNewSalesOrder
         AddHandler glkServices.Enter, AddressOf GridLookUpEdit_Enter
 
 
-        ResourceCommon.PopulateCurrencyLookup(DBSetting:=_DBSetting1, sender:=glkCurrency)
-        ResourceCommon.PopulateSalesInChargeLookup(DBSetting:=_DBSetting1, LoginEntityID:=gCurUserEntID, sender:=glkSalesInCharge, de:=dsSalesInCharge)
-        ResourceCommon.PopulatePaymentTermLookup(DBSetting:=_DBSetting1, sender:=glkPaymentTerm)
+        ResourceCommon.PopulateCurrencyLookup(_DBSetting1, glkCurrency)
+        ResourceCommon.PopulateSalesInChargeLookup(_DBSetting1, gCurUserEntID, glkSalesInCharge, dsSalesInCharge)
+        ResourceCommon.PopulatePaymentTermLookup(_DBSetting1, glkPaymentTerm)
         ' Entry lists only active customers. The search lookup below also includes inactive ones,
         ' so older orders can still be found.
-        ResourceCommon.PopulateCustomerLookup(DBSetting:=_DBSetting1, UserID:=gCurUserEntID, sender:=glkCustomer, dc:=dsBilLToCust, onlyActive:=True)
-        ResourceCommon.PopulatePriceSchemeLookup(DBSetting:=_DBSetting1, UserID:=gCurUserEntID, sender:=glkPriceScheme)
-        ResourceCommon.PopulateTaxSchemeLookup(DBSetting:=_DBSetting1, UserID:=gCurUserEntID, sender:=glkTaxScheme, de:=dsTaxScheme)
+        ResourceCommon.PopulateCustomerLookup(_DBSetting1, gCurUserEntID, glkCustomer, dsBilLToCust, True)
+        ResourceCommon.PopulatePriceSchemeLookup(_DBSetting1, gCurUserEntID, glkPriceScheme)
+        ResourceCommon.PopulateTaxSchemeLookup(_DBSetting1, gCurUserEntID, glkTaxScheme, dsTaxScheme)
         ' This fills the sales order number lookup used to find existing orders.
-        ResourceCommon.PopulateSalesOrderLookup(DBSetting:=_DBSetting1, UserID:=gCurUserEntID, sender:=glkSONo)
-        ResourceCommon.PopulateCustomerLookup(DBSetting:=_DBSetting1, UserID:=gCurUserEntID, sender:=glkSearchCustomer, dc:=dsSearchCustomer, onlyActive:=False)
+        ResourceCommon.PopulateSalesOrderLookup(_DBSetting1, gCurUserEntID, glkSONo)
+        ResourceCommon.PopulateCustomerLookup(_DBSetting1, gCurUserEntID, glkSearchCustomer, dsSearchCustomer, False)
 
-        ResourceCommon.PopulateTaxSchemeRepositoryEdit(DBSetting:=_DBSetting1, UserID:=gCurUserEntID, sender:=RepTaxScheme)
+        PopulateTaxSchemeRepositoryEdit(_DBSetting1, gCurUserEntID, RepTaxScheme)
     End Sub
 
     Protected Sub ClearTxn()

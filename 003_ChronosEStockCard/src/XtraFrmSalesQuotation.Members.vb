@@ -423,8 +423,8 @@ Partial Public Class XtraFrmSalesQuotation
         Public Const TableName As String = ItemUOM.TableName
     End Class
     Private NotInheritable Class ItemScheme
-        Public Const TableName As String = ItemUOM.TableName
-        Public Const ItemID As String = ItemUOM.ItemFullName
+        Public Const TableName As String = "ItemUOM"
+        Public Const ItemID As String = "ItemFullName"
         Public Const ItemUOM As String = "UOMName"
     End Class
 
@@ -506,8 +506,9 @@ Partial Public Class XtraFrmSalesQuotation
     Private Const C_strTaxSchemeName As String = "TaxSchemeName"
     Private Const C_DBLTAXRATE As String = "Rate"
 
+    ''' <summary>The customer screen's editing mode (XtraFrmCustomer.TableMode) for a new customer.</summary>
     Private NotInheritable Class TableMode
-        Public Const Temp As String = "Temp"
+        Public Const Temp As String = "Add"
     End Class
 
     Private NotInheritable Class clsCommon

@@ -19,6 +19,18 @@ Public Class clsDataLookupThread
     Private m_oDs As DataSet = Nothing
     Public Event OnJobDone(ByVal sender As Object, ByVal e As System.EventArgs)
 
+    ''' <summary>The lookups a screen asks for, by the names the screens pass to OnReceivedObject.</summary>
+    Private Const gcsSALES_ORDER_DETAIL As String = "TxNList"
+    Private Const gcsSALES_PICKING_DETAIL As String = "GetSalesPickings"
+    Private ReadOnly gcsSALES_INVOICE_DETAIL As String = Constants.Table5
+
+    ''' <summary>The connection the lookups run on.</summary>
+    Private ReadOnly Property gobjEx As DBsetting
+        Get
+            Return g_DbConnection
+        End Get
+    End Property
+
     ''' <summary>
     ''' Requires OnReceivedObject first, because m_oThread is created only there; before that
     ''' this throws NullReferenceException.
@@ -129,7 +141,7 @@ Public Class clsDataLookupThread
     Private Function GetSalesOrderDetail(ByRef clsSO As clsNewSalesOrder, ByRef criteria As clsNewSalesOrder.SearchSalesOrderCriteria) As DataSet
         Dim ds As DataSet = Nothing
         If clsSO IsNot Nothing Then
-            ds = clsSO.GetSalesOrderDetail(gConnectionString, criteria)
+            ds = clsSO.GetSalesOrderDetail(gintCompanyID, criteria)
         End If
         Return ds
     End Function
@@ -137,7 +149,7 @@ Public Class clsDataLookupThread
     Private Function GetSalesPickingDetail(ByRef clsSP As clsNewSalesPicking, ByRef criteria As clsNewSalesPicking.SearchSalesPickingCriteria) As DataSet
         Dim ds As DataSet = Nothing
         If clsSP IsNot Nothing Then
-            ds = clsSP.GetSalesPickingDetail(gConnectionString, criteria)
+            ds = clsSP.GetSalesPickingDetail(gintCompanyID, criteria)
         End If
         Return ds
     End Function
@@ -145,7 +157,7 @@ Public Class clsDataLookupThread
     Private Function GetSalesInvoiceDetail(ByRef clsSI As clsNewSalesInvoice, ByRef criteria As clsNewSalesInvoice.SearchSalesInvoiceCriteria) As DataSet
         Dim ds As DataSet = Nothing
         If clsSI IsNot Nothing Then
-            ds = clsSI.GetSalesInvoiceDetail(gConnectionString, criteria)
+            ds = clsSI.GetSalesInvoiceDetail(gintCompanyID, criteria)
         End If
         Return ds
     End Function

@@ -44,6 +44,13 @@ Partial Public Class clsNewSalesPicking
     Public Const cTYPE_COL15 As String = "ReserveCol15"
     Public Const cTYPE_REMARK As String = "Remark"
 
+    ''' <summary>The logged-in user who releases stock.</summary>
+    Private ReadOnly Property gKlsLogin As ClsUserManager
+        Get
+            Return g_CurrentUser
+        End Get
+    End Property
+
     ''' <summary>The text with each quote doubled, for use inside an SQL string literal.</summary>
     Private Shared Function FixSQLString(ByVal value As Object) As String
         Return FixQuote(value)

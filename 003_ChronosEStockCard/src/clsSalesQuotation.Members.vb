@@ -6,6 +6,17 @@ Partial Public Class clsSalesQuotation
     ''' <summary>Size of the revision and status parameters.</summary>
     Private Const gi_StatusLength As Integer = 20
 
+    ''' <summary>Date of a search criterion inside SQL text.</summary>
+    Private Const gc_SQLDateFormat As String = "yyyy-MM-dd"
+    ''' <summary>
+    ''' Date stamp a new quotation number ends with: none (empty), or a date format; the value
+    ''' gc_GeneralDateFullTextFormat stamps the SQL date.
+    ''' </summary>
+    Private Const gc_GeneralDateFormat As String = ""
+    Private Const gc_GeneralDateFullTextFormat As String = "FULL"
+    ''' <summary>Prefix of a new quotation number.</summary>
+    Private Const gc_TxnPrefix As String = "SQ"
+
     ''' <summary>Key of the quotation list's saved grid layout.</summary>
     Public Const FORMCAPTION As String = "XtraFrmSalesQuotation"
 
