@@ -282,7 +282,7 @@ Partial Public Class XtraFrmAddLocationCode
 
     Private Sub XtraFrmAddLocationCode_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
         ' Only a rack gets a suggested code. An area leaves the code empty for the user to type.
-        If AddToWhichPart = RACKING Then
+        If Racking IsNot Nothing Then
             Dim SuggestText As String = String.Empty
             Dim countLocation As Integer = 1
             ' The suggestion starts on the row after the rack's level counter.

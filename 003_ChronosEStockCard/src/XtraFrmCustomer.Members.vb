@@ -156,21 +156,13 @@ Partial Public Class XtraFrmCustomer
         Return user IsNot Nothing AndAlso user.IsAdministratorGroup(user.UserID)
     End Function
 
-    ''' <summary>The file a user's layout of a screen part is kept in, per company.</summary>
-    Private Shared Function CustomizedLayoutFile(ByVal key As String, ByVal userID As String, ByVal companyID As Integer) As String
-        Return IO.Path.Combine(Application.LocalUserAppDataPath, key & "_" & userID & "_" & companyID & ".xml")
-    End Function
-
     Private Sub saveCustomizedLayout(ByVal layout As DevExpress.XtraLayout.LayoutControl, ByVal key As String, ByVal userID As String, ByVal companyID As Integer)
-        layout.SaveLayoutToXml(CustomizedLayoutFile(key, userID, companyID))
+        MasterDataLayout.Save(layout, key, userID, companyID)
     End Sub
 
     ''' <summary>Puts back the user's layout; False when none was kept.</summary>
     Private Function loadCustomizedLayout(ByVal layout As DevExpress.XtraLayout.LayoutControl, ByVal key As String, ByVal userID As String, ByVal companyID As Integer) As Boolean
-        Dim file As String = CustomizedLayoutFile(key, userID, companyID)
-        If Not IO.File.Exists(file) Then Return False
-        layout.RestoreLayoutFromXml(file)
-        Return True
+        Return MasterDataLayout.Load(layout, key, userID, companyID)
     End Function
 
 End Class

@@ -24,7 +24,7 @@ Partial Public Class XtraFrmLocationMaintenance
     End Property
 
 #Region "Private Methods"
-    Private Sub frmLocationMaintenance_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs)
+    Private Sub frmLocationMaintenance_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
         ' This clears the main form's reference so it does not point at a closed form.
         frmMain.frmLocationMaintenance = Nothing
     End Sub
@@ -34,7 +34,7 @@ Partial Public Class XtraFrmLocationMaintenance
     ''' RackingPointToLocationFloor. Yes saves through btnSaveLayout_Click with no event args, No
     ''' closes without saving, and Cancel keeps the form open.
     ''' </summary>
-    Private Sub frmLocationMaintenance_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmLocationMaintenance_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim HasChanged As Boolean
         Dim DataSetResult, LocationResult, RackingResult As System.Windows.Forms.DialogResult
         If e.CloseReason = CloseReason.UserClosing Then
@@ -83,7 +83,7 @@ Partial Public Class XtraFrmLocationMaintenance
         SetAppsLayoutState(LayoutControlLocation, Common.LKUP_COM_LAY_CTRL_LOC, gRightUser.UserID, WSDM_APPS_ID)
     End Sub
 
-    Private Sub frmLocationMaintenance_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmLocationMaintenance_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
         Dim BoolResult As Boolean
 
@@ -348,7 +348,7 @@ Partial Public Class XtraFrmLocationMaintenance
     ''' <summary>
     ''' Any resize forces the form back to maximized.
     ''' </summary>
-    Private Sub frmLocationMaintenance_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmLocationMaintenance_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         Me.WindowState = FormWindowState.Maximized
     End Sub
 

@@ -112,7 +112,7 @@ Partial Public Class XtraFrmLocationMaintenance
 
     '-- 6.1 --'
     Private Sub CreateLocationDS()
-        dsLocation = LookupLocation(SqlConn, 2000, Nothing)
+        dsLocation = Common.LookupLocation(SqlConn, 2000, Nothing)
         ' An empty result still yields an EWMS_LOCATION table with named columns, so the grid
         ' captions and column settings below have columns to address.
         If dsLocation.Tables.Count > 0 AndAlso dsLocation.Tables(0).Rows.Count > 0 Then

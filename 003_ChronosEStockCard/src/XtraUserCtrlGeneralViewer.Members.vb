@@ -1,4 +1,3 @@
-Imports System.IO
 Imports DevExpress.XtraEditors
 Imports DevExpress.XtraGrid.Views.Grid
 
@@ -369,25 +368,9 @@ Partial Public Class XtraUserCtrlGeneralViewer
         Return TryCast(source, DataTable)
     End Function
 
-    ''' <summary>The layout file a view of this list is kept in.</summary>
-    Private Function LayoutFile(ByVal tableName As String, ByVal view As GridView) As String
-        Return Path.Combine(Application.LocalUserAppDataPath, Me.Name & "." & tableName & "." & view.Name & ".xml")
-    End Function
-
-    ''' <summary>
-    ''' Puts back the columns the user kept for this list's view (shown, position, width) when a
-    ''' layout file is there: Column elements with FieldName, Visible, VisibleIndex and Width.
-    ''' </summary>
+    ''' <summary>Puts back the columns the user kept for this list's view, if there are any.</summary>
     Private Sub ReLoadXMLLayout(ByVal tableName As String, ByVal view As GridView)
-        Dim file As String = LayoutFile(tableName, view)
-        If Not System.IO.File.Exists(file) Then Exit Sub
-        For Each x As System.Xml.Linq.XElement In System.Xml.Linq.XElement.Load(file).Elements("Column")
-            Dim col As DevExpress.XtraGrid.Columns.GridColumn = view.Columns.ColumnByFieldName(CStr(x.Attribute("FieldName")))
-            If col Is Nothing Then Continue For
-            col.Visible = CBool(x.Attribute("Visible"))
-            col.VisibleIndex = CInt(x.Attribute("VisibleIndex"))
-            col.Width = CInt(x.Attribute("Width"))
-        Next
+        MasterDataLayout.LoadGrid(view, Me.Name & "." & tableName & "." & view.Name, If(g_CurrentUser Is Nothing, "", g_CurrentUser.UserID), g_CompanyID)
     End Sub
 #End Region
 
