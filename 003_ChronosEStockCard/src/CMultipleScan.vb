@@ -277,4 +277,54 @@ Partial Public Class CMultipleScan
 
         End If
     End Sub
+
+#Region "Members the scan uses"
+    ''' <summary>Table and fields of the scanned serials and of the stock found (SearchStockCommon's StockTable).</summary>
+    Private Const TBL_SCAN As String = "Scan"
+    Private Const TBL_STOCK As String = "StockTable"
+    Private Const FLD_SERIAL_NO As String = "SerialNo"
+    Private Const FLD_ITEM_CODE As String = "ItemCode"
+    Private Const FLD_STOCK_CODE As String = "ItemCode"
+    Private Const FLD_QTY As String = "Qty"
+    ''' <summary>Stock id columns and views of the documents that already issued a serial.</summary>
+    Private Const FLD_STOCK_ID As String = "StockID"
+    Private Const FLD_STOCK_ID_GI As String = "StockID_GI"
+    Private Const FLD_STOCK_ID_HH As String = "StockID_HH"
+    Private Const FLD_STOCK_ID_CN As String = "StockID_CN"
+    Private Const VIEW_OUT_DOC2 As String = "vwOutDoc2"
+    Private Const VIEW_OUT_DOC_ALL_EXCEPT_GI As String = "vwOutDocAllExceptGI"
+    Private Const VIEW_OUT_DOC_GI As String = "vwOutDocGI"
+    Private Const VIEW_OUT_DOC_HH As String = "vwOutDocHH"
+    Private Const VIEW_OUT_DOC_CN As String = "vwOutDocCN"
+    ''' <summary>The OUT screen, the only one on which a scan looks the serial up.</summary>
+    Private Const FORM_CAPTION_OUT As String = "XtraFrmRetrieve"
+    ''' <summary>Picture kind of the item picture shown for a found serial.</summary>
+    Private Const RootElementHasSubDir As String = "item"
+
+    ''' <summary>Name of the screen the scan box sits on.</summary>
+    Private ReadOnly Property gsFormCaption As String
+        Get
+            Dim frm As Form = Me.FindForm()
+            Return If(frm Is Nothing, String.Empty, frm.Name)
+        End Get
+    End Property
+
+    ''' <summary>The session's company and connection under the names the scan uses.</summary>
+    Private ReadOnly Property CurrentCpnID As Integer
+        Get
+            Return g_CompanyID
+        End Get
+    End Property
+    Private ReadOnly Property m_LicenseInfo As DBsetting
+        Get
+            Return g_DbConnection
+        End Get
+    End Property
+
+    ''' <summary>Text for a quoted filter value: each ' doubled.</summary>
+    Private Shared Function ChangeQuoteChar(ByVal value As String) As String
+        Return FixQuote(value)
+    End Function
+#End Region
+
 End Class

@@ -237,32 +237,32 @@ Partial Public Class XtraFrmAdvancedSearch
     ''' </summary>
     Protected Sub FillLookup()
         If Me.oRepositoryComboBoxGenBudget.Items.Count = 0 AndAlso Not Me.boolComboBoxGenBudgetLoaded Then
-            XtraFrmProgress.NewServerInstance().GetDataForLookup(C_Str_GenBudget, Me.oRepositoryComboBoxGenBudget)
+            LookupListFiller().GetDataForLookup(C_Str_GenBudget, Me.oRepositoryComboBoxGenBudget)
             Me.boolComboBoxGenBudgetLoaded = True
         End If
 
         If Me.oRepositoryComboBoxGenSource.Items.Count = 0 AndAlso Not Me.boolComboBoxGenSourceLoaded Then
-            XtraFrmProgress.NewServerInstance().GetDataForLookup(C_Str_GenSource, Me.oRepositoryComboBoxGenSource)
+            LookupListFiller().GetDataForLookup(C_Str_GenSource, Me.oRepositoryComboBoxGenSource)
             Me.boolComboBoxGenSourceLoaded = True
         End If
 
         If Me.oRepositoryComboBoxInvLocation.Items.Count = 0 AndAlso Not Me.boolComboBoxInvLocationLoaded Then
-            XtraFrmProgress.NewServerInstance().GetDataForLookup(c_Str_InvLoc, Me.oRepositoryComboBoxInvLocation)
+            LookupListFiller().GetDataForLookup(c_Str_InvLoc, Me.oRepositoryComboBoxInvLocation)
             Me.boolComboBoxInvLocationLoaded = True
         End If
 
         If Me.oRepositoryComboBoxINField1.Items.Count = 0 AndAlso Not Me.boolComboBoxINField1Loaded Then
-            XtraFrmProgress.NewServerInstance().GetDataForLookup(C_Str_INField1, Me.oRepositoryComboBoxINField1)
+            LookupListFiller().GetDataForLookup(C_Str_INField1, Me.oRepositoryComboBoxINField1)
             Me.boolComboBoxINField1Loaded = True
         End If
 
         If Me.oRepositoryComboBoxINField2.Items.Count = 0 AndAlso Not Me.boolComboBoxINField2Loaded Then
-            XtraFrmProgress.NewServerInstance().GetDataForLookup(C_Str_INField2, Me.oRepositoryComboBoxINField2)
+            LookupListFiller().GetDataForLookup(C_Str_INField2, Me.oRepositoryComboBoxINField2)
             Me.boolComboBoxINField2Loaded = True
         End If
 
         If Me.oRepositoryComboBoxINField6.Items.Count = 0 AndAlso Not Me.boolComboBoxINField6Loaded Then
-            XtraFrmProgress.NewServerInstance().GetDataForLookup(C_Str_INField6, Me.oRepositoryComboBoxINField6)
+            LookupListFiller().GetDataForLookup(C_Str_INField6, Me.oRepositoryComboBoxINField6)
             Me.boolComboBoxINField6Loaded = True
         End If
 

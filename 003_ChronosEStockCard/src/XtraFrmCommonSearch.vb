@@ -295,4 +295,41 @@ Partial Public Class XtraFrmCommonSearch
     End Sub
 #End Region
 
+#Region "Members the search uses"
+    ''' <summary>The session's connection and company under the names the search uses.</summary>
+    Private ReadOnly Property SessSessionID As DBsetting
+        Get
+            Return g_DbConnection
+        End Get
+    End Property
+    Private ReadOnly Property UserID As Integer
+        Get
+            Return g_CompanyID
+        End Get
+    End Property
+
+    ''' <summary>A list entry is code, separator, name; the code is the text before REC_SEP_CHAR.</summary>
+    Private Const RECSEP As String = " | "
+    Private Const REC_SEP_CHAR As Char = "|"c
+    ''' <summary>Padding the layout upgrade gives the items.</summary>
+    Private Const DefLayOutPading As Integer = 2
+
+    Private Function LayoutFile(ByVal strName As String, ByVal strUserID As String, ByVal intCompanyID As Integer) As String
+        Return IO.Path.Combine(Application.StartupPath & "\Customization", strName & "_" & strUserID & "_" & intCompanyID & ".xml")
+    End Function
+
+    ''' <summary>Keeps the search window's layout for the user.</summary>
+    Private Sub SessLayoutSave(ByVal lyc As DevExpress.XtraLayout.LayoutControl, ByVal strName As String, ByVal strUserID As String, ByVal intCompanyID As Integer)
+        Dim strFile As String = LayoutFile(strName, strUserID, intCompanyID)
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(strFile))
+        lyc.SaveLayoutToXml(strFile)
+    End Sub
+
+    ''' <summary>Restores the layout the user saved, if any.</summary>
+    Private Sub SessLayoutReg(ByVal lyc As DevExpress.XtraLayout.LayoutControl, ByVal strName As String, ByVal strUserID As String, ByVal intCompanyID As Integer)
+        Dim strFile As String = LayoutFile(strName, strUserID, intCompanyID)
+        If IO.File.Exists(strFile) Then lyc.RestoreLayoutFromXml(strFile)
+    End Sub
+#End Region
+
 End Class

@@ -371,7 +371,7 @@ Partial Public Class XtraFrmRetrieveAddInfo
     Protected Sub FillLookup()
         If cmbCustomerCode.Items.Count = 0 Then
             If blnEmployeeItemLoaded = False Then
-                clsBusinessLogic.getInstance().GetDataForLookup("Customer", cmbCustomerCode)
+                LookupListFiller().GetDataForLookup("Customer", cmbCustomerCode)
                 blnEmployeeItemLoaded = True
             End If
 
@@ -577,5 +577,83 @@ Partial Public Class XtraFrmRetrieveAddInfo
 
         End If
     End Sub
+
+#Region "Members the additional-information screen uses"
+    ''' <summary>Fills a lookup list from its table at once (ClsShowProgress.GetDataForLookup, without the splash).</summary>
+    Private Shared Function LookupListFiller() As ClsShowProgress
+        Return New ClsShowProgress
+    End Function
+
+    ''' <summary>The session's connection under the name the screen uses.</summary>
+    Private ReadOnly Property g_objDBConnection As DBsetting
+        Get
+            Return g_DbConnection
+        End Get
+    End Property
+    ''' <summary>Decimal places a typed quantity is rounded to.</summary>
+    Private ReadOnly Property ROUNDING As Integer
+        Get
+            Return g_DecimalPlace
+        End Get
+    End Property
+    Private ReadOnly Property gc_FormatShortDate As String
+        Get
+            Return g_DateFormat
+        End Get
+    End Property
+    ''' <summary>Padding the layout upgrade gives the items.</summary>
+    Private Const g_strSoftwareVersion As Integer = 2
+    ''' <summary>A customer code not yet in the list may be added (the user still needs privilege EZ).</summary>
+    Private Const g_blnAllowAddLookup As Boolean = True
+
+    ''' <summary>True when the user may change screen layouts (an administrator).</summary>
+    Private Shared Function IsLayoutSetupAllowed(ByVal user As ClsUserManager) As Boolean
+        Return user IsNot Nothing AndAlso user.IsAdministratorGroup(user.UserID)
+    End Function
+
+    ''' <summary>Date cells show and take the program's date format.</summary>
+    Private Sub InitDateEditProperty(ByVal rep As RepositoryItemDateEdit)
+        rep.DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
+        rep.DisplayFormat.FormatString = g_DateFormat
+        rep.EditFormat.FormatType = DevExpress.Utils.FormatType.DateTime
+        rep.EditFormat.FormatString = g_DateFormat
+    End Sub
+
+    Private Function LayoutFile(ByVal strName As String, ByVal strUserID As String, ByVal intCompanyID As Integer) As String
+        Return IO.Path.Combine(Application.StartupPath & "\Customization", strName & "_" & strUserID & "_" & intCompanyID & ".xml")
+    End Function
+
+    ''' <summary>Restores the layout the user saved; True when there was one.</summary>
+    Private Function LoadLayout_LayoutControl(ByVal lyc As DevExpress.XtraLayout.LayoutControl, ByVal strName As String, ByVal strUserID As String, ByVal intCompanyID As Integer) As Boolean
+        Dim strFile As String = LayoutFile(strName & "_" & lyc.Name, strUserID, intCompanyID)
+        If Not IO.File.Exists(strFile) Then Return False
+        lyc.RestoreLayoutFromXml(strFile)
+        Return True
+    End Function
+
+    Private Sub LoadLayout_XtraGrid(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal strName As String, ByVal strUserID As String, ByVal intCompanyID As Integer)
+        Dim strFile As String = LayoutFile(strName & "_" & view.Name, strUserID, intCompanyID)
+        If IO.File.Exists(strFile) Then view.RestoreLayoutFromXml(strFile)
+    End Sub
+
+    ''' <summary>The grid takes the program's grid look, then the user's saved columns.</summary>
+    Private Sub ApplyGridLookAndFeel_XtraGrid(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal strName As String, ByVal strUserID As String, ByVal intCompanyID As Integer)
+        Common.ApplyDefaultSkinGridView(view)
+        Call LoadLayout_XtraGrid(view, strName, strUserID, intCompanyID)
+    End Sub
+
+    ''' <summary>Keeps the user's grid columns and screen layout.</summary>
+    Private Sub PLP_SaveGridLayout(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal strName As String, ByVal strUserID As String, ByVal intCompanyID As Integer)
+        Dim strFile As String = LayoutFile(strName & "_" & view.Name, strUserID, intCompanyID)
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(strFile))
+        view.SaveLayoutToXml(strFile)
+    End Sub
+
+    Private Sub PLP_SaveLayoutControlLayout(ByVal lyc As DevExpress.XtraLayout.LayoutControl, ByVal strName As String, ByVal strUserID As String, ByVal intCompanyID As Integer)
+        Dim strFile As String = LayoutFile(strName & "_" & lyc.Name, strUserID, intCompanyID)
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(strFile))
+        lyc.SaveLayoutToXml(strFile)
+    End Sub
+#End Region
 
 End Class

@@ -185,7 +185,7 @@ Partial Public Class XtraFrmSearchItem
                 'Do not remove this code. Please dont
                 My.Settings.UpgFrmSearchItemPad = False
             End If
-            Dim m_ClsLocalization As New clsChronosLocalization(Me)
+            Dim m_ClsLocalization As New clsChronosLocalization(Me, False)
             m_ClsLocalization.Localize()
         End If
 
@@ -455,5 +455,56 @@ Partial Public Class XtraFrmSearchItem
     End Sub
 #End Region
 
+#Region "Members the search uses"
+    ''' <summary>The session's connection, company and user under the names the search uses.</summary>
+    Private ReadOnly Property VERSION As DBsetting
+        Get
+            Return g_DbConnection
+        End Get
+    End Property
+    Private ReadOnly Property MY_COMP_CODE As Integer
+        Get
+            Return g_CompanyID
+        End Get
+    End Property
+    Private ReadOnly Property USER As ClsUserManager
+        Get
+            Return g_CurrentUser
+        End Get
+    End Property
+
+    ''' <summary>A list entry is code, separator, name; the code is the text before SEPARATOR_CHAR.</summary>
+    Private Const SEPARATOR As String = " | "
+    Private Const SEPARATOR_CHAR As Char = "|"c
+    Private Const SEPARATOR_DIPLAY As String = ", "
+    ''' <summary>Item code column of the where clause the search returns.</summary>
+    Private Const TITEM_CODE As String = "ItemCode"
+    ''' <summary>Padding the layout upgrade gives the items.</summary>
+    Private Const UPG_PAD As Integer = 2
+
+    ''' <summary>Text for a quoted SQL value: each ' doubled.</summary>
+    Private Shared Function changeSingleQuote(ByVal value As String) As String
+        Return FixQuote(value)
+    End Function
+
+    Private Function LayoutFile(ByVal strName As String, ByVal strUserID As String, ByVal intCompanyID As Integer) As String
+        Return IO.Path.Combine(Application.StartupPath & "\Customization", strName & "_" & strUserID & "_" & intCompanyID & ".xml")
+    End Function
+
+    ''' <summary>Keeps the search window's layout for the user.</summary>
+    Private Sub SaveLayout(ByVal lyc As DevExpress.XtraLayout.LayoutControl, ByVal strName As String, ByVal strUserID As String, ByVal intCompanyID As Integer)
+        Dim strFile As String = LayoutFile(strName, strUserID, intCompanyID)
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(strFile))
+        lyc.SaveLayoutToXml(strFile)
+    End Sub
+
+    ''' <summary>Restores the layout the user saved; True when there was one.</summary>
+    Private Function LoadLayout(ByVal lyc As DevExpress.XtraLayout.LayoutControl, ByVal strName As String, ByVal strUserID As String, ByVal intCompanyID As Integer) As Boolean
+        Dim strFile As String = LayoutFile(strName, strUserID, intCompanyID)
+        If Not IO.File.Exists(strFile) Then Return False
+        lyc.RestoreLayoutFromXml(strFile)
+        Return True
+    End Function
+#End Region
 
 End Class

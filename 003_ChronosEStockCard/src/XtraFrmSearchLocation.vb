@@ -655,4 +655,45 @@ Partial Public Class XtraFrmSearchLocation
 
     End Sub
 
+#Region "Members the location search uses"
+    ''' <summary>The session's company and connection under the names the location map uses.</summary>
+    Private ReadOnly Property BaseDBConnString As Integer
+        Get
+            Return g_CompanyID
+        End Get
+    End Property
+    Private ReadOnly Property BaseDBConn As DBsetting
+        Get
+            Return g_DbConnection
+        End Get
+    End Property
+
+    ''' <summary>Padding the layout upgrade gives the items.</summary>
+    Private Const WarehouseLayoutHotline As Integer = 2
+
+    ''' <summary>Text for a quoted SQL value: each ' doubled.</summary>
+    Private Shared Function fn(ByVal value As String) As String
+        Return FixQuote(value)
+    End Function
+
+    Private Function LayoutFile(ByVal strName As String, ByVal strUserID As String, ByVal intCompanyID As Integer) As String
+        Return IO.Path.Combine(Application.StartupPath & "\Customization", strName & "_" & strUserID & "_" & intCompanyID & ".xml")
+    End Function
+
+    ''' <summary>Keeps the window's layout for the user and company.</summary>
+    Private Sub SaveLayoutToDB(ByVal lyc As DevExpress.XtraLayout.LayoutControl, ByVal strName As String, ByVal strUserID As String, ByVal intCompanyID As Integer)
+        Dim strFile As String = LayoutFile(strName, strUserID, intCompanyID)
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(strFile))
+        lyc.SaveLayoutToXml(strFile)
+    End Sub
+
+    ''' <summary>Restores the layout kept by SaveLayoutToDB; True when there was one.</summary>
+    Private Function LoadLayoutFromDB(ByVal lyc As DevExpress.XtraLayout.LayoutControl, ByVal strName As String, ByVal strUserID As String, ByVal intCompanyID As Integer) As Boolean
+        Dim strFile As String = LayoutFile(strName.Replace("_Load", "_FormClosed"), strUserID, intCompanyID)
+        If Not IO.File.Exists(strFile) Then Return False
+        lyc.RestoreLayoutFromXml(strFile)
+        Return True
+    End Function
+#End Region
+
 End Class

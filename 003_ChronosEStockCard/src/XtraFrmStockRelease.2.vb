@@ -276,7 +276,7 @@ Partial Public Class XtraFrmStockRelease
 
     End Sub
 
-    Private Sub XtraFrmStockTxnReport_Load_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub XtraFrmStockTxnReport_Load_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Me.BarAndDockingController1.LookAndFeel.SkinName = g_strSkinName
         Me.BarAndDockingController1.LookAndFeel.UseDefaultLookAndFeel = False

@@ -3,7 +3,7 @@ Imports DevExpress.XtraEditors
 Partial Public Class XtraFrmStockRelease
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Private g_stock_release As clsStockRelease
+    Private g_stock_release As New clsStockRelease
     Dim Criteria As String
     Dim AdvSearch As AdvancedSearchResult
 

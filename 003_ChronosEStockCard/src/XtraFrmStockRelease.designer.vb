@@ -526,7 +526,7 @@ Partial Class XtraFrmStockRelease
         'check
         Me.check.Caption = ""
         Me.check.ColumnEdit = Me.Repcheck
-        Me.check.FieldName = "Checked"
+        Me.check.FieldName = "Select"
         Me.check.Name = "check"
         Me.check.Visible = True
         Me.check.VisibleIndex = 0

@@ -127,4 +127,12 @@ Partial Public Class XtraFrmStockTakeLock
         Return True
 
     End Function
+
+    ''' <summary>Decimal places the lock quantities are compared at.</summary>
+    Private ReadOnly Property ctn_Qty_DecPlc As Integer
+        Get
+            Return g_DecimalPlace
+        End Get
+    End Property
+
 End Class

@@ -477,4 +477,37 @@ Partial Public Class XtraFrmValidateStock
     End Sub
 #End Region
 
+#Region "Members the checks use"
+    ''' <summary>Kinds of stock transaction the screen checks (m_txnType is "STOCK " and one of these).</summary>
+    Private Const COR_ONLY As String = "CORRECTION"
+    Private Const FUR_GDT_ADJ_ONLY As String = "FURTHER ADJUSTMENT"
+    Private Const COR_GDT_ADJ As String = "CORRECTION ADJUSTMENT"
+    Private Const B2B As String = "B2B"
+    Private Const DECREASE_SELLABLE As String = "DECREASE SELLABLE"
+
+    ''' <summary>The company's location the serial numbers are looked up at.</summary>
+    Private ReadOnly Property CompanyLocationID As Integer
+        Get
+            Return g_CompanyID
+        End Get
+    End Property
+
+    ''' <summary>The session's edition limits.</summary>
+    Private ReadOnly Property ProductEditonLimitControl As ProductEditionLimitControl
+        Get
+            Return g_ProductArray
+        End Get
+    End Property
+
+    ''' <summary>Text for a quoted filter value: each ' doubled.</summary>
+    Private Shared Function CheckDbNull(ByVal value As String) As String
+        Return FixQuote(value)
+    End Function
+
+    ''' <summary>Shows the grid's print preview.</summary>
+    Private Sub PrintGridControl(ByVal grid As DevExpress.XtraGrid.GridControl, ByVal strTitle As String, ByVal strSubTitle As String, ByVal bLandscape As Boolean, ByVal bPrintDirect As Boolean)
+        grid.ShowPrintPreview()
+    End Sub
+#End Region
+
 End Class

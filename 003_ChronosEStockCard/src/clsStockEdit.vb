@@ -118,4 +118,42 @@ Partial Public Class clsStockEdit
         hsEditStock.Clear()
     End Sub
 
+
+#Region "Members the update builders use"
+    ''' <summary>The rows added with AddEidtAuditRow, AddEditStockRow and AddEditSRMovementRow.</summary>
+    Private ReadOnly Property lsEditAuditTable As ArrayList
+        Get
+            Return arledit_audit
+        End Get
+    End Property
+    Private ReadOnly Property lsEditStockTable As ArrayList
+        Get
+            Return arledit_stock
+        End Get
+    End Property
+    Private ReadOnly Property lsEditSRMovementTable As ArrayList
+        Get
+            Return arledit_movrecord
+        End Get
+    End Property
+
+    ''' <summary>The class's adapter, whose insert command runs the edit-audit batch.</summary>
+    Private ReadOnly Property cah As SqlClient.SqlDataAdapter
+        Get
+            Return adpt
+        End Get
+    End Property
+
+    ''' <summary>The session's connection, on which the audit-trail check runs.</summary>
+    Private ReadOnly Property AppDbSetting As DBsetting
+        Get
+            Return g_DbConnection
+        End Get
+    End Property
+
+    ''' <summary>Formats of the dates written into the SQL text.</summary>
+    Private Const _DATETIME_FORMAT As String = "yyyy-MM-dd HH:mm:ss"
+    Private Const gc_DateFormat As String = "yyyy-MM-dd"
+#End Region
+
 End Class
