@@ -192,6 +192,7 @@ Public Class Translator
 
     Public Function Emit(tk As List(Of Tok), a As Integer, b As Integer) As String
         Dim rw = RewriteApply(tk, a, b)
+        If rw Is Nothing Then rw = AliasEquals(tk, a, b)
         If rw IsNot Nothing Then Return Emit(rw, 0, rw.Count)
         Dim items As New List(Of Item)
         Dim pendingLimit As String = Nothing
@@ -415,6 +416,60 @@ Public Class Translator
             Return prefix & items(q).Text
         End If
         Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' T-SQL's "alias = expression" select items ("Flag = ISNULL(f, 1)", 'So_no' = '') in the
+    ''' select lists of [a,b) as "expression AS alias"; Nothing when there are none.
+    ''' </summary>
+    Private Shared Function AliasEquals(tk As List(Of Tok), a As Integer, b As Integer) As List(Of Tok)
+        Dim r As List(Of Tok) = Nothing
+        Dim depth = 0
+        Dim inList = False
+        Dim itemStart = -1
+        For k = a To b - 1
+            Dim t = tk(k)
+            If t.IsOp("(") Then depth += 1
+            If t.IsOp(")") Then depth -= 1
+            If depth <> 0 Then Continue For
+            If t.IsWord("SELECT") Then
+                inList = True
+                itemStart = k + 1
+                While itemStart < b AndAlso tk(itemStart).IsWord("DISTINCT", "ALL")
+                    itemStart += 1
+                End While
+                If itemStart < b AndAlso tk(itemStart).IsWord("TOP") Then
+                    itemStart += 1
+                    If itemStart < b AndAlso tk(itemStart).IsOp("(") Then itemStart = MatchParen(tk, itemStart, b)
+                    itemStart += 1
+                    If itemStart < b AndAlso tk(itemStart).IsWord("PERCENT") Then itemStart += 1
+                    If itemStart + 1 < b AndAlso tk(itemStart).IsWord("WITH") AndAlso tk(itemStart + 1).IsWord("TIES") Then itemStart += 2
+                End If
+                Continue For
+            End If
+            If Not inList Then Continue For
+            If t.IsWord("FROM", "INTO", "WHERE", "GROUP", "ORDER", "UNION", "EXCEPT", "INTERSECT", "HAVING", "FOR") Then inList = False : Continue For
+            If k = itemStart AndAlso k + 2 < b AndAlso tk(k + 1).IsOp("=") AndAlso
+               (t.Kind = TokKind.Name OrElse t.Kind = TokKind.Str OrElse (t.Kind = TokKind.Word AndAlso Not Keywords.Contains(t.Text))) Then
+                If r Is Nothing Then r = New List(Of Tok)(tk.GetRange(a, b - a))
+                ' the item's end: the next top-level comma or list end
+                Dim e = k + 2, d = 0
+                While e < b
+                    If tk(e).IsOp("(") Then d += 1
+                    If tk(e).IsOp(")") Then d -= 1
+                    If d = 0 AndAlso (tk(e).IsOp(",") OrElse tk(e).IsWord("FROM", "INTO", "WHERE", "GROUP", "ORDER", "UNION", "EXCEPT", "INTERSECT", "HAVING", "FOR")) Then Exit While
+                    If d < 0 Then Exit While
+                    e += 1
+                End While
+                ' in r (offset by a): drop "alias =" and add "AS alias" after the expression
+                Dim shift = r.Count - (b - a)
+                r.Insert(e - a + shift, New Tok(TokKind.Name, t.Text))
+                r.Insert(e - a + shift, New Tok(TokKind.Word, "AS"))
+                r.RemoveRange(k - a + shift, 2)
+            End If
+            If t.IsOp(",") Then itemStart = k + 1
+        Next
+        Return r
     End Function
 
     ' ================= table functions and APPLY =================
