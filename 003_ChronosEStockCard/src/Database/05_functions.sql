@@ -24,3 +24,18 @@ BEGIN
     RETURN
 END
 GO
+
+-- The customer transactions of a company that are still owing: in Cust_Account_30000 an invoice
+-- (tran_type 'INV', a debit) and the payments against it (credits) share one tran_id; a tran_id
+-- whose debits exceed its credits is unpaid. clsReports.GetCustPaymentDetails joins it on tran_id.
+CREATE FUNCTION dbo.udf_GetUnpaidTransaction (@company_id int)
+RETURNS TABLE
+AS
+RETURN (
+    SELECT tran_id
+    FROM Cust_Account_30000
+    WHERE company_id = @company_id
+    GROUP BY tran_id
+    HAVING SUM(ISNULL(debit, 0)) > SUM(ISNULL(credit, 0))
+)
+GO
