@@ -331,6 +331,18 @@ Namespace Global
 
         ''' <summary>The session's shared objects as one object (connection, company, user, main window).</summary>
         Public ReadOnly f As New GlobalObjects
+
+        Public ReadOnly Property g_User As GlobalObjects
+            Get
+                Return f
+            End Get
+        End Property
+
+        Public ReadOnly Property _globalObjects As GlobalObjects
+            Get
+                Return f
+            End Get
+        End Property
 #End Region
 
 #Region "Number and date formats"
@@ -605,6 +617,49 @@ Namespace Global
                 Return g_DecimalPlace
             End Get
         End Property
+
+        ''' <summary>ID of the logged-in user.</summary>
+        Public ReadOnly Property UserID As String
+            Get
+                Return g_CurrentUser.UserID
+            End Get
+        End Property
+
+        Public ReadOnly Property ConnectionString As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        Public ReadOnly Property DBName As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        Public ReadOnly Property LocalDBConn As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        Public ReadOnly Property LocalCurrency As String
+            Get
+                Return g_BaseCurrency
+            End Get
+        End Property
+
+        ''' <summary>What the edition allows (limits and locked features).</summary>
+        Public ReadOnly Property UserProfile As ProductEditionLimitControl
+            Get
+                Return g_ProductArray
+            End Get
+        End Property
+
+        ''' <summary>True when the logged-in user holds the privilege.</summary>
+        Public Function IsPrivilegesCodeAllowed(ByVal code As String) As Boolean
+            Return g_CurrentUser.IsPrivilegesCodeAllowed(code)
+        End Function
 
         Public Function EscapeSqlString(ByVal value As Object) As String
             Return FixQuote(value)
@@ -1096,6 +1151,113 @@ Namespace Global
         Public Shared Function RemoveSQLInjection(ByVal value As Object) As String
             Return FixQuote(value)
         End Function
+    End Class
+
+    ''' <summary>The session under the names the import, master-file and warehouse screens use.</summary>
+    Public NotInheritable Class modGlobal
+        Public Shared ReadOnly Property DateFormat As String
+            Get
+                Return Globals.g_DateFormat
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property gConnection As DBsetting
+            Get
+                Return Globals.g_DbConnection
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property DBManager As DBsetting
+            Get
+                Return Globals.g_DbConnection
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property CompanyID As Integer
+            Get
+                Return Globals.g_CompanyID
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property gCompanyId As Integer
+            Get
+                Return Globals.g_CompanyID
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property CurrentUser As ClsUserManager
+            Get
+                Return Globals.g_CurrentUser
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property UserID As String
+            Get
+                Return Globals.g_CurrentUser.UserID
+            End Get
+        End Property
+
+        ''' <summary>The language the program shows (setting language).</summary>
+        Public Shared ReadOnly Property CurrentLanguage As String
+            Get
+                Return My.Settings.language
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property MainForm As XtraFrmMain
+            Get
+                Return Globals.g_MainForm
+            End Get
+        End Property
+
+        Public Shared Function EscapeQuote(ByVal value As Object) As String
+            Return FixQuote(value)
+        End Function
+    End Class
+
+    ''' <summary>The session under the names the sales return and master-file screens use.</summary>
+    Public NotInheritable Class App
+        Public Shared ReadOnly Property DB As DBsetting
+            Get
+                Return Globals.g_DbConnection
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property CompanyID As Integer
+            Get
+                Return Globals.g_CompanyID
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property CurrentCompanyID As Integer
+            Get
+                Return Globals.g_CompanyID
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property baseCurrency As String
+            Get
+                Return Globals.g_BaseCurrency
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property objUser As ClsUserManager
+            Get
+                Return Globals.g_CurrentUser
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Session As ClsUserManager
+            Get
+                Return Globals.g_CurrentUser
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property ProductEdition As ProductEditionLimitControl
+            Get
+                Return Globals.g_ProductArray
+            End Get
+        End Property
     End Class
 
     ''' <summary>
