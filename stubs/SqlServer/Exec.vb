@@ -107,13 +107,16 @@ Public Class Exec
                 End Using
             End Using
         End If
-        ' the argument columns that an APPLY joins on
-        Dim keys = If(fromSql Is Nothing, 0, argSql.Count)
-        For n = 1 To keys
-            cols.Add(Translator.Q("__arg" & n))
-        Next
         Srv.Exec0("CREATE TEMP TABLE " & tmp & " (" & String.Join(", ", cols) & ")")
         m_tvfTables.Add(name)
+        ' for an APPLY, "#tvfN_k" keeps which arguments gave each row (rowid r), to join on
+        Dim keys = If(fromSql Is Nothing, 0, argSql.Count)
+        If keys > 0 Then
+            Srv.Exec0("CREATE TEMP TABLE " & Translator.Q(name & "_k") & " (r" & String.Join("", Enumerable.Range(1, keys).Select(Function(n) ", __arg" & n)) & ")")
+            m_tvfTables.Add(name & "_k")
+        End If
+        Dim keyIns = "INSERT INTO " & Translator.Q(name & "_k") & " SELECT rowid" & String.Join("", Enumerable.Range(1, keys).Select(Function(n) ", @__arg" & n)) & " FROM " & tmp & " WHERE rowid > @last"
+        Dim last = 0L
         ' one run per distinct argument row
         Dim argRows As New List(Of Object())
         If argSql.Count = 0 Then
@@ -130,7 +133,6 @@ Public Class Exec
                 End Using
             End Using
         End If
-        Dim keyList = String.Join("", Enumerable.Range(1, keys).Select(Function(n) ", @__arg" & n))
         For Each vals In argRows
             Dim inner = CallScope(rt, vals)
             Dim c As SqliteCommand
@@ -146,17 +148,26 @@ Public Class Exec
                     Throw
                 End Try
                 c = Srv.Conn.CreateCommand()
-                c.CommandText = "INSERT INTO " & tmp & " SELECT " & String.Join(", ", names) & keyList & " FROM temp." & Translator.Q(tv)
+                c.CommandText = "INSERT INTO " & tmp & " SELECT " & String.Join(", ", names) & " FROM temp." & Translator.Q(tv)
             Else
-                c = inner.MakeCommand("INSERT INTO " & tmp & " SELECT *" & keyList & " FROM (" & sel & ")", tr.UsedVars)
+                c = inner.MakeCommand("INSERT INTO " & tmp & " SELECT * FROM (" & sel & ")", tr.UsedVars)
             End If
             Using c
-                For n = 0 To keys - 1
-                    c.Parameters.AddWithValue("@__arg" & (n + 1), If(vals(n), DBNull.Value))
-                Next
                 c.ExecuteNonQuery()
             End Using
             inner.DropTableVars()
+            If keys > 0 Then
+                Using k = Srv.Conn.CreateCommand()
+                    k.CommandText = keyIns
+                    For n = 0 To keys - 1
+                        k.Parameters.AddWithValue("@__arg" & (n + 1), If(vals(n), DBNull.Value))
+                    Next
+                    k.Parameters.AddWithValue("@last", last)
+                    k.ExecuteNonQuery()
+                    k.CommandText = "SELECT ifnull(max(rowid), 0) FROM " & tmp
+                    last = CLng(k.ExecuteScalar())
+                End Using
+            End If
         Next
         Return name
     End Function

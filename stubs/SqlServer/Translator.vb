@@ -12,9 +12,9 @@ Public Interface ITranslateContext
     Function DbName() As String
     ''' <summary>The inline or multi-statement table function of that name, else Nothing.</summary>
     Function TableFunction(name As String) As Routine
-    ''' <summary>Runs a multi-statement table function for each row of SELECT [DISTINCT] args [FROM fromSql]
-    ''' into a temp table; returns its name. With fromSql (an APPLY) the table also holds the
-    ''' arguments in __arg1..n, to join on.</summary>
+    ''' <summary>Runs a table function for each row of SELECT [DISTINCT] args [FROM fromSql] into a temp
+    ''' table; returns its name. With fromSql (an APPLY) the table name & "_k" holds (r, __arg1..n):
+    ''' the arguments that gave row rowid r, to join on.</summary>
     Function Materialize(rt As Routine, argSql As List(Of String), fromSql As String, used As IEnumerable(Of String)) As String
 End Interface
 
@@ -550,9 +550,11 @@ Public Class Translator
                     Dim al = ReadAlias(tk, k, b)
                     If al Is Nothing Then al = fnName
                     If isApply Then
-                        Dim conds = argSql.Select(Function(x, n) Q(al) & "." & Q("__arg" & (n + 1)) & " IS (" & x & ")").ToList()
-                        If fromSql Is Nothing Then conds.Clear()
-                        r.Add(New Tok(TokKind.Raw, If(outerJoin, "LEFT JOIN ", "JOIN ") & Q(tmp) & " AS " & Q(al) & " ON " & If(conds.Count = 0, "1", String.Join(" AND ", conds))))
+                        Dim onSql = "1"
+                        If fromSql IsNot Nothing AndAlso argSql.Count > 0 Then
+                            onSql = Q(al) & ".rowid IN (SELECT r FROM " & Q(tmp & "_k") & " WHERE " & String.Join(" AND ", argSql.Select(Function(x, n) "__arg" & (n + 1) & " IS (" & x & ")")) & ")"
+                        End If
+                        r.Add(New Tok(TokKind.Raw, If(outerJoin, "LEFT JOIN ", "JOIN ") & Q(tmp) & " AS " & Q(al) & " ON " & onSql))
                     Else
                         r.Add(New Tok(TokKind.Raw, Q(tmp) & " AS " & Q(al)))
                     End If
