@@ -118,6 +118,30 @@ Namespace Global
             End Get
         End Property
 
+        Public ReadOnly Property strConnstring As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        Public ReadOnly Property gsDBName As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        Public ReadOnly Property ConnStr As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        Public ReadOnly Property g_strConnection As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
         ''' <summary>Seconds a long query may run (reports, schema upgrade, transactions).</summary>
         Public g_CommandTimeout As Integer = 3600
 
@@ -279,6 +303,18 @@ Namespace Global
         End Property
 
         Public ReadOnly Property gc_User As ClsUserManager
+            Get
+                Return g_CurrentUser
+            End Get
+        End Property
+
+        Public ReadOnly Property LoginUser As ClsUserManager
+            Get
+                Return g_CurrentUser
+            End Get
+        End Property
+
+        Public ReadOnly Property objUserInfo As ClsUserManager
             Get
                 Return g_CurrentUser
             End Get
