@@ -98,7 +98,7 @@ Partial Public Class XtraFrmSupplier
 
         'Custom layout
         objCusinfoOp.DeleteCustomInfo(clsSupplier.SupplierCustomInfo_const_Table_name, gDBSetting)
-        Array = objCusinfoOp.UpdateCustomInfo(LayoutControlSupplierCustomInfo, Me)
+        Array = objCusinfoOp.UpdateCustomInfo(clsSupplier.SupplierCustomInfo_const_Table_name, Me)
         objCusinfoOp.InsertCustomInfo(Array, gDBSetting)
 
 
@@ -386,7 +386,7 @@ Partial Public Class XtraFrmSupplier
     ''' </summary>
     Private Sub PopulateRowRecord(ByRef dr As DataRow)
         If dr IsNot Nothing Then
-            dr(clsSupplier.Supplier_Col_CompanyID) = txtSuppCode.Text.Trim
+            dr(Table.SUPPLIER.C_SUPP_CODE) = txtSuppCode.Text.Trim
             dr(clsSupplier.Supplier_Col_suppName) = txtSuppName.Text.Trim
 
             If LookUpSuppGroup.EditValue IsNot Nothing Then

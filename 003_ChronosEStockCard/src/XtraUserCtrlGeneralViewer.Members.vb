@@ -72,6 +72,39 @@ Partial Public Class XtraUserCtrlGeneralViewer
         Public Const MODE_COPY As String = "Copy"
     End Class
 
+    ''' <summary>The record kinds the limit messages name.</summary>
+    Private NotInheritable Class Language
+        Public Const CHAR_PRODUCT As String = "product"
+        Public Const CHAR_CUSTOMER As String = "customer"
+        Public Const CHAR_SUPPLIER As String = "supplier"
+        Public Const CHAR_ITEM As String = "item"
+
+        ''' <summary>The text with its first letter in upper case: "product" gives "Product".</summary>
+        Public Shared Function capitalizeFirstLetter(ByVal text As String) As String
+            If String.IsNullOrEmpty(text) Then Return text
+            Return Char.ToUpper(text(0)) & text.Substring(1)
+        End Function
+    End Class
+
+    ''' <summary>The session under the names the void button uses: database, user and company.</summary>
+    Private NotInheritable Class gApp
+        Public Shared ReadOnly Property DbServer As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+        Public Shared ReadOnly Property xGenBiz As ClsUserManager
+            Get
+                Return g_CurrentUser
+            End Get
+        End Property
+        Public Shared ReadOnly Property CompanyName As String
+            Get
+                Return g_CompanyName
+            End Get
+        End Property
+    End Class
+
     Private NotInheritable Class clsChronosTableObject
         Public Const cChronosTable_USER As String = "USER"
     End Class

@@ -605,4 +605,32 @@ Public Class clsSupplier
     Public NotInheritable Class Column
         Public Const RUN_NO As String = "intSupplierID"
     End Class
+
+    ' The supplier table, its custom-field table and the supplier's item table, with the columns
+    ' the supplier form reads and writes.
+    Public Const Supplier_const_Table_name As String = "Chronos_Supplier"
+    Public Const SupplierCustomInfo_const_Table_name As String = "SUPPLIER_SETUP"
+    Public Const SupplierItem_const_Table_name As String = "SupplierItem"
+    Public Const SupplierItem_Col_ItemID As String = "intItemID"
+    Public Const SupplierItem_Col_ItemPrice As String = "LocalItemPrice"
+    Public Const SupplierItem_Col_UOM As String = "uom"
+    Public Const Supplier_Col_SuppID As String = "intSupplierID"
+    Public Const Supplier_Col_CompanyID As String = "intCompanyID"
+    Public Const Supplier_Col_suppName As String = "strSuppName"
+    Public Const Supplier_Col_suppGroup As String = "strSuppGroup"
+    Public Const Supplier_Col_PaymentTerm As String = "strPaymentTerm"
+    Public Const Supplier_Col_SuppCurr As String = "strSuppCurr"
+    Public Const Supplier_Col_Address1 As String = "strStreet1"
+    Public Const Supplier_Col_Address2 As String = "strStreet2"
+    Public Const Supplier_Col_Address3 As String = "strStreet3"
+    Public Const Supplier_Col_Address4 As String = "strStreet4"
+    Public Const Supplier_Col_City As String = "strCity"
+    Public Const Supplier_Col_Country As String = "strCountry"
+    Public Const Supplier_Col_State As String = "strState"
+    Public Const Supplier_Col_PhoneNo As String = "strPhoneNo"
+    Public Const Supplier_Col_FaxNo As String = "strFaxNo"
+    Public Const Supplier_Col_ContactPerson As String = "strContactPerson"
+    Public Const Supplier_Col_ContactEmail As String = "strContactEmail"
+    Public Const Supplier_Col_ContactPosition As String = "strContactPosition"
+    Public Const Supplier_Col_PostCode As String = "strPostCode"
 End Class
