@@ -13,7 +13,7 @@ Partial Public Class XtraFrmImport
 #End Region
 
 #Region "Private Form Closing"
-    Private Sub XtraFrmImport_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub XtraFrmImport_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' The layout is saved only when the grid holds rows, so closing before anything is loaded
         ' leaves any stored layout unchanged.
         If GridViewImport.RowCount > 0 Then
@@ -25,7 +25,7 @@ Partial Public Class XtraFrmImport
 #End Region
 
 #Region "Private Form Load"
-    Private Sub XtraFrmImport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub XtraFrmImport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Cursor = Cursors.WaitCursor
         Common.ApplyDefaultSkin(Me)
         Common.setActiveBackColor(Me)

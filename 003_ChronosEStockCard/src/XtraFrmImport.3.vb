@@ -16,7 +16,11 @@ Partial Public Class XtraFrmImport
     Private is_ExcelImport As Boolean
 
     Private pOPSet As DataSet
-    Private frmProgress As XtrafrmProgress
+    Private ReadOnly Property frmProgress As XtrafrmProgress
+        Get
+            Return MxLpnQwq8s
+        End Get
+    End Property
 
 #Region "Control Event"
 
@@ -72,7 +76,7 @@ Partial Public Class XtraFrmImport
                     ' The flag is reset before reading the sheet list. The empty-sheet warning
                     ' below applies only if the flag is still False after the read.
                     is_ExcelImport = False
-                    If ReadExcelSheetList(txtImportPath.Text.Trim) = True Then
+                    If AddsheetList(txtImportPath.Text.Trim) = True Then
                         If (lstboxSheet.Items.Count = 0) And (Not is_ExcelImport) Then
                             XtraMessageBox.Show(LookAndFeel,
                              My.Resources.Msg_TOOLS_IMPORT_SHEET_NOT_FOUND, My.Resources.Msg_Title_Alert, MessageBoxButtons.OK, MessageBoxIcon.Warning)

@@ -69,7 +69,7 @@ Partial Public Class XtraFrmImport
         End If
     End Sub
 
-    Private Sub cmdBack_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub cmdBackCaution_Click(ByVal sender As Object, ByVal e As EventArgs)
         DevExpress.XtraEditors.XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_TOOLS_IMPORT_BACKUP_CAUTION1 + vbNewLine + vbNewLine + My.Resources.Msg_TOOLS_IMPORT_BACKUP_CAUTION2 + vbNewLine + vbNewLine + My.Resources.Msg_TOOLS_IMPORT_BACKUP_CAUTION3, My.Resources.Msg_Title_Alert, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         lstboxFileType.Focus()
     End Sub
