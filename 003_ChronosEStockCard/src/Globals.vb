@@ -1786,3 +1786,23 @@ Namespace Global.RAFramework.eStockCard
     End Class
 
 End Namespace
+
+Namespace Global.Chronos.EStockCard
+
+    ' Common's SQL quoting helpers under the names the screens call through Common.
+    Partial Public Class Common
+        ''' <summary>Text made safe to put between quotes in SQL text: each ' becomes ''.</summary>
+        Public Shared Function FixQuote(ByVal value As Object) As String
+            Return Globals.FixQuote(value)
+        End Function
+
+        Public Shared Function Parse(ByVal value As Object) As String
+            Return Globals.FixQuote(value)
+        End Function
+
+        Public Shared Function ReplaceSQLChar(ByVal value As Object) As String
+            Return Globals.FixQuote(value)
+        End Function
+    End Class
+
+End Namespace
