@@ -717,4 +717,133 @@ Partial Public Class XtraFrmAdvancedSearch
         End If
     End Sub
 
+#Region "Members the advanced search uses"
+    ''' <summary>Columns of the searchable fields (LookupINField's CustomizeInTable) and their kinds.</summary>
+    Private Const C_Str_StockFilter As String = "CustomizeInTable"
+    Private Const C_STR_ColumnName As String = "ColumnName"
+    Private Const C_STR_FilterValue As String = "FilterValue"
+    Private Const C_STR_DataType As String = "DataType"
+    Private Const C_STR_Status As String = "Status"
+    Private Const C_STR_LineExt900 As String = "LineExt900"
+    Private Const C_STR_LineExt150 As String = "LineExt150"
+    Private Const C_STR_String As String = "String"
+    Private Const C_STR_DateTime As String = "DateTime"
+    Private Const C_STR_CheckBox As String = "CheckBox"
+    Private Const C_STR_Numeric As String = "Numeric"
+    ''' <summary>Stock columns the grid offers for a filter.</summary>
+    Private Const C_Str_SearchFieldID As String = "'CustomField1','CustomField2','CustomField3','CustomField4','CustomField5','ExpDate'"
+    ''' <summary>Pieces of a filter condition: column LIKE 'value%'.</summary>
+    Private Const C_STR_LIKE As String = " "
+    Private Const C_STR_QUOTE As String = " LIKE '"
+    Private Const C_STR_QUOTE_PERCENT As String = "%'"
+    ''' <summary>A list of quoted codes: 'A','B' (shown as A, B).</summary>
+    Private Const C_Str_Quote As String = "'"
+    Private Const C_Str_InQuote As String = ","
+    Private Const C_Str_CommaSpace As String = ", "
+    Private Const C_Str_ISNULL_SERIALNO As String = "'"
+    Private Const C_Str_DOT_ONEEQ1 As String = "'"
+    ''' <summary>Transaction types (LookupSRTxnType) and currencies (LookupCurrency) the lists show.</summary>
+    Private Const c_STR_oSrTxnTyp As String = "TSRSRTxnType"
+    Private Const C_Str_name As String = "Description"
+    Private Const C_Str_cstatus As String = "Description"
+    Private Const C_STR_iSRType As String = "RowNUM"
+    Private Const C_Str_OH As String = "TableName"
+    Private Const c_STR_oCurr As String = "tblCurrency"
+    Private Const C_STR_ISORID As String = "ID"
+    Private Const C_STR_cISOCurrCode As String = "Code"
+    ''' <summary>Fields that pick their value from a lookup list, by their column name.</summary>
+    Private Const C_STR_SRTxnTyp As String = "SRTxnType"
+    Private Const C_Str_GenBudget As String = "GenBudget"
+    Private Const C_Str_GenSource As String = "GenSource"
+    Private Const C_STR_iGenSource As String = C_Str_GenSource
+    Private Const c_Str_InvLoc As String = "InvLoc"
+    Private Const C_STR_IInvLoc As String = c_Str_InvLoc
+    Private Const C_Str_INField1 As String = "INField1"
+    Private Const C_Str_INField2 As String = "INField2"
+    Private Const C_Str_INField6 As String = "INField6"
+    ''' <summary>Names the window's layouts are saved under.</summary>
+    Private Const ADVANCED_SEARCH As String = "XtraFrmAdvancedSearch"
+    Private Const GRID_ADVANCED_SEARCH As String = "XtraFrmAdvancedSearch_Grid"
+    ''' <summary>Padding the layout upgrade gives the items.</summary>
+    Private Const FmxPaddingDefault As Integer = 2
+    ''' <summary>Format of the dates in a filter.</summary>
+    Private Const g_ToServerDate As String = "yyyy-MM-dd"
+
+    Private Shared ReadOnly Property g_fmAdvancedSearchDailog_Size As Size
+        Get
+            Return New Size(800, 600)
+        End Get
+    End Property
+
+    ''' <summary>The session's connection, company and user under the names the search uses.</summary>
+    Private ReadOnly Property oAppServer As DBsetting
+        Get
+            Return g_DbConnection
+        End Get
+    End Property
+    Private ReadOnly Property gc_Company As Integer
+        Get
+            Return g_CompanyID
+        End Get
+    End Property
+    Private ReadOnly Property oLoginUser As ClsUserManager
+        Get
+            Return g_CurrentUser
+        End Get
+    End Property
+
+    ''' <summary>Text for a quoted SQL value: each ' doubled.</summary>
+    Private Shared Function FixSqlPattern(ByVal value As String) As String
+        Return FixQuote(value)
+    End Function
+
+    ''' <summary>Fills a lookup list from its table at once (ClsShowProgress.GetDataForLookup, without the splash).</summary>
+    Private Shared Function LookupListFiller() As ClsShowProgress
+        Return New ClsShowProgress
+    End Function
+
+    ''' <summary>Date cells show and take the program's date format.</summary>
+    Private Sub SetDateTimeMask(ByVal rep As DevExpress.XtraEditors.Repository.RepositoryItemDateEdit)
+        rep.DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
+        rep.DisplayFormat.FormatString = g_DateFormat
+        rep.EditFormat.FormatType = DevExpress.Utils.FormatType.DateTime
+        rep.EditFormat.FormatString = g_DateFormat
+    End Sub
+
+    Private Function LayoutFile(ByVal strName As String, ByVal strUserID As String, ByVal intCompanyID As Integer) As String
+        Return IO.Path.Combine(Application.StartupPath & "\Customization", strName & "_" & strUserID & "_" & intCompanyID & ".xml")
+    End Function
+
+    Private Sub SaveLayoutControlLayout(ByVal lyc As DevExpress.XtraLayout.LayoutControl, ByVal strName As String, ByVal strUserID As String, ByVal intCompanyID As Integer)
+        Dim strFile As String = LayoutFile(strName, strUserID, intCompanyID)
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(strFile))
+        lyc.SaveLayoutToXml(strFile)
+    End Sub
+
+    ''' <summary>Restores the layout the user saved; True when there was one.</summary>
+    Private Function LoadLayoutControlLayout(ByVal lyc As DevExpress.XtraLayout.LayoutControl, ByVal strName As String, ByVal strUserID As String, ByVal intCompanyID As Integer) As Boolean
+        Dim strFile As String = LayoutFile(strName, strUserID, intCompanyID)
+        If Not IO.File.Exists(strFile) Then Return False
+        lyc.RestoreLayoutFromXml(strFile)
+        Return True
+    End Function
+
+    Private Sub SaveGridColumnLayout(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal strName As String, ByVal strUserID As String, ByVal intCompanyID As Integer)
+        Dim strFile As String = LayoutFile(strName, strUserID, intCompanyID)
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(strFile))
+        view.SaveLayoutToXml(strFile)
+    End Sub
+
+    Private Sub LoadGridColumnLayout(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal strName As String, ByVal strUserID As String, ByVal intCompanyID As Integer)
+        Dim strFile As String = LayoutFile(strName, strUserID, intCompanyID)
+        If IO.File.Exists(strFile) Then view.RestoreLayoutFromXml(strFile)
+    End Sub
+
+    ''' <summary>The grid's columns fit their contents, then take the user's saved layout.</summary>
+    Private Sub CalGridColumnsLayout(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal strName As String, ByVal strUserID As String, ByVal intCompanyID As Integer)
+        view.BestFitColumns()
+        Call LoadGridColumnLayout(view, strName, strUserID, intCompanyID)
+    End Sub
+#End Region
+
 End Class

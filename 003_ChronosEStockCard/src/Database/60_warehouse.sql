@@ -1,0 +1,434 @@
+-- Warehouse: stock transfer (ClsStockTransfer, XtraFrmStockTransfer), stock reserve and release
+-- (clsStockReserve, clsStockRelease and their screens), and the stock the OUT search and the
+-- transfer read (clsOUT.SearchStockCommon, ClsStockTransfer.IsSerialAvailableToTransfer).
+-- Columns as the code names and reads them; one batch per table.
+
+-- A transfer: status code (EnumDetail PickingStatus), operation task (TaskPriority), reserve columns.
+CREATE TABLE S_StockTransferMaster (
+    CompanyID int NULL,
+    CreateDate datetime NULL DEFAULT GETDATE(),
+    CreateUser nvarchar(255) NULL,
+    Idx int IDENTITY(1,1),
+    ModUser nvarchar(255) NULL,
+    OperationTaskCode int NULL,
+    ReserveCol1 nvarchar(255) NULL,
+    ReserveCol10 datetime NULL,
+    ReserveCol11 float NULL,
+    ReserveCol12 float NULL,
+    ReserveCol13 float NULL,
+    ReserveCol14 float NULL,
+    ReserveCol15 nvarchar(255) NULL,
+    ReserveCol2 nvarchar(255) NULL,
+    ReserveCol3 nvarchar(255) NULL,
+    ReserveCol4 nvarchar(255) NULL,
+    ReserveCol5 nvarchar(255) NULL,
+    ReserveCol6 nvarchar(255) NULL,
+    ReserveCol7 nvarchar(255) NULL,
+    ReserveCol8 nvarchar(255) NULL,
+    ReserveCol9 datetime NULL,
+    ScanItemCode nvarchar(255) NULL,
+    ScanSerialNo nvarchar(255) NULL,
+    Status nvarchar(50) NULL,
+    StatusCode int NULL,
+    TxnDate datetime NULL,
+    TxnNo int NULL,
+    UpdateDate datetime NULL
+);
+GO
+
+-- Where each serial leaves from; the quantity to move is BalToTransfer (read back as TransferQty).
+CREATE TABLE S_StockTransferDetailBefore (
+    AvailableQty float NULL,
+    BalToTransfer float NULL,
+    BatchNo nvarchar(255) NULL,
+    CompanyID int NULL,
+    ExpiryDate datetime NULL,
+    ItemCode nvarchar(255) NULL,
+    LineCode int IDENTITY(1,1),
+    LocationCode nvarchar(255) NULL,
+    LockedQty float NULL,
+    LotNo nvarchar(255) NULL,
+    OrderNo nvarchar(255) NULL,
+    Packing nvarchar(255) NULL,
+    ProduceDate datetime NULL,
+    Remark nvarchar(255) NULL,
+    SerialNo nvarchar(255) NULL,
+    TransferQty AS (BalToTransfer),
+    TxnNo int NULL,
+    UOM nvarchar(255) NULL
+);
+GO
+
+-- Where each serial goes to.
+CREATE TABLE S_StockTransferDetailAfter (
+    BatchNo nvarchar(255) NULL,
+    CompanyID int NULL,
+    ExpiryDate datetime NULL,
+    GetNewSerial bit NULL,
+    ItemCode nvarchar(255) NULL,
+    LineCode int IDENTITY(1,1),
+    LocationCode nvarchar(255) NULL,
+    LotNo nvarchar(255) NULL,
+    OldSerialNo nvarchar(255) NULL,
+    OriLocationCode nvarchar(255) NULL,
+    Packing nvarchar(255) NULL,
+    ProduceDate datetime NULL,
+    Reason nvarchar(255) NULL,
+    SerialNo nvarchar(255) NULL,
+    TransferQty float NULL,
+    TxnNo int NULL,
+    UOM nvarchar(255) NULL
+);
+GO
+
+-- Coded values by EnumName; a transfer status is looked up by Type.
+CREATE TABLE EnumDetail (
+    EnumName nvarchar(255) NULL,
+    Idx int NULL,
+    strDesc nvarchar(255) NULL,
+    strValue nvarchar(255) NULL,
+    Type nvarchar(50) NULL
+);
+GO
+
+INSERT INTO EnumDetail (EnumName, Idx, Type, strDesc, strValue) VALUES ('PickingStatus', 1, 'OPEN', 'Open', 'OPEN');
+INSERT INTO EnumDetail (EnumName, Idx, Type, strDesc, strValue) VALUES ('PickingStatus', 2, 'VOID', 'Void', 'VOID');
+INSERT INTO EnumDetail (EnumName, Idx, Type, strDesc, strValue) VALUES ('PickingStatus', 185, 'CONFIRM', 'Confirmed', 'CONFIRM');
+GO
+
+-- Operation tasks by code.
+CREATE TABLE TaskPriority (
+    Code nvarchar(255) NULL,
+    CompanyID int NULL,
+    Idx int IDENTITY(1,1)
+);
+GO
+
+-- Ledger of the stock IN postings per serial.
+CREATE TABLE [IN] (
+    CompanyID int NULL,
+    PRICE float NULL,
+    SerialNo nvarchar(255) NULL,
+    LocationCode nvarchar(255) NULL,
+    ItemCode nvarchar(255) NULL,
+    UOM nvarchar(255) NULL,
+    TxnLedgerQty float NULL
+);
+GO
+
+-- Ledger of the stock OUT postings per serial.
+-- Ledger of the stock OUT postings per serial.
+CREATE TABLE [OUT] (
+    LocationCode nvarchar(255) NULL,
+    SerialNo nvarchar(255) NULL,
+    ItemCode nvarchar(255) NULL,
+    UOM nvarchar(255) NULL,
+    TxnLedgerQty float NULL,
+    CompanyID int NULL
+);
+GO
+
+-- Serial registrations that take stock away (ledger like [OUT]).
+CREATE TABLE SerialReg (
+    LocationCode nvarchar(255) NULL,
+    SerialNo nvarchar(255) NULL,
+    ItemCode nvarchar(255) NULL,
+    UOM nvarchar(255) NULL,
+    TxnLedgerQty float NULL,
+    CompanyID int NULL
+);
+GO
+
+-- Serial registrations that take stock away (ledger like [OUT]).
+CREATE TABLE SerialReg2 (
+    LocationCode nvarchar(255) NULL,
+    SerialNo nvarchar(255) NULL,
+    ItemCode nvarchar(255) NULL,
+    UOM nvarchar(255) NULL,
+    TxnLedgerQty float NULL,
+    CompanyID int NULL
+);
+GO
+
+-- Quantities of serials locked at a location.
+CREATE TABLE SerialLocked (
+    CompanyID int NULL,
+    IDX int NULL,
+    ItemCode nvarchar(255) NULL,
+    LocationCode nvarchar(255) NULL,
+    LockedQty float NULL,
+    SerialNo nvarchar(255) NULL,
+    UOM nvarchar(255) NULL
+);
+GO
+
+-- Stock on hand per serial and location (Status 0 = available).
+CREATE TABLE StockTable (
+    CompanyID int NULL,
+    Created nvarchar(255) NULL,
+    CustomField1 nvarchar(255) NULL,
+    CustomField2 nvarchar(255) NULL,
+    CustomField3 nvarchar(255) NULL,
+    CustomField4 nvarchar(255) NULL,
+    CustomField5 nvarchar(255) NULL,
+    ExpDate datetime NULL,
+    ID float NULL,
+    ItemCode nvarchar(255) NULL,
+    ItemUOM nvarchar(255) NULL,
+    LastModified nvarchar(255) NULL,
+    LastTxnNo int NULL,
+    LastTxnType nvarchar(255) NULL,
+    LocationCode nvarchar(255) NULL,
+    Quantity float NULL,
+    SerialNo nvarchar(255) NULL,
+    Status bit NULL
+);
+GO
+
+CREATE TABLE Warehouse (
+    BinLocation nvarchar(255) NULL,
+    Companyid int NULL,
+    LocationLength nvarchar(255) NULL,
+    WarehouseCode nvarchar(255) NULL
+);
+GO
+
+CREATE TABLE LocationBalQtyLimit (
+    BalanceQty float NULL,
+    Capacity float NULL,
+    CompanyID int NULL,
+    ItemCode nvarchar(255) NULL,
+    ItemUOM nvarchar(255) NULL,
+    LimitID int NULL,
+    LocationCode nvarchar(255) NULL,
+    Status int NULL
+);
+GO
+
+CREATE TABLE eSC_MS00_Reserve (
+    Company_id int NULL,
+    Reserve_Active int NULL,
+    Reserve_Customer nvarchar(255) NULL,
+    Reserve_Customer_Int1 nvarchar(255) NULL,
+    Reserve_Customer_Int2 nvarchar(255) NULL,
+    Reserve_Customer_Text1 nvarchar(255) NULL,
+    Reserve_Customer_Text2 nvarchar(255) NULL,
+    Reserve_Customer_Text3 nvarchar(255) NULL,
+    Reserve_Customer_Text4 nvarchar(255) NULL,
+    Reserve_Customer_Text5 nvarchar(255) NULL,
+    Reserve_Customer_Text6 nvarchar(255) NULL,
+    Reserve_Customer_Text7 nvarchar(255) NULL,
+    Reserve_Customer_Text8 nvarchar(255) NULL,
+    Reserve_Customer_Text9 nvarchar(255) NULL,
+    Reserve_Date datetime NULL,
+    Reserve_No nvarchar(255) NULL
+);
+GO
+
+CREATE TABLE eSC_MS00_Customer (
+    Company_id int NULL,
+    Customer_Code nvarchar(255) NULL,
+    Customer_Id int NULL,
+    Customer_Name nvarchar(255) NULL
+);
+GO
+
+CREATE TABLE eSC_MS00_Location (
+    Company_id int NULL,
+    Location_id int NULL
+);
+GO
+
+CREATE TABLE eSC_MS00_Serial (
+    Company_id int NULL,
+    item_code nvarchar(255) NULL,
+    Serial_No nvarchar(255) NULL,
+    Serial_Status int NULL,
+    STATUES nvarchar(255) NULL
+);
+GO
+
+CREATE TABLE RESERVEINVENTORY (
+    Company_id int NULL,
+    DeliverQty float NULL,
+    InvoicedQty float NULL,
+    Outstand_Qty float NULL,
+    Reserve_Inv_Detail_No nvarchar(255) NULL,
+    Reserve_Inv_ID int NULL,
+    Reserve_Inv_Item_Code nvarchar(255) NULL,
+    Reserve_Inv_Location_id int NULL,
+    Reserve_Inv_Qty float NULL,
+    Reserve_Inv_Status_id int NULL,
+    Reserve_Inv_Uom nvarchar(255) NULL,
+    Reserve_No nvarchar(255) NULL,
+    ReserveInv_ID int NULL
+);
+GO
+
+CREATE TABLE SERIALINVENTORY (
+    Company_id int NULL,
+    Reserve_ID int NULL,
+    Serial_IN_Location nvarchar(255) NULL,
+    Serial_Location nvarchar(255) NULL,
+    Serial_No nvarchar(255) NULL
+);
+GO
+
+CREATE TABLE RECEIVEINVENTORY (
+    Company_id int NULL,
+    Convert_Rate float NULL,
+    INV_DETAIL_NO nvarchar(255) NULL,
+    Item_Remark nvarchar(255) NULL,
+    PO_No nvarchar(255) NULL,
+    Receive_Date datetime NULL,
+    Receive_Inv_ID int NULL,
+    Serial_No nvarchar(255) NULL,
+    UOM nvarchar(255) NULL,
+    WX_Cost float NULL
+);
+GO
+
+CREATE TABLE SERIALTXN (
+    Company_id int NULL,
+    Create_Datetime datetime NULL,
+    Create_UserID nvarchar(255) NULL,
+    Qty float NULL,
+    Receive_Inv_ID int NULL,
+    Ref_No nvarchar(255) NULL,
+    Serial_No nvarchar(255) NULL
+);
+GO
+
+CREATE TABLE LOTTXN (
+    Qty float NULL,
+    serial_no nvarchar(255) NULL
+);
+GO
+
+CREATE TABLE StkReserveitem (
+    item_code nvarchar(100) NULL,
+    serial_no nvarchar(100) NULL,
+    intCompanyID int NULL,
+    AvailableQty float NULL,
+    dtModified datetime NULL,
+    dtReserved datetime NULL,
+    intReservedQty int NULL,
+    ReservedQty float NULL
+);
+GO
+
+-- Reserved quantity per serial (inserted by position).
+CREATE TABLE StkReserveSn (
+    SerialNo nvarchar(100) NULL,
+    ReservedQty float NULL,
+    UserID nvarchar(50) NULL,
+    RefNo nvarchar(50) NULL
+);
+GO
+
+-- Reserved and available quantity per item and unit.
+CREATE TABLE StkReserveUom (
+    item_code nvarchar(100) NULL,
+    uom nvarchar(50) NULL,
+    ReservedQty float NULL,
+    AvailableQty float NULL,
+    dtReserved datetime NULL,
+    dtModified datetime NULL,
+    intCompanyID int NULL
+);
+GO
+
+-- A reservation (clsStockReserve.Save inserts by position, in this order).
+CREATE TABLE StockReserveHeader (
+    intTxnNo int NULL,
+    strCreatorUserID nvarchar(50) NULL,
+    strCreatorDatetime nvarchar(50) NULL,
+    strCustomerID nvarchar(100) NULL,
+    strRemark nvarchar(255) NULL,
+    strTxnStatusID int NULL,
+    intCompanyID int NULL,
+    StrReserveCol1 nvarchar(255) NULL,
+    StrReserveCol2 nvarchar(255) NULL,
+    StrReserveCol3 nvarchar(255) NULL,
+    StrReserveCol4 nvarchar(255) NULL,
+    StrReserveCol5 nvarchar(255) NULL,
+    StrReserveCol6 nvarchar(255) NULL,
+    StrReserveCol7 nvarchar(255) NULL,
+    StrReserveCol8 nvarchar(255) NULL,
+    bReserveCol9 bit NULL,
+    bReserveCol10 bit NULL,
+    dtReserveCol11 datetime NULL,
+    dtReserveCol12 datetime NULL,
+    dblReserveCol13 float NULL,
+    dblReserveCol14 float NULL,
+    strReserveCol15 nvarchar(255) NULL
+);
+GO
+
+-- Its lines, by position as inserted.
+CREATE TABLE StockReserveDetails (
+    intTxnNo int NULL,
+    strLocationCode nvarchar(50) NULL,
+    strSerialNo nvarchar(100) NULL,
+    strItemCode nvarchar(100) NULL,
+    strItemDesc nvarchar(255) NULL,
+    dblAvailableQty float NULL,
+    dblReserveQty float NULL,
+    strUOM nvarchar(50) NULL,
+    strTxnTask nvarchar(100) NULL,
+    strItemRemark nvarchar(255) NULL,
+    strItemStatusID int NULL,
+    strSerialNo2 nvarchar(100) NULL
+);
+GO
+
+CREATE TABLE StockRelease (
+    Company_ID int NULL,
+    Create_Datetime datetime NULL,
+    Create_UserID int NULL,
+    Remark nvarchar(255) NULL,
+    Reserve_Col1 nvarchar(255) NULL,
+    Reserve_Col10 int NULL,
+    Reserve_Col11 nvarchar(255) NULL,
+    Reserve_Col12 nvarchar(255) NULL,
+    Reserve_Col13 nvarchar(255) NULL,
+    Reserve_Col14 nvarchar(255) NULL,
+    Reserve_Col15 nvarchar(255) NULL,
+    Reserve_Col2 nvarchar(255) NULL,
+    Reserve_Col3 nvarchar(255) NULL,
+    Reserve_Col4 nvarchar(255) NULL,
+    Reserve_Col5 nvarchar(255) NULL,
+    Reserve_Col6 nvarchar(255) NULL,
+    Reserve_Col7 nvarchar(255) NULL,
+    Reserve_Col8 nvarchar(255) NULL,
+    Reserve_Col9 int NULL,
+    Tnx_status_id int NULL,
+    Txn_No nvarchar(255) NULL
+);
+GO
+
+CREATE TABLE StockReleaseDetails (
+    Item_Code nvarchar(255) NULL,
+    Item_Desc nvarchar(255) NULL,
+    Item_Remark nvarchar(255) NULL,
+    Item_Status_ID int NULL,
+    Location_Code nvarchar(255) NULL,
+    Release_Qty float NULL,
+    Reserve_ID int NULL,
+    Reserve_No nvarchar(255) NULL,
+    Reserve_Qty float NULL,
+    Serial_No nvarchar(255) NULL,
+    Txn_No nvarchar(255) NULL,
+    Txn_Task nvarchar(255) NULL,
+    UOM nvarchar(255) NULL
+);
+GO
+
+CREATE TABLE StockUOMDetails (
+    intCompanyID int NULL,
+    item_code nvarchar(255) NULL,
+    serial_no nvarchar(255) NULL,
+    unit_qty float NULL,
+    uom nvarchar(255) NULL
+);
+GO
