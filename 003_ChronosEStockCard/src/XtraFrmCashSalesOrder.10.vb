@@ -12,8 +12,8 @@ Partial Public Class XtraFrmCashSalesOrder
 
     Dim m_dsCustomerInfo As DataSet
     Dim m_dsCashSalesOrderMasterDetail As DataSet
-    Dim m_iRevTxnNo As Integer
-    Dim m_strTxnNo As String
+    Dim m_iRevTxnNo As Integer = -1
+    Dim m_strTxnNo As String = String.Empty
     Dim m_searchAdvance As clsResultAdvancedSearchSales
     Dim m_iLastLinkNo As Integer
 

@@ -135,16 +135,16 @@ Partial Public Class XtraFrmCashSalesOrder
         dtpReqDelivery.EditValue = Today
 
         'Remove trigger for glkPriceScheme
-        RemoveHandler glkPriceScheme.EditValueChanged, AddressOf PriceScheme_EditValueChanged
+        RemoveHandler glkPriceScheme.EditValueChanged, AddressOf glkPriceScheme_EditValueChanged
         glkPriceScheme.EditValue = Nothing
         glkPriceScheme.EditValue = String.Empty
         ' The last assignment leaves the company default price scheme selected.
         glkPriceScheme.EditValue = PriceSchemeID
 
-        AddHandler glkPriceScheme.EditValueChanged, AddressOf PriceScheme_EditValueChanged
+        AddHandler glkPriceScheme.EditValueChanged, AddressOf glkPriceScheme_EditValueChanged
 
         'Remove trigger for glkTaxScheme
-        RemoveHandler glkTaxScheme.EditValueChanged, AddressOf TaxScheme_EditValueChanged
+        RemoveHandler glkTaxScheme.EditValueChanged, AddressOf glkTaxScheme_TextChanged
 
         'Defaut tax scheme not included automatically
         glkTaxScheme.EditValue = Nothing
@@ -152,7 +152,7 @@ Partial Public Class XtraFrmCashSalesOrder
         glkTaxScheme.EditValue = String.Empty
 
         'Add trigger for glkTaxScheme
-        AddHandler glkTaxScheme.EditValueChanged, AddressOf TaxScheme_EditValueChanged
+        AddHandler glkTaxScheme.EditValueChanged, AddressOf glkTaxScheme_TextChanged
 
         MemoRemark.Text = String.Empty
         txtDeliveryCharges.Text = String.Empty

@@ -249,9 +249,9 @@ Partial Public Class XtraFrmCashSalesOrder
         glkSalesInCharge.EditValue = String.Empty
         ' The handler is removed before it is added again, so repeated calls do not stack
         ' subscriptions.
-        RemoveHandler glkSalesInCharge.ProcessNewValue, AddressOf GLookUpEdit_ProcessNewValue
+        RemoveHandler glkSalesInCharge.ProcessNewValue, AddressOf cboSlaesInCharge_ProcessNewValue
         glkSalesInCharge.Properties.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.Standard
-        AddHandler glkSalesInCharge.ProcessNewValue, AddressOf GLookUpEdit_ProcessNewValue
+        AddHandler glkSalesInCharge.ProcessNewValue, AddressOf cboSlaesInCharge_ProcessNewValue
 
         glkCurrency.EditValue = Nothing
         glkCurrency.EditValue = String.Empty

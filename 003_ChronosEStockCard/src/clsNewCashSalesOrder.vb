@@ -2,7 +2,7 @@ Imports System.Text
 Imports eStockCard
 Imports System.Web
 
-Public Class clsNewCashSalesOrder
+Partial Public Class clsNewCashSalesOrder
 
   ''' <summary>
   ''' An empty strTxnNo asks SaveMaster to generate a number, and intRevTxnNo -1 asks for a new
