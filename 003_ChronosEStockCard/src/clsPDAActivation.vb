@@ -3,7 +3,7 @@ Imports System.Text
 
 ' The handheld licence check of the PDA centre and of Database (device_manager): the stored device
 ' keys are kept encrypted, and an activation code is accepted only when it validates for the device.
-Namespace clsPDAActivation
+Namespace Global.clsPDAActivation
 
     ''' <summary>
     ''' Encrypts short texts (device IDs, stored keys) with AES and writes them as Base64, so equal
