@@ -233,8 +233,8 @@ Public Class Parser
                                 If Not IsCteStart() Then breaks = False
                             Case "ROLLBACK"
                                 If allowRollback Then breaks = False
-                            Case "ALTER"
-                                If u0 = "ALTER" Then breaks = False
+                            Case "ALTER", "DROP"
+                                If u0 = "ALTER" Then breaks = False   ' ALTER TABLE t ALTER/DROP COLUMN c
                             Case "OPEN", "CLOSE"
                                 breaks = False
                         End Select
