@@ -302,12 +302,12 @@ Partial Public Class XtraFrmCompanyProfile
     ''' <summary>
     ''' Focus only takes effect once the form is visible, so it is set here rather than in Load.
     ''' </summary>
-    Private Sub XtraFrmCompanyProfile_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub XtraFrmCompanyProfile_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
         txtcompanyCode.Select()
         txtcompanyCode.Focus()
     End Sub
 
-    Private Sub XtraFrmCompanyProfile_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub XtraFrmCompanyProfile_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         ApplyDefaultSkin(Me)
         setActiveBackColor(Me)

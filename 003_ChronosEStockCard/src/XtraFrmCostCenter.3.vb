@@ -216,7 +216,7 @@ Partial Public Class XtraFrmCostCenter
                 StaffDB.AddRow(objC3)
                 Dim retString As String
                 retString = StaffDB.Save
-                If retString <> RecordSave_FAIL Then
+                If retString = RecordSave_FAIL Then
                     XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_COM_SAVE_FAILED, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
                 Else

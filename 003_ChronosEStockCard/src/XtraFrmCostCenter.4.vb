@@ -119,7 +119,7 @@ Partial Public Class XtraFrmCostCenter
         End If
     End Sub
 #Region "form"
-    Private Sub frmClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Hides any duplicate-code hint so it is not left on screen after the form closes.
         ToolTipGeneral.HideHint()
         ' Saved under the same mode and user id used in formLoad, so the next open restores this
@@ -135,7 +135,7 @@ Partial Public Class XtraFrmCostCenter
         p_roles.Clear()
         p_roles = Nothing
     End Sub
-    Private Sub formLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub formLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Common.ApplyDefaultSkin(Me)
         Common.setActiveBackColor(Me)
         formGrantAccess()
@@ -167,7 +167,7 @@ Partial Public Class XtraFrmCostCenter
             My.Settings.UpgGeneralEditorPad = True
         End If
     End Sub
-    Private Sub formShown(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub formShown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         Me.LayoutControlCostCenter.Focus()
     End Sub
     Private Sub txtCodeValidated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCode.Validated

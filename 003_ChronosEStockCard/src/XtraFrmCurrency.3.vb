@@ -258,7 +258,7 @@ Partial Public Class XtraFrmCurrency
     ''' The prompt appears only when the user closes the form and the detail set has pending
     ''' changes. Button2 (No) is the default. Yes saves and keeps the form open if the save fails.
     ''' </summary>
-    Private Sub FrmCurrency_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub FrmCurrency_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         If e.CloseReason = CloseReason.UserClosing Then
 
@@ -294,7 +294,7 @@ Partial Public Class XtraFrmCurrency
 
     End Sub
 
-    Private Sub FrmCurrency_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FrmCurrency_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         ApplyDefaultSkin(Me)
         setActiveBackColor(Me)

@@ -14,7 +14,7 @@ Partial Public Class XtraFrmLocationMaintenance
 #End Region
 
 #Region "Form's Events"
-    Private Sub XtraFrmLocationMaintenance_Closing(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub XtraFrmLocationMaintenance_Closing(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.FormClosing
         ' The grid layout is saved under this form's key, user and project. After that the footer
         ' is set to count rows on the UOM column.
         Me.Owner = Nothing

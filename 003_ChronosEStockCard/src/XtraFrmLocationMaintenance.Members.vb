@@ -62,6 +62,14 @@ Partial Public Class XtraFrmLocationMaintenance
     Private Const TABLE As String = "LocationFixed"
     Private Const TB_FIXED_ITEM As String = TABLE
 
+    ''' <summary>The location grid's columns under the names the limit check uses.</summary>
+    Private NotInheritable Class LOCATION
+        Public NotInheritable Class Columns
+            Public Const LimitStock As String = COL_LOCITEM_LIMIT
+            Public Const LocationCode As String = COL_LOCATION_NAME
+        End Class
+    End Class
+
     ' Columns of the location grid.
     Private Const COL_LOCATION_NAME As String = "strLctCode"
     Private Const COL_AREA_NAME As String = "strArea"

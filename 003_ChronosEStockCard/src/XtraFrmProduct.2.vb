@@ -8,7 +8,7 @@ Partial Public Class XtraFrmProduct
     Public Property TableMode As String
     Public Property OriginalDs As DataSet
     Public Property FocusedRow As DataRow
-    Private Sub XtraFrmProduct_FormClosing(sender As System.Object, e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub XtraFrmProduct_FormClosing(sender As System.Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Both hints are hidden before the layout is saved so no tooltip stays on screen after the
         ' form closes.
         Me.ToolTipItem.HideHint()
@@ -34,7 +34,7 @@ Partial Public Class XtraFrmProduct
         Me.txtSupplierPartNo.Properties.MaxLength = 50
 
     End Sub
-    Private Sub XtraFrmProduct_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub XtraFrmProduct_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         Call ApplyDefaultSkin(Me)
         Call setActiveBackColor(Me)

@@ -66,7 +66,7 @@ Partial Public Class XtraFrmStorageAddInfoSetupScreen
     ''' Saves the current user's window layout and both grid layouts. It runs only after FormClosing
     ''' has let the close go ahead.
     ''' </summary>
-    Private Sub frmStorageAddInfoSetupScreen_FormClosed(sender As Object, e As FormClosedEventArgs)
+    Private Sub frmStorageAddInfoSetupScreen_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         clsUserLayoutManagment.SaveLayoutToDatabase(LayoutControl2, clsGBSTable.frmStorageAddInfoSetupScreen, dbSettings.CurrentUser.UserID, dbSettings.sSQLConnectionString)
         clsUserLayoutManagment.SaveLayoutGridToDatabase(GridViewSelectedField, TableName, dbSettings.CurrentUser.UserID, dbSettings.sSQLConnectionString)
         clsUserLayoutManagment.SaveLayoutGridToDatabase(GridViewAvailableField, TableName, dbSettings.CurrentUser.UserID, dbSettings.sSQLConnectionString)
@@ -76,7 +76,7 @@ Partial Public Class XtraFrmStorageAddInfoSetupScreen
     ''' Prompts only when the dataset has pending changes. Yes saves through the accept handler, No
     ''' drops the changes, and Cancel keeps the form open. The default button is No.
     ''' </summary>
-    Private Sub frmStorageAddInfoSetupScreen_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub frmStorageAddInfoSetupScreen_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If dsSelectedField.HasChanges Then
             Dim dlgResult As DialogResult
             dlgResult = XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_COM_DISCARD, My.Resources.Msg_Title_QUES, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
@@ -97,7 +97,7 @@ Partial Public Class XtraFrmStorageAddInfoSetupScreen
 
 #Region "Form Open"
 
-    Private Sub frmStorageAddInfoSetupScreen_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmStorageAddInfoSetupScreen_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         ApplyDefaultSkin(Me)
         setActiveBackColor(Me)

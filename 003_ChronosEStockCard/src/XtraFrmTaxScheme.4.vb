@@ -194,13 +194,13 @@ Partial Public Class XtraFrmTaxScheme
             CType(Me.lycValue, DevExpress.XtraLayout.LayoutControlItem).Text = gv_BusinessName
         End If
     End Sub
-    Private Sub frmTax_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmTax_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Me.ToolTipGeneral.HideHint()
         ' The layout is stored per MyXmlName and per user, matching the key LoadingLayout reads in
         ' the Load handler.
         SavingLayout(Me.LayoutControlTaxScheme, MyXmlName, gCurrUser.UserID, gCon)
     End Sub
-    Private Sub XtraFrmTax_Load(sender As Object, e As EventArgs)
+    Private Sub XtraFrmTax_Load(sender As Object, e As EventArgs) Handles Me.Load
         Common.ApplyDefaultSkin(Me)
         Common.setActiveBackColor(Me)
         InitLanguage()
@@ -232,7 +232,7 @@ Partial Public Class XtraFrmTaxScheme
             My.Settings.UpgGeneralEditorPad = True
         End If
     End Sub
-    Private Sub XtraFrmTax_Activated(sender As Object, e As EventArgs)
+    Private Sub XtraFrmTax_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         Me.LayoutControlTaxScheme.Focus()
     End Sub
 

@@ -219,6 +219,13 @@ Partial Public Class XtraUserCtrlGeneralViewer
     Private dsVItemLookup As DataSet
     Private dsKIVItemLookup As DataSet
 
+    ''' <summary>The active list shown, which the editors receive as OriginalDs.</summary>
+    Friend ReadOnly Property ShownList As DataSet
+        Get
+            Return dsGItemLookup
+        End Get
+    End Property
+
     ''' <summary>The active list (the void button's name for it).</summary>
     Private ReadOnly Property xGridDataSet As DataSet
         Get

@@ -478,4 +478,17 @@ Public Class clsCustomInfoOp
         Return Replace(value, "]", "]]")
     End Function
 
+
+    ''' <summary>Where custom-field labels are kept: Standard is the program's own database.</summary>
+    Public Enum InternalMode
+        Standard
+    End Enum
+
+    Public Sub DeleteCustomInfo(ByVal customTable As String, ByVal mode As InternalMode)
+        DeleteCustomInfo(customTable, g_DbConnection)
+    End Sub
+
+    Public Sub InsertCustomInfo(ByVal cDataList As ArrayList, ByVal mode As InternalMode)
+        InsertCustomInfo(cDataList, g_DbConnection)
+    End Sub
 End Class

@@ -1,0 +1,71 @@
+Imports System.Collections.Generic
+
+' What the company profile form's pieces read and nobody declared: its actions, the company
+' table's name and columns, the writer's result, the database and the helpers they call.
+Partial Public Class XtraFrmCompanyProfile
+
+    ' The form's actions (the editing mode the viewer or the login gives: Add, Edit, Copy, Reuse).
+    Private Const FORM_ACTION_ADD As String = "Add"
+    Private Const FORM_ACTION_EDIT As String = "Edit"
+    Private Const FORM_ACTION_DUPLICATE As String = "Copy"
+    Private Const FORM_ACTION_SAVE_AS As String = "SaveAs"
+    Private Const FORM_ACTION_SUB_EDIT As String = "Reuse"
+    ''' <summary>What clsCompanyProfile.Save and Update return on success.</summary>
+    Private Const FORM_ACTION_SUCCESS As String = "Successfully save record."
+
+    ' The company table and its columns.
+    Private Const TABLE_NAME_COMPANY_PROFILE As String = "tblCompany"
+    Private Const FIELD_NAME_COMPANY_ID As String = "intCompanyID"
+    Private Const FIELD_NAME_COMPANY_CODE As String = "StrCompanyCode"
+    Private Const FIELD_NAME_COMPANY_NAME As String = "StrCompanyName"
+
+    Private ReadOnly Property IBaseDB As DBsetting
+        Get
+            Return g_DbConnection
+        End Get
+    End Property
+
+    Private ReadOnly Property objdb As DBsetting
+        Get
+            Return g_DbConnection
+        End Get
+    End Property
+
+    ''' <summary>The server each company's data is on: the one the program is connected to.</summary>
+    Private ReadOnly Property m_dicCoyProfileList As Dictionary(Of Integer, CoyProfile)
+        Get
+            Return New Dictionary(Of Integer, CoyProfile) From {{g_CompanyID, New CoyProfile With {.ServerName = g_DbConnection.SQLServerName}}}
+        End Get
+    End Property
+
+    Private NotInheritable Class CoyProfile
+        Public Property ServerName As String
+    End Class
+
+    ''' <summary>Takes the action from the editing mode (TableMode) and loads the profile for it.</summary>
+    Private Sub PopulateAction(ByVal action As String)
+        If mTableName IsNot Nothing Then t6PpBZAWFS = mTableName
+        LoadProfiles(t6PpBZAWFS)
+    End Sub
+
+    ''' <summary>Phone and fax numbers take digits only (and control keys such as Backspace).</summary>
+    Private Sub OnKeyPressNumbersOnly(ByVal sender As Object, ByVal e As KeyPressEventArgs)
+        If Not Char.IsDigit(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) Then e.Handled = True
+    End Sub
+
+    ''' <summary>The profile's text fields refuse quotes, which the company's SQL cannot hold.</summary>
+    Private Sub CheckNotAllowedCharacters(ByVal sender As Object, ByVal e As KeyPressEventArgs)
+        If e.KeyChar = """"c OrElse e.KeyChar = "'"c Then e.Handled = True
+    End Sub
+
+    ''' <summary>The logo as PNG bytes.</summary>
+    Private Shared Function ImageToByteArray(ByVal image As Image) As Byte()
+        Using ms As New IO.MemoryStream()
+            Using copy As New Bitmap(image)
+                copy.Save(ms, Imaging.ImageFormat.Png)
+            End Using
+            Return ms.ToArray()
+        End Using
+    End Function
+
+End Class
