@@ -732,9 +732,8 @@ Partial Public Class XtraFrmAdvancedSearch
     Private Const C_STR_Numeric As String = "Numeric"
     ''' <summary>Stock columns the grid offers for a filter.</summary>
     Private Const C_Str_SearchFieldID As String = "'CustomField1','CustomField2','CustomField3','CustomField4','CustomField5','ExpDate'"
-    ''' <summary>Pieces of a filter condition: column LIKE 'value%'.</summary>
+    ''' <summary>Pieces of a filter condition (column, quote, value, closing) and of a quoted code list.</summary>
     Private Const C_STR_LIKE As String = " "
-    Private Const C_STR_QUOTE As String = " LIKE '"
     Private Const C_STR_QUOTE_PERCENT As String = "%'"
     ''' <summary>A list of quoted codes: 'A','B' (shown as A, B).</summary>
     Private Const C_Str_Quote As String = "'"
@@ -754,6 +753,7 @@ Partial Public Class XtraFrmAdvancedSearch
     ''' <summary>Fields that pick their value from a lookup list, by their column name.</summary>
     Private Const C_STR_SRTxnTyp As String = "SRTxnType"
     Private Const C_Str_GenBudget As String = "GenBudget"
+    Private Const C_STT_GenBudget As String = C_Str_GenBudget
     Private Const C_Str_GenSource As String = "GenSource"
     Private Const C_STR_iGenSource As String = C_Str_GenSource
     Private Const c_Str_InvLoc As String = "InvLoc"

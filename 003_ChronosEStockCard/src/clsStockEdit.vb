@@ -119,6 +119,36 @@ Partial Public Class clsStockEdit
     End Sub
 
 
+    ''' <summary>States of a stock edit (the screen compares its upper-case status text with these names).</summary>
+    Public Enum enStockEditStatus
+        ACTIVE = 1
+        CONFIRMED = 2
+        VOID = 3
+    End Enum
+
+    ''' <summary>
+    ''' Saves the staged edit. A new edit first gets its cpEditAudit row (TxnNo, creator, company,
+    ''' status Active); then UpdateMaster writes the header values and the staged stock and
+    ''' movement rows in one transaction. False when nothing is staged or the batch fails.
+    ''' </summary>
+    Public Function SaveTxn(ByRef dbconn As DBsetting, ByVal bNewTxn As Boolean) As Boolean
+        If arledit_audit.Count = 0 Then Return False
+        If bNewTxn Then
+            Dim hdr As EditAuditTable = CType(arledit_audit(0), EditAuditTable)
+            Dim cmd As New SqlClient.SqlCommand("INSERT INTO cpEditAudit (TxnNo, TxnDatetime, CreatorUserID, StatusID, CompanyID) VALUES (@TxnNo, GETDATE(), @User, @Status, @CompanyID)")
+            cmd.Parameters.AddWithValue("@TxnNo", hdr.TxnNo)
+            cmd.Parameters.AddWithValue("@User", If(hdr.CreatorUserID, String.Empty))
+            cmd.Parameters.AddWithValue("@Status", CInt(enStockEditStatus.ACTIVE))
+            cmd.Parameters.AddWithValue("@CompanyID", hdr.CompanyID)
+            dbconn.OpenDB()
+            cmd.Connection = dbconn.DBConnection
+            Dim n As Integer = cmd.ExecuteNonQuery()
+            dbconn.CloseDB()
+            If n <> 1 Then Return False
+        End If
+        Return UpdateMaster(dbconn)
+    End Function
+
 #Region "Members the update builders use"
     ''' <summary>The rows added with AddEidtAuditRow, AddEditStockRow and AddEditSRMovementRow.</summary>
     Private ReadOnly Property lsEditAuditTable As ArrayList
