@@ -22,7 +22,7 @@ Partial Public Class XtraFrmNewPickingList
         ' the grid.
         If gv.GetRowCellValue(RowNumber, colLineType).ToString.Trim = String.Empty Then
             _detailRow.intIDX = gv.GetRowCellValue(RowNumber, colSeq).ToString
-            _detailRow.intRevTxnNo = txtTxnNo
+            _detailRow.intRevTxnNo = mlRevTxnNo
             _detailRow.strSONO = gv.GetRowCellValue(RowNumber, colSoNo).ToString
             _detailRow.strItemCode = gv.GetRowCellValue(RowNumber, colItemCode).ToString
             _detailRow.strItemDesc = GetString(gv.GetRowCellValue(RowNumber, colItemDescription))
@@ -62,7 +62,7 @@ Partial Public Class XtraFrmNewPickingList
 
         Else
             _detailRow.intIDX = gv.GetRowCellValue(RowNumber, colSeq).ToString
-            _detailRow.intRevTxnNo = txtTxnNo
+            _detailRow.intRevTxnNo = mlRevTxnNo
             _detailRow.strSONO = txtSoNo.Text.Trim
             _detailRow.strItemCode = String.Empty
             _detailRow.strItemDesc = String.Empty
@@ -204,7 +204,7 @@ Partial Public Class XtraFrmNewPickingList
 
         ' A transaction number of -1 means the record has not been saved yet, so it gets the new
         ' status instead of the status shown.
-        If txtTxnNo = -1 Then
+        If mlRevTxnNo = -1 Then
             _MasterRevInFo.strStatus = strNewStatus
         Else
             _MasterRevInFo.strStatus = txtStatus.Text.Trim

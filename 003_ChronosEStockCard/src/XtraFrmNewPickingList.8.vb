@@ -228,12 +228,12 @@ Partial Public Class XtraFrmNewPickingList
 
         ' RemoveHandler is a no-op when the handler is not attached, so this pair leaves exactly
         ' one subscription while the text edit style is reset.
-        RemoveHandler glkSalesInCharge.ProcessNewValue, AddressOf glkSalesInCharge_ProcessNewValue
+        RemoveHandler glkSalesInCharge.ProcessNewValue, AddressOf glkSalesInCharge_ProcessNewValue1
         glkSalesInCharge.Properties.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.Standard
-        AddHandler glkSalesInCharge.ProcessNewValue, AddressOf glkSalesInCharge_ProcessNewValue
-        RemoveHandler glkPickBy.ProcessNewValue, AddressOf glkPickBy_ProcessNewValue
+        AddHandler glkSalesInCharge.ProcessNewValue, AddressOf glkSalesInCharge_ProcessNewValue1
+        RemoveHandler glkPickBy.ProcessNewValue, AddressOf glkPickBy_ProcessNewValue1
         glkPickBy.Properties.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.Standard
-        AddHandler glkPickBy.ProcessNewValue, AddressOf glkPickBy_ProcessNewValue
+        AddHandler glkPickBy.ProcessNewValue, AddressOf glkPickBy_ProcessNewValue1
 
         glkCurrency.EditValue = Nothing
         glkCurrency.EditValue = String.Empty
