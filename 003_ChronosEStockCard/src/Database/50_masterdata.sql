@@ -1,0 +1,626 @@
+-- Master data: customers, suppliers, items, lookup lists, prices, currencies, tax schemes, cost
+-- centres, companies and location maps. The tables the master-data screens write (columns as the
+-- business classes name them); one batch per table.
+
+-- The customers clsCustomer writes (XtraFrmCustomer).
+CREATE TABLE CustomerInfo (
+    intCustID int IDENTITY(1,1) PRIMARY KEY,
+    SalesPerson nvarchar(255) NULL,
+    SameAsAddress nvarchar(255) NULL,
+    ShipAddress1 nvarchar(255) NULL,
+    ShipAddress2 nvarchar(255) NULL,
+    ShipAddress3 nvarchar(255) NULL,
+    ShipAddress4 nvarchar(255) NULL,
+    ShipCity nvarchar(255) NULL,
+    ShipCompany nvarchar(255) NULL,
+    ShipContactPerson nvarchar(255) NULL,
+    ShipCountry nvarchar(255) NULL,
+    ShipPhoneNo nvarchar(255) NULL,
+    ShipPostCode nvarchar(255) NULL,
+    ShipState nvarchar(255) NULL,
+    StrReserveCol1 nvarchar(255) NULL,
+    StrReserveCol2 nvarchar(255) NULL,
+    StrReserveCol3 nvarchar(255) NULL,
+    StrReserveCol4 nvarchar(255) NULL,
+    StrReserveCol5 nvarchar(255) NULL,
+    StrReserveCol6 nvarchar(255) NULL,
+    StrReserveCol7 nvarchar(255) NULL,
+    StrReserveCol8 nvarchar(255) NULL,
+    bReserveCol9 bit NULL,
+    bReserveCol10 bit NULL,
+    dtReserveCol11 nvarchar(50) NULL,
+    dtReserveCol12 nvarchar(50) NULL,
+    StrReserveCol13 nvarchar(255) NULL,
+    StrReserveCol14 nvarchar(255) NULL,
+    StrReserveCol15 nvarchar(255) NULL,
+    intCompanyID int NULL,
+    intStatusID int NULL,
+    strCity nvarchar(255) NULL,
+    strContactEmail nvarchar(255) NULL,
+    strContactPerson nvarchar(255) NULL,
+    strContactPosition nvarchar(255) NULL,
+    strCountry nvarchar(255) NULL,
+    strCustCode nvarchar(255) NULL,
+    strCustCurr nvarchar(255) NULL,
+    strCustGroup nvarchar(255) NULL,
+    strCustName nvarchar(255) NULL,
+    strFaxNo nvarchar(255) NULL,
+    strPaymentTerm nvarchar(255) NULL,
+    strPhoneNo nvarchar(255) NULL,
+    strPostCode nvarchar(255) NULL,
+    strState nvarchar(255) NULL,
+    strStreet1 nvarchar(255) NULL,
+    strStreet2 nvarchar(255) NULL,
+    strStreet3 nvarchar(255) NULL,
+    strStreet4 nvarchar(255) NULL,
+    strUrl nvarchar(255) NULL,
+    dtModifiedDate datetime NULL
+);
+GO
+
+-- A customer's own selling price of an item.
+CREATE TABLE CustomerItemInfo (
+    intItemID int NULL,
+    LocalItemPrice float NULL,
+    intCompanyID int NULL,
+    intCustID int NULL,
+    ItemUOM nvarchar(50) NULL,
+    strCustCode nvarchar(255) NULL
+);
+GO
+
+-- The salespeople a customer is looked after by.
+CREATE TABLE SalesPerson (
+    intSalesPersonID int IDENTITY(1,1) PRIMARY KEY,
+    strSales nvarchar(255) NULL,
+    intCompanyID int NULL
+);
+GO
+
+-- The suppliers clsSupplier writes (XtraFrmSupplier).
+CREATE TABLE Chronos_Supplier (
+    intSupplierID int IDENTITY(1,1) PRIMARY KEY,
+    strSuppCode nvarchar(255) NULL,
+    strSuppName nvarchar(255) NULL,
+    strSuppGroup nvarchar(255) NULL,
+    strSuppCurr nvarchar(255) NULL,
+    strStreet1 nvarchar(255) NULL,
+    strStreet2 nvarchar(255) NULL,
+    strStreet3 nvarchar(255) NULL,
+    strStreet4 nvarchar(255) NULL,
+    strCity nvarchar(255) NULL,
+    strCountry nvarchar(255) NULL,
+    strState nvarchar(255) NULL,
+    strUrl nvarchar(255) NULL,
+    strPhoneNo nvarchar(255) NULL,
+    strFaxNo nvarchar(255) NULL,
+    strPostCode nvarchar(255) NULL,
+    strPaymentTerm nvarchar(255) NULL,
+    strContactPerson nvarchar(255) NULL,
+    strContactEmail nvarchar(255) NULL,
+    strContactPosition nvarchar(255) NULL,
+    intStatusID int NULL,
+    intCompanyID int NULL,
+    ShipCompany nvarchar(255) NULL,
+    ShipAddress1 nvarchar(255) NULL,
+    ShipAddress2 nvarchar(255) NULL,
+    ShipAddress3 nvarchar(255) NULL,
+    ShipAddress4 nvarchar(255) NULL,
+    ShipCity nvarchar(255) NULL,
+    ShipState nvarchar(255) NULL,
+    ShipCountry nvarchar(255) NULL,
+    ShipPostCode nvarchar(255) NULL,
+    ShipPhoneNo nvarchar(255) NULL,
+    ShipContactPerson nvarchar(255) NULL,
+    SameasAddress nvarchar(255) NULL,
+    StrReserveCol1 nvarchar(255) NULL,
+    StrReserveCol2 nvarchar(255) NULL,
+    StrReserveCol3 nvarchar(255) NULL,
+    StrReserveCol4 nvarchar(255) NULL,
+    StrReserveCol5 nvarchar(255) NULL,
+    StrReserveCol6 nvarchar(255) NULL,
+    StrReserveCol7 nvarchar(255) NULL,
+    StrReserveCol8 nvarchar(255) NULL,
+    bReserveCol9 bit NULL,
+    bReserveCol10 bit NULL,
+    dtReserveCol11 nvarchar(50) NULL,
+    dtReserveCol12 nvarchar(50) NULL,
+    StrReserveCol13 nvarchar(255) NULL,
+    StrReserveCol14 nvarchar(255) NULL,
+    StrReserveCol15 nvarchar(255) NULL
+);
+GO
+
+-- A supplier's contact.
+CREATE TABLE Chronos_Contact (
+    intContactID int IDENTITY(1,1) PRIMARY KEY,
+    strSuppCode nvarchar(255) NULL,
+    intCompanyID int NULL,
+    strContactPerson nvarchar(255) NULL,
+    strContactEmail nvarchar(255) NULL,
+    strContactPosition nvarchar(255) NULL,
+    StrReserveCol1 nvarchar(255) NULL,
+    StrReserveCol2 nvarchar(255) NULL,
+    StrReserveCol3 nvarchar(255) NULL,
+    StrReserveCol4 nvarchar(255) NULL,
+    StrReserveCol5 nvarchar(255) NULL,
+    StrReserveCol6 nvarchar(255) NULL,
+    StrReserveCol7 nvarchar(255) NULL
+);
+GO
+
+-- Running numbers per screen and key.
+CREATE TABLE Chronos_AutoNumber (
+    intAutoID int IDENTITY(1,1) PRIMARY KEY,
+    intFormID int NULL,
+    strKey nvarchar(255) NULL,
+    intYear int NULL,
+    intCompanyID int NULL
+);
+GO
+
+-- A supplier's price of an item.
+CREATE TABLE ChronosAdditionalPriceList (
+    intItemID int NULL,
+    fAmount float NULL,
+    strSuppCode nvarchar(255) NULL,
+    iCurrencyID int NULL,
+    strItemUOM nvarchar(255) NULL,
+    intCompanyID int NULL,
+    IsMain bit NULL
+);
+GO
+
+-- The items clsItemMaster writes (XtraFrmProduct).
+CREATE TABLE ITEM_MASTER_INFO (
+    intItemId int IDENTITY(1,1) PRIMARY KEY,
+    strItemCode nvarchar(255) NULL,
+    strItemUOM nvarchar(255) NULL,
+    strItemDesc nvarchar(255) NULL,
+    strItemSpec nvarchar(255) NULL,
+    strItemGroup nvarchar(255) NULL,
+    strItemCategory nvarchar(255) NULL,
+    strItemRetrieveType nvarchar(255) NULL,
+    SuppItemCode nvarchar(255) NULL,
+    btImag bigint NULL,
+    intStatus int NULL,
+    intShelfLife int NULL,
+    strEPC nvarchar(255) NULL,
+    intCompanyID int NULL,
+    SIItemReorder float NULL,
+    dblItemReorderQty float NULL,
+    SIItemMinLevel float NULL,
+    SIItemMaxLevel float NULL,
+    intLeadTime int NULL,
+    strItemdimension nvarchar(255) NULL,
+    strItemManufacturer nvarchar(255) NULL,
+    StrItemType nvarchar(255) NULL,
+    IntItemWarranty int NULL,
+    StrDefOUTUOM nvarchar(255) NULL,
+    bVoid bit NULL,
+    dtVoidDate datetime NULL,
+    strVoidUser nvarchar(255) NULL
+);
+GO
+
+-- The units an item is kept in.
+CREATE TABLE ITEM_UOM_INFO (
+    intItemUOMId int IDENTITY(1,1) PRIMARY KEY,
+    strItemCode nvarchar(255) NULL,
+    strItemUOM nvarchar(255) NULL,
+    intCompanyID int NULL
+);
+GO
+
+-- The packings an item comes in.
+CREATE TABLE ITEM_PACKING_INFO (
+    intItemPackingId int IDENTITY(1,1) PRIMARY KEY,
+    strItemCode nvarchar(255) NULL,
+    intPackId int NULL,
+    intCompanyId int NULL
+);
+GO
+
+-- An item's alternate items.
+CREATE TABLE ITEM_alternate_INFO (
+    intItemID int NULL,
+    strItemCode nvarchar(255) NULL,
+    intalternateItemID int NULL,
+    intCompanyId int NULL
+);
+GO
+
+-- Stock per item and unit, which the item save recalculates.
+CREATE TABLE INVENTORY_INFO (
+    strItemCode nvarchar(255) NULL,
+    strUOMX nvarchar(255) NULL,
+    dblQty float NULL,
+    dblQtyAvailable float NULL,
+    dblRsvQty float NULL,
+    intCompanyID int NULL
+);
+GO
+
+-- Stock detail per item and unit.
+CREATE TABLE INVENTORY_DETAIL_INFO (
+    strItemCode nvarchar(255) NULL,
+    strUOMX nvarchar(255) NULL,
+    dblQty float NULL,
+    intCompanyID int NULL
+);
+GO
+
+-- Units of measure (clsUOM).
+CREATE TABLE tbUOM (
+    intUOMID int IDENTITY(1,1) PRIMARY KEY,
+    strUOMCode nvarchar(255) NULL,
+    strDescription nvarchar(255) NULL,
+    intRecordStatus int NULL,
+    intStatusID int NULL,
+    intCompanyID int NULL,
+    StrReserveCol1 nvarchar(255) NULL,
+    StrReserveCol2 nvarchar(255) NULL,
+    StrReserveCol3 nvarchar(255) NULL,
+    StrReserveCol4 nvarchar(255) NULL,
+    StrReserveCol5 nvarchar(255) NULL,
+    StrReserveCol6 nvarchar(255) NULL,
+    StrReserveCol7 nvarchar(255) NULL,
+    StrReserveCol8 nvarchar(255) NULL,
+    bReserveCol9 bit NULL,
+    bReserveCol10 bit NULL,
+    dtReserveCol11 nvarchar(50) NULL,
+    dtReserveCol12 nvarchar(50) NULL,
+    StrReserveCol13 nvarchar(255) NULL,
+    StrReserveCol14 nvarchar(255) NULL,
+    StrReserveCol15 nvarchar(255) NULL
+);
+GO
+
+-- Payment terms (clsPaymentTerm).
+CREATE TABLE tbPaymentTerm (
+    intPaymentTermID int IDENTITY(1,1) PRIMARY KEY,
+    strCode nvarchar(255) NULL,
+    strDesc nvarchar(255) NULL,
+    intStatusID int NULL,
+    intCompanyID int NULL,
+    StrReserveCol1 nvarchar(255) NULL,
+    StrReserveCol2 nvarchar(255) NULL,
+    StrReserveCol3 nvarchar(255) NULL,
+    StrReserveCol4 nvarchar(255) NULL,
+    StrReserveCol5 nvarchar(255) NULL,
+    StrReserveCol6 nvarchar(255) NULL,
+    StrReserveCol7 nvarchar(255) NULL,
+    StrReserveCol8 nvarchar(255) NULL,
+    bReserveCol9 bit NULL,
+    bReserveCol10 bit NULL,
+    dtReserveCol11 nvarchar(50) NULL,
+    dtReserveCol12 nvarchar(50) NULL,
+    StrReserveCol13 nvarchar(255) NULL,
+    StrReserveCol14 nvarchar(255) NULL,
+    StrReserveCol15 nvarchar(255) NULL
+);
+GO
+
+-- Stock transaction types, the operation tasks (clsSrTxnType).
+CREATE TABLE tblSrTxnType (
+    intSrTxnTypeID int IDENTITY(1,1) PRIMARY KEY,
+    strCode nvarchar(255) NULL,
+    strDesc nvarchar(255) NULL,
+    Deleted bit NULL,
+    intStatusID int NULL,
+    intCompanyID int NULL,
+    StrReserveCol1 nvarchar(255) NULL,
+    StrReserveCol2 nvarchar(255) NULL,
+    StrReserveCol3 nvarchar(255) NULL,
+    StrReserveCol4 nvarchar(255) NULL,
+    StrReserveCol5 nvarchar(255) NULL,
+    StrReserveCol6 nvarchar(255) NULL,
+    StrReserveCol7 nvarchar(255) NULL,
+    StrReserveCol8 nvarchar(255) NULL,
+    bReserveCol9 bit NULL,
+    bReserveCol10 bit NULL,
+    dtReserveCol11 nvarchar(50) NULL,
+    dtReserveCol12 nvarchar(50) NULL,
+    StrReserveCol13 nvarchar(255) NULL,
+    StrReserveCol14 nvarchar(255) NULL,
+    StrReserveCol15 nvarchar(255) NULL
+);
+GO
+
+-- Item groups (clsItemGroup).
+CREATE TABLE tblItemGroup (
+    intItemGroupID int IDENTITY(1,1) PRIMARY KEY,
+    strCode nvarchar(255) NULL,
+    strDesc nvarchar(255) NULL,
+    intStatusID int NULL,
+    intCompanyID int NULL,
+    StrReserveCol1 nvarchar(255) NULL,
+    StrReserveCol2 nvarchar(255) NULL,
+    StrReserveCol3 nvarchar(255) NULL,
+    StrReserveCol4 nvarchar(255) NULL,
+    StrReserveCol5 nvarchar(255) NULL,
+    StrReserveCol6 nvarchar(255) NULL,
+    StrReserveCol7 nvarchar(255) NULL,
+    StrReserveCol8 nvarchar(255) NULL,
+    bReserveCol9 bit NULL,
+    bReserveCol10 bit NULL,
+    dtReserveCol11 nvarchar(50) NULL,
+    dtReserveCol12 nvarchar(50) NULL,
+    StrReserveCol13 nvarchar(255) NULL,
+    StrReserveCol14 nvarchar(255) NULL,
+    StrReserveCol15 nvarchar(255) NULL
+);
+GO
+
+-- Shipping methods (clsShippingMethod).
+CREATE TABLE ShippingMethod (
+    intShippingMethodID int IDENTITY(1,1) PRIMARY KEY,
+    strCode nvarchar(255) NULL,
+    strDesc nvarchar(255) NULL,
+    intStatusID int NULL,
+    IntCompany int NULL,
+    StrReserveCol1 nvarchar(255) NULL,
+    StrReserveCol2 nvarchar(255) NULL,
+    StrReserveCol3 nvarchar(255) NULL,
+    StrReserveCol4 nvarchar(255) NULL,
+    StrReserveCol5 nvarchar(255) NULL,
+    StrReserveCol6 nvarchar(255) NULL,
+    StrReserveCol7 nvarchar(255) NULL,
+    StrReserveCol8 nvarchar(255) NULL,
+    bReserveCol9 bit NULL,
+    bReserveCol10 bit NULL,
+    dtReserveCol11 nvarchar(50) NULL,
+    dtReserveCol12 nvarchar(50) NULL,
+    StrReserveCol13 nvarchar(255) NULL,
+    StrReserveCol14 nvarchar(255) NULL,
+    StrReserveCol15 nvarchar(255) NULL
+);
+GO
+
+-- Shipping terms (clsShippingTerm).
+CREATE TABLE tbShippingTerm (
+    ShippingTermID int IDENTITY(1,1) PRIMARY KEY,
+    ShippingTermCode nvarchar(255) NULL,
+    ShippingTermDescription nvarchar(255) NULL,
+    ShippingTermVoid bit NULL,
+    StatusID int NULL,
+    IntCompany int NULL,
+    ReserveCol1 nvarchar(255) NULL,
+    ReserveCol2 nvarchar(255) NULL,
+    ReserveCol3 nvarchar(255) NULL,
+    ReserveCol4 nvarchar(255) NULL,
+    ReserveCol5 nvarchar(255) NULL,
+    ReserveCol6 nvarchar(255) NULL,
+    ReserveCol7 nvarchar(255) NULL,
+    ReserveCol8 nvarchar(255) NULL,
+    ReserveCol9 nvarchar(255) NULL,
+    ReserveCol10 nvarchar(255) NULL,
+    ReserveCol11 nvarchar(255) NULL,
+    ReserveCol12 nvarchar(255) NULL,
+    ReserveCol13 nvarchar(255) NULL,
+    ReserveCol14 nvarchar(255) NULL,
+    ReserveCol15 nvarchar(255) NULL
+);
+GO
+
+-- Tax schemes (clsTaxScheme).
+CREATE TABLE TaxScheme (
+    intTaxSchemeID int IDENTITY(1,1) PRIMARY KEY,
+    strTaxCode nvarchar(255) NULL,
+    strTaxDesc nvarchar(255) NULL,
+    dblValue float NULL,
+    StrValueType nvarchar(255) NULL,
+    intStatusID int NULL,
+    intCompanyID int NULL,
+    StrReserveCol1 nvarchar(255) NULL,
+    StrReserveCol2 nvarchar(255) NULL,
+    StrReserveCol3 nvarchar(255) NULL,
+    StrReserveCol4 nvarchar(255) NULL,
+    StrReserveCol5 nvarchar(255) NULL,
+    StrReserveCol6 nvarchar(255) NULL,
+    StrReserveCol7 nvarchar(255) NULL,
+    StrReserveCol8 nvarchar(255) NULL,
+    bReserveCol9 bit NULL,
+    bReserveCol10 bit NULL,
+    dtReserveCol11 nvarchar(50) NULL,
+    dtReserveCol12 nvarchar(50) NULL,
+    StrReserveCol13 nvarchar(255) NULL,
+    StrReserveCol14 nvarchar(255) NULL,
+    StrReserveCol15 nvarchar(255) NULL
+);
+GO
+
+-- Cost centres (clsCostCenter).
+CREATE TABLE CostCenter (
+    CostCenterID int IDENTITY(1,1) PRIMARY KEY,
+    CostCenterCode float NULL,
+    Department nvarchar(255) NULL,
+    CostIN float NULL,
+    CostOut float NULL,
+    StatusID int NULL,
+    sCompanyId int NULL,
+    StrReserveCol1 nvarchar(255) NULL,
+    StrReserveCol2 nvarchar(255) NULL,
+    StrReserveCol3 nvarchar(255) NULL,
+    StrReserveCol4 nvarchar(255) NULL,
+    StrReserveCol5 nvarchar(255) NULL,
+    StrReserveCol6 nvarchar(255) NULL,
+    StrReserveCol7 nvarchar(255) NULL,
+    StrReserveCol8 nvarchar(255) NULL,
+    bReserveCol9 bit NULL,
+    bReserveCol10 bit NULL,
+    dtReserveCol11 nvarchar(50) NULL,
+    dtReserveCol12 nvarchar(50) NULL,
+    StrReserveCol13 nvarchar(255) NULL,
+    StrReserveCol14 nvarchar(255) NULL,
+    StrReserveCol15 nvarchar(255) NULL
+);
+GO
+
+-- Exchange rates (clsCurrency).
+CREATE TABLE tbCurrencyConvert (
+    intCurrencyConvertID int IDENTITY(1,1) PRIMARY KEY,
+    strFromCurrency nvarchar(255) NULL,
+    strToCurrency nvarchar(255) NULL,
+    dblConvertRatio float NULL,
+    dtFromDate datetime NULL,
+    dtToDate datetime NULL,
+    intCompanyID int NULL
+);
+GO
+
+-- Companies (clsCompanyProfile).
+CREATE TABLE tblCompany (
+    intCompanyID int IDENTITY(1,1) PRIMARY KEY,
+    StrCompanyCode nvarchar(255) NULL,
+    StrCompanyName nvarchar(255) NULL,
+    StrStreet1 nvarchar(255) NULL,
+    StrStreet2 nvarchar(255) NULL,
+    StrStreet3 nvarchar(255) NULL,
+    StrStreet4 nvarchar(255) NULL,
+    StrCity nvarchar(255) NULL,
+    StrState nvarchar(255) NULL,
+    StrPostCode nvarchar(255) NULL,
+    StrCountry nvarchar(255) NULL,
+    StrPhoneNo nvarchar(255) NULL,
+    StrFaxNo nvarchar(255) NULL,
+    StrCompanyURL nvarchar(255) NULL,
+    StrContactPerson nvarchar(255) NULL,
+    StrContactEmail nvarchar(255) NULL,
+    StrContactPosition nvarchar(255) NULL,
+    btImag bigint NULL
+);
+GO
+
+-- The company's own customer/supplier record (clsCompanyProfile).
+CREATE TABLE tblCustomerSupplier (
+    intCompanyBranchID int NULL,
+    intUserID int NULL,
+    StrShortName nvarchar(255) NULL,
+    StrName nvarchar(255) NULL,
+    EnumType int NULL,
+    EnumStatus int NULL,
+    IntClassID int NULL,
+    LngARAPAccountID bigint NULL,
+    StrAddressStreet1 nvarchar(255) NULL,
+    StrAddressStreet2 nvarchar(255) NULL,
+    StrAddressStreet3 nvarchar(255) NULL,
+    StrAddressStreet4 nvarchar(255) NULL,
+    StrAddressStreet5 nvarchar(255) NULL,
+    StrAddressCity nvarchar(255) NULL,
+    StrAddressState nvarchar(255) NULL,
+    StrAddressPostCode nvarchar(255) NULL,
+    StrAddressCountry nvarchar(255) NULL,
+    StrBIRDTIN nvarchar(255) NULL,
+    StrContactPerson nvarchar(255) NULL,
+    StrContactPersonEmail nvarchar(255) NULL,
+    StrContactPersonMobile nvarchar(255) NULL,
+    StrEmail nvarchar(255) NULL,
+    StrOfficeFax nvarchar(255) NULL,
+    StrOfficeTel1 nvarchar(255) NULL,
+    StrOfficeTel2 nvarchar(255) NULL,
+    StrRegistrationNo nvarchar(255) NULL,
+    StrWebPage nvarchar(255) NULL,
+    dtmLastUpdateBy datetime NULL,
+    strLastUpdateStatus nvarchar(255) NULL
+);
+GO
+
+-- The company's bank (clsCompanyProfile).
+CREATE TABLE tblBank (
+    intCompanyBranchID int NULL,
+    intUserID int NULL,
+    StrBankName nvarchar(255) NULL,
+    StrBankAcctNo nvarchar(255) NULL,
+    StrBranchName nvarchar(255) NULL,
+    StrBranchAddress1 nvarchar(255) NULL,
+    StrBranchAddress2 nvarchar(255) NULL,
+    StrBranchAddress3 nvarchar(255) NULL,
+    StrBranchAddress4 nvarchar(255) NULL,
+    StrBranchCity nvarchar(255) NULL,
+    StrBranchState nvarchar(255) NULL,
+    StrBranchPostCode nvarchar(255) NULL,
+    StrBranchCountry nvarchar(255) NULL,
+    StrBranchPhoneNo nvarchar(255) NULL,
+    StrBranchFaxNo nvarchar(255) NULL,
+    LngCOAAccountID bigint NULL,
+    enumPayType int NULL,
+    enumStatus int NULL,
+    dtmLastUpdateBy datetime NULL,
+    strLastUpdateStatus nvarchar(255) NULL
+);
+GO
+
+-- Purchase prices (clsItemPrice).
+CREATE TABLE tblPurchasePrice (
+    Idx int IDENTITY(1,1) PRIMARY KEY,
+    Cost1 float NULL,
+    Cost2 float NULL,
+    Cost3 float NULL,
+    Cost4 float NULL,
+    Cost5 float NULL,
+    CurrCost1 float NULL,
+    CurrCost2 float NULL,
+    CurrCost3 float NULL,
+    CurrCost4 float NULL,
+    CurrCost5 float NULL
+);
+GO
+
+-- Selling prices (clsItemPrice).
+CREATE TABLE tblItemPrice (
+    Idx int IDENTITY(1,1) PRIMARY KEY,
+    Cost6 float NULL,
+    Cost7 float NULL,
+    Cost8 float NULL,
+    Cost9 float NULL,
+    Cost10 float NULL,
+    CurrCost6 float NULL,
+    CurrCost7 float NULL,
+    CurrCost8 float NULL,
+    CurrCost9 float NULL,
+    CurrCost10 float NULL
+);
+GO
+
+-- The location map tabs: drawing, company, position and name (clsLocation.InsertLocationMap).
+CREATE TABLE tbllocationmap (
+    lngdrawingID bigint NULL,
+    intComID int NULL,
+    intSeq int NULL,
+    strDrawName nvarchar(255) NULL
+);
+GO
+
+-- A saved location map drawing (PCanvas.Serialize); XtraUserCtrlLocationMap reads it back by DrawingID.
+CREATE TABLE Drawing (
+    DrawingID bigint IDENTITY(1,1) PRIMARY KEY,
+    DrawingImage varbinary(max) NULL
+);
+GO
+
+-- Item pictures (clsPublic.SavePhotoData).
+CREATE TABLE tblImage (
+    ImgID bigint IDENTITY(1,1) PRIMARY KEY,
+    ImgData varbinary(max) NULL
+);
+GO
+
+-- Locations (clsLocation.InsertLocation).
+CREATE TABLE nDownLoad_Location (
+    strLocationCode nvarchar(255) NULL,
+    strLocationDesc nvarchar(255) NULL,
+    strLocationType nvarchar(255) NULL,
+    strRackName nvarchar(255) NULL,
+    strArea nvarchar(255) NULL,
+    intlctItemLimit int NULL,
+    SerialNoLimit int NULL,
+    SpaceLimit int NULL,
+    intStatus int NULL,
+    strRackLevelName nvarchar(255) NULL,
+    strRackPosName nvarchar(255) NULL,
+    intPostLevel int NULL,
+    intPostCol int NULL,
+    LocColor int NULL
+);
+GO
