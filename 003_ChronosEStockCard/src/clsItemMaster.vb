@@ -1202,4 +1202,18 @@ Public Class clsItemMaster
     Public NotInheritable Class Column
         Public Const RUN_NO As String = "productid"
     End Class
+
+    ''' <summary>An item's status.</summary>
+    Public Enum Status
+        Void = 0
+        Active = 1
+    End Enum
+
+    ' What Save and Update return.
+    Public Const intSuccess As String = "Update Success"
+    Public Const intMasterFailed As String = "Error Update Master Table"
+    Public Const intDocumentCodeDulplicate As String = "Error Add New Item during Update Multiple"
+    Public Const intSaveTransFailed As String = "Error Update UOM"
+    Public Const intInvalidItemCode As String = "Error Update UOM Matrix "
+    Public Const intFailed As String = "No Savable Data"
 End Class
