@@ -78,7 +78,7 @@ Partial Public Class XtraFrmStockTake
             End If
             '\\ Apply user permission control for Grid Columns
             ApplyGridColumnPermission(gvStockTake, strVerifyForm, CURRENT_USER.UserID, CURRENT_USERGROUP)
-            AddHandler txtNoSample.KeyPress, AddressOf Keypress
+            AddHandler txtNoSample.KeyPress, AddressOf txtNoSample_DigitsOnly
             '\\ Load Tran Data
             LoadTranData()
 
