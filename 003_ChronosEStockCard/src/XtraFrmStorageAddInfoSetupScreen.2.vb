@@ -128,11 +128,11 @@ Partial Public Class XtraFrmStorageAddInfoSetupScreen
 
         ' True means a saved window layout was found and applied.
         If customization Then
-            Dim Custom_Local As New Chronos.Localization.clsChronosLocalization(Me, True)
+            Dim Custom_Local As New clsChronosLocalization(Me, True)
             Custom_Local.Localize()
         Else
             If My.Settings.UpgStorageAddInfoSetupScreenPad Then My.Settings.UpgStorageAddInfoSetupScreenPad = False
-            Dim local As New Chronos.Localization.clsChronosLocalization(Me, False)
+            Dim local As New clsChronosLocalization(Me, False)
             local.Localize()
         End If
 

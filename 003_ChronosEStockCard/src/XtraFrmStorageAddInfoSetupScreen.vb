@@ -29,8 +29,6 @@ Partial Public Class XtraFrmStorageAddInfoSetupScreen
     Friend WithEvents lblNotes As DevExpress.XtraEditors.LabelControl
     Friend WithEvents LayoutControlItem3 As DevExpress.XtraLayout.LayoutControlItem
 
-    Dim TableName As String
-
     ''' <summary>
     ''' dicRecordDetail, MainTable and originalTable all start as Nothing, so any read must come
     ''' after they are assigned.
