@@ -410,8 +410,9 @@ Partial Public Class XtraFrmStockTake
     Private Shared Function Escape_SQ(ByVal value As String) As String
         Return QuotedStr(value)
     End Function
+    ''' <summary>A value's opening quote and text with each ' doubled; the SQL pieces after it close the quote.</summary>
     Private Shared Function cFixSQLString(ByVal value As String) As String
-        Return QuotedStr(value)
+        Return "'" & FixQuote(value)
     End Function
     Private Shared Function ms(ByVal value As String) As String
         Return FixQuote(value)
