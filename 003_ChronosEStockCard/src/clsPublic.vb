@@ -66,4 +66,32 @@ Public NotInheritable Class clsPublic
         Return CInt(pathID)
     End Function
 
+
+    ''' <summary>A stored picture's bytes, or Nothing.</summary>
+    Public Shared Function LoadPhotoData(ByVal id As Long) As Byte()
+        Dim db As DBsetting = OpenDatabaseConnection
+        db.OpenDB()
+        Try
+            Using cmd As New SqlCommand("SELECT ImgData FROM tblImage WHERE ImgID = @ImgID", db.DBConnection)
+                cmd.Parameters.AddWithValue("@ImgID", id)
+                Return TryCast(cmd.ExecuteScalar(), Byte())
+            End Using
+        Finally
+            db.CloseDB()
+        End Try
+    End Function
+
+    ''' <summary>Removes a stored picture; the number of pictures removed.</summary>
+    Public Shared Function DeletePhotoData(ByVal id As Long) As Integer
+        Dim db As DBsetting = OpenDatabaseConnection
+        db.OpenDB()
+        Try
+            Using cmd As New SqlCommand("DELETE FROM tblImage WHERE ImgID = @ImgID", db.DBConnection)
+                cmd.Parameters.AddWithValue("@ImgID", id)
+                Return cmd.ExecuteNonQuery()
+            End Using
+        Finally
+            db.CloseDB()
+        End Try
+    End Function
 End Class
