@@ -1,5 +1,5 @@
 Imports System.Data.SqlClient
-Imports Chronos.EStockCardBL.clsNewPurchaseOrder
+Imports Chronos.EStockCard.clsNewPurchaseOrder
 Imports DevExpress.XtraGrid.Columns
 Imports Chronos.EStockCardBL
 Imports DevExpress.XtraEditors

@@ -1,6 +1,6 @@
 Imports System.Text
 
-Public Class clsNewGoodsReturn
+Partial Public Class clsNewGoodsReturn
 #Region "Properties"
     Public Property DBSetting() As DBsetting
         Get

@@ -6,7 +6,7 @@ Imports System.Text
 ''' search methods open and close m_DBSetting themselves and swallow errors, returning an empty or
 ''' partly filled DataSet.
 ''' </summary>
-Public Class clsNewPurchaseOrder
+Partial Public Class clsNewPurchaseOrder
     Private m_DBSetting As DBsetting
     Public Property DBSetting() As DBsetting
         Get

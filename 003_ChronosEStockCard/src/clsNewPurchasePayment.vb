@@ -7,7 +7,7 @@ Imports System.Data.SqlClient
 ''' lines, the attachments and the conversion source, and Save writes them all. Every instance
 ''' method uses the DBsetting passed to the constructor.
 ''' </summary>
-Public Class clsNewPurchasePayment
+Partial Public Class clsNewPurchasePayment
     Private moDBsetting As DBsetting
 
     Private oPurchasePaymentMaster As PurchasePaymentMasterTable

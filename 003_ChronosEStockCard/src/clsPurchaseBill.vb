@@ -6,7 +6,7 @@ Imports System.Data.SqlClient
 ''' lists, and its attachments. The Save helpers expect the connection already open and Save's
 ''' transaction begun.
 ''' </summary>
-Public Class clsPurchaseBill
+Partial Public Class clsPurchaseBill
 
 #Region "Properties & Variables"
 
