@@ -52,6 +52,16 @@ Partial Public Class clsNewSalesOrder
         End Function
     End Class
 
+    ''' <summary>Settings the outstanding-quantity function is called with.</summary>
+    Private NotInheritable Class PublicVariable
+        ''' <summary>Decimals the quantities are rounded to.</summary>
+        Public Shared ReadOnly Property ep As Integer
+            Get
+                Return g_DecimalPlace
+            End Get
+        End Property
+    End Class
+
     ''' <summary>The text with each quote doubled, for use inside an SQL string literal.</summary>
     Private Shared Function EscapeSQL(ByVal value As Object) As String
         Return FixQuote(value)

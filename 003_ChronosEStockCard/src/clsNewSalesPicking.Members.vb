@@ -23,6 +23,9 @@ Partial Public Class clsNewSalesPicking
     ''' </summary>
     Public Shared Property PickStockBaseOnOrderNoFirst As Boolean = False
 
+    ''' <summary>strType of GetTransaction* for a picking list's saved lines ("Reserve" reads the locked ones).</summary>
+    Public Const PickingTXN As String = "Reserve"
+
     Public Const cTYPE_TXNNO As String = "TxnNo"
     Public Const cTYPE_REV As String = "RevisionNo"
     Public Const cTYPE_PRIORITYCODE As String = "PriorityCode"
@@ -43,6 +46,13 @@ Partial Public Class clsNewSalesPicking
     Public Const cTYPE_COL14 As String = "ReserveCol14"
     Public Const cTYPE_COL15 As String = "ReserveCol15"
     Public Const cTYPE_REMARK As String = "Remark"
+
+    ''' <summary>Decimals the stock balances are rounded to before they are compared.</summary>
+    Private ReadOnly Property ep As Integer
+        Get
+            Return g_DecimalPlace
+        End Get
+    End Property
 
     ''' <summary>The logged-in user who releases stock.</summary>
     Private ReadOnly Property gKlsLogin As ClsUserManager
