@@ -147,3 +147,10 @@ SELECT Operation, 'Free Text', 'Free Text', 'Free Text', 'Free Text', 1 FROM PDA
 INSERT INTO PDA_PRINT (Operation, ItemCode, PrintItem, PrintItemName, ValueMember, orderseq)
 SELECT Operation, 'Blank', 'Blank', 'Blank', 'Blank', 2 FROM PDA_OPERATION;
 GO
+
+-- J50 (clsAlertModule.GetAlertSelectedItembyAlertID): the items as the alert module lists them.
+CREATE VIEW tbl_Item AS
+SELECT intItemId AS LOGICAL_ID, strItemCode AS ItemCode, strItemDesc AS ENAME, strItemSpec AS CNAME, strEPC AS BARCODE,
+       intCompanyID AS Company_ID
+FROM ITEM_MASTER_INFO;
+GO
