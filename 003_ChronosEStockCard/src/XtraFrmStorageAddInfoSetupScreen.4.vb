@@ -33,7 +33,7 @@ Partial Public Class XtraFrmStorageAddInfoSetupScreen
 
         '================================== เอาข้อมูลไปใส่ใน Grid ================================== '
         '------------- กรณีเป็น IN ---- ทั้ง 2 Grid ใส่ ID และ Name
-        If mAddInfo_FLAG = Common.STK_ADDITIONAL_IN_FLAG Then
+        If mAddInfo_FLAG = STK_ADDITIONAL_IN_FLAG Then
 
             'กรณี Chk ก่อน ว่าโหลดมา __ Table มั้ย และ ต้องมี Column มากกว่า 7 อัน
             If Not DsShowGridALl Is Nothing Then
@@ -51,7 +51,7 @@ Partial Public Class XtraFrmStorageAddInfoSetupScreen
                         CurView.AllowDelete = False
 
                         'ใชื้อนี้ เพื่อ สร้าง Column Grid
-                        ModGlobal.SetupGridColumns(GridViewAvailableField, mAddInfo_FLAG, ModGlobal.CurrentUser.UserID, ModGlobal.CurrentLanguage)
+                        SetupGridColumns(GridViewAvailableField, mAddInfo_FLAG, ModGlobal.CurrentUser.UserID, ModGlobal.CurrentLanguage)
 
                         'กำหนดให้ค่ามาโชว์ หรือ ให้แก้ไขได้ย 1 สมบูรณ์แล้ว วันนี้ ---------------------------------------------------------------------------------
                         GridViewAvailableField.Columns(0).Visible = False
@@ -103,7 +103,7 @@ Partial Public Class XtraFrmStorageAddInfoSetupScreen
                         CurView.AllowDelete = False
 
                         'ใชื้อนี้ เพื่อ สร้าง Column Grid
-                        ModGlobal.SetupGridColumns(GridViewSelectedField, mAddInfo_FLAG, ModGlobal.CurrentUser.UserID, ModGlobal.CurrentLanguage)
+                        SetupGridColumns(GridViewSelectedField, mAddInfo_FLAG, ModGlobal.CurrentUser.UserID, ModGlobal.CurrentLanguage)
 
                         'กำหนดให้ค่ามาโชว์ หรือ ให้แก้ไขได้ย 1 สมบูรณ์แล้ว วันนี้ ---------------------------------------------------------------------------------
 
@@ -139,7 +139,7 @@ Partial Public Class XtraFrmStorageAddInfoSetupScreen
             End If
 
             '------------- กรณีเป็น Out
-        ElseIf mAddInfo_FLAG = Common.STK_ADDITIONAL_OUT_FLAG Then
+        ElseIf mAddInfo_FLAG = STK_ADDITIONAL_OUT_FLAG Then
 
             'กรณี Chk ก่อน ว่าโหลดมา __ Table มั้ย และ ต้องมี Column มากกว่า 7 อัน
             If Not DsShowGridALl Is Nothing Then
@@ -156,7 +156,7 @@ Partial Public Class XtraFrmStorageAddInfoSetupScreen
                         CurView.AllowDelete = False
 
                         'ใชื้อนี้ เพื่อ สร้าง Column Grid
-                        ModGlobal.SetupGridColumns(GridViewAvailableField, mAddInfo_FLAG, ModGlobal.CurrentUser.UserID, ModGlobal.CurrentLanguage)
+                        SetupGridColumns(GridViewAvailableField, mAddInfo_FLAG, ModGlobal.CurrentUser.UserID, ModGlobal.CurrentLanguage)
 
                         'กำหนดให้ค่ามาโชว์ หรือ ให้แก้ไขได้ย 1 สมบูรณ์แล้ว วันนี้ ---------------------------------------------------------------------------------
                         GridViewAvailableField.Columns(0).Visible = False
@@ -200,7 +200,7 @@ Partial Public Class XtraFrmStorageAddInfoSetupScreen
                         CurView.AllowDelete = False
 
                         'ใชื้อนี้ เพื่อ สร้าง Column Grid
-                        ModGlobal.SetupGridColumns(GridViewSelectedField, mAddInfo_FLAG, ModGlobal.CurrentUser.UserID, ModGlobal.CurrentLanguage)
+                        SetupGridColumns(GridViewSelectedField, mAddInfo_FLAG, ModGlobal.CurrentUser.UserID, ModGlobal.CurrentLanguage)
 
                         'กำหนดให้ค่ามาโชว์ หรือ ให้แก้ไขได้ย 1 สมบูรณ์แล้ว วันนี้ ---------------------------------------------------------------------------------
 
@@ -248,14 +248,14 @@ Partial Public Class XtraFrmStorageAddInfoSetupScreen
     Private Sub LoadDataOnGrid_AtInit()
         '================================== เอาข้อมูลไปใส่ใน Grid ================================== '
         '------------- กรณีเป็น IN ---- ทั้ง 2 Grid ใส่ ID และ Name
-        If mAddInfo_FLAG = Common.STK_ADDITIONAL_IN_FLAG Then
+        If mAddInfo_FLAG = STK_ADDITIONAL_IN_FLAG Then
             'ครั้งเดียว ตอนโหลด
-            DsShowGridALl = Common.LookupINField(ModGlobal.DBManager.DBConnection, ModGlobal.CurrentLanguage, True, False, True)
+            DsShowGridALl = Common.LookupINField(ModGlobal.DBManager.DBConnection, g_CompanyID, True, False, True)
 
             '------------- กรณีเป็น Out
-        ElseIf mAddInfo_FLAG = Common.STK_ADDITIONAL_OUT_FLAG Then
+        ElseIf mAddInfo_FLAG = STK_ADDITIONAL_OUT_FLAG Then
             'ครั้งเดียว ตอนโหลด
-            DsShowGridALl = Common.LookupOUTField(ModGlobal.DBManager.DBConnection, ModGlobal.CurrentLanguage, True, True)
+            DsShowGridALl = Common.LookupOUTField(ModGlobal.DBManager.DBConnection, g_CompanyID, True, True)
 
         End If
     End Sub
@@ -425,7 +425,7 @@ Partial Public Class XtraFrmStorageAddInfoSetupScreen
             ' The code is passed through QuoteString because it is placed inside a
             ' DataTable.Select filter expression.
             Dim AdditionalInfoP_WAT As DataRow() = DsShowGridSELECTED.Tables(0).Select("CODE = " & _
-                                                                            ModGlobal.QuoteString(pstrCode) & _
+                                                                            QuotedStr(pstrCode) & _
                                                                             "")
             intMaxID += AdditionalInfoP_WAT.Length
             AdditionalInfoP_WAT = Nothing
@@ -434,7 +434,7 @@ Partial Public Class XtraFrmStorageAddInfoSetupScreen
         If Not DsShowGridALl Is Nothing AndAlso DsShowGridALl.Tables.Count > 0 Then
 
             Dim AdditionalInfo_ALL As DataRow() = DsShowGridALl.Tables(0).Select("CODE = " & _
-                                                                                                    ModGlobal.QuoteString(pstrCode) & _
+                                                                                                    QuotedStr(pstrCode) & _
                                                                                                     "")
             intMaxID += AdditionalInfo_ALL.Length
             AdditionalInfo_ALL = Nothing
