@@ -131,6 +131,8 @@ INSERT INTO PDA_OPERATION (Operation, TextOperation, orderseq) VALUES ('STORAGEI
 INSERT INTO PDA_OPERATION (Operation, TextOperation, orderseq) VALUES ('OUT', 'Stock OUT', 2);
 INSERT INTO PDA_OPERATION (Operation, TextOperation, orderseq) VALUES ('Location', 'Location', 3);
 INSERT INTO PDA_OPERATION (Operation, TextOperation, orderseq) VALUES ('SO', 'Sales order', 4);
+INSERT INTO PDA_OPERATION (Operation, TextOperation, orderseq) VALUES ('LOCATIONREPRINT', 'Label reprint by location', 5);
+INSERT INTO PDA_OPERATION (Operation, TextOperation, orderseq) VALUES ('ITEMREPRINT', 'Label reprint by item', 6);
 GO
 
 CREATE TABLE PDA_PRINT (
@@ -153,4 +155,13 @@ CREATE VIEW tbl_Item AS
 SELECT intItemId AS LOGICAL_ID, strItemCode AS ItemCode, strItemDesc AS ENAME, strItemSpec AS CNAME, strEPC AS BARCODE,
        intCompanyID AS Company_ID
 FROM ITEM_MASTER_INFO;
+GO
+
+-- J54 (XtraFrmLabelReprint, by item): the stock on hand in the order it came in, each row ticked
+-- (Select) for its label to print.
+CREATE VIEW vw_FIFOINV AS
+SELECT CAST(0 AS bit) AS [Select], SerialNo AS LabelCode, ItemCode, LocationCode AS Location, ItemUOM AS UOM,
+       Quantity, ExpDate, Created, CompanyID
+FROM StockTable
+WHERE Quantity > 0 AND (Status = 0 OR Status IS NULL);
 GO
