@@ -26,14 +26,10 @@ namespace eStockCardAlertService.Tests
             Exec("INSERT INTO tbl_AlertItem (Alert_ID, Item_ID, ItemCode, Status_ID, Company_ID) VALUES (1, 2, 'B200', 1, 1)");
             Exec("INSERT INTO tbl_AlertParameter (Alert_ID, Parameter1, Status_ID, Company_ID) VALUES (1, 10, 1, 1)");
             Exec("INSERT INTO tbl_AlertUserEmailLink (Alert_ID, userid, email, Status_ID, Company_ID) VALUES (1, 'buyer', 'buyer@example.test', 1, 1)");
-            try { Exec("SELECT COUNT(*) FROM vw_ItemLevelAndShelfLife"); }
-            catch (SqlException)
-            {
-                Exec("CREATE TABLE vw_ItemLevelAndShelfLife (ItemCode nvarchar(50), Companyid int, CreateDate datetime, BaseLevel float, " +
-                     "ItemLevel float, LastUpdateDate datetime, DateMonitorDisplay datetime)");
-            }
-            Exec("INSERT INTO vw_ItemLevelAndShelfLife (ItemCode, Companyid, BaseLevel, ItemLevel) VALUES ('A100', 1, 2, 4)");
-            Exec("INSERT INTO vw_ItemLevelAndShelfLife (ItemCode, Companyid, BaseLevel, ItemLevel) VALUES ('B200', 1, 2, 50)");
+            Exec("INSERT INTO ITEM_MASTER_INFO (strItemCode, intCompanyID, SIItemReorder) VALUES ('A100', 1, 2)");
+            Exec("INSERT INTO ITEM_MASTER_INFO (strItemCode, intCompanyID, SIItemReorder) VALUES ('B200', 1, 2)");
+            Exec("INSERT INTO StockTable (ItemCode, CompanyID, Quantity, Status) VALUES ('A100', 1, 4, 0)");
+            Exec("INSERT INTO StockTable (ItemCode, CompanyID, Quantity, Status) VALUES ('B200', 1, 50, 0)");
         }
 
         // One pass as the service runs it once the database service is up.

@@ -165,3 +165,20 @@ SELECT CAST(0 AS bit) AS [Select], SerialNo AS LabelCode, ItemCode, LocationCode
 FROM StockTable
 WHERE Quantity > 0 AND (Status = 0 OR Status IS NULL);
 GO
+
+-- J50 and the alert service (004 clsAlertScanner, Common.LookupItemLevelAndShelfLife): each item's
+-- stock level (available stock on hand, StockTable), its base level (the item's reorder level),
+-- and the earliest expiry of its stock as the shelf-life date to watch.
+CREATE VIEW vw_ItemLevelAndShelfLife AS
+SELECT i.strItemCode AS ItemCode, i.intCompanyID AS Companyid,
+       (SELECT MIN(s.Created) FROM StockTable s WHERE s.ItemCode = i.strItemCode AND s.CompanyID = i.intCompanyID) AS CreateDate,
+       i.SIItemReorder AS BaseLevel,
+       COALESCE((SELECT SUM(s.Quantity) FROM StockTable s WHERE s.ItemCode = i.strItemCode AND s.CompanyID = i.intCompanyID
+                 AND (s.Status = 0 OR s.Status IS NULL)), 0) AS ItemLevel,
+       (SELECT MAX(s.LastModified) FROM StockTable s WHERE s.ItemCode = i.strItemCode AND s.CompanyID = i.intCompanyID) AS LastUpdateDate,
+       (SELECT MIN(s.ExpDate) FROM StockTable s WHERE s.ItemCode = i.strItemCode AND s.CompanyID = i.intCompanyID
+                 AND (s.Status = 0 OR s.Status IS NULL) AND s.Quantity > 0) AS DateMonitorDisplay
+FROM ITEM_MASTER_INFO i
+WHERE i.bVoid IS NULL OR i.bVoid = 0;
+GO
+
