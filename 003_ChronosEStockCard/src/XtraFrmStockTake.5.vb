@@ -47,7 +47,7 @@ Partial Public Class XtraFrmStockTake
             ' Cleared on each click so it holds only this run's labels. Each label is added before
             ' its print call, so after a failure the list also holds the label that failed.
             m_arrPrintLabelInfo.Clear()
-            Dim oDS As DataSet = ods.Table.DataSet
+            Dim oDS As DataSet = Me.ods.Table.DataSet
             For i As Integer = 0 To oDS.Tables(0).Rows.Count - 1 Step 1
 
                 If CBool(oDS.Tables(0).Rows(i).Item("tkExcludeFromPrint")) OrElse (oDS.Tables(0).Rows(i).Item("Status").ToString().Trim() = gc_Completed) Then

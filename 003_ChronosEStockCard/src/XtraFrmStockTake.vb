@@ -594,13 +594,13 @@ Partial Public Class XtraFrmStockTake
         Return Common.LookupItemBySerialNo(db, strSerialNo, intCompanyID)
     End Function
     ''' <summary>The item's units and their rates; False when the item has none for the unit.</summary>
-    Private Function GetUOMRate(ByVal db As DBsetting, ByVal strItemCode As String, ByVal strUOM As String, ByRef dtRate As DataTable) As Boolean
+    Private Function GetUOMRate(ByVal db As DBsetting, ByVal strItemCode As String, ByVal strUOM As String, ByRef dsRate As DataSet) As Boolean
         Dim da As New SqlClient.SqlDataAdapter("SELECT * FROM BaseUOMRecord WHERE ItemCode = @ItemCode AND UOM = @UOM", db.DBConnection)
         da.SelectCommand.Parameters.AddWithValue("@ItemCode", strItemCode)
         da.SelectCommand.Parameters.AddWithValue("@UOM", strUOM)
-        dtRate = New DataTable
-        da.Fill(dtRate)
-        Return dtRate.Rows.Count > 0
+        dsRate = New DataSet
+        da.Fill(dsRate, "BaseUOMRecord")
+        Return dsRate.Tables(0).Rows.Count > 0
     End Function
     ''' <summary>The item search's where clause (the codes found by the keyword).</summary>
     Private Function SearchItemSQL(ByVal db As DBsetting, ByVal strKeyword As String, ByVal strCompanyID As String) As SearchItemResult

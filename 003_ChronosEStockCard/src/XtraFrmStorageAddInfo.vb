@@ -1061,33 +1061,33 @@ Partial Public Class XtraFrmStorageAddInfo
         ' CustomRowCellEdit, which fills RepositionProCode from the packing rows, so whichever
         ' runs first stops the other.
         If Me.RepositionSupCode.Items.Count = 0 AndAlso Not bSupCodeFilled Then
-            My.Forms.XtraFrmMain.GetDataForLookup(DBCONST_LOAD_SUPPLIERS, RepositionSupCode)
+            LookupListFiller().GetDataForLookup(DBCONST_LOAD_SUPPLIERS, RepositionSupCode)
             bSupCodeFilled = True
         End If
 
         If Me.RepositionCusCode.Items.Count = 0 AndAlso Not bCusCodeFilled Then
-            My.Forms.XtraFrmMain.GetDataForLookup(DBCONST_LOAD_CUSTOMERS, RepositionCusCode)
+            LookupListFiller().GetDataForLookup(DBCONST_LOAD_CUSTOMERS, RepositionCusCode)
             bCusCodeFilled = True
         End If
 
         If Me.RepositionProCode.Items.Count = 0 AndAlso Not bProCodeFilled Then
-            My.Forms.XtraFrmMain.GetDataForLookup(DBCONST_LOAD_PRODUCT, RepositionProCode)
+            LookupListFiller().GetDataForLookup(DBCONST_LOAD_PRODUCT, RepositionProCode)
             bProCodeFilled = True
         End If
 
         ' bTxnOPEFilled is the flag for RepositionText1 here.
         If Me.RepositionText1.Items.Count = 0 AndAlso Not bTxnOPEFilled Then
-            My.Forms.XtraFrmMain.GetDataForLookup(DBCONST_LOAD_REGION, RepositionText1)
+            LookupListFiller().GetDataForLookup(DBCONST_LOAD_REGION, RepositionText1)
             bTxnOPEFilled = True
         End If
 
         If Me.RepositionCusProcode.Items.Count = 0 AndAlso Not bCustomProCodeFilled Then
-            My.Forms.XtraFrmMain.GetDataForLookup(DBCONST_LOAD_EMPLOYEE, RepositionCusProcode)
+            LookupListFiller().GetDataForLookup(DBCONST_LOAD_EMPLOYEE, RepositionCusProcode)
             bCustomProCodeFilled = True
         End If
 
         If Me.RepositionText2.Items.Count = 0 AndAlso Not bACtionCodeFilled Then
-            My.Forms.XtraFrmMain.GetDataForLookup(DBCONST_LOAD_ZONE, RepositionText2)
+            LookupListFiller().GetDataForLookup(DBCONST_LOAD_ZONE, RepositionText2)
             bACtionCodeFilled = True
         End If
     End Sub
@@ -1324,6 +1324,180 @@ Partial Public Class XtraFrmStorageAddInfo
         Else
             Exit Sub
         End If
+    End Sub
+#End Region
+
+#Region "Members the additional-information screen uses"
+    ''' <summary>Fills a lookup list from its table at once (ClsShowProgress.GetDataForLookup, without the splash).</summary>
+    Private Shared Function LookupListFiller() As ClsShowProgress
+        Return New ClsShowProgress
+    End Function
+
+    ''' <summary>The session under the names the screen uses.</summary>
+    Private ReadOnly Property gbfConn As DBsetting
+        Get
+            Return g_DbConnection
+        End Get
+    End Property
+    Private ReadOnly Property glActiveUser As ClsUserManager
+        Get
+            Return g_CurrentUser
+        End Get
+    End Property
+    Private ReadOnly Property gactSupplier As ProductEditionLimitControl
+        Get
+            Return g_ProductArray
+        End Get
+    End Property
+    ''' <summary>Supplier limits of the edition are checked when a supplier is added here.</summary>
+    Private ReadOnly Property GRNCheckSuppCreditLimit As Boolean
+        Get
+            Return g_ProductArray IsNot Nothing AndAlso g_ProductArray.IsSupplierLimit
+        End Get
+    End Property
+    ''' <summary>An administrator may add values to the lookup lists.</summary>
+    Private ReadOnly Property gblnAllowAddNewListItem As Boolean
+        Get
+            Return g_CurrentUser IsNot Nothing AndAlso g_CurrentUser.IsAdministratorGroup(g_CurrentUser.UserID)
+        End Get
+    End Property
+    Private Const gblnNew_supcd_mandatory As Boolean = False
+    Private ReadOnly Property gstrDATE_MASK As String
+        Get
+            Return g_DateFormat
+        End Get
+    End Property
+    Private Const gstrDefault_DATE As String = "yyyy-MM-dd"
+    Private Const XSTRING_SINGLE_LINE_BREAK As String = vbCrLf
+    Private Const PRIVILEGE_SUPPLIES_ADD As String = "SUPPLIER_ADD"
+    Private Shared Function XLANG_ENG() As String
+        Return "en"
+    End Function
+    Private Shared Function gblfRightsCheck(ByVal user As ClsUserManager) As Boolean
+        Return user IsNot Nothing AndAlso user.IsAdministratorGroup(user.UserID)
+    End Function
+
+    ''' <summary>Tables and columns of the additional information (the IN field rows: Field, Type, Mandatory, Value).</summary>
+    Private Const XTABLENAME_ADDITIONAL_INFO As String = "CustomizeInTable"
+    Private Const XTABLEADDITIONALCOLUMNFIELDINFO As String = "CustomizeInTable"
+    Private Const XTABLENAME_SRITEMTXN As String = "SrItemTxn"
+    Private Const XTABLENAME_ITEM_PACKING As String = "item_packing"
+    Private Const XTABLECOL_SERIAL_ITEMCODE As String = "serial_item"
+    Private Const XTABLECOLUMNNAME_ADDINFO_DBFIELD As String = "Field"
+    Private Const XTABLECOLUMNNAME_ADDINFO_TYPE As String = "Type"
+    Private Const XTABLECOLUMNNAME_ADDINFO_VALUE As String = "Value"
+    Private Const XGRIDCOLUMN_ADDINFO_DESCRIPTION As String = "Description"
+    Private Const XGRIDCOLUMN_ADDINFO_TYPE As String = "Type"
+    Private Const XGRIDCOLUMN_ADDINFO_VALUE As String = "Value"
+    Private Const XGRIDVIEWADDINFO As String = "XtraFrmStorageAddInfo_GridViewAddInfo"
+    Private Const XTABLECOL_VALUE As String = "Value"
+    Private Const XTABLECOL_EXPIRY_DATE_FIELD As String = "Field"
+    Private Const XTABLECOL_MANUFACTURING_DATE_FIELD As String = "manufacturing_date"
+    Private Const XTABLECOL_CONDITIONREQUIRED As String = "ConditionRequired"
+    Private Const XTABLECOL_PARENTGROUPINDEX As String = "ParentGroupIndex"
+    Private Const XTABLECOL_TXN_TYPE As String = "TxnType"
+    Private Const XTABLECOL_TXN_OPE As String = "TxnOpe"
+    Private Const XTABLECOL_REFNO As String = "psRefno"
+    Private Const XTABLECOL_CHECKNO As String = "psCheckno"
+    Private Const XTABLECOL_SUPPLIER_CODE As String = "supplier_code"
+    Private Const XTABLECOL_BARCODE As String = "barcode"
+    Private Const XTABLECOL_ITEM_MANU_CODE As String = "manu_code"
+    Private Const XTABLECOL_ITEM_Float_GL_CODE As String = "gl_code"
+    ''' <summary>Item lookup columns: as the item query names them (TBFLD) and as the screen shows them (XTABLECOL).</summary>
+    Private Const TBFLD_ITEM_CODE As String = "item_c"
+    Private Const TBFLD_ITEM_BARCODE As String = "barcode"
+    Private Const TBFLD_ITEM_DESCRIPTION As String = "item_name"
+    Private Const TBFLD_ITEM_PRO_CODE As String = "pro_code"
+    Private Const TBFLD_ITEM_DEFAULT_UOM As String = "stock_unit"
+    Private Const TBFLD_FLAG_BATCH_CONTROL As String = "batch_control"
+    Private Const TBFLD_STATUS_ID As String = "status_id"
+    Private Const TBFLD_REPLENISHMENT_LEVEL As String = "replenishment_level"
+    Private Const TBFLD_ITEM_UOM_CODE As String = "uom"
+    Private Const TBFLD_CONVERSION_RATE_TO_BASE As String = "rate"
+    Private Const TBFLD_DESCRIPTION As String = "Description"
+    Private Const TBFLD_SRTXNTYPE_CODE As String = "Code"
+    Private Const TBFLD_SRTXNTYPE_DESC As String = "Description"
+    Private Const TBFLD_COMPANY_ID As String = "CompanyID"
+    Private Const TBFLD_APPLY_TO_TRANSACTION_TYPE As String = "TxnType"
+    Private Const XTABLECOL_ITEMCODE As String = "ItemCode"
+    Private Const XTABLECOL_ITEMBARCODE As String = "Barcode"
+    Private Const XTABLECOL_ITEMDESC_EDITTEXT As String = "Description"
+    Private Const XTABLECOL_ITEM_PRO_CODE As String = "ProCode"
+    Private Const XTABLECOL_ITEM_DEFAULT_UOM As String = "DefaultUOM"
+    Private Const XTABLECOL_FLAG_BATCH_CONTROL As String = "BatchControl"
+    Private Const XTABLECOL_STATUSID As String = "StatusID"
+    Private Const XTABLECOL_UOMCODE As String = "UOM"
+    Private Const DBFLD_CURR_CODE As String = "Code"
+    Private Const DBFLD_CURR_DESC As String = "DESC_1"
+    ''' <summary>Kinds of field and of transaction.</summary>
+    Private Const DBCONST_TEXT_DATE As String = "date"
+    Private Const DBCONST_TEXT_DROPDOWNTXNTASK As String = "dropdowntxntask"
+    Private Const DBCONST_TXN_TYPE_PSR As String = "PSR"
+    Private Const DBCONST_TXN_TYPE_SAM As String = "SAM"
+    Private Const DBCONST_FIN_SRITEMTXNS_TXN_TYPE_PCM As String = "PCM"
+    ''' <summary>Lists the lookups are filled from (ClsShowProgress's table names).</summary>
+    Private Const DBCONST_LOAD_SUPPLIERS As String = "Supplier"
+    Private Const DBCONST_LOAD_CUSTOMERS As String = "Customer"
+    Private Const DBCONST_LOAD_PRODUCT As String = "ItemGroup"
+    Private Const DBCONST_LOAD_REGION As String = "ItemCategory"
+    Private Const DBCONST_LOAD_EMPLOYEE As String = "Packing"
+    Private Const DBCONST_LOAD_ZONE As String = "ProdStageHistory"
+    ''' <summary>Queries: the days an item may stay without a transaction (its condition), and the largest count of serials at one location.</summary>
+    Private Const LOAD_ITEM_CONDITION_REQUIRED As String = "SELECT DateNotInTxnDays FROM ItemCondition WHERE ItemCode = "
+    Private Const SQL_FETCH_SERIAL_CARD_MASTER_PACK_LOC_QTY As String = "SELECT ISNULL(MAX(cnt), 0) FROM (SELECT COUNT(*) AS cnt FROM StockTable WHERE Status = 0 GROUP BY SerialNo) t"
+
+    Private NotInheritable Class modfunction
+        ''' <summary>Text for a quoted SQL value: each ' doubled.</summary>
+        Public Shared Function StrDoubleQuotes(ByVal value As String) As String
+            Return FixQuote(value)
+        End Function
+    End Class
+    Private NotInheritable Class ItemLookupHelper
+        ''' <summary>Fills an item box with the company's items.</summary>
+        Public Shared Sub FillItemLookup(ByVal db As DBsetting, ByVal intMode As Integer, ByVal intCompanyID As Integer, ByVal cbo As DevExpress.XtraEditors.GridLookUpEdit, ByVal type As ItemType)
+            Dim ds As DataSet = Common.LookupItem(db, intCompanyID, False, -1)
+            If ds Is Nothing OrElse ds.Tables.Count = 0 Then Exit Sub
+            cbo.Properties.DataSource = ds.Tables(0)
+            cbo.Properties.DisplayMember = ds.Tables(0).Columns(0).ColumnName
+            cbo.Properties.ValueMember = ds.Tables(0).Columns(0).ColumnName
+        End Sub
+    End Class
+
+    ''' <summary>Largest length of a table column (from the database's catalog); 0 when unknown.</summary>
+    Private Function GetColumnMaxLength(ByVal strTable As String, ByVal strColumn As String) As Integer
+        Dim cmd As New SqlClient.SqlCommand("SELECT CHARACTER_MAXIMUM_LENGTH FROM INFORMATION_SCHEMA.COLUMNS WHERE TABLE_NAME = @t AND COLUMN_NAME = @c", g_DbConnection.DBConnection)
+        cmd.Parameters.AddWithValue("@t", strTable)
+        cmd.Parameters.AddWithValue("@c", strColumn)
+        g_DbConnection.OpenDB()
+        Dim o As Object = cmd.ExecuteScalar()
+        g_DbConnection.CloseDB()
+        If o Is Nothing OrElse Convert.IsDBNull(o) Then Return 0
+        Return CInt(o)
+    End Function
+    Private Sub SetLookUpProperty(ByVal lookup As DevExpress.XtraEditors.LookUpEditBase)
+        lookup.Properties.NullText = String.Empty
+    End Sub
+    Private Sub SetupDateEditRepository(ByVal rep As DevExpress.XtraEditors.Repository.RepositoryItemDateEdit)
+        rep.DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
+        rep.DisplayFormat.FormatString = g_DateFormat
+        rep.EditFormat.FormatType = DevExpress.Utils.FormatType.DateTime
+        rep.EditFormat.FormatString = g_DateFormat
+    End Sub
+    Private Shared Function LayoutFile(ByVal strName As String, ByVal strUserID As String, ByVal intCompanyID As Integer) As String
+        Return IO.Path.Combine(Application.StartupPath & "\Customization", strName & "_" & strUserID & "_" & intCompanyID & ".xml")
+    End Function
+    Private Sub SaveGridViewLayout(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal strName As String, ByVal strUserID As String, ByVal intCompanyID As Integer)
+        Dim strFile As String = LayoutFile(strName, strUserID, intCompanyID)
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(strFile))
+        view.SaveLayoutToXml(strFile)
+    End Sub
+    Private Sub RestoreGridViewLayout(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal strName As String, ByVal strUserID As String, ByVal intCompanyID As Integer)
+        Dim strFile As String = LayoutFile(strName, strUserID, intCompanyID)
+        If IO.File.Exists(strFile) Then view.RestoreLayoutFromXml(strFile)
+    End Sub
+    Private Sub SetupGridViewLayout(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal strName As String, ByVal strUserID As String, ByVal intCompanyID As Integer)
+        view.OptionsView.ShowGroupPanel = False
+        Call RestoreGridViewLayout(view, strName, strUserID, intCompanyID)
     End Sub
 #End Region
 
