@@ -458,6 +458,21 @@ Namespace Global
         Public g_overbarprinter As String = String.Empty
         ''' <summary>Windows service of the program's database server.</summary>
         Public g_strServiceName As String = "MSSQL$ESTOCKCARD3"
+        ''' <summary>The program's folder (no separator at the end).</summary>
+        Public ReadOnly Property AppPath As String
+            Get
+                Return Application.StartupPath
+            End Get
+        End Property
+
+        ''' <summary>Padding the layouts get when their one-shot padding upgrade runs.</summary>
+        Public gLayoutPadding As Integer = 2
+
+        Public ReadOnly Property gDateFormat As String
+            Get
+                Return g_DateFormat
+            End Get
+        End Property
 #End Region
 
 #Region "SQL text"
@@ -1798,6 +1813,11 @@ Namespace Global.Chronos.EStockCard
 
         Public Shared Function Parse(ByVal value As Object) As String
             Return Globals.FixQuote(value)
+        End Function
+
+        ''' <summary>The value as an SQL string literal, quotes included: O'Neil gives 'O''Neil'.</summary>
+        Public Shared Function parseSQL(ByVal value As Object) As String
+            Return Globals.QuotedStr(value)
         End Function
 
         Public Shared Function ReplaceSQLChar(ByVal value As Object) As String
