@@ -255,7 +255,6 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Friend Sub New(ByVal rb As Global.System.Data.DataRowBuilder)
             MyBase.New(rb)
-            rYDbPO6JDI0oBydqVE.YFdHGfyUY9DFp9Lt85.FX4iGTozyauvp()
             Me.tablepurchase_order_detail = CType(Me.Table,purchase_order_detailDataTable)
         End Sub
         

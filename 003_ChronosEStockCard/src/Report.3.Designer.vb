@@ -466,7 +466,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As purchase_order_masterDataTable = CType(MyBase.Clone,purchase_order_masterDataTable)
-            cln.abd
+            cln.InitVars
             Return cln
         End Function
         

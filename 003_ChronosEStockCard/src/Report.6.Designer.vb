@@ -225,7 +225,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property item_codeColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.QuwC6n3wC
+                Return Me.columnitem_code
             End Get
         End Property
         

@@ -92,81 +92,81 @@ Partial Class Report
     Partial Public Class goods_receiving_detailDataTable
         Inherits Global.System.Data.TypedTableBase(Of goods_receiving_detailRow)
         
-        Private _txn_noColumn As Global.System.Data.DataColumn
+        Private columntxn_no As Global.System.Data.DataColumn
         
         Private _rev_txn_noColumn As Global.System.Data.DataColumn
         
-        Private _po_noColumn As Global.System.Data.DataColumn
+        Private columnpo_no As Global.System.Data.DataColumn
         
-        Private _po_rev_txn_noColumn As Global.System.Data.DataColumn
+        Private columnpo_rev_txn_no As Global.System.Data.DataColumn
         
-        Private _item_idColumn As Global.System.Data.DataColumn
+        Private columnitem_id As Global.System.Data.DataColumn
         
-        Private _item_descColumn As Global.System.Data.DataColumn
+        Private columnitem_desc As Global.System.Data.DataColumn
         
-        Private _supp_item_codeColumn As Global.System.Data.DataColumn
+        Private columnsupp_item_code As Global.System.Data.DataColumn
         
-        Private _purchase_uomColumn As Global.System.Data.DataColumn
+        Private columnpurchase_uom As Global.System.Data.DataColumn
         
-        Private _purchase_qtyColumn As Global.System.Data.DataColumn
+        Private columnpurchase_qty As Global.System.Data.DataColumn
         
-        Private _received_uomColumn As Global.System.Data.DataColumn
+        Private columnreceived_uom As Global.System.Data.DataColumn
         
-        Private _received_qtyColumn As Global.System.Data.DataColumn
+        Private columnreceived_qty As Global.System.Data.DataColumn
         
-        Private _received_dateColumn As Global.System.Data.DataColumn
+        Private columnreceived_date As Global.System.Data.DataColumn
         
-        Private _lct_codeColumn As Global.System.Data.DataColumn
+        Private columnlct_code As Global.System.Data.DataColumn
         
-        Private _serial_noColumn As Global.System.Data.DataColumn
+        Private columnserial_no As Global.System.Data.DataColumn
         
-        Private _store_item_codeColumn As Global.System.Data.DataColumn
+        Private columnstore_item_code As Global.System.Data.DataColumn
         
-        Private _store_item_uomColumn As Global.System.Data.DataColumn
+        Private columnstore_item_uom As Global.System.Data.DataColumn
         
-        Private _reserve_col1Column As Global.System.Data.DataColumn
+        Private columnreserve_col1 As Global.System.Data.DataColumn
         
-        Private _reserve_col2Column As Global.System.Data.DataColumn
+        Private columnreserve_col2 As Global.System.Data.DataColumn
         
-        Private _reserve_col3Column As Global.System.Data.DataColumn
+        Private columnreserve_col3 As Global.System.Data.DataColumn
         
-        Private _reserve_col4Column As Global.System.Data.DataColumn
+        Private columnreserve_col4 As Global.System.Data.DataColumn
         
-        Private _reserve_col5Column As Global.System.Data.DataColumn
+        Private columnreserve_col5 As Global.System.Data.DataColumn
         
-        Private _total_stored_qtyColumn As Global.System.Data.DataColumn
+        Private columntotal_stored_qty As Global.System.Data.DataColumn
         
-        Private _bal_to_payColumn As Global.System.Data.DataColumn
+        Private columnbal_to_pay As Global.System.Data.DataColumn
         
-        Private _item_codeColumn As Global.System.Data.DataColumn
+        Private columnitem_code As Global.System.Data.DataColumn
         
-        Private _item_typeColumn As Global.System.Data.DataColumn
+        Private columnitem_type As Global.System.Data.DataColumn
         
-        Private _reserve_col6Column As Global.System.Data.DataColumn
+        Private columnreserve_col6 As Global.System.Data.DataColumn
         
-        Private _reserve_col7Column As Global.System.Data.DataColumn
+        Private columnreserve_col7 As Global.System.Data.DataColumn
         
-        Private _reserve_col8Column As Global.System.Data.DataColumn
+        Private columnreserve_col8 As Global.System.Data.DataColumn
         
-        Private _reserve_col9Column As Global.System.Data.DataColumn
+        Private columnreserve_col9 As Global.System.Data.DataColumn
         
-        Private _reserve_col10Column As Global.System.Data.DataColumn
+        Private columnreserve_col10 As Global.System.Data.DataColumn
         
-        Private _batch_noColumn As Global.System.Data.DataColumn
+        Private columnbatch_no As Global.System.Data.DataColumn
         
-        Private _Lot_noColumn As Global.System.Data.DataColumn
+        Private columnLot_no As Global.System.Data.DataColumn
         
-        Private _packingColumn As Global.System.Data.DataColumn
+        Private columnpacking As Global.System.Data.DataColumn
         
-        Private _expiry_dateColumn As Global.System.Data.DataColumn
+        Private columnexpiry_date As Global.System.Data.DataColumn
         
-        Private _produce_dateColumn As Global.System.Data.DataColumn
+        Private columnproduce_date As Global.System.Data.DataColumn
         
-        Private _wo_noColumn As Global.System.Data.DataColumn
+        Private columnwo_no As Global.System.Data.DataColumn
         
-        Private _prod_stageColumn As Global.System.Data.DataColumn
+        Private columnprod_stage As Global.System.Data.DataColumn
         
-        Private _moredescColumn As Global.System.Data.DataColumn
+        Private columnmoredesc As Global.System.Data.DataColumn
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
@@ -207,7 +207,7 @@ Partial Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property txn_noColumn() As Global.System.Data.DataColumn
             Get
-                Return Me._txn_noColumn
+                Return Me.columntxn_no
             End Get
         End Property
         
@@ -223,7 +223,7 @@ Partial Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property po_noColumn() As Global.System.Data.DataColumn
             Get
-                Return Me._po_noColumn
+                Return Me.columnpo_no
             End Get
         End Property
         
@@ -231,7 +231,7 @@ Partial Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property po_rev_txn_noColumn() As Global.System.Data.DataColumn
             Get
-                Return Me._po_rev_txn_noColumn
+                Return Me.columnpo_rev_txn_no
             End Get
         End Property
         
@@ -239,7 +239,7 @@ Partial Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property item_idColumn() As Global.System.Data.DataColumn
             Get
-                Return Me._item_idColumn
+                Return Me.columnitem_id
             End Get
         End Property
         
@@ -247,7 +247,7 @@ Partial Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property item_descColumn() As Global.System.Data.DataColumn
             Get
-                Return Me._item_descColumn
+                Return Me.columnitem_desc
             End Get
         End Property
         
@@ -255,7 +255,7 @@ Partial Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property supp_item_codeColumn() As Global.System.Data.DataColumn
             Get
-                Return Me._supp_item_codeColumn
+                Return Me.columnsupp_item_code
             End Get
         End Property
         
@@ -263,7 +263,7 @@ Partial Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property purchase_uomColumn() As Global.System.Data.DataColumn
             Get
-                Return Me._purchase_uomColumn
+                Return Me.columnpurchase_uom
             End Get
         End Property
         
@@ -271,7 +271,7 @@ Partial Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property purchase_qtyColumn() As Global.System.Data.DataColumn
             Get
-                Return Me._purchase_qtyColumn
+                Return Me.columnpurchase_qty
             End Get
         End Property
         
@@ -279,7 +279,7 @@ Partial Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property received_uomColumn() As Global.System.Data.DataColumn
             Get
-                Return Me._received_uomColumn
+                Return Me.columnreceived_uom
             End Get
         End Property
         
@@ -287,7 +287,7 @@ Partial Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property received_qtyColumn() As Global.System.Data.DataColumn
             Get
-                Return Me._received_qtyColumn
+                Return Me.columnreceived_qty
             End Get
         End Property
         
@@ -295,7 +295,7 @@ Partial Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property received_dateColumn() As Global.System.Data.DataColumn
             Get
-                Return Me._received_dateColumn
+                Return Me.columnreceived_date
             End Get
         End Property
         
@@ -303,7 +303,7 @@ Partial Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property lct_codeColumn() As Global.System.Data.DataColumn
             Get
-                Return Me._lct_codeColumn
+                Return Me.columnlct_code
             End Get
         End Property
         
@@ -311,7 +311,7 @@ Partial Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property serial_noColumn() As Global.System.Data.DataColumn
             Get
-                Return Me._serial_noColumn
+                Return Me.columnserial_no
             End Get
         End Property
         
@@ -319,7 +319,7 @@ Partial Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property store_item_codeColumn() As Global.System.Data.DataColumn
             Get
-                Return Me._store_item_codeColumn
+                Return Me.columnstore_item_code
             End Get
         End Property
         
@@ -327,7 +327,7 @@ Partial Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property store_item_uomColumn() As Global.System.Data.DataColumn
             Get
-                Return Me._store_item_uomColumn
+                Return Me.columnstore_item_uom
             End Get
         End Property
         
@@ -335,7 +335,7 @@ Partial Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property reserve_col1Column() As Global.System.Data.DataColumn
             Get
-                Return Me._reserve_col1Column
+                Return Me.columnreserve_col1
             End Get
         End Property
         
@@ -343,7 +343,7 @@ Partial Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property reserve_col2Column() As Global.System.Data.DataColumn
             Get
-                Return Me._reserve_col2Column
+                Return Me.columnreserve_col2
             End Get
         End Property
         
@@ -351,7 +351,7 @@ Partial Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property reserve_col3Column() As Global.System.Data.DataColumn
             Get
-                Return Me._reserve_col3Column
+                Return Me.columnreserve_col3
             End Get
         End Property
         
@@ -359,7 +359,7 @@ Partial Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property reserve_col4Column() As Global.System.Data.DataColumn
             Get
-                Return Me._reserve_col4Column
+                Return Me.columnreserve_col4
             End Get
         End Property
         
@@ -367,7 +367,7 @@ Partial Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property reserve_col5Column() As Global.System.Data.DataColumn
             Get
-                Return Me._reserve_col5Column
+                Return Me.columnreserve_col5
             End Get
         End Property
         
@@ -375,7 +375,7 @@ Partial Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property total_stored_qtyColumn() As Global.System.Data.DataColumn
             Get
-                Return Me._total_stored_qtyColumn
+                Return Me.columntotal_stored_qty
             End Get
         End Property
         
@@ -383,7 +383,7 @@ Partial Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property bal_to_payColumn() As Global.System.Data.DataColumn
             Get
-                Return Me._bal_to_payColumn
+                Return Me.columnbal_to_pay
             End Get
         End Property
         
@@ -391,7 +391,7 @@ Partial Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property item_codeColumn() As Global.System.Data.DataColumn
             Get
-                Return Me._item_codeColumn
+                Return Me.columnitem_code
             End Get
         End Property
         
@@ -399,7 +399,7 @@ Partial Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property item_typeColumn() As Global.System.Data.DataColumn
             Get
-                Return Me._item_typeColumn
+                Return Me.columnitem_type
             End Get
         End Property
         
@@ -407,7 +407,7 @@ Partial Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property reserve_col6Column() As Global.System.Data.DataColumn
             Get
-                Return Me._reserve_col6Column
+                Return Me.columnreserve_col6
             End Get
         End Property
         
@@ -415,7 +415,7 @@ Partial Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property reserve_col7Column() As Global.System.Data.DataColumn
             Get
-                Return Me._reserve_col7Column
+                Return Me.columnreserve_col7
             End Get
         End Property
         
@@ -423,7 +423,7 @@ Partial Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property reserve_col8Column() As Global.System.Data.DataColumn
             Get
-                Return Me._reserve_col8Column
+                Return Me.columnreserve_col8
             End Get
         End Property
         
@@ -431,7 +431,7 @@ Partial Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property reserve_col9Column() As Global.System.Data.DataColumn
             Get
-                Return Me._reserve_col9Column
+                Return Me.columnreserve_col9
             End Get
         End Property
         
@@ -439,7 +439,7 @@ Partial Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property reserve_col10Column() As Global.System.Data.DataColumn
             Get
-                Return Me._reserve_col10Column
+                Return Me.columnreserve_col10
             End Get
         End Property
         
@@ -447,7 +447,7 @@ Partial Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property batch_noColumn() As Global.System.Data.DataColumn
             Get
-                Return Me._batch_noColumn
+                Return Me.columnbatch_no
             End Get
         End Property
         
@@ -455,7 +455,7 @@ Partial Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property Lot_noColumn() As Global.System.Data.DataColumn
             Get
-                Return Me._Lot_noColumn
+                Return Me.columnLot_no
             End Get
         End Property
         
@@ -463,7 +463,7 @@ Partial Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property packingColumn() As Global.System.Data.DataColumn
             Get
-                Return Me._packingColumn
+                Return Me.columnpacking
             End Get
         End Property
         
@@ -471,7 +471,7 @@ Partial Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property expiry_dateColumn() As Global.System.Data.DataColumn
             Get
-                Return Me._expiry_dateColumn
+                Return Me.columnexpiry_date
             End Get
         End Property
         
@@ -479,7 +479,7 @@ Partial Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property produce_dateColumn() As Global.System.Data.DataColumn
             Get
-                Return Me._produce_dateColumn
+                Return Me.columnproduce_date
             End Get
         End Property
         
@@ -487,7 +487,7 @@ Partial Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property wo_noColumn() As Global.System.Data.DataColumn
             Get
-                Return Me._wo_noColumn
+                Return Me.columnwo_no
             End Get
         End Property
         
@@ -495,7 +495,7 @@ Partial Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property prod_stageColumn() As Global.System.Data.DataColumn
             Get
-                Return Me._prod_stageColumn
+                Return Me.columnprod_stage
             End Get
         End Property
         
@@ -503,7 +503,7 @@ Partial Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property moredescColumn() As Global.System.Data.DataColumn
             Get
-                Return Me._moredescColumn
+                Return Me.columnmoredesc
             End Get
         End Property
         
@@ -538,7 +538,7 @@ Partial Class Report
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
-        Public Sub Addgoods_receiving_detailRow(ByVal row As goods_receiving_detailRow)
+        Public Overloads Sub Addgoods_receiving_detailRow(ByVal row As goods_receiving_detailRow)
             Me.Rows.Add(row)
         End Sub
         

@@ -55,7 +55,7 @@ Partial Public Class SalesReportScheme
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
-        Private Sub agk()
+        Private Sub InitClass()
             Me.dw5DZljsy = New Global.System.Data.DataColumn(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(1801270), GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.dw5DZljsy)
             Me.cJPsER5W7 = New Global.System.Data.DataColumn(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(1801294), GetType(Date), Nothing, Global.System.Data.MappingType.Element)
@@ -327,7 +327,7 @@ Partial Public Class SalesReportScheme
             MyBase.New
             Me.TableName = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(1801942)
             Me.BeginInit
-            Me.agv
+            Me.InitClass
             Me.EndInit
         End Sub
         
@@ -353,14 +353,14 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Protected Sub New(ByVal info As Global.System.Runtime.Serialization.SerializationInfo, ByVal context As Global.System.Runtime.Serialization.StreamingContext)
             MyBase.New(info, context)
-            Me.UE1pOyp8u
+            Me.InitVars
         End Sub
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property do_noColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.agl
+                Return Me.columndo_no
             End Get
         End Property
         
@@ -368,7 +368,7 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property rev_txn_noColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.tBdboDB9X
+                Return Me.columnrev_txn_no
             End Get
         End Property
         
@@ -376,7 +376,7 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property revision_noColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.thIYvcEvs
+                Return Me.columnrevision_no
             End Get
         End Property
         
@@ -384,7 +384,7 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property statusColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.agm
+                Return Me.columnstatus
             End Get
         End Property
         
@@ -392,7 +392,7 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property txn_datetimeColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.sGvnRyuB4
+                Return Me.columntxn_datetime
             End Get
         End Property
         
@@ -400,7 +400,7 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property creator_userColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.RFau5lQ70
+                Return Me.columncreator_user
             End Get
         End Property
         
@@ -408,7 +408,7 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property modified_userColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.agn
+                Return Me.columnmodified_user
             End Get
         End Property
         
@@ -416,7 +416,7 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property modified_datetimeColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.tD3Bc6g0D
+                Return Me.columnmodified_datetime
             End Get
         End Property
         
@@ -424,7 +424,7 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property multiple_custColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.oaAMcQ9uG
+                Return Me.columnmultiple_cust
             End Get
         End Property
         
@@ -432,7 +432,7 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property cust_codeColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.Wwd8Gy56g
+                Return Me.columncust_code
             End Get
         End Property
         
@@ -440,7 +440,7 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property cust_nameColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.T5A03E5vM
+                Return Me.columncust_name
             End Get
         End Property
         
@@ -448,7 +448,7 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property bill_toColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.wkf67CvaD
+                Return Me.columnbill_to
             End Get
         End Property
         
@@ -456,7 +456,7 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property contactColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.UWbgq3iyj
+                Return Me.columncontact
             End Get
         End Property
         
@@ -464,7 +464,7 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property faxColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.teawIr0Pv
+                Return Me.columnfax
             End Get
         End Property
         
@@ -472,7 +472,7 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property telColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.ago
+                Return Me.columntel
             End Get
         End Property
         
@@ -480,7 +480,7 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property cust_po_noColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.JZXq3Dnjo
+                Return Me.columncust_po_no
             End Get
         End Property
         
@@ -488,7 +488,7 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property pay_termColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.MFZLctME1
+                Return Me.columnpay_term
             End Get
         End Property
         
@@ -496,7 +496,7 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property sales_repColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.WuZobkEcm
+                Return Me.columnsales_rep
             End Get
         End Property
         
@@ -504,7 +504,7 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property currencyColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.VdsxxbQCw
+                Return Me.columncurrency
             End Get
         End Property
         
@@ -512,7 +512,7 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property ship_toColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.NforbQ9IJ
+                Return Me.columnship_to
             End Get
         End Property
         
@@ -520,7 +520,7 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property shiptosameColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.agp
+                Return Me.columnshiptosame
             End Get
         End Property
         
@@ -528,7 +528,7 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property company_idColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.XoWyIKG25
+                Return Me.columncompany_id
             End Get
         End Property
         
@@ -536,7 +536,7 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property remarkColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.mockGwKa7
+                Return Me.columnremark
             End Get
         End Property
         
@@ -544,7 +544,7 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property multiple_sonoColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.GeB1IJWmF
+                Return Me.columnmultiple_sono
             End Get
         End Property
         
@@ -552,7 +552,7 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property reserve_col1Column() As Global.System.Data.DataColumn
             Get
-                Return Me.agq
+                Return Me.columnreserve_col1
             End Get
         End Property
         
@@ -560,7 +560,7 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property reserve_col2Column() As Global.System.Data.DataColumn
             Get
-                Return Me.BNBf9QSOC
+                Return Me.columnreserve_col2
             End Get
         End Property
         

@@ -53,7 +53,7 @@ Partial Public Class SalesReportScheme
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
-        Friend Sub tuXpp8pw7()
+        Friend Sub InitVars()
             Me.CiqDevGxV = Me.Columns(Global.Chronos.EStockCard.Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(1787958))
             Me.aec = Me.Columns(Global.Chronos.EStockCard.Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(1787982))
             Me.aed = Me.Columns(Global.Chronos.EStockCard.Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(1788004))
@@ -80,7 +80,7 @@ Partial Public Class SalesReportScheme
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
-        Private Sub DvH4TL5CG()
+        Private Sub InitClass()
             Me.CiqDevGxV = New Global.System.Data.DataColumn(Global.Chronos.EStockCard.Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(1788466), GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
             Me.Columns.Add(Me.CiqDevGxV)
             Me.aec = New Global.System.Data.DataColumn(Global.Chronos.EStockCard.Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(1788490), GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
@@ -358,7 +358,7 @@ Partial Public Class SalesReportScheme
             MyBase.New
             Me.TableName = Global.Chronos.EStockCard.Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(1789256)
             Me.BeginInit
-            Me.DvH4TL5CG
+            Me.InitClass
             Me.EndInit
         End Sub
         
@@ -384,14 +384,14 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Protected Sub New(ByVal info As Global.System.Runtime.Serialization.SerializationInfo, ByVal context As Global.System.Runtime.Serialization.StreamingContext)
             MyBase.New(info, context)
-            Me.tuXpp8pw7
+            Me.InitVars
         End Sub
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property picking_noColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.CiqDevGxV
+                Return Me.columnpicking_no
             End Get
         End Property
         
@@ -399,7 +399,7 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property rev_txn_noColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.aeh
+                Return Me.columnrev_txn_no
             End Get
         End Property
         
@@ -407,7 +407,7 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property revision_noColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.aei
+                Return Me.columnrevision_no
             End Get
         End Property
         
@@ -415,7 +415,7 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property txn_taskColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.eWuX1xVIo
+                Return Me.columntxn_task
             End Get
         End Property
         
@@ -423,7 +423,7 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property status_descColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.VBll0Bxv1
+                Return Me.columnstatus_desc
             End Get
         End Property
         
@@ -431,7 +431,7 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property txn_datetimeColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.xgGuY02Od
+                Return Me.columntxn_datetime
             End Get
         End Property
         
@@ -439,7 +439,7 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property creator_userColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.UVNIpxw0S
+                Return Me.columncreator_user
             End Get
         End Property
         
@@ -447,7 +447,7 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property modified_userColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.q480mtHDC
+                Return Me.columnmodified_user
             End Get
         End Property
         
@@ -455,7 +455,7 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property modified_datetimeColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.lZ4LevFKh
+                Return Me.columnmodified_datetime
             End Get
         End Property
         
@@ -463,7 +463,7 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property multiple_custColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.RABZ1uGkT
+                Return Me.columnmultiple_cust
             End Get
         End Property
         
@@ -471,7 +471,7 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property cust_codeColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.RHVcSE7sp
+                Return Me.columncust_code
             End Get
         End Property
         
@@ -479,7 +479,7 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property cust_nameColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.MQ9Qote8N
+                Return Me.columncust_name
             End Get
         End Property
         
@@ -487,7 +487,7 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property bill_toColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.mgqEHs9Ub
+                Return Me.columnbill_to
             End Get
         End Property
         
@@ -495,7 +495,7 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property contactColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.U3wVRelhc
+                Return Me.columncontact
             End Get
         End Property
         

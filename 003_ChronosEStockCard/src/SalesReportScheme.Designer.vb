@@ -13,65 +13,65 @@ Option Explicit On
 Partial Public Class SalesReportScheme
     Inherits Global.System.Data.DataSet
     
-    Private _sales_order_master As sales_order_masterDataTable
+    Private tablesales_order_master As sales_order_masterDataTable
     
-    Private _sales_order_detail As sales_order_detailDataTable
+    Private tablesales_order_detail As sales_order_detailDataTable
     
-    Private _sales_picking_master As sales_picking_masterDataTable
+    Private tablesales_picking_master As sales_picking_masterDataTable
     
-    Private _sales_picking_detail As sales_picking_detailDataTable
+    Private tablesales_picking_detail As sales_picking_detailDataTable
     
-    Private _sales_packing_detail As sales_packing_detailDataTable
+    Private tablesales_packing_detail As sales_packing_detailDataTable
     
-    Private _sales_packing_master As sales_packing_masterDataTable
+    Private tablesales_packing_master As sales_packing_masterDataTable
     
-    Private _sales_shipping_master As sales_shipping_masterDataTable
+    Private tablesales_shipping_master As sales_shipping_masterDataTable
     
-    Private _sales_shipping_detail As sales_shipping_detailDataTable
+    Private tablesales_shipping_detail As sales_shipping_detailDataTable
     
-    Private _sales_delivery_master As sales_delivery_masterDataTable
+    Private tablesales_delivery_master As sales_delivery_masterDataTable
     
-    Private _sales_delivery_detail As sales_delivery_detailDataTable
+    Private tablesales_delivery_detail As sales_delivery_detailDataTable
     
-    Private _sales_quote_master As sales_quote_masterDataTable
+    Private tablesales_quote_master As sales_quote_masterDataTable
     
-    Private _sales_quote_detail As sales_quote_detailDataTable
+    Private tablesales_quote_detail As sales_quote_detailDataTable
     
-    Private _sales_cash_master As sales_cash_masterDataTable
+    Private tablesales_cash_master As sales_cash_masterDataTable
     
-    Private _sales_cash_detail As sales_cash_detailDataTable
+    Private tablesales_cash_detail As sales_cash_detailDataTable
     
-    Private _sales_invoice_master As sales_invoice_masterDataTable
+    Private tablesales_invoice_master As sales_invoice_masterDataTable
     
-    Private _sales_invoice_detail As sales_invoice_detailDataTable
+    Private tablesales_invoice_detail As sales_invoice_detailDataTable
     
-    Private _sales_received_master As sales_received_masterDataTable
+    Private tablesales_received_master As sales_received_masterDataTable
     
-    Private _sales_received_detail As sales_received_detailDataTable
+    Private tablesales_received_detail As sales_received_detailDataTable
     
-    Private _sales_return_master As sales_return_masterDataTable
+    Private tablesales_return_master As sales_return_masterDataTable
     
-    Private _sales_return_detail As sales_return_detailDataTable
+    Private tablesales_return_detail As sales_return_detailDataTable
     
-    Private _relation6 As Global.System.Data.DataRelation
+    Private relationsales_order_master_sales_order_detail As Global.System.Data.DataRelation
     
-    Private _relation7 As Global.System.Data.DataRelation
+    Private relationsales_picking_master_sales_picking_detail As Global.System.Data.DataRelation
     
-    Private _relation3 As Global.System.Data.DataRelation
+    Private relationsales_packing_master_sales_packing_detail As Global.System.Data.DataRelation
     
-    Private _relation8 As Global.System.Data.DataRelation
+    Private relationsales_shipping_master_sales_shipping_detail As Global.System.Data.DataRelation
     
-    Private _relation4 As Global.System.Data.DataRelation
+    Private relationsales_delivery_master_sales_delivery_detail As Global.System.Data.DataRelation
     
-    Private _relation10 As Global.System.Data.DataRelation
+    Private relationsales_quote_master_sales_quote_detail As Global.System.Data.DataRelation
     
-    Private _relation2 As Global.System.Data.DataRelation
+    Private relationsales_cash_master_sales_cash_detail As Global.System.Data.DataRelation
     
-    Private _relation5 As Global.System.Data.DataRelation
+    Private relationsales_invoice_master_sales_invoice_detail As Global.System.Data.DataRelation
     
-    Private _relation1 As Global.System.Data.DataRelation
+    Private relationsales_received_master_sales_received_detail As Global.System.Data.DataRelation
     
-    Private _relation9 As Global.System.Data.DataRelation
+    Private relationsales_return_master_sales_return_detail As Global.System.Data.DataRelation
     
     Private _schemaSerializationMode As Global.System.Data.SchemaSerializationMode = Global.System.Data.SchemaSerializationMode.IncludeSchema
     
@@ -185,7 +185,7 @@ Partial Public Class SalesReportScheme
      Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>  _
     Public ReadOnly Property sales_order_master() As sales_order_masterDataTable
         Get
-            Return Me._sales_order_master
+            Return Me.tablesales_order_master
         End Get
     End Property
     
@@ -195,7 +195,7 @@ Partial Public Class SalesReportScheme
      Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>  _
     Public ReadOnly Property sales_order_detail() As sales_order_detailDataTable
         Get
-            Return Me._sales_order_detail
+            Return Me.tablesales_order_detail
         End Get
     End Property
     
@@ -205,7 +205,7 @@ Partial Public Class SalesReportScheme
      Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>  _
     Public ReadOnly Property sales_picking_master() As sales_picking_masterDataTable
         Get
-            Return Me._sales_picking_master
+            Return Me.tablesales_picking_master
         End Get
     End Property
     
@@ -215,7 +215,7 @@ Partial Public Class SalesReportScheme
      Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>  _
     Public ReadOnly Property sales_picking_detail() As sales_picking_detailDataTable
         Get
-            Return Me._sales_picking_detail
+            Return Me.tablesales_picking_detail
         End Get
     End Property
     
@@ -225,7 +225,7 @@ Partial Public Class SalesReportScheme
      Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>  _
     Public ReadOnly Property sales_packing_detail() As sales_packing_detailDataTable
         Get
-            Return Me._sales_packing_detail
+            Return Me.tablesales_packing_detail
         End Get
     End Property
     
@@ -235,7 +235,7 @@ Partial Public Class SalesReportScheme
      Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>  _
     Public ReadOnly Property sales_packing_master() As sales_packing_masterDataTable
         Get
-            Return Me._sales_packing_master
+            Return Me.tablesales_packing_master
         End Get
     End Property
     
@@ -245,7 +245,7 @@ Partial Public Class SalesReportScheme
      Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>  _
     Public ReadOnly Property sales_shipping_master() As sales_shipping_masterDataTable
         Get
-            Return Me._sales_shipping_master
+            Return Me.tablesales_shipping_master
         End Get
     End Property
     
@@ -255,7 +255,7 @@ Partial Public Class SalesReportScheme
      Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>  _
     Public ReadOnly Property sales_shipping_detail() As sales_shipping_detailDataTable
         Get
-            Return Me._sales_shipping_detail
+            Return Me.tablesales_shipping_detail
         End Get
     End Property
     
@@ -265,7 +265,7 @@ Partial Public Class SalesReportScheme
      Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>  _
     Public ReadOnly Property sales_delivery_master() As sales_delivery_masterDataTable
         Get
-            Return Me._sales_delivery_master
+            Return Me.tablesales_delivery_master
         End Get
     End Property
     
@@ -275,7 +275,7 @@ Partial Public Class SalesReportScheme
      Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>  _
     Public ReadOnly Property sales_delivery_detail() As sales_delivery_detailDataTable
         Get
-            Return Me._sales_delivery_detail
+            Return Me.tablesales_delivery_detail
         End Get
     End Property
     
@@ -285,7 +285,7 @@ Partial Public Class SalesReportScheme
      Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>  _
     Public ReadOnly Property sales_quote_master() As sales_quote_masterDataTable
         Get
-            Return Me._sales_quote_master
+            Return Me.tablesales_quote_master
         End Get
     End Property
     
@@ -295,7 +295,7 @@ Partial Public Class SalesReportScheme
      Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>  _
     Public ReadOnly Property sales_quote_detail() As sales_quote_detailDataTable
         Get
-            Return Me._sales_quote_detail
+            Return Me.tablesales_quote_detail
         End Get
     End Property
     
@@ -305,7 +305,7 @@ Partial Public Class SalesReportScheme
      Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>  _
     Public ReadOnly Property sales_cash_master() As sales_cash_masterDataTable
         Get
-            Return Me._sales_cash_master
+            Return Me.tablesales_cash_master
         End Get
     End Property
     
@@ -315,7 +315,7 @@ Partial Public Class SalesReportScheme
      Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>  _
     Public ReadOnly Property sales_cash_detail() As sales_cash_detailDataTable
         Get
-            Return Me._sales_cash_detail
+            Return Me.tablesales_cash_detail
         End Get
     End Property
     
@@ -325,7 +325,7 @@ Partial Public Class SalesReportScheme
      Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>  _
     Public ReadOnly Property sales_invoice_master() As sales_invoice_masterDataTable
         Get
-            Return Me._sales_invoice_master
+            Return Me.tablesales_invoice_master
         End Get
     End Property
     
@@ -335,7 +335,7 @@ Partial Public Class SalesReportScheme
      Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>  _
     Public ReadOnly Property sales_invoice_detail() As sales_invoice_detailDataTable
         Get
-            Return Me._sales_invoice_detail
+            Return Me.tablesales_invoice_detail
         End Get
     End Property
     
@@ -345,7 +345,7 @@ Partial Public Class SalesReportScheme
      Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>  _
     Public ReadOnly Property sales_received_master() As sales_received_masterDataTable
         Get
-            Return Me._sales_received_master
+            Return Me.tablesales_received_master
         End Get
     End Property
     
@@ -355,7 +355,7 @@ Partial Public Class SalesReportScheme
      Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>  _
     Public ReadOnly Property sales_received_detail() As sales_received_detailDataTable
         Get
-            Return Me._sales_received_detail
+            Return Me.tablesales_received_detail
         End Get
     End Property
     
@@ -365,7 +365,7 @@ Partial Public Class SalesReportScheme
      Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>  _
     Public ReadOnly Property sales_return_master() As sales_return_masterDataTable
         Get
-            Return Me._sales_return_master
+            Return Me.tablesales_return_master
         End Get
     End Property
     
@@ -375,7 +375,7 @@ Partial Public Class SalesReportScheme
      Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>  _
     Public ReadOnly Property sales_return_detail() As sales_return_detailDataTable
         Get
-            Return Me._sales_return_detail
+            Return Me.tablesales_return_detail
         End Get
     End Property
     
