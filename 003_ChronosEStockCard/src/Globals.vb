@@ -1499,28 +1499,6 @@ Namespace Global
         Public Shared Function ParseString(ByVal value As Object) As String
             Return FixQuote(value)
         End Function
-
-        ''' <summary>
-        ''' Print preview of a report tab's grid, titled with the report's name. printDetail adds the
-        ''' detail rows of the grid's relations; printAll prints every detail level expanded.
-        ''' </summary>
-        Public Shared Sub ShowGridPrintPreview(ByVal grid As DevExpress.XtraGrid.GridControl, ByVal strTitle As String, ByVal strReportType As String, ByVal printDetail As Boolean, ByVal printAll As Boolean)
-            Dim view = TryCast(grid.MainView, DevExpress.XtraGrid.Views.Grid.GridView)
-            If view IsNot Nothing Then
-                view.OptionsPrint.PrintDetails = printDetail
-                view.OptionsPrint.ExpandAllDetails = printAll
-            End If
-            Dim data As Object = grid.DataSource
-            If TypeOf data Is DataView Then data = CType(data, DataView).Table
-            Dim rpt As New DevExpress.XtraReports.UI.XtraReport With {.Name = strTitle, .DataSource = data}
-            Dim table = TryCast(data, DataTable)
-            If printDetail AndAlso table IsNot Nothing Then
-                For Each rel As DataRelation In table.ChildRelations
-                    rpt.Bands.Add(New DevExpress.XtraReports.UI.DetailReportBand With {.DataMember = rel.RelationName})
-                Next
-            End If
-            rpt.ShowPreviewDialog()
-        End Sub
     End Class
 
     ''' <summary>Keys, column and table names of the sales screens.</summary>
