@@ -290,7 +290,7 @@ Partial Public Class XtraUserctrlAlertDetails
                     ' Only the tag lookup uses the stripped text.
                     frmMain.CallMenuReportToTab(MainReportID.Alert, tag, info.Node.Text.Trim, False, False, "", True)
                 Else
-                    UserctrlDetails_Load(Me, Nothing)
+                    XtraUserctrlOrderDetails_Load(Me, Nothing)
                 End If
                 Me.Cursor = Cursors.Default
             End If

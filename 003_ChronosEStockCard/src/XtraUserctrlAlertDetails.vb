@@ -62,4 +62,160 @@ Partial Public Class XtraUserctrlAlertDetails
         MyBase.Dispose(disposing)
     End Sub
 
+    'NOTE: The following procedure is required by the Windows Form Designer
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Me.SplitContainerControl1 = New DevExpress.XtraEditors.SplitContainerControl
+        Me.NavBarControl = New DevExpress.XtraNavBar.NavBarControl
+        Me.NavBarGroupReport = New DevExpress.XtraNavBar.NavBarGroup
+        Me.NavBarGrpContainerReport = New DevExpress.XtraNavBar.NavBarGroupControlContainer
+        Me.tvreport = New System.Windows.Forms.TreeView
+        Me.imgReport = New System.Windows.Forms.ImageList(Me.components)
+        Me.lyFilter = New DevExpress.XtraLayout.LayoutControl
+        Me.LayoutControlGroup1 = New DevExpress.XtraLayout.LayoutControlGroup
+        Me.cbRange = New DevExpress.XtraEditors.ImageComboBoxEdit
+        Me.updStartDate = New DevExpress.XtraEditors.DateEdit
+        Me.updEndDate = New DevExpress.XtraEditors.DateEdit
+        Me.cboEventCode = New DevExpress.XtraEditors.GridLookUpEdit
+        Me.GridLookUpEdit1View = New DevExpress.XtraGrid.Views.Grid.GridView
+        Me.cmdFind = New DevExpress.XtraEditors.SimpleButton
+        Me.lycRange = New DevExpress.XtraLayout.LayoutControlItem
+        Me.lycStartDate = New DevExpress.XtraLayout.LayoutControlItem
+        Me.lycEndDate = New DevExpress.XtraLayout.LayoutControlItem
+        Me.lycAlertEvent = New DevExpress.XtraLayout.LayoutControlItem
+        Me.lycFind = New DevExpress.XtraLayout.LayoutControlItem
+        Me.tc = New DevExpress.XtraTab.XtraTabControl
+        Me.XtraTabPage1 = New DevExpress.XtraTab.XtraTabPage
+        Me.gcInv = New DevExpress.XtraGrid.GridControl
+        Me.gvInv = New DevExpress.XtraGrid.Views.Grid.GridView
+        Me.XtraTabPage2 = New DevExpress.XtraTab.XtraTabPage
+        Me.gcShelfLife = New DevExpress.XtraGrid.GridControl
+        Me.gvShelfLife = New DevExpress.XtraGrid.Views.Grid.GridView
+        Me.XtraTabPage3 = New DevExpress.XtraTab.XtraTabPage
+        Me.gcItemReserve = New DevExpress.XtraGrid.GridControl
+        Me.gvItemReserve = New DevExpress.XtraGrid.Views.Grid.GridView
+        Me.DockManager1 = New DevExpress.XtraBars.Docking.DockManager
+        Me.BarAndDockingController1 = New DevExpress.XtraBars.BarAndDockingController
+        Me.SuspendLayout()
+        '
+        'SplitContainerControl1: report tree (left), filter and result tabs (right)
+        '
+        Me.SplitContainerControl1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.SplitContainerControl1.Name = "SplitContainerControl1"
+        Me.SplitContainerControl1.Panel1.Controls.Add(Me.NavBarControl)
+        Me.SplitContainerControl1.Panel2.Controls.Add(Me.tc)
+        Me.SplitContainerControl1.Panel2.Controls.Add(Me.lyFilter)
+        Me.SplitContainerControl1.SplitterPosition = 200
+        '
+        'NavBarControl
+        '
+        Me.NavBarControl.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.NavBarControl.Name = "NavBarControl"
+        Me.NavBarControl.Groups.Add(Me.NavBarGroupReport)
+        Me.NavBarControl.ActiveGroup = Me.NavBarGroupReport
+        Me.NavBarControl.Controls.Add(Me.NavBarGrpContainerReport)
+        Me.NavBarGroupReport.Caption = "Report"
+        Me.NavBarGroupReport.Expanded = True
+        Me.NavBarGroupReport.GroupStyle = DevExpress.XtraNavBar.NavBarGroupStyle.ControlContainer
+        Me.NavBarGroupReport.ControlContainer = Me.NavBarGrpContainerReport
+        Me.NavBarGroupReport.Name = "NavBarGroupReport"
+        Me.NavBarGrpContainerReport.Controls.Add(Me.tvreport)
+        Me.NavBarGrpContainerReport.Name = "NavBarGrpContainerReport"
+        Me.tvreport.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.tvreport.ImageList = Me.imgReport
+        Me.tvreport.Name = "tvreport"
+        Me.tvreport.ShowNodeToolTips = True
+        '
+        'lyFilter: period, dates, alert event and Find in one row
+        '
+        Me.lyFilter.Controls.Add(Me.cbRange)
+        Me.lyFilter.Controls.Add(Me.updStartDate)
+        Me.lyFilter.Controls.Add(Me.updEndDate)
+        Me.lyFilter.Controls.Add(Me.cboEventCode)
+        Me.lyFilter.Controls.Add(Me.cmdFind)
+        Me.lyFilter.Dock = System.Windows.Forms.DockStyle.Top
+        Me.lyFilter.Name = "lyFilter"
+        Me.lyFilter.Root = Me.LayoutControlGroup1
+        Me.lyFilter.Size = New System.Drawing.Size(760, 40)
+        Me.LayoutControlGroup1.Name = "LayoutControlGroup1"
+        Me.LayoutControlGroup1.TextVisible = False
+        Me.LayoutControlGroup1.Items.AddRange(New DevExpress.XtraLayout.BaseLayoutItem() {Me.lycRange, Me.lycStartDate, Me.lycEndDate, Me.lycAlertEvent, Me.lycFind})
+        Me.cbRange.Name = "cbRange"
+        Me.updStartDate.Name = "updStartDate"
+        Me.updEndDate.Name = "updEndDate"
+        Me.cboEventCode.Name = "cboEventCode"
+        Me.cboEventCode.Properties.View = Me.GridLookUpEdit1View
+        Me.cmdFind.Name = "cmdFind"
+        Me.cmdFind.Text = "Find"
+        Me.lycRange.Control = Me.cbRange
+        Me.lycRange.Name = "lycRange"
+        Me.lycRange.Text = "Range"
+        Me.lycRange.Location = New System.Drawing.Point(0, 0)
+        Me.lycRange.Size = New System.Drawing.Size(180, 30)
+        Me.lycStartDate.Control = Me.updStartDate
+        Me.lycStartDate.Name = "lycStartDate"
+        Me.lycStartDate.Text = "From"
+        Me.lycStartDate.Location = New System.Drawing.Point(180, 0)
+        Me.lycStartDate.Size = New System.Drawing.Size(150, 30)
+        Me.lycEndDate.Control = Me.updEndDate
+        Me.lycEndDate.Name = "lycEndDate"
+        Me.lycEndDate.Text = "To"
+        Me.lycEndDate.Location = New System.Drawing.Point(330, 0)
+        Me.lycEndDate.Size = New System.Drawing.Size(150, 30)
+        Me.lycAlertEvent.Control = Me.cboEventCode
+        Me.lycAlertEvent.Name = "lycAlertEvent"
+        Me.lycAlertEvent.Text = "Alert Event"
+        Me.lycAlertEvent.Location = New System.Drawing.Point(480, 0)
+        Me.lycAlertEvent.Size = New System.Drawing.Size(200, 30)
+        Me.lycFind.Control = Me.cmdFind
+        Me.lycFind.Name = "lycFind"
+        Me.lycFind.TextVisible = False
+        Me.lycFind.Location = New System.Drawing.Point(680, 0)
+        Me.lycFind.Size = New System.Drawing.Size(80, 30)
+        '
+        'tc: inventory, shelf life and item reserve alerts
+        '
+        Me.tc.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.tc.Name = "tc"
+        Me.tc.TabPages.AddRange(New DevExpress.XtraTab.XtraTabPage() {Me.XtraTabPage1, Me.XtraTabPage2, Me.XtraTabPage3})
+        Me.XtraTabPage1.Name = "XtraTabPage1"
+        Me.XtraTabPage1.Text = "Inventory"
+        Me.XtraTabPage1.Controls.Add(Me.gcInv)
+        Me.XtraTabPage2.Name = "XtraTabPage2"
+        Me.XtraTabPage2.Text = "Shelf Life"
+        Me.XtraTabPage2.Controls.Add(Me.gcShelfLife)
+        Me.XtraTabPage3.Name = "XtraTabPage3"
+        Me.XtraTabPage3.Text = "Item Reserve"
+        Me.XtraTabPage3.Controls.Add(Me.gcItemReserve)
+        Me.gcInv.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.gcInv.MainView = Me.gvInv
+        Me.gcInv.Name = "gcInv"
+        Me.gvInv.GridControl = Me.gcInv
+        Me.gvInv.Name = "gvInv"
+        Me.gcShelfLife.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.gcShelfLife.MainView = Me.gvShelfLife
+        Me.gcShelfLife.Name = "gcShelfLife"
+        Me.gvShelfLife.GridControl = Me.gcShelfLife
+        Me.gvShelfLife.Name = "gvShelfLife"
+        Me.gcItemReserve.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.gcItemReserve.MainView = Me.gvItemReserve
+        Me.gcItemReserve.Name = "gcItemReserve"
+        Me.gvItemReserve.GridControl = Me.gcItemReserve
+        Me.gvItemReserve.Name = "gvItemReserve"
+        '
+        'DockManager1
+        '
+        Me.DockManager1.Controller = Me.BarAndDockingController1
+        Me.DockManager1.Form = Me
+        '
+        'XtraUserctrlAlertDetails
+        '
+        Me.Controls.Add(Me.SplitContainerControl1)
+        Me.Name = "XtraUserctrlAlertDetails"
+        Me.Size = New System.Drawing.Size(980, 560)
+        Me.ResumeLayout(False)
+        AddHandler Me.Load, AddressOf XtraUserctrlOrderDetails_Load
+    End Sub
+
 End Class

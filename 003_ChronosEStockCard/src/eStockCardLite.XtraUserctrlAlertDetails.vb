@@ -285,6 +285,13 @@ Partial Public Class XtraUserctrlAlertDetails
         End If
     End Sub
 
+    ''' <summary>Runs the alert detail report for the chosen period and alert event.</summary>
+    Private Sub cmdFind_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdFind.Click
+        Me.Cursor = Cursors.WaitCursor
+        GEN_SQL()
+        Me.Cursor = Cursors.Default
+    End Sub
+
 #Region " Set Color "
     Private Sub cmdFind_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdFind.GotFocus
         ' Bold marks the button that currently has focus. LostFocus restores the same face and
