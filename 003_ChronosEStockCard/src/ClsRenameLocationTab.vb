@@ -1,4 +1,5 @@
 Imports Chronos.Shared
+Imports DevExpress.XtraEditors
 Partial Public Class ClsRenameLocationTab
 
     ''' <summary>

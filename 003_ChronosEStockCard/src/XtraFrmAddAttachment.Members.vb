@@ -68,4 +68,70 @@ Partial Public Class XtraFrmAddAttachment
         Return clsPublic.LoadPhotoData(id)
     End Function
 
+
+    ''' <summary>The program's texts.</summary>
+    Private Shared ReadOnly Property rm As System.Resources.ResourceManager
+        Get
+            Return My.Resources.ResourceManager
+        End Get
+    End Property
+
+    ''' <summary>The company the user's layouts of the dialog are kept for.</summary>
+    Private ReadOnly Property intCompanyID As Integer
+        Get
+            Return g_CompanyID
+        End Get
+    End Property
+
+    ''' <summary>Stores an attached file; its picture ID, or -1 when it was not stored.</summary>
+    Private Shared Function SaveImage(ByVal data As Byte()) As Long
+        Return clsPublic.SavePhotoData(data)
+    End Function
+
+    ''' <summary>Removes a stored file; the number removed, or -1 when the database refused.</summary>
+    Private Shared Function DeleteImage(ByVal id As Long) As Integer
+        Try
+            Return clsPublic.DeletePhotoData(id)
+        Catch ex As System.Data.SqlClient.SqlException
+            Return -1
+        End Try
+    End Function
+
+    ''' <summary>The user and the user's layouts of the dialog's grid and layout.</summary>
+    Private NotInheritable Class General
+        Public Shared ReadOnly Property objUserInfo As ClsUserManager
+            Get
+                Return g_CurrentUser
+            End Get
+        End Property
+
+        ''' <summary>Keeps the grid's columns (shown, position, width).</summary>
+        Public Shared Sub SaveCollapseGrid(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As String, ByVal userID As String, ByVal company As Integer)
+            MasterDataLayout.SaveGrid(view, key & ".Grid", userID, company)
+        End Sub
+
+        Public Shared Sub LoadCollapseGrid(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As String, ByVal userID As String, ByVal company As Integer)
+            MasterDataLayout.LoadGrid(view, key & ".Grid", userID, company)
+        End Sub
+
+        Public Shared Sub SaveUserScreenSetting(ByVal layout As DevExpress.XtraLayout.LayoutControl, ByVal key As String, ByVal userID As String, ByVal company As Integer)
+            MasterDataLayout.Save(layout, key & ".Layout", userID, company)
+        End Sub
+
+        Public Shared Sub LoadUserScreenSetting(ByVal layout As DevExpress.XtraLayout.LayoutControl, ByVal key As String, ByVal userID As String, ByVal company As Integer)
+            MasterDataLayout.Load(layout, key & ".Layout", userID, company)
+        End Sub
+    End Class
+
+    ''' <summary>The attachment list's filter value helper as the dialog names it.</summary>
+    Private NotInheritable Class eStockCardBusiness
+        Public NotInheritable Class Common
+            Public NotInheritable Class General
+                ''' <summary>The value as a quoted literal for a DataTable filter.</summary>
+                Public Shared Function FormatValue(ByVal value As String) As String
+                    Return QuotedStr(value)
+                End Function
+            End Class
+        End Class
+    End Class
 End Class

@@ -26,4 +26,14 @@ Partial Public Class XtraFrmAddLocationCode
         Return FixQuote(value)
     End Function
 
+
+    ''' <summary>Keeps the user's layout of the dialog.</summary>
+    Private Sub GSavelayout(ByVal layout As DevExpress.XtraLayout.LayoutControl, ByVal key As String, ByVal userID As String, ByVal company As Integer)
+        MasterDataLayout.Save(layout, key, userID, company)
+    End Sub
+
+    ''' <summary>Puts back the user's layout of the dialog; False when none was kept.</summary>
+    Private Function LoadLayout(ByVal layout As DevExpress.XtraLayout.LayoutControl, ByVal key As String, ByVal userID As String, ByVal company As Integer) As Boolean
+        Return MasterDataLayout.Load(layout, key, userID, company)
+    End Function
 End Class

@@ -1,4 +1,5 @@
 Imports System.Collections.Generic
+Imports System.Data.SqlClient
 
 ' What the company profile form's pieces read and nobody declared: its actions, the company
 ' table's name and columns, the writer's result, the database and the helpers they call.
@@ -68,4 +69,67 @@ Partial Public Class XtraFrmCompanyProfile
         End Using
     End Function
 
+
+    ''' <summary>The table clsCompanyProfile.LookupCompanyDetail fills.</summary>
+    Private Const TABLE_NAME As String = "Company"
+
+    ''' <summary>The company being edited and deleted.</summary>
+    Private ReadOnly Property g_intCoyID As Integer
+        Get
+            Return g_CompanyID
+        End Get
+    End Property
+
+    ''' <summary>The company database as the prefix of a table name in SQL text (eStock.dbo.).</summary>
+    Private ReadOnly Property g_strDataDb As String
+        Get
+            Return g_DbConnection.DatabaseName & ".dbo."
+        End Get
+    End Property
+
+    ''' <summary>The company details file (lines Key=Value) a new profile is filled from.</summary>
+    Private NotInheritable Class ProfileFiles
+        Public ReadOnly Property g_CompanyFileName As String
+            Get
+                Return IO.Path.Combine(Application.StartupPath, "CompanyProfile.ini")
+            End Get
+        End Property
+    End Class
+
+    Private ReadOnly g_objAppSetting As New ProfileFiles
+
+    ''' <summary>The edition's record counts, which count the company just added.</summary>
+    Private ReadOnly Property gClsGlobal As ProductEditionLimitControl
+        Get
+            Return g_ProductArray
+        End Get
+    End Property
+
+    ''' <summary>Stores the logo; its picture ID.</summary>
+    Private Shared Function SaveImage(ByVal data As Byte()) As Long
+        Return clsPublic.SavePhotoData(data)
+    End Function
+
+    ''' <summary>The stored logo's bytes, or Nothing.</summary>
+    Private Shared Function LoadImage(ByVal id As Long) As Byte()
+        Return clsPublic.LoadPhotoData(id)
+    End Function
+
+    ''' <summary>Removes the stored logo; the number of pictures removed.</summary>
+    Private Shared Function DeleteImage(ByVal id As Long) As Integer
+        Return clsPublic.DeletePhotoData(id)
+    End Function
+
+    ''' <summary>True when the database of the open connection has the table.</summary>
+    Private Shared Function IsTableExists(ByVal connection As SqlConnection, ByVal table As String, ByVal closeAfter As Boolean) As Boolean
+        If connection.State <> ConnectionState.Open Then connection.Open()
+        Try
+            Using cmd As New SqlCommand("SELECT COUNT(*) FROM INFORMATION_SCHEMA.TABLES WHERE TABLE_NAME = @name", connection)
+                cmd.Parameters.AddWithValue("@name", table)
+                Return CInt(cmd.ExecuteScalar()) > 0
+            End Using
+        Finally
+            If closeAfter Then connection.Close()
+        End Try
+    End Function
 End Class

@@ -74,11 +74,11 @@ Partial Public Class XtraFrmCompanyProfile
     Friend WithEvents cmdDeleteProfile As DevExpress.XtraEditors.SimpleButton
 
     ''' <summary>
-    ''' Field initializers run before the constructor body, so My.Application.MainConnection must
+    ''' Field initializers run before the constructor body, so g_DbConnection must
     ''' already be set up when this form is constructed. Otherwise the profile object is built
     ''' without it.
     ''' </summary>
-    Private moCompanyProfile As New clsCompanyProfile(My.Application.MainConnection)
+    Private moCompanyProfile As New clsCompanyProfile(g_DbConnection)
     Private msComponentID As String = StringResources.CompanyProfileID
     Private mbNewCompanyProfile As Boolean = True
     ''' <summary>

@@ -109,4 +109,38 @@ Partial Public Class XtraFrmCurrency
         End Function
     End Class
 
+
+    ''' <summary>The database and company the currency lists and checks use, as the screen names them.</summary>
+    Private NotInheritable Class AppSetting
+        Public Shared ReadOnly Property DBConnect As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property CompCode As Integer
+            Get
+                Return g_CompanyID
+            End Get
+        End Property
+
+        ''' <summary>The company the duplicate checks look in (the rows' company column).</summary>
+        Public Shared ReadOnly Property BranchCode As Integer
+            Get
+                Return g_CompanyID
+            End Get
+        End Property
+    End Class
+
+    Private ReadOnly Property gnCurrentCompanyID As Integer
+        Get
+            Return g_CompanyID
+        End Get
+    End Property
+
+    Private ReadOnly Property gc_CREDENTIAL As DBsetting
+        Get
+            Return g_DbConnection
+        End Get
+    End Property
 End Class

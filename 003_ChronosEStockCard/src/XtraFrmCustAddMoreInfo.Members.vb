@@ -16,4 +16,10 @@ Partial Public Class XtraFrmCustAddMoreInfo
         Return MasterDataLayout.Load(layout, key, userID, company)
     End Function
 
+
+    Private ReadOnly Property gUsrConfig As ClsUserManager
+        Get
+            Return g_CurrentUser
+        End Get
+    End Property
 End Class

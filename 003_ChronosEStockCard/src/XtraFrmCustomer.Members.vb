@@ -165,4 +165,62 @@ Partial Public Class XtraFrmCustomer
         Return MasterDataLayout.Load(layout, key, userID, companyID)
     End Function
 
+
+#Region "Session names of the save and item-price code"
+    Private ReadOnly Property gCompID As Integer
+        Get
+            Return g_CompanyID
+        End Get
+    End Property
+
+    Private ReadOnly Property g_dbConn As DBsetting
+        Get
+            Return g_DbConnection
+        End Get
+    End Property
+
+    ''' <summary>The company the customer's ID is looked up in (GetIDValue's last argument).</summary>
+    Private ReadOnly Property g_dbTrans As Integer
+        Get
+            Return g_CompanyID
+        End Get
+    End Property
+
+    Private ReadOnly Property gCompConnectionString As DBsetting
+        Get
+            Return g_DbConnection
+        End Get
+    End Property
+
+    ''' <summary>The format the reserve date fields are written in.</summary>
+    Private ReadOnly Property gREPORT_DATE_FORMAT As String
+        Get
+            Return g_DateFormat
+        End Get
+    End Property
+
+    ''' <summary>The company's base currency, which the day's rate converts to (getTodayCurrencyRate's third argument).</summary>
+    Private ReadOnly Property gDTFormat As String
+        Get
+            Return g_BaseCurrency
+        End Get
+    End Property
+
+    ''' <summary>The decimal places of prices and the edition's record counts.</summary>
+    Private NotInheritable Class CustomerEnvironment
+        Public ReadOnly Property roundDefault As Integer
+            Get
+                Return g_CurrencyPlace
+            End Get
+        End Property
+
+        Public ReadOnly Property Engine As ProductEditionLimitControl
+            Get
+                Return g_ProductArray
+            End Get
+        End Property
+    End Class
+
+    Private ReadOnly gEnv As New CustomerEnvironment
+#End Region
 End Class

@@ -187,4 +187,49 @@ Partial Public Class XtraFrmGeneralEditor
         Return user IsNot Nothing AndAlso user.IsAdministratorGroup(user.UserID)
     End Function
 
+
+    ''' <summary>The row being edited (the entry the viewer had focused); Nothing for a new entry.</summary>
+    Private ReadOnly Property drCurrent As DataRow
+        Get
+            Return WDrpjk5fo3
+        End Get
+    End Property
+
+    ''' <summary>The format the reserve date fields are written in.</summary>
+    Private ReadOnly Property gdtmShortFormat As String
+        Get
+            Return g_DateFormat
+        End Get
+    End Property
+
+    Private ReadOnly Property gcn As DBsetting
+        Get
+            Return g_DbConnection
+        End Get
+    End Property
+
+    ''' <summary>The company the user's layout of the editor is kept for.</summary>
+    Private ReadOnly Property gDBName As Integer
+        Get
+            Return g_CompanyID
+        End Get
+    End Property
+
+    ''' <summary>The program's folder, ending in a separator.</summary>
+    Private ReadOnly Property gAppPath As String
+        Get
+            Return Application.StartupPath & IO.Path.DirectorySeparatorChar
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The numbering kind of new item categories: "D" gives each new category its own number
+    ''' sequence (clsCreateCustomSequece, whose SQL is not in the repository). The program keeps
+    ''' the shared numbering.
+    ''' </summary>
+    Private ReadOnly Property gsNoSequence As String
+        Get
+            Return String.Empty
+        End Get
+    End Property
 End Class

@@ -76,11 +76,11 @@ Partial Public Class XtraFrmLocationMaintenance
         ' run on every closing call, including a cancelled close or one with a reason other than
         ' UserClosing.
         If GridViewLocation.RowCount > 0 Then
-            SetAppsGridState(GridViewLocation, Common.LKUP_COM_GRID_VIEW_LOC, gRightUser.UserID, WSDM_APPS_ID)
+            SetAppsGridState(GridViewLocation, LKUP_COM_GRID_VIEW_LOC, gRightUser.UserID, WSDM_APPS_ID)
         End If
 
         'Save Layout State
-        SetAppsLayoutState(LayoutControlLocation, Common.LKUP_COM_LAY_CTRL_LOC, gRightUser.UserID, WSDM_APPS_ID)
+        SetAppsLayoutState(LayoutControlLocation, LKUP_COM_LAY_CTRL_LOC, gRightUser.UserID, WSDM_APPS_ID)
     End Sub
 
     Private Sub frmLocationMaintenance_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -98,7 +98,7 @@ Partial Public Class XtraFrmLocationMaintenance
 
         ' If no stored layout is restored, the flag is cleared so the padding upgrade below runs
         ' again on the default layout.
-        BoolResult = GetAppsLayoutState(LayoutControlLocation, Common.LKUP_COM_LAY_CTRL_LOC, gRightUser.UserID, WSDM_APPS_ID)
+        BoolResult = GetAppsLayoutState(LayoutControlLocation, LKUP_COM_LAY_CTRL_LOC, gRightUser.UserID, WSDM_APPS_ID)
         If BoolResult Then
             Dim objLocalization As clsChronosLocalization
             objLocalization = New clsChronosLocalization(Me, True)

@@ -1,5 +1,6 @@
 Imports System.Data.SqlServerCe
 Imports System.Data.SqlClient
+Imports DevExpress.XtraEditors
 Imports DevExpress.Utils
 Imports System.Windows.Forms
 Imports System.Drawing.Printing
@@ -39,7 +40,7 @@ Partial Public Class XtraFrmLocationMaintenance
         frmEdit.StartPosition = FormStartPosition.CenterScreen
 
         frmEdit.dsLocation = dsLocation
-        frmEdit.TableMode = Common.DataState.NEW_MODE
+        frmEdit.TableMode = DataState.NEW_MODE
         frmEdit.Racking = racking
         frmEdit.LocationName = LocationMap.XtraTabCtrlLocation.SelectedTabPage.Text
         frmEdit.RackingArrow = arrow
@@ -70,11 +71,11 @@ Partial Public Class XtraFrmLocationMaintenance
             ' With no grid row selected the dialog adds a new entry, otherwise it edits the
             ' selected one.
             If GridViewLocation.GetSelectedRows.Length = 0 Then
-                frmEdit.TableMode = Common.DataState.NEW_MODE
+                frmEdit.TableMode = DataState.NEW_MODE
                 frmEdit.LocationGridView = GridViewLocation
                 frmEdit.RackingCollection = LocationMap.GetSelectedCanvas.TextBoxes
             Else
-                frmEdit.TableMode = Common.DataState.EDIT_MODE
+                frmEdit.TableMode = DataState.EDIT_MODE
                 frmEdit.LocationGridView = GridViewLocation
                 frmEdit.RackingCollection = LocationMap.GetSelectedCanvas.TextBoxes
             End If
@@ -103,7 +104,7 @@ Partial Public Class XtraFrmLocationMaintenance
         frmEdit.StartPosition = FormStartPosition.CenterScreen
         frmEdit.WindowState = FormWindowState.Normal
         frmEdit.dsLocation = dsLocation
-        frmEdit.TableMode = Common.DataState.DELETE_MODE
+        frmEdit.TableMode = DataState.DELETE_MODE
         frmEdit.LocationGridView = GridViewLocation
         frmEdit.RackingCollection = LocationMap.GetSelectedCanvas.TextBoxes
         frmEdit.ShowDialog()

@@ -19,10 +19,10 @@ Partial Public Class XtraFrmLocationMaintenance
         ' is set to count rows on the UOM column.
         Me.Owner = Nothing
         'zzStyle
-        Call LocateForm(Me.GridViewLocation, Common.gc_strFormKeyLocationMaintenance, gUserInfo.UserID, gc_intProjectID)
+        Call LocateForm(Me.GridViewLocation, gc_strFormKeyLocationMaintenance, gUserInfo.UserID, gc_intProjectID)
         'zzStyle
-        GridViewLocation.Columns(Common.gc_strFieldUOM).SummaryItem.SummaryType = DevExpress.Data.SummaryItemType.Count
-        GridViewLocation.Columns(Common.gc_strFieldUOM).SummaryItem.DisplayFormat = M_FOOTER_ITEMS
+        GridViewLocation.Columns(gc_strFieldUOM).SummaryItem.SummaryType = DevExpress.Data.SummaryItemType.Count
+        GridViewLocation.Columns(gc_strFieldUOM).SummaryItem.DisplayFormat = M_FOOTER_ITEMS
 
         GridViewLocation.OptionsView.ShowFooter = True
 
@@ -124,20 +124,20 @@ Partial Public Class XtraFrmLocationMaintenance
     Private Sub GridViewLocation_CellValueChanging(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Base.CellValueChangedEventArgs) Handles GridViewLocation.CellValueChanging
         If Not e.Column Is Nothing Then
             Select Case e.Column.FieldName
-                Case Common.gc_strFieldLocationLevel, Common.gc_strFieldLocationColumn, Common.gc_strFieldLocationRow
+                Case gc_strFieldLocationLevel, gc_strFieldLocationColumn, gc_strFieldLocationRow
 
                     If e.Value.ToString().Trim() <> String.Empty Then
                         If Common.IsInteger(e.Value.ToString()) AndAlso CInt(e.Value.ToString()) <= 0 Then
                             Select Case e.Column.FieldName
-                                Case Common.gc_strFieldLocationItemLimit
+                                Case gc_strFieldLocationItemLimit
                                     XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_ADDLOCATION_LOCATION_ITEM_LIMIT_ACCEPT, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     ' This restores the row's Original version, which exists only
                                     ' for rows loaded or accepted before the edit.
                                     GridViewLocation.GetDataRow(e.RowHandle)(e.Column.FieldName) = GridViewLocation.GetDataRow(e.RowHandle)(e.Column.FieldName, DataRowVersion.Original)
-                                Case Common.gc_strFieldSetLocationLevel
+                                Case gc_strFieldSetLocationLevel
                                     XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_SET_LOCATION_LEVEL_MUST_POSITIVE, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     GridViewLocation.GetDataRow(e.RowHandle)(e.Column.FieldName) = GridViewLocation.GetDataRow(e.RowHandle)(e.Column.FieldName, DataRowVersion.Original)
-                                Case Common.gc_strFieldSetColumn
+                                Case gc_strFieldSetColumn
                                     XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_SET_LOCATION_COL_MUST_POSITIVE, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     GridViewLocation.GetDataRow(e.RowHandle)(e.Column.FieldName) = GridViewLocation.GetDataRow(e.RowHandle)(e.Column.FieldName, DataRowVersion.Original)
                             End Select
@@ -159,7 +159,7 @@ Partial Public Class XtraFrmLocationMaintenance
     Private Sub GridViewLocation_CustomRowCellEdit(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Grid.CustomRowCellEditEventArgs) Handles GridViewLocation.CustomRowCellEdit
         If GridViewLocation.IsValidRowHandle(e.RowHandle) Then
             Select Case e.Column.FieldName
-                Case Common.gc_strFieldFixedItemColor
+                Case gc_strFieldFixedItemColor
                     e.RepositoryItem = RepColor
             End Select
         End If
@@ -178,7 +178,7 @@ Partial Public Class XtraFrmLocationMaintenance
         'Make the Remove Fixed Item button enabled/disabled
         If FocusedRowHandle >= 0 Then
             ' The code sits inside a quoted filter literal, so it goes through EncodeQuote first.
-            Dim aryFiltedRecord As DataRow() = _dsLocationList.Tables(Common.gc_strTableLocation).Select(Common.gc_strFieldLocationCode & "='" & EncodeQuote(GridViewLocation.GetRowCellValue(FocusedRowHandle, Common.gc_strFieldLocationCode).ToString()) & "'", "", DataViewRowState.CurrentRows)
+            Dim aryFiltedRecord As DataRow() = _dsLocationList.Tables(gc_strTableLocation).Select(gc_strFieldLocationCode & "='" & EncodeQuote(GridViewLocation.GetRowCellValue(FocusedRowHandle, gc_strFieldLocationCode).ToString()) & "'", "", DataViewRowState.CurrentRows)
             If aryFiltedRecord.Length > 0 Then
                 cmdRemoveFixedItem.Enabled = True
             Else
@@ -213,7 +213,7 @@ Partial Public Class XtraFrmLocationMaintenance
         For i As Integer = 0 To GridViewLocation.GetSelectedRows.Length - 1
 
             ' Codes are trimmed before the in-use check and before the delete match.
-            LocationCode = GridViewLocation.GetDataRow(GridViewLocation.GetSelectedRows(i)).Item(Common.gc_strFieldLocationCode).ToString().Trim()
+            LocationCode = GridViewLocation.GetDataRow(GridViewLocation.GetSelectedRows(i)).Item(gc_strFieldLocationCode).ToString().Trim()
 
             'Call function to check if this location has been used in Stock Lot and StockIn action
             If Common.IsLocationInUsed(bcHelper, LocationCode) = False Then
@@ -254,7 +254,7 @@ Partial Public Class XtraFrmLocationMaintenance
 
                 ' Select skips rows already deleted, so a code repeated in the list does not touch
                 ' the same row twice.
-                Dim aryLocationList As DataRow() = _dsLocationList.Tables(0).Select((Common.gc_strFieldLocationCode & "='" & EncodeQuote(ar.Item(index).ToString()) & "'"))
+                Dim aryLocationList As DataRow() = _dsLocationList.Tables(0).Select((gc_strFieldLocationCode & "='" & EncodeQuote(ar.Item(index).ToString()) & "'"))
 
                 If aryLocationList.Length > 0 Then
 
@@ -396,13 +396,13 @@ Partial Public Class XtraFrmLocationMaintenance
             Dim strTempSourceTabName As String = e.strOldLocationTabName
             Dim strTempTargetTabName As String = e.strNewLocationTabName
             'Get Location tree folder/table column,for rename need modify the location code( if location tree has not been deleted)
-            Dim dataFiltedrow() As DataRow = _dsLocationList.Tables(Common.gc_strTableLocation).Select(Common.gc_strFieldLocationTabName & "='" & EncodeQuote(strTempSourceTabName) & "'")
+            Dim dataFiltedrow() As DataRow = _dsLocationList.Tables(gc_strTableLocation).Select(gc_strFieldLocationTabName & "='" & EncodeQuote(strTempSourceTabName) & "'")
 
             If dataFiltedrow.Length > 0 Then
                 Dim objLocation As New clsLocation(bcHelper)
                 'Update code to new code
                 For Each dataRow As DataRow In dataFiltedrow
-                    dataRow(Common.gc_strFieldLocationTabName) = strTempTargetTabName
+                    dataRow(gc_strFieldLocationTabName) = strTempTargetTabName
 
                 Next
             End If

@@ -131,6 +131,8 @@ Partial Public Class XtraFrmLocationMaintenance
     ''' <summary>Loads the location list and the fixed items.</summary>
     Private Sub Initialize()
         CreateLocationDS()
+        ' The print, remove and rename code reads the grid's own list.
+        _dsLocationList = dsLocation
         LookupLocation()
     End Sub
 
@@ -297,4 +299,143 @@ Partial Public Class XtraFrmLocationMaintenance
     End Sub
 #End Region
 
+
+#Region "Names the grid, map and save pieces read"
+    ''' <summary>The dialog modes the add, edit and remove buttons open the rack and fixed-item dialogs in.</summary>
+    Private NotInheritable Class DataState
+        Public Const NEW_MODE As String = XtraFrmLocationRackEditing.MODE_ADDNEW
+        Public Const EDIT_MODE As String = XtraFrmLocationRackEditing.MODE_EDITING
+        Public Const DELETE_MODE As String = "DELETE"
+    End Class
+
+    ' Keys the user's grid and layout states are kept under.
+    Private Const LKUP_COM_GRID_VIEW_LOC As String = "LocationMaintenance.Grid"
+    Private Const LKUP_COM_LAY_CTRL_LOC As String = "LocationMaintenance.Layout"
+    Private Const gc_strFormKeyLocationMaintenance As String = "LocationMaintenance.GridOnClose"
+
+    ' The location list the grid shows (CreateLocationDS) and its columns.
+    Private Const gc_strTableLocation As String = "EWMS_LOCATION"
+    ''' <summary>The location code (the column captioned "Location Code").</summary>
+    Private Const gc_strFieldLocationCode As String = "locName"
+    ''' <summary>The map (tab) a location is on (the column captioned "Map Code").</summary>
+    Private Const gc_strFieldLocationTabName As String = "locType"
+    ''' <summary>The column the footer counts the locations under.</summary>
+    Private Const gc_strFieldUOM As String = "locName"
+    Private Const gc_strFieldLocationRow As String = "locRowID"
+    Private Const gc_strFieldLocationColumn As String = "locColumnID"
+    Private Const gc_strFieldSetColumn As String = gc_strFieldLocationColumn
+    Private Const gc_strFieldLocationLevel As String = COL_STOCK_SHELF
+    Private Const gc_strFieldSetLocationLevel As String = COL_STOCK_SHELF
+    Private Const gc_strFieldLocationItemLimit As String = COL_LOCITEM_LIMIT
+    ''' <summary>The fixed item's colour, stored as an integer (RepColor).</summary>
+    Private Const gc_strFieldFixedItemColor As String = "intColor"
+
+    ''' <summary>The company the printed labels and the grid state on close belong to.</summary>
+    Private ReadOnly Property gc_intProjectID As Integer
+        Get
+            Return g_CompanyID
+        End Get
+    End Property
+
+    Private ReadOnly Property gRightUser As ClsUserManager
+        Get
+            Return g_CurrentUser
+        End Get
+    End Property
+
+    Private ReadOnly Property gMyIdentity As ClsUserManager
+        Get
+            Return g_CurrentUser
+        End Get
+    End Property
+
+    Private ReadOnly Property gActiveSetting As DBsetting
+        Get
+            Return g_DbConnection
+        End Get
+    End Property
+
+    Private ReadOnly Property gCentralDB As DBsetting
+        Get
+            Return g_DbConnection
+        End Get
+    End Property
+
+    Private ReadOnly Property gProductEdition As ProductEditionLimitControl
+        Get
+            Return g_ProductArray
+        End Get
+    End Property
+
+    ''' <summary>The padding the layout gets on its first load.</summary>
+    Private gSettingPad As Integer = 2
+
+    ''' <summary>The map menu's texts: the program's text of that name, or the name itself.</summary>
+    Private NotInheritable Class gLocalText
+        Public Shared Function GetLocalizeText(ByVal key As String) As String
+            Dim text As String = My.Resources.ResourceManager.GetString(key)
+            Return If(String.IsNullOrEmpty(text), key, text)
+        End Function
+    End Class
+
+    ''' <summary>Shows the grid's print preview.</summary>
+    Private Sub PrintGridControl(ByVal grid As DevExpress.XtraGrid.GridControl, ByVal strTitle As String, ByVal strSubTitle As String, ByVal bLandscape As Boolean, ByVal bFitToPage As Boolean)
+        grid.ShowPrintPreview()
+    End Sub
+
+    ''' <summary>
+    ''' The database and company the map and location save uses, and where the maps' drawings are
+    ''' stored (table Drawing, read back by XtraUserCtrlLocationMap).
+    ''' </summary>
+    Private NotInheritable Class clsActivationManager
+        Public Shared ReadOnly Property _Connection As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property IntCompanyID As Integer
+            Get
+                Return g_CompanyID
+            End Get
+        End Property
+
+        ''' <summary>The 101-location cap of the SCM Plus mode, which this program never runs in.</summary>
+        Public Shared ReadOnly Property gblnSCMPlusMode As Boolean
+            Get
+                Return False
+            End Get
+        End Property
+
+        ''' <summary>Stores a map drawing; its new DrawingID, or 0 when it was not stored.</summary>
+        Public Shared Function InsertDrawing(ByVal drawing As IO.MemoryStream) As Long
+            g_DbConnection.OpenDB()
+            Try
+                Using cmd As New SqlClient.SqlCommand("INSERT INTO Drawing (DrawingImage) VALUES (@DrawingImage); SELECT CAST(SCOPE_IDENTITY() AS bigint)", g_DbConnection.DBConnection)
+                    cmd.Parameters.Add("@DrawingImage", SqlDbType.VarBinary, -1).Value = drawing.ToArray()
+                    Dim id As Object = cmd.ExecuteScalar()
+                    If id Is Nothing OrElse IsDBNull(id) Then Return 0
+                    Return CLng(id)
+                End Using
+            Catch ex As SqlClient.SqlException
+                Return 0
+            Finally
+                g_DbConnection.CloseDB()
+            End Try
+        End Function
+
+        ''' <summary>Removes a stored map drawing; the number of drawings removed.</summary>
+        Public Shared Function DeleteDrawing(ByVal drawingID As Long) As Integer
+            g_DbConnection.OpenDB()
+            Try
+                Using cmd As New SqlClient.SqlCommand("DELETE FROM Drawing WHERE DrawingID = @DrawingID", g_DbConnection.DBConnection)
+                    cmd.Parameters.AddWithValue("@DrawingID", drawingID)
+                    Return cmd.ExecuteNonQuery()
+                End Using
+            Finally
+                g_DbConnection.CloseDB()
+            End Try
+        End Function
+    End Class
+#End Region
 End Class

@@ -35,4 +35,41 @@ Partial Public Class XtraFrmLocationProperties
         Return MasterDataLayout.Load(layout, key, userID, company)
     End Function
 
+
+    ''' <summary>The dialog's modes and the columns and property keys it reads.</summary>
+    Private NotInheritable Class AppConst
+        ' Fixed items of locations (with or without their stock rule), and the location and
+        ' stock-rule groupings.
+        Public Const SETUP_ITEMLOC As String = "SETUP_ITEMLOC"
+        Public Const SETUP_ITEMLOC_RULE As String = "SETUP_ITEMLOC_RULE"
+        Public Const SETUP_LOCGROUPING As String = "SETUP_LOCGROUPING"
+        Public Const SETUP_STKRULEGROUPING As String = "SETUP_STKRULEGROUPING"
+        Public Const LOC_ID As String = "LOC_ID"
+        Public Const ITM_CD As String = DbCommon.ITM_CD
+        ''' <summary>The rack's name on the map (the key the rack dialog stores it under).</summary>
+        Public Const RACK_NO As String = "LOCATION_NM"
+    End Class
+
+    ''' <summary>The tables of the location data the dialog edits.</summary>
+    Private NotInheritable Class ModuleName
+        ''' <summary>The locations (Common.LookupLocation's table).</summary>
+        Public Const LOCATION As String = "LOCATION"
+        Public Const ITEMSTOCKLOCATION As String = "ITEMSTOCKLOCATION"
+        Public Const LOCATION_DEFAULT_STOCK_RULE As String = "LOCATION_DEFAULT_STOCK_RULE"
+        Public Const TEMPLOCATION As String = "TEMPLOCATION"
+        Public Const LOCATION_GROUP As String = "LOCATION_GROUP"
+    End Class
+
+    ''' <summary>
+    ''' The location maintenance opens the dialog to add, edit or remove a location's fixed items
+    ''' (its own modes): all of them are the fixed-item setup.
+    ''' </summary>
+    Protected Overrides Sub OnLoad(ByVal e As EventArgs)
+        Select Case TableMode
+            Case AppConst.SETUP_ITEMLOC, AppConst.SETUP_ITEMLOC_RULE, AppConst.SETUP_LOCGROUPING, AppConst.SETUP_STKRULEGROUPING
+            Case Else
+                TableMode = AppConst.SETUP_ITEMLOC
+        End Select
+        MyBase.OnLoad(e)
+    End Sub
 End Class

@@ -71,4 +71,7 @@ Partial Public Class XtraFrmLocationRackEditing
         Return MasterDataLayout.Load(layout, key, userID, g_CompanyID)
     End Function
 
+
+    ''' <summary>The padding the layout gets on its first load.</summary>
+    Private gUpgradePadding As Integer = 2
 End Class

@@ -38,7 +38,7 @@ Partial Public Class XtraFrmProduct
         If txtItemCode.Text.Trim <> String.Empty Then
             ' The price screen keys on ItemCode, so the item must already exist through the
             ' lookup. Focus goes to Save to prompt saving first.
-            If LookupItem(AppGlobals.ItemLookupCache, AppGlobals.MainConnection, txtItemCode.Text.Trim, True) Is Nothing Then
+            If LookupItem(g_DbConnection, g_CompanyID, txtItemCode.Text.Trim, True) Is Nothing Then
                 XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_SET_ITEM_ITEM_NOT_SAVED, My.Resources.Msg_Title_WAR, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.cmdSave.Focus()
                 Exit Sub
@@ -70,7 +70,7 @@ Partial Public Class XtraFrmProduct
             Exit Sub
         End If
         If txtItemCode.Text.Trim <> String.Empty Then
-            If LookupItem(AppGlobals.ItemLookupCache, AppGlobals.MainConnection, txtItemCode.Text.Trim, True) Is Nothing Then
+            If LookupItem(g_DbConnection, g_CompanyID, txtItemCode.Text.Trim, True) Is Nothing Then
                 XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_SET_ITEM_ITEM_NOT_SAVED, My.Resources.Msg_Title_WAR, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.cmdSave.Focus()
                 Exit Sub

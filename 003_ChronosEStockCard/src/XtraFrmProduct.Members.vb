@@ -322,4 +322,55 @@ Partial Public Class XtraFrmProduct
     End Function
 #End Region
 
+
+#Region "Session names of the loaders and checks"
+    ''' <summary>The database, company and helpers the product's loaders read through.</summary>
+    Private NotInheritable Class MainMdl
+        Public Shared ReadOnly Property gCompanyDB As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property gBranchCode As Integer
+            Get
+                Return g_CompanyID
+            End Get
+        End Property
+
+        ''' <summary>The lookup finds its entry as the user types (the first column is searched).</summary>
+        Public Shared Sub DisplayAutoSuggest(ByVal lookup As DevExpress.XtraEditors.LookUpEdit)
+            lookup.Properties.SearchMode = DevExpress.XtraEditors.Controls.SearchMode.AutoComplete
+            lookup.Properties.AutoSearchColumnIndex = 0
+            lookup.Properties.ImmediatePopup = True
+        End Sub
+
+        ''' <summary>The item's stored picture, or Nothing.</summary>
+        Public Shared Function GetImageBytes(ByVal id As Long) As Byte()
+            Return clsPublic.LoadPhotoData(id)
+        End Function
+    End Class
+
+    ''' <summary>The unit the item's shelf life is counted in (set when the item is loaded).</summary>
+    Private gv_ItemUOM As Integer
+
+    ''' <summary>The decimal places user-defined unit values are rounded to.</summary>
+    Private ReadOnly Property ep As Integer
+        Get
+            Return g_DecimalPlace
+        End Get
+    End Property
+
+    ''' <summary>The retrieve rule every edition allows (FIFO); LIFO and FEFO are edition features.</summary>
+    Private NotInheritable Class clsGlobal
+        Public Const strStandard As String = "FIFO"
+    End Class
+
+    ''' <summary>Text made safe between single quotes.</summary>
+    Private NotInheritable Class clsCommon
+        Public Shared Function InsertStr(ByVal value As String) As String
+            Return FixQuote(value)
+        End Function
+    End Class
+#End Region
 End Class

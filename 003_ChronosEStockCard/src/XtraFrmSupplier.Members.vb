@@ -262,4 +262,18 @@ Partial Public Class XtraFrmSupplier
     End Sub
 #End Region
 
+
+    ''' <summary>The company's base currency, which the day's rate converts to (getTodayCurrencyRate's third argument).</summary>
+    Private ReadOnly Property gRateDate As String
+        Get
+            Return g_BaseCurrency
+        End Get
+    End Property
+
+    ''' <summary>The edition's record counts, which count the supplier just added.</summary>
+    Private ReadOnly Property gMainForm As ProductEditionLimitControl
+        Get
+            Return g_ProductArray
+        End Get
+    End Property
 End Class

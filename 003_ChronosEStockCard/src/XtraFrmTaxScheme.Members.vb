@@ -82,4 +82,27 @@ Partial Public Class XtraFrmTaxScheme
         Return user IsNot Nothing AndAlso user.IsAdministratorGroup(user.UserID)
     End Function
 
+
+    ''' <summary>The business (company) name the editor's title and captions carry.</summary>
+    Private ReadOnly Property gv_BusinessName As String
+        Get
+            Return g_CompanyName
+        End Get
+    End Property
+
+    ''' <summary>The user's data folder, ending in a separator.</summary>
+    Private ReadOnly Property gv_WorkingDirectoryDB As String
+        Get
+            Return Application.LocalUserAppDataPath & IO.Path.DirectorySeparatorChar
+        End Get
+    End Property
+
+    ''' <summary>Shows a reserve date in the program's date format, keeping its value.</summary>
+    Private Sub FormatDate(ByVal value As DateTime, ByVal editor As DevExpress.XtraEditors.DateEdit)
+        editor.Properties.DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
+        editor.Properties.DisplayFormat.FormatString = g_DateFormat
+        editor.Properties.EditFormat.FormatType = DevExpress.Utils.FormatType.DateTime
+        editor.Properties.EditFormat.FormatString = g_DateFormat
+        If editor.EditValue IsNot Nothing Then editor.DateTime = value
+    End Sub
 End Class

@@ -414,4 +414,51 @@ Partial Public Class XtraUserCtrlGeneralViewer
     End Sub
 #End Region
 
+
+#Region "Session names of the print, close and open buttons"
+    ''' <summary>Shows the list's print preview (title, landscape and fit are the preview's to set).</summary>
+    Private Sub PrintGridControl(ByVal grid As DevExpress.XtraGrid.GridControl, ByVal strTitle As String, ByVal strSubTitle As String, ByVal bLandscape As Boolean, ByVal bFitToPage As Boolean)
+        grid.ShowPrintPreview()
+    End Sub
+
+    ''' <summary>The word put before "Tax Scheme ..." in the tax list's captions; none is set.</summary>
+    Private ReadOnly Property g_strTaxName As String
+        Get
+            Return String.Empty
+        End Get
+    End Property
+
+    ''' <summary>The edition's record counts, read again after a product, supplier or customer is voided.</summary>
+    Private ReadOnly Property g_RecordCounter As ProductEditionLimitControl
+        Get
+            Return g_ProductArray
+        End Get
+    End Property
+
+    ''' <summary>The main window, whose tab the close button closes.</summary>
+    Private ReadOnly Property gv_frmMain As XtraFrmMain
+        Get
+            Return g_MainForm
+        End Get
+    End Property
+
+    ''' <summary>True while a user is logged in.</summary>
+    Private ReadOnly Property gv_IsLoginSuccess As Boolean
+        Get
+            Return g_CurrentUser IsNot Nothing
+        End Get
+    End Property
+
+    Private ReadOnly Property gv_CompanyName As String
+        Get
+            Return g_CompanyName
+        End Get
+    End Property
+
+    Private ReadOnly Property gv_DBsetting As DBsetting
+        Get
+            Return g_DbConnection
+        End Get
+    End Property
+#End Region
 End Class

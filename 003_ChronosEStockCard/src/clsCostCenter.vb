@@ -35,19 +35,19 @@ Public Class clsCostCenter
                 strSQL.Append(" INSERT INTO CostCenter (CostCenterCode, Department  ,CostIN ,CostOut, StatusID, StrReserveCol1, StrReserveCol2, StrReserveCol3")
                 strSQL.Append(" , StrReserveCol4, StrReserveCol5, StrReserveCol6, StrReserveCol7, StrReserveCol8, bReserveCol9")
                 strSQL.Append(" , bReserveCol10, dtReserveCol11, dtReserveCol12, StrReserveCol13, StrReserveCol14, StrReserveCol15, sCompanyId )")
-                strSQL.Append(" VALUES ('").Append(Utils.ReplaceSQLString(field.strCostCenterCode))
-                strSQL.Append("','").Append(Utils.ReplaceSQLString(field.strDepartment))
+                strSQL.Append(" VALUES ('").Append(ReplaceSQLString(field.strCostCenterCode))
+                strSQL.Append("','").Append(ReplaceSQLString(field.strDepartment))
                 strSQL.Append("' ,").Append(field.decCostIN)
                 strSQL.Append(" ,").Append(field.decCostOut)
                 strSQL.Append(" ,").Append(field.intStatusID)
-                strSQL.Append(" ,'").Append(Utils.ReplaceSQLString(field.StrReserveCol1))
-                strSQL.Append("' ,'").Append(Utils.ReplaceSQLString(field.StrReserveCol2))
-                strSQL.Append("' ,'").Append(Utils.ReplaceSQLString(field.StrReserveCol3))
-                strSQL.Append("' ,'").Append(Utils.ReplaceSQLString(field.StrReserveCol4))
-                strSQL.Append("' ,'").Append(Utils.ReplaceSQLString(field.StrReserveCol5))
-                strSQL.Append("' ,'").Append(Utils.ReplaceSQLString(field.StrReserveCol6))
-                strSQL.Append("' ,'").Append(Utils.ReplaceSQLString(field.StrReserveCol7))
-                strSQL.Append("' ,'").Append(Utils.ReplaceSQLString(field.StrReserveCol8))
+                strSQL.Append(" ,'").Append(ReplaceSQLString(field.StrReserveCol1))
+                strSQL.Append("' ,'").Append(ReplaceSQLString(field.StrReserveCol2))
+                strSQL.Append("' ,'").Append(ReplaceSQLString(field.StrReserveCol3))
+                strSQL.Append("' ,'").Append(ReplaceSQLString(field.StrReserveCol4))
+                strSQL.Append("' ,'").Append(ReplaceSQLString(field.StrReserveCol5))
+                strSQL.Append("' ,'").Append(ReplaceSQLString(field.StrReserveCol6))
+                strSQL.Append("' ,'").Append(ReplaceSQLString(field.StrReserveCol7))
+                strSQL.Append("' ,'").Append(ReplaceSQLString(field.StrReserveCol8))
                 strSQL.Append("',")
                 If field.bReserveCol9 = False Then
                     strSQL.Append(0)
@@ -64,18 +64,18 @@ Public Class clsCostCenter
                 If field.dtReserveCol11 Is Nothing OrElse field.dtReserveCol11.Trim = String.Empty OrElse (IsDate(field.dtReserveCol11) And CDate(field.dtReserveCol11) = "12:00:00 AM") Then
                     strSQL.Append(",NULL")
                 Else
-                    strSQL.Append(",'").Append(Utils.ReplaceSQLString(field.dtReserveCol11)).Append("'")
+                    strSQL.Append(",'").Append(ReplaceSQLString(field.dtReserveCol11)).Append("'")
                 End If
 
                 If field.dtReserveCol12 Is Nothing OrElse field.dtReserveCol12.Trim = String.Empty OrElse (IsDate(field.dtReserveCol12) And CDate(field.dtReserveCol12) = "12:00:00 AM") Then
                     strSQL.Append(",NULL")
                 Else
-                    strSQL.Append(",'").Append(Utils.ReplaceSQLString(field.dtReserveCol12)).Append("'")
+                    strSQL.Append(",'").Append(ReplaceSQLString(field.dtReserveCol12)).Append("'")
                 End If
 
                 strSQL.Append(",").Append(field.StrReserveCol13)
                 strSQL.Append(",").Append(field.StrReserveCol14)
-                strSQL.Append(",'").Append(Utils.ReplaceSQLString(field.StrReserveCol15))
+                strSQL.Append(",'").Append(ReplaceSQLString(field.StrReserveCol15))
                 strSQL.Append("',").Append(field.intCompanyID)
                 strSQL.Append(" )")
             Next
@@ -117,17 +117,17 @@ Public Class clsCostCenter
 
             For i As Integer = 0 To AddListUpdate.Count - 1
                 field = AddListUpdate(i)
-                strSQL.Append(" UPDATE CostCenter  SET CostCenterCode = '").Append(Utils.ReplaceSQLString(field.strCostCenterCode))
-                strSQL.Append("' ,Department = '").Append(Utils.ReplaceSQLString(field.strDepartment))
+                strSQL.Append(" UPDATE CostCenter  SET CostCenterCode = '").Append(ReplaceSQLString(field.strCostCenterCode))
+                strSQL.Append("' ,Department = '").Append(ReplaceSQLString(field.strDepartment))
                 strSQL.Append("' ,StatusID = ").Append(field.intStatusID)
-                strSQL.Append(" ,StrReserveCol1 = '").Append(Utils.ReplaceSQLString(field.StrReserveCol1))
-                strSQL.Append("' ,StrReserveCol2 = '").Append(Utils.ReplaceSQLString(field.StrReserveCol2))
-                strSQL.Append("' ,StrReserveCol3 = '").Append(Utils.ReplaceSQLString(field.StrReserveCol3))
-                strSQL.Append("' ,StrReserveCol4 = '").Append(Utils.ReplaceSQLString(field.StrReserveCol4))
-                strSQL.Append("' ,StrReserveCol5 = '").Append(Utils.ReplaceSQLString(field.StrReserveCol5))
-                strSQL.Append("' ,StrReserveCol6 = '").Append(Utils.ReplaceSQLString(field.StrReserveCol6))
-                strSQL.Append("' ,StrReserveCol7 = '").Append(Utils.ReplaceSQLString(field.StrReserveCol7))
-                strSQL.Append("' ,StrReserveCol8 = '").Append(Utils.ReplaceSQLString(field.StrReserveCol8))
+                strSQL.Append(" ,StrReserveCol1 = '").Append(ReplaceSQLString(field.StrReserveCol1))
+                strSQL.Append("' ,StrReserveCol2 = '").Append(ReplaceSQLString(field.StrReserveCol2))
+                strSQL.Append("' ,StrReserveCol3 = '").Append(ReplaceSQLString(field.StrReserveCol3))
+                strSQL.Append("' ,StrReserveCol4 = '").Append(ReplaceSQLString(field.StrReserveCol4))
+                strSQL.Append("' ,StrReserveCol5 = '").Append(ReplaceSQLString(field.StrReserveCol5))
+                strSQL.Append("' ,StrReserveCol6 = '").Append(ReplaceSQLString(field.StrReserveCol6))
+                strSQL.Append("' ,StrReserveCol7 = '").Append(ReplaceSQLString(field.StrReserveCol7))
+                strSQL.Append("' ,StrReserveCol8 = '").Append(ReplaceSQLString(field.StrReserveCol8))
                 strSQL.Append("'  ,bReserveCol9 = ")
                 If field.bReserveCol9 = False Then
                     strSQL.Append(0)
@@ -144,18 +144,18 @@ Public Class clsCostCenter
                 If field.dtReserveCol11 Is Nothing OrElse field.dtReserveCol11.Trim = String.Empty OrElse (IsDate(field.dtReserveCol11) And CDate(field.dtReserveCol11) = "12:00:00 AM") Then
                     strSQL.Append(",dtReserveCol11 = NULL")
                 Else
-                    strSQL.Append("  ,dtReserveCol11 = '").Append(Utils.ReplaceSQLString(field.dtReserveCol11)).Append("'")
+                    strSQL.Append("  ,dtReserveCol11 = '").Append(ReplaceSQLString(field.dtReserveCol11)).Append("'")
                 End If
 
                 If field.dtReserveCol12 Is Nothing OrElse field.dtReserveCol12.Trim = String.Empty OrElse (IsDate(field.dtReserveCol12) And CDate(field.dtReserveCol12) = "12:00:00 AM") Then
                     strSQL.Append(",dtReserveCol12 = NULL")
                 Else
-                    strSQL.Append("  ,dtReserveCol12 = '").Append(Utils.ReplaceSQLString(field.dtReserveCol12)).Append("'")
+                    strSQL.Append("  ,dtReserveCol12 = '").Append(ReplaceSQLString(field.dtReserveCol12)).Append("'")
                 End If
 
                 strSQL.Append("  ,StrReserveCol13 = '").Append(field.StrReserveCol13)
                 strSQL.Append("' ,StrReserveCol14 = '").Append(field.StrReserveCol14)
-                strSQL.Append("'  ,StrReserveCol15 = '").Append(Utils.ReplaceSQLString(field.StrReserveCol15))
+                strSQL.Append("'  ,StrReserveCol15 = '").Append(ReplaceSQLString(field.StrReserveCol15))
                 strSQL.Append("' WHERE CostCenterID = " & field.intCostCenterID & "")
             Next
             AddListUpdate.Clear()
@@ -232,4 +232,9 @@ Public Class clsCostCenter
     Public NotInheritable Class Column
         Public Const RUN_NO As String = "CostCenterID"
     End Class
+
+    ''' <summary>Text made safe between single quotes in the SQL text (each ' doubled).</summary>
+    Private Shared Function ReplaceSQLString(ByVal value As Object) As String
+        Return FixQuote(value)
+    End Function
 End Class

@@ -491,4 +491,11 @@ Public Class clsCustomInfoOp
     Public Sub InsertCustomInfo(ByVal cDataList As ArrayList, ByVal mode As InternalMode)
         InsertCustomInfo(cDataList, g_DbConnection)
     End Sub
+
+    ''' <summary>The database the custom fields are restored from.</summary>
+    Private ReadOnly Property gobjDBSetting As DBsetting
+        Get
+            Return g_DbConnection
+        End Get
+    End Property
 End Class

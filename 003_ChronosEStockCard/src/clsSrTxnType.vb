@@ -287,4 +287,13 @@ Public Class clsSrTxnType
     Public NotInheritable Class Column
         Public Const RUN_NO As String = "RowNum"
     End Class
+
+    ' The transaction statements of Save and Update, and what they return (the editor takes "OK"
+    ' as saved, "BadCon" as failed).
+    Private Const gc_strCommandStartWith As String = "BEGIN TRANSACTION"
+    Private Const gc_strCommandCommit As String = "COMMIT"
+    Private Const gc_strCommandRollBack As String = "ROLLBACK"
+    Private Const gc_strSuccess As String = "OK"
+    Private Const gc_strReturn As String = "BadCon"
+    Private Const gc_strNothing As String = "Nothing"
 End Class
