@@ -19,6 +19,12 @@ Namespace Global
         ''' <summary>The company database the program works on; the login sets it.</summary>
         Public g_DbConnection As DBsetting
 
+        Public ReadOnly Property DBConnection As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
         Public Property g_DB As DBsetting
             Get
                 Return g_DbConnection
@@ -161,6 +167,18 @@ Namespace Global
 #Region "Company"
         ''' <summary>ID of the company the user logged in to; the login sets it.</summary>
         Public g_CompanyID As Integer
+
+        Public ReadOnly Property CompanyID As Integer
+            Get
+                Return g_CompanyID
+            End Get
+        End Property
+
+        Public ReadOnly Property intCompanyID As Integer
+            Get
+                Return g_CompanyID
+            End Get
+        End Property
 
         ''' <summary>Name of the company the user logged in to.</summary>
         Public g_CompanyName As String = String.Empty
@@ -329,6 +347,12 @@ Namespace Global
         ''' <summary>The main window; the start-up module creates and shows it.</summary>
         Public g_MainForm As XtraFrmMain
 
+        Public ReadOnly Property gMainForm As XtraFrmMain
+            Get
+                Return g_MainForm
+            End Get
+        End Property
+
         Public ReadOnly Property g_DevXtraMain As XtraFrmMain
             Get
                 Return g_MainForm
@@ -473,6 +497,32 @@ Namespace Global
                 Return g_DateFormat
             End Get
         End Property
+#End Region
+
+#Region "Grid layouts and attachments"
+        ''' <summary>Applies the grid's column layout saved for this key, user and company (UserLayoutFile).</summary>
+        Public Function LoadGridLayout(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As String, ByVal userID As Object, ByVal company As Object) As Boolean
+            Return UserLayoutFile.Restore(view, key, userID, company)
+        End Function
+
+        ''' <summary>Keeps the grid's column layout for this key, user and company (UserLayoutFile).</summary>
+        Public Sub SaveGridLayout(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As String, ByVal userID As Object, ByVal company As Object)
+            UserLayoutFile.Save(view, key, userID, company)
+        End Sub
+
+        ''' <summary>
+        ''' Shows how many attachments a document holds in its hyperlink box (deleted rows not
+        ''' counted); with none, the box invites the user to open the attachment dialog.
+        ''' </summary>
+        Public Sub PopulateAttachmentHyperLink(ByVal edit As DevExpress.XtraEditors.HyperLinkEdit, ByVal dt As DataTable)
+            Dim n As Integer = 0
+            If dt IsNot Nothing Then
+                For Each dr As DataRow In dt.Rows
+                    If dr.RowState <> DataRowState.Deleted Then n += 1
+                Next
+            End If
+            edit.EditValue = If(n = 0, "<Please click here to open the attachment>", n & " Attachment(s)")
+        End Sub
 #End Region
 
 #Region "SQL text"
@@ -712,6 +762,100 @@ Namespace Global
             Return g_CurrentUser.IsPrivilegesCodeAllowed(code)
         End Function
 
+        ''' <summary>Size of the NVARCHAR parameters the documents' saves send.</summary>
+        Public ReadOnly Property NVarcharLength As Integer
+            Get
+                Return 4000
+            End Get
+        End Property
+
+        ''' <summary>The logged-in user, who signs the documents saved.</summary>
+        Public ReadOnly Property Signature As ClsUserManager
+            Get
+                Return g_CurrentUser
+            End Get
+        End Property
+
+        Public ReadOnly Property AllowDecimal As Integer
+            Get
+                Return g_DecimalPlace
+            End Get
+        End Property
+
+        Public ReadOnly Property m_objConnection As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        ' The same session values under the names the main window, currency and retrieve screens use.
+        Public ReadOnly Property bJv475MJO1 As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        Public ReadOnly Property ekX4Y4qS1v As Integer
+            Get
+                Return g_CompanyID
+            End Get
+        End Property
+
+        Public ReadOnly Property en As String
+            Get
+                Return g_BaseCurrency
+            End Get
+        End Property
+
+        Public Property ev As Boolean
+            Get
+                Return Global.RAFramework.eStockCard.GlobalVariable.ev
+            End Get
+            Set(ByVal value As Boolean)
+                Global.RAFramework.eStockCard.GlobalVariable.ev = value
+            End Set
+        End Property
+
+        Public ReadOnly Property fc As Boolean
+            Get
+                Return gFCversion
+            End Get
+        End Property
+
+        Public Property fj As ProductEditionLimitControl
+            Get
+                Return g_ProductArray
+            End Get
+            Set(ByVal value As ProductEditionLimitControl)
+                g_ProductArray = value
+            End Set
+        End Property
+
+        Public ReadOnly Property W774gLPRdd As ClsUserManager
+            Get
+                Return g_CurrentUser
+            End Get
+        End Property
+
+        Public ReadOnly Property UcY4CtuMMq As String
+            Get
+                Return g_DateFormat
+            End Get
+        End Property
+
+        Public ReadOnly Property Z1t4dLcctf As Licensing.clsLicenseManager
+            Get
+                Return g_LicenseManager
+            End Get
+        End Property
+
+        Public Function emu39aGO6(ByVal value As Object) As String
+            Return FixQuote(value)
+        End Function
+
+        ''' <summary>True after the main window found the database server unreachable (it showed the reconnect dialog).</summary>
+        Public Jfc498Eblr As Boolean
+
         Public Function EscapeSqlString(ByVal value As Object) As String
             Return FixQuote(value)
         End Function
@@ -738,6 +882,11 @@ Namespace Global
         ''' <summary>The text as an SQL string literal, quotes included.</summary>
         <System.Runtime.CompilerServices.Extension()>
         Public Function ToSQL(ByVal value As String) As String
+            Return QuotedStr(value)
+        End Function
+
+        <System.Runtime.CompilerServices.Extension()>
+        Public Function SQLQuote(ByVal value As String) As String
             Return QuotedStr(value)
         End Function
 
@@ -880,6 +1029,43 @@ Namespace Global
         End Function
     End Class
 
+    ''' <summary>The program's folders, connection and SQL text helpers under the names the report, product and handheld screens use.</summary>
+    Public NotInheritable Class clsCommon
+        ''' <summary>Folder where the handheld's offline database is built: the program data of all users.</summary>
+        Public Shared ReadOnly Property GlobalDownPath As String
+            Get
+                Return gUserProgramData
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property APP_PATH_GENERALSETTING As String
+            Get
+                Return gUserProgramData
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property ocommon As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        Public Shared Function ConvertStringToSQLString(ByVal value As Object) As String
+            Return FixQuote(value)
+        End Function
+
+        Public Shared Function InsertStr(ByVal value As Object) As String
+            Return FixQuote(value)
+        End Function
+    End Class
+
+    ''' <summary>The item lookup under the name the goods receiving screen uses.</summary>
+    Public NotInheritable Class ItemLookupCommon
+        Public Shared Sub PopulateItemLookup(ByVal dbset As DBsetting, ByVal status As Integer, ByVal companyID As Integer, ByVal lookup As DevExpress.XtraEditors.GridLookUpEdit, ByVal type As ItemType)
+            ResourceCommon.PopulateItemLookup(dbset, status, companyID, lookup, type)
+        End Sub
+    End Class
+
     Public NotInheritable Class Functions
         ''' <summary>Smallest size of a lookup's drop-down.</summary>
         Public Shared ReadOnly _MinimumLookupPopUpSize As New Size(400, 300)
@@ -954,10 +1140,10 @@ Namespace Global
             End Get
         End Property
 
-        ''' <summary>Item type of items added on the fly: an inventory item.</summary>
+        ''' <summary>Item type of items added on the fly: merchandise, the stocked kind the product screen offers.</summary>
         Public Shared ReadOnly Property i_InventoryTypeDef As String
             Get
-                Return ItemType.Inventory.ToString
+                Return "MERCHANDISE"
             End Get
         End Property
 
@@ -1195,6 +1381,12 @@ Namespace Global
             End Get
         End Property
 
+        Public Shared ReadOnly Property gv_ComboCandidates As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
         Public Shared Function FixSQLString(ByVal value As Object) As String
             Return FixQuote(value)
         End Function
@@ -1260,6 +1452,46 @@ Namespace Global
                 Return Globals.g_MainForm
             End Get
         End Property
+
+        Public Shared ReadOnly Property setDB As DBsetting
+            Get
+                Return Globals.g_DbConnection
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property g_objSession As GlobalObjects
+            Get
+                Return Globals.f
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' The database table an entry of the import's table list stands for: the list holds the
+        ''' tables' own names (sys.columns), so the name itself, trimmed.
+        ''' </summary>
+        Public Shared Function GetTableName(ByVal name As String) As String
+            Return If(name, String.Empty).Trim
+        End Function
+
+        ''' <summary>How the program runs: a stock program, not an accounting one.</summary>
+        Public NotInheritable Class Sys
+            ''' <summary>True in account mode, where a picking reads every open line of its sales order.</summary>
+            Public Shared IsAccountMode As Boolean = False
+            ''' <summary>Pick level of the lines a picking reads outside account mode.</summary>
+            Public Shared PPQtyLevel As Integer = 0
+        End Class
+
+        ''' <summary>Numbering options of the documents: prefix, reset and date suffix.</summary>
+        Public NotInheritable Class parGL
+            ''' <summary>Reset option under which a new number gets the issue date as a suffix.</summary>
+            Public Const ISSUE_DATE_SET_BASED_ON_SERVER As String = "SERVER"
+            ''' <summary>Format of the date suffix.</summary>
+            Public Const parDateFormatSQL As String = "yyyyMMdd"
+            ''' <summary>When the numbering restarts; "" for never (no suffix).</summary>
+            Public Shared gYearFormatReset As String = String.Empty
+            ''' <summary>Prefix put before the number with a "-"; "" for none.</summary>
+            Public Shared gYearFormat As String = String.Empty
+        End Class
 
         Public Shared Function EscapeQuote(ByVal value As Object) As String
             Return FixQuote(value)
@@ -1494,6 +1726,28 @@ Namespace Global
                 Return Globals.gUserProgramDataDef
             End Get
         End Property
+
+        ''' <summary>
+        ''' Print preview of a report tab's grid, titled with the report's name. printDetail adds the
+        ''' detail rows of the grid's relations; printAll prints every detail level expanded.
+        ''' </summary>
+        Public Shared Sub ShowGridPrintPreview(ByVal grid As DevExpress.XtraGrid.GridControl, ByVal strTitle As String, ByVal strReportType As String, ByVal printDetail As Boolean, ByVal printAll As Boolean)
+            Dim view = TryCast(grid.MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+            If view IsNot Nothing Then
+                view.OptionsPrint.PrintDetails = printDetail
+                view.OptionsPrint.ExpandAllDetails = printAll
+            End If
+            Dim data As Object = grid.DataSource
+            If TypeOf data Is DataView Then data = CType(data, DataView).Table
+            Dim rpt As New DevExpress.XtraReports.UI.XtraReport With {.Name = strTitle, .DataSource = data}
+            Dim table = TryCast(data, DataTable)
+            If printDetail AndAlso table IsNot Nothing Then
+                For Each rel As DataRelation In table.ChildRelations
+                    rpt.Bands.Add(New DevExpress.XtraReports.UI.DetailReportBand With {.DataMember = rel.RelationName})
+                Next
+            End If
+            rpt.ShowPreviewDialog()
+        End Sub
 
         ''' <summary>Text made safe to put between quotes in SQL text.</summary>
         Public Shared Function ParseString(ByVal value As Object) As String
@@ -1742,6 +1996,10 @@ Namespace Global.RAFramework.eStockCard
         ''' <summary>Set when a report query failed.</summary>
         Public Shared ev As Boolean
 
+        Public Shared Sub PopulateAttachmentHyperLink(ByVal edit As DevExpress.XtraEditors.HyperLinkEdit, ByVal dt As DataTable)
+            Globals.PopulateAttachmentHyperLink(edit, dt)
+        End Sub
+
         Public Shared ReadOnly Property gcon As DBsetting
             Get
                 Return g_DbConnection
@@ -1803,6 +2061,15 @@ Namespace Global.RAFramework.eStockCard
 End Namespace
 
 Namespace Global.Chronos.EStockCard
+
+    ''' <summary>The session object under the name the main window, currency and retrieve screens import.</summary>
+    Public NotInheritable Class piSGU5ig1rPoAgZion
+        Public Shared ReadOnly Property f As GlobalObjects
+            Get
+                Return Globals.f
+            End Get
+        End Property
+    End Class
 
     ' Common's SQL quoting helpers under the names the screens call through Common.
     Partial Public Class Common

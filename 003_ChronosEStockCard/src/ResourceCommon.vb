@@ -803,6 +803,51 @@ Public Class ResourceCommon
     End Sub
 
     ''' <summary>
+    ''' Binds the company's items of one kind (ITEM_MASTER_INFO) by item code, for the document
+    ''' screens' item and service pickers: inventory is merchandise, services are services,
+    ''' non-inventory items are charges. Status selects the items (1 active, 0 void). The columns
+    ''' carry the names the screens read: ITEM_CODE, ITEM_DESCRIPTION, ITEM_UOM_CODE.
+    ''' </summary>
+    Public Shared Sub PopulateItemLookup(ByRef dbset As CPMDB.DBsetting, ByVal Status As Integer, ByVal CompanyID As Integer, ByRef LookupList As DevExpress.XtraEditors.GridLookUpEdit, ByVal Type As ItemType)
+        If dbset Is Nothing Then Exit Sub
+        If LookupList Is Nothing Then Exit Sub
+
+        Dim sql As New System.Text.StringBuilder
+        sql.Append("SELECT strItemCode AS ITEM_CODE, strItemDesc AS ITEM_DESCRIPTION, strItemUOM AS ITEM_UOM_CODE, StrItemType AS ITEM_TYPE FROM ITEM_MASTER_INFO WHERE intCompanyID = @CompanyID AND intStatus = @Status")
+        Select Case Type
+            Case ItemType.Inventory
+                sql.Append(" AND StrItemType = 'MERCHANDISE'")
+            Case ItemType.Services
+                sql.Append(" AND StrItemType = 'SERVICE'")
+            Case ItemType.NonInventoryItems
+                sql.Append(" AND StrItemType = 'CHARGES'")
+            Case ItemType.NonInventoryAndServices
+                sql.Append(" AND StrItemType IN ('SERVICE', 'CHARGES')")
+        End Select
+        sql.Append(" ORDER BY strItemCode")
+
+        Dim ds As New DataSet
+        dbset.OpenDB()
+        Using da As New SqlDataAdapter(sql.ToString, dbset.DBConnection)
+            da.SelectCommand.Parameters.AddWithValue("@CompanyID", CompanyID)
+            da.SelectCommand.Parameters.AddWithValue("@Status", Status)
+            da.Fill(ds, "Item")
+        End Using
+        dbset.CloseDB()
+
+        LookupList.Properties.View.Columns.Clear()
+        LookupList.Properties.DataSource = ds.Tables(0)
+        LookupList.Properties.DisplayMember = "ITEM_CODE"
+        LookupList.Properties.ValueMember = "ITEM_CODE"
+        LookupList.Properties.View.BestFitColumns()
+    End Sub
+
+    ''' <summary>The services and charges picker: the item lookup of that kind.</summary>
+    Public Shared Sub PopulateServicesLookup(ByRef dbset As CPMDB.DBsetting, ByVal Status As Integer, ByVal CompanyID As Integer, ByRef LookupList As DevExpress.XtraEditors.GridLookUpEdit, ByVal Type As ItemType)
+        PopulateItemLookup(dbset, Status, CompanyID, LookupList, Type)
+    End Sub
+
+    ''' <summary>
     ''' Serial numbers with an empty first row whose SerialNo is "".
     ''' </summary>
     Public Shared Sub PopulateSerialNoLookup(ByRef dbset As CPMDB.DBsetting, ByVal CompanyID As Integer, ByRef LookupList As DevExpress.XtraEditors.GridLookUpEdit)

@@ -18,6 +18,8 @@ Public Enum ItemType
     Services
     NonInventoryItems
     NonInventoryAndServices
+    ''' <summary>A stocked item: the inventory kind under the name the cash sale's SQL uses.</summary>
+    Stocked = Inventory
 End Enum
 
 ''' <summary>
