@@ -432,8 +432,4 @@ Partial Public Class XtraFrmShipList
         LoadDockPanelLayout(DockPanelLeft, Me.Name, Common.gUserInfo.UserID, Common.gintCompanyID)
     End Sub
 
-    Private Sub cmdNewRecord_Click(sender As Object, e As EventArgs) Handles cmdNewRecord.Click
-
-    End Sub
-
 End Class

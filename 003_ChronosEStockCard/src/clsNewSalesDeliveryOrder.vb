@@ -56,6 +56,8 @@ Partial Public Class clsNewSalesDeliveryOrder
     Public Sub New(ByRef dbSet As DBsetting)
         MyBase.New()
         _dbset = dbSet
+        ' The pieces name the same connection under their own fields.
+        objDBSetting = dbSet : objDB = dbSet : myDBSetting = dbSet : cDBsetting = dbSet : mDBsetting = dbSet : _DB = dbSet : CYip7XVFK = dbSet
         MasterRevRows = New ArrayList
         RevDetailRows = New ArrayList
     End Sub

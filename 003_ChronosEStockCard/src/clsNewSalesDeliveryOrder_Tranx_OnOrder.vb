@@ -3,7 +3,7 @@ Imports System.Data
 
 
 Partial Public Class clsNewSalesDeliveryOrder
-    Dim CYip7XVFK As Chronos.EStockCard.DBsetting
+    Dim CYip7XVFK As DBsetting
 
     ''' <summary>
     ''' Lowers Bal_to_Deliver on the delivery order lines of _ConfirmInfo.intRevTxnNo by each

@@ -59,6 +59,8 @@ Partial Public Class clsNewSalesInvoice
     Public Sub New(ByRef dbSet As DBsetting)
         MyBase.New()
         Me.m_DBSetting = dbSet
+        ' The pieces name the same connection under their own fields.
+        objDBsetting = dbSet : DB = dbSet : CS = dbSet
         ' Both revision lists are created here, so Add and Clear never see Nothing.
         Me.m_MasterRevList = New Collections.ArrayList
         Me.m_RevDetailList = New Collections.ArrayList

@@ -2,7 +2,6 @@ Imports System.Data.SqlClient
 Imports System.Text
 
 Partial Public Class clsNewSalesReturn
-    Dim DBsetting As DBsetting
 
 
     ''' <summary>
