@@ -822,6 +822,13 @@ Namespace Global
             End Get
         End Property
 
+        ''' <summary>The logged-in user, whose privileges the screens check.</summary>
+        Public ReadOnly Property SecurityManager As ClsUserManager
+            Get
+                Return g_CurrentUser
+            End Get
+        End Property
+
         Public Property fj As ProductEditionLimitControl
             Get
                 Return g_ProductArray
@@ -1398,6 +1405,13 @@ Namespace Global
 
     ''' <summary>The session under the names the import, master-file and warehouse screens use.</summary>
     Public NotInheritable Class modGlobal
+        ''' <summary>The session's shared objects (its Connection is the company database).</summary>
+        Public Shared ReadOnly Property gDatabase As GlobalObjects
+            Get
+                Return Globals.f
+            End Get
+        End Property
+
         Public Shared ReadOnly Property DateFormat As String
             Get
                 Return Globals.g_DateFormat
@@ -1500,6 +1514,13 @@ Namespace Global
 
     ''' <summary>The session under the names the sales return and master-file screens use.</summary>
     Public NotInheritable Class App
+        ''' <summary>Padding the layouts get when their one-shot padding upgrade runs.</summary>
+        Public Shared ReadOnly Property DefaultControlPadding As Integer
+            Get
+                Return Globals.gLayoutPadding
+            End Get
+        End Property
+
         Public Shared ReadOnly Property DB As DBsetting
             Get
                 Return Globals.g_DbConnection
