@@ -866,6 +866,81 @@ Namespace Global
         Public Function EscapeSqlString(ByVal value As Object) As String
             Return FixQuote(value)
         End Function
+
+        ' The same session values under the names the warehouse screens use (stock reserve, stock IN
+        ' and its retrieve screen).
+        Public ReadOnly Property LoginUser As ClsUserManager
+            Get
+                Return g_CurrentUser
+            End Get
+        End Property
+
+        ''' <summary>Product name the user's saved dock panels are filed under.</summary>
+        Public ReadOnly Property AppDesc As String
+            Get
+                Return g_AppProductName
+            End Get
+        End Property
+
+        ''' <summary>Decimal places of quantities.</summary>
+        Public ReadOnly Property intQtyDecimal As Integer
+            Get
+                Return g_DecimalPlace
+            End Get
+        End Property
+
+        Public ReadOnly Property ic As Integer
+            Get
+                Return g_CompanyID
+            End Get
+        End Property
+
+        Public ReadOnly Property bh As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        Public Function destring(ByVal value As Object) As String
+            Return FixQuote(value)
+        End Function
+
+        Public Function ReplaceSingleQuotation(ByVal value As Object) As String
+            Return FixQuote(value)
+        End Function
+
+        ''' <summary>Restores the dock panel's size the user saved for the screen (UserLayoutFile).</summary>
+        Public Sub fr(ByVal panel As DevExpress.XtraBars.Docking.DockPanel, ByVal screenName As String, ByVal userID As String, ByVal appDesc As String)
+            UserLayoutFile.Restore(panel, screenName & "_" & panel.Name, userID, appDesc)
+        End Sub
+
+        ''' <summary>
+        ''' True while stock IN may add the items and list values it does not know yet (CRQ20130711.1
+        ''' can stop it).
+        ''' </summary>
+        Public Property IsAllowToReceiveFromIN As Boolean = True
+
+        Public ReadOnly Property nh9pyZohWS As Boolean
+            Get
+                Return IsAllowToReceiveFromIN
+            End Get
+        End Property
+
+        ''' <summary>True when adding an item checks the edition's product limit first (the free edition).</summary>
+        Public ReadOnly Property isExcceedCheckProductLimit As Boolean
+            Get
+                Return gFCversion
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' Sizes the program defines, by key and field: ProductCodeLength's DefineLength is the longest
+        ''' item code the product screen takes (30). Other keys set no limit.
+        ''' </summary>
+        Public Function geSystemDefine(ByVal key As String, ByVal field As String) As Integer
+            If String.Equals(key, "ProductCodeLength", StringComparison.OrdinalIgnoreCase) AndAlso String.Equals(field, "DefineLength", StringComparison.OrdinalIgnoreCase) Then Return 30
+            Return Integer.MaxValue
+        End Function
     End Class
 
     ''' <summary>The user's preferences the item lookups are ordered by.</summary>
@@ -880,6 +955,12 @@ Namespace Global
 
     ''' <summary>String helpers the SQL text is built with.</summary>
     Public Module StringSqlExtensions
+        ''' <summary>The text with each ' doubled, for use between quotes (keyword and code searches).</summary>
+        <System.Runtime.CompilerServices.Extension()>
+        Public Function NoCommaStr(ByVal value As String) As String
+            Return FixQuote(value)
+        End Function
+
         ''' <summary>The text with each ' doubled, for use between quotes.</summary>
         <System.Runtime.CompilerServices.Extension()>
         Public Function Clean(ByVal value As String) As String
@@ -1405,6 +1486,28 @@ Namespace Global
 
     ''' <summary>The session under the names the import, master-file and warehouse screens use.</summary>
     Public NotInheritable Class modGlobal
+        ''' <summary>The session as the location picker reads it.</summary>
+        Public Shared ReadOnly Property AppInfo As New SessionInfo
+
+        Public NotInheritable Class SessionInfo
+            Public ReadOnly Property ConnectionInfo As DBsetting
+                Get
+                    Return Globals.g_DbConnection
+                End Get
+            End Property
+
+            Public ReadOnly Property CompanyName As String
+                Get
+                    Return Globals.g_CompanyName
+                End Get
+            End Property
+
+            ''' <summary>A location's code (the tree shows locations by code) as text for between quotes.</summary>
+            Public Function GetLocationCode(ByVal location As String) As String
+                Return Globals.FixQuote(location)
+            End Function
+        End Class
+
         ''' <summary>The session's shared objects (its Connection is the company database).</summary>
         Public Shared ReadOnly Property gDatabase As GlobalObjects
             Get
