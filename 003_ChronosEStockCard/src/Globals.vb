@@ -25,6 +25,12 @@ Namespace Global
             End Get
         End Property
 
+        Public ReadOnly Property g_DBsetting As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
         Public Property g_DB As DBsetting
             Get
                 Return g_DbConnection
@@ -437,6 +443,12 @@ Namespace Global
         End Property
 
         Public ReadOnly Property g_strDateFormat As String
+            Get
+                Return g_DateFormat
+            End Get
+        End Property
+
+        Public ReadOnly Property gstrDateFormat As String
             Get
                 Return g_DateFormat
             End Get
