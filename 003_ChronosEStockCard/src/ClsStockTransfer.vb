@@ -1292,6 +1292,13 @@ Public Class ClsStockTransfer
             Return g_CurrentUser
         End Get
     End Property
+
+    ''' <summary>Decimal places the transfer's OUT rounds quantities to.</summary>
+    Private ReadOnly Property ep As Integer
+        Get
+            Return g_DecimalPlace
+        End Get
+    End Property
 #End Region
 
 End Class

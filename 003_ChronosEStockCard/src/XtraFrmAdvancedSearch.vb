@@ -829,14 +829,11 @@ Partial Public Class XtraFrmAdvancedSearch
     End Function
 
     Private Sub SaveGridColumnLayout(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal strName As String, ByVal strUserID As String, ByVal intCompanyID As Integer)
-        Dim strFile As String = LayoutFile(strName, strUserID, intCompanyID)
-        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(strFile))
-        view.SaveLayoutToXml(strFile)
+        UserLayoutFile.Save(view, strName, strUserID, intCompanyID)
     End Sub
 
     Private Sub LoadGridColumnLayout(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal strName As String, ByVal strUserID As String, ByVal intCompanyID As Integer)
-        Dim strFile As String = LayoutFile(strName, strUserID, intCompanyID)
-        If IO.File.Exists(strFile) Then view.RestoreLayoutFromXml(strFile)
+        UserLayoutFile.Restore(view, strName, strUserID, intCompanyID)
     End Sub
 
     ''' <summary>The grid's columns fit their contents, then take the user's saved layout.</summary>

@@ -329,8 +329,7 @@ Partial Public Class XtraFrmRetrieve
             Return True
         End Function
         Public Sub SetFormativeLayout(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal strName As String, ByVal strUserID As String, ByVal intStoreID As Integer)
-            Dim strFile As String = LayoutFile(strName, strUserID, intStoreID)
-            If IO.File.Exists(strFile) Then view.RestoreLayoutFromXml(strFile)
+            UserLayoutFile.Restore(view, strName, strUserID, intStoreID)
         End Sub
         ''' <summary>Fills an item box with the company's items.</summary>
         Public Sub LookupItem(ByVal db As DBsetting, ByVal intMode As Integer, ByVal intCompanyID As Integer, ByVal cbo As DevExpress.XtraEditors.GridLookUpEdit, ByVal type As ItemType)
@@ -531,17 +530,11 @@ Partial Public Class XtraFrmRetrieve
         Return strField.Replace("_", " ")
     End Function
 
-    ''' <summary>Grid layouts kept per user.</summary>
-    Private Shared Function LayoutFile(ByVal strName As String, ByVal strUserID As String, ByVal strKey As String) As String
-        Return IO.Path.Combine(Application.StartupPath & "\Customization", strName & "_" & strUserID & "_" & strKey & ".xml")
-    End Function
     Private Sub GridViewSetLayout(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal strName As String, ByVal strUserID As String, ByVal intKey As Integer)
-        Dim strFile As String = LayoutFile(strName, strUserID, CStr(intKey))
-        If IO.File.Exists(strFile) Then view.RestoreLayoutFromXml(strFile)
+        UserLayoutFile.Restore(view, strName, strUserID, CStr(intKey))
     End Sub
     Private Sub RestoreGridLayout(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal strName As String, ByVal strUserID As String, ByVal strKey As String)
-        Dim strFile As String = LayoutFile(strName, strUserID, strKey)
-        If IO.File.Exists(strFile) Then view.RestoreLayoutFromXml(strFile)
+        UserLayoutFile.Restore(view, strName, strUserID, strKey)
     End Sub
     Private Sub SetGridColumnCaption(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal strName As String, ByVal strUserID As String, ByVal strKey As String)
         For Each col As DevExpress.XtraGrid.Columns.GridColumn In view.Columns
@@ -552,7 +545,7 @@ Partial Public Class XtraFrmRetrieve
         lyc.ShowCustomizationForm()
     End Sub
     Private Sub PrintGridList(ByVal grid As DevExpress.XtraGrid.GridControl, ByVal strTitle As String, ByVal strSubTitle As String, ByVal bLandscape As Boolean, ByVal bDirect As Boolean)
-        grid.ShowPrintPreview()
+        modGeneral.ShowGridPrintPreview(grid, strTitle, String.Empty, False, False)
     End Sub
 
     ''' <summary>The screen's steps under the names the pieces call them.</summary>

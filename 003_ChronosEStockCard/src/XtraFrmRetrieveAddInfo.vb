@@ -632,8 +632,7 @@ Partial Public Class XtraFrmRetrieveAddInfo
     End Function
 
     Private Sub LoadLayout_XtraGrid(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal strName As String, ByVal strUserID As String, ByVal intCompanyID As Integer)
-        Dim strFile As String = LayoutFile(strName & "_" & view.Name, strUserID, intCompanyID)
-        If IO.File.Exists(strFile) Then view.RestoreLayoutFromXml(strFile)
+        UserLayoutFile.Restore(view, strName & "_" & view.Name, strUserID, intCompanyID)
     End Sub
 
     ''' <summary>The grid takes the program's grid look, then the user's saved columns.</summary>
@@ -644,9 +643,7 @@ Partial Public Class XtraFrmRetrieveAddInfo
 
     ''' <summary>Keeps the user's grid columns and screen layout.</summary>
     Private Sub PLP_SaveGridLayout(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal strName As String, ByVal strUserID As String, ByVal intCompanyID As Integer)
-        Dim strFile As String = LayoutFile(strName & "_" & view.Name, strUserID, intCompanyID)
-        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(strFile))
-        view.SaveLayoutToXml(strFile)
+        UserLayoutFile.Save(view, strName & "_" & view.Name, strUserID, intCompanyID)
     End Sub
 
     Private Sub PLP_SaveLayoutControlLayout(ByVal lyc As DevExpress.XtraLayout.LayoutControl, ByVal strName As String, ByVal strUserID As String, ByVal intCompanyID As Integer)

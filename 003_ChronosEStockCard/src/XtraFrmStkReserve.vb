@@ -336,9 +336,7 @@ Partial Public Class XtraFrmStkReserve
 
     ''' <summary>Keeps the grid's column layout for the user after a search.</summary>
     Private Sub SaveLayoutModified(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal strName As String, ByVal strUserID As String, ByVal intGroupID As Integer)
-        Dim strFile As String = LayoutFile(strName & "_" & view.Name, strUserID, intGroupID)
-        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(strFile))
-        view.SaveLayoutToXml(strFile)
+        UserLayoutFile.Save(view, strName & "_" & view.Name, strUserID, intGroupID)
     End Sub
 
     ''' <summary>Colours the editable columns of the grid.</summary>
@@ -355,8 +353,57 @@ Partial Public Class XtraFrmStkReserve
 
     ''' <summary>Shows the grid's print preview (the list of the reservation SR with its details SRD).</summary>
     Private Sub ReportPrepare(ByVal grid As DevExpress.XtraGrid.GridControl, ByVal strMaster As String, ByVal strDetail As String, ByVal bLandscape As Boolean, ByVal bPrintDirect As Boolean)
-        grid.ShowPrintPreview()
+        modGeneral.ShowGridPrintPreview(grid, Me.Text, String.Empty, False, False)
     End Sub
+
+    ''' <summary>The session the combo lookups read: its connection and company, and the look every lookup gets.</summary>
+    Private ReadOnly gcn As New LookupSession
+
+    ''' <summary>The connection the item boxes are filled from.</summary>
+    Private ReadOnly Property _setting As DBsetting
+        Get
+            Return g_DbConnection
+        End Get
+    End Property
+
+    ''' <summary>Date format of the reservation dates and the printed list.</summary>
+    Private ReadOnly Property strDateFormat As String
+        Get
+            Return g_DateFormat
+        End Get
+    End Property
+
+    Private NotInheritable Class LookupSession
+        ''' <summary>The company database the lookups run on.</summary>
+        Public ReadOnly Property dbConnection As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+        End Property
+
+        ''' <summary>The logged-in company, whose transaction types, items and customers are listed.</summary>
+        Public ReadOnly Property UserID As Integer
+            Get
+                Return g_CompanyID
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' Gives a filled lookup the common look: typed text searches the list, the popup is at
+        ''' least the program's lookup size, an empty value shows nothing.
+        ''' </summary>
+        Public Sub SetCombo(ByVal rep As DevExpress.XtraEditors.Repository.RepositoryItemGridLookUpEdit)
+            rep.NullText = String.Empty
+            rep.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.Standard
+            rep.ImmediatePopup = True
+            rep.PopupFilterMode = DevExpress.XtraEditors.PopupFilterMode.Contains
+            rep.PopupFormMinSize = Functions._MinimumLookupPopUpSize
+        End Sub
+
+        Public Sub SetCombo(ByVal cbo As DevExpress.XtraEditors.GridLookUpEdit)
+            SetCombo(cbo.Properties)
+        End Sub
+    End Class
 #End Region
 
 End Class

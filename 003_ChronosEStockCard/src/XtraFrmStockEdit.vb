@@ -401,9 +401,7 @@ Partial Public Class XtraFrmStockEdit
             lyc.SaveLayoutToXml(strFile)
         End Sub
         Public Shared Sub SaveGridLayout(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal strName As String, ByVal strUserID As String, ByVal strKey As String)
-            Dim strFile As String = LayoutFile(strName, strUserID, strKey)
-            IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(strFile))
-            view.SaveLayoutToXml(strFile)
+            UserLayoutFile.Save(view, strName, strUserID, strKey)
         End Sub
         Public Shared Sub SaveDockPanelLayout(ByVal panel As DevExpress.XtraBars.Docking.DockPanel, ByVal strName As String, ByVal strUserID As String, ByVal strKey As String)
             If panel.DockManager Is Nothing Then Exit Sub
@@ -418,8 +416,7 @@ Partial Public Class XtraFrmStockEdit
         If IO.File.Exists(strFile) Then lyc.RestoreLayoutFromXml(strFile)
     End Sub
     Private Sub RestoreGridLayout(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal strName As String, ByVal strUserID As String, ByVal strKey As String)
-        Dim strFile As String = LayoutFile(strName, strUserID, strKey)
-        If IO.File.Exists(strFile) Then view.RestoreLayoutFromXml(strFile)
+        UserLayoutFile.Restore(view, strName, strUserID, strKey)
     End Sub
     Private Sub SetGridLayout(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal strName As String, ByVal strUserID As String, ByVal strKey As String)
         Call RestoreGridLayout(view, strName, strUserID, strKey)
@@ -453,7 +450,7 @@ Partial Public Class XtraFrmStockEdit
     End Sub
     ''' <summary>Prints the edit list (the grid's print preview).</summary>
     Private Sub InvokeEditReportPrinting(ByVal grid As DevExpress.XtraGrid.GridControl, ByVal strKeyColumn As String, ByVal align As num_style, ByVal bLandscape As Boolean, ByVal bDirect As Boolean)
-        grid.ShowPrintPreview()
+        modGeneral.ShowGridPrintPreview(grid, Me.Text, String.Empty, False, False)
     End Sub
 
     Private Shared Function gf_SQLEscape(ByVal value As String) As String

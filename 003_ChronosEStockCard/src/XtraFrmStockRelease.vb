@@ -285,8 +285,7 @@ Partial Public Class XtraFrmStockRelease
 
     ''' <summary>Restores the grid columns the user saved under this name.</summary>
     Private Sub pnRestoreGridViewLayout(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal strName As String, ByVal strUserID As String, ByVal intCompanyID As Integer)
-        Dim strFile As String = LayoutFile(strName & "_" & view.Name, strUserID, intCompanyID)
-        If IO.File.Exists(strFile) Then view.RestoreLayoutFromXml(strFile) Else view.BestFitColumns()
+        If Not UserLayoutFile.Restore(view, strName & "_" & view.Name, strUserID, intCompanyID) Then view.BestFitColumns()
     End Sub
 
     Private Sub pnRestoreGridView(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal strName As String, ByVal strUserID As String, ByVal intCompanyID As Integer)
@@ -305,8 +304,20 @@ Partial Public Class XtraFrmStockRelease
 
     ''' <summary>Shows the grid's print preview.</summary>
     Private Sub PrintDataGrid(ByVal grid As DevExpress.XtraGrid.GridControl, ByVal strTitle As String, ByVal strSubTitle As String, ByVal bLandscape As Boolean, ByVal bPrintDirect As Boolean)
-        grid.ShowPrintPreview()
+        modGeneral.ShowGridPrintPreview(grid, strTitle, String.Empty, False, False)
     End Sub
+    ''' <summary>Decimal places the release quantity is rounded to.</summary>
+    Private ReadOnly Property ep As Integer
+        Get
+            Return g_DecimalPlace
+        End Get
+    End Property
+    ''' <summary>The logged-in user, whose saved grid layout is restored.</summary>
+    Private ReadOnly Property gLoginUser As ClsUserManager
+        Get
+            Return g_CurrentUser
+        End Get
+    End Property
 #End Region
 
 End Class

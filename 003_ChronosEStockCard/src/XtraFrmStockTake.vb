@@ -434,14 +434,13 @@ Partial Public Class XtraFrmStockTake
         Return True
     End Function
     Private Sub ApplyGridColumnPermission(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal strName As String, ByVal strUserID As String, ByVal strGroup As String)
-        Dim strFile As String = LayoutFile(strName & "_" & view.Name, strUserID, strGroup)
-        If IO.File.Exists(strFile) Then view.RestoreLayoutFromXml(strFile)
+        UserLayoutFile.Restore(view, strName & "_" & view.Name, strUserID, strGroup)
     End Sub
     Private Sub HideGridGroupPanel(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal strName As String, ByVal strUserID As String, ByVal strGroup As String)
         view.OptionsView.ShowGroupPanel = False
     End Sub
     Private Sub Free_Print(ByVal grid As DevExpress.XtraGrid.GridControl, ByVal strTitle As String, ByVal strSubTitle As String, ByVal bLandscape As Boolean, ByVal bDirect As Boolean)
-        grid.ShowPrintPreview()
+        modGeneral.ShowGridPrintPreview(grid, strTitle, String.Empty, False, False)
     End Sub
 
     ''' <summary>The screen's steps under the names the pieces call them.</summary>

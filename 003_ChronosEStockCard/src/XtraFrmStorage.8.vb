@@ -2,6 +2,7 @@ Imports System.Text
 Imports System.Data.SqlClient
 Imports DevExpress.XtraEditors
 Imports DevExpress.XtraGrid.Views
+Imports LocationTreeView = Chronos.EStockCard
 
 Partial Public Class XtraFrmStorage
     Inherits DevExpress.XtraEditors.XtraForm

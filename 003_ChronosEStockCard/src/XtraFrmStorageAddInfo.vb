@@ -1483,17 +1483,11 @@ Partial Public Class XtraFrmStorageAddInfo
         rep.EditFormat.FormatType = DevExpress.Utils.FormatType.DateTime
         rep.EditFormat.FormatString = g_DateFormat
     End Sub
-    Private Shared Function LayoutFile(ByVal strName As String, ByVal strUserID As String, ByVal intCompanyID As Integer) As String
-        Return IO.Path.Combine(Application.StartupPath & "\Customization", strName & "_" & strUserID & "_" & intCompanyID & ".xml")
-    End Function
     Private Sub SaveGridViewLayout(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal strName As String, ByVal strUserID As String, ByVal intCompanyID As Integer)
-        Dim strFile As String = LayoutFile(strName, strUserID, intCompanyID)
-        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(strFile))
-        view.SaveLayoutToXml(strFile)
+        UserLayoutFile.Save(view, strName, strUserID, intCompanyID)
     End Sub
     Private Sub RestoreGridViewLayout(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal strName As String, ByVal strUserID As String, ByVal intCompanyID As Integer)
-        Dim strFile As String = LayoutFile(strName, strUserID, intCompanyID)
-        If IO.File.Exists(strFile) Then view.RestoreLayoutFromXml(strFile)
+        UserLayoutFile.Restore(view, strName, strUserID, intCompanyID)
     End Sub
     Private Sub SetupGridViewLayout(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal strName As String, ByVal strUserID As String, ByVal intCompanyID As Integer)
         view.OptionsView.ShowGroupPanel = False

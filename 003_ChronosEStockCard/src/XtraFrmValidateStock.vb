@@ -506,7 +506,7 @@ Partial Public Class XtraFrmValidateStock
 
     ''' <summary>Shows the grid's print preview.</summary>
     Private Sub PrintGridControl(ByVal grid As DevExpress.XtraGrid.GridControl, ByVal strTitle As String, ByVal strSubTitle As String, ByVal bLandscape As Boolean, ByVal bPrintDirect As Boolean)
-        grid.ShowPrintPreview()
+        modGeneral.ShowGridPrintPreview(grid, strTitle, String.Empty, False, False)
     End Sub
 #End Region
 
