@@ -131,7 +131,7 @@ Partial Public Class XtraFrmPurchaseBill
 		oCustomData = New clsCustomInfoData
 		arCustom = New ArrayList
 
-		Call oCustomOp.LoadCustomLabel(customTable, CStr(objGlobal.LoginInfo.ComInfo.CompanyID))
+		Call oCustomOp.LoadCustomLabel(customTable, g_DbConnection)
 
 		For Each oCustomData In oCustomOp.GetCustomInfoList()
 			AddDynamicText(oCustomData.reserveCol, oCustomData.labelName)

@@ -7,6 +7,21 @@ Imports System.Data.SqlClient
 ''' </summary>
 Partial Public Class clsNewGoodsReceiving
 
+#Region "Columns the goods return screen reads"
+    ''' <summary>Document type a return made from a receipt converts to.</summary>
+    Public Const TxnName As String = "GRT"
+    ''' <summary>Columns of a receipt in the list a return is made from.</summary>
+    Public Enum LookupColName
+        GRNNo
+        GRNRevNo
+        PONo
+    End Enum
+    ''' <summary>Columns of a receipt's lines.</summary>
+    Public Enum TableColName
+        No
+    End Enum
+#End Region
+
 #Region "Numbering of a new goods received note"
     ''' <summary>Number a note has until its first save.</summary>
     Private Const gcNEW_DOC As String = "New"
@@ -61,6 +76,21 @@ Partial Public Class clsNewGoodsReceiving
         Public Shared Function FormatDBString(ByVal value As String) As String
             Return If(value, String.Empty).Trim
         End Function
+    End Class
+
+    ''' <summary>The session under the names the return-quantity checks read through modGlobal.</summary>
+    Private NotInheritable Class modGlobal
+        Public NotInheritable Class objGlobal
+            Public Shared ReadOnly Property intCompanyID As Integer
+                Get
+                    Return g_CompanyID
+                End Get
+            End Property
+            ''' <summary>A value as a quoted SQL literal.</summary>
+            Public Shared Function SQLStr(ByVal value As Object) As String
+                Return "N'" & FixQuote(value) & "'"
+            End Function
+        End Class
     End Class
 
     Private NotInheritable Class GlobalModule

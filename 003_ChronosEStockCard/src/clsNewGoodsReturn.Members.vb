@@ -21,6 +21,23 @@ Partial Public Class clsNewGoodsReturn
     Private Const CustomSQLName_ColName As String = "TxnNo"
 #End Region
 
+#Region "Columns the goods return screen reads"
+    ''' <summary>Columns of a receipt in the list a return is made from.</summary>
+    Public Enum LookupColName
+        GRNNo
+        GRNRevNo
+        PONo
+    End Enum
+    ''' <summary>Columns of a return's header (and of the supplier read into it).</summary>
+    Public Enum TableCol
+        TxnNo
+        RevNo
+        TxnDate
+        SupplierAttentionTo
+        SupplierCurrency
+    End Enum
+#End Region
+
 #Region "Numbering of a new return"
     ''' <summary>Number a return has until its first save.</summary>
     Public Const AutoNo As String = "New"

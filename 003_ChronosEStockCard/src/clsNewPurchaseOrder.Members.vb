@@ -26,7 +26,7 @@ Partial Public Class clsNewPurchaseOrder
     Private Const g_strTxnNoResetFormat As String = ""
     Private Const g_strTxnNoResetByMonth As String = "M"
     ''' <summary>Number of a document not saved yet (a conversion from it writes no link).</summary>
-    Private Const g_strTxnNoEmptyValue As String = "New"
+    Private Const g_strTxnNoEmptyValue As String = "-1"
 
     ''' <summary>The session the order is stamped with.</summary>
     Private NotInheritable Class App_G
@@ -39,7 +39,7 @@ Partial Public Class clsNewPurchaseOrder
 
     ''' <summary>Number, revision and status an order has until its first save.</summary>
     Public NotInheritable Class PurchaseOrderHelper
-        Public Const DraftNo As String = "New"
+        Public Const DraftNo As String = ""
         Public Const DraftStatus As String = "Draft"
     End Class
 

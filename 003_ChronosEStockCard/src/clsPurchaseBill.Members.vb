@@ -41,6 +41,16 @@ Partial Public Class clsPurchaseBill
         Public Const RESERVE_COL_15 As String = "ReserveCol15"
     End Class
 
+    ''' <summary>Table of a bill's lines (GetTransactionDetail).</summary>
+    Public NotInheritable Class PurchaseBillDetail
+        Public Const TABLE As String = "PurchaseBillRevRel"
+    End Class
+
+    ''' <summary>Keys the bill screen keeps the user's layouts under.</summary>
+    Public NotInheritable Class StockCardName
+        Public Const PurchaseBill As String = "PurchaseBill"
+    End Class
+
     ''' <summary>Statuses of a bill (PurchaseBillRev.Status).</summary>
     Public NotInheritable Class PurchaseBillStatus
         Public Const OnHold As String = "H"
