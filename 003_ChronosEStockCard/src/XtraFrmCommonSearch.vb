@@ -330,6 +330,9 @@ Partial Public Class XtraFrmCommonSearch
         Dim strFile As String = LayoutFile(strName, strUserID, intCompanyID)
         If IO.File.Exists(strFile) Then lyc.RestoreLayoutFromXml(strFile)
     End Sub
+
+    ''' <summary>Search type that lists the suppliers (m_TableName "SUPPLIER").</summary>
+    Public Const strSupplierSearchType As String = "SUPPLIER"
 #End Region
 
 End Class

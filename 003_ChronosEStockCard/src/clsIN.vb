@@ -273,6 +273,14 @@ Partial Public Class clsIN
         ''' <summary>Expiry days written for stock that is not kept in stores.</summary>
         Public Const DefaultNumber As Integer = 0
     End Class
+
+    ''' <summary>
+    ''' Names of the location check's error list as the sales return reads it: the table, its
+    ''' description column and its location column.
+    ''' </summary>
+    Public Const _tbValidateLocErr As String = "ValidateLocErr"
+    Public Const _tbValidateLocErrDESC As String = "ErrDesc"
+    Public Const _tbValidateLocErrLoc As String = "LocationCode"
 #End Region
 
 End Class
