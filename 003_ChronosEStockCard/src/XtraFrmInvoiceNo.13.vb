@@ -229,7 +229,7 @@ Partial Public Class XtraFrmInvoiceNo
             SalesComm.AddCustomerStatement(Terminal.DBConnection.DBConnection, GetString(glkCustomer.EditValue), _
                                            GetDouble(txtNetAmount.EditValue), _
                                            0.0, 0.0, txtTxnNo.Text, _
-                                           Common.My.Resources.TXN_BUSINESS_RECEIVEABLE, True, False)
+                                           My.Resources.TXN_BUSINESS_RECEIVEABLE, True, False)
 
             XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_CONFIRM_OKAY, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
             ' After confirming, the status, enabled controls and the list entry are refreshed.
@@ -428,7 +428,7 @@ Partial Public Class XtraFrmInvoiceNo
         If IntCurrentRevNo = -1 Then Exit Sub
         Me.Cursor = Cursors.WaitCursor
         Dim objClsReport As New clsPreviewSetting
-        If Not objClsReport.PrintPrevieweStockCardReport(Report.clsPreviewSetting.ReportTypeEnum.Invoice, IntCurrentRevNo.ToString, LookAndFeel) Then
+        If Not objClsReport.PrintPrevieweStockCardReport(clsPreviewSetting.ReportTypeEnum.Invoice, IntCurrentRevNo.ToString, LookAndFeel) Then
             Me.Cursor = Cursors.Default
             XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_REPORT_SETTING_ISSUE, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Else

@@ -20,21 +20,11 @@ Partial Public Class XtraFrmInvoiceNo
 
 #Region " Member Variables for Convert "
 
-    Protected m_ConvertInfo As SalesModuleConvertToInfo
     Private m_strSQLFilter As String
 
 #End Region
 
 #Region " Property "
-
-    Public Property FromConvertToInfo() As SalesModuleConvertToInfo
-        Get
-            Return m_ConvertInfo
-        End Get
-        Set(ByVal value As SalesModuleConvertToInfo)
-            m_ConvertInfo = value
-        End Set
-    End Property
 
     Public Property SQLFilter() As String
         Get

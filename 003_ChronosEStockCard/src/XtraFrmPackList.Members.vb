@@ -487,13 +487,7 @@ Partial Public Class XtraFrmPackList
     End Sub
     ''' <summary>Shows the number of attachments in the attachment link.</summary>
     Private Sub PopulateAttachment(ByVal edit As HyperLinkEdit, ByVal dt As DataTable)
-        Dim n As Integer = 0
-        If dt IsNot Nothing Then
-            For Each dr As DataRow In dt.Rows
-                If dr.RowState <> DataRowState.Deleted Then n += 1
-            Next
-        End If
-        edit.EditValue = If(n = 0, locMsg035, n & " Attachment(s)")
+        PopulateAttachmentHyperLink(edit, dt)
     End Sub
     Private Sub PopulateAttachmentCtrl(ByVal edit As HyperLinkEdit, ByVal dt As DataTable)
         PopulateAttachment(edit, dt)

@@ -409,13 +409,7 @@ Partial Public Class XtraFrmSalesDeliveryOrder
     End Sub
     ''' <summary>Shows the number of attachments in the attachment link.</summary>
     Private Sub InitAttachmentInfo(ByVal edit As HyperLinkEdit, ByVal dt As DataTable)
-        Dim n As Integer = 0
-        If dt IsNot Nothing Then
-            For Each dr As DataRow In dt.Rows
-                If dr.RowState <> DataRowState.Deleted Then n += 1
-            Next
-        End If
-        edit.EditValue = If(n = 0, STR_ATTACHMENT, n & " Attachment(s)")
+        PopulateAttachmentHyperLink(edit, dt)
     End Sub
     Private Sub PopulatedHyperlinkAttachment(ByVal edit As HyperLinkEdit, ByVal dt As DataTable)
         InitAttachmentInfo(edit, dt)

@@ -347,13 +347,7 @@ Partial Public Class XtraFrmShipList
 #Region "Helpers the handlers call"
     ''' <summary>Shows the number of attachments in the attachment link.</summary>
     Private Sub BindAttachment(ByVal edit As HyperLinkEdit, ByVal dt As DataTable)
-        Dim n As Integer = 0
-        If dt IsNot Nothing Then
-            For Each dr As DataRow In dt.Rows
-                If dr.RowState <> DataRowState.Deleted Then n += 1
-            Next
-        End If
-        edit.EditValue = If(n = 0, "Attachment", n & " Attachment(s)")
+        PopulateAttachmentHyperLink(edit, dt)
     End Sub
     Private Sub Dev_LoadAttachmentPreviewToLookEdit(ByVal edit As HyperLinkEdit, ByVal dt As DataTable)
         BindAttachment(edit, dt)

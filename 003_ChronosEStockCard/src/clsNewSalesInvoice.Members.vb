@@ -8,6 +8,13 @@ Partial Public Class clsNewSalesInvoice
     ''' <summary>A date inside SQL text.</summary>
     Private Const C_DATE_FORMAT_SHORT As String = "yyyy-MM-dd"
 
+    ''' <summary>
+    ''' Columns of the master scheme a new invoice row sets first: the currency (an empty text) and
+    ''' the posted flag (False).
+    ''' </summary>
+    Public Const CCuryRate As String = clsNewTransaction.Scheme_Column.col_strCurrency
+    Public Const CFConFlag As String = clsNewTransaction.Scheme_Column.col_IsPosted
+
     ''' <summary>Decimal places a quantity is rounded to before it is compared.</summary>
     Private ReadOnly Property gc_ep As Integer
         Get
