@@ -501,6 +501,27 @@ Namespace Global
             End Get
         End Property
 
+        ''' <summary>The program's folder with the separator at the end (print preview settings go under it).</summary>
+        Public ReadOnly Property PROGRAME_PATH As String
+            Get
+                Return AppPath & "\"
+            End Get
+        End Property
+
+        ''' <summary>The document layout store the print preview reads stored layouts from.</summary>
+        Public ReadOnly Property DOC_FORM_CON As XtraFrmRptDesign
+            Get
+                Return ReportModule.ReportService.GetInstance()
+            End Get
+        End Property
+
+        ''' <summary>The company the default print documents are kept for.</summary>
+        Public ReadOnly Property SystemModule As Integer
+            Get
+                Return g_CompanyID
+            End Get
+        End Property
+
         ''' <summary>Padding the layouts get when their one-shot padding upgrade runs.</summary>
         Public gLayoutPadding As Integer = 2
 
@@ -1106,6 +1127,39 @@ Namespace Global
     End Class
 
     ''' <summary>Status texts of a document (the Status column of the document tables).</summary>
+    ''' <summary>Document type codes the print preview passes as a document's look-up type.</summary>
+    Public NotInheritable Class EnumDocType
+        Public Const QT As String = "QT"
+        Public Const SO As String = "SO"
+        Public Const SK As String = "SK"
+        Public Const SP As String = "SP"
+        Public Const SHP As String = "SHP"
+        Public Const [DO] As String = "DO"
+        Public Const IV As String = "IV"
+        Public Const CS As String = "CS"
+        Public Const SLR As String = "SLR"
+        Public Const RP As String = "RP"
+        Public Const PO As String = "PO"
+        Public Const GRN As String = "GRN"
+        Public Const GRT As String = "GRT"
+        Public Const PB As String = "PB"
+        Public Const PPY As String = "PPY"
+    End Class
+
+    ''' <summary>The signed-in user's profile.</summary>
+    Public NotInheritable Class UserSetting
+        Public Shared ReadOnly Property rpstUserProfile As ClsUserManager
+            Get
+                Return g_CurrentUser
+            End Get
+        End Property
+    End Class
+
+    ''' <summary>Look-up table names of the default print document (Common.GetIDValue).</summary>
+    Public NotInheritable Class TransactionType
+        Public Const frmStockCardNew As String = "frmStockCardNew"
+    End Class
+
     Public NotInheritable Class EnumDocStatus
         Public Const Closed As String = "Closed"
         Public Const Cancelled As String = "Cancelled"
