@@ -223,4 +223,7 @@ Partial Public Class XtraFrmCustomer
 
     Private ReadOnly gEnv As New CustomerEnvironment
 #End Region
+
+    ''' <summary>The entry of a customer picker that opens this screen to add a customer there and then.</summary>
+    Public Const ConstQuickCreateCustomer As String = "<New Customer>"
 End Class

@@ -378,9 +378,9 @@ Partial Public Class XtraFrmLocationMaintenance
         End Function
     End Class
 
-    ''' <summary>Shows the grid's print preview.</summary>
+    ''' <summary>Shows the grid's print preview under the title.</summary>
     Private Sub PrintGridControl(ByVal grid As DevExpress.XtraGrid.GridControl, ByVal strTitle As String, ByVal strSubTitle As String, ByVal bLandscape As Boolean, ByVal bFitToPage As Boolean)
-        grid.ShowPrintPreview()
+        modGeneral.ShowGridPrintPreview(grid, strTitle, strSubTitle, False, False)
     End Sub
 
     ''' <summary>

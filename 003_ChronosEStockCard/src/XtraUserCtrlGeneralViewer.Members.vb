@@ -416,9 +416,9 @@ Partial Public Class XtraUserCtrlGeneralViewer
 
 
 #Region "Session names of the print, close and open buttons"
-    ''' <summary>Shows the list's print preview (title, landscape and fit are the preview's to set).</summary>
+    ''' <summary>Shows the list's print preview under the title (landscape and fit are the preview's to set).</summary>
     Private Sub PrintGridControl(ByVal grid As DevExpress.XtraGrid.GridControl, ByVal strTitle As String, ByVal strSubTitle As String, ByVal bLandscape As Boolean, ByVal bFitToPage As Boolean)
-        grid.ShowPrintPreview()
+        modGeneral.ShowGridPrintPreview(grid, strTitle, strSubTitle, False, False)
     End Sub
 
     ''' <summary>The word put before "Tax Scheme ..." in the tax list's captions; none is set.</summary>

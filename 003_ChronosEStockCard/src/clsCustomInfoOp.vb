@@ -498,4 +498,34 @@ Public Class clsCustomInfoOp
             Return g_DbConnection
         End Get
     End Property
+
+    ' The columns of a customer record (table CustomerInfo, which the customer screen writes) as
+    ' the document screens read them to fill a document's customer, bill-to and ship-to fields.
+    ''' <summary>The prefix of the customer's reserve columns: none, they carry the reserve fields' names.</summary>
+    Public Const CCUSTNAME As String = ""
+    Public Const CPHONE As String = "strPhoneNo"
+    Public Const CFAX As String = "strFaxNo"
+    Public Const CCONTACT As String = "strContactPerson"
+    Public Const CADDDOOR As String = "strStreet1"
+    Public Const CADDBLDGN As String = "strStreet2"
+    Public Const CADDSTREET As String = "strStreet3"
+    Public Const CADDTOWN As String = "strStreet4"
+    Public Const CADDCITY As String = "strCity"
+    Public Const CADDSTATE As String = "strState"
+    Public Const CADDCODE As String = "strPostCode"
+    Public Const CADDCOUNTRY As String = "strCountry"
+    Public Const CCURRCODE As String = "strCustCurr"
+    Public Const CPTERMCODE As String = "strPaymentTerm"
+    Public Const CSALESASSIGNEE As String = "SalesPerson"
+    ' The ship-to (delivery) address.
+    Public Const CDADDDOOR As String = "ShipAddress1"
+    Public Const CDADDBLDGN As String = "ShipAddress2"
+    Public Const CDADDSTREET As String = "ShipAddress3"
+    Public Const CDADDTOWN As String = "ShipAddress4"
+    Public Const CDADDCITY As String = "ShipCity"
+    Public Const CDADDSTATE As String = "ShipState"
+    Public Const CDADDCODE As String = "ShipPostCode"
+    Public Const CDADDCOUNTRY As String = "ShipCountry"
+    Public Const CDCONTACT As String = "ShipContactPerson"
+    Public Const CDPHONE As String = "ShipPhoneNo"
 End Class

@@ -296,4 +296,34 @@ Public Class clsSrTxnType
     Private Const gc_strSuccess As String = "OK"
     Private Const gc_strReturn As String = "BadCon"
     Private Const gc_strNothing As String = "Nothing"
+
+    ''' <summary>
+    ''' The field names of a transaction type: the stock-in template's field for it (TxnCode), the
+    ''' columns of the type list (tblSrTxnType) the pickers bind, and its reserve fields.
+    ''' </summary>
+    Public NotInheritable Class FieldSet
+        ''' <summary>The template field that holds the document's transaction type.</summary>
+        Public Const TxnCode As String = "TxnCode"
+        ''' <summary>The type's code, which the picker shows and stores.</summary>
+        Public Const DisplayCode As String = "strCode"
+        Public Const TxnDesc As String = "strDesc"
+        Public Const strCode As String = "strCode"
+        ''' <summary>The record's ID.</summary>
+        Public Const PrimaryID As String = "intSrTxnTypeID"
+        Public Const ReserveCol1 As String = "StrReserveCol1"
+        Public Const ReserveCol2 As String = "StrReserveCol2"
+        Public Const ReserveCol3 As String = "StrReserveCol3"
+        Public Const ReserveCol4 As String = "StrReserveCol4"
+        Public Const ReserveCol5 As String = "StrReserveCol5"
+        Public Const ReserveCol6 As String = "StrReserveCol6"
+        Public Const ReserveCol7 As String = "StrReserveCol7"
+        Public Const ReserveCol8 As String = "StrReserveCol8"
+        Public Const ReserveCol9 As String = "bReserveCol9"
+        Public Const ReserveCol10 As String = "bReserveCol10"
+        Public Const ReserveCol11 As String = "dtReserveCol11"
+        Public Const ReserveCol12 As String = "dtReserveCol12"
+        Public Const ReserveCol13 As String = "StrReserveCol13"
+        Public Const ReserveCol14 As String = "StrReserveCol14"
+        Public Const ReserveCol15 As String = "StrReserveCol15"
+    End Class
 End Class
