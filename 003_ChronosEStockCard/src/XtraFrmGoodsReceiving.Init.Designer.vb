@@ -829,6 +829,9 @@ Partial Class XtraFrmGoodsReceiving
         Me.ClientSize = New System.Drawing.Size(1040, 940)
         Me.Controls.Add(Me.lycMain)
         Me.Name = "XtraFrmGoodsReceiving"
+        ' the form's handlers that name no Handles clause
+        AddHandler Me.Load, AddressOf Me.XtraFrmGoodsReceiving_Load
+        AddHandler Me.FormClosing, AddressOf Me.XtraFrmGoodsReceiving_FormClosing
         Me.ResumeLayout(False)
     End Sub
 

@@ -588,18 +588,9 @@ Partial Public Class XtraFrmGoodsReceiving
         cmdSearch_Click(sender, e)
     End Sub
 
-    ''' <summary>A name typed into a lookup that is not in its list is added to it.</summary>
+    ''' <summary>A name typed into the received-by lookup is added to its list (glkReceiveBy_ProcessNewValue).</summary>
     Private Sub GridLookUpEdit_ProcessNewValue(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.Controls.ProcessNewValueEventArgs)
-        Dim edit As GridLookUpEdit = TryCast(sender, GridLookUpEdit)
-        If edit Is Nothing OrElse e.DisplayValue Is Nothing Then Return
-        Dim dt As DataTable = TryCast(edit.Properties.DataSource, DataTable)
-        If dt Is Nothing AndAlso TypeOf edit.Properties.DataSource Is DataView Then dt = CType(edit.Properties.DataSource, DataView).Table
-        If dt Is Nothing OrElse Not dt.Columns.Contains(edit.Properties.ValueMember) Then Return
-        Dim r As DataRow = dt.NewRow
-        r(edit.Properties.ValueMember) = e.DisplayValue
-        If edit.Properties.DisplayMember <> String.Empty AndAlso dt.Columns.Contains(edit.Properties.DisplayMember) Then r(edit.Properties.DisplayMember) = e.DisplayValue
-        dt.Rows.Add(r)
-        e.Handled = True
+        glkReceiveBy_ProcessNewValue(sender, e)
     End Sub
 #End Region
 

@@ -724,6 +724,9 @@ Partial Class XtraFrmGoodsReturn
         Me.ClientSize = New System.Drawing.Size(1040, 914)
         Me.Controls.Add(Me.lycMain)
         Me.Name = "XtraFrmGoodsReturn"
+        ' the form's handlers that name no Handles clause
+        AddHandler Me.Load, AddressOf Me.XtraFrmGoodsReturn_Load
+        AddHandler Me.FormClosing, AddressOf Me.XtraFrmGoodsReturn_FormClosing
         Me.ResumeLayout(False)
     End Sub
 

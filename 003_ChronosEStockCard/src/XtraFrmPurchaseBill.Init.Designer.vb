@@ -604,6 +604,9 @@ Partial Class XtraFrmPurchaseBill
         Me.ClientSize = New System.Drawing.Size(1040, 940)
         Me.Controls.Add(Me.lycMain)
         Me.Name = "XtraFrmPurchaseBill"
+        ' the form's handlers that name no Handles clause
+        AddHandler Me.Load, AddressOf Me.XtraFrmPurchaseBill_Load
+        AddHandler Me.FormClosing, AddressOf Me.XtraFrmPurchaseBill_Closing
         Me.ResumeLayout(False)
     End Sub
 

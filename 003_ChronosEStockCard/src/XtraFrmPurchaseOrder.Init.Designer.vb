@@ -711,6 +711,18 @@ Partial Class XtraFrmPurchaseOrder
         Me.ClientSize = New System.Drawing.Size(1040, 966)
         Me.Controls.Add(Me.lycMain)
         Me.Name = "XtraFrmPurchaseOrder"
+        ' the form's handlers that name no Handles clause
+        AddHandler Me.Activated, AddressOf Me.XtraFrmPurchaseOrder_Activated
+        AddHandler Me.FormClosing, AddressOf Me.XtraFrmPurchaseOrder_FormClosing
+        AddHandler Me.glkTaxScheme.Popup, AddressOf Me.GlkLookUpEdit_Popup
+        AddHandler Me.glkPONo.Popup, AddressOf Me.GlkLookUpEdit_Popup
+        AddHandler Me.glkSupplier.Popup, AddressOf Me.GlkLookUpEdit_Popup
+        AddHandler Me.glkShipTerm.Popup, AddressOf Me.GlkLookUpEdit_Popup
+        AddHandler Me.glkShipMethod.Popup, AddressOf Me.GlkLookUpEdit_Popup
+        AddHandler Me.glkCostCenter.Popup, AddressOf Me.GlkLookUpEdit_Popup
+        AddHandler Me.glkSearchSupplier.Popup, AddressOf Me.GlkLookUpEdit_Popup
+        AddHandler Me.glkServices.Popup, AddressOf Me.GlkLookUpEdit_Popup
+        AddHandler Me.glkItem.Popup, AddressOf Me.GlkLookUpEdit_Popup
         Me.ResumeLayout(False)
     End Sub
 

@@ -595,9 +595,9 @@ Partial Public Class XtraFrmPurchaseOrder
         If edit IsNot Nothing Then edit.SelectAll()
     End Sub
 
+    ''' <summary>The tax scheme's change handler (cmbTaxScheme_EditValueChanged) under the name ClearTxn attaches.</summary>
     Private Sub glkTaxScheme_EditValueChanged(ByVal sender As Object, ByVal e As EventArgs)
-        If glkTaxScheme.EditValue Is Nothing Then Return
-        UpdateTaxPriceIntoNetAmount(glkTaxScheme.EditValue.ToString)
+        cmbTaxScheme_EditValueChanged(sender, e)
     End Sub
 
     ''' <summary>Convert to purchase invoice (a supplier bill) from the convert menu.</summary>

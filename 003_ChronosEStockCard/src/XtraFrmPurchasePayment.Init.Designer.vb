@@ -605,6 +605,9 @@ Partial Class XtraFrmPurchasePayment
         Me.ClientSize = New System.Drawing.Size(1040, 940)
         Me.Controls.Add(Me.lycMain)
         Me.Name = "XtraFrmPurchasePayment"
+        ' the form's handlers that name no Handles clause
+        AddHandler Me.Load, AddressOf Me.XtraFrmPurchasePayment_Load
+        AddHandler Me.FormClosing, AddressOf Me.XtraFrmSalesReturn_FormClosing
         Me.ResumeLayout(False)
     End Sub
 
