@@ -1,0 +1,92 @@
+Imports System.Drawing
+Imports TestSupport
+Imports Chronos.CPM.Controls
+Imports Chronos.EStockCard
+Imports Chronos.EStockCard.clsMigrationTools
+
+' The maker's control library the location map, rack editing and label designer draw with
+' (Chronos.CPM.Controls), and the picture store the product, company and attachment screens keep
+' their images in (clsPublic, table tblImage).
+Public Class MasterDataTests
+
+    ''' <summary>A canvas with one rack (text box), one line and one picture on it.</summary>
+    Private Shared Function MapWithOneOfEach() As PCanvas
+        Dim canvas As New PCanvas With {.Size = New Size(400, 300)}
+        Dim rack As New PTextBox With {.Name = "R1", .Text = "R1", .Location = New Point(10, 20)}
+        rack.SetStringProperty("LOCATION_NM", "R1")
+        rack.SetStringProperty(PTextBox.ptbTextProperties.FontType, "Arial")
+        canvas.Controls.Add(rack)
+        Dim line As New PLine With {.Name = "L1"}
+        line.PenStyle = New Pen(Color.Red, 5)
+        canvas.Controls.Add(line)
+        Dim picture As New PPictureBox()
+        picture.SetPicture(New Bitmap(10, 10))
+        canvas.Controls.Add(picture)
+        Return canvas
+    End Function
+
+    <Fact>
+    Public Sub CanvasHoldsWhatIsPlacedOnItByKind()
+        Dim canvas = MapWithOneOfEach()
+        Assert.Equal(1, canvas.TextBoxes.Count)
+        Assert.Equal(1, canvas.Lines.Count)
+        Assert.Equal(1, canvas.PictureBoxes.Count)
+        ' Property keys are matched without regard to case, and the enum keys are the label keys.
+        Assert.Equal("R1", canvas.TextBoxes(0).GetStringProperty("location_nm"))
+        Assert.Equal("Arial", canvas.TextBoxes(0).GetStringProperty(PTextBox.KEY_FONTNAME))
+    End Sub
+
+    <Fact>
+    Public Sub SelectingAnItemTellsItsKind()
+        Dim canvas = MapWithOneOfEach()
+        Assert.Equal(PCanvas.SelectedTypeEnum.None, canvas.SelectedType)
+        canvas.Selected = canvas.TextBoxes(0)
+        Assert.Equal(PCanvas.SelectedTypeEnum.Textbox, canvas.SelectedType)
+        canvas.Selected = canvas.Lines(0)
+        Assert.Equal(PCanvas.SelectedTypeEnum.Line, canvas.SelectedType)
+        canvas.Selected = canvas.PictureBoxes(0)
+        Assert.Equal(PCanvas.SelectedTypeEnum.Image, canvas.SelectedType)
+    End Sub
+
+    ' The location map stores each tab's canvas with Serialize and draws it again with Deserialize.
+    <Fact>
+    Public Sub SerializedCanvasComesBackTheSame()
+        Dim canvas = MapWithOneOfEach()
+        Dim copy As New PCanvas()
+        copy.Deserialize(canvas.Serialize())
+        Assert.Equal(1, copy.TextBoxes.Count)
+        Assert.Equal(1, copy.Lines.Count)
+        Assert.Equal(1, copy.PictureBoxes.Count)
+        Assert.Equal("R1", copy.TextBoxes(0).GetStringProperty("LOCATION_NM"))
+        Assert.Equal(New Point(10, 20), copy.TextBoxes(0).Location)
+        Assert.Equal(Color.Red.ToArgb, copy.Lines(0).PenStyle.Color.ToArgb)
+    End Sub
+
+    <Fact>
+    Public Sub ClearingTheRacksTakesThemOffTheCanvas()
+        Dim canvas = MapWithOneOfEach()
+        canvas.Selected = canvas.TextBoxes(0)
+        canvas.TextBoxes.Clear()
+        Assert.Equal(0, canvas.TextBoxes.Count)
+        Assert.Equal(2, canvas.Controls.Count)
+        Assert.Null(canvas.Selected)
+    End Sub
+
+    ' A picture is stored, read back by its ID and removed, as the product and company screens do.
+    <Fact>
+    Public Sub PictureIsStoredReadBackAndRemoved()
+        Using server As New SqlServerStandIn()
+            Dim db As New DBsetting With {.SQLServerName = server.ServerName, .DatabaseName = "eStock",
+                                          .LoginUser = server.Login, .Password = server.Password}
+            Assert.Equal("OK", db.TestLogin())
+            Globals.g_DbConnection = db
+            Dim bytes = clsPublic.ConvertImageToByteArray(New Bitmap(4, 3))
+            Dim id As Long = clsPublic.SavePhotoData(bytes)
+            Assert.True(id > 0)
+            Assert.Equal(bytes, clsPublic.LoadPhotoData(id))
+            Assert.Equal(1, clsPublic.DeletePhotoData(id))
+            Assert.Null(clsPublic.LoadPhotoData(id))
+        End Using
+    End Sub
+
+End Class
