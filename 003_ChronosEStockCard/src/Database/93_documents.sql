@@ -1,0 +1,48 @@
+-- Documents (issue 22): print templates and the document designer.
+
+-- J42/J48: document layouts. The print preview's selector (XtraFrmDocSelector) lists them by type
+-- (report_id, document); the designer centre reads a layout by id through report_layout. Ids start
+-- at 2: the selector takes 0 for "cancel" and 1 for "the default document".
+CREATE TABLE report (
+    report_id int IDENTITY(2,1) NOT NULL PRIMARY KEY,
+    document nvarchar(200) NOT NULL,
+    type nvarchar(100) NOT NULL,
+    layout varbinary(max) NULL
+);
+GO
+CREATE VIEW report_layout AS
+SELECT report_id AS id, document, type, layout FROM report;
+GO
+
+-- J42: each document type's default layout (report.report_id).
+CREATE TABLE report_setting (
+    report_type nvarchar(100) NOT NULL,
+    default_document_id int NULL
+);
+GO
+
+-- J48: documents assigned to document types (clsDocumentLibrary).
+CREATE TABLE ComDocRelationshipTable (
+    DocumentName nvarchar(200) NULL,
+    DocType nvarchar(100) NULL,
+    CompanyID int NULL,
+    ISSYSTEM bit NOT NULL DEFAULT 0
+);
+GO
+
+-- The end-user report designer's layouts (RPT_DES_TB) and its list (RPT_SAV_TB).
+CREATE TABLE RPT_DES_TB (
+    REPORT_ID bigint NOT NULL PRIMARY KEY,
+    REPORT_IMAGE varbinary(max) NULL
+);
+GO
+CREATE TABLE RPT_SAV_TB (
+    REPORT_ID bigint NOT NULL,
+    REPORT_TITLE nvarchar(200) NULL,
+    USER_ID nvarchar(50) NULL,
+    CREATE_DATE nvarchar(50) NULL,
+    SYS_ID int NULL,
+    FOLDER int NULL,
+    ACTIVE nvarchar(1) NULL
+);
+GO
