@@ -19,7 +19,7 @@ Imports DevExpress.XtraGrid.Views.Base
 ''' can choose "nothing". Captions and hidden columns are set by column name, so each named column
 ''' must exist in the table the lookup returns.
 ''' </summary>
-Public Class ResourceCommon
+Partial Public Class ResourceCommon
 
 #Region "Lookup"
 
