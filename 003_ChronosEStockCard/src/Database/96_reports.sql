@@ -1,0 +1,81 @@
+-- Reports part 1: the document tables the report queries of clsReports.28 read (stock transfer
+-- details, purchase order summary and details, goods receiving details, average moving sales).
+-- A document (purchase order, delivery, goods receiving, transfer, sale ...) is a document_data row
+-- with its lines in document_data_child; its kind is its document code, and application_settings
+-- lists, per kind, the document code ids as comma-separated text (read with dbo.fCSVToTable).
+-- Columns as the queries name and read them; one batch per table.
+
+-- A document: a later one (delivery, goods receiving) names the one it follows in
+-- template_document_data_id.
+CREATE TABLE document_data (
+    document_data_id int IDENTITY(1,1) PRIMARY KEY,
+    document_codes_id int NULL,
+    company_id int NULL,
+    document_no nvarchar(50) NULL,
+    document_date datetime NULL,
+    due_date datetime NULL,
+    document_ref_no nvarchar(50) NULL,
+    supplier_name nvarchar(200) NULL,
+    [description] nvarchar(500) NULL,
+    [status] int NULL,
+    template_document_data_id int NULL,
+    cancelled bit NOT NULL DEFAULT 0
+);
+GO
+
+-- A document's line; a line of a later document names the line it follows.
+CREATE TABLE document_data_child (
+    document_child_item_id int IDENTITY(1,1) PRIMARY KEY,
+    document_data_id int NOT NULL,
+    template_document_child_item_id int NULL,
+    item_code nvarchar(100) NULL,
+    [description] nvarchar(500) NULL,
+    unit_measure nvarchar(50) NULL,
+    quantity float NULL,
+    qty_received float NULL,
+    rejectQty float NULL,
+    document_label_code nvarchar(50) NULL,
+    remarks nvarchar(500) NULL
+);
+GO
+
+-- A document code (numbering) and the label it prints under; the label belongs to a company.
+CREATE TABLE document_codes (
+    document_codes_id int IDENTITY(1,1) PRIMARY KEY,
+    document_label_id int NULL,
+    code nvarchar(50) NULL
+);
+GO
+
+CREATE TABLE document_label (
+    document_label_id int IDENTITY(1,1) PRIMARY KEY,
+    company_id int NULL,
+    label nvarchar(100) NULL
+);
+GO
+
+-- The companies of the installation (chronos_main.dbo.company).
+CREATE TABLE company (
+    company_id int IDENTITY(1,1) PRIMARY KEY,
+    company_name nvarchar(200) NULL
+);
+GO
+
+-- Per kind of document, the document code ids that make it, as comma-separated text.
+CREATE TABLE application_settings (
+    application_settings_id int IDENTITY(1,1) PRIMARY KEY,
+    trans_type_purchase_order nvarchar(500) NULL,
+    trans_type_purchase_order_return nvarchar(500) NULL,
+    trans_type_goods_receiving nvarchar(500) NULL,
+    trans_type_goods_delivery nvarchar(500) NULL,
+    trans_type_stock_transfer nvarchar(500) NULL,
+    trans_type_sales nvarchar(500) NULL
+);
+GO
+
+-- The document statuses that end a document (completed, closed), as comma-separated text.
+CREATE TABLE document_status (
+    document_status_id int IDENTITY(1,1) PRIMARY KEY,
+    status_completed_closed nvarchar(500) NULL
+);
+GO
