@@ -20,6 +20,7 @@ Public Class ReportQueryTests
             Common.InsertCommand(db, "INSERT INTO document_data (document_codes_id, company_id, document_no, document_date) VALUES (1, 1, 'PO-1', '2024-01-02'), (2, 1, 'TR-1', '2024-01-03')")
             Common.InsertCommand(db, "INSERT INTO document_data_child (document_data_id, item_code, quantity) VALUES (1, 'I1', 10), (2, 'I2', 3)")
 
+            RAFramework.eStockCard.GlobalVariable.ev = False
             Dim ds = New clsReports().GetStockTransferDetail(db, 1, New DataSet)
 
             Assert.False(RAFramework.eStockCard.GlobalVariable.ev)
