@@ -381,6 +381,10 @@ Namespace DevExpress.Utils
         Public Sub New([object] As Object, text As String, title As String)
             Me.New([object], text) : Me.Title = title
         End Sub
+        Public Sub New([object] As Object, text As String, iconType As ToolTipIconType)
+            Me.New([object], text) : Me.IconType = iconType
+        End Sub
+        Public Property IconType As ToolTipIconType
         Public Property [Object] As Object
         Public Property Text As String
         Public Property Title As String

@@ -25,6 +25,16 @@ Namespace DevExpress.XtraGrid.Views.Base
         ShowOnlyInEditor
     End Enum
 
+    ' The cell a tooltip belongs to: row, column and the cell's name.
+    Public Class CellToolTipInfo
+        Public Sub New(rowHandle As Integer, column As GridColumn, cellName As Object)
+            Me.RowHandle = rowHandle : Me.Column = column : Me.CellName = cellName
+        End Sub
+        Public ReadOnly Property RowHandle As Integer
+        Public ReadOnly Property Column As GridColumn
+        Public ReadOnly Property CellName As Object
+    End Class
+
     Public Class CellValueChangedEventArgs
         Inherits EventArgs
         Public Sub New(rowHandle As Integer, column As GridColumn, value As Object)
