@@ -1864,6 +1864,17 @@ Namespace Global
         Public Shared Function EscapeSql(ByVal value As Object) As String
             Return FixQuote(value)
         End Function
+
+        ''' <summary>A date held as text, in the program's date format (other text as it is).</summary>
+        Public Shared Function GetDate(ByVal value As String) As String
+            If IsDate(value) Then Return CDate(value).ToString(Globals.g_DateFormat)
+            Return value
+        End Function
+
+        ''' <summary>Applies a dock panel's layout saved for this form, user and company (UserLayoutFile).</summary>
+        Public Shared Sub RestoreDockLayout(ByVal panel As Object, ByVal formName As String, ByVal userID As String, ByVal company As Integer)
+            UserLayoutFile.Restore(panel, formName, userID, company)
+        End Sub
     End Class
 
     ''' <summary>The session under the names the delivery order and main window use.</summary>
@@ -2108,11 +2119,33 @@ Namespace Global
         Public Const TableSalesPickingOrderMasterDetail As String = "TableSalesPickingOrderMasterDetail"
         Public Const TableSalesReturnMasterDetail As String = "TableSalesReturnMasterDetail"
 
+        ''' <summary>Columns of the document lists the sales return's searches show, and their captions.</summary>
         Public NotInheritable Class ConstantColumn
-            Public Const CASH_SALES_ORDER_MASTER As String = "CASH_SALES_ORDER_MASTER"
-            Public Const SALES_DO_MASTER As String = "SALES_DO_MASTER"
-            Public Const SALES_PICKING_MASTER As String = "SALES_PICKING_MASTER"
-            Public Const SALES_RETURN_MASTER As String = "SALES_RETURN_MASTER"
+            Public NotInheritable Class CASH_SALES_ORDER_MASTER
+                Public Const AutoNo As String = "AutoNo"
+                Public Const CashSONo As String = "CashSONo"
+                Public Const CashSONetTotalAmount As String = "CashSONetTotalAmount"
+                Public Const PurposeDocDateCaption As String = "Cash Sales Date"
+            End Class
+            Public NotInheritable Class SALES_DO_MASTER
+                Public Const AutoNo As String = "AutoNo"
+                Public Const DONo As String = "DONo"
+                Public Const NetTotalAmount As String = "NetTotalAmount"
+                Public Const PurposeDocDateCaption As String = "Delivery Date"
+            End Class
+            Public NotInheritable Class SALES_PICKING_MASTER
+                Public Const AutoNo As String = "AutoNo"
+                Public Const PurchaseUnit As String = "PickingNo"
+                Public Const PurchaseTotalAmount As String = "TotalAmount"
+                Public Const PurposeDocDateCaption As String = "Picking Date"
+            End Class
+            Public NotInheritable Class SALES_RETURN_MASTER
+                Public Const AutoNo As String = "AutoNo"
+                Public Const SOReturnNo As String = "SOReturnNo"
+                Public Const STDocNo As String = "STDocNo"
+                Public Const AmountAppliedToAR As String = "AmountAppliedToAR"
+                Public Const PurposeDocDateCaption As String = "Return Date"
+            End Class
         End Class
 
         Public NotInheritable Class ConstantTable
