@@ -25,4 +25,23 @@ Partial Public Class XtraUserctrlAlertDetails
         UserLayoutFile.Restore(view, CStr(key), userID, company)
     End Sub
 
+#Region "Names of other pieces"
+    ''' <summary>Privilege codes and report groups; each holds its own name.</summary>
+    Private NotInheritable Class Code
+        Public Const AuditTrail As String = "AuditTrail"
+        Public Const AlertSummary As String = "AlertSummary"
+        Public Const AlertDetails As String = "AlertDetails"
+        Public Const FrequencyOfItemSummary As String = "FrequencyOfItemSummary"
+        Public Const FrequencyOfLocationSummary As String = "FrequencyOfLocationSummary"
+        Public Const FrequencyOfItemToLocationSummary As String = "FrequencyOfItemToLocationSummary"
+        Public Const FrequencyOfLocationToItemSummary As String = "FrequencyOfLocationToItemSummary"
+        Public Const FrequencyOfOperationTask As String = "FrequencyOfOperationTask"
+    End Class
+
+    ''' <summary>Privilege codes and report groups; each holds its own name.</summary>
+    Private NotInheritable Class MainReportID
+        Public Const Alert As String = "Alert"
+    End Class
+#End Region
+
 End Class

@@ -1212,4 +1212,499 @@ Partial Public Class XtraUserctrlGC
         End Get
     End Property
 
+#Region "Names of other pieces"
+    ''' <summary>The layout store and company as the stock-card pieces name them.</summary>
+    Private NotInheritable Class modGeneratedCodes
+        Public Shared ReadOnly Property DBConnString As Integer
+            Get
+                Return Globals.g_CompanyID
+            End Get
+        End Property
+
+        Public Shared Sub SaveGridLayout(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As String, ByVal userID As Object, ByVal company As Object)
+            UserLayoutFile.Save(view, key, userID, company)
+        End Sub
+    End Class
+
+    ''' <summary>Connection, company, user, formats and layouts as the purchase-by-item pieces name them.</summary>
+    Private NotInheritable Class modCore
+        Public Shared ReadOnly Property strDateSettings As DBsetting
+            Get
+                Return Globals.g_DbConnection
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property strConnectionString As Integer
+            Get
+                Return Globals.g_CompanyID
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property objUserInfo As ClsUserManager
+            Get
+                Return Globals.g_CurrentUser
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Cur As String
+            Get
+                Return Globals.g_BaseCurrency
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property strQtyDecimals As String
+            Get
+                Return String.Empty
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property strNumberFormat As String
+            Get
+                Return "n" & Globals.g_DecimalPlace
+            End Get
+        End Property
+
+        Public Shared Sub StyleGridView(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As Object, ByVal userID As Object, ByVal company As Object)
+            UserLayoutFile.Restore(view, CStr(key), userID, company)
+        End Sub
+
+        Public Shared Sub StyleGridColumnCaption(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As Object, ByVal userID As Object, ByVal company As Object)
+            UserLayoutFile.Restore(view, CStr(key), userID, company)
+        End Sub
+    End Class
+
+    ''' <summary>Connection, company, user, formats and layouts as the stock-card and goods-movement pieces name them.</summary>
+    Private NotInheritable Class oMain
+        Public Shared ReadOnly Property myCurr As DBsetting
+            Get
+                Return Globals.g_DbConnection
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property myUnit As Integer
+            Get
+                Return Globals.g_CompanyID
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property CurrentUser As ClsUserManager
+            Get
+                Return Globals.g_CurrentUser
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property DecimalPlaces As Integer
+            Get
+                Return Globals.g_DecimalPlace
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property QuantityPlaces As String
+            Get
+                Return "n" & Globals.g_DecimalPlace
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property CurrencyPlaces As String
+            Get
+                Return "n" & Globals.g_CurrencyPlace
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property CountCaption As String
+            Get
+                Return String.Empty
+            End Get
+        End Property
+
+        Public Shared Sub SetUserGridLayout(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As Object, ByVal userID As Object, ByVal company As Object)
+            UserLayoutFile.Restore(view, CStr(key), userID, company)
+        End Sub
+
+        Public Shared Sub SummaryUserGridLayout(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As Object, ByVal userID As Object, ByVal company As Object)
+            UserLayoutFile.Restore(view, CStr(key) & "_Summary", userID, company)
+        End Sub
+    End Class
+
+    ''' <summary>Connection, company, user, formats and layouts as the inventory-aging pieces name them.</summary>
+    Private NotInheritable Class SystemProcesses
+        Public Shared ReadOnly Property dbOption As DBsetting
+            Get
+                Return Globals.g_DbConnection
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property connectionString As Integer
+            Get
+                Return Globals.g_CompanyID
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property currentUser As ClsUserManager
+            Get
+                Return Globals.g_CurrentUser
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property cmnDecimalPlaces As Integer
+            Get
+                Return Globals.g_CurrencyPlace
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property cmnQtyString As String
+            Get
+                Return "n" & Globals.g_DecimalPlace
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property cmnPriceString As String
+            Get
+                Return "n" & Globals.g_CurrencyPlace
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property cmnARFormatSize As Integer
+            Get
+                Return Globals.g_CurrencyPlace
+            End Get
+        End Property
+
+        Public Shared Sub AuditLogX(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As Object, ByVal userID As Object, ByVal company As Object)
+            UserLayoutFile.Restore(view, CStr(key), userID, company)
+        End Sub
+
+        Public Shared Sub AuditLogDetailX(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As Object, ByVal userID As Object, ByVal company As Object)
+            UserLayoutFile.Restore(view, CStr(key), userID, company)
+        End Sub
+    End Class
+
+    ''' <summary>Connection, company, user and quantity decimals as the inventory-aging-by-cost pieces name them.</summary>
+    Private NotInheritable Class AppModule
+        Public Shared ReadOnly Property gConnection As DBsetting
+            Get
+                Return Globals.g_DbConnection
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property gCurrentLanguage As Integer
+            Get
+                Return Globals.g_CompanyID
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property gCurrentUser As ClsUserManager
+            Get
+                Return Globals.g_CurrentUser
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property m_strQtyPrecisionFormat As Integer
+            Get
+                Return Globals.g_DecimalPlace
+            End Get
+        End Property
+    End Class
+
+    ''' <summary>The grid-layout helpers as the item-list pieces name them.</summary>
+    Private NotInheritable Class GeneralFunctions
+        Public Shared Sub FormatGridView(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As Object, ByVal userID As Object, ByVal company As Object)
+            UserLayoutFile.Restore(view, CStr(key), userID, company)
+        End Sub
+
+        Public Shared Sub ApplyGridViewSettings(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As Object, ByVal userID As Object, ByVal company As Object)
+            UserLayoutFile.Restore(view, CStr(key), userID, company)
+        End Sub
+    End Class
+
+    ''' <summary>The grid-layout helpers as the hit-ranking pieces name them.</summary>
+    Private NotInheritable Class funcClass
+        Public Shared Sub FormatGridview(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As Object, ByVal userID As Object, ByVal company As Object)
+            UserLayoutFile.Restore(view, CStr(key), userID, company)
+        End Sub
+
+        Public Shared Sub FormatGridviewCostInQty(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As Object, ByVal userID As Object, ByVal company As Object)
+            UserLayoutFile.Restore(view, CStr(key) & "_CostInQty", userID, company)
+        End Sub
+    End Class
+
+    ''' <summary>The grid-layout helpers as the moving-average pieces name them.</summary>
+    Private NotInheritable Class modInvReports
+        Public Shared Sub InitializeGridLayout(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As Object, ByVal userID As Object, ByVal company As Object)
+            UserLayoutFile.Restore(view, CStr(key), userID, company)
+        End Sub
+
+        Public Shared Sub GetReportHeaders(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As Object, ByVal userID As Object, ByVal company As Object)
+            UserLayoutFile.Restore(view, CStr(key) & "_Headers", userID, company)
+        End Sub
+    End Class
+
+    ''' <summary>Connection and company as the item and location look-ups name them.</summary>
+    Private NotInheritable Class MySession
+        Public Shared ReadOnly Property DataBase As DBsetting
+            Get
+                Return Globals.g_DbConnection
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property UserLocationID As Integer
+            Get
+                Return Globals.g_CompanyID
+            End Get
+        End Property
+    End Class
+
+    ''' <summary>Connection and company as the location and serial-number look-ups name them.</summary>
+    Private NotInheritable Class gobjAppSettings
+        Public Shared ReadOnly Property strConnectionString As DBsetting
+            Get
+                Return Globals.g_DbConnection
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property strDatabaseName As Integer
+            Get
+                Return Globals.g_CompanyID
+            End Get
+        End Property
+    End Class
+
+    ''' <summary>Quantity format of the stock-balance pieces.</summary>
+    Private NotInheritable Class modGeneratedFieldsFunc
+        Public Shared ReadOnly Property g_clmQuantity As String
+            Get
+                Return "n" & Globals.g_DecimalPlace
+            End Get
+        End Property
+    End Class
+
+    ''' <summary>Report types of the sales and purchase transaction reports; each holds its own name.</summary>
+    Private NotInheritable Class clsEnum
+        Public Const stckTxnDailySalesDtlByItem As String = "stckTxnDailySalesDtlByItem"
+        Public Const stckTxnDailySalesSmryByItem As String = "stckTxnDailySalesSmryByItem"
+        Public Const stckTxnDailySalesSmryWithDtlBelow As String = "stckTxnDailySalesSmryWithDtlBelow"
+        Public Const stckTxnMonthlySalesDtlByItem As String = "stckTxnMonthlySalesDtlByItem"
+        Public Const stckTxnMonthlySalesSmryByItem As String = "stckTxnMonthlySalesSmryByItem"
+        Public Const stckTxnYearlySalesDtlByItem As String = "stckTxnYearlySalesDtlByItem"
+        Public Const stckTxnYearlySalesSmryByItem As String = "stckTxnYearlySalesSmryByItem"
+        Public Const stckTxnPurchaseDtlByItem As String = "stckTxnPurchaseDtlByItem"
+        Public Const stckTxnPurchaseSmryByItem As String = "stckTxnPurchaseSmryByItem"
+        Public Const stckTxnMonthPurchaseDtlByItem As String = "stckTxnMonthPurchaseDtlByItem"
+        Public Const stckTxnMonthPurchaseSmryByItem As String = "stckTxnMonthPurchaseSmryByItem"
+        Public Const stckTxnYearlyPurchaseDtlByItem As String = "stckTxnYearlyPurchaseDtlByItem"
+        Public Const stckTxnYearlyPurchaseSmryByItem As String = "stckTxnYearlyPurchaseSmryByItem"
+        Public Const stckTxnDailyReturnDtlByItem As String = "stckTxnDailyReturnDtlByItem"
+        Public Const stckTxnDailyReturnSmryByItem As String = "stckTxnDailyReturnSmryByItem"
+        Public Const stckTxnMonthlyReturnDtlByItem As String = "stckTxnMonthlyReturnDtlByItem"
+        Public Const stckTxnMonthlyReturnSmryByItem As String = "stckTxnMonthlyReturnSmryByItem"
+        Public Const stckTxnYearlyReturnDtlByItem As String = "stckTxnYearlyReturnDtlByItem"
+        Public Const stckTxnYearlyReturnSmryByItem As String = "stckTxnYearlyReturnSmryByItem"
+        Public Const stckTxnPurchaseDebtorDtlByItem As String = "stckTxnPurchaseDebtorDtlByItem"
+        Public Const stckTxnPurchaseDeptorSmryByItem As String = "stckTxnPurchaseDeptorSmryByItem"
+        Public Const stckTxnMonthPurchaseDebtorDtlByItem As String = "stckTxnMonthPurchaseDebtorDtlByItem"
+        Public Const stckTxnMonthPurchaseDeptorSmryByItem As String = "stckTxnMonthPurchaseDeptorSmryByItem"
+        Public Const stckTxnYrlyPurchaseDebtorDtlByItem As String = "stckTxnYrlyPurchaseDebtorDtlByItem"
+        Public Const stckTxnYrlyPurchaseDeptorSmryByItem As String = "stckTxnYrlyPurchaseDeptorSmryByItem"
+        Public Const stckTxnDailySales As String = "stckTxnDailySales"
+        Public Const stckTxnSmryDailySales As String = "stckTxnSmryDailySales"
+        Public Const stckTxnSalesByItemGrup As String = "stckTxnSalesByItemGrup"
+        Public Const stckTxnDailySalesByItemBrand As String = "stckTxnDailySalesByItemBrand"
+        Public Const stckTxnMonthlySalesByItemGrup As String = "stckTxnMonthlySalesByItemGrup"
+        Public Const stckTxnMonthlySalesByItemBrand As String = "stckTxnMonthlySalesByItemBrand"
+        Public Const stckTxnYearlySalesByItemGrup As String = "stckTxnYearlySalesByItemGrup"
+        Public Const stckTxnYearlySalesByItemBrand As String = "stckTxnYearlySalesByItemBrand"
+        Public Const stckTxnPurchaseByItemGrup As String = "stckTxnPurchaseByItemGrup"
+        Public Const stckTxnPurchaseByItemBrand As String = "stckTxnPurchaseByItemBrand"
+        Public Const stckTxnMonthlyPurchaseByItemGrup As String = "stckTxnMonthlyPurchaseByItemGrup"
+        Public Const stckTxnMonthlyPurchaseByItemBrand As String = "stckTxnMonthlyPurchaseByItemBrand"
+        Public Const stckTxnYearlyPurchaseByItemGrup As String = "stckTxnYearlyPurchaseByItemGrup"
+        Public Const stckTxnYearlyPurchaseByItemBrand As String = "stckTxnYearlyPurchaseByItemBrand"
+        Public Const stckTxnDailySalesInvoice As String = "stckTxnDailySalesInvoice"
+        Public Const stckTxnDailySalesInvcPayment As String = "stckTxnDailySalesInvcPayment"
+        Public Const stckTxnSalesByItemGrupWthDtl As String = "stckTxnSalesByItemGrupWthDtl"
+        Public Const stckTxnDailySalesWithDtl As String = "stckTxnDailySalesWithDtl"
+        Public Const stckTxnDailySalesCutOffDate As String = "stckTxnDailySalesCutOffDate"
+        Public Const stckTxnExtraCost As String = "stckTxnExtraCost"
+        Public Const stckTxnItemByJob As String = "stckTxnItemByJob"
+        Public Const stckTxnCommonJob As String = "stckTxnCommonJob"
+        Public Const stckTxnMonthlySales As String = "stckTxnMonthlySales"
+        Public Const stckTxnSmryMonthlySales As String = "stckTxnSmryMonthlySales"
+        Public Const stckTxnMonthlySalesByItemGrupWthDtl As String = "stckTxnMonthlySalesByItemGrupWthDtl"
+        Public Const stckTxnYearlySales As String = "stckTxnYearlySales"
+        Public Const stckTxnSmryYearlySales As String = "stckTxnSmryYearlySales"
+        Public Const stckTxnYearlySalesByItemGrupWthDtl As String = "stckTxnYearlySalesByItemGrupWthDtl"
+        Public Const stckTxnDailyReturnGoods As String = "stckTxnDailyReturnGoods"
+        Public Const stckTxnSmryDailyReturnGoods As String = "stckTxnSmryDailyReturnGoods"
+        Public Const stckTxnMonthlyReturnGoods As String = "stckTxnMonthlyReturnGoods"
+        Public Const stckTxnSmryMonthlyReturnGoods As String = "stckTxnSmryMonthlyReturnGoods"
+        Public Const stckTxnYearlyReturnGoods As String = "stckTxnYearlyReturnGoods"
+        Public Const stckTxnSmryYearlyReturnGoods As String = "stckTxnSmryYearlyReturnGoods"
+        Public Const stckTxnDailyReturnGoodsByItemGrup As String = "stckTxnDailyReturnGoodsByItemGrup"
+        Public Const stckTxnCommonExtraCost As String = "stckTxnCommonExtraCost"
+        Public Const stckTxnPurchase As String = "stckTxnPurchase"
+        Public Const stckTxnSmryPurchase As String = "stckTxnSmryPurchase"
+        Public Const stckTxnPurchaseByItemGrupWthDtl As String = "stckTxnPurchaseByItemGrupWthDtl"
+        Public Const stckTxnMonthlyPurchase As String = "stckTxnMonthlyPurchase"
+        Public Const stckTxnMonthlySmryPurchase As String = "stckTxnMonthlySmryPurchase"
+        Public Const stckTxnMonthlyPurchsbyItemGroupWthDtl As String = "stckTxnMonthlyPurchsbyItemGroupWthDtl"
+        Public Const stckTxnYearlyPurchase As String = "stckTxnYearlyPurchase"
+        Public Const stckTxnSmryYearlyPurchase As String = "stckTxnSmryYearlyPurchase"
+        Public Const stckTxnYrlyPurchesByItemGrpWthDtl As String = "stckTxnYrlyPurchesByItemGrpWthDtl"
+        Public Const stckTxnYrlyPurchesByItemGrp As String = "stckTxnYrlyPurchesByItemGrp"
+        Public Const stckTxnYrlyPurchesByItemBrand As String = "stckTxnYrlyPurchesByItemBrand"
+        Public Const stckTxnPurchaseDebtor As String = "stckTxnPurchaseDebtor"
+        Public Const stckTxnMonthPurchaseDebtor As String = "stckTxnMonthPurchaseDebtor"
+        Public Const stckTxnYrlyPurchaseDebtor As String = "stckTxnYrlyPurchaseDebtor"
+        Public Const stckTxnStkVehHistory As String = "stckTxnStkVehHistory"
+        Public Const stckTxnVehicleHistory As String = "stckTxnVehicleHistory"
+        Public Const stckTxnMovementByAmount As String = "stckTxnMovementByAmount"
+        Public Const stckTxnMovementByVehicle As String = "stckTxnMovementByVehicle"
+        Public Const stckTxnMvByAmtWthDt As String = "stckTxnMvByAmtWthDt"
+        Public Const stckTxnMvByAmtWthDtByAmt As String = "stckTxnMvByAmtWthDtByAmt"
+    End Class
+
+    ''' <summary>Grid column names of the member, supplier and stock-point reports; each holds its own name.</summary>
+    Private NotInheritable Class EtxtColumnCaption
+        Public Const DailyStockCardbyStockPoint_NetPullOut As String = "DailyStockCardbyStockPoint_NetPullOut"
+        Public Const DailyStockCardbyStockPoint_UnitCost As String = "DailyStockCardbyStockPoint_UnitCost"
+        Public Const DailyStockCardbyStockPoint_AverageCost As String = "DailyStockCardbyStockPoint_AverageCost"
+        Public Const DailyStockCardbyStockPoint_BegInventory_Value As String = "DailyStockCardbyStockPoint_BegInventory_Value"
+        Public Const DailyStockCardbyStockPoint_QtyPurch_Value As String = "DailyStockCardbyStockPoint_QtyPurch_Value"
+        Public Const MemberList_creditlimit As String = "MemberList_creditlimit"
+        Public Const MemberList_balance As String = "MemberList_balance"
+        Public Const MemberList_salesytd As String = "MemberList_salesytd"
+        Public Const MemberList_Invest_Area As String = "MemberList_Invest_Area"
+        Public Const MemberList_Rent_Area As String = "MemberList_Rent_Area"
+        Public Const SupplierList_creditlimit As String = "SupplierList_creditlimit"
+        Public Const SupplierList_balance As String = "SupplierList_balance"
+        Public Const SupplierList_purchytd As String = "SupplierList_purchytd"
+        Public Const SupplierList_Invest_Area As String = "SupplierList_Invest_Area"
+        Public Const SupplierList_Rent_Area As String = "SupplierList_Rent_Area"
+    End Class
+
+    ''' <summary>Layout keys of the report grids; each holds its own name.</summary>
+    Private NotInheritable Class EtxtGridviewName
+        Public Const DailyStockCardbyStockPoint As String = "DailyStockCardbyStockPoint"
+        Public Const MemberList As String = "MemberList"
+        Public Const SupplierList As String = "SupplierList"
+    End Class
+
+    ''' <summary>Grid column names of the hit-ranking and stock reports; each holds its own name.</summary>
+    Private NotInheritable Class FLD_NAME
+        Public Const LIFOUQty As String = "LIFOUQty"
+        Public Const LIFOUAmt As String = "LIFOUAmt"
+        Public Const Transact_Percent As String = "Transact_Percent"
+        Public Const Hits_Percent As String = "Hits_Percent"
+        Public Const Amt_Percent As String = "Amt_Percent"
+        Public Const Qty_Percent As String = "Qty_Percent"
+        Public Const Tot_Transact As String = "Tot_Transact"
+        Public Const Item_Count As String = "Item_Count"
+        Public Const UOMSTD As String = "UOMSTD"
+        Public Const pk_idpk_idCommNoPCode As String = "pk_idpk_idCommNoPCode"
+        Public Const pk_idpk_id As String = "pk_idpk_id"
+        Public Const fk_idLCRef As String = "fk_idLCRef"
+        Public Const LCName As String = "LCName"
+        Public Const MTi_Percent As String = "MTi_Percent"
+        Public Const Tot_Trans As String = "Tot_Trans"
+    End Class
+
+    ''' <summary>Layout keys of the report grids; each holds its own name.</summary>
+    Private NotInheritable Class FORM_ID
+        Public Const rpt_HitRanking As String = "rpt_HitRanking"
+        Public Const lct As String = "lct"
+        Public Const stock_hist_Dineless As String = "stock_hist_Dineless"
+        Public Const rpt_HitRankingThreshold As String = "rpt_HitRankingThreshold"
+        Public Const rpt_HitRankingItemtoLct As String = "rpt_HitRankingItemtoLct"
+    End Class
+
+    ''' <summary>Report keys; each holds its own name.</summary>
+    Private NotInheritable Class AccessCodes
+        Public Const RS044_RID As String = "RS044_RID"
+        Public Const RS045_RID As String = "RS045_RID"
+    End Class
+
+    ''' <summary>Layout keys of the report grids; each holds its own name.</summary>
+    Private NotInheritable Class ModuleID
+        Public Const ReportIV011 As String = "ReportIV011"
+        Public Const ReportIV013 As String = "ReportIV013"
+    End Class
+
+    ''' <summary>Layout keys of the report grids; each holds its own name.</summary>
+    Private NotInheritable Class ReportID
+        Public Const PurchaseByItemSumm As String = "PurchaseByItemSumm"
+        Public Const PurchaseByItemDetails As String = "PurchaseByItemDetails"
+    End Class
+
+    ''' <summary>Layout keys of the report grids; each holds its own name.</summary>
+    Private NotInheritable Class RptCnt
+        Public Const rpMovingAverage004 As String = "rpMovingAverage004"
+        Public Const rpMovingAverage005 As String = "rpMovingAverage005"
+    End Class
+
+    ''' <summary>Layout keys of the report grids; each holds its own name.</summary>
+    Private NotInheritable Class eMenuPath
+        Public Const Inventory_Report_Stock_Card As String = "Inventory_Report_Stock_Card"
+    End Class
+
+    ''' <summary>Report names.</summary>
+    Private Enum enumReportName
+        rptPurchaseHistOrder
+        rptSalesHistOrder
+        rptInvMaster
+        rptInvNavPack
+        rptAlertInventory
+        rptInvoiceSummary
+    End Enum
+
+    ''' <summary>Layout keys of the sales and shipping reports; each holds its own name.</summary>
+    Private NotInheritable Class mdlStockCard
+        Public NotInheritable Class objOperationID
+            Public Const ID_Sales_and_Shipping_SSS_Sales_Order_Yet_To_Do_Delivery_Order_Summary As String = "ID_Sales_and_Shipping_SSS_Sales_Order_Yet_To_Do_Delivery_Order_Summary"
+            Public Const ID_Sales_and_Shipping_Sales_Order_Shipping_Summary As String = "ID_Sales_and_Shipping_Sales_Order_Shipping_Summary"
+        End Class
+    End Class
+
+    ''' <summary>The period names DateUtil.GetDateRange gives.</summary>
+    Private NotInheritable Class EnumDateRange
+        Public Shared ReadOnly Today As String = My.Resources.String_COM_cbRange_thistoday_Text
+        Public Shared ReadOnly Yesterday As String = My.Resources.String_COM_cbRange_yesterday_Text
+        Public Shared ReadOnly ThisWeek As String = My.Resources.String_COM_cbRange_thisweek_Text
+        Public Shared ReadOnly ThisWeekToDate As String = My.Resources.String_COM_cbRange_ThisWeekToDate_Text
+        Public Shared ReadOnly LastWeek As String = My.Resources.String_COM_cbRange_LastWeek_Text
+        Public Shared ReadOnly Last7Days As String = My.Resources.String_COM_cbRange_Last7Days_Text
+        Public Shared ReadOnly ThisMonth As String = My.Resources.String_COM_cbRange_ThisMonth_Text
+        Public Shared ReadOnly ThisMonthToDate As String = My.Resources.String_COM_cbRange_ThisMonthToDate_Text
+        Public Shared ReadOnly LastMonth As String = My.Resources.String_COM_cbRange_LastMonth_Text
+        Public Shared ReadOnly ThisQuarter As String = My.Resources.String_COM_cbRange_ThisQuarter_Text
+        Public Shared ReadOnly ThisQuarterToDate As String = My.Resources.String_COM_cbRange_ThisQuarterToDate_Text
+        Public Shared ReadOnly LastQuarter As String = My.Resources.String_COM_cbRange_LastQuarter_Text
+        Public Shared ReadOnly ThisYear As String = My.Resources.String_COM_cbRange_ThisYear_Text
+        Public Shared ReadOnly ThisYearToDate As String = My.Resources.String_COM_cbRange_ThisYearToDate_Text
+        Public Shared ReadOnly LastYear As String = My.Resources.String_COM_cbRange_LastYear_Text
+        Public Shared ReadOnly Custom As String = My.Resources.String_COM_cbRange_custom_Text
+    End Class
+
+    ''' <summary>Column, table and layout names of the inventory and aging reports, and the pieces of a number format.</summary>
+    Private NotInheritable Class AppConstants
+        Public Const m_strReferenceID As String = "ReferenceID"
+        Public Const m_strLayoutDetailAppendix As String = "LayoutDetailAppendix"
+        Public Const m_strILayoutInventoryDetails As String = "ILayoutInventoryDetails"
+        Public Const m_strILayoutFormatMasterElement As String = "ILayoutFormatMasterElement"
+        Public Const m_strUnit As String = "Unit"
+        Public Const m_strUnitCurrencyID As String = "UnitCurrencyID"
+        Public Const m_strCode As String = "Code"
+        Public Const m_strDescription As String = "Description"
+        Public Const m_strBrand As String = "Brand"
+        Public Const m_strPrecisionFormat As String = "{0:n"
+        Public Const m_strEndFormat As String = "}"
+        Public Const m_strInventoryAging As String = "InventoryAging"
+        Public Const strOpenis As String = "strOpenis"
+        Public Const m_strInventoryID As String = "InventoryID"
+        Public Const strClosedIn As String = "strClosedIn"
+        Public Const m_strInventoryAgingStocks As String = "InventoryAgingStocks"
+        Public Const m_strInvtID As String = "InvtID"
+        Public Const m_strNewRelation As String = "NewRelation"
+    End Class
+#End Region
+
 End Class

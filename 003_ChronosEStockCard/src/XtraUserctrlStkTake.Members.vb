@@ -52,4 +52,60 @@ Partial Public Class XtraUserctrlStkTake
         UserLayoutFile.Restore(view, CStr(key), userID, company)
     End Sub
 
+#Region "Names of other pieces"
+    ''' <summary>The signed-in user and the main window as the report tree names them.</summary>
+    Private NotInheritable Class mdlPrivilegesFunctions
+        Public Shared ReadOnly Property User As ClsUserManager
+            Get
+                Return Globals.g_CurrentUser
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property MainForm As XtraFrmMain
+            Get
+                Return Globals.g_MainForm
+            End Get
+        End Property
+    End Class
+
+    ''' <summary>The report list form whose RenameText gives the report tree's captions.</summary>
+    Private NotInheritable Class mdlUserCurrentInfo
+        Public Shared ReadOnly Property LoadXtraFrmReportList As XtraFrmReportList
+            Get
+                Return My.Forms.XtraFrmReportList
+            End Get
+        End Property
+    End Class
+
+    ''' <summary>The report privileges; each holds its own name.</summary>
+    Private NotInheritable Class clsUserRight
+        Public Enum EnumModuleReportList
+            StockTake
+            InventoryOverview
+            InventoryBalanceSummary
+            InventoryBalanceDetailsByItem
+            InventoryBalanceDetailsByLocation
+            InventoryAgingByQty
+            InventoryAgingByCost
+            InventoryHoldingSummary
+            InventoryMonthEndSummary
+            DailyInventory
+            StockCard
+            InventoryAdjustmentSummary
+            GoodsMovementDetails
+            LockUnlockTxnSummary
+            ItemLockedSummary
+            LockUnlockTxnDetails
+            ItemShelflifeSummary
+            StockTransferSummary
+            StockTransferDetail
+            CycleCountSummary
+            CycleCountStatisticsByItem
+            CycleCountStatisticsByTxn
+            InventoryEmptyLocation
+            InventoryLocationQuantity
+        End Enum
+    End Class
+#End Region
+
 End Class
