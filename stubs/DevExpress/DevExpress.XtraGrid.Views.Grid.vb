@@ -256,6 +256,22 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If CustomizationForm IsNot Nothing Then _customization.Close()
         End Sub
 
+        ''' <summary>A visible column for each column of the given table.</summary>
+        Public Overloads Sub PopulateColumns(table As DataTable)
+            BeginUpdate()
+            Columns.Clear()
+            For Each dc As DataColumn In table.Columns
+                Dim c As New GridColumn() With {.FieldName = dc.ColumnName, .Name = "col" & dc.ColumnName}
+                Columns.Add(c)
+                c.Visible = True
+            Next
+            EndUpdate()
+        End Sub
+
+        ''' <summary>The stand-in shows no find panel and keeps no find text: there is nothing to hide or clear.</summary>
+        Public Sub HideFindPanel()
+        End Sub
+
         Public Sub UpdateTotalSummary()
             LayoutChanged()
         End Sub
