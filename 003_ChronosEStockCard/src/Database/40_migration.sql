@@ -427,7 +427,21 @@ CREATE TABLE stock (
     packing nvarchar(50) NULL,
     produce_date datetime NULL,
     warranty_start datetime NULL,
-    warranty_end datetime NULL
+    warranty_end datetime NULL,
+    -- what the stock reserve screen lists and books (clsStockReserve.Get_Stock_Info, reserve quantity)
+    intTxnNo int NULL,
+    strItemCode nvarchar(100) NULL,
+    strItemDesc nvarchar(255) NULL,
+    strSerialNo nvarchar(100) NULL,
+    strLocationCode nvarchar(50) NULL,
+    dblAvailableQty float NULL,
+    strUOM nvarchar(50) NULL,
+    strItemStatusID int NULL,
+    strItemRemark nvarchar(255) NULL,
+    intStockQty int NULL,
+    intCompanyID int NULL,
+    intReservedQty int NULL,
+    dtReserved datetime NULL
 );
 GO
 
