@@ -118,11 +118,13 @@ Public Class INConfirmResult
     ''' </summary>
     Public Sub New()
         ' The table is created in the constructor, so dtResult is never Nothing on a new
-        ' result. Both columns are untyped and are therefore String columns.
+        ' result. The columns are untyped and are therefore String columns.
         dtResult = New DataTable
 
         dtResult.Columns.Add("SerialNo")
         dtResult.Columns.Add("GenSerialNo")     'generated serial no
+        dtResult.Columns.Add("LocationCode")
+        dtResult.Columns.Add("PrintSerialNo")
     End Sub
 
 End Class
@@ -291,6 +293,16 @@ Public Class SearchOUTResult
     Public m_ReturnStatusCode As Integer = 0
 
     Public m_ReturnDataSet As DataSet
+
+    ''' <summary>
+    ''' The location filter picked for the search (quoted codes for the query, plain ones for
+    ''' display); m_SearchOK turns True once a pick is confirmed.
+    ''' </summary>
+    Public m_SearchOK As Boolean = False
+
+    Public m_strLocationCodeFilter As New System.Text.StringBuilder
+
+    Public m_strDisplayLocationCodeFilter As New System.Text.StringBuilder
 
     Public Sub New()
 
