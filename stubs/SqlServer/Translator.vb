@@ -677,8 +677,8 @@ Public Class Translator
     End Function
 
     ''' <summary>
-    ''' SELECT list FROM items [WHERE cond] with no DISTINCT, TOP, grouping, aggregate, ordering or
-    ''' set operator: its FROM items, its WHERE and what its select list names.
+    ''' SELECT list FROM items [WHERE cond] with no DISTINCT, TOP, grouping, aggregate, ordering,
+    ''' set operator or APPLY of its own: its FROM items, its WHERE and what its select list names.
     ''' </summary>
     Private Shared Function FlattenSelect(subq As List(Of Tok), ByRef items As List(Of Tok), ByRef cond As List(Of Tok), ByRef cols As ApplyColumns) As Boolean
         If subq.Count < 4 OrElse Not subq(0).IsWord("SELECT") OrElse subq(1).IsWord("DISTINCT", "TOP") Then Return False
@@ -690,7 +690,7 @@ Public Class Translator
             If subq(k).IsOp("(") Then depth += 1
             If subq(k).IsOp(")") Then depth -= 1
             If depth <> 0 Then Continue For
-            If subq(k).IsWord("GROUP", "HAVING", "ORDER", "UNION", "EXCEPT", "INTERSECT", "FOR", "INTO", "OVER") Then Return False
+            If subq(k).IsWord("GROUP", "HAVING", "ORDER", "UNION", "EXCEPT", "INTERSECT", "FOR", "INTO", "OVER", "APPLY") Then Return False
             If k < fromIdx AndAlso k + 1 < subq.Count AndAlso subq(k + 1).IsOp("(") AndAlso subq(k).Kind = TokKind.Word AndAlso AggregateWords.Contains(subq(k).Text) Then Return False
         Next
         cols = New ApplyColumns()
