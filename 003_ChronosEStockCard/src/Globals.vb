@@ -470,8 +470,9 @@ Namespace Global
 #Region "Product, edition and licence"
         ''' <summary>Folder under the user's local application data that holds the user settings.</summary>
         Public ReadOnly g_CompanyFolderName As String = My.Application.Info.CompanyName
-        Public ReadOnly g_AppCompanyName As String = My.Application.Info.CompanyName
-        Public ReadOnly g_AppProductName As String = My.Application.Info.ProductName
+        ''' <summary>Publisher and application folders of the licence files (the ones 001 reads).</summary>
+        Public ReadOnly g_AppCompanyName As String = LicenseGuard.KeyVault.LicenseFilePattern
+        Public ReadOnly g_AppProductName As String = LicenseGuard.KeyVault.ProductKey
         ''' <summary>Caption of the edition that package_module selects.</summary>
         Public g_ProductEdition As String = String.Empty
         ''' <summary>True for the free edition (the licence reader sets it).</summary>
@@ -481,7 +482,21 @@ Namespace Global
         ''' <summary>True when this machine runs the database server.</summary>
         Public g_IsServer As Boolean
         Public g_LicenseManager As Licensing.clsLicenseManager
+        Public ReadOnly Property g_AA As Licensing.clsLicenseManager
+            Get
+                Return g_LicenseManager
+            End Get
+        End Property
+        ''' <summary>True when the login found the licence invalid or the trial/subscription over (reduced mode).</summary>
+        Public g_IsEvalutionPeriodExpired As Boolean
+        ''' <summary>The vendor's page where the product is bought.</summary>
+        Public Const g_BUY_URL As String = "http://www.stockvendor.example/"
         Public g_ProductArray As ProductEditionLimitControl
+        Public ReadOnly Property g_LimitCheck As ProductEditionLimitControl
+            Get
+                Return g_ProductArray
+            End Get
+        End Property
 #End Region
 
 #Region "Paths and devices"
@@ -886,6 +901,25 @@ Namespace Global
         Public ReadOnly Property Z1t4dLcctf As Licensing.clsLicenseManager
             Get
                 Return g_LicenseManager
+            End Get
+        End Property
+
+        ' The licence files' publisher and application folders and the buy page.
+        Public ReadOnly Property UUDD7QHIKH As String
+            Get
+                Return g_AppCompanyName
+            End Get
+        End Property
+
+        Public ReadOnly Property kUIDYD0SIF As String
+            Get
+                Return g_AppProductName
+            End Get
+        End Property
+
+        Public ReadOnly Property vFD4FENqA1 As String
+            Get
+                Return g_BUY_URL
             End Get
         End Property
 

@@ -163,7 +163,7 @@ Module modStartup
             ' When not in the free version, an existing profile for gCompanyName opens in EDIT
             ' mode instead of creating a new one.
             If gFCversion = False And g_DbConnection IsNot Nothing Then
-                Dim orig As DataSet = LookupCompanyProfile(g_DbConnection, gCompanyName)
+                Dim orig As DataSet = LookupCompanyProfile(g_DbConnection, g_CompanyID)
 
                 If Not orig Is Nothing Then
                     If orig.Tables.Count > 0 AndAlso orig.Tables(0).Rows.Count > 0 Then
@@ -183,6 +183,9 @@ Module modStartup
         End If
 
         '****************************************************
+        ' The licence files in place decide the free version and the trial.
+        g_LicenseManager = Activation.GetLicenseManager(g_AppCompanyName, g_AppProductName)
+        gFCversion = Activation.g_IsFreeVersion
         If (gFCversion = True Or g_LicenseManager.IsEvalution) And Not g_IsServer Then 'Check user Activated
 
 
