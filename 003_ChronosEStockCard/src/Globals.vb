@@ -487,6 +487,11 @@ Namespace Global
                 Return g_LicenseManager
             End Get
         End Property
+        Public ReadOnly Property MASTER_INFO As Licensing.clsLicenseManager
+            Get
+                Return g_LicenseManager
+            End Get
+        End Property
         ''' <summary>True when the login found the licence invalid or the trial/subscription over (reduced mode).</summary>
         Public g_IsEvalutionPeriodExpired As Boolean
         ''' <summary>The vendor's page where the product is bought.</summary>
