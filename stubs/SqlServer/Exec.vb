@@ -754,7 +754,7 @@ Public Class Exec
         Using c = MakeCommand(sql, used)
             Using r = c.ExecuteReader()
                 If r.FieldCount > 0 Then
-                    Dim n = SendResultSet(r)
+                    Dim n = SendResultSet(r, sql)
                     RowCount = n
                     ' a SELECT ... INTO (CREATE TABLE AS) has no columns
                     SendDone(DONE_COUNT, CMD_SELECT, n, True)
@@ -794,7 +794,7 @@ Public Class Exec
     End Sub
 
     ''' <summary>Reads all rows and writes COLMETADATA + ROW tokens; returns the row count.</summary>
-    Private Function SendResultSet(r As SqliteDataReader) As Long
+    Private Function SendResultSet(r As SqliteDataReader, sql As String) As Long
         Dim n = r.FieldCount
         Dim names(n - 1) As String
         Dim types(n - 1) As SqlType
@@ -815,6 +815,7 @@ Public Class Exec
             If decl IsNot Nothing AndAlso Not decl.Contains("("c) AndAlso NeedsFullDecl(decl) Then decl = FullDecl(r, i, schema, decl)
             If decl IsNot Nothing Then types(i) = SqlType.FromDeclared(decl)
         Next
+        If types.Contains(Nothing) Then AggregateTypes(sql, types)
         Dim rows As New List(Of Object())
         While r.Read()
             Dim vals(n - 1) As Object
@@ -867,6 +868,80 @@ Public Class Exec
         Next
         Return rows.Count
     End Function
+
+    ''' <summary>
+    ''' The types of the outer query's items SUM/AVG/MIN/MAX(x) (also inside ISNULL(..., y)) and COUNT,
+    ''' which SQLite leaves undeclared: SQL Server's, from the declared type of x, which SQLite tells
+    ''' for the same query with those items written (x) (prepared only, not run).
+    ''' </summary>
+    Private Sub AggregateTypes(sql As String, types As SqlType())
+        Dim tk = Lexer.Tokenize(sql)
+        Dim k = 0, depth = 0
+        While k < tk.Count AndAlso Not (depth = 0 AndAlso tk(k).IsWord("SELECT"))   ' after WITH ... AS (...)
+            If tk(k).IsOp("(") Then depth += 1
+            If tk(k).IsOp(")") Then depth -= 1
+            k += 1
+        End While
+        Dim listStart = k + 1
+        If listStart < tk.Count AndAlso tk(listStart).IsWord("DISTINCT", "ALL") Then listStart += 1
+        Dim fromIdx = listStart
+        depth = 0
+        While fromIdx < tk.Count AndAlso Not (depth = 0 AndAlso tk(fromIdx).IsWord("FROM"))
+            If tk(fromIdx).IsOp("(") Then depth += 1
+            If tk(fromIdx).IsOp(")") Then depth -= 1
+            fromIdx += 1
+        End While
+        If listStart >= fromIdx Then Return
+        Dim probe As New List(Of Tok)(tk.GetRange(0, listStart))
+        Dim fns As New List(Of String)
+        For Each part In Translator.SplitArgs(tk, listStart, fromIdx)
+            Dim s = part.Item1, e = part.Item2
+            If probe.Count > listStart Then probe.Add(New Tok(TokKind.Op, ","))
+            Dim a = s, fn As String = Nothing
+            If e - s > 4 AndAlso tk(s).IsWord("IFNULL") AndAlso tk(s + 1).IsOp("(") Then a = s + 2
+            If a + 2 < e AndAlso tk(a).IsWord("SUM", "AVG", "MIN", "MAX", "COUNT", "COUNT_BIG") AndAlso tk(a + 1).IsOp("(") Then
+                Dim c = Translator.MatchParen(tk, a + 1, e)
+                Dim itemEnd = If(a > s, If(c + 1 < e AndAlso tk(c + 1).IsOp(","), Translator.MatchParen(tk, s + 1, e), -1), c)
+                ' the item is the call, [AS] alias aside
+                If itemEnd >= 0 AndAlso (itemEnd + 1 >= e OrElse tk(itemEnd + 1).IsWord("AS") OrElse itemEnd + 2 = e) Then
+                    fn = tk(a).Text.ToUpperInvariant()
+                    If fn <> "COUNT" AndAlso fn <> "COUNT_BIG" Then
+                        Dim x = a + 2
+                        If tk(x).IsWord("DISTINCT", "ALL") Then x += 1
+                        probe.Add(New Tok(TokKind.Op, "(")) : probe.AddRange(tk.GetRange(x, c - x)) : probe.Add(New Tok(TokKind.Op, ")"))
+                    End If
+                End If
+            End If
+            If fn Is Nothing OrElse fn.StartsWith("COUNT") Then probe.AddRange(tk.GetRange(s, e - s))
+            fns.Add(fn)
+        Next
+        If fns.All(Function(f) f Is Nothing) OrElse fns.Count <> types.Length Then Return
+        probe.AddRange(tk.GetRange(fromIdx, tk.Count - fromIdx))
+        Dim stmt As SQLitePCL.sqlite3_stmt = Nothing
+        If SQLitePCL.raw.sqlite3_prepare_v2(Srv.Conn.Handle, String.Join(" ", probe), stmt) <> SQLitePCL.raw.SQLITE_OK Then
+            stmt?.Dispose()
+            Return
+        End If
+        Using stmt
+            For i = 0 To types.Length - 1
+                If types(i) IsNot Nothing OrElse fns(i) Is Nothing Then Continue For
+                If fns(i) = "COUNT" Then types(i) = New SqlType(SqlKind.Int) : Continue For
+                If fns(i) = "COUNT_BIG" Then types(i) = New SqlType(SqlKind.BigInt) : Continue For
+                Dim t = SqlType.FromDeclared(SQLitePCL.raw.sqlite3_column_decltype(stmt, i).utf8_to_string())
+                If t Is Nothing OrElse fns(i) = "MIN" OrElse fns(i) = "MAX" Then types(i) = t : Continue For
+                ' SUM and AVG: small integers give int, real gives float, decimal widens; not a number: from the values
+                Select Case t.Kind
+                    Case SqlKind.TinyInt, SqlKind.SmallInt : types(i) = New SqlType(SqlKind.Int)
+                    Case SqlKind.Real : types(i) = New SqlType(SqlKind.Float)
+                    Case SqlKind.Int, SqlKind.BigInt, SqlKind.Money, SqlKind.Float : types(i) = t
+                    Case SqlKind.Decimal
+                        t.Precision = 38
+                        If fns(i) = "AVG" Then t.Scale = Math.Max(t.Scale, 6)
+                        types(i) = t
+                End Select
+            Next
+        End Using
+    End Sub
 
     ''' <summary>SQLite names an unaliased expression column by its text; SQL Server leaves it unnamed.</summary>
     Private Shared Function LooksLikeExpression(name As String) As Boolean
