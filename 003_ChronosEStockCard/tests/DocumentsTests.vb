@@ -42,8 +42,9 @@ Public Class DocumentsTests
         Common.ShowCompanyInfoOnReport(rpt, Company())
         rpt.DataSource = ds
         rpt.DataMember = ds.Tables(0).TableName
-        rpt.DetailReport.DataSource = ds.Tables(1)
-        rpt.DetailReport.DataMember = ds.Tables(1).TableName
+        Dim lines = rpt.Bands.OfType(Of DetailReportBand)().Single()
+        lines.DataSource = ds.Tables(1)
+        lines.DataMember = ds.Tables(1).TableName
         Dim text = String.Join(vbLf, rpt.CreateDocument().Select(Function(l) String.Join("|", l)))
 
         Assert.Contains("Chronos Test", text)
@@ -76,7 +77,7 @@ Public Class DocumentsTests
     <Fact>
     Public Sub SavedLayoutLoadsOverTheTemplate()
         Dim designed As New XtraRptPurchaseOrder
-        designed.XrLabelTitle.Text = "PO (our design)"
+        designed.Bands.OfType(Of PageHeaderBand)().Single().Controls("XrLabelTitle").Text = "PO (our design)"
         Dim stored As New MemoryStream
         designed.SaveLayout(stored)
 
