@@ -108,4 +108,141 @@ Partial Public Class XtraUserctrlStkTake
     End Class
 #End Region
 
+#Region "Stock-take report"
+    ''' <summary>The company under the names the layout and look-up calls give it.</summary>
+    Private ReadOnly Property g_strDA As Integer
+        Get
+            Return Globals.g_CompanyID
+        End Get
+    End Property
+
+    Private ReadOnly Property gHQDBAdminID As Integer
+        Get
+            Return Globals.g_CompanyID
+        End Get
+    End Property
+
+    ''' <summary>The report type the main window passes for the stock-take (stock keeping units) tab.</summary>
+    Private Const XI_STOCKCOUNT As String = "SKU"
+    ''' <summary>The module's other report types; each holds its own name.</summary>
+    Private Const XI_STOCKCOUNTRESULT As String = "XI_STOCKCOUNTRESULT"
+    Private Const XI_COUNTSHEETBINLIST As String = "XI_COUNTSHEETBINLIST"
+    Private Const XI_DAILYSTKADJBYITEMLOC As String = "XI_DAILYSTKADJBYITEMLOC"
+    Private Const XI_DAILYSTKISSUE As String = "XI_DAILYSTKISSUE"
+    Private Const XI_DAILYSTKRECEIVE As String = "XI_DAILYSTKRECEIVE"
+    Private Const XI_DAILYSTKTAKE As String = "XI_DAILYSTKTAKE"
+    Private Const XI_INVENTORYSERIAL As String = "XI_INVENTORYSERIAL"
+    Private Const XI_POSTSTKADJ As String = "XI_POSTSTKADJ"
+    Private Const XI_REQUISITIONFULFILMENT As String = "XI_REQUISITIONFULFILMENT"
+    Private Const XI_STAFFSHOPPING As String = "XI_STAFFSHOPPING"
+    ''' <summary>Shown after the first of several items picked in the item search.</summary>
+    Private Const XI_MULTIVALUE As String = ", ..."
+    ''' <summary>Where the document search looks for stock-take numbers.</summary>
+    Private Const XI_STKTAKEADJHDRTABLE As String = "XI_STKTAKEADJHDRTABLE"
+    Private Const XI_STKTAKEADJHDRFLDCODE As String = "XI_STKTAKEADJHDRFLDCODE"
+    ''' <summary>Money columns of the stock-take report (comma-separated).</summary>
+    Private Const C_MONEY_DATA_FIELD As String = "UnitCost,Cost,Amount"
+
+    ''' <summary>The report type under the name the constructors give it (the one field LrS4CD01MN).</summary>
+    Private Property msReportType As String
+        Get
+            Return LrS4CD01MN
+        End Get
+        Set(ByVal value As String)
+            LrS4CD01MN = value
+        End Set
+    End Property
+
+    Private msMasterWhereClause As String = String.Empty
+    Private msDetailWhereClause As String = String.Empty
+    ''' <summary>The quick-filter texts of the filter fields.</summary>
+    Private m_strHidden As String = String.Empty
+    Private m_strTakeNo As String = String.Empty
+    Private m_strArea As String = String.Empty
+    Private m_strLct As String = String.Empty
+    Private m_strItem As String = String.Empty
+    Private m_strSales As String = String.Empty
+    Private m_strSerial As String = String.Empty
+    ''' <summary>Set when the filter could not be applied.</summary>
+    Private g_bFilterError As Boolean
+    ''' <summary>While set, a run shows no error messages.</summary>
+    Private SuppressErrorMessage As Boolean
+
+    ''' <summary>Layout keys start with the control's name.</summary>
+    Private ReadOnly Property m_strControlName As String
+        Get
+            Return Me.Name
+        End Get
+    End Property
+
+    Private ReadOnly Property UC_DATE As String
+        Get
+            Return Globals.g_DateFormat
+        End Get
+    End Property
+
+    Private ReadOnly Property FormatDate As String
+        Get
+            Return Globals.g_DateFormat
+        End Get
+    End Property
+
+    Private ReadOnly Property FORMAT_QTY As String
+        Get
+            Return "n" & Globals.g_DecimalPlace
+        End Get
+    End Property
+
+    ''' <summary>The period names DateUtil.GetDateRange gives.</summary>
+    Private ReadOnly CHRONOS_TODAY As String = My.Resources.String_COM_cbRange_thistoday_Text
+    Private ReadOnly CHRONOS_YESTERDAY As String = My.Resources.String_COM_cbRange_yesterday_Text
+    Private ReadOnly CHRONOS_THISWEEK As String = My.Resources.String_COM_cbRange_thisweek_Text
+    Private ReadOnly CHRONOS_THISWEEKTODATE As String = My.Resources.String_COM_cbRange_ThisWeekToDate_Text
+    Private ReadOnly CHRONOS_LASTWEEK As String = My.Resources.String_COM_cbRange_LastWeek_Text
+    Private ReadOnly CHRONOS_LAST7DAYS As String = My.Resources.String_COM_cbRange_Last7Days_Text
+    Private ReadOnly CHRONOS_THISMONTH As String = My.Resources.String_COM_cbRange_ThisMonth_Text
+    Private ReadOnly CHRONOS_THISMONTHTODATE As String = My.Resources.String_COM_cbRange_ThisMonthToDate_Text
+    Private ReadOnly CHRONOS_LASTMONTH As String = My.Resources.String_COM_cbRange_LastMonth_Text
+    Private ReadOnly CHRONOS_THISQUARTER As String = My.Resources.String_COM_cbRange_ThisQuarter_Text
+    Private ReadOnly CHRONOS_THISQUARTERTODATE As String = My.Resources.String_COM_cbRange_ThisQuarterToDate_Text
+    Private ReadOnly CHRONOS_LASTQUARTER As String = My.Resources.String_COM_cbRange_LastQuarter_Text
+    Private ReadOnly CHRONOS_THISYEAR As String = My.Resources.String_COM_cbRange_ThisYear_Text
+    Private ReadOnly CHRONOS_THISYEARTODATE As String = My.Resources.String_COM_cbRange_ThisYearToDate_Text
+    Private ReadOnly CHRONOS_LASTYEAR As String = My.Resources.String_COM_cbRange_LastYear_Text
+    Private ReadOnly CHRONOS_CUSTOM As String = My.Resources.String_COM_cbRange_custom_Text
+
+    ''' <summary>Text made safe to put between quotes in SQL text.</summary>
+    Private Function SqlSafeString(ByVal value As String) As String
+        Return FixQuote(value)
+    End Function
+
+    ''' <summary>The layout helper of the stock-take pieces.</summary>
+    Private NotInheritable Class modFunction
+        Public Shared Sub SaveColumnOrder(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As Object, ByVal userID As Object, ByVal company As Object)
+            UserLayoutFile.Save(view, CStr(key), userID, company)
+        End Sub
+    End Class
+
+    ''' <summary>The dates changed: the period box follows them (SetDateRange).</summary>
+    Private Sub refreshDateInformation(ByVal strRange As String)
+        SetDateRange(strRange)
+    End Sub
+
+    ''' <summary>The stock-take reports may be opened by a user holding the stock-take privilege.</summary>
+    Private Function CheckUserAccessRight() As Boolean
+        If Globals.g_CurrentUser Is Nothing Then Return False
+        Return Globals.g_CurrentUser.IsPrivilegesCodeAllowed(clsUserRight.EnumModuleReportList.StockTake.ToString())
+    End Function
+
+    ''' <summary>Fills the report tree with the stock-take module's reports the user may open.</summary>
+    Private Sub GeneratenavBarOption(ByVal strFunction As String)
+        LoadDevReport(clsUserRight.EnumModuleReportList.StockTake.ToString)
+    End Sub
+
+    ''' <summary>The tab's own report was chosen in the tree: it runs again.</summary>
+    Private Sub RefreshCurrentReport(ByVal sender As Object, ByVal e As EventArgs)
+        GEN_SQL()
+    End Sub
+#End Region
+
 End Class
