@@ -78,10 +78,24 @@ Partial Public Class FrmSplashScreen
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The loading thread: first-run database setup (on the window's thread, it shows a dialog), then
+    ''' the connection to the database server; the splash closes when it is done.
+    ''' </summary>
+    Private Sub LoadingScreen()
+        SetProgressBarValue("Checking the database settings...", 20)
+        Me.Invoke(New MethodInvoker(AddressOf ResetSystem))
+        SetProgressBarValue("Connecting to the database server...", 60)
+        ConnectToDB()
+        SetProgressBarValue(String.Empty, 100)
+        ' BeginInvoke: FormClosed joins this thread, so the close must not wait for it.
+        Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
+    End Sub
+
     Private Sub ResetSystem()
         ' A blank or whitespace-only saved server name marks a first run.
         If My.Settings.latest_db_server.Trim = String.Empty Then
-            Dim oNewSetup As New XtraFrmSetupforFirst
+            Dim oNewSetup As XtraFrmSetupforFirst = Global.Startup.modStartup.NewDbSetupForm()
             oNewSetup.WindowState = FormWindowState.Normal
             oNewSetup.StartPosition = FormStartPosition.CenterScreen
             oNewSetup.gbsetup.Text = My.Resources.Msg_LOGIN_SETUP_FIRST_TIME
@@ -104,7 +118,7 @@ Partial Public Class FrmSplashScreen
                 If My.Settings.latest_db_server.Trim = String.Empty AndAlso LicensingTool.IsInstanceExist(g_ApplocalInstanceName) Then
                     Dim tmpdb As New DBsetting
                     tmpdb.SQLServerName = ".\" & g_ApplocalInstanceName
-                    tmpdb.DataBaseAuthentication = "sql"
+                    tmpdb.DataBaseAuthentication = "SQL"
                     tmpdb.LoginUser = "sa"
                     tmpdb.Password = "<sa-password>"
                     tmpdb.DatabaseName = "master"
@@ -116,7 +130,7 @@ Partial Public Class FrmSplashScreen
                         My.Settings.latest_db_server = ".\" & g_ApplocalInstanceName
                         My.Settings.db_user_name = "sa"
                         My.Settings.db_user_passwd = "<sa-password>"
-                        My.Settings.authentication_mode = "sql"
+                        My.Settings.authentication_mode = "SQL"
                         My.Settings.Save()
                         tmpdb = Nothing
                     End If
@@ -165,7 +179,7 @@ Partial Public Class FrmSplashScreen
                     Dim tmpdb As New DBsetting
                     ' This path uses the machine name, where the other path uses ".".
                     tmpdb.SQLServerName = System.Environment.MachineName & "\" & g_ApplocalInstanceName
-                    tmpdb.DataBaseAuthentication = "sql"
+                    tmpdb.DataBaseAuthentication = "SQL"
                     tmpdb.LoginUser = "sa"
                     tmpdb.Password = "<sa-password>"
                     tmpdb.DatabaseName = "master"
@@ -181,7 +195,7 @@ Partial Public Class FrmSplashScreen
                             My.Settings.latest_db_server = System.Environment.MachineName & "\" & g_ApplocalInstanceName
                             My.Settings.db_user_name = "sa"
                             My.Settings.db_user_passwd = "<sa-password>"
-                            My.Settings.authentication_mode = "sql"
+                            My.Settings.authentication_mode = "SQL"
                             My.Settings.Save()
                         End If
 

@@ -60,7 +60,7 @@ Partial Public Class XtraFrmLogin
     Private Sub LoadSettings()
         If My.Settings.latest_db_server.Trim() = String.Empty Then
             ' this is used to create settings for first time 
-            Dim obForm As New XtraFrmSetupforFirst
+            Dim obForm As XtraFrmSetupforFirst = Global.Startup.modStartup.NewDbSetupForm()
             obForm.WindowState = FormWindowState.Normal
             obForm.StartPosition = FormStartPosition.CenterScreen
             obForm.gbsetup.Text = My.Resources.Msg_LOGIN_SETUP_FIRST_TIME
@@ -1009,7 +1009,7 @@ Partial Public Class XtraFrmLogin
 
         Else
             Dim obForm As XtraFrmSetupforFirst
-            obForm = New XtraFrmSetupforFirst
+            obForm = Global.Startup.modStartup.NewDbSetupForm()
             obForm.gbsetup.Text = My.Resources.Msg_LOGIN_CHANGE_DB_SETTING
             obForm.WindowState = FormWindowState.Normal
             obForm.StartPosition = FormStartPosition.CenterScreen

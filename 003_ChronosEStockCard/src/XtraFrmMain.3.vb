@@ -614,7 +614,7 @@ Partial Public Class XtraFrmMain
 
     End Sub
 
-    Private Sub LnkHelpClick(ByVal c As Object, ByVal e As NavBarLinkEventArgs)
+    Private Sub LnkHelpClick(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvTutorial.LinkClicked
 
       ' Me is passed as the parent of the help window.
       System.Windows.Forms.Help.ShowHelp(Me, Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(3710032))

@@ -72,7 +72,7 @@ Partial Public Class XtraFrmMain
     End Sub
 #End Region
 
-    Private Sub RestoreTabView(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RestoreTabView(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         Me.WindowState = FormWindowState.Maximized
     End Sub
 
@@ -80,7 +80,7 @@ Partial Public Class XtraFrmMain
     ''' Runs on FormClosing. The thread stop and history save below run for every close reason and
     ''' before the exit prompt, so they have already run if the user answers No.
     ''' </summary>
-    Private Sub EndApplication(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub EndApplication(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Try
             ' Dispose thread 
 
@@ -124,7 +124,7 @@ Partial Public Class XtraFrmMain
     ''' Checks the licence first; when it is expired the navigation and tabs are disabled but the
     ''' window still loads.
     ''' </summary>
-    Private Sub CustomizeLookAndFeel(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CustomizeLookAndFeel(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If UseLicenseFile() Or _License.IsEvalution Then
             Dim objLicenseManager As New Licensing.clsLicenseManager(CstKey, PrKey)
 
@@ -230,7 +230,7 @@ Partial Public Class XtraFrmMain
     ''' Runs on FormClosed and saves the history and settings a second time. Only
     ''' UnauthorizedAccessException is swallowed; any other exception propagates.
     ''' </summary>
-    Private Sub EndappFinal(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub EndappFinal(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Try
             ' Save Login Privilege Table History
             Call GlobalVariables.LoginPrivilegeHistory.Save()
@@ -243,7 +243,7 @@ Partial Public Class XtraFrmMain
     End Sub
 
 
-    Private Sub OnFormKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub OnFormKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         Select Case Asc(e.KeyChar)
             Case 27 ' Esc
                 ' Esc goes through the normal close path, so the exit confirmation still appears.

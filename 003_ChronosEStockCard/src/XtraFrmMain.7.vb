@@ -28,7 +28,7 @@ Partial Public Class XtraFrmMain
 
 #Region "Form Events"
     Private Sub XtraFrmMain_Load(sender As Object, _
-            e As System.EventArgs)
+            e As System.EventArgs) Handles MyBase.Load
 
         Dim dtsCom As DataSet
         Dim pdr As DataRow

@@ -307,7 +307,7 @@ Module modStartup
 
         ' With no database connection, first-time setup runs before login.
         If g_DbConnection Is Nothing Then
-            Dim frm As New XtraFrmSetupforFirst
+            Dim frm As XtraFrmSetupforFirst = NewDbSetupForm()
             frm.WindowState = FormWindowState.Normal
             frm.StartPosition = FormStartPosition.CenterScreen
             frm.gbsetup.Text = My.Resources.Msg_LOGIN_SETUP_FIRST_TIME
@@ -364,6 +364,30 @@ Module modStartup
 
     Public Sub InitializeModule()
     End Sub
+
+    ''' <summary>
+    ''' The database setup dialog (002's) on a connection filled from the saved settings. When it
+    ''' closes, the server, sign-in mode, user and password it filled in are saved as the settings
+    ''' the program connects with, if they log in.
+    ''' </summary>
+    Public Function NewDbSetupForm() As XtraFrmSetupforFirst
+        Dim db As New DBsetting
+        db.SQLServerName = My.Settings.latest_db_server
+        db.DataBaseAuthentication = My.Settings.authentication_mode
+        db.LoginUser = My.Settings.db_user_name
+        db.Password = My.Settings.db_user_passwd
+        db.DatabaseName = "master"
+        Dim frm As New XtraFrmSetupforFirst(db)
+        AddHandler frm.FormClosed, Sub(sender As Object, e As FormClosedEventArgs)
+                                       If db.SQLServerName.Trim = String.Empty OrElse db.LoginDB() Is Nothing Then Return
+                                       My.Settings.latest_db_server = db.SQLServerName
+                                       My.Settings.authentication_mode = db.DataBaseAuthentication
+                                       My.Settings.db_user_name = db.LoginUser
+                                       My.Settings.db_user_passwd = db.Password
+                                       My.Settings.Save()
+                                   End Sub
+        Return frm
+    End Function
 
     Public Sub SetProductEdition()
         ' Comparisons are exact and case-sensitive. Any other code leaves the edition globals
