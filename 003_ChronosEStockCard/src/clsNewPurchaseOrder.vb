@@ -1713,7 +1713,7 @@ Partial Public Class clsNewPurchaseOrder
             SQLCmd.Parameters.Add("@TaxAmount", SqlDbType.Float).Value = DBNull.Value
             SQLCmd.Parameters.Add("@ReserveCol1", SqlDbType.Decimal)
             SQLCmd.Parameters.Add("@ReserveCol2", SqlDbType.Float)
-            SQLCmd.Parameters.Add("@ReserveCol3", SqlDbType.Float)
+            SQLCmd.Parameters.Add("@ReserveCol3", SqlDbType.NVarChar)
             SQLCmd.Parameters.Add("@ReserveCol4", SqlDbType.NVarChar)
             SQLCmd.Parameters.Add("@ReserveCol5", SqlDbType.NVarChar)
             SQLCmd.Parameters.Add("@MoreDesc", SqlDbType.NVarChar)

@@ -1,0 +1,48 @@
+Imports System.Data
+Imports TestSupport
+Imports Chronos.EStockCard
+Imports Chronos.EStockCard.clsMigrationTools
+
+' Purchase order (J37): saving an order through clsNewPurchaseOrder numbers it from the company's
+' PO sequence and writes its header, its first revision and its lines in one transaction.
+Public Class PurchasingTests
+
+    Private Shared Function Connect(server As SqlServerStandIn) As DBsetting
+        Dim db As New DBsetting With {.SQLServerName = server.ServerName, .DatabaseName = "eStock",
+                                      .LoginUser = server.Login, .Password = server.Password}
+        Assert.Equal("OK", db.TestLogin())
+        Return db
+    End Function
+
+    Private Shared Function Scalar(db As DBsetting, sql As String) As Object
+        Dim ds = Common.SelectCommand(db, sql)
+        db.CloseDB()
+        Return ds.Tables(0).Rows(0)(0)
+    End Function
+
+    <Fact>
+    Public Sub NewOrderIsNumberedAndSavedWithItsLines()
+        Using server As New SqlServerStandIn()
+            Dim db = Connect(server)
+            Dim po As New clsNewPurchaseOrder(db)
+            po.MasterRow = New clsNewPurchaseOrder.PurchaseOrderMasterTable With {.strTxnNo = "", .intCompanyID = 1, .intRevTxnNo = -1}
+            po.AddMasterRev(New clsNewPurchaseOrder.PurchaseOrderRevRelTable With {
+                .strRevisionNo = "", .strStatus = "Draft", .dtTxnDate = Today, .strCreator = "admin", .strModUser = "admin",
+                .dtModDate = Today, .strSuppCode = "S1", .strSuppName = "Supplier One", .strBillTo = "", .strContact = "",
+                .strTelNo = "", .strFaxNo = "", .strPayTerm = "30", .strCurrency = "THB", .strShipTo = "", .strRemark = "",
+                .intCompanyID = 1, .dtRequestDeliveryDate = Today})
+            po.AddRevDetail(New clsNewPurchaseOrder.PurchaseOrderRevRelDetailTable With {
+                .strItemCode = "BOLT", .strItemDesc = "Bolt", .strSuppItemCode = "", .dlbQty = 5, .strUOM = "PCS", .dblItemPrice = 2,
+                .dblLineTotal = 10, .strFromCurr = "THB", .strToCurr = "THB", .dblCurrRatio = 1, .strTaxScheme = "", .IntCompanyID = 1})
+            po.FromConvertToInfo = New PurchaseModuleConvertToInfo
+
+            Assert.True(po.Save())
+            Assert.Equal("PO-1", po.MasterRow.strTxnNo)
+            Dim rev = po.MasterRow.intRevTxnNo
+            Assert.Equal(rev, CInt(Scalar(db, "SELECT revtxnno FROM purchasemaster WHERE txnno = 'PO-1'")))
+            Assert.Equal("S1", CStr(Scalar(db, "SELECT SuppCode FROM purchasemasterrev WHERE RevTxnNo = " & rev)))
+            Assert.Equal(10.0, CDbl(Scalar(db, "SELECT Linetotal FROM purchasemasterdetail WHERE RevTxnNo = " & rev & " AND ItemCode = 'BOLT'")))
+        End Using
+    End Sub
+
+End Class
