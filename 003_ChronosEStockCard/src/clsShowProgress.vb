@@ -7,6 +7,17 @@ Partial Public Class ClsShowProgress
     Private _lookup As RepositoryItemComboBox = Nothing
 
     ''' <summary>
+    ''' Names of the stock IN screen's dynamic lists (its custom fields 2 to 7), each filled from
+    ''' the records it is named after.
+    ''' </summary>
+    Public Shared ReadOnly strListMfgRef As String = "MfgRef"
+    Public Shared ReadOnly strListMfgRem As String = "MfgRem"
+    Public Shared ReadOnly strListVenRef As String = "VenRef"
+    Public Shared ReadOnly strListVenCode As String = "VenCode"
+    Public Shared ReadOnly strListSalesOrderRef As String = "SalesOrderRef"
+    Public Shared ReadOnly strListSalesOrderDate As String = "SalesOrderDate"
+
+    ''' <summary>
     ''' Blocks until a timer tick closes the dialog, then disposes it. The caller's list is filled
     ''' in place.
     ''' </summary>
@@ -53,6 +64,27 @@ Partial Public Class ClsShowProgress
 
         ElseIf (Me._TableName = "ProdStageHistory") Then
             data = Common.LookupProductStageHistory(Common.ConnStrMySQL, Common.licUserInfo.GetUserLogin)
+
+        ElseIf Me._TableName = strListMfgRef Then
+            ' The manufacturers the items name.
+            data = LookupList("SELECT DISTINCT strItemManufacturer, strItemManufacturer FROM ITEM_MASTER_INFO WHERE intCompanyID = @CompanyID ORDER BY strItemManufacturer")
+
+        ElseIf Me._TableName = strListMfgRem Then
+            ' The remarks given on goods received.
+            data = LookupList("SELECT DISTINCT strRemark, strRemark FROM m_GoodsReceivingRev WHERE intCompanyID = @CompanyID ORDER BY strRemark")
+
+        ElseIf Me._TableName = strListVenRef Then
+            ' The vendors' delivery order numbers on goods received.
+            data = LookupList("SELECT DISTINCT strSupplierDoNo, strSupplierDoNo FROM m_GoodsReceivingRev WHERE intCompanyID = @CompanyID ORDER BY strSupplierDoNo")
+
+        ElseIf Me._TableName = strListVenCode Then
+            data = LookupList("SELECT supp_code, supp_code FROM supplier WHERE company_id = @CompanyID ORDER BY supp_code")
+
+        ElseIf Me._TableName = strListSalesOrderRef Then
+            data = Common.LookupSONo(Common.ConnStrMySQL, Common.licUserInfo.GetUserLogin, False)
+
+        ElseIf Me._TableName = strListSalesOrderDate Then
+            data = LookupList("SELECT DISTINCT SONo, CONVERT(nvarchar(10), TxnDate, 120) FROM SalesOrder WHERE CompanyID = @CompanyID ORDER BY SONo")
         End If
 
         Dim drow As DataRow
@@ -79,12 +111,26 @@ Partial Public Class ClsShowProgress
                     If Not drow(2).ToString().Trim() = String.Empty Then
                         Me._lookup.Items.Add(drow(2).ToString())
                     End If
+                ElseIf Array.IndexOf({strListMfgRef, strListMfgRem, strListVenRef, strListVenCode, strListSalesOrderRef, strListSalesOrderDate}, Me._TableName) >= 0 Then
+                    If Not drow(0).ToString().Trim() = String.Empty AndAlso Not Me._lookup.Items.Contains(drow(1).ToString()) Then
+                        Me._lookup.Items.Add(drow(1).ToString())
+                    End If
                 End If
             Next
             Return True
         Else
             Return False
         End If
+    End Function
+
+    ''' <summary>Rows of a two-column list query (value checked, value shown) for the company.</summary>
+    Private Shared Function LookupList(ByVal sql As String) As DataSet
+        Dim data As New DataSet()
+        Using da As New SqlClient.SqlDataAdapter(sql, Common.ConnStrMySQL.DBConnection)
+            da.SelectCommand.Parameters.AddWithValue("@CompanyID", Common.licUserInfo.GetUserLogin)
+            da.Fill(data, "List")
+        End Using
+        Return data
     End Function
 
     Private Sub ClsShowProgress_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
