@@ -1212,6 +1212,189 @@ Partial Public Class XtraUserctrlGC
         End Get
     End Property
 
+    ''' <summary>Prefix of the grid column names (the columns carry the field names as they are).</summary>
+    Private Const strDisplayColumnPrefix As String = ""
+
+    ''' <summary>Decimals put into the middle of a number format.</summary>
+    Private ReadOnly Property strperUOM As Integer
+        Get
+            Return Globals.g_DecimalPlace
+        End Get
+    End Property
+
+    ''' <summary>Decimals put into the middle of a number format.</summary>
+    Private ReadOnly Property gblstrProfitabilityDecimalPoint As Integer
+        Get
+            Return Globals.g_DecimalPlace
+        End Get
+    End Property
+
+    ''' <summary>Decimals put into the middle of a number format.</summary>
+    Private ReadOnly Property g_PriceNumberPattern As Integer
+        Get
+            Return Globals.g_DecimalPlace
+        End Get
+    End Property
+
+    ''' <summary>Decimals put into the middle of a number format.</summary>
+    Private ReadOnly Property g_stringiCurrencyNumericSetting As Integer
+        Get
+            Return Globals.g_DecimalPlace
+        End Get
+    End Property
+
+    ''' <summary>Decimals put into the middle of a number format.</summary>
+    Private ReadOnly Property gv_CurrencyToFormat As Integer
+        Get
+            Return Globals.g_DecimalPlace
+        End Get
+    End Property
+
+    ''' <summary>Decimals put into the middle of a number format.</summary>
+    Private ReadOnly Property g_CostingNumberPattern As Integer
+        Get
+            Return Globals.g_DecimalPlace
+        End Get
+    End Property
+
+    ''' <summary>Decimals put into the middle of a number format.</summary>
+    Private ReadOnly Property gblstrCommercialSQFTCBMDecimalPoint As Integer
+        Get
+            Return Globals.g_DecimalPlace
+        End Get
+    End Property
+
+    ''' <summary>Decimals put into the middle of a number format.</summary>
+    Private ReadOnly Property strParDecimal As Integer
+        Get
+            Return Globals.g_DecimalPlace
+        End Get
+    End Property
+
+    ''' <summary>Decimals put into the middle of a number format.</summary>
+    Private ReadOnly Property strCommaSingleDecimalFinalString As Integer
+        Get
+            Return Globals.g_DecimalPlace
+        End Get
+    End Property
+
+    ''' <summary>Date format put into a display format.</summary>
+    Private ReadOnly Property gv_DateTimeFormatString As String
+        Get
+            Return Globals.g_DateFormat
+        End Get
+    End Property
+
+    ''' <summary>Decimal part of a "###" number pattern.</summary>
+    Private ReadOnly Property strZeroFormat As String
+        Get
+            Return "." & New String("0"c, Globals.g_DecimalPlace)
+        End Get
+    End Property
+
+    ''' <summary>Decimal digits of a money pattern.</summary>
+    Private ReadOnly Property gcurrency_radix As String
+        Get
+            Return New String("0"c, Globals.g_CurrencyPlace)
+        End Get
+    End Property
+
+    ''' <summary>Decimals of prices.</summary>
+    Private ReadOnly Property g_clmPrice As Integer
+        Get
+            Return Globals.g_CurrencyPlace
+        End Get
+    End Property
+
+    ''' <summary>Format of unit costs and prices.</summary>
+    Private ReadOnly Property gDecimalPlacesForUnitCostAndPrice As String
+        Get
+            Return "n" & Globals.g_CurrencyPlace
+        End Get
+    End Property
+
+    ''' <summary>Format of a subtotal.</summary>
+    Private ReadOnly Property sEpos_Rpt_SubtotalFormat As String
+        Get
+            Return "{0:n" & Globals.g_DecimalPlace & "}"
+        End Get
+    End Property
+
+    ''' <summary>Text a format or summary puts beside its value (none).</summary>
+    Private Const sEpos_Rpt_QtyFormat As String = ""
+
+    ''' <summary>Text a format or summary puts beside its value (none).</summary>
+    Private Const GroupSummaryTag As String = ""
+
+    ''' <summary>Text a format or summary puts beside its value (none).</summary>
+    Private Const pbQty As String = ""
+
+    ''' <summary>Text a format or summary puts beside its value (none).</summary>
+    Private Const PercentageDecimal As String = ""
+
+    ''' <summary>Text a format or summary puts beside its value (none).</summary>
+    Private Const NumericFormat As String = ""
+
+    ''' <summary>Text a format or summary puts beside its value (none).</summary>
+    Private Const PercentageFormat As String = ""
+
+    ''' <summary>Text a format or summary puts beside its value (none).</summary>
+    Private Const pbkey As String = ""
+
+    ''' <summary>Text a format or summary puts beside its value (none).</summary>
+    Private Const gc_strSummaryFooterText As String = ""
+
+    ''' <summary>Text a format or summary puts beside its value (none).</summary>
+    Private Const UnitCostXtraString As String = ""
+
+    ''' <summary>Text a format or summary puts beside its value (none).</summary>
+    Private Const gc_strCheckUnitCost As String = ""
+
+    ''' <summary>Text a format or summary puts beside its value (none).</summary>
+    Private Const _CS_General_Value_Format As String = ""
+
+    ''' <summary>Joins the names of the columns a summary adds up.</summary>
+    Private Const gc_strSummaryFooterDelimeter As String = ";"
+
+    Private Const CONS_TOTALS As String = "Total ("
+
+    Private Const CONS_CLOSEBRACKETS As String = ") {0:n2}"
+
+    Private Const CONS_NUMERIC_FORMAT2DP As String = "#,##0.00 ("
+
+    Private Const CONS_NUMERIC_FORMAT2DP_BRACKETS As String = ")"
+
+    Private Const gc_strGroupSummaryText As String = "("
+
+    Private Const gc_strRecordCount As String = "Count"
+
+    Private Const gStrCountFormat As String = ":n0"
+
+    Private Const gItemCountFormat As String = "{0}"
+
+    Private Const strRecordCount As String = "{0}"
+
+    Private Const gsSumLabel As String = "Sum"
+
+    Private Const _CS_Amount_Format As String = " #,##0.00"
+
+    Private Const _CS_Amount_Format_3dp As String = " #,##0.000"
+
+    Private Const UnitCostDefaultValue As Integer = 0
+
+    Private Const gcVERDANA_FONT As String = "Verdana"
+
+    ''' <summary>A text of the program's resources; a missing one holds its own name.</summary>
+    Private Function LoadStringResxValue(ByVal key As String) As String
+        Dim text As String = My.Resources.ResourceManager.GetString(key)
+        Return If(text Is Nothing, key, text)
+    End Function
+
+    ''' <summary>The report key itself.</summary>
+    Private Function MsgText(ByVal key As String) As String
+        Return key
+    End Function
+
 #Region "Names of other pieces"
     ''' <summary>The layout store and company as the stock-card pieces name them.</summary>
     Private NotInheritable Class modGeneratedCodes

@@ -239,6 +239,23 @@ Partial Public Class XtraUserctrlStkTake
         LoadDevReport(clsUserRight.EnumModuleReportList.StockTake.ToString)
     End Sub
 
+    ''' <summary>The item box lists the company's items of the given type.</summary>
+    Private Sub LookupItemCode(ByVal dbset As DBsetting, ByVal status As Integer, ByVal companyID As Integer, ByVal lookup As DevExpress.XtraEditors.GridLookUpEdit, ByVal type As ItemType)
+        ResourceCommon.PopulateItemLookup(dbset, status, companyID, lookup, type)
+    End Sub
+
+    ''' <summary>The location box lists the locations, led by a blank choice.</summary>
+    Private Sub LookupLocationCode()
+        Dim ds As DataSet = Common.LookupLocationBasic(Globals.g_DbConnection, -1)
+        Dim blank As DataRow = ds.Tables(0).NewRow
+        ds.Tables(0).Rows.InsertAt(blank, 0)
+        cboLctCode.EditValue = ""
+        cboLctCode.Properties.View.Columns.Clear()
+        cboLctCode.Properties.DataSource = ds.Tables(0)
+        cboLctCode.Properties.DisplayMember = "Location_Code"
+        cboLctCode.Properties.ValueMember = "Location_Code"
+    End Sub
+
     ''' <summary>The tab's own report was chosen in the tree: it runs again.</summary>
     Private Sub RefreshCurrentReport(ByVal sender As Object, ByVal e As EventArgs)
         GEN_SQL()
