@@ -1206,10 +1206,13 @@ Public Class Exec
             End If
             inner.Declare(p.Name, p.Type, v)
         Next
+        ' SET options a procedure changes (NOCOUNT) revert when it returns, as in SQL Server.
+        Dim noCount = Sess IsNot Nothing AndAlso Sess.NoCount
         Try
             inner.RunStmts(rt.Body)
         Finally
             inner.DropTableVars()
+            If Sess IsNot Nothing Then Sess.NoCount = noCount
         End Try
         LastReturn = If(inner.ReturnValue Is Nothing OrElse TypeOf inner.ReturnValue Is DBNull, 0L, SqlType.ToLong(inner.ReturnValue))
         RowCount = inner.RowCount
