@@ -1395,6 +1395,142 @@ Partial Public Class XtraUserctrlGC
         Return key
     End Function
 
+    ''' <summary>
+    ''' The session, formats and layout helpers as the supplier-payment report pieces name them (the
+    ''' one field each in Globals; the rest of the program's MainModule is not read by this screen).
+    ''' </summary>
+    Private NotInheritable Class MainModule
+        Public Shared ReadOnly Property f As GlobalObjects
+            Get
+                Return Globals.f
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property M_DB_Connection As DBsetting
+            Get
+                Return Globals.g_DbConnection
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property TP_Level As Integer
+            Get
+                Return Globals.g_CompanyID
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property FNumericFormat As String
+            Get
+                Return "n" & Globals.g_DecimalPlace
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property FNumericFormatComma As String
+            Get
+                Return "#,##0." & New String("0"c, Globals.g_DecimalPlace)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property FCustomFormat As String
+            Get
+                Return "n" & Globals.g_DecimalPlace
+            End Get
+        End Property
+
+        ''' <summary>The signed-in user and the money symbol.</summary>
+        Public NotInheritable Class M_USR_UserProfile
+            Public Shared ReadOnly Property UserID As String
+                Get
+                    Return Globals.g_CurrentUser.UserID
+                End Get
+            End Property
+
+            Public Shared ReadOnly Property CurrencySymbol As String
+                Get
+                    Return Globals.g_BaseCurrency
+                End Get
+            End Property
+        End Class
+
+        ''' <summary>Layout keys of the report's grids; each holds its own name.</summary>
+        Public NotInheritable Class M_Enum_RptTyp
+            Public Const RS032 As String = "RS032"
+            Public Const RS032DT As String = "RS032DT"
+        End Class
+
+        ''' <summary>The report's column captions, looked up by name in the program's texts.</summary>
+        Public NotInheritable Class M_Lang_StrID
+            Public Enum GettingMsgBoxStringValue
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_001
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_002
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_003
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_004
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_005
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_006
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_008
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_009
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_010
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_011
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_012
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_013
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_014
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_015
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_016
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_017
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_018
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_019
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_020
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_021
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_022
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_023
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_024
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_025
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_026
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_027
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_028
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_029
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_030
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_031
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_032
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_033
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_034
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_035
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_036
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_037
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_038
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_039
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_040
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_041
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_048
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_049
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_050
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_051
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_052
+                FRMPSSUPPLIERPAYMENTDETAIL_MESSAGE_053
+            End Enum
+        End Class
+
+        Public Shared Sub FormattingGridView(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As Object, ByVal userID As Object, ByVal company As Object)
+            UserLayoutFile.Restore(view, CStr(key), userID, company)
+        End Sub
+
+        Public Shared Sub FormatLastRowFooterSummary(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As Object, ByVal userID As Object, ByVal company As Object)
+            UserLayoutFile.Restore(view, CStr(key) & "_Footer", userID, company)
+        End Sub
+    End Class
+
+    ''' <summary>Where the captions of the supplier-payment report would be read from: the program's texts.</summary>
+    Private ReadOnly MultiLanguageFilePath As String = String.Empty
+
+    ''' <summary>A caption of the report: the program's text of that name, else the given default, else the name.</summary>
+    Private NotInheritable Class MultiLanguageString
+        Public Shared Function GetString(ByVal filePath As String, ByVal id As MainModule.M_Lang_StrID.GettingMsgBoxStringValue, ByVal defaultText As String) As String
+            Dim text As String = My.Resources.ResourceManager.GetString(id.ToString)
+            If text IsNot Nothing Then Return text
+            If Not String.IsNullOrEmpty(defaultText) Then Return defaultText
+            Return id.ToString
+        End Function
+    End Class
+
 #Region "Names of other pieces"
     ''' <summary>The layout store and company as the stock-card pieces name them.</summary>
     Private NotInheritable Class modGeneratedCodes
