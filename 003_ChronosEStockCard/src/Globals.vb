@@ -502,6 +502,24 @@ Namespace Global
                 Return g_ProductArray
             End Get
         End Property
+        ''' <summary>Caption of the edition (login window).</summary>
+        Public ReadOnly Property g_ModuleEditionName As String
+            Get
+                Return g_ProductEdition
+            End Get
+        End Property
+        ''' <summary>True for the warehouse-lite licence, which skips the company profile dialog at login.</summary>
+        Public g_bLicensedForWarehouseLite As Boolean
+        ''' <summary>Version of the running program (the splash screen sets them).</summary>
+        Public g_ASM_MAJOR As Integer
+        Public g_ASM_MINOR As Integer
+        Public g_ASM_BUILD As Integer
+        ''' <summary>Culture of the windows, when the splash screen sets one.</summary>
+        Public g_oWinFormCulture As CultureInfo
+        ''' <summary>Licence type of a demonstration (evaluation) licence.</summary>
+        Public Const LICENSE_TYPE_DEMO As String = "EVAL"
+        ''' <summary>The language setting's value for Chinese.</summary>
+        Public Const g_ChineseName As String = "zh-CHS"
 #End Region
 
 #Region "Paths and devices"
@@ -514,6 +532,59 @@ Namespace Global
         Public g_overbarprinter As String = String.Empty
         ''' <summary>Windows service of the program's database server.</summary>
         Public g_strServiceName As String = "MSSQL$ESTOCKCARD3"
+        ''' <summary>The program's own SQL Server instance on this machine, where the installed instances are listed, and its login.</summary>
+        Public Const g_EstockCardInstanceName As String = "ESTOCKCARD3"
+        Public ReadOnly Property g_ApplocalInstanceName As String
+            Get
+                Return g_EstockCardInstanceName
+            End Get
+        End Property
+        Public Const g_mssqlserver_reg_key As String = "SOFTWARE\Microsoft\Microsoft SQL Server"
+        Public Const g_sa_login As String = "sa"
+        Public Const g_sa_pwd As String = "<sa-password>"
+        ''' <summary>Sign-in mode the login uses with that login (SQL Server sign-in).</summary>
+        Public Const g_windowLoginText As String = "SQL"
+        Public ReadOnly Property g_util_login_windows_text As String
+            Get
+                Return g_windowLoginText
+            End Get
+        End Property
+        ''' <summary>The connection the splash screen makes.</summary>
+        Public Property g_odb_setting As DBsetting
+            Get
+                Return g_DbConnection
+            End Get
+            Set(ByVal value As DBsetting)
+                g_DbConnection = value
+            End Set
+        End Property
+        ''' <summary>The existing administrator's name and password the reduced mode logs in with.</summary>
+        Public ReadOnly Property g_UserName As String
+            Get
+                Return gn_get_exist_username
+            End Get
+        End Property
+        Public g_UserPasswd As String = String.Empty
+        ''' <summary>The migration of v2.16 data (the main window runs it).</summary>
+        Public ReadOnly Property g_migrationTools As XtraFrmMain
+            Get
+                Return g_MainForm
+            End Get
+        End Property
+
+        ''' <summary>True when the connected database has a table of this name.</summary>
+        Public Function HaveTable(ByVal tableName As String) As Boolean
+            If g_DbConnection Is Nothing Then Return False
+            Try
+                g_DbConnection.OpenDB()
+                Using cmd As New SqlCommand("SELECT COUNT(*) FROM INFORMATION_SCHEMA.TABLES WHERE TABLE_NAME = @name", g_DbConnection.DBConnection)
+                    cmd.Parameters.AddWithValue("@name", tableName)
+                    Return CInt(cmd.ExecuteScalar()) > 0
+                End Using
+            Catch ex As Exception
+                Return False
+            End Try
+        End Function
         ''' <summary>The program's folder (no separator at the end).</summary>
         Public ReadOnly Property AppPath As String
             Get
@@ -2335,6 +2406,26 @@ Namespace Global.Chronos.EStockCard
 
     ' Common's SQL quoting helpers under the names the screens call through Common.
     Partial Public Class Common
+        ' Editing modes of the company profile dialogs, and the columns and tables the login reads.
+        Public Const Table_Mode_Add As String = "NEW"
+        Public Const Table_Mode_EditProfile As String = "EDIT"
+        Public Const CMREC_STR_COMPANY_COMPANY As String = "Desc_1"
+        Public Const tbCompanyProfile As String = "Company Profile"
+        Public Const tbCardStock As String = "tbCardStock"
+        Public Const tbProfileInventorySerial As String = "tbProfileInventorySerial"
+        Public Const CN_Serial As String = "SerialNo"
+        ' Package modules (editions) as the licence records them.
+        Public Const ACTIVATE_PACK_CODE_BASIC As String = "BASIC"
+        Public Const ACTIVATE_PACK_CODE_STANDARD As String = "STANDARD"
+        Public Const ACTIVATE_PACK_CODE_PROFESSIONAL As String = "PROFESSIONAL"
+        Public Const ACTIVATE_PACK_CODE_PLUS As String = "PLUS"
+        Public Const ACTIVATE_PACK_CODE_EXPRESS As String = "EXPRESS"
+        Public Const PACKAGE_MODULE_SETTING_AMM As String = "AMM"
+        Public Const PACKAGE_MODULE_SETTING_MAB As String = "MAB"
+        Public Const PACKAGE_MODULE_SETTING_MAB_LITE As String = "MAB_LITE"
+        Public Const PACKAGE_MODULE_SETTING_MOB As String = "MOB"
+        Public Const PACKAGE_MODULE_SETTING_MOB_LITE As String = "MOB_LITE"
+
         ''' <summary>Text made safe to put between quotes in SQL text: each ' becomes ''.</summary>
         Public Shared Function FixQuote(ByVal value As Object) As String
             Return Globals.FixQuote(value)

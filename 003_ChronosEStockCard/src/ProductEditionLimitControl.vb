@@ -113,7 +113,7 @@ Public Class ProductEditionLimitControl
             Case Common.ACTIVATE_PACK_CODE_EXPRESS
                 Select Case obj
                     Case LockFeatures.LabelDesignOnly1
-                        Dim count = Common.GetLabelDesignCount(CurrentDBSetting, DBConnection)
+                        Dim count = Common.GetLabelDesignCount(CurrentDBSetting, g_CompanyID)
                         ' Label design is locked once six or more label designs exist.
                         If count >= 6 Then
                             Return True
@@ -234,16 +234,16 @@ Public Class ProductEditionLimitControl
     End Function
 
     Public Function GetInitialProductCountFromDB(ByRef dbset As DBsetting) As Integer
-        ProductCount = Common.GetItemCount(DBConnection, True)
+        ProductCount = Common.GetItemCount(g_CompanyID, True)
         Return ProductCount
     End Function
 
     Public Function GetInitialCustomerCountFromDB(ByRef dbset As DBsetting) As Integer
-        CustomerCount = Common.GetCustomerCount(DBConnection)
+        CustomerCount = Common.GetCustomerCount(g_CompanyID)
         Return CustomerCount
     End Function
     Public Function GetInitialSupplierCountFromDB(ByRef dbset As DBsetting) As Integer
-        SupplierCount = Common.GetSupplierCount(DBConnection)
+        SupplierCount = Common.GetSupplierCount(g_CompanyID)
         Return SupplierCount
     End Function
     ' Get transaction count from DB

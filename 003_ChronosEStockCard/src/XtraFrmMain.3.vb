@@ -44,8 +44,8 @@ Partial Public Class XtraFrmMain
     Private O8VDeuejlc As XtraRptStockAging = Nothing
 
     'Doc Type
-    Private csl As XtraUserctrlStkTacking = Nothing
-    Private csm As XtraUserctrlReorder = Nothing
+    Private csl As XtraFrmReconnect = Nothing
+    Private csm As CustomReport.XtraFrmMain = Nothing
     Private ePpDN8bdGs As XtraUserctrlInsufficientStk = Nothing
 
 #Region "Operation Alert Message Viewer"
@@ -305,7 +305,7 @@ Partial Public Class XtraFrmMain
     Private jiX7s7bnsk As XtraReportControlSupplierQuotation = Nothing
     Private VQM70WvP7s As XtraReportControlInternalPo = Nothing
     Private RhD7lmYTR8 As XtraReportControlGoodsIn = Nothing
-    Private slG7Klg6qc As XtraRptDnFromPreparation = Nothing
+    Private slG7Klg6qc As DevExpress.XtraTab.XtraTabPage = Nothing
     Private t0r72U44Qb As XtraReportControlPurchasePayment = Nothing
     Private Vh076iODGZ As XtraReportControlExcessShortRecord = Nothing
 
@@ -383,9 +383,9 @@ Partial Public Class XtraFrmMain
 
 #Region "Document Type"
 
-    Private Zjvn5ZiSxU As XtraUserCtrlOpAlertMessageView = Nothing
-    Private OVNnsRgkty As XtraUserCtrlSalesQueryMenu = Nothing
-    Private eGFn03cKPi As XtraUserCtrlPurchaseQueryMenu = Nothing
+    Private Zjvn5ZiSxU As DevExpress.XtraTab.XtraTabPage = Nothing
+    Private OVNnsRgkty As DevExpress.XtraTab.XtraTabPage = Nothing
+    Private eGFn03cKPi As DevExpress.XtraTab.XtraTabPage = Nothing
 
 #End Region
 

@@ -66,6 +66,9 @@ Partial Public Class XtraFrmReconnect
     ''' </summary>
     Private _Canceled As Boolean = True
 
+    ''' <summary>True while the last check found the database server unreachable.</summary>
+    Private ConnectionLost As Boolean
+
     ''' <summary>
     ''' This backgroundworker is responsible to run reconnection in background
     ''' </summary>
