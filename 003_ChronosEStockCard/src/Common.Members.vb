@@ -16,6 +16,24 @@ Partial Public Class Common
     ''' <summary>Value of the customer lookup's first entry, which adds a new customer (ResourceCommon.PopulateCustomerLookup).</summary>
     Public Const gEntity As String = "-Create New-"
 
+    ''' <summary>The connection under the name the progress window's lookups use.</summary>
+    Public Shared ReadOnly Property ConnStrMySQL As DBsetting
+        Get
+            Return Globals.g_DbConnection
+        End Get
+    End Property
+
+    ''' <summary>The session whose company the progress window's lookups read.</summary>
+    Public Shared ReadOnly licUserInfo As New SessionCompany
+
+    Public Class SessionCompany
+        Public ReadOnly Property GetUserLogin As Integer
+            Get
+                Return Globals.g_CompanyID
+            End Get
+        End Property
+    End Class
+
     ''' <summary>Columns of a sales line's item and unit.</summary>
     Public Const ItemCode As String = "ItemCode"
     Public Const UOMCode As String = "UOMCode"

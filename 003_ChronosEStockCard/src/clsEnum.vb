@@ -4,6 +4,10 @@ Public Enum CustomizeTable
     OUT_R
     OUT_L_EXCLUDELIST
     OUT_R_EXCLUDELIST
+    IN_L_GRI
+    IN_L_GRIL
+    IN_L_GRILI
+    IN_L_NONSTOCKIN
 End Enum
 
 Public Enum DataSetOperation
@@ -41,6 +45,7 @@ Public Enum ScreenMode
     View
     Edit
     Normal
+    NewItem
 End Enum
 
 Public Enum clsEnumGeneralMessageBox
