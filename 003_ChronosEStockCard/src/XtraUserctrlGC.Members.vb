@@ -1531,6 +1531,69 @@ Partial Public Class XtraUserctrlGC
         End Function
     End Class
 
+#Region "Column helpers of the report grid"
+    ''' <summary>The main grid's column of a field, Nothing when the report has no such column.</summary>
+    Private Function ReportColumn(ByVal fieldName As String) As DevExpress.XtraGrid.Columns.GridColumn
+        If gv Is Nothing Then Return Nothing
+        Return gv.Columns(strDisplayColumnPrefix & fieldName)
+    End Function
+
+    ''' <summary>The column's cells show as plain text boxes.</summary>
+    Private Sub ApplyTextEditRepository(ByVal fieldName As String)
+        Dim col = ReportColumn(fieldName)
+        If col IsNot Nothing Then col.ColumnEdit = New DevExpress.XtraEditors.Repository.RepositoryItemTextEdit
+    End Sub
+
+    ''' <summary>The column cannot be sorted by the user (the report keeps its own order).</summary>
+    Private Sub DisableGridControlSorting(ByVal fieldName As String)
+        Dim col = ReportColumn(fieldName)
+        If col IsNot Nothing Then col.OptionsColumn.AllowSort = DevExpress.Utils.DefaultBoolean.False
+    End Sub
+
+    ''' <summary>The column's caption is the program's text of that field name (the name itself if none).</summary>
+    Private Sub ChangeColCaption(ByVal fieldName As String)
+        Dim col = ReportColumn(fieldName)
+        If col IsNot Nothing Then col.Caption = LoadStringResxValue(fieldName)
+    End Sub
+
+    Private Sub RenameColumn(ByVal fieldName As String)
+        ChangeColCaption(fieldName)
+    End Sub
+
+    Private Sub FormatReportColumn(ByVal fieldName As String)
+        ChangeColCaption(fieldName)
+    End Sub
+
+    ''' <summary>Adds a filter's label to the remark under the report, once.</summary>
+    Private Sub SetReportFilterLabel(ByVal label As String)
+        If lblRemark IsNot Nothing AndAlso Not lblRemark.Text.Contains(label) Then lblRemark.Text &= label
+    End Sub
+
+    ''' <summary>Hides every filter field; each report type then shows the ones it takes.</summary>
+    Private Sub PrepareFilterOptions()
+        For Each item As DevExpress.XtraLayout.LayoutControlItem In New DevExpress.XtraLayout.LayoutControlItem() {lycRange, lycStartDate, lycEndDate, lycExpiryDay, lycMonth, lycTxnNo, lycSuppCust, lycTxnNoFilter, lycSuppCustFilter, lycItemCode, lycSerialNo, lycLct, lycCommon, lycAlertEvent, lycItemFilter, lycSerialNoFilter, lycLctFilter, lycArea, lycAreaFilter, lycGrouping, lycUnitCost, lycStatus, lycPayment}
+            If item IsNot Nothing Then item.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never
+        Next
+    End Sub
+
+    ''' <summary>Set when the user cancels a report while it loads.</summary>
+    Private g_bolIsCancelLoadForm As Boolean
+
+    ''' <summary>Index of the report data set's table.</summary>
+    Private NotInheritable Class TableCount
+        Public Const tbReportData As Integer = 0
+    End Class
+
+    Private NotInheritable Class NumberOfTables
+        Public Const Zero As Integer = 0
+    End Class
+
+    ''' <summary>Shown under a report when it has ended; the text holds its own name.</summary>
+    Private Const strREPORTENDIndicator As String = "strREPORTENDIndicator"
+    Private Const CONS_RECEIVINGORDER_NOTE As String = "CONS_RECEIVINGORDER_NOTE"
+    Private Const rptRS019_Remarks As String = "rptRS019_Remarks"
+#End Region
+
 #Region "Names of other pieces"
     ''' <summary>The layout store and company as the stock-card pieces name them.</summary>
     Private NotInheritable Class modGeneratedCodes
