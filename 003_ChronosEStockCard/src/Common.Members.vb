@@ -34,6 +34,17 @@ Partial Public Class Common
         End Property
     End Class
 
+    ''' <summary>Tables and columns of the label library that the label summary and reprint screens read.</summary>
+    Public Const TABLE_NAME_LABELACTIVE As String = "LabelActive"
+    Public Const TABLE_NAME_LABELRELATIONSHIP As String = "LookupLabelRelation"
+    Public Const FIELD_LABEL_NAME As String = "LABEL_NAME"
+    Public Const FIELD_DISPLAY_NAME As String = "DISPLAY_NAME"
+    Public Const FIELD_LABEL_DESC As String = "LABEL_DESC"
+    Public Const FIELD_LAST_MODIFIED As String = "LAST_MODIFIED"
+    Public Const FIELD_OPERATION As String = "OPERATION"
+    Public Const FIELD_EVENT As String = "EVENT"
+    Public Const KEY_LABEL_NAME As String = "LABEL_NAME = '"
+
     ''' <summary>Columns of a sales line's item and unit.</summary>
     Public Const ItemCode As String = "ItemCode"
     Public Const UOMCode As String = "UOMCode"

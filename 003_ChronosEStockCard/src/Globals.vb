@@ -278,6 +278,12 @@ Namespace Global
             End Get
         End Property
 
+        Public ReadOnly Property GlobalUser As ClsUserManager
+            Get
+                Return g_CurrentUser
+            End Get
+        End Property
+
         Public ReadOnly Property gUserInfo As ClsUserManager
             Get
                 Return g_CurrentUser
@@ -2443,6 +2449,28 @@ Namespace Global.Chronos.EStockCard
         Public Shared Function ReplaceSQLChar(ByVal value As Object) As String
             Return Globals.FixQuote(value)
         End Function
+
+        ''' <summary>KeyPress filter of number boxes: lets digits, one decimal point and control keys in.</summary>
+        Public Shared Sub acceptNumericOnly(ByVal sender As Object, ByVal e As KeyPressEventArgs)
+            If Char.IsControl(e.KeyChar) OrElse Char.IsDigit(e.KeyChar) Then Exit Sub
+            If e.KeyChar = "."c AndAlso Not CType(sender, Control).Text.Contains(".") Then Exit Sub
+            e.Handled = True
+        End Sub
+
+        ''' <summary>The licence state (objRegistry: the licence manager) and the home page, as the trial dialog reads them.</summary>
+        Public NotInheritable Class Parameter
+            Public Shared ReadOnly Property objRegistry As Licensing.clsLicenseManager
+                Get
+                    Return Globals.g_LicenseManager
+                End Get
+            End Property
+
+            Public Shared ReadOnly Property HomePageAddress As String
+                Get
+                    Return Globals.g_BUY_URL
+                End Get
+            End Property
+        End Class
     End Class
 
 End Namespace
