@@ -170,7 +170,7 @@ Partial Public Class XtraFrmMain
                 End If
 
                 Me.Cursor = Cursors.WaitCursor
-                Call LoadAlertModule(frmAlertModule, TpAlertEventSetting)
+                Call ShowAlertModuleTab(frmAlertModule, TpAlertEventSetting)
                 Me.Cursor = Cursors.Default
 
             Case My.Resources.String_FrmMain_tvRC_ndAlert_nd24_Text

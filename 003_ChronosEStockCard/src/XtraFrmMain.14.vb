@@ -238,9 +238,13 @@ Partial Public Class XtraFrmMain
     ''' This has no Handles clause, so it runs only where it is attached with AddHandler. It
     ''' forwards the close request to the custom report form's own handler.
     ''' </summary>
+    ' Out of the build: a second XtraTabControlMain_CloseButtonClick of the same signature as the
+    ' window's close handler (XtraFrmMain.10); it belongs to the custom report window, which has its own.
+#If False Then
     Private Sub XtraTabControlMain_CloseButtonClick(ByVal c As Object, ByVal e As System.EventArgs)
         GlobalForms.MainForm.CustomReportForm.XtraTabControlMain_CloseButtonClick(c, e)
     End Sub
+#End If
     Public Sub CallCustomReportToTab(ByRef frm As Chronos.EStockCard.CustomReport.XtraFrmMain, ByRef tp As DevExpress.XtraTab.XtraTabPage)
     End Sub
 

@@ -9,6 +9,8 @@ Partial Public Class XtraFrmMain
     Private TPStockTaking As DevExpress.XtraTab.XtraTabPage
 
 
+    ' Out of the build: a repeat of CallPurchaseOrderToTabPage (XtraFrmMain.14 holds the copy in use).
+#If False Then
     ''' <summary>
     ''' UsrCtrl and TPage are ByRef, so the caller's fields keep the form and its tab page, and
     ''' later calls reuse them. ConvertFromINfo and sqlfilter are only given to the form when it is
@@ -75,6 +77,7 @@ Partial Public Class XtraFrmMain
         End If
 
     End Sub
+#End If
 
     ''' <summary>
     ''' Only top-level nodes are searched, and the first match wins. The node text is trimmed but
