@@ -46,6 +46,7 @@ Public Enum ScreenMode
     Edit
     Normal
     NewItem
+    [New]
 End Enum
 
 Public Enum clsEnumGeneralMessageBox
