@@ -1090,6 +1090,21 @@ Namespace Global
             If String.Equals(key, "ProductCodeLength", StringComparison.OrdinalIgnoreCase) AndAlso String.Equals(field, "DefineLength", StringComparison.OrdinalIgnoreCase) Then Return 30
             Return Integer.MaxValue
         End Function
+
+        ''' <summary>The session's logged-in user (the sales return's stock-in postings read its UserID).</summary>
+        Public ReadOnly Property appSession As ClsUserManager
+            Get
+                Return g_CurrentUser
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' A code as the stock ledger stores it: the IN postings and the screens that read them keep
+        ''' codes as typed, so the text is written as it is (Nothing gives Nothing).
+        ''' </summary>
+        Public Function EncryptData(ByVal value As String) As String
+            Return value
+        End Function
     End Class
 
     ''' <summary>The user's preferences the item lookups are ordered by.</summary>
