@@ -1594,6 +1594,30 @@ Partial Public Class XtraUserctrlGC
     Private Const rptRS019_Remarks As String = "rptRS019_Remarks"
 #End Region
 
+#Region "Edition gate and look-ups"
+    ''' <summary>
+    ''' The edition gate of the reports a free (Express) edition may not open: Express users are told
+    ''' to upgrade and the report stays closed; the other editions open it.
+    ''' </summary>
+    Private NotInheritable Class GCUSBFlashDriveLocker
+        Public Shared Function CheckandCallUpgradeDialog() As Boolean
+            Dim edition As ProductEditionLimitControl = Globals.g_ProductArray
+            If edition Is Nothing Then Return False
+            If edition.Package = Common.ACTIVATE_PACK_CODE_EXPRESS Then
+                Dim lookAndFeel As DevExpress.LookAndFeel.UserLookAndFeel = DevExpress.LookAndFeel.UserLookAndFeel.Default
+                edition.ShowEditionLockMsg(lookAndFeel)
+                Return False
+            End If
+            Return True
+        End Function
+    End Class
+
+    ''' <summary>The item box lists the company's items of the given type.</summary>
+    Private Sub PopulateLookupWithFilter(ByVal dbset As DBsetting, ByVal status As Integer, ByVal companyID As Integer, ByVal lookup As DevExpress.XtraEditors.GridLookUpEdit, ByVal type As ItemType)
+        ResourceCommon.PopulateItemLookup(dbset, status, companyID, lookup, type)
+    End Sub
+#End Region
+
 #Region "Names of other pieces"
     ''' <summary>The layout store and company as the stock-card pieces name them.</summary>
     Private NotInheritable Class modGeneratedCodes
