@@ -818,6 +818,13 @@ Namespace Global
             End Get
         End Property
 
+        ''' <summary>The company the operation start page's document lists are read for.</summary>
+        Public ReadOnly Property VariableModule As Integer
+            Get
+                Return g_CompanyID
+            End Get
+        End Property
+
         Public ReadOnly Property CompanyCode As Integer
             Get
                 Return g_CompanyID
