@@ -1594,6 +1594,13 @@ Partial Public Class XtraUserctrlGC
     Private Const rptRS019_Remarks As String = "rptRS019_Remarks"
 #End Region
 
+    ''' <summary>The company, as the inventory-overview and storage report pieces name it.</summary>
+    Private ReadOnly Property ApplicationID As Integer
+        Get
+            Return Globals.g_CompanyID
+        End Get
+    End Property
+
 #Region "Edition gate and look-ups"
     ''' <summary>
     ''' The edition gate of the reports a free (Express) edition may not open: Express users are told
