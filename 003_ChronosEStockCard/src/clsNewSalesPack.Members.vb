@@ -22,7 +22,7 @@ Partial Public Class clsNewSalesPack
     ''' <summary>The customer.</summary>
     Public Const DebtorTBL As String = "Debtor"
     ''' <summary>Which document was converted into which (sales order, picking, packing, shipping).</summary>
-    Public Const SalesRelationsTBL As String = "sales_relations"
+    Public Const SalesRelationsTBL As String = "Sales_SalesRelations"
 
     Private NotInheritable Class clsCommon
         ''' <summary>The sales persons a revision names; a new name is added for the company.</summary>
