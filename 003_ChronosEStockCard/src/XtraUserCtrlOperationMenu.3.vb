@@ -157,7 +157,7 @@ Partial Public Class XtraUserCtrlOperationMenu
 
 #Region "Form Load / Close"
 
-    Private Sub XtraUserCtrlOperationMenu_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub XtraUserCtrlOperationMenu_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Common.ApplyDefaultSkin(Me)
         Common.ApplyModuleRelatedFontColor(lblTitleLine, True, False)
         Common.ApplyModuleRelatedFontColor(lblLineC1, True, False)

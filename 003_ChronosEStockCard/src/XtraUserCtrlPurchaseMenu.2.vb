@@ -153,7 +153,7 @@ Partial Public Class XtraUserCtrlPurchaseMenu
     ''' colours are the last written. The title passes False as the first flag; the lines and the
     ''' panel pass True.
     ''' </summary>
-    Private Sub UserCtrlTitle1_LoaderEnd(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub UserCtrlTitle1_LoaderEnd(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ApplyDefaultSkin(Me)
         ApplyModuleRelatedFontColor(lblTitle, False, False)
         ApplyModuleRelatedFontColor(lblTitleLine, True, False)

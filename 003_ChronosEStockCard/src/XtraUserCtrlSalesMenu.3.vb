@@ -116,7 +116,7 @@ Partial Public Class XtraUserCtrlSalesMenu
 
     End Sub
 
-    Private Sub XtraUserCtrlSalesMenu_Load(sender As System.Object, e As System.EventArgs)
+    Private Sub XtraUserCtrlSalesMenu_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         'UX Enhancement - DPI
         Dim g As Drawing.Graphics
         ' One Graphics from this control is passed to every call below. Buttons pass False and the
