@@ -1400,11 +1400,43 @@ Partial Public Class XtraUserctrlGC
     ''' one field each in Globals; the rest of the program's MainModule is not read by this screen).
     ''' </summary>
     Private NotInheritable Class MainModule
-        Public Shared ReadOnly Property f As GlobalObjects
+        Public Shared ReadOnly Property f As ReportSession
             Get
-                Return Globals.f
+                Return New ReportSession
             End Get
         End Property
+
+        ''' <summary>What the report pieces read through MainModule.f: the user, the report tabs, a value as text.</summary>
+        Public NotInheritable Class ReportSession
+            Public ReadOnly Property UserAccess As ClsUserManager
+                Get
+                    Return Globals.g_CurrentUser
+                End Get
+            End Property
+
+            Public ReadOnly Property ReportTabs As ReportTabCaption
+                Get
+                    Return New ReportTabCaption
+                End Get
+            End Property
+
+            ''' <summary>A grid value as text (empty for no value).</summary>
+            Public Function MigrationDbtoCtext(ByVal value As Object) As String
+                If value Is Nothing OrElse Convert.IsDBNull(value) Then Return String.Empty
+                Return Convert.ToString(value)
+            End Function
+        End Class
+
+        ''' <summary>
+        ''' Names the main window's selected report tab after the report shown: "[type] name" (the
+        ''' print preview takes the text after "]" as the report's title).
+        ''' </summary>
+        Public NotInheritable Class ReportTabCaption
+            Public Sub RenameTabPageTextBasedOnReportClicked(ByVal reportName As String, ByVal reportType As String)
+                If Globals.g_MainForm Is Nothing OrElse Globals.g_MainForm.XtraTabControlMain.SelectedTabPage Is Nothing Then Exit Sub
+                Globals.g_MainForm.XtraTabControlMain.SelectedTabPage.Text = "[" & reportType & "] " & reportName
+            End Sub
+        End Class
 
         Public Shared ReadOnly Property M_DB_Connection As DBsetting
             Get
@@ -1600,6 +1632,24 @@ Partial Public Class XtraUserctrlGC
             Return Globals.g_CompanyID
         End Get
     End Property
+
+    ''' <summary>
+    ''' Tables, relation and WHERE parts of the item-reserve report: the data set's first table holds
+    ''' the items, the second their reservations; the detail query takes the items of the first.
+    ''' </summary>
+    Private NotInheritable Class Sql
+        Public NotInheritable Class Resource
+            Public NotInheritable Class Purchasing
+                Public NotInheritable Class DefaultValue
+                    Public Const TRAN_TABLE As Integer = 0
+                    Public Const DTL_TABLE As Integer = 1
+                    Public Const RELATION_MAST_DTL As String = "RELATION_MAST_DTL"
+                    Public Const DEFAULT_WHERE As String = " WHERE PRD_ITEMCODE = "
+                    Public Const ORDER_ITEMCODE As String = " ORDER BY PRD_ITEMCODE"
+                End Class
+            End Class
+        End Class
+    End Class
 
 #Region "Edition gate and look-ups"
     ''' <summary>
