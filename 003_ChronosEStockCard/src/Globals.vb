@@ -1471,6 +1471,15 @@ Namespace Global
     ''' session globals under the names the report, sales and warehouse screens use.
     ''' </summary>
     Public NotInheritable Class GlobalVariables
+        ''' <summary>The logins of this session, written to the log when the main window closes.</summary>
+        Public Shared ReadOnly LoginPrivilegeHistory As New LoginHistory
+
+        Public NotInheritable Class LoginHistory
+            Public Sub Save()
+                If g_CurrentUser IsNot Nothing Then SystemLogging.WriteLog("Logout: " & g_CurrentUser.UserID & " (company " & g_CompanyID & ")")
+            End Sub
+        End Class
+
         Public Shared CompanyProfileLastUpdatedDate As Date
         Public Shared TaxProfileLastUpdatedDate As Date
         Public Shared ModuleCollectionLastUpdatedDate As Date

@@ -105,7 +105,7 @@ Partial Public Class XtraFrmMain
         If Not info Is Nothing Then
             If info.Location = TreeViewHitTestLocations.Label Then
                 If Not info.Node Is Nothing Then
-                    SetClickNodeOnName(info.Node)
+                    SetClickNodeOnName(Me.tvPurchasing, info.Node.Text)
 
                     Me.CallPurchaseModuleScreen(info.Node.Text)
                 End If

@@ -236,7 +236,7 @@ Partial Public Class XtraFrmMain
         With csm
             ' The window takes the full screen width and 30 pixels less than the full height. On a
             ' 1920×1080 primary screen that is 1920×1050.
-            .Size = New Drawing.Size(Screen.PrimaryScreen.Bounds.Width, Screen.PrimaryScreen.Bounds.Height - 30)
+            .Size = New System.Drawing.Size(Screen.PrimaryScreen.Bounds.Width, Screen.PrimaryScreen.Bounds.Height - 30)
             .StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
             .WindowState = System.Windows.Forms.FormWindowState.Normal
             ' The window is shown modeless and owned by this form, so it stays above it and closes

@@ -83,7 +83,7 @@ Partial Public Class XtraFrmMain
             ' RC_ID.
             If tvreport.SelectedNode.Tag IsNot Nothing Then
                 If tvreport.SelectedNode.Tag.ToString = EStockCardXmlInterface.V1VjBBHE9jponQ1mOW(EStockCardXmlInterface.ENu5NGA1f5Qkzx2o.RC_ID) Then
-                    cuy()
+                    CallCustomReportForm()
                     Exit Sub
                 End If
             End If
@@ -110,7 +110,7 @@ Partial Public Class XtraFrmMain
                 ' A node whose Tag matches RC_ID_D calls cuy and opens no tab.
                 If hitTestInfo.Node.Tag IsNot Nothing Then
                     If hitTestInfo.Node.Tag.ToString = EStockCardXmlInterface.V1VjBBHE9jponQ1mOW(EStockCardXmlInterface.ENu5NGA1f5Qkzx2o.RC_ID_D) Then
-                        cuy()
+                        CallCustomReportForm()
                         Exit Sub
                     End If
                 End If

@@ -488,9 +488,12 @@ Partial Public Class XtraFrmMain
     Public TPReportMenu As DevExpress.XtraTab.XtraTabPage
 #End Region
 #Region "Grids"
+    ' Out of the build: repeats of the grid fields XtraFrmMain.3 declares and creates.
+#If False Then
     Public view As DevExpress.XtraGrid.Views.Grid.GridView
     Public gridItemReserve As DevExpress.XtraGrid.GridControl
     Public gridShelfLife As DevExpress.XtraGrid.GridControl
+#End If
 #End Region
 
 End Class
