@@ -43,6 +43,8 @@ Partial Public Class XtraUserCtrlMonthEnd
 #Region "Month-end report"
     ''' <summary>The report type the main window passes for the month-end tab.</summary>
     Private Const RPT_ITEM_BAL_VICTOR As String = "Month End Report"
+    ''' <summary>The report type the main window hands to the print preview for this tab.</summary>
+    Public Const Type_Monthly As String = RPT_ITEM_BAL_VICTOR
 
     ''' <summary>The report type under the name the constructors give it (the one field sReportType).</summary>
     Private Property msReportType As String

@@ -47,6 +47,9 @@ Partial Public Class XtraUserctrlAlertDetails
 #Region "Alert detail report"
     ''' <summary>The report type the main window passes for the alert detail tab.</summary>
     Private Const rptAL001 As String = "AlertDetail"
+    ''' <summary>Report types the main window hands to the print preview for the shelf-life and reserve grids.</summary>
+    Public Const Type_ShelfLife As String = "Type_ShelfLife"
+    Public Const Type_ItemRServe As String = "Type_ItemRServe"
     ''' <summary>Dates written into the report's SQL text, quoted.</summary>
     Private Const SQL_DATE_FORMAT As String = "\'yyyy-MM-dd\'"
     ''' <summary>Number format of the cost columns.</summary>

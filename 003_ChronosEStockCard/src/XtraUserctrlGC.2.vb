@@ -104,7 +104,7 @@ Partial Public Class XtraUserctrlGC
     Private m_pivotGrid As DevExpress.XtraPivotGrid.PivotGridControl = Nothing
     Private m_strMasterWhereClause As String = ""
     Private m_strDetailWhereClause As String = ""
-    Private m_strReportType As String = ""
+    Friend m_strReportType As String = ""
     Private m_blnFromForm As Boolean = False
     Private m_blnHideDockPanel As Boolean = False
     ''' <summary>
@@ -120,7 +120,7 @@ Partial Public Class XtraUserctrlGC
     Private m_strReferenceDate As String = ""
     Private m_strUnitCurrencyField As String = ""
     Private m_strUnitCostField As String = ""
-    Private m_strReportName As String = ""
+    Friend m_strReportName As String = ""
     ''' <summary>
     ''' Assigning Nothing to a Date gives Date.MinValue (1 January 0001, midnight), not a null, so
     ''' an unset start or end date compares equal to Date.MinValue.

@@ -124,6 +124,9 @@ Partial Public Class XtraUserctrlStkTake
 
     ''' <summary>The report type the main window passes for the stock-take (stock keeping units) tab.</summary>
     Private Const XI_STOCKCOUNT As String = "SKU"
+    ''' <summary>Report types the main window hands to the print preview (stock take; alert inventory grid).</summary>
+    Public Const Type_Stock_Count As String = XI_STOCKCOUNT
+    Public Const Type_Inv_Reminder As String = "Type_Inv_Reminder"
     ''' <summary>The module's other report types; each holds its own name.</summary>
     Private Const XI_STOCKCOUNTRESULT As String = "XI_STOCKCOUNTRESULT"
     Private Const XI_COUNTSHEETBINLIST As String = "XI_COUNTSHEETBINLIST"
