@@ -152,8 +152,12 @@ Partial Public Class clsLicenseManager
         End Try
     End Function
 
-    ''' <summary>True when the transfer file records this installation id.</summary>
+    ''' <summary>
+    ''' True when the transfer file records this installation id. A trial has no installation id
+    ''' (-1): it is never transferred, so deactivating it does not start a new trial.
+    ''' </summary>
     Public Function IsLicenseTransferred(ByVal installedID As Integer) As Boolean
+        If installedID < 0 Then Return False
         Try
             If Not File.Exists(TransferFileName) Then Return False
             For Each fileLine As String In File.ReadAllLines(TransferFileName)
