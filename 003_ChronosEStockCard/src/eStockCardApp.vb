@@ -14,6 +14,16 @@ Public Class SearchParams
     ''' This is a public field, not a property. It starts as String.Empty rather than Nothing.
     ''' </summary>
     Public PreGenSerialNo As String = String.Empty
+
+    ' The names of these members, which the sales return uses as its search table's columns.
+    Public Const CompanyIDPropertyName As String = "CompanyID"
+    Public Const ItemCodePropertyName As String = "ItemCode"
+    Public Const ItemUOMPropertyName As String = "ItemUOM"
+    Public Const StoreQtyPropertyName As String = "StoreQty"
+    Public Const LocationRequiredPropertyName As String = "LocationRequired"
+    Public Const SerialNoRequiredPropertyName As String = "SerialNoRequired"
+    Public Const PreGenSerialNoPropertyName As String = "PreGenSerialNo"
+    Public Const BalanceQtyOfDO As String = "BalanceQtyOfDO"
 End Class
 
 Public Class SearchResult

@@ -1921,6 +1921,12 @@ Namespace My.Resources
             End Get
         End Property
 
+        Friend ReadOnly Property TXN_BUSINESS_RECEIVEABLE() As String
+            Get
+                Return ResourceManager.GetString("TXN_BUSINESS_RECEIVEABLE", resourceCulture)
+            End Get
+        End Property
+
         Friend ReadOnly Property Msg_MAIN_WELLCOME() As String
             Get
                 Return ResourceManager.GetString("Msg_MAIN_WELLCOME", resourceCulture)
