@@ -498,6 +498,28 @@ Namespace Global
                 Return g_LicenseManager
             End Get
         End Property
+        ' The licence manager and its files' publisher and application folders under the names the
+        ' company registration dialog uses; it registers a trial while no full licence is in place.
+        Public ReadOnly Property LicenseManager As Licensing.clsLicenseManager
+            Get
+                Return g_LicenseManager
+            End Get
+        End Property
+        Public ReadOnly Property LicenseProductCode As String
+            Get
+                Return g_AppCompanyName
+            End Get
+        End Property
+        Public ReadOnly Property LicenseProductKey As String
+            Get
+                Return g_AppProductName
+            End Get
+        End Property
+        Public ReadOnly Property IsDoTrial As Boolean
+            Get
+                Return gFCversion OrElse g_LicenseManager Is Nothing OrElse g_LicenseManager.IsEvalution
+            End Get
+        End Property
         ''' <summary>True when the login found the licence invalid or the trial/subscription over (reduced mode).</summary>
         Public g_IsEvalutionPeriodExpired As Boolean
         ''' <summary>The vendor's page where the product is bought.</summary>
