@@ -151,14 +151,14 @@ Partial Public Class XtraUserctrlGC
                 updStartDate.EditValue = Format(Now.Date.AddDays(-1), g_strDateFormat)
                 updEndDate.EditValue = Format(Now.Date.AddDays(-1), g_strDateFormat)
             Case Range.ThisWeek
-                updStartDate.EditValue = Format(GetStartOfThisWeek(Now.Date), g_strDateFormat)
-                updEndDate.EditValue = Format(GetEndOfThisWeek(Now.Date), g_strDateFormat)
+                updStartDate.EditValue = Format(DateUtil.GetStartOfThisWeek(Now.Date), g_strDateFormat)
+                updEndDate.EditValue = Format(DateUtil.GetEndOfThisWeek(Now.Date), g_strDateFormat)
             Case Range.ThisWeekToDate
-                updStartDate.EditValue = Format(GetStartOfThisWeek(Now.Date), g_strDateFormat)
+                updStartDate.EditValue = Format(DateUtil.GetStartOfThisWeek(Now.Date), g_strDateFormat)
                 updEndDate.EditValue = Format(Now.Date, g_strDateFormat)
             Case Range.LastWeek
-                updStartDate.EditValue = Format(GetStartOfLastWeek(Now.Date), g_strDateFormat)
-                updEndDate.EditValue = Format(GetEndOfLastWeek(Now.Date), g_strDateFormat)
+                updStartDate.EditValue = Format(DateUtil.GetStartOfLastWeek(Now.Date), g_strDateFormat)
+                updEndDate.EditValue = Format(DateUtil.GetEndOfLastWeek(Now.Date), g_strDateFormat)
             Case Range.Last7Days
                 ' Both ends are inclusive, so this spans eight calendar days: on the 10th the
                 ' range runs from the 3rd to the 10th.
@@ -176,23 +176,23 @@ Partial Public Class XtraUserctrlGC
                 updStartDate.EditValue = Format(f6MDLoAHSH.GetStartOfMonth(Now.Date.AddMonths(-1).ToString, g_strDateFormat), g_strDateFormat)
                 updEndDate.EditValue = Format(f6MDLoAHSH.GetEndOfMonth(Now.Date.AddMonths(-1).ToString, g_strDateFormat), g_strDateFormat)
             Case Range.ThisQuarter
-                updStartDate.EditValue = Format(GetStartOfThisQuarter(Now.Date), g_strDateFormat)
-                updEndDate.EditValue = Format(GetEndOfThisQuarter(Now.Date), g_strDateFormat)
+                updStartDate.EditValue = Format(DateUtil.GetStartOfThisQuarter(Now.Date), g_strDateFormat)
+                updEndDate.EditValue = Format(DateUtil.GetEndOfThisQuarter(Now.Date), g_strDateFormat)
             Case Range.ThisQuarterToDate
-                updStartDate.EditValue = Format(GetStartOfThisQuarter(Now.Date), g_strDateFormat)
+                updStartDate.EditValue = Format(DateUtil.GetStartOfThisQuarter(Now.Date), g_strDateFormat)
                 updEndDate.EditValue = Format(Now.Date, g_strDateFormat)
             Case Range.LastQuarter
-                updStartDate.EditValue = Format(GetStartOfLastQuarter(Now.Date), g_strDateFormat)
-                updEndDate.EditValue = Format(GetEndOfLastQuarter(Now.Date), g_strDateFormat)
+                updStartDate.EditValue = Format(DateUtil.GetStartOfLastQuarter(Now.Date), g_strDateFormat)
+                updEndDate.EditValue = Format(DateUtil.GetEndOfLastQuarter(Now.Date), g_strDateFormat)
             Case Range.ThisYear
-                updStartDate.EditValue = Format(GetStartOfThisYear(Now.Date), g_strDateFormat)
-                updEndDate.EditValue = Format(GetEndOfThisYear(Now.Date), g_strDateFormat)
+                updStartDate.EditValue = Format(DateUtil.GetStartOfThisYear(Now.Date), g_strDateFormat)
+                updEndDate.EditValue = Format(DateUtil.GetEndOfThisYear(Now.Date), g_strDateFormat)
             Case Range.ThisYearToDate
-                updStartDate.EditValue = Format(GetStartOfThisYear(Now.Date), g_strDateFormat)
+                updStartDate.EditValue = Format(DateUtil.GetStartOfThisYear(Now.Date), g_strDateFormat)
                 updEndDate.EditValue = Format(Now.Date, g_strDateFormat)
             Case Range.LastYear
-                updStartDate.EditValue = Format(GetStartOfLastYear(Now.Date), g_strDateFormat)
-                updEndDate.EditValue = Format(GetEndOfLastYear(Now.Date), g_strDateFormat)
+                updStartDate.EditValue = Format(DateUtil.GetStartOfLastYear(Now.Date), g_strDateFormat)
+                updEndDate.EditValue = Format(DateUtil.GetEndOfLastYear(Now.Date), g_strDateFormat)
         End Select
     End Sub
 

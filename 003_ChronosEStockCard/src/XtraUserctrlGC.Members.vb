@@ -1675,6 +1675,195 @@ Partial Public Class XtraUserctrlGC
     End Sub
 #End Region
 
+#Region "Report tab's other members"
+    ''' <summary>Connection and company of the column-label look-up (Common.ReplaceGridColumnNameWithLookupSettingLabel).</summary>
+    Private ReadOnly Property objCompStruct As DBsetting
+        Get
+            Return Globals.g_DbConnection
+        End Get
+    End Property
+
+    Private ReadOnly Property tblColumnSettingField As Integer
+        Get
+            Return Globals.g_CompanyID
+        End Get
+    End Property
+
+    ''' <summary>The module whose reports the report tree lists.</summary>
+    Private aryMode As Moduletype
+
+    Private Enum Moduletype
+        MODULE_INVENTORY
+        MODULE_SALES
+        MODULE_PURCHASE
+        MODULE_ITEM
+        MODULE_UTILITY
+    End Enum
+    ''' <summary>Set while the report tab is shown as a form report.</summary>
+    Private FormReport As Boolean
+
+    Private Const REPORT_NAME As String = ""
+    Private Const REPORT_FMT_TITLE_NAME As String = ""
+    ''' <summary>The character RemoveTrailingZero takes off the end of a cell.</summary>
+    Private Const CHAR_ZERO As String = "0"
+    ''' <summary>Name of the tax code column in the tax summary.</summary>
+    Private Const g_strTaxCodeFieldName As String = "TaxCode"
+
+    ''' <summary>This release, against which saved grid layouts are upgraded.</summary>
+    Private ReadOnly Property gsReleaseNoCurrent As String
+        Get
+            Return My.Application.Info.Version.ToString
+        End Get
+    End Property
+
+    Private ReadOnly Property gsAppPath As String
+        Get
+            Return Globals.AppPath
+        End Get
+    End Property
+
+    ''' <summary>Text of the report tree's root node.</summary>
+    Private ReadOnly Property gc_RootTreeNode As String
+        Get
+            Return My.Resources.String_FrmMain_strTabHeader_Report_Text
+        End Get
+    End Property
+
+    Private ReadOnly Property UserDefinedCost As String
+        Get
+            Return "n" & Globals.g_CurrencyPlace
+        End Get
+    End Property
+
+    Private ReadOnly Property UnitCostDecimalFormat As String
+        Get
+            Return "n" & Globals.g_CurrencyPlace
+        End Get
+    End Property
+
+    ''' <summary>The period box follows the dates (SetDateRange).</summary>
+    Private Sub DisplayDateRange(ByVal strDateRange As String)
+        SetDateRange(strDateRange)
+    End Sub
+
+    ''' <summary>Opens the report of that caption on this tab.</summary>
+    Private Sub RunPrivateReport(ByVal strCaption As String)
+        MenuReportClick(strCaption)
+    End Sub
+
+    ''' <summary>Applies the user's saved column order of the report's grid.</summary>
+    Private Sub FormatQuotationSummaryColumnOrder(ByVal key As String)
+        UserLayoutFile.Restore(gv, key, Globals.g_CurrentUser.UserID, Globals.g_CompanyID)
+    End Sub
+
+    ''' <summary>Shows the column as money with the currency decimals.</summary>
+    Private Sub FormatFinancialEntityColumns(ByVal fieldName As String)
+        Dim col = ReportColumn(fieldName)
+        If col Is Nothing Then Exit Sub
+        col.DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
+        col.DisplayFormat.FormatString = "n" & Globals.g_CurrencyPlace
+    End Sub
+#End Region
+
+    ''' <summary>The report privileges the report tree checks; each holds its own name.</summary>
+    Private NotInheritable Class UIPrivileges
+        Public NotInheritable Class ePrivileges
+            Public Const InventoryOverview As String = "InventoryOverview"
+            Public Const InventoryBalanceSummary As String = "InventoryBalanceSummary"
+            Public Const InventoryBalanceDetailsByItem As String = "InventoryBalanceDetailsByItem"
+            Public Const InventoryBalanceDetailsByLocation As String = "InventoryBalanceDetailsByLocation"
+            Public Const InventoryAgingByQty As String = "InventoryAgingByQty"
+            Public Const InventoryAgingByCost As String = "InventoryAgingByCost"
+            Public Const InventoryHoldingSummary As String = "InventoryHoldingSummary"
+            Public Const InventoryMonthEndSummary As String = "InventoryMonthEndSummary"
+            Public Const DailyInventory As String = "DailyInventory"
+            Public Const StockCard As String = "StockCard"
+            Public Const InventoryAdjustmentSummary As String = "InventoryAdjustmentSummary"
+            Public Const GoodsMovementDetails As String = "GoodsMovementDetails"
+            Public Const LockUnlockTxnSummary As String = "LockUnlockTxnSummary"
+            Public Const ItemLockedSummary As String = "ItemLockedSummary"
+            Public Const LockUnlockTxnDetails As String = "LockUnlockTxnDetails"
+            Public Const ItemShelflifeSummary As String = "ItemShelflifeSummary"
+            Public Const StockTransferSummary As String = "StockTransferSummary"
+            Public Const StockTransferDetail As String = "StockTransferDetail"
+            Public Const CycleCountSummary As String = "CycleCountSummary"
+            Public Const CycleCountStatisticsByItem As String = "CycleCountStatisticsByItem"
+            Public Const CycleCountStatisticsByTxn As String = "CycleCountStatisticsByTxn"
+            Public Const InventoryEmptyLocation As String = "InventoryEmptyLocation"
+            Public Const InventoryLocationQuantity As String = "InventoryLocationQuantity"
+            Public Const StorageReport As String = "StorageReport"
+            Public Const SalesByCustomerSummary As String = "SalesByCustomerSummary"
+            Public Const SalesByCustomerDetails As String = "SalesByCustomerDetails"
+            Public Const SalesByItemSummary As String = "SalesByItemSummary"
+            Public Const SalesByItemDetails As String = "SalesByItemDetails"
+            Public Const ProfitabilityByItemSummary As String = "ProfitabilityByItemSummary"
+            Public Const ProfitabilityByItemDetails As String = "ProfitabilityByItemDetails"
+            Public Const ProfitabilityByCustomerSummary As String = "ProfitabilityByCustomerSummary"
+            Public Const ProfitabilityByCustomerDetails As String = "ProfitabilityByCustomerDetails"
+            Public Const CustomerPaymentSummary As String = "CustomerPaymentSummary"
+            Public Const CustomerPaymentDetails As String = "CustomerPaymentDetails"
+            Public Const SalesQuotationSummary As String = "SalesQuotationSummary"
+            Public Const SalesOrderSummary As String = "SalesOrderSummary"
+            Public Const SalesOrderDetailsReport As String = "SalesOrderDetailsReport"
+            Public Const SalesPickingSummary As String = "SalesPickingSummary"
+            Public Const SalesPickingDetail As String = "SalesPickingDetail"
+            Public Const SalesPickingLock As String = "SalesPickingLock"
+            Public Const PickSlip As String = "PickSlip"
+            Public Const SalesPackingSummary As String = "SalesPackingSummary"
+            Public Const SalesShippingSummary As String = "SalesShippingSummary"
+            Public Const SalesInvoiceSummary As String = "SalesInvoiceSummary"
+            Public Const SalesDeliveryOrderSummary As String = "SalesDeliveryOrderSummary"
+            Public Const SalesReturnSummary As String = "SalesReturnSummary"
+            Public Const SalesTaxSummary As String = "SalesTaxSummary"
+            Public Const CustomerList As String = "CustomerList"
+            Public Const InventoryReorderAdvice As String = "InventoryReorderAdvice"
+            Public Const SalesBySalespersonSummary As String = "SalesBySalespersonSummary"
+            Public Const SalesBySalespersonDetails As String = "SalesBySalespersonDetails"
+            Public Const SalesPriceHistory As String = "SalesPriceHistory"
+            Public Const CustomerStatement As String = "CustomerStatement"
+            Public Const PurchaseBySupplierSummary As String = "PurchaseBySupplierSummary"
+            Public Const PurchaseBySupplierDetails As String = "PurchaseBySupplierDetails"
+            Public Const PurchaseByItemSummary As String = "PurchaseByItemSummary"
+            Public Const PurchaseByItemDetails As String = "PurchaseByItemDetails"
+            Public Const PurchaseOrderSummary As String = "PurchaseOrderSummary"
+            Public Const PurchaseOrderDetailsReport As String = "PurchaseOrderDetailsReport"
+            Public Const GoodsReceiveSummary As String = "GoodsReceiveSummary"
+            Public Const GRNCost As String = "GRNCost"
+            Public Const PurchaseBillSummary As String = "PurchaseBillSummary"
+            Public Const PurchaseBillDetail As String = "PurchaseBillDetail"
+            Public Const SupplierPaymentSummary As String = "SupplierPaymentSummary"
+            Public Const SupplierPaymentDetails As String = "SupplierPaymentDetails"
+            Public Const GoodsRejectSummary As String = "GoodsRejectSummary"
+            Public Const SupplierList As String = "SupplierList"
+            Public Const PurchasePriceHistory As String = "PurchasePriceHistory"
+            Public Const PurchaseAverageMovingReport As String = "PurchaseAverageMovingReport"
+            Public Const SupplierStatement As String = "SupplierStatement"
+            Public Const ItemMasterSummary As String = "ItemMasterSummary"
+            Public Const ItemUOMConversionSummary As String = "ItemUOMConversionSummary"
+            Public Const ItemGroupingSummary As String = "ItemGroupingSummary"
+            Public Const AlternateItemSummary As String = "AlternateItemSummary"
+            Public Const LocationList As String = "LocationList"
+            Public Const ItemFixedLocationSummary As String = "ItemFixedLocationSummary"
+            Public Const AuditTrail As String = "AuditTrail"
+            Public Const AlertSummary As String = "AlertSummary"
+            Public Const AlertDetails As String = "AlertDetails"
+            Public Const FrequencyOfItemSummary As String = "FrequencyOfItemSummary"
+            Public Const FrequencyOfLocationSummary As String = "FrequencyOfLocationSummary"
+            Public Const FrequencyOfItemToLocationSummary As String = "FrequencyOfItemToLocationSummary"
+            Public Const FrequencyOfLocationToItemSummary As String = "FrequencyOfLocationToItemSummary"
+            Public Const FrequencyOfOperationTask As String = "FrequencyOfOperationTask"
+        End Class
+    End Class
+
+    ''' <summary>The report list form whose RenameText gives the report tree's captions.</summary>
+    Private NotInheritable Class General
+        Public NotInheritable Class xform
+            Public Shared Function GetReportListForm() As XtraFrmReportList
+                Return My.Forms.XtraFrmReportList
+            End Function
+        End Class
+    End Class
+
 #Region "Names of other pieces"
     ''' <summary>The layout store and company as the stock-card pieces name them.</summary>
     Private NotInheritable Class modGeneratedCodes
