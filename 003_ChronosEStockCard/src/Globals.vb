@@ -1493,6 +1493,20 @@ Namespace Global
     ''' session globals under the names the report, sales and warehouse screens use.
     ''' </summary>
     Public NotInheritable Class GlobalVariables
+        ''' <summary>Marks a report tree node may carry after its name (tooltip, app-store item, revised).</summary>
+        Public Const gc_TreeViewToolTip As String = "*"
+        Public Const gc_AppStoreCode As String = " +"
+        Public Const gc_Revise As String = " -"
+
+        ''' <summary>The user's saved layout of a report grid (UserLayoutFile): columns shown, order, widths.</summary>
+        Public Shared Sub FormatGridView(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As String, ByVal userID As Object, ByVal company As Object)
+            UserLayoutFile.Restore(view, key, userID, company)
+        End Sub
+
+        Public Shared Sub HideGridColumns(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As String, ByVal userID As Object, ByVal company As Object)
+            UserLayoutFile.Restore(view, key, userID, company)
+        End Sub
+
         ''' <summary>The logins of this session, written to the log when the main window closes.</summary>
         Public Shared ReadOnly LoginPrivilegeHistory As New LoginHistory
 
