@@ -113,6 +113,10 @@ Module modStartup
         modSystemInfo.LogSystemInfo()
         SetProductEdition()
 
+        ' The licence files in place decide the free version and the trial.
+        g_LicenseManager = Activation.GetLicenseManager(g_AppCompanyName, g_AppProductName)
+        gFCversion = Activation.g_IsFreeVersion
+
 
         If IsServer() = True Then
             g_IsServer = True
@@ -183,9 +187,6 @@ Module modStartup
         End If
 
         '****************************************************
-        ' The licence files in place decide the free version and the trial.
-        g_LicenseManager = Activation.GetLicenseManager(g_AppCompanyName, g_AppProductName)
-        gFCversion = Activation.g_IsFreeVersion
         If (gFCversion = True Or g_LicenseManager.IsEvalution) And Not g_IsServer Then 'Check user Activated
 
 
