@@ -41,4 +41,17 @@ Public Class LicensingTests
         Assert.True(clockBack.VerifyTrialExpired())
     End Sub
 
+    <Fact>
+    Public Sub WithoutALicenceFileTheCopyIsTheFreeVersionWithATrialItIsNot()
+        Dim manager = NewManager("Reader")
+        Licensing.Activation.SetLicenseManager(manager)
+        Licensing.Activation.RunLicenseReader()
+        Assert.True(Licensing.Activation.g_IsFreeVersion)
+
+        manager.CreateTrialLicenseFile("EVAL", Today, Today.AddDays(30), False)
+        Licensing.Activation.RunLicenseReader()
+        Assert.False(Licensing.Activation.g_IsFreeVersion)
+        Assert.True(manager.IsEvalution)
+    End Sub
+
 End Class
