@@ -1864,6 +1864,35 @@ Partial Public Class XtraUserctrlGC
         End Class
     End Class
 
+    ''' <summary>
+    ''' Columns of the look-up just loaded into the filter box being entered (the look-ups run when
+    ''' a box gets focus): the first column is the value, the second the text shown.
+    ''' </summary>
+    Private ReadOnly Property objValueMember As String
+        Get
+            Return LookupColumnName(0)
+        End Get
+    End Property
+
+    Private ReadOnly Property objDescriptionMember As String
+        Get
+            Return LookupColumnName(1)
+        End Get
+    End Property
+
+    Private ReadOnly Property objCodeMember As String
+        Get
+            Return LookupColumnName(1)
+        End Get
+    End Property
+
+    Private Function LookupColumnName(ByVal index As Integer) As String
+        Dim box As DevExpress.XtraEditors.GridLookUpEdit = If(cboEventCode IsNot Nothing AndAlso cboEventCode.ContainsFocus, cboEventCode, cboCommon)
+        Dim table As DataTable = TryCast(box.Properties.DataSource, DataTable)
+        If table Is Nothing OrElse table.Columns.Count = 0 Then Return String.Empty
+        Return table.Columns(Math.Min(index, table.Columns.Count - 1)).ColumnName
+    End Function
+
 #Region "Names of other pieces"
     ''' <summary>The layout store and company as the stock-card pieces name them.</summary>
     Private NotInheritable Class modGeneratedCodes
