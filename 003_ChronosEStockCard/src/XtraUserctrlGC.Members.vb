@@ -2319,7 +2319,12 @@ Partial Public Class XtraUserctrlGC
     ''' <summary>Layout keys of the report grids; each holds its own name.</summary>
     Private NotInheritable Class RptCnt
         Public Const rpMovingAverage004 As String = "rpMovingAverage004"
-        Public Const rpMovingAverage005 As String = "rpMovingAverage005"
+        ''' <summary>The connection, as the moving-average report's query names it.</summary>
+        Public Shared ReadOnly Property rpMovingAverage005 As DBsetting
+            Get
+                Return Globals.g_DbConnection
+            End Get
+        End Property
     End Class
 
     ''' <summary>Layout keys of the report grids; each holds its own name.</summary>
