@@ -13,7 +13,7 @@ Public Class clsLicenseManager
     Private _isLicenseValid As Boolean = False
     Private _verifiedLicenseResult As Integer = -1
     'Evalutaion
-    Private LicenseType As String = "EVAL" 'EVAL,1YEAR,NOLIMIT
+    Friend LicenseType As String = "EVAL" 'EVAL,1YEAR,NOLIMIT
     Private _isEvalution As Boolean = False
     Private _evalutionPeriod As Integer = 30
     Private _evalutionCurrentCount As Integer = 1

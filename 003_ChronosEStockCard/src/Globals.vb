@@ -510,6 +510,17 @@ Namespace Global
                 Return g_AppCompanyName
             End Get
         End Property
+        ' The same folders under the names the exception reporter opens the licence files with.
+        Public ReadOnly Property g_enumLicenceType As String
+            Get
+                Return g_AppCompanyName
+            End Get
+        End Property
+        Public ReadOnly Property g_iESCCMCount As String
+            Get
+                Return g_AppProductName
+            End Get
+        End Property
         Public ReadOnly Property LicenseProductKey As String
             Get
                 Return g_AppProductName
