@@ -154,10 +154,10 @@ Partial Public Class XtraUserctrlGC
         Me.gv.Columns.Clear()
         dsData = Nothing : dsData = New DataSet() : clsRep = New clsReports
         If m_strMasterwhereclause.Trim = String.Empty Then
-            clsRep.GetCustPaymentSummary(gsDBName, gcon, dsData, m_strMasterwhereclause, m_strRefDate, -1, PaymentFilterString)
+            clsRep.GetCustPaymentSummary(gsDBName, g_CompanyID, dsData, m_strMasterwhereclause, m_strRefDate, -1, PaymentFilterString)
 
         Else
-            clsRep.GetCustPaymentSummary(gsDBName, gcon, dsData, m_strMasterwhereclause, m_strRefDate, -1, PaymentFilterString)
+            clsRep.GetCustPaymentSummary(gsDBName, g_CompanyID, dsData, m_strMasterwhereclause, m_strRefDate, -1, PaymentFilterString)
 
         End If
         ' When no tables come back, the method returns with the grid emptied of columns and the

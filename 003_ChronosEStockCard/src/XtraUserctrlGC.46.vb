@@ -45,9 +45,9 @@ Partial Public Class XtraUserctrlGC
         Me.lobjReports = New clsReports
 
         If m_strMasterwhereclause.Trim = String.Empty Then
-            Call Me.lobjReports.GetSalesTaxSummary(g_intUserID, g_strConnection, Me.ods, m_strMasterwhereclause, m_strMasterwhereclause2, -1)
+            Call Me.lobjReports.GetSalesTaxSummary(g_intUserID, g_CompanyID, Me.ods, m_strMasterwhereclause, m_strMasterwhereclause2, -1)
         Else
-            Call Me.lobjReports.GetSalesTaxSummary(g_intUserID, g_strConnection, Me.ods, m_strMasterwhereclause, m_strMasterwhereclause2, -1)
+            Call Me.lobjReports.GetSalesTaxSummary(g_intUserID, g_CompanyID, Me.ods, m_strMasterwhereclause, m_strMasterwhereclause2, -1)
         End If
 
         If Me.ods IsNot Nothing Then
@@ -141,9 +141,9 @@ Partial Public Class XtraUserctrlGC
         Me.lobjReports = New clsReports
 
         If m_strMasterwhereclause.Trim = String.Empty Then
-            Call Me.lobjReports.GetSalesReturnSummary(g_intUserID, g_strConnection, Me.ods, m_strMasterwhereclause, -1)
+            Call Me.lobjReports.GetSalesReturnSummary(g_intUserID, g_CompanyID, Me.ods, m_strMasterwhereclause, -1)
         Else
-            Call Me.lobjReports.GetSalesReturnSummary(g_intUserID, g_strConnection, Me.ods, m_strMasterwhereclause, -1)
+            Call Me.lobjReports.GetSalesReturnSummary(g_intUserID, g_CompanyID, Me.ods, m_strMasterwhereclause, -1)
         End If
 
         If Me.ods IsNot Nothing Then
@@ -242,9 +242,9 @@ Partial Public Class XtraUserctrlGC
         Me.lobjReports = New clsReports
 
         If m_strMasterwhereclause.Trim = String.Empty Then
-            Call Me.lobjReports.GetPurchasePriceHist(g_intUserID, g_strConnection, Me.ods, m_strMasterwhereclause, -1)
+            Call Me.lobjReports.GetPurchasePriceHist(g_intUserID, g_CompanyID, Me.ods, m_strMasterwhereclause, -1)
         Else
-            Call Me.lobjReports.GetPurchasePriceHist(g_intUserID, g_strConnection, Me.ods, m_strMasterwhereclause, -1)
+            Call Me.lobjReports.GetPurchasePriceHist(g_intUserID, g_CompanyID, Me.ods, m_strMasterwhereclause, -1)
         End If
 
         If Me.ods IsNot Nothing Then
@@ -313,9 +313,9 @@ Partial Public Class XtraUserctrlGC
         Me.lobjReports = New clsReports
 
         If m_strMasterwhereclause.Trim = String.Empty Then
-            Call Me.lobjReports.GetSalesPriceHist(g_intUserID, g_strConnection, Me.ods, m_strMasterwhereclause, m_strMasterwhereclause2, -1)
+            Call Me.lobjReports.GetSalesPriceHist(g_intUserID, g_CompanyID, Me.ods, m_strMasterwhereclause, m_strMasterwhereclause2, -1)
         Else
-            Call Me.lobjReports.GetSalesPriceHist(g_intUserID, g_strConnection, Me.ods, m_strMasterwhereclause, m_strMasterwhereclause2, -1)
+            Call Me.lobjReports.GetSalesPriceHist(g_intUserID, g_CompanyID, Me.ods, m_strMasterwhereclause, m_strMasterwhereclause2, -1)
         End If
 
         If Me.ods IsNot Nothing Then
