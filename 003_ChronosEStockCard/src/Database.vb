@@ -7,7 +7,7 @@ Imports Chronos.EStockCard.clsz
 ''' Reads the setting tables and manages rows in device_manager. Each query closes the connection in
 ''' Finally.
 ''' </summary>
-Public Class Database
+Partial Public Class Database
 
     Private sql As String
 
