@@ -197,7 +197,7 @@ Partial Public Class XtraUserctrlGC
             ByVal e As System.EventArgs) Handles cboSerialNo.Enter
 
         ' The serial-number list is rebuilt every time the box gets focus.
-        InitCboSerialNoWithTempTable()
+        CleanSerialNumberCombo()
 
     End Sub
 #End Region
@@ -207,7 +207,7 @@ Partial Public Class XtraUserctrlGC
             ByVal c As Object, _
             ByVal e As System.EventArgs) Handles cboLctCode.Enter
 
-        InitCboLctCode()
+        CleanLocationCombo()
 
     End Sub
 #End Region
@@ -247,7 +247,7 @@ Partial Public Class XtraUserctrlGC
                     If ItemLookupEdit.EditValue IsNot Nothing AndAlso CStr(ItemLookupEdit.EditValue).Trim() <> String.Empty Then
                         PopulateSuppCustLookup(" WHERE JobId = '" + Replace(CStr(ItemLookupEdit.EditValue), "'", "''") + "' ")
                     Else
-                        InitCboSuppCust()
+                        LoadSupplierLE()
                     End If
                 End If
 
@@ -259,7 +259,7 @@ Partial Public Class XtraUserctrlGC
                  , clsEnum.stckTxnMonthlyReturnGoods, clsEnum.stckTxnSmryMonthlyReturnGoods, clsEnum.stckTxnYearlyReturnGoods, clsEnum.stckTxnSmryYearlyReturnGoods _
                  , clsEnum.stckTxnDailyReturnGoodsByItemGrup
 
-                InitCboCustomer()
+                LoadCustomerLE()
 
             Case clsEnum.stckTxnCommonExtraCost _
                  , clsEnum.stckTxnPurchase, clsEnum.stckTxnSmryPurchase, clsEnum.stckTxnPurchaseByItemGrupWthDtl _
@@ -267,7 +267,7 @@ Partial Public Class XtraUserctrlGC
                  , clsEnum.stckTxnYearlyPurchase, clsEnum.stckTxnSmryYearlyPurchase _
                  , clsEnum.stckTxnYrlyPurchesByItemGrpWthDtl, clsEnum.stckTxnYrlyPurchesByItemGrp, clsEnum.stckTxnYrlyPurchesByItemBrand
 
-                InitCboSuppCust()
+                LoadSupplierLE()
 
             Case clsEnum.stckTxnPurchaseDebtor, clsEnum.stckTxnMonthPurchaseDebtor, clsEnum.stckTxnYrlyPurchaseDebtor
 

@@ -125,7 +125,7 @@ Partial Public Class XtraUserctrlGC
         ' REPORT_SALES_BY_DOCUMENT loads cities here, while the gift-card listing loads
         ' sales-in-charge entries into the same box. Other report types leave it unchanged.
         If m_strReportType = clsReports.REPORT_SALES_BY_DOCUMENT Then
-            LookupCity()
+            LoadAreaLE()
         ElseIf m_strReportType = clsReports.REPORT_GC_LISTING Then
             Dim oDataSet As New DataSet
             oDataSet = LookupSalesInCharge(g_DBSetting, g_intDBType, True)
