@@ -1893,6 +1893,25 @@ Partial Public Class XtraUserctrlGC
         Return table.Columns(Math.Min(index, table.Columns.Count - 1)).ColumnName
     End Function
 
+    ''' <summary>The customer/supplier stock-card reports pick a customer or supplier code in the common box.</summary>
+    Private Sub LookupCardCode()
+        Dim ds As DataSet = LookupCustomerBasic(Globals.g_DbConnection, Globals.g_CompanyID, -1)
+        cboCommon.EditValue = ""
+        cboCommon.Properties.View.Columns.Clear()
+        cboCommon.Properties.DataSource = ds.Tables(0)
+        cboCommon.Properties.DisplayMember = "cust_code"
+        cboCommon.Properties.ValueMember = "cust_code"
+    End Sub
+
+    Private Sub LookupSupplierCode()
+        Dim ds As DataSet = LookupSupplierBasic(Globals.g_DbConnection, Globals.g_CompanyID, -1)
+        cboCommon.EditValue = ""
+        cboCommon.Properties.View.Columns.Clear()
+        cboCommon.Properties.DataSource = ds.Tables(0)
+        cboCommon.Properties.DisplayMember = "custsupp_code"
+        cboCommon.Properties.ValueMember = "custsupp_code"
+    End Sub
+
 #Region "Names of other pieces"
     ''' <summary>The layout store and company as the stock-card pieces name them.</summary>
     Private NotInheritable Class modGeneratedCodes

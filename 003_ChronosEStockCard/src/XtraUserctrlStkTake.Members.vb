@@ -259,6 +259,16 @@ Partial Public Class XtraUserctrlStkTake
         cboLctCode.Properties.ValueMember = "Location_Code"
     End Sub
 
+    ''' <summary>The document box lists the stock count (cycle count) numbers.</summary>
+    Private Sub LookupTxnNo()
+        Dim ds As DataSet = LookupCycleCountTxnNo(Globals.g_DbConnection, Globals.g_CompanyID, -1)
+        cboTxnNo.EditValue = ""
+        cboTxnNo.Properties.View.Columns.Clear()
+        cboTxnNo.Properties.DataSource = ds.Tables(0)
+        cboTxnNo.Properties.DisplayMember = "cciTxnNo"
+        cboTxnNo.Properties.ValueMember = "cciTxnNo"
+    End Sub
+
     ''' <summary>The tab's own report was chosen in the tree: it runs again.</summary>
     Private Sub RefreshCurrentReport(ByVal sender As Object, ByVal e As EventArgs)
         GEN_SQL()
