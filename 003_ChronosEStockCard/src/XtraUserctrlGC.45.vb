@@ -24,7 +24,7 @@ Partial Public Class XtraUserctrlGC
     ''' finally the user's conditional formatting.
     ''' </summary>
     Public Sub FormatReportgridViewRS024(ByRef maingridview As GridView)
-        Call Chronos.General.SetGridColumnProperty(maingridview, GetResString(2105894), CurrentUser.UserID, eStockCardSQLDBConnectionstr)
+        Call General.SetGridColumnProperty(maingridview, GetResString(2105894), CurrentUser.UserID, eStockCardSQLDBConnectionstr)
         ' Each block runs only when its guard column is present in the view, so a result set
         ' without that field is skipped instead of failing.
         If maingridview.Columns(GetResString(2105940)) IsNot Nothing Then
@@ -93,7 +93,7 @@ Partial Public Class XtraUserctrlGC
             maingridview.Columns(GetResString(2107116)).SummaryItem.DisplayFormat = GetResString(2107150) & strperUOM & GetResString(2107160)
         End If
 
-        Call Chronos.General.ConditionFormattingGrid(maingridview, GetResString(2107166), CurrentUser.UserID, eStockCardSQLDBConnectionstr)
+        Call General.ConditionFormattingGrid(maingridview, GetResString(2107166), CurrentUser.UserID, eStockCardSQLDBConnectionstr)
     End Sub
 
     Public Sub RunReportRS025(ByRef m_strMasterwhereclause As String, Optional ByRef m_strRefDate As String = "")
@@ -136,7 +136,7 @@ Partial Public Class XtraUserctrlGC
     ''' applies user settings and conditional formatting, then sorts.
     ''' </summary>
     Public Sub FormatReportgridViewRS025(ByRef maingridview As GridView)
-        Call Chronos.General.SetGridColumnProperty(maingridview, GetResString(2107352), CurrentUser.UserID, eStockCardSQLDBConnectionstr)
+        Call General.SetGridColumnProperty(maingridview, GetResString(2107352), CurrentUser.UserID, eStockCardSQLDBConnectionstr)
         ' Group summaries use strParDecimal for their display format, while the footer totals
         ' below use strperUOM. Passing Nothing as the column shows the total in the group row, not
         ' under a column.
@@ -203,7 +203,7 @@ Partial Public Class XtraUserctrlGC
             maingridview.Columns(GetResString(2108784)).SummaryItem.DisplayFormat = GetResString(2108818) & strperUOM & GetResString(2108828)
         End If
 
-        Call Chronos.General.ConditionFormattingGrid(maingridview, GetResString(2108834), CurrentUser.UserID, eStockCardSQLDBConnectionstr)
+        Call General.ConditionFormattingGrid(maingridview, GetResString(2108834), CurrentUser.UserID, eStockCardSQLDBConnectionstr)
 
         ' Sort index 0 makes this column the primary sort key; it is set after the user settings
         ' and conditional formatting have been applied.

@@ -1855,8 +1855,17 @@ Partial Public Class XtraUserctrlGC
         End Class
     End Class
 
-    ''' <summary>The report list form whose RenameText gives the report tree's captions.</summary>
+    ''' <summary>The report list form whose RenameText gives the report tree's captions, and layout helpers.</summary>
     Private NotInheritable Class General
+        ''' <summary>The user's saved layout of the grid (UserLayoutFile).</summary>
+        Public Shared Sub SetGridColumnProperty(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As Object, ByVal userID As Object, ByVal company As Object)
+            UserLayoutFile.Restore(view, CStr(key), userID, company)
+        End Sub
+
+        Public Shared Sub ConditionFormattingGrid(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As Object, ByVal userID As Object, ByVal company As Object)
+            UserLayoutFile.Restore(view, CStr(key), userID, company)
+        End Sub
+
         Public NotInheritable Class xform
             Public Shared Function GetReportListForm() As XtraFrmReportList
                 Return My.Forms.XtraFrmReportList
