@@ -1921,6 +1921,48 @@ Partial Public Class XtraUserctrlGC
         cboCommon.Properties.ValueMember = "custsupp_code"
     End Sub
 
+#Region "Report run"
+    ''' <summary>
+    ''' Runs the report the tab shows: the RunReport routine named after its report code
+    ''' (m_strReportType "IV012" runs RunReportIV012), given the tab's WHERE parts, reference date and
+    ''' cost fields by the names of its parameters. The reference date is the end of the chosen
+    ''' period. A report type with no routine of that name runs nothing, so the grid stays empty.
+    ''' </summary>
+    Public Sub GEN_SQL()
+        m_bShowError = False
+        If String.IsNullOrEmpty(m_strReportType) Then Exit Sub
+        Dim routine As Reflection.MethodInfo = Me.GetType().GetMethod("RunReport" & m_strReportType, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic)
+        If routine Is Nothing Then Exit Sub
+        If updEndDate.EditValue IsNot Nothing AndAlso IsDate(updEndDate.EditValue) Then
+            m_strReferenceDate = Format(CDate(updEndDate.EditValue), modGeneral.SQLDateFormat)
+        End If
+        Dim parameters As Reflection.ParameterInfo() = routine.GetParameters()
+        Dim args(parameters.Length - 1) As Object
+        For i As Integer = 0 To parameters.Length - 1
+            Dim name As String = parameters(i).Name.ToLowerInvariant()
+            If name.Contains("detail") Then
+                args(i) = m_strDetailWhereClause
+            ElseIf name.Contains("referencedate") Then
+                args(i) = m_strReferenceDate
+            ElseIf name.Contains("unitcurrency") Then
+                args(i) = m_strUnitCurrencyField
+            ElseIf name.Contains("unitcost") Then
+                args(i) = m_strUnitCostField
+            ElseIf name.Contains("where") Then
+                args(i) = m_strMasterWhereClause
+            Else
+                args(i) = String.Empty
+            End If
+        Next
+        Try
+            routine.Invoke(Me, args)
+        Catch ex As Reflection.TargetInvocationException
+            m_bShowError = True
+            DevExpress.XtraEditors.XtraMessageBox.Show(LookAndFeel, ex.InnerException.Message, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+#End Region
+
 #Region "Names of other pieces"
     ''' <summary>The layout store and company as the stock-card pieces name them.</summary>
     Private NotInheritable Class modGeneratedCodes
