@@ -1963,6 +1963,120 @@ Partial Public Class XtraUserctrlGC
     End Sub
 #End Region
 
+#Region "Card report filters"
+    ''' <summary>
+    ''' The card reports' product and status boxes: the products are the company's items, the
+    ''' statuses those of the status table (the look-ups of each card report share these lists).
+    ''' </summary>
+    Private Sub LoadProductBox()
+        ResourceCommon.PopulateItemLookup(Globals.g_DbConnection, 1, Globals.g_CompanyID, cboCommon, ItemType.All)
+    End Sub
+
+    Private Sub LoadStatusBox()
+        Dim ds As DataSet = LookupStatusTable(Globals.g_DbConnection, Globals.g_CompanyID)
+        If ds Is Nothing OrElse ds.Tables.Count = 0 OrElse ds.Tables(0).Columns.Count = 0 Then Exit Sub
+        Dim table As DataTable = ds.Tables(0)
+        cboStatus.EditValue = ""
+        cboStatus.Properties.View.Columns.Clear()
+        cboStatus.Properties.DataSource = table
+        cboStatus.Properties.ValueMember = table.Columns(0).ColumnName
+        cboStatus.Properties.DisplayMember = table.Columns(Math.Min(1, table.Columns.Count - 1)).ColumnName
+    End Sub
+
+    Private Sub LookupProductModel()
+        LoadProductBox()
+    End Sub
+
+    Private Sub LookupGCProduct()
+        LoadProductBox()
+    End Sub
+
+    Private Sub LookupGCCardProduct()
+        LoadProductBox()
+    End Sub
+
+    Private Sub LookupGCCardProductByAging()
+        LoadProductBox()
+    End Sub
+
+    Private Sub LookupGCCardProductAfterSold()
+        LoadProductBox()
+    End Sub
+
+    Private Sub LookupGCCardProductNotSoldOutYet()
+        LoadProductBox()
+    End Sub
+
+    Private Sub LookupGCCardProductSold()
+        LoadProductBox()
+    End Sub
+
+    Private Sub LookupGCCardProductByBatch()
+        LoadProductBox()
+    End Sub
+
+    Private Sub LookupGCCardStockProduct()
+        LoadProductBox()
+    End Sub
+
+    Private Sub LookupGCCardProductByBatchPeriod()
+        LoadProductBox()
+    End Sub
+
+    Private Sub LookupGCCardRedeemedProduct()
+        LoadProductBox()
+    End Sub
+
+    Private Sub LookupGCCardExpiredProduct()
+        LoadProductBox()
+    End Sub
+
+    Private Sub LookupGCCardSummaryProduct()
+        LoadProductBox()
+    End Sub
+
+    Private Sub LookupOutgoingStatus()
+        LoadStatusBox()
+    End Sub
+
+    Private Sub LookupIncomingStatus()
+        LoadStatusBox()
+    End Sub
+
+    Private Sub LookupGCStatus()
+        LoadStatusBox()
+    End Sub
+
+    Private Sub LookupGCCardStatus()
+        LoadStatusBox()
+    End Sub
+
+    Private Sub LookupGCCardAfterSoldStatus()
+        LoadStatusBox()
+    End Sub
+
+    Private Sub LookupGCCardNotSoldOutYetStatus()
+        LoadStatusBox()
+    End Sub
+
+    Private Sub LookupGCCardItemStatus()
+        LoadStatusBox()
+    End Sub
+
+    Private Sub LookupGCCardSoldStatus()
+        LoadStatusBox()
+    End Sub
+
+    Private Sub LookupGCCardBatchStatus()
+        LoadStatusBox()
+    End Sub
+
+    Private Sub LookupGCBatchPeriodStatus()
+        LoadStatusBox()
+    End Sub
+
+#End Region
+
 #Region "Names of other pieces"
     ''' <summary>The layout store and company as the stock-card pieces name them.</summary>
     Private NotInheritable Class modGeneratedCodes
