@@ -34,7 +34,7 @@ Partial Public Class XtraUserctrlGC
         GeneralFunctions.FormatGridView(maingridview, LoadStringResxValue("mgt_y_Confram"), gdrCurrentUser.UserID, strConnstring)
         ' Editor buttons show in every row, not just the focused cell, for the columns left
         ' editable.
-        maingridview.ShowButtonMode = ShowButtonModeEnum.ShowAlways
+        maingridview.ShowButtonMode = DevExpress.XtraGrid.Views.Base.ShowButtonModeEnum.ShowAlways
         ' This view-level switch must stay on; otherwise the per-column AllowEdit settings below
         ' have no effect.
         maingridview.OptionsBehavior.Editable = True
@@ -201,7 +201,7 @@ Partial Public Class XtraUserctrlGC
     Public Sub FormatReportgridViewRS004(ByRef maingridview As GridView)
 
         GeneralFunctions.FormatGridView(maingridview, LoadStringResxValue("mgt_y_Suppliers"), gdrCurrentUser.UserID, strConnstring)
-        maingridview.ShowButtonMode = ShowButtonModeEnum.ShowAlways
+        maingridview.ShowButtonMode = DevExpress.XtraGrid.Views.Base.ShowButtonModeEnum.ShowAlways
         maingridview.OptionsBehavior.Editable = True
 
         For intx = 0 To maingridview.Columns.Count - 1

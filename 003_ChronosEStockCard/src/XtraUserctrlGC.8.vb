@@ -299,11 +299,11 @@ Partial Public Class XtraUserctrlGC
             Case clsEnum.stckTxnMovementByAmount, clsEnum.stckTxnMovementByVehicle, clsEnum.stckTxnMvByAmtWthDt, clsEnum.stckTxnMvByAmtWthDtByAmt _
                  , clsEnum.stckTxnStkVehHistory
 
-                InitCboUnitCostWithTempTable()
+                LookupVariableUnitCost()
 
             Case clsEnum.stckTxnVehicleHistory
 
-                InitCboUnitCost()
+                LookUpPurchaseLabel()
 
         End Select
 
