@@ -971,6 +971,26 @@ Namespace Global
             End Get
         End Property
 
+        ''' <summary>Decimals of the month-end report's numbers.</summary>
+        Public ReadOnly Property PYkDggJwy9 As Integer
+            Get
+                Return g_DecimalPlace
+            End Get
+        End Property
+
+        ''' <summary>The user's saved layout of a month-end grid (UserLayoutFile), under these names.</summary>
+        Public Sub x1V1TXXis(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As String, ByVal userID As Object, ByVal company As Object)
+            UserLayoutFile.Restore(view, key, userID, company)
+        End Sub
+
+        Public Sub fu(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As String, ByVal userID As Object, ByVal company As Object)
+            UserLayoutFile.Restore(view, key, userID, company)
+        End Sub
+
+        Public Sub ft(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As String, ByVal userID As Object, ByVal company As Object)
+            UserLayoutFile.Restore(view, key, userID, company)
+        End Sub
+
         Public ReadOnly Property en As String
             Get
                 Return g_BaseCurrency
