@@ -1766,6 +1766,16 @@ Namespace Global
 
     ''' <summary>The session under the names the import, master-file and warehouse screens use.</summary>
     Public NotInheritable Class modGlobal
+        ''' <summary>Set when a report query failed (the one flag RAFramework.eStockCard.GlobalVariable.ev).</summary>
+        Public Shared Property ev As Boolean
+            Get
+                Return Global.RAFramework.eStockCard.GlobalVariable.ev
+            End Get
+            Set(ByVal value As Boolean)
+                Global.RAFramework.eStockCard.GlobalVariable.ev = value
+            End Set
+        End Property
+
         ''' <summary>The session as the location picker reads it.</summary>
         Public Shared ReadOnly Property AppInfo As New SessionInfo
 
