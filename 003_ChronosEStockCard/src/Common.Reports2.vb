@@ -47,7 +47,7 @@ Partial Public Class Common
         Return StrConv(text, VbStrConv.ProperCase)
     End Function
 
-    ''' <summary>Names of the ends of a report period.</summary>
+    ''' <summary>Name of the start of a report period.</summary>
     Public NotInheritable Class Peroid
         Public Const StartDate As String = "start date"
     End Class

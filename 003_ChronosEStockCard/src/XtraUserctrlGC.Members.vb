@@ -2077,6 +2077,86 @@ Partial Public Class XtraUserctrlGC
 
 #End Region
 
+#Region "Filter box loaders"
+    ''' <summary>
+    ''' Narrows a filter box's list to the rows a WHERE text names (" WHERE SupplierNo = 'x'"), when
+    ''' the list holds that column; a list without it stays whole.
+    ''' </summary>
+    Private Sub FilterLookupRows(ByVal box As DevExpress.XtraEditors.GridLookUpEdit, ByVal whereText As String)
+        Dim table As DataTable = TryCast(box.Properties.DataSource, DataTable)
+        If table Is Nothing Then Exit Sub
+        Dim condition As String = whereText.Trim
+        If condition.StartsWith("WHERE ", StringComparison.OrdinalIgnoreCase) Then condition = condition.Substring(6).Trim
+        Dim column As String = condition.Split(" "c, "="c)(0)
+        If column <> String.Empty AndAlso table.Columns.Contains(column) Then table.DefaultView.RowFilter = condition
+    End Sub
+
+    ''' <summary>The item box lists the company's stock items of the supplier the WHERE text names.</summary>
+    Private Sub PopulateInventoryLookup(ByVal whereText As String)
+        ResourceCommon.PopulateItemLookup(Globals.g_DbConnection, 1, Globals.g_CompanyID, ItemLookupEdit, ItemType.Inventory)
+        FilterLookupRows(ItemLookupEdit, whereText)
+    End Sub
+
+    ''' <summary>The item box lists all the company's items of the supplier the WHERE text names.</summary>
+    Private Sub PopulateAllItemLookup(ByVal whereText As String)
+        ResourceCommon.PopulateItemLookup(Globals.g_DbConnection, 1, Globals.g_CompanyID, ItemLookupEdit, ItemType.All)
+        FilterLookupRows(ItemLookupEdit, whereText)
+    End Sub
+
+    ''' <summary>The supplier box lists the suppliers the WHERE text names.</summary>
+    Private Sub PopulateSuppCustLookup(ByVal whereText As String)
+        LoadSupplierLE()
+        FilterLookupRows(cboSuppCust, whereText)
+    End Sub
+
+    ''' <summary>Jobs and extra costs are the company's cost centres.</summary>
+    Private Sub LoadCostCentreBox(ByVal box As DevExpress.XtraEditors.GridLookUpEdit)
+        Dim ds As DataSet = LookupCostCenter(Globals.g_DbConnection, Globals.g_CompanyID)
+        If ds Is Nothing OrElse ds.Tables.Count = 0 OrElse ds.Tables(0).Columns.Count = 0 Then Exit Sub
+        Dim table As DataTable = ds.Tables(0)
+        box.EditValue = ""
+        box.Properties.View.Columns.Clear()
+        box.Properties.DataSource = table
+        box.Properties.ValueMember = table.Columns(0).ColumnName
+        box.Properties.DisplayMember = table.Columns(Math.Min(1, table.Columns.Count - 1)).ColumnName
+    End Sub
+
+    Private Sub InitCboCommonJob()
+        LoadCostCentreBox(cboEventCode)
+    End Sub
+
+    Private Sub InitCboCommonExtraCost()
+        LoadCostCentreBox(cboEventCode)
+    End Sub
+
+    Private Sub InitCboJob()
+        LoadCostCentreBox(cboSuppCust)
+    End Sub
+
+    ''' <summary>Document and reference numbers are the company's transaction numbers.</summary>
+    Private Sub LoadTransactionNoBox(ByVal box As DevExpress.XtraEditors.GridLookUpEdit)
+        Dim ds As DataSet = LookupTransactionNo(Globals.g_DbConnection, Globals.g_CompanyID, "False")
+        box.EditValue = ""
+        box.Properties.View.Columns.Clear()
+        box.Properties.DataSource = ds.Tables(0)
+        box.Properties.DisplayMember = "TransactionNo"
+        box.Properties.ValueMember = "TransactionNo"
+    End Sub
+
+    Private Sub LookupReferenceNoList()
+        LoadTransactionNoBox(cboCommon)
+    End Sub
+
+    Private Sub LookupDocumentNo()
+        LoadTransactionNoBox(cboTxnNo)
+    End Sub
+
+    ''' <summary>"Draw" frames the grid with a one-pixel border; any other style shows it without.</summary>
+    Private Sub GridBorderStyle(ByVal style As String)
+        gc.Padding = If(style = "Draw", New Padding(1), New Padding(0))
+    End Sub
+#End Region
+
 #Region "Names of other pieces"
     ''' <summary>The layout store and company as the stock-card pieces name them.</summary>
     Private NotInheritable Class modGeneratedCodes
