@@ -12,7 +12,7 @@ Public Class SettingsAndResourcesTests
     <Fact>
     Public Sub SavedUserSettingIsReadBackByANewSettingsInstance()
         Dim proxy As New Chronos.EStockCard.eStockCardMobileWebSrv.Service()
-        Assert.StartsWith("http://localhost/", proxy.Url)
+        Assert.StartsWith("http://127.0.0.1:18732/", proxy.Url)
 
         Dim settings = CType(SettingsType.GetProperty("Default").GetValue(Nothing), ApplicationSettingsBase)
         Dim before = CStr(settings("last_company"))

@@ -211,7 +211,13 @@ Namespace DevExpress.Utils
         ''' <summary>Applies the set colours and font to a WinForms control.</summary>
         Public Sub ApplyTo(c As Control)
             If c Is Nothing Then Return
-            If Options.UseBackColor AndAlso Not _back.IsEmpty Then c.BackColor = _back
+            If Options.UseBackColor AndAlso Not _back.IsEmpty Then
+                ' A WinForms control that can't show a transparent back colour keeps its own.
+                Try
+                    c.BackColor = _back
+                Catch ex As ArgumentException
+                End Try
+            End If
             If Options.UseForeColor AndAlso Not _fore.IsEmpty Then c.ForeColor = _fore
             If Options.UseFont AndAlso _font IsNot Nothing Then c.Font = _font
         End Sub
