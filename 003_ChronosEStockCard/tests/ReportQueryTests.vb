@@ -13,6 +13,7 @@ Public Class ReportQueryTests
         Using server As New SqlServerStandIn()
             Dim db As New DBsetting With {.SQLServerName = server.ServerName, .DatabaseName = "eStock",
                                           .LoginUser = server.Login, .Password = server.Password}
+            db.LoginDB()
             Common.InsertCommand(db, "INSERT INTO company (company_name) VALUES ('A')")
             Common.InsertCommand(db, "INSERT INTO document_label (company_id, label) VALUES (1, 'L')")
             Common.InsertCommand(db, "INSERT INTO document_codes (document_label_id, code) VALUES (1, 'PO'), (1, 'TR')")
