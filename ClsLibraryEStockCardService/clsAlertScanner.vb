@@ -22,16 +22,7 @@ Public Class clsAlertScanner
     ''' same way the backup tool does.
     ''' </summary>
     Public Sub New()
-        If General.g_dbSetting Is Nothing Then
-            Dim setting As New DBsetting
-            setting.SQLServerName = "LOCALHOST\" & General.g_DBInstanceName
-            setting.DataBaseAuthentication = "SQL"
-            setting.LoginUser = "sa"
-            setting.Password = "<DB_PASSWORD>"
-            setting.DatabaseName = "eStock"
-            General.g_dbSetting = setting
-        End If
-        m_dbSet = General.g_dbSetting
+        m_dbSet = ServiceDBsetting()
     End Sub
 
     ''' <summary>An open connection through the shared setting; its login error when it fails.</summary>

@@ -35,16 +35,7 @@ Public Class clsEStockScheduler
     ''' same way the backup tool does.
     ''' </summary>
     Public Sub New()
-        If General.g_dbSetting Is Nothing Then
-            Dim setting As New DBsetting
-            setting.SQLServerName = "LOCALHOST\" & General.g_DBInstanceName
-            setting.DataBaseAuthentication = "SQL"
-            setting.LoginUser = "sa"
-            setting.Password = "<DB_PASSWORD>"
-            setting.DatabaseName = "eStock"
-            General.g_dbSetting = setting
-        End If
-        m_dbSet = General.g_dbSetting
+        m_dbSet = ServiceDBsetting()
     End Sub
 
     ''' <summary>True when a pass of today already finished (UpdateLastBackupTime was called).</summary>
