@@ -369,7 +369,7 @@ Module modStartup
     ''' <summary>
     ''' The database setup dialog (002's) on a connection filled from the saved settings. When it
     ''' closes, the server, sign-in mode, user and password it filled in are saved as the settings
-    ''' the program connects with, if they log in.
+    ''' the program connects with, if they log in, and the connection becomes the program's.
     ''' </summary>
     Public Function NewDbSetupForm() As XtraFrmSetupforFirst
         Dim db As New DBsetting
@@ -386,6 +386,7 @@ Module modStartup
                                        My.Settings.db_user_name = db.LoginUser
                                        My.Settings.db_user_passwd = db.Password
                                        My.Settings.Save()
+                                       g_DbConnection = db
                                    End Sub
         Return frm
     End Function
