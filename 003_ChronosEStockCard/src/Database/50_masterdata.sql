@@ -488,7 +488,14 @@ CREATE TABLE tblCompany (
     StrContactPerson nvarchar(255) NULL,
     StrContactEmail nvarchar(255) NULL,
     StrContactPosition nvarchar(255) NULL,
-    btImag bigint NULL
+    btImag bigint NULL,
+    -- the login's company list (Common.LookupCompany)
+    CompanyID int NULL,
+    Code nvarchar(50) NULL,
+    Desc_1 nvarchar(255) NULL,
+    Desc_2 nvarchar(255) NULL,
+    Desc_3 nvarchar(255) NULL,
+    Desc_4 nvarchar(255) NULL
 );
 GO
 
