@@ -71,3 +71,15 @@ CREATE TABLE tbCompany (
     DisplayAddress nvarchar(500) NULL
 );
 GO
+
+-- A company's user as the free edition's automatic login reads its first active one
+-- (Common.LookupExistAdmin).
+CREATE TABLE tbUser (
+    ID int IDENTITY(1,1) PRIMARY KEY,
+    UserName nvarchar(50) NULL,
+    FirstName nvarchar(100) NULL,
+    LastName nvarchar(100) NULL,
+    CompanyID int NULL,
+    Active varchar(1) NULL
+);
+GO
