@@ -84,9 +84,7 @@ Partial Public Class XtraFrmNewSalesOrder
         ' The call above must have built mdsSQ with at least one table, or this line fails on a
         ' null reference.
         Call AddDBNullValueIntoDataRow(SQMRow) 'add DBNull value into all int and dec column so that mdsSQ.GetChange works fine
-        SQMRow("SalesQuoteNo") = String.Empty
-        ' The blank master row starts as not a revision.
-        SQMRow("Revision") = False
+        SQMRow("strTxnNo") = String.Empty
         ' Exactly one master row is added, so later code can read row 0 of an empty form.
         mdsSQ.Tables(0).Rows.Add(SQMRow)
 

@@ -1046,27 +1046,27 @@ Partial Class XtraFrmNewSalesOrder
         Me.GridViewTxnList.Name = "GridViewTxnList"
         Me.GridViewTxnList.OptionsView.ShowGroupPanel = False
         Me.gcTxnNo.Caption = "SO No"
-        Me.gcTxnNo.FieldName = "Doc_no"
+        Me.gcTxnNo.FieldName = "strTxnNo"
         Me.gcTxnNo.Name = "gcTxnNo"
         Me.gcTxnNo.Visible = True
         Me.gcTxnNo.VisibleIndex = 0
         Me.gcSoNo.Caption = "Quotation No"
-        Me.gcSoNo.FieldName = "QuoteNo"
+        Me.gcSoNo.FieldName = "RefTxn"
         Me.gcSoNo.Name = "gcSoNo"
         Me.gcSoNo.Visible = True
         Me.gcSoNo.VisibleIndex = 1
         Me.gcStatus.Caption = "Status"
-        Me.gcStatus.FieldName = "Status"
+        Me.gcStatus.FieldName = "strStatus"
         Me.gcStatus.Name = "gcStatus"
         Me.gcStatus.Visible = True
         Me.gcStatus.VisibleIndex = 2
         Me.gcTxnDateTime.Caption = "Date"
-        Me.gcTxnDateTime.FieldName = "DocDate"
+        Me.gcTxnDateTime.FieldName = "TxnDate"
         Me.gcTxnDateTime.Name = "gcTxnDateTime"
         Me.gcTxnDateTime.Visible = True
         Me.gcTxnDateTime.VisibleIndex = 3
         Me.gcRevTxnNo.Caption = "Rev"
-        Me.gcRevTxnNo.FieldName = "RevTxnNo"
+        Me.gcRevTxnNo.FieldName = "intRevTxnNo"
         Me.gcRevTxnNo.Name = "gcRevTxnNo"
         Me.gcRevTxnNo.Visible = True
         Me.gcRevTxnNo.VisibleIndex = 4
@@ -1106,7 +1106,6 @@ Partial Class XtraFrmNewSalesOrder
         AddHandler Me.Load, AddressOf Me.XtraFrmNewSalesOrder_Load
         AddHandler Me.FormClosing, AddressOf Me.XtraFrmNewSalesOrder_FormClosing
         AddHandler Me.FormClosed, AddressOf Me.XtraFrmNewSalesOrder_FormClosed
-        AddHandler Me.glkSalesInCharge.EditValueChanged, AddressOf Me.glkSalesInCharge_EditValueChanged
         '
         'XtraFrmNewSalesOrder
         '

@@ -1347,7 +1347,7 @@ Partial Public Class clsSalesQuotation
             _udtDBSetting.OpenDB()
 
             cmd.Connection = _udtDBSetting.DBConnection
-            cmd.CommandText = strSQL.ToString()
+            cmd.CommandText = "BEGIN TRANSACTION TranSavingServiceContract;" & strSQL.ToString()
             rtn = cmd.ExecuteNonQuery()
 
             If (rtn = -1) Then
@@ -1393,7 +1393,7 @@ Partial Public Class clsSalesQuotation
             _udtDBSetting.OpenDB()
 
             cmd.Connection = _udtDBSetting.DBConnection
-            cmd.CommandText = strSQL.ToString()
+            cmd.CommandText = "BEGIN TRANSACTION TranSavingServiceContract;" & strSQL.ToString()
             rtn = cmd.ExecuteNonQuery()
 
             If (rtn = -1) Then

@@ -927,7 +927,7 @@ GO
 CREATE TABLE SQuote_Tran_aue (
     intCompanyID int NULL,
     intRevTxnNo int NULL,
-    strSalesrepTxnNo nvarchar(255) NULL,
+    strSalesrepTxnNo int NOT NULL DEFAULT 0,
     strSoNum nvarchar(255) NULL,
     strSOTxnNo nvarchar(255) NULL,
     strTxnNo nvarchar(255) NULL

@@ -147,10 +147,18 @@ CREATE TABLE Sales_SalesPackingAttachment (
 GO
 
 CREATE TABLE SalesRep (
+    autokey int IDENTITY(1,1) PRIMARY KEY,
     Val nvarchar(255) NULL,
     Company_ID int NULL,
     CompanyID int NULL,
-    SalesRep nvarchar(255) NULL
+    SalesRep nvarchar(255) NULL,
+    strCode nvarchar(255) NULL,
+    intCurrencyID int NULL,
+    strName nvarchar(255) NULL,
+    datAddedDate datetime NULL,
+    strAddUser nvarchar(255) NULL,
+    strPhoneNo nvarchar(255) NULL,
+    intCompanyID int NULL
 );
 GO
 
@@ -254,7 +262,31 @@ CREATE TABLE ARM_ATTACHMENT_TXN_LINK (
 GO
 
 CREATE TABLE arrevdetail (
-    txnno int NULL
+    intIdx int NULL,
+    txnno int NULL,
+    ItemCode nvarchar(255) NULL,
+    ItemDesc nvarchar(255) NULL,
+    MoreDesc ntext NULL,
+    Qty float NULL,
+    UOM nvarchar(255) NULL,
+    Discount float NULL,
+    ItemPrice float NULL,
+    FromCurrency nvarchar(255) NULL,
+    SystemCurrency nvarchar(255) NULL,
+    Ratio float NULL,
+    LocalLineTotal float NULL,
+    LineTotal float NULL,
+    TaxScheme nvarchar(255) NULL,
+    TaxAmount float NULL,
+    DeliveryDate datetime NULL,
+    ReserveCol1 float NULL,
+    ReserveCol2 float NULL,
+    ReserveCol3 nvarchar(255) NULL,
+    ReserveCol4 nvarchar(255) NULL,
+    ReserveCol5 nvarchar(255) NULL,
+    CompanyID int NULL,
+    COAIndex int NULL,
+    GroupCode nvarchar(255) NULL
 );
 GO
 
@@ -641,7 +673,7 @@ CREATE TABLE PUR_SDR (
 GO
 
 CREATE TABLE PUR_SDR_B_TXNRELPARTY (
-    prd_product_id int NULL,
+    prd_product_id nvarchar(255) NULL,
     sah_company_id int NULL,
     sdrr_bn nvarchar(255) NULL,
     sdrr_col1 nvarchar(255) NULL,
@@ -1895,4 +1927,53 @@ CREATE TABLE WarehouseTransactionDetail (
 GO
 
 CREATE VIEW Sales_SalesPacking AS SELECT * FROM DOP;
+GO
+
+-- A delivery order's link to the document it was converted from (clsNewSalesDeliveryOrder.7),
+-- written without a column list.
+CREATE TABLE PUR_SDR_RELATION_B (
+    FromSONO nvarchar(255) NULL,
+    FromTxnNo nvarchar(255) NULL,
+    FromRevNo int NULL,
+    FromType nvarchar(255) NULL,
+    ToTxnNo nvarchar(255) NULL,
+    ToRevNo int NULL,
+    ToType nvarchar(255) NULL,
+    UserID nvarchar(255) NULL,
+    CompanyID int NULL,
+    Reserve1 nvarchar(255) NULL,
+    Reserve2 nvarchar(255) NULL,
+    Reserve3 nvarchar(255) NULL,
+    Reserve4 nvarchar(255) NULL,
+    Reserve5 nvarchar(255) NULL
+);
+GO
+
+-- The balance check of a sales order line (clsNewSalesOrder.IsSalesOrderOverDelivered with
+-- @ForDelivery 1, IsSalesOrderOverInvoiced with 0): one row whose qty is how far @CurrentQty more
+-- of the item would take what is already delivered (the lines of the delivery orders converted
+-- from the order revision) or invoiced (the invoice lines grouped under the order's number) past
+-- the quantity ordered on that revision; 0 while it stays within.
+CREATE FUNCTION dbo.UFN_CalculateItemDeliveredOutstandingBySOIDByBusinessPartner
+    (@ItemCode nvarchar(255), @UOM nvarchar(255), @CompanyID int, @CurrentQty float,
+     @BusinessPartner nvarchar(255), @SalesOrderRevision nvarchar(255), @ForDelivery int)
+RETURNS TABLE
+AS
+RETURN (
+    SELECT CASE WHEN done.qty + @CurrentQty > ordered.qty THEN done.qty + @CurrentQty - ordered.qty ELSE 0 END AS qty
+    FROM (SELECT ISNULL(SUM(Qty), 0) AS qty FROM SalesOrderDetail
+          WHERE RevTxnNo = @SalesOrderRevision AND ItemCode = @ItemCode) AS ordered
+    CROSS JOIN (
+        SELECT CASE WHEN @ForDelivery = 1 THEN
+                   (SELECT ISNULL(SUM(d.sdrr_product_qty), 0) FROM PUR_SDR_B_TXNRELPARTY d
+                    INNER JOIN PUR_SDR_RELATION_B r ON r.ToRevNo = d.sdrr_revision_no
+                    WHERE r.FromRevNo = @SalesOrderRevision AND d.prd_product_id = @ItemCode
+                      AND d.sdrr_product_uom = @UOM AND d.sah_company_id = @CompanyID)
+               ELSE
+                   (SELECT ISNULL(SUM(i.Qty), 0) FROM arrevdetail i
+                    INNER JOIN SalesOrder o ON o.TxnNo = i.GroupCode
+                    WHERE o.RevTxnNo = @SalesOrderRevision AND i.ItemCode = @ItemCode
+                      AND i.UOM = @UOM AND i.CompanyID = @CompanyID)
+               END AS qty) AS done
+)
 GO

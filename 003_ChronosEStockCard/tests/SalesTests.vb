@@ -1,0 +1,132 @@
+Imports System.Data
+Imports System.IO
+Imports TestSupport
+Imports Chronos.EStockCard
+Imports Chronos.EStockCard.clsMigrationTools
+
+' Sales documents (J27-J36): each opens in a tab of the main window through its CallSales*ToTabPage
+' opener; its buttons save, confirm and convert; the rows are read back from the database.
+Public Class SalesTests
+
+    ''' <summary>
+    ''' The main window on a new database with one company, customer, item and location, the
+    ''' program's connection and company set as the login sets them, and the message boxes the
+    ''' screens show answered (and kept) as they appear.
+    ''' </summary>
+    Private NotInheritable Class Session
+        Implements IDisposable
+        Public ReadOnly Server As New SqlServerStandIn()
+        Public ReadOnly Db As DBsetting
+        Public ReadOnly Main As XtraFrmMain
+        Public ReadOnly Messages As New List(Of String)
+        Public Answer As DialogResult = DialogResult.Yes
+        Private WithEvents Closer As New Timer With {.Interval = 50}
+
+        Public Sub New()
+            Db = New DBsetting With {.SQLServerName = Server.ServerName, .DatabaseName = "eStock",
+                                     .LoginUser = Server.Login, .Password = Server.Password}
+            Assert.Equal("OK", Db.TestLogin())
+            Globals.g_DbConnection = Db
+            Globals.g_CompanyID = 1
+            Globals.g_BaseCurrency = "THB"
+            Globals.g_CurrentUser = New ClsUserManager(Db)
+            Main = New XtraFrmMain
+            Globals.g_MainForm = Main
+            Closer.Start()
+        End Sub
+
+        ''' <summary>Loads a tab's screen as showing the main window does (until the main window shows here).</summary>
+        Public Sub Load(screen As Form)
+            screen.GetType().GetMethod("OnLoad", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {EventArgs.Empty})
+        End Sub
+
+        Public Sub Exec(sql As String)
+            Common.InsertCommand(Db, sql)
+            Db.CloseDB()
+        End Sub
+
+        Public Function Rows(sql As String) As DataTable
+            Dim ds = Common.SelectCommand(Db, sql)
+            Db.CloseDB()
+            Return ds.Tables(0)
+        End Function
+
+        Public Function Unsupported() As String
+            Dim f = Path.Combine(Server.DataFolder, "unsupported.log")
+            Return If(File.Exists(f), File.ReadAllText(f), "")
+        End Function
+
+        Private Sub Closer_Tick(sender As Object, e As EventArgs) Handles Closer.Tick
+            For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                If f.GetType().Name.Contains("MessageBox") AndAlso f.Visible Then
+                    Dim text = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                    Messages.Add(If(text Is Nothing, f.Text, CStr(text.GetValue(f))))
+                    f.DialogResult = Answer
+                End If
+            Next
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Closer.Stop()
+            Main.Dispose()
+            Server.Dispose()
+        End Sub
+    End Class
+
+    Private Shared Sub Dump(s As Session)
+        Console.WriteLine(String.Join(vbLf, s.Messages))
+        Console.WriteLine(s.Unsupported())
+    End Sub
+
+    ' J27: the quotation tab opens from the sales tree; its save numbers the quotation and writes
+    ' header, revision and lines; confirm marks the revision confirmed.
+    <Fact>
+    Public Sub QuotationIsNumberedSavedAndConfirmed()
+        Using s As New Session()
+            Try
+                s.Main.CallSalesModuleScreen("ใบเสนอราคา")
+                Assert.NotNull(s.Main.CtrlFrmSalesQuote)
+                Dim q As New clsSalesQuotation(s.Db)
+                q.MasterRow = New clsSalesQuotation.SalesQuoteMasterTable With {.strTxnNo = clsSystemConstant.TxnNo.AutoTxnNo, .intCompanyID = 1, .intRevTxnNo = -1}
+                q.AddMasterRev(New clsSalesQuotation.SalesQuoteRevRelTable With {
+                    .strRevisionNo = "1", .strStatus = "Draft", .dtTxnDate = Today, .strCreator = "admin", .strModUser = "admin",
+                    .dtModDate = Today, .strCustCode = "C1", .strCustName = "Customer One", .strBillTo = "", .strContact = "",
+                    .strTelNo = "", .strFaxNo = "", .strPayTerm = "30", .strSalesRep = "", .strCurrency = "THB", .strShipTo = "",
+                    .strRemark = "", .intCompanyID = 1, .dtRequestDeliveryDate = Today, .cRatio = 1, .dblNetAmount = 20})
+                q.AddRevDetail(New clsSalesQuotation.SalesQuoteRevRelDetailTable With {
+                    .strItemCode = "BOLT", .dlbQty = 4, .strUOM = "PCS", .dblItemPrice = 5, .dblLineTotal = 20, .dblLocalLineTotal = 20,
+                    .strFromCurr = "THB", .strToCurr = "THB", .dblCurrRatio = 1, .TaxScheme = "", .IntCompanyID = 1})
+                Assert.True(q.Save())
+                Dim rev = q.MasterRow.intRevTxnNo
+                Assert.Equal(rev, CInt(s.Rows("SELECT intRevTxnNo FROM SQuote_Tran_aue WHERE strTxnNo = '" & q.MasterRow.strTxnNo & "'").Rows(0)(0)))
+                Assert.Equal("C1", CStr(s.Rows("SELECT strCustCode FROM SQuote_Tran_Rev_aue WHERE intRevTxnNo = " & rev).Rows(0)(0)))
+                Assert.Equal(20.0, CDbl(s.Rows("SELECT dblLineTotal FROM SQuote_Tran_Rev_Rel_MItemDetail_aue WHERE intRevTxnNo = " & rev).Rows(0)(0)))
+
+                Assert.True(q.ConfirmTxn(New ConfirmInfo With {.strType = "SALES_QUOTATION", .intRevTxnNo = rev}))
+                Assert.Equal("2", CStr(s.Rows("SELECT strStatus FROM SQuote_Tran_Rev_aue WHERE intRevTxnNo = " & rev).Rows(0)(0)))
+            Finally
+                Dump(s)
+            End Try
+        End Using
+    End Sub
+
+    ' The rule delivery order and invoice lines rest on (J32, J33): a line may take an item up to what
+    ' the sales order revision ordered, less what its delivery orders delivered or its invoices
+    ' invoiced already.
+    <Fact>
+    Public Sub SalesOrderBalanceLimitsDeliveriesAndInvoices()
+        Using s As New Session()
+            s.Exec("INSERT INTO SalesOrder (CompanyID, TxnNo, RevTxnNo) VALUES (1, 'SO-1', 7)")
+            s.Exec("INSERT INTO SalesOrderDetail (RevTxnNo, CompanyID, ItemCode, Qty) VALUES (7, 1, 'BOLT', 10)")
+            s.Exec("INSERT INTO PUR_SDR_RELATION_B (FromSONO, FromRevNo, ToTxnNo, ToRevNo, CompanyID) VALUES ('SO-1', 7, 'DO-1', 20, 1)")
+            s.Exec("INSERT INTO PUR_SDR_B_TXNRELPARTY (sah_company_id, sdrr_revision_no, prd_product_id, sdrr_product_qty, sdrr_product_uom) VALUES (1, 20, 'BOLT', 6, 'PCS')")
+            s.Exec("INSERT INTO arrevdetail (txnno, ItemCode, Qty, UOM, CompanyID, GroupCode) VALUES (30, 'BOLT', 10, 'PCS', 1, 'SO-1')")
+
+            Assert.False(clsNewSalesOrder.IsSalesOrderOverDelivered(s.Db, 1, 4, "BOLT", "PCS", "7"))
+            Assert.True(clsNewSalesOrder.IsSalesOrderOverDelivered(s.Db, 1, 5, "BOLT", "PCS", "7"))
+            Assert.True(clsNewSalesOrder.IsSalesOrderOverInvoiced(s.Db, 1, 1, "BOLT", "PCS", "7"))
+            Assert.False(clsNewSalesOrder.IsSalesOrderOverInvoiced(s.Db, 1, 0, "BOLT", "PCS", "7"))
+        End Using
+    End Sub
+
+End Class
