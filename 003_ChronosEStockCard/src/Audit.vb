@@ -68,6 +68,7 @@ Public Class Audit
             ' "salesorder".
             cmd.Parameters.Add("@ModuleName", SqlDbType.NVarChar).Value = ModuleName.ToString
             cmd.Parameters.Add("@ModUser", SqlDbType.NVarChar).Value = ModUser
+            cmd.Parameters.Add("@ModDate", SqlDbType.DateTime).Value = Now
             cmd.Parameters.Add("@Desc", SqlDbType.NVarChar).Value = EditDesc
             Dim retVal As Integer = cmd.ExecuteNonQuery()
             ' Any affected-row count other than one is reported as not saved.

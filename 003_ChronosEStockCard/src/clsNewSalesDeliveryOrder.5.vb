@@ -3,7 +3,6 @@ Imports System.Data.SqlClient
 
 Partial Public Class clsNewSalesDeliveryOrder
     Private cDBsetting As DBsetting
-    Private UDTMaster As SalesDeliveryOrderMasterTable
 
     ''' <summary>
     ''' Builds invoice detail lines for a delivery order. Only the SalesDeliveryOrder type is
@@ -247,7 +246,7 @@ Partial Public Class clsNewSalesDeliveryOrder
 
 
     ''' <summary>
-    ''' Inserts or updates the header for UDTMaster on dbset's connection, which must already be
+    ''' Inserts or updates the header for _MasterTable on dbset's connection, which must already be
     ''' open because nothing here opens it. Only SqlException is caught, so any other exception
     ''' reaches the caller.
     ''' </summary>
@@ -262,10 +261,10 @@ Partial Public Class clsNewSalesDeliveryOrder
             strSQL = New StringBuilder
             cmd = New SqlCommand
             ' "UCT" means a number is still to be assigned. The new number is written back into
-            ' UDTMaster, so a later call after a failed save keeps it instead of drawing another.
-            If UDTMaster.strTxnNo.Trim = "UCT" Then
+            ' _MasterTable, so a later call after a failed save keeps it instead of drawing another.
+            If _MasterTable.strTxnNo.Trim = "UCT" Then
                 '20101202 add new function to determine transaction number
-                UDTMaster.strTxnNo = GetSeqByName(dbset.DBConnection, clsConstant.ScreenModule.SalesDeliveryOrder, UDTMaster.intCompanyID, Nothing)
+                _MasterTable.strTxnNo = GetSeqByName(dbset.DBConnection, clsConstant.ScreenModule.SalesDeliveryOrder, _MasterTable.intCompanyID, Nothing)
                 '20101119 --to check the "TxnDateFormat" is select in menu/DB
                 Dim StrDate As String = String.Empty
                 If gEnumTxnDate.Equals(gTxnDateOption) Then
@@ -279,31 +278,31 @@ Partial Public Class clsNewSalesDeliveryOrder
                 End If
                 ' With prefix DO and sequence 00045 this gives DO, Dash, 00045. A blank prefix
                 ' leaves just the sequence number.
-                S1 = S1 & UDTMaster.strTxnNo
+                S1 = S1 & _MasterTable.strTxnNo
                 If gEnumTxnDate.Trim <> String.Empty Then S1 = S1 & clsConstant.Others.Dash & StrDate
-                UDTMaster.strTxnNo = S1
+                _MasterTable.strTxnNo = S1
             End If
 
             ' -1 means no revision yet. The next RevisionNo sequence must be numeric or
             ' Integer.Parse throws, and that FormatException is not caught here.
-            If UDTMaster.intRevTxnNo = -1 Then
-                UDTMaster.intRevTxnNo = Integer.Parse(GetSeqByName(dbset.DBConnection, clsConstant.ScreenModule.RevisionNo, UDTMaster.intCompanyID, Nothing))
+            If _MasterTable.intRevTxnNo = -1 Then
+                _MasterTable.intRevTxnNo = Integer.Parse(GetSeqByName(dbset.DBConnection, clsConstant.ScreenModule.RevisionNo, _MasterTable.intCompanyID, Nothing))
             End If
 
             cmd.Connection = dbset.DBConnection
             ' The count for this number and company decides between inserting a new header and
             ' updating the revision of the existing one.
-            cmd.CommandText = "SELECT COUNT(*) FROM DeliveryOrder WHERE strDONO='" & gEmu.EncodeString(UDTMaster.strTxnNo) & "' AND intCompanyID=" & UDTMaster.intCompanyID & " "
+            cmd.CommandText = "SELECT COUNT(*) FROM DeliveryOrder WHERE strDONO='" & gEmu.EncodeString(_MasterTable.strTxnNo) & "' AND intCompanyID=" & _MasterTable.intCompanyID & " "
             objRes = cmd.ExecuteScalar
 
             If CInt(objRes) = 0 Then
                 strSQL.Append("INSERT INTO DeliveryOrder(strDONO,intCompanyID,intRevTxnNo) ")
-                strSQL.Append("VALUES ('" & gEmu.EncodeString(UDTMaster.strTxnNo) & "'")
-                strSQL.Append("," & UDTMaster.intCompanyID & "")
-                strSQL.Append("," & UDTMaster.intRevTxnNo & ")")
+                strSQL.Append("VALUES ('" & gEmu.EncodeString(_MasterTable.strTxnNo) & "'")
+                strSQL.Append("," & _MasterTable.intCompanyID & "")
+                strSQL.Append("," & _MasterTable.intRevTxnNo & ")")
             Else
-                strSQL.Append("UPDATE DeliveryOrder SET intRevTxnNo=" & UDTMaster.intRevTxnNo & " ")
-                strSQL.Append("WHERE ((DeliveryOrder .strDONO)='" & gEmu.EncodeString(UDTMaster.strTxnNo) & "') AND ((DeliveryOrder .intCompanyID)=" & UDTMaster.intCompanyID & ")")
+                strSQL.Append("UPDATE DeliveryOrder SET intRevTxnNo=" & _MasterTable.intRevTxnNo & " ")
+                strSQL.Append("WHERE ((DeliveryOrder .strDONO)='" & gEmu.EncodeString(_MasterTable.strTxnNo) & "') AND ((DeliveryOrder .intCompanyID)=" & _MasterTable.intCompanyID & ")")
             End If
             cmd.Connection = dbset.DBConnection
             cmd.CommandText = strSQL.ToString

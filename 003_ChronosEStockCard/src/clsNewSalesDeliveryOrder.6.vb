@@ -4,15 +4,6 @@ Imports System.Data.SqlClient
 
 Partial Public Class clsNewSalesDeliveryOrder
 #Region "data member"
-
-    ''' <summary>
-    ''' This field holds the revision number and transaction number used to locate the target row.
-    ''' </summary>
-    Dim m_SalesDeliveryOrderMaster As SalesDeliveryOrderMasterTable
-    ''' <summary>
-    ''' The first item of this list carries every column value that is written.
-    ''' </summary>
-    Dim m_SalesDeliveryOrderMasterList As ArrayList
 #End Region
 
 #Region "function"
@@ -31,16 +22,16 @@ Partial Public Class clsNewSalesDeliveryOrder
             Dim MasterCmd As New SqlCommand
             ' Nothing is read or written when the revision number is -1 or the list is empty. In
             ' that case the result is False.
-            If Me.m_SalesDeliveryOrderMaster.intRevTxnNo = -1 Or Me.m_SalesDeliveryOrderMasterList.Count = 0 Then Return False
+            If Me._MasterTable.intRevTxnNo = -1 Or Me.MasterRevRows.Count = 0 Then Return False
             Dim RowEffected As Integer
             oRev = New SalesDeliveryOrderRevRelTable
             ' Only the first list entry supplies column values, and later entries are ignored. The
             ' cast throws if that entry is not a SalesDeliveryOrderRevRelTable.
-            If Me.m_SalesDeliveryOrderMasterList.Count > 0 Then oRev = CType(m_SalesDeliveryOrderMasterList.Item(0), SalesDeliveryOrderRevRelTable)
+            If Me.MasterRevRows.Count > 0 Then oRev = CType(MasterRevRows.Item(0), SalesDeliveryOrderRevRelTable)
             ' The caller's connection must already be open, because this method neither opens nor
             ' closes it.
             MasterCmd.Connection = dbset.DBConnection
-            MasterCmd.CommandText = "SELECT TxnID FROM SALESDELIVERYORDER WHERE TxnID=" & Me.m_SalesDeliveryOrderMaster.intRevTxnNo
+            MasterCmd.CommandText = "SELECT TxnID FROM SALESDELIVERYORDER WHERE TxnID=" & Me._MasterTable.intRevTxnNo
             ' ExecuteScalar returns Nothing when no row matches, and CInt(Nothing) is 0. A missing
             ' revision row therefore takes the insert branch.
             PreTxnID = MasterCmd.ExecuteScalar
@@ -88,7 +79,7 @@ Partial Public Class clsNewSalesDeliveryOrder
 
                 ' The single @TxnNo parameter feeds both SET TxnNo and WHERE TxnID. The TxnNo
                 ' written therefore equals the TxnID of the row being updated.
-                MasterCmd.Parameters.Add("@TxnNo", SqlDbType.Int).Value = Me.m_SalesDeliveryOrderMaster.intRevTxnNo
+                MasterCmd.Parameters.Add("@TxnNo", SqlDbType.Int).Value = Me._MasterTable.intRevTxnNo
                 MasterCmd.Parameters.Add("@RevisionNo", SqlDbType.NVarChar).Value = oRev.strRevisionNo
 
                 MasterCmd.Parameters.Add("@Status", SqlDbType.NVarChar).Value = oRev.strStatus
@@ -171,10 +162,10 @@ Partial Public Class clsNewSalesDeliveryOrder
 
                 ' The current revision row is found by transaction number plus revision number. A
                 ' NULL TxnID ends the save with False before anything is inserted.
-                MasterCmd.CommandText = "SELECT TxnID from SALESDELIVERYORDER WHERE TxnNo=@SelTxnNo AND RevisionNo=" & Me.m_SalesDeliveryOrderMaster.intRevTxnNo
+                MasterCmd.CommandText = "SELECT TxnID from SALESDELIVERYORDER WHERE TxnNo=@SelTxnNo AND RevisionNo=" & Me._MasterTable.intRevTxnNo
                 ' A Nothing value becomes an empty string here. A parameter whose Value is Nothing
                 ' is treated by SqlClient as not supplied, which makes the statement fail.
-                MasterCmd.Parameters.Add("@SelTxnNo", SqlDbType.NVarChar).Value = If(Me.m_SalesDeliveryOrderMaster.strTxnNo, String.Empty)
+                MasterCmd.Parameters.Add("@SelTxnNo", SqlDbType.NVarChar).Value = If(Me._MasterTable.strTxnNo, String.Empty)
                 CurRevID = MasterCmd.ExecuteScalar
                 If Convert.IsDBNull(CurRevID) Then
                     SaveMasterRev = False
@@ -194,7 +185,7 @@ Partial Public Class clsNewSalesDeliveryOrder
                 MasterCmd.CommandText = CmdText.ToString
 
                 MasterCmd.Parameters.Add("@TxnNo", SqlDbType.Int).Value = CInt(CurRevID)
-                MasterCmd.Parameters.Add("@RevisionNo", SqlDbType.Int).Value = Me.m_SalesDeliveryOrderMaster.intRevTxnNo
+                MasterCmd.Parameters.Add("@RevisionNo", SqlDbType.Int).Value = Me._MasterTable.intRevTxnNo
                 MasterCmd.Parameters.Add("@Status", SqlDbType.NVarChar).Value = oRev.strRevisionNo
                 MasterCmd.Parameters.Add("@TxnDate", SqlDbType.Int).Value = CInt(CurStaID)
                 MasterCmd.Parameters.Add("@Creator", SqlDbType.DateTime).Value = oRev.dtTxnDate

@@ -1,13 +1,9 @@
 Imports System.Text
 Imports System.Data.SqlClient
 Partial Public Class clsNewSalesDeliveryOrder
-    Dim m_MasterRow As clsNewSalesDeliveryOrder.SalesDeliveryOrderMasterTable
-    Dim _AttachmentTable As DataTable
-    Dim _ConvertToInfo As SalesModuleConvertToInfo
-    Dim _RevRelDetailTableList As ArrayList
     ''' <summary>
     ''' Replaces all detail lines of the current revision: it deletes the existing rows for
-    ''' intRevTxnNo, then inserts one row per entry of _RevRelDetailTableList. It returns False when
+    ''' intRevTxnNo, then inserts one row per entry of RevDetailRows. It returns False when
     ''' the revision number is -1 or the list is empty, which makes Save roll back, so a saved
     ''' revision always has at least one line.
     ''' </summary>
@@ -16,18 +12,18 @@ Partial Public Class clsNewSalesDeliveryOrder
         Try
             Dim varSQL As New StringBuilder
             Dim comm As New SqlCommand
-            If m_MasterRow.intRevTxnNo = -1 Or _RevRelDetailTableList.Count = 0 Then
+            If _MasterTable.intRevTxnNo = -1 Or RevDetailRows.Count = 0 Then
                 blnResult = False
                 Exit Function
             End If
-            If _RevRelDetailTableList.Count = 0 Then
+            If RevDetailRows.Count = 0 Then
                 blnResult = False
                 Exit Function
             End If
             ' Uses the caller's connection so the delete and the inserts fall inside the
             ' transaction opened in Save.
             comm.Connection = dbset.DBConnection
-            comm.CommandText = "DELETE FROM PUR_SDR_B_TXNRELPARTY WHERE sdrr_revision_no=" & m_MasterRow.intRevTxnNo & ";"
+            comm.CommandText = "DELETE FROM PUR_SDR_B_TXNRELPARTY WHERE sdrr_revision_no=" & _MasterTable.intRevTxnNo & ";"
             comm.ExecuteNonQuery()
             ' Parameters are added once before the loop and only their values change for each row.
             comm.Parameters.Add("@sdrr_index", SqlDbType.Int)
@@ -50,7 +46,7 @@ Partial Public Class clsNewSalesDeliveryOrder
             comm.Parameters.Add("@sdrr_rev_col5", SqlDbType.NVarChar)
             comm.Parameters.Add("@sah_company_id", SqlDbType.Int)
             Dim stdtmp As SalesDeliveryOrderRevRelDetailTable
-            For Each stdtmp In _RevRelDetailTableList
+            For Each stdtmp In RevDetailRows
                 comm.CommandText = "INSERT INTO PUR_SDR_B_TXNRELPARTY (sah_company_id,sdrr_revision_no,prd_product_id," _
                         & "sdrr_nw_product_batchno,sdrr_nw_product_more_desc,sdrr_product_qty,sdrr_product_uom,sdrr_sn,sdrr_bn,sdrr_ln," _
                         & "sdrr_pct,sdrr_ed,sdrr_rev_col1,sdrr_rev_col2,sdrr_rev_col3,sdrr_rev_col4,sdrr_rev_col5,sdrr_index,sdrr_col1) VALUES (@sah_company_id," _
@@ -59,7 +55,7 @@ Partial Public Class clsNewSalesDeliveryOrder
                         & "@sdrr_rev_col1,@sdrr_rev_col2,@sdrr_rev_col3,@sdrr_rev_col4,@sdrr_rev_col5,@sdrr_index,@sdrr_col1);"
 
                 comm.Parameters.Item("@sdrr_index").Value = stdtmp.intIdx
-                comm.Parameters.Item("@sdrr_revision_no").Value = m_MasterRow.intRevTxnNo
+                comm.Parameters.Item("@sdrr_revision_no").Value = _MasterTable.intRevTxnNo
                 comm.Parameters.Item("@prd_product_id").Value = stdtmp.ItemCode
                 comm.Parameters.Item("@sdrr_product_qty").Value = stdtmp.Qty
                 comm.Parameters.Item("@sdrr_product_uom").Value = stdtmp.UOM
@@ -85,7 +81,7 @@ Partial Public Class clsNewSalesDeliveryOrder
                 comm.Parameters.Item("@sdrr_rev_col3").Value = stdtmp.ReserveCol3
                 comm.Parameters.Item("@sdrr_rev_col4").Value = stdtmp.ReserveCol4
                 comm.Parameters.Item("@sdrr_rev_col5").Value = stdtmp.ReserveCol5
-                comm.Parameters.Item("@sah_company_id").Value = m_MasterRow.intCompanyID
+                comm.Parameters.Item("@sah_company_id").Value = _MasterTable.intCompanyID
                 comm.Parameters.Item("@sdrr_nw_product_more_desc").Value = stdtmp.MoreDesc
 
                 Dim intDone As Integer = comm.ExecuteNonQuery
@@ -107,7 +103,7 @@ Partial Public Class clsNewSalesDeliveryOrder
     ''' <summary>
     ''' Records the link from the source document to this order. It is skipped, returning True, when
     ''' the source is already converted, FromRevNo is -1 or FromTxnNo is empty. After the insert,
-    ''' _ConvertToInfo is marked as converted, so a later save of the same object does not add a
+    ''' _FromConvertToInfo is marked as converted, so a later save of the same object does not add a
     ''' second link.
     ''' </summary>
     Public Function SaveSalesRelations(ByVal dbset As DBsetting) As Boolean
@@ -115,32 +111,32 @@ Partial Public Class clsNewSalesDeliveryOrder
         Try
 
             Dim comm As New SqlCommand
-            If Not _ConvertToInfo.AlreadyConvert Then
-                If Not _ConvertToInfo.FromRevNo = -1 Then
-                    If Not _ConvertToInfo.FromTxnNo = "" Then
+            If Not _FromConvertToInfo.AlreadyConvert Then
+                If Not _FromConvertToInfo.FromRevNo = -1 Then
+                    If Not _FromConvertToInfo.FromTxnNo = "" Then
                         ' The INSERT names no columns, so the values must follow the table's
                         ' column order exactly. The last five columns are filled with NULL.
                         comm.CommandText = "INSERT INTO PUR_SDR_RELATION_B VALUES(@FromSONO,@FromTxnNo,@FromRevNo,@FromType," _
                          & "@ToTxnNo,@ToRevNo,@ToType,@UserID,@CompanyID,NULL,NULL,NULL,NULL,NULL);"
                         comm.Connection = dbset.DBConnection
                         comm.Parameters.Clear()
-                        comm.Parameters.Add("@FromSONO", SqlDbType.NVarChar).Value = _ConvertToInfo.StrSONO
-                        comm.Parameters.Add("@FromTxnNo", SqlDbType.NVarChar).Value = _ConvertToInfo.FromTxnNo
-                        comm.Parameters.Add("@FromRevNo", SqlDbType.Int).Value = _ConvertToInfo.FromRevNo
-                        comm.Parameters.Add("@FromType", SqlDbType.NVarChar).Value = _ConvertToInfo.FromType
-                        comm.Parameters.Add("@ToTxnNo", SqlDbType.NVarChar).Value = m_MasterRow.strTxnNo
-                        comm.Parameters.Add("@ToRevNo", SqlDbType.Int).Value = m_MasterRow.intRevTxnNo
-                        comm.Parameters.Add("@ToType", SqlDbType.NVarChar).Value = _ConvertToInfo.ToType
+                        comm.Parameters.Add("@FromSONO", SqlDbType.NVarChar).Value = _FromConvertToInfo.StrSONO
+                        comm.Parameters.Add("@FromTxnNo", SqlDbType.NVarChar).Value = _FromConvertToInfo.FromTxnNo
+                        comm.Parameters.Add("@FromRevNo", SqlDbType.Int).Value = _FromConvertToInfo.FromRevNo
+                        comm.Parameters.Add("@FromType", SqlDbType.NVarChar).Value = _FromConvertToInfo.FromType
+                        comm.Parameters.Add("@ToTxnNo", SqlDbType.NVarChar).Value = _MasterTable.strTxnNo
+                        comm.Parameters.Add("@ToRevNo", SqlDbType.Int).Value = _MasterTable.intRevTxnNo
+                        comm.Parameters.Add("@ToType", SqlDbType.NVarChar).Value = _FromConvertToInfo.ToType
                         comm.Parameters.Add("@UserID", SqlDbType.NVarChar).Value = clsMisc.UserID
-                        comm.Parameters.Add("@CompanyID", SqlDbType.Int).Value = m_MasterRow.intCompanyID
+                        comm.Parameters.Add("@CompanyID", SqlDbType.Int).Value = _MasterTable.intCompanyID
                         Dim intDone As Integer = comm.ExecuteNonQuery
                         If intDone = -1 Then
                             blnResult = False
                         End If
-                        _ConvertToInfo.AlreadyConvert = True
-                        _ConvertToInfo.ToType = FromConvertToInfo.ToType
-                        _ConvertToInfo.ToTxnNo = m_MasterRow.strTxnNo
-                        _ConvertToInfo.ToRevNo = m_MasterRow.intRevTxnNo
+                        _FromConvertToInfo.AlreadyConvert = True
+                        _FromConvertToInfo.ToType = FromConvertToInfo.ToType
+                        _FromConvertToInfo.ToTxnNo = _MasterTable.strTxnNo
+                        _FromConvertToInfo.ToRevNo = _MasterTable.intRevTxnNo
                         blnResult = True
                     End If
                 End If
@@ -174,13 +170,13 @@ Partial Public Class clsNewSalesDeliveryOrder
     ''' </summary>
     Public Function SaveAttachment(ByVal dbset As DBsetting) As Boolean
         Dim blnResult As Boolean = True
-        If _AttachmentTable Is Nothing OrElse _AttachmentTable.Rows.Count = 0 Then
+        If attachmentTab Is Nothing OrElse attachmentTab.Rows.Count = 0 Then
             Return True
         End If
         Try
             Dim comm As New SqlCommand
             Dim drEach As DataRow
-            For Each drEach In _AttachmentTable.Rows
+            For Each drEach In attachmentTab.Rows
                 If Not drEach.RowState = DataRowState.Deleted Then
                     If drEach.Item("chk").ToString.Equals("X") Then
                         comm.Connection = dbset.DBConnection
@@ -237,7 +233,7 @@ Partial Public Class clsNewSalesDeliveryOrder
         Dim sqlstr As New StringBuilder
         ' A company ID of 0 means no company is set. Save returns False before opening the
         ' database.
-        If m_MasterRow.intCompanyID = 0 Then
+        If _MasterTable.intCompanyID = 0 Then
             Return False
         End If
         Dim comm As New SqlCommand

@@ -141,8 +141,8 @@ Partial Public Class clsNewSalesPack
 #End Region
 
 #Region "Dates and numbering"
-    ''' <summary>The date a criterion holds when the user left it empty.</summary>
-    Private Const InitializeDefaultDate As String = "1900-01-01"
+    ''' <summary>The date a criterion or reserve date holds when the user left it empty (a Date never set).</summary>
+    Private Const InitializeDefaultDate As String = "12:00:00 AM"
     ''' <summary>A date inside SQL text, and the date stamp of a number numbered by date.</summary>
     Private Const ComnDate As String = "yyyy-MM-dd"
     ''' <summary>Seconds the confirmation's updates may run.</summary>

@@ -16,9 +16,9 @@ Partial Public Class clsNewSalesReceivePayment
     Private Const SPNO_BY_MMYY As String = ""
     Private Const SettingEnabled As String = "Y"
 
-    ''' <summary>A search text as the SQL pattern of a LIKE: quoted, matching anywhere.</summary>
+    ''' <summary>The value as an SQL string literal, quotes included (the number saved, a search text).</summary>
     Private Shared Function parseSQL(ByVal value As Object) As String
-        Return "'%" & FixQuote(value) & "%'"
+        Return "'" & FixQuote(value) & "'"
     End Function
 
 End Class

@@ -129,4 +129,36 @@ Public Class SalesTests
         End Using
     End Sub
 
+    ' J35: a customer payment against an invoice is numbered and saved with its lines.
+    <Fact>
+    Public Sub ReceivePaymentIsSaved()
+        Using s As New Session()
+            Try
+                s.Main.CallSalesModuleScreen("ใบรับชำระค่าสินค้า")
+                Assert.NotNull(s.Main.CtrlFrmSalesReceivePay)
+                Dim r As New clsNewSalesReceivePayment(s.Db)
+                r.MasterRow = New clsNewSalesReceivePayment.SalesReceivePaymentMasterTable With {.strTxnNo = "NEW", .intCompanyID = 1, .intRevTxnNo = -1}
+                r.AddMasterRev(New clsNewSalesReceivePayment.SalesReceivePaymentRevRelTable With {
+                    .strRevisionNo = "1", .strStatus = "Draft", .dtTxnDate = Today, .strCreator = "admin", .strModUser = "admin",
+                    .dtModDate = Today, .MultipleSoNo = "", .strCustCode = "C1", .strCustName = "Customer One", .strBillTo = "",
+                    .strContact = "", .strTelNo = "", .strFaxNo = "", .strCustPoNo = "", .strPayType = "CASH", .strBankName = "",
+                    .strCurrency = "THB", .strChequeNo = "", .strRemark = "", .InvoiceDate = Today, .NetAmount = 20, .DueAmount = 20,
+                    .ReceiveAmt = 20, .intCompanyID = 1, .cratio = 1})
+                r.AddRevDetail(New clsNewSalesReceivePayment.SalesReceivePaymentRevRelDetailTable With {
+                    .intIdx = 1, .FromCurrency = "THB", .SystemCurrency = "THB", .Ratio = 1, .InvoiceNo = "SI-1", .InvoicedAmount = 20,
+                    .DueAmount = 20, .ReceiveAmount = 20, .InvoicedDate = Today, .CompanyID = 1})
+                r.AttachmentTable = New DataTable
+                r.FromConvertToInfo = New SalesModuleConvertToInfo
+                Assert.True(r.Save())
+                Dim rev = r.MasterRow.intRevTxnNo
+                Assert.Equal(rev, CInt(s.Rows("SELECT txns_srp_rev_no FROM txns_srp_master WHERE txns_srp_no = '" & r.MasterRow.strTxnNo & "'").Rows(0)(0)))
+                Assert.Equal("SI-1", CStr(s.Rows("SELECT txns_srp_rev_rel_dtl_SINo FROM txns_srp_rev_rel_dtl WHERE txns_srp_rev_rel_dtl_rev_txn_no = " & rev).Rows(0)(0)))
+                Assert.Equal(1, CInt(s.Rows("SELECT COUNT(*) FROM AuditTrailMain WHERE TxnNo = '" & r.MasterRow.strTxnNo & "'").Rows(0)(0)))
+                Assert.Empty(s.Messages)
+            Finally
+                Dump(s)
+            End Try
+        End Using
+    End Sub
+
 End Class

@@ -1773,7 +1773,7 @@ GO
 
 CREATE TABLE txns_srp_master (
     txns_srp_company_id int NULL,
-    txns_srp_id int NULL,
+    txns_srp_id int IDENTITY(1,1) PRIMARY KEY,
     txns_srp_no nvarchar(255) NULL,
     txns_srp_rev_no int NULL
 );
@@ -1797,7 +1797,7 @@ CREATE TABLE txns_srp_rev (
     txns_srp_rev_cust_name nvarchar(255) NULL,
     txns_srp_rev_due_amt float NULL,
     txns_srp_rev_fax_no nvarchar(255) NULL,
-    txns_srp_rev_id int NULL,
+    txns_srp_rev_id int IDENTITY(1,1) PRIMARY KEY,
     txns_srp_rev_le_cn_amt float NULL,
     txns_srp_rev_mlti_cust_flag bit NULL,
     txns_srp_rev_mod_date datetime NULL,
@@ -1976,4 +1976,15 @@ RETURN (
                       AND i.UOM = @UOM AND i.CompanyID = @CompanyID)
                END AS qty) AS done
 )
+GO
+
+-- One line per saved or confirmed document revision (Audit.SaveAuditTrail).
+CREATE TABLE AuditTrailMain (
+    ModuleName nvarchar(255) NULL,
+    TxnNo nvarchar(255) NULL,
+    RevTxnNo int NULL,
+    ModUser nvarchar(255) NULL,
+    ModDate datetime NULL,
+    Description nvarchar(255) NULL
+);
 GO
