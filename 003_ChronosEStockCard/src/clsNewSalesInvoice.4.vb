@@ -3,7 +3,6 @@ Imports System.Text
 
 Partial Public Class clsNewSalesInvoice
 
-    Private mySalesInvoiceMaster As SalesInvoiceMasterTable
 
     ''' <summary>
     ''' Returns the invoice header, plus its revision row for "EDIT", in table "Transaction". Errors
@@ -333,9 +332,9 @@ Partial Public Class clsNewSalesInvoice
             ' example, prefix "INV", sequence "000123" and a non-blank JobNoFormat that differs
             ' from JobNoFormat2 give "INV/000123/". With a blank prefix and a blank JobNoFormat
             ' the result is "000123".
-            If mySalesInvoiceMaster.strTxnNo.Trim = "NEXT" Then
+            If m_MasterRow.strTxnNo.Trim = "NEXT" Then
 
-                mySalesInvoiceMaster.strTxnNo = Common.GetSeqByName(dbset.DBConnection, "Chronos.EStockCard.clsNewSalesInvoice.SaveMaster", mySalesInvoiceMaster.intCompanyID, Nothing)
+                m_MasterRow.strTxnNo = Common.GetSeqByName(dbset.DBConnection, "Chronos.EStockCard.clsNewSalesInvoice.SaveMaster", m_MasterRow.intCompanyID, Nothing)
 
                 strDateFormat = String.Empty
                 ' The date part is only filled when the two job number formats are equal, and it
@@ -350,7 +349,7 @@ Partial Public Class clsNewSalesInvoice
                     strTxnNoFormat = gConfig.DocNoPrefix & "/"
                 End If
 
-                strTxnNoFormat = strTxnNoFormat & mySalesInvoiceMaster.strTxnNo
+                strTxnNoFormat = strTxnNoFormat & m_MasterRow.strTxnNo
 
                 ' The separator is added whenever JobNoFormat is non-blank, even when the date
                 ' part is empty.
@@ -358,19 +357,19 @@ Partial Public Class clsNewSalesInvoice
                     strTxnNoFormat = strTxnNoFormat & "/" & strDateFormat
                 End If
 
-                mySalesInvoiceMaster.strTxnNo = strTxnNoFormat
+                m_MasterRow.strTxnNo = strTxnNoFormat
 
             End If
 
             ' -1 asks for a new revision number. A non-numeric sequence makes Integer.Parse throw
             ' FormatException, which is not a SqlException, so it reaches the caller.
-            If mySalesInvoiceMaster.intRevTxnNo = -1 Then
-                mySalesInvoiceMaster.intRevTxnNo = Integer.Parse(Common.GetSeqByName(dbset.DBConnection, "Chronos.EStockCard.clsNewSalesInvoice.SaveMaster_REV", mySalesInvoiceMaster.intCompanyID, Nothing))
+            If m_MasterRow.intRevTxnNo = -1 Then
+                m_MasterRow.intRevTxnNo = Integer.Parse(Common.GetSeqByName(dbset.DBConnection, "Chronos.EStockCard.clsNewSalesInvoice.SaveMaster_REV", m_MasterRow.intCompanyID, Nothing))
             End If
 
             sqlCmd.Connection = dbset.DBConnection
-            sqlCmd.CommandText = "SELECT COUNT(*) FROM tblARInvoice WHERE strInvoiceNo = '" & SqlStr(mySalesInvoiceMaster.strTxnNo) _
-                                 & "' and  intCompanyID = " & mySalesInvoiceMaster.intCompanyID & " "
+            sqlCmd.CommandText = "SELECT COUNT(*) FROM tblARInvoice WHERE strInvoiceNo = '" & SqlStr(m_MasterRow.strTxnNo) _
+                                 & "' and  intCompanyID = " & m_MasterRow.intCompanyID & " "
 
             objResult = sqlCmd.ExecuteScalar()
 
@@ -379,13 +378,13 @@ Partial Public Class clsNewSalesInvoice
             If CInt(objResult) = 0 Then
 
                 sqlStr_Mst.Append("insert into tblARInvoice (strInvoiceNo, intCompanyID, intRevTxnNo) ")
-                sqlStr_Mst.Append("values('" & SqlStr(mySalesInvoiceMaster.strTxnNo) & "'")
-                sqlStr_Mst.Append(", " & mySalesInvoiceMaster.intCompanyID & "")
-                sqlStr_Mst.Append(", " & mySalesInvoiceMaster.intRevTxnNo & ") ")
+                sqlStr_Mst.Append("values('" & SqlStr(m_MasterRow.strTxnNo) & "'")
+                sqlStr_Mst.Append(", " & m_MasterRow.intCompanyID & "")
+                sqlStr_Mst.Append(", " & m_MasterRow.intRevTxnNo & ") ")
 
             Else
-                sqlStr_Mst.Append("update tblARInvoice set intRevTxnNo=" & mySalesInvoiceMaster.intRevTxnNo & " ")
-                sqlStr_Mst.Append("where strInvoiceNo='" & SqlStr(mySalesInvoiceMaster.strTxnNo) & "' and intCompanyID=" & mySalesInvoiceMaster.intCompanyID & " ")
+                sqlStr_Mst.Append("update tblARInvoice set intRevTxnNo=" & m_MasterRow.intRevTxnNo & " ")
+                sqlStr_Mst.Append("where strInvoiceNo='" & SqlStr(m_MasterRow.strTxnNo) & "' and intCompanyID=" & m_MasterRow.intCompanyID & " ")
 
             End If
 

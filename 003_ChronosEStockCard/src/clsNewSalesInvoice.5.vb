@@ -5,15 +5,6 @@ Imports System.Data.SqlClient
 
 Partial Public Class clsNewSalesInvoice
 
-    ''' <summary>
-    ''' The header holds intRevTxnNo, where -1 means no revision, and strTxnNo, which identifies the
-    ''' invoice for repost and audit.
-    ''' </summary>
-    Private lsttms As SalesInvoiceMasterTable
-    ''' <summary>
-    ''' The detail list. Its first element is read as the revision header source.
-    ''' </summary>
-    Private lsttd As ArrayList
 
 
     ''' <summary>
@@ -41,20 +32,20 @@ Partial Public Class clsNewSalesInvoice
             rcmd = New SqlCommand
 
             ' Either condition means there is nothing to save, so nothing is written. Because Or
-            ' evaluates both sides, lsttd must not be Nothing even when intRevTxnNo is -1.
-            If lsttms.intRevTxnNo = -1 Or lsttd.Count = 0 Then
+            ' evaluates both sides, m_MasterRevList must not be Nothing even when intRevTxnNo is -1.
+            If m_MasterRow.intRevTxnNo = -1 Or m_MasterRevList.Count = 0 Then
                 SaveMasterRev = False
             Else
                 mastertable = Nothing
 
-                If lsttd.Count > 0 Then
+                If m_MasterRevList.Count > 0 Then
                     ' Only the first element supplies header values. CType throws if that element
                     ' is not a SalesInvoiceRevRelTable.
-                    mastertable = CType(lsttd(0), SalesInvoiceRevRelTable)
+                    mastertable = CType(m_MasterRevList(0), SalesInvoiceRevRelTable)
                 End If
 
                 rcmd.Connection = dbset.DBConnection
-                rcmd.CommandText = "Select count(*) from tblSalesInvoiceTableMaster where intTxnNo=" & lsttms.intRevTxnNo & ""
+                rcmd.CommandText = "Select count(*) from tblSalesInvoiceTableMaster where intTxnNo=" & m_MasterRow.intRevTxnNo & ""
                 id = rcmd.ExecuteScalar()
                 ' An existing row whose intTxnNo equals the revision number is updated in place.
                 ' Otherwise a new header row is inserted.
@@ -75,7 +66,7 @@ Partial Public Class clsNewSalesInvoice
                                         "dblReservecol11=@dblReservecol11, dblReservecol12=@dblReservecol12, " & _
                                         "dblReservecol13=@dblReservecol13, dblReservecol14=@dblReservecol14, " & _
                                         "strReserveCol15=@strReserveCol15 WHERE intTxnNo=@intTxnNo"
-                    rcmd.Parameters.Add("@intTxnNo", SqlDbType.Int).Value = lsttms.intRevTxnNo
+                    rcmd.Parameters.Add("@intTxnNo", SqlDbType.Int).Value = m_MasterRow.intRevTxnNo
                     rcmd.Parameters.Add("@strRevisionNo", SqlDbType.NVarChar).Value = mastertable.strRevisionNo
                     rcmd.Parameters.Add("@strStatus", SqlDbType.NVarChar).Value = mastertable.strStatus
                     rcmd.Parameters.Add("@strModUser", SqlDbType.NVarChar).Value = mastertable.strModUser
@@ -162,8 +153,8 @@ Partial Public Class clsNewSalesInvoice
                     sb.Append("@strReserveCol6, @strReserveCol7, @strReserveCol8, @dtReserveCol9, @dtReserveCol10, @InvoiceDate, @dblReservecol11, ")
                     sb.Append("@dblReservecol12, @dblReservecol13, @dblReservecol14, @strReserveCol15, @strRemark)")
 
-                    rcmd.CommandText = "Select strTxnNo from tblSalesInvoiceTableMaster where strTxnNo=@strTxnNoLookup and intTxnNo=" & lsttms.intRevTxnNo & ""
-                    rcmd.Parameters.Add("@strTxnNoLookup", SqlDbType.NVarChar).Value = lsttms.strTxnNo
+                    rcmd.CommandText = "Select strTxnNo from tblSalesInvoiceTableMaster where strTxnNo=@strTxnNoLookup and intTxnNo=" & m_MasterRow.intRevTxnNo & ""
+                    rcmd.Parameters.Add("@strTxnNoLookup", SqlDbType.NVarChar).Value = m_MasterRow.strTxnNo
                     stroutTxnNo = rcmd.ExecuteScalar()
                     ' A NULL stored transaction number ends the method with False before anything
                     ' is inserted.
@@ -186,7 +177,7 @@ Partial Public Class clsNewSalesInvoice
                         ' text raises InvalidCastException, which the SqlException handler below
                         ' does not catch, so it reaches the caller.
                         rcmd.Parameters.Add("@strTxnNo", SqlDbType.Int).Value = CInt(stroutTxnNo)
-                        rcmd.Parameters.Add("@intRevTxnNo", SqlDbType.Int).Value = lsttms.intRevTxnNo
+                        rcmd.Parameters.Add("@intRevTxnNo", SqlDbType.Int).Value = m_MasterRow.intRevTxnNo
                         rcmd.Parameters.Add("@strRevisionNo", SqlDbType.NVarChar).Value = mastertable.strRevisionNo
                         ' The status column receives the intRevTxnNo of the revision row whose
                         ' strRevisionNo equals the status text, not the status text itself.
@@ -284,7 +275,7 @@ Partial Public Class clsNewSalesInvoice
                     ' A failed repost returns False before the audit entry is written. The header
                     ' and sales rep writes above stay in place, because this method opens no
                     ' transaction.
-                    If RepostInvoice(dbset, lsttms.strTxnNo, lsttms.intRevTxnNo, mastertable.NetAmount) = False Then
+                    If RepostInvoice(dbset, m_MasterRow.strTxnNo, m_MasterRow.intRevTxnNo, mastertable.NetAmount) = False Then
                         SaveMasterRev = False
                         Exit Function
                     End If
@@ -292,7 +283,7 @@ Partial Public Class clsNewSalesInvoice
                 ' The audit entry is written even when an earlier step set the result to False
                 ' without exiting. NetAmount.ToString follows the current culture. For example,
                 ' 1250.50 becomes "1250.50" where the decimal separator is a period.
-                Call Audit.SaveAuditTrail(dbset, Audit.auditmodule.salesinvoice, lsttms.strTxnNo, lsttms.intRevTxnNo, mastertable.strModUser, "Sales Invoice has been Revised. New Net Amount: " & mastertable.NetAmount.ToString)
+                Call Audit.SaveAuditTrail(dbset, Audit.auditmodule.salesinvoice, m_MasterRow.strTxnNo, m_MasterRow.intRevTxnNo, mastertable.strModUser, "Sales Invoice has been Revised. New Net Amount: " & mastertable.NetAmount.ToString)
 
             End If
 

@@ -3,10 +3,6 @@ Imports System.Text
 
 Partial Public Class clsNewSalesInvoice
     Dim CS As DBsetting
-    Dim MasterInfo As SalesInvoiceMasterTable
-    Dim AttachTable As DataTable
-    Dim ConvertInfo As SalesModuleConvertToInfo
-    Dim RevRelationColl As ArrayList
 
     ''' <summary>
     ''' The connection is used as supplied and is not opened here, so the caller must open it first.
@@ -45,13 +41,13 @@ Partial Public Class clsNewSalesInvoice
             Dim cmSaveRevRelDetail As New SqlCommand
             ' A revision number of -1 or an empty line collection returns False, and Save treats
             ' that as a failure. A revision with no detail lines cannot be saved.
-            If MasterInfo.intRevTxnNo = -1 Or Me.RevRelationColl.Count = 0 Then
+            If m_MasterRow.intRevTxnNo = -1 Or Me.m_RevDetailList.Count = 0 Then
                 blnReturnValue = False
                 Return blnReturnValue
             End If
 
             ' Add New One
-            If Me.RevRelationColl.Count = 0 Then
+            If Me.m_RevDetailList.Count = 0 Then
                 blnReturnValue = False
                 Return blnReturnValue
             End If
@@ -59,7 +55,7 @@ Partial Public Class clsNewSalesInvoice
             cmSaveRevRelDetail.Connection = dbset.DBConnection
             ' Existing detail rows for this revision are deleted before the inserts, so saving a
             ' revision again replaces its lines rather than adding to them.
-            cmSaveRevRelDetail.CommandText = "delete from arrevdetail where arrevdetail.txnno=" & MasterInfo.intRevTxnNo & ""
+            cmSaveRevRelDetail.CommandText = "delete from arrevdetail where arrevdetail.txnno=" & m_MasterRow.intRevTxnNo & ""
             cmSaveRevRelDetail.ExecuteNonQuery()
 
             ' The parameters are created once and reused for every row. Each pass of the loop
@@ -90,7 +86,7 @@ Partial Public Class clsNewSalesInvoice
             cmSaveRevRelDetail.Parameters.Add("@COAIndex", SqlDbType.BigInt)
             cmSaveRevRelDetail.Parameters.Add("@GroupCode", SqlDbType.NVarChar)
 
-            For Each svRow As SalesInvoiceRevRelDetailTable In Me.RevRelationColl
+            For Each svRow As SalesInvoiceRevRelDetailTable In Me.m_RevDetailList
                 ' A blank SONO stores a NULL account index. GroupCode keeps SONO untrimmed in both
                 ' branches.
                 If svRow.SONO.Trim = String.Empty Then
@@ -139,7 +135,7 @@ Partial Public Class clsNewSalesInvoice
                                                     "@COAIndex, " & _
                                                     "@GroupCode )"
                 cmSaveRevRelDetail.Parameters("@intIdx").Value = svRow.intIdx
-                cmSaveRevRelDetail.Parameters("@TxnNo").Value = MasterInfo.intRevTxnNo
+                cmSaveRevRelDetail.Parameters("@TxnNo").Value = m_MasterRow.intRevTxnNo
 
                 cmSaveRevRelDetail.Parameters("@ItemCode").Value = svRow.ItemCode
                 cmSaveRevRelDetail.Parameters("@Qty").Value = svRow.Qty
@@ -167,7 +163,7 @@ Partial Public Class clsNewSalesInvoice
                 cmSaveRevRelDetail.Parameters("@ReserveCol5").Value = svRow.ReserveCol5
                 cmSaveRevRelDetail.Parameters("@MoreDesc").Value = svRow.MoreDesc
 
-                cmSaveRevRelDetail.Parameters("@CompanyID").Value = MasterInfo.intCompanyID
+                cmSaveRevRelDetail.Parameters("@CompanyID").Value = m_MasterRow.intCompanyID
 
                 Dim intN5 As Integer
                 intN5 = cmSaveRevRelDetail.ExecuteNonQuery
@@ -194,23 +190,23 @@ Partial Public Class clsNewSalesInvoice
             cmd = New SqlCommand
             ' The link is written once. With no source revision or source number, nothing is
             ' written and True is returned.
-            If ConvertInfo.AlreadyConvert = False Then
-                If ConvertInfo.FromRevNo <> -1 AndAlso _
-                Not ConvertInfo.FromTxnNo = "" Then
+            If m_FromConvertToInfo.AlreadyConvert = False Then
+                If m_FromConvertToInfo.FromRevNo <> -1 AndAlso _
+                Not m_FromConvertToInfo.FromTxnNo = "" Then
                     cmd.CommandText = "Insert into ConvertTable (intFromRevNo,strFromTxnNo,strFromType,strToTxnNo,intToRevNo,strToType,strUserName,intCompanyID) " & _
                                             " Values(@intFromRevNo,@strFromTxnNo,@strFromType,@strToTxnNo,@intToRevNo,@strToType,@strUserName,@intCompanyID)"
                     cmd.Connection = dbset.DBConnection
 
                     cmd.Parameters.Clear()
-                    cmd.Parameters.Add("@strFromTxnNo", SqlDbType.NVarChar).Value = ConvertInfo.StrSONO
-                    cmd.Parameters.Add("@FromTxnNo", SqlDbType.NVarChar).Value = ConvertInfo.FromTxnNo
-                    cmd.Parameters.Add("@intFromRevNo", SqlDbType.Int).Value = ConvertInfo.FromRevNo
-                    cmd.Parameters.Add("@strFromType", SqlDbType.NVarChar).Value = ConvertInfo.FromType
-                    cmd.Parameters.Add("@strToTxnNo", SqlDbType.NVarChar).Value = MasterInfo.strTxnNo
-                    cmd.Parameters.Add("@intToRevNo", SqlDbType.Int).Value = MasterInfo.intRevTxnNo
-                    cmd.Parameters.Add("@strToType", SqlDbType.NVarChar).Value = ConvertInfo.ToType
+                    cmd.Parameters.Add("@strFromTxnNo", SqlDbType.NVarChar).Value = m_FromConvertToInfo.StrSONO
+                    cmd.Parameters.Add("@FromTxnNo", SqlDbType.NVarChar).Value = m_FromConvertToInfo.FromTxnNo
+                    cmd.Parameters.Add("@intFromRevNo", SqlDbType.Int).Value = m_FromConvertToInfo.FromRevNo
+                    cmd.Parameters.Add("@strFromType", SqlDbType.NVarChar).Value = m_FromConvertToInfo.FromType
+                    cmd.Parameters.Add("@strToTxnNo", SqlDbType.NVarChar).Value = m_MasterRow.strTxnNo
+                    cmd.Parameters.Add("@intToRevNo", SqlDbType.Int).Value = m_MasterRow.intRevTxnNo
+                    cmd.Parameters.Add("@strToType", SqlDbType.NVarChar).Value = m_FromConvertToInfo.ToType
                     cmd.Parameters.Add("@strUserName", SqlDbType.NVarChar).Value = gblLoginUser.UserID
-                    cmd.Parameters.Add("@intCompanyID", SqlDbType.Int).Value = MasterInfo.intCompanyID
+                    cmd.Parameters.Add("@intCompanyID", SqlDbType.Int).Value = m_MasterRow.intCompanyID
 
                     Dim intN9 As Integer
                     intN9 = cmd.ExecuteNonQuery
@@ -220,10 +216,10 @@ Partial Public Class clsNewSalesInvoice
 
                     ' Marking the conversion done keeps a later Save from inserting a second link
                     ' row.
-                    ConvertInfo.AlreadyConvert = True
-                    ConvertInfo.ToType = Me.FromConvertToInfo.ToType
-                    ConvertInfo.ToTxnNo = MasterInfo.strTxnNo
-                    ConvertInfo.ToRevNo = MasterInfo.intRevTxnNo
+                    m_FromConvertToInfo.AlreadyConvert = True
+                    m_FromConvertToInfo.ToType = Me.FromConvertToInfo.ToType
+                    m_FromConvertToInfo.ToTxnNo = m_MasterRow.strTxnNo
+                    m_FromConvertToInfo.ToRevNo = m_MasterRow.intRevTxnNo
                     blnReturnValue = True
                 End If
             End If
@@ -254,12 +250,12 @@ Partial Public Class clsNewSalesInvoice
         Dim blnReturnValue As Boolean = True
         Try
             ' A missing or empty attachment table counts as success, so Save continues.
-            If AttachTable Is Nothing OrElse AttachTable.Rows.Count = 0 Then
+            If m_AttachmentTable Is Nothing OrElse m_AttachmentTable.Rows.Count = 0 Then
                 blnReturnValue = True
                 Return blnReturnValue
             End If
             Dim cmd1 As New SqlCommand
-            For Each dr As DataRow In AttachTable.Rows
+            For Each dr As DataRow In m_AttachmentTable.Rows
                 If dr.RowState <> DataRowState.Deleted Then
                     ' Only rows with a blank txnNo are inserted. Writing the revision number back
                     ' at the end keeps a repeated Save from inserting them twice.
@@ -322,7 +318,7 @@ Partial Public Class clsNewSalesInvoice
         Dim strDeleteMsg As New StringBuilder
 
         ' Without a company ID, nothing is opened or written.
-        If MasterInfo.intCompanyID = 0 Then
+        If m_MasterRow.intCompanyID = 0 Then
             Return False
         End If
 

@@ -4,7 +4,6 @@ Imports System.Data.SqlClient
 Partial Public Class clsNewSalesReturn
 
     Private mDBSetting As DBsetting
-    Private m As SalesReturnMasterTable
 
 #Region "TxnAttachedFile"
 
@@ -188,7 +187,7 @@ Partial Public Class clsNewSalesReturn
 
     ''' <summary>
     ''' Uses the caller's connection as given and never opens or closes it, so the caller must open
-    ''' it first. m must be set before this call.
+    ''' it first. MasterRow must be set before this call.
     ''' </summary>
     Public Function SaveMaster(ByVal dbset As DBsetting) As Boolean
         Dim SqlCmd As SqlCommand
@@ -201,10 +200,10 @@ Partial Public Class clsNewSalesReturn
             SqlCmd = New SqlCommand
 
             '   Get the TxnNo if the TxnNo is not available
-            If m.strTxnNo.Trim = "(NEW)" Then
+            If _MasterRow.strTxnNo.Trim = "(NEW)" Then
                 ' The sequence named "SaleRetMaster" is drawn per company and becomes the numeric
                 ' core of TxnNo.
-                m.strTxnNo = Common.GetSeqByName(dbset.DBConnection, "SaleRetMaster", m.intCompanyID, Nothing)
+                _MasterRow.strTxnNo = Common.GetSeqByName(dbset.DBConnection, "SaleRetMaster", _MasterRow.intCompanyID, Nothing)
 
                 Dim strCPSeparator As String = String.Empty
                 ' The date text is filled only when the period setting equals ByPeriod, and it is
@@ -220,43 +219,43 @@ Partial Public Class clsNewSalesReturn
                     ' "00012" give "SR 00012".
                     strTxnNoCPrefix = clsSYSConst.m_gEnumNCSSynConfig.strTxnNoCPrefix & " "
                 End If
-                strTxnNoCPrefix = strTxnNoCPrefix & m.strTxnNo
+                strTxnNoCPrefix = strTxnNoCPrefix & _MasterRow.strTxnNo
                 ' The "[" is added whenever the period setting is non-blank, while the date text
                 ' after it is added only in the ByPeriod case above.
                 If clsSYSConst.m_gEnumNCSSynConfig.strTxnNoByPeriod.Trim <> String.Empty Then
                     strTxnNoCPrefix = strTxnNoCPrefix & "[" & strCPSeparator
                 End If
-                m.strTxnNo = strTxnNoCPrefix
+                _MasterRow.strTxnNo = strTxnNoCPrefix
 
             End If
 
             '   Get the Revision Txn No if the revision Txn No is not available
-            If m.intRevTxnNo = -1 Then
+            If _MasterRow.intRevTxnNo = -1 Then
                 ' -1 means no revision number yet. It is drawn from the same sequence as TxnNo, so
                 ' a new return uses two values. A non-numeric result throws here and is not caught
                 ' below.
-                m.intRevTxnNo = Integer.Parse(Common.GetSeqByName(dbset.DBConnection, "SaleRetMaster", m.intCompanyID, Nothing))
+                _MasterRow.intRevTxnNo = Integer.Parse(Common.GetSeqByName(dbset.DBConnection, "SaleRetMaster", _MasterRow.intCompanyID, Nothing))
             End If
 
             '   Check Existing Record
 
             SqlCmd.Connection = dbset.DBConnection
             ' The row count for this TxnNo and company decides between insert and update.
-            SqlCmd.CommandText = "SELECT Count(TxnNo) FROM[dbo].[SaleRetMaster] WHERE TxnNo='" & SafeSQL(m.strTxnNo) & "' AND CompanyID=" & m.intCompanyID
+            SqlCmd.CommandText = "SELECT Count(TxnNo) FROM[dbo].[SaleRetMaster] WHERE TxnNo='" & SafeSQL(_MasterRow.strTxnNo) & "' AND CompanyID=" & _MasterRow.intCompanyID
             obj = SqlCmd.ExecuteScalar()
 
             If CInt(obj) = 0 Then
                 '   Create New Record
                 TxnSB.Append("INSERT INTO [dbo].[SaleRetMaster] (TxnNo,CompanyID,RevTxnNo)VALUES" & vbCrLf & "(")
-                TxnSB.Append("'" & SafeSQL(m.strTxnNo) & "'")
-                TxnSB.Append("," & m.intCompanyID & "")
-                TxnSB.Append("," & m.intRevTxnNo & ")")
+                TxnSB.Append("'" & SafeSQL(_MasterRow.strTxnNo) & "'")
+                TxnSB.Append("," & _MasterRow.intCompanyID & "")
+                TxnSB.Append("," & _MasterRow.intRevTxnNo & ")")
 
             Else
 
                 '   Create New Revision which Revision Txn No same with the existing revision
-                TxnSB.Append("Update [dbo].[SaleRetMaster]" & vbCrLf & "SET RevTxnNo='" & m.intRevTxnNo & "'" & vbCrLf)
-                TxnSB.Append("WHERE " & vbCrLf & "TxnNo ='" & SafeSQL(m.strTxnNo) & "'" & vbCrLf & "AND CompanyID =" & m.intCompanyID & vbCrLf)
+                TxnSB.Append("Update [dbo].[SaleRetMaster]" & vbCrLf & "SET RevTxnNo='" & _MasterRow.intRevTxnNo & "'" & vbCrLf)
+                TxnSB.Append("WHERE " & vbCrLf & "TxnNo ='" & SafeSQL(_MasterRow.strTxnNo) & "'" & vbCrLf & "AND CompanyID =" & _MasterRow.intCompanyID & vbCrLf)
 
             End If
 

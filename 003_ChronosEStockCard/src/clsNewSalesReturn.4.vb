@@ -8,18 +8,9 @@ Imports DevExpress.XtraReports.UI
 Imports DevExpress.XtraGrid
 Imports DevExpress.XtraGrid.Columns
 Partial Public Class clsNewSalesReturn
-    ''' <summary>
-    ''' Header of the sales return; supplies intRevTxnNo, strTxnNo and intCompanyID for every
-    ''' statement here.
-    ''' </summary>
-    Private EG04SQtms As SalesReturnMasterTable
-    ''' <summary>
-    ''' Holds SalesReturnRevRelTable entries; only the first one is read.
-    ''' </summary>
-    Private ct7ZQeDJ2 As ArrayList
 
     ''' <summary>
-    ''' Saves the first revision entry for the sales return held in EG04SQtms. It then registers an
+    ''' Saves the first revision entry for the sales return held in _MasterRow. It then registers an
     ''' unknown sales rep, optionally reposts to the invoice and writes an audit entry. It returns
     ''' False if any step reports failure. It uses dbset.DBConnection as given and never opens or
     ''' closes it.
@@ -33,7 +24,7 @@ Partial Public Class clsNewSalesReturn
         Try
             ' With no revision number or no revision entries, nothing is written and False is
             ' returned.
-            If EG04SQtms.intRevTxnNo = -1 Or ct7ZQeDJ2.Count = 0 Then
+            If _MasterRow.intRevTxnNo = -1 Or al2Obj.Count = 0 Then
                 intresult = False
                 Exit Function
             End If
@@ -42,20 +33,20 @@ Partial Public Class clsNewSalesReturn
 
             ' The guard above ensures at least one entry exists. Only the first entry is saved;
             ' any others are ignored.
-            If ct7ZQeDJ2.Count > 0 Then
-                rev = ct7ZQeDJ2(0)
+            If al2Obj.Count > 0 Then
+                rev = al2Obj(0)
             End If
 
             sqlInsertCmd.Connection = dbset.DBConnection
             ' A row with this revision number and a nonzero intSRID means the revision was saved
             ' before, so it is updated. Otherwise a new revision row is inserted.
-            sqlInsertCmd.CommandText = "select count(*) from SalesReturn where intRevTxnNo = " & EG04SQtms.intRevTxnNo & " and intSRID <> 0"
+            sqlInsertCmd.CommandText = "select count(*) from SalesReturn where intRevTxnNo = " & _MasterRow.intRevTxnNo & " and intSRID <> 0"
 
             Dim introw1 = sqlInsertCmd.ExecuteScalar()
             Dim introw As Integer
 
             If CInt(introw1) > 0 Then
-                ' Here @intSRID carries EG04SQtms.intRevTxnNo and matches on the intRevTxnNo
+                ' Here @intSRID carries _MasterRow.intRevTxnNo and matches on the intRevTxnNo
                 ' column. Every row with that revision number is overwritten.
                 sqlInsertCmd.CommandText = "update SalesReturn set strRevisionNo = @strRevisionNo, strStatus = @strStatus, strModUser = @strModUser, dtModDate = @dtModDate, " _
               & "bMultipleCust = @bMultipleCust, strRemark = @strRemark, strCustcode = @strCustcode, strCustname = @strCustname, strBillTo = @strBillTo, " _
@@ -66,7 +57,7 @@ Partial Public Class clsNewSalesReturn
              & "strReserveCol8 = @strReserveCol8, dtReserveCol9 = @dtReserveCol9, dtReserveCol10 = @dtReserveCol10, dblReservecol11 = @dblReservecol11," _
              & " dblReservecol12 = @dblReservecol12, dblReservecol13 = @dblReservecol13, dblReservecol14 = @dblReservecol14, strReserveCol15 = @strReserveCol15," _
              & "OperationTaskCode = @OperationTaskCode, OperationTaskDesc = @OperationTaskDesc,ReturnAmount = @ReturnAmount,cRatio = @cRatio where intRevTxnNo = @intSRID"
-                sqlInsertCmd.Parameters.Add("@intSRID", SqlDbType.Int).Value = EG04SQtms.intRevTxnNo
+                sqlInsertCmd.Parameters.Add("@intSRID", SqlDbType.Int).Value = _MasterRow.intRevTxnNo
                 sqlInsertCmd.Parameters.Add("@strRevisionNo", SqlDbType.NVarChar).Value = rev.strRevisionNo
                 sqlInsertCmd.Parameters.Add("@strStatus", SqlDbType.NVarChar).Value = rev.strStatus
 
@@ -160,8 +151,8 @@ Partial Public Class clsNewSalesReturn
                 ' the intSRID of the new revision row. A Nothing strTxnNo is matched as an empty
                 ' string.
                 sqlInsertCmd.CommandText = "select intTxnID from SalesReturn where strTxnNo " _
-                              & " = @strTxnNoKey and intRevTxnNo = " & EG04SQtms.intRevTxnNo & " "
-                sqlInsertCmd.Parameters.Add("@strTxnNoKey", SqlDbType.NVarChar).Value = If(EG04SQtms.strTxnNo, String.Empty)
+                              & " = @strTxnNoKey and intRevTxnNo = " & _MasterRow.intRevTxnNo & " "
+                sqlInsertCmd.Parameters.Add("@strTxnNoKey", SqlDbType.NVarChar).Value = If(_MasterRow.strTxnNo, String.Empty)
 
                 intpr = sqlInsertCmd.ExecuteScalar
                 ' Cleared so the status lookup and the insert send only their own parameters.
@@ -191,7 +182,7 @@ Partial Public Class clsNewSalesReturn
                 sqlInsertCmd.CommandText = sqlInsert.ToString
 
                 sqlInsertCmd.Parameters.Add("@intSRID", SqlDbType.Int).Value = CInt(intpr)
-                sqlInsertCmd.Parameters.Add("@intRevTxnNo", SqlDbType.Int).Value = EG04SQtms.intRevTxnNo
+                sqlInsertCmd.Parameters.Add("@intRevTxnNo", SqlDbType.Int).Value = _MasterRow.intRevTxnNo
                 sqlInsertCmd.Parameters.Add("@strRevisionNo", SqlDbType.NVarChar).Value = rev.strRevisionNo
                 sqlInsertCmd.Parameters.Add("@intPrevTxnNo", SqlDbType.Int).Value = CInt(intst)
                 sqlInsertCmd.Parameters.Add("@dtTxnDate", SqlDbType.DateTime).Value = rev.dtTxnDate
@@ -279,10 +270,10 @@ Partial Public Class clsNewSalesReturn
             ' and the user and sales order fields from the revision.
             If rev.Repost Then
                 Dim CInfo As New ConfirmInfo
-                CInfo.strTxnNo = EG04SQtms.strTxnNo
-                CInfo.intRevTxnNo = EG04SQtms.intRevTxnNo
+                CInfo.strTxnNo = _MasterRow.strTxnNo
+                CInfo.intRevTxnNo = _MasterRow.intRevTxnNo
                 CInfo.UserID = rev.strModUser
-                CInfo.intCompanyID = EG04SQtms.intCompanyID
+                CInfo.intCompanyID = _MasterRow.intCompanyID
                 CInfo.sono = rev.sono
                 CInfo.SalesOrderOrCashSales = rev.SalesOrderOrCashSales
                 ' A failed repost only marks the result False. It does not stop the audit entry
@@ -294,7 +285,7 @@ Partial Public Class clsNewSalesReturn
 
             ' The audit entry is written even when an earlier step set the result to False. It is
             ' skipped only by the early exits and by a SqlException.
-            Audit.SaveAuditTrail(dbset, Audit.auditmodule.salesreturn, EG04SQtms.strTxnNo, EG04SQtms.intRevTxnNo, rev.strModUser, "Sales Return Revision")
+            Audit.SaveAuditTrail(dbset, Audit.auditmodule.salesreturn, _MasterRow.strTxnNo, _MasterRow.intRevTxnNo, rev.strModUser, "Sales Return Revision")
 
         Catch sqlEx As SqlException
             ' Only database errors are caught and shown. Any other exception reaches the caller.

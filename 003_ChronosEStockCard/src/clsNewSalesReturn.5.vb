@@ -9,28 +9,12 @@ Partial Public Class clsNewSalesReturn
     ''' take their connection as a parameter.
     ''' </summary>
     Private dbSettingObject As DBsetting
-    ''' <summary>
-    ''' Supplies intRevTxnNo, strTxnNo and intCompanyID to every row written here. An intRevTxnNo of
-    ''' -1 means the return has no saved revision yet.
-    ''' </summary>
-    Private drMasterRow As SalesReturnMasterTable
-    ''' <summary>
-    ''' Attachment rows whose intRevTxnNo is still -1 are pending. SaveAttachment inserts those rows
-    ''' and then stamps them with the saved revision number.
-    ''' </summary>
-    Private dtAttachment As DataTable
-    Private fromConvertToInfoObject As SalesModuleConvertToInfo
-    ''' <summary>
-    ''' Holds SalesReturnRevRelDetailTable items. An empty list makes SaveRevRelDetail return False
-    ''' before it touches the database.
-    ''' </summary>
-    Private arrayRevRelDetail As ArrayList
 #End Region
 
 #Region "Functions"
     ''' <summary>
     ''' Replaces every stored revision detail row for the master's current revision with the rows in
-    ''' arrayRevRelDetail. Returns False when there is no revision, no rows, an insert reports -1,
+    ''' al2Detail. Returns False when there is no revision, no rows, an insert reports -1,
     ''' or a SqlException occurs. Any other exception type propagates to the caller.
     ''' </summary>
     Public Function SaveRevRelDetail(ByVal dbset As DBsetting) As Boolean
@@ -40,11 +24,11 @@ Partial Public Class clsNewSalesReturn
             Dim cmd As New SqlCommand
             ' Nothing is deleted when this returns early, so a revision of -1 or an empty list
             ' leaves the stored rows untouched.
-            If drMasterRow.intRevTxnNo = -1 Or arrayRevRelDetail.Count = 0 Then
+            If _MasterRow.intRevTxnNo = -1 Or al2Detail.Count = 0 Then
                 Return False
             End If
 
-            If arrayRevRelDetail.Count = 0 Then
+            If al2Detail.Count = 0 Then
                 Return False
             End If
 
@@ -52,7 +36,7 @@ Partial Public Class clsNewSalesReturn
             ' Deleting first makes a repeat save of the same revision replace its detail rows
             ' instead of duplicating them. The table name is the shared prefix plus "_SLRRRD".
             cmd.CommandText = "DELETE FROM " & Common.gc_strTempTableHeader & "_SLRRRD " & _
-                        "WHERE (intRevTxnNo = " & CStr(drMasterRow.intRevTxnNo) & ")"
+                        "WHERE (intRevTxnNo = " & CStr(_MasterRow.intRevTxnNo) & ")"
             ' If this succeeds and a later insert fails, the old rows are already gone. Only the
             ' rows inserted before the failure remain.
             cmd.ExecuteNonQuery()
@@ -102,7 +86,7 @@ Partial Public Class clsNewSalesReturn
 
             ' Each item is cast to SalesReturnRevRelDetailTable. An item of another type ends the
             ' loop with an InvalidCastException, which the SqlException handler does not catch.
-            For Each dr As SalesReturnRevRelDetailTable In arrayRevRelDetail
+            For Each dr As SalesReturnRevRelDetailTable In al2Detail
 
                 If Common.GetString(dr.strItemCode).Trim = String.Empty Then
 
@@ -293,7 +277,7 @@ Partial Public Class clsNewSalesReturn
                 cmd.Parameters("@intIdx").Value = dr.intIdx
                 ' The revision number comes from the master row, not the detail item, so every
                 ' inserted row belongs to the revision that was just cleared.
-                cmd.Parameters("@intRevTxnNo").Value = drMasterRow.intRevTxnNo
+                cmd.Parameters("@intRevTxnNo").Value = _MasterRow.intRevTxnNo
                 cmd.Parameters("@strTxnNo").Value = dr.strTxnNo
                 cmd.Parameters("@strTxnType").Value = dr.strTxnType
                 ' A date equal to 01/01/0100 is treated as "no date" and stored as NULL. The same
@@ -346,7 +330,7 @@ Partial Public Class clsNewSalesReturn
                 cmd.Parameters("@WoNo").Value = dr.WoNo
                 ' The company comes from the master row, so all detail rows share the return's
                 ' company.
-                cmd.Parameters("@intCompanyID").Value = drMasterRow.intCompanyID
+                cmd.Parameters("@intCompanyID").Value = _MasterRow.intCompanyID
                 cmd.Parameters("@ItemType").Value = dr.ItemType
                 cmd.Parameters("@StoredItemCode").Value = dr.StoredItemCode
                 cmd.Parameters("@StoredItemUOM").Value = dr.StoredItemUOM
@@ -397,42 +381,42 @@ Partial Public Class clsNewSalesReturn
 
             ' After a successful insert, AlreadyConvert is set below, so saving the same return
             ' again does not add a second relation row.
-            If Not fromConvertToInfoObject.AlreadyConvert Then
+            If Not _FromConvertToInfo.AlreadyConvert Then
 
                 ' A FromRevNo of -1 means there is no source document, so nothing is written and
                 ' the method returns True.
-                If fromConvertToInfoObject.FromRevNo <> -1 Then
+                If _FromConvertToInfo.FromRevNo <> -1 Then
                     ' An empty source transaction number skips the insert and leaves the result
                     ' True.
-                    If fromConvertToInfoObject.FromTxnNo = "" Then
+                    If _FromConvertToInfo.FromTxnNo = "" Then
                         Exit Try
                     End If
 
                     cmd.CommandText = "INSERT INTO " & Common.gc_strTempTableHeader & "_CONVERT_TO(strSONO,FromTxnNo,FromRevNo,FromCode,ToTxnNo,ToRevNo,ToCode,CreatedBy,intCompanyID) VALUES(@strSONo,@FromTxnNo,@FromRevNo,@FromCode,@ToTxnNo,@ToRevNo,@ToCode,@CreatedBy,@intCompanyID)"
                     cmd.Connection = dbset.DBConnection
                     cmd.Parameters.Clear()
-                    cmd.Parameters.Add("@strSONo", SqlDbType.NVarChar).Value = fromConvertToInfoObject.StrSONO
-                    cmd.Parameters.Add("@FromTxnNo", SqlDbType.NVarChar).Value = fromConvertToInfoObject.FromTxnNo
-                    cmd.Parameters.Add("@FromRevNo", SqlDbType.Int).Value = fromConvertToInfoObject.FromRevNo
-                    cmd.Parameters.Add("@FromCode", SqlDbType.NVarChar).Value = fromConvertToInfoObject.FromType
+                    cmd.Parameters.Add("@strSONo", SqlDbType.NVarChar).Value = _FromConvertToInfo.StrSONO
+                    cmd.Parameters.Add("@FromTxnNo", SqlDbType.NVarChar).Value = _FromConvertToInfo.FromTxnNo
+                    cmd.Parameters.Add("@FromRevNo", SqlDbType.Int).Value = _FromConvertToInfo.FromRevNo
+                    cmd.Parameters.Add("@FromCode", SqlDbType.NVarChar).Value = _FromConvertToInfo.FromType
                     ' The target of the relation is the return's own transaction number and
                     ' revision taken from the master row.
-                    cmd.Parameters.Add("@ToTxnNo", SqlDbType.NVarChar).Value = drMasterRow.strTxnNo
-                    cmd.Parameters.Add("@ToRevNo", SqlDbType.Int).Value = drMasterRow.intRevTxnNo
-                    cmd.Parameters.Add("@ToCode", SqlDbType.NVarChar).Value = fromConvertToInfoObject.ToType
+                    cmd.Parameters.Add("@ToTxnNo", SqlDbType.NVarChar).Value = _MasterRow.strTxnNo
+                    cmd.Parameters.Add("@ToRevNo", SqlDbType.Int).Value = _MasterRow.intRevTxnNo
+                    cmd.Parameters.Add("@ToCode", SqlDbType.NVarChar).Value = _FromConvertToInfo.ToType
                     cmd.Parameters.Add("@CreatedBy", SqlDbType.NVarChar).Value = PI_System.UserID
-                    cmd.Parameters.Add("@intCompanyID", SqlDbType.Int).Value = drMasterRow.intCompanyID
+                    cmd.Parameters.Add("@intCompanyID", SqlDbType.Int).Value = _MasterRow.intCompanyID
                     Dim iReturnVal As Integer = cmd.ExecuteNonQuery()
                     If iReturnVal = -1 Then
                         bRet = False
                     End If
 
-                    fromConvertToInfoObject.AlreadyConvert = True
-                    fromConvertToInfoObject.ToType = FromConvertToInfo.ToType
+                    _FromConvertToInfo.AlreadyConvert = True
+                    _FromConvertToInfo.ToType = FromConvertToInfo.ToType
                     ' The conversion info object now mirrors the saved target, so callers can read
                     ' the destination without querying again.
-                    fromConvertToInfoObject.ToTxnNo = drMasterRow.strTxnNo
-                    fromConvertToInfoObject.ToRevNo = drMasterRow.intRevTxnNo
+                    _FromConvertToInfo.ToTxnNo = _MasterRow.strTxnNo
+                    _FromConvertToInfo.ToRevNo = _MasterRow.intRevTxnNo
                     bRet = True
 
                 End If
@@ -472,13 +456,13 @@ Partial Public Class clsNewSalesReturn
         Dim bRet As Boolean = True
         Try
             '--check if the datatable is null- happen if no attachment is done for that transaction/deleted all related attachment done for the txn
-            If dtAttachment Is Nothing OrElse dtAttachment.Rows.Count = 0 Then
+            If _MasterTable Is Nothing OrElse _MasterTable.Rows.Count = 0 Then
                 Return True
             End If
 
             Dim cmdInsert As New SqlCommand
 
-            For Each dRow As DataRow In dtAttachment.Rows
+            For Each dRow As DataRow In _MasterTable.Rows
                 ' The RowState test must come first. Reading a field of a deleted DataRow throws,
                 ' and AndAlso stops the evaluation before that read. Rows whose intRevTxnNo is no
                 ' longer "-1" were saved before and are skipped.

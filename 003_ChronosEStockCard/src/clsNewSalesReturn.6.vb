@@ -18,7 +18,7 @@ Partial Public Class clsNewSalesReturn
 
         ' A return with no company ID is refused before the connection is opened, so no
         ' transaction is started.
-        If Me.EG04SQtms.intCompanyID = 0 Then
+        If Me._MasterRow.intCompanyID = 0 Then
             Return False
         End If
 
