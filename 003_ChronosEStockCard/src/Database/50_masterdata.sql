@@ -489,14 +489,25 @@ CREATE TABLE tblCompany (
     StrContactEmail nvarchar(255) NULL,
     StrContactPosition nvarchar(255) NULL,
     btImag bigint NULL,
-    -- the login's company list (Common.LookupCompany)
-    CompanyID int NULL,
-    Code nvarchar(50) NULL,
-    Desc_1 nvarchar(255) NULL,
+    -- the login's company list (Common.LookupCompany): the same company under its names there
+    CompanyID AS (intCompanyID),
+    Code AS (StrCompanyCode),
+    Desc_1 AS (StrCompanyName),
     Desc_2 nvarchar(255) NULL,
     Desc_3 nvarchar(255) NULL,
     Desc_4 nvarchar(255) NULL
 );
+GO
+
+-- The company under the names the login's company lookup and the documents' heading read
+-- (Common.getCompanyID, getCompanyInfo, getCompanyLogo).
+CREATE VIEW CompanyDetails AS
+SELECT intCompanyID AS Company_ID, StrCompanyName AS Company, StrCompanyCode AS Company_Code,
+    StrStreet1 AS Address1, StrStreet2 AS Address2, StrStreet3 AS Address3, StrStreet4 AS Address4,
+    StrPostCode AS Postcode, StrCity AS City, StrState AS State, StrCountry AS Country,
+    StrPhoneNo AS Company_phone_no, StrFaxNo AS Company_fax_no, StrContactEmail AS Company_email,
+    btImag AS Company_Logo
+FROM tblCompany;
 GO
 
 -- The company's own customer/supplier record (clsCompanyProfile).

@@ -1,0 +1,86 @@
+Imports TestSupport
+Imports Chronos.EStockCard
+Imports Chronos.EStockCard.clsMigrationTools
+
+''' <summary>
+''' A logged-in session of the program for tests of the screens the main window opens.
+''' Start() starts the SQL Server stand-in (new database with the product's schema), connects as
+''' the program does (a DBsetting in Globals.g_DbConnection, which g_DB, gdbSetting and the other
+''' names read), registers a company (tblCompany, tbCompany) and its administrator through the
+''' user manager (ClsUserManager: group Administrator with privilege ADMIN, user admin/admin;
+''' tbUser for the free edition's automatic login), and then logs in as XtraFrmLogin.LoginToSystem
+''' does: g_CompanyID from Common.getCompanyID, g_CompanyName, the user verified by
+''' ClsUserManager.VerifyUserName with its privileges read (g_CurrentUser). Dispose stops the
+''' stand-in and clears the session.
+''' </summary>
+Public Class ProgramSession
+    Implements IDisposable
+
+    Public Const CompanyName As String = "Test Company"
+    Public Const UserID As String = "admin"
+    Public Const Password As String = "admin"
+
+    Public ReadOnly Property Server As SqlServerStandIn
+    Public ReadOnly Property Db As DBsetting
+
+    Public Shared Function Start() As ProgramSession
+        Return New ProgramSession()
+    End Function
+
+    Private Sub New()
+        Server = New SqlServerStandIn()
+        Db = New DBsetting With {.SQLServerName = Server.ServerName, .DatabaseName = "eStock",
+                                 .DataBaseAuthentication = "SQL", .LoginUser = Server.Login, .Password = Server.Password}
+        If Db.LoginDB() Is Nothing Then Throw New InvalidOperationException(Db.TestLogin())
+        Globals.g_DbConnection = Db
+        Execute("INSERT INTO tblCompany (StrCompanyCode, StrCompanyName) VALUES ('TC', @p0)", CompanyName)
+        Dim id As Integer = Common.getCompanyID(Db, CompanyName)
+        Execute("SET IDENTITY_INSERT tbCompany ON; INSERT INTO tbCompany (ID, Name, CompanyNo) VALUES (@p0, @p1, 'TC'); SET IDENTITY_INSERT tbCompany OFF", id, CompanyName)
+        Execute("INSERT INTO tbUser (UserName, FirstName, LastName, CompanyID, Active) VALUES (@p0, 'Admin', 'User', @p1, 'Y')", UserID, id)
+        Execute("INSERT INTO Privileges (Code, Name) VALUES ('ADMIN', 'Administrator')")
+        Dim users As New ClsUserManager(Db)
+        users.AddGroupRow(New ClsUserManager.GroupTable With {.strGroupName = "Administrator", .intCompanyID = id, .strType = DataSetOperation.Added})
+        users.AddGroupPrivileges(New ClsUserManager.GroupPrivilegesTable With {.strGroupName = "Administrator", .strPrivileges = "ADMIN", .IntCompanyID = id, .strType = DataSetOperation.Added})
+        users.Save()
+        users.AddUserRow(New ClsUserManager.UserTable With {.StrUserID = UserID, .strUserPasswd = Password, .strRealName = "Admin User", .IntCompanyID = id, .strType = DataSetOperation.Added})
+        users.AddUserGroup(New ClsUserManager.UserGroupTable With {.strUserID = UserID, .srtGroupName = "Administrator", .intCompanyID = id, .strType = DataSetOperation.Added})
+        users.Save()
+        ' The login's own steps (XtraFrmLogin.LoginToSystem after the company is chosen).
+        Globals.g_CompanyID = id
+        Globals.g_CompanyName = CompanyName
+        Dim user As New ClsUserManager(Db)
+        If Not user.VerifyUserName(UserID, Password, id) Then Throw New InvalidOperationException("The seeded administrator does not log in.")
+        Globals.g_CurrentUserID = user
+        user.ReadPrivileges(id)
+    End Sub
+
+    ''' <summary>Runs one statement on the session's database with values @p0, @p1, ...</summary>
+    Public Function Execute(sql As String, ParamArray values As Object()) As Integer
+        Using conn As New SqlClient.SqlConnection(Server.ConnectionString()), cmd As New SqlClient.SqlCommand(sql, conn)
+            For i = 0 To values.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            conn.Open()
+            Return cmd.ExecuteNonQuery()
+        End Using
+    End Function
+
+    ''' <summary>The first column of the first row of a query on the session's database.</summary>
+    Public Function Scalar(sql As String, ParamArray values As Object()) As Object
+        Using conn As New SqlClient.SqlConnection(Server.ConnectionString()), cmd As New SqlClient.SqlCommand(sql, conn)
+            For i = 0 To values.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            conn.Open()
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Globals.g_CurrentUserID = Nothing
+        Globals.g_CompanyID = 0
+        Globals.g_CompanyName = String.Empty
+        Globals.g_DbConnection = Nothing
+        Server.Dispose()
+    End Sub
+End Class
