@@ -2521,7 +2521,7 @@ Namespace Global.Chronos.EStockCard
     ' Common's SQL quoting helpers under the names the screens call through Common.
     Partial Public Class Common
         ' Editing modes of the company profile dialogs, and the columns and tables the login reads.
-        Public Const Table_Mode_Add As String = "NEW"
+        Public Const Table_Mode_Add As String = "Add"
         Public Const Table_Mode_EditProfile As String = "EDIT"
         Public Const CMREC_STR_COMPANY_COMPANY As String = "Desc_1"
         Public Const tbCompanyProfile As String = "Company Profile"

@@ -16,6 +16,15 @@ Partial Public Class XtraFrmMiniCompanyProfile
 
     Private ReadOnly m_Hints As New ToolTip()
 
+    ''' <summary>
+    ''' Create's Close() closes the form also while the registration's background message box is
+    ''' up: Mono disables every form during a modal box and drops WM_CLOSE to a disabled form.
+    ''' </summary>
+    Protected Overrides Sub WndProc(ByRef m As Message)
+        If m.Msg = &H10 AndAlso Not Enabled Then Enabled = True
+        MyBase.WndProc(m)
+    End Sub
+
     ''' <summary>Whether the text is an e-mail address (name@domain).</summary>
     Private Shared Function IsValidEMail(ByVal text As String) As Boolean
         Return System.Text.RegularExpressions.Regex.IsMatch(text, "^[^@\s]+@[^@\s]+\.[^@\s]+$")

@@ -736,7 +736,8 @@ Namespace DevExpress.XtraEditors
             Box.ReadOnly = MyBase.Properties.ReadOnly OrElse Not TextEditable
             Box.TabStop = MyBase.Properties.AllowFocused
             With MyBase.Properties.Appearance
-                If .Options.UseBackColor AndAlso Not .BackColor.IsEmpty Then Box.BackColor = .BackColor
+                ' A transparent editor shows what is behind it; the text box can't, so it keeps its own colour.
+                If .Options.UseBackColor AndAlso Not .BackColor.IsEmpty AndAlso .BackColor.A = 255 Then Box.BackColor = .BackColor
                 If .Options.UseForeColor AndAlso Not .ForeColor.IsEmpty Then Box.ForeColor = .ForeColor
                 If .Options.UseFont AndAlso .FontSet Then Box.Font = .Font
                 If .Options.UseTextOptions Then Box.TextAlign = If(.TextOptions.HAlignment = HorzAlignment.Far, HorizontalAlignment.Right, If(.TextOptions.HAlignment = HorzAlignment.Center, HorizontalAlignment.Center, HorizontalAlignment.Left))
@@ -745,7 +746,7 @@ Namespace DevExpress.XtraEditors
         End Sub
         Protected Overrides Sub OnBackColorChanged(e As EventArgs)
             MyBase.OnBackColorChanged(e)
-            If Box IsNot Nothing Then Box.BackColor = BackColor
+            If Box IsNot Nothing AndAlso BackColor.A = 255 Then Box.BackColor = BackColor
         End Sub
         Protected Overrides Sub OnForeColorChanged(e As EventArgs)
             MyBase.OnForeColorChanged(e)

@@ -510,6 +510,12 @@ SELECT intCompanyID AS Company_ID, StrCompanyName AS Company, StrCompanyCode AS 
 FROM tblCompany;
 GO
 
+-- The company under the names the company profile's duplicate checks read (XtraFrmCompanyProfile).
+CREATE VIEW TBLCOMPANYPROFILE AS
+SELECT intCompanyID AS COMPANY_ID, StrCompanyCode AS COMPANY_CODE, StrCompanyName AS COMPANY_NAME
+FROM tblCompany;
+GO
+
 -- The company's own customer/supplier record (clsCompanyProfile).
 CREATE TABLE tblCustomerSupplier (
     intCompanyBranchID int NULL,

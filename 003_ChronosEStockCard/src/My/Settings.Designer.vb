@@ -585,7 +585,7 @@ Namespace My
 
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("sql")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("SQL")>  _
         Public Property authentication_mode() As String
             Get
                 Return CType(Me("authentication_mode"),String)

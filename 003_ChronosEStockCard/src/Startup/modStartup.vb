@@ -134,6 +134,12 @@ Module modStartup
 
         End If
 
+        ' The server the last setup saved is the program's connection while it still logs in.
+        If My.Settings.latest_db_server.Trim <> String.Empty Then
+            Dim saved As DBsetting = SavedDbSetting()
+            If saved.LoginDB() IsNot Nothing Then g_DbConnection = saved
+        End If
+
         Dim dbDs As DataSet = Nothing
         If g_DbConnection IsNot Nothing Then
             dbDs = SelectCommand(g_DbConnection, "SELECT [CompanyName],[TAX No],[Address],[Telephone],[Fax],[BL Switch],[Logo],[Curtype],[ExRate],[curType2],[ExRateRM],[UserID],[Base Currency],[Second Currency],[CompLimit]  FROM [Company Profile]", True)
@@ -372,12 +378,7 @@ Module modStartup
     ''' the program connects with, if they log in, and the connection becomes the program's.
     ''' </summary>
     Public Function NewDbSetupForm() As XtraFrmSetupforFirst
-        Dim db As New DBsetting
-        db.SQLServerName = My.Settings.latest_db_server
-        db.DataBaseAuthentication = My.Settings.authentication_mode
-        db.LoginUser = My.Settings.db_user_name
-        db.Password = My.Settings.db_user_passwd
-        db.DatabaseName = "master"
+        Dim db As DBsetting = SavedDbSetting()
         Dim frm As New XtraFrmSetupforFirst(db)
         AddHandler frm.FormClosed, Sub(sender As Object, e As FormClosedEventArgs)
                                        If db.SQLServerName.Trim = String.Empty OrElse db.LoginDB() Is Nothing Then Return
@@ -389,6 +390,17 @@ Module modStartup
                                        g_DbConnection = db
                                    End Sub
         Return frm
+    End Function
+
+    ''' <summary>The connection the saved settings describe (server, sign-in mode, user, password).</summary>
+    Public Function SavedDbSetting() As DBsetting
+        Dim db As New DBsetting
+        db.SQLServerName = My.Settings.latest_db_server
+        db.DataBaseAuthentication = My.Settings.authentication_mode
+        db.LoginUser = My.Settings.db_user_name
+        db.Password = My.Settings.db_user_passwd
+        db.DatabaseName = "master"
+        Return db
     End Function
 
     Public Sub SetProductEdition()
