@@ -6,7 +6,12 @@ Imports System.Data.SqlClient
 Partial Public Class XtraFrmCompanyProfile
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Dim DQvpD70AVZ As clsCompanyProfile
+    ' The profile writer is the one the form's first piece makes (moCompanyProfile).
+    Private ReadOnly Property DQvpD70AVZ As clsCompanyProfile
+        Get
+            Return moCompanyProfile
+        End Get
+    End Property
     Dim t6PpBZAWFS As String
     Dim EeppZ0OSQZ As Boolean
     Dim art As DataRow

@@ -142,7 +142,7 @@ Public Class clsCompanyProfile
                                              ",[dtmLastUpdateBy]" & _
                                              ",[strLastUpdateStatus]" & _
                                            ") ")
-                sb.Append("VALUES (@intBranchID ,@intUserID ," & ES("Main") & "," & ES("Main") & ",'',NULL,'1','',4,'','','','','','','','','','','','','','','','','','',1,'GETDATE()','A')" & vbCrLf)
+                sb.Append("VALUES (@intBranchID ,@intUserID ," & ES("Main") & "," & ES("Main") & ",'',NULL,'1','',4,'','','','','','','','','','','','','','','','','',1,'GETDATE()','A')" & vbCrLf)
                 sb.Append("" & vbCrLf)
 
                 sb.Append("INSERT INTO [tblBank](" & _
@@ -169,8 +169,6 @@ Public Class clsCompanyProfile
                                            ") ")
                 sb.Append("VALUES (@intBranchID ,@intUserID ,1," & ES("") & "," & ES("") & "," & "" & ES("") & "," & ES("") & "," & ES("") & "," & ES("") & ",'' ,'' ,'' ,'' ,'' ,'' ,1,3,1,'GETDATE()','A')" & vbCrLf)
                 sb.Append("" & vbCrLf)
-
-                sb.Append("COMMIT" & vbCrLf)
 
             Next
 

@@ -5,6 +5,64 @@ Imports Chronos.EStockCard.clsMigrationTools
 ' 003's start: server setup, registration, licence, login, main window, reconnect, exit.
 Public Class StartTests
 
+    ''' <summary>Runs the action while answering the modal windows it opens: answer gets each one first;
+    ''' one it leaves open is closed (a message box's OK).</summary>
+    Private Shared Sub Answering(action As Action, answer As Func(Of Form, Boolean))
+        Dim seen As New HashSet(Of Form)
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each w In Application.OpenForms.Cast(Of Form).ToList()
+                                   If Not w.Modal OrElse seen.Contains(w) Then Continue For
+                                   seen.Add(w)
+                                   If Not answer(w) Then w.Close()
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            action()
+        Finally
+            t.Stop()
+        End Try
+    End Sub
+
+    ''' <summary>A control of a form by its name, as the user finds it on the screen.</summary>
+    Private Shared Function Field(frm As Form, name As String) As Control
+        Return frm.Controls.Find(name, True).Single()
+    End Function
+
+    Private Shared Sub Press(frm As Form, name As String)
+        DirectCast(Field(frm, name), Button).PerformClick()
+    End Sub
+
+    ' J04 (add company): the login's first company profile saves the company, and the login's
+    ' company list and lookup find it.
+    <Fact>
+    Public Sub LoginsFirstCompanyProfileSavesTheCompany()
+        Using server As New SqlServerStandIn()
+            Dim db As New DBsetting With {.SQLServerName = server.ServerName, .DatabaseName = "master", .DataBaseAuthentication = "SQL",
+                                          .LoginUser = server.Login, .Password = server.Password}
+            Assert.NotNull(db.LoginDB())
+            Globals.g_DbConnection = db
+            Dim frm As New XtraFrmCompanyProfile With {.TableMode = Common.Table_Mode_Add, .FirstTimeCreateCompany = True}
+            frm.Show()
+            Field(frm, "txtcompanyCode").Text = "ACME"
+            Field(frm, "txtcompanyName").Text = "Acme Trading"
+            Answering(Sub() Press(frm, "cmdSave"),
+                      Function(w)
+                          Dim u = TryCast(w, ClsAddNewUser)
+                          If u Is Nothing Then Return False
+                          Field(u, "txtUserId").Text = "boss" : Field(u, "txtRealName").Text = "Ann Lee"
+                          Field(u, "txtPassword").Text = "secret1" : Field(u, "txtRetypePassword").Text = "secret1"
+                          Press(u, "cmdSave")
+                          Return True
+                      End Function)
+            Dim id As Integer = Common.getCompanyID(db, "Acme Trading")
+            Assert.True(id > 0)
+            Assert.Contains("Acme Trading", Common.LookupCompany(db).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) r("Desc_1").ToString()))
+            Globals.g_DbConnection = Nothing
+        End Using
+    End Sub
+
     ' J04: the login's steps find the company and the administrator and read its privileges.
     <Fact>
     Public Sub AdministratorLogsInToTheCompany()

@@ -84,3 +84,17 @@ CREATE TABLE tbUser (
     Active varchar(1) NULL
 );
 GO
+
+-- The company's branches and users as the company profile's save reads them (clsCompanyProfile:
+-- the main branch and the admin user its customer/supplier and bank rows belong to).
+CREATE TABLE tblBranch (
+    intBranchID int IDENTITY(1,1) PRIMARY KEY,
+    StrBranchDesc nvarchar(255) NULL
+);
+GO
+
+CREATE TABLE tblUser (
+    intUserID int IDENTITY(1,1) PRIMARY KEY,
+    StrUserName nvarchar(50) NULL
+);
+GO
