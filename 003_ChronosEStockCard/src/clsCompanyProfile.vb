@@ -195,7 +195,7 @@ Public Class clsCompanyProfile
 
             da.Dispose()
             dbSetting.CloseDB()
-            Return ""
+            Return "Successfully save record."
         Else
             dbSetting.CloseDB()
             Return "Successfully save record."
