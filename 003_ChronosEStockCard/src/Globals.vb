@@ -2423,7 +2423,7 @@ Namespace Global.RAFramework.eStockCard
         Public Const strShippingTerm As String = "ShippingTerm"
         Public Const tbShippingMethod As String = "shipping_method"
         Public Const strShippingMethod As String = "ShippingMethod"
-        Public Const tbCustomer As String = "customer"
+        Public Const tbCustomer As String = "tbCustomer"
         Public Const strCustomer As String = "Customer"
         Public Const tbCustomerContact As String = "customer_contact"
         Public Const strCustomerContact As String = "CustomerContact"

@@ -631,3 +631,36 @@ CREATE TABLE nDownLoad_Location (
     LocColor int NULL
 );
 GO
+
+-- The customers as the customer list and the sales screens' look-ups read them (Common.LookupCustomer,
+-- GlobalVariable.tbCustomer): the rows clsCustomer writes; a voided customer (intStatusID -10) is not active.
+CREATE VIEW tbCustomer AS
+SELECT intCustID AS customer_id, strCustCode AS customer_code, strCustName AS customer_name,
+    CAST(NULL AS nvarchar(50)) AS tax_identity_no, CAST(NULL AS nvarchar(50)) AS tax_reg_no,
+    CAST(NULL AS nvarchar(50)) AS identity_card_type, CAST(NULL AS nvarchar(50)) AS identity_card_no,
+    CAST(NULL AS nvarchar(50)) AS passport_no, CAST(NULL AS nvarchar(50)) AS brn,
+    CAST(NULL AS datetime) AS sst_reg_date, CAST(NULL AS datetime) AS tax_reg_date,
+    strContactPerson AS contact_person, CAST(NULL AS int) AS address_id,
+    strPhoneNo AS phone_no_1_contact, CAST(NULL AS nvarchar(50)) AS phone_no_2_contact,
+    strFaxNo AS fax_no_1_contact, CAST(NULL AS nvarchar(50)) AS fax_no_2_contact, strContactEmail AS email,
+    CAST(NULL AS int) AS address_id_delivery1, ShipPhoneNo AS phone_no_1_delivery1,
+    CAST(NULL AS nvarchar(50)) AS phone_no_2_delivery1, CAST(NULL AS nvarchar(50)) AS fax_no_1_delivery1,
+    CAST(NULL AS nvarchar(50)) AS fax_no_2_delivery1, CAST(NULL AS nvarchar(50)) AS email_delivery1,
+    CAST(NULL AS int) AS address_id_delivery2, CAST(NULL AS nvarchar(50)) AS phone_no_1_delivery2,
+    CAST(NULL AS nvarchar(50)) AS phone_no_2_delivery2, CAST(NULL AS nvarchar(50)) AS fax_no_1_delivery2,
+    CAST(NULL AS nvarchar(50)) AS fax_no_2_delivery2, CAST(NULL AS nvarchar(50)) AS email_delivery2,
+    CAST(NULL AS datetime) AS future_date, CASE WHEN intStatusID = -10 THEN 0 ELSE 1 END AS active,
+    CAST(NULL AS nvarchar(50)) AS purchaser_bussiness_entity, CAST(NULL AS datetime) AS created_date,
+    CAST(NULL AS nvarchar(50)) AS created_by, dtModifiedDate AS updated_date, CAST(NULL AS nvarchar(50)) AS updated_by,
+    intCompanyID AS company_id
+FROM CustomerInfo;
+GO
+
+-- The customers under the name the edition's customer count, the debtor pick list and the packing
+-- list's join read them (Common.GetCustomerCount, Common.16, clsNewSalesPack.DebtorTBL).
+CREATE VIEW Debtor AS
+SELECT strCustCode AS Debtor_Code, strCustName AS Debtor_name, intCompanyID AS Company_Code,
+    CAST(NULL AS int) AS Salesman_ID, strCustCode AS CustomerCode, strCustName AS CompanyName
+FROM CustomerInfo
+WHERE intStatusID IS NULL OR intStatusID <> -10;
+GO
