@@ -2393,9 +2393,10 @@ Namespace Global
                 End Get
             End Property
 
+            ''' <summary>The menu's transfer button opens the screen of the transfer node: the same text.</summary>
             Public Shared ReadOnly Property String_FrmMain_tvOperation_ndStockTransfer_Text_Out As String
                 Get
-                    Return My.Resources.ResourceManager.GetString("String_FrmMain_tvOperation_ndStockTransfer_Text_Out")
+                    Return My.Resources.ResourceManager.GetString("String_FrmMain_tvOperation_ndStockTransfer_Text")
                 End Get
             End Property
         End Class

@@ -6,11 +6,11 @@ Imports DevExpress.XtraEditors.Repository
 Partial Public Class XtraFrmStorage
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Private mINFieldDataSet As DataSet
+    Private mINFieldDataSet As New DataSet
     Private mDefaultValue1 As Integer
     Private mDefaultValue2 As Integer
     Private mUOMDataSet As DataSet
-    Private mPackingDataSet As DataSet
+    Private mPackingDataSet As New DataSet
     Private mLocationList As ArrayList
     Private mSearchParams As SearchParams
     ''' <summary>

@@ -166,8 +166,7 @@ Partial Public Class XtraUserCtrlOperationMenu
         Me.Cursor = Cursors.Default
     End Sub
     Private Sub UserCtrlStockTransfer_ControlClick(sender As Object, e As System.EventArgs) Handles cmdStockTrans.Click
-        ' The tree node is found by the transfer text, but the screen is opened with the _Out
-        ' text, so the two lookups use different keys.
+        ' The tree node is found by the transfer text; the screen is opened by its _Out name, the same text.
         _MainFrmHandler.MainForm.SetClickNodeOnName(_MainFrmHandler.MainForm.tvOperation, Constants.Resources.String_FrmMain_tvOperation_ndStockTransfer_Text)
         _MainFrmHandler.MainForm.CallOperationScreenByName(Constants.Resources.String_FrmMain_tvOperation_ndStockTransfer_Text_Out)
     End Sub

@@ -104,16 +104,34 @@ CREATE TABLE TaskPriority (
 );
 GO
 
--- Ledger of the stock IN postings per serial.
-CREATE TABLE [IN] (
+-- Stock on hand per serial and location (Status 0 = available).
+CREATE TABLE StockTable (
     CompanyID int NULL,
-    PRICE float NULL,
-    SerialNo nvarchar(255) NULL,
-    LocationCode nvarchar(255) NULL,
+    Created nvarchar(255) NULL,
+    CustomField1 nvarchar(255) NULL,
+    CustomField2 nvarchar(255) NULL,
+    CustomField3 nvarchar(255) NULL,
+    CustomField4 nvarchar(255) NULL,
+    CustomField5 nvarchar(255) NULL,
+    ExpDate datetime NULL,
+    ID float NULL,
     ItemCode nvarchar(255) NULL,
-    UOM nvarchar(255) NULL,
-    TxnLedgerQty float NULL
+    ItemUOM nvarchar(255) NULL,
+    LastModified nvarchar(255) NULL,
+    LastTxnNo int NULL,
+    LastTxnType nvarchar(255) NULL,
+    LocationCode nvarchar(255) NULL,
+    Quantity float NULL,
+    SerialNo nvarchar(255) NULL,
+    Status bit NULL
 );
+GO
+
+-- The stock IN ledger per serial is the stock on hand (StockTable, which the OUT search reads):
+-- the transfer's availability check and the IN price lookup read it under this name.
+CREATE VIEW [IN] AS
+SELECT CompanyID, CAST(NULL AS float) AS PRICE, SerialNo, LocationCode, ItemCode, ItemUOM AS UOM, Quantity AS TxnLedgerQty
+FROM StockTable WHERE Status = 0;
 GO
 
 -- Ledger of the stock OUT postings per serial.
@@ -162,28 +180,6 @@ CREATE TABLE SerialLocked (
 );
 GO
 
--- Stock on hand per serial and location (Status 0 = available).
-CREATE TABLE StockTable (
-    CompanyID int NULL,
-    Created nvarchar(255) NULL,
-    CustomField1 nvarchar(255) NULL,
-    CustomField2 nvarchar(255) NULL,
-    CustomField3 nvarchar(255) NULL,
-    CustomField4 nvarchar(255) NULL,
-    CustomField5 nvarchar(255) NULL,
-    ExpDate datetime NULL,
-    ID float NULL,
-    ItemCode nvarchar(255) NULL,
-    ItemUOM nvarchar(255) NULL,
-    LastModified nvarchar(255) NULL,
-    LastTxnNo int NULL,
-    LastTxnType nvarchar(255) NULL,
-    LocationCode nvarchar(255) NULL,
-    Quantity float NULL,
-    SerialNo nvarchar(255) NULL,
-    Status bit NULL
-);
-GO
 
 CREATE TABLE Warehouse (
     BinLocation nvarchar(255) NULL,
@@ -431,4 +427,31 @@ CREATE TABLE StockUOMDetails (
     unit_qty float NULL,
     uom nvarchar(255) NULL
 );
+GO
+
+-- The additional-info fields of the IN and OUT screens (Common.LookupINField, LookupOUTField):
+-- one field list; the screens read it through the two view names.
+CREATE TABLE IN_CUSTOMTABLENAME (
+    TableID int NULL,
+    TableName nvarchar(255) NULL
+);
+GO
+
+CREATE TABLE IN_CUSTOMFIELD (
+    AdvanceSearch int NULL,
+    CompanyID int NULL,
+    FIELDDB int NULL,
+    fieldforreport int NULL,
+    FieldName nvarchar(255) NULL,
+    OUT_L_EXCLUDELIST int NULL,
+    OUT_R_EXCLUDELIST int NULL,
+    Parameter int NULL,
+    TableID int NULL
+);
+GO
+
+CREATE VIEW vewCustomField AS SELECT * FROM IN_CUSTOMFIELD;
+GO
+
+CREATE VIEW vewCustomOUTField AS SELECT * FROM IN_CUSTOMFIELD;
 GO
