@@ -295,6 +295,150 @@ Partial Public Class XtraUserctrlGC
             Case My.Resources.String_FrmMain_tvReport_Node0_1_nd24_List_Text
                 ReportType = "DSTR_PRODUCT_TIME"
                 tmpText &= " > " & My.Resources.String_FrmMain_tvReport_Node0_1_nd24_List_Text
+            ' The report tab's own tree names its reports by XtraFrmReportList.ReportNameList; each runs
+            ' the RunReport routine that reads the clsReports query of its name.
+            Case XtraFrmReportList.ReportNameList.InventoryOverview.ToString
+                ReportType = "IV012"
+            Case XtraFrmReportList.ReportNameList.InventoryBalanceSummary.ToString
+                ReportType = "IV001"
+            Case XtraFrmReportList.ReportNameList.InventoryBalanceDetailsByItem.ToString
+                ReportType = "IV002"
+            Case XtraFrmReportList.ReportNameList.InventoryBalanceDetailsByLocation.ToString
+                ReportType = "IV003"
+            Case XtraFrmReportList.ReportNameList.InventoryAgingByQty.ToString
+                ReportType = "IV004"
+            Case XtraFrmReportList.ReportNameList.InventoryAgingByCost.ToString
+                ReportType = "IV005"
+            Case XtraFrmReportList.ReportNameList.InventoryHoldingSummary.ToString
+                ReportType = "IV006"
+            Case XtraFrmReportList.ReportNameList.DailyInventory.ToString
+                ReportType = "IV009"
+            Case XtraFrmReportList.ReportNameList.GoodsMovementDetails.ToString
+                ReportType = "GM001"
+            Case XtraFrmReportList.ReportNameList.LockUnlockTxnSummary.ToString
+                ReportType = "SR001"
+            Case XtraFrmReportList.ReportNameList.ItemLockedSummary.ToString
+                ReportType = "SR002"
+            Case XtraFrmReportList.ReportNameList.LockUnlockTxnDetails.ToString
+                ReportType = "SR003"
+            Case XtraFrmReportList.ReportNameList.ItemShelflifeSummary.ToString
+                ReportType = "SL001"
+            Case XtraFrmReportList.ReportNameList.StockTransferSummary.ToString
+                ReportType = "STRANS001"
+            Case XtraFrmReportList.ReportNameList.StockTransferDetail.ToString
+                ReportType = "STRANS002"
+            Case XtraFrmReportList.ReportNameList.CycleCountStatisticsByTxn.ToString
+                ReportType = "ST001"
+            Case XtraFrmReportList.ReportNameList.CycleCountStatisticsByItem.ToString
+                ReportType = "ST003"
+            Case XtraFrmReportList.ReportNameList.InventoryEmptyLocation.ToString
+                ReportType = "IV010"
+            Case XtraFrmReportList.ReportNameList.InventoryLocationQuantity.ToString
+                ReportType = "IV011"
+            Case XtraFrmReportList.ReportNameList.StorageReport.ToString
+                ReportType = "IV013"
+            Case XtraFrmReportList.ReportNameList.SalesByCustomerSummary.ToString
+                ReportType = "NewRS007"
+            Case XtraFrmReportList.ReportNameList.SalesByItemSummary.ToString
+                ReportType = "RS016"
+            Case XtraFrmReportList.ReportNameList.SalesByItemDetails.ToString
+                ReportType = "RS016Details"
+            Case XtraFrmReportList.ReportNameList.ProfitabilityByItemSummary.ToString
+                ReportType = "RS014"
+            Case XtraFrmReportList.ReportNameList.ProfitabilityByItemDetails.ToString
+                ReportType = "RS013"
+            Case XtraFrmReportList.ReportNameList.ProfitabilityByCustomerSummary.ToString
+                ReportType = "RS018"
+            Case XtraFrmReportList.ReportNameList.ProfitabilityByCustomerDetails.ToString
+                ReportType = "RS019"
+            Case XtraFrmReportList.ReportNameList.CustomerPaymentSummary.ToString
+                ReportType = "RS024"
+            Case XtraFrmReportList.ReportNameList.CustomerPaymentDetails.ToString
+                ReportType = "RS025"
+            Case XtraFrmReportList.ReportNameList.SalesQuotationSummary.ToString
+                ReportType = "RS017"
+            Case XtraFrmReportList.ReportNameList.SalesOrderSummary.ToString
+                ReportType = "PM001"
+            Case XtraFrmReportList.ReportNameList.SalesPickingSummary.ToString
+                ReportType = "PM002"
+            Case XtraFrmReportList.ReportNameList.SalesPickingDetail.ToString
+                ReportType = "RS039"
+            Case XtraFrmReportList.ReportNameList.SalesPickingLock.ToString
+                ReportType = "RS037"
+            Case XtraFrmReportList.ReportNameList.SalesPackingSummary.ToString
+                ReportType = "RS020"
+            Case XtraFrmReportList.ReportNameList.SalesShippingSummary.ToString
+                ReportType = "RS021"
+            Case XtraFrmReportList.ReportNameList.SalesInvoiceSummary.ToString
+                ReportType = "RS023"
+            Case XtraFrmReportList.ReportNameList.SalesDeliveryOrderSummary.ToString
+                ReportType = "RS022"
+            Case XtraFrmReportList.ReportNameList.SalesReturnSummary.ToString
+                ReportType = "RS034"
+            Case XtraFrmReportList.ReportNameList.SalesTaxSummary.ToString
+                ReportType = "RS026"
+            Case XtraFrmReportList.ReportNameList.CustomerList.ToString
+                ReportType = "RS005"
+            Case XtraFrmReportList.ReportNameList.SalesBySalespersonSummary.ToString
+                ReportType = "RS015"
+            Case XtraFrmReportList.ReportNameList.SalesPriceHistory.ToString
+                ReportType = "RS036"
+            Case XtraFrmReportList.ReportNameList.PurchaseBySupplierSummary.ToString
+                ReportType = "RS027"
+            Case XtraFrmReportList.ReportNameList.PurchaseBySupplierDetails.ToString
+                ReportType = "RS028"
+            Case XtraFrmReportList.ReportNameList.PurchaseByItemSummary.ToString
+                ReportType = "RS029"
+            Case XtraFrmReportList.ReportNameList.PurchaseByItemDetails.ToString
+                ReportType = "RS029Details"
+            Case XtraFrmReportList.ReportNameList.PurchaseOrderSummary.ToString
+                ReportType = "RS030"
+            Case XtraFrmReportList.ReportNameList.GoodsReceiveSummary.ToString
+                ReportType = "RS031"
+            Case XtraFrmReportList.ReportNameList.PurchaseBillSummary.ToString
+                ReportType = "RS038"
+            Case XtraFrmReportList.ReportNameList.PurchaseBillDetail.ToString
+                ReportType = "RS038Details"
+            Case XtraFrmReportList.ReportNameList.SupplierPaymentSummary.ToString
+                ReportType = "RS032"
+            Case XtraFrmReportList.ReportNameList.SupplierPaymentDetails.ToString
+                ReportType = "RS032Details"
+            Case XtraFrmReportList.ReportNameList.GoodsRejectSummary.ToString
+                ReportType = "RS033"
+            Case XtraFrmReportList.ReportNameList.SupplierList.ToString
+                ReportType = "RS004"
+            Case XtraFrmReportList.ReportNameList.PurchasePriceHistory.ToString
+                ReportType = "RS035"
+            Case XtraFrmReportList.ReportNameList.ItemMasterSummary.ToString
+                ReportType = "RS010"
+            Case XtraFrmReportList.ReportNameList.ItemUOMConversionSummary.ToString
+                ReportType = "RS002"
+            Case XtraFrmReportList.ReportNameList.ItemGroupingSummary.ToString
+                ReportType = "RS001"
+            Case XtraFrmReportList.ReportNameList.AlternateItemSummary.ToString
+                ReportType = "RS009"
+            Case XtraFrmReportList.ReportNameList.LocationList.ToString
+                ReportType = "RS008"
+            Case XtraFrmReportList.ReportNameList.ItemFixedLocationSummary.ToString
+                ReportType = "RS003"
+            Case XtraFrmReportList.ReportNameList.AlertSummary.ToString
+                ReportType = "AL002"
+            Case XtraFrmReportList.ReportNameList.FrequencyOfOperationTask.ToString
+                ReportType = "RS011"
+            Case XtraFrmReportList.ReportNameList.FrequencyOfItemSummary.ToString
+                ReportType = "HR001"
+            Case XtraFrmReportList.ReportNameList.FrequencyOfLocationSummary.ToString
+                ReportType = "HR002"
+            Case XtraFrmReportList.ReportNameList.FrequencyOfItemToLocationSummary.ToString
+                ReportType = "HR003"
+            Case XtraFrmReportList.ReportNameList.FrequencyOfLocationToItemSummary.ToString
+                ReportType = "HR004"
+            Case XtraFrmReportList.ReportNameList.PurchaseAverageMovingReport.ToString
+                ReportType = "PM005"
+            Case XtraFrmReportList.ReportNameList.CustomerStatement.ToString
+                ReportType = "RS040"
+            Case XtraFrmReportList.ReportNameList.AuditTrail.ToString
+                ReportType = "HR005"
 
         End Select
         ' This runs on every path except AlertDetails, including the no-match path, where the

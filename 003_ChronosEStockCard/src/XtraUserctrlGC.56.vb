@@ -49,14 +49,14 @@ Partial Public Class XtraUserctrlGC
         ' These three reports open their own tab pages and return before this control's report
         ' fields are touched.
         Select Case strReportName
-            Case "Month End Report"
-                XtraFrmMain.CallMonthEndReportToTabPage("Month End Report")
+            Case "Month End Report", XtraFrmReportList.ReportNameList.InventoryMonthEndSummary.ToString
+                g_MainForm.CallMonthEndReportToTabPage("Month End Report")
                 Return
-            Case "Stock Keeping Units"
-                XtraFrmMain.CallStockTakeToTabPage("SKU")
+            Case "Stock Keeping Units", XtraFrmReportList.ReportNameList.CycleCountSummary.ToString
+                g_MainForm.CallStockTakeToTabPage("SKU")
                 Return
-            Case "Alert Detail Report"
-                XtraFrmMain.CallAlertDetailToTabPage("AlertDetail")
+            Case "Alert Detail Report", XtraFrmReportList.ReportNameList.AlertDetails.ToString
+                g_MainForm.CallAlertDetailToTabPage("AlertDetail")
                 Return
         End Select
 
@@ -66,10 +66,10 @@ Partial Public Class XtraUserctrlGC
         If m_strReportName <> String.Empty Then
             If strReportName <> m_strReportName Then
                 ReturnProperReportTypeandHeaderCText(strReportType, strTabPageText, strReportName)
-                If XtraFrmMain.IsTabAlreadyThere(strTabPageText) = True Then
-                    XtraFrmMain.SelectedTab(strTabPageText)
+                If g_MainForm.IsTabAlreadyThere(strTabPageText) = True Then
+                    g_MainForm.SelectedTab(strTabPageText)
                 Else
-                    XtraFrmMain.CallMenuReportToTab(mstrCRptname, strReportType, strTabPageText, True, False, strReportName, True)
+                    g_MainForm.CallMenuReportToTab(mstrCRptname, strReportType, strTabPageText, True, False, strReportName, True)
                 End If
             Else
                 ' The fields are set before CustomizeFilterDisplay reads m_strReportType, and the
@@ -79,9 +79,9 @@ Partial Public Class XtraUserctrlGC
                 m_strReportType = strReportType
                 mstrRprttabpagetext = strTabPageText
                 CloseReportColumnChooser()
-                XtraFrmMain.SetClickNodeOnName(Me.tvreport, strReportName)
+                g_MainForm.SetClickNodeOnName(Me.tvreport, strReportName)
                 CustomizeFilterDisplay(m_strReportType, False, True)
-                XtraFrmMain.RenameTabPageTextBasedOnReportClicked(strTabPageText, m_strReportType)
+                g_MainForm.RenameTabPageTextBasedOnReportClicked(strTabPageText, m_strReportType)
                 cmdFind_Click(Nothing, Nothing)
             End If
         Else
@@ -90,9 +90,9 @@ Partial Public Class XtraUserctrlGC
             m_strReportType = strReportType
             mstrRprttabpagetext = strTabPageText
             CloseReportColumnChooser()
-            XtraFrmMain.SetClickNodeOnName(Me.tvreport, strReportName)
+            g_MainForm.SetClickNodeOnName(Me.tvreport, strReportName)
             CustomizeFilterDisplay(m_strReportType, False, True)
-            XtraFrmMain.RenameTabPageTextBasedOnReportClicked(strTabPageText, m_strReportType)
+            g_MainForm.RenameTabPageTextBasedOnReportClicked(strTabPageText, m_strReportType)
             cmdFind_Click(Nothing, Nothing)
         End If
     End Sub

@@ -79,3 +79,46 @@ CREATE TABLE document_status (
     status_completed_closed nvarchar(500) NULL
 );
 GO
+
+-- Purchases by supplier (clsReports.GetPurchaseBySupplierSumm, RS027): a supplier's delivery
+-- (tblsupplierteximn) with its lines (tblsupplierteximnDetail), valued in local currency.
+CREATE TABLE tblsupplier (
+    sup_id int IDENTITY(1,1) PRIMARY KEY,
+    sup_name nvarchar(200) NULL
+);
+GO
+
+CREATE TABLE tblsupplierteximn (
+    sup_txn_id int IDENTITY(1,1) PRIMARY KEY,
+    company_id int NULL,
+    sup_id int NULL,
+    sup_txn_date datetime NULL
+);
+GO
+
+CREATE TABLE tblsupplierteximnDetail (
+    sup_txn_detail_id int IDENTITY(1,1) PRIMARY KEY,
+    sup_txn_id int NOT NULL,
+    currency_price float NULL,
+    convertion_rate float NULL,
+    qty_delivered float NULL
+);
+GO
+
+-- The captions a company gives the stock-in (TBSettingLabel) and stock-out (TBSettingLabelOUT)
+-- fields; the report grids show them as their column captions (Common.LookupSettingLabel).
+CREATE TABLE TBSettingLabel (
+    FieldSetting nvarchar(100) NOT NULL,
+    fieldcaption nvarchar(200) NULL,
+    CompanyID int NOT NULL,
+    Active bit NOT NULL DEFAULT 1
+);
+GO
+
+CREATE TABLE TBSettingLabelOUT (
+    FieldSetting nvarchar(100) NOT NULL,
+    fieldcaption nvarchar(200) NULL,
+    CompanyID int NOT NULL,
+    Active bit NOT NULL DEFAULT 1
+);
+GO

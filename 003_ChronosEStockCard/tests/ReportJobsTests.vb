@@ -1,0 +1,163 @@
+Imports System.Data
+Imports System.Reflection
+Imports TestSupport
+Imports Chronos.EStockCard
+Imports Chronos.EStockCard.clsMigrationTools
+Imports DevExpress.XtraTab
+
+' The report jobs as the main window opens them (J44-J47, J63): a report group of the report tree
+' opens the report tab (XtraUserctrlGC) in the main window's tab control; a report of the tab's own
+' tree runs the RunReport routine of its name; the month-end, stock-take and alert-detail reports
+' open their own tabs.
+Public Class ReportJobsTests
+
+    ''' <summary>The main window signed in on a new database, with the message boxes its steps show closed and kept.</summary>
+    Private NotInheritable Class Session
+        Implements IDisposable
+        Public ReadOnly Server As New SqlServerStandIn()
+        Public ReadOnly Db As DBsetting
+        Public ReadOnly Main As XtraFrmMain
+        Public ReadOnly Messages As New List(Of String)
+        Private ReadOnly closer As New Timer With {.Interval = 100}
+
+        Private ReadOnly culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+
+        Public Sub New()
+            ' The culture modStartup.Main sets: the language's, dates in the program's date format.
+            Dim program As New Globalization.CultureInfo("en")
+            program.DateTimeFormat.ShortDatePattern = Globals.g_DateFormat
+            Threading.Thread.CurrentThread.CurrentCulture = program
+            Db = New DBsetting With {.SQLServerName = Server.ServerName, .DatabaseName = "eStock", .LoginUser = Server.Login, .Password = Server.Password}
+            Db.LoginDB()
+            Globals.g_DbConnection = Db
+            Globals.g_CompanyID = 1
+            Globals.g_CurrentUserID = New ClsUserManager(Db)
+            Main = New XtraFrmMain
+            Globals.g_MainForm = Main
+            AddHandler closer.Tick, AddressOf CloseDialogs
+            closer.Start()
+        End Sub
+
+        Private Sub CloseDialogs(sender As Object, e As EventArgs)
+            For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                If f.Modal Then
+                    Dim text = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+                    Messages.Add(f.Text & ": " & If(text Is Nothing, "", CStr(text.GetValue(f))))
+                    f.Close()
+                End If
+            Next
+        End Sub
+
+        Public Sub Exec(sql As String)
+            Common.InsertCommand(Db, sql)
+        End Sub
+
+        Public Function Tabs() As XtraTabControl
+            Return CType(Main.Controls.Find("XtraTabControlMain", True).Single(), XtraTabControl)
+        End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            closer.Stop()
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+            Main.Dispose()
+            Server.Dispose()
+        End Sub
+    End Class
+
+    Private Shared Function Grid(owner As Control, name As String) As DataTable
+        Dim gc = CType(owner.Controls.Find(name, True).First(), DevExpress.XtraGrid.GridControl)
+        Dim source = gc.DataSource
+        If TypeOf source Is DataView Then Return CType(source, DataView).Table
+        Return TryCast(source, DataTable)
+    End Function
+
+    ''' <summary>Clicks a button of a screen that is not shown (PerformClick needs a visible button).</summary>
+    Private Shared Sub Press(owner As Control, name As String)
+        Dim button = owner.Controls.Find(name, True).First()
+        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(button, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>The screen's Load, as the shown main window raises it for the tab it opens.</summary>
+    Private Shared Sub Shown(screen As UserControl)
+        GetType(UserControl).GetMethod("OnLoad", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(screen, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Types a value into an editor of a screen (its EditValue).</summary>
+    Private Shared Sub Fill(owner As Control, name As String, value As Object)
+        Dim editor = owner.Controls.Find(name, True).First()
+        editor.GetType().GetProperty("EditValue").SetValue(editor, value)
+    End Sub
+
+    ' J44: the warehouse group of the report tree opens the report tab; its purchases-by-supplier
+    ' report lists each supplier's delivered value of the company.
+    <Fact>
+    Public Sub ReportTreeRunsTheReportOfItsNode()
+        Using s As New Session()
+            s.Exec("INSERT INTO tblsupplier (sup_name) VALUES ('Acme'), ('Bolt Co')")
+            s.Exec("INSERT INTO tblsupplierteximn (company_id, sup_id, sup_txn_date) VALUES (1, 1, '2024-01-02'), (1, 2, '2024-01-03'), (2, 2, '2024-01-04')")
+            s.Exec("INSERT INTO tblsupplierteximnDetail (sup_txn_id, currency_price, convertion_rate, qty_delivered) VALUES (1, 2, 1, 5), (2, 1, 1, 3), (3, 9, 1, 9)")
+
+            ' As tvreport_MouseClick opens a group node.
+            s.Main.CallMenuReportToTab("รายงานคลัง", "", "รายงานคลัง", True, False, String.Empty, False)
+            Dim tab = CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC)
+            tab.MenuReportClick(XtraFrmReportList.ReportNameList.PurchaseBySupplierSummary.ToString)
+
+            Dim rows = Grid(tab, "gc").Rows.Cast(Of DataRow).ToList()
+            Assert.Equal({"Bolt Co", "Acme"}, rows.Select(Function(r) CStr(r("Supplier"))).ToArray())
+            Assert.Equal(10.0, CDbl(rows(1)("amount")))
+            Assert.Empty(s.Messages)
+        End Using
+    End Sub
+
+    ' J45: the month-end node opens the month-end tab in the main window (CallMonthEndReportToTabPage);
+    ' Find runs RunReportIV007, which stops where it reads the table p_GetMonthEndReport that
+    ' GetMonthEndReport never fills (it fills ValidatedStockCard): XtraUserCtrlMonthEnd.3.vb:101.
+    <Fact>
+    Public Sub MonthEndNodeOpensTheMonthEndTab()
+        Using s As New Session()
+            s.Main.CallMenuReportToTab("รายงานคลัง", "", "รายงานคลัง", True, False, String.Empty, False)
+            Dim tab = CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC)
+            tab.MenuReportClick(XtraFrmReportList.ReportNameList.InventoryMonthEndSummary.ToString)
+            Dim ctrl = CType(s.Tabs().SelectedTabPage.Controls(0), XtraUserCtrlMonthEnd)
+            Shown(ctrl)
+            Fill(ctrl, "monthEdit", #1/15/2024#)
+            s.Messages.Clear()
+            Press(ctrl, "cmdFind")
+            Assert.Equal("Msg_Title_ERR: Object reference not set to an instance of an object", s.Messages.First())
+        End Using
+    End Sub
+
+    ' J46: the cycle count summary node opens the stock-take statistics tab; Find runs the count
+    ' summary query (clsReports.GetCycleCountSummary), whose first-commit SQL the server refuses
+    ' (its CTE has no SELECT without a row limit: clsReports.vb:298-305).
+    <Fact>
+    Public Sub StockTakeNodeOpensTheStockTakeTab()
+        Using s As New Session()
+            s.Main.CallMenuReportToTab("รายงานคลัง", "", "รายงานคลัง", True, False, String.Empty, False)
+            Dim tab = CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC)
+            tab.MenuReportClick(XtraFrmReportList.ReportNameList.CycleCountSummary.ToString)
+            Dim ctrl = CType(s.Tabs().SelectedTabPage.Controls(0), XtraUserctrlStkTake)
+            Shown(ctrl)
+            s.Messages.Clear()
+            Press(ctrl, "cmdFind")
+            Assert.Contains(s.Messages, Function(m) m.StartsWith("Msg_Title_ERR: Incorrect syntax"))
+        End Using
+    End Sub
+
+    ' J47: the alert details node opens the alert tab; Find (cmdFind.Click) runs the alert query,
+    ' which the resources hold hidden (Rpt_AlertInventory_SQL1.., clsReports.18.vb:31).
+    <Fact>
+    Public Sub AlertDetailsFindRunsTheReport()
+        Using s As New Session()
+            s.Main.CallMenuReportToTab("รายงานคลัง", "", "รายงานคลัง", True, False, String.Empty, False)
+            Dim tab = CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC)
+            tab.MenuReportClick(XtraFrmReportList.ReportNameList.AlertDetails.ToString)
+            Dim ctrl = CType(s.Tabs().SelectedTabPage.Controls(0), XtraUserctrlAlertDetails)
+            Shown(ctrl)
+            s.Messages.Clear()
+            Press(ctrl, "cmdFind")
+            Assert.Contains(s.Messages, Function(m) m.Contains("Rpt_AlertInventory_SQL1"))
+        End Using
+    End Sub
+
+End Class
