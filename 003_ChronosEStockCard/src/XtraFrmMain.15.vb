@@ -3,10 +3,26 @@ Imports Chronos.EStockCard.Common
 Partial Public Class XtraFrmMain
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Private UserCtrlMonthEnd As XtraUserCtrlMonthEnd
-    Private UserCtrlStktake As XtraUserctrlStkTake
-    Private TPAlertDetail As DevExpress.XtraTab.XtraTabPage
-    Private TPStockTaking As DevExpress.XtraTab.XtraTabPage
+    Private ReadOnly Property UserCtrlMonthEnd As XtraUserCtrlMonthEnd
+        Get
+            Return apnA0xwZk8
+        End Get
+    End Property
+    Private ReadOnly Property UserCtrlStktake As XtraUserctrlStkTake
+        Get
+            Return sgoZmBnnpX
+        End Get
+    End Property
+    Private ReadOnly Property TPAlertDetail As DevExpress.XtraTab.XtraTabPage
+        Get
+            Return slG7Klg6qc
+        End Get
+    End Property
+    Private ReadOnly Property TPStockTaking As DevExpress.XtraTab.XtraTabPage
+        Get
+            Return Vh076iODGZ
+        End Get
+    End Property
 
 
     ' Out of the build: a repeat of CallPurchaseOrderToTabPage (XtraFrmMain.14 holds the copy in use).

@@ -108,6 +108,8 @@ Partial Public Class XtraFrmMain
                     GlobalVariables.DbControllerClass.CloseDB()
 
                 Else
+                    ' The navigation layout the next start restores (ReadNavCfg).
+                    Call WriteNaviCfg()
                     Call SendEndApp()
 
                 End If

@@ -18,11 +18,27 @@ Partial Public Class XtraFrmMain
     Inherits DevExpress.XtraEditors.XtraForm
 
 #Region "Custom Form"
-    Private ctrlStkTake As XtraUserctrlStkTake
+    Private ReadOnly Property ctrlStkTake As XtraUserctrlStkTake
+        Get
+            Return sgoZmBnnpX
+        End Get
+    End Property
 
-    Private Tab_Monthend_Acc_Clsing As DevExpress.XtraTab.XtraTabPage
-    Private Tab_Alert As DevExpress.XtraTab.XtraTabPage
-    Private Tab_Inv_Panel As DevExpress.XtraTab.XtraTabPage
+    Private ReadOnly Property Tab_Monthend_Acc_Clsing As DevExpress.XtraTab.XtraTabPage
+        Get
+            Return DGB7D2txdi
+        End Get
+    End Property
+    Private ReadOnly Property Tab_Alert As DevExpress.XtraTab.XtraTabPage
+        Get
+            Return slG7Klg6qc
+        End Get
+    End Property
+    Private ReadOnly Property Tab_Inv_Panel As DevExpress.XtraTab.XtraTabPage
+        Get
+            Return Vh076iODGZ
+        End Get
+    End Property
 
 #End Region
 

@@ -15,10 +15,22 @@ Partial Public Class XtraFrmMain
 
     Private ctrlStockCard As XtraUserctrlGC
 
-    Private TpMonthEnd As XtraTabPage
+    Private ReadOnly Property TpMonthEnd As XtraTabPage
+        Get
+            Return DGB7D2txdi
+        End Get
+    End Property
 
-    Private TpStkTake As XtraTabPage
-    Private TpSO As XtraTabPage
+    Private ReadOnly Property TpStkTake As XtraTabPage
+        Get
+            Return Vh076iODGZ
+        End Get
+    End Property
+    Private ReadOnly Property TpSO As XtraTabPage
+        Get
+            Return slG7Klg6qc
+        End Get
+    End Property
     Private TpStockCard As XtraTabPage
 
     Private Sub XtraBtnPreview_Click(sender As System.Object, e As System.EventArgs) Handles cmdPreview.Click

@@ -100,7 +100,11 @@ Partial Public Class XtraFrmMain
     ''' ctrlMonthEnd and synUsrCtrl_OpMthEnd further down share a type but are separate fields, as
     ''' are ctrlOPStkTake and synUsrCtrl_OpStockTake.
     ''' </summary>
-    Private ctrlMonthEnd As XtraUserCtrlMonthEnd
+    Private ReadOnly Property ctrlMonthEnd As XtraUserCtrlMonthEnd
+        Get
+            Return apnA0xwZk8
+        End Get
+    End Property
     Private ctrlOPStkTake As XtraUserctrlStkTake
     Dim frmPDACenter As XtraFrmPDACenter
 

@@ -71,9 +71,10 @@ Public Class ReportJobsTests
         Return TryCast(source, DataTable)
     End Function
 
-    ''' <summary>Clicks a button of a screen that is not shown (PerformClick needs a visible button).</summary>
+    ''' <summary>Clicks a button (by name, else by caption) of a screen that is not shown (PerformClick needs a visible button).</summary>
     Private Shared Sub Press(owner As Control, name As String)
-        Dim button = owner.Controls.Find(name, True).First()
+        Dim button = owner.Controls.Find(name, True).FirstOrDefault()
+        If button Is Nothing Then button = All(owner).First(Function(c) TypeOf c Is Button AndAlso c.Text = name)
         GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(button, {EventArgs.Empty})
     End Sub
 
@@ -81,6 +82,19 @@ Public Class ReportJobsTests
     Private Shared Sub Shown(screen As UserControl)
         GetType(UserControl).GetMethod("OnLoad", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(screen, {EventArgs.Empty})
     End Sub
+
+    Private Shared Function All(owner As Control) As IEnumerable(Of Control)
+        Return owner.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(All(c)))
+    End Function
+
+    Private Shared Function View(owner As Control, name As String) As DevExpress.XtraGrid.Views.Grid.GridView
+        Return CType(CType(owner.Controls.Find(name, True).First(), DevExpress.XtraGrid.GridControl).MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+    End Function
+
+    ''' <summary>A member of the main window that the program calls at exit or start (not public).</summary>
+    Private Shared Function Invoke(owner As Object, name As String, ParamArray args As Object()) As Object
+        Return owner.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(owner, args)
+    End Function
 
     ''' <summary>Types a value into an editor of a screen (its EditValue).</summary>
     Private Shared Sub Fill(owner As Control, name As String, value As Object)
@@ -158,6 +172,52 @@ Public Class ReportJobsTests
             Press(ctrl, "cmdFind")
             Assert.Contains(s.Messages, Function(m) m.Contains("Rpt_AlertInventory_SQL1"))
         End Using
+    End Sub
+
+    ' J63: the column chooser button opens the chooser of the current report tab's grid, for a
+    ' report of the tree and for the month-end tab (kept in the main window's month-end fields).
+    <Fact>
+    Public Sub ColumnChooserOpensForTheCurrentReportTab()
+        Using s As New Session()
+            s.Main.CallMenuReportToTab("รายงานคลัง", "", "รายงานคลัง", True, False, String.Empty, False)
+            Dim tab = CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC)
+            Press(s.Main, "Columns")
+            Assert.NotNull(View(tab, "gc").CustomizationForm)
+
+            tab.MenuReportClick(XtraFrmReportList.ReportNameList.InventoryMonthEndSummary.ToString)
+            Dim monthEnd = CType(s.Tabs().SelectedTabPage.Controls(0), XtraUserCtrlMonthEnd)
+            Assert.Null(View(monthEnd, "gc").CustomizationForm)
+            Press(s.Main, "Columns")
+            Assert.NotNull(View(monthEnd, "gc").CustomizationForm)
+        End Using
+    End Sub
+
+    ' J63: the navigation layout written at exit (WriteNaviCfg) is the one the next main window
+    ' restores (ReadNavCfg): pane width, visible groups and the open group.
+    <Fact>
+    Public Sub NavigationLayoutIsRestoredAsWritten()
+        Dim config = IO.Path.Combine(IO.Path.GetTempPath(), "i3435-" & Guid.NewGuid().ToString("N"))
+        Dim before = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME")
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", config)
+        Try
+            Using s As New Session()
+                Dim nav = CType(s.Main.Controls.Find("NavBarControl", True).Single(), DevExpress.XtraNavBar.NavBarControl)
+                nav.Width = 321
+                nav.NavigationPaneMaxVisibleGroups = 4
+                Invoke(s.Main, "WriteNaviCfg")
+                Dim file = IO.Directory.GetFiles(config, "*.xml", IO.SearchOption.AllDirectories).Single()
+
+                Dim again As New XtraFrmMain
+                Dim restored = CType(again.Controls.Find("NavBarControl", True).Single(), DevExpress.XtraNavBar.NavBarControl)
+                Assert.True(CBool(Invoke(again, "ReadNavCfg", file)))
+                Assert.Equal(321, restored.Width)
+                Assert.Equal(4, restored.NavigationPaneMaxVisibleGroups)
+                again.Dispose()
+            End Using
+        Finally
+            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", before)
+            IO.Directory.Delete(config, True)
+        End Try
     End Sub
 
 End Class
