@@ -238,7 +238,7 @@ Public Class clsAlertScanner
 
                     Dim SmtpMail As New System.Net.Mail.SmtpClient(rowOption("strSMTPServer").ToString, CInt(rowOption("strPortNo")))
                     If rowOption("strUserID").ToString.Trim <> String.Empty AndAlso rowOption("strPassword").ToString.Trim <> String.Empty Then
-                        SmtpMail.Credentials = New System.Net.NetworkCredential(rowOption("strUserID").ToString, rowOption("strPassword").ToString)
+                        SmtpMail.Credentials = New System.Net.NetworkCredential(rowOption("strUserID").ToString, New clsEncode_Decode().Decode(rowOption("strPassword").ToString))
                     End If
                     SmtpMail.Send(msgMailMessage)
                     intSent += 1

@@ -1,0 +1,106 @@
+Imports System.Data
+Imports System.Data.SqlClient
+Imports System.Reflection
+Imports TestSupport
+Imports Chronos.EStockCard
+Imports Chronos.EStockCard.clsMigrationTools
+
+' Alerts and labels (J49-J54): each screen opened as the main window's entry opens it, filled,
+' its buttons pressed, and the rows read back from the SQL Server stand-in.
+Public Class AlertsLabelsTests
+
+    ''' <summary>Connects as the login does: the program's connection, company 1, the user.</summary>
+    Private Shared Function Session(server As SqlServerStandIn) As DBsetting
+        Dim db As New DBsetting With {.SQLServerName = server.ServerName, .DatabaseName = "eStock",
+                                      .LoginUser = server.Login, .Password = server.Password}
+        Assert.Equal("OK", db.TestLogin())
+        Globals.g_DbConnection = db
+        Globals.g_CompanyID = 1
+        Globals.g_CurrentUser = New ClsUserManager(db)
+        Return db
+    End Function
+
+    Private Shared Function Rows(server As SqlServerStandIn, sql As String) As DataTable
+        Dim table As New DataTable
+        Using da As New SqlDataAdapter(sql, server.ConnectionString())
+            da.Fill(table)
+        End Using
+        Return table
+    End Function
+
+    Private Shared Sub Exec(server As SqlServerStandIn, sql As String)
+        Using cn As New SqlConnection(server.ConnectionString()), cmd As New SqlCommand(sql, cn)
+            cn.Open()
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    ''' <summary>A control of the screen by its name.</summary>
+    Private Shared Function Ctl(Of T As Control)(frm As Control, name As String) As T
+        Return CType(frm.Controls.Find(name, True)(0), T)
+    End Function
+
+    ''' <summary>
+    ''' Runs what the user does while each modal window it opens (message box, input box) is
+    ''' answered: the answer typed into its text box, then OK. Returns the windows' texts.
+    ''' </summary>
+    Private Shared Function Answering(action As Action, Optional answer As String = Nothing,
+                                      Optional reply As DialogResult = DialogResult.OK) As List(Of String)
+        Dim seen As New List(Of String)
+        Using timer As New Timer With {.Interval = 50}
+            AddHandler timer.Tick,
+                Sub()
+                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                        If Not f.Modal Then Continue For
+                        Dim text = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                        seen.Add(f.Text & ": " & If(text Is Nothing, "", CStr(text.GetValue(f))))
+                        Dim box = f.Controls.OfType(Of TextBox).FirstOrDefault()
+                        If box IsNot Nothing AndAlso answer IsNot Nothing Then box.Text = answer
+                        f.DialogResult = reply
+                    Next
+                End Sub
+            timer.Start()
+            action()
+        End Using
+        Return seen
+    End Function
+
+    ' J49: the alert settings are saved with the password encoded, read back on the next opening,
+    ' and the test mail goes out through the SMTP server on screen.
+    <Fact>
+    Public Sub AlertSettingsAreSavedAndTheTestMailIsSent()
+        Using server As New SqlServerStandIn(), smtp As New SmtpStandIn()
+            Session(server)
+            Dim frm As New XtraFrmAlertConfiguration With {.FromScreen = "frmMenuWorkstationLoader"}
+            frm.Show()
+            Ctl(Of DevExpress.XtraEditors.CheckEdit)(frm, "chkEnableAlertEmail").Checked = True
+            Ctl(Of DevExpress.XtraEditors.TimeEdit)(frm, "updScanTime").Time = Today.AddHours(8.5)
+            Ctl(Of DevExpress.XtraEditors.TextEdit)(frm, "txtSMTP").Text = "127.0.0.1"
+            Ctl(Of DevExpress.XtraEditors.TextEdit)(frm, "txtPort").Text = smtp.Port.ToString
+            Ctl(Of DevExpress.XtraEditors.TextEdit)(frm, "txtEmailAddress").Text = "alerts@example.test"
+            Ctl(Of DevExpress.XtraEditors.TextEdit)(frm, "txtDisplayName").Text = "eStockCard"
+            Ctl(Of DevExpress.XtraEditors.TextEdit)(frm, "txtEmailSubject").Text = "Stock alerts"
+            Ctl(Of DevExpress.XtraEditors.TextEdit)(frm, "txtUserID").Text = "mailer"
+            Ctl(Of DevExpress.XtraEditors.TextEdit)(frm, "txtPwd").Text = "SECRET42"
+            Dim said = Answering(Sub() Ctl(Of Button)(frm, "cmdSave").PerformClick())
+            Assert.Equal(1, said.Count)
+
+            Dim row = Rows(server, "SELECT * FROM tbleStockAlertOption WHERE intCompanyId = 1").Rows(0)
+            Assert.Equal("127.0.0.1", row("strSMTPServer"))
+            Assert.NotEqual("SECRET42", row("strPassword"))
+            Assert.Equal("SECRET42", New clsEncode_Decode().Decode(CStr(row("strPassword"))))
+            frm.Close()
+
+            Dim again As New XtraFrmAlertConfiguration With {.FromScreen = "frmMenuWorkstationLoader"}
+            again.Show()
+            Assert.Equal("SECRET42", Ctl(Of DevExpress.XtraEditors.TextEdit)(again, "txtPwd").Text)
+            Assert.Equal("Stock alerts", Ctl(Of DevExpress.XtraEditors.TextEdit)(again, "txtEmailSubject").Text)
+            Answering(Sub() Ctl(Of Button)(again, "cmdSendTestMail").PerformClick(), "buyer@example.test")
+            Dim mail = Assert.Single(smtp.Messages())
+            Assert.Contains("buyer@example.test", mail)
+            Assert.Contains("Subject: Stock alerts", mail)
+            again.Close()
+        End Using
+    End Sub
+
+End Class
