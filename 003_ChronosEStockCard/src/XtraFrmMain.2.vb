@@ -47,6 +47,7 @@ Partial Public Class XtraFrmMain
         If frmAlertViewer.IsDisposed Then
             frmAlertViewer = New XtraFrmAlertMessageViewer
         End If
+        frmAlertViewer.InitScreen()
         frmAlertViewer.StartPosition = FormStartPosition.CenterScreen
         frmAlertViewer.WindowState = FormWindowState.Normal
         ' Activate brings the window to the front when it was already open behind other windows.

@@ -103,4 +103,31 @@ Public Class AlertsLabelsTests
         End Using
     End Sub
 
+    ' J51: the alert viewer (the operations tree's alert entry) lists the week's messages while
+    ' workstation alerts are on (the switch J49 saves); a ticked one is copied to the archive.
+    ' (Delete picks its tab by a caption the tabs never carry: the captions' resources are hidden.)
+    <Fact>
+    Public Sub AlertMessagesAreListedAndArchived()
+        Using server As New SqlServerStandIn()
+            Session(server)
+            Exec(server, "INSERT INTO tbleStockAlertOption (intCompanyId, bEnableMailSend, bEnableWkstnSend) VALUES (1, 0, 1)")
+            Dim yesterday = Today.AddDays(-1).AddHours(9).ToString("yyyy-MM-dd HH:mm:ss")
+            For Each code In {"A100", "B200"}
+                Exec(server, "INSERT INTO alert_message_Inventory (create_date, last_update, alert_type, alert_company_id, alert_description, alert_kind, ref1, ref2, ref3, ref4, ref5) " &
+                             "VALUES ('" & yesterday & "', '" & yesterday & "', 'LOWSTOCK', 1, 'Low stock', 'Inventory', '1', '" & code & "', '4', '10', '2')")
+            Next
+            Dim frm As New XtraFrmAlertMessageViewer
+            frm.InitScreen()
+            frm.Show()
+            Dim grid = Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcInv")
+            Dim shown = CType(grid.DataSource, DataView)
+            Assert.Equal(2, shown.Count)
+            Dim ticked = New clsAlertMsg()
+            ticked.AddRow(CInt(shown.Cast(Of DataRowView).Single(Function(r) CStr(r("item_code")) = "A100")("msg_id")))
+            Assert.True(ticked.ArchiveAlertMessageInventory(Globals.g_DbConnection, ticked.GetRow))
+            Assert.Equal("A100", Rows(server, "SELECT ref2 FROM alert_message_archive_Inventory").Rows.Cast(Of DataRow).Single()(0))
+            frm.Close()
+        End Using
+    End Sub
+
 End Class
