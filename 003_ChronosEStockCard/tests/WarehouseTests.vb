@@ -6,16 +6,6 @@ Imports Chronos.EStockCard.clsMigrationTools
 
 Public Class WarehouseTests
 
-    Private Shared Function Connect(server As SqlServerStandIn) As DBsetting
-        Dim db As New DBsetting With {.SQLServerName = server.ServerName, .DatabaseName = "eStock",
-                                      .LoginUser = server.Login, .Password = server.Password}
-        db.LoginDB()
-        Globals.g_DbConnection = db
-        Globals.g_CompanyID = 1
-        Globals.g_CurrentUser = New ClsUserManager(db)
-        Return db
-    End Function
-
     Private Const Any As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic
 
     ' A control or field of a screen, which the program keeps Friend or Private.
@@ -44,17 +34,6 @@ Public Class WarehouseTests
         Next
     End Sub
 
-    Private Shared Function Scalar(db As DBsetting, sql As String) As Object
-        Dim ds = Common.SelectCommand(db, sql)
-        db.CloseDB()
-        Return If(ds.Tables(0).Rows.Count = 0, Nothing, ds.Tables(0).Rows(0)(0))
-    End Function
-
-    Private Shared Sub Exec(db As DBsetting, sql As String)
-        Common.InsertCommand(db, sql)
-        db.CloseDB()
-    End Sub
-
     ' The main window and its operation menu, as the login leaves them.
     Private Shared Function OperationMenu() As XtraUserCtrlOperationMenu
         Globals.g_MainForm = New XtraFrmMain
@@ -64,9 +43,9 @@ Public Class WarehouseTests
     End Function
 
     ' The transfer screen opened from the operation menu, with serial S1 (5 PCS of BOLT at A1) found and ticked for B1.
-    Private Shared Function TransferScreenWithStockFound(db As DBsetting) As XtraFrmStockTransfer
-        Exec(db, "INSERT INTO StockTable (CompanyID, ItemCode, ItemUOM, LocationCode, Quantity, SerialNo, Status) VALUES (1, 'BOLT', 'PCS', 'A1', 5, 'S1', 0)")
-        Exec(db, "INSERT INTO LocationBalQtyLimit (CompanyID, LocationCode, ItemCode, ItemUOM, BalanceQty) VALUES (1, 'A1', 'BOLT', 'PCS', 5)")
+    Private Shared Function TransferScreenWithStockFound(s As ProgramSession) As XtraFrmStockTransfer
+        s.Execute("INSERT INTO StockTable (CompanyID, ItemCode, ItemUOM, LocationCode, Quantity, SerialNo, Status) VALUES (@p0, 'BOLT', 'PCS', 'A1', 5, 'S1', 0)", Globals.g_CompanyID)
+        s.Execute("INSERT INTO LocationBalQtyLimit (CompanyID, LocationCode, ItemCode, ItemUOM, BalanceQty) VALUES (@p0, 'A1', 'BOLT', 'PCS', 5)", Globals.g_CompanyID)
         Press(OperationMenu(), "cmdStockTrans")
         Dim frm = Globals.g_MainForm.frmStockTransfer
         Press(frm, "cmdFind")
@@ -80,29 +59,45 @@ Public Class WarehouseTests
     ' J24: the stock found is ticked, given B1 and saved as an open transfer (before and after lines).
     <Fact>
     Public Sub TransferOfFoundStockIsSavedOpen()
-        Using server As New SqlServerStandIn()
-            Dim db = Connect(server)
-            Dim frm = TransferScreenWithStockFound(db)
+        Using s = ProgramSession.Start()
+            Dim frm = TransferScreenWithStockFound(s)
             Press(frm, "cmdSave")
             Dim txn = Part(Of Control)(frm, "txtTxnNo").Text
             Assert.Equal({"Msg_Title_INFO"}, Said.ToArray)
-            Assert.Equal(1, CInt(Scalar(db, "SELECT StatusCode FROM S_StockTransferMaster WHERE TxnNo = " & txn)))
-            Assert.Equal("A1", CStr(Scalar(db, "SELECT LocationCode FROM S_StockTransferDetailBefore WHERE TxnNo = " & txn)))
-            Assert.Equal("B1", CStr(Scalar(db, "SELECT LocationCode FROM S_StockTransferDetailAfter WHERE TxnNo = " & txn)))
+            Assert.Equal(1, CInt(s.Scalar("SELECT StatusCode FROM S_StockTransferMaster WHERE TxnNo = @p0", txn)))
+            Assert.Equal("A1", CStr(s.Scalar("SELECT LocationCode FROM S_StockTransferDetailBefore WHERE TxnNo = @p0", txn)))
+            Assert.Equal("B1", CStr(s.Scalar("SELECT LocationCode FROM S_StockTransferDetailAfter WHERE TxnNo = @p0", txn)))
         End Using
     End Sub
 
     ' More than the serial holds is refused with a warning and nothing is saved.
     <Fact>
     Public Sub TransferOfMoreThanTheBalanceIsRefused()
-        Using server As New SqlServerStandIn()
-            Dim db = Connect(server)
-            Dim frm = TransferScreenWithStockFound(db)
+        Using s = ProgramSession.Start()
+            Dim frm = TransferScreenWithStockFound(s)
             Part(Of DevExpress.XtraGrid.Views.Grid.GridView)(frm, "gv").SetRowCellValue(0, "TransferQty", 9)
             Press(frm, "cmdSave")
             Assert.Equal({"Msg_Title_WAR"}, Said.ToArray)
-            Assert.Equal(0, CInt(Scalar(db, "SELECT COUNT(*) FROM S_StockTransferMaster")))
+            Assert.Equal(0, CInt(s.Scalar("SELECT COUNT(*) FROM S_StockTransferMaster")))
         End Using
+    End Sub
+
+    ' The rows the opening-inventory workbook hands on (clsIN.GetInventoryDsFromExcel reads the
+    ' sheet through OleDb, which Mono lacks): a table named IN with the sheet's columns.
+    Private Shared Function Sheet(ParamArray columns() As String) As DataSet
+        Dim ds As New DataSet
+        ds.Tables.Add("IN")
+        For Each c In columns
+            ds.Tables("IN").Columns.Add(c)
+        Next
+        Return ds
+    End Function
+
+    ' A sheet without the four columns is refused before anything is read.
+    <Fact>
+    Public Sub ImportRefusesSheetWithoutQuantityColumn()
+        Dim msg As String = String.Empty
+        Assert.Equal(-5, New clsIN().ImportInventoryUsingExcelFile(Nothing, Sheet("LocationCode", "ItemCode", "ItemUOM"), msg))
     End Sub
 
 End Class
