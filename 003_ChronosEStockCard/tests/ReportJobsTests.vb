@@ -14,24 +14,17 @@ Public Class ReportJobsTests
     ''' <summary>The main window signed in on a new database, with the message boxes its steps show closed and kept.</summary>
     Private NotInheritable Class Session
         Implements IDisposable
-        Public ReadOnly Server As New SqlServerStandIn()
-        Public ReadOnly Db As DBsetting
+        Public ReadOnly Program As ProgramSession = ProgramSession.Start()
         Public ReadOnly Main As XtraFrmMain
         Public ReadOnly Messages As New List(Of String)
         Private ReadOnly closer As New Timer With {.Interval = 100}
-
         Private ReadOnly culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
 
         Public Sub New()
             ' The culture modStartup.Main sets: the language's, dates in the program's date format.
-            Dim program As New Globalization.CultureInfo("en")
-            program.DateTimeFormat.ShortDatePattern = Globals.g_DateFormat
-            Threading.Thread.CurrentThread.CurrentCulture = program
-            Db = New DBsetting With {.SQLServerName = Server.ServerName, .DatabaseName = "eStock", .LoginUser = Server.Login, .Password = Server.Password}
-            Db.LoginDB()
-            Globals.g_DbConnection = Db
-            Globals.g_CompanyID = 1
-            Globals.g_CurrentUserID = New ClsUserManager(Db)
+            Dim language As New Globalization.CultureInfo("en")
+            language.DateTimeFormat.ShortDatePattern = Globals.g_DateFormat
+            Threading.Thread.CurrentThread.CurrentCulture = language
             Main = New XtraFrmMain
             Globals.g_MainForm = Main
             AddHandler closer.Tick, AddressOf CloseDialogs
@@ -49,7 +42,7 @@ Public Class ReportJobsTests
         End Sub
 
         Public Sub Exec(sql As String)
-            Common.InsertCommand(Db, sql)
+            Program.Execute(sql, Globals.g_CompanyID)
         End Sub
 
         Public Function Tabs() As XtraTabControl
@@ -60,7 +53,7 @@ Public Class ReportJobsTests
             closer.Stop()
             Threading.Thread.CurrentThread.CurrentCulture = culture
             Main.Dispose()
-            Server.Dispose()
+            Program.Dispose()
         End Sub
     End Class
 
@@ -108,7 +101,7 @@ Public Class ReportJobsTests
     Public Sub ReportTreeRunsTheReportOfItsNode()
         Using s As New Session()
             s.Exec("INSERT INTO tblsupplier (sup_name) VALUES ('Acme'), ('Bolt Co')")
-            s.Exec("INSERT INTO tblsupplierteximn (company_id, sup_id, sup_txn_date) VALUES (1, 1, '2024-01-02'), (1, 2, '2024-01-03'), (2, 2, '2024-01-04')")
+            s.Exec("INSERT INTO tblsupplierteximn (company_id, sup_id, sup_txn_date) VALUES (@p0, 1, '2024-01-02'), (@p0, 2, '2024-01-03'), (@p0 + 1, 2, '2024-01-04')")
             s.Exec("INSERT INTO tblsupplierteximnDetail (sup_txn_id, currency_price, convertion_rate, qty_delivered) VALUES (1, 2, 1, 5), (2, 1, 1, 3), (3, 9, 1, 9)")
 
             ' As tvreport_MouseClick opens a group node.
