@@ -1318,7 +1318,11 @@ Namespace Global
     End Class
 
     ''' <summary>Status texts of a document (the Status column of the document tables).</summary>
-    ''' <summary>Document type codes the print preview passes as a document's look-up type.</summary>
+    ''' <summary>
+    ''' Document type codes the print preview passes as a document's look-up type: where the
+    ''' document's business class reads its master and lines by revision number under one case of
+    ''' its GetTransactionMaster/GetTransactionDetail, the code is that case's name.
+    ''' </summary>
     Public NotInheritable Class EnumDocType
         Public Const QT As String = "QT"
         Public Const SO As String = "SO"
@@ -1328,13 +1332,13 @@ Namespace Global
         Public Const [DO] As String = "DO"
         Public Const IV As String = "IV"
         Public Const CS As String = "CS"
-        Public Const SLR As String = "SLR"
+        Public Const SLR As String = "Normal"
         Public Const RP As String = "RP"
         Public Const PO As String = "PO"
         Public Const GRN As String = "GRN"
         Public Const GRT As String = "GRT"
         Public Const PB As String = "PB"
-        Public Const PPY As String = "PPY"
+        Public Const PPY As String = "Purchase Payment"
     End Class
 
     ''' <summary>The signed-in user's profile.</summary>

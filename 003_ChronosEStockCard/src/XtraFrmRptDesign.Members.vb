@@ -160,9 +160,10 @@ Partial Public Class XtraFrmRptDesign
 
     ''' <summary>The stored layout's bytes (empty when the id has none).</summary>
     Private Function MyReportGetData(ByVal id As Long) As Byte()
-        Dim cmd As New SqlCommand("SELECT layout FROM " & CONS_R_TABLE & " WHERE id = @id", GDBsetting.DBConnection)
+        Dim cmd As New SqlCommand("SELECT layout FROM " & CONS_R_TABLE & " WHERE id = @id")
         cmd.Parameters.AddWithValue("@id", id)
         GDBsetting.OpenDB()
+        cmd.Connection = GDBsetting.DBConnection
         Try
             Dim data As Object = cmd.ExecuteScalar()
             Return If(TypeOf data Is Byte(), CType(data, Byte()), New Byte() {})
@@ -174,9 +175,10 @@ Partial Public Class XtraFrmRptDesign
 
     ''' <summary>Removes a stored layout; True when it was there.</summary>
     Private Function DeleteReport(ByVal dbset As DBsetting, ByVal id As Long, ByVal company As Integer) As Boolean
-        Dim cmd As New SqlCommand("DELETE FROM report WHERE report_id = @id", dbset.DBConnection)
+        Dim cmd As New SqlCommand("DELETE FROM report WHERE report_id = @id")
         cmd.Parameters.AddWithValue("@id", id)
         dbset.OpenDB()
+        cmd.Connection = dbset.DBConnection
         Try
             Return cmd.ExecuteNonQuery() > 0
         Finally

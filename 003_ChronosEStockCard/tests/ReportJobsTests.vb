@@ -4,6 +4,7 @@ Imports TestSupport
 Imports Chronos.EStockCard
 Imports Chronos.EStockCard.clsMigrationTools
 Imports DevExpress.XtraTab
+Imports DevExpress.XtraReports.UI
 
 ' The report jobs as the main window opens them (J44-J47, J63): a report group of the report tree
 ' opens the report tab (XtraUserctrlGC) in the main window's tab control; a report of the tab's own
@@ -31,11 +32,16 @@ Public Class ReportJobsTests
             closer.Start()
         End Sub
 
+        ''' <summary>Acts on a dialog the user answers (True: handled); others are closed and kept.</summary>
+        Public OnDialog As Func(Of Form, Boolean)
+
         Private Sub CloseDialogs(sender As Object, e As EventArgs)
             For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                 If f.Modal Then
+                    If OnDialog IsNot Nothing AndAlso OnDialog(f) Then Continue For
                     Dim text = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
-                    Messages.Add(f.Text & ": " & If(text Is Nothing, "", CStr(text.GetValue(f))))
+                    Dim shown = If(text Is Nothing, String.Join(vbLf, All(f).OfType(Of TextBox).Select(Function(t) t.Text)), CStr(text.GetValue(f)))
+                    Messages.Add(f.Text & ": " & shown)
                     f.Close()
                 End If
             Next
@@ -211,6 +217,39 @@ Public Class ReportJobsTests
             Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", before)
             IO.Directory.Delete(config, True)
         End Try
+    End Sub
+
+    ' J42: a supplier payment's print button asks for the template in the document selector, which
+    ' offers the layouts saved for the document type (table report) after "None"; the chosen layout
+    ' is read from the layout store. The preview then stops at the company heading: it reads the
+    ' columns CompanyName, Telephone, Fax, Address..Region (Common_StockCard.vb:137), while
+    ' Common.LookupCompanyProfile selects Name, TelNo, FaxNo, DisplayAddress (Common.7.vb:72).
+    <Fact>
+    Public Sub PrintOffersTheTemplatesOfTheDocumentType()
+        Using s As New Session()
+            s.Program.Execute("INSERT INTO tblPurchasePayTxn_Revision_Master (PurchasePaytRevisionNo, PurchasePayNo, RevisionNo, SuppCode, SuppName, PaidAmount, CompanyID) VALUES (7, 'PP-0007', '0', 'S1', 'Acme Supplies', 250, @p0)", Globals.g_CompanyID)
+            Dim designed As New XtraRptPurchasePayment
+            designed.Bands.OfType(Of PageHeaderBand)().Single().Controls("XrLabelTitle").Text = "Payment voucher"
+            Dim layout As New IO.MemoryStream
+            designed.SaveLayout(layout)
+            s.Program.Execute("INSERT INTO report (document, type, layout) VALUES ('Plain', 'PurchasePayment', NULL), ('Voucher', 'PurchasePayment', @p0), ('Quote', 'SalesQuotation', NULL)", layout.ToArray())
+
+            Dim offered As New List(Of String)
+            s.OnDialog = Function(f)
+                             If Not TypeOf f Is XtraFrmDocSelector Then Return False
+                             Dim choices = All(f).OfType(Of RadioButton).ToList()
+                             offered.AddRange(choices.Select(Function(r) r.Text))
+                             choices.Single(Function(r) r.Text = "Voucher").Checked = True
+                             Press(f, "Ok")
+                             Return True
+                         End Function
+            ' As XtraFrmPurchasePayment's print button calls it for the payment shown.
+            Dim halt = Assert.Throws(Of ArgumentException)(Function() New clsPreviewSetting().PrintPrevieweStockCardReport(clsPreviewSetting.ReportTypeEnum.PurchasePayment, "7", s.Main.LookAndFeel))
+
+            Assert.Equal({"None", "Plain", "Voucher"}, offered.ToArray())
+            Assert.Contains("'Address'", halt.Message)
+            Assert.Empty(s.Messages)
+        End Using
     End Sub
 
 End Class
