@@ -52,7 +52,7 @@ Partial Public Class XtraFrmAlertModule
                             ' calls write into it.
                             gvEmail.AddNewRow()
                             gvEmail.SetRowCellValue(gvEmail.FocusedRowHandle, "EMAIL", sArr(0).Trim)
-                            gvEmail.SetRowCellValue(gvEmail.FocusedRowHandle, "NAME", sArr(1).Trim)
+                            gvEmail.SetRowCellValue(gvEmail.FocusedRowHandle, "USERID", sArr(1).Trim)
                         End If
                     End If
 
@@ -66,7 +66,7 @@ Partial Public Class XtraFrmAlertModule
                         If filteredRows.Length <= 0 Then
                             gvEmail.AddNewRow()
                             gvEmail.SetRowCellValue(gvEmail.FocusedRowHandle, "EMAIL", sArrSelect(0).Trim)
-                            gvEmail.SetRowCellValue(gvEmail.FocusedRowHandle, "NAME", sArrSelect(1).Trim)
+                            gvEmail.SetRowCellValue(gvEmail.FocusedRowHandle, "USERID", sArrSelect(1).Trim)
                         End If
                     End If
 

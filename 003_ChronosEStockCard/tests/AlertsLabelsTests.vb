@@ -41,17 +41,25 @@ Public Class AlertsLabelsTests
     End Function
 
     ''' <summary>
-    ''' Runs what the user does while each modal window it opens (message box, input box) is
-    ''' answered: the answer typed into its text box, then OK. Returns the windows' texts.
+    ''' Runs what the user does while each modal window it opens is answered: a screen of the
+    ''' program by onScreen (once), a message or input box by typing the answer into its text box
+    ''' and pressing reply. Returns the message and input boxes' texts.
     ''' </summary>
     Private Shared Function Answering(action As Action, Optional answer As String = Nothing,
-                                      Optional reply As DialogResult = DialogResult.OK) As List(Of String)
+                                      Optional reply As DialogResult = DialogResult.OK,
+                                      Optional onScreen As Action(Of Form) = Nothing) As List(Of String)
         Dim seen As New List(Of String)
+        Dim handled As New HashSet(Of Form)
         Using timer As New Timer With {.Interval = 50}
             AddHandler timer.Tick,
                 Sub()
                     For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                        If Not f.Modal Then Continue For
+                        If Not f.Modal OrElse handled.Contains(f) OrElse Not f.IsHandleCreated Then Continue For
+                        handled.Add(f)
+                        If TypeOf f Is DevExpress.XtraEditors.XtraForm AndAlso onScreen IsNot Nothing Then
+                            f.BeginInvoke(Sub() onScreen(f))
+                            Continue For
+                        End If
                         Dim text = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                         seen.Add(f.Text & ": " & If(text Is Nothing, "", CStr(text.GetValue(f))))
                         Dim box = f.Controls.OfType(Of TextBox).FirstOrDefault()
@@ -126,6 +134,39 @@ Public Class AlertsLabelsTests
             ticked.AddRow(CInt(shown.Cast(Of DataRowView).Single(Function(r) CStr(r("item_code")) = "A100")("msg_id")))
             Assert.True(ticked.ArchiveAlertMessageInventory(Globals.g_DbConnection, ticked.GetRow))
             Assert.Equal("A100", Rows(server, "SELECT ref2 FROM alert_message_archive_Inventory").Rows.Cast(Of DataRow).Single()(0))
+            frm.Close()
+        End Using
+    End Sub
+
+    ' J50: in the alert module (the utilities tree's alert node) an event's limit and the users'
+    ' addresses picked from the address book are saved for it.
+    <Fact>
+    Public Sub AlertEventLimitAndRecipientsAreSaved()
+        Using server As New SqlServerStandIn()
+            Session(server)
+            Exec(server, "INSERT INTO [User] (UserID, UserName, CompanyID, AlertEmailAddress) VALUES ('buyer', 'Buyer', 1, 'buyer@example.test')")
+            ' The event as the catalogue's picker writes it (the picker's image list can't load under Mono).
+            Exec(server, "INSERT INTO tbl_Alert (Activate, EventCode, EventName, CreatorUserID, Status_ID, Company_ID) VALUES (0, 'Item', 'Item stock level and shelf life', 'admin', 1, 1)")
+            Dim frm As New XtraFrmAlertModule
+            frm.InitScreen()
+            frm.Show()
+            Dim alert = Rows(server, "SELECT Alert_ID FROM tbl_Alert WHERE Company_ID = 1").Rows(0)
+            Dim grid = Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcAlertSum")
+            Dim events = CType(grid.MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+            Assert.Equal(1, events.RowCount)
+            events.FocusedRowHandle = 0
+
+            Ctl(Of DevExpress.XtraEditors.TextEdit)(frm, "txtParameter").Text = "10"
+            Answering(Sub() Ctl(Of Button)(frm, "cmdAddress").PerformClick(),
+                      onScreen:=Sub(book) Ctl(Of Button)(book, "cmdOK").PerformClick())
+            Dim said = Answering(Sub() Ctl(Of Button)(frm, "cmdSave").PerformClick())
+            Assert.Equal(1, said.Count)
+
+            Dim id = CInt(alert("Alert_ID"))
+            Assert.Equal(10.0, CDbl(Rows(server, "SELECT Parameter1 FROM tbl_AlertParameter WHERE Alert_ID = " & id).Rows(0)(0)))
+            Dim link = Rows(server, "SELECT userid, email FROM tbl_AlertUserEmailLink WHERE Alert_ID = " & id).Rows.Cast(Of DataRow).Single()
+            Assert.Equal("buyer", link("userid"))
+            Assert.Equal("buyer@example.test", link("email"))
             frm.Close()
         End Using
     End Sub

@@ -13,7 +13,8 @@ CREATE TABLE [User] (
     Department nvarchar(100) NULL,
     PictureID bigint NULL,
     CompanyID int NOT NULL,
-    FirmID int NULL
+    FirmID int NULL,
+    AlertEmailAddress nvarchar(200) NULL
 );
 
 -- A group of one company.

@@ -24,8 +24,26 @@ CREATE TABLE tbl_Alert (
     CreatorDatetime datetime NULL,
     UpdateDatetime datetime NULL,
     Status_ID int NULL,
-    Company_ID int NULL
+    Company_ID int NULL,
+    -- The events one can pick (XtraFrmAlertEvent, clsAlertModule.GetAlertDefinedEvents: company 2's rows).
+    strEventCode nvarchar(50) NULL,
+    strRunningEventName nvarchar(200) NULL,
+    strSMSAlertValue nvarchar(1) NULL,
+    EventParameter nvarchar(200) NULL,
+    -- The names the alert module's grid and detail panel read the event under.
+    event_code AS EventCode,
+    event_name AS EventName,
+    creator_user AS CreatorUserID,
+    update_datetime AS UpdateDatetime,
+    AlertDesc AS EventName
 );
+GO
+-- The event catalogue: rows below the first event's number, so the events defined start at 1.
+SET IDENTITY_INSERT tbl_Alert ON;
+INSERT INTO tbl_Alert (Alert_ID, Activate, Status_ID, Company_ID, strEventCode, strRunningEventName, strSMSAlertValue)
+VALUES (0, 0, 1, 2, 'Item', 'Item stock level and shelf life', 'N');
+SET IDENTITY_INSERT tbl_Alert OFF;
+GO
 
 CREATE TABLE tbl_AlertItem (
     Alert_ID int NOT NULL,
@@ -39,7 +57,8 @@ CREATE TABLE tbl_AlertParameter (
     Alert_ID int NOT NULL,
     Parameter1 float NULL,
     Status_ID int NULL,
-    Company_ID int NULL
+    Company_ID int NULL,
+    AlertParameter AS Parameter1
 );
 
 CREATE TABLE tbl_AlertUserEmailLink (

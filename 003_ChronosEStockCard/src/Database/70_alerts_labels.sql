@@ -11,9 +11,9 @@ FROM tbleStockAlertOption;
 GO
 
 -- J50 address book (clsAlertModule.GetAlertUserEmailAddress): the company's users and their alert
--- addresses. [User] keeps no address yet, so none is listed.
+-- addresses.
 CREATE VIEW tbl_User AS
-SELECT UserID AS UserCode, UserName, CAST(NULL AS nvarchar(200)) AS AlertEmailAddress, 1 AS Status_ID, CompanyID AS Company_ID
+SELECT UserID AS UserCode, UserName, AlertEmailAddress, CAST('1' AS nvarchar(1)) AS Status_ID, CompanyID AS Company_ID
 FROM [User];
 GO
 
