@@ -138,19 +138,24 @@ Public Class AlertsLabelsTests
         End Using
     End Sub
 
-    ' J50: in the alert module (the utilities tree's alert node) an event's limit and the users'
-    ' addresses picked from the address book are saved for it.
+    ' J50: in the alert module (the utilities tree's alert node) an event is picked from the
+    ' catalogue; its limit and the users' addresses picked from the address book are saved for it.
     <Fact>
-    Public Sub AlertEventLimitAndRecipientsAreSaved()
+    Public Sub AlertEventIsPickedAndItsLimitAndRecipientsSaved()
         Using server As New SqlServerStandIn()
             Session(server)
             Exec(server, "INSERT INTO [User] (UserID, UserName, CompanyID, AlertEmailAddress) VALUES ('buyer', 'Buyer', 1, 'buyer@example.test')")
-            ' The event as the catalogue's picker writes it (the picker's image list can't load under Mono).
-            Exec(server, "INSERT INTO tbl_Alert (Activate, EventCode, EventName, CreatorUserID, Status_ID, Company_ID) VALUES (0, 'Item', 'Item stock level and shelf life', 'admin', 1, 1)")
             Dim frm As New XtraFrmAlertModule
             frm.InitScreen()
             frm.Show()
-            Dim alert = Rows(server, "SELECT Alert_ID FROM tbl_Alert WHERE Company_ID = 1").Rows(0)
+            Answering(Sub() Ctl(Of Button)(frm, "cmdAddAlert").PerformClick(),
+                      onScreen:=Sub(picker)
+                                    Ctl(Of DevExpress.XtraEditors.ImageListBoxControl)(picker, "lstEvents").SelectedIndex = 0
+                                    Ctl(Of Button)(picker, "cmdMove").PerformClick()
+                                    Ctl(Of Button)(picker, "cmdOk").PerformClick()
+                                End Sub)
+            Dim alert = Rows(server, "SELECT Alert_ID, EventCode FROM tbl_Alert WHERE Company_ID = 1").Rows.Cast(Of DataRow).Single()
+            Assert.Equal("Item", alert("EventCode"))
             Dim grid = Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcAlertSum")
             Dim events = CType(grid.MainView, DevExpress.XtraGrid.Views.Grid.GridView)
             Assert.Equal(1, events.RowCount)
