@@ -71,9 +71,9 @@ Partial Public Class XtraFrmUserManager
             With CurrentUser_DR
                 ' The login is shown and locked only for an existing user, meaning one with a
                 ' non-empty id_user.
-                If Not Convert.IsDBNull(.Item("id_user")) AndAlso .Item("id_user").ToString <> String.Empty Then
+                If Not Convert.IsDBNull(.Item("userID")) AndAlso .Item("userID").ToString <> String.Empty Then
 
-                    txtCurrentUser.Text = .Item("username").ToString
+                    txtCurrentUser.Text = .Item("userID").ToString
                     txtCurrentUser.Properties.ReadOnly = True
                 End If
                 ' For the administrator group, the current-password box is locked and shows a hint
@@ -102,9 +102,9 @@ Partial Public Class XtraFrmUserManager
         If CurrentUser_DR IsNot Nothing Then
             With CurrentUser_DR
                 ' A user with no id is treated as new, so the login stays editable.
-                If Not Convert.IsDBNull(.Item("id_user")) AndAlso .Item("id_user").ToString.Trim <> String.Empty Then
+                If Not Convert.IsDBNull(.Item("userID")) AndAlso .Item("userID").ToString.Trim <> String.Empty Then
 
-                    txtUserId.Text = .Item("username").ToString
+                    txtUserId.Text = .Item("userID").ToString
                     txtUserId.Properties.ReadOnly = True
                 Else
                     txtUserId.Text = String.Empty
@@ -125,16 +125,16 @@ Partial Public Class XtraFrmUserManager
                     txtRealName.Text = String.Empty
                 End If
 
-                If Not Convert.IsDBNull(.Item("dept_user")) AndAlso .Item("dept_user").ToString.Trim <> String.Empty Then
-                    txtUserDepartment.Text = .Item("dept_user").ToString
+                If Not Convert.IsDBNull(.Item("Department")) AndAlso .Item("Department").ToString.Trim <> String.Empty Then
+                    txtUserDepartment.Text = .Item("Department").ToString
                 Else
                     txtUserDepartment.Text = String.Empty
                 End If
 
                 ' IsNumeric runs before CType so a non-numeric id_img does not throw. An id of
                 ' zero means the user has no picture.
-                If Not Convert.IsDBNull(.Item("id_img")) AndAlso IsNumeric(.Item("id_img")) AndAlso CType(.Item("id_img"), Long) <> 0 Then
-                    Dim bytes() As Byte = GlobalSettings.MyCurrentOrg.getImg(Convert.ToInt64(.Item("id_img").ToString))
+                If Not Convert.IsDBNull(.Item("PictureID")) AndAlso IsNumeric(.Item("PictureID")) AndAlso CType(.Item("PictureID"), Long) <> 0 Then
+                    Dim bytes() As Byte = GlobalSettings.MyCurrentOrg.getImg(Convert.ToInt64(.Item("PictureID").ToString))
                     ' If getImg returns Nothing, the picture already shown is left in place.
                     If bytes IsNot Nothing Then
                         Dim ms As New System.IO.MemoryStream(bytes)

@@ -25,10 +25,10 @@ Partial Public Class XtraFrmUserManager
 
         '检查记录是否已经存在
         If UserAndGroup.Tables.Count > 0 AndAlso _
-            Not UserAndGroup.Tables("_set_User") Is Nothing Then
+            Not UserAndGroup.Tables(TABLE_USER) Is Nothing Then
 
             Dim result() As DataRow
-            result = UserAndGroup.Tables("_set_User").Select("User = '" & StockCardString.Encode(Me.txtUserId.Text) & "'")
+            result = UserAndGroup.Tables(TABLE_USER).Select("userID = '" & StockCardString.Encode(Me.txtUserId.Text) & "'")
 
             If result.Length > 0 Then
                 XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_SET_USER_DUPLICATE_USER_ID, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Stop)
@@ -36,11 +36,11 @@ Partial Public Class XtraFrmUserManager
             End If
 
             Dim newData As DataRow
-            newData = UserAndGroup.Tables("_set_User").NewRow()
+            newData = UserAndGroup.Tables(TABLE_USER).NewRow()
 
             '确认基本数据
             If Me.txtUserId.Text.Trim() <> String.Empty Then
-                newData("User") = Me.txtUserId.Text.Trim()
+                newData("userID") = Me.txtUserId.Text.Trim()
             Else
                 ToolTipUser.ShowHint(My.Resources.Msg_SET_USER_USER_CANNOT_EMPTY, My.Resources.Msg_Title_ERR, Me.txtUserId, ToolTipLocation.RightBottom)
                 Exit Sub
@@ -81,13 +81,13 @@ Partial Public Class XtraFrmUserManager
             If Not Me.UserPic.Image Is Nothing Then
                 Dim imageID As Long = ImageBuffer.AddImage(Me.UserPic.Image)
                 If imageID <> -1 Then
-                    newData("Pic") = imageID
+                    newData("PictureID") = imageID
                 End If
             Else
-                newData("Pic") = 0
+                newData("PictureID") = 0
             End If
 
-            UserAndGroup.Tables("_set_User").Rows.Add(newData)
+            UserAndGroup.Tables(TABLE_USER).Rows.Add(newData)
 
             XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_SET_USER_CHANGES_AFFECT_AFTER_SAVE, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
@@ -107,13 +107,13 @@ Partial Public Class XtraFrmUserManager
 
         '删除用户的所属群属关系
         Dim result() As DataRow
-        result = UserAndGroup.Tables("_set_xref_UserGroup").Select("UserID = '" & StockCardString.Encode(Me.SelectedUser("User").ToString()) & "'")
+        result = UserAndGroup.Tables(TABLE_GROUPACCESS).Select("UserID = '" & StockCardString.Encode(Me.SelectedUser("userID").ToString()) & "'")
         Dim aRow As DataRow
         If result.Length > 0 Then
             For Each aRow In result
-                For Each ggrow As DataRow In Me.UserAndGroup.Tables("_set_xref_UserGroup").Rows
+                For Each ggrow As DataRow In Me.UserAndGroup.Tables(TABLE_GROUPACCESS).Rows
 
-                    If ggrow.RowState <> DataRowState.Deleted AndAlso ggrow("UserID").ToString() = aRow("UserID").ToString() AndAlso ggrow("GroupID").ToString() = aRow("GroupID").ToString() Then
+                    If ggrow.RowState <> DataRowState.Deleted AndAlso ggrow("UserID").ToString() = aRow("UserID").ToString() AndAlso ggrow("GroupName").ToString() = aRow("GroupName").ToString() Then
                         ggrow.Delete()
                         Exit For
                     End If
@@ -123,10 +123,10 @@ Partial Public Class XtraFrmUserManager
 
         '删除用户的信息
         If Not Me.SelectedUser Is Nothing _
-            AndAlso Not Me.UserAndGroup.Tables("_set_User") Is Nothing Then
+            AndAlso Not Me.UserAndGroup.Tables(TABLE_USER) Is Nothing Then
 
-            For Each userrow As DataRow In Me.UserAndGroup.Tables("_set_User").Rows
-                If userrow.RowState <> DataRowState.Deleted AndAlso userrow("User").ToString() = Me.SelectedUser("User").ToString() Then
+            For Each userrow As DataRow In Me.UserAndGroup.Tables(TABLE_USER).Rows
+                If userrow.RowState <> DataRowState.Deleted AndAlso userrow("userID").ToString() = Me.SelectedUser("userID").ToString() Then
                     userrow.Delete()
                     Exit For
                 End If
@@ -144,32 +144,32 @@ Partial Public Class XtraFrmUserManager
     '---------------------------------------------------------------------------------
     Public Sub UpdateUserGroupInfo(ByVal Operation As String, Optional ByVal FromUser As Boolean = True, Optional ByVal GroupName As String = Nothing, Optional ByVal UserID As String = Nothing)
 
-        If Operation = "ADD" Then
+        If Operation = "Insert" Then
 
-            Dim dRow As DataRow = Me.UserAndGroup.Tables("_set_xref_UserGroup").NewRow()
+            Dim dRow As DataRow = Me.UserAndGroup.Tables(TABLE_GROUPACCESS).NewRow()
             If FromUser Then
 
-                dRow("GroupID") = GroupName.Trim()
-                dRow("UserID") = Me.SelectedUser("User").ToString().Trim()
+                dRow("GroupName") = GroupName.Trim()
+                dRow("UserID") = Me.SelectedUser("userID").ToString().Trim()
 
             Else
 
-                dRow("GroupID") = Me.SelectedGroup("Name")
+                dRow("GroupName") = Me.SelectedGroup("GroupName")
                 dRow("UserID") = UserID.Trim()
 
             End If
 
-            Me.UserAndGroup.Tables("_set_xref_UserGroup").Rows.Add(dRow)
+            Me.UserAndGroup.Tables(TABLE_GROUPACCESS).Rows.Add(dRow)
 
         End If
 
-        If Operation = "REMOVE" Then
+        If Operation = "Delete" Then
 
             Dim results() As DataRow
             If FromUser Then
-                results = Me.UserAndGroup.Tables("_set_xref_UserGroup").Select("UserID = '" & StockCardString.Encode(Me.SelectedUser("User").ToString()) & "' AND GroupID = '" & StockCardString.Encode(GroupName.Trim()) & "'")
+                results = Me.UserAndGroup.Tables(TABLE_GROUPACCESS).Select("UserID = '" & StockCardString.Encode(Me.SelectedUser("userID").ToString()) & "' AND GroupName = '" & StockCardString.Encode(GroupName.Trim()) & "'")
             Else
-                results = Me.UserAndGroup.Tables("_set_xref_UserGroup").Select("UserID = '" & StockCardString.Encode(UserID) & "' AND GroupID = '" & StockCardString.Encode(Me.SelectedGroup("Name").ToString()) & "'")
+                results = Me.UserAndGroup.Tables(TABLE_GROUPACCESS).Select("UserID = '" & StockCardString.Encode(UserID) & "' AND GroupName = '" & StockCardString.Encode(Me.SelectedGroup("GroupName").ToString()) & "'")
             End If
 
             If results.Length > 0 Then
@@ -177,9 +177,9 @@ Partial Public Class XtraFrmUserManager
                 Dim aRow As DataRow
                 For Each aRow In results
 
-                    For Each ggrow As DataRow In Me.UserAndGroup.Tables("_set_xref_UserGroup").Rows
+                    For Each ggrow As DataRow In Me.UserAndGroup.Tables(TABLE_GROUPACCESS).Rows
 
-                        If ggrow.RowState <> DataRowState.Deleted AndAlso ggrow("UserID").ToString() = aRow("UserID").ToString() AndAlso ggrow("GroupID").ToString() = aRow("GroupID").ToString() Then
+                        If ggrow.RowState <> DataRowState.Deleted AndAlso ggrow("UserID").ToString() = aRow("UserID").ToString() AndAlso ggrow("GroupName").ToString() = aRow("GroupName").ToString() Then
                             aRow.Delete()
                             Exit For
                         End If
@@ -200,16 +200,16 @@ Partial Public Class XtraFrmUserManager
 
         If Not Me.SelectedGroup Is Nothing Then
 
-            If Not Convert.IsDBNull(Me.SelectedGroup("Name")) AndAlso Me.SelectedGroup("Name").ToString() <> String.Empty Then
-                Me.txtGroupName.Text = Me.SelectedGroup("Name").ToString().Trim()
+            If Not Convert.IsDBNull(Me.SelectedGroup("GroupName")) AndAlso Me.SelectedGroup("GroupName").ToString() <> String.Empty Then
+                Me.txtGroupName.Text = Me.SelectedGroup("GroupName").ToString().Trim()
                 CType(Me.txtGroupName.Properties, DevExpress.XtraEditors.Repository.RepositoryItem).ReadOnly = True
             Else
                 Me.txtGroupName.Text = String.Empty
                 CType(Me.txtGroupName.Properties, DevExpress.XtraEditors.Repository.RepositoryItem).ReadOnly = False
             End If
 
-            If Not Convert.IsDBNull(Me.SelectedGroup("Description")) AndAlso Me.SelectedGroup("Description").ToString() <> String.Empty Then
-                Me.txtGroupDesc.Text = Me.SelectedGroup("Description").ToString().Trim()
+            If Not Convert.IsDBNull(Me.SelectedGroup("GroupDesc")) AndAlso Me.SelectedGroup("GroupDesc").ToString() <> String.Empty Then
+                Me.txtGroupDesc.Text = Me.SelectedGroup("GroupDesc").ToString().Trim()
             Else
                 Me.txtGroupDesc.Text = String.Empty
             End If
@@ -226,20 +226,20 @@ Partial Public Class XtraFrmUserManager
 
         '检查记录是否已经存在
         If UserAndGroup.Tables.Count > 0 AndAlso _
-        Not UserAndGroup.Tables("_set_Group") Is Nothing Then
+        Not UserAndGroup.Tables(TABLE_GROUP) Is Nothing Then
 
             Dim result() As DataRow
-            result = UserAndGroup.Tables("_set_Group").Select("Name = '" & StockCardString.Encode(Me.txtGroupName.Text) & "'")
+            result = UserAndGroup.Tables(TABLE_GROUP).Select("GroupName = '" & StockCardString.Encode(Me.txtGroupName.Text) & "'")
 
             If result.Length = 0 Then
 
                 Dim newData As DataRow
-                newData = UserAndGroup.Tables("_set_Group").NewRow()
+                newData = UserAndGroup.Tables(TABLE_GROUP).NewRow()
 
-                newData("Name") = Me.txtGroupName.Text.Trim()
-                newData("Description") = Me.txtGroupDesc.Text.Trim()
+                newData("GroupName") = Me.txtGroupName.Text.Trim()
+                newData("GroupDesc") = Me.txtGroupDesc.Text.Trim()
 
-                UserAndGroup.Tables("_set_Group").Rows.Add(newData)
+                UserAndGroup.Tables(TABLE_GROUP).Rows.Add(newData)
 
                 XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_SET_GROUP_CHANGES_AFFECT_AFTER_SAVE, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
@@ -256,15 +256,15 @@ Partial Public Class XtraFrmUserManager
 
     Public Sub RemoveGroup()
 
-        If Me.UserAndGroup.Tables.Count > 0 AndAlso Not Me.UserAndGroup.Tables("_set_xref_UserGroup") Is Nothing AndAlso Not Me.SelectedGroup Is Nothing Then
+        If Me.UserAndGroup.Tables.Count > 0 AndAlso Not Me.UserAndGroup.Tables(TABLE_GROUPACCESS) Is Nothing AndAlso Not Me.SelectedGroup Is Nothing Then
             Dim results() As DataRow
-            results = UserAndGroup.Tables("_set_xref_UserGroup").Select("GroupID = '" & StockCardString.Encode(Me.SelectedGroup("Name").ToString()) & "'")
+            results = UserAndGroup.Tables(TABLE_GROUPACCESS).Select("GroupName = '" & StockCardString.Encode(Me.SelectedGroup("GroupName").ToString()) & "'")
             Dim aRow As DataRow
             If results.Length > 0 Then
                 For Each aRow In results
-                    For Each ggrow As DataRow In Me.UserAndGroup.Tables("_set_xref_UserGroup").Rows
+                    For Each ggrow As DataRow In Me.UserAndGroup.Tables(TABLE_GROUPACCESS).Rows
 
-                        If ggrow.RowState <> DataRowState.Deleted AndAlso ggrow("UserID").ToString() = aRow("UserID").ToString() AndAlso ggrow("GroupID").ToString() = aRow("GroupID").ToString() Then
+                        If ggrow.RowState <> DataRowState.Deleted AndAlso ggrow("UserID").ToString() = aRow("UserID").ToString() AndAlso ggrow("GroupName").ToString() = aRow("GroupName").ToString() Then
                             ggrow.Delete()
                             Exit For
                         End If
@@ -274,19 +274,19 @@ Partial Public Class XtraFrmUserManager
 
         End If
 
-        If Me.UserAndGroup.Tables.Count > 0 AndAlso Not Me.UserAndGroup.Tables("_set_xref_GroupRole") Is Nothing AndAlso Not Me.SelectedGroup Is Nothing Then
+        If Me.UserAndGroup.Tables.Count > 0 AndAlso Not Me.UserAndGroup.Tables(TABLE_GROUPPRIVILEGES) Is Nothing AndAlso Not Me.SelectedGroup Is Nothing Then
 
             Dim results() As DataRow
-            results = Me.UserAndGroup.Tables("_set_xref_GroupRole").Select("GroupID = '" & StockCardString.Encode(Me.SelectedGroup("Name").ToString()) & "'")
+            results = Me.UserAndGroup.Tables(TABLE_GROUPPRIVILEGES).Select("GroupName = '" & StockCardString.Encode(Me.SelectedGroup("GroupName").ToString()) & "'")
 
             If results.Length > 0 Then
 
                 Dim aRow As DataRow
                 For Each aRow In results
 
-                    For Each ggrow As DataRow In Me.UserAndGroup.Tables("_set_xref_GroupRole").Rows
+                    For Each ggrow As DataRow In Me.UserAndGroup.Tables(TABLE_GROUPPRIVILEGES).Rows
 
-                        If ggrow.RowState <> DataRowState.Deleted AndAlso ggrow("GroupID").ToString() = aRow("GroupID").ToString() AndAlso ggrow("RoleID").ToString() = aRow("RoleID").ToString() Then
+                        If ggrow.RowState <> DataRowState.Deleted AndAlso ggrow("GroupName").ToString() = aRow("GroupName").ToString() AndAlso ggrow("Privileges").ToString() = aRow("Privileges").ToString() Then
                             ggrow.Delete()
                             Exit For
                         End If
@@ -296,10 +296,10 @@ Partial Public Class XtraFrmUserManager
             End If
         End If
 
-        If Me.UserAndGroup.Tables.Count > 0 AndAlso Not Me.UserAndGroup.Tables("_set_Group") Is Nothing AndAlso Not Me.SelectedGroup Is Nothing Then
-            For Each ggrow As DataRow In Me.UserAndGroup.Tables("_set_Group").Rows
+        If Me.UserAndGroup.Tables.Count > 0 AndAlso Not Me.UserAndGroup.Tables(TABLE_GROUP) Is Nothing AndAlso Not Me.SelectedGroup Is Nothing Then
+            For Each ggrow As DataRow In Me.UserAndGroup.Tables(TABLE_GROUP).Rows
 
-                If ggrow.RowState <> DataRowState.Deleted AndAlso ggrow("Name").ToString() = Me.SelectedGroup("Name").ToString() Then
+                If ggrow.RowState <> DataRowState.Deleted AndAlso ggrow("GroupName").ToString() = Me.SelectedGroup("GroupName").ToString() Then
                     ggrow.Delete()
                     Exit For
                 End If
@@ -317,11 +317,11 @@ Partial Public Class XtraFrmUserManager
         If Me.txtGroupName.Text.Trim() <> String.Empty Then
             groupName = Me.txtGroupName.Text
         End If
-        result = Me.UserAndGroup.Tables("_set_Group").Select("Name = '" & StockCardString.Encode(groupName) & "'")
+        result = Me.UserAndGroup.Tables(TABLE_GROUP).Select("GroupName = '" & StockCardString.Encode(groupName) & "'")
 
         If result.Length > 0 Then
 
-            result(0)("Description") = Me.txtGroupDesc.Text.Trim()
+            result(0)("GroupDesc") = Me.txtGroupDesc.Text.Trim()
 
         End If
 
@@ -336,7 +336,7 @@ Partial Public Class XtraFrmUserManager
         If Me.txtUserId.Text.Trim() <> String.Empty Then
             user = Me.txtUserId.Text.Trim()
         End If
-        result = Me.UserAndGroup.Tables("_set_User").Select("User = '" & StockCardString.Encode(user) & "'")
+        result = Me.UserAndGroup.Tables(TABLE_USER).Select("userID = '" & StockCardString.Encode(user) & "'")
 
         If result.Length > 0 Then
 

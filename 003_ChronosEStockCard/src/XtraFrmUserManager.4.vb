@@ -8,15 +8,29 @@ Partial Public Class XtraFrmUserManager
     ''' <summary>
     ''' The row focused in the user grid. It is Nothing until a user exists.
     ''' </summary>
-    Private strCurrentUser As System.Data.DataRow
+    Private Property strCurrentUser As System.Data.DataRow
+        Get
+            Return SelectedUser
+        End Get
+        Set(ByVal value As System.Data.DataRow)
+            SelectedUser = value
+        End Set
+    End Property
     ''' <summary>
     ''' The row focused in the group grid. Privilege and member edits apply to this group.
     ''' </summary>
-    Private strCurrentGroupUser As System.Data.DataRow
+    Private Property strCurrentGroupUser As System.Data.DataRow
+        Get
+            Return SelectedGroup
+        End Get
+        Set(ByVal value As System.Data.DataRow)
+            SelectedGroup = value
+        End Set
+    End Property
     Private dsMasterSelect As System.Data.DataSet
     Private dsModulePrivileges As System.Data.DataSet
     Private dsModules As System.Data.DataSet
-    Private alGroups As ArrayList
+    Private alGroups As New ArrayList
 
 #End Region
 
@@ -48,14 +62,14 @@ Partial Public Class XtraFrmUserManager
         'select privileges of a group
         If dsMasterSelect.Tables.Count > 0 AndAlso Not dsMasterSelect.Tables("AccessGroupPrivileges") Is Nothing Then
 
-            Dim resultDR() As System.Data.DataRow = dsMasterSelect.Tables("AccessGroupPrivileges").Select("strGroupName ='" & EscapeSingleQuote(strCurrentGroupUser("strGroupName").ToString) & "'")
+            Dim resultDR() As System.Data.DataRow = dsMasterSelect.Tables("AccessGroupPrivileges").Select("GroupName ='" & EscapeSingleQuote(strCurrentGroupUser("GroupName").ToString) & "'")
 
             If resultDR.Length > 0 Then
                 For Each row As System.Data.DataRow In resultDR
                     ' Rows for the group are collected in alGroups and also checked in the tree.
                     If Not row.RowState = DataRowState.Deleted Then
-                        alGroups.Add(row("strModulePrivilege").ToString)
-                        BrowseTreeandMarkNode(tvPrivileges.Nodes(0), CType(row("strModulePrivilege").ToString, String), True)
+                        alGroups.Add(row("Privileges").ToString)
+                        BrowseTreeandMarkNode(tvPrivileges.Nodes(0), CType(row("Privileges").ToString, String), True)
                     End If
                 Next
             End If
@@ -67,10 +81,10 @@ Partial Public Class XtraFrmUserManager
             If Node.Tag Is Nothing Then Exit Sub
             If Not strCurrentGroupUser Is Nothing Then
                 Try
-                    Dim strGroupName As String = strCurrentGroupUser("strGroupName").ToString
+                    Dim strGroupName As String = strCurrentGroupUser("GroupName").ToString
                     Dim newRow As DataRow
                     newRow = dsMasterSelect.Tables("AccessGroupPrivileges").NewRow
-                    newRow("strGroupName") = strGroupName
+                    newRow("GroupName") = strGroupName
                     ' Columns are set by position, so column 1 must be the privilege key and
                     ' column 2 the caption, as CreateBlankTable builds them.
                     newRow(1) = CType(Node.Tag, String).ToString
@@ -82,9 +96,9 @@ Partial Public Class XtraFrmUserManager
             End If
         ElseIf Operation = "Remove" Then
             If Not strCurrentGroupUser Is Nothing Then
-                Dim strGroupName As String = strCurrentGroupUser("strGroupName").ToString
+                Dim strGroupName As String = strCurrentGroupUser("GroupName").ToString
                 Dim strModulePrivilege As String = CType(Node.Tag, String).ToString
-                Dim result() As System.Data.DataRow = dsMasterSelect.Tables("AccessGroupPrivileges").Select("strGroupName ='" & EscapeSingleQuote(strGroupName) & "' AND strModulePrivilege ='" & strModulePrivilege & "'")
+                Dim result() As System.Data.DataRow = dsMasterSelect.Tables("AccessGroupPrivileges").Select("GroupName ='" & EscapeSingleQuote(strGroupName) & "' AND Privileges ='" & strModulePrivilege & "'")
                 If result.Length > 0 Then
                     For Each row As System.Data.DataRow In result
                         If Not row.RowState = DataRowState.Deleted Then
@@ -92,7 +106,7 @@ Partial Public Class XtraFrmUserManager
                                 ' Rows already marked Deleted are skipped because comparing their
                                 ' fields would throw.
                                 If Not delrow.RowState = DataRowState.Deleted Then
-                                    If row("strGroupName").ToString = delrow("strGroupName").ToString AndAlso row("strModulePrivilege").ToString = delrow("strModulePrivilege").ToString Then
+                                    If row("GroupName").ToString = delrow("GroupName").ToString AndAlso row("Privileges").ToString = delrow("Privileges").ToString Then
                                         delrow.Delete()
                                         ' Deleting a row added since the last load removes it from
                                         ' Rows outright, so the enumeration has to stop here. The
@@ -130,7 +144,7 @@ Partial Public Class XtraFrmUserManager
                 ' Enumerating Rows also yields rows marked Deleted, and reading a field of one of
                 ' them throws.
                 If Not row.RowState = DataRowState.Deleted Then
-                    LsAlluser.Items.Add(row("strLogin").ToString)
+                    LsAlluser.Items.Add(row("userID").ToString)
                 End If
             Next
             If LsAlluser.Items.Count > 0 Then
@@ -141,15 +155,15 @@ Partial Public Class XtraFrmUserManager
         'select users with a given group
         If Not dsMasterSelect.Tables("AccessUsersInGroups") Is Nothing AndAlso dsMasterSelect.Tables("AccessUsersInGroups").Rows.Count > 0 Then
 
-            Dim result() As System.Data.DataRow = dsMasterSelect.Tables("AccessUsersInGroups").Select("strGroupName ='" & EscapeSingleQuote(strCurrentGroupUser("strGroupName").ToString) & "'")
+            Dim result() As System.Data.DataRow = dsMasterSelect.Tables("AccessUsersInGroups").Select("GroupName ='" & EscapeSingleQuote(strCurrentGroupUser("GroupName").ToString) & "'")
             LsSelectedUser.Items.Clear()
             If result.Length > 0 Then
                 For Each row As System.Data.DataRow In result
                     If Not row.RowState = DataRowState.Deleted Then
-                        LsSelectedUser.Items.Add(row("strLogin").ToString.Trim)
+                        LsSelectedUser.Items.Add(row("userID").ToString.Trim)
                         ' A member is moved out of LsAlluser so the login is shown on the selected
                         ' side only.
-                        LsAlluser.Items.Remove(row("strLogin").ToString.Trim)
+                        LsAlluser.Items.Remove(row("userID").ToString.Trim)
                     End If
                 Next
             Else
@@ -166,7 +180,7 @@ Partial Public Class XtraFrmUserManager
         If Not strCurrentUser Is Nothing Then
             ' The label is set before the Nothing check and keeps its old text when no user is
             ' focused.
-            lblUserGroupName.Text = strCurrentUser("strLogin").ToString & "'s Assigned Group"
+            lblUserGroupName.Text = strCurrentUser("userID").ToString & "'s Assigned Group"
         End If
         If strCurrentUser Is Nothing Then Exit Sub
 
@@ -175,7 +189,7 @@ Partial Public Class XtraFrmUserManager
             For Each row As System.Data.DataRow In dsMasterSelect.Tables("AccessGroup").Rows
                 ' Deleted rows are skipped here because reading their fields would throw.
                 If Not row.RowState = DataRowState.Deleted Then
-                    lsAllGroup.Items.Add(row("strGroupName").ToString)
+                    lsAllGroup.Items.Add(row("GroupName").ToString)
                 End If
             Next
             If lsAllGroup.Items.Count > 0 Then
@@ -186,7 +200,7 @@ Partial Public Class XtraFrmUserManager
         'populate existing groups for a user
         If Not dsMasterSelect.Tables("AccessUsersInGroups") Is Nothing AndAlso dsMasterSelect.Tables("AccessUsersInGroups").Rows.Count > 0 Then
 
-            Dim result() As System.Data.DataRow = dsMasterSelect.Tables("AccessUsersInGroups").Select("strLogin ='" & EscapeSingleQuote(strCurrentUser("strLogin").ToString) & "'")
+            Dim result() As System.Data.DataRow = dsMasterSelect.Tables("AccessUsersInGroups").Select("userID ='" & EscapeSingleQuote(strCurrentUser("userID").ToString) & "'")
 
             If result.Length > 0 Then
                 ' The selected list is cleared on both branches, so a user with no groups shows an
@@ -194,8 +208,8 @@ Partial Public Class XtraFrmUserManager
                 lsSelectedGroup.Items.Clear()
                 For Each row As System.Data.DataRow In result
                     If Not row.RowState = DataRowState.Deleted Then
-                        lsAllGroup.Items.Remove(row("strGroupName").ToString)
-                        lsSelectedGroup.Items.Add(row("strGroupName").ToString)
+                        lsAllGroup.Items.Remove(row("GroupName").ToString)
+                        lsSelectedGroup.Items.Add(row("GroupName").ToString)
                     End If
                 Next
 
@@ -216,7 +230,10 @@ Partial Public Class XtraFrmUserManager
     Private Sub PopulateUserManager()
         'Mapping
 
-        dsMasterSelect = LookupUserManager(gcurrentServer, currentDataBase, UserManagerTable.All)
+        dsMasterSelect = LoadUserManagerTables()
+        ' The save (mdsUserManager) and the user and group edits (UserAndGroup, GrantUser) work on
+        ' these same tables.
+        mdsUserManager = dsMasterSelect : UserAndGroup = dsMasterSelect : GrantUser = dsMasterSelect
         ' With no tables returned, an empty schema is built first. CreateRelation and
         ' SynchronizeData index the four tables by name and would fail on a missing one.
         If dsMasterSelect.Tables.Count > 0 Then
@@ -265,25 +282,24 @@ Partial Public Class XtraFrmUserManager
     Private Sub CreateRelation()
         'MASTER
         Dim pk(1) As DataColumn
-        ' Column lookup by name ignores case, so "rowID" also finds the "RowID" column that
-        ' CreateBlankTable adds.
-        pk(0) = dsMasterSelect.Tables("AccessUser").Columns("rowID")
+        ' A user is keyed by its login and a group by its name, as the save finds them.
+        pk(0) = dsMasterSelect.Tables("AccessUser").Columns("userID")
         dsMasterSelect.Tables("AccessUser").PrimaryKey = pk
 
         Dim pk2(1) As DataColumn
-        pk2(0) = dsMasterSelect.Tables("AccessGroup").Columns("rowID")
+        pk2(0) = dsMasterSelect.Tables("AccessGroup").Columns("GroupName")
         dsMasterSelect.Tables("AccessGroup").PrimaryKey = pk2
 
         'DETAIL
         Dim pk3(2) As DataColumn
-        pk3(0) = dsMasterSelect.Tables("AccessUsersInGroups").Columns("strGroupName")
-        pk3(1) = dsMasterSelect.Tables("AccessUsersInGroups").Columns("strLogin")
+        pk3(0) = dsMasterSelect.Tables("AccessUsersInGroups").Columns("GroupName")
+        pk3(1) = dsMasterSelect.Tables("AccessUsersInGroups").Columns("userID")
         dsMasterSelect.Tables("AccessUsersInGroups").PrimaryKey = pk3
 
         ' Each privilege appears at most once per group. AddRemovePrivileges depends on this key.
         Dim pk4(2) As DataColumn
-        pk4(0) = dsMasterSelect.Tables("AccessGroupPrivileges").Columns("strGroupName")
-        pk4(1) = dsMasterSelect.Tables("AccessGroupPrivileges").Columns("strModulePrivilege")
+        pk4(0) = dsMasterSelect.Tables("AccessGroupPrivileges").Columns("GroupName")
+        pk4(1) = dsMasterSelect.Tables("AccessGroupPrivileges").Columns("Privileges")
         dsMasterSelect.Tables("AccessGroupPrivileges").PrimaryKey = pk4
     End Sub
 
@@ -323,7 +339,7 @@ Partial Public Class XtraFrmUserManager
         gMainForm.frmUserManager = Nothing
     End Sub
 
-    Private Sub frmUserManager_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmUserManager_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Only a close started by the user asks about unsaved changes. Any other close reason
         ' discards them silently.
         If e.CloseReason = CloseReason.UserClosing Then
@@ -340,7 +356,7 @@ Partial Public Class XtraFrmUserManager
         End If
     End Sub
 
-    Private Sub frmUserManager_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmUserManager_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ApplyDefaultSkin(Me)
         setActiveBackColor(Me)
         ApplyDefaultSkinGridView(GridViewGroup, GridControlGroup, False, False)

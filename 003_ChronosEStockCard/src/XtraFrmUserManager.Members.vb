@@ -4,10 +4,37 @@ Imports System.IO
 Partial Public Class XtraFrmUserManager
 
     ' Names of the tables of mdsUserManager: users, groups, users' groups, groups' privileges.
-    Private Const TABLE_USER As String = "User"
-    Private Const TABLE_GROUP As String = "UserGroup"
-    Private Const TABLE_GROUPACCESS As String = "VerifyGroupForUser"
-    Private Const TABLE_GROUPPRIVILEGES As String = "GroupPrivilege"
+    Private Const TABLE_USER As String = "AccessUser"
+    Private Const TABLE_GROUP As String = "AccessGroup"
+    Private Const TABLE_GROUPACCESS As String = "AccessUsersInGroups"
+    Private Const TABLE_GROUPPRIVILEGES As String = "AccessGroupPrivileges"
+
+    ''' <summary>
+    ''' The company's users, groups, memberships and group privileges under the table and column
+    ''' names the grids and the save read ([User], UserGroup, VerifyGroupForUser, GroupPrivilege);
+    ''' the grids hide the first column and caption the next two.
+    ''' </summary>
+    Private Function LoadUserManagerTables() As DataSet
+        Dim ds As New DataSet
+        Dim da As New SqlDataAdapter
+        gcurrentServer.OpenDB()
+        da.SelectCommand = New SqlCommand
+        da.SelectCommand.Connection = gcurrentServer.DBConnection
+        da.SelectCommand.Parameters.AddWithValue("@CompanyID", currentDataBase)
+        da.SelectCommand.CommandText = "SELECT RowPointer AS rowID, RealName, UserID AS userID, Department, UserPasswd AS Password, PictureID FROM [User] WHERE CompanyID = @CompanyID ORDER BY UserID"
+        da.Fill(ds, TABLE_USER)
+        ' The handlers tell the administrator by UserAlias: the login, also of a user added here.
+        ds.Tables(TABLE_USER).Columns.Add("UserAlias", GetType(String), "userID")
+        da.SelectCommand.CommandText = "SELECT GroupName AS rowID, GroupName, GroupDesc FROM UserGroup WHERE CompanyID = @CompanyID ORDER BY GroupName"
+        da.Fill(ds, TABLE_GROUP)
+        da.SelectCommand.CommandText = "SELECT DISTINCT GroupName, UserID AS userID FROM VerifyGroupForUser WHERE CompanyID = @CompanyID"
+        da.Fill(ds, TABLE_GROUPACCESS)
+        da.SelectCommand.CommandText = "SELECT g.GroupName, g.PrivilegesCode AS Privileges, p.Name AS strModuleCaption FROM GroupPrivilege g LEFT JOIN Privileges p ON p.Code = g.PrivilegesCode WHERE g.CompanyID = @CompanyID"
+        da.Fill(ds, TABLE_GROUPPRIVILEGES)
+        da.Dispose()
+        gcurrentServer.CloseDB()
+        Return ds
+    End Function
 
     ''' <summary>The administrator account (the default user the company is created with); it can't be removed or regrouped.</summary>
     Private ReadOnly Property adminUserName As String

@@ -325,13 +325,10 @@ Partial Public Class clsChronosLocalization
             .LabelControl13.Text = My.Resources.String_FrmUserManager_LabelControl13_Text
             .cmdAddGroup.Text = My.Resources.String_FrmUserManager_cmdAddGroup_Text
             .cmdClearGroupInfo.Text = My.Resources.String_COM_cmdClear2_Text
-            ' The tree must already hold at least three root nodes, and roots 1 and 2 must each
-            ' have a child, or these indexers throw. Only root 0 and the first child of roots 1
-            ' and 2 are relabelled. Roots 1 and 2 and any other nodes keep the text they already
-            ' have.
+            ' The designer's tree: one root with two children.
             .tvPrivileges.Nodes(0).Text = My.Resources.String_FrmUserManager_tvPrivileges_Node0_Text
-            .tvPrivileges.Nodes(1).Nodes(0).Text = My.Resources.String_FrmUserManager_tvPrivileges_Node1_Text
-            .tvPrivileges.Nodes(2).Nodes(0).Text = My.Resources.String_FrmUserManager_tvPrivileges_Node2_Text
+            .tvPrivileges.Nodes(0).Nodes(0).Text = My.Resources.String_FrmUserManager_tvPrivileges_Node1_Text
+            .tvPrivileges.Nodes(0).Nodes(1).Text = My.Resources.String_FrmUserManager_tvPrivileges_Node2_Text
             .LabelControl16.Text = My.Resources.String_FrmUserManager_LabelControl16_Text
             .LabelControl15.Text = My.Resources.String_FrmUserManager_LabelControl15_Text
         End With

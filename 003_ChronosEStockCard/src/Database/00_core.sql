@@ -3,11 +3,12 @@
 -- and the password check the login query calls. Each *.sql file of this folder runs in name order
 -- on a new database; GO separates batches.
 
--- A user of one company; UserID is the login name, UserPasswd the password as typed.
+-- A user of one company; UserID is the login name, UserPasswd the password as typed; UserName is
+-- read as text by the login, and the user manager writes none (empty).
 CREATE TABLE [User] (
     RowPointer int IDENTITY(1,1) PRIMARY KEY,
     UserID nvarchar(50) NOT NULL,
-    UserName nvarchar(100) NULL,
+    UserName nvarchar(100) NULL DEFAULT '',
     UserPasswd nvarchar(100) NULL,
     RealName nvarchar(100) NULL,
     Department nvarchar(100) NULL,

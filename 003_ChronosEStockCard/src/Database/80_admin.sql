@@ -203,3 +203,24 @@ CREATE TABLE device_manager (
     Activation_Code nvarchar(200) NULL
 );
 GO
+
+-- The modules and their privileges the user manager loads beside the users (LookupModule,
+-- LookupModulePrivileges).
+CREATE TABLE ADM_MODULE (
+    ID int IDENTITY(1,1) PRIMARY KEY,
+    Name nvarchar(100) NULL,
+    Active int NULL
+);
+GO
+CREATE TABLE ModuleDetail (
+    ID int IDENTITY(1,1) PRIMARY KEY,
+    Code nvarchar(50) NULL,
+    Name nvarchar(200) NULL,
+    Priority int NULL
+);
+GO
+CREATE TABLE ModuleList (
+    ModuleDetailID int NULL,
+    ModuleName nvarchar(100) NULL
+);
+GO

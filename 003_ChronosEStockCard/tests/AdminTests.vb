@@ -1,0 +1,124 @@
+Imports System.Collections.Generic
+Imports System.Data
+Imports System.Data.SqlClient
+Imports System.Reflection
+Imports DevExpress.XtraGrid.Views.Grid
+Imports TestSupport
+Imports Chronos.EStockCard
+Imports Chronos.EStockCard.clsMigrationTools
+
+' Administration and utilities (J55-J62): the screens are opened as the main window's utilities
+' tree and navigation links open them, on a database the schema makes, with rows the tests insert.
+Public Class AdminTests
+
+    ''' <summary>Answers every message box the screen shows (as a user pressing the button) and keeps their captions and texts.</summary>
+    Private NotInheritable Class DialogAnswer
+        Implements IDisposable
+        Private ReadOnly m_timer As New Timer With {.Interval = 30}
+        Public ReadOnly Shown As New List(Of String)
+        Public Sub New(answer As DialogResult)
+            AddHandler m_timer.Tick,
+                Sub()
+                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                        If f.GetType().Name = "MessageBoxForm" Then
+                            Shown.Add(f.Text & "|" & String.Join(" ", f.Controls.Cast(Of Control)().Select(Function(c) c.Text)))
+                            f.DialogResult = answer
+                        End If
+                    Next
+                End Sub
+            m_timer.Start()
+        End Sub
+        Public Sub Dispose() Implements IDisposable.Dispose
+            m_timer.Dispose()
+        End Sub
+    End Class
+
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    ''' <summary>A control or field of a screen (the designer's fields are Friend).</summary>
+    Private Shared Function M(o As Object, name As String) As Object
+        Dim t As Type = o.GetType()
+        Do While t IsNot Nothing
+            Dim p = t.GetProperty(name, Flags Or BindingFlags.DeclaredOnly)
+            If p IsNot Nothing Then Return p.GetValue(o)
+            Dim f = t.GetField(name, Flags Or BindingFlags.DeclaredOnly)
+            If f IsNot Nothing Then Return f.GetValue(o)
+            t = t.BaseType
+        Loop
+        Throw New MissingMemberException(o.GetType().Name, name)
+    End Function
+
+    ''' <summary>Calls a screen's own (private) member, as its handlers do.</summary>
+    Private Shared Function Run(o As Object, name As String, ParamArray args() As Object) As Object
+        Try
+            Return o.GetType().GetMethod(name, Flags).Invoke(o, args)
+        Catch ex As TargetInvocationException
+            Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex.InnerException).Throw()
+            Return Nothing
+        End Try
+    End Function
+
+    ''' <summary>Points the program at the stand-in as the login leaves it: the connection and company 1.</summary>
+    Private Shared Function Connect(server As SqlServerStandIn) As DBsetting
+        Dim db As New DBsetting With {.SQLServerName = server.ServerName, .DatabaseName = "eStock",
+                                      .LoginUser = server.Login, .Password = server.Password}
+        Assert.Equal("OK", db.TestLogin())
+        Globals.g_DbConnection = db
+        Globals.g_CompanyID = 1
+        Return db
+    End Function
+
+    Private Shared Function Sql(server As SqlServerStandIn, text As String) As DataTable
+        Using conn As New SqlConnection(server.ConnectionString()), da As New SqlDataAdapter(text, conn)
+            Dim t As New DataTable
+            da.Fill(t)
+            Return t
+        End Using
+    End Function
+
+    ' J55: a group is given a privilege, a new user is put in it, and closing the user manager
+    ' with "save the changes" writes them; the new user then logs in (as XtraFrmLogin does) and
+    ' holds the privilege.
+    <Fact>
+    Public Sub NewUserLogsInWithTheGroupsPrivileges()
+        Using server As New SqlServerStandIn()
+            Dim db = Connect(server)
+            Sql(server, "INSERT INTO Privileges (Code, Name) VALUES ('STOCK_TAKE_NEW', 'New stock take')")
+            Using answers As New DialogAnswer(DialogResult.Yes)
+                Dim frm As New XtraFrmUserManager
+                frm.Show()
+                M(frm, "txtGroupName").Text = "Counters"
+                M(frm, "txtGroupDesc").Text = "Stock counters"
+                M(frm, "cmdAddGroup").PerformClick()
+                CType(M(frm, "GridViewGroup"), GridView).FocusedRowHandle = 0
+                ' The privilege tree's node for the code, ticked (tvPrivileges_AfterCheck).
+                Run(frm, "AddRemovePrivileges", New TreeNode("New stock take") With {.Tag = "STOCK_TAKE_NEW"}, "Add")
+                ' Saved first: a membership is written as the group's privileges already saved.
+                M(frm, "cmdSave").PerformClick()
+
+                M(frm, "cmdClearUser").PerformClick()
+                M(frm, "txtUserId").Text = "ann"
+                M(frm, "txtPassword").Text = "pw1"
+                M(frm, "txtUserRetypePassword").Text = "pw1"
+                M(frm, "txtRealName").Text = "Ann Smith"
+                M(frm, "cmdAddUser").PerformClick()
+                CType(M(frm, "GridViewUser"), GridView).FocusedRowHandle = 0
+                M(frm, "XtraTabControlUserDetail").SelectedTabPage = M(frm, "XtraTabPageGroup")
+                Dim allGroups = M(frm, "lsAllGroup")
+                Assert.Equal("Counters", allGroups.Items(0).ToString())
+                allGroups.SelectedIndex = 0
+                M(frm, "cmdMoveRight").PerformClick()
+                frm.Close()
+                Assert.True(frm.IsDisposed)
+            End Using
+
+            Dim login As New ClsUserManager(db)
+            Assert.False(login.VerifyUserName("ann", "wrong", 1))
+            Assert.True(login.VerifyUserName("ann", "pw1", 1))
+            login.ReadPrivileges(1)
+            Assert.True(login.IsPrivilegesCodeAllowed("STOCK_TAKE_NEW"))
+            Assert.Equal("Ann Smith", Sql(server, "SELECT RealName FROM [User] WHERE UserID = 'ann'").Rows(0)(0))
+        End Using
+    End Sub
+
+End Class
