@@ -2393,9 +2393,10 @@ Namespace Global
                 End Get
             End Property
 
+            ''' <summary>The menu's transfer button opens the screen of the transfer node: the same text.</summary>
             Public Shared ReadOnly Property String_FrmMain_tvOperation_ndStockTransfer_Text_Out As String
                 Get
-                    Return My.Resources.ResourceManager.GetString("String_FrmMain_tvOperation_ndStockTransfer_Text_Out")
+                    Return My.Resources.ResourceManager.GetString("String_FrmMain_tvOperation_ndStockTransfer_Text")
                 End Get
             End Property
         End Class
@@ -2423,7 +2424,7 @@ Namespace Global.RAFramework.eStockCard
         Public Const strShippingTerm As String = "ShippingTerm"
         Public Const tbShippingMethod As String = "shipping_method"
         Public Const strShippingMethod As String = "ShippingMethod"
-        Public Const tbCustomer As String = "customer"
+        Public Const tbCustomer As String = "tbCustomer"
         Public Const strCustomer As String = "Customer"
         Public Const tbCustomerContact As String = "customer_contact"
         Public Const strCustomerContact As String = "CustomerContact"
@@ -2521,7 +2522,7 @@ Namespace Global.Chronos.EStockCard
     ' Common's SQL quoting helpers under the names the screens call through Common.
     Partial Public Class Common
         ' Editing modes of the company profile dialogs, and the columns and tables the login reads.
-        Public Const Table_Mode_Add As String = "NEW"
+        Public Const Table_Mode_Add As String = "Add"
         Public Const Table_Mode_EditProfile As String = "EDIT"
         Public Const CMREC_STR_COMPANY_COMPANY As String = "Desc_1"
         Public Const tbCompanyProfile As String = "Company Profile"
