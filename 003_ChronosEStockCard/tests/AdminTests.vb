@@ -121,4 +121,30 @@ Public Class AdminTests
         End Using
     End Sub
 
+    ' The user manager's checks: a password typed twice differently adds no user, nor does a login
+    ' already taken; only the user typed right is written by the save.
+    <Fact>
+    Public Sub MistypedPasswordOrTakenLoginAddsNoUser()
+        Using server As New SqlServerStandIn()
+            Connect(server)
+            Sql(server, "INSERT INTO [User] (UserID, UserPasswd, RealName, CompanyID) VALUES ('bob', 'pw', 'Bob', 1)")
+            Using answers As New DialogAnswer(DialogResult.Yes)
+                Dim frm As New XtraFrmUserManager
+                frm.Show()
+                For Each typed In {({"carl", "pw1", "pw2"}), ({"bob", "pw1", "pw1"}), ({"dora", "pw1", "pw1"})}
+                    M(frm, "cmdClearUser").PerformClick()
+                    M(frm, "txtUserId").Text = typed(0)
+                    M(frm, "txtPassword").Text = typed(1)
+                    M(frm, "txtUserRetypePassword").Text = typed(2)
+                    M(frm, "txtRealName").Text = "Someone"
+                    M(frm, "cmdAddUser").PerformClick()
+                Next
+                M(frm, "cmdSave").PerformClick()
+                frm.Close()
+            End Using
+            Dim users = Sql(server, "SELECT UserID FROM [User] ORDER BY UserID").Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString())
+            Assert.Equal({"bob", "dora"}, users.ToArray())
+        End Using
+    End Sub
+
 End Class
