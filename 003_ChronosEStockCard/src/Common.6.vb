@@ -81,6 +81,12 @@ Partial Public Class Common
 
             Case "ProcurementType"
                 dataAdapter.SelectCommand.CommandText = "SELECT ProcurementTypeID FROM tblProcurementType WHERE Code='" & value.Trim.ToUpper & "' AND CompanyID='" & CompanyID & "'"
+
+            Case "intCustID"
+                ' The customer the customer screen has just saved (XtraFrmCustomer.SaveCurPos).
+                dataAdapter.SelectCommand.CommandText = "SELECT intCustID FROM CustomerInfo WHERE strCustCode=@code AND intCompanyID=@company"
+                dataAdapter.SelectCommand.Parameters.AddWithValue("@code", value.Replace("''", "'").Trim)
+                dataAdapter.SelectCommand.Parameters.AddWithValue("@company", CompanyID)
         End Select
 
 

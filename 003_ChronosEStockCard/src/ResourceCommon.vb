@@ -183,7 +183,7 @@ Partial Public Class ResourceCommon
             dsSalesInCharge.Tables("SalesInCharge").Columns.Add("Description")
         End If
 
-        LookupList.Properties.DataSource = dsSalesInCharge.Tables("SalesInCharge")
+        LookupList.Properties.DataSource = dsSalesInCharge.Tables(0)
         LookupList.Properties.DisplayMember = "Description"
         LookupList.Properties.ValueMember = "Id"
 

@@ -106,8 +106,7 @@ Public Class clsCustomer
                 sb.Append("" & oRow.StrReserveCol14 & "")
                 sb.Append(",")
                 sb.Append("'" & FixApostrophes(oRow.StrReserveCol15) & "'")
-                sb.Append(",")
-                sb.Append("" & oRow.intCompanyID & ")")
+                sb.Append(")")
                 sb.Append("IF NOT EXISTS(SELECT strCustCode FROM dbo.Customer WHERE strCustCode='" & FixApostrophes(oRow.strCustCode.Trim.ToUpper()) & "' AND  intCompanyID = " & oRow.intCompanyID & ")")
 
                 If oRow.SalesPerson.ToString.Trim <> String.Empty Then

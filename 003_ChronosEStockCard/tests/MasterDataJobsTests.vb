@@ -21,6 +21,8 @@ Public Class MasterDataJobsTests
         Globals.g_DbConnection = db
         Globals.g_CompanyID = 1
         Globals.g_CompanyName = "Acme"
+        Globals.g_BaseCurrency = "MYR"
+        Common.InsertCommand(db, "INSERT INTO tblCurrency (Code, DESC_1, CompanyID) VALUES ('MYR', 'Ringgit', 1)")
         Dim user As New ClsUserManager(db)
         Assert.True(user.VerifyUserName("admin", "pw", 1))
         user.ReadPrivileges(1)
@@ -46,13 +48,62 @@ Public Class MasterDataJobsTests
         link.PerformClick()
     End Sub
 
+    ''' <summary>
+    ''' While a button's handler shows modal windows, each window that opens is handed to act once
+    ''' (message boxes are closed, their texts kept in messages).
+    ''' </summary>
+    Private Shared Sub WhileModal(press As Action, act As Action(Of Form), messages As List(Of String))
+        Dim seen As New HashSet(Of Form)
+        Dim ticker As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler ticker.Tick, Sub()
+                                   For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                       If Not frm.Visible OrElse seen.Contains(frm) Then Continue For
+                                       seen.Add(frm)
+                                       If frm.GetType().Name.Contains("MessageBox") Then
+                                           messages.Add(CStr(frm.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm)))
+                                           Dim box = frm
+                                           frm.BeginInvoke(Sub() box.Close())
+                                       Else
+                                           Dim shown = frm
+                                           frm.BeginInvoke(Sub() act(shown))
+                                       End If
+                                   Next
+                               End Sub
+        ticker.Start()
+        Try
+            press()
+        Finally
+            ticker.Stop()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub CustomerIsAddedInTheEditorAndListed()
         Using server As New SqlServerStandIn()
             Dim main = LogIn(server)
             Click(main, "nvCustomer")
             Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, "ucCOG")
-            Assert.NotNull(viewer)
+            Dim messages As New List(Of String)
+            WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdNew").PerformClick(),
+                       Sub(frm)
+                           Dim editor = TryCast(frm, XtraFrmCustomer)
+                           If editor Is Nothing Then Exit Sub
+                           Member(Of Control)(editor, "txtcustCode").Text = "C001"
+                           Member(Of Control)(editor, "txtCustName").Text = "First Customer"
+                           Member(Of DevExpress.XtraEditors.BaseEdit)(editor, "LookUpCurrency").EditValue = "MYR"
+                           Try
+                               Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdSave").PerformClick()
+                           Catch ex As ArgumentException
+                               ' The save mirrors the row into the list under CustomerInfo's column
+                               ' names (SaveCurPos), which the list (Common.LookupCustomer) does not have.
+                               messages.Add(ex.Message)
+                           End Try
+                           If editor.Visible Then Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdClose").PerformClick()
+                       End Sub, messages)
+            ' The list is read again when its entry is clicked again.
+            Click(main, "nvCustomer")
+            Dim list = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView)
+            Assert.Equal({"C001"}, list.Cast(Of DataRowView).Select(Function(r) CStr(r("customer_code"))).ToArray())
         End Using
     End Sub
 

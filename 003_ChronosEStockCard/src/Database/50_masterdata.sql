@@ -664,3 +664,78 @@ SELECT strCustCode AS Debtor_Code, strCustName AS Debtor_name, intCompanyID AS C
 FROM CustomerInfo
 WHERE intStatusID IS NULL OR intStatusID <> -10;
 GO
+
+-- The currencies the currency boxes list (Common.LookupCurrency) and their status rows.
+CREATE TABLE tblCurrency (
+    CurrencyID int IDENTITY(1,1) PRIMARY KEY,
+    Code nvarchar(50) NULL,
+    DESC_1 nvarchar(255) NULL,
+    DESC_2 nvarchar(255) NULL,
+    Blank_1 nvarchar(255) NULL,
+    CompanyID int NULL
+);
+GO
+
+CREATE TABLE tblCurrencyStatus (
+    CurrencyStatus int NULL,
+    Code nvarchar(50) NULL,
+    DESC_1 nvarchar(255) NULL,
+    DESC_2 nvarchar(255) NULL,
+    Blank_1 nvarchar(255) NULL
+);
+GO
+
+-- Customer groups (the customer's group box, Common.LookupCustomerGroup).
+CREATE TABLE T_CustomerGroup (
+    Code nvarchar(50) NULL,
+    GroupCode nvarchar(50) NULL,
+    Description nvarchar(255) NULL,
+    CompanyID int NULL
+);
+GO
+
+-- The salespeople as the sales-in-charge box lists them (Common.LookupSalesInCharge): the ones the
+-- customer save adds to SalesPerson.
+CREATE VIEW T_Staff AS
+SELECT strSales AS Id, strSales AS StaffCode, strSales AS Description, strSales AS Initial, intCompanyID AS CompanyID,
+    1 AS IsCurrentSaleStaff
+FROM SalesPerson;
+GO
+
+-- The payment terms as the payment-term boxes list them (Common.LookupPaymentTerm): the ones
+-- clsPaymentTerm writes; a voided term (intStatusID -10) is listed among the status rows.
+CREATE VIEW tblPaymentTerm AS
+SELECT intPaymentTermID AS PaymentTermID, strCode AS Code, strDesc AS Desc_1,
+    CAST(NULL AS nvarchar(255)) AS Desc_2, CAST(NULL AS nvarchar(255)) AS DESC_3, intCompanyID AS CompanyID
+FROM tbPaymentTerm
+WHERE intStatusID IS NULL OR intStatusID <> -10;
+GO
+
+CREATE VIEW tblPaymentTermStatus AS
+SELECT intPaymentTermID AS PaymentTermsStatus, strCode AS Code, strDesc AS Desc_1,
+    CAST(NULL AS nvarchar(255)) AS Desc_2, CAST(NULL AS nvarchar(255)) AS DESC_3, intCompanyID AS CompanyID
+FROM tbPaymentTerm
+WHERE intStatusID = -10;
+GO
+
+-- The captions the customer screen gives its reserve fields (clsCustomInfoOp, one row per field).
+CREATE TABLE CUSTOMER_SETUP (
+    ReserveCol nvarchar(50) NULL,
+    Name nvarchar(255) NULL,
+    userID nvarchar(50) NULL,
+    companyID int NULL
+);
+GO
+
+-- The exchange rates as the day's rate is read (Common.getTodayCurrencyRate): the ones clsCurrency
+-- writes, each from the date it starts.
+CREATE VIEW CurrencyRateMaster AS
+SELECT strFromCurrency AS from_currency, strToCurrency AS to_currency, dblConvertRatio AS exchange_rate,
+    dtFromDate AS real_exchange_date, dtToDate AS end_date, intCompanyID AS company_id
+FROM tbCurrencyConvert;
+GO
+
+-- The columns the customer save checks and reads under dbo.Customer (clsCustomer.Save: the code
+-- check and the customer of an item sell price).
+ALTER TABLE customer ADD strCustCode nvarchar(255) NULL, intCustID int NULL, intCompanyID int NULL;
+GO
