@@ -16,13 +16,13 @@ Partial Public Class XtraFrmRetrieve
     '**************************OUT Item************************************
     Private moItemOUTResult As AdvancedSearchResult 'Result of advanced search for output
     Private mvBinSearchOUTResult As SearchOUTResult ' result of Bin advanced search for output
-    Private mvItemStockList As ArrayList ' Show stock result of Stock Card search for item detail so shows for output pages
+    Private mvItemStockList As New ArrayList ' Show stock result of Stock Card search for item detail so shows for output pages
     Private GridViewItemStock As DevExpress.XtraGrid.GridControl
     Private VlookupOUTDS As DataSet 'Dataset of visibles lookup field
     ''' <summary>
     ''' Cleared together with AllStockCardngandOUTTotalLeftQty in ClearScreen.
     ''' </summary>
-    Private AllStockCardngandOUTQtyTable As Hashtable  ' All stock qty and out qty on page
+    Private AllStockCardngandOUTQtyTable As New Hashtable  ' All stock qty and out qty on page
     Private AllStockCardngandOUTTotalLeftQty As Double  'OUT Total Toal that not saved yet
     Private BalanceOfTopValueAfterSaved As Integer
 
@@ -145,7 +145,6 @@ Partial Public Class XtraFrmRetrieve
         InitialLookupField()
         Me.GridControlStock.DataSource = Nothing
 
-        ' The table and the list must already exist, because Clear on Nothing throws.
         Me.AllStockCardngandOUTQtyTable.Clear()
         ' Reset together with the table so the running total matches an empty grid.
         Me.AllStockCardngandOUTTotalLeftQty = 0

@@ -43,7 +43,7 @@ Partial Public Class XtraFrmStkReserve
         oDS.Tables(0).Columns("conv_unit").ColumnName = "Conversion Unit"
         oDS.Tables(0).Columns("selling_unit").ColumnName = "Selling Unit"
 
-        oRow = oDS.Tables(0).NewRow : oRow("item_c") = "" : oDS.Tables(0).Rows.InsertAt(oRow, 0)
+        oRow = oDS.Tables(0).NewRow : oRow("Item Code") = "" : oDS.Tables(0).Rows.InsertAt(oRow, 0)
 
         cboItemCode.Properties.DataSource = oDS.Tables(0)
         ' DisplayMember uses the renamed caption "Item Code", not "item_c".

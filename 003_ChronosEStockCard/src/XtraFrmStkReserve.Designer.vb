@@ -225,6 +225,7 @@ Partial Class XtraFrmStkReserve
         'cmdFilter
         Me.cmdFilter.Name = "cmdFilter"
         Me.cmdFilter.Text = "..."
+        Me.cmdFilter.SuperTip = New DevExpress.Utils.SuperToolTip
         'cmdFind
         Me.cmdFind.Name = "cmdFind"
         Me.cmdFind.Text = "Search"

@@ -99,8 +99,7 @@ Partial Public Class XtraFrmStorage
 
     ''' <summary>
     ''' Full reset for a new item. Unlike ClearForNextQty, it also clears the item, UOM, picture,
-    ''' packing and custom fields. mINFieldDataSet and mPackingDataSet must be non-Nothing on entry,
-    ''' or Dispose throws NullReferenceException.
+    ''' packing and custom fields.
     ''' </summary>
     Public Sub ClearScreen()
 

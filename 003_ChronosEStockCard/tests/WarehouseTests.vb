@@ -36,6 +36,8 @@ Public Class WarehouseTests
 
     ' The main window and its operation menu, as the login leaves them.
     Private Shared Function OperationMenu() As XtraUserCtrlOperationMenu
+        Globals.gUserProgramData = IO.Path.GetTempPath
+        Globals.g_ProductArray = New ProductEditionLimitControl(String.Empty)
         Globals.g_MainForm = New XtraFrmMain
         Said.Clear()
         Answerer.Start()
@@ -79,6 +81,62 @@ Public Class WarehouseTests
             Press(frm, "cmdSave")
             Assert.Equal({"Msg_Title_WAR"}, Said.ToArray)
             Assert.Equal(0, CInt(s.Scalar("SELECT COUNT(*) FROM S_StockTransferMaster")))
+        End Using
+    End Sub
+
+    ' An item of the company's item master, which the warehouse screens' item boxes list.
+    Private Shared Sub SeedItem(s As ProgramSession)
+        s.Execute("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemUOM, strItemDesc, intCompanyID, bVoid) VALUES ('BOLT', 'PCS', 'Bolt', @p0, 0)", Globals.g_CompanyID)
+    End Sub
+
+    ' J19: the IN screen opened from the operation menu lists the company's items; an IN without a
+    ' quantity is refused before the location search (the search itself is hidden SQL, clsINlookup).
+    <Fact>
+    Public Sub StockInListsItemsAndRefusesSearchWithoutQuantity()
+        Using s = ProgramSession.Start()
+            SeedItem(s)
+            Press(OperationMenu(), "cmdIN")
+            Dim frm = Globals.g_MainForm.frmStorage
+            Dim items = CType(Part(Of DevExpress.XtraEditors.LookUpEditBase)(frm, "ItemLookupEdit").Properties.DataSource, DataTable)
+            Assert.Equal({"BOLT"}, items.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("ITEM_DESC"))).ToArray)
+            Part(Of Object)(frm, "ItemLookupEdit").EditValue = "BOLT"
+            Part(Of Object)(frm, "itemUOMLookup").EditValue = "PCS"
+            Press(frm, "cmdsearch")
+            Assert.Equal({"Msg_Title_ERR"}, Said.ToArray)
+        End Using
+    End Sub
+
+    ' J21: the reserve screen opened from the operation menu lists the company's items by code.
+    <Fact>
+    Public Sub ReserveListsTheCompanysItems()
+        Using s = ProgramSession.Start()
+            SeedItem(s)
+            Press(OperationMenu(), "cmdLock")
+            Dim items = CType(Part(Of DevExpress.XtraEditors.GridLookUpEdit)(Globals.g_MainForm.frmStockReserve, "cboItemCode").Properties.DataSource, DataTable)
+            Assert.Equal({"", "BOLT"}, items.Rows.Cast(Of DataRow).Select(Function(r) r("Item Code").ToString).ToArray)
+        End Using
+    End Sub
+
+    ' J22: the release screen opened from the operation menu finds no reserved stock when none is reserved.
+    <Fact>
+    Public Sub ReleaseFindsNothingWhenNothingIsReserved()
+        Using s = ProgramSession.Start()
+            Press(OperationMenu(), "cmdUnlock")
+            Press(Globals.g_MainForm.frmStockRelease, "cmdRFind")
+            Assert.Equal({"Msg_Title_INFO"}, Said.ToArray)
+            Assert.Null(Part(Of DevExpress.XtraGrid.GridControl)(Globals.g_MainForm.frmStockRelease, "gc").DataSource)
+        End Using
+    End Sub
+
+    ' J20 and J25: the OUT screen (operation menu) and the stock edit screen (utilities tree) open in their tabs.
+    <Fact>
+    Public Sub StockOutAndStockEditOpenInTabs()
+        Using s = ProgramSession.Start()
+            Press(OperationMenu(), "cmdOUT")
+            GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", Any).Invoke(Globals.g_MainForm, {New TreeNode("Stock Edit")})
+            Dim main = Globals.g_MainForm
+            Assert.Same(main.TpOUT, main.frmOUTScreen.Parent)
+            Assert.Same(Part(Of Control)(main, "TpStockEdit"), main.frmStockEdit.Parent)
         End Using
     End Sub
 
