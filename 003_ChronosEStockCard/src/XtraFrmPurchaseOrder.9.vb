@@ -416,7 +416,7 @@ Partial Public Class XtraFrmPurchaseOrder
             Dim objVoidInfo As VoidInfo = New VoidInfo()
             objVoidInfo.strTxnNo = mstrTxnNo
             objVoidInfo.intRevTxnNo = mintRevTxnNo
-            objVoidInfo.strType = "TOLX"
+            objVoidInfo.strType = Comm.Type_PurchaseOrder
 
             objTxnBiz = New clsNewPurchaseOrder(objMain.UserInfo)
             If objTxnBiz.VoidTxn(objVoidInfo) = True Then

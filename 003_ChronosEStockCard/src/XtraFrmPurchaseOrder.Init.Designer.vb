@@ -298,29 +298,31 @@ Partial Class XtraFrmPurchaseOrder
         Me.GridColumn18.Caption = "Grid Column18"
         Me.GridColumn18.Visible = True
         Me.GridColumn18.VisibleIndex = 20
-        Me.GridViewTxnList.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.gcTxnNo, Me.gcTSONO, Me.gcStatus, Me.gcTxnDateTime, Me.gcRevTxnNo})
+        ' the order list's fields as CreateLHSGridTableStyle and GetPurchaseDetail name them
+        Me.GridViewTxnList.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.gcTxnNo, Me.gcTSONO, Me.gcStatus, Me.gcTxnDateTime, Me.gcRevTxnNo,
+            New DevExpress.XtraGrid.Columns.GridColumn With {.FieldName = "PoDesc"}, New DevExpress.XtraGrid.Columns.GridColumn With {.FieldName = "PoDetailKey"},
+            New DevExpress.XtraGrid.Columns.GridColumn With {.FieldName = "PoDetailID"}})
         Me.gcTxnList.RepositoryItems.AddRange(New DevExpress.XtraEditors.Repository.RepositoryItem() {Me.RepositoryItemCheckEdit2})
         Me.gcTxnNo.FieldName = "TxnNo"
         Me.gcTxnNo.Caption = "Txn No"
         Me.gcTxnNo.Visible = True
         Me.gcTxnNo.VisibleIndex = 0
-        Me.gcTSONO.FieldName = "TSONO"
-        Me.gcTSONO.Caption = "TSONO"
+        Me.gcTSONO.FieldName = "Supplier"
+        Me.gcTSONO.Caption = "Supplier"
         Me.gcTSONO.Visible = True
         Me.gcTSONO.VisibleIndex = 1
-        Me.gcStatus.FieldName = "Status"
-        Me.gcStatus.Caption = "Status"
+        Me.gcStatus.FieldName = "Description"
+        Me.gcStatus.Caption = "Description"
         Me.gcStatus.Visible = True
         Me.gcStatus.VisibleIndex = 2
-        Me.gcTxnDateTime.FieldName = "TxnDateTime"
-        Me.gcTxnDateTime.Caption = "Txn Date Time"
+        Me.gcTxnDateTime.FieldName = "TxnDate"
+        Me.gcTxnDateTime.Caption = "Txn Date"
         Me.gcTxnDateTime.Visible = True
         Me.gcTxnDateTime.VisibleIndex = 3
-        Me.gcRevTxnNo.FieldName = "RevTxnNo"
-        Me.gcRevTxnNo.Caption = "Rev Txn No"
+        Me.gcRevTxnNo.FieldName = "Amount"
+        Me.gcRevTxnNo.Caption = "Amount"
         Me.gcRevTxnNo.Visible = True
         Me.gcRevTxnNo.VisibleIndex = 4
-        Me.gcRevTxnNo.ColumnEdit = Me.RepositoryItemCheckEdit2
         Me.glkTaxScheme.Properties.View = Me.GridView8
         Me.glkPONo.Properties.View = Me.GridLookUpEdit2View
         Me.glkSupplier.Properties.View = Me.GridLookUpEdit1View
@@ -711,8 +713,9 @@ Partial Class XtraFrmPurchaseOrder
         Me.ClientSize = New System.Drawing.Size(1040, 966)
         Me.Controls.Add(Me.lycMain)
         Me.Name = "XtraFrmPurchaseOrder"
-        ' the form's handlers that name no Handles clause
-        AddHandler Me.Activated, AddressOf Me.XtraFrmPurchaseOrder_Activated
+        ' the form's handlers that name no Handles clause; the screen loads its data once, when shown
+        ' (a form inside a main-window tab is never activated)
+        AddHandler Me.Load, AddressOf Me.XtraFrmPurchaseOrder_Activated
         AddHandler Me.FormClosing, AddressOf Me.XtraFrmPurchaseOrder_FormClosing
         AddHandler Me.glkTaxScheme.Popup, AddressOf Me.GlkLookUpEdit_Popup
         AddHandler Me.glkPONo.Popup, AddressOf Me.GlkLookUpEdit_Popup

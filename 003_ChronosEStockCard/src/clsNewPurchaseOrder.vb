@@ -544,6 +544,9 @@ Partial Public Class clsNewPurchaseOrder
         ds.Tables("MasterTable").Columns.Add("ReserveCol14")
         ds.Tables("MasterTable").Columns("ReserveCol14").DataType = GetType(Double)
         ds.Tables("MasterTable").Columns.Add("ReserveCol15")
+        ' the screen's row number and new-record flag (XtraFrmPurchaseOrder.ClearGridDetail)
+        ds.Tables("MasterTable").Columns.Add("AutoRowNo")
+        ds.Tables("MasterTable").Columns.Add("IsNewRecord", GetType(Boolean))
     End Sub
     ''' <summary>
     ''' The same for "DetailTable". Qty, UOM, TaxAmount and ReserveCol3 to ReserveCol5 stay String.
@@ -1866,8 +1869,8 @@ Partial Public Class clsNewPurchaseOrder
     ''' <summary>
     ''' Sets the revision's status to the ID_Value of description 'XO' for PurchaseMaster.Status.
     ''' Only purchasemasterrev changes; purchasemaster.Status is not touched. Only strType "PONO"
-    ''' builds a statement. Any other value leaves the command text empty, ExecuteNonQuery throws,
-    ''' and the method returns False.
+    ''' builds a statement. Any other value leaves only BEGIN TRAN, which the COMMIT ends, and no
+    ''' revision changes.
     ''' </summary>
     Public Function VoidTxn(ByVal _voidInfo As VoidInfo) As Boolean
         Dim bResult As Boolean
@@ -1877,6 +1880,8 @@ Partial Public Class clsNewPurchaseOrder
         Try
             SQLCmd = New SqlCommand
             SQLstring = New StringBuilder
+            ' the transaction the COMMIT below ends
+            SQLstring.Append("BEGIN TRAN" & vbCrLf)
             Select Case _voidInfo.strType
                 Case "PONO"
                     SQLstring.Append("Update purchasemasterrev Set" & vbCrLf)

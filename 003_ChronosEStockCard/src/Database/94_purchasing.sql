@@ -14,6 +14,7 @@ INSERT INTO Status_Table (ID_field, ID_value, Description) VALUES ('PurchaseMast
 INSERT INTO Status_Table (ID_field, ID_value, Description) VALUES ('PurchaseMaster.Status', 2, 'GD');
 INSERT INTO Status_Table (ID_field, ID_value, Description) VALUES ('PurchaseMaster.Status', 3, 'Confirmed');
 INSERT INTO Status_Table (ID_field, ID_value, Description) VALUES ('PurchaseMaster.Status', 9, 'Void');
+INSERT INTO Status_Table (ID_field, ID_value, Description) VALUES ('PurchaseMaster.Status', 9, 'XO');
 GO
 
 -- ---------------------------------------------------------------- purchase order (clsNewPurchaseOrder)
@@ -624,4 +625,49 @@ GO
 -- Each payment revision with its supplier's company name, as the payment screen loads it.
 CREATE VIEW vw_tblpurchasepaytxn_revision_master AS
     SELECT r.*, r.SuppName AS Companyname FROM tblPurchasePayTxn_Revision_Master r;
+GO
+
+-- ---------------------------------------------------------------- lookups the purchase screens load
+-- Currencies as Common.LookupCurrency lists them (the company's, and the status rows); created here
+-- unless an earlier file has them.
+IF OBJECT_ID('tblCurrency') IS NULL
+CREATE TABLE tblCurrency (
+    CurrencyID int IDENTITY(1,1) PRIMARY KEY,
+    CurrencyCode nvarchar(10) NULL,
+    Code nvarchar(10) NULL,
+    DESC_1 nvarchar(100) NULL,
+    DESC_2 nvarchar(100) NULL,
+    Blank_1 nvarchar(100) NULL,
+    Blank_2 nvarchar(100) NULL,
+    CompanyID int NULL
+);
+GO
+IF OBJECT_ID('tblCurrencyStatus') IS NULL
+CREATE TABLE tblCurrencyStatus (
+    CurrencyStatus int NOT NULL,
+    Code nvarchar(10) NULL,
+    DESC_1 nvarchar(100) NULL,
+    DESC_2 nvarchar(100) NULL,
+    Blank_1 nvarchar(100) NULL
+);
+GO
+-- Payment terms as Common.LookupPaymentTerm lists them.
+IF OBJECT_ID('tblPaymentTerm') IS NULL
+CREATE TABLE tblPaymentTerm (
+    PaymentTermID int IDENTITY(1,1) PRIMARY KEY,
+    Code nvarchar(50) NULL,
+    Desc_1 nvarchar(100) NULL,
+    Desc_2 nvarchar(100) NULL,
+    DESC_3 nvarchar(100) NULL,
+    CompanyID int NULL
+);
+GO
+IF OBJECT_ID('tblPaymentTermStatus') IS NULL
+CREATE TABLE tblPaymentTermStatus (
+    PaymentTermsStatus int NOT NULL,
+    Code nvarchar(50) NULL,
+    Desc_1 nvarchar(100) NULL,
+    Desc_2 nvarchar(100) NULL,
+    DESC_3 nvarchar(100) NULL
+);
 GO
