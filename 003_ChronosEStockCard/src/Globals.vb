@@ -1318,7 +1318,11 @@ Namespace Global
     End Class
 
     ''' <summary>Status texts of a document (the Status column of the document tables).</summary>
-    ''' <summary>Document type codes the print preview passes as a document's look-up type.</summary>
+    ''' <summary>
+    ''' Document type codes the print preview passes as a document's look-up type: where the
+    ''' document's business class reads its master and lines by revision number under one case of
+    ''' its GetTransactionMaster/GetTransactionDetail, the code is that case's name.
+    ''' </summary>
     Public NotInheritable Class EnumDocType
         Public Const QT As String = "QT"
         Public Const SO As String = "SO"
@@ -1328,13 +1332,13 @@ Namespace Global
         Public Const [DO] As String = "DO"
         Public Const IV As String = "IV"
         Public Const CS As String = "CS"
-        Public Const SLR As String = "SLR"
+        Public Const SLR As String = "Normal"
         Public Const RP As String = "RP"
         Public Const PO As String = "PO"
         Public Const GRN As String = "GRN"
         Public Const GRT As String = "GRT"
         Public Const PB As String = "PB"
-        Public Const PPY As String = "PPY"
+        Public Const PPY As String = "Purchase Payment"
     End Class
 
     ''' <summary>The signed-in user's profile.</summary>
@@ -2393,9 +2397,10 @@ Namespace Global
                 End Get
             End Property
 
+            ''' <summary>The menu's transfer button opens the screen of the transfer node: the same text.</summary>
             Public Shared ReadOnly Property String_FrmMain_tvOperation_ndStockTransfer_Text_Out As String
                 Get
-                    Return My.Resources.ResourceManager.GetString("String_FrmMain_tvOperation_ndStockTransfer_Text_Out")
+                    Return My.Resources.ResourceManager.GetString("String_FrmMain_tvOperation_ndStockTransfer_Text")
                 End Get
             End Property
         End Class
@@ -2423,7 +2428,7 @@ Namespace Global.RAFramework.eStockCard
         Public Const strShippingTerm As String = "ShippingTerm"
         Public Const tbShippingMethod As String = "shipping_method"
         Public Const strShippingMethod As String = "ShippingMethod"
-        Public Const tbCustomer As String = "customer"
+        Public Const tbCustomer As String = "tbCustomer"
         Public Const strCustomer As String = "Customer"
         Public Const tbCustomerContact As String = "customer_contact"
         Public Const strCustomerContact As String = "CustomerContact"
@@ -2438,8 +2443,8 @@ Namespace Global.RAFramework.eStockCard
 
         ''' <summary>Format of dates written into report SQL.</summary>
         Public Const DBDateFormat As String = "yyyy-MM-dd"
-        ''' <summary>Line break between the parts of a report's SQL text.</summary>
-        Public Const ep As String = vbCrLf
+        ''' <summary>Business-partner argument of the sales order balance checks (clsNewSalesOrder): none.</summary>
+        Public Const ep As String = "NULL"
         ''' <summary>Set when a report query failed.</summary>
         Public Shared ev As Boolean
 
@@ -2521,7 +2526,7 @@ Namespace Global.Chronos.EStockCard
     ' Common's SQL quoting helpers under the names the screens call through Common.
     Partial Public Class Common
         ' Editing modes of the company profile dialogs, and the columns and tables the login reads.
-        Public Const Table_Mode_Add As String = "NEW"
+        Public Const Table_Mode_Add As String = "Add"
         Public Const Table_Mode_EditProfile As String = "EDIT"
         Public Const CMREC_STR_COMPANY_COMPANY As String = "Desc_1"
         Public Const tbCompanyProfile As String = "Company Profile"

@@ -3,17 +3,19 @@
 -- and the password check the login query calls. Each *.sql file of this folder runs in name order
 -- on a new database; GO separates batches.
 
--- A user of one company; UserID is the login name, UserPasswd the password as typed.
+-- A user of one company; UserID is the login name (the login reads it as UserName too), UserPasswd
+-- the password as typed.
 CREATE TABLE [User] (
     RowPointer int IDENTITY(1,1) PRIMARY KEY,
     UserID nvarchar(50) NOT NULL,
-    UserName nvarchar(100) NULL,
+    UserName AS (UserID),
     UserPasswd nvarchar(100) NULL,
     RealName nvarchar(100) NULL,
     Department nvarchar(100) NULL,
     PictureID bigint NULL,
     CompanyID int NOT NULL,
-    FirmID int NULL
+    FirmID int NULL,
+    AlertEmailAddress nvarchar(200) NULL
 );
 
 -- A group of one company.
@@ -81,5 +83,19 @@ CREATE TABLE tbUser (
     LastName nvarchar(100) NULL,
     CompanyID int NULL,
     Active varchar(1) NULL
+);
+GO
+
+-- The company's branches and users as the company profile's save reads them (clsCompanyProfile:
+-- the main branch and the admin user its customer/supplier and bank rows belong to).
+CREATE TABLE tblBranch (
+    intBranchID int IDENTITY(1,1) PRIMARY KEY,
+    StrBranchDesc nvarchar(255) NULL
+);
+GO
+
+CREATE TABLE tblUser (
+    intUserID int IDENTITY(1,1) PRIMARY KEY,
+    StrUserName nvarchar(50) NULL
 );
 GO
