@@ -252,4 +252,30 @@ Public Class ReportJobsTests
         End Using
     End Sub
 
+    ' J43: a report row opens its document read-only: GetPurchaseViewScreen (what XtraUserctrlGC's
+    ' row double-click calls; the double-click's report types are hidden: XtraUserctrlGC.57.vb:33)
+    ' shows the payment form as a dialog in view mode, its Save, Confirm and Void buttons off.
+    <Fact>
+    Public Sub ReportRowOpensItsDocumentReadOnly()
+        Using s As New Session()
+            s.Program.Execute("INSERT INTO tblPurchasePayTxn_Master (PurchasePayNo, CompanyID) VALUES ('PP-0007', @p0)", Globals.g_CompanyID)
+            s.Program.Execute("INSERT INTO tblPurchasePayTxn_Revision_Master (PurchasePaytRevisionNo, PurchasePayNo, RevisionNo, SuppCode, SuppName, PaidAmount, CompanyID) VALUES (7, 'PP-0007', '0', 'S1', 'Acme Supplies', 250, @p0)", Globals.g_CompanyID)
+            Dim buttons As New Dictionary(Of String, Boolean)
+            s.OnDialog = Function(f)
+                             If Not TypeOf f Is XtraFrmPurchasePayment Then Return False
+                             For Each b In All(f).OfType(Of Button)().Where(Function(c) c.Text <> "")
+                                 buttons(b.Text) = b.Enabled
+                             Next
+                             f.DialogResult = DialogResult.Cancel
+                             Return True
+                         End Function
+            Dim info As New InitScreenInfo With {.TxnNo = "PP-0007", .RevTxnNo = 7}
+            Call New GetPurchaseViewScreen(XtraFrmMain.PurchaseModule.ViewPurchasePayment, info).ShowViewEditScreen()
+            Application.DoEvents()
+            Assert.False(buttons("Save"))
+            Assert.False(buttons("Confirm"))
+            Assert.False(buttons("Void"))
+        End Using
+    End Sub
+
 End Class
