@@ -195,16 +195,15 @@ Public Class ReportJobsTests
     ' restores (ReadNavCfg): pane width, visible groups and the open group.
     <Fact>
     Public Sub NavigationLayoutIsRestoredAsWritten()
-        Dim config = IO.Path.Combine(IO.Path.GetTempPath(), "i3435-" & Guid.NewGuid().ToString("N"))
-        Dim before = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME")
-        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", config)
+        ' Where the main window keeps the signed-in user's layout: <application data>\eStockCard\<user>.xml.
+        Dim file = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "eStockCard", ProgramSession.UserID & ".xml")
         Try
             Using s As New Session()
                 Dim nav = CType(s.Main.Controls.Find("NavBarControl", True).Single(), DevExpress.XtraNavBar.NavBarControl)
                 nav.Width = 321
                 nav.NavigationPaneMaxVisibleGroups = 4
                 Invoke(s.Main, "WriteNaviCfg")
-                Dim file = IO.Directory.GetFiles(config, "*.xml", IO.SearchOption.AllDirectories).Single()
+                Assert.True(IO.File.Exists(file))
 
                 Dim again As New XtraFrmMain
                 Dim restored = CType(again.Controls.Find("NavBarControl", True).Single(), DevExpress.XtraNavBar.NavBarControl)
@@ -214,8 +213,7 @@ Public Class ReportJobsTests
                 again.Dispose()
             End Using
         Finally
-            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", before)
-            IO.Directory.Delete(config, True)
+            IO.File.Delete(file)
         End Try
     End Sub
 
