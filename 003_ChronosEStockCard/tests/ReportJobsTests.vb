@@ -276,4 +276,19 @@ Public Class ReportJobsTests
         End Using
     End Sub
 
+    ' J48: the utilities tree's document designer node opens the designer centre (CallGeneralFormToTab,
+    ' CallRptDesign, XtraFrmRptDesign.InitScreen), which stops at its document list: the SQL and table
+    ' name of Common.LookupReport are hidden (Common.11.vb:62-63). The designer's save SQL is hidden too
+    ' (BtnSaveHandler.vb:74-78).
+    <Fact>
+    Public Sub DesignerCentreStopsAtItsHiddenDocumentList()
+        Using s As New Session()
+            Dim resources = GetType(XtraFrmMain).Assembly.GetType("Chronos.EStockCard.My.Resources.Resources")
+            Dim nodeText = CStr(resources.GetProperty("String_FrmMain_tvUtil_ndDocumentTool_ndDocumentDesigner_Text", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing))
+            Dim halt = Assert.Throws(Of TargetInvocationException)(Function() Invoke(s.Main, "tvUtil_ClickNode", New TreeNode(nodeText)))
+            Assert.IsType(Of ArgumentException)(halt.InnerException)
+            Assert.Contains("LookupReport", halt.InnerException.StackTrace)
+        End Using
+    End Sub
+
 End Class
