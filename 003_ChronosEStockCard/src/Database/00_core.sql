@@ -14,7 +14,8 @@ CREATE TABLE [User] (
     Department nvarchar(100) NULL,
     PictureID bigint NULL,
     CompanyID int NOT NULL,
-    FirmID int NULL
+    FirmID int NULL,
+    AlertEmailAddress nvarchar(200) NULL
 );
 
 -- A group of one company.
@@ -82,5 +83,19 @@ CREATE TABLE tbUser (
     LastName nvarchar(100) NULL,
     CompanyID int NULL,
     Active varchar(1) NULL
+);
+GO
+
+-- The company's branches and users as the company profile's save reads them (clsCompanyProfile:
+-- the main branch and the admin user its customer/supplier and bank rows belong to).
+CREATE TABLE tblBranch (
+    intBranchID int IDENTITY(1,1) PRIMARY KEY,
+    StrBranchDesc nvarchar(255) NULL
+);
+GO
+
+CREATE TABLE tblUser (
+    intUserID int IDENTITY(1,1) PRIMARY KEY,
+    StrUserName nvarchar(50) NULL
 );
 GO

@@ -1,0 +1,179 @@
+Imports System.Data
+Imports System.Data.SqlClient
+Imports System.Reflection
+Imports TestSupport
+Imports Chronos.EStockCard
+Imports Chronos.EStockCard.clsMigrationTools
+
+' Alerts and labels (J49-J54): each screen opened as the main window's entry opens it, filled,
+' its buttons pressed, and the rows read back from the SQL Server stand-in.
+Public Class AlertsLabelsTests
+
+    ''' <summary>Connects as the login does: the program's connection, company 1, the user.</summary>
+    Private Shared Function Session(server As SqlServerStandIn) As DBsetting
+        Dim db As New DBsetting With {.SQLServerName = server.ServerName, .DatabaseName = "eStock",
+                                      .LoginUser = server.Login, .Password = server.Password}
+        Assert.Equal("OK", db.TestLogin())
+        Globals.g_DbConnection = db
+        Globals.g_CompanyID = 1
+        Globals.g_CurrentUser = New ClsUserManager(db)
+        Return db
+    End Function
+
+    Private Shared Function Rows(server As SqlServerStandIn, sql As String) As DataTable
+        Dim table As New DataTable
+        Using da As New SqlDataAdapter(sql, server.ConnectionString())
+            da.Fill(table)
+        End Using
+        Return table
+    End Function
+
+    Private Shared Sub Exec(server As SqlServerStandIn, sql As String)
+        Using cn As New SqlConnection(server.ConnectionString()), cmd As New SqlCommand(sql, cn)
+            cn.Open()
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    ''' <summary>A control of the screen by its name.</summary>
+    Private Shared Function Ctl(Of T As Control)(frm As Control, name As String) As T
+        Return CType(frm.Controls.Find(name, True)(0), T)
+    End Function
+
+    ''' <summary>
+    ''' Runs what the user does while each modal window it opens is answered: a screen of the
+    ''' program by onScreen (once), a message or input box by typing the answer into its text box
+    ''' and pressing reply. Returns the message and input boxes' texts.
+    ''' </summary>
+    Private Shared Function Answering(action As Action, Optional answer As String = Nothing,
+                                      Optional reply As DialogResult = DialogResult.OK,
+                                      Optional onScreen As Action(Of Form) = Nothing) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim handled As New HashSet(Of Form)
+        Using timer As New Timer With {.Interval = 50}
+            AddHandler timer.Tick,
+                Sub()
+                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                        If Not f.Modal OrElse handled.Contains(f) OrElse Not f.IsHandleCreated Then Continue For
+                        handled.Add(f)
+                        If TypeOf f Is DevExpress.XtraEditors.XtraForm AndAlso onScreen IsNot Nothing Then
+                            f.BeginInvoke(Sub() onScreen(f))
+                            Continue For
+                        End If
+                        Dim text = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                        seen.Add(f.Text & ": " & If(text Is Nothing, "", CStr(text.GetValue(f))))
+                        Dim box = f.Controls.OfType(Of TextBox).FirstOrDefault()
+                        If box IsNot Nothing AndAlso answer IsNot Nothing Then box.Text = answer
+                        f.DialogResult = reply
+                    Next
+                End Sub
+            timer.Start()
+            action()
+        End Using
+        Return seen
+    End Function
+
+    ' J49: the alert settings are saved with the password encoded, read back on the next opening,
+    ' and the test mail goes out through the SMTP server on screen.
+    <Fact>
+    Public Sub AlertSettingsAreSavedAndTheTestMailIsSent()
+        Using server As New SqlServerStandIn(), smtp As New SmtpStandIn()
+            Session(server)
+            Dim frm As New XtraFrmAlertConfiguration With {.FromScreen = "frmMenuWorkstationLoader"}
+            frm.Show()
+            Ctl(Of DevExpress.XtraEditors.CheckEdit)(frm, "chkEnableAlertEmail").Checked = True
+            Ctl(Of DevExpress.XtraEditors.TimeEdit)(frm, "updScanTime").Time = Today.AddHours(8.5)
+            Ctl(Of DevExpress.XtraEditors.TextEdit)(frm, "txtSMTP").Text = "127.0.0.1"
+            Ctl(Of DevExpress.XtraEditors.TextEdit)(frm, "txtPort").Text = smtp.Port.ToString
+            Ctl(Of DevExpress.XtraEditors.TextEdit)(frm, "txtEmailAddress").Text = "alerts@example.test"
+            Ctl(Of DevExpress.XtraEditors.TextEdit)(frm, "txtDisplayName").Text = "eStockCard"
+            Ctl(Of DevExpress.XtraEditors.TextEdit)(frm, "txtEmailSubject").Text = "Stock alerts"
+            Ctl(Of DevExpress.XtraEditors.TextEdit)(frm, "txtUserID").Text = "mailer"
+            Ctl(Of DevExpress.XtraEditors.TextEdit)(frm, "txtPwd").Text = "SECRET42"
+            Dim said = Answering(Sub() Ctl(Of Button)(frm, "cmdSave").PerformClick())
+            Assert.Equal(1, said.Count)
+
+            Dim row = Rows(server, "SELECT * FROM tbleStockAlertOption WHERE intCompanyId = 1").Rows(0)
+            Assert.Equal("127.0.0.1", row("strSMTPServer"))
+            Assert.NotEqual("SECRET42", row("strPassword"))
+            Assert.Equal("SECRET42", New clsEncode_Decode().Decode(CStr(row("strPassword"))))
+            frm.Close()
+
+            Dim again As New XtraFrmAlertConfiguration With {.FromScreen = "frmMenuWorkstationLoader"}
+            again.Show()
+            Assert.Equal("SECRET42", Ctl(Of DevExpress.XtraEditors.TextEdit)(again, "txtPwd").Text)
+            Assert.Equal("Stock alerts", Ctl(Of DevExpress.XtraEditors.TextEdit)(again, "txtEmailSubject").Text)
+            Answering(Sub() Ctl(Of Button)(again, "cmdSendTestMail").PerformClick(), "buyer@example.test")
+            Dim mail = Assert.Single(smtp.Messages())
+            Assert.Contains("buyer@example.test", mail)
+            Assert.Contains("Subject: Stock alerts", mail)
+            again.Close()
+        End Using
+    End Sub
+
+    ' J51: the alert viewer (the operations tree's alert entry) lists the week's messages while
+    ' workstation alerts are on (the switch J49 saves); a ticked one is copied to the archive.
+    ' (Delete picks its tab by a caption the tabs never carry: the captions' resources are hidden.)
+    <Fact>
+    Public Sub AlertMessagesAreListedAndArchived()
+        Using server As New SqlServerStandIn()
+            Session(server)
+            Exec(server, "INSERT INTO tbleStockAlertOption (intCompanyId, bEnableMailSend, bEnableWkstnSend) VALUES (1, 0, 1)")
+            Dim yesterday = Today.AddDays(-1).AddHours(9).ToString("yyyy-MM-dd HH:mm:ss")
+            For Each code In {"A100", "B200"}
+                Exec(server, "INSERT INTO alert_message_Inventory (create_date, last_update, alert_type, alert_company_id, alert_description, alert_kind, ref1, ref2, ref3, ref4, ref5) " &
+                             "VALUES ('" & yesterday & "', '" & yesterday & "', 'LOWSTOCK', 1, 'Low stock', 'Inventory', '1', '" & code & "', '4', '10', '2')")
+            Next
+            Dim frm As New XtraFrmAlertMessageViewer
+            frm.InitScreen()
+            frm.Show()
+            Dim grid = Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcInv")
+            Dim shown = CType(grid.DataSource, DataView)
+            Assert.Equal(2, shown.Count)
+            Dim ticked = New clsAlertMsg()
+            ticked.AddRow(CInt(shown.Cast(Of DataRowView).Single(Function(r) CStr(r("item_code")) = "A100")("msg_id")))
+            Assert.True(ticked.ArchiveAlertMessageInventory(Globals.g_DbConnection, ticked.GetRow))
+            Assert.Equal("A100", Rows(server, "SELECT ref2 FROM alert_message_archive_Inventory").Rows.Cast(Of DataRow).Single()(0))
+            frm.Close()
+        End Using
+    End Sub
+
+    ' J50: in the alert module (the utilities tree's alert node) an event is picked from the
+    ' catalogue; its limit and the users' addresses picked from the address book are saved for it.
+    <Fact>
+    Public Sub AlertEventIsPickedAndItsLimitAndRecipientsSaved()
+        Using server As New SqlServerStandIn()
+            Session(server)
+            Exec(server, "INSERT INTO [User] (UserID, UserName, CompanyID, AlertEmailAddress) VALUES ('buyer', 'Buyer', 1, 'buyer@example.test')")
+            Dim frm As New XtraFrmAlertModule
+            frm.InitScreen()
+            frm.Show()
+            Answering(Sub() Ctl(Of Button)(frm, "cmdAddAlert").PerformClick(),
+                      onScreen:=Sub(picker)
+                                    Ctl(Of DevExpress.XtraEditors.ImageListBoxControl)(picker, "lstEvents").SelectedIndex = 0
+                                    Ctl(Of Button)(picker, "cmdMove").PerformClick()
+                                    Ctl(Of Button)(picker, "cmdOk").PerformClick()
+                                End Sub)
+            Dim alert = Rows(server, "SELECT Alert_ID, EventCode FROM tbl_Alert WHERE Company_ID = 1").Rows.Cast(Of DataRow).Single()
+            Assert.Equal("Item", alert("EventCode"))
+            Dim grid = Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcAlertSum")
+            Dim events = CType(grid.MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+            Assert.Equal(1, events.RowCount)
+            events.FocusedRowHandle = 0
+
+            Ctl(Of DevExpress.XtraEditors.TextEdit)(frm, "txtParameter").Text = "10"
+            Answering(Sub() Ctl(Of Button)(frm, "cmdAddress").PerformClick(),
+                      onScreen:=Sub(book) Ctl(Of Button)(book, "cmdOK").PerformClick())
+            Dim said = Answering(Sub() Ctl(Of Button)(frm, "cmdSave").PerformClick())
+            Assert.Equal(1, said.Count)
+
+            Dim id = CInt(alert("Alert_ID"))
+            Assert.Equal(10.0, CDbl(Rows(server, "SELECT Parameter1 FROM tbl_AlertParameter WHERE Alert_ID = " & id).Rows(0)(0)))
+            Dim link = Rows(server, "SELECT userid, email FROM tbl_AlertUserEmailLink WHERE Alert_ID = " & id).Rows.Cast(Of DataRow).Single()
+            Assert.Equal("buyer", link("userid"))
+            Assert.Equal("buyer@example.test", link("email"))
+            frm.Close()
+        End Using
+    End Sub
+
+End Class
