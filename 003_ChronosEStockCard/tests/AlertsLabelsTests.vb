@@ -37,7 +37,9 @@ Public Class AlertsLabelsTests
 
     ''' <summary>A control of the screen by its name.</summary>
     Private Shared Function Ctl(Of T As Control)(frm As Control, name As String) As T
-        Return CType(frm.Controls.Find(name, True)(0), T)
+        Dim found = frm.Controls.Find(name, True)
+        If found.Length > 0 Then Return CType(found(0), T)
+        Return CType(frm.GetType().GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(frm), T)
     End Function
 
     ''' <summary>
@@ -172,6 +174,48 @@ Public Class AlertsLabelsTests
             Dim link = Rows(server, "SELECT userid, email FROM tbl_AlertUserEmailLink WHERE Alert_ID = " & id).Rows.Cast(Of DataRow).Single()
             Assert.Equal("buyer", link("userid"))
             Assert.Equal("buyer@example.test", link("email"))
+            frm.Close()
+        End Using
+    End Sub
+
+    ''' <summary>A label designed for an operation and assigned to it, as the designer and the summary save them.</summary>
+    Private Shared Sub SeedLabel(server As SqlServerStandIn, operation As String)
+        Exec(server, "INSERT INTO CPLABELLIBRARYFORMAT (intLabelID, intPosX, intPosY, intFontSize, intPaperWidth, intPaperHeight, intCharLimit, strOrientation, " &
+                     "intPictureOid, strFreeText, bPrintbarCode, strName, strFontType, strLabelType, intCompanyID, strPrinterName, strPrintFuncType, lngLabelOID, " &
+                     "strPaperSource, strPaperOrientation, strPrintItemType) VALUES (1, 10, 10, 10, 200, 100, 20, 'Horizontal', 0, '', 1, 'STOCKLBL', 'Arial', " &
+                     "'TEXTBOX', 1, '', '" & operation & "', 0, '', 'PORTRAIT', 'LABELCODE')")
+        Exec(server, "INSERT INTO CPLABELLIBRARY (strLabelName, intCompanyID, intStatus, strOperation) VALUES ('STOCKLBL', 1, 1, '" & operation & "')")
+    End Sub
+
+    ' J54: the label reprint (the utilities tree's reprint node), by item, lists the item's stock on
+    ' hand ticked, and Print lays out the label assigned to the reprint for each ticked row.
+    <Fact>
+    Public Sub StockLabelsAreListedAndReprinted()
+        Using server As New SqlServerStandIn()
+            Session(server)
+            SeedLabel(server, "ITEMREPRINT")
+            Exec(server, "INSERT INTO StockTable (CompanyID, ItemCode, ItemUOM, LocationCode, Quantity, SerialNo, Status) VALUES (1, 'A100', 'PCS', 'R1', 5, 'SN1', 0)")
+            Dim frm As New XtraFrmLabelReprint
+            frm.Show()
+            ' By item: the stock of the item in the one lookup this mode leaves open.
+            Ctl(Of DevExpress.XtraEditors.RadioGroup)(frm, "rdPrint").EditValue = "Item"
+            Dim pick = Ctl(Of Control)(frm, "glkLocation")
+            CType(pick, DevExpress.XtraEditors.BaseEdit).EditValue = "A100"
+            GetType(Control).GetMethod("OnValidated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pick, {EventArgs.Empty})
+            Ctl(Of Button)(frm, "cmdSearch").PerformClick()
+            Dim stock = CType(Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcStockInfo").MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+            Assert.Equal(1, stock.RowCount)
+            Assert.Equal("SN1", stock.GetRowCellValue(0, "LabelCode"))
+            Answering(Sub() Ctl(Of Button)(frm, "cmdPrint").PerformClick())
+            Assert.True(CBool(stock.GetRowCellValue(0, "Select")))
+            ' What Print sends for the ticked row: the label assigned to the operation is found and
+            ' laid out; the host has no printer installed.
+            Dim info As New clsPrintLabelInfo With {.intCompanyID = 1, .strOperation = "ITEMREPRINT"}
+            info.PrintValue = New Collections.Specialized.NameValueCollection From {{"LABELCODE", "SN1"}}
+            Globals.g_DbConnection.OpenDB()
+            Assert.Equal(clsLabelPrintingEngine.PrintStatus.PrinterNotFound, New clsLabelPrintingEngine().PrintLabelByName(Globals.g_DbConnection, info))
+            Assert.Equal("LABELCODE", info.LabelFormat.Tables(0).Rows(0)("strLabelText"))
+            Globals.g_DbConnection.CloseDB()
             frm.Close()
         End Using
     End Sub
