@@ -68,6 +68,11 @@ Public Class AdminTests
         Return db
     End Function
 
+    ''' <summary>The program's settings (My.Settings is Friend).</summary>
+    Private Shared Function ProgramSettings() As Configuration.ApplicationSettingsBase
+        Return GetType(XtraFrmLogin).Assembly.GetType("Chronos.EStockCard.My.MySettings", True).GetProperty("Default").GetValue(Nothing)
+    End Function
+
     Private Shared Function Sql(server As SqlServerStandIn, text As String) As DataTable
         Using conn As New SqlConnection(server.ConnectionString()), da As New SqlDataAdapter(text, conn)
             Dim t As New DataTable
@@ -144,6 +149,40 @@ Public Class AdminTests
             End Using
             Dim users = Sql(server, "SELECT UserID FROM [User] ORDER BY UserID").Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString())
             Assert.Equal({"bob", "dora"}, users.ToArray())
+        End Using
+    End Sub
+
+    ' J57: the data task wizard backs the database up now into a folder (a backup file lands
+    ' there) and saves the automatic backup plan as the row the scheduler service (005) reads.
+    <Fact>
+    Public Sub BackupNowWritesAFileAndThePlanIsSavedForTheScheduler()
+        Using session = ProgramSession.Start()
+            Dim folder = IO.Path.Combine(session.Server.DataFolder, "backups")
+            IO.Directory.CreateDirectory(folder)
+            ' The server the program last used is this machine's instance.
+            ProgramSettings()("latest_db_server") = Environment.MachineName & "\" & glb.DBMS_INSTANCE_NAME
+            Using answers As New DialogAnswer(DialogResult.Yes)
+                Dim frm As New XtraFrmDataTask
+                frm.Show()
+                Dim nextButton = M(frm, "cmdNext")
+                M(M(frm, "taskStep1"), "RGtaskSelect").EditValue = "BackupNow"
+                nextButton.PerformClick()
+                M(M(frm, "backupNowCtrl"), "txtDestDirectory").Text = folder
+                nextButton.PerformClick()
+                Assert.Single(answers.Shown)
+                M(frm, "cmdBack").PerformClick()
+                M(M(frm, "taskStep1"), "RGtaskSelect").EditValue = "BackupPlan"
+                nextButton.PerformClick()
+                Dim plan = M(frm, "backupSet")
+                M(plan, "txtBackupDirectory").Text = folder
+                M(plan, "RDBackupPlan").EditValue = "1"
+                M(plan, "tmBackup").EditValue = New Date(2026, 1, 1, 23, 30, 0)
+                nextButton.PerformClick()
+                frm.Close()
+            End Using
+            Assert.NotEmpty(IO.Directory.GetFiles(folder))
+            Assert.Equal("1", session.Scalar("SELECT AutomaticPlan FROM tb_LogMethod WHERE AutomaticType = 1"))
+            Assert.Equal(folder, session.Scalar("SELECT DestDirectory FROM tb_LogMethod WHERE AutomaticType = 1"))
         End Using
     End Sub
 

@@ -258,6 +258,7 @@ Namespace DevExpress.XtraEditors
         Public ReadOnly Property AppearanceHovered As New AppearanceObject
         Public ReadOnly Property AppearancePressed As New AppearanceObject
         Public Property StyleController As IStyleController
+        Public Shadows Property BorderStyle As DevExpress.XtraEditors.Controls.BorderStyles
         Public Property LineVisible As Boolean
         Public Property LineColor As Color
         Public Property LineLocation As LineLocation
