@@ -186,4 +186,32 @@ Public Class AdminTests
         End Using
     End Sub
 
+    ' J59: the export wizard writes the checked columns of a table its catalogue (tblGLTable,
+    ' tblGLColumn) offers to a CSV file, header (database column names) first; the catalogue and its table are seeded.
+    <Fact>
+    Public Sub ExportWritesTheCheckedColumnsToCsv()
+        Using session = ProgramSession.Start()
+            session.Execute("CREATE TABLE cat (cat_code nvarchar(20), cat_desc nvarchar(50), sort_order int)")
+            session.Execute("INSERT INTO cat VALUES ('B', 'Bolts, steel', 2); INSERT INTO cat VALUES ('A', 'Anchors', 1)")
+            session.Execute("INSERT INTO tblGLTable (tbl_code, desc_en, cat_code, sort_order, is_active) VALUES ('cat', 'Categories', 'M', 1, '1')")
+            session.Execute("INSERT INTO tblGLColumn (col_tablecode, col_dbname, desc_en, col_recnum, col_expose, is_active) VALUES ('cat', 'cat_code', 'Code', 1, 1, '1'), ('cat', 'cat_desc', 'Description', 2, 1, '1')")
+            Dim file = IO.Path.Combine(session.Server.DataFolder, "categories.csv")
+            Using answers As New DialogAnswer(DialogResult.OK)
+                Dim frm As New XtraFrmExport
+                frm.Show()
+                Dim fileTypes = CType(M(frm, "lstboxFileType"), DevExpress.XtraEditors.ListBoxControl)
+                fileTypes.SelectedIndex = fileTypes.Items.IndexOf("Comma Separated Value (Windows)")
+                CType(M(frm, "lstboxTable"), DevExpress.XtraEditors.ListBoxControl).SelectedIndex = 0
+                M(frm, "cmdNext").PerformClick()
+                M(frm, "cmdNext").PerformClick()
+                M(frm, "chkAll").Checked = True
+                M(frm, "cmdNext").PerformClick()
+                M(frm, "txtExportPath").Text = file
+                M(frm, "cmdFinish").PerformClick()
+                Assert.True(frm.IsDisposed)
+            End Using
+            Assert.Equal({"cat_code,cat_desc", "A,Anchors", "B,""Bolts, steel"""}, IO.File.ReadAllLines(file))
+        End Using
+    End Sub
+
 End Class

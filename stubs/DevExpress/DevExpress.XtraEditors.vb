@@ -1840,8 +1840,13 @@ Namespace DevExpress.XtraEditors
 
     Public Class ListBoxControl
         Inherits ListBox
+        Implements ISupportInitialize
         Public Sub New()
             IntegralHeight = False
+        End Sub
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
         End Sub
         Public ReadOnly Property LookAndFeel As New UserLookAndFeel(Me)
         Public ReadOnly Property Appearance As New AppearanceObject
@@ -1913,9 +1918,14 @@ Namespace DevExpress.XtraEditors
 
     Public Class BaseCheckedListBoxControl
         Inherits CheckedListBox
+        Implements ISupportInitialize
         Public Sub New()
             IntegralHeight = False
             CheckOnClick = True
+        End Sub
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
         End Sub
         Public ReadOnly Property LookAndFeel As New UserLookAndFeel(Me)
         Public ReadOnly Property Appearance As New AppearanceObject
