@@ -68,6 +68,11 @@ Public Class AdminTests
         Return db
     End Function
 
+    ''' <summary>The program's settings (My.Settings is Friend).</summary>
+    Private Shared Function ProgramSettings() As Configuration.ApplicationSettingsBase
+        Return GetType(XtraFrmLogin).Assembly.GetType("Chronos.EStockCard.My.MySettings", True).GetProperty("Default").GetValue(Nothing)
+    End Function
+
     Private Shared Function Sql(server As SqlServerStandIn, text As String) As DataTable
         Using conn As New SqlConnection(server.ConnectionString()), da As New SqlDataAdapter(text, conn)
             Dim t As New DataTable
@@ -144,6 +149,68 @@ Public Class AdminTests
             End Using
             Dim users = Sql(server, "SELECT UserID FROM [User] ORDER BY UserID").Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString())
             Assert.Equal({"bob", "dora"}, users.ToArray())
+        End Using
+    End Sub
+
+    ' J57: the data task wizard backs the database up now into a folder (a backup file lands
+    ' there) and saves the automatic backup plan as the row the scheduler service (005) reads.
+    <Fact>
+    Public Sub BackupNowWritesAFileAndThePlanIsSavedForTheScheduler()
+        Using session = ProgramSession.Start()
+            Dim folder = IO.Path.Combine(session.Server.DataFolder, "backups")
+            IO.Directory.CreateDirectory(folder)
+            ' The server the program last used is this machine's instance.
+            ProgramSettings()("latest_db_server") = Environment.MachineName & "\" & glb.DBMS_INSTANCE_NAME
+            Using answers As New DialogAnswer(DialogResult.Yes)
+                Dim frm As New XtraFrmDataTask
+                frm.Show()
+                Dim nextButton = M(frm, "cmdNext")
+                M(M(frm, "taskStep1"), "RGtaskSelect").EditValue = "BackupNow"
+                nextButton.PerformClick()
+                M(M(frm, "backupNowCtrl"), "txtDestDirectory").Text = folder
+                nextButton.PerformClick()
+                Assert.Single(answers.Shown)
+                M(frm, "cmdBack").PerformClick()
+                M(M(frm, "taskStep1"), "RGtaskSelect").EditValue = "BackupPlan"
+                nextButton.PerformClick()
+                Dim plan = M(frm, "backupSet")
+                M(plan, "txtBackupDirectory").Text = folder
+                M(plan, "RDBackupPlan").EditValue = "1"
+                M(plan, "tmBackup").EditValue = New Date(2026, 1, 1, 23, 30, 0)
+                nextButton.PerformClick()
+                frm.Close()
+            End Using
+            Assert.NotEmpty(IO.Directory.GetFiles(folder))
+            Assert.Equal("1", session.Scalar("SELECT AutomaticPlan FROM tb_LogMethod WHERE AutomaticType = 1"))
+            Assert.Equal(folder, session.Scalar("SELECT DestDirectory FROM tb_LogMethod WHERE AutomaticType = 1"))
+        End Using
+    End Sub
+
+    ' J59: the export wizard writes the checked columns of a table its catalogue (tblGLTable,
+    ' tblGLColumn) offers to a CSV file, header (database column names) first; the catalogue and its table are seeded.
+    <Fact>
+    Public Sub ExportWritesTheCheckedColumnsToCsv()
+        Using session = ProgramSession.Start()
+            session.Execute("CREATE TABLE cat (cat_code nvarchar(20), cat_desc nvarchar(50), sort_order int)")
+            session.Execute("INSERT INTO cat VALUES ('B', 'Bolts, steel', 2); INSERT INTO cat VALUES ('A', 'Anchors', 1)")
+            session.Execute("INSERT INTO tblGLTable (tbl_code, desc_en, cat_code, sort_order, is_active) VALUES ('cat', 'Categories', 'M', 1, '1')")
+            session.Execute("INSERT INTO tblGLColumn (col_tablecode, col_dbname, desc_en, col_recnum, col_expose, is_active) VALUES ('cat', 'cat_code', 'Code', 1, 1, '1'), ('cat', 'cat_desc', 'Description', 2, 1, '1')")
+            Dim file = IO.Path.Combine(session.Server.DataFolder, "categories.csv")
+            Using answers As New DialogAnswer(DialogResult.OK)
+                Dim frm As New XtraFrmExport
+                frm.Show()
+                Dim fileTypes = CType(M(frm, "lstboxFileType"), DevExpress.XtraEditors.ListBoxControl)
+                fileTypes.SelectedIndex = fileTypes.Items.IndexOf("Comma Separated Value (Windows)")
+                CType(M(frm, "lstboxTable"), DevExpress.XtraEditors.ListBoxControl).SelectedIndex = 0
+                M(frm, "cmdNext").PerformClick()
+                M(frm, "cmdNext").PerformClick()
+                M(frm, "chkAll").Checked = True
+                M(frm, "cmdNext").PerformClick()
+                M(frm, "txtExportPath").Text = file
+                M(frm, "cmdFinish").PerformClick()
+                Assert.True(frm.IsDisposed)
+            End Using
+            Assert.Equal({"cat_code,cat_desc", "A,Anchors", "B,""Bolts, steel"""}, IO.File.ReadAllLines(file))
         End Using
     End Sub
 

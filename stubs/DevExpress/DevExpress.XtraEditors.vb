@@ -258,6 +258,7 @@ Namespace DevExpress.XtraEditors
         Public ReadOnly Property AppearanceHovered As New AppearanceObject
         Public ReadOnly Property AppearancePressed As New AppearanceObject
         Public Property StyleController As IStyleController
+        Public Shadows Property BorderStyle As DevExpress.XtraEditors.Controls.BorderStyles
         Public Property LineVisible As Boolean
         Public Property LineColor As Color
         Public Property LineLocation As LineLocation
@@ -1917,9 +1918,14 @@ Namespace DevExpress.XtraEditors
 
     Public Class BaseCheckedListBoxControl
         Inherits CheckedListBox
+        Implements ISupportInitialize
         Public Sub New()
             IntegralHeight = False
             CheckOnClick = True
+        End Sub
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
         End Sub
         Public ReadOnly Property LookAndFeel As New UserLookAndFeel(Me)
         Public ReadOnly Property Appearance As New AppearanceObject
