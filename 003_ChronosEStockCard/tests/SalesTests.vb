@@ -1,6 +1,5 @@
 Imports System.Data
 Imports System.IO
-Imports TestSupport
 Imports Chronos.EStockCard
 Imports Chronos.EStockCard.clsMigrationTools
 
@@ -9,40 +8,39 @@ Imports Chronos.EStockCard.clsMigrationTools
 Public Class SalesTests
 
     ''' <summary>
-    ''' The main window on a new database with one company, customer, item and location, the
-    ''' program's connection and company set as the login sets them, and the message boxes the
-    ''' screens show answered (and kept) as they appear.
+    ''' The main window of a logged-in session (ProgramSession) and the message boxes its screens
+    ''' show, answered (and kept) as they appear.
     ''' </summary>
     Private NotInheritable Class Session
         Implements IDisposable
-        Public ReadOnly Server As New SqlServerStandIn()
-        Public ReadOnly Db As DBsetting
+        Public ReadOnly Program As ProgramSession = ProgramSession.Start()
         Public ReadOnly Main As XtraFrmMain
         Public ReadOnly Messages As New List(Of String)
         Public Answer As DialogResult = DialogResult.Yes
         Private WithEvents Closer As New Timer With {.Interval = 50}
 
         Public Sub New()
-            Db = New DBsetting With {.SQLServerName = Server.ServerName, .DatabaseName = "eStock",
-                                     .LoginUser = Server.Login, .Password = Server.Password}
-            Assert.Equal("OK", Db.TestLogin())
-            Globals.g_DbConnection = Db
-            Globals.g_CompanyID = 1
             Globals.g_BaseCurrency = "THB"
-            Globals.g_CurrentUser = New ClsUserManager(Db)
             Main = New XtraFrmMain
             Globals.g_MainForm = Main
             Closer.Start()
         End Sub
 
-        ''' <summary>Loads a tab's screen as showing the main window does (until the main window shows here).</summary>
-        Public Sub Load(screen As Form)
-            screen.GetType().GetMethod("OnLoad", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {EventArgs.Empty})
-        End Sub
+        Public ReadOnly Property Db As DBsetting
+            Get
+                Return Program.Db
+            End Get
+        End Property
+
+        ''' <summary>The logged-in company.</summary>
+        Public ReadOnly Property Co As Integer
+            Get
+                Return Globals.g_CompanyID
+            End Get
+        End Property
 
         Public Sub Exec(sql As String)
-            Common.InsertCommand(Db, sql)
-            Db.CloseDB()
+            Program.Execute(sql)
         End Sub
 
         Public Function Rows(sql As String) As DataTable
@@ -52,7 +50,7 @@ Public Class SalesTests
         End Function
 
         Public Function Unsupported() As String
-            Dim f = Path.Combine(Server.DataFolder, "unsupported.log")
+            Dim f = Path.Combine(Program.Server.DataFolder, "unsupported.log")
             Return If(File.Exists(f), File.ReadAllText(f), "")
         End Function
 
@@ -69,13 +67,33 @@ Public Class SalesTests
         Public Sub Dispose() Implements IDisposable.Dispose
             Closer.Stop()
             Main.Dispose()
-            Server.Dispose()
+            Program.Dispose()
         End Sub
     End Class
 
     Private Shared Sub Dump(s As Session)
         Console.WriteLine(String.Join(vbLf, s.Messages))
         Console.WriteLine(s.Unsupported())
+    End Sub
+
+    ' The sales tree's entries (XtraFrmMain.CallSalesModuleScreen) each open their document screen in
+    ' a tab of its own; choosing an entry again brings its tab forward.
+    <Fact>
+    Public Sub SalesTreeOpensEachDocumentInItsTab()
+        Using s As New Session()
+            Dim entries = {"ใบเสนอราคา", "ใบสั่งขายและเบิกสินค้า", "ใบเบิกสินค้า", "ใบจัดสินค้า", "ใบส่งสินค้า", "ใบสั่งจำหน่าย",
+                           "บันทึกขายพร้อมใบกำกับภาษี", "รับคืนสินค้าจากการขาย", "ใบรับชำระค่าสินค้า", "ขายสด/ชำระเงินสด"}
+            For Each entry In entries
+                s.Main.CallSalesModuleScreen(entry)
+            Next
+            Dim screens As Form() = {s.Main.CtrlFrmSalesQuote, s.Main.CtrlFrmSalesOrder, s.Main.CtrlFrmSalesPicking, s.Main.CtrlFrmSalesPackList,
+                                     s.Main.CtrlFrmSalesShipping, s.Main.CtrlFrmSalesDeliveryOrder, s.Main.CtrlFrmSalesInvoice,
+                                     s.Main.CtrlFrmSalesReturn, s.Main.CtrlFrmSalesReceivePay, s.Main.CtrlFrmCashSales}
+            Assert.All(screens, Sub(f) Assert.IsType(Of DevExpress.XtraTab.XtraTabPage)(f.Parent))
+            Assert.Equal(10, screens.Select(Function(f) f.Parent).Distinct().Count())
+            s.Main.CallSalesModuleScreen("ใบเสนอราคา")
+            Assert.Same(s.Main.CtrlFrmSalesQuote.Parent, CType(s.Main.Controls.Find("XtraTabControlMain", True).Single(), DevExpress.XtraTab.XtraTabControl).SelectedTabPage)
+        End Using
     End Sub
 
     ' J27: the quotation tab opens from the sales tree; its save numbers the quotation and writes
@@ -87,15 +105,15 @@ Public Class SalesTests
                 s.Main.CallSalesModuleScreen("ใบเสนอราคา")
                 Assert.NotNull(s.Main.CtrlFrmSalesQuote)
                 Dim q As New clsSalesQuotation(s.Db)
-                q.MasterRow = New clsSalesQuotation.SalesQuoteMasterTable With {.strTxnNo = clsSystemConstant.TxnNo.AutoTxnNo, .intCompanyID = 1, .intRevTxnNo = -1}
+                q.MasterRow = New clsSalesQuotation.SalesQuoteMasterTable With {.strTxnNo = clsSystemConstant.TxnNo.AutoTxnNo, .intCompanyID = s.Co, .intRevTxnNo = -1}
                 q.AddMasterRev(New clsSalesQuotation.SalesQuoteRevRelTable With {
                     .strRevisionNo = "1", .strStatus = "Draft", .dtTxnDate = Today, .strCreator = "admin", .strModUser = "admin",
                     .dtModDate = Today, .strCustCode = "C1", .strCustName = "Customer One", .strBillTo = "", .strContact = "",
                     .strTelNo = "", .strFaxNo = "", .strPayTerm = "30", .strSalesRep = "", .strCurrency = "THB", .strShipTo = "",
-                    .strRemark = "", .intCompanyID = 1, .dtRequestDeliveryDate = Today, .cRatio = 1, .dblNetAmount = 20})
+                    .strRemark = "", .intCompanyID = s.Co, .dtRequestDeliveryDate = Today, .cRatio = 1, .dblNetAmount = 20})
                 q.AddRevDetail(New clsSalesQuotation.SalesQuoteRevRelDetailTable With {
                     .strItemCode = "BOLT", .dlbQty = 4, .strUOM = "PCS", .dblItemPrice = 5, .dblLineTotal = 20, .dblLocalLineTotal = 20,
-                    .strFromCurr = "THB", .strToCurr = "THB", .dblCurrRatio = 1, .TaxScheme = "", .IntCompanyID = 1})
+                    .strFromCurr = "THB", .strToCurr = "THB", .dblCurrRatio = 1, .TaxScheme = "", .IntCompanyID = s.Co})
                 Assert.True(q.Save())
                 Dim rev = q.MasterRow.intRevTxnNo
                 Assert.Equal(rev, CInt(s.Rows("SELECT intRevTxnNo FROM SQuote_Tran_aue WHERE strTxnNo = '" & q.MasterRow.strTxnNo & "'").Rows(0)(0)))
@@ -137,16 +155,16 @@ Public Class SalesTests
                 s.Main.CallSalesModuleScreen("ใบรับชำระค่าสินค้า")
                 Assert.NotNull(s.Main.CtrlFrmSalesReceivePay)
                 Dim r As New clsNewSalesReceivePayment(s.Db)
-                r.MasterRow = New clsNewSalesReceivePayment.SalesReceivePaymentMasterTable With {.strTxnNo = "NEW", .intCompanyID = 1, .intRevTxnNo = -1}
+                r.MasterRow = New clsNewSalesReceivePayment.SalesReceivePaymentMasterTable With {.strTxnNo = "NEW", .intCompanyID = s.Co, .intRevTxnNo = -1}
                 r.AddMasterRev(New clsNewSalesReceivePayment.SalesReceivePaymentRevRelTable With {
                     .strRevisionNo = "1", .strStatus = "Draft", .dtTxnDate = Today, .strCreator = "admin", .strModUser = "admin",
                     .dtModDate = Today, .MultipleSoNo = "", .strCustCode = "C1", .strCustName = "Customer One", .strBillTo = "",
                     .strContact = "", .strTelNo = "", .strFaxNo = "", .strCustPoNo = "", .strPayType = "CASH", .strBankName = "",
                     .strCurrency = "THB", .strChequeNo = "", .strRemark = "", .InvoiceDate = Today, .NetAmount = 20, .DueAmount = 20,
-                    .ReceiveAmt = 20, .intCompanyID = 1, .cratio = 1})
+                    .ReceiveAmt = 20, .intCompanyID = s.Co, .cratio = 1})
                 r.AddRevDetail(New clsNewSalesReceivePayment.SalesReceivePaymentRevRelDetailTable With {
                     .intIdx = 1, .FromCurrency = "THB", .SystemCurrency = "THB", .Ratio = 1, .InvoiceNo = "SI-1", .InvoicedAmount = 20,
-                    .DueAmount = 20, .ReceiveAmount = 20, .InvoicedDate = Today, .CompanyID = 1})
+                    .DueAmount = 20, .ReceiveAmount = 20, .InvoicedDate = Today, .CompanyID = s.Co})
                 r.AttachmentTable = New DataTable
                 r.FromConvertToInfo = New SalesModuleConvertToInfo
                 Assert.True(r.Save())

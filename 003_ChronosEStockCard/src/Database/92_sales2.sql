@@ -105,12 +105,6 @@ CREATE TABLE SO (
 );
 GO
 
-CREATE TABLE Debtor (
-    CustomerCode nvarchar(255) NULL,
-    CompanyName nvarchar(255) NULL
-);
-GO
-
 CREATE TABLE Sales_SalesPackingDetail (
     DOId int NULL,
     Rev_No int NULL,
