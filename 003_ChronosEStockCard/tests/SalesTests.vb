@@ -179,4 +179,21 @@ Public Class SalesTests
         End Using
     End Sub
 
+    ' J33's customer statement (SalesComm.AddCustomerStatement, posted when an invoice or a cash sale
+    ' is confirmed): each posting adds an entry whose balance carries on from the customer's last.
+    <Fact>
+    Public Sub CustomerStatementCarriesTheBalance()
+        Using s As New Session()
+            s.Exec("INSERT INTO CustomerInfo (strCustCode, strCustName, intCompanyID) VALUES ('C1', 'Customer One', " & s.Co & ")")
+            Using conn As New SqlClient.SqlConnection(s.Program.Server.ConnectionString())
+                Assert.True(SalesComm.AddCustomerStatement(conn, "C1", 100, 0, 0, "SI-1", "Invoice", True))
+                Assert.True(SalesComm.AddCustomerStatement(conn, "C1", 0, 30, 0, "RP-1", "Payment", True))
+            End Using
+            Dim rows = s.Rows("SELECT RefNo, Balance FROM tblCusterStatement ORDER BY ID")
+            Assert.Equal({"SI-1", "RP-1"}, rows.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+            Assert.Equal(70.0, CDbl(rows.Rows(1)(1)))
+            Assert.Equal(1, CInt(s.Rows("SELECT EN FROM tblSy_RunningNumber WHERE ModuleID = '019'").Rows(0)(0)))
+        End Using
+    End Sub
+
 End Class

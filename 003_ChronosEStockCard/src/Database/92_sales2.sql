@@ -1982,3 +1982,35 @@ CREATE TABLE AuditTrailMain (
     Description nvarchar(255) NULL
 );
 GO
+
+-- The customer statement (SalesComm.AddCustomerStatement): one entry per posting with the running
+-- balance of the customer; the customers as it looks them up (tblCustomer: the customer master)
+-- and the running numbers of its posting modules ('016' a credit, '019' a debit, '021' a
+-- reversal), one row each.
+CREATE TABLE tblCusterStatement (
+    ID int IDENTITY(1,1) PRIMARY KEY,
+    CustomerID int NULL,
+    CreditAmt decimal(18, 2) NULL,
+    DebitAmt decimal(18, 2) NULL,
+    Balance decimal(18, 2) NULL,
+    RefNo nvarchar(200) NULL,
+    TxnDesc nvarchar(200) NULL
+);
+GO
+
+CREATE VIEW tblCustomer AS
+SELECT intCustID AS ID, strCustCode AS Code, intCompanyID AS CompanyID,
+    intCustID AS customerid, intCompanyID AS company_id
+FROM CustomerInfo;
+GO
+
+CREATE TABLE tblSy_RunningNumber (
+    ModuleID nvarchar(10) NULL,
+    EN int NOT NULL DEFAULT 0
+);
+GO
+
+INSERT INTO tblSy_RunningNumber (ModuleID) VALUES ('016');
+INSERT INTO tblSy_RunningNumber (ModuleID) VALUES ('019');
+INSERT INTO tblSy_RunningNumber (ModuleID) VALUES ('021');
+GO
