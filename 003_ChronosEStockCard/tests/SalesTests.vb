@@ -122,6 +122,12 @@ Public Class SalesTests
 
                 Assert.True(q.ConfirmTxn(New ConfirmInfo With {.strType = "SALES_QUOTATION", .intRevTxnNo = rev}))
                 Assert.Equal("2", CStr(s.Rows("SELECT strStatus FROM SQuote_Tran_Rev_aue WHERE intRevTxnNo = " & rev).Rows(0)(0)))
+
+                ' A quotation without lines is refused and leaves nothing behind.
+                q.MasterRow = New clsSalesQuotation.SalesQuoteMasterTable With {.strTxnNo = clsSystemConstant.TxnNo.AutoTxnNo, .intCompanyID = s.Co, .intRevTxnNo = -1}
+                q.ClearRevDetail()
+                Assert.False(q.Save())
+                Assert.Equal(1, CInt(s.Rows("SELECT COUNT(*) FROM SQuote_Tran_aue").Rows(0)(0)))
             Finally
                 Dump(s)
             End Try
