@@ -124,9 +124,9 @@ Partial Public Class XtraFrmMain
 
     ''' <summary>
     ''' Checks the licence first; when it is expired the navigation and tabs are disabled but the
-    ''' window still loads.
+    ''' window still loads. The window's Load runs it once the navigation trees are built.
     ''' </summary>
-    Private Sub CustomizeLookAndFeel(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub CustomizeLookAndFeel(ByVal sender As Object, ByVal e As System.EventArgs)
         If UseLicenseFile() Or _License.IsEvalution Then
             Dim objLicenseManager As New Licensing.clsLicenseManager(CstKey, PrKey)
 

@@ -82,6 +82,8 @@ Partial Public Class XtraFrmMain
 
 
         _SetupComponents()
+        ' The trees are built; the licence check, look and localization follow.
+        CustomizeLookAndFeel(sender, e)
 
         ''Setup Product Edition
         SetupProductEdition()

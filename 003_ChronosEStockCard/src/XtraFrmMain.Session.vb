@@ -92,8 +92,24 @@ Partial Public Class XtraFrmMain
     ''' <summary>Builds the navigation trees' nodes and restores the user's navigation layout (ReadNavCfg), when one was saved.</summary>
     Private Sub _SetupComponents()
         RebuildAllTree()
+        ' The trees the localization names node by node take its shape (localizeMainFrm fills
+        ' the texts the click handlers compare with): top nodes with this many children each.
+        NodeShape(tvOperation, 6)
+        NodeShape(tvRC, 7, 0, 0, 0, 0, 0, 3, 2)
+        NodeShape(tvUtil, 0, 2, 3, 1)
+        NodeShape(tvreport, 11, 1, 3, 4, 11, 2, 8, 5, 0)
         Dim navFile As String = m_UserPath & Settings.ProgramFolder & CurrentUser.UserID & ".xml"
         If IO.File.Exists(navFile) Then ReadNavCfg(navFile)
+    End Sub
+
+    Private Shared Sub NodeShape(ByVal tree As TreeView, ByVal ParamArray children As Integer())
+        tree.Nodes.Clear()
+        For Each count As Integer In children
+            Dim top As TreeNode = tree.Nodes.Add(String.Empty)
+            For i As Integer = 1 To count
+                top.Nodes.Add(String.Empty)
+            Next
+        Next
     End Sub
 
     ''' <summary>The report tree as the user last had it: its nodes in the default style, the groups open.</summary>

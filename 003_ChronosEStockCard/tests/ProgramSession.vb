@@ -7,10 +7,11 @@ Imports Chronos.EStockCard.clsMigrationTools
 ''' Start() starts the SQL Server stand-in (new database with the product's schema), connects as
 ''' the program does (a DBsetting in Globals.g_DbConnection, which g_DB, gdbSetting and the other
 ''' names read), registers a company (tblCompany, tbCompany) and its administrator through the
-''' user manager (ClsUserManager: group Administrator with privilege ADMIN, user admin/admin;
+''' user manager (ClsUserManager: group Administrator with every privilege, user admin/admin;
 ''' tbUser for the free edition's automatic login), and then logs in as XtraFrmLogin.LoginToSystem
 ''' does: g_CompanyID from Common.getCompanyID, g_CompanyName, the user verified by
-''' ClsUserManager.VerifyUserName with its privileges read (g_CurrentUser). Dispose stops the
+''' ClsUserManager.VerifyUserName with its privileges read (g_CurrentUser), and the licence state
+''' (g_LicenseManager from the licence files in place, gFCversion, g_ProductArray). Dispose stops the
 ''' stand-in and clears the session.
 ''' </summary>
 Public Class ProgramSession
@@ -37,10 +38,12 @@ Public Class ProgramSession
         Dim id As Integer = Common.getCompanyID(Db, CompanyName)
         Execute("SET IDENTITY_INSERT tbCompany ON; INSERT INTO tbCompany (ID, Name, CompanyNo) VALUES (@p0, @p1, 'TC'); SET IDENTITY_INSERT tbCompany OFF", id, CompanyName)
         Execute("INSERT INTO tbUser (UserName, FirstName, LastName, CompanyID, Active) VALUES (@p0, 'Admin', 'User', @p1, 'Y')", UserID, id)
-        Execute("INSERT INTO Privileges (Code, Name) VALUES ('ADMIN', 'Administrator')")
         Dim users As New ClsUserManager(Db)
         users.AddGroupRow(New ClsUserManager.GroupTable With {.strGroupName = "Administrator", .intCompanyID = id, .strType = DataSetOperation.Added})
-        users.AddGroupPrivileges(New ClsUserManager.GroupPrivilegesTable With {.strGroupName = "Administrator", .strPrivileges = "ADMIN", .IntCompanyID = id, .strType = DataSetOperation.Added})
+        For Each code In PrivilegeCodes()
+            Execute("INSERT INTO Privileges (Code, Name) VALUES (@p0, @p0)", code)
+            users.AddGroupPrivileges(New ClsUserManager.GroupPrivilegesTable With {.strGroupName = "Administrator", .strPrivileges = code, .IntCompanyID = id, .strType = DataSetOperation.Added})
+        Next
         users.Save()
         users.AddUserRow(New ClsUserManager.UserTable With {.StrUserID = UserID, .strUserPasswd = Password, .strRealName = "Admin User", .IntCompanyID = id, .strType = DataSetOperation.Added})
         users.AddUserGroup(New ClsUserManager.UserGroupTable With {.strUserID = UserID, .srtGroupName = "Administrator", .intCompanyID = id, .strType = DataSetOperation.Added})
@@ -52,7 +55,19 @@ Public Class ProgramSession
         If Not user.VerifyUserName(UserID, Password, id) Then Throw New InvalidOperationException("The seeded administrator does not log in.")
         Globals.g_CurrentUserID = user
         user.ReadPrivileges(id)
+        ' The licence state and edition limits the start sets before the login (modStartup.Main).
+        Globals.g_LicenseManager = Licensing.Activation.GetLicenseManager(Globals.g_AppCompanyName, Globals.g_AppProductName)
+        Globals.gFCversion = Licensing.Activation.g_IsFreeVersion
+        Globals.gUserProgramData = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\" & Globals.g_AppCompanyName & "\" & Globals.g_AppProductName
+        Globals.g_ProductArray = New ProductEditionLimitControl(String.Empty) ' no package module: no activation set one
     End Sub
+
+    ''' <summary>ADMIN and the codes the main window checks before it shows a node (its *_Reading constants).</summary>
+    Public Shared Function PrivilegeCodes() As String()
+        Dim codes = GetType(XtraFrmMain).GetFields(Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).
+            Where(Function(f) f.IsLiteral AndAlso f.Name.EndsWith("_Reading")).Select(Function(f) CStr(f.GetRawConstantValue()))
+        Return {"ADMIN"}.Concat(codes).ToArray()
+    End Function
 
     ''' <summary>Runs one statement on the session's database with values @p0, @p1, ...</summary>
     Public Function Execute(sql As String, ParamArray values As Object()) As Integer

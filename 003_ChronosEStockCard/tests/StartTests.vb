@@ -65,12 +65,32 @@ Public Class StartTests
         End Using
     End Sub
 
+    ' J04 (main window): after the login the main window's Load builds the navigation trees and
+    ' localizes them (the operation group's six nodes, the resource centre and utilities groups).
+    <Fact>
+    Public Sub MainWindowOpensWithItsNavigationTreesBuilt()
+        Using session = ProgramSession.Start()
+            Dim main As New XtraFrmMain()
+            Globals.g_MainForm = main
+            main.Show()
+            Application.DoEvents()
+            Dim tree = Function(name As String) DirectCast(GetType(XtraFrmMain).GetProperty(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(main), TreeView)
+            Assert.Equal(6, tree("tvOperation").Nodes(0).Nodes.Count)
+            Assert.All(tree("tvOperation").Nodes(0).Nodes.Cast(Of TreeNode), Sub(n) Assert.NotEqual("", n.Text))
+            Assert.Equal(8, tree("tvRC").Nodes.Count)
+            Assert.Equal(4, tree("tvUtil").Nodes.Count)
+            Assert.True(tree("tvSales").Nodes.Count > 0 AndAlso tree("tvreport").Nodes.Count > 0)
+            main.Close()
+            Globals.g_MainForm = Nothing
+        End Using
+    End Sub
+
     ' J04: the login's steps find the company and the administrator and read its privileges.
     <Fact>
     Public Sub AdministratorLogsInToTheCompany()
         Using session = ProgramSession.Start()
             Assert.True(Globals.g_CompanyID > 0)
-            Assert.Equal(ProgramSession.UserID, Globals.g_CurrentUser.UserName)
+            Assert.Equal(ProgramSession.UserID, Globals.g_CurrentUser.UserID)
             Assert.True(Globals.g_CurrentUser.IsPrivilegesCodeAllowed("ADMIN"))
             Assert.True(Globals.g_CurrentUser.IsAdministratorGroup(ProgramSession.UserID))
         End Using

@@ -3,12 +3,12 @@
 -- and the password check the login query calls. Each *.sql file of this folder runs in name order
 -- on a new database; GO separates batches.
 
--- A user of one company; UserID is the login name (the login reads it as UserName too), UserPasswd
--- the password as typed.
+-- A user of one company; UserID is the login name, UserName the name shown (the login reads it; the
+-- user manager writes none, so it starts empty), UserPasswd the password as typed.
 CREATE TABLE [User] (
     RowPointer int IDENTITY(1,1) PRIMARY KEY,
     UserID nvarchar(50) NOT NULL,
-    UserName AS (UserID),
+    UserName nvarchar(100) NULL DEFAULT '',
     UserPasswd nvarchar(100) NULL,
     RealName nvarchar(100) NULL,
     Department nvarchar(100) NULL,
@@ -97,5 +97,14 @@ GO
 CREATE TABLE tblUser (
     intUserID int IDENTITY(1,1) PRIMARY KEY,
     StrUserName nvarchar(50) NULL
+);
+GO
+
+-- A company's named system settings as the main window and the system setting screen read them
+-- (Common.IsAllowedShowCustomizeReportMenu reads Value as a number).
+CREATE TABLE tbSysSetting (
+    CompanyID int NULL,
+    Name nvarchar(100) NULL,
+    Value int NULL
 );
 GO
