@@ -9,25 +9,11 @@ Imports Chronos.EStockCard.clsMigrationTools
 ' and the list and the look-ups of the other screens read the rows back.
 Public Class MasterDataJobsTests
 
-    ''' <summary>A company with its administrator logged in, and the main window, as the login leaves them.</summary>
-    Private Shared Function LogIn(server As SqlServerStandIn) As XtraFrmMain
-        Dim db As New DBsetting With {.SQLServerName = server.ServerName, .DatabaseName = "eStock",
-                                      .LoginUser = server.Login, .Password = server.Password}
-        db.LoginDB()
-        Common.InsertCommand(db, "INSERT INTO tblCompany (StrCompanyCode, StrCompanyName, CompanyID, Code, Desc_1) VALUES ('C1', 'Acme', 1, 'C1', 'Acme')")
-        Common.InsertCommand(db, "INSERT INTO [User] (UserID, UserName, UserPasswd, CompanyID) VALUES ('admin', 'Admin', 'pw', 1)")
-        Common.InsertCommand(db, "INSERT INTO Privileges (Code, Name) VALUES ('ADMIN', 'Admin')")
-        Common.InsertCommand(db, "INSERT INTO VerifyGroupForUser (UserID, CompanyID, GroupName, Name, Code) VALUES ('admin', 1, 'ADMIN', 'Admin', 'ADMIN')")
-        Globals.g_DbConnection = db
-        Globals.g_CompanyID = 1
-        Globals.g_CompanyName = "Acme"
+    ''' <summary>The logged-in session (ProgramSession) with the edition's counts, the base currency and the main window.</summary>
+    Private Shared Function LogIn(session As ProgramSession) As XtraFrmMain
         Globals.g_BaseCurrency = "MYR"
-        Common.InsertCommand(db, "INSERT INTO tblCurrency (Code, DESC_1, CompanyID) VALUES ('MYR', 'Ringgit', 1)")
-        Dim user As New ClsUserManager(db)
-        Assert.True(user.VerifyUserName("admin", "pw", 1))
-        user.ReadPrivileges(1)
-        Globals.g_CurrentUser = user
-        Globals.gUserProgramData = server.DataFolder
+        session.Execute("INSERT INTO tblCurrency (Code, DESC_1, CompanyID) VALUES ('MYR', 'Ringgit', @p0)", Globals.g_CompanyID)
+        Globals.gUserProgramData = session.Server.DataFolder
         Globals.g_ProductArray = New ProductEditionLimitControl("")
         Globals.g_MainForm = New XtraFrmMain
         Return Globals.g_MainForm
@@ -64,6 +50,7 @@ Public Class MasterDataJobsTests
                                            Dim box = frm
                                            frm.BeginInvoke(Sub() box.Close())
                                        Else
+                                           messages.Add(frm.GetType().Name)
                                            Dim shown = frm
                                            frm.BeginInvoke(Sub() act(shown))
                                        End If
@@ -79,8 +66,8 @@ Public Class MasterDataJobsTests
 
     <Fact>
     Public Sub CustomerIsAddedInTheEditorAndListed()
-        Using server As New SqlServerStandIn()
-            Dim main = LogIn(server)
+        Using session = ProgramSession.Start()
+            Dim main = LogIn(session)
             Click(main, "nvCustomer")
             Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, "ucCOG")
             Dim messages As New List(Of String)
@@ -103,6 +90,7 @@ Public Class MasterDataJobsTests
             ' The list is read again when its entry is clicked again.
             Click(main, "nvCustomer")
             Dim list = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView)
+            Assert.True(list.Count = 1, String.Join(" | ", messages))
             Assert.Equal({"C001"}, list.Cast(Of DataRowView).Select(Function(r) CStr(r("customer_code"))).ToArray())
         End Using
     End Sub
