@@ -95,4 +95,31 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
+    ' J11: the payment terms of the resource centre's tree: New opens the general editor, which saves
+    ' the term (clsPaymentTerm); the list and the customer screen's payment-term box list it.
+    <Fact>
+    Public Sub PaymentTermIsAddedInTheGeneralEditorAndListed()
+        Using session = ProgramSession.Start()
+            Dim main = LogIn(session)
+            main.CallSettingsScreen("String_COM_Payment_Term_Text")
+            Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, "frmCtrlTerm")
+            Dim messages As New List(Of String)
+            WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdNew").PerformClick(),
+                       Sub(frm)
+                           Dim editor = TryCast(frm, XtraFrmGeneralEditor)
+                           If editor Is Nothing Then Exit Sub
+                           Member(Of Control)(editor, "txtCode").Text = "N30"
+                           Member(Of Control)(editor, "txtDesc").Text = "Net 30 days"
+                           Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdSave").PerformClick()
+                           If editor.Visible Then Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdClose").PerformClick()
+                       End Sub, messages)
+            main.CallSettingsScreen("String_COM_Payment_Term_Text")
+            Dim list = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView)
+            Assert.True(list.Count = 1, String.Join(" | ", messages))
+            Assert.Equal("N30", CStr(list(0)("Code")))
+            ' The box's list starts with an empty choice.
+            Assert.Equal({"", "N30"}, Common.LookupPaymentTerm(session.Db).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) r("Code").ToString()).ToArray())
+        End Using
+    End Sub
+
 End Class

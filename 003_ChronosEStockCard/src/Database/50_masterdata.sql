@@ -720,16 +720,17 @@ FROM SalesPerson;
 GO
 
 -- The payment terms as the payment-term boxes list them (Common.LookupPaymentTerm): the ones
--- clsPaymentTerm writes; a voided term (intStatusID -10) is listed among the status rows.
+-- clsPaymentTerm writes, keyed by text (the boxes put an empty key first); a voided term
+-- (intStatusID -10) is listed among the status rows.
 CREATE VIEW tblPaymentTerm AS
-SELECT intPaymentTermID AS PaymentTermID, strCode AS Code, strDesc AS Desc_1,
+SELECT CAST(intPaymentTermID AS nvarchar(20)) AS PaymentTermID, strCode AS Code, strDesc AS Desc_1,
     CAST(NULL AS nvarchar(255)) AS Desc_2, CAST(NULL AS nvarchar(255)) AS DESC_3, intCompanyID AS CompanyID
 FROM tbPaymentTerm
 WHERE intStatusID IS NULL OR intStatusID <> -10;
 GO
 
 CREATE VIEW tblPaymentTermStatus AS
-SELECT intPaymentTermID AS PaymentTermsStatus, strCode AS Code, strDesc AS Desc_1,
+SELECT CAST(intPaymentTermID AS nvarchar(20)) AS PaymentTermsStatus, CAST(intPaymentTermID AS nvarchar(20)) AS PaymentTermID, strCode AS Code, strDesc AS Desc_1,
     CAST(NULL AS nvarchar(255)) AS Desc_2, CAST(NULL AS nvarchar(255)) AS DESC_3, intCompanyID AS CompanyID
 FROM tbPaymentTerm
 WHERE intStatusID = -10;
