@@ -58,9 +58,10 @@ Public Class WarehouseTests
         Return frm
     End Function
 
-    ' J24: the stock found is ticked, given B1 and saved as an open transfer (before and after lines).
+    ' J24: the stock found is ticked, given B1 and saved as an open transfer (before and after lines),
+    ' then voided. (Confirm stops where the OUT posting's additional-info table lacks the Field column.)
     <Fact>
-    Public Sub TransferOfFoundStockIsSavedOpen()
+    Public Sub TransferOfFoundStockIsSavedOpenAndVoided()
         Using s = ProgramSession.Start()
             Dim frm = TransferScreenWithStockFound(s)
             Press(frm, "cmdSave")
@@ -69,6 +70,8 @@ Public Class WarehouseTests
             Assert.Equal(1, CInt(s.Scalar("SELECT StatusCode FROM S_StockTransferMaster WHERE TxnNo = @p0", txn)))
             Assert.Equal("A1", CStr(s.Scalar("SELECT LocationCode FROM S_StockTransferDetailBefore WHERE TxnNo = @p0", txn)))
             Assert.Equal("B1", CStr(s.Scalar("SELECT LocationCode FROM S_StockTransferDetailAfter WHERE TxnNo = @p0", txn)))
+            Press(frm, "cmdVoid")
+            Assert.Equal(2, CInt(s.Scalar("SELECT StatusCode FROM S_StockTransferMaster WHERE TxnNo = @p0", txn)))
         End Using
     End Sub
 
