@@ -279,7 +279,7 @@ Partial Public Class XtraFrmStorage
         Call Common.ApplyDefaultSkin(Me)
     End Sub
 
-    Private Sub XtraFrmStorage_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub XtraFrmStorage_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Defaults are applied by looking controls up by name and skipping absent ones. The
         ' runtime fields must already exist for them to take effect.
         Call SetDefaultFieldValues()
