@@ -4,6 +4,7 @@ Imports TestSupport
 Imports Chronos.EStockCard
 Imports Chronos.EStockCard.clsMigrationTools
 Imports DevExpress.XtraTab
+Imports DevExpress.XtraReports.UI
 
 ' The report jobs as the main window opens them (J44-J47, J63): a report group of the report tree
 ' opens the report tab (XtraUserctrlGC) in the main window's tab control; a report of the tab's own
@@ -14,42 +15,40 @@ Public Class ReportJobsTests
     ''' <summary>The main window signed in on a new database, with the message boxes its steps show closed and kept.</summary>
     Private NotInheritable Class Session
         Implements IDisposable
-        Public ReadOnly Server As New SqlServerStandIn()
-        Public ReadOnly Db As DBsetting
+        Public ReadOnly Program As ProgramSession = ProgramSession.Start()
         Public ReadOnly Main As XtraFrmMain
         Public ReadOnly Messages As New List(Of String)
         Private ReadOnly closer As New Timer With {.Interval = 100}
-
         Private ReadOnly culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
 
         Public Sub New()
             ' The culture modStartup.Main sets: the language's, dates in the program's date format.
-            Dim program As New Globalization.CultureInfo("en")
-            program.DateTimeFormat.ShortDatePattern = Globals.g_DateFormat
-            Threading.Thread.CurrentThread.CurrentCulture = program
-            Db = New DBsetting With {.SQLServerName = Server.ServerName, .DatabaseName = "eStock", .LoginUser = Server.Login, .Password = Server.Password}
-            Db.LoginDB()
-            Globals.g_DbConnection = Db
-            Globals.g_CompanyID = 1
-            Globals.g_CurrentUserID = New ClsUserManager(Db)
+            Dim language As New Globalization.CultureInfo("en")
+            language.DateTimeFormat.ShortDatePattern = Globals.g_DateFormat
+            Threading.Thread.CurrentThread.CurrentCulture = language
             Main = New XtraFrmMain
             Globals.g_MainForm = Main
             AddHandler closer.Tick, AddressOf CloseDialogs
             closer.Start()
         End Sub
 
+        ''' <summary>Acts on a dialog the user answers (True: handled); others are closed and kept.</summary>
+        Public OnDialog As Func(Of Form, Boolean)
+
         Private Sub CloseDialogs(sender As Object, e As EventArgs)
             For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                 If f.Modal Then
+                    If OnDialog IsNot Nothing AndAlso OnDialog(f) Then Continue For
                     Dim text = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
-                    Messages.Add(f.Text & ": " & If(text Is Nothing, "", CStr(text.GetValue(f))))
+                    Dim shown = If(text Is Nothing, String.Join(vbLf, All(f).OfType(Of TextBox).Select(Function(t) t.Text)), CStr(text.GetValue(f)))
+                    Messages.Add(f.Text & ": " & shown)
                     f.Close()
                 End If
             Next
         End Sub
 
         Public Sub Exec(sql As String)
-            Common.InsertCommand(Db, sql)
+            Program.Execute(sql, Globals.g_CompanyID)
         End Sub
 
         Public Function Tabs() As XtraTabControl
@@ -60,7 +59,7 @@ Public Class ReportJobsTests
             closer.Stop()
             Threading.Thread.CurrentThread.CurrentCulture = culture
             Main.Dispose()
-            Server.Dispose()
+            Program.Dispose()
         End Sub
     End Class
 
@@ -108,7 +107,7 @@ Public Class ReportJobsTests
     Public Sub ReportTreeRunsTheReportOfItsNode()
         Using s As New Session()
             s.Exec("INSERT INTO tblsupplier (sup_name) VALUES ('Acme'), ('Bolt Co')")
-            s.Exec("INSERT INTO tblsupplierteximn (company_id, sup_id, sup_txn_date) VALUES (1, 1, '2024-01-02'), (1, 2, '2024-01-03'), (2, 2, '2024-01-04')")
+            s.Exec("INSERT INTO tblsupplierteximn (company_id, sup_id, sup_txn_date) VALUES (@p0, 1, '2024-01-02'), (@p0, 2, '2024-01-03'), (@p0 + 1, 2, '2024-01-04')")
             s.Exec("INSERT INTO tblsupplierteximnDetail (sup_txn_id, currency_price, convertion_rate, qty_delivered) VALUES (1, 2, 1, 5), (2, 1, 1, 3), (3, 9, 1, 9)")
 
             ' As tvreport_MouseClick opens a group node.
@@ -196,16 +195,15 @@ Public Class ReportJobsTests
     ' restores (ReadNavCfg): pane width, visible groups and the open group.
     <Fact>
     Public Sub NavigationLayoutIsRestoredAsWritten()
-        Dim config = IO.Path.Combine(IO.Path.GetTempPath(), "i3435-" & Guid.NewGuid().ToString("N"))
-        Dim before = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME")
-        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", config)
+        ' Where the main window keeps the signed-in user's layout: <application data>\eStockCard\<user>.xml.
+        Dim file = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "eStockCard", ProgramSession.UserID & ".xml")
         Try
             Using s As New Session()
                 Dim nav = CType(s.Main.Controls.Find("NavBarControl", True).Single(), DevExpress.XtraNavBar.NavBarControl)
                 nav.Width = 321
                 nav.NavigationPaneMaxVisibleGroups = 4
                 Invoke(s.Main, "WriteNaviCfg")
-                Dim file = IO.Directory.GetFiles(config, "*.xml", IO.SearchOption.AllDirectories).Single()
+                Assert.True(IO.File.Exists(file))
 
                 Dim again As New XtraFrmMain
                 Dim restored = CType(again.Controls.Find("NavBarControl", True).Single(), DevExpress.XtraNavBar.NavBarControl)
@@ -215,9 +213,82 @@ Public Class ReportJobsTests
                 again.Dispose()
             End Using
         Finally
-            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", before)
-            IO.Directory.Delete(config, True)
+            IO.File.Delete(file)
         End Try
+    End Sub
+
+    ' J42: a supplier payment's print button asks for the template in the document selector, which
+    ' offers the layouts saved for the document type (table report) after "None"; the chosen layout
+    ' is read from the layout store. The preview then stops at the company heading: it reads the
+    ' columns CompanyName, Telephone, Fax, Address..Region (Common_StockCard.vb:137), while
+    ' Common.LookupCompanyProfile selects Name, TelNo, FaxNo, DisplayAddress (Common.7.vb:72).
+    <Fact>
+    Public Sub PrintOffersTheTemplatesOfTheDocumentType()
+        Using s As New Session()
+            s.Program.Execute("INSERT INTO tblPurchasePayTxn_Revision_Master (PurchasePaytRevisionNo, PurchasePayNo, RevisionNo, SuppCode, SuppName, PaidAmount, CompanyID) VALUES (7, 'PP-0007', '0', 'S1', 'Acme Supplies', 250, @p0)", Globals.g_CompanyID)
+            Dim designed As New XtraRptPurchasePayment
+            designed.Bands.OfType(Of PageHeaderBand)().Single().Controls("XrLabelTitle").Text = "Payment voucher"
+            Dim layout As New IO.MemoryStream
+            designed.SaveLayout(layout)
+            s.Program.Execute("INSERT INTO report (document, type, layout) VALUES ('Plain', 'PurchasePayment', NULL), ('Voucher', 'PurchasePayment', @p0), ('Quote', 'SalesQuotation', NULL)", layout.ToArray())
+
+            Dim offered As New List(Of String)
+            s.OnDialog = Function(f)
+                             If Not TypeOf f Is XtraFrmDocSelector Then Return False
+                             Dim choices = All(f).OfType(Of RadioButton).ToList()
+                             offered.AddRange(choices.Select(Function(r) r.Text))
+                             choices.Single(Function(r) r.Text = "Voucher").Checked = True
+                             Press(f, "Ok")
+                             Return True
+                         End Function
+            ' As XtraFrmPurchasePayment's print button calls it for the payment shown.
+            Dim halt = Assert.Throws(Of ArgumentException)(Function() New clsPreviewSetting().PrintPrevieweStockCardReport(clsPreviewSetting.ReportTypeEnum.PurchasePayment, "7", s.Main.LookAndFeel))
+
+            Assert.Equal({"None", "Plain", "Voucher"}, offered.ToArray())
+            Assert.Contains("'Address'", halt.Message)
+            Assert.Empty(s.Messages)
+        End Using
+    End Sub
+
+    ' J43: a report row opens its document read-only: GetPurchaseViewScreen (what XtraUserctrlGC's
+    ' row double-click calls; the double-click's report types are hidden: XtraUserctrlGC.57.vb:33)
+    ' shows the payment form as a dialog in view mode, its Save, Confirm and Void buttons off.
+    <Fact>
+    Public Sub ReportRowOpensItsDocumentReadOnly()
+        Using s As New Session()
+            s.Program.Execute("INSERT INTO tblPurchasePayTxn_Master (PurchasePayNo, CompanyID) VALUES ('PP-0007', @p0)", Globals.g_CompanyID)
+            s.Program.Execute("INSERT INTO tblPurchasePayTxn_Revision_Master (PurchasePaytRevisionNo, PurchasePayNo, RevisionNo, SuppCode, SuppName, PaidAmount, CompanyID) VALUES (7, 'PP-0007', '0', 'S1', 'Acme Supplies', 250, @p0)", Globals.g_CompanyID)
+            Dim buttons As New Dictionary(Of String, Boolean)
+            s.OnDialog = Function(f)
+                             If Not TypeOf f Is XtraFrmPurchasePayment Then Return False
+                             For Each b In All(f).OfType(Of Button)().Where(Function(c) c.Text <> "")
+                                 buttons(b.Text) = b.Enabled
+                             Next
+                             f.DialogResult = DialogResult.Cancel
+                             Return True
+                         End Function
+            Dim info As New InitScreenInfo With {.TxnNo = "PP-0007", .RevTxnNo = 7}
+            Call New GetPurchaseViewScreen(XtraFrmMain.PurchaseModule.ViewPurchasePayment, info).ShowViewEditScreen()
+            Application.DoEvents()
+            Assert.False(buttons("Save"))
+            Assert.False(buttons("Confirm"))
+            Assert.False(buttons("Void"))
+        End Using
+    End Sub
+
+    ' J48: the utilities tree's document designer node opens the designer centre (CallGeneralFormToTab,
+    ' CallRptDesign, XtraFrmRptDesign.InitScreen), which stops at its document list: the SQL and table
+    ' name of Common.LookupReport are hidden (Common.11.vb:62-63). The designer's save SQL is hidden too
+    ' (BtnSaveHandler.vb:74-78).
+    <Fact>
+    Public Sub DesignerCentreStopsAtItsHiddenDocumentList()
+        Using s As New Session()
+            Dim resources = GetType(XtraFrmMain).Assembly.GetType("Chronos.EStockCard.My.Resources.Resources")
+            Dim nodeText = CStr(resources.GetProperty("String_FrmMain_tvUtil_ndDocumentTool_ndDocumentDesigner_Text", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing))
+            Dim halt = Assert.Throws(Of TargetInvocationException)(Function() Invoke(s.Main, "tvUtil_ClickNode", New TreeNode(nodeText)))
+            Assert.IsType(Of ArgumentException)(halt.InnerException)
+            Assert.Contains("LookupReport", halt.InnerException.StackTrace)
+        End Using
     End Sub
 
 End Class

@@ -203,3 +203,45 @@ CREATE TABLE device_manager (
     Activation_Code nvarchar(200) NULL
 );
 GO
+
+-- The modules and their privileges the user manager loads beside the users (LookupModule,
+-- LookupModulePrivileges).
+CREATE TABLE ADM_MODULE (
+    ID int IDENTITY(1,1) PRIMARY KEY,
+    Name nvarchar(100) NULL,
+    Active int NULL
+);
+GO
+CREATE TABLE ModuleDetail (
+    ID int IDENTITY(1,1) PRIMARY KEY,
+    Code nvarchar(50) NULL,
+    Name nvarchar(200) NULL,
+    Priority int NULL
+);
+GO
+CREATE TABLE ModuleList (
+    ModuleDetailID int NULL,
+    ModuleName nvarchar(100) NULL
+);
+GO
+
+-- Currencies the system settings offer (Common.LookupCurrency); created here unless an earlier
+-- file has them.
+IF OBJECT_ID('tblCurrency') IS NULL
+CREATE TABLE tblCurrency (
+    CurrencyID int IDENTITY(1,1) PRIMARY KEY,
+    Code nvarchar(20) NULL,
+    DESC_1 nvarchar(100) NULL,
+    DESC_2 nvarchar(100) NULL,
+    Blank_1 nvarchar(100) NULL
+);
+GO
+IF OBJECT_ID('tblCurrencyStatus') IS NULL
+CREATE TABLE tblCurrencyStatus (
+    CurrencyStatus int NULL,
+    Code nvarchar(20) NULL,
+    DESC_1 nvarchar(100) NULL,
+    DESC_2 nvarchar(100) NULL,
+    Blank_1 nvarchar(100) NULL
+);
+GO
