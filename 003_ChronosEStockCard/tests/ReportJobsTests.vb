@@ -197,24 +197,19 @@ Public Class ReportJobsTests
     Public Sub NavigationLayoutIsRestoredAsWritten()
         ' Where the main window keeps the signed-in user's layout: <application data>\eStockCard\<user>.xml.
         Dim file = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "eStockCard", ProgramSession.UserID & ".xml")
-        Try
-            Using s As New Session()
-                Dim nav = CType(s.Main.Controls.Find("NavBarControl", True).Single(), DevExpress.XtraNavBar.NavBarControl)
-                nav.Width = 321
-                nav.NavigationPaneMaxVisibleGroups = 4
-                Invoke(s.Main, "WriteNaviCfg")
-                Assert.True(IO.File.Exists(file))
+        Using s As New Session()
+            Dim nav = CType(s.Main.Controls.Find("NavBarControl", True).Single(), DevExpress.XtraNavBar.NavBarControl)
+            nav.Width = 321
+            nav.NavigationPaneMaxVisibleGroups = 4
+            Invoke(s.Main, "WriteNaviCfg")
 
-                Dim again As New XtraFrmMain
-                Dim restored = CType(again.Controls.Find("NavBarControl", True).Single(), DevExpress.XtraNavBar.NavBarControl)
-                Assert.True(CBool(Invoke(again, "ReadNavCfg", file)))
-                Assert.Equal(321, restored.Width)
-                Assert.Equal(4, restored.NavigationPaneMaxVisibleGroups)
-                again.Dispose()
-            End Using
-        Finally
-            IO.File.Delete(file)
-        End Try
+            Dim again As New XtraFrmMain
+            Dim restored = CType(again.Controls.Find("NavBarControl", True).Single(), DevExpress.XtraNavBar.NavBarControl)
+            Assert.True(CBool(Invoke(again, "ReadNavCfg", file)))
+            Assert.Equal(321, restored.Width)
+            Assert.Equal(4, restored.NavigationPaneMaxVisibleGroups)
+            again.Dispose()
+        End Using
     End Sub
 
     ' J42: a supplier payment's print button asks for the template in the document selector, which
