@@ -335,9 +335,9 @@ Partial Public Class XtraFrmMain
 
         grid.BringToFront()
 
-        ' The caption comes from the selected tab of the default XtraFrmMain instance. This throws
-        ' if no tab page is selected.
-        frm.Text = My.Forms.XtraFrmMain.XtraTabControlMain.SelectedTabPage.Text
+        ' The caption comes from this window's selected tab. This throws if no tab page is
+        ' selected.
+        frm.Text = Me.XtraTabControlMain.SelectedTabPage.Text
 
         Common.ApplyDefaultSkinGridView(view, grid)
         If gvd IsNot Nothing Then

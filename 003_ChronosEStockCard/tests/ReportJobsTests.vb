@@ -64,7 +64,8 @@ Public Class ReportJobsTests
     End Class
 
     Private Shared Function Grid(owner As Control, name As String) As DataTable
-        Dim gc = CType(owner.Controls.Find(name, True).First(), DevExpress.XtraGrid.GridControl)
+        ' A grid the code creates without a name is the window's only one.
+        Dim gc = If(name = "", All(owner).OfType(Of DevExpress.XtraGrid.GridControl)().First(), CType(owner.Controls.Find(name, True).First(), DevExpress.XtraGrid.GridControl))
         Dim source = gc.DataSource
         If TypeOf source Is DataView Then Return CType(source, DataView).Table
         Return TryCast(source, DataTable)
@@ -119,6 +120,14 @@ Public Class ReportJobsTests
             Assert.Equal({"Bolt Co", "Acme"}, rows.Select(Function(r) CStr(r("Supplier"))).ToArray())
             Assert.Equal(10.0, CDbl(rows(1)("amount")))
             Assert.Empty(s.Messages)
+
+            ' Preview prints the tab's grid; Max View opens the rows in a window of their own.
+            Press(s.Main, "Preview")
+            Assert.Contains("Bolt Co", s.Messages.Single())
+            Press(s.Main, "Max View")
+            Dim maxView = Application.OpenForms.OfType(Of XtraFrmMaxView)().Single()
+            Assert.Equal(2, Grid(maxView, "").Rows.Count)
+            maxView.Close()
         End Using
     End Sub
 
