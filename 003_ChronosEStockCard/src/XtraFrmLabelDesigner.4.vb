@@ -14,7 +14,15 @@ Partial Public Class XtraFrmLabelDesigner
     Inherits XtraForm
 
 #Region "Private Variables"
-    Private Mode As String
+    ''' <summary>New, Modify or Copy: the mode the designer was opened in (TableMode).</summary>
+    Private Property Mode As String
+        Get
+            Return TableMode
+        End Get
+        Set(ByVal value As String)
+            TableMode = value
+        End Set
+    End Property
     Private drEdit As DataRow
     Private LabelID As Integer
     Dim PictOID As Long

@@ -58,7 +58,7 @@ Partial Public Class XtraFrmLabelDesigner
         End If
     End Sub
 
-    Private Sub OnFormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub OnFormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         oMainForm.oManagementForm.frmLabelDesigner = Nothing
 
         Dim xtraEditors1 As DevExpress.XtraLayout.LayoutControl = Me.XtraFrmLabelDesignerConvertedLayout
@@ -70,7 +70,7 @@ Partial Public Class XtraFrmLabelDesigner
     End Sub
 
 
-    Private Sub OnFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub OnFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Only a close started by the user asks about unsaved changes. Closes for any other reason
         ' skip the prompt.
         If e.CloseReason = CloseReason.UserClosing Then
@@ -94,7 +94,7 @@ Partial Public Class XtraFrmLabelDesigner
 
     End Sub
 
-    Private Sub InitialForm(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub InitialForm(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Common.ApplyDefaultSkin(Me)
         Common.setActiveBackColor(Me)
 

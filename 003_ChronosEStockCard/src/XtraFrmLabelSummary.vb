@@ -612,7 +612,7 @@ NEXTLOOP:
                 XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_SAVE_FAILED, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Me.Cursor = Cursors.Default
                 Exit Sub
-            ElseIf strReturn = "success" Then
+            ElseIf strReturn = clsLabelLibrary.EditState.Success Then
                 XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_SAVE_OK, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 ' AcceptChanges clears HasChanges so closing no longer prompts. It also drops
                 ' Deleted rows from the tables.

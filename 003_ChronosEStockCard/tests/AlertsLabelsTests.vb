@@ -220,4 +220,24 @@ Public Class AlertsLabelsTests
         End Using
     End Sub
 
+    ' J52: the label designer (the navigation bar's entry) opens with the operations a label can be
+    ' designed for; a designed field can't be saved without a printer, which this host lacks.
+    <Fact>
+    Public Sub LabelDesignerOpensWithTheOperationsAndAsksForAPrinter()
+        Using server As New SqlServerStandIn()
+            Session(server)
+            Dim frm As New XtraFrmLabelDesigner With {.TableMode = "New"}
+            frm.Show()
+            Dim operation = Ctl(Of DevExpress.XtraEditors.LookUpEdit)(frm, "OperationLookupEdit")
+            Assert.Equal(6, CType(operation.Properties.DataSource, DataTable).Rows.Count)
+            operation.EditValue = "ITEMREPRINT"
+            Ctl(Of DevExpress.XtraEditors.TextEdit)(frm, "txtLabelName").Text = "STOCKLBL"
+            Dim canvas = Ctl(Of Chronos.CPM.Controls.PCanvas)(frm, "PCanvasLabel")
+            canvas.Controls.Add(New Chronos.CPM.Controls.PTextBox With {.Text = "LABELCODE"})
+            Answering(Sub() Ctl(Of Button)(frm, "cmdSave").PerformClick())
+            Assert.Equal(0, Rows(server, "SELECT COUNT(*) FROM CPLABELLIBRARYFORMAT").Rows(0)(0))
+            frm.Close()
+        End Using
+    End Sub
+
 End Class
