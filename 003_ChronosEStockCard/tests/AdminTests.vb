@@ -1,0 +1,217 @@
+Imports System.Collections.Generic
+Imports System.Data
+Imports System.Data.SqlClient
+Imports System.Reflection
+Imports DevExpress.XtraGrid.Views.Grid
+Imports TestSupport
+Imports Chronos.EStockCard
+Imports Chronos.EStockCard.clsMigrationTools
+
+' Administration and utilities (J55-J62): the screens are opened as the main window's utilities
+' tree and navigation links open them, on a database the schema makes, with rows the tests insert.
+Public Class AdminTests
+
+    ''' <summary>Answers every message box the screen shows (as a user pressing the button) and keeps their captions and texts.</summary>
+    Private NotInheritable Class DialogAnswer
+        Implements IDisposable
+        Private ReadOnly m_timer As New Timer With {.Interval = 30}
+        Public ReadOnly Shown As New List(Of String)
+        Public Sub New(answer As DialogResult)
+            AddHandler m_timer.Tick,
+                Sub()
+                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                        If f.GetType().Name = "MessageBoxForm" Then
+                            Shown.Add(f.Text & "|" & String.Join(" ", f.Controls.Cast(Of Control)().Select(Function(c) c.Text)))
+                            f.DialogResult = answer
+                        End If
+                    Next
+                End Sub
+            m_timer.Start()
+        End Sub
+        Public Sub Dispose() Implements IDisposable.Dispose
+            m_timer.Dispose()
+        End Sub
+    End Class
+
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    ''' <summary>A control or field of a screen (the designer's fields are Friend).</summary>
+    Private Shared Function M(o As Object, name As String) As Object
+        Dim t As Type = o.GetType()
+        Do While t IsNot Nothing
+            Dim p = t.GetProperty(name, Flags Or BindingFlags.DeclaredOnly)
+            If p IsNot Nothing Then Return p.GetValue(o)
+            Dim f = t.GetField(name, Flags Or BindingFlags.DeclaredOnly)
+            If f IsNot Nothing Then Return f.GetValue(o)
+            t = t.BaseType
+        Loop
+        Throw New MissingMemberException(o.GetType().Name, name)
+    End Function
+
+    ''' <summary>Calls a screen's own (private) member, as its handlers do.</summary>
+    Private Shared Function Run(o As Object, name As String, ParamArray args() As Object) As Object
+        Try
+            Return o.GetType().GetMethod(name, Flags).Invoke(o, args)
+        Catch ex As TargetInvocationException
+            Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex.InnerException).Throw()
+            Return Nothing
+        End Try
+    End Function
+
+    ''' <summary>Points the program at the stand-in as the login leaves it: the connection and company 1.</summary>
+    Private Shared Function Connect(server As SqlServerStandIn) As DBsetting
+        Dim db As New DBsetting With {.SQLServerName = server.ServerName, .DatabaseName = "eStock",
+                                      .LoginUser = server.Login, .Password = server.Password}
+        Assert.Equal("OK", db.TestLogin())
+        Globals.g_DbConnection = db
+        Globals.g_CompanyID = 1
+        Return db
+    End Function
+
+    ''' <summary>The program's settings (My.Settings is Friend).</summary>
+    Private Shared Function ProgramSettings() As Configuration.ApplicationSettingsBase
+        Return GetType(XtraFrmLogin).Assembly.GetType("Chronos.EStockCard.My.MySettings", True).GetProperty("Default").GetValue(Nothing)
+    End Function
+
+    Private Shared Function Sql(server As SqlServerStandIn, text As String) As DataTable
+        Using conn As New SqlConnection(server.ConnectionString()), da As New SqlDataAdapter(text, conn)
+            Dim t As New DataTable
+            da.Fill(t)
+            Return t
+        End Using
+    End Function
+
+    ' J55: a group is given a privilege, a new user is put in it, and closing the user manager
+    ' with "save the changes" writes them; the new user then logs in (as XtraFrmLogin does) and
+    ' holds the privilege.
+    <Fact>
+    Public Sub NewUserLogsInWithTheGroupsPrivileges()
+        Using server As New SqlServerStandIn()
+            Dim db = Connect(server)
+            Sql(server, "INSERT INTO Privileges (Code, Name) VALUES ('STOCK_TAKE_NEW', 'New stock take')")
+            Using answers As New DialogAnswer(DialogResult.Yes)
+                Dim frm As New XtraFrmUserManager
+                frm.Show()
+                M(frm, "txtGroupName").Text = "Counters"
+                M(frm, "txtGroupDesc").Text = "Stock counters"
+                M(frm, "cmdAddGroup").PerformClick()
+                CType(M(frm, "GridViewGroup"), GridView).FocusedRowHandle = 0
+                ' The privilege tree's node for the code, ticked (tvPrivileges_AfterCheck).
+                Run(frm, "AddRemovePrivileges", New TreeNode("New stock take") With {.Tag = "STOCK_TAKE_NEW"}, "Add")
+                ' Saved first: a membership is written as the group's privileges already saved.
+                M(frm, "cmdSave").PerformClick()
+
+                M(frm, "cmdClearUser").PerformClick()
+                M(frm, "txtUserId").Text = "ann"
+                M(frm, "txtPassword").Text = "pw1"
+                M(frm, "txtUserRetypePassword").Text = "pw1"
+                M(frm, "txtRealName").Text = "Ann Smith"
+                M(frm, "cmdAddUser").PerformClick()
+                CType(M(frm, "GridViewUser"), GridView).FocusedRowHandle = 0
+                M(frm, "XtraTabControlUserDetail").SelectedTabPage = M(frm, "XtraTabPageGroup")
+                Dim allGroups = M(frm, "lsAllGroup")
+                Assert.Equal("Counters", allGroups.Items(0).ToString())
+                allGroups.SelectedIndex = 0
+                M(frm, "cmdMoveRight").PerformClick()
+                frm.Close()
+                Assert.True(frm.IsDisposed)
+            End Using
+
+            Dim login As New ClsUserManager(db)
+            Assert.False(login.VerifyUserName("ann", "wrong", 1))
+            Assert.True(login.VerifyUserName("ann", "pw1", 1))
+            login.ReadPrivileges(1)
+            Assert.True(login.IsPrivilegesCodeAllowed("STOCK_TAKE_NEW"))
+            Assert.Equal("Ann Smith", Sql(server, "SELECT RealName FROM [User] WHERE UserID = 'ann'").Rows(0)(0))
+        End Using
+    End Sub
+
+    ' The user manager's checks: a password typed twice differently adds no user, nor does a login
+    ' already taken; only the user typed right is written by the save.
+    <Fact>
+    Public Sub MistypedPasswordOrTakenLoginAddsNoUser()
+        Using server As New SqlServerStandIn()
+            Connect(server)
+            Sql(server, "INSERT INTO [User] (UserID, UserPasswd, RealName, CompanyID) VALUES ('bob', 'pw', 'Bob', 1)")
+            Using answers As New DialogAnswer(DialogResult.Yes)
+                Dim frm As New XtraFrmUserManager
+                frm.Show()
+                For Each typed In {({"carl", "pw1", "pw2"}), ({"bob", "pw1", "pw1"}), ({"dora", "pw1", "pw1"})}
+                    M(frm, "cmdClearUser").PerformClick()
+                    M(frm, "txtUserId").Text = typed(0)
+                    M(frm, "txtPassword").Text = typed(1)
+                    M(frm, "txtUserRetypePassword").Text = typed(2)
+                    M(frm, "txtRealName").Text = "Someone"
+                    M(frm, "cmdAddUser").PerformClick()
+                Next
+                M(frm, "cmdSave").PerformClick()
+                frm.Close()
+            End Using
+            Dim users = Sql(server, "SELECT UserID FROM [User] ORDER BY UserID").Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString())
+            Assert.Equal({"bob", "dora"}, users.ToArray())
+        End Using
+    End Sub
+
+    ' J57: the data task wizard backs the database up now into a folder (a backup file lands
+    ' there) and saves the automatic backup plan as the row the scheduler service (005) reads.
+    <Fact>
+    Public Sub BackupNowWritesAFileAndThePlanIsSavedForTheScheduler()
+        Using session = ProgramSession.Start()
+            Dim folder = IO.Path.Combine(session.Server.DataFolder, "backups")
+            IO.Directory.CreateDirectory(folder)
+            ' The server the program last used is this machine's instance.
+            ProgramSettings()("latest_db_server") = Environment.MachineName & "\" & glb.DBMS_INSTANCE_NAME
+            Using answers As New DialogAnswer(DialogResult.Yes)
+                Dim frm As New XtraFrmDataTask
+                frm.Show()
+                Dim nextButton = M(frm, "cmdNext")
+                M(M(frm, "taskStep1"), "RGtaskSelect").EditValue = "BackupNow"
+                nextButton.PerformClick()
+                M(M(frm, "backupNowCtrl"), "txtDestDirectory").Text = folder
+                nextButton.PerformClick()
+                Assert.Single(answers.Shown)
+                M(frm, "cmdBack").PerformClick()
+                M(M(frm, "taskStep1"), "RGtaskSelect").EditValue = "BackupPlan"
+                nextButton.PerformClick()
+                Dim plan = M(frm, "backupSet")
+                M(plan, "txtBackupDirectory").Text = folder
+                M(plan, "RDBackupPlan").EditValue = "1"
+                M(plan, "tmBackup").EditValue = New Date(2026, 1, 1, 23, 30, 0)
+                nextButton.PerformClick()
+                frm.Close()
+            End Using
+            Assert.NotEmpty(IO.Directory.GetFiles(folder))
+            Assert.Equal("1", session.Scalar("SELECT AutomaticPlan FROM tb_LogMethod WHERE AutomaticType = 1"))
+            Assert.Equal(folder, session.Scalar("SELECT DestDirectory FROM tb_LogMethod WHERE AutomaticType = 1"))
+        End Using
+    End Sub
+
+    ' J59: the export wizard writes the checked columns of a table its catalogue (tblGLTable,
+    ' tblGLColumn) offers to a CSV file, header (database column names) first; the catalogue and its table are seeded.
+    <Fact>
+    Public Sub ExportWritesTheCheckedColumnsToCsv()
+        Using session = ProgramSession.Start()
+            session.Execute("CREATE TABLE cat (cat_code nvarchar(20), cat_desc nvarchar(50), sort_order int)")
+            session.Execute("INSERT INTO cat VALUES ('B', 'Bolts, steel', 2); INSERT INTO cat VALUES ('A', 'Anchors', 1)")
+            session.Execute("INSERT INTO tblGLTable (tbl_code, desc_en, cat_code, sort_order, is_active) VALUES ('cat', 'Categories', 'M', 1, '1')")
+            session.Execute("INSERT INTO tblGLColumn (col_tablecode, col_dbname, desc_en, col_recnum, col_expose, is_active) VALUES ('cat', 'cat_code', 'Code', 1, 1, '1'), ('cat', 'cat_desc', 'Description', 2, 1, '1')")
+            Dim file = IO.Path.Combine(session.Server.DataFolder, "categories.csv")
+            Using answers As New DialogAnswer(DialogResult.OK)
+                Dim frm As New XtraFrmExport
+                frm.Show()
+                Dim fileTypes = CType(M(frm, "lstboxFileType"), DevExpress.XtraEditors.ListBoxControl)
+                fileTypes.SelectedIndex = fileTypes.Items.IndexOf("Comma Separated Value (Windows)")
+                CType(M(frm, "lstboxTable"), DevExpress.XtraEditors.ListBoxControl).SelectedIndex = 0
+                M(frm, "cmdNext").PerformClick()
+                M(frm, "cmdNext").PerformClick()
+                M(frm, "chkAll").Checked = True
+                M(frm, "cmdNext").PerformClick()
+                M(frm, "txtExportPath").Text = file
+                M(frm, "cmdFinish").PerformClick()
+                Assert.True(frm.IsDisposed)
+            End Using
+            Assert.Equal({"cat_code,cat_desc", "A,Anchors", "B,""Bolts, steel"""}, IO.File.ReadAllLines(file))
+        End Using
+    End Sub
+
+End Class

@@ -1,0 +1,294 @@
+Imports System.Data
+Imports System.Reflection
+Imports TestSupport
+Imports Chronos.EStockCard
+Imports Chronos.EStockCard.clsMigrationTools
+Imports DevExpress.XtraTab
+Imports DevExpress.XtraReports.UI
+
+' The report jobs as the main window opens them (J44-J47, J63): a report group of the report tree
+' opens the report tab (XtraUserctrlGC) in the main window's tab control; a report of the tab's own
+' tree runs the RunReport routine of its name; the month-end, stock-take and alert-detail reports
+' open their own tabs.
+Public Class ReportJobsTests
+
+    ''' <summary>The main window signed in on a new database, with the message boxes its steps show closed and kept.</summary>
+    Private NotInheritable Class Session
+        Implements IDisposable
+        Public ReadOnly Program As ProgramSession = ProgramSession.Start()
+        Public ReadOnly Main As XtraFrmMain
+        Public ReadOnly Messages As New List(Of String)
+        Private ReadOnly closer As New Timer With {.Interval = 100}
+        Private ReadOnly culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+
+        Public Sub New()
+            ' The culture modStartup.Main sets: the language's, dates in the program's date format.
+            Dim language As New Globalization.CultureInfo("en")
+            language.DateTimeFormat.ShortDatePattern = Globals.g_DateFormat
+            Threading.Thread.CurrentThread.CurrentCulture = language
+            Main = New XtraFrmMain
+            Globals.g_MainForm = Main
+            AddHandler closer.Tick, AddressOf CloseDialogs
+            closer.Start()
+        End Sub
+
+        ''' <summary>Acts on a dialog the user answers (True: handled); others are closed and kept.</summary>
+        Public OnDialog As Func(Of Form, Boolean)
+
+        Private Sub CloseDialogs(sender As Object, e As EventArgs)
+            For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                If f.Modal Then
+                    If OnDialog IsNot Nothing AndAlso OnDialog(f) Then Continue For
+                    Dim text = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+                    Dim shown = If(text Is Nothing, String.Join(vbLf, All(f).OfType(Of TextBox).Select(Function(t) t.Text)), CStr(text.GetValue(f)))
+                    Messages.Add(f.Text & ": " & shown)
+                    f.Close()
+                End If
+            Next
+        End Sub
+
+        Public Sub Exec(sql As String)
+            Program.Execute(sql, Globals.g_CompanyID)
+        End Sub
+
+        Public Function Tabs() As XtraTabControl
+            Return CType(Main.Controls.Find("XtraTabControlMain", True).Single(), XtraTabControl)
+        End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            closer.Stop()
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+            Main.Dispose()
+            Program.Dispose()
+        End Sub
+    End Class
+
+    Private Shared Function Grid(owner As Control, name As String) As DataTable
+        Dim gc = CType(owner.Controls.Find(name, True).First(), DevExpress.XtraGrid.GridControl)
+        Dim source = gc.DataSource
+        If TypeOf source Is DataView Then Return CType(source, DataView).Table
+        Return TryCast(source, DataTable)
+    End Function
+
+    ''' <summary>Clicks a button (by name, else by caption) of a screen that is not shown (PerformClick needs a visible button).</summary>
+    Private Shared Sub Press(owner As Control, name As String)
+        Dim button = owner.Controls.Find(name, True).FirstOrDefault()
+        If button Is Nothing Then button = All(owner).First(Function(c) TypeOf c Is Button AndAlso c.Text = name)
+        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(button, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>The screen's Load, as the shown main window raises it for the tab it opens.</summary>
+    Private Shared Sub Shown(screen As UserControl)
+        GetType(UserControl).GetMethod("OnLoad", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(screen, {EventArgs.Empty})
+    End Sub
+
+    Private Shared Function All(owner As Control) As IEnumerable(Of Control)
+        Return owner.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(All(c)))
+    End Function
+
+    Private Shared Function View(owner As Control, name As String) As DevExpress.XtraGrid.Views.Grid.GridView
+        Return CType(CType(owner.Controls.Find(name, True).First(), DevExpress.XtraGrid.GridControl).MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+    End Function
+
+    ''' <summary>A member of the main window that the program calls at exit or start (not public).</summary>
+    Private Shared Function Invoke(owner As Object, name As String, ParamArray args As Object()) As Object
+        Return owner.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(owner, args)
+    End Function
+
+    ''' <summary>Types a value into an editor of a screen (its EditValue).</summary>
+    Private Shared Sub Fill(owner As Control, name As String, value As Object)
+        Dim editor = owner.Controls.Find(name, True).First()
+        editor.GetType().GetProperty("EditValue").SetValue(editor, value)
+    End Sub
+
+    ' J44: the warehouse group of the report tree opens the report tab; its purchases-by-supplier
+    ' report lists each supplier's delivered value of the company.
+    <Fact>
+    Public Sub ReportTreeRunsTheReportOfItsNode()
+        Using s As New Session()
+            s.Exec("INSERT INTO tblsupplier (sup_name) VALUES ('Acme'), ('Bolt Co')")
+            s.Exec("INSERT INTO tblsupplierteximn (company_id, sup_id, sup_txn_date) VALUES (@p0, 1, '2024-01-02'), (@p0, 2, '2024-01-03'), (@p0 + 1, 2, '2024-01-04')")
+            s.Exec("INSERT INTO tblsupplierteximnDetail (sup_txn_id, currency_price, convertion_rate, qty_delivered) VALUES (1, 2, 1, 5), (2, 1, 1, 3), (3, 9, 1, 9)")
+
+            ' As tvreport_MouseClick opens a group node.
+            s.Main.CallMenuReportToTab("รายงานคลัง", "", "รายงานคลัง", True, False, String.Empty, False)
+            Dim tab = CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC)
+            tab.MenuReportClick(XtraFrmReportList.ReportNameList.PurchaseBySupplierSummary.ToString)
+
+            Dim rows = Grid(tab, "gc").Rows.Cast(Of DataRow).ToList()
+            Assert.Equal({"Bolt Co", "Acme"}, rows.Select(Function(r) CStr(r("Supplier"))).ToArray())
+            Assert.Equal(10.0, CDbl(rows(1)("amount")))
+            Assert.Empty(s.Messages)
+        End Using
+    End Sub
+
+    ' J45: the month-end node opens the month-end tab in the main window (CallMonthEndReportToTabPage);
+    ' Find runs RunReportIV007, which stops where it reads the table p_GetMonthEndReport that
+    ' GetMonthEndReport never fills (it fills ValidatedStockCard): XtraUserCtrlMonthEnd.3.vb:101.
+    <Fact>
+    Public Sub MonthEndNodeOpensTheMonthEndTab()
+        Using s As New Session()
+            s.Main.CallMenuReportToTab("รายงานคลัง", "", "รายงานคลัง", True, False, String.Empty, False)
+            Dim tab = CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC)
+            tab.MenuReportClick(XtraFrmReportList.ReportNameList.InventoryMonthEndSummary.ToString)
+            Dim ctrl = CType(s.Tabs().SelectedTabPage.Controls(0), XtraUserCtrlMonthEnd)
+            Shown(ctrl)
+            Fill(ctrl, "monthEdit", #1/15/2024#)
+            s.Messages.Clear()
+            Press(ctrl, "cmdFind")
+            Assert.Equal("Msg_Title_ERR: Object reference not set to an instance of an object", s.Messages.First())
+        End Using
+    End Sub
+
+    ' J46: the cycle count summary node opens the stock-take statistics tab; Find runs the count
+    ' summary query (clsReports.GetCycleCountSummary), whose first-commit SQL the server refuses
+    ' (its CTE has no SELECT without a row limit: clsReports.vb:298-305).
+    <Fact>
+    Public Sub StockTakeNodeOpensTheStockTakeTab()
+        Using s As New Session()
+            s.Main.CallMenuReportToTab("รายงานคลัง", "", "รายงานคลัง", True, False, String.Empty, False)
+            Dim tab = CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC)
+            tab.MenuReportClick(XtraFrmReportList.ReportNameList.CycleCountSummary.ToString)
+            Dim ctrl = CType(s.Tabs().SelectedTabPage.Controls(0), XtraUserctrlStkTake)
+            Shown(ctrl)
+            s.Messages.Clear()
+            Press(ctrl, "cmdFind")
+            Assert.Contains(s.Messages, Function(m) m.StartsWith("Msg_Title_ERR: Incorrect syntax"))
+        End Using
+    End Sub
+
+    ' J47: the alert details node opens the alert tab; Find (cmdFind.Click) runs the alert query,
+    ' which the resources hold hidden (Rpt_AlertInventory_SQL1.., clsReports.18.vb:31).
+    <Fact>
+    Public Sub AlertDetailsFindRunsTheReport()
+        Using s As New Session()
+            s.Main.CallMenuReportToTab("รายงานคลัง", "", "รายงานคลัง", True, False, String.Empty, False)
+            Dim tab = CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC)
+            tab.MenuReportClick(XtraFrmReportList.ReportNameList.AlertDetails.ToString)
+            Dim ctrl = CType(s.Tabs().SelectedTabPage.Controls(0), XtraUserctrlAlertDetails)
+            Shown(ctrl)
+            s.Messages.Clear()
+            Press(ctrl, "cmdFind")
+            Assert.Contains(s.Messages, Function(m) m.Contains("Rpt_AlertInventory_SQL1"))
+        End Using
+    End Sub
+
+    ' J63: the column chooser button opens the chooser of the current report tab's grid, for a
+    ' report of the tree and for the month-end tab (kept in the main window's month-end fields).
+    <Fact>
+    Public Sub ColumnChooserOpensForTheCurrentReportTab()
+        Using s As New Session()
+            s.Main.CallMenuReportToTab("รายงานคลัง", "", "รายงานคลัง", True, False, String.Empty, False)
+            Dim tab = CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC)
+            Press(s.Main, "Columns")
+            Assert.NotNull(View(tab, "gc").CustomizationForm)
+
+            tab.MenuReportClick(XtraFrmReportList.ReportNameList.InventoryMonthEndSummary.ToString)
+            Dim monthEnd = CType(s.Tabs().SelectedTabPage.Controls(0), XtraUserCtrlMonthEnd)
+            Assert.Null(View(monthEnd, "gc").CustomizationForm)
+            Press(s.Main, "Columns")
+            Assert.NotNull(View(monthEnd, "gc").CustomizationForm)
+        End Using
+    End Sub
+
+    ' J63: the navigation layout written at exit (WriteNaviCfg) is the one the next main window
+    ' restores (ReadNavCfg): pane width, visible groups and the open group.
+    <Fact>
+    Public Sub NavigationLayoutIsRestoredAsWritten()
+        ' Where the main window keeps the signed-in user's layout: <application data>\eStockCard\<user>.xml.
+        Dim file = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "eStockCard", ProgramSession.UserID & ".xml")
+        Try
+            Using s As New Session()
+                Dim nav = CType(s.Main.Controls.Find("NavBarControl", True).Single(), DevExpress.XtraNavBar.NavBarControl)
+                nav.Width = 321
+                nav.NavigationPaneMaxVisibleGroups = 4
+                Invoke(s.Main, "WriteNaviCfg")
+                Assert.True(IO.File.Exists(file))
+
+                Dim again As New XtraFrmMain
+                Dim restored = CType(again.Controls.Find("NavBarControl", True).Single(), DevExpress.XtraNavBar.NavBarControl)
+                Assert.True(CBool(Invoke(again, "ReadNavCfg", file)))
+                Assert.Equal(321, restored.Width)
+                Assert.Equal(4, restored.NavigationPaneMaxVisibleGroups)
+                again.Dispose()
+            End Using
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
+    ' J42: a supplier payment's print button asks for the template in the document selector, which
+    ' offers the layouts saved for the document type (table report) after "None"; the chosen layout
+    ' is read from the layout store. The preview then stops at the company heading: it reads the
+    ' columns CompanyName, Telephone, Fax, Address..Region (Common_StockCard.vb:137), while
+    ' Common.LookupCompanyProfile selects Name, TelNo, FaxNo, DisplayAddress (Common.7.vb:72).
+    <Fact>
+    Public Sub PrintOffersTheTemplatesOfTheDocumentType()
+        Using s As New Session()
+            s.Program.Execute("INSERT INTO tblPurchasePayTxn_Revision_Master (PurchasePaytRevisionNo, PurchasePayNo, RevisionNo, SuppCode, SuppName, PaidAmount, CompanyID) VALUES (7, 'PP-0007', '0', 'S1', 'Acme Supplies', 250, @p0)", Globals.g_CompanyID)
+            Dim designed As New XtraRptPurchasePayment
+            designed.Bands.OfType(Of PageHeaderBand)().Single().Controls("XrLabelTitle").Text = "Payment voucher"
+            Dim layout As New IO.MemoryStream
+            designed.SaveLayout(layout)
+            s.Program.Execute("INSERT INTO report (document, type, layout) VALUES ('Plain', 'PurchasePayment', NULL), ('Voucher', 'PurchasePayment', @p0), ('Quote', 'SalesQuotation', NULL)", layout.ToArray())
+
+            Dim offered As New List(Of String)
+            s.OnDialog = Function(f)
+                             If Not TypeOf f Is XtraFrmDocSelector Then Return False
+                             Dim choices = All(f).OfType(Of RadioButton).ToList()
+                             offered.AddRange(choices.Select(Function(r) r.Text))
+                             choices.Single(Function(r) r.Text = "Voucher").Checked = True
+                             Press(f, "Ok")
+                             Return True
+                         End Function
+            ' As XtraFrmPurchasePayment's print button calls it for the payment shown.
+            Dim halt = Assert.Throws(Of ArgumentException)(Function() New clsPreviewSetting().PrintPrevieweStockCardReport(clsPreviewSetting.ReportTypeEnum.PurchasePayment, "7", s.Main.LookAndFeel))
+
+            Assert.Equal({"None", "Plain", "Voucher"}, offered.ToArray())
+            Assert.Contains("'Address'", halt.Message)
+            Assert.Empty(s.Messages)
+        End Using
+    End Sub
+
+    ' J43: a report row opens its document read-only: GetPurchaseViewScreen (what XtraUserctrlGC's
+    ' row double-click calls; the double-click's report types are hidden: XtraUserctrlGC.57.vb:33)
+    ' shows the payment form as a dialog in view mode, its Save, Confirm and Void buttons off.
+    <Fact>
+    Public Sub ReportRowOpensItsDocumentReadOnly()
+        Using s As New Session()
+            s.Program.Execute("INSERT INTO tblPurchasePayTxn_Master (PurchasePayNo, CompanyID) VALUES ('PP-0007', @p0)", Globals.g_CompanyID)
+            s.Program.Execute("INSERT INTO tblPurchasePayTxn_Revision_Master (PurchasePaytRevisionNo, PurchasePayNo, RevisionNo, SuppCode, SuppName, PaidAmount, CompanyID) VALUES (7, 'PP-0007', '0', 'S1', 'Acme Supplies', 250, @p0)", Globals.g_CompanyID)
+            Dim buttons As New Dictionary(Of String, Boolean)
+            s.OnDialog = Function(f)
+                             If Not TypeOf f Is XtraFrmPurchasePayment Then Return False
+                             For Each b In All(f).OfType(Of Button)().Where(Function(c) c.Text <> "")
+                                 buttons(b.Text) = b.Enabled
+                             Next
+                             f.DialogResult = DialogResult.Cancel
+                             Return True
+                         End Function
+            Dim info As New InitScreenInfo With {.TxnNo = "PP-0007", .RevTxnNo = 7}
+            Call New GetPurchaseViewScreen(XtraFrmMain.PurchaseModule.ViewPurchasePayment, info).ShowViewEditScreen()
+            Application.DoEvents()
+            Assert.False(buttons("Save"))
+            Assert.False(buttons("Confirm"))
+            Assert.False(buttons("Void"))
+        End Using
+    End Sub
+
+    ' J48: the utilities tree's document designer node opens the designer centre (CallGeneralFormToTab,
+    ' CallRptDesign, XtraFrmRptDesign.InitScreen), which stops at its document list: the SQL and table
+    ' name of Common.LookupReport are hidden (Common.11.vb:62-63). The designer's save SQL is hidden too
+    ' (BtnSaveHandler.vb:74-78).
+    <Fact>
+    Public Sub DesignerCentreStopsAtItsHiddenDocumentList()
+        Using s As New Session()
+            Dim resources = GetType(XtraFrmMain).Assembly.GetType("Chronos.EStockCard.My.Resources.Resources")
+            Dim nodeText = CStr(resources.GetProperty("String_FrmMain_tvUtil_ndDocumentTool_ndDocumentDesigner_Text", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing))
+            Dim halt = Assert.Throws(Of TargetInvocationException)(Function() Invoke(s.Main, "tvUtil_ClickNode", New TreeNode(nodeText)))
+            Assert.IsType(Of ArgumentException)(halt.InnerException)
+            Assert.Contains("LookupReport", halt.InnerException.StackTrace)
+        End Using
+    End Sub
+
+End Class

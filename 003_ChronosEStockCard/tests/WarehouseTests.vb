@@ -1,0 +1,161 @@
+Imports System.Data
+Imports System.Collections.Generic
+Imports TestSupport
+Imports Chronos.EStockCard
+Imports Chronos.EStockCard.clsMigrationTools
+
+Public Class WarehouseTests
+
+    Private Const Any As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic
+
+    ' A control or field of a screen, which the program keeps Friend or Private.
+    Private Shared Function Part(Of T)(owner As Object, name As String) As T
+        Dim p = owner.GetType.GetProperty(name, Any)
+        If p IsNot Nothing Then Return CType(p.GetValue(owner), T)
+        Return CType(owner.GetType.GetField(name, Any).GetValue(owner), T)
+    End Function
+
+    ' Presses a button of the operation menu or of a screen.
+    Private Shared Sub Press(owner As Object, button As String)
+        Dim c = Part(Of Control)(owner, button)
+        c.GetType.GetMethod("PerformClick").Invoke(c, Nothing)
+    End Sub
+
+    ' The screens tell the user with message boxes; this answers each one and keeps its caption.
+    Private Shared ReadOnly Said As New List(Of String)
+    Private Shared WithEvents Answerer As New Timer With {.Interval = 100}
+    Private Shared Sub Answer(sender As Object, e As EventArgs) Handles Answerer.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If f.Modal AndAlso f.Visible Then
+                Said.Add(f.Text)
+                f.DialogResult = DialogResult.OK
+                f.Close()
+            End If
+        Next
+    End Sub
+
+    ' The main window and its operation menu, as the login leaves them.
+    Private Shared Function OperationMenu() As XtraUserCtrlOperationMenu
+        Globals.gUserProgramData = IO.Path.GetTempPath
+        Globals.g_ProductArray = New ProductEditionLimitControl(String.Empty)
+        Globals.g_MainForm = New XtraFrmMain
+        Said.Clear()
+        Answerer.Start()
+        Return New XtraUserCtrlOperationMenu
+    End Function
+
+    ' The transfer screen opened from the operation menu, with serial S1 (5 PCS of BOLT at A1) found and ticked for B1.
+    Private Shared Function TransferScreenWithStockFound(s As ProgramSession) As XtraFrmStockTransfer
+        s.Execute("INSERT INTO StockTable (CompanyID, ItemCode, ItemUOM, LocationCode, Quantity, SerialNo, Status) VALUES (@p0, 'BOLT', 'PCS', 'A1', 5, 'S1', 0)", Globals.g_CompanyID)
+        s.Execute("INSERT INTO LocationBalQtyLimit (CompanyID, LocationCode, ItemCode, ItemUOM, BalanceQty) VALUES (@p0, 'A1', 'BOLT', 'PCS', 5)", Globals.g_CompanyID)
+        Press(OperationMenu(), "cmdStockTrans")
+        Dim frm = Globals.g_MainForm.frmStockTransfer
+        Press(frm, "cmdFind")
+        Dim gv = Part(Of DevExpress.XtraGrid.Views.Grid.GridView)(frm, "gv")
+        Assert.Equal(1, gv.RowCount)
+        gv.SetRowCellValue(0, "Chk", True)
+        gv.SetRowCellValue(0, "NewLocation", "B1")
+        Return frm
+    End Function
+
+    ' J24: the stock found is ticked, given B1 and saved as an open transfer (before and after lines).
+    <Fact>
+    Public Sub TransferOfFoundStockIsSavedOpen()
+        Using s = ProgramSession.Start()
+            Dim frm = TransferScreenWithStockFound(s)
+            Press(frm, "cmdSave")
+            Dim txn = Part(Of Control)(frm, "txtTxnNo").Text
+            Assert.Equal({"Msg_Title_INFO"}, Said.ToArray)
+            Assert.Equal(1, CInt(s.Scalar("SELECT StatusCode FROM S_StockTransferMaster WHERE TxnNo = @p0", txn)))
+            Assert.Equal("A1", CStr(s.Scalar("SELECT LocationCode FROM S_StockTransferDetailBefore WHERE TxnNo = @p0", txn)))
+            Assert.Equal("B1", CStr(s.Scalar("SELECT LocationCode FROM S_StockTransferDetailAfter WHERE TxnNo = @p0", txn)))
+        End Using
+    End Sub
+
+    ' More than the serial holds is refused with a warning and nothing is saved.
+    <Fact>
+    Public Sub TransferOfMoreThanTheBalanceIsRefused()
+        Using s = ProgramSession.Start()
+            Dim frm = TransferScreenWithStockFound(s)
+            Part(Of DevExpress.XtraGrid.Views.Grid.GridView)(frm, "gv").SetRowCellValue(0, "TransferQty", 9)
+            Press(frm, "cmdSave")
+            Assert.Equal({"Msg_Title_WAR"}, Said.ToArray)
+            Assert.Equal(0, CInt(s.Scalar("SELECT COUNT(*) FROM S_StockTransferMaster")))
+        End Using
+    End Sub
+
+    ' An item of the company's item master, which the warehouse screens' item boxes list.
+    Private Shared Sub SeedItem(s As ProgramSession)
+        s.Execute("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemUOM, strItemDesc, intCompanyID, bVoid) VALUES ('BOLT', 'PCS', 'Bolt', @p0, 0)", Globals.g_CompanyID)
+    End Sub
+
+    ' J19: the IN screen opened from the operation menu lists the company's items; an IN without a
+    ' quantity is refused before the location search (the search itself is hidden SQL, clsINlookup).
+    <Fact>
+    Public Sub StockInListsItemsAndRefusesSearchWithoutQuantity()
+        Using s = ProgramSession.Start()
+            SeedItem(s)
+            Press(OperationMenu(), "cmdIN")
+            Dim frm = Globals.g_MainForm.frmStorage
+            Dim items = CType(Part(Of DevExpress.XtraEditors.LookUpEditBase)(frm, "ItemLookupEdit").Properties.DataSource, DataTable)
+            Assert.Equal({"BOLT"}, items.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("ITEM_DESC"))).ToArray)
+            Part(Of Object)(frm, "ItemLookupEdit").EditValue = "BOLT"
+            Part(Of Object)(frm, "itemUOMLookup").EditValue = "PCS"
+            Press(frm, "cmdsearch")
+            Assert.Equal({"Msg_Title_ERR"}, Said.ToArray)
+        End Using
+    End Sub
+
+    ' J21: the reserve screen opened from the operation menu lists the company's items by code.
+    <Fact>
+    Public Sub ReserveListsTheCompanysItems()
+        Using s = ProgramSession.Start()
+            SeedItem(s)
+            Press(OperationMenu(), "cmdLock")
+            Dim items = CType(Part(Of DevExpress.XtraEditors.GridLookUpEdit)(Globals.g_MainForm.frmStockReserve, "cboItemCode").Properties.DataSource, DataTable)
+            Assert.Equal({"", "BOLT"}, items.Rows.Cast(Of DataRow).Select(Function(r) r("Item Code").ToString).ToArray)
+        End Using
+    End Sub
+
+    ' J22: the release screen opened from the operation menu finds no reserved stock when none is reserved.
+    <Fact>
+    Public Sub ReleaseFindsNothingWhenNothingIsReserved()
+        Using s = ProgramSession.Start()
+            Press(OperationMenu(), "cmdUnlock")
+            Press(Globals.g_MainForm.frmStockRelease, "cmdRFind")
+            Assert.Equal({"Msg_Title_INFO"}, Said.ToArray)
+            Assert.Null(Part(Of DevExpress.XtraGrid.GridControl)(Globals.g_MainForm.frmStockRelease, "gc").DataSource)
+        End Using
+    End Sub
+
+    ' J20 and J25: the OUT screen (operation menu) and the stock edit screen (utilities tree) open in their tabs.
+    <Fact>
+    Public Sub StockOutAndStockEditOpenInTabs()
+        Using s = ProgramSession.Start()
+            Press(OperationMenu(), "cmdOUT")
+            GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", Any).Invoke(Globals.g_MainForm, {New TreeNode("Stock Edit")})
+            Dim main = Globals.g_MainForm
+            Assert.Same(main.TpOUT, main.frmOUTScreen.Parent)
+            Assert.Same(Part(Of Control)(main, "TpStockEdit"), main.frmStockEdit.Parent)
+        End Using
+    End Sub
+
+    ' The rows the opening-inventory workbook hands on (clsIN.GetInventoryDsFromExcel reads the
+    ' sheet through OleDb, which Mono lacks): a table named IN with the sheet's columns.
+    Private Shared Function Sheet(ParamArray columns() As String) As DataSet
+        Dim ds As New DataSet
+        ds.Tables.Add("IN")
+        For Each c In columns
+            ds.Tables("IN").Columns.Add(c)
+        Next
+        Return ds
+    End Function
+
+    ' A sheet without the four columns is refused before anything is read.
+    <Fact>
+    Public Sub ImportRefusesSheetWithoutQuantityColumn()
+        Dim msg As String = String.Empty
+        Assert.Equal(-5, New clsIN().ImportInventoryUsingExcelFile(Nothing, Sheet("LocationCode", "ItemCode", "ItemUOM"), msg))
+    End Sub
+
+End Class
