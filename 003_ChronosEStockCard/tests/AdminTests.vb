@@ -1,6 +1,7 @@
 Imports System.Collections.Generic
 Imports System.Data
 Imports System.Data.SqlClient
+Imports System.Diagnostics
 Imports System.Reflection
 Imports DevExpress.XtraGrid.Views.Grid
 Imports TestSupport
@@ -30,6 +31,18 @@ Public Class AdminTests
         End Sub
         Public Sub Dispose() Implements IDisposable.Dispose
             m_timer.Dispose()
+        End Sub
+    End Class
+
+    ''' <summary>Runs an action once, when disposed.</summary>
+    Private NotInheritable Class DisposeAction
+        Implements IDisposable
+        Private m_action As Action
+        Public Sub New(action As Action)
+            m_action = action
+        End Sub
+        Public Sub Dispose() Implements IDisposable.Dispose
+            If m_action IsNot Nothing Then m_action() : m_action = Nothing
         End Sub
     End Class
 
@@ -211,6 +224,31 @@ Public Class AdminTests
                 Assert.True(frm.IsDisposed)
             End Using
             Assert.Equal({"cat_code,cat_desc", "A,Anchors", "B,""Bolts, steel"""}, IO.File.ReadAllLines(file))
+        End Using
+    End Sub
+
+    ' J61: the handheld centre's connection test reaches the mobile web service at the URL typed
+    ' (the stand-in, on this machine) and says so; with the service gone it says the test failed.
+    <Fact>
+    Public Sub PdaCentreTestsTheWebServiceUrl()
+        Using session = ProgramSession.Start()
+            Dim psi As New ProcessStartInfo("dotnet", String.Format("""{0}"" --port 0 --connection ""{1}""",
+                IO.Path.Combine(SqlServerStandIn.RepoRoot, "stubs", "MobileWebService", "bin", "MobileWebService.dll"), session.Server.ConnectionString())) With {
+                .UseShellExecute = False, .RedirectStandardOutput = True}
+            Dim service = Process.Start(psi)
+            Dim port = service.StandardOutput.ReadLine().Split(" "c)(1)
+            Using answers As New DialogAnswer(DialogResult.OK), stopService As New DisposeAction(Sub() If Not service.HasExited Then service.Kill())
+                Dim frm As New XtraFrmPDACenter With {.TopLevel = False}
+                frm.Show()
+                M(frm, "cmbIP").Text = "127.0.0.1"
+                M(frm, "txtURL").Text = "http://127.0.0.1:" & port & "/eStockCardMobile/eStockCardMobileWebSrv.asmx"
+                M(frm, "btnTestCon").PerformClick()
+                stopService.Dispose()
+                service.WaitForExit()
+                M(frm, "btnTestCon").PerformClick()
+                Assert.Equal({"CAP_MOBILE_WEB_SERVER_CONNECTION_TEST_TITLE|OK", "CAP_MOBILE_WEB_SERVER_CONNECTION_FAILED|OK"}, answers.Shown)
+                frm.Close()
+            End Using
         End Using
     End Sub
 
