@@ -252,4 +252,16 @@ Public Class AdminTests
         End Using
     End Sub
 
+    ' J62: the about box (main window's About link) shows its localized texts and closes on Close.
+    <Fact>
+    Public Sub AboutBoxShowsItsTextsAndCloses()
+        Dim frm As New XtraFrmAbout
+        frm.Show()
+        For Each name In {"LabelControl1", "LabelControl2", "LabelControl3", "LabelControl4", "LabelControl5", "LabelControl6", "LabelControl8", "LabelControl11"}
+            Assert.NotEmpty(CStr(M(frm, name).Text))
+        Next
+        M(frm, "cmdClose").PerformClick()
+        Assert.True(frm.IsDisposed)
+    End Sub
+
 End Class
