@@ -22,9 +22,9 @@ Partial Public Class XtraUserCtrlRestoreDatabase
                 ' EndsWith is case-sensitive here, so a file ending in ".BAK" is not listed.
                 If StrDirMediaFile(intFormFile).EndsWith(".bak") Then
 
-                    ' Keeps only the text after the last backslash, so the first column holds the
-                    ' bare file name.
-                    ListViewBackup = New ListViewItem(StrDirMediaFile(intFormFile).Split("\".ToCharArray)(StrDirMediaFile(intFormFile).Split("\".ToCharArray).Length - 1).ToString())
+                    ' Keeps only the text after the last backslash (or slash), so the first column
+                    ' holds the bare file name.
+                    ListViewBackup = New ListViewItem(StrDirMediaFile(intFormFile).Split("\/".ToCharArray)(StrDirMediaFile(intFormFile).Split("\/".ToCharArray).Length - 1).ToString())
                     ListViewBackup.SubItems.Add(Format(System.IO.File.GetLastWriteTime(StrDirMediaFile(intFormFile).ToString), DateTimeFormatString))
                     ' Double division then CType rounds to the nearest whole MB, ties to even:
                     ' 2,621,440 bytes is 2.5 and shows "2 Mb"; files under 0.5 MB show "0 Mb".

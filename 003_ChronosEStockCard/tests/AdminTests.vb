@@ -166,7 +166,8 @@ Public Class AdminTests
     End Sub
 
     ' J57: the data task wizard backs the database up now into a folder (a backup file lands
-    ' there) and saves the automatic backup plan as the row the scheduler service (005) reads.
+    ' there), saves the automatic backup plan as the row the scheduler service (005) reads, and
+    ' restores the backup (the SQL Server service's stop and start are the host's and do nothing).
     <Fact>
     Public Sub BackupNowWritesAFileAndThePlanIsSavedForTheScheduler()
         Using session = ProgramSession.Start()
@@ -191,11 +192,26 @@ Public Class AdminTests
                 M(plan, "RDBackupPlan").EditValue = "1"
                 M(plan, "tmBackup").EditValue = New Date(2026, 1, 1, 23, 30, 0)
                 nextButton.PerformClick()
+                Assert.NotEmpty(IO.Directory.GetFiles(folder))
+                Assert.Equal("1", session.Scalar("SELECT AutomaticPlan FROM tb_LogMethod WHERE AutomaticType = 1"))
+                Assert.Equal(folder, session.Scalar("SELECT DestDirectory FROM tb_LogMethod WHERE AutomaticType = 1"))
+
+                ' Restore: the folder's backup, listed by file name, brings the database back to
+                ' the time of the backup (before the plan was saved).
+                M(frm, "cmdBack").PerformClick()
+                M(M(frm, "taskStep1"), "RGtaskSelect").EditValue = "RestoreDatabase"
+                nextButton.PerformClick()
+                ' The folder chosen with the box's browse button, and its backups listed.
+                Dim restore As XtraUserCtrlRestoreDatabase = M(frm, "restoreCtrl")
+                M(restore, "txtBackupDirectory").Text = folder
+                restore.ReadBackupFileList()
+                Dim list As ListView = M(restore, "lvFileBackup")
+                Assert.Equal(IO.Path.GetFileName(IO.Directory.GetFiles(folder).Single()), list.Items(0).Text)
+                list.FocusedItem = list.Items(0)
+                nextButton.PerformClick()
                 frm.Close()
             End Using
-            Assert.NotEmpty(IO.Directory.GetFiles(folder))
-            Assert.Equal("1", session.Scalar("SELECT AutomaticPlan FROM tb_LogMethod WHERE AutomaticType = 1"))
-            Assert.Equal(folder, session.Scalar("SELECT DestDirectory FROM tb_LogMethod WHERE AutomaticType = 1"))
+            Assert.Equal(0, session.Scalar("SELECT COUNT(*) FROM tb_LogMethod"))
         End Using
     End Sub
 
