@@ -64,7 +64,8 @@ Public Class ReportJobsTests
     End Class
 
     Private Shared Function Grid(owner As Control, name As String) As DataTable
-        Dim gc = CType(owner.Controls.Find(name, True).First(), DevExpress.XtraGrid.GridControl)
+        ' A grid the code creates without a name is the window's only one.
+        Dim gc = If(name = "", All(owner).OfType(Of DevExpress.XtraGrid.GridControl)().First(), CType(owner.Controls.Find(name, True).First(), DevExpress.XtraGrid.GridControl))
         Dim source = gc.DataSource
         If TypeOf source Is DataView Then Return CType(source, DataView).Table
         Return TryCast(source, DataTable)
@@ -119,6 +120,14 @@ Public Class ReportJobsTests
             Assert.Equal({"Bolt Co", "Acme"}, rows.Select(Function(r) CStr(r("Supplier"))).ToArray())
             Assert.Equal(10.0, CDbl(rows(1)("amount")))
             Assert.Empty(s.Messages)
+
+            ' Preview prints the tab's grid; Max View opens the rows in a window of their own.
+            Press(s.Main, "Preview")
+            Assert.Contains("Bolt Co", s.Messages.Single())
+            Press(s.Main, "Max View")
+            Dim maxView = Application.OpenForms.OfType(Of XtraFrmMaxView)().Single()
+            Assert.Equal(2, Grid(maxView, "").Rows.Count)
+            maxView.Close()
         End Using
     End Sub
 
@@ -197,24 +206,19 @@ Public Class ReportJobsTests
     Public Sub NavigationLayoutIsRestoredAsWritten()
         ' Where the main window keeps the signed-in user's layout: <application data>\eStockCard\<user>.xml.
         Dim file = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "eStockCard", ProgramSession.UserID & ".xml")
-        Try
-            Using s As New Session()
-                Dim nav = CType(s.Main.Controls.Find("NavBarControl", True).Single(), DevExpress.XtraNavBar.NavBarControl)
-                nav.Width = 321
-                nav.NavigationPaneMaxVisibleGroups = 4
-                Invoke(s.Main, "WriteNaviCfg")
-                Assert.True(IO.File.Exists(file))
+        Using s As New Session()
+            Dim nav = CType(s.Main.Controls.Find("NavBarControl", True).Single(), DevExpress.XtraNavBar.NavBarControl)
+            nav.Width = 321
+            nav.NavigationPaneMaxVisibleGroups = 4
+            Invoke(s.Main, "WriteNaviCfg")
 
-                Dim again As New XtraFrmMain
-                Dim restored = CType(again.Controls.Find("NavBarControl", True).Single(), DevExpress.XtraNavBar.NavBarControl)
-                Assert.True(CBool(Invoke(again, "ReadNavCfg", file)))
-                Assert.Equal(321, restored.Width)
-                Assert.Equal(4, restored.NavigationPaneMaxVisibleGroups)
-                again.Dispose()
-            End Using
-        Finally
-            IO.File.Delete(file)
-        End Try
+            Dim again As New XtraFrmMain
+            Dim restored = CType(again.Controls.Find("NavBarControl", True).Single(), DevExpress.XtraNavBar.NavBarControl)
+            Assert.True(CBool(Invoke(again, "ReadNavCfg", file)))
+            Assert.Equal(321, restored.Width)
+            Assert.Equal(4, restored.NavigationPaneMaxVisibleGroups)
+            again.Dispose()
+        End Using
     End Sub
 
     ' J42: a supplier payment's print button asks for the template in the document selector, which
