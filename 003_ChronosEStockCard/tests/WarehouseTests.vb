@@ -5,6 +5,7 @@ Imports Chronos.EStockCard
 Imports Chronos.EStockCard.clsMigrationTools
 
 Public Class WarehouseTests
+    Implements IDisposable
 
     Private Const Any As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic
 
@@ -24,6 +25,11 @@ Public Class WarehouseTests
     ' The screens tell the user with message boxes; this answers each one and keeps its caption.
     Private Shared ReadOnly Said As New List(Of String)
     Private Shared WithEvents Answerer As New Timer With {.Interval = 100}
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Answerer.Stop()
+        Globals.g_MainForm = Nothing
+        Globals.g_ProductArray = Nothing
+    End Sub
     Private Shared Sub Answer(sender As Object, e As EventArgs) Handles Answerer.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If f.Modal AndAlso f.Visible Then
