@@ -246,6 +246,7 @@ Partial Public Class XtraFrmMain
                     tab.Controls.Add(viewer)
                     Me.XtraTabControlMain.TabPages.Add(tab)
                 End If
+                viewer.InitScreen()
                 Me.XtraTabControlMain.SelectedTabPage = tab
         End Select
     End Sub

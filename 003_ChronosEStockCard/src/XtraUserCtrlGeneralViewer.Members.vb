@@ -7,7 +7,8 @@ Partial Public Class XtraUserCtrlGeneralViewer
 
 #Region "List keys"
     ' The list ShowDataSet loads. The values are the TableName values the main window gives the
-    ' viewer (XtraFrmMain.LoadUserCtrlGeneralViewer); the last ones the main window does not use.
+    ' viewer (XtraFrmMain.LoadUserCtrlGeneralViewer, and the items' navigation link's DocType.Product
+    ' through CallManagementScreen); the last ones the main window does not use.
     Private Const MAINT_CUSTOMER As String = "CUSTOMER"
     Private Const MAINT_COMPANY As String = "SYSTEM"
     Private Const MAINT_UOM As String = "Table3"
@@ -18,7 +19,7 @@ Partial Public Class XtraUserCtrlGeneralViewer
     Private Const MAINT_ITEM_CATEGORY As String = "Table8"
     Private Const MAINT_PAYTER As String = "Table10"
     Private Const MAINT_SHIPPINGMETHOD As String = "Table15"
-    Private Const MAINT_ITEM As String = "ITEM"
+    Private Const MAINT_ITEM As String = DocType.Product
     Private Const MAINT_SHIPPINGTERM As String = "SHIPPINGTERM"
     Private Const MAINT_TAXSCHEME As String = "TAXSCHEME"
     Private Const MAINT_COSTCENTER As String = "COSTCENTER"

@@ -122,4 +122,19 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
+    ' J10: the items' navigation link lists the items clsItemMaster keeps (a voided one on the void tab).
+    <Fact>
+    Public Sub ItemLinkListsTheItems()
+        Using session = ProgramSession.Start()
+            Dim main = LogIn(session)
+            session.Execute("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, strItemUOM, intCompanyID, bVoid) VALUES ('I1', 'Bolt', 'PCS', @p0, 0), ('I2', 'Nut', 'PCS', @p0, 1)", Globals.g_CompanyID)
+            Click(main, "nvItemMaster")
+            Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, "ucStockStatus")
+            Dim active = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView)
+            Dim void = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlVoidItem").DataSource, DataView)
+            Assert.Equal({"I1"}, active.Cast(Of DataRowView).Select(Function(r) CStr(r(1))).ToArray())
+            Assert.Equal({"I2"}, void.Cast(Of DataRowView).Select(Function(r) CStr(r(1))).ToArray())
+        End Using
+    End Sub
+
 End Class

@@ -757,3 +757,21 @@ GO
 -- check and the customer of an item sell price).
 ALTER TABLE customer ADD strCustCode nvarchar(255) NULL, intCustID int NULL, intCompanyID int NULL;
 GO
+
+-- The items as the item list reads them (Common.LookupItem, columns by position: key, code, name,
+-- unit, category code and name, group code and name, average, highest and lowest price): the ones
+-- clsItemMaster writes; a voided item (bVoid) is not active.
+CREATE VIEW tblCompanyItem AS
+SELECT intItemId AS productid, strItemCode AS ITEMCODE, strItemDesc AS ITEMDESCRIPTION, strItemUOM AS UOM,
+    strItemCategory AS CATEGORYCODE, strItemCategory AS CATEGORY, strItemGroup AS GROUPCODE, strItemGroup AS ITEMGROUP,
+    CAST(NULL AS float) AS AVGPRICE, CAST(NULL AS float) AS MAXPRICE, CAST(NULL AS float) AS MINPRICE,
+    CASE WHEN bVoid = 1 THEN 'N' ELSE 'A' END AS RECORDSTATUS, intCompanyID AS CompanyID
+FROM ITEM_MASTER_INFO;
+GO
+
+-- The items under the name the edition's item count reads them (Common.GetItemCount).
+CREATE VIEW Item AS
+SELECT strItemCode AS Item_Code, intCompanyID AS Company_Code, 'True' AS Normal_Stock, 'False' AS Non_Stock
+FROM ITEM_MASTER_INFO
+WHERE bVoid IS NULL OR bVoid = 0;
+GO
