@@ -95,6 +95,29 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
+    ' A customer without a code is not saved: the editor shows its hint and stays open.
+    <Fact>
+    Public Sub CustomerWithoutCodeIsNotSaved()
+        Using session = ProgramSession.Start()
+            Dim main = LogIn(session)
+            Click(main, "nvCustomer")
+            Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, "ucCOG")
+            Dim stayedOpen As Boolean
+            WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdNew").PerformClick(),
+                       Sub(frm)
+                           Dim editor = TryCast(frm, XtraFrmCustomer)
+                           If editor Is Nothing Then Exit Sub
+                           Member(Of Control)(editor, "txtCustName").Text = "No Code"
+                           Member(Of DevExpress.XtraEditors.BaseEdit)(editor, "LookUpCurrency").EditValue = "MYR"
+                           Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdSave").PerformClick()
+                           stayedOpen = editor.Visible
+                           Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdClose").PerformClick()
+                       End Sub, New List(Of String))
+            Assert.True(stayedOpen)
+            Assert.Equal(0, CInt(session.Scalar("SELECT COUNT(*) FROM CustomerInfo")))
+        End Using
+    End Sub
+
     ' J11: the payment terms of the resource centre's tree: New opens the general editor, which saves
     ' the term (clsPaymentTerm); the list and the customer screen's payment-term box list it.
     <Fact>
