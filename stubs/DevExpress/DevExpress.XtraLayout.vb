@@ -578,8 +578,8 @@ Namespace DevExpress.XtraLayout
         Public Sub New(group As TabbedControlGroup)
             _group = group
         End Sub
-        Public Sub AddRange(pages As LayoutControlGroup())
-            For Each p In pages : Add(p) : Next
+        Public Sub AddRange(pages As BaseLayoutItem())
+            For Each p In pages : Add(CType(p, LayoutControlGroup)) : Next
         End Sub
         Protected Overrides Sub InsertItem(index As Integer, item As LayoutControlGroup)
             MyBase.InsertItem(index, item)
