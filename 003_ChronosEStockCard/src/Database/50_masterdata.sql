@@ -775,3 +775,14 @@ SELECT strItemCode AS Item_Code, intCompanyID AS Company_Code, 'True' AS Normal_
 FROM ITEM_MASTER_INFO
 WHERE bVoid IS NULL OR bVoid = 0;
 GO
+
+-- The locations as the location screen lists them (Common.LookupLocation, LookupLocationFixedItem):
+-- the ones clsLocation.InsertLocation writes; an active location has status 1.
+CREATE VIEW tblLocation AS
+SELECT strLocationCode AS locID, strLocationCode AS locName, strLocationCode AS locCode,
+    strLocationDesc AS locDescription, strLocationType AS locType, strRackName AS RACK_CD,
+    strLocationCode AS LOCATION_CD, strRackPosName AS locRowID, intPostCol AS locColumnID,
+    intPostLevel, intlctItemLimit, LocColor AS intColor, strLocationCode AS LOCATIONCODE,
+    CASE WHEN intStatus IS NULL THEN 1 ELSE intStatus END AS RECORDSTATUS, CAST(NULL AS int) AS COMPANYID
+FROM nDownLoad_Location;
+GO
