@@ -8,7 +8,12 @@ Partial Public Class clsNewGoodsReceiving
 
 #Region " Variables "
 
-    Private db As DBsetting
+    ' the class's one connection (m_setting, set by New)
+    Private ReadOnly Property db As DBsetting
+        Get
+            Return m_setting
+        End Get
+    End Property
 
 
 #End Region

@@ -6,7 +6,12 @@ Partial Public Class clsNewGoodsReceiving
 
 #Region "Declarations"
 
-    Private dbset As DBsetting
+    ' the class's one connection (m_setting, set by New)
+    Private ReadOnly Property dbset As DBsetting
+        Get
+            Return m_setting
+        End Get
+    End Property
 
 #End Region
 

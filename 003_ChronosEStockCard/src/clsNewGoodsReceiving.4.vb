@@ -9,7 +9,12 @@ Partial Public Class clsNewGoodsReceiving
     ''' Every query method opens this connection wrapper just before the fill and closes it on
     ''' both the success and failure paths.
     ''' </summary>
-    Dim mobj As DBsetting
+    ' the class's one connection (m_setting, set by New)
+    Private ReadOnly Property mobj As DBsetting
+        Get
+            Return m_setting
+        End Get
+    End Property
 
 #End Region
 

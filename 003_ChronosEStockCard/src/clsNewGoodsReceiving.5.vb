@@ -5,7 +5,12 @@ Imports System.Data.SqlClient
 Imports System.Math
 Partial Public Class clsNewGoodsReceiving
 
-    Private objDBSetting As DBsetting
+    ' the class's one connection (m_setting, set by New)
+    Private ReadOnly Property objDBSetting As DBsetting
+        Get
+            Return m_setting
+        End Get
+    End Property
 
 #Region "Methods"
 

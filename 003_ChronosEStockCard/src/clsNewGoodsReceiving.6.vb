@@ -5,7 +5,7 @@ Partial Public Class clsNewGoodsReceiving
 
 #Region "DECLARATION OF MASTER"
 
-    Private MastTable As GoodsReceivingMasterTable
+    ' the note header is the class's m_masterRow (MasterRow)
 
 #End Region
 
@@ -23,9 +23,9 @@ Partial Public Class clsNewGoodsReceiving
         Dim intRow As Integer
 
         Try
-            If MastTable.strTxnNo.Trim = gcNEW_DOC Then
+            If m_masterRow.strTxnNo.Trim = gcNEW_DOC Then
                 'Get new TxnNo
-                MastTable.strTxnNo = Common.GetSeqByName(dbset.DBConnection, gcTRN_RECEIVE, MastTable.intCompanyID, Nothing)
+                m_masterRow.strTxnNo = Common.GetSeqByName(dbset.DBConnection, gcTRN_RECEIVE, m_masterRow.intCompanyID, Nothing)
 
                 'Calculate Running Date
                 Dim sRunDate As String = String.Empty
@@ -38,7 +38,7 @@ Partial Public Class clsNewGoodsReceiving
                 If gcRUNNING_NO_PREFIX_XXX.Trim <> String.Empty Then
                     sTxnNo = gcRUNNING_NO_PREFIX_XXX & "-"
                 End If
-                sTxnNo = sTxnNo & MastTable.strTxnNo
+                sTxnNo = sTxnNo & m_masterRow.strTxnNo
 
                 ' Any non-blank setting appends a hyphen, but the date is filled only for the
                 ' DD_MM_YYYY setting. For example, prefix GR and sequence 123 give GR-123
@@ -46,14 +46,14 @@ Partial Public Class clsNewGoodsReceiving
                 If gcRUNNING_DATE_ON.Trim <> String.Empty Then
                     sTxnNo = sTxnNo & "-" & sRunDate
                 End If
-                MastTable.strTxnNo = sTxnNo
+                m_masterRow.strTxnNo = sTxnNo
 
             End If
 
-            If MastTable.intRevTxnNo = -1 Then
+            If m_masterRow.intRevTxnNo = -1 Then
                 ' A non-numeric sequence value makes Integer.Parse throw, and that exception
                 ' is not caught here.
-                MastTable.intRevTxnNo = Integer.Parse(Common.GetSeqByName(dbset.DBConnection, gcTRN_RECEIVE_REV, MastTable.intCompanyID, Nothing))
+                m_masterRow.intRevTxnNo = Integer.Parse(Common.GetSeqByName(dbset.DBConnection, gcTRN_RECEIVE_REV, m_masterRow.intCompanyID, Nothing))
             End If
 
 
@@ -62,20 +62,20 @@ Partial Public Class clsNewGoodsReceiving
             ' status 5, so saving again updates the same row.
             sqlCmd.CommandText = "SELECT COUNT(strTxnNo)" & _
                                  " FROM tblTrnTransactionHd" & _
-                                 " WHERE strTxnNo='" & gcEmuSec(MastTable.strTxnNo) & "'" & _
-                                 " AND intCompanyID=" & MastTable.intCompanyID & _
+                                 " WHERE strTxnNo='" & gcEmuSec(m_masterRow.strTxnNo) & "'" & _
+                                 " AND intCompanyID=" & m_masterRow.intCompanyID & _
                                  " AND intStatus=5"
 
             objResult = sqlCmd.ExecuteScalar
 
             If CInt(objResult) = 0 Then
                 Builder.Append("INSERT INTO tblTrnTransactionHd(strTxnNo, intCompanyID, intRevTxnNo, intStatus, strFilePath, dtmUpdatedOn) VALUES(")
-                Builder.Append("'" & gcEmuSec(MastTable.strTxnNo) & "'")
-                Builder.Append(", " & MastTable.intCompanyID & "")
-                Builder.Append(", " & MastTable.intRevTxnNo & ", 5, '', getdate())")
+                Builder.Append("'" & gcEmuSec(m_masterRow.strTxnNo) & "'")
+                Builder.Append(", " & m_masterRow.intCompanyID & "")
+                Builder.Append(", " & m_masterRow.intRevTxnNo & ", 5, '', getdate())")
             Else
-                Builder.Append("UPDATE tblTrnTransactionHd SET intRevTxnNo=" & MastTable.intRevTxnNo & ", dtmUpdatedOn=getdate() ")
-                Builder.Append("WHERE strTxnNo='" & gcEmuSec(MastTable.strTxnNo) & "' AND intCompanyID=" & MastTable.intCompanyID & " AND intStatus=5")
+                Builder.Append("UPDATE tblTrnTransactionHd SET intRevTxnNo=" & m_masterRow.intRevTxnNo & ", dtmUpdatedOn=getdate() ")
+                Builder.Append("WHERE strTxnNo='" & gcEmuSec(m_masterRow.strTxnNo) & "' AND intCompanyID=" & m_masterRow.intCompanyID & " AND intStatus=5")
             End If
 
             sqlCmd.Connection = dbset.DBConnection

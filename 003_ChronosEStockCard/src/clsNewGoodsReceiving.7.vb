@@ -3,17 +3,25 @@ Imports System.Text
 
 Partial Public Class clsNewGoodsReceiving
 
-    Private D364DPbqo As GoodsReceivingMasterTable
+    ' the note header is the class's m_masterRow (MasterRow)
     ''' <summary>
     ''' Attachment rows, read through the columns bSaveAttachment, intRecID, strFileName and
     ''' strFilePath.
     ''' </summary>
-    Private qm As DataTable
+    Private ReadOnly Property qm As DataTable
+        Get
+            Return m_dtAttachmentTable
+        End Get
+    End Property
     ''' <summary>
     ''' The first element is used as a GoodsReceivingRevRelTable, so an element of any other
     ''' type fails the cast.
     ''' </summary>
-    Private qn As ArrayList
+    Private ReadOnly Property qn As ArrayList
+        Get
+            Return m_MasterRevArray
+        End Get
+    End Property
 
     ''' <summary>
     ''' Returns True unless a check fails. It returns False when intRevTxnNo is -1, when qn is
@@ -29,7 +37,7 @@ Partial Public Class clsNewGoodsReceiving
             ' -1 in intRevTxnNo means there is no revision to save. An empty qn means there is
             ' no row to take values from. Either case returns False before the database is
             ' touched.
-            If D364DPbqo.intRevTxnNo = -1 Or qn.Count = 0 Then
+            If m_masterRow.intRevTxnNo = -1 Or qn.Count = 0 Then
                 SaveMasterRev = False
                 Exit Function
             End If
@@ -40,7 +48,7 @@ Partial Public Class clsNewGoodsReceiving
             cmd.Connection = dbset.DBConnection
             ' The count of revision rows for this intRevTxnNo decides the path: one or more
             ' updates the existing record, zero inserts a new one.
-            cmd.CommandText = "SELECT COUNT(*) FROM m_GoodsReceivingRev WHERE(intRevTxnNo = '" & D364DPbqo.intRevTxnNo & "')"
+            cmd.CommandText = "SELECT COUNT(*) FROM m_GoodsReceivingRev WHERE(intRevTxnNo = '" & m_masterRow.intRevTxnNo & "')"
             i = cmd.ExecuteScalar()
 
             If CInt(i) > 0 Then
@@ -88,7 +96,7 @@ Partial Public Class clsNewGoodsReceiving
 
                 ' The existing record is matched on intRecID, using the same intRevTxnNo that
                 ' was counted above.
-                cmd.Parameters.Add("@intRecID", Data.SqlDbType.Int).Value = D364DPbqo.intRevTxnNo
+                cmd.Parameters.Add("@intRecID", Data.SqlDbType.Int).Value = m_masterRow.intRevTxnNo
                 cmd.Parameters.Add("@strRevisionNo", Data.SqlDbType.NVarChar).Value = masterrevrow.strRevisionNo
                 cmd.Parameters.Add("@strStatus", Data.SqlDbType.NVarChar).Value = masterrevrow.strStatus
                 cmd.Parameters.Add("@strModUser", Data.SqlDbType.NVarChar).Value = masterrevrow.strModUser
@@ -162,8 +170,8 @@ Partial Public Class clsNewGoodsReceiving
 
                 ' Looks up intTxnNO for this strTxnNo and revision. A NULL result stops the
                 ' save.
-                cmd.CommandText = "SELECT TOP (1) intTxnNO FROM m_GoodsReceivingRev WHERE strTxnNo = @keyTxnNo AND intRevTxnNo=" & D364DPbqo.intRevTxnNo
-                cmd.Parameters.Add("@keyTxnNo", Data.SqlDbType.NVarChar).Value = If(D364DPbqo.strTxnNo, "")
+                cmd.CommandText = "SELECT TOP (1) intTxnNO FROM m_GoodsReceivingRev WHERE strTxnNo = @keyTxnNo AND intRevTxnNo=" & m_masterRow.intRevTxnNo
+                cmd.Parameters.Add("@keyTxnNo", Data.SqlDbType.NVarChar).Value = If(m_masterRow.strTxnNo, "")
                 Dim targetMasterid As Object = cmd.ExecuteScalar
                 ' Nothing is written when this lookup returns NULL.
                 If Convert.IsDBNull(targetMasterid) Then SaveMasterRev = False : Exit Function
@@ -185,7 +193,7 @@ Partial Public Class clsNewGoodsReceiving
                 ' method, so the lookup keys stay attached to cmd.
                 cmd.CommandText = sqlstring.ToString
                 cmd.Parameters.Add("@intTxnNo", Data.SqlDbType.Int).Value = CInt(targetMasterid)
-                cmd.Parameters.Add("@intRevTxnNo", Data.SqlDbType.Int).Value = D364DPbqo.intRevTxnNo
+                cmd.Parameters.Add("@intRevTxnNo", Data.SqlDbType.Int).Value = m_masterRow.intRevTxnNo
                 cmd.Parameters.Add("@strRevisionNo", Data.SqlDbType.NVarChar).Value = masterrevrow.strRevisionNo
                 cmd.Parameters.Add("@intSuppCompCode", Data.SqlDbType.Int).Value = CInt(transact_status)
                 cmd.Parameters.Add("@dtTxnDate", Data.SqlDbType.DateTime).Value = masterrevrow.dtTxnDate

@@ -4,14 +4,26 @@ Imports Chronos.DBQuery
 
 Partial Public Class clsNewGoodsReceiving
 
-    Dim myDBSetting As DBsetting
-    Dim m_goodsreceivingMaster As GoodsReceivingMasterTable
-    Dim m_FromConvertToInfo As PurchaseModuleConvertToInfo
+    ' the class's one connection, note header (m_masterRow) and conversion (clsNewGoodsReceiving.vb)
+    Private ReadOnly Property myDBSetting As DBsetting
+        Get
+            Return m_setting
+        End Get
+    End Property
+    Private ReadOnly Property m_FromConvertToInfo As PurchaseModuleConvertToInfo
+        Get
+            Return m_convertToInfo
+        End Get
+    End Property
     ''' <summary>
     ''' Holds GoodsReceivingRevRelDetailTable rows, one for each received line, as the loop in
     ''' SaveRevRelDetail reads them.
     ''' </summary>
-    Dim m_GoodsRevRelDetail As ArrayList
+    Private ReadOnly Property m_GoodsRevRelDetail As ArrayList
+        Get
+            Return m_DetailRevArray
+        End Get
+    End Property
 
     ''' <summary>
     ''' Links the receipt to the purchase document it came from. It does nothing and returns True
@@ -39,11 +51,11 @@ Partial Public Class clsNewGoodsReceiving
 
                 ' Reads the transaction and revision numbers from the master, so this step runs
                 ' after the master and revision saves.
-                SqlCmd.Parameters.Add(PurchaseModuleConvertToInfoColumns.ToTxnNo, SqlDbType.NVarChar).Value = Me.m_goodsreceivingMaster.strTxnNo
-                SqlCmd.Parameters.Add(PurchaseModuleConvertToInfoColumns.ToRevNo, SqlDbType.Int).Value = Me.m_goodsreceivingMaster.intRevTxnNo
+                SqlCmd.Parameters.Add(PurchaseModuleConvertToInfoColumns.ToTxnNo, SqlDbType.NVarChar).Value = Me.m_masterRow.strTxnNo
+                SqlCmd.Parameters.Add(PurchaseModuleConvertToInfoColumns.ToRevNo, SqlDbType.Int).Value = Me.m_masterRow.intRevTxnNo
                 SqlCmd.Parameters.Add(PurchaseModuleConvertToInfoColumns.ToType, SqlDbType.NVarChar).Value = m_FromConvertToInfo.ToType
                 SqlCmd.Parameters.Add(PurchaseModuleConvertToInfoColumns.Status, SqlDbType.NVarChar).Value = GlobalModule.Session.UserTable.UserID
-                SqlCmd.Parameters.Add(PurchaseModuleConvertToInfoColumns.CompanyID, SqlDbType.Int).Value = Me.m_goodsreceivingMaster.intCompanyID
+                SqlCmd.Parameters.Add(PurchaseModuleConvertToInfoColumns.CompanyID, SqlDbType.Int).Value = Me.m_masterRow.intCompanyID
 
                 Dim rowaffected As Integer = SqlCmd.ExecuteNonQuery
                 If rowaffected = -1 Then
@@ -54,8 +66,8 @@ Partial Public Class clsNewGoodsReceiving
                 ' Marks the link as made, so a later Save does not insert it a second time.
                 m_FromConvertToInfo.AlreadyConvert = True
                 m_FromConvertToInfo.ToType = FromConvertToInfo.ToType
-                m_FromConvertToInfo.ToTxnNo = Me.m_goodsreceivingMaster.strTxnNo
-                m_FromConvertToInfo.ToRevNo = Me.m_goodsreceivingMaster.intRevTxnNo
+                m_FromConvertToInfo.ToTxnNo = Me.m_masterRow.strTxnNo
+                m_FromConvertToInfo.ToRevNo = Me.m_masterRow.intRevTxnNo
 
                 SavePurchaseRelations = True
             End If
@@ -105,7 +117,7 @@ Partial Public Class clsNewGoodsReceiving
             Dim sbString As New Text.StringBuilder
             Dim SqlCmd As New SqlClient.SqlCommand
 
-            If Me.m_goodsreceivingMaster.intRevTxnNo = -1 Or Me.m_GoodsRevRelDetail.Count = 0 Then
+            If Me.m_masterRow.intRevTxnNo = -1 Or Me.m_GoodsRevRelDetail.Count = 0 Then
 
                 Return False
             ElseIf Me.m_GoodsRevRelDetail.Count = 0 Then
@@ -115,7 +127,7 @@ Partial Public Class clsNewGoodsReceiving
                 SqlCmd.Connection = dbset.DBConnection
                 ' Deletes the lines already stored for this revision before inserting, so saving
                 ' again replaces them instead of adding duplicates.
-                SqlCmd.CommandText = "DELETE FROM GoodsReceivingRevRelDetail WHERE IDXID = " & Me.m_goodsreceivingMaster.intRevTxnNo & ""
+                SqlCmd.CommandText = "DELETE FROM GoodsReceivingRevRelDetail WHERE IDXID = " & Me.m_masterRow.intRevTxnNo & ""
 
                 SqlCmd.ExecuteNonQuery()
 
@@ -199,7 +211,7 @@ Partial Public Class clsNewGoodsReceiving
                     SqlCmd.Parameters(PurchaseDetailColumn.Idx).Value = row.intIDX
                     ' The revision number comes from the master, so every line is tied to the
                     ' revision being saved, whatever the row holds.
-                    SqlCmd.Parameters(PurchaseDetailColumn.RevNo).Value = Me.m_goodsreceivingMaster.intRevTxnNo
+                    SqlCmd.Parameters(PurchaseDetailColumn.RevNo).Value = Me.m_masterRow.intRevTxnNo
 
                     ' A serialised line is stored with an empty item code and its serial number.
                     If row.strSerialNo.Trim = String.Empty Then
@@ -267,7 +279,7 @@ Partial Public Class clsNewGoodsReceiving
                     SqlCmd.Parameters(PurchaseDetailColumn.WoNo).Value = row.WoNo
                     SqlCmd.Parameters(PurchaseDetailColumn.MoreDesc).Value = row.MoreDesc
                     ' Company comes from the master for every line, not from the row.
-                    SqlCmd.Parameters(PurchaseDetailColumn.CompanyID).Value = Me.m_goodsreceivingMaster.intCompanyID
+                    SqlCmd.Parameters(PurchaseDetailColumn.CompanyID).Value = Me.m_masterRow.intCompanyID
                     If row.ReceivedDate = Nothing Then
 
                         SqlCmd.Parameters(PurchaseDetailColumn.ReceivedDate).Value = DBNull.Value
@@ -322,7 +334,7 @@ Partial Public Class clsNewGoodsReceiving
         Dim sbstring As New Text.StringBuilder
 
         ' A record with company 0 is rejected before any connection is opened.
-        If Me.m_goodsreceivingMaster.intCompanyID = 0 Then
+        If Me.m_masterRow.intCompanyID = 0 Then
 
             Return False
         End If

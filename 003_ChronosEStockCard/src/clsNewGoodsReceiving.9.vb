@@ -6,7 +6,12 @@ Imports System.Data.SqlClient
 
 
 Partial Public Class clsNewGoodsReceiving
-    Dim c_DBsetting As DBsetting
+    ' the class's one connection (m_setting, set by New)
+    Private ReadOnly Property c_DBsetting As DBsetting
+        Get
+            Return m_setting
+        End Get
+    End Property
 
     Public Function VoidTxn(ByVal _voidInfo As VoidInfo) As Boolean
 
