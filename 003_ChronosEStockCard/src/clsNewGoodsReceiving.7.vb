@@ -195,7 +195,8 @@ Partial Public Class clsNewGoodsReceiving
                 cmd.Parameters.Add("@intTxnNo", Data.SqlDbType.Int).Value = CInt(targetMasterid)
                 cmd.Parameters.Add("@intRevTxnNo", Data.SqlDbType.Int).Value = m_masterRow.intRevTxnNo
                 cmd.Parameters.Add("@strRevisionNo", Data.SqlDbType.NVarChar).Value = masterrevrow.strRevisionNo
-                cmd.Parameters.Add("@intSuppCompCode", Data.SqlDbType.Int).Value = CInt(transact_status)
+                ' the note number the INSERT names (the supplier component is set once, below)
+                cmd.Parameters.Add("@strTxnNo", Data.SqlDbType.NVarChar).Value = m_masterRow.strTxnNo
                 cmd.Parameters.Add("@dtTxnDate", Data.SqlDbType.DateTime).Value = masterrevrow.dtTxnDate
                 cmd.Parameters.Add("@strCreator", Data.SqlDbType.NVarChar).Value = masterrevrow.strCreator
                 cmd.Parameters.Add("@strModUser", Data.SqlDbType.NVarChar).Value = masterrevrow.strModUser

@@ -348,6 +348,9 @@ Partial Public Class clsNewGoodsReceiving
             ' rounded instead of raising an error that would abort the save.
             SqlCmd.CommandText = "SET NUMERIC_ROUNDABORT OFF"
             SqlCmd.ExecuteNonQuery()
+            ' the transaction the COMMIT and ROLLBACK below end
+            SqlCmd.CommandText = "BEGIN TRANSACTION"
+            SqlCmd.ExecuteNonQuery()
 
             ' Every helper is given myDBSetting. COMMIT and ROLLBACK are sent as plain T-SQL on
             ' this same connection, so all of the writes must run on it to be covered.

@@ -85,4 +85,31 @@ Public Class PurchasingJobsTests
         End Using
     End Sub
 
+    ' J38: a goods receiving note against the order, saved as the receiving screen's save builds it:
+    ' numbered, its header revision and its line written through the pieces' one connection and header.
+    <Fact>
+    Public Sub GoodsReceivedAgainstAnOrderAreSavedWithTheirLine()
+        Using session = ProgramSession.Start(), boxes As New MessageBoxes
+            Dim po = SavedOrder(session.Db)
+            Dim grn As New clsNewGoodsReceiving(session.Db)
+            grn.MasterRow = New clsNewGoodsReceiving.GoodsReceivingMasterTable With {.strTxnNo = "", .intCompanyID = Globals.g_CompanyID, .intRevTxnNo = -1}
+            grn.AddMasterRev(New clsNewGoodsReceiving.GoodsReceivingRevRelTable With {
+                .strRevisionNo = "", .strStatus = "Draft", .dtTxnDate = Today, .strCreator = "admin", .strModUser = "admin", .dtModDate = Today,
+                .strSuppCode = "S1", .strSuppName = "Supplier One", .strBillTo = "", .strContact = "", .strTelNo = "", .strFaxNo = "",
+                .strPayTerm = "30", .strSupplierInvoiceNo = "INV-9", .strSupplierDoNo = "DO-9", .strCurrency = "THB", .strShipTo = "",
+                .strReceiveBy = "admin", .strRemark = "", .intCompanyID = Globals.g_CompanyID})
+            grn.AddRevDetail(New clsNewGoodsReceiving.GoodsReceivingRevRelDetailTable With {
+                .strPONO = po.MasterRow.strTxnNo, .intPoRevTxnNo = po.MasterRow.intRevTxnNo, .strItemCode = "BOLT", .strItemDesc = "Bolt",
+                .strSuppItemCode = "", .dblReceivedQty = 5, .dblPurchaseQty = 5, .PurchaseUOM = "PCS", .ReceivedUOM = "PCS", .ReceivedDate = Today, .strLctCode = "", .strSerialNo = ""})
+            grn.FromConvertToInfo = New PurchaseModuleConvertToInfo With {.StrPONO = po.MasterRow.strTxnNo, .FromTxnNo = po.MasterRow.strTxnNo,
+                .FromRevNo = po.MasterRow.intRevTxnNo, .FromType = "PONO"}
+            Assert.True(grn.Save())
+            Assert.Empty(boxes.Texts)
+            Dim rev = grn.MasterRow.intRevTxnNo
+            Assert.Equal(rev, CInt(session.Scalar("SELECT intRevTxnNo FROM tblTrnTransactionHd WHERE strTxnNo = @p0", grn.MasterRow.strTxnNo)))
+            Assert.Equal("INV-9", CStr(session.Scalar("SELECT strSupplierInvoiceNo FROM m_GoodsReceivingRev WHERE intRevTxnNo = @p0", rev)))
+            Assert.Equal(5.0, CDbl(session.Scalar("SELECT Qty FROM GoodsReceivingRevRelDetail WHERE IDXID = @p0 AND ItemCode = 'BOLT'", rev)))
+        End Using
+    End Sub
+
 End Class
