@@ -5,20 +5,9 @@ Imports TestSupport
 Imports Chronos.EStockCard
 Imports Chronos.EStockCard.clsMigrationTools
 
-' Alerts and labels (J49-J54): each screen opened as the main window's entry opens it, filled,
-' its buttons pressed, and the rows read back from the SQL Server stand-in.
+' Alerts and labels (J49-J54): in a logged-in session (company 1), each screen opened as the main
+' window's entry opens it, filled, its buttons pressed, and the rows read back.
 Public Class AlertsLabelsTests
-
-    ''' <summary>Connects as the login does: the program's connection, company 1, the user.</summary>
-    Private Shared Function Session(server As SqlServerStandIn) As DBsetting
-        Dim db As New DBsetting With {.SQLServerName = server.ServerName, .DatabaseName = "eStock",
-                                      .LoginUser = server.Login, .Password = server.Password}
-        Assert.Equal("OK", db.TestLogin())
-        Globals.g_DbConnection = db
-        Globals.g_CompanyID = 1
-        Globals.g_CurrentUser = New ClsUserManager(db)
-        Return db
-    End Function
 
     Private Shared Function Rows(server As SqlServerStandIn, sql As String) As DataTable
         Dim table As New DataTable
@@ -79,8 +68,8 @@ Public Class AlertsLabelsTests
     ' and the test mail goes out through the SMTP server on screen.
     <Fact>
     Public Sub AlertSettingsAreSavedAndTheTestMailIsSent()
-        Using server As New SqlServerStandIn(), smtp As New SmtpStandIn()
-            Session(server)
+        Using session = ProgramSession.Start(), smtp As New SmtpStandIn()
+            Dim server = session.Server
             Dim frm As New XtraFrmAlertConfiguration With {.FromScreen = "frmMenuWorkstationLoader"}
             frm.Show()
             Ctl(Of DevExpress.XtraEditors.CheckEdit)(frm, "chkEnableAlertEmail").Checked = True
@@ -118,8 +107,8 @@ Public Class AlertsLabelsTests
     ' (Delete picks its tab by a caption the tabs never carry: the captions' resources are hidden.)
     <Fact>
     Public Sub AlertMessagesAreListedAndArchived()
-        Using server As New SqlServerStandIn()
-            Session(server)
+        Using session = ProgramSession.Start()
+            Dim server = session.Server
             Exec(server, "INSERT INTO tbleStockAlertOption (intCompanyId, bEnableMailSend, bEnableWkstnSend) VALUES (1, 0, 1)")
             Dim yesterday = Today.AddDays(-1).AddHours(9).ToString("yyyy-MM-dd HH:mm:ss")
             For Each code In {"A100", "B200"}
@@ -144,9 +133,9 @@ Public Class AlertsLabelsTests
     ' catalogue; its limit and the users' addresses picked from the address book are saved for it.
     <Fact>
     Public Sub AlertEventIsPickedAndItsLimitAndRecipientsSaved()
-        Using server As New SqlServerStandIn()
-            Session(server)
-            Exec(server, "INSERT INTO [User] (UserID, UserName, CompanyID, AlertEmailAddress) VALUES ('buyer', 'Buyer', 1, 'buyer@example.test')")
+        Using session = ProgramSession.Start()
+            Dim server = session.Server
+            Exec(server, "INSERT INTO [User] (UserID, RealName, CompanyID, AlertEmailAddress) VALUES ('buyer', 'Buyer', 1, 'buyer@example.test')")
             Dim frm As New XtraFrmAlertModule
             frm.InitScreen()
             frm.Show()
@@ -191,8 +180,8 @@ Public Class AlertsLabelsTests
     ' hand ticked, and Print lays out the label assigned to the reprint for each ticked row.
     <Fact>
     Public Sub StockLabelsAreListedAndReprinted()
-        Using server As New SqlServerStandIn()
-            Session(server)
+        Using session = ProgramSession.Start()
+            Dim server = session.Server
             SeedLabel(server, "ITEMREPRINT")
             Exec(server, "INSERT INTO StockTable (CompanyID, ItemCode, ItemUOM, LocationCode, Quantity, SerialNo, Status) VALUES (1, 'A100', 'PCS', 'R1', 5, 'SN1', 0)")
             Dim frm As New XtraFrmLabelReprint
@@ -224,8 +213,8 @@ Public Class AlertsLabelsTests
     ' designed for; a designed field can't be saved without a printer, which this host lacks.
     <Fact>
     Public Sub LabelDesignerOpensWithTheOperationsAndAsksForAPrinter()
-        Using server As New SqlServerStandIn()
-            Session(server)
+        Using session = ProgramSession.Start()
+            Dim server = session.Server
             Dim frm As New XtraFrmLabelDesigner With {.TableMode = "New"}
             frm.Show()
             Dim operation = Ctl(Of DevExpress.XtraEditors.LookUpEdit)(frm, "OperationLookupEdit")
