@@ -229,4 +229,31 @@ Public Class AlertsLabelsTests
         End Using
     End Sub
 
+    ' J49, J51 rules: with e-mail alerts on, a blank mail server stops the save; with workstation
+    ' alerts off, the viewer lists nothing.
+    <Fact>
+    Public Sub BlankMailServerIsRefusedAndSwitchedOffViewerListsNothing()
+        Using session = ProgramSession.Start()
+            Dim server = session.Server
+            Dim frm As New XtraFrmAlertConfiguration With {.FromScreen = "frmMenuWorkstationLoader"}
+            frm.Show()
+            Ctl(Of DevExpress.XtraEditors.CheckEdit)(frm, "chkEnableAlertEmail").Checked = True
+            Ctl(Of DevExpress.XtraEditors.CheckEdit)(frm, "chkEnableWorkstation").Checked = False
+            Ctl(Of DevExpress.XtraEditors.TimeEdit)(frm, "updScanTime").Time = Today.AddHours(8)
+            Assert.Equal(1, Answering(Sub() Ctl(Of Button)(frm, "cmdSave").PerformClick()).Count)
+            Assert.Equal(0, Rows(server, "SELECT COUNT(*) FROM tbleStockAlertOption").Rows(0)(0))
+            Ctl(Of DevExpress.XtraEditors.CheckEdit)(frm, "chkEnableAlertEmail").Checked = False
+            Answering(Sub() Ctl(Of Button)(frm, "cmdSave").PerformClick())
+            frm.Close()
+
+            Exec(server, "INSERT INTO alert_message_Inventory (create_date, last_update, alert_type, alert_company_id, ref1, ref2) VALUES ('" &
+                         Today.AddDays(-1).ToString("yyyy-MM-dd") & "', '" & Today.AddDays(-1).ToString("yyyy-MM-dd") & "', 'Item', 1, '1', 'A100')")
+            Dim viewer As New XtraFrmAlertMessageViewer
+            viewer.InitScreen()
+            viewer.Show()
+            Assert.Null(Ctl(Of DevExpress.XtraGrid.GridControl)(viewer, "gcInv").DataSource)
+            viewer.Close()
+        End Using
+    End Sub
+
 End Class
