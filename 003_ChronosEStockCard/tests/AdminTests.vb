@@ -183,7 +183,7 @@ Public Class AdminTests
                 nextButton.PerformClick()
                 M(M(frm, "backupNowCtrl"), "txtDestDirectory").Text = folder
                 nextButton.PerformClick()
-                Assert.Single(answers.Shown)
+                Assert.Equal({"Msg_Title_INFO|OK"}, answers.Shown)
                 M(frm, "cmdBack").PerformClick()
                 M(M(frm, "taskStep1"), "RGtaskSelect").EditValue = "BackupPlan"
                 nextButton.PerformClick()
