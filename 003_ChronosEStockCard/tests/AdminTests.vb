@@ -1,6 +1,7 @@
 Imports System.Collections.Generic
 Imports System.Data
 Imports System.Data.SqlClient
+Imports System.Diagnostics
 Imports System.Reflection
 Imports DevExpress.XtraGrid.Views.Grid
 Imports TestSupport
@@ -30,6 +31,18 @@ Public Class AdminTests
         End Sub
         Public Sub Dispose() Implements IDisposable.Dispose
             m_timer.Dispose()
+        End Sub
+    End Class
+
+    ''' <summary>Runs an action once, when disposed.</summary>
+    Private NotInheritable Class DisposeAction
+        Implements IDisposable
+        Private m_action As Action
+        Public Sub New(action As Action)
+            m_action = action
+        End Sub
+        Public Sub Dispose() Implements IDisposable.Dispose
+            If m_action IsNot Nothing Then m_action() : m_action = Nothing
         End Sub
     End Class
 
@@ -66,6 +79,11 @@ Public Class AdminTests
         Globals.g_DbConnection = db
         Globals.g_CompanyID = 1
         Return db
+    End Function
+
+    ''' <summary>The program's settings (My.Settings is Friend).</summary>
+    Private Shared Function ProgramSettings() As Configuration.ApplicationSettingsBase
+        Return GetType(XtraFrmLogin).Assembly.GetType("Chronos.EStockCard.My.MySettings", True).GetProperty("Default").GetValue(Nothing)
     End Function
 
     Private Shared Function Sql(server As SqlServerStandIn, text As String) As DataTable
@@ -145,6 +163,121 @@ Public Class AdminTests
             Dim users = Sql(server, "SELECT UserID FROM [User] ORDER BY UserID").Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString())
             Assert.Equal({"bob", "dora"}, users.ToArray())
         End Using
+    End Sub
+
+    ' J57: the data task wizard backs the database up now into a folder (a backup file lands
+    ' there), saves the automatic backup plan as the row the scheduler service (005) reads, and
+    ' restores the backup (the SQL Server service's stop and start are the host's and do nothing).
+    <Fact>
+    Public Sub BackupNowWritesAFileAndThePlanIsSavedForTheScheduler()
+        Using session = ProgramSession.Start()
+            Dim folder = IO.Path.Combine(session.Server.DataFolder, "backups")
+            IO.Directory.CreateDirectory(folder)
+            ' The server the program last used is this machine's instance.
+            ProgramSettings()("latest_db_server") = Environment.MachineName & "\" & glb.DBMS_INSTANCE_NAME
+            Using answers As New DialogAnswer(DialogResult.Yes)
+                Dim frm As New XtraFrmDataTask
+                frm.Show()
+                Dim nextButton = M(frm, "cmdNext")
+                M(M(frm, "taskStep1"), "RGtaskSelect").EditValue = "BackupNow"
+                nextButton.PerformClick()
+                M(M(frm, "backupNowCtrl"), "txtDestDirectory").Text = folder
+                nextButton.PerformClick()
+                Assert.Single(answers.Shown)
+                M(frm, "cmdBack").PerformClick()
+                M(M(frm, "taskStep1"), "RGtaskSelect").EditValue = "BackupPlan"
+                nextButton.PerformClick()
+                Dim plan = M(frm, "backupSet")
+                M(plan, "txtBackupDirectory").Text = folder
+                M(plan, "RDBackupPlan").EditValue = "1"
+                M(plan, "tmBackup").EditValue = New Date(2026, 1, 1, 23, 30, 0)
+                nextButton.PerformClick()
+                Assert.NotEmpty(IO.Directory.GetFiles(folder))
+                Assert.Equal("1", session.Scalar("SELECT AutomaticPlan FROM tb_LogMethod WHERE AutomaticType = 1"))
+                Assert.Equal(folder, session.Scalar("SELECT DestDirectory FROM tb_LogMethod WHERE AutomaticType = 1"))
+
+                ' Restore: the folder's backup, listed by file name, brings the database back to
+                ' the time of the backup (before the plan was saved).
+                M(frm, "cmdBack").PerformClick()
+                M(M(frm, "taskStep1"), "RGtaskSelect").EditValue = "RestoreDatabase"
+                nextButton.PerformClick()
+                ' The folder chosen with the box's browse button, and its backups listed.
+                Dim restore As XtraUserCtrlRestoreDatabase = M(frm, "restoreCtrl")
+                M(restore, "txtBackupDirectory").Text = folder
+                restore.ReadBackupFileList()
+                Dim list As ListView = M(restore, "lvFileBackup")
+                Assert.Equal(IO.Path.GetFileName(IO.Directory.GetFiles(folder).Single()), list.Items(0).Text)
+                list.FocusedItem = list.Items(0)
+                nextButton.PerformClick()
+                frm.Close()
+            End Using
+            Assert.Equal(0, session.Scalar("SELECT COUNT(*) FROM tb_LogMethod"))
+        End Using
+    End Sub
+
+    ' J59: the export wizard writes the checked columns of a table its catalogue (tblGLTable,
+    ' tblGLColumn) offers to a CSV file, header (database column names) first; the catalogue and its table are seeded.
+    <Fact>
+    Public Sub ExportWritesTheCheckedColumnsToCsv()
+        Using session = ProgramSession.Start()
+            session.Execute("CREATE TABLE cat (cat_code nvarchar(20), cat_desc nvarchar(50), sort_order int)")
+            session.Execute("INSERT INTO cat VALUES ('B', 'Bolts, steel', 2); INSERT INTO cat VALUES ('A', 'Anchors', 1)")
+            session.Execute("INSERT INTO tblGLTable (tbl_code, desc_en, cat_code, sort_order, is_active) VALUES ('cat', 'Categories', 'M', 1, '1')")
+            session.Execute("INSERT INTO tblGLColumn (col_tablecode, col_dbname, desc_en, col_recnum, col_expose, is_active) VALUES ('cat', 'cat_code', 'Code', 1, 1, '1'), ('cat', 'cat_desc', 'Description', 2, 1, '1')")
+            Dim file = IO.Path.Combine(session.Server.DataFolder, "categories.csv")
+            Using answers As New DialogAnswer(DialogResult.OK)
+                Dim frm As New XtraFrmExport
+                frm.Show()
+                Dim fileTypes = CType(M(frm, "lstboxFileType"), DevExpress.XtraEditors.ListBoxControl)
+                fileTypes.SelectedIndex = fileTypes.Items.IndexOf("Comma Separated Value (Windows)")
+                CType(M(frm, "lstboxTable"), DevExpress.XtraEditors.ListBoxControl).SelectedIndex = 0
+                M(frm, "cmdNext").PerformClick()
+                M(frm, "cmdNext").PerformClick()
+                M(frm, "chkAll").Checked = True
+                M(frm, "cmdNext").PerformClick()
+                M(frm, "txtExportPath").Text = file
+                M(frm, "cmdFinish").PerformClick()
+                Assert.True(frm.IsDisposed)
+            End Using
+            Assert.Equal({"cat_code,cat_desc", "A,Anchors", "B,""Bolts, steel"""}, IO.File.ReadAllLines(file))
+        End Using
+    End Sub
+
+    ' J61: the handheld centre's connection test reaches the mobile web service at the URL typed
+    ' (the stand-in, on this machine) and says so; with the service gone it says the test failed.
+    <Fact>
+    Public Sub PdaCentreTestsTheWebServiceUrl()
+        Using session = ProgramSession.Start()
+            Dim psi As New ProcessStartInfo("dotnet", String.Format("""{0}"" --port 0 --connection ""{1}""",
+                IO.Path.Combine(SqlServerStandIn.RepoRoot, "stubs", "MobileWebService", "bin", "MobileWebService.dll"), session.Server.ConnectionString())) With {
+                .UseShellExecute = False, .RedirectStandardOutput = True}
+            Dim service = Process.Start(psi)
+            Dim port = service.StandardOutput.ReadLine().Split(" "c)(1)
+            Using answers As New DialogAnswer(DialogResult.OK), stopService As New DisposeAction(Sub() If Not service.HasExited Then service.Kill())
+                Dim frm As New XtraFrmPDACenter With {.TopLevel = False}
+                frm.Show()
+                M(frm, "cmbIP").Text = "127.0.0.1"
+                M(frm, "txtURL").Text = "http://127.0.0.1:" & port & "/eStockCardMobile/eStockCardMobileWebSrv.asmx"
+                M(frm, "btnTestCon").PerformClick()
+                stopService.Dispose()
+                service.WaitForExit()
+                M(frm, "btnTestCon").PerformClick()
+                Assert.Equal({"CAP_MOBILE_WEB_SERVER_CONNECTION_TEST_TITLE|OK", "CAP_MOBILE_WEB_SERVER_CONNECTION_FAILED|OK"}, answers.Shown)
+                frm.Close()
+            End Using
+        End Using
+    End Sub
+
+    ' J62: the about box (main window's About link) shows its localized texts and closes on Close.
+    <Fact>
+    Public Sub AboutBoxShowsItsTextsAndCloses()
+        Dim frm As New XtraFrmAbout
+        frm.Show()
+        For Each name In {"LabelControl1", "LabelControl2", "LabelControl3", "LabelControl4", "LabelControl5", "LabelControl6", "LabelControl8", "LabelControl11"}
+            Assert.NotEmpty(CStr(M(frm, name).Text))
+        Next
+        M(frm, "cmdClose").PerformClick()
+        Assert.True(frm.IsDisposed)
     End Sub
 
 End Class

@@ -579,7 +579,7 @@ Namespace DevExpress.XtraLayout
             _group = group
         End Sub
         Public Sub AddRange(pages As BaseLayoutItem())
-            For Each p In pages : Add(CType(p, LayoutControlGroup)) : Next
+            For Each p In pages : Add(DirectCast(p, LayoutControlGroup)) : Next
         End Sub
         Protected Overrides Sub InsertItem(index As Integer, item As LayoutControlGroup)
             MyBase.InsertItem(index, item)

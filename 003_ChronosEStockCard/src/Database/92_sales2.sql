@@ -105,12 +105,6 @@ CREATE TABLE SO (
 );
 GO
 
-CREATE TABLE Debtor (
-    CustomerCode nvarchar(255) NULL,
-    CompanyName nvarchar(255) NULL
-);
-GO
-
 CREATE TABLE Sales_SalesPackingDetail (
     DOId int NULL,
     Rev_No int NULL,
@@ -1773,7 +1767,7 @@ GO
 
 CREATE TABLE txns_srp_master (
     txns_srp_company_id int NULL,
-    txns_srp_id int NULL,
+    txns_srp_id int IDENTITY(1,1) PRIMARY KEY,
     txns_srp_no nvarchar(255) NULL,
     txns_srp_rev_no int NULL
 );
@@ -1797,7 +1791,7 @@ CREATE TABLE txns_srp_rev (
     txns_srp_rev_cust_name nvarchar(255) NULL,
     txns_srp_rev_due_amt float NULL,
     txns_srp_rev_fax_no nvarchar(255) NULL,
-    txns_srp_rev_id int NULL,
+    txns_srp_rev_id int IDENTITY(1,1) PRIMARY KEY,
     txns_srp_rev_le_cn_amt float NULL,
     txns_srp_rev_mlti_cust_flag bit NULL,
     txns_srp_rev_mod_date datetime NULL,
@@ -1976,4 +1970,47 @@ RETURN (
                       AND i.UOM = @UOM AND i.CompanyID = @CompanyID)
                END AS qty) AS done
 )
+GO
+
+-- One line per saved or confirmed document revision (Audit.SaveAuditTrail).
+CREATE TABLE AuditTrailMain (
+    ModuleName nvarchar(255) NULL,
+    TxnNo nvarchar(255) NULL,
+    RevTxnNo int NULL,
+    ModUser nvarchar(255) NULL,
+    ModDate datetime NULL,
+    Description nvarchar(255) NULL
+);
+GO
+
+-- The customer statement (SalesComm.AddCustomerStatement): one entry per posting with the running
+-- balance of the customer; the customers as it looks them up (tblCustomer: the customer master)
+-- and the running numbers of its posting modules ('016' a credit, '019' a debit, '021' a
+-- reversal), one row each.
+CREATE TABLE tblCusterStatement (
+    ID int IDENTITY(1,1) PRIMARY KEY,
+    CustomerID int NULL,
+    CreditAmt decimal(18, 2) NULL,
+    DebitAmt decimal(18, 2) NULL,
+    Balance decimal(18, 2) NULL,
+    RefNo nvarchar(200) NULL,
+    TxnDesc nvarchar(200) NULL
+);
+GO
+
+CREATE VIEW tblCustomer AS
+SELECT intCustID AS ID, strCustCode AS Code, intCompanyID AS CompanyID,
+    intCustID AS customerid, intCompanyID AS company_id
+FROM CustomerInfo;
+GO
+
+CREATE TABLE tblSy_RunningNumber (
+    ModuleID nvarchar(10) NULL,
+    EN int NOT NULL DEFAULT 0
+);
+GO
+
+INSERT INTO tblSy_RunningNumber (ModuleID) VALUES ('016');
+INSERT INTO tblSy_RunningNumber (ModuleID) VALUES ('019');
+INSERT INTO tblSy_RunningNumber (ModuleID) VALUES ('021');
 GO
