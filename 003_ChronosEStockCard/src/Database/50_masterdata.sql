@@ -689,7 +689,10 @@ CREATE TABLE tblCurrency (
     DESC_1 nvarchar(255) NULL,
     DESC_2 nvarchar(255) NULL,
     Blank_1 nvarchar(255) NULL,
-    CompanyID int NULL
+    CompanyID int NULL,
+    -- the names the purchase screens read (94_purchasing.sql)
+    CurrencyCode nvarchar(10) NULL,
+    Blank_2 nvarchar(100) NULL
 );
 GO
 
@@ -765,7 +768,12 @@ CREATE VIEW tblCompanyItem AS
 SELECT intItemId AS productid, strItemCode AS ITEMCODE, strItemDesc AS ITEMDESCRIPTION, strItemUOM AS UOM,
     strItemCategory AS CATEGORYCODE, strItemCategory AS CATEGORY, strItemGroup AS GROUPCODE, strItemGroup AS ITEMGROUP,
     CAST(NULL AS float) AS AVGPRICE, CAST(NULL AS float) AS MAXPRICE, CAST(NULL AS float) AS MINPRICE,
-    CASE WHEN bVoid = 1 THEN 'N' ELSE 'A' END AS RECORDSTATUS, intCompanyID AS CompanyID
+    CASE WHEN bVoid = 1 THEN 'N' ELSE 'A' END AS RECORDSTATUS, intCompanyID AS CompanyID,
+    -- the names the warehouse screens' item boxes read (60_warehouse.sql's view of the same rows)
+    intItemId AS ID, strEPC AS EPC, strItemCode AS item_c, strItemDesc AS item_name, strItemCategory AS cat_c,
+    strItemGroup AS grp_c, strItemUOM AS stock_unit, strItemUOM AS conv_unit, StrDefOUTUOM AS selling_unit,
+    intItemId AS ITEMPK, strItemCode AS ITEMDESC, strItemManufacturer AS PRINCIPAL, StrItemType AS ITEM_TYPE,
+    strItemCode AS ITEM_DESC, strItemManufacturer AS PRINCIPAL_NAME
 FROM ITEM_MASTER_INFO;
 GO
 
