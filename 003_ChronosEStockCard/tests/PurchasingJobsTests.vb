@@ -103,12 +103,39 @@ Public Class PurchasingJobsTests
                 .strSuppItemCode = "", .dblReceivedQty = 5, .dblPurchaseQty = 5, .PurchaseUOM = "PCS", .ReceivedUOM = "PCS", .ReceivedDate = Today, .strLctCode = "", .strSerialNo = ""})
             grn.FromConvertToInfo = New PurchaseModuleConvertToInfo With {.StrPONO = po.MasterRow.strTxnNo, .FromTxnNo = po.MasterRow.strTxnNo,
                 .FromRevNo = po.MasterRow.intRevTxnNo, .FromType = "PONO"}
+            boxes.Texts.Clear()
             Assert.True(grn.Save())
             Assert.Empty(boxes.Texts)
             Dim rev = grn.MasterRow.intRevTxnNo
             Assert.Equal(rev, CInt(session.Scalar("SELECT intRevTxnNo FROM tblTrnTransactionHd WHERE strTxnNo = @p0", grn.MasterRow.strTxnNo)))
             Assert.Equal("INV-9", CStr(session.Scalar("SELECT strSupplierInvoiceNo FROM m_GoodsReceivingRev WHERE intRevTxnNo = @p0", rev)))
             Assert.Equal(5.0, CDbl(session.Scalar("SELECT Qty FROM GoodsReceivingRevRelDetail WHERE IDXID = @p0 AND ItemCode = 'BOLT'", rev)))
+        End Using
+    End Sub
+
+    ' J40: a supplier bill made from the order, saved as the bill screen's save builds it: numbered,
+    ' its header revision with the amounts and its line for the supplier's invoice.
+    <Fact>
+    Public Sub SupplierBillFromAnOrderIsSavedWithItsInvoiceLine()
+        Using session = ProgramSession.Start(), boxes As New MessageBoxes
+            Dim po = SavedOrder(session.Db)
+            Dim bill As New clsPurchaseBill(session.Db)
+            bill.MasterRow = New clsPurchaseBill.PurchaseBillMasterTable With {.strTxnNo = "", .intCompanyID = Globals.g_CompanyID, .intRevTxnNo = -1}
+            bill.AddMasterRev(New clsPurchaseBill.PurchaseBillRevRelTable With {
+                .strRevisionNo = "", .strStatus = clsPurchaseBill.PurchaseBillStatus.Pending, .dtTxnDate = Today, .strCreator = "admin", .strModUser = "admin", .dtModDate = Today,
+                .strSuppCode = "S1", .strSuppName = "Supplier One", .strBillTo = "", .strContact = "", .strTelNo = "", .strFaxNo = "",
+                .strPayTerm = "30", .strPONO = po.MasterRow.strTxnNo, .strCurrency = "THB", .strShipTo = "", .strRemark = "",
+                .dblNetAmount = 10, .dblbalance = 10, .intCompanyID = Globals.g_CompanyID, .cRatio = 1})
+            bill.AddRevDetail(New clsPurchaseBill.PurchaseBillRevRelDetailTable With {
+                .PONO = po.MasterRow.strTxnNo, .SuppInvoiceNo = "INV-9", .SuppDONO = "DO-9", .InvoiceAmount = 10, .InvoiceDate = Today,
+                .dblLineTotal = 10, .dblLocalLineTotal = 10, .strFromCurr = "THB", .strToCurr = "THB", .dblCurrRatio = 1, .IntCompanyID = Globals.g_CompanyID})
+            bill.FromConvertToInfo = New PurchaseModuleConvertToInfo With {.StrPONO = po.MasterRow.strTxnNo, .FromTxnNo = po.MasterRow.strTxnNo,
+                .FromRevNo = po.MasterRow.intRevTxnNo, .FromType = "PONO"}
+            Assert.True(bill.Save())
+            Dim rev = bill.MasterRow.intRevTxnNo
+            Assert.Equal(rev, CInt(session.Scalar("SELECT RevTxnNo FROM PurchaseBill WHERE TxnNo = @p0", bill.MasterRow.strTxnNo)))
+            Assert.Equal(10.0, CDbl(session.Scalar("SELECT NetAmount FROM PurchaseBillRev WHERE RevTxnNo = @p0", rev)))
+            Assert.Equal("INV-9", CStr(session.Scalar("SELECT SuppInvoice FROM PurchaseBillRevRel WHERE RevTxnNo = @p0", rev)))
         End Using
     End Sub
 

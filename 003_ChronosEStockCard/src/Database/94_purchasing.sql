@@ -449,6 +449,19 @@ CREATE TABLE PurchaseBillRev (
 );
 GO
 
+-- The status id a new bill revision stores for its status code (clsPurchaseBill.SaveMasterRev), one row
+-- per code of clsPurchaseBill.PurchaseBillStatus.
+CREATE TABLE TxnStatus (
+    StatusID int NOT NULL,
+    StatusCode nvarchar(10) NOT NULL
+);
+GO
+INSERT INTO TxnStatus (StatusID, StatusCode) VALUES (1, 'H');
+INSERT INTO TxnStatus (StatusID, StatusCode) VALUES (2, 'P');
+INSERT INTO TxnStatus (StatusID, StatusCode) VALUES (3, 'C');
+INSERT INTO TxnStatus (StatusID, StatusCode) VALUES (4, 'V');
+GO
+
 -- The receipts a bill pays for.
 CREATE TABLE PurchaseBillRevRel (
     RevTxnNo int NOT NULL,
@@ -488,7 +501,7 @@ GO
 
 -- The document a bill was made from.
 CREATE TABLE blinkfromto (
-    BlinkTxnNo int IDENTITY(1,1) PRIMARY KEY,
+    BlinkTxnNo nvarchar(50) NULL,
     FromTxnNo nvarchar(50) NULL,
     FromRevNo int NULL,
     FromType nvarchar(20) NULL,
