@@ -59,6 +59,24 @@ Public Class PurchasingJobsTests
         Return po
     End Function
 
+    ''' <summary>A supplier bill of the order's 10, saved as the bill screen's save builds it.</summary>
+    Private Shared Function SavedBill(db As DBsetting, po As clsNewPurchaseOrder) As clsPurchaseBill
+        Dim bill As New clsPurchaseBill(db)
+        bill.MasterRow = New clsPurchaseBill.PurchaseBillMasterTable With {.strTxnNo = "", .intCompanyID = Globals.g_CompanyID, .intRevTxnNo = -1}
+        bill.AddMasterRev(New clsPurchaseBill.PurchaseBillRevRelTable With {
+            .strRevisionNo = "", .strStatus = clsPurchaseBill.PurchaseBillStatus.Pending, .dtTxnDate = Today, .strCreator = "admin", .strModUser = "admin", .dtModDate = Today,
+            .strSuppCode = "S1", .strSuppName = "Supplier One", .strBillTo = "", .strContact = "", .strTelNo = "", .strFaxNo = "",
+            .strPayTerm = "30", .strPONO = po.MasterRow.strTxnNo, .strCurrency = "THB", .strShipTo = "", .strRemark = "",
+            .dblNetAmount = 10, .dblbalance = 10, .intCompanyID = Globals.g_CompanyID, .cRatio = 1})
+        bill.AddRevDetail(New clsPurchaseBill.PurchaseBillRevRelDetailTable With {
+            .PONO = po.MasterRow.strTxnNo, .SuppInvoiceNo = "INV-9", .SuppDONO = "DO-9", .InvoiceAmount = 10, .InvoiceDate = Today,
+            .dblLineTotal = 10, .dblLocalLineTotal = 10, .strFromCurr = "THB", .strToCurr = "THB", .dblCurrRatio = 1, .IntCompanyID = Globals.g_CompanyID})
+        bill.FromConvertToInfo = New PurchaseModuleConvertToInfo With {.StrPONO = po.MasterRow.strTxnNo, .FromTxnNo = po.MasterRow.strTxnNo,
+            .FromRevNo = po.MasterRow.intRevTxnNo, .FromType = "PONO"}
+        Assert.True(bill.Save())
+        Return bill
+    End Function
+
     ' J37: the order tab opens from the main window's opener (its load stops at the supplier lookup,
     ' whose SQL the first commit leaves empty: Common.11.vb:181); an order saved as its save builds it
     ' is voided by the screen's Void, which now sends the order's type.
@@ -119,23 +137,35 @@ Public Class PurchasingJobsTests
     Public Sub SupplierBillFromAnOrderIsSavedWithItsInvoiceLine()
         Using session = ProgramSession.Start(), boxes As New MessageBoxes
             Dim po = SavedOrder(session.Db)
-            Dim bill As New clsPurchaseBill(session.Db)
-            bill.MasterRow = New clsPurchaseBill.PurchaseBillMasterTable With {.strTxnNo = "", .intCompanyID = Globals.g_CompanyID, .intRevTxnNo = -1}
-            bill.AddMasterRev(New clsPurchaseBill.PurchaseBillRevRelTable With {
-                .strRevisionNo = "", .strStatus = clsPurchaseBill.PurchaseBillStatus.Pending, .dtTxnDate = Today, .strCreator = "admin", .strModUser = "admin", .dtModDate = Today,
-                .strSuppCode = "S1", .strSuppName = "Supplier One", .strBillTo = "", .strContact = "", .strTelNo = "", .strFaxNo = "",
-                .strPayTerm = "30", .strPONO = po.MasterRow.strTxnNo, .strCurrency = "THB", .strShipTo = "", .strRemark = "",
-                .dblNetAmount = 10, .dblbalance = 10, .intCompanyID = Globals.g_CompanyID, .cRatio = 1})
-            bill.AddRevDetail(New clsPurchaseBill.PurchaseBillRevRelDetailTable With {
-                .PONO = po.MasterRow.strTxnNo, .SuppInvoiceNo = "INV-9", .SuppDONO = "DO-9", .InvoiceAmount = 10, .InvoiceDate = Today,
-                .dblLineTotal = 10, .dblLocalLineTotal = 10, .strFromCurr = "THB", .strToCurr = "THB", .dblCurrRatio = 1, .IntCompanyID = Globals.g_CompanyID})
-            bill.FromConvertToInfo = New PurchaseModuleConvertToInfo With {.StrPONO = po.MasterRow.strTxnNo, .FromTxnNo = po.MasterRow.strTxnNo,
-                .FromRevNo = po.MasterRow.intRevTxnNo, .FromType = "PONO"}
-            Assert.True(bill.Save())
+            Dim bill = SavedBill(session.Db, po)
             Dim rev = bill.MasterRow.intRevTxnNo
             Assert.Equal(rev, CInt(session.Scalar("SELECT RevTxnNo FROM PurchaseBill WHERE TxnNo = @p0", bill.MasterRow.strTxnNo)))
             Assert.Equal(10.0, CDbl(session.Scalar("SELECT NetAmount FROM PurchaseBillRev WHERE RevTxnNo = @p0", rev)))
             Assert.Equal("INV-9", CStr(session.Scalar("SELECT SuppInvoice FROM PurchaseBillRevRel WHERE RevTxnNo = @p0", rev)))
+        End Using
+    End Sub
+
+    ' J41: a supplier payment of the bill, saved as the payment screen's save builds it: numbered, its
+    ' revision with the amount paid and its line against the bill.
+    <Fact>
+    Public Sub SupplierPaymentOfABillIsSavedWithItsBillLine()
+        Using session = ProgramSession.Start(), boxes As New MessageBoxes
+            Dim bill = SavedBill(session.Db, SavedOrder(session.Db))
+            Dim pay As New clsNewPurchasePayment(session.Db)
+            pay.MasterRow = New clsNewPurchasePayment.PurchasePaymentMasterTable With {.strTxnNo = "", .intCompanyID = Globals.g_CompanyID, .intRevTxnNo = -1}
+            pay.AddMasterRev(New clsNewPurchasePayment.PurchasePaymentRevRelTable With {
+                .strRevisionNo = "", .strStatus = "Active", .dtTxnDate = Today, .strCreator = "admin", .strModUser = "admin", .dtModDate = Today,
+                .strSuppCode = "S1", .strSuppName = "Supplier One", .strBillTo = "", .strContact = "", .strTelNo = "", .strFaxNo = "",
+                .strPayTerm = "30", .strBankName = "Bank", .strVoucherNo = "V1", .strChequeNo = "CH1", .strCurrency = "THB", .strRemark = "",
+                .dblPaidAmount = 10, .dblDueAmount = 10, .intCompanyID = Globals.g_CompanyID, .cRatio = 1})
+            pay.AddRevDetail(New clsNewPurchasePayment.PurchasePaymentRevRelDetailTable With {
+                .BillNo = bill.MasterRow.strTxnNo, .BillNoRevNo = bill.MasterRow.intRevTxnNo, .BillAmount = 10, .PayAmount = 10, .Balance = 0,
+                .strFromCurr = "THB", .strToCurr = "THB", .dblCurrRatio = 1, .IntCompanyID = Globals.g_CompanyID})
+            pay.FromConvertToInfo = New PurchaseModuleConvertToInfo With {.FromTxnNo = bill.MasterRow.strTxnNo, .FromRevNo = bill.MasterRow.intRevTxnNo, .FromType = "BILL"}
+            Assert.True(pay.Save())
+            Dim rev = pay.MasterRow.intRevTxnNo
+            Assert.Equal(10.0, CDbl(session.Scalar("SELECT PaidAmount FROM tblPurchasePayTxn_Revision_Master WHERE PurchasePaytRevisionNo = @p0", rev)))
+            Assert.Equal(10.0, CDbl(session.Scalar("SELECT PayAmount FROM tblPurchasePayTxn_Revision_Detail WHERE PurchasePayTxnNo = @p0 AND BillNo = @p1", rev, bill.MasterRow.strTxnNo)))
         End Using
     End Sub
 
