@@ -169,4 +169,27 @@ Public Class PurchasingJobsTests
         End Using
     End Sub
 
+    ' J39: a goods return to the supplier, saved as the return screen's save builds it: numbered, its
+    ' revision and the returned line of the receipt.
+    <Fact>
+    Public Sub GoodsReturnToTheSupplierIsSavedWithItsLine()
+        Using session = ProgramSession.Start(), boxes As New MessageBoxes
+            Dim ret As New clsNewGoodsReturn(session.Db)
+            ret.MasterRow = New clsNewGoodsReturn.GoodsReturnMasterTable With {.intCompanyID = Globals.g_CompanyID}
+            ret.AddMasterRev(New clsNewGoodsReturn.GoodsReturnRevRelTable With {
+                .strRevisionNo = "", .strStatus = "Draft", .dtTxnDate = Today, .strCreator = "admin", .strModUser = "admin", .dtModDate = Today,
+                .strSuppCode = "S1", .strSuppName = "Supplier One", .strBillTo = "", .strContact = "", .strTelNo = "", .strFaxNo = "",
+                .strShipTo = "", .strRemark = "", .intCompanyID = Globals.g_CompanyID, .returnamount = 4, .cratio = 1, .strcurrency = "THB"})
+            ret.AddRevDetail(New clsNewGoodsReturn.GoodsReturnRevRelDetailTable With {
+                .GrnNo = "GR-1", .GRNRevTxnNo = 1, .strItemCode = "BOLT", .strItemDesc = "Bolt", .strSuppItemCode = "", .ReceiveQty = 5,
+                .ReceiveUOM = "PCS", .LocCode = "A1", .SerialNo = "", .ReturnQty = 2, .ReturnUOM = "PCS", .Reason = "Broken",
+                .IntCompanyID = Globals.g_CompanyID, .ItemType = "I"})
+            ret.FromConvertToInfo = New PurchaseModuleConvertToInfo With {.StrPONO = "PO-1", .FromTxnNo = "GR-1", .FromRevNo = 1, .FromType = "GRN"}
+            Assert.True(ret.Save())
+            Dim rev = ret.MasterRow.intRevTxnNo
+            Assert.Equal(rev, CInt(session.Scalar("SELECT RevTxnNo FROM eStockCard_PurchaseReturn WHERE TxnNo = @p0", ret.MasterRow.strTxnNo)))
+            Assert.Equal(2.0, CDbl(session.Scalar("SELECT ReturnQty FROM eStockCard_PurchaseReturn_rev_release_Det WHERE RevTxnNo = @p0 AND ItemCode = 'BOLT'", rev)))
+        End Using
+    End Sub
+
 End Class

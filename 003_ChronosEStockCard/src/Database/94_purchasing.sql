@@ -367,6 +367,14 @@ CREATE TABLE eStockCard_PurchaseReturn_rev_release_Det (
 );
 GO
 
+-- The supplier's billing detail the return's revision looks up (clsNewGoodsReturn.SaveMasterRev).
+IF OBJECT_ID('eStockCard_Supplier_Info') IS NULL
+CREATE TABLE eStockCard_Supplier_Info (
+    SuppCode nvarchar(50) NULL,
+    Bill nvarchar(1000) NULL
+);
+GO
+
 CREATE TABLE eStockCard_Purchase_Attachment (
     AttachID bigint NOT NULL,
     RevTxnNo int NULL,
@@ -683,4 +691,9 @@ CREATE TABLE tblPaymentTermStatus (
     Desc_2 nvarchar(100) NULL,
     DESC_3 nvarchar(100) NULL
 );
+GO
+
+-- The goods receiving revisions as the goods return reads them (its line's latest approved receipt).
+CREATE VIEW eStockCard_GRN_rev AS
+    SELECT strTxnNo AS txnno, intRevTxnNo AS RevTxnNo, strStatus AS status, intCompanyID AS CompanyID FROM m_GoodsReceivingRev;
 GO
