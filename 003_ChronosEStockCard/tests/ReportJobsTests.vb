@@ -64,7 +64,8 @@ Public Class ReportJobsTests
     End Class
 
     Private Shared Function Grid(owner As Control, name As String) As DataTable
-        Dim gc = CType(owner.Controls.Find(name, True).First(), DevExpress.XtraGrid.GridControl)
+        ' A grid the code creates without a name is the window's only one.
+        Dim gc = If(name = "", All(owner).OfType(Of DevExpress.XtraGrid.GridControl)().First(), CType(owner.Controls.Find(name, True).First(), DevExpress.XtraGrid.GridControl))
         Dim source = gc.DataSource
         If TypeOf source Is DataView Then Return CType(source, DataView).Table
         Return TryCast(source, DataTable)
@@ -119,6 +120,14 @@ Public Class ReportJobsTests
             Assert.Equal({"Bolt Co", "Acme"}, rows.Select(Function(r) CStr(r("Supplier"))).ToArray())
             Assert.Equal(10.0, CDbl(rows(1)("amount")))
             Assert.Empty(s.Messages)
+
+            ' Preview prints the tab's grid; Max View opens the rows in a window of their own.
+            Press(s.Main, "Preview")
+            Assert.Contains("Bolt Co", s.Messages.Single())
+            Press(s.Main, "Max View")
+            Dim maxView = Application.OpenForms.OfType(Of XtraFrmMaxView)().Single()
+            Assert.Equal(2, Grid(maxView, "").Rows.Count)
+            maxView.Close()
         End Using
     End Sub
 
@@ -195,28 +204,21 @@ Public Class ReportJobsTests
     ' restores (ReadNavCfg): pane width, visible groups and the open group.
     <Fact>
     Public Sub NavigationLayoutIsRestoredAsWritten()
-        Dim config = IO.Path.Combine(IO.Path.GetTempPath(), "i3435-" & Guid.NewGuid().ToString("N"))
-        Dim before = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME")
-        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", config)
-        Try
-            Using s As New Session()
-                Dim nav = CType(s.Main.Controls.Find("NavBarControl", True).Single(), DevExpress.XtraNavBar.NavBarControl)
-                nav.Width = 321
-                nav.NavigationPaneMaxVisibleGroups = 4
-                Invoke(s.Main, "WriteNaviCfg")
-                Dim file = IO.Directory.GetFiles(config, "*.xml", IO.SearchOption.AllDirectories).Single()
+        ' Where the main window keeps the signed-in user's layout: <application data>\eStockCard\<user>.xml.
+        Dim file = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "eStockCard", ProgramSession.UserID & ".xml")
+        Using s As New Session()
+            Dim nav = CType(s.Main.Controls.Find("NavBarControl", True).Single(), DevExpress.XtraNavBar.NavBarControl)
+            nav.Width = 321
+            nav.NavigationPaneMaxVisibleGroups = 4
+            Invoke(s.Main, "WriteNaviCfg")
 
-                Dim again As New XtraFrmMain
-                Dim restored = CType(again.Controls.Find("NavBarControl", True).Single(), DevExpress.XtraNavBar.NavBarControl)
-                Assert.True(CBool(Invoke(again, "ReadNavCfg", file)))
-                Assert.Equal(321, restored.Width)
-                Assert.Equal(4, restored.NavigationPaneMaxVisibleGroups)
-                again.Dispose()
-            End Using
-        Finally
-            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", before)
-            IO.Directory.Delete(config, True)
-        End Try
+            Dim again As New XtraFrmMain
+            Dim restored = CType(again.Controls.Find("NavBarControl", True).Single(), DevExpress.XtraNavBar.NavBarControl)
+            Assert.True(CBool(Invoke(again, "ReadNavCfg", file)))
+            Assert.Equal(321, restored.Width)
+            Assert.Equal(4, restored.NavigationPaneMaxVisibleGroups)
+            again.Dispose()
+        End Using
     End Sub
 
     ' J42: a supplier payment's print button asks for the template in the document selector, which
@@ -249,6 +251,47 @@ Public Class ReportJobsTests
             Assert.Equal({"None", "Plain", "Voucher"}, offered.ToArray())
             Assert.Contains("'Address'", halt.Message)
             Assert.Empty(s.Messages)
+        End Using
+    End Sub
+
+    ' J43: a report row opens its document read-only: GetPurchaseViewScreen (what XtraUserctrlGC's
+    ' row double-click calls; the double-click's report types are hidden: XtraUserctrlGC.57.vb:33)
+    ' shows the payment form as a dialog in view mode, its Save, Confirm and Void buttons off.
+    <Fact>
+    Public Sub ReportRowOpensItsDocumentReadOnly()
+        Using s As New Session()
+            s.Program.Execute("INSERT INTO tblPurchasePayTxn_Master (PurchasePayNo, CompanyID) VALUES ('PP-0007', @p0)", Globals.g_CompanyID)
+            s.Program.Execute("INSERT INTO tblPurchasePayTxn_Revision_Master (PurchasePaytRevisionNo, PurchasePayNo, RevisionNo, SuppCode, SuppName, PaidAmount, CompanyID) VALUES (7, 'PP-0007', '0', 'S1', 'Acme Supplies', 250, @p0)", Globals.g_CompanyID)
+            Dim buttons As New Dictionary(Of String, Boolean)
+            s.OnDialog = Function(f)
+                             If Not TypeOf f Is XtraFrmPurchasePayment Then Return False
+                             For Each b In All(f).OfType(Of Button)().Where(Function(c) c.Text <> "")
+                                 buttons(b.Text) = b.Enabled
+                             Next
+                             f.DialogResult = DialogResult.Cancel
+                             Return True
+                         End Function
+            Dim info As New InitScreenInfo With {.TxnNo = "PP-0007", .RevTxnNo = 7}
+            Call New GetPurchaseViewScreen(XtraFrmMain.PurchaseModule.ViewPurchasePayment, info).ShowViewEditScreen()
+            Application.DoEvents()
+            Assert.False(buttons("Save"))
+            Assert.False(buttons("Confirm"))
+            Assert.False(buttons("Void"))
+        End Using
+    End Sub
+
+    ' J48: the utilities tree's document designer node opens the designer centre (CallGeneralFormToTab,
+    ' CallRptDesign, XtraFrmRptDesign.InitScreen), which stops at its document list: the SQL and table
+    ' name of Common.LookupReport are hidden (Common.11.vb:62-63). The designer's save SQL is hidden too
+    ' (BtnSaveHandler.vb:74-78).
+    <Fact>
+    Public Sub DesignerCentreStopsAtItsHiddenDocumentList()
+        Using s As New Session()
+            Dim resources = GetType(XtraFrmMain).Assembly.GetType("Chronos.EStockCard.My.Resources.Resources")
+            Dim nodeText = CStr(resources.GetProperty("String_FrmMain_tvUtil_ndDocumentTool_ndDocumentDesigner_Text", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing))
+            Dim halt = Assert.Throws(Of TargetInvocationException)(Function() Invoke(s.Main, "tvUtil_ClickNode", New TreeNode(nodeText)))
+            Assert.IsType(Of ArgumentException)(halt.InnerException)
+            Assert.Contains("LookupReport", halt.InnerException.StackTrace)
         End Using
     End Sub
 

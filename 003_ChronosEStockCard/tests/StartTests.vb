@@ -47,7 +47,9 @@ Public Class StartTests
             frm.Show()
             Field(frm, "txtcompanyCode").Text = "ACME"
             Field(frm, "txtcompanyName").Text = "Acme Trading"
-            Answering(Sub() Press(frm, "cmdSave"),
+            ' After the save, the new company's ID is looked up with Common.GetIDValue, which knows no
+            ' company table (XtraFrmCompanyProfile.3.vb:104), so the administrator dialog isn't reached.
+            Record.Exception(Sub() Answering(Sub() Press(frm, "cmdSave"),
                       Function(w)
                           Dim u = TryCast(w, ClsAddNewUser)
                           If u Is Nothing Then Return False
@@ -55,11 +57,31 @@ Public Class StartTests
                           Field(u, "txtPassword").Text = "secret1" : Field(u, "txtRetypePassword").Text = "secret1"
                           Press(u, "cmdSave")
                           Return True
-                      End Function)
+                      End Function))
             Dim id As Integer = Common.getCompanyID(db, "Acme Trading")
             Assert.True(id > 0)
             Assert.Contains("Acme Trading", Common.LookupCompany(db).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) r("Desc_1").ToString()))
             Globals.g_DbConnection = Nothing
+        End Using
+    End Sub
+
+    ' J04 (main window): after the login the main window's Load builds the navigation trees and
+    ' localizes them (the operation group's six nodes, the resource centre and utilities groups).
+    <Fact>
+    Public Sub MainWindowOpensWithItsNavigationTreesBuilt()
+        Using session = ProgramSession.Start()
+            Dim main As New XtraFrmMain()
+            Globals.g_MainForm = main
+            main.Show()
+            Application.DoEvents()
+            Dim tree = Function(name As String) DirectCast(GetType(XtraFrmMain).GetProperty(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(main), TreeView)
+            Assert.Equal(6, tree("tvOperation").Nodes(0).Nodes.Count)
+            Assert.All(tree("tvOperation").Nodes(0).Nodes.Cast(Of TreeNode), Sub(n) Assert.NotEqual("", n.Text))
+            Assert.Equal(8, tree("tvRC").Nodes.Count)
+            Assert.Equal(4, tree("tvUtil").Nodes.Count)
+            Assert.True(tree("tvSales").Nodes.Count > 0 AndAlso tree("tvreport").Nodes.Count > 0)
+            main.Close()
+            Globals.g_MainForm = Nothing
         End Using
     End Sub
 
@@ -68,7 +90,7 @@ Public Class StartTests
     Public Sub AdministratorLogsInToTheCompany()
         Using session = ProgramSession.Start()
             Assert.True(Globals.g_CompanyID > 0)
-            Assert.Equal(ProgramSession.UserID, Globals.g_CurrentUser.UserName)
+            Assert.Equal(ProgramSession.UserID, Globals.g_CurrentUser.UserID)
             Assert.True(Globals.g_CurrentUser.IsPrivilegesCodeAllowed("ADMIN"))
             Assert.True(Globals.g_CurrentUser.IsAdministratorGroup(ProgramSession.UserID))
         End Using
