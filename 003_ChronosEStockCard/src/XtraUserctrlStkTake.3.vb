@@ -47,7 +47,7 @@ Partial Public Class XtraUserctrlStkTake
                     ' Reset so nothing from a previous run carries over into this one.
                     XqV482fFjS = ""
                     aqi = ""
-                    XqV482fFjS = "From " & Format(CDate(updStartDate.Text.Trim()), UC_DATE) & " To " & Format(CDate(updEndDate.Text.Trim()), UC_DATE)
+                    aqi = "From " & Format(CDate(updStartDate.Text.Trim()), UC_DATE) & " To " & Format(CDate(updEndDate.Text.Trim()), UC_DATE)
 
                     If FXX420JRdC <> String.Empty Then
                         ' The list picked in the search dialog outranks whatever the combo holds.

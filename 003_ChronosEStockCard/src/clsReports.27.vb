@@ -278,7 +278,7 @@ Partial Public Class clsReports
             da.SelectCommand.Connection = dbconn.DBConnection
             da.SelectCommand.CommandText = sbSQLString.ToString
             da.SelectCommand.CommandTimeout = DBSvrTimeOut
-            da.Fill(ds, "tb_StockTransByTxn")
+            da.Fill(ds, "StockTransferByTxn")
 
             da.Dispose()
             dbconn.CloseDB()

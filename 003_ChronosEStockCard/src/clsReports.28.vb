@@ -52,7 +52,7 @@ Partial Public Class clsReports
             da.SelectCommand.Connection = dbconn.DBConnection
             da.SelectCommand.CommandText = SQL.ToString
             da.SelectCommand.CommandTimeout = SysCommandTimeout
-            da.Fill(ds, "stock_transfer")
+            da.Fill(ds, "StockTransferDetail")
             da.Dispose()
             dbconn.CloseDB()
             SQL = Nothing

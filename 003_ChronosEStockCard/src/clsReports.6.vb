@@ -89,7 +89,7 @@ Partial Public Class clsReports
             objDBAdp.SelectCommand.Connection = dbconn.DBConnection
             objDBAdp.SelectCommand.CommandText = strSQL.ToString
             objDBAdp.SelectCommand.CommandTimeout = CommandTimeOut
-            objDBAdp.Fill(ds, "ValidatedStockCard")
+            objDBAdp.Fill(ds, "p_GetMonthEndReport")
             objDBAdp.Dispose()
             dbconn.CloseDB()
             strSQL = Nothing

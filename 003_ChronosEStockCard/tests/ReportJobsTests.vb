@@ -132,8 +132,8 @@ Public Class ReportJobsTests
     End Sub
 
     ' J45: the month-end node opens the month-end tab in the main window (CallMonthEndReportToTabPage);
-    ' Find runs RunReportIV007, which stops where it reads the table p_GetMonthEndReport that
-    ' GetMonthEndReport never fills (it fills ValidatedStockCard): XtraUserCtrlMonthEnd.3.vb:101.
+    ' Find runs RunReportIV007, whose month-end query (clsReports.GetMonthEndReport) reaches the
+    ' server and stops at the goods-receiving and invoice views it reads (TblGRDetail, VW_TRN_Invoice..).
     <Fact>
     Public Sub MonthEndNodeOpensTheMonthEndTab()
         Using s As New Session()
@@ -145,13 +145,13 @@ Public Class ReportJobsTests
             Fill(ctrl, "monthEdit", #1/15/2024#)
             s.Messages.Clear()
             Press(ctrl, "cmdFind")
-            Assert.Equal("Msg_Title_ERR: Object reference not set to an instance of an object", s.Messages.First())
+            Assert.StartsWith("Msg_Title_ERR: Invalid object name 'TblGRDetail'", s.Messages.First())
         End Using
     End Sub
 
     ' J46: the cycle count summary node opens the stock-take statistics tab; Find runs the count
-    ' summary query (clsReports.GetCycleCountSummary), whose first-commit SQL the server refuses
-    ' (its CTE has no SELECT without a row limit: clsReports.vb:298-305).
+    ' summary query (clsReports.GetCycleCountSummary) with no filter, which stops at its count
+    ' tables (transaction_balance, item_info, title_info..) that nothing in the product writes.
     <Fact>
     Public Sub StockTakeNodeOpensTheStockTakeTab()
         Using s As New Session()
@@ -162,7 +162,7 @@ Public Class ReportJobsTests
             Shown(ctrl)
             s.Messages.Clear()
             Press(ctrl, "cmdFind")
-            Assert.Contains(s.Messages, Function(m) m.StartsWith("Msg_Title_ERR: Incorrect syntax"))
+            Assert.StartsWith("Msg_Title_ERR: Invalid object name 'transaction_balance'", s.Messages.First())
         End Using
     End Sub
 

@@ -25,7 +25,7 @@ Public Class ReportQueryTests
             Dim ds = New clsReports().GetStockTransferDetail(db, 1, New DataSet)
 
             Assert.False(RAFramework.eStockCard.GlobalVariable.ev)
-            Dim rows = ds.Tables("stock_transfer").Rows.Cast(Of DataRow).ToList()
+            Dim rows = ds.Tables("StockTransferDetail").Rows.Cast(Of DataRow).ToList()
             Assert.Equal({"TR-1"}, rows.Select(Function(r) CStr(r("document_no"))).ToArray())
             Assert.Equal(3.0, CDbl(rows(0)("quantity")))
         End Using
