@@ -15,7 +15,7 @@ Public Class AdminTests
     ''' <summary>Answers every message box the screen shows (as a user pressing the button) and keeps their captions and texts.</summary>
     Private NotInheritable Class DialogAnswer
         Implements IDisposable
-        Private ReadOnly m_timer As New Timer With {.Interval = 30}
+        Private ReadOnly m_timer As New Timer With {.Interval = 10}
         Public ReadOnly Shown As New List(Of String)
         Public Sub New(answer As DialogResult)
             AddHandler m_timer.Tick,
@@ -86,6 +86,11 @@ Public Class AdminTests
         Return GetType(XtraFrmLogin).Assembly.GetType("Chronos.EStockCard.My.MySettings", True).GetProperty("Default").GetValue(Nothing)
     End Function
 
+    ''' <summary>A text of the program's resources in the language the program runs in (My.Resources is Friend).</summary>
+    Private Shared Function Resource(name As String) As String
+        Return GetType(XtraFrmLogin).Assembly.GetType("Chronos.EStockCard.My.Resources.Resources", True).GetProperty(name, BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing)
+    End Function
+
     Private Shared Function Sql(server As SqlServerStandIn, text As String) As DataTable
         Using conn As New SqlConnection(server.ConnectionString()), da As New SqlDataAdapter(text, conn)
             Dim t As New DataTable
@@ -94,9 +99,8 @@ Public Class AdminTests
         End Using
     End Function
 
-    ' J55: a group is given a privilege, a new user is put in it, and closing the user manager
-    ' with "save the changes" writes them; the new user then logs in (as XtraFrmLogin does) and
-    ' holds the privilege.
+    ' J55: a group is given a privilege, a new user is put in it, and Save writes them; the new
+    ' user then logs in (as XtraFrmLogin does) and holds the privilege.
     <Fact>
     Public Sub NewUserLogsInWithTheGroupsPrivileges()
         Using server As New SqlServerStandIn()
@@ -126,6 +130,7 @@ Public Class AdminTests
                 Assert.Equal("Counters", allGroups.Items(0).ToString())
                 allGroups.SelectedIndex = 0
                 M(frm, "cmdMoveRight").PerformClick()
+                M(frm, "cmdSave").PerformClick()
                 frm.Close()
                 Assert.True(frm.IsDisposed)
             End Using
@@ -182,8 +187,9 @@ Public Class AdminTests
                 M(M(frm, "taskStep1"), "RGtaskSelect").EditValue = "BackupNow"
                 nextButton.PerformClick()
                 M(M(frm, "backupNowCtrl"), "txtDestDirectory").Text = folder
+                answers.Shown.Clear()
                 nextButton.PerformClick()
-                Assert.Equal({"Msg_Title_INFO|OK"}, answers.Shown)
+                Assert.Equal({Resource("Msg_Title_INFO") & "|OK"}, answers.Shown)
                 M(frm, "cmdBack").PerformClick()
                 M(M(frm, "taskStep1"), "RGtaskSelect").EditValue = "BackupPlan"
                 nextButton.PerformClick()
@@ -258,11 +264,12 @@ Public Class AdminTests
                 frm.Show()
                 M(frm, "cmbIP").Text = "127.0.0.1"
                 M(frm, "txtURL").Text = "http://127.0.0.1:" & port & "/eStockCardMobile/eStockCardMobileWebSrv.asmx"
+                answers.Shown.Clear()
                 M(frm, "btnTestCon").PerformClick()
                 stopService.Dispose()
                 service.WaitForExit()
                 M(frm, "btnTestCon").PerformClick()
-                Assert.Equal({"CAP_MOBILE_WEB_SERVER_CONNECTION_TEST_TITLE|OK", "CAP_MOBILE_WEB_SERVER_CONNECTION_FAILED|OK"}, answers.Shown)
+                Assert.Equal({Run(frm, "GetResource", "CAP_MOBILE_WEB_SERVER_CONNECTION_TEST_TITLE") & "|OK", Run(frm, "GetResource", "CAP_MOBILE_WEB_SERVER_CONNECTION_FAILED") & "|OK"}, answers.Shown)
                 frm.Close()
             End Using
         End Using
