@@ -181,21 +181,20 @@ Partial Public Class XtraFrmMain
             ' The report-setting "extend" privilege controls the data-extend selection node, not a
             ' generator-setting node.
             If Not Privileges.IsPrivilegesCodeAllowed(RC_Report_Setting_Extend_Reading) Then
-                ' REPORT_CENTER_NODE_ID is indexed without its own check. It must be a top-level
-                ' node of tvRC whenever one of these child privileges is denied.
-                If (tvRC.Nodes(TagNameConstants.REPORT_CENTER_NODE_ID).Nodes(TagNameConstants.RCGroupNodes.DATA_EXTEND_SELECTION)) IsNot Nothing Then
+                ' A tree without the REPORT_CENTER_NODE_ID node has none of its children to remove.
+                If (tvRC.Nodes(TagNameConstants.REPORT_CENTER_NODE_ID)?.Nodes(TagNameConstants.RCGroupNodes.DATA_EXTEND_SELECTION)) IsNot Nothing Then
                     tvRC.Nodes(TagNameConstants.REPORT_CENTER_NODE_ID).Nodes(TagNameConstants.RCGroupNodes.DATA_EXTEND_SELECTION).Remove()
                     CloseTabPage(TpDataExtendSelection)
                 End If
             End If
             If Not Privileges.IsPrivilegesCodeAllowed(RC_Report_Template_Setting_Reading) Then
-                If (tvRC.Nodes(TagNameConstants.REPORT_CENTER_NODE_ID).Nodes(TagNameConstants.RCGroupNodes.REPORT_TEMPLATE_SETTING)) IsNot Nothing Then
+                If (tvRC.Nodes(TagNameConstants.REPORT_CENTER_NODE_ID)?.Nodes(TagNameConstants.RCGroupNodes.REPORT_TEMPLATE_SETTING)) IsNot Nothing Then
                     tvRC.Nodes(TagNameConstants.REPORT_CENTER_NODE_ID).Nodes(TagNameConstants.RCGroupNodes.REPORT_TEMPLATE_SETTING).Remove()
                     CloseTabPage(TpReportTemplateSetting)
                 End If
             End If
             If Not (Privileges.IsPrivilegesCodeAllowed(RC_RCCust_Report_Setting_Reading)) Then
-                If (tvRC.Nodes(TagNameConstants.REPORT_CENTER_NODE_ID).Nodes(TagNameConstants.RCGroupNodes.REPORT_GENERATOR_SETTING_CUST)) IsNot Nothing Then
+                If (tvRC.Nodes(TagNameConstants.REPORT_CENTER_NODE_ID)?.Nodes(TagNameConstants.RCGroupNodes.REPORT_GENERATOR_SETTING_CUST)) IsNot Nothing Then
                     tvRC.Nodes(TagNameConstants.REPORT_CENTER_NODE_ID).Nodes(TagNameConstants.RCGroupNodes.REPORT_GENERATOR_SETTING_CUST).Remove()
                     CloseTabPage(TpReportGeneratorSettingCust)
                 End If
@@ -203,26 +202,26 @@ Partial Public Class XtraFrmMain
 
             ' The customised "extend" privilege controls the G2 generator node.
             If Not (Privileges.IsPrivilegesCodeAllowed(RC_RCCust_Report_Setting_Extend_Reading)) Then
-                If (tvRC.Nodes(TagNameConstants.REPORT_CENTER_NODE_ID).Nodes(TagNameConstants.RCGroupNodes.REPORT_GENERATOR_SETTING_G2)) IsNot Nothing Then
+                If (tvRC.Nodes(TagNameConstants.REPORT_CENTER_NODE_ID)?.Nodes(TagNameConstants.RCGroupNodes.REPORT_GENERATOR_SETTING_G2)) IsNot Nothing Then
                     tvRC.Nodes(TagNameConstants.REPORT_CENTER_NODE_ID).Nodes(TagNameConstants.RCGroupNodes.REPORT_GENERATOR_SETTING_G2).Remove()
                     CloseTabPage(TpReportGeneratorSettingG2)
                 End If
             End If
             If Not (Privileges.IsPrivilegesCodeAllowed(RC_DashBoard_Setting_Reading)) Then
-                If (tvRC.Nodes(TagNameConstants.REPORT_CENTER_NODE_ID).Nodes(TagNameConstants.RCGroupNodes.DASHBOARD_SETTING)) IsNot Nothing Then
+                If (tvRC.Nodes(TagNameConstants.REPORT_CENTER_NODE_ID)?.Nodes(TagNameConstants.RCGroupNodes.DASHBOARD_SETTING)) IsNot Nothing Then
                     tvRC.Nodes(TagNameConstants.REPORT_CENTER_NODE_ID).Nodes(TagNameConstants.RCGroupNodes.DASHBOARD_SETTING).Remove()
                     CloseTabPage(TpDashboardSetting)
                 End If
             End If
             If Not Privileges.IsPrivilegesCodeAllowed(RC_AlertMessage_Setting_Reading) Then
-                If (tvRC.Nodes(TagNameConstants.REPORT_CENTER_NODE_ID).Nodes(TagNameConstants.RCGroupNodes.OPERATION_ALERT_MSG_SETTING)) IsNot Nothing Then
+                If (tvRC.Nodes(TagNameConstants.REPORT_CENTER_NODE_ID)?.Nodes(TagNameConstants.RCGroupNodes.OPERATION_ALERT_MSG_SETTING)) IsNot Nothing Then
                     tvRC.Nodes(TagNameConstants.REPORT_CENTER_NODE_ID).Nodes(TagNameConstants.RCGroupNodes.OPERATION_ALERT_MSG_SETTING).Remove()
                     CloseTabPage(TpAlertMsgSetting)
                 End If
             End If
 
             If Not Privileges.IsPrivilegesCodeAllowed(RC_EventSetting_Setting_Reading) Then
-                If (tvRC.Nodes(TagNameConstants.REPORT_CENTER_NODE_ID).Nodes(TagNameConstants.RCGroupNodes.EVENT_SETTING)) IsNot Nothing Then
+                If (tvRC.Nodes(TagNameConstants.REPORT_CENTER_NODE_ID)?.Nodes(TagNameConstants.RCGroupNodes.EVENT_SETTING)) IsNot Nothing Then
                     tvRC.Nodes(TagNameConstants.REPORT_CENTER_NODE_ID).Nodes(TagNameConstants.RCGroupNodes.EVENT_SETTING).Remove()
                     CloseTabPage(TpEventSetting)
                 End If
@@ -240,28 +239,28 @@ Partial Public Class XtraFrmMain
             ' This privilege code differs from RC_EventSetting_Setting_Reading above. The alert
             ' event node and the event setting node are controlled separately.
             If Not Privileges.IsPrivilegesCodeAllowed(RC_EventSetting_Reading) Then
-                If (tvRC.Nodes(TagNameConstants.REPORT_CENTER_NODE_ID).Nodes(TagNameConstants.RCGroupNodes.ALERT_EVENT_SETTING)) IsNot Nothing Then
+                If (tvRC.Nodes(TagNameConstants.REPORT_CENTER_NODE_ID)?.Nodes(TagNameConstants.RCGroupNodes.ALERT_EVENT_SETTING)) IsNot Nothing Then
                     tvRC.Nodes(TagNameConstants.REPORT_CENTER_NODE_ID).Nodes(TagNameConstants.RCGroupNodes.ALERT_EVENT_SETTING).Remove()
                     CloseTabPage(TpAlertEventSetting)
                 End If
             End If
 
             If Not Privileges.IsPrivilegesCodeAllowed(RC_Alert_Event_Log_Reading) Then
-                If (tvRC.Nodes(TagNameConstants.REPORT_CENTER_NODE_ID).Nodes(TagNameConstants.RCGroupNodes.ALERT_EVENT_LOG)) IsNot Nothing Then
+                If (tvRC.Nodes(TagNameConstants.REPORT_CENTER_NODE_ID)?.Nodes(TagNameConstants.RCGroupNodes.ALERT_EVENT_LOG)) IsNot Nothing Then
                     tvRC.Nodes(TagNameConstants.REPORT_CENTER_NODE_ID).Nodes(TagNameConstants.RCGroupNodes.ALERT_EVENT_LOG).Remove()
                     CloseTabPage(TpAlertEventLog)
                 End If
             End If
 
             If Not Privileges.IsPrivilegesCodeAllowed(RC_AlertMessage_Patch_Desc_Reading) Then
-                If (tvRC.Nodes(TagNameConstants.REPORT_CENTER_NODE_ID).Nodes(TagNameConstants.RCGroupNodes.OPERATION_ALERT_MSG_PATCHED)) IsNot Nothing Then
+                If (tvRC.Nodes(TagNameConstants.REPORT_CENTER_NODE_ID)?.Nodes(TagNameConstants.RCGroupNodes.OPERATION_ALERT_MSG_PATCHED)) IsNot Nothing Then
                     tvRC.Nodes(TagNameConstants.REPORT_CENTER_NODE_ID).Nodes(TagNameConstants.RCGroupNodes.OPERATION_ALERT_MSG_PATCHED).Remove()
                     CloseTabPage(TpAlertMsgPatched)
                 End If
             End If
 
             If Not Privileges.IsPrivilegesCodeAllowed(RC_AlertMsg_Advance_Setting_Reading) Then
-                If (tvRC.Nodes(TagNameConstants.REPORT_CENTER_NODE_ID).Nodes(TagNameConstants.RCGroupNodes.OPERATION_ALERT_MSG_SETTING_ADVANCED)) IsNot Nothing Then
+                If (tvRC.Nodes(TagNameConstants.REPORT_CENTER_NODE_ID)?.Nodes(TagNameConstants.RCGroupNodes.OPERATION_ALERT_MSG_SETTING_ADVANCED)) IsNot Nothing Then
                     tvRC.Nodes(TagNameConstants.REPORT_CENTER_NODE_ID).Nodes(TagNameConstants.RCGroupNodes.OPERATION_ALERT_MSG_SETTING_ADVANCED).Remove()
                     CloseTabPage(TpAlertMsgSettingAdvanced)
                 End If
@@ -269,7 +268,7 @@ Partial Public Class XtraFrmMain
             ' The same advanced-setting privilege also controls the G2 advanced node. Its key
             ' comes from OperationGroupNodes, and no tab page is closed for it.
             If Not Privileges.IsPrivilegesCodeAllowed(RC_AlertMsg_Advance_Setting_Reading) Then
-                If (tvRC.Nodes(TagNameConstants.REPORT_CENTER_NODE_ID).Nodes(TagNameConstants.OperationGroupNodes.OPERATION_ALERT_MSG_SETTING_ADVANCED_G2)) IsNot Nothing Then
+                If (tvRC.Nodes(TagNameConstants.REPORT_CENTER_NODE_ID)?.Nodes(TagNameConstants.OperationGroupNodes.OPERATION_ALERT_MSG_SETTING_ADVANCED_G2)) IsNot Nothing Then
                     tvRC.Nodes(TagNameConstants.REPORT_CENTER_NODE_ID).Nodes(TagNameConstants.OperationGroupNodes.OPERATION_ALERT_MSG_SETTING_ADVANCED_G2).Remove()
                 End If
             End If
@@ -332,7 +331,7 @@ Partial Public Class XtraFrmMain
             ' The utilities section depends on the container being Enabled. The first three checks
             ' index the UTIL node without confirming that it exists.
             If Not Privileges.IsPrivilegesCodeAllowed(UT_Barcode_Config_Reading) Then
-                If (tvUtil.Nodes(TagNameConstants.UtilitiesGroupNodes.UTIL).Nodes(TagNameConstants.UtilitiesGroupNodes.BARCODE_CONFIG)) IsNot Nothing Then
+                If (tvUtil.Nodes(TagNameConstants.UtilitiesGroupNodes.UTIL)?.Nodes(TagNameConstants.UtilitiesGroupNodes.BARCODE_CONFIG)) IsNot Nothing Then
                     tvUtil.Nodes(TagNameConstants.UtilitiesGroupNodes.UTIL).Nodes(TagNameConstants.UtilitiesGroupNodes.BARCODE_CONFIG).Remove()
                     CloseTabPage(TpBarcodeConfig)
                 End If
@@ -340,14 +339,14 @@ Partial Public Class XtraFrmMain
             ' The barcode-config privilege also controls the stock card barcode node. Only the
             ' node is removed; no tab page is closed.
             If Not Privileges.IsPrivilegesCodeAllowed(UT_Barcode_Config_Reading) Then
-                If (tvUtil.Nodes(TagNameConstants.UtilitiesGroupNodes.UTIL).Nodes(TagNameConstants.UtilitiesGroupNodes.STOCKCARD_BARCODE)) IsNot Nothing Then
+                If (tvUtil.Nodes(TagNameConstants.UtilitiesGroupNodes.UTIL)?.Nodes(TagNameConstants.UtilitiesGroupNodes.STOCKCARD_BARCODE)) IsNot Nothing Then
                     tvUtil.Nodes(TagNameConstants.UtilitiesGroupNodes.UTIL).Nodes(TagNameConstants.UtilitiesGroupNodes.STOCKCARD_BARCODE).Remove()
                 End If
             End If
             ' The quick-action privilege controls the label reprint node as well as the
             ' quick-actions node further down.
             If Not Privileges.IsPrivilegesCodeAllowed(UT_Quick_Action_Reading) Then
-                If (tvUtil.Nodes(TagNameConstants.UtilitiesGroupNodes.UTIL).Nodes(TagNameConstants.UtilitiesGroupNodes.LABEL_REPRINT)) IsNot Nothing Then
+                If (tvUtil.Nodes(TagNameConstants.UtilitiesGroupNodes.UTIL)?.Nodes(TagNameConstants.UtilitiesGroupNodes.LABEL_REPRINT)) IsNot Nothing Then
                     tvUtil.Nodes(TagNameConstants.UtilitiesGroupNodes.UTIL).Nodes(TagNameConstants.UtilitiesGroupNodes.LABEL_REPRINT).Remove()
                     CloseTabPage(TpLabelReprint)
                 End If
@@ -358,41 +357,41 @@ Partial Public Class XtraFrmMain
                 ' The user-config privilege controls the payment node. For this node and the next
                 ' three, only the tree entry is removed and no tab page is closed.
                 If Not Privileges.IsPrivilegesCodeAllowed(UT_User_Config_Reading) Then
-                    If (tvUtil.Nodes(TagNameConstants.UtilitiesGroupNodes.UTIL).Nodes(TagNameConstants.UtilitiesGroupNodes.PAYMENT)) IsNot Nothing Then
+                    If (tvUtil.Nodes(TagNameConstants.UtilitiesGroupNodes.UTIL)?.Nodes(TagNameConstants.UtilitiesGroupNodes.PAYMENT)) IsNot Nothing Then
                         tvUtil.Nodes(TagNameConstants.UtilitiesGroupNodes.UTIL).Nodes(TagNameConstants.UtilitiesGroupNodes.PAYMENT).Remove()
                     End If
                 End If
                 If Not Privileges.IsPrivilegesCodeAllowed(SQL_Data_Manager_Reading) Then
-                    If (tvUtil.Nodes(TagNameConstants.UtilitiesGroupNodes.UTIL).Nodes(TagNameConstants.UtilitiesGroupNodes.SQLMANAGER)) IsNot Nothing Then
+                    If (tvUtil.Nodes(TagNameConstants.UtilitiesGroupNodes.UTIL)?.Nodes(TagNameConstants.UtilitiesGroupNodes.SQLMANAGER)) IsNot Nothing Then
                         tvUtil.Nodes(TagNameConstants.UtilitiesGroupNodes.UTIL).Nodes(TagNameConstants.UtilitiesGroupNodes.SQLMANAGER).Remove()
                     End If
                 End If
                 If Not Privileges.IsPrivilegesCodeAllowed(UT_Tools_Reading) Then
-                    If (tvUtil.Nodes(TagNameConstants.UtilitiesGroupNodes.UTIL).Nodes(TagNameConstants.UtilitiesGroupNodes.FTC_SYSTEM_TOOLS)) IsNot Nothing Then
+                    If (tvUtil.Nodes(TagNameConstants.UtilitiesGroupNodes.UTIL)?.Nodes(TagNameConstants.UtilitiesGroupNodes.FTC_SYSTEM_TOOLS)) IsNot Nothing Then
                         tvUtil.Nodes(TagNameConstants.UtilitiesGroupNodes.UTIL).Nodes(TagNameConstants.UtilitiesGroupNodes.FTC_SYSTEM_TOOLS).Remove()
                     End If
                 End If
                 If Not Privileges.IsPrivilegesCodeAllowed(UT_Data_Migration_Reading) Then
-                    If (tvUtil.Nodes(TagNameConstants.UtilitiesGroupNodes.UTIL).Nodes(TagNameConstants.UtilitiesGroupNodes.DATA_MIGRATION)) IsNot Nothing Then
+                    If (tvUtil.Nodes(TagNameConstants.UtilitiesGroupNodes.UTIL)?.Nodes(TagNameConstants.UtilitiesGroupNodes.DATA_MIGRATION)) IsNot Nothing Then
                         tvUtil.Nodes(TagNameConstants.UtilitiesGroupNodes.UTIL).Nodes(TagNameConstants.UtilitiesGroupNodes.DATA_MIGRATION).Remove()
                     End If
                 End If
             End If
 
-            If tvUtil.Nodes(TagNameConstants.UtilitiesGroupNodes.UTIL).Nodes IsNot Nothing Then
+            If tvUtil.Nodes(TagNameConstants.UtilitiesGroupNodes.UTIL)?.Nodes IsNot Nothing Then
                 ' Same quick-action privilege as the label reprint check above. Only the node is
                 ' removed.
                 If Not Privileges.IsPrivilegesCodeAllowed(UT_Quick_Action_Reading) Then
-                    If (tvUtil.Nodes(TagNameConstants.UtilitiesGroupNodes.UTIL).Nodes(TagNameConstants.UtilitiesGroupNodes.QUICK_ACTIONS)) IsNot Nothing Then
+                    If (tvUtil.Nodes(TagNameConstants.UtilitiesGroupNodes.UTIL)?.Nodes(TagNameConstants.UtilitiesGroupNodes.QUICK_ACTIONS)) IsNot Nothing Then
                         tvUtil.Nodes(TagNameConstants.UtilitiesGroupNodes.UTIL).Nodes(TagNameConstants.UtilitiesGroupNodes.QUICK_ACTIONS).Remove()
                     End If
                 End If
             End If
 
-            If tvUtil.Nodes(TagNameConstants.UtilitiesGroupNodes.UTIL).Nodes IsNot Nothing Then
+            If tvUtil.Nodes(TagNameConstants.UtilitiesGroupNodes.UTIL)?.Nodes IsNot Nothing Then
                 ' Only the label template node is removed. No tab page is closed for it.
                 If Not Privileges.IsPrivilegesCodeAllowed(UT_Label_Template_Reading) Then
-                    If (tvUtil.Nodes(TagNameConstants.UtilitiesGroupNodes.UTIL).Nodes(TagNameConstants.UtilitiesGroupNodes.LABEL_TEMPLATE)) IsNot Nothing Then
+                    If (tvUtil.Nodes(TagNameConstants.UtilitiesGroupNodes.UTIL)?.Nodes(TagNameConstants.UtilitiesGroupNodes.LABEL_TEMPLATE)) IsNot Nothing Then
                         tvUtil.Nodes(TagNameConstants.UtilitiesGroupNodes.UTIL).Nodes(TagNameConstants.UtilitiesGroupNodes.LABEL_TEMPLATE).Remove()
                     End If
                 End If
@@ -402,7 +401,7 @@ Partial Public Class XtraFrmMain
                 ' The PDA label privilege controls the label designer node, and its tab is closed
                 ' too.
                 If Not Privileges.IsPrivilegesCodeAllowed(UT_PDA_Label_Reading) Then
-                    If (tvUtil.Nodes(TagNameConstants.UtilitiesGroupNodes.UTIL).Nodes(TagNameConstants.UtilitiesGroupNodes.LBL_DESIGNER)) IsNot Nothing Then
+                    If (tvUtil.Nodes(TagNameConstants.UtilitiesGroupNodes.UTIL)?.Nodes(TagNameConstants.UtilitiesGroupNodes.LBL_DESIGNER)) IsNot Nothing Then
                         tvUtil.Nodes(TagNameConstants.UtilitiesGroupNodes.UTIL).Nodes(TagNameConstants.UtilitiesGroupNodes.LBL_DESIGNER).Remove()
                         CloseTabPage(TpLabelDesigner)
                     End If
@@ -411,7 +410,7 @@ Partial Public Class XtraFrmMain
 
             If (tvUtil.Nodes(TagNameConstants.UtilitiesGroupNodes.UTIL)) IsNot Nothing Then
                 If Not Privileges.IsPrivilegesCodeAllowed(UT_Edit_Stock_Reading) Then
-                    If (tvUtil.Nodes(TagNameConstants.UtilitiesGroupNodes.UTIL).Nodes(TagNameConstants.UtilitiesGroupNodes.STOCK_EDIT)) IsNot Nothing Then
+                    If (tvUtil.Nodes(TagNameConstants.UtilitiesGroupNodes.UTIL)?.Nodes(TagNameConstants.UtilitiesGroupNodes.STOCK_EDIT)) IsNot Nothing Then
                         tvUtil.Nodes(TagNameConstants.UtilitiesGroupNodes.UTIL).Nodes(TagNameConstants.UtilitiesGroupNodes.STOCK_EDIT).Remove()
                         CloseTabPage(TpStockEdit)
                     End If

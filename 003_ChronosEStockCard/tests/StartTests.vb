@@ -80,7 +80,35 @@ Public Class StartTests
             Assert.Equal(8, tree("tvRC").Nodes.Count)
             Assert.Equal(4, tree("tvUtil").Nodes.Count)
             Assert.True(tree("tvSales").Nodes.Count > 0 AndAlso tree("tvreport").Nodes.Count > 0)
-            main.Close()
+            Answering(Sub() main.Close(), Function(w) Pick(w, DialogResult.Yes))
+            Globals.g_MainForm = Nothing
+        End Using
+    End Sub
+
+    ''' <summary>Answers a message box with the button of that result (Mono's boxes name their buttons so).</summary>
+    Private Shared Function Pick(box As Form, result As DialogResult) As Boolean
+        Dim button = box.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = result.ToString())
+        If button Is Nothing Then Return False
+        button.PerformClick()
+        Return True
+    End Function
+
+    ' J07: closing the main window asks first; No keeps it open, Yes saves the navigation layout
+    ' (the file the next start reads back) and closes it.
+    <Fact>
+    Public Sub ExitAsksAndSavesTheNavigationLayout()
+        Using session = ProgramSession.Start()
+            Dim main As New XtraFrmMain()
+            Globals.g_MainForm = main
+            main.Show()
+            Application.DoEvents()
+            Dim layout = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\eStockCard\" & ProgramSession.UserID & ".xml"
+            If IO.File.Exists(layout) Then IO.File.Delete(layout)
+            Answering(Sub() main.Close(), Function(w) Pick(w, DialogResult.No))
+            Assert.True(main.Visible)
+            Answering(Sub() main.Close(), Function(w) Pick(w, DialogResult.Yes))
+            Assert.False(main.Visible)
+            Assert.True(IO.File.Exists(layout))
             Globals.g_MainForm = Nothing
         End Using
     End Sub
