@@ -43,7 +43,7 @@ Public Class MasterDataJobsTests
         Dim ticker As New System.Windows.Forms.Timer With {.Interval = 50}
         AddHandler ticker.Tick, Sub()
                                    For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                       If Not frm.Visible OrElse seen.Contains(frm) Then Continue For
+                                       If frm.IsDisposed OrElse Not frm.Visible OrElse seen.Contains(frm) Then Continue For
                                        seen.Add(frm)
                                        If frm.GetType().Name.Contains("MessageBox") Then
                                            messages.Add(CStr(frm.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm)))
