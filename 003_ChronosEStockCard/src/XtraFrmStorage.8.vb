@@ -17,7 +17,7 @@ Partial Public Class XtraFrmStorage
     ''' Created on the first confirmed location choice and reused after that.
     ''' </summary>
     Private tmpSearchResult As SearchResult
-    Private arrPrintValue As ArrayList
+    Private arrPrintValue As New ArrayList
 #End Region
 
 #Region "Validation Method"

@@ -128,8 +128,9 @@ Partial Public Class XtraFrmStorage
         End Get
     End Property
 
-    ''' <summary>The grid of chosen locations, from the picker's selection.</summary>
+    ''' <summary>The grid of chosen locations, from the picker's selection, which Confirm stores.</summary>
     Private Sub InitialGridStorageInGridview(ByVal intPO As Integer)
+        If tmpSearchResult IsNot Nothing AndAlso tmpSearchResult.ReturnDataSet.Tables.Count > 0 Then LocationDataTable = tmpSearchResult.ReturnDataSet.Tables(0).Copy() : LocationDataTable.TableName = TABLE_ValidationResult
         If tmpSearchResult IsNot Nothing AndAlso tmpSearchResult.ReturnDataSet.Tables.Count > 0 Then InitialGridStorageInGridview(tmpSearchResult.ReturnDataSet.Tables(0))
     End Sub
 

@@ -115,6 +115,37 @@ Public Class WarehouseTests
         End Using
     End Sub
 
+    ' J19: the locations the picker hands on (XtraFrmSearchLocation's ReturnDataset) are the ones
+    ' Confirm checks: it goes past "no location selected" to ValidateLoc, which stops at table
+    ' dtLocation (clsINTran.vb:255), which nothing writes; past it two queries are hidden.
+    <Fact>
+    Public Sub StockInConfirmTakesThePickedLocation()
+        Using s = ProgramSession.Start()
+            SeedItem(s)
+            Press(OperationMenu(), "cmdIN")
+            Dim frm = Globals.g_MainForm.frmStorage
+            Part(Of Object)(frm, "ItemLookupEdit").EditValue = "BOLT"
+            Part(Of Object)(frm, "itemUOMLookup").EditValue = "PCS"
+            Part(Of Control)(frm, "TxtQty").Text = "1"
+            ' What the search leaves when it finds locations (its SQL is hidden, clsINlookup): its result, Confirm on.
+            frm.GetType.GetField("mSearchResult", Any).SetValue(frm, New SearchResult)
+            frm.GetType.GetMethod("EnableMoveMode", Any).Invoke(frm, {True})
+            Dim picked As New DataTable("Location")
+            picked.Columns.Add("LocationCode")
+            picked.Rows.Add("A1")
+            Dim result As New SearchResult
+            result.ReturnDataSet.Tables.Add(picked)
+            frm.GetType.GetField("tmpSearchResult", Any).SetValue(frm, result)
+            ' The picked rows' grid stops at the item lookup's table Product (Common.9.vb:385), which no schema has.
+            Dim grid = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() frm.GetType.GetMethod("InitialGridStorageInGridview", Any, Nothing, {GetType(Integer)}, Nothing).Invoke(frm, {1}))
+            Assert.Contains("Product", grid.InnerException.Message)
+            Said.Clear()
+            Dim check = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Press(frm, "cmdConfirm"))
+            Assert.Contains("dtLocation", check.InnerException.Message)
+            Assert.Empty(Said)
+        End Using
+    End Sub
+
     ' J21: the reserve screen opened from the operation menu lists the company's items by code.
     <Fact>
     Public Sub ReserveListsTheCompanysItems()
