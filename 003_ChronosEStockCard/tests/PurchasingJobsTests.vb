@@ -192,4 +192,29 @@ Public Class PurchasingJobsTests
         End Using
     End Sub
 
+    ' The checks the saves and the void rest on: a void answered No changes nothing, and a receipt or
+    ' bill without a company is refused before anything is written.
+    <Fact>
+    Public Sub VoidAnsweredNoAndDocumentsWithoutACompanyChangeNothing()
+        Using session = ProgramSession.Start(), boxes As New MessageBoxes
+            Dim main = MainWindow()
+            main.CallPurchaseOrderToTabPage(XtraFrmMain.PurchaseModule.ViewPurchaseOrder, main.CtrlFrmPurchaseOrder, main.TpPurchaseOrder)
+            Application.DoEvents()
+            Dim po = SavedOrder(session.Db)
+            SetMember(main.CtrlFrmPurchaseOrder, "mstrTxnNo", po.MasterRow.strTxnNo)
+            SetMember(main.CtrlFrmPurchaseOrder, "mintRevTxnNo", po.MasterRow.intRevTxnNo)
+            boxes.Answer = DialogResult.No
+            Click(main.CtrlFrmPurchaseOrder, "cmdVoid_Click")
+            Assert.Equal(1, CInt(session.Scalar("SELECT Status FROM purchasemasterrev WHERE RevTxnNo = @p0", po.MasterRow.intRevTxnNo)))
+
+            Dim grn As New clsNewGoodsReceiving(session.Db)
+            grn.MasterRow = New clsNewGoodsReceiving.GoodsReceivingMasterTable With {.strTxnNo = "", .intCompanyID = 0, .intRevTxnNo = -1}
+            Assert.False(grn.Save())
+            Dim bill As New clsPurchaseBill(session.Db)
+            bill.MasterRow = New clsPurchaseBill.PurchaseBillMasterTable With {.strTxnNo = "", .intCompanyID = 0, .intRevTxnNo = -1}
+            Assert.False(bill.Save())
+            Assert.Equal(0, CInt(session.Scalar("SELECT COUNT(*) FROM tblTrnTransactionHd")) + CInt(session.Scalar("SELECT COUNT(*) FROM PurchaseBill")))
+        End Using
+    End Sub
+
 End Class
