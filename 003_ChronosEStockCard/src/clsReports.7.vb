@@ -44,7 +44,7 @@ Partial Public Class clsReports
             _da.SelectCommand.Connection = dbconn.DBConnection
             _da.SelectCommand.CommandText = _strSQL.ToString
             _da.SelectCommand.CommandTimeout = GlobalVariable.TransCommandTimeOut
-            _da.Fill(ds, "v_Stock_Balance")
+            _da.Fill(ds, "p_GetStockCard")
             _da.Dispose()
             dbconn.CloseDB()
             _strSQL = Nothing

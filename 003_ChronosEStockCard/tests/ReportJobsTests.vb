@@ -128,6 +128,11 @@ Public Class ReportJobsTests
             Dim maxView = Application.OpenForms.OfType(Of XtraFrmMaxView)().Single()
             Assert.Equal(2, Grid(maxView, "").Rows.Count)
             maxView.Close()
+
+            ' The stock transfer summary, as GEN_SQL runs it for its report code, stops at its movement
+            ' table, which nothing writes.
+            tab.RunReportSTRANS001(String.Empty)
+            Assert.Contains(s.Messages, Function(m) m.Contains("'Stock_Movement_30000'"))
         End Using
     End Sub
 
