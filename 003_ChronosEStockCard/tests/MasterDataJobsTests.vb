@@ -95,6 +95,29 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
+    ' A customer without a code is not saved: the editor shows its hint and stays open.
+    <Fact>
+    Public Sub CustomerWithoutCodeIsNotSaved()
+        Using session = ProgramSession.Start()
+            Dim main = LogIn(session)
+            Click(main, "nvCustomer")
+            Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, "ucCOG")
+            Dim stayedOpen As Boolean
+            WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdNew").PerformClick(),
+                       Sub(frm)
+                           Dim editor = TryCast(frm, XtraFrmCustomer)
+                           If editor Is Nothing Then Exit Sub
+                           Member(Of Control)(editor, "txtCustName").Text = "No Code"
+                           Member(Of DevExpress.XtraEditors.BaseEdit)(editor, "LookUpCurrency").EditValue = "MYR"
+                           Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdSave").PerformClick()
+                           stayedOpen = editor.Visible
+                           Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdClose").PerformClick()
+                       End Sub, New List(Of String))
+            Assert.True(stayedOpen)
+            Assert.Equal(0, CInt(session.Scalar("SELECT COUNT(*) FROM CustomerInfo")))
+        End Using
+    End Sub
+
     ' J11: the payment terms of the resource centre's tree: New opens the general editor, which saves
     ' the term (clsPaymentTerm); the list and the customer screen's payment-term box list it.
     <Fact>
@@ -119,6 +142,21 @@ Public Class MasterDataJobsTests
             Assert.Equal("N30", CStr(list(0)("Code")))
             ' The box's list starts with an empty choice.
             Assert.Equal({"", "N30"}, Common.LookupPaymentTerm(session.Db).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) r("Code").ToString()).ToArray())
+        End Using
+    End Sub
+
+    ' J10: the items' navigation link lists the items clsItemMaster keeps (a voided one on the void tab).
+    <Fact>
+    Public Sub ItemLinkListsTheItems()
+        Using session = ProgramSession.Start()
+            Dim main = LogIn(session)
+            session.Execute("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, strItemUOM, intCompanyID, bVoid) VALUES ('I1', 'Bolt', 'PCS', @p0, 0), ('I2', 'Nut', 'PCS', @p0, 1)", Globals.g_CompanyID)
+            Click(main, "nvItemMaster")
+            Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, "ucStockStatus")
+            Dim active = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView)
+            Dim void = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlVoidItem").DataSource, DataView)
+            Assert.Equal({"I1"}, active.Cast(Of DataRowView).Select(Function(r) CStr(r(1))).ToArray())
+            Assert.Equal({"I2"}, void.Cast(Of DataRowView).Select(Function(r) CStr(r(1))).ToArray())
         End Using
     End Sub
 

@@ -59,6 +59,24 @@ Public Class PurchasingJobsTests
         Return po
     End Function
 
+    ''' <summary>A supplier bill of the order's 10, saved as the bill screen's save builds it.</summary>
+    Private Shared Function SavedBill(db As DBsetting, po As clsNewPurchaseOrder) As clsPurchaseBill
+        Dim bill As New clsPurchaseBill(db)
+        bill.MasterRow = New clsPurchaseBill.PurchaseBillMasterTable With {.strTxnNo = "", .intCompanyID = Globals.g_CompanyID, .intRevTxnNo = -1}
+        bill.AddMasterRev(New clsPurchaseBill.PurchaseBillRevRelTable With {
+            .strRevisionNo = "", .strStatus = clsPurchaseBill.PurchaseBillStatus.Pending, .dtTxnDate = Today, .strCreator = "admin", .strModUser = "admin", .dtModDate = Today,
+            .strSuppCode = "S1", .strSuppName = "Supplier One", .strBillTo = "", .strContact = "", .strTelNo = "", .strFaxNo = "",
+            .strPayTerm = "30", .strPONO = po.MasterRow.strTxnNo, .strCurrency = "THB", .strShipTo = "", .strRemark = "",
+            .dblNetAmount = 10, .dblbalance = 10, .intCompanyID = Globals.g_CompanyID, .cRatio = 1})
+        bill.AddRevDetail(New clsPurchaseBill.PurchaseBillRevRelDetailTable With {
+            .PONO = po.MasterRow.strTxnNo, .SuppInvoiceNo = "INV-9", .SuppDONO = "DO-9", .InvoiceAmount = 10, .InvoiceDate = Today,
+            .dblLineTotal = 10, .dblLocalLineTotal = 10, .strFromCurr = "THB", .strToCurr = "THB", .dblCurrRatio = 1, .IntCompanyID = Globals.g_CompanyID})
+        bill.FromConvertToInfo = New PurchaseModuleConvertToInfo With {.StrPONO = po.MasterRow.strTxnNo, .FromTxnNo = po.MasterRow.strTxnNo,
+            .FromRevNo = po.MasterRow.intRevTxnNo, .FromType = "PONO"}
+        Assert.True(bill.Save())
+        Return bill
+    End Function
+
     ' J37: the order tab opens from the main window's opener (its load stops at the supplier lookup,
     ' whose SQL the first commit leaves empty: Common.11.vb:181); an order saved as its save builds it
     ' is voided by the screen's Void, which now sends the order's type.
@@ -82,6 +100,95 @@ Public Class PurchasingJobsTests
             Record.Exception(Sub() Click(screen, "cmdVoid_Click"))
             Assert.Equal(9, CInt(session.Scalar("SELECT Status FROM purchasemasterrev WHERE RevTxnNo = @p0", rev)))
             Assert.Contains("Msg_COM_VOID_OKAY", boxes.Texts.Last())
+        End Using
+    End Sub
+
+    ' J38: a goods receiving note against the order, saved as the receiving screen's save builds it:
+    ' numbered, its header revision and its line written through the pieces' one connection and header.
+    <Fact>
+    Public Sub GoodsReceivedAgainstAnOrderAreSavedWithTheirLine()
+        Using session = ProgramSession.Start(), boxes As New MessageBoxes
+            Dim po = SavedOrder(session.Db)
+            Dim grn As New clsNewGoodsReceiving(session.Db)
+            grn.MasterRow = New clsNewGoodsReceiving.GoodsReceivingMasterTable With {.strTxnNo = "", .intCompanyID = Globals.g_CompanyID, .intRevTxnNo = -1}
+            grn.AddMasterRev(New clsNewGoodsReceiving.GoodsReceivingRevRelTable With {
+                .strRevisionNo = "", .strStatus = "Draft", .dtTxnDate = Today, .strCreator = "admin", .strModUser = "admin", .dtModDate = Today,
+                .strSuppCode = "S1", .strSuppName = "Supplier One", .strBillTo = "", .strContact = "", .strTelNo = "", .strFaxNo = "",
+                .strPayTerm = "30", .strSupplierInvoiceNo = "INV-9", .strSupplierDoNo = "DO-9", .strCurrency = "THB", .strShipTo = "",
+                .strReceiveBy = "admin", .strRemark = "", .intCompanyID = Globals.g_CompanyID})
+            grn.AddRevDetail(New clsNewGoodsReceiving.GoodsReceivingRevRelDetailTable With {
+                .strPONO = po.MasterRow.strTxnNo, .intPoRevTxnNo = po.MasterRow.intRevTxnNo, .strItemCode = "BOLT", .strItemDesc = "Bolt",
+                .strSuppItemCode = "", .dblReceivedQty = 5, .dblPurchaseQty = 5, .PurchaseUOM = "PCS", .ReceivedUOM = "PCS", .ReceivedDate = Today, .strLctCode = "", .strSerialNo = ""})
+            grn.FromConvertToInfo = New PurchaseModuleConvertToInfo With {.StrPONO = po.MasterRow.strTxnNo, .FromTxnNo = po.MasterRow.strTxnNo,
+                .FromRevNo = po.MasterRow.intRevTxnNo, .FromType = "PONO"}
+            boxes.Texts.Clear()
+            Assert.True(grn.Save())
+            Assert.Empty(boxes.Texts)
+            Dim rev = grn.MasterRow.intRevTxnNo
+            Assert.Equal(rev, CInt(session.Scalar("SELECT intRevTxnNo FROM tblTrnTransactionHd WHERE strTxnNo = @p0", grn.MasterRow.strTxnNo)))
+            Assert.Equal("INV-9", CStr(session.Scalar("SELECT strSupplierInvoiceNo FROM m_GoodsReceivingRev WHERE intRevTxnNo = @p0", rev)))
+            Assert.Equal(5.0, CDbl(session.Scalar("SELECT Qty FROM GoodsReceivingRevRelDetail WHERE IDXID = @p0 AND ItemCode = 'BOLT'", rev)))
+        End Using
+    End Sub
+
+    ' J40: a supplier bill made from the order, saved as the bill screen's save builds it: numbered,
+    ' its header revision with the amounts and its line for the supplier's invoice.
+    <Fact>
+    Public Sub SupplierBillFromAnOrderIsSavedWithItsInvoiceLine()
+        Using session = ProgramSession.Start(), boxes As New MessageBoxes
+            Dim po = SavedOrder(session.Db)
+            Dim bill = SavedBill(session.Db, po)
+            Dim rev = bill.MasterRow.intRevTxnNo
+            Assert.Equal(rev, CInt(session.Scalar("SELECT RevTxnNo FROM PurchaseBill WHERE TxnNo = @p0", bill.MasterRow.strTxnNo)))
+            Assert.Equal(10.0, CDbl(session.Scalar("SELECT NetAmount FROM PurchaseBillRev WHERE RevTxnNo = @p0", rev)))
+            Assert.Equal("INV-9", CStr(session.Scalar("SELECT SuppInvoice FROM PurchaseBillRevRel WHERE RevTxnNo = @p0", rev)))
+        End Using
+    End Sub
+
+    ' J41: a supplier payment of the bill, saved as the payment screen's save builds it: numbered, its
+    ' revision with the amount paid and its line against the bill.
+    <Fact>
+    Public Sub SupplierPaymentOfABillIsSavedWithItsBillLine()
+        Using session = ProgramSession.Start(), boxes As New MessageBoxes
+            Dim bill = SavedBill(session.Db, SavedOrder(session.Db))
+            Dim pay As New clsNewPurchasePayment(session.Db)
+            pay.MasterRow = New clsNewPurchasePayment.PurchasePaymentMasterTable With {.strTxnNo = "", .intCompanyID = Globals.g_CompanyID, .intRevTxnNo = -1}
+            pay.AddMasterRev(New clsNewPurchasePayment.PurchasePaymentRevRelTable With {
+                .strRevisionNo = "", .strStatus = "Active", .dtTxnDate = Today, .strCreator = "admin", .strModUser = "admin", .dtModDate = Today,
+                .strSuppCode = "S1", .strSuppName = "Supplier One", .strBillTo = "", .strContact = "", .strTelNo = "", .strFaxNo = "",
+                .strPayTerm = "30", .strBankName = "Bank", .strVoucherNo = "V1", .strChequeNo = "CH1", .strCurrency = "THB", .strRemark = "",
+                .dblPaidAmount = 10, .dblDueAmount = 10, .intCompanyID = Globals.g_CompanyID, .cRatio = 1})
+            pay.AddRevDetail(New clsNewPurchasePayment.PurchasePaymentRevRelDetailTable With {
+                .BillNo = bill.MasterRow.strTxnNo, .BillNoRevNo = bill.MasterRow.intRevTxnNo, .BillAmount = 10, .PayAmount = 10, .Balance = 0,
+                .strFromCurr = "THB", .strToCurr = "THB", .dblCurrRatio = 1, .IntCompanyID = Globals.g_CompanyID})
+            pay.FromConvertToInfo = New PurchaseModuleConvertToInfo With {.FromTxnNo = bill.MasterRow.strTxnNo, .FromRevNo = bill.MasterRow.intRevTxnNo, .FromType = "BILL"}
+            Assert.True(pay.Save())
+            Dim rev = pay.MasterRow.intRevTxnNo
+            Assert.Equal(10.0, CDbl(session.Scalar("SELECT PaidAmount FROM tblPurchasePayTxn_Revision_Master WHERE PurchasePaytRevisionNo = @p0", rev)))
+            Assert.Equal(10.0, CDbl(session.Scalar("SELECT PayAmount FROM tblPurchasePayTxn_Revision_Detail WHERE PurchasePayTxnNo = @p0 AND BillNo = @p1", rev, bill.MasterRow.strTxnNo)))
+        End Using
+    End Sub
+
+    ' J39: a goods return to the supplier, saved as the return screen's save builds it: numbered, its
+    ' revision and the returned line of the receipt.
+    <Fact>
+    Public Sub GoodsReturnToTheSupplierIsSavedWithItsLine()
+        Using session = ProgramSession.Start(), boxes As New MessageBoxes
+            Dim ret As New clsNewGoodsReturn(session.Db)
+            ret.MasterRow = New clsNewGoodsReturn.GoodsReturnMasterTable With {.intCompanyID = Globals.g_CompanyID}
+            ret.AddMasterRev(New clsNewGoodsReturn.GoodsReturnRevRelTable With {
+                .strRevisionNo = "", .strStatus = "Draft", .dtTxnDate = Today, .strCreator = "admin", .strModUser = "admin", .dtModDate = Today,
+                .strSuppCode = "S1", .strSuppName = "Supplier One", .strBillTo = "", .strContact = "", .strTelNo = "", .strFaxNo = "",
+                .strShipTo = "", .strRemark = "", .intCompanyID = Globals.g_CompanyID, .returnamount = 4, .cratio = 1, .strcurrency = "THB"})
+            ret.AddRevDetail(New clsNewGoodsReturn.GoodsReturnRevRelDetailTable With {
+                .GrnNo = "GR-1", .GRNRevTxnNo = 1, .strItemCode = "BOLT", .strItemDesc = "Bolt", .strSuppItemCode = "", .ReceiveQty = 5,
+                .ReceiveUOM = "PCS", .LocCode = "A1", .SerialNo = "", .ReturnQty = 2, .ReturnUOM = "PCS", .Reason = "Broken",
+                .IntCompanyID = Globals.g_CompanyID, .ItemType = "I"})
+            ret.FromConvertToInfo = New PurchaseModuleConvertToInfo With {.StrPONO = "PO-1", .FromTxnNo = "GR-1", .FromRevNo = 1, .FromType = "GRN"}
+            Assert.True(ret.Save())
+            Dim rev = ret.MasterRow.intRevTxnNo
+            Assert.Equal(rev, CInt(session.Scalar("SELECT RevTxnNo FROM eStockCard_PurchaseReturn WHERE TxnNo = @p0", ret.MasterRow.strTxnNo)))
+            Assert.Equal(2.0, CDbl(session.Scalar("SELECT ReturnQty FROM eStockCard_PurchaseReturn_rev_release_Det WHERE RevTxnNo = @p0 AND ItemCode = 'BOLT'", rev)))
         End Using
     End Sub
 

@@ -689,7 +689,10 @@ CREATE TABLE tblCurrency (
     DESC_1 nvarchar(255) NULL,
     DESC_2 nvarchar(255) NULL,
     Blank_1 nvarchar(255) NULL,
-    CompanyID int NULL
+    CompanyID int NULL,
+    -- the names the purchase screens read (94_purchasing.sql)
+    CurrencyCode nvarchar(10) NULL,
+    Blank_2 nvarchar(100) NULL
 );
 GO
 
@@ -756,4 +759,38 @@ GO
 -- The columns the customer save checks and reads under dbo.Customer (clsCustomer.Save: the code
 -- check and the customer of an item sell price).
 ALTER TABLE customer ADD strCustCode nvarchar(255) NULL, intCustID int NULL, intCompanyID int NULL;
+GO
+
+-- The items as the item list reads them (Common.LookupItem, columns by position: key, code, name,
+-- unit, category code and name, group code and name, average, highest and lowest price): the ones
+-- clsItemMaster writes; a voided item (bVoid) is not active.
+CREATE VIEW tblCompanyItem AS
+SELECT intItemId AS productid, strItemCode AS ITEMCODE, strItemDesc AS ITEMDESCRIPTION, strItemUOM AS UOM,
+    strItemCategory AS CATEGORYCODE, strItemCategory AS CATEGORY, strItemGroup AS GROUPCODE, strItemGroup AS ITEMGROUP,
+    CAST(NULL AS float) AS AVGPRICE, CAST(NULL AS float) AS MAXPRICE, CAST(NULL AS float) AS MINPRICE,
+    CASE WHEN bVoid = 1 THEN 'N' ELSE 'A' END AS RECORDSTATUS, intCompanyID AS CompanyID,
+    -- the names the warehouse screens' item boxes read (60_warehouse.sql's view of the same rows)
+    intItemId AS ID, strEPC AS EPC, strItemCode AS item_c, strItemDesc AS item_name, strItemCategory AS cat_c,
+    strItemGroup AS grp_c, strItemUOM AS stock_unit, strItemUOM AS conv_unit, StrDefOUTUOM AS selling_unit,
+    intItemId AS ITEMPK, strItemCode AS ITEMDESC, strItemManufacturer AS PRINCIPAL, StrItemType AS ITEM_TYPE,
+    strItemCode AS ITEM_DESC, strItemManufacturer AS PRINCIPAL_NAME
+FROM ITEM_MASTER_INFO;
+GO
+
+-- The items under the name the edition's item count reads them (Common.GetItemCount).
+CREATE VIEW Item AS
+SELECT strItemCode AS Item_Code, intCompanyID AS Company_Code, 'True' AS Normal_Stock, 'False' AS Non_Stock
+FROM ITEM_MASTER_INFO
+WHERE bVoid IS NULL OR bVoid = 0;
+GO
+
+-- The locations as the location screen lists them (Common.LookupLocation, LookupLocationFixedItem):
+-- the ones clsLocation.InsertLocation writes; an active location has status 1.
+CREATE VIEW tblLocation AS
+SELECT strLocationCode AS locID, strLocationCode AS locName, strLocationCode AS locCode,
+    strLocationDesc AS locDescription, strLocationType AS locType, strRackName AS RACK_CD,
+    strLocationCode AS LOCATION_CD, strRackPosName AS locRowID, intPostCol AS locColumnID,
+    intPostLevel, intlctItemLimit, LocColor AS intColor, strLocationCode AS LOCATIONCODE,
+    CASE WHEN intStatus IS NULL THEN 1 ELSE intStatus END AS RECORDSTATUS, CAST(NULL AS int) AS COMPANYID
+FROM nDownLoad_Location;
 GO

@@ -367,6 +367,14 @@ CREATE TABLE eStockCard_PurchaseReturn_rev_release_Det (
 );
 GO
 
+-- The supplier's billing detail the return's revision looks up (clsNewGoodsReturn.SaveMasterRev).
+IF OBJECT_ID('eStockCard_Supplier_Info') IS NULL
+CREATE TABLE eStockCard_Supplier_Info (
+    SuppCode nvarchar(50) NULL,
+    Bill nvarchar(1000) NULL
+);
+GO
+
 CREATE TABLE eStockCard_Purchase_Attachment (
     AttachID bigint NOT NULL,
     RevTxnNo int NULL,
@@ -449,6 +457,19 @@ CREATE TABLE PurchaseBillRev (
 );
 GO
 
+-- The status id a new bill revision stores for its status code (clsPurchaseBill.SaveMasterRev), one row
+-- per code of clsPurchaseBill.PurchaseBillStatus.
+CREATE TABLE TxnStatus (
+    StatusID int NOT NULL,
+    StatusCode nvarchar(10) NOT NULL
+);
+GO
+INSERT INTO TxnStatus (StatusID, StatusCode) VALUES (1, 'H');
+INSERT INTO TxnStatus (StatusID, StatusCode) VALUES (2, 'P');
+INSERT INTO TxnStatus (StatusID, StatusCode) VALUES (3, 'C');
+INSERT INTO TxnStatus (StatusID, StatusCode) VALUES (4, 'V');
+GO
+
 -- The receipts a bill pays for.
 CREATE TABLE PurchaseBillRevRel (
     RevTxnNo int NOT NULL,
@@ -488,7 +509,7 @@ GO
 
 -- The document a bill was made from.
 CREATE TABLE blinkfromto (
-    BlinkTxnNo int IDENTITY(1,1) PRIMARY KEY,
+    BlinkTxnNo nvarchar(50) NULL,
     FromTxnNo nvarchar(50) NULL,
     FromRevNo int NULL,
     FromType nvarchar(20) NULL,
@@ -670,4 +691,9 @@ CREATE TABLE tblPaymentTermStatus (
     Desc_2 nvarchar(100) NULL,
     DESC_3 nvarchar(100) NULL
 );
+GO
+
+-- The goods receiving revisions as the goods return reads them (its line's latest approved receipt).
+CREATE VIEW eStockCard_GRN_rev AS
+    SELECT strTxnNo AS txnno, intRevTxnNo AS RevTxnNo, strStatus AS status, intCompanyID AS CompanyID FROM m_GoodsReceivingRev;
 GO
