@@ -77,7 +77,7 @@ Public Class PurchasingJobsTests
         Return bill
     End Function
 
-    ' J37: the order tab opens from the main window's opener (its load stops at the supplier lookup,
+    ' J37: the order tab opens from the purchase menu's button (its load stops at the supplier lookup,
     ' whose SQL the first commit leaves empty: Common.11.vb:181); an order saved as its save builds it
     ' is voided by the screen's Void, which now sends the order's type.
     <Fact>
@@ -85,7 +85,7 @@ Public Class PurchasingJobsTests
         Using session = ProgramSession.Start(), boxes As New MessageBoxes
             Dim main = MainWindow()
             Dim db = session.Db
-            main.CallPurchaseOrderToTabPage(XtraFrmMain.PurchaseModule.ViewPurchaseOrder, main.CtrlFrmPurchaseOrder, main.TpPurchaseOrder)
+            main.CallPurchaseModuleScreen(New XtraUserCtrlPurchaseMenu().Controls.Find("cmdPO", True)(0).Text)
             Dim screen = main.CtrlFrmPurchaseOrder
             Assert.NotNull(screen)
             Application.DoEvents()
