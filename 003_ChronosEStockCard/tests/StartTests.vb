@@ -34,6 +34,37 @@ Public Class StartTests
         DirectCast(Field(frm, name), Button).PerformClick()
     End Sub
 
+    ' J01: the first-time server setup connects with what the user typed (SQL sign-in), and that
+    ' connection becomes the program's and is saved; a wrong password is refused and the setup stays.
+    <Fact>
+    Public Sub ServerSetupConnectsWithWhatTheUserTyped()
+        Using server As New SqlServerStandIn()
+            Globals.g_DbConnection = Nothing
+            Dim frm = DirectCast(StartModule("NewDbSetupForm"), Form)
+            frm.Show()
+            Application.DoEvents()
+            DirectCast(Field(frm, "cmbAuthenticationMode"), ComboBox).SelectedIndex = 1
+            Field(frm, "cmbLocalSqlServerInstance").Text = server.ServerName
+            Field(frm, "cmbUser").Text = server.Login
+            Field(frm, "txtPassword").Text = "wrong"
+            Dim said As New List(Of String)
+            Answering(Sub() Press(frm, "cmdConnect"), Function(w)
+                                                          said.Add(w.Text)
+                                                          Return False
+                                                      End Function)
+            Assert.Equal({"Error"}, said)
+            Assert.True(frm.Visible)
+            Assert.Null(Globals.g_DbConnection)
+            Field(frm, "txtPassword").Text = server.Password
+            Press(frm, "cmdConnect")
+            Assert.False(frm.Visible)
+            Assert.Equal(server.ServerName, Globals.g_DbConnection.SQLServerName)
+            Assert.Equal("SQL", Globals.g_DbConnection.DataBaseAuthentication)
+            Assert.NotNull(DirectCast(StartModule("SavedDbSetting"), DBsetting).LoginDB())
+            Globals.g_DbConnection = Nothing
+        End Using
+    End Sub
+
     ' J04 (add company): the login's first company profile saves the company, and the login's
     ' company list and lookup find it.
     <Fact>
@@ -84,6 +115,11 @@ Public Class StartTests
             Globals.g_MainForm = Nothing
         End Using
     End Sub
+
+    ''' <summary>Calls a function of the start module (modStartup, which the program keeps to itself).</summary>
+    Private Shared Function StartModule(name As String) As Object
+        Return GetType(XtraFrmLogin).Assembly.GetType("Startup.modStartup", True).GetMethod(name).Invoke(Nothing, Nothing)
+    End Function
 
     ''' <summary>Answers a message box with the button of that result (Mono's boxes name their buttons so).</summary>
     Private Shared Function Pick(box As Form, result As DialogResult) As Boolean
