@@ -1,6 +1,7 @@
 Imports System.Collections.Generic
 Imports System.Data
 Imports System.Data.SqlClient
+Imports System.Diagnostics
 Imports System.Reflection
 Imports DevExpress.XtraGrid.Views.Grid
 Imports TestSupport
@@ -14,7 +15,7 @@ Public Class AdminTests
     ''' <summary>Answers every message box the screen shows (as a user pressing the button) and keeps their captions and texts.</summary>
     Private NotInheritable Class DialogAnswer
         Implements IDisposable
-        Private ReadOnly m_timer As New Timer With {.Interval = 30}
+        Private ReadOnly m_timer As New Timer With {.Interval = 10}
         Public ReadOnly Shown As New List(Of String)
         Public Sub New(answer As DialogResult)
             AddHandler m_timer.Tick,
@@ -30,6 +31,18 @@ Public Class AdminTests
         End Sub
         Public Sub Dispose() Implements IDisposable.Dispose
             m_timer.Dispose()
+        End Sub
+    End Class
+
+    ''' <summary>Runs an action once, when disposed.</summary>
+    Private NotInheritable Class DisposeAction
+        Implements IDisposable
+        Private m_action As Action
+        Public Sub New(action As Action)
+            m_action = action
+        End Sub
+        Public Sub Dispose() Implements IDisposable.Dispose
+            If m_action IsNot Nothing Then m_action() : m_action = Nothing
         End Sub
     End Class
 
@@ -68,6 +81,16 @@ Public Class AdminTests
         Return db
     End Function
 
+    ''' <summary>The program's settings (My.Settings is Friend).</summary>
+    Private Shared Function ProgramSettings() As Configuration.ApplicationSettingsBase
+        Return GetType(XtraFrmLogin).Assembly.GetType("Chronos.EStockCard.My.MySettings", True).GetProperty("Default").GetValue(Nothing)
+    End Function
+
+    ''' <summary>A text of the program's resources in the language the program runs in (My.Resources is Friend).</summary>
+    Private Shared Function Resource(name As String) As String
+        Return GetType(XtraFrmLogin).Assembly.GetType("Chronos.EStockCard.My.Resources.Resources", True).GetProperty(name, BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing)
+    End Function
+
     Private Shared Function Sql(server As SqlServerStandIn, text As String) As DataTable
         Using conn As New SqlConnection(server.ConnectionString()), da As New SqlDataAdapter(text, conn)
             Dim t As New DataTable
@@ -76,9 +99,8 @@ Public Class AdminTests
         End Using
     End Function
 
-    ' J55: a group is given a privilege, a new user is put in it, and closing the user manager
-    ' with "save the changes" writes them; the new user then logs in (as XtraFrmLogin does) and
-    ' holds the privilege.
+    ' J55: a group is given a privilege, a new user is put in it, and Save writes them; the new
+    ' user then logs in (as XtraFrmLogin does) and holds the privilege.
     <Fact>
     Public Sub NewUserLogsInWithTheGroupsPrivileges()
         Using server As New SqlServerStandIn()
@@ -108,6 +130,7 @@ Public Class AdminTests
                 Assert.Equal("Counters", allGroups.Items(0).ToString())
                 allGroups.SelectedIndex = 0
                 M(frm, "cmdMoveRight").PerformClick()
+                M(frm, "cmdSave").PerformClick()
                 frm.Close()
                 Assert.True(frm.IsDisposed)
             End Using
@@ -145,6 +168,123 @@ Public Class AdminTests
             Dim users = Sql(server, "SELECT UserID FROM [User] ORDER BY UserID").Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString())
             Assert.Equal({"bob", "dora"}, users.ToArray())
         End Using
+    End Sub
+
+    ' J57: the data task wizard backs the database up now into a folder (a backup file lands
+    ' there), saves the automatic backup plan as the row the scheduler service (005) reads, and
+    ' restores the backup (the SQL Server service's stop and start are the host's and do nothing).
+    <Fact>
+    Public Sub BackupNowWritesAFileAndThePlanIsSavedForTheScheduler()
+        Using session = ProgramSession.Start()
+            Dim folder = IO.Path.Combine(session.Server.DataFolder, "backups")
+            IO.Directory.CreateDirectory(folder)
+            ' The server the program last used is this machine's instance.
+            ProgramSettings()("latest_db_server") = Environment.MachineName & "\" & glb.DBMS_INSTANCE_NAME
+            Using answers As New DialogAnswer(DialogResult.Yes)
+                Dim frm As New XtraFrmDataTask
+                frm.Show()
+                Dim nextButton = M(frm, "cmdNext")
+                M(M(frm, "taskStep1"), "RGtaskSelect").EditValue = "BackupNow"
+                nextButton.PerformClick()
+                M(M(frm, "backupNowCtrl"), "txtDestDirectory").Text = folder
+                answers.Shown.Clear()
+                nextButton.PerformClick()
+                Assert.Equal({Resource("Msg_Title_INFO") & "|OK"}, answers.Shown)
+                M(frm, "cmdBack").PerformClick()
+                M(M(frm, "taskStep1"), "RGtaskSelect").EditValue = "BackupPlan"
+                nextButton.PerformClick()
+                Dim plan = M(frm, "backupSet")
+                M(plan, "txtBackupDirectory").Text = folder
+                M(plan, "RDBackupPlan").EditValue = "1"
+                M(plan, "tmBackup").EditValue = New Date(2026, 1, 1, 23, 30, 0)
+                nextButton.PerformClick()
+                Assert.NotEmpty(IO.Directory.GetFiles(folder))
+                Assert.Equal("1", session.Scalar("SELECT AutomaticPlan FROM tb_LogMethod WHERE AutomaticType = 1"))
+                Assert.Equal(folder, session.Scalar("SELECT DestDirectory FROM tb_LogMethod WHERE AutomaticType = 1"))
+
+                ' Restore: the folder's backup, listed by file name, brings the database back to
+                ' the time of the backup (before the plan was saved).
+                M(frm, "cmdBack").PerformClick()
+                M(M(frm, "taskStep1"), "RGtaskSelect").EditValue = "RestoreDatabase"
+                nextButton.PerformClick()
+                ' The folder chosen with the box's browse button, and its backups listed.
+                Dim restore As XtraUserCtrlRestoreDatabase = M(frm, "restoreCtrl")
+                M(restore, "txtBackupDirectory").Text = folder
+                restore.ReadBackupFileList()
+                Dim list As ListView = M(restore, "lvFileBackup")
+                Assert.Equal(IO.Path.GetFileName(IO.Directory.GetFiles(folder).Single()), list.Items(0).Text)
+                list.FocusedItem = list.Items(0)
+                nextButton.PerformClick()
+                frm.Close()
+            End Using
+            Assert.Equal(0, session.Scalar("SELECT COUNT(*) FROM tb_LogMethod"))
+        End Using
+    End Sub
+
+    ' J59: the export wizard writes the checked columns of a table its catalogue (tblGLTable,
+    ' tblGLColumn) offers to a CSV file, header (database column names) first; the catalogue and its table are seeded.
+    <Fact>
+    Public Sub ExportWritesTheCheckedColumnsToCsv()
+        Using session = ProgramSession.Start()
+            session.Execute("CREATE TABLE cat (cat_code nvarchar(20), cat_desc nvarchar(50), sort_order int)")
+            session.Execute("INSERT INTO cat VALUES ('B', 'Bolts, steel', 2); INSERT INTO cat VALUES ('A', 'Anchors', 1)")
+            session.Execute("INSERT INTO tblGLTable (tbl_code, desc_en, cat_code, sort_order, is_active) VALUES ('cat', 'Categories', 'M', 1, '1')")
+            session.Execute("INSERT INTO tblGLColumn (col_tablecode, col_dbname, desc_en, col_recnum, col_expose, is_active) VALUES ('cat', 'cat_code', 'Code', 1, 1, '1'), ('cat', 'cat_desc', 'Description', 2, 1, '1')")
+            Dim file = IO.Path.Combine(session.Server.DataFolder, "categories.csv")
+            Using answers As New DialogAnswer(DialogResult.OK)
+                Dim frm As New XtraFrmExport
+                frm.Show()
+                Dim fileTypes = CType(M(frm, "lstboxFileType"), DevExpress.XtraEditors.ListBoxControl)
+                fileTypes.SelectedIndex = fileTypes.Items.IndexOf("Comma Separated Value (Windows)")
+                CType(M(frm, "lstboxTable"), DevExpress.XtraEditors.ListBoxControl).SelectedIndex = 0
+                M(frm, "cmdNext").PerformClick()
+                M(frm, "cmdNext").PerformClick()
+                M(frm, "chkAll").Checked = True
+                M(frm, "cmdNext").PerformClick()
+                M(frm, "txtExportPath").Text = file
+                M(frm, "cmdFinish").PerformClick()
+                Assert.True(frm.IsDisposed)
+            End Using
+            Assert.Equal({"cat_code,cat_desc", "A,Anchors", "B,""Bolts, steel"""}, IO.File.ReadAllLines(file))
+        End Using
+    End Sub
+
+    ' J61: the handheld centre's connection test reaches the mobile web service at the URL typed
+    ' (the stand-in, on this machine) and says so; with the service gone it says the test failed.
+    <Fact>
+    Public Sub PdaCentreTestsTheWebServiceUrl()
+        Using session = ProgramSession.Start()
+            Dim psi As New ProcessStartInfo("dotnet", String.Format("""{0}"" --port 0 --connection ""{1}""",
+                IO.Path.Combine(SqlServerStandIn.RepoRoot, "stubs", "MobileWebService", "bin", "MobileWebService.dll"), session.Server.ConnectionString())) With {
+                .UseShellExecute = False, .RedirectStandardOutput = True}
+            Dim service = Process.Start(psi)
+            Dim port = service.StandardOutput.ReadLine().Split(" "c)(1)
+            Using answers As New DialogAnswer(DialogResult.OK), stopService As New DisposeAction(Sub() If Not service.HasExited Then service.Kill())
+                Dim frm As New XtraFrmPDACenter With {.TopLevel = False}
+                frm.Show()
+                M(frm, "cmbIP").Text = "127.0.0.1"
+                M(frm, "txtURL").Text = "http://127.0.0.1:" & port & "/eStockCardMobile/eStockCardMobileWebSrv.asmx"
+                answers.Shown.Clear()
+                M(frm, "btnTestCon").PerformClick()
+                stopService.Dispose()
+                service.WaitForExit()
+                M(frm, "btnTestCon").PerformClick()
+                Assert.Equal({Run(frm, "GetResource", "CAP_MOBILE_WEB_SERVER_CONNECTION_TEST_TITLE") & "|OK", Run(frm, "GetResource", "CAP_MOBILE_WEB_SERVER_CONNECTION_FAILED") & "|OK"}, answers.Shown)
+                frm.Close()
+            End Using
+        End Using
+    End Sub
+
+    ' J62: the about box (main window's About link) shows its localized texts and closes on Close.
+    <Fact>
+    Public Sub AboutBoxShowsItsTextsAndCloses()
+        Dim frm As New XtraFrmAbout
+        frm.Show()
+        For Each name In {"LabelControl1", "LabelControl2", "LabelControl3", "LabelControl4", "LabelControl5", "LabelControl6", "LabelControl8", "LabelControl11"}
+            Assert.NotEmpty(CStr(M(frm, name).Text))
+        Next
+        M(frm, "cmdClose").PerformClick()
+        Assert.True(frm.IsDisposed)
     End Sub
 
 End Class

@@ -5,20 +5,9 @@ Imports TestSupport
 Imports Chronos.EStockCard
 Imports Chronos.EStockCard.clsMigrationTools
 
-' Alerts and labels (J49-J54): each screen opened as the main window's entry opens it, filled,
-' its buttons pressed, and the rows read back from the SQL Server stand-in.
+' Alerts and labels (J49-J54): in a logged-in session (company 1), each screen opened as the main
+' window's entry opens it, filled, its buttons pressed, and the rows read back.
 Public Class AlertsLabelsTests
-
-    ''' <summary>Connects as the login does: the program's connection, company 1, the user.</summary>
-    Private Shared Function Session(server As SqlServerStandIn) As DBsetting
-        Dim db As New DBsetting With {.SQLServerName = server.ServerName, .DatabaseName = "eStock",
-                                      .LoginUser = server.Login, .Password = server.Password}
-        Assert.Equal("OK", db.TestLogin())
-        Globals.g_DbConnection = db
-        Globals.g_CompanyID = 1
-        Globals.g_CurrentUser = New ClsUserManager(db)
-        Return db
-    End Function
 
     Private Shared Function Rows(server As SqlServerStandIn, sql As String) As DataTable
         Dim table As New DataTable
@@ -37,7 +26,9 @@ Public Class AlertsLabelsTests
 
     ''' <summary>A control of the screen by its name.</summary>
     Private Shared Function Ctl(Of T As Control)(frm As Control, name As String) As T
-        Return CType(frm.Controls.Find(name, True)(0), T)
+        Dim found = frm.Controls.Find(name, True)
+        If found.Length > 0 Then Return CType(found(0), T)
+        Return CType(frm.GetType().GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(frm), T)
     End Function
 
     ''' <summary>
@@ -77,8 +68,8 @@ Public Class AlertsLabelsTests
     ' and the test mail goes out through the SMTP server on screen.
     <Fact>
     Public Sub AlertSettingsAreSavedAndTheTestMailIsSent()
-        Using server As New SqlServerStandIn(), smtp As New SmtpStandIn()
-            Session(server)
+        Using session = ProgramSession.Start(), smtp As New SmtpStandIn()
+            Dim server = session.Server
             Dim frm As New XtraFrmAlertConfiguration With {.FromScreen = "frmMenuWorkstationLoader"}
             frm.Show()
             Ctl(Of DevExpress.XtraEditors.CheckEdit)(frm, "chkEnableAlertEmail").Checked = True
@@ -116,8 +107,8 @@ Public Class AlertsLabelsTests
     ' (Delete picks its tab by a caption the tabs never carry: the captions' resources are hidden.)
     <Fact>
     Public Sub AlertMessagesAreListedAndArchived()
-        Using server As New SqlServerStandIn()
-            Session(server)
+        Using session = ProgramSession.Start()
+            Dim server = session.Server
             Exec(server, "INSERT INTO tbleStockAlertOption (intCompanyId, bEnableMailSend, bEnableWkstnSend) VALUES (1, 0, 1)")
             Dim yesterday = Today.AddDays(-1).AddHours(9).ToString("yyyy-MM-dd HH:mm:ss")
             For Each code In {"A100", "B200"}
@@ -142,9 +133,9 @@ Public Class AlertsLabelsTests
     ' catalogue; its limit and the users' addresses picked from the address book are saved for it.
     <Fact>
     Public Sub AlertEventIsPickedAndItsLimitAndRecipientsSaved()
-        Using server As New SqlServerStandIn()
-            Session(server)
-            Exec(server, "INSERT INTO [User] (UserID, UserName, CompanyID, AlertEmailAddress) VALUES ('buyer', 'Buyer', 1, 'buyer@example.test')")
+        Using session = ProgramSession.Start()
+            Dim server = session.Server
+            Exec(server, "INSERT INTO [User] (UserID, RealName, CompanyID, AlertEmailAddress) VALUES ('buyer', 'Buyer', 1, 'buyer@example.test')")
             Dim frm As New XtraFrmAlertModule
             frm.InitScreen()
             frm.Show()
@@ -173,6 +164,95 @@ Public Class AlertsLabelsTests
             Assert.Equal("buyer", link("userid"))
             Assert.Equal("buyer@example.test", link("email"))
             frm.Close()
+        End Using
+    End Sub
+
+    ''' <summary>A label designed for an operation and assigned to it, as the designer and the summary save them.</summary>
+    Private Shared Sub SeedLabel(server As SqlServerStandIn, operation As String)
+        Exec(server, "INSERT INTO CPLABELLIBRARYFORMAT (intLabelID, intPosX, intPosY, intFontSize, intPaperWidth, intPaperHeight, intCharLimit, strOrientation, " &
+                     "intPictureOid, strFreeText, bPrintbarCode, strName, strFontType, strLabelType, intCompanyID, strPrinterName, strPrintFuncType, lngLabelOID, " &
+                     "strPaperSource, strPaperOrientation, strPrintItemType) VALUES (1, 10, 10, 10, 200, 100, 20, 'Horizontal', 0, '', 1, 'STOCKLBL', 'Arial', " &
+                     "'TEXTBOX', 1, '', '" & operation & "', 0, '', 'PORTRAIT', 'LABELCODE')")
+        Exec(server, "INSERT INTO CPLABELLIBRARY (strLabelName, intCompanyID, intStatus, strOperation) VALUES ('STOCKLBL', 1, 1, '" & operation & "')")
+    End Sub
+
+    ' J54: the label reprint (the utilities tree's reprint node), by item, lists the item's stock on
+    ' hand ticked, and Print lays out the label assigned to the reprint for each ticked row.
+    <Fact>
+    Public Sub StockLabelsAreListedAndReprinted()
+        Using session = ProgramSession.Start()
+            Dim server = session.Server
+            SeedLabel(server, "ITEMREPRINT")
+            Exec(server, "INSERT INTO StockTable (CompanyID, ItemCode, ItemUOM, LocationCode, Quantity, SerialNo, Status) VALUES (1, 'A100', 'PCS', 'R1', 5, 'SN1', 0)")
+            Dim frm As New XtraFrmLabelReprint
+            frm.Show()
+            ' By item: the stock of the item in the one lookup this mode leaves open.
+            Ctl(Of DevExpress.XtraEditors.RadioGroup)(frm, "rdPrint").EditValue = "Item"
+            Dim pick = Ctl(Of Control)(frm, "glkLocation")
+            CType(pick, DevExpress.XtraEditors.BaseEdit).EditValue = "A100"
+            GetType(Control).GetMethod("OnValidated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pick, {EventArgs.Empty})
+            Ctl(Of Button)(frm, "cmdSearch").PerformClick()
+            Dim stock = CType(Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcStockInfo").MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+            Assert.Equal(1, stock.RowCount)
+            Assert.Equal("SN1", stock.GetRowCellValue(0, "LabelCode"))
+            Answering(Sub() Ctl(Of Button)(frm, "cmdPrint").PerformClick())
+            Assert.True(CBool(stock.GetRowCellValue(0, "Select")))
+            ' What Print sends for the ticked row: the label assigned to the operation is found and
+            ' laid out; the host has no printer installed.
+            Dim info As New clsPrintLabelInfo With {.intCompanyID = 1, .strOperation = "ITEMREPRINT"}
+            info.PrintValue = New Collections.Specialized.NameValueCollection From {{"LABELCODE", "SN1"}}
+            Globals.g_DbConnection.OpenDB()
+            Assert.Equal(clsLabelPrintingEngine.PrintStatus.PrinterNotFound, New clsLabelPrintingEngine().PrintLabelByName(Globals.g_DbConnection, info))
+            Assert.Equal("LABELCODE", info.LabelFormat.Tables(0).Rows(0)("strLabelText"))
+            Globals.g_DbConnection.CloseDB()
+            frm.Close()
+        End Using
+    End Sub
+
+    ' J52: the label designer (the navigation bar's entry) opens with the operations a label can be
+    ' designed for; a designed field can't be saved without a printer, which this host lacks.
+    <Fact>
+    Public Sub LabelDesignerOpensWithTheOperationsAndAsksForAPrinter()
+        Using session = ProgramSession.Start()
+            Dim server = session.Server
+            Dim frm As New XtraFrmLabelDesigner With {.TableMode = "New"}
+            frm.Show()
+            Dim operation = Ctl(Of DevExpress.XtraEditors.LookUpEdit)(frm, "OperationLookupEdit")
+            Assert.Equal(6, CType(operation.Properties.DataSource, DataTable).Rows.Count)
+            operation.EditValue = "ITEMREPRINT"
+            Ctl(Of DevExpress.XtraEditors.TextEdit)(frm, "txtLabelName").Text = "STOCKLBL"
+            Dim canvas = Ctl(Of Chronos.CPM.Controls.PCanvas)(frm, "PCanvasLabel")
+            canvas.Controls.Add(New Chronos.CPM.Controls.PTextBox With {.Text = "LABELCODE"})
+            Answering(Sub() Ctl(Of Button)(frm, "cmdSave").PerformClick())
+            Assert.Equal(0, Rows(server, "SELECT COUNT(*) FROM CPLABELLIBRARYFORMAT").Rows(0)(0))
+            frm.Close()
+        End Using
+    End Sub
+
+    ' J49, J51 rules: with e-mail alerts on, a blank mail server stops the save; with workstation
+    ' alerts off, the viewer lists nothing.
+    <Fact>
+    Public Sub BlankMailServerIsRefusedAndSwitchedOffViewerListsNothing()
+        Using session = ProgramSession.Start()
+            Dim server = session.Server
+            Dim frm As New XtraFrmAlertConfiguration With {.FromScreen = "frmMenuWorkstationLoader"}
+            frm.Show()
+            Ctl(Of DevExpress.XtraEditors.CheckEdit)(frm, "chkEnableAlertEmail").Checked = True
+            Ctl(Of DevExpress.XtraEditors.CheckEdit)(frm, "chkEnableWorkstation").Checked = False
+            Ctl(Of DevExpress.XtraEditors.TimeEdit)(frm, "updScanTime").Time = Today.AddHours(8)
+            Assert.Equal(1, Answering(Sub() Ctl(Of Button)(frm, "cmdSave").PerformClick()).Count)
+            Assert.Equal(0, Rows(server, "SELECT COUNT(*) FROM tbleStockAlertOption").Rows(0)(0))
+            Ctl(Of DevExpress.XtraEditors.CheckEdit)(frm, "chkEnableAlertEmail").Checked = False
+            Answering(Sub() Ctl(Of Button)(frm, "cmdSave").PerformClick())
+            frm.Close()
+
+            Exec(server, "INSERT INTO alert_message_Inventory (create_date, last_update, alert_type, alert_company_id, ref1, ref2) VALUES ('" &
+                         Today.AddDays(-1).ToString("yyyy-MM-dd") & "', '" & Today.AddDays(-1).ToString("yyyy-MM-dd") & "', 'Item', 1, '1', 'A100')")
+            Dim viewer As New XtraFrmAlertMessageViewer
+            viewer.InitScreen()
+            viewer.Show()
+            Assert.Null(Ctl(Of DevExpress.XtraGrid.GridControl)(viewer, "gcInv").DataSource)
+            viewer.Close()
         End Using
     End Sub
 

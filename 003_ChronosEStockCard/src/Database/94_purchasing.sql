@@ -14,6 +14,7 @@ INSERT INTO Status_Table (ID_field, ID_value, Description) VALUES ('PurchaseMast
 INSERT INTO Status_Table (ID_field, ID_value, Description) VALUES ('PurchaseMaster.Status', 2, 'GD');
 INSERT INTO Status_Table (ID_field, ID_value, Description) VALUES ('PurchaseMaster.Status', 3, 'Confirmed');
 INSERT INTO Status_Table (ID_field, ID_value, Description) VALUES ('PurchaseMaster.Status', 9, 'Void');
+INSERT INTO Status_Table (ID_field, ID_value, Description) VALUES ('PurchaseMaster.Status', 9, 'XO');
 GO
 
 -- ---------------------------------------------------------------- purchase order (clsNewPurchaseOrder)
@@ -366,6 +367,14 @@ CREATE TABLE eStockCard_PurchaseReturn_rev_release_Det (
 );
 GO
 
+-- The supplier's billing detail the return's revision looks up (clsNewGoodsReturn.SaveMasterRev).
+IF OBJECT_ID('eStockCard_Supplier_Info') IS NULL
+CREATE TABLE eStockCard_Supplier_Info (
+    SuppCode nvarchar(50) NULL,
+    Bill nvarchar(1000) NULL
+);
+GO
+
 CREATE TABLE eStockCard_Purchase_Attachment (
     AttachID bigint NOT NULL,
     RevTxnNo int NULL,
@@ -448,6 +457,19 @@ CREATE TABLE PurchaseBillRev (
 );
 GO
 
+-- The status id a new bill revision stores for its status code (clsPurchaseBill.SaveMasterRev), one row
+-- per code of clsPurchaseBill.PurchaseBillStatus.
+CREATE TABLE TxnStatus (
+    StatusID int NOT NULL,
+    StatusCode nvarchar(10) NOT NULL
+);
+GO
+INSERT INTO TxnStatus (StatusID, StatusCode) VALUES (1, 'H');
+INSERT INTO TxnStatus (StatusID, StatusCode) VALUES (2, 'P');
+INSERT INTO TxnStatus (StatusID, StatusCode) VALUES (3, 'C');
+INSERT INTO TxnStatus (StatusID, StatusCode) VALUES (4, 'V');
+GO
+
 -- The receipts a bill pays for.
 CREATE TABLE PurchaseBillRevRel (
     RevTxnNo int NOT NULL,
@@ -487,7 +509,7 @@ GO
 
 -- The document a bill was made from.
 CREATE TABLE blinkfromto (
-    BlinkTxnNo int IDENTITY(1,1) PRIMARY KEY,
+    BlinkTxnNo nvarchar(50) NULL,
     FromTxnNo nvarchar(50) NULL,
     FromRevNo int NULL,
     FromType nvarchar(20) NULL,
@@ -624,4 +646,54 @@ GO
 -- Each payment revision with its supplier's company name, as the payment screen loads it.
 CREATE VIEW vw_tblpurchasepaytxn_revision_master AS
     SELECT r.*, r.SuppName AS Companyname FROM tblPurchasePayTxn_Revision_Master r;
+GO
+
+-- ---------------------------------------------------------------- lookups the purchase screens load
+-- Currencies as Common.LookupCurrency lists them (the company's, and the status rows); created here
+-- unless an earlier file has them.
+IF OBJECT_ID('tblCurrency') IS NULL
+CREATE TABLE tblCurrency (
+    CurrencyID int IDENTITY(1,1) PRIMARY KEY,
+    CurrencyCode nvarchar(10) NULL,
+    Code nvarchar(10) NULL,
+    DESC_1 nvarchar(100) NULL,
+    DESC_2 nvarchar(100) NULL,
+    Blank_1 nvarchar(100) NULL,
+    Blank_2 nvarchar(100) NULL,
+    CompanyID int NULL
+);
+GO
+IF OBJECT_ID('tblCurrencyStatus') IS NULL
+CREATE TABLE tblCurrencyStatus (
+    CurrencyStatus int NOT NULL,
+    Code nvarchar(10) NULL,
+    DESC_1 nvarchar(100) NULL,
+    DESC_2 nvarchar(100) NULL,
+    Blank_1 nvarchar(100) NULL
+);
+GO
+-- Payment terms as Common.LookupPaymentTerm lists them.
+IF OBJECT_ID('tblPaymentTerm') IS NULL
+CREATE TABLE tblPaymentTerm (
+    PaymentTermID int IDENTITY(1,1) PRIMARY KEY,
+    Code nvarchar(50) NULL,
+    Desc_1 nvarchar(100) NULL,
+    Desc_2 nvarchar(100) NULL,
+    DESC_3 nvarchar(100) NULL,
+    CompanyID int NULL
+);
+GO
+IF OBJECT_ID('tblPaymentTermStatus') IS NULL
+CREATE TABLE tblPaymentTermStatus (
+    PaymentTermsStatus int NOT NULL,
+    Code nvarchar(50) NULL,
+    Desc_1 nvarchar(100) NULL,
+    Desc_2 nvarchar(100) NULL,
+    DESC_3 nvarchar(100) NULL
+);
+GO
+
+-- The goods receiving revisions as the goods return reads them (its line's latest approved receipt).
+CREATE VIEW eStockCard_GRN_rev AS
+    SELECT strTxnNo AS txnno, intRevTxnNo AS RevTxnNo, strStatus AS status, intCompanyID AS CompanyID FROM m_GoodsReceivingRev;
 GO
