@@ -12,7 +12,6 @@ Partial Public Class XtraFrmRetrieve
   'Form Variable
   Dim _AdditionalDataTable As DataSet
   Dim _TxnTask As String
-  Dim _objAdvacedSearch As AdvancedSearchResult
   Dim _LayoutControlChanges As Hashtable
 
 #Region " Windows Form Designer generated code "
@@ -165,8 +164,8 @@ Partial Public Class XtraFrmRetrieve
     Dim objResult As AdvancedSearchResult
 
     'call search
-    _objAdvacedSearch = XtraFrmAdvancedSearch.PerformAdvancedSearch(_objAdvacedSearch)
-    objResult = _objAdvacedSearch
+    m_AdvanceSearchCriteria = XtraFrmAdvancedSearch.PerformAdvancedSearch(m_AdvanceSearchCriteria)
+    objResult = m_AdvanceSearchCriteria
 
     If objResult.m_SearchOK Then
       Me.lblSearchInfo.Text = String.Empty
@@ -205,24 +204,24 @@ Partial Public Class XtraFrmRetrieve
     Me.lblSearchInfo.Text = String.Empty
     If (Me.ItemLookupEdit.EditValue IsNot Nothing) AndAlso Me.ItemLookupEdit.EditValue.ToString.Trim <> String.Empty Then
       Me.lblSearchInfo.Text = My.Resources.String_FrmRetrieve_lblSearchInfo_search_item_Text & "" & Me.ItemLookupEdit.EditValue.ToString & ""
-      If _objAdvacedSearch IsNot Nothing Then
+      If m_AdvanceSearchCriteria IsNot Nothing Then
         If Me.ItemLookupEdit.EditValue.ToString.Trim <> String.Empty Then
-          _objAdvacedSearch.m_strItemCodeFilter = New System.Text.StringBuilder
-          _objAdvacedSearch.m_strDisplayItemCodeFilter = New System.Text.StringBuilder
+          m_AdvanceSearchCriteria.m_strItemCodeFilter = New System.Text.StringBuilder
+          m_AdvanceSearchCriteria.m_strDisplayItemCodeFilter = New System.Text.StringBuilder
           ' The builders are replaced rather than appended to, so each pick holds one item_code
           ' condition on alias t0. The code is passed through EscapeSqlQuote before it is wrapped
           ' in single quotes.
-          _objAdvacedSearch.m_strItemCodeFilter.Append(" AND t0.item_code = '" & AppSettings.Current.EscapeSqlQuote(Me.ItemLookupEdit.EditValue.ToString) & "'")
-          _objAdvacedSearch.m_strDisplayItemCodeFilter.Append(Me.ItemLookupEdit.EditValue.ToString)
+          m_AdvanceSearchCriteria.m_strItemCodeFilter.Append(" AND t0.item_code = '" & AppSettings.Current.EscapeSqlQuote(Me.ItemLookupEdit.EditValue.ToString) & "'")
+          m_AdvanceSearchCriteria.m_strDisplayItemCodeFilter.Append(Me.ItemLookupEdit.EditValue.ToString)
         End If
       End If
     Else
-      If _objAdvacedSearch IsNot Nothing Then
+      If m_AdvanceSearchCriteria IsNot Nothing Then
         ' When the lookup is cleared, an existing item filter is kept; fresh builders only replace
         ' an item filter that is already empty.
-        If _objAdvacedSearch.m_strItemCodeFilter.ToString = String.Empty Then
-          _objAdvacedSearch.m_strItemCodeFilter = New System.Text.StringBuilder
-          _objAdvacedSearch.m_strDisplayItemCodeFilter = New System.Text.StringBuilder
+        If m_AdvanceSearchCriteria.m_strItemCodeFilter.ToString = String.Empty Then
+          m_AdvanceSearchCriteria.m_strItemCodeFilter = New System.Text.StringBuilder
+          m_AdvanceSearchCriteria.m_strDisplayItemCodeFilter = New System.Text.StringBuilder
         End If
         ItemLookup_Leave()
       End If

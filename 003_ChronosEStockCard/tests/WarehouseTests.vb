@@ -168,6 +168,25 @@ Public Class WarehouseTests
         End Using
     End Sub
 
+    ' J20: the advanced search's criteria are the ones the OUT screen's item box and stock search use;
+    ' the advanced search dialog itself stops loading at table TSRSRTxnType (Common.14.vb:74), which
+    ' no schema has (master data).
+    <Fact>
+    Public Sub StockOutItemGoesIntoTheAdvancedSearchCriteria()
+        Using s = ProgramSession.Start()
+            SeedItem(s)
+            Press(OperationMenu(), "cmdOUT")
+            Dim frm = Globals.g_MainForm.frmOUTScreen
+            Dim adv As New XtraFrmAdvancedSearch With {.TableMode = "SHOWMODE"}
+            Dim load = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() adv.GetType.GetMethod("XtraFrmAdvancedSearch_Load", Any).Invoke(adv, {adv, EventArgs.Empty}))
+            Assert.Contains("TSRSRTxnType", load.InnerException.Message)
+            Dim criteria As New AdvancedSearchResult ' what the dialog hands back
+            frm.GetType.GetField("m_AdvanceSearchCriteria", Any).SetValue(frm, criteria)
+            Part(Of Object)(frm, "ItemLookupEdit").EditValue = "BOLT"
+            Assert.Equal("BOLT", criteria.m_strDisplayItemCodeFilter.ToString)
+        End Using
+    End Sub
+
     ' J20 and J25: the OUT screen (operation menu) and the stock edit screen (utilities tree) open in their tabs.
     <Fact>
     Public Sub StockOutAndStockEditOpenInTabs()
