@@ -1314,7 +1314,7 @@ Namespace Global
         Public Const Product As String = "Product"
         Public Const UOM As String = "UOM"
         Public Const TransactionType As String = "TransactionType"
-        Public Const CompanyProfile As String = "CompanyProfile"
+        Public Const CompanyProfile As String = "SYSTEM"
     End Class
 
     ''' <summary>Status texts of a document (the Status column of the document tables).</summary>

@@ -160,4 +160,16 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
+    ' J17: the company profile's navigation link lists the companies in the viewer's company list.
+    <Fact>
+    Public Sub CompanyProfileLinkListsTheCompanies()
+        Using session = ProgramSession.Start()
+            Dim main = LogIn(session)
+            Click(main, "nvCompanyProfile")
+            Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, "ucLcoationMerge")
+            Dim list = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView)
+            Assert.Contains(Globals.g_CompanyID, list.Cast(Of DataRowView).Select(Function(r) CInt(r("ID"))))
+        End Using
+    End Sub
+
 End Class

@@ -499,6 +499,17 @@ CREATE TABLE tblCompany (
 );
 GO
 
+-- The voided companies, the void tab of the company list (Common.LookupCompany).
+CREATE TABLE tblCompanyStatus (
+    CompanyStatus int NULL,
+    Code nvarchar(255) NULL,
+    Desc_1 nvarchar(255) NULL,
+    Desc_2 nvarchar(255) NULL,
+    Desc_3 nvarchar(255) NULL,
+    Desc_4 nvarchar(255) NULL
+);
+GO
+
 -- The company under the names the login's company lookup and the documents' heading read
 -- (Common.getCompanyID, getCompanyInfo, getCompanyLogo).
 CREATE VIEW CompanyDetails AS
