@@ -210,6 +210,19 @@ Public Class WarehouseTests
         Return ds
     End Function
 
+    ' J26: a sheet row's item is checked against the item master (view Item). Its location is checked
+    ' first against table Location (Common.8.vb:53), which no schema has, and its unit against the
+    ' migration's table UOM, whose columns differ (Common.8.vb:135).
+    <Fact>
+    Public Sub ImportChecksRowsAgainstTheMasterData()
+        Using s = ProgramSession.Start()
+            SeedItem(s)
+            s.Db.OpenDB() ' the import opens the connection before its row checks
+            Assert.True(Common.IsValidItemCode(s.Db, "BOLT", Globals.g_CompanyID, False))
+            Assert.False(Common.IsValidItemCode(s.Db, "NUT", Globals.g_CompanyID, False))
+        End Using
+    End Sub
+
     ' A sheet without the four columns is refused before anything is read.
     <Fact>
     Public Sub ImportRefusesSheetWithoutQuantityColumn()

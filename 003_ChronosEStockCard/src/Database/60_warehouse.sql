@@ -469,6 +469,13 @@ SELECT intItemId AS ID, intCompanyID AS CompanyID, CASE WHEN bVoid = 1 THEN 'N' 
 FROM ITEM_MASTER_INFO;
 GO
 
+-- The items the opening-inventory import checks each sheet row against (Common.IsValidItemCode): the item
+-- master; a voided item is not active.
+CREATE VIEW Item AS
+SELECT strItemCode AS ItemCode, intCompanyID AS CompanyID, CASE WHEN bVoid = 1 THEN 0 ELSE 1 END AS IsActive
+FROM ITEM_MASTER_INFO;
+GO
+
 -- The defined storage locations the IN screen counts before it searches (Common.IsEnoughLocation).
 CREATE TABLE setLocation (
     fbintDeleted int NULL,
