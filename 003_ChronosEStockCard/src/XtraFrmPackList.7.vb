@@ -10,11 +10,6 @@ Partial Public Class XtraFrmPackList : Inherits DevExpress.XtraEditors.XtraForm
     Private CejDi3dMY6 As DataSet
     Private NlmDHTPY4T As DataSet
     Private Ma7Dfw9kbU As DataSet
-    Private TwJDRSeSsv As Integer
-    Private bkh As String
-    Private jrWDyoNi6a As String
-    Private sD4DZcW29C As DataTable
-    Private bPrDg5ikEL As Integer
 
 #Region "Sub - Add Format to Grid Column"
     Protected Sub AddFormatToGridColumn()
@@ -115,7 +110,7 @@ Partial Public Class XtraFrmPackList : Inherits DevExpress.XtraEditors.XtraForm
             Dim dsTemp As DataSet = objNewPack.GetSalesPackDetailsByItemCode(iCompID, ValueToMap)
 
             If Not dsTemp Is Nothing AndAlso dsTemp.Tables.Count > 0 AndAlso dsTemp.Tables(0).Rows.Count > 0 Then
-                GiveNumberToEachMasterRow(dsTemp, bPrDg5ikEL)
+                GiveNumberToEachMasterRow(dsTemp, iMaxNo)
 
                 PopulateRowIntoSalesPackingDetail(dsTemp)
             End If
@@ -394,10 +389,10 @@ Partial Public Class XtraFrmPackList : Inherits DevExpress.XtraEditors.XtraForm
         If Not dsMaster Is Nothing AndAlso dsMaster.Tables.Count > 0 AndAlso dsMaster.Tables(0).Rows.Count > 0 Then
 
             PopulateTxnMasterData(dsMaster)
-            Me.bkh = strPackNo
-            Me.TwJDRSeSsv = intRev_Txn_No
+            Me.m_strTxnNo = strPackNo
+            Me.m_intCurrentRevisionTxnNo = intRev_Txn_No
             ' Read after PopulateTxnMasterData so it picks up the revision just filled in.
-            Me.jrWDyoNi6a = Me.txtRevision.Text.Trim
+            Me.m_strCurrentRevisionNo = Me.txtRevision.Text.Trim
 
         End If
 
@@ -407,22 +402,22 @@ Partial Public Class XtraFrmPackList : Inherits DevExpress.XtraEditors.XtraForm
         ' When the record has no detail rows, the grid keeps whatever lines it showed before.
         If Not dsDetail Is Nothing AndAlso dsDetail.Tables.Count > 0 AndAlso dsDetail.Tables(0).Rows.Count > 0 Then
 
-            GiveNumberToEachMasterRow(dsDetail, bPrDg5ikEL)
+            GiveNumberToEachMasterRow(dsDetail, iMaxNo)
             PopulateTxnDetailData(dsDetail)
         End If
 
         Dim dsAttach As DataSet = objNewPack.GetTransactionAttachment(oGetTxnCriteria)
 
         If Not dsAttach Is Nothing AndAlso dsAttach.Tables.Count > 0 AndAlso dsAttach.Tables(0).Rows.Count > 0 Then
-            sD4DZcW29C = dsAttach.Tables(0).Copy()
+            m_dsAttachedFile = dsAttach.Tables(0).Copy()
         Else
             ' With no attachments the stored table is emptied rather than replaced, so it must
             ' already exist.
-            Me.sD4DZcW29C.Rows.Clear()
+            Me.m_dsAttachedFile.Rows.Clear()
         End If
         ' The control gets its own copy, so changes made through it do not reach the stored
         ' attachment table.
-        PopulateAttachmentCtrl(Me.HyperLinkEditAttachment, Me.sD4DZcW29C.Copy())
+        PopulateAttachmentCtrl(Me.HyperLinkEditAttachment, Me.m_dsAttachedFile.Copy())
 
         PopulateConvertToInfo()
 

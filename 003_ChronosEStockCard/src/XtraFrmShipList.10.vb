@@ -12,11 +12,6 @@ Partial Public Class XtraFrmShipList
 
     Private S2kDUjiNwd As DataSet
     Private d6mDBkZPHy As DataSet
-    Private hfgD7KkZdZ As Integer
-    Private hFZDFXEvTN As String
-    Private btk As String
-    Private vF4DINpCxV As DataTable
-    Private aZ9DValkWr As SalesModuleConvertToInfo
 
     Private Sub ChkShipSameBill_CheckStateChanged(sender As Object, e As EventArgs) Handles ChkShipSameBill.CheckStateChanged
         ' The indeterminate check state changes nothing. With no dataset, no table or no row, both
@@ -49,7 +44,7 @@ Partial Public Class XtraFrmShipList
         mCheckRevisionInfo.intCompanyID = Common.gintCompanyID
         ' -1 means the revision is looked up by its number, not by revision transaction number.
         mCheckRevisionInfo.intRevTxnNo = -1
-        mCheckRevisionInfo.strTxnNo = hFZDFXEvTN
+        mCheckRevisionInfo.strTxnNo = m_strTxnNo
         mCheckRevisionInfo.strRevisionNo = txtRevision.Text.Trim
         mCheckRevisionInfo.strType = DocumentKeys.Decode(3302288)
         Dim cRevisionInfo As CheckRevisionInfo = XtraFrmViewRevision.ViewRevision(mCheckRevisionInfo)
@@ -59,7 +54,7 @@ Partial Public Class XtraFrmShipList
     Protected Sub GetRevision(ByVal _RevisionInfo As CheckRevisionInfo)
         ' Choosing the revision already shown (trimmed, case-insensitive) does nothing and does
         ' not reload.
-        If _RevisionInfo.strRevisionNo.ToUpper.Trim.Equals(btk.ToUpper.Trim) Then Exit Sub
+        If _RevisionInfo.strRevisionNo.ToUpper.Trim.Equals(m_strRevision.ToUpper.Trim) Then Exit Sub
         Dim _cSalesComm As SalesComm = New SalesComm(Common.cnAdmin)
         ' An invalid revision leaves the form exactly as it was.
         If Not _cSalesComm.IsValidRevision(_RevisionInfo) Then
@@ -71,7 +66,7 @@ Partial Public Class XtraFrmShipList
         ' This row only carries the transaction and revision numbers to GetTxnMasterRow. NewRow
         ' does not add it to the table.
         Dim mDR As DataRow = d6mDBkZPHy.Tables(0).NewRow
-        mDR(DocumentKeys.Decode(3302300)) = hFZDFXEvTN
+        mDR(DocumentKeys.Decode(3302300)) = m_strTxnNo
         mDR(DocumentKeys.Decode(3302316)) = _RevisionInfo.intRevTxnNo
         GetTxnMasterRow(mDR)
         mDR = Nothing
@@ -92,29 +87,29 @@ Partial Public Class XtraFrmShipList
         Call ConfirmTxn()
     End Sub
     Protected Sub PopulateConvertToInfo()
-        aZ9DValkWr.AlreadyConvert = False
-        aZ9DValkWr.StrSONO = txtSoNo.Text.Trim
-        aZ9DValkWr.FromTxnNo = txtTxnNo.Text.Trim
-        aZ9DValkWr.FromRevNo = hfgD7KkZdZ
-        aZ9DValkWr.FromType = DocumentKeys.Decode(3302356)
-        aZ9DValkWr.ToType = String.Empty
+        _arrInfo.AlreadyConvert = False
+        _arrInfo.StrSONO = txtSoNo.Text.Trim
+        _arrInfo.FromTxnNo = txtTxnNo.Text.Trim
+        _arrInfo.FromRevNo = m_intRevTxnNo
+        _arrInfo.FromType = DocumentKeys.Decode(3302356)
+        _arrInfo.ToType = String.Empty
     End Sub
     Protected Sub ConfirmTxn()
-        ' A value of -1 in hfgD7KkZdZ is treated as no record loaded, so nothing is confirmed.
+        ' A value of -1 in m_intRevTxnNo is treated as no record loaded, so nothing is confirmed.
         ' Print makes the same check.
-        If hfgD7KkZdZ = -1 Then Exit Sub
+        If m_intRevTxnNo = -1 Then Exit Sub
 
         ' The open state is read again from the database at confirm time rather than taken from
         ' the form. A shipment that is no longer open is therefore not confirmed again.
-        If Not clsNewSalesShip.IsSalesShippingStillOpen(Common.cnAdmin, hfgD7KkZdZ) Then
+        If Not clsNewSalesShip.IsSalesShippingStillOpen(Common.cnAdmin, m_intRevTxnNo) Then
             XtraMessageBox.Show(LookAndFeel, DocumentKeys.Decode(3302368), My.Resources.Resources.Msg_Title_INFO, _
                       MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
 
         Dim ConfirmInfo As New ConfirmInfo
-        ConfirmInfo.strTxnNo = hFZDFXEvTN
-        ConfirmInfo.intRevTxnNo = hfgD7KkZdZ
+        ConfirmInfo.strTxnNo = m_strTxnNo
+        ConfirmInfo.intRevTxnNo = m_intRevTxnNo
         ConfirmInfo.strType = DocumentKeys.Decode(3302542)
         ConfirmInfo.UserID = Common.gUserInfo.UserID
         ConfirmInfo.intCompanyID = Common.gintCompanyID
@@ -149,7 +144,7 @@ Partial Public Class XtraFrmShipList
             Dim mCheckRevisionInfo As New CheckRevisionInfo
             mCheckRevisionInfo.intCompanyID = Common.gintCompanyID
             mCheckRevisionInfo.intRevTxnNo = -1
-            mCheckRevisionInfo.strTxnNo = hFZDFXEvTN
+            mCheckRevisionInfo.strTxnNo = m_strTxnNo
             mCheckRevisionInfo.strRevisionNo = txtRevision.Text.Trim
             mCheckRevisionInfo.strType = DocumentKeys.Decode(3302576)
             GetRevision(mCheckRevisionInfo)
@@ -159,23 +154,23 @@ Partial Public Class XtraFrmShipList
     Private Sub HyperLinkEditAttachment_Click(sender As Object, e As EventArgs) Handles HyperLinkEditAttachment.Click
         Dim mCheckAttachmentInfo As New CheckAttachmentInfo
         mCheckAttachmentInfo.intCompanyID = Common.gintCompanyID
-        mCheckAttachmentInfo.intRevTxnNo = hfgD7KkZdZ
+        mCheckAttachmentInfo.intRevTxnNo = m_intRevTxnNo
         mCheckAttachmentInfo.strRevisionNo = txtRevision.Text.Trim
         mCheckAttachmentInfo.strType = DocumentKeys.Decode(3302588)
-        mCheckAttachmentInfo.strTxnNo = hFZDFXEvTN
+        mCheckAttachmentInfo.strTxnNo = m_strTxnNo
         mCheckAttachmentInfo.TxnStatus = txtStatus.Text.Trim
         ' The dialog works on a copy. If it returns no table, the form keeps its previous
         ' attachments.
-        mCheckAttachmentInfo.dtAttachment = Me.vF4DINpCxV.Copy
+        mCheckAttachmentInfo.dtAttachment = Me.m_dsAttFiles.Copy
 
         mCheckAttachmentInfo = XtraFrmAddAttachment.AddAttachment(mCheckAttachmentInfo)
 
         If Not mCheckAttachmentInfo.dtAttachment Is Nothing Then
-            vF4DINpCxV = mCheckAttachmentInfo.dtAttachment.Copy
+            m_dsAttFiles = mCheckAttachmentInfo.dtAttachment.Copy
         End If
 
         ' The binding gets its own copy, so it does not share the form's attachment table.
-        BindAttachment(Me.HyperLinkEditAttachment, Me.vF4DINpCxV.Copy)
+        BindAttachment(Me.HyperLinkEditAttachment, Me.m_dsAttFiles.Copy)
     End Sub
 
     Private Sub cmdConvertTo_Click(sender As Object, e As EventArgs) Handles cmdConvertTo.Click
@@ -185,8 +180,8 @@ Partial Public Class XtraFrmShipList
     Private Sub Convert_ToButton_ItemClick(ByVal sender As Object, ByVal e As EventArgs)
         If TypeOf sender Is ToolStripMenuItem Then
             ' Both menu items set Tag, and that Tag becomes the conversion target.
-            aZ9DValkWr.ToType = CType(sender, ToolStripMenuItem).Tag.ToString
-            aZ9DValkWr.AlreadyConvert = False
+            _arrInfo.ToType = CType(sender, ToolStripMenuItem).Tag.ToString
+            _arrInfo.AlreadyConvert = False
 
             Select Case CType(sender, ToolStripMenuItem).Tag.ToString
                 Case DocumentKeys.Decode(3302600)
@@ -284,10 +279,10 @@ Partial Public Class XtraFrmShipList
     End Sub
 
     Private Sub cmdPrint_Click(sender As Object, e As EventArgs) Handles cmdPrint.Click
-        If hfgD7KkZdZ = -1 Then Exit Sub
+        If m_intRevTxnNo = -1 Then Exit Sub
         Me.Cursor = Cursors.WaitCursor
         Dim _clsPreview As New clsPreviewSetting
-        If Not _clsPreview.PrintPrevieweStockCardReport(clsPreviewSetting.ReportTypeEnum.SalesShipping, hfgD7KkZdZ.ToString, Me.LookAndFeel()) Then
+        If Not _clsPreview.PrintPrevieweStockCardReport(clsPreviewSetting.ReportTypeEnum.SalesShipping, m_intRevTxnNo.ToString, Me.LookAndFeel()) Then
             ' The wait cursor is reset before the error box so it does not stay on while the
             ' message is shown.
             Me.Cursor = Cursors.Default

@@ -21,7 +21,6 @@ Partial Public Class XtraFrmShipList
     Dim strActRevNo As String
     Dim objSearchResult As clsResultAdvancedSearchSales
 
-    Private objFromData As SalesModuleConvertToInfo
 
 #Region "Convert And ToData"
 
@@ -31,45 +30,45 @@ Partial Public Class XtraFrmShipList
     ''' </summary>
     Public Sub InitConvertFromData()
 
-        If Not objFromData.AlreadyConvert Then
+        If Not m_FromConvertToInfo.AlreadyConvert Then
 
-            Select Case objFromData.FromType
+            Select Case m_FromConvertToInfo.FromType
 
                 Case ModuleName.SalesOrder
-                    objFromData.ToType = ModuleName.ShipList
+                    m_FromConvertToInfo.ToType = ModuleName.ShipList
 
                     ' The row is taken from dsNewSed's table so it has that schema, but it is
                     ' never added to the table. It only carries the SO number and the source
                     ' transaction and revision keys into the conversion routine.
                     Dim drSONo As DataRow
                     drSONo = dsNewSed.Tables(0).NewRow
-                    drSONo.Item("SONo") = objFromData.StrSONO
-                    drSONo.Item("fk_ActualsSalesOrder_TxnNo") = objFromData.FromTxnNo
-                    drSONo.Item("fk_ActualsSalesOrder_RevNo") = objFromData.FromRevNo
+                    drSONo.Item("SONo") = m_FromConvertToInfo.StrSONO
+                    drSONo.Item("fk_ActualsSalesOrder_TxnNo") = m_FromConvertToInfo.FromTxnNo
+                    drSONo.Item("fk_ActualsSalesOrder_RevNo") = m_FromConvertToInfo.FromRevNo
                     Call GetConvertSalesOrderToShipList(drSONo)
 
 
                 Case ModuleName.SalesPicking
-                    objFromData.ToType = ModuleName.ShipList
+                    m_FromConvertToInfo.ToType = ModuleName.ShipList
 
                     ' The key columns are named after the source module, so each case fills a
                     ' different pair.
                     Dim drSONo As DataRow
                     drSONo = dsNewSed.Tables(0).NewRow
-                    drSONo.Item("SONo") = objFromData.StrSONO
-                    drSONo.Item("fk_ActualsSalesPicking_TxnNo") = objFromData.FromTxnNo
-                    drSONo.Item("fk_ActualsSalesPicking_RevNo") = objFromData.FromRevNo
+                    drSONo.Item("SONo") = m_FromConvertToInfo.StrSONO
+                    drSONo.Item("fk_ActualsSalesPicking_TxnNo") = m_FromConvertToInfo.FromTxnNo
+                    drSONo.Item("fk_ActualsSalesPicking_RevNo") = m_FromConvertToInfo.FromRevNo
 
                     Call GetConvertSalesPickingToShipList(drSONo)
 
                 Case ModuleName.SalesPacking
-                    objFromData.ToType = ModuleName.ShipList
+                    m_FromConvertToInfo.ToType = ModuleName.ShipList
 
                     Dim drSONo As DataRow
                     drSONo = dsNewSed.Tables(0).NewRow
-                    drSONo.Item("SONo") = objFromData.StrSONO
-                    drSONo.Item("fk_ActualsSalesPacking_TxnNo") = objFromData.FromTxnNo
-                    drSONo.Item("fk_ActualsSalesPacking_RevNo") = objFromData.FromRevNo
+                    drSONo.Item("SONo") = m_FromConvertToInfo.StrSONO
+                    drSONo.Item("fk_ActualsSalesPacking_TxnNo") = m_FromConvertToInfo.FromTxnNo
+                    drSONo.Item("fk_ActualsSalesPacking_RevNo") = m_FromConvertToInfo.FromRevNo
 
                     Call GetConvertSalesPackingToShipList(drSONo)
             End Select
@@ -233,12 +232,12 @@ Partial Public Class XtraFrmShipList
 
         ' The conversion data is replaced only once it has been converted. Data set before
         ' this call therefore survives until InitConvertFromData uses it.
-        If objFromData Is Nothing Then
-            objFromData = New SalesModuleConvertToInfo
+        If m_FromConvertToInfo Is Nothing Then
+            m_FromConvertToInfo = New SalesModuleConvertToInfo
         Else
-            If objFromData.AlreadyConvert Then
-                objFromData = Nothing
-                objFromData = New SalesModuleConvertToInfo
+            If m_FromConvertToInfo.AlreadyConvert Then
+                m_FromConvertToInfo = Nothing
+                m_FromConvertToInfo = New SalesModuleConvertToInfo
             End If
         End If
 

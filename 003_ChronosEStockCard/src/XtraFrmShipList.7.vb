@@ -13,9 +13,6 @@ Inherits DevExpress.XtraEditors.XtraForm
 
 Private m_dsALLUOM As DataSet
 Private m_dsCustomerListing As DataSet
-Private intSelectedMasterRow As Integer
-Private strSelectedShipNO As String
-Private strSelectedShipRevision As String
 Private tblPortNameAttachment As DataTable
 Private intBusRowNo As Integer
 
@@ -340,11 +337,11 @@ Protected Sub GetTxnMasterRow(ByVal SelectedRow As DataRow)
         If dsTransactionMaster.Tables.Count > 0 Then
             If dsTransactionMaster.Tables(0).Rows.Count > 0 Then
                 PopulateTxnMasterData(dsTransactionMaster)
-                strSelectedShipNO = strShipNO
-                intSelectedMasterRow = intShipRevision
+                m_strTxnNo = strShipNO
+                m_intRevTxnNo = intShipRevision
                 ' This must run after PopulateTxnMasterData, because the revision is read
                 ' back from txtRevision once the master data has filled it.
-                strSelectedShipRevision = txtRevision.Text.Trim
+                m_strRevision = txtRevision.Text.Trim
             End If
         End If
     End If
