@@ -671,7 +671,7 @@ Public Class clsAlertModule
         Dim sql_subclause As New System.Text.StringBuilder
 
         Try
-            sql_clause.Append("SELECT tbl_AlertItem.Item_ID,tbl_AlertItem.ItemCode,tbl_Item.ENAME,tbl_Item.CNAME,tbl_Item.BARCODE FROM tbl_AlertItem")
+            sql_clause.Append("SELECT tbl_AlertItem.Item_ID,tbl_AlertItem.ItemCode AS ITEM_CODE,tbl_Item.ENAME,tbl_Item.CNAME,tbl_Item.BARCODE FROM tbl_AlertItem")
             ' The INNER JOIN drops any alert item whose Item_ID has no matching LOGICAL_ID in
             ' tbl_Item.
             sql_clause.Append(" INNER JOIN tbl_Item ON tbl_AlertItem.Item_ID = tbl_Item.LOGICAL_ID ")

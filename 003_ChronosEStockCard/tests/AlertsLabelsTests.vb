@@ -150,7 +150,12 @@ Public Class AlertsLabelsTests
             Dim grid = Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcAlertSum")
             Dim events = CType(grid.MainView, DevExpress.XtraGrid.Views.Grid.GridView)
             Assert.Equal(1, events.RowCount)
+            ' The event's item (as the item search adds it) is listed when the event is focused.
+            Exec(server, "INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, intCompanyID) VALUES ('A100', 'Bolt', 1)")
+            Exec(server, "INSERT INTO tbl_AlertItem (Alert_ID, Item_ID, ItemCode, Status_ID, Company_ID) SELECT " & CInt(alert("Alert_ID")) & ", intItemId, strItemCode, 1, 1 FROM ITEM_MASTER_INFO")
+            events.FocusedRowHandle = DevExpress.XtraGrid.GridControl.InvalidRowHandle
             events.FocusedRowHandle = 0
+            Assert.Equal(1, CType(Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcItemDetails").DataSource, DataView).Count)
 
             Ctl(Of DevExpress.XtraEditors.TextEdit)(frm, "txtParameter").Text = "10"
             Answering(Sub() Ctl(Of Button)(frm, "cmdAddress").PerformClick(),
@@ -163,6 +168,8 @@ Public Class AlertsLabelsTests
             Dim link = Rows(server, "SELECT userid, email FROM tbl_AlertUserEmailLink WHERE Alert_ID = " & id).Rows.Cast(Of DataRow).Single()
             Assert.Equal("buyer", link("userid"))
             Assert.Equal("buyer@example.test", link("email"))
+            ' The listed item is saved again (the save adds rows, it clears none).
+            Assert.Equal(2, Rows(server, "SELECT ItemCode FROM tbl_AlertItem WHERE ItemCode = 'A100' AND Item_ID > 0 AND Alert_ID = " & id).Rows.Count)
             frm.Close()
         End Using
     End Sub
