@@ -788,9 +788,11 @@ SELECT intItemId AS productid, strItemCode AS ITEMCODE, strItemDesc AS ITEMDESCR
 FROM ITEM_MASTER_INFO;
 GO
 
--- The items under the name the edition's item count reads them (Common.GetItemCount).
+-- The items under the name the edition's item count reads them (Common.GetItemCount) and the
+-- opening-inventory import checks each sheet row against (Common.IsValidItemCode).
 CREATE VIEW Item AS
-SELECT strItemCode AS Item_Code, intCompanyID AS Company_Code, 'True' AS Normal_Stock, 'False' AS Non_Stock
+SELECT strItemCode AS Item_Code, intCompanyID AS Company_Code, 'True' AS Normal_Stock, 'False' AS Non_Stock,
+    strItemCode AS ItemCode, intCompanyID AS CompanyID, 1 AS IsActive
 FROM ITEM_MASTER_INFO
 WHERE bVoid IS NULL OR bVoid = 0;
 GO

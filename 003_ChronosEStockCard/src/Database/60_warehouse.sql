@@ -456,26 +456,6 @@ GO
 CREATE VIEW vewCustomOUTField AS SELECT * FROM IN_CUSTOMFIELD;
 GO
 
--- The item list the warehouse screens pick from (Common.LookupItem and its siblings) is the item
--- master, under the column names each screen's item box reads.
-CREATE VIEW tblCompanyItem AS
-SELECT intItemId AS ID, intCompanyID AS CompanyID, CASE WHEN bVoid = 1 THEN 'N' ELSE 'A' END AS RECORDSTATUS,
-    strItemCode AS ITEMCODE, strItemDesc AS ITEMDESCRIPTION, strItemCategory AS CATEGORYCODE,
-    strItemGroup AS GROUPCODE, strEPC AS EPC,
-    strItemCode AS item_c, strItemDesc AS item_name, strItemCategory AS cat_c, strItemGroup AS grp_c,
-    strItemUOM AS stock_unit, strItemUOM AS conv_unit, StrDefOUTUOM AS selling_unit,
-    intItemId AS ITEMPK, strItemCode AS ITEMDESC, strItemManufacturer AS PRINCIPAL, StrItemType AS ITEM_TYPE,
-    strItemCode AS ITEM_DESC, strItemManufacturer AS PRINCIPAL_NAME
-FROM ITEM_MASTER_INFO;
-GO
-
--- The items the opening-inventory import checks each sheet row against (Common.IsValidItemCode): the item
--- master; a voided item is not active.
-CREATE VIEW Item AS
-SELECT strItemCode AS ItemCode, intCompanyID AS CompanyID, CASE WHEN bVoid = 1 THEN 0 ELSE 1 END AS IsActive
-FROM ITEM_MASTER_INFO;
-GO
-
 -- The defined storage locations the IN screen counts before it searches (Common.IsEnoughLocation).
 CREATE TABLE setLocation (
     fbintDeleted int NULL,
