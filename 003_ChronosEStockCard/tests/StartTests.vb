@@ -129,6 +129,29 @@ Public Class StartTests
         Return True
     End Function
 
+    ' M1: the login's migration prompt (Yes: XtraFrmLogin.vb:606, g_migrationTools) opens 002's migration
+    ' form with the program's connection as the destination (002's tests cover the copy itself). The
+    ' utilities tree builds no node with the caption or key its handler looks for (XtraFrmMain.11.vb:182,
+    ' XtraFrmMain.5.vb:375 DATA_MIGRATION), so that entry isn't reached.
+    <Fact>
+    Public Sub MigrationPromptOpensTheMigrationOnTheProgramsConnection()
+        Using session = ProgramSession.Start()
+            Dim main As New XtraFrmMain()
+            Globals.g_MainForm = main
+            Dim dest As DBsetting = Nothing
+            Answering(Sub() Globals.g_migrationTools.MigrateDatav216ToV3(),
+                      Function(w)
+                          If TypeOf w Is XtraFrmMigration Then dest = CType(GetType(XtraFrmMigration).Assembly.GetTypes().Single(Function(x) x.Name = "General").GetField("g_DestDbsetting", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).GetValue(Nothing), DBsetting)
+                          Return False
+                      End Function)
+            Assert.Equal(session.Server.ServerName, dest.SQLServerName)
+            Assert.Equal("eStock", dest.DatabaseName)
+            Assert.Equal(session.Server.Login, dest.LoginUser)
+            main.Dispose()
+            Globals.g_MainForm = Nothing
+        End Using
+    End Sub
+
     ' J07: closing the main window asks first; No keeps it open, Yes saves the navigation layout
     ' (the file the next start reads back) and closes it.
     <Fact>
