@@ -30,6 +30,10 @@ Public Class StartTests
         Return frm.Controls.Find(name, True).Single()
     End Function
 
+    Private Shared Function AllOf(c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(AllOf(x)))
+    End Function
+
     Private Shared Sub Press(frm As Form, name As String)
         DirectCast(Field(frm, name), Button).PerformClick()
     End Sub
@@ -149,6 +153,44 @@ Public Class StartTests
             Assert.Equal(session.Server.Login, dest.LoginUser)
             main.Dispose()
             Globals.g_MainForm = Nothing
+        End Using
+    End Sub
+
+    ' J03: activating from the upgrade window (the main window's product registration) asks for the
+    ' serial number and the activation service; the licence server refuses, the product's own refusal
+    ' box shows, the window stays open and the trial's licence files stay as they were.
+    <Fact>
+    Public Sub ActivationRefusedLeavesTheTrialAsItWas()
+        Using session = ProgramSession.Start()
+            Dim psi As New Diagnostics.ProcessStartInfo("dotnet", IO.Path.Combine(SqlServerStandIn.RepoRoot, "stubs", "ActivationService", "bin", "ActivationService.dll") & " --port 0") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+            Using service = Diagnostics.Process.Start(psi)
+                Try
+                    Dim port = service.StandardOutput.ReadLine().Split(" "c)(1)
+                    Dim settings = GetType(XtraFrmLogin).Assembly.GetType("Chronos.EStockCard.My.MySettings", True).GetProperty("Default").GetValue(Nothing)
+                    settings("eStockCard3_eStockCardOnlineActivation_Activation") = "http://127.0.0.1:" & port & "/eStockCardOnlineActivation/Activation.asmx"
+                    Dim mgr = Globals.g_LicenseManager
+                    Dim files = {mgr.g_licenseFileName, mgr.g_CounterFileName}
+                    Dim before = files.Select(Function(f) If(IO.File.Exists(f), IO.File.ReadAllBytes(f), Nothing)).ToList()
+                    Dim frm As New XtraFrmUpgrade()
+                    frm.Show()
+                    Dim said As New List(Of String)
+                    Answering(Sub() Press(frm, "cmdActivate"),
+                              Function(w)
+                                  said.Add(w.Text)
+                                  If AllOf(w).OfType(Of TextBox).Count = 0 Then Return False
+                                  AllOf(w).OfType(Of TextBox).First().Text = "SERIAL-0001"
+                                  Return Pick(w, DialogResult.OK)
+                              End Function)
+                    ' The serial prompt, the host's two WMI boxes (machine info, clsLicenseManager), the refusal.
+                    Assert.Equal({"Activation", "eStockCard", "eStockCard", "Activation"}, said)
+                    Assert.True(frm.Visible)
+                    Assert.True(frm.m_canceled)
+                    Assert.Equal(before, files.Select(Function(f) If(IO.File.Exists(f), IO.File.ReadAllBytes(f), Nothing)).ToList())
+                    frm.Close()
+                Finally
+                    service.Kill()
+                End Try
+            End Using
         End Using
     End Sub
 
