@@ -212,6 +212,13 @@ Public Class AlertsLabelsTests
             Assert.Equal(clsLabelPrintingEngine.PrintStatus.PrinterNotFound, New clsLabelPrintingEngine().PrintLabelByName(Globals.g_DbConnection, info))
             Assert.Equal("LABELCODE", info.LabelFormat.Tables(0).Rows(0)("strLabelText"))
             Globals.g_DbConnection.CloseDB()
+            ' By location: the stock the stock-out search finds for the reprint, with its company.
+            Exec(server, "INSERT INTO company (company_name) VALUES ('Main Co')")
+            Ctl(Of DevExpress.XtraEditors.RadioGroup)(frm, "rdPrint").EditValue = "Location"
+            Ctl(Of Button)(frm, "cmdSearch").PerformClick()
+            stock = CType(Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcStockInfo").MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+            Assert.Equal(1, stock.RowCount)
+            Assert.Equal("SN1", stock.GetRowCellValue(0, "LabelCode"))
             frm.Close()
         End Using
     End Sub

@@ -57,7 +57,10 @@ GO
 -- The companies of the installation (chronos_main.dbo.company).
 CREATE TABLE company (
     company_id int IDENTITY(1,1) PRIMARY KEY,
-    company_name nvarchar(200) NULL
+    company_name nvarchar(200) NULL,
+    -- the names the label reprint's stock query reads (003 clsOUT, ForLabelReprint)
+    CompanyId AS company_id,
+    CompanyName AS company_name
 );
 GO
 
