@@ -166,7 +166,7 @@ Partial Public Class XtraFrmPDACenter
         End If
 
 
-        Dim strDbName As String = "Sample_DB.sdf"
+        Dim strDbName As String = "mDatabase.sdf"
 
         'Copy database .sdf file from PC to PDA
 
@@ -175,11 +175,11 @@ Partial Public Class XtraFrmPDACenter
         Try
             ' The device folder is ProgramFiles\strDatabase_PDA, and an existing file there is
             ' overwritten.
-            RemoteFile.CopyFileToDevice(devMngr, ProgramDir & "\" & strDbName, strToMobileDatabadePath & strDbName, True)
+            RemoteFile.CopyFileToDevice(devMngr, clsCommon.GlobalDownPath & "\" & strDbName, strToMobileDatabadePath & strDbName, True)
             'Because if we copy file to Mobile, the file's actual size is different from the PC
             'So we copy the file back from Mobile.
 
-            RemoteFile.CopyFileFromDevice(devMngr, strToMobileDatabadePath & strDbName, ProgramDir & "\" & strDbName, True)
+            RemoteFile.CopyFileFromDevice(devMngr, strToMobileDatabadePath & strDbName, clsCommon.GlobalDownPath & "\" & strDbName, True)
         Catch ex As Exception
             XtraMessageBox.Show("Failed to Copy database .sdf file from PC to PDA: " & ex.Message)
             ' Failure is reported only through the message box, so callers cannot tell whether the

@@ -16,11 +16,10 @@ Public Class clsSDFOperate
     ''' </summary>
     Dim CreateDatabase As String = String.Concat(DBfolder, "\", strDBName)
     ''' <summary>
-    ''' New opens the connection, so the database file must already exist at CreateDatabase when an
-    ''' instance is made; otherwise Open throws out of New.
+    ''' New does not open the connection: CreateSDFDatabase makes the file first, and each method
+    ''' that uses it opens it (openCon).
     ''' </summary>
     Public Sub New()
-        Call openCon()
     End Sub
     Dim sql As New StringBuilder
     ''' <summary>
@@ -576,8 +575,7 @@ Public Class clsSDFOperate
     End Function
 
     ''' <summary>
-    ''' Opens only from Closed, so a call while already open does nothing. Every Create method
-    ''' relies on this, because New has already opened the connection.
+    ''' Opens only from Closed, so a call while already open does nothing.
     ''' </summary>
     Public Sub openCon()
         If conSDFDB.State = ConnectionState.Closed Then

@@ -275,6 +275,32 @@ Public Class AdminTests
         End Using
     End Sub
 
+    ' J61: the steps of Sync (SaveAndSyncToPDA) that build the handheld's database and send it, with
+    ' the handheld connected (the device folder stand-in): the file is made, its five settings tables
+    ' created, and the built file lands in the device's Program Files. (Sync's reading of the marked
+    ' settings stops first: Database.GetMarkedSetting reads tables IN and OUT, the stock ledgers.)
+    <Fact>
+    Public Sub PdaCentreBuildsTheHandheldDatabaseAndPutsItOnTheDevice()
+        Using session = ProgramSession.Start()
+            Dim device = IO.Path.Combine(session.Server.DataFolder, "device")
+            IO.Directory.CreateDirectory(IO.Path.Combine(device, "Program Files"))
+            Environment.SetEnvironmentVariable("ESTOCKCARD_DEVICE_FOLDER", device)
+            Using answers As New DialogAnswer(DialogResult.OK), unset As New DisposeAction(Sub() Environment.SetEnvironmentVariable("ESTOCKCARD_DEVICE_FOLDER", Nothing))
+                Dim frm As New XtraFrmPDACenter
+                frm.Show()
+                Run(frm, "ChkDevStatus")
+                answers.Shown.Clear()
+                frm.CreateSDFFile()
+                frm.CreateSettingTable()
+                frm.SendSDFFileToPDA()
+                Assert.Empty(answers.Shown)
+                frm.Close()
+            End Using
+            Dim built = IO.Path.Combine(clsCommon.GlobalDownPath, "mDatabase.sdf")
+            Assert.Equal(IO.File.ReadAllBytes(built), IO.File.ReadAllBytes(IO.Path.Combine(device, "Program Files", "mDatabase.sdf")))
+        End Using
+    End Sub
+
     ' J62: the about box (main window's About link) shows its localized texts and closes on Close.
     <Fact>
     Public Sub AboutBoxShowsItsTextsAndCloses()
