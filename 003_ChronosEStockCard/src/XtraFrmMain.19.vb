@@ -204,9 +204,9 @@ Partial Class XtraFrmMain
 
         For i As Integer = 0 To 1 Step 0
             Dim SvrNames() As String
-            ' Only the host part before the backslash is checked. The instance name after it is
-            ' ignored, so "HOST\SQLEXPRESS" pings HOST.
-            SvrNames = piSGU5ig1rPoAgZion.f.bJv475MJO1.SQLServerName.Split("\"c)
+            ' Only the host part before the backslash or comma is checked. The instance name or
+            ' port after it is ignored, so "HOST\SQLEXPRESS" and "HOST,1433" ping HOST.
+            SvrNames = piSGU5ig1rPoAgZion.f.bJv475MJO1.SQLServerName.Split("\"c, ","c)
             If SvrNames(0) = "(local)" Then
                 SvrNames(0) = "."
             End If

@@ -194,6 +194,44 @@ Public Class StartTests
         End Using
     End Sub
 
+    ' J06: the main window's background check (bgServerCon) pings the server's host: while the host
+    ' doesn't answer, the reconnect window shows; once it answers again, the check clears the flag and
+    ' the program goes on. The check pings the host only, so a stopped SQL Server on a host that still
+    ' answers (the stand-in on 127.0.0.1) is not noticed (XtraFrmMain.19.vb:219).
+    <Fact>
+    Public Sub LostServerShowsTheReconnectWindowAndTheProgramGoesOn()
+        Using session = ProgramSession.Start()
+            Dim main As New XtraFrmMain()
+            Dim lost = session.Db.Copy()
+            lost.SQLServerName = "nohost.invalid\ESTOCKCARD3"
+            Globals.g_DbConnection = lost
+            Dim seen As New List(Of String)
+            Answering(Sub()
+                          DirectCast(GetType(XtraFrmMain).GetProperty("bgServerCon", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(main), ComponentModel.BackgroundWorker).RunWorkerAsync()
+                          Dim until = Date.Now.AddSeconds(10)
+                          While seen.Count = 0 AndAlso Date.Now < until
+                              Application.DoEvents()
+                          End While
+                      End Sub,
+                      Function(w)
+                          seen.Add(w.GetType().Name)
+                          Globals.g_DbConnection = session.Db
+                          Return False
+                      End Function)
+            Assert.Equal({"XtraFrmReconnect"}, seen)
+            Dim flags As New List(Of Boolean)
+            Dim until2 = Date.Now.AddSeconds(5)
+            While Not (flags.Contains(True) AndAlso Not flags.Last()) AndAlso Date.Now < until2
+                Application.DoEvents()
+                If flags.Count = 0 OrElse flags.Last() <> piSGU5ig1rPoAgZion.f.Jfc498Eblr Then flags.Add(piSGU5ig1rPoAgZion.f.Jfc498Eblr)
+            End While
+            ' Set when the reconnect window closes, cleared when the host answers again.
+            Assert.Equal({True, False}, flags.SkipWhile(Function(f) Not f))
+            Globals.g_DbConnection = Nothing ' ends the check's loop
+            main.Dispose()
+        End Using
+    End Sub
+
     ' J07: closing the main window asks first; No keeps it open, Yes saves the navigation layout
     ' (the file the next start reads back) and closes it.
     <Fact>
