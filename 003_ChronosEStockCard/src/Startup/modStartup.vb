@@ -262,7 +262,7 @@ Module modStartup
         g_ProductArray = New ProductEditionLimitControl(My.Settings.package_module)
 
         If g_MainForm Is Nothing Then
-            g_MainForm = New XtraFrmMain
+            g_MainForm = My.Forms.XtraFrmMain
         End If
 
 
@@ -344,11 +344,11 @@ Module modStartup
             Win.Dispose()
             Win = Nothing
             If g_MainForm Is Nothing Then
-                g_MainForm = New XtraFrmMain
+                g_MainForm = My.Forms.XtraFrmMain
             End If
             ' A disposed form cannot be shown again, so a new one is created.
             If g_MainForm.IsDisposed Then
-                g_MainForm = New XtraFrmMain
+                g_MainForm = My.Forms.XtraFrmMain
             End If
 
             g_MainForm.StartPosition = FormStartPosition.CenterScreen
