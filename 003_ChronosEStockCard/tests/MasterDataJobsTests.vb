@@ -145,6 +145,27 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
+    ' J11: units and item groups as the general editor's classes write them (tbUOM, tblItemGroup): their lists
+    ' in the resource centre and the look-ups read them. The first unit (ID 1) is the one the unit list leaves out.
+    <Fact>
+    Public Sub UnitsAndItemGroupsAreListed()
+        Using session = ProgramSession.Start()
+            Dim main = LogIn(session)
+            session.Execute("INSERT INTO tbUOM (strUOMCode, strDescription, intCompanyID) VALUES ('UNIT', 'Unit', @p0), ('PCS', 'Pieces', @p0)", Globals.g_CompanyID)
+            session.Execute("INSERT INTO tblItemGroup (strCode, strDesc, intStatusID, intCompanyID) VALUES ('TOOLS', 'Tools', 1, @p0), ('OLD', 'Old', 0, @p0)", Globals.g_CompanyID)
+            For Each screen In {New With {.Node = "String_FrmMain_tvRC_ndItem_nd14_Text", .Viewer = "frmUOMMaint", .Code = "PCS"},
+                                New With {.Node = "String_FrmMain_tvRC_ndItem_nd09_Text", .Viewer = "frmItemGroupMint", .Code = "OLD"}}
+                main.CallSettingsScreen(screen.Node)
+                Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, screen.Viewer)
+                Dim list = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView)
+                Assert.Equal(screen.Code, CStr(list(0)(1)))
+            Next
+            Assert.Equal("PCS", CStr(Common.LookupUOM(session.Db, Globals.g_CompanyID, "pcs", True)("UOM_code")))
+            ' The group boxes list the active groups only.
+            Assert.Equal({"TOOLS"}, Common.LookupItemGroup(session.Db, Globals.g_CompanyID, False).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("item_group_code"))).ToArray())
+        End Using
+    End Sub
+
     ' J10: the items' navigation link lists the items clsItemMaster keeps (a voided one on the void tab).
     <Fact>
     Public Sub ItemLinkListsTheItems()

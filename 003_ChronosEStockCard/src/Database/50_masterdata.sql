@@ -272,7 +272,17 @@ CREATE TABLE tbUOM (
     dtReserveCol12 nvarchar(50) NULL,
     StrReserveCol13 nvarchar(255) NULL,
     StrReserveCol14 nvarchar(255) NULL,
-    StrReserveCol15 nvarchar(255) NULL
+    StrReserveCol15 nvarchar(255) NULL,
+    -- the unit list, its look-ups and checks (Common.LookupUOM, LookupUOMDetail, clsDataChecking): the same unit under their names
+    ID AS (intUOMID),
+    uom_id AS (intUOMID),
+    UOM AS (strUOMCode),
+    UOM_Code AS (strUOMCode),
+    Description AS (strDescription),
+    CompanyID AS (intCompanyID),
+    company_id AS (intCompanyID),
+    Void AS (CASE WHEN intRecordStatus >= 128 THEN 1 ELSE 0 END),
+    active AS (CASE WHEN intRecordStatus >= 128 THEN 0 ELSE 1 END)
 );
 GO
 
@@ -348,7 +358,12 @@ CREATE TABLE tblItemGroup (
     dtReserveCol12 nvarchar(50) NULL,
     StrReserveCol13 nvarchar(255) NULL,
     StrReserveCol14 nvarchar(255) NULL,
-    StrReserveCol15 nvarchar(255) NULL
+    StrReserveCol15 nvarchar(255) NULL,
+    -- the group list and look-ups (Common.LookupItemGroup, GlobalVariable.tbItemGroup; Void sets intStatusID 0)
+    item_group_code AS (strCode),
+    item_group_desc AS (strDesc),
+    company_id AS (intCompanyID),
+    active AS (CASE WHEN intStatusID = 0 THEN 0 ELSE 1 END)
 );
 GO
 
