@@ -167,6 +167,7 @@ Public Class StartTests
                 Try
                     Dim port = service.StandardOutput.ReadLine().Split(" "c)(1)
                     Dim settings = GetType(XtraFrmLogin).Assembly.GetType("Chronos.EStockCard.My.MySettings", True).GetProperty("Default").GetValue(Nothing)
+                    Dim url = settings("eStockCard3_eStockCardOnlineActivation_Activation")
                     settings("eStockCard3_eStockCardOnlineActivation_Activation") = "http://127.0.0.1:" & port & "/eStockCardOnlineActivation/Activation.asmx"
                     Dim mgr = Globals.g_LicenseManager
                     Dim files = {mgr.g_licenseFileName, mgr.g_CounterFileName}
@@ -187,6 +188,7 @@ Public Class StartTests
                     Assert.True(frm.m_canceled)
                     Assert.Equal(before, files.Select(Function(f) If(IO.File.Exists(f), IO.File.ReadAllBytes(f), Nothing)).ToList())
                     frm.Close()
+                    settings("eStockCard3_eStockCardOnlineActivation_Activation") = url
                 Finally
                     service.Kill()
                 End Try
