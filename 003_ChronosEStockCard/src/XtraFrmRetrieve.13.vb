@@ -224,34 +224,34 @@ Partial Public Class XtraFrmRetrieve
             If frmLoc.Canceled = False Then
                 selectedItemCodes = frmLoc.SelectedLocationList
 
-                m_SearchResult.m_strLocationCodeFilter = New StringBuilder
-                m_SearchResult.m_strDisplayLocationCodeFilter = New StringBuilder
+                m_AdvanceSearchCriteria.m_strLocationCodeFilter = New StringBuilder
+                m_AdvanceSearchCriteria.m_strDisplayLocationCodeFilter = New StringBuilder
 
                 ' On confirm, the codes are joined with LocationCodeSeparator into
                 ' selectedLocationCode. Each code is also quoted and comma-separated into both
                 ' filters, the query filter using GetPreFixApostrophe and the display filter the
                 ' raw code.
-                m_SearchResult.m_SearchOK = True
+                m_AdvanceSearchCriteria.m_SearchOK = True
                 For i = 0 To selectedItemCodes.Count - 1
                     If i <> 0 Then
                         selectedLocationCode = selectedLocationCode + LocationCodeSeparator
-                        m_SearchResult.m_strLocationCodeFilter.Append(", ")
-                        m_SearchResult.m_strDisplayLocationCodeFilter.Append(", ")
+                        m_AdvanceSearchCriteria.m_strLocationCodeFilter.Append(", ")
+                        m_AdvanceSearchCriteria.m_strDisplayLocationCodeFilter.Append(", ")
                     End If
 
                     selectedLocationCode = selectedLocationCode + selectedItemCodes.Item(i).ToString
-                    m_SearchResult.m_strLocationCodeFilter.Append("'")
-                    m_SearchResult.m_strLocationCodeFilter.Append(GetPreFixApostrophe(selectedItemCodes.Item(i).ToString))
-                    m_SearchResult.m_strLocationCodeFilter.Append("'")
-                    m_SearchResult.m_strDisplayLocationCodeFilter.Append("'")
-                    m_SearchResult.m_strDisplayLocationCodeFilter.Append(selectedItemCodes.Item(i).ToString)
-                    m_SearchResult.m_strDisplayLocationCodeFilter.Append("'")
+                    m_AdvanceSearchCriteria.m_strLocationCodeFilter.Append("'")
+                    m_AdvanceSearchCriteria.m_strLocationCodeFilter.Append(GetPreFixApostrophe(selectedItemCodes.Item(i).ToString))
+                    m_AdvanceSearchCriteria.m_strLocationCodeFilter.Append("'")
+                    m_AdvanceSearchCriteria.m_strDisplayLocationCodeFilter.Append("'")
+                    m_AdvanceSearchCriteria.m_strDisplayLocationCodeFilter.Append(selectedItemCodes.Item(i).ToString)
+                    m_AdvanceSearchCriteria.m_strDisplayLocationCodeFilter.Append("'")
                 Next
             Else
                 ' On cancel, both filters and the code are cleared, and m_SearchOK keeps its
                 ' previous value.
-                m_SearchResult.m_strLocationCodeFilter = New StringBuilder
-                m_SearchResult.m_strDisplayLocationCodeFilter = New StringBuilder
+                m_AdvanceSearchCriteria.m_strLocationCodeFilter = New StringBuilder
+                m_AdvanceSearchCriteria.m_strDisplayLocationCodeFilter = New StringBuilder
                 selectedLocationCode = String.Empty
             End If
 
@@ -273,28 +273,28 @@ Partial Public Class XtraFrmRetrieve
             If frmLocationInBin.Canceled = False Then
                 SelectedLocFromBin = frmLocationInBin.SelectedLocationList
 
-                m_SearchResult.m_strLocationCodeFilter = New StringBuilder
-                m_SearchResult.m_strDisplayLocationCodeFilter = New StringBuilder
+                m_AdvanceSearchCriteria.m_strLocationCodeFilter = New StringBuilder
+                m_AdvanceSearchCriteria.m_strDisplayLocationCodeFilter = New StringBuilder
 
-                m_SearchResult.m_SearchOK = True
+                m_AdvanceSearchCriteria.m_SearchOK = True
                 For intIndex = 0 To SelectedLocFromBin.Count - 1
                     If intIndex <> 0 Then
                         selectedLocationCode = selectedLocationCode + LocationCodeSeparator
-                        m_SearchResult.m_strLocationCodeFilter.Append(", ")
-                        m_SearchResult.m_strDisplayLocationCodeFilter.Append(", ")
+                        m_AdvanceSearchCriteria.m_strLocationCodeFilter.Append(", ")
+                        m_AdvanceSearchCriteria.m_strDisplayLocationCodeFilter.Append(", ")
                     End If
 
                     selectedLocationCode = selectedLocationCode + SelectedLocFromBin.Item(intIndex).ToString
-                    m_SearchResult.m_strLocationCodeFilter.Append("'")
-                    m_SearchResult.m_strLocationCodeFilter.Append(GetPreFixApostrophe(SelectedLocFromBin.Item(intIndex).ToString))
-                    m_SearchResult.m_strLocationCodeFilter.Append("'")
-                    m_SearchResult.m_strDisplayLocationCodeFilter.Append("'")
-                    m_SearchResult.m_strDisplayLocationCodeFilter.Append(SelectedLocFromBin.Item(intIndex).ToString)
-                    m_SearchResult.m_strDisplayLocationCodeFilter.Append("'")
+                    m_AdvanceSearchCriteria.m_strLocationCodeFilter.Append("'")
+                    m_AdvanceSearchCriteria.m_strLocationCodeFilter.Append(GetPreFixApostrophe(SelectedLocFromBin.Item(intIndex).ToString))
+                    m_AdvanceSearchCriteria.m_strLocationCodeFilter.Append("'")
+                    m_AdvanceSearchCriteria.m_strDisplayLocationCodeFilter.Append("'")
+                    m_AdvanceSearchCriteria.m_strDisplayLocationCodeFilter.Append(SelectedLocFromBin.Item(intIndex).ToString)
+                    m_AdvanceSearchCriteria.m_strDisplayLocationCodeFilter.Append("'")
                 Next
             Else
-                m_SearchResult.m_strLocationCodeFilter = New StringBuilder
-                m_SearchResult.m_strDisplayLocationCodeFilter = New StringBuilder
+                m_AdvanceSearchCriteria.m_strLocationCodeFilter = New StringBuilder
+                m_AdvanceSearchCriteria.m_strDisplayLocationCodeFilter = New StringBuilder
                 selectedLocationCode = String.Empty
             End If
 
@@ -449,7 +449,7 @@ Partial Public Class XtraFrmRetrieve
         ShowMultipleRetrieval()
 
         ' The search only runs after the multiple retrieval dialog reports a confirmed selection.
-        If Not m_SearchResult Is Nothing And m_SearchResult.m_SearchOK = True Then
+        If Not m_AdvanceSearchCriteria Is Nothing And m_AdvanceSearchCriteria.m_SearchOK = True Then
             cmdSearch.Focus()
             SearchStock(True)
         End If

@@ -10,7 +10,7 @@ Imports DevExpress.XtraReports
 Partial Public Class XtraFrmRetrieve
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Private m_AdvanceSearchCriteria As AdvancedSearchResult
+    Private m_AdvanceSearchCriteria As New AdvancedSearchResult
     Private m_SearchStockOutResult As SearchOUTResult
     Private m_DS As DataSet
     Private mProgressForm As XtrafrmProgress

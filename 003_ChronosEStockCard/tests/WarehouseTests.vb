@@ -187,6 +187,22 @@ Public Class WarehouseTests
         End Using
     End Sub
 
+    ' J20: the plain stock search needs no advanced search first: it builds its stock filter into the
+    ' criteria (XtraFrmRetrieve.3.vb:29) and stops at the field rows m_DS, which nothing fills (.3.vb:31).
+    ' A location pick on the OUT screen fills the same criteria the search reads.
+    <Fact>
+    Public Sub StockOutPlainSearchBuildsItsFilterIntoTheCriteria()
+        Using s = ProgramSession.Start()
+            Press(OperationMenu(), "cmdOUT")
+            Dim frm = Globals.g_MainForm.frmOUTScreen
+            Dim criteria = CType(frm.GetType.GetField("m_AdvanceSearchCriteria", Any).GetValue(frm), AdvancedSearchResult)
+            criteria.m_strStockTableFilter.Append("left from before")
+            Dim stopped = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Press(frm, "cmdSearch"))
+            Assert.Contains("BuildStockTableFilter", stopped.InnerException.StackTrace)
+            Assert.Equal(String.Empty, criteria.m_strStockTableFilter.ToString)
+        End Using
+    End Sub
+
     ' J20 and J25: the OUT screen (operation menu) and the stock edit screen (utilities tree) open in their tabs.
     <Fact>
     Public Sub StockOutAndStockEditOpenInTabs()
