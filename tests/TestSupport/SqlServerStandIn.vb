@@ -59,6 +59,8 @@ Public Class SqlServerStandIn
             m_process.WaitForExit(5000)
         Catch
         End Try
+        ' A later stand-in may get the same port: pooled connections to this one must not be reused.
+        Data.SqlClient.SqlConnection.ClearAllPools()
         Try
             Directory.Delete(DataFolder, True)
         Catch
