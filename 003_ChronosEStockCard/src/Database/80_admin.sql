@@ -224,24 +224,3 @@ CREATE TABLE ModuleList (
     ModuleName nvarchar(100) NULL
 );
 GO
-
--- Currencies the system settings offer (Common.LookupCurrency); created here unless an earlier
--- file has them.
-IF OBJECT_ID('tblCurrency') IS NULL
-CREATE TABLE tblCurrency (
-    CurrencyID int IDENTITY(1,1) PRIMARY KEY,
-    Code nvarchar(20) NULL,
-    DESC_1 nvarchar(100) NULL,
-    DESC_2 nvarchar(100) NULL,
-    Blank_1 nvarchar(100) NULL
-);
-GO
-IF OBJECT_ID('tblCurrencyStatus') IS NULL
-CREATE TABLE tblCurrencyStatus (
-    CurrencyStatus int NULL,
-    Code nvarchar(20) NULL,
-    DESC_1 nvarchar(100) NULL,
-    DESC_2 nvarchar(100) NULL,
-    Blank_1 nvarchar(100) NULL
-);
-GO

@@ -648,51 +648,6 @@ CREATE VIEW vw_tblpurchasepaytxn_revision_master AS
     SELECT r.*, r.SuppName AS Companyname FROM tblPurchasePayTxn_Revision_Master r;
 GO
 
--- ---------------------------------------------------------------- lookups the purchase screens load
--- Currencies as Common.LookupCurrency lists them (the company's, and the status rows); created here
--- unless an earlier file has them.
-IF OBJECT_ID('tblCurrency') IS NULL
-CREATE TABLE tblCurrency (
-    CurrencyID int IDENTITY(1,1) PRIMARY KEY,
-    CurrencyCode nvarchar(10) NULL,
-    Code nvarchar(10) NULL,
-    DESC_1 nvarchar(100) NULL,
-    DESC_2 nvarchar(100) NULL,
-    Blank_1 nvarchar(100) NULL,
-    Blank_2 nvarchar(100) NULL,
-    CompanyID int NULL
-);
-GO
-IF OBJECT_ID('tblCurrencyStatus') IS NULL
-CREATE TABLE tblCurrencyStatus (
-    CurrencyStatus int NOT NULL,
-    Code nvarchar(10) NULL,
-    DESC_1 nvarchar(100) NULL,
-    DESC_2 nvarchar(100) NULL,
-    Blank_1 nvarchar(100) NULL
-);
-GO
--- Payment terms as Common.LookupPaymentTerm lists them.
-IF OBJECT_ID('tblPaymentTerm') IS NULL
-CREATE TABLE tblPaymentTerm (
-    PaymentTermID int IDENTITY(1,1) PRIMARY KEY,
-    Code nvarchar(50) NULL,
-    Desc_1 nvarchar(100) NULL,
-    Desc_2 nvarchar(100) NULL,
-    DESC_3 nvarchar(100) NULL,
-    CompanyID int NULL
-);
-GO
-IF OBJECT_ID('tblPaymentTermStatus') IS NULL
-CREATE TABLE tblPaymentTermStatus (
-    PaymentTermsStatus int NOT NULL,
-    Code nvarchar(50) NULL,
-    Desc_1 nvarchar(100) NULL,
-    Desc_2 nvarchar(100) NULL,
-    DESC_3 nvarchar(100) NULL
-);
-GO
-
 -- The goods receiving revisions as the goods return reads them (its line's latest approved receipt).
 CREATE VIEW eStockCard_GRN_rev AS
     SELECT strTxnNo AS txnno, intRevTxnNo AS RevTxnNo, strStatus AS status, intCompanyID AS CompanyID FROM m_GoodsReceivingRev;
