@@ -103,8 +103,9 @@ Public Class AlertsLabelsTests
     End Sub
 
     ' J51: the alert viewer (the operations tree's alert entry) lists the week's messages while
-    ' workstation alerts are on (the switch J49 saves); a ticked one is copied to the archive.
-    ' (Delete picks its tab by a caption the tabs never carry: the captions' resources are hidden.)
+    ' workstation alerts are on (the switch J49 saves); Delete on the inventory tab copies the
+    ' ticked one to the archive. The live row stays: the given SQL that should clear it is an
+    ' UPDATE without SET (clsAlertMsg.vb:392). (The shelf-life and reserve tabs' captions are hidden.)
     <Fact>
     Public Sub AlertMessagesAreListedAndArchived()
         Using session = ProgramSession.Start()
@@ -121,10 +122,11 @@ Public Class AlertsLabelsTests
             Dim grid = Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcInv")
             Dim shown = CType(grid.DataSource, DataView)
             Assert.Equal(2, shown.Count)
-            Dim ticked = New clsAlertMsg()
-            ticked.AddRow(CInt(shown.Cast(Of DataRowView).Single(Function(r) CStr(r("item_code")) = "A100")("msg_id")))
-            Assert.True(ticked.ArchiveAlertMessageInventory(Globals.g_DbConnection, ticked.GetRow))
+            shown.Cast(Of DataRowView).Single(Function(r) CStr(r("item_code")) = "A100")("fl_select") = True
+            Dim said = Answering(Sub() Ctl(Of Button)(frm, "cmdDelete").PerformClick())
+            Assert.Equal(1, said.Count)
             Assert.Equal("A100", Rows(server, "SELECT ref2 FROM alert_message_archive_Inventory").Rows.Cast(Of DataRow).Single()(0))
+            Assert.Equal(2, CType(grid.DataSource, DataView).Count)
             frm.Close()
         End Using
     End Sub
