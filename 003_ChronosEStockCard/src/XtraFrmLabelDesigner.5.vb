@@ -11,7 +11,7 @@ Partial Public Class XtraFrmLabelDesigner
     Private FormMode As String
     Private RecordRow As DataRow    'record which is selected from the listview
 
-    Private oDataSetFormatInfo As DataSet
+    Private oDataSetFormatInfo As New DataSet
     ''' <summary>
     ''' Edits set this to True, and it triggers the unsaved-changes prompt on close.
     ''' </summary>

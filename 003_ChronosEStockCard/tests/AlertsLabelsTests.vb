@@ -226,22 +226,70 @@ Public Class AlertsLabelsTests
     End Sub
 
     ' J52: the label designer (the navigation bar's entry) opens with the operations a label can be
-    ' designed for; a designed field can't be saved without a printer, which this host lacks.
+    ' designed for; a text field dragged from the tool box takes the print item, text, font and
+    ' orientation set in the editors. The save then asks for a printer picked from the installed
+    ' ones: this host has none (XtraFrmLabelDesigner.2.vb:142), so nothing is saved.
     <Fact>
-    Public Sub LabelDesignerOpensWithTheOperationsAndAsksForAPrinter()
+    Public Sub LabelFieldIsDesignedAndTheSaveAsksForAPrinter()
         Using session = ProgramSession.Start()
             Dim server = session.Server
             Dim frm As New XtraFrmLabelDesigner With {.TableMode = "New"}
             frm.Show()
+            Dim validated = GetType(Control).GetMethod("OnValidated", BindingFlags.NonPublic Or BindingFlags.Instance)
             Dim operation = Ctl(Of DevExpress.XtraEditors.LookUpEdit)(frm, "OperationLookupEdit")
             Assert.Equal(6, CType(operation.Properties.DataSource, DataTable).Rows.Count)
             operation.EditValue = "ITEMREPRINT"
+            validated.Invoke(operation, {EventArgs.Empty})
             Ctl(Of DevExpress.XtraEditors.TextEdit)(frm, "txtLabelName").Text = "STOCKLBL"
             Dim canvas = Ctl(Of Chronos.CPM.Controls.PCanvas)(frm, "PCanvasLabel")
-            canvas.Controls.Add(New Chronos.CPM.Controls.PTextBox With {.Text = "LABELCODE"})
-            Answering(Sub() Ctl(Of Button)(frm, "cmdSave").PerformClick())
+            Dim dragged As New DataObject(GetType(Chronos.CPM.Controls.PTextBox).FullName, Ctl(Of Chronos.CPM.Controls.PTextBox)(frm, "PTextBox1"))
+            Dim at = canvas.PointToScreen(New Drawing.Point(20, 30))
+            GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(canvas, {New DragEventArgs(dragged, 0, at.X, at.Y, DragDropEffects.Copy, DragDropEffects.Copy)})
+            Ctl(Of DevExpress.XtraEditors.LookUpEdit)(frm, "PrintItemLookupEdit").EditValue = "Free Text"
+            Dim memo = Ctl(Of Control)(frm, "MemoFreeText")
+            memo.Text = "STOCK"
+            validated.Invoke(memo, {EventArgs.Empty})
+            Ctl(Of DevExpress.XtraEditors.ComboBoxEdit)(frm, "FontType").EditValue = "Arial"
+            Dim orientation = Ctl(Of DevExpress.XtraEditors.ComboBoxEdit)(frm, "cmbOrientation")
+            orientation.EditValue = "Landscape"
+            validated.Invoke(orientation, {EventArgs.Empty})
+            Dim field = Assert.Single(canvas.TextBoxes.Cast(Of Chronos.CPM.Controls.PTextBox))
+            Assert.Equal("STOCK", field.Text)
+            Assert.Equal("Arial", field.GetStringProperty(Chronos.CPM.Controls.PTextBox.KEY_FONTNAME))
+            Assert.Equal("Landscape", field.GetStringProperty(Chronos.CPM.Controls.PTextBox.KEY_ORIENTATION))
+            Assert.Equal(0, Ctl(Of DevExpress.XtraEditors.ComboBoxEdit)(frm, "cmbPrinter").Properties.Items.Count)
+            Assert.Equal(1, Answering(Sub() Ctl(Of Button)(frm, "cmdSave").PerformClick()).Count)
             Assert.Equal(0, Rows(server, "SELECT COUNT(*) FROM CPLABELLIBRARYFORMAT").Rows(0)(0))
-            frm.Close()
+            Answering(AddressOf frm.Close, reply:=DialogResult.No)
+        End Using
+    End Sub
+
+    ' J53: the label summary (the utilities tree's label node: StartInitScreen) lists the company's
+    ' designed labels; the operations' label list then stops: the given SQL of
+    ' Common.LookupLabelRelation (Common.3.vb:594) returns setLabel's fb* columns, the screen
+    ' captions OPERATION, EVENT, ... (XtraFrmLabelSummary.vb:304). With no label yet, the screen
+    ' builds its own empty operations list and "<<" asks for a highlighted row.
+    <Fact>
+    Public Sub LabelSummaryListsTheLibraryAndStopsAtTheOperationsList()
+        Using session = ProgramSession.Start()
+            Dim server = session.Server
+            Dim frm As New XtraFrmLabelSummary
+            frm.StartInitScreen()
+            frm.Show()
+            Dim operations = CType(Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gridctrloperationLabel").MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+            Assert.Equal(0, operations.RowCount)
+            Assert.NotNull(operations.Columns("OPERATION"))
+            Assert.False(Ctl(Of Button)(frm, "cmdEditLabel").Enabled)
+            Assert.Equal(1, Answering(Sub() Ctl(Of Button)(frm, "cmdRemovePrintingLabel").PerformClick()).Count)
+            frm.Dispose()
+
+            SeedLabel(server, "ITEMREPRINT")
+            Dim again As New XtraFrmLabelSummary
+            Assert.Throws(Of NullReferenceException)(Sub() again.StartInitScreen())
+            Dim library = CType(Ctl(Of DevExpress.XtraGrid.GridControl)(again, "GridCtrlActiveLabel").DataSource, DataView)
+            Assert.Equal("STOCKLBL", Assert.Single(library.Cast(Of DataRowView))("LABEL_NAME"))
+            Assert.Equal("ITEMREPRINT", library(0)("DISPLAY_NAME"))
+            again.Dispose()
         End Using
     End Sub
 
