@@ -12,7 +12,12 @@ Partial Public Class XtraFrmRetrieve
 
     Private m_AdvanceSearchCriteria As New AdvancedSearchResult
     Private m_SearchStockOutResult As SearchOUTResult
-    Private m_DS As DataSet
+    ' The search-information fields the form loads (CreateRuntimeCustomizeControlForAdvancedSearch).
+    Private ReadOnly Property m_DS As DataSet
+        Get
+            Return DsInField
+        End Get
+    End Property
     Private mProgressForm As XtrafrmProgress
 
 

@@ -168,18 +168,20 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J20: the advanced search's criteria are the ones the OUT screen's item box and stock search use;
-    ' the advanced search dialog itself stops loading at table TSRSRTxnType (Common.14.vb:74), which
-    ' no schema has (master data).
+    ' J20: the advanced search dialog lists the stock transaction types the general editor writes
+    ' (tblSrTxnType, read as TSRSRTxnType); its criteria are the ones the OUT screen's item box and
+    ' stock search use.
     <Fact>
     Public Sub StockOutItemGoesIntoTheAdvancedSearchCriteria()
         Using s = ProgramSession.Start()
             SeedItem(s)
+            s.Execute("INSERT INTO tblSrTxnType (strCode, strDesc, intStatusID, intCompanyID) VALUES ('ISS', 'ISSUE', 1, @p0)", Globals.g_CompanyID)
             Press(OperationMenu(), "cmdOUT")
             Dim frm = Globals.g_MainForm.frmOUTScreen
             Dim adv As New XtraFrmAdvancedSearch With {.TableMode = "SHOWMODE"}
-            Dim load = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() adv.GetType.GetMethod("XtraFrmAdvancedSearch_Load", Any).Invoke(adv, {adv, EventArgs.Empty}))
-            Assert.Contains("TSRSRTxnType", load.InnerException.Message)
+            adv.GetType.GetMethod("XtraFrmAdvancedSearch_Load", Any).Invoke(adv, {adv, EventArgs.Empty})
+            Dim types = Part(Of DevExpress.XtraEditors.Repository.RepositoryItemComboBox)(adv, "oRepositoryComboBoxSRTxnType")
+            Assert.Equal({"ISSUE"}, types.Items.Cast(Of Object).Select(Function(o) o.ToString).ToArray)
             Dim criteria As New AdvancedSearchResult ' what the dialog hands back
             frm.GetType.GetField("m_AdvanceSearchCriteria", Any).SetValue(frm, criteria)
             Part(Of Object)(frm, "ItemLookupEdit").EditValue = "BOLT"
@@ -187,19 +189,26 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J20: the plain stock search needs no advanced search first: it builds its stock filter into the
-    ' criteria (XtraFrmRetrieve.3.vb:29) and stops at the field rows m_DS, which nothing fills (.3.vb:31).
-    ' A location pick on the OUT screen fills the same criteria the search reads.
+    ' J20: the plain search of an item builds its stock-field filter from the search-information
+    ' fields the screen loaded (none defined: no filter) and searches the stock; it stops there:
+    ' clsOUT.SearchStockCommon puts the item filter after "WHERE [LocationCode] = " (clsOUT.vb:460),
+    ' so the stock at A1 is not found, and the empty one-table result is then bound as if it held
+    ' the serial table (XtraFrmRetrieve.4.vb:21). Without an item or field the search is refused.
     <Fact>
-    Public Sub StockOutPlainSearchBuildsItsFilterIntoTheCriteria()
+    Public Sub StockOutPlainSearchRunsTheStockQuery()
         Using s = ProgramSession.Start()
+            SeedItem(s)
+            s.Execute("INSERT INTO StockTable (CompanyID, ItemCode, ItemUOM, LocationCode, Quantity, SerialNo, Status) VALUES (@p0, 'BOLT', 'PCS', 'A1', 5, 'S1', 0)", Globals.g_CompanyID)
+            s.Execute("INSERT INTO LocationBalQtyLimit (CompanyID, LocationCode, ItemCode, ItemUOM, BalanceQty) VALUES (@p0, 'A1', 'BOLT', 'PCS', 5)", Globals.g_CompanyID)
             Press(OperationMenu(), "cmdOUT")
             Dim frm = Globals.g_MainForm.frmOUTScreen
-            Dim criteria = CType(frm.GetType.GetField("m_AdvanceSearchCriteria", Any).GetValue(frm), AdvancedSearchResult)
-            criteria.m_strStockTableFilter.Append("left from before")
+            Press(frm, "cmdSearch")
+            Assert.Equal({"Msg_Title_ERR"}, Said.ToArray)
+            Said.Clear()
+            Part(Of Object)(frm, "ItemLookupEdit").EditValue = "BOLT"
             Dim stopped = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Press(frm, "cmdSearch"))
-            Assert.Contains("BuildStockTableFilter", stopped.InnerException.StackTrace)
-            Assert.Equal(String.Empty, criteria.m_strStockTableFilter.ToString)
+            Assert.Contains("BindDataSetIntoGridView", stopped.InnerException.StackTrace)
+            Assert.Equal({"Msg_Title_INFO"}, Said.ToArray)
         End Using
     End Sub
 

@@ -462,3 +462,12 @@ CREATE TABLE setLocation (
     fbstrLocationID nvarchar(255) NULL
 );
 GO
+
+-- The stock transaction types under the name the OUT screen's advanced search and the task look-ups
+-- read them (Common.LookupSRTxnType, GetTxnTaskCodeFromDesc): the types clsSrTxnType writes.
+CREATE VIEW TSRSRTxnType AS
+SELECT intSrTxnTypeID AS RowNum, strDesc AS Description, CAST(NULL AS nvarchar(255)) AS TableName,
+    CAST(NULL AS nvarchar(255)) AS OuterJoinTable, CAST(0 AS bit) AS IsVoidStock, CAST(0 AS bit) AS IsLimited,
+    strCode AS AltDescp, intCompanyID AS CompanyID
+FROM tblSrTxnType;
+GO
