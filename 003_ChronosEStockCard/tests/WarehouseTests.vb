@@ -212,6 +212,22 @@ Public Class WarehouseTests
         End Using
     End Sub
 
+    ' J25: the stock edit screen opened from the utilities tree reads the currencies (tblCurrency and
+    ' tblCurrencyStatus); its set-up then stops at the supplier look-up, whose SQL is blank in the
+    ' first commit (Common.11.vb:198), and shows that error.
+    <Fact>
+    Public Sub StockEditLoadsCurrenciesAndStopsAtTheSupplierLookup()
+        Using s = ProgramSession.Start()
+            s.Execute("INSERT INTO tblCurrency (Code, DESC_1, CompanyID) VALUES ('USD', 'US Dollar', @p0)", Globals.g_CompanyID)
+            s.Execute("INSERT INTO tblCurrencyStatus (CurrencyStatus, Code, DESC_1) VALUES (1, 'ALL', 'All currencies')")
+            OperationMenu()
+            GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", Any).Invoke(Globals.g_MainForm, {New TreeNode("Stock Edit")})
+            Dim currencies = Part(Of DataSet)(Globals.g_MainForm.frmStockEdit, "m_dsCurrency").Tables(0)
+            Assert.Equal({"USD", "ALL"}, currencies.Rows.Cast(Of DataRow).Select(Function(r) r("Code").ToString).Where(Function(c) c <> "").ToArray)
+            Assert.Equal({"Msg_Title_ERR"}, Said.ToArray)
+        End Using
+    End Sub
+
     ' J20 and J25: the OUT screen (operation menu) and the stock edit screen (utilities tree) open in their tabs.
     <Fact>
     Public Sub StockOutAndStockEditOpenInTabs()
@@ -235,16 +251,41 @@ Public Class WarehouseTests
         Return ds
     End Function
 
-    ' J26: a sheet row's item is checked against the item master (view Item). Its location is checked
-    ' first against table Location (Common.8.vb:53), which no schema has, and its unit against the
-    ' migration's table UOM, whose columns differ (Common.8.vb:135).
+    ' J26: a sheet row's location, item and unit are checked against the locations the location
+    ' screen writes (view Location), the item master (view Item) and the units (UOM).
     <Fact>
     Public Sub ImportChecksRowsAgainstTheMasterData()
         Using s = ProgramSession.Start()
             SeedItem(s)
+            s.Execute("INSERT INTO nDownLoad_Location (strLocationCode, intStatus) VALUES ('A1', 1)")
+            s.Execute("INSERT INTO nDownLoad_Location (strLocationCode, intStatus) VALUES ('OLD', 0)")
+            s.Execute("INSERT INTO UOM (code, company_id) VALUES ('PCS', @p0)", Globals.g_CompanyID)
             s.Db.OpenDB() ' the import opens the connection before its row checks
+            Assert.True(Common.IsValidLocationCode(s.Db, "A1", False))
+            Assert.False(Common.IsValidLocationCode(s.Db, "OLD", False))
             Assert.True(Common.IsValidItemCode(s.Db, "BOLT", Globals.g_CompanyID, False))
             Assert.False(Common.IsValidItemCode(s.Db, "NUT", Globals.g_CompanyID, False))
+            Assert.True(Common.IsValidUOM(s.Db, "PCS", Globals.g_CompanyID, False))
+            Assert.False(Common.IsValidUOM(s.Db, "BOX", Globals.g_CompanyID, False))
+        End Using
+    End Sub
+
+    ' J26: a row of an unknown location is only logged; a row that passes the checks goes on to
+    ' ValidateLoc and stops where the import reads table ItemBalQty of the location result, which
+    ' ValidateLoc (clsINTran.vb:240) never makes (clsIN.2.vb:148, both first commit): nothing is written.
+    <Fact>
+    Public Sub ImportOfAValidRowStopsAfterTheChecks()
+        Using s = ProgramSession.Start()
+            SeedItem(s)
+            s.Execute("INSERT INTO nDownLoad_Location (strLocationCode, intStatus) VALUES ('A1', 1)")
+            s.Execute("INSERT INTO UOM (code, company_id) VALUES ('PCS', @p0)", Globals.g_CompanyID)
+            Dim ds = Sheet("LocationCode", "ItemCode", "ItemUOM", "Quantity")
+            ds.Tables("IN").Rows.Add("Z9", "BOLT", "PCS", "5")
+            Dim msg As String = String.Empty
+            Assert.Equal(0, New clsIN().ImportInventoryUsingExcelFile(s.Db, ds, msg))
+            ds.Tables("IN").Rows.Add("A1", "BOLT", "PCS", "5")
+            Assert.Throws(Of NullReferenceException)(Sub() Call New clsIN().ImportInventoryUsingExcelFile(s.Db, ds, msg))
+            Assert.Equal(0, CInt(s.Scalar("SELECT COUNT(*) FROM StockTable")))
         End Using
     End Sub
 

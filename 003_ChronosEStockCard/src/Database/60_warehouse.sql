@@ -471,3 +471,19 @@ SELECT intSrTxnTypeID AS RowNum, strDesc AS Description, CAST(NULL AS nvarchar(2
     strCode AS AltDescp, intCompanyID AS CompanyID
 FROM tblSrTxnType;
 GO
+
+-- The locations under the name the opening-inventory import checks each sheet row against
+-- (Common.IsValidLocationCode): the ones clsLocation.InsertLocation writes; none is the initial
+-- location, an active one has status 1 (as tblLocation reads it).
+CREATE VIEW Location AS
+SELECT strLocationCode AS LocationCode, strLocationDesc AS LocationDesc, 0 AS IsLocationInitial,
+    CASE WHEN intStatus IS NULL OR intStatus = 1 THEN 1 ELSE 0 END AS IsActive
+FROM nDownLoad_Location;
+GO
+
+-- The migration's units (UOM: code, company_id) under the names the import's unit check reads
+-- them (Common.IsValidUOM: UOMCode, CompanyID).
+ALTER TABLE UOM ADD UOMCode AS code;
+GO
+ALTER TABLE UOM ADD CompanyID AS company_id;
+GO
