@@ -168,6 +168,19 @@ Public Class WarehouseTests
         End Using
     End Sub
 
+    ' J23: the operation menu's cycle-count entry creates the stock-take screen, whose designer
+    ' builds its dock panel's ID from a hidden string (XtraFrmStockTake.Designer.vb:733,
+    ' ResourceStrings.GetString(3512062)): no Guid, so the screen is never made.
+    <Fact>
+    Public Sub StockTakeStopsAtItsHiddenDockPanelId()
+        Using s = ProgramSession.Start()
+            Dim stopped = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Press(OperationMenu(), "cmdCycleCount"))
+            Assert.IsType(Of FormatException)(stopped.InnerException)
+            Assert.Contains("XtraFrmStockTake.InitializeComponent", stopped.InnerException.StackTrace)
+            Assert.Null(Globals.g_MainForm.frmStockTakeAdjustment)
+        End Using
+    End Sub
+
     ' J20: the advanced search dialog lists the stock transaction types the general editor writes
     ' (tblSrTxnType, read as TSRSRTxnType); its criteria are the ones the OUT screen's item box and
     ' stock search use.
