@@ -22,8 +22,10 @@ Public Class WarehouseTests
         c.GetType.GetMethod("PerformClick").Invoke(c, Nothing)
     End Sub
 
-    ' The screens tell the user with message boxes; this answers each one and keeps its caption.
+    ' The screens tell the user with message boxes; this answers each one and keeps its caption
+    ' (Said) and its text (Told).
     Private Shared ReadOnly Said As New List(Of String)
+    Private Shared ReadOnly Told As New List(Of String)
     Private Shared WithEvents Answerer As New Timer With {.Interval = 100}
     Public Sub Dispose() Implements IDisposable.Dispose
         Answerer.Stop()
@@ -34,6 +36,7 @@ Public Class WarehouseTests
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If f.Modal AndAlso f.Visible Then
                 Said.Add(f.Text)
+                Told.Add(CStr(f.GetType.GetField("msgbox_text", Any)?.GetValue(f)))
                 f.DialogResult = DialogResult.OK
                 f.Close()
             End If
@@ -46,6 +49,7 @@ Public Class WarehouseTests
         Globals.g_ProductArray = New ProductEditionLimitControl(String.Empty)
         Globals.g_MainForm = New XtraFrmMain
         Said.Clear()
+        Told.Clear()
         Answerer.Start()
         Return New XtraUserCtrlOperationMenu
     End Function
@@ -65,7 +69,9 @@ Public Class WarehouseTests
     End Function
 
     ' J24: the stock found is ticked, given B1 and saved as an open transfer (before and after lines),
-    ' then voided. (Confirm stops where the OUT posting's additional-info table lacks the Field column.)
+    ' then voided. Confirm fails and leaves it open: the OUT posting fills the additional-info table
+    ' of clsStockRelease.CreateAdditionalStockRetrieveTable (clsStockRelease.vb:812, columns Fld1..Remark)
+    ' with columns Field/Type/Mandatory/Value (ClsStockTransfer.vb:1000), both first commit.
     <Fact>
     Public Sub TransferOfFoundStockIsSavedOpenAndVoided()
         Using s = ProgramSession.Start()
@@ -76,6 +82,10 @@ Public Class WarehouseTests
             Assert.Equal(1, CInt(s.Scalar("SELECT StatusCode FROM S_StockTransferMaster WHERE TxnNo = @p0", txn)))
             Assert.Equal("A1", CStr(s.Scalar("SELECT LocationCode FROM S_StockTransferDetailBefore WHERE TxnNo = @p0", txn)))
             Assert.Equal("B1", CStr(s.Scalar("SELECT LocationCode FROM S_StockTransferDetailAfter WHERE TxnNo = @p0", txn)))
+            Press(frm, "cmdConfirm")
+            Assert.Equal({"Msg_Title_INFO", "eStockCard", "Msg_Title_ERR"}, Said.ToArray)
+            Assert.Contains("Field", Told(1))
+            Assert.Equal(1, CInt(s.Scalar("SELECT StatusCode FROM S_StockTransferMaster WHERE TxnNo = @p0", txn)))
             Press(frm, "cmdVoid")
             Assert.Equal(2, CInt(s.Scalar("SELECT StatusCode FROM S_StockTransferMaster WHERE TxnNo = @p0", txn)))
         End Using
@@ -238,6 +248,7 @@ Public Class WarehouseTests
             Dim currencies = Part(Of DataSet)(Globals.g_MainForm.frmStockEdit, "m_dsCurrency").Tables(0)
             Assert.Equal({"USD", "ALL"}, currencies.Rows.Cast(Of DataRow).Select(Function(r) r("Code").ToString).Where(Function(c) c <> "").ToArray)
             Assert.Equal({"Msg_Title_ERR"}, Said.ToArray)
+            Assert.Contains("SourceTable", Told(0)) ' the blank Fill(ds, "") of LookupSupplier
         End Using
     End Sub
 
