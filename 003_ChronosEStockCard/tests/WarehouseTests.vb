@@ -214,7 +214,7 @@ Public Class WarehouseTests
 
     ' J20: the plain search of an item builds its stock-field filter from the search-information
     ' fields the screen loaded (none defined: no filter) and searches the stock; it stops there:
-    ' clsOUT.SearchStockCommon puts the item filter after "WHERE [LocationCode] = " (clsOUT.vb:460),
+    ' clsOUT.SearchStockCommon puts the item filter after "WHERE [LocationCode] = " (clsOUT.vb:464),
     ' so the stock at A1 is not found, and the empty one-table result is then bound as if it held
     ' the serial table (XtraFrmRetrieve.4.vb:21). Without an item or field the search is refused.
     <Fact>
