@@ -221,6 +221,56 @@ Public Class AdminTests
         End Using
     End Sub
 
+    ' J60: the sample database window (navigation Install Sample Database) lists the samples of the
+    ' list at the download address (a file:// folder on this machine standing for the web site),
+    ' downloads the one ticked, backs the current database up and restores the sample over it. The
+    ' sample is a backup the product made; the company added after it is gone once it is installed.
+    <Fact>
+    Public Sub SampleDatabaseIsDownloadedAndRestoredOverTheCurrentOne()
+        Using session = ProgramSession.Start()
+            Dim web = IO.Path.Combine(session.Server.DataFolder, "web")
+            Assert.Equal(clsDatabaseMainTask.DBTaskStatus.Success, New clsDatabaseMainTask(session.Db).BackupDatabase(web, "Sample_DB"))
+            Dim sample = New Uri(IO.Path.Combine(web, "Sample_DB.bak")).AbsoluteUri
+            IO.File.WriteAllText(IO.Path.Combine(web, "samples.xml"),
+                "<Databases><eStockCard3><File><Name>Sample_DB.bak</Name><Updated>2026-01-01</Updated><Size>1</Size><Extracted>0</Extracted>" &
+                "<Path>web</Path><Url>" & sample & "</Url></File></eStockCard3></Databases>")
+            session.Execute("INSERT INTO tblCompany (StrCompanyCode, StrCompanyName) VALUES ('AS', 'After sample')")
+            ' The download address and list name are settings; the files land under the user's data folder.
+            Dim settings = ProgramSettings()
+            Dim saved = {"c_downloadPath", "sampleFile", "datafiledir"}.ToDictionary(Function(n) n, Function(n) settings(n))
+            Dim dataHome = Environment.GetEnvironmentVariable("XDG_DATA_HOME")
+            Environment.SetEnvironmentVariable("XDG_DATA_HOME", IO.Path.Combine(session.Server.DataFolder, "home"))
+            settings("c_downloadPath") = New Uri(web & "/").AbsoluteUri
+            settings("sampleFile") = "samples.xml"
+            settings("datafiledir") = "\SQLScripts"
+            Using answers As New DialogAnswer(DialogResult.OK),
+                  putBack As New DisposeAction(Sub()
+                                                   For Each kv In saved : settings(kv.Key) = kv.Value : Next
+                                                   Environment.SetEnvironmentVariable("XDG_DATA_HOME", dataHome)
+                                               End Sub)
+                Dim frm As New XtraFrmSampleDatabaseContainer
+                frm.Show()
+                Application.DoEvents()
+                Dim ctrl = M(frm, "ctrlInstallSample")
+                M(ctrl, "cmdGetSample").PerformClick()
+                Dim grid = CType(M(ctrl, "gvSample"), GridView)
+                Assert.Equal("Sample_DB.bak", grid.GetRowCellValue(0, "DBFileName"))
+                grid.SetRowCellValue(0, "IsSelect", True)
+                M(ctrl, "cmdInstalSample").PerformClick()
+                Dim until = Date.Now.AddSeconds(30)
+                Do Until CStr(ctrl.ProcessState) = "You done so far..." OrElse Date.Now > until
+                    Application.DoEvents()
+                    Threading.Thread.Sleep(10)
+                Loop
+                Assert.Equal({Resource("Msg_Title_INFO") & "|OK"}, answers.Shown.Distinct())
+                frm.Close()
+            End Using
+            ' The database it replaced was backed up first, into the sample folder.
+            Assert.Single(IO.Directory.GetFiles(IO.Path.Combine(session.Server.DataFolder, "home"), "Backup only*.bak", IO.SearchOption.AllDirectories))
+            Assert.Equal(1, session.Scalar("SELECT COUNT(*) FROM tblCompany"))
+        End Using
+    End Sub
+
     ' J59: the export wizard writes the checked columns of a table its catalogue (tblGLTable,
     ' tblGLColumn) offers to a CSV file, header (database column names) first; the catalogue and its table are seeded.
     <Fact>

@@ -97,12 +97,15 @@ Public Class clsDatabaseMainTask
         Dim strInstanceMSSQL As String = String.Empty
         Dim strInstanceName As String = General.GetSQLServerRegistryPath()
         Dim regKey As RegistryKey
+        ' Each key is closed once read: Mono keeps the values of a key left open, so a later
+        ' backup or restore in the same run would read them as they were.
         ' Maps the instance name to its folder key. If the key exists but holds no value for
         ' g_DBInstanceName, the default folder MSSQL.1 is used.
         regKey = Registry.LocalMachine.OpenSubKey(strInstanceName & "\Instance Names\SQL")
 
         If regKey IsNot Nothing Then
             Dim strValue As String = CStr(regKey.GetValue(General.g_DBInstanceName))
+            regKey.Close()
             If strValue IsNot Nothing Then
                 strInstanceMSSQL = strValue
             Else
@@ -116,6 +119,7 @@ Public Class clsDatabaseMainTask
 
         If regKey IsNot Nothing Then
             Dim strValue As String = CStr(regKey.GetValue("BackupDirectory"))
+            regKey.Close()
             If strValue IsNot Nothing Then
                 Dim strDefaultBackupFileName As String = String.Empty
                 strDefaultBackupFileName = strValue & "\" & BackupFileName & ".bak"
@@ -255,6 +259,7 @@ Public Class clsDatabaseMainTask
         regKey = Registry.LocalMachine.OpenSubKey(strInstanceName & "\Instance Names\SQL")
         If regKey IsNot Nothing Then
             Dim strValue As String = CStr(regKey.GetValue(General.g_DBInstanceName))
+            regKey.Close()
             If strValue IsNot Nothing Then
                 strInstanceMSSQL = strValue
             Else
@@ -265,6 +270,7 @@ Public Class clsDatabaseMainTask
         regKey = Registry.LocalMachine.OpenSubKey(strInstanceName & "\" & strInstanceMSSQL & "\MSSQLServer")
         If regKey IsNot Nothing Then
             Dim strValue As String = CStr(regKey.GetValue("BackupDirectory"))
+            regKey.Close()
             If strValue IsNot Nothing Then
                 'copy backup file from other location to SQL location
                 If RestoreDirectory.EndsWith("\") = False Then
