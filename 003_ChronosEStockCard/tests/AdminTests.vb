@@ -271,6 +271,50 @@ Public Class AdminTests
         End Using
     End Sub
 
+    ' J58: the import wizard (navigation Import) reads a comma separated file, offers the tables it
+    ' imports into, maps the file's columns to the product table's and Finish writes the rows.
+    ' Without a path it stays on the settings step; Finish with nothing mapped writes nothing.
+    <Fact>
+    Public Sub ImportWritesTheMappedColumnsOfTheFileIntoTheProducts()
+        Using session = ProgramSession.Start()
+            Dim file = IO.Path.Combine(session.Server.DataFolder, "items.csv")
+            IO.File.WriteAllLines(file, {"Code,Description,Ignored", "A-1,Anchor bolt,x", "B-2,Bolt steel,y"})
+            Globals.g_MainForm = New XtraFrmMain
+            Using answers As New DialogAnswer(DialogResult.OK), noMain As New DisposeAction(Sub() Globals.g_MainForm = Nothing)
+                Dim nav = CType(M(Globals.g_MainForm, "NvImport"), DevExpress.XtraNavBar.NavBarItem)
+                Dim link = If(nav.Links.FirstOrDefault(), New DevExpress.XtraNavBar.NavBarItemLink(nav))
+                link.PerformClick()
+                Dim frm As XtraFrmImport = M(Globals.g_MainForm, "frmImport")
+                Dim fileTypes = CType(M(frm, "lstboxFileType"), DevExpress.XtraEditors.ListBoxControl)
+                fileTypes.SelectedIndex = fileTypes.Items.IndexOf("Comma Separated Value (Windows)")
+                M(frm, "cmdNext").PerformClick()
+                answers.Shown.Clear()
+                M(frm, "cmdNext").PerformClick()
+                Assert.Equal({Resource("Msg_Title_Alert") & "|OK"}, answers.Shown)
+                M(frm, "txtImportPath").Text = file
+                M(frm, "cmdNext").PerformClick()
+                Dim tables = CType(M(frm, "lstboxTable"), DevExpress.XtraEditors.ListBoxControl)
+                tables.SelectedIndex = tables.Items.IndexOf("Product")
+                M(frm, "cmdNext").PerformClick()
+                Dim columns As ListView = M(frm, "lvColumn")
+                Assert.Equal({"Code", "Description", "Ignored"}, columns.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray())
+                answers.Shown.Clear()
+                M(frm, "cmdFinish").PerformClick()
+                Assert.Equal({Resource("Msg_Title_WAR") & "|OK"}, answers.Shown)
+                Dim target = CType(M(frm, "cbxColumn"), DevExpress.XtraEditors.ComboBoxEdit)
+                For Each map In {({0, "item_code"}), ({1, "item_desc"})}
+                    columns.Items(CInt(map(0))).Focused = True
+                    target.SelectedIndex = target.Properties.Items.IndexOf(map(1))
+                    M(frm, "cmdMap").PerformClick()
+                Next
+                M(frm, "cmdFinish").PerformClick()
+                Assert.True(frm.IsDisposed)
+            End Using
+            Dim rows = Sql(session.Server, "SELECT item_code, item_desc FROM item_master ORDER BY item_code").Rows.Cast(Of DataRow)()
+            Assert.Equal({"A-1|Anchor bolt", "B-2|Bolt steel"}, rows.Select(Function(r) r(0) & "|" & r(1)).ToArray())
+        End Using
+    End Sub
+
     ' J59: the export wizard writes the checked columns of a table its catalogue (tblGLTable,
     ' tblGLColumn) offers to a CSV file, header (database column names) first; the catalogue and its table are seeded.
     <Fact>
