@@ -395,6 +395,25 @@ Public Class AdminTests
         End Using
     End Sub
 
+    ' J61: the handheld centre opens with its settings grids read without a fault, and Sync's first
+    ' step reads back only the stock-info fields marked for the handheld. (The IN and OUT operations'
+    ' settings tables go by the warehouse's ledger names: those reads fail.)
+    <Fact>
+    Public Sub PdaCentreReadsTheFieldsMarkedForTheHandheld()
+        Using session = ProgramSession.Start()
+            session.Execute("INSERT INTO StkInfo (label_name, in_pda, field_name, field_group, company_id) VALUES ('Balance', 1, 'balance_qty', 'Standard', 1), ('Cost', 0, 'cost', 'Standard', 1)")
+            Using answers As New DialogAnswer(DialogResult.OK)
+                Dim frm As New XtraFrmPDACenter With {.TopLevel = False}
+                frm.Show()
+                Assert.Empty(answers.Shown)
+                frm.QueryMarkedSettings()
+                Dim marked = CType(M(frm, "dsStkQty"), DataSet).Tables("StkInfo")
+                Assert.Equal({"Balance"}, marked.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("label_name"))).ToArray())
+                frm.Close()
+            End Using
+        End Using
+    End Sub
+
     ' J62: the about box (main window's About link) shows its localized texts and closes on Close.
     <Fact>
     Public Sub AboutBoxShowsItsTextsAndCloses()

@@ -204,6 +204,30 @@ CREATE TABLE device_manager (
 );
 GO
 
+-- The fields each handheld operation may show, listed in the PDA centre's settings grids
+-- (Database.GetINSettings, GetOUTSettings, GetStockInfoSetting, GetStockTransferSetting,
+-- GetCycleCountSetting).
+CREATE TABLE sett_so_integ (control_name nvarchar(100) NULL, control_type nvarchar(50) NULL, map_fld nvarchar(100) NULL, active bit NULL);
+GO
+CREATE TABLE sett_so_integ_out (control_name nvarchar(100) NULL, control_type nvarchar(50) NULL, map_fld nvarchar(100) NULL, active bit NULL);
+GO
+CREATE TABLE sett_info (label_name nvarchar(100) NULL, in_pda bit NULL, field_name nvarchar(100) NULL, field_group nvarchar(50) NULL, type nvarchar(50) NULL);
+GO
+CREATE TABLE sett_stock_transfer (control_name nvarchar(100) NULL, control_type nvarchar(50) NULL, map_fld nvarchar(100) NULL, active bit NULL);
+GO
+CREATE TABLE sett_cycle_count (control_name nvarchar(100) NULL, control_type nvarchar(50) NULL, map_fld nvarchar(100) NULL, active bit NULL);
+GO
+
+-- The fields marked for the handheld per operation (clsSettings writes them, Database.
+-- GetMarkedSetting reads the marked ones for the handheld database). The IN and OUT operations'
+-- tables go by the names of the warehouse's stock ledgers (60_warehouse.sql), which they are not.
+CREATE TABLE StkInfo (label_name nvarchar(100) NULL, in_pda bit NULL, field_name nvarchar(100) NULL, field_group nvarchar(50) NULL, company_id int NULL);
+GO
+CREATE TABLE StkTrans (label_name nvarchar(100) NULL, in_pda bit NULL, field_name nvarchar(100) NULL, field_group nvarchar(50) NULL, company_id int NULL);
+GO
+CREATE TABLE CycleC (label_name nvarchar(100) NULL, in_pda bit NULL, field_name nvarchar(100) NULL, field_group nvarchar(50) NULL, company_id int NULL);
+GO
+
 -- The modules and their privileges the user manager loads beside the users (LookupModule,
 -- LookupModulePrivileges).
 CREATE TABLE ADM_MODULE (
