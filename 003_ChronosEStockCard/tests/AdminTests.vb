@@ -278,7 +278,7 @@ Public Class AdminTests
     Public Sub ImportWritesTheMappedColumnsOfTheFileIntoTheProducts()
         Using session = ProgramSession.Start()
             Dim file = IO.Path.Combine(session.Server.DataFolder, "items.csv")
-            IO.File.WriteAllLines(file, {"Code,Description,Ignored", "A-1,Anchor bolt,x", "B-2,Bolt steel,y"})
+            IO.File.WriteAllLines(file, {"Code,Description,Ignored", "A-1,Anchor bolt,x", "B-2,""Bolt, steel"",y"})
             Globals.g_MainForm = New XtraFrmMain
             Using answers As New DialogAnswer(DialogResult.OK), noMain As New DisposeAction(Sub() Globals.g_MainForm = Nothing)
                 Dim nav = CType(M(Globals.g_MainForm, "NvImport"), DevExpress.XtraNavBar.NavBarItem)
@@ -311,7 +311,7 @@ Public Class AdminTests
                 Assert.True(frm.IsDisposed)
             End Using
             Dim rows = Sql(session.Server, "SELECT item_code, item_desc FROM item_master ORDER BY item_code").Rows.Cast(Of DataRow)()
-            Assert.Equal({"A-1|Anchor bolt", "B-2|Bolt steel"}, rows.Select(Function(r) r(0) & "|" & r(1)).ToArray())
+            Assert.Equal({"A-1|Anchor bolt", "B-2|Bolt,steel"}, rows.Select(Function(r) r(0) & "|" & r(1)).ToArray())
         End Using
     End Sub
 
