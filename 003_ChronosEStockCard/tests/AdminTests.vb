@@ -178,9 +178,10 @@ Public Class AdminTests
         Using session = ProgramSession.Start()
             Dim folder = IO.Path.Combine(session.Server.DataFolder, "backups")
             IO.Directory.CreateDirectory(folder)
-            ' The server the program last used is this machine's instance.
+            ' The server the program last used is this machine's instance (put back afterwards).
+            Dim lastServer = ProgramSettings()("latest_db_server")
             ProgramSettings()("latest_db_server") = Environment.MachineName & "\" & glb.DBMS_INSTANCE_NAME
-            Using answers As New DialogAnswer(DialogResult.Yes)
+            Using answers As New DialogAnswer(DialogResult.Yes), putBack As New DisposeAction(Sub() ProgramSettings()("latest_db_server") = lastServer)
                 Dim frm As New XtraFrmDataTask
                 frm.Show()
                 Dim nextButton = M(frm, "cmdNext")
