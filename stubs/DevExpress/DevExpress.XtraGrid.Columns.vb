@@ -189,7 +189,7 @@ Namespace DevExpress.XtraGrid.Columns
         End Sub
 
         Public Overloads Function Add() As GridColumn
-            Dim c As New GridColumn()
+            Dim c As GridColumn = _view.CreateColumn()
             Add(c)
             Return c
         End Function

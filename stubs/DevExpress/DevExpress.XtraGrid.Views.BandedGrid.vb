@@ -77,6 +77,9 @@ Namespace DevExpress.XtraGrid.Views.BandedGrid
         Protected Overrides Function CreateAppearances() As GridViewAppearances
             Return New BandedViewAppearances()
         End Function
+        Protected Friend Overrides Function CreateColumn() As GridColumn
+            Return New BandedGridColumn()
+        End Function
     End Class
 
 End Namespace

@@ -285,11 +285,17 @@ Namespace DevExpress.XtraGrid.Views.Base
             Return Nothing
         End Function
 
+        ''' <summary>A new column of the kind this view holds.</summary>
+        Protected Friend Overridable Function CreateColumn() As GridColumn
+            Return New GridColumn()
+        End Function
+
         Public Sub PopulateColumns()
             BeginUpdate()
             _columns.Clear()
             For Each f In SourceFields()
-                Dim c As New GridColumn() With {.FieldName = f.Key, .Name = "col" & f.Key}
+                Dim c As GridColumn = CreateColumn()
+                c.FieldName = f.Key : c.Name = "col" & f.Key
                 _columns.Add(c)
                 c.Visible = True
             Next

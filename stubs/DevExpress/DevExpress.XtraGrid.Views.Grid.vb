@@ -261,7 +261,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
             BeginUpdate()
             Columns.Clear()
             For Each dc As DataColumn In table.Columns
-                Dim c As New GridColumn() With {.FieldName = dc.ColumnName, .Name = "col" & dc.ColumnName}
+                Dim c As GridColumn = CreateColumn()
+                c.FieldName = dc.ColumnName : c.Name = "col" & dc.ColumnName
                 Columns.Add(c)
                 c.Visible = True
             Next

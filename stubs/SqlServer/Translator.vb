@@ -234,7 +234,9 @@ Public Class Translator
                     End Select
                 Case TokKind.Word, TokKind.Name
                     Dim u = t.Text.ToUpperInvariant()
-                    If i + 1 < b AndAlso tk(i + 1).IsOp("(") AndAlso (t.Kind = TokKind.Name OrElse Not Keywords.Contains(u) OrElse u = "LEFT" OrElse u = "RIGHT") Then
+                    ' a table name in INSERT INTO t (cols) is no function call
+                    Dim intoTarget = items.Count > 0 AndAlso items(items.Count - 1).Text.Equals("INTO", StringComparison.OrdinalIgnoreCase)
+                    If i + 1 < b AndAlso tk(i + 1).IsOp("(") AndAlso Not intoTarget AndAlso (t.Kind = TokKind.Name OrElse Not Keywords.Contains(u) OrElse u = "LEFT" OrElse u = "RIGHT") Then
                         Dim j = MatchParen(tk, i + 1, b)
                         items.Add(New Item(EmitFunction(t.Text, tk, i + 2, j), IK.Atom))
                         i = j + 1
