@@ -137,11 +137,14 @@ Public Class ReportJobsTests
     End Sub
 
     ' J45: the month-end node opens the month-end tab in the main window (CallMonthEndReportToTabPage);
-    ' Find runs RunReportIV007, whose month-end query (clsReports.GetMonthEndReport) reaches the
-    ' server and stops at the goods-receiving and invoice views it reads (TblGRDetail, VW_TRN_Invoice..).
+    ' Find runs RunReportIV007, whose month-end query (clsReports.GetMonthEndReport) sums per item,
+    ' store and lot the goods received in the month (goods-receiving lines). The detail (stock card)
+    ' query then stops at v_stock_balance; past it the tab relates the month-end rows by a PKey column
+    ' that the month-end query does not select (XtraUserCtrlMonthEnd.3.vb:102,121 vs clsReports.6.vb:20).
     <Fact>
     Public Sub MonthEndNodeOpensTheMonthEndTab()
         Using s As New Session()
+            s.Exec("INSERT INTO GoodsReceivingRevRelDetail (IDXID, ItemCode, StoreCode, LotNo, Qty, ReceivedDate, CompanyID) VALUES (1, 'I1', 'S1', 'L1', 4, '2024-01-05', @p0), (2, 'I1', 'S1', 'L1', 6, '2024-01-20', @p0), (3, 'I1', 'S1', 'L1', 9, '2024-02-01', @p0)")
             s.Main.CallMenuReportToTab("รายงานคลัง", "", "รายงานคลัง", True, False, String.Empty, False)
             Dim tab = CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC)
             tab.MenuReportClick(XtraFrmReportList.ReportNameList.InventoryMonthEndSummary.ToString)
@@ -150,16 +153,27 @@ Public Class ReportJobsTests
             Fill(ctrl, "monthEdit", #1/15/2024#)
             s.Messages.Clear()
             Press(ctrl, "cmdFind")
-            Assert.StartsWith("Msg_Title_ERR: Invalid object name 'TblGRDetail'", s.Messages.First())
+
+            Dim monthEnd = CType(GetType(XtraUserCtrlMonthEnd).GetField("Cjp4rHGS8T", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(ctrl), DataSet).Tables("p_GetMonthEndReport")
+            Dim row = monthEnd.Rows.Cast(Of DataRow).Single()
+            Assert.Equal({"I1", "S1", "L1"}, {CStr(row("ProductId")), CStr(row("StorageLocationId")), CStr(row("BatchNo"))})
+            Assert.Equal(10.0, CDbl(row("GRQty")))
+            Assert.StartsWith("Msg_Title_ERR: Invalid object name 'v_stock_balance'", s.Messages.First())
         End Using
     End Sub
 
     ' J46: the cycle count summary node opens the stock-take statistics tab; Find runs the count
-    ' summary query (clsReports.GetCycleCountSummary) with no filter, which stops at its count
-    ' tables (transaction_balance, item_info, title_info..) that nothing in the product writes.
+    ' summary query (clsReports.GetCycleCountSummary) with no filter and lists the company's counted
+    ' lines of its count transactions (type 58), in units and loose pieces.
     <Fact>
     Public Sub StockTakeNodeOpensTheStockTakeTab()
         Using s As New Session()
+            s.Exec("INSERT INTO item_info (company_id, item_unit_qty) VALUES (@p0, 12)")
+            s.Exec("INSERT INTO general_info (general_id, term_id, company_id) VALUES (1, 1, @p0)")
+            s.Exec("INSERT INTO title_info (title_id, company_id, general_id, title_name) VALUES (58, @p0, 1, 'Cycle Count'), (2, @p0, 2, 'Verified')")
+            s.Exec("INSERT INTO [transaction] (company_id, term_id, type_id, txn_no) VALUES (@p0, 1, 58, 'CC-0001'), (@p0 + 1, 1, 58, 'CC-0002')")
+            s.Exec("INSERT INTO transaction_balance (company_id, term_id, entry_id, item_id, qty, record_status, created_by, updated_by) VALUES (@p0, 1, 1, 1, 27, 2, 'counter', 'admin'), (@p0 + 1, 1, 2, 1, 5, 2, 'x', 'x')")
+
             s.Main.CallMenuReportToTab("รายงานคลัง", "", "รายงานคลัง", True, False, String.Empty, False)
             Dim tab = CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC)
             tab.MenuReportClick(XtraFrmReportList.ReportNameList.CycleCountSummary.ToString)
@@ -167,7 +181,13 @@ Public Class ReportJobsTests
             Shown(ctrl)
             s.Messages.Clear()
             Press(ctrl, "cmdFind")
-            Assert.StartsWith("Msg_Title_ERR: Invalid object name 'transaction_balance'", s.Messages.First())
+
+            Assert.Empty(s.Messages)
+            Dim row = Grid(ctrl, "gc").Rows.Cast(Of DataRow).Single()
+            Assert.Equal("CC-0001", CStr(row("Inventory Cycle NO.")))
+            Assert.Equal("Verified", CStr(row("Record Status")))
+            Assert.Equal(2, CInt(row("Counted Unit Qty")))
+            Assert.Equal(3, CInt(row("Counted Loose Qty")))
         End Using
     End Sub
 

@@ -125,3 +125,114 @@ CREATE TABLE TBSettingLabelOUT (
     Active bit NOT NULL DEFAULT 1
 );
 GO
+
+-- Month-end inventory report (clsReports.GetMonthEndReport, XtraUserCtrlMonthEnd): per product,
+-- location and lot, the goods received are the goods-receiving lines (GoodsReceivingRevRelDetail).
+CREATE VIEW TblGRDetail AS
+SELECT ItemCode AS PrdId, StoreCode AS StorageLocationId, LotNo AS LotNumber, CompanyID AS CompanyId
+FROM GoodsReceivingRevRelDetail;
+GO
+
+CREATE VIEW VW_TRN_Invoice AS
+SELECT ItemCode AS ProductId, LotNo AS BatchNo, StoreCode AS StorageLocationId, ReceivedDate AS REFERENCEDATE,
+       Qty AS GRQty, CAST(0 AS float) AS IssueQty, CAST(0 AS float) AS SalesReturnQty, CompanyID AS CompanyId
+FROM GoodsReceivingRevRelDetail;
+GO
+
+-- The month-end's adjustment, transfer, stock-take, moving-average, dispatch and on-hand lines per lot.
+CREATE TABLE TblInvGRDetailSource (
+    ProductId nvarchar(50) NULL,
+    BatchNo nvarchar(50) NULL,
+    GRIssueFlag nvarchar(10) NULL,
+    IssueDate datetime NULL,
+    MyBaseQty float NULL,
+    TransferQty float NULL
+);
+GO
+
+CREATE TABLE VW_TRN_StockTakingFiledOut (
+    ProductId nvarchar(50) NULL,
+    StorageLocationId nvarchar(50) NULL,
+    StockTakeDetStorageLocationId nvarchar(50) NULL,
+    ReferenceDate datetime NULL,
+    StockTakeDetTxnQty float NULL
+);
+GO
+
+CREATE TABLE VW_TRN_OnMovingAverage (
+    ProductId nvarchar(50) NULL,
+    BatchNumber nvarchar(50) NULL,
+    StorageLocationId nvarchar(50) NULL,
+    TXNDATE datetime NULL,
+    AdjustmentQty float NULL
+);
+GO
+
+CREATE TABLE VW_SerialDispatchedItems (
+    ProductId nvarchar(50) NULL,
+    BatchNo nvarchar(50) NULL,
+    StorageLocationId nvarchar(50) NULL,
+    RefDate datetime NULL,
+    Qty float NULL,
+    ItemLevelA float NULL,
+    ItemLevelB float NULL
+);
+GO
+
+CREATE TABLE VW_TRN_SummaryOnHandDecreasingOrderInLotNumber (
+    ProductId nvarchar(50) NULL,
+    BatchNo nvarchar(50) NULL,
+    StorageLocationId nvarchar(50) NULL,
+    CurStock float NULL
+);
+GO
+
+-- Cycle count summary (clsReports.GetCycleCountSummary, XtraUserctrlStkTake): a counted line
+-- (transaction_balance) of a count transaction ([transaction], type 58) for an item counted in
+-- units of item_unit_qty; its status and the transaction's type are titles (title_info) of a
+-- general term (general_info).
+CREATE TABLE transaction_balance (
+    transaction_balance_id int IDENTITY(1,1) PRIMARY KEY,
+    company_id int NULL,
+    term_id int NULL,
+    entry_id int NULL,
+    item_id int NULL,
+    qty int NULL,
+    record_status int NULL,
+    created_by nvarchar(50) NULL,
+    updated_by nvarchar(50) NULL,
+    created_on datetime NULL,
+    updated_on datetime NULL
+);
+GO
+
+CREATE TABLE item_info (
+    item_info_id int IDENTITY(1,1) PRIMARY KEY,
+    company_id int NULL,
+    item_unit_qty int NULL
+);
+GO
+
+CREATE TABLE title_info (
+    title_id int NOT NULL,
+    company_id int NULL,
+    general_id int NULL,
+    title_name nvarchar(100) NULL
+);
+GO
+
+CREATE TABLE [transaction] (
+    txn_id int IDENTITY(1,1) PRIMARY KEY,
+    company_id int NULL,
+    term_id int NULL,
+    type_id int NULL,
+    txn_no nvarchar(50) NULL
+);
+GO
+
+CREATE TABLE general_info (
+    general_id int NOT NULL,
+    term_id int NULL,
+    company_id int NULL
+);
+GO
