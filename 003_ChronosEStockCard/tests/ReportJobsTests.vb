@@ -136,11 +136,29 @@ Public Class ReportJobsTests
         End Using
     End Sub
 
+    ' J44: the item shelf-life summary lists the stock on hand per location, item and serial (the
+    ' available stock rows), with the item's description and expiry.
+    <Fact>
+    Public Sub ShelfLifeReportListsTheStockOnHand()
+        Using s As New Session()
+            s.Exec("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, intCompanyID) VALUES ('I1', 'Bolt', @p0)")
+            s.Exec("INSERT INTO StockTable (CompanyID, ItemCode, LocationCode, SerialNo, Quantity, ExpDate, Status) VALUES (@p0, 'I1', 'A-01', 'S1', 4, '2025-03-01', 0), (@p0, 'I1', 'A-01', 'S2', 2, '2025-03-01', 1), (@p0 + 1, 'I1', 'B-01', 'S3', 9, NULL, 0)")
+            s.Main.CallMenuReportToTab("รายงานคลัง", "", "รายงานคลัง", True, False, String.Empty, False)
+            Dim tab = CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC)
+            tab.MenuReportClick(XtraFrmReportList.ReportNameList.ItemShelflifeSummary.ToString)
+
+            Dim row = Grid(tab, "gc").Rows.Cast(Of DataRow).Single()
+            Assert.Equal({"A-01", "I1", "Bolt", "S1"}, {CStr(row("LO_NAME")), CStr(row("IT_CODE")), CStr(row("IT_NAME")), CStr(row("IB_SERIAL_NO"))})
+            Assert.Equal(4.0, CDbl(row("IB_QUANTITY")))
+            Assert.Empty(s.Messages)
+        End Using
+    End Sub
+
     ' J45: the month-end node opens the month-end tab in the main window (CallMonthEndReportToTabPage);
     ' Find runs RunReportIV007, whose month-end query (clsReports.GetMonthEndReport) sums per item,
-    ' store and lot the goods received in the month (goods-receiving lines). The detail (stock card)
-    ' query then stops at v_stock_balance; past it the tab relates the month-end rows by a PKey column
-    ' that the month-end query does not select (XtraUserCtrlMonthEnd.3.vb:102,121 vs clsReports.6.vb:20).
+    ' store and lot the goods received in the month (goods-receiving lines). The tab then stops where
+    ' it reads the month-end rows' PKey column, which the month-end query does not select
+    ' (XtraUserCtrlMonthEnd.3.vb:102,121 vs clsReports.6.vb:20).
     <Fact>
     Public Sub MonthEndNodeOpensTheMonthEndTab()
         Using s As New Session()
@@ -158,7 +176,7 @@ Public Class ReportJobsTests
             Dim row = monthEnd.Rows.Cast(Of DataRow).Single()
             Assert.Equal({"I1", "S1", "L1"}, {CStr(row("ProductId")), CStr(row("StorageLocationId")), CStr(row("BatchNo"))})
             Assert.Equal(10.0, CDbl(row("GRQty")))
-            Assert.StartsWith("Msg_Title_ERR: Invalid object name 'v_stock_balance'", s.Messages.First())
+            Assert.StartsWith("Msg_Title_ERR: 'column' argument cannot be null", s.Messages.First())
         End Using
     End Sub
 

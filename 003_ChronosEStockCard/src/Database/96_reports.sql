@@ -139,6 +139,21 @@ SELECT ItemCode AS ProductId, LotNo AS BatchNo, StoreCode AS StorageLocationId, 
 FROM GoodsReceivingRevRelDetail;
 GO
 
+-- Stock balance per location, item and serial (clsReports.GetShelfLife, GetStockCard): the stock on
+-- hand (StockTable, available rows) with the item's description and its expiry as its shelf life.
+CREATE VIEW v_stock_balance AS
+SELECT s.CompanyID AS LO_COMP_ID, s.LocationCode AS LO_NAME, s.LocationCode AS LO_CODE, s.LocationCode AS LO_BARCODE,
+       CAST(NULL AS nvarchar(255)) AS LO_ADDRESS_1, CAST(NULL AS nvarchar(255)) AS LO_ADDRESS_2, CAST(NULL AS nvarchar(255)) AS LO_ADDRESS_3,
+       s.ItemCode AS IT_CODE, i.strItemDesc AS IT_NAME, s.ItemCode AS IT_BARCODE, CAST(NULL AS nvarchar(255)) AS IT_ALT_BARCODE,
+       i.strItemSpec AS IT_REMARK, s.ItemUOM AS IT_STK_UOM, s.ItemUOM AS UM_DESC, CAST(NULL AS nvarchar(255)) AS LT_DESC,
+       CAST(NULL AS nvarchar(255)) AS UT_DESC, CAST(NULL AS nvarchar(255)) AS MF_DESC, CAST(NULL AS nvarchar(255)) AS SB_NAME,
+       CAST(NULL AS nvarchar(255)) AS PN_NAME, s.Quantity AS IB_QUANTITY, s.Quantity AS SL_QUANTITY, CAST(0 AS float) AS SB_RESERVED_QTY,
+       s.SerialNo AS IB_SERIAL_NO, s.ExpDate AS IB_SHELF_LIFE
+FROM StockTable s
+LEFT JOIN ITEM_MASTER_INFO i ON i.strItemCode = s.ItemCode AND i.intCompanyID = s.CompanyID
+WHERE s.Status = 0;
+GO
+
 -- The month-end's adjustment, transfer, stock-take, moving-average, dispatch and on-hand lines per lot.
 CREATE TABLE TblInvGRDetailSource (
     ProductId nvarchar(50) NULL,
