@@ -2424,9 +2424,9 @@ Namespace Global.RAFramework.eStockCard
         ' Tables of the master files, and the names of the DataSet tables the lookups fill.
         Public Const tbTaxScheme As String = "tax_scheme"
         Public Const strTaxScheme As String = "TaxScheme"
-        Public Const tbShippingTerm As String = "shipping_term"
+        Public Const tbShippingTerm As String = "tbShippingTerm"
         Public Const strShippingTerm As String = "ShippingTerm"
-        Public Const tbShippingMethod As String = "shipping_method"
+        Public Const tbShippingMethod As String = "ShippingMethod"
         Public Const strShippingMethod As String = "ShippingMethod"
         Public Const tbCustomer As String = "tbCustomer"
         Public Const strCustomer As String = "Customer"

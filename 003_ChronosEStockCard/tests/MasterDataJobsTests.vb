@@ -166,6 +166,43 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
+    ' J11: a unit (resource centre's unit node) and a shipping method (its shipper node) are added in the
+    ' general editor and listed. Both saves write the row and then stop, as the first commit has them: the
+    ' editor takes only "OK" as success and clsUOM.Save answers "Saved" (XtraFrmGeneralEditor.3.vb:300), and
+    ' clsShippingMethod.Save commits a transaction it never began (clsShippingMethod.vb:182).
+    <Fact>
+    Public Sub UnitAndShippingMethodAreAddedInTheGeneralEditorAndListed()
+        Using session = ProgramSession.Start()
+            Dim main = LogIn(session)
+            session.Execute("INSERT INTO tbUOM (strUOMCode, strDescription, intCompanyID) VALUES ('UNIT', 'Unit', @p0)", Globals.g_CompanyID)
+            For Each screen In {New With {.Node = "String_FrmMain_tvRC_ndItem_nd14_Text", .Viewer = "frmUOMMaint", .Code = "PCS", .Table = "tbUOM"},
+                                New With {.Node = "String_FrmMain_tvRC_ndItem_nd21_Text", .Viewer = "frmCstmrMaint", .Code = "AIR", .Table = "ShippingMethod"}}
+                main.CallSettingsScreen(screen.Node)
+                Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, screen.Viewer)
+                Dim messages As New List(Of String)
+                WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdNew").PerformClick(),
+                           Sub(frm)
+                               Dim editor = TryCast(frm, XtraFrmGeneralEditor)
+                               If editor Is Nothing Then Exit Sub
+                               Member(Of Control)(editor, "txtCode").Text = screen.Code
+                               Member(Of Control)(editor, "txtDesc").Text = "Desc " & screen.Code
+                               Try
+                                   Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdSave").PerformClick()
+                               Catch ex As SqlClient.SqlException
+                                   messages.Add(ex.Message)
+                               End Try
+                               If editor.Visible Then Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdClose").PerformClick()
+                           End Sub, messages)
+                Assert.Equal(1, CInt(session.Scalar("SELECT COUNT(*) FROM " & screen.Table & " WHERE " & If(screen.Table = "tbUOM", "strUOMCode", "strCode") & " = @p0", screen.Code)))
+                main.CallSettingsScreen(screen.Node)
+                Dim list = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView)
+                Assert.True(list.Cast(Of DataRowView).Any(Function(r) CStr(r(1)) = screen.Code), String.Join(" | ", messages))
+            Next
+            ' The shipping-method boxes find it by code.
+            Assert.NotNull(Common.LookupShippingMethod(session.Db, Globals.g_CompanyID, "air", True))
+        End Using
+    End Sub
+
     ' J10: the items' navigation link lists the items clsItemMaster keeps (a voided one on the void tab).
     <Fact>
     Public Sub ItemLinkListsTheItems()

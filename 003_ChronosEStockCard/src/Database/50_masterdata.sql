@@ -388,7 +388,17 @@ CREATE TABLE ShippingMethod (
     dtReserveCol12 nvarchar(50) NULL,
     StrReserveCol13 nvarchar(255) NULL,
     StrReserveCol14 nvarchar(255) NULL,
-    StrReserveCol15 nvarchar(255) NULL
+    StrReserveCol15 nvarchar(255) NULL,
+    -- the shipping-method list and look-ups (Common.LookupShippingMethod, GlobalVariable.tbShippingMethod; Void sets intStatusID 0)
+    shipping_method_id AS (intShippingMethodID),
+    shipping_method_code AS (strCode),
+    shipping_method_desc AS (strDesc),
+    active AS (CASE WHEN intStatusID = 0 THEN 0 ELSE 1 END),
+    created_date AS (CAST(NULL AS datetime)),
+    created_by AS (CAST(NULL AS nvarchar(50))),
+    updated_date AS (CAST(NULL AS datetime)),
+    updated_by AS (CAST(NULL AS nvarchar(50))),
+    company_id AS (IntCompany)
 );
 GO
 
@@ -414,7 +424,17 @@ CREATE TABLE tbShippingTerm (
     ReserveCol12 nvarchar(255) NULL,
     ReserveCol13 nvarchar(255) NULL,
     ReserveCol14 nvarchar(255) NULL,
-    ReserveCol15 nvarchar(255) NULL
+    ReserveCol15 nvarchar(255) NULL,
+    -- the shipping-term list and look-ups (Common.LookupShippingTerm, GlobalVariable.tbShippingTerm; Void sets ShippingTermVoid 1)
+    shipping_term_id AS (ShippingTermID),
+    shipping_term_code AS (ShippingTermCode),
+    shipping_term_desc AS (ShippingTermDescription),
+    active AS (CASE WHEN ShippingTermVoid = 1 THEN 0 ELSE 1 END),
+    created_date AS (CAST(NULL AS datetime)),
+    created_by AS (CAST(NULL AS nvarchar(50))),
+    updated_date AS (CAST(NULL AS datetime)),
+    updated_by AS (CAST(NULL AS nvarchar(50))),
+    company_id AS (IntCompany)
 );
 GO
 
