@@ -2434,7 +2434,7 @@ Namespace Global.RAFramework.eStockCard
         Public Const strCustomerContact As String = "CustomerContact"
         Public Const tbItemGroup As String = "tblItemGroup"
         Public Const strItemGroup As String = "ItemGroup"
-        Public Const tbItemCategory As String = "item_category"
+        Public Const tbItemCategory As String = "tblItemCategory"
         Public Const strItemCategory As String = "ItemCategory"
         Public Const tbUOM As String = "tbUOM"
         Public Const strUOM As String = "UOM"

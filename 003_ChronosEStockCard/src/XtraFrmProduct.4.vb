@@ -4,10 +4,10 @@ Partial Public Class XtraFrmProduct
 
     Private action As String
     Private siRow As DataRow
-    Private aUOM, UOMDoM As DataSet
+    Private aUOM As New DataSet, UOMDoM As New DataSet
     Private iQtyInSOUOM As Integer
     Private UOMrounding As Integer
-    Private UOMMatrix As DataSet
+    Private UOMMatrix As New DataSet
 
     ''' <summary>
     ''' Converts the four stock thresholds into selectUOM by dividing each by the conversion

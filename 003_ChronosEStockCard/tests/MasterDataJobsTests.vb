@@ -92,6 +92,17 @@ Public Class MasterDataJobsTests
             Dim list = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView)
             Assert.True(list.Count = 1, String.Join(" | ", messages))
             Assert.Equal({"C001"}, list.Cast(Of DataRowView).Select(Function(r) CStr(r("customer_code"))).ToArray())
+            ' Void (for a user with the customer file's privilege) voids the focused customer; the list read
+            ' again no longer holds it among the active ones. The viewer waits for "T" where clsCustomer.Void
+            ' answers in words (XtraUserCtrlGeneralViewer.7.vb:212), so the grid keeps the row until then.
+            session.Execute("INSERT INTO Privileges (Code, Name) VALUES ('Customer', 'Customer')")
+            session.Execute("INSERT INTO VerifyGroupForUser (UserID, CompanyID, GroupName, Code) VALUES (@p0, @p1, 'Administrator', 'Customer')", Globals.g_CurrentUser.UserID, Globals.g_CompanyID)
+            Globals.g_CurrentUser.ReadPrivileges(Globals.g_CompanyID)
+            Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(viewer, "GridViewData").FocusedRowHandle = 0
+            WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdVoid").PerformClick(), Sub(frm) frm.Close(), messages)
+            Assert.True(-10 = CInt(session.Scalar("SELECT intStatusID FROM CustomerInfo WHERE strCustCode = 'C001'")), String.Join(" | ", messages))
+            Click(main, "nvCustomer")
+            Assert.Equal(0, CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView).Count)
         End Using
     End Sub
 
@@ -145,16 +156,19 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
-    ' J11: units and item groups as the general editor's classes write them (tbUOM, tblItemGroup): their lists
-    ' in the resource centre and the look-ups read them. The first unit (ID 1) is the one the unit list leaves out.
+    ' J11: units and item groups as the general editor's classes write them (tbUOM, tblItemGroup), and item
+    ' categories as the migration writes them (item_category; clsItemCategory's SQL is blank in the first
+    ' commit): their lists in the resource centre and the look-ups read them. The first unit (ID 1) is the one the unit list leaves out.
     <Fact>
     Public Sub UnitsAndItemGroupsAreListed()
         Using session = ProgramSession.Start()
             Dim main = LogIn(session)
             session.Execute("INSERT INTO tbUOM (strUOMCode, strDescription, intCompanyID) VALUES ('UNIT', 'Unit', @p0), ('PCS', 'Pieces', @p0)", Globals.g_CompanyID)
             session.Execute("INSERT INTO tblItemGroup (strCode, strDesc, intStatusID, intCompanyID) VALUES ('TOOLS', 'Tools', 1, @p0), ('OLD', 'Old', 0, @p0)", Globals.g_CompanyID)
+            session.Execute("INSERT INTO item_category (code, company_id) VALUES ('HW', @p0)", Globals.g_CompanyID)
             For Each screen In {New With {.Node = "String_FrmMain_tvRC_ndItem_nd14_Text", .Viewer = "frmUOMMaint", .Code = "PCS"},
-                                New With {.Node = "String_FrmMain_tvRC_ndItem_nd09_Text", .Viewer = "frmItemGroupMint", .Code = "OLD"}}
+                                New With {.Node = "String_FrmMain_tvRC_ndItem_nd09_Text", .Viewer = "frmItemGroupMint", .Code = "OLD"},
+                                New With {.Node = "String_FrmMain_tvRC_ndItem_nd10_Text", .Viewer = "frmCtrgMaintenance", .Code = "HW"}}
                 main.CallSettingsScreen(screen.Node)
                 Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, screen.Viewer)
                 Dim list = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView)
@@ -193,7 +207,7 @@ Public Class MasterDataJobsTests
                                End Try
                                If editor.Visible Then Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdClose").PerformClick()
                            End Sub, messages)
-                Assert.Equal(1, CInt(session.Scalar("SELECT COUNT(*) FROM " & screen.Table & " WHERE " & If(screen.Table = "tbUOM", "strUOMCode", "strCode") & " = @p0", screen.Code)))
+                Assert.True(1 = CInt(session.Scalar("SELECT COUNT(*) FROM " & screen.Table & " WHERE " & If(screen.Table = "tbUOM", "strUOMCode", "strCode") & " = @p0", screen.Code)), screen.Code & ": " & String.Join(" | ", messages))
                 main.CallSettingsScreen(screen.Node)
                 Dim list = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView)
                 Assert.True(list.Cast(Of DataRowView).Any(Function(r) CStr(r(1)) = screen.Code), String.Join(" | ", messages))

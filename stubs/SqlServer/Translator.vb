@@ -1085,8 +1085,10 @@ Public Class Translator
         cd.Name = tk(s).Text
         Dim k = s + 1
         Dim sb As New StringBuilder(Q(cd.Name))
-        ' computed column
+        ' computed column; one that is a CAST takes the CAST's type, as SQL Server types it by its expression
         If k < e AndAlso tk(k).IsWord("AS") Then
+            Dim cast = RegularExpressions.Regex.Match(RawText(tk, k + 1, e), "^\(CAST\((.*) AS ([a-z]+(\([0-9, ]+\))?)\)\)$", RegularExpressions.RegexOptions.IgnoreCase)
+            If cast.Success Then sb.Append(" ").Append(cast.Groups(2).Value.ToLowerInvariant())
             sb.Append(" AS (").Append(Emit(tk, k + 1, e)).Append(")")
             cd.Sql = sb.ToString()
             Return cd

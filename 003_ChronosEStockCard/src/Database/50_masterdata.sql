@@ -363,8 +363,19 @@ CREATE TABLE tblItemGroup (
     item_group_code AS (strCode),
     item_group_desc AS (strDesc),
     company_id AS (intCompanyID),
-    active AS (CASE WHEN intStatusID = 0 THEN 0 ELSE 1 END)
+    active AS (CASE WHEN intStatusID = 0 THEN 0 ELSE 1 END),
+    -- the item screen's group box (XtraFrmProduct.LoadLookups)
+    xItmID AS (CAST(intItemGroupID AS int)),
+    xCode AS (CAST(strCode AS nvarchar(255))),
+    xItmName AS (CAST(strDesc AS nvarchar(255)))
 );
+GO
+
+-- Item categories: the v3 table of 40_migration.sql under the names the category list and look-ups
+-- (Common.LookupItemCategory, GlobalVariable.tbItemCategory) and the item screen's category box read.
+CREATE VIEW tblItemCategory AS
+SELECT id, code, company_id, code AS item_category_code, id AS xCatID, code AS xCode, code AS xCatName
+FROM item_category;
 GO
 
 -- Shipping methods (clsShippingMethod).
