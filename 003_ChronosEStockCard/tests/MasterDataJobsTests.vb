@@ -217,6 +217,33 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
+    ' J10: New in the items' list opens the item screen (its unit, category and group boxes loaded); an item
+    ' without a type is refused and not written. (With a type the check stops at the unit matrix
+    ' _DsUOMMatrix that nothing fills, XtraFrmProduct.6.vb:127.)
+    <Fact>
+    Public Sub ItemScreenOpensFromTheItemsListAndRefusesAnItemWithoutType()
+        Using session = ProgramSession.Start()
+            Dim main = LogIn(session)
+            session.Execute("INSERT INTO tbUOM (strUOMCode, strDescription, intCompanyID) VALUES ('UNIT', 'Unit', @p0), ('PCS', 'Pieces', @p0)", Globals.g_CompanyID)
+            Click(main, "nvItemMaster")
+            Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, "ucStockStatus")
+            Dim messages As New List(Of String)
+            Dim stayedOpen As Boolean
+            WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdNew").PerformClick(),
+                       Sub(frm)
+                           Dim editor = TryCast(frm, XtraFrmProduct)
+                           If editor Is Nothing Then Exit Sub
+                           Member(Of Control)(editor, "txtItemCode").Text = "I1"
+                           Member(Of Control)(editor, "txtItemdesc").Text = "Bolt"
+                           Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdSave").PerformClick()
+                           stayedOpen = editor.Visible
+                           editor.Close()
+                       End Sub, messages)
+            Assert.True(stayedOpen, String.Join(" | ", messages))
+            Assert.Equal(0, CInt(session.Scalar("SELECT COUNT(*) FROM ITEM_MASTER_INFO")))
+        End Using
+    End Sub
+
     ' J10: the items' navigation link lists the items clsItemMaster keeps (a voided one on the void tab).
     <Fact>
     Public Sub ItemLinkListsTheItems()

@@ -805,6 +805,15 @@ CREATE TABLE CUSTOMER_SETUP (
 );
 GO
 
+-- The item screen's custom fields (clsCustomInfoOp with DocumentTypeList.Product), as CUSTOMER_SETUP.
+CREATE TABLE PRODUCT_SETUP (
+    ReserveCol nvarchar(50) NULL,
+    Name nvarchar(255) NULL,
+    userID nvarchar(50) NULL,
+    companyID int NULL
+);
+GO
+
 -- The exchange rates as the day's rate is read (Common.getTodayCurrencyRate): the ones clsCurrency
 -- writes, each from the date it starts.
 CREATE VIEW CurrencyRateMaster AS
