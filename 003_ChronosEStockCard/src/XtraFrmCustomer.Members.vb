@@ -31,16 +31,25 @@ Partial Public Class XtraFrmCustomer
         End Get
     End Property
 
-    ''' <summary>The row being edited (FocusedRow), under the names the lookup and the save use.</summary>
+    Private m_EobjInfo As DataRow
+
+    ''' <summary>
+    ''' The customer being edited (FocusedRow, a row of the customer list) under the names the lookup and
+    ''' the save use: the customer's row of tbCustomer, read once by the list row's customer_id.
+    ''' </summary>
     Private ReadOnly Property EobjInfo As DataRow
         Get
-            Return OriginalDr
+            If m_EobjInfo Is Nothing AndAlso OriginalDr IsNot Nothing Then
+                Dim detail As DataSet = LookupCustomerDetail(m_eStock, CInt(OriginalDr(clsCustomer.Column.RUN_NO)))
+                If detail.Tables(0).Rows.Count > 0 Then m_EobjInfo = detail.Tables(0).Rows(0)
+            End If
+            Return m_EobjInfo
         End Get
     End Property
 
     Private ReadOnly Property CurPosDr As DataRow
         Get
-            Return OriginalDr
+            Return EobjInfo
         End Get
     End Property
 
@@ -74,6 +83,7 @@ Partial Public Class XtraFrmCustomer
         Get
             Select Case m_mode
                 Case "Edit" : Return "Modify"
+                Case "Copy" : Return "NewVoucher"
                 Case "Reuse" : Return "ReUse"
                 Case Else : Return "New"
             End Select

@@ -92,6 +92,18 @@ Public Class MasterDataJobsTests
             Dim list = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView)
             Assert.True(list.Count = 1, String.Join(" | ", messages))
             Assert.Equal({"C001"}, list.Cast(Of DataRowView).Select(Function(r) CStr(r("customer_code"))).ToArray())
+            ' Modify opens the editor on the focused customer, filled from its row. (Its save stops where the
+            ' checks read the list row as cust_code, XtraFrmCustomer.2.vb:142, and the list has customer_code.)
+            Dim shown As String = Nothing
+            Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(viewer, "GridViewData").FocusedRowHandle = 0
+            WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdModify").PerformClick(),
+                       Sub(frm)
+                           Dim editor = TryCast(frm, XtraFrmCustomer)
+                           If editor Is Nothing Then Exit Sub
+                           shown = Member(Of Control)(editor, "txtcustCode").Text & " " & Member(Of Control)(editor, "txtCustName").Text & " " & CStr(Member(Of DevExpress.XtraEditors.BaseEdit)(editor, "LookUpCurrency").EditValue)
+                           Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdClose").PerformClick()
+                       End Sub, messages)
+            Assert.Equal("C001 First Customer MYR", shown)
             ' Void (for a user with the customer file's privilege) voids the focused customer; the list read
             ' again no longer holds it among the active ones. The viewer waits for "T" where clsCustomer.Void
             ' answers in words (XtraUserCtrlGeneralViewer.7.vb:212), so the grid keeps the row until then.

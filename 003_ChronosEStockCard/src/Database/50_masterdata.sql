@@ -726,7 +726,28 @@ SELECT intCustID AS customer_id, strCustCode AS customer_code, strCustName AS cu
     CAST(NULL AS datetime) AS future_date, CASE WHEN intStatusID = -10 THEN 0 ELSE 1 END AS active,
     CAST(NULL AS nvarchar(50)) AS purchaser_bussiness_entity, CAST(NULL AS datetime) AS created_date,
     CAST(NULL AS nvarchar(50)) AS created_by, dtModifiedDate AS updated_date, CAST(NULL AS nvarchar(50)) AS updated_by,
-    intCompanyID AS company_id
+    intCompanyID AS company_id,
+    -- the customer screen's names for the customer it edits (XtraFrmCustomer.InitializeData, GetCustInformation, the save's intCustID)
+    intCustID, intCustID AS CustomerID, strCustCode AS Cu_Code, strCustName AS Cu_Edesc,
+    strStreet1 AS Address1, strStreet2 AS Address2, strStreet3 AS Address3, strStreet4 AS Address4, strCity AS City,
+    strState AS Region, strCustGroup AS Class, strPaymentTerm AS [Payment Terms], strCustCurr AS Currency, strUrl AS WebSite,
+    strCountry AS Country, strPostCode AS ZIPCode, strPhoneNo AS Telephone, strFaxNo AS Fax, strContactPerson AS Attention,
+    strContactEmail AS EmailAddress, strContactPosition AS Title, SalesPerson AS SalesPersonID,
+    StrReserveCol1 AS ReservedField1, StrReserveCol2 AS ReservedField2, StrReserveCol3 AS ReservedField3,
+    StrReserveCol4 AS ReservedField4, StrReserveCol5 AS ReservedField5, StrReserveCol6 AS ReservedField6,
+    StrReserveCol7 AS ReservedField7, StrReserveCol8 AS ReservedField8, bReserveCol9 AS ReservedField9,
+    bReserveCol10 AS ReservedField10, dtReserveCol11 AS ReservedField11, dtReserveCol12 AS ReservedField12,
+    StrReserveCol13 AS ReservedField13, StrReserveCol14 AS ReservedField14, StrReserveCol15 AS ReservedField15,
+    SameAsAddress AS IsShipCompSameAsCompAddress, ShipAddress1, ShipAddress2, ShipAddress3, ShipAddress4, ShipCity,
+    ShipCompany AS ShipCompName, ShipCountry, ShipContactPerson AS ShipPerson, ShipPhoneNo, ShipState, ShipPostCode AS ShipZipCode
+FROM CustomerInfo;
+GO
+
+-- A customer's contact as the customer screen's detail look-up reads it with the customer (Common.LookupCustomerDetail,
+-- GlobalVariable.tbCustomerContact).
+CREATE VIEW customer_contact AS
+SELECT intCustID AS customer_id, strContactPerson AS contact_person, strContactPosition AS position,
+    strPhoneNo AS phone_no, strFaxNo AS fax_no, strContactEmail AS email
 FROM CustomerInfo;
 GO
 
