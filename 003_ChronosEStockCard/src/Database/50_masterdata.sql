@@ -363,8 +363,19 @@ CREATE TABLE tblItemGroup (
     item_group_code AS (strCode),
     item_group_desc AS (strDesc),
     company_id AS (intCompanyID),
-    active AS (CASE WHEN intStatusID = 0 THEN 0 ELSE 1 END)
+    active AS (CASE WHEN intStatusID = 0 THEN 0 ELSE 1 END),
+    -- the item screen's group box (XtraFrmProduct.LoadLookups)
+    xItmID AS (CAST(intItemGroupID AS int)),
+    xCode AS (CAST(strCode AS nvarchar(255))),
+    xItmName AS (CAST(strDesc AS nvarchar(255)))
 );
+GO
+
+-- Item categories: the v3 table of 40_migration.sql under the names the category list and look-ups
+-- (Common.LookupItemCategory, GlobalVariable.tbItemCategory) and the item screen's category box read.
+CREATE VIEW tblItemCategory AS
+SELECT id, code, company_id, code AS item_category_code, id AS xCatID, code AS xCode, code AS xCatName
+FROM item_category;
 GO
 
 -- Shipping methods (clsShippingMethod).
@@ -388,7 +399,17 @@ CREATE TABLE ShippingMethod (
     dtReserveCol12 nvarchar(50) NULL,
     StrReserveCol13 nvarchar(255) NULL,
     StrReserveCol14 nvarchar(255) NULL,
-    StrReserveCol15 nvarchar(255) NULL
+    StrReserveCol15 nvarchar(255) NULL,
+    -- the shipping-method list and look-ups (Common.LookupShippingMethod, GlobalVariable.tbShippingMethod; Void sets intStatusID 0)
+    shipping_method_id AS (intShippingMethodID),
+    shipping_method_code AS (strCode),
+    shipping_method_desc AS (strDesc),
+    active AS (CASE WHEN intStatusID = 0 THEN 0 ELSE 1 END),
+    created_date AS (CAST(NULL AS datetime)),
+    created_by AS (CAST(NULL AS nvarchar(50))),
+    updated_date AS (CAST(NULL AS datetime)),
+    updated_by AS (CAST(NULL AS nvarchar(50))),
+    company_id AS (IntCompany)
 );
 GO
 
@@ -414,7 +435,17 @@ CREATE TABLE tbShippingTerm (
     ReserveCol12 nvarchar(255) NULL,
     ReserveCol13 nvarchar(255) NULL,
     ReserveCol14 nvarchar(255) NULL,
-    ReserveCol15 nvarchar(255) NULL
+    ReserveCol15 nvarchar(255) NULL,
+    -- the shipping-term list and look-ups (Common.LookupShippingTerm, GlobalVariable.tbShippingTerm; Void sets ShippingTermVoid 1)
+    shipping_term_id AS (ShippingTermID),
+    shipping_term_code AS (ShippingTermCode),
+    shipping_term_desc AS (ShippingTermDescription),
+    active AS (CASE WHEN ShippingTermVoid = 1 THEN 0 ELSE 1 END),
+    created_date AS (CAST(NULL AS datetime)),
+    created_by AS (CAST(NULL AS nvarchar(50))),
+    updated_date AS (CAST(NULL AS datetime)),
+    updated_by AS (CAST(NULL AS nvarchar(50))),
+    company_id AS (IntCompany)
 );
 GO
 
@@ -695,7 +726,28 @@ SELECT intCustID AS customer_id, strCustCode AS customer_code, strCustName AS cu
     CAST(NULL AS datetime) AS future_date, CASE WHEN intStatusID = -10 THEN 0 ELSE 1 END AS active,
     CAST(NULL AS nvarchar(50)) AS purchaser_bussiness_entity, CAST(NULL AS datetime) AS created_date,
     CAST(NULL AS nvarchar(50)) AS created_by, dtModifiedDate AS updated_date, CAST(NULL AS nvarchar(50)) AS updated_by,
-    intCompanyID AS company_id
+    intCompanyID AS company_id,
+    -- the customer screen's names for the customer it edits (XtraFrmCustomer.InitializeData, GetCustInformation, the save's intCustID)
+    intCustID, intCustID AS CustomerID, strCustCode AS Cu_Code, strCustName AS Cu_Edesc,
+    strStreet1 AS Address1, strStreet2 AS Address2, strStreet3 AS Address3, strStreet4 AS Address4, strCity AS City,
+    strState AS Region, strCustGroup AS Class, strPaymentTerm AS [Payment Terms], strCustCurr AS Currency, strUrl AS WebSite,
+    strCountry AS Country, strPostCode AS ZIPCode, strPhoneNo AS Telephone, strFaxNo AS Fax, strContactPerson AS Attention,
+    strContactEmail AS EmailAddress, strContactPosition AS Title, SalesPerson AS SalesPersonID,
+    StrReserveCol1 AS ReservedField1, StrReserveCol2 AS ReservedField2, StrReserveCol3 AS ReservedField3,
+    StrReserveCol4 AS ReservedField4, StrReserveCol5 AS ReservedField5, StrReserveCol6 AS ReservedField6,
+    StrReserveCol7 AS ReservedField7, StrReserveCol8 AS ReservedField8, bReserveCol9 AS ReservedField9,
+    bReserveCol10 AS ReservedField10, dtReserveCol11 AS ReservedField11, dtReserveCol12 AS ReservedField12,
+    StrReserveCol13 AS ReservedField13, StrReserveCol14 AS ReservedField14, StrReserveCol15 AS ReservedField15,
+    SameAsAddress AS IsShipCompSameAsCompAddress, ShipAddress1, ShipAddress2, ShipAddress3, ShipAddress4, ShipCity,
+    ShipCompany AS ShipCompName, ShipCountry, ShipContactPerson AS ShipPerson, ShipPhoneNo, ShipState, ShipPostCode AS ShipZipCode
+FROM CustomerInfo;
+GO
+
+-- A customer's contact as the customer screen's detail look-up reads it with the customer (Common.LookupCustomerDetail,
+-- GlobalVariable.tbCustomerContact).
+CREATE VIEW customer_contact AS
+SELECT intCustID AS customer_id, strContactPerson AS contact_person, strContactPosition AS position,
+    strPhoneNo AS phone_no, strFaxNo AS fax_no, strContactEmail AS email
 FROM CustomerInfo;
 GO
 
@@ -767,6 +819,15 @@ GO
 
 -- The captions the customer screen gives its reserve fields (clsCustomInfoOp, one row per field).
 CREATE TABLE CUSTOMER_SETUP (
+    ReserveCol nvarchar(50) NULL,
+    Name nvarchar(255) NULL,
+    userID nvarchar(50) NULL,
+    companyID int NULL
+);
+GO
+
+-- The item screen's custom fields (clsCustomInfoOp with DocumentTypeList.Product), as CUSTOMER_SETUP.
+CREATE TABLE PRODUCT_SETUP (
     ReserveCol nvarchar(50) NULL,
     Name nvarchar(255) NULL,
     userID nvarchar(50) NULL,
