@@ -111,6 +111,21 @@ Partial Public Class Common
 
         Return ID
     End Function
+
+    ''' <summary>
+    ''' Get ID value by passing Value of the named field (the company profile reads its new company's ID by code)
+    ''' </summary>
+    Public Shared Function GetIDValue(ByRef dbset As DBsetting, ByVal TableName As String, ByVal value As String, ByVal FieldName As String) As Integer
+        If TableName <> "tblCompany" Then Return GetIDValue(dbset, TableName, value, CInt(FieldName))
+        dbset.OpenDB()
+        Using cmd As New SqlClient.SqlCommand("SELECT intCompanyID FROM tblCompany WHERE " & FieldName & " = @value", dbset.DBConnection)
+            cmd.Parameters.AddWithValue("@value", value.Trim)
+            Dim ID As Object = cmd.ExecuteScalar()
+            dbset.CloseDB()
+            If ID Is Nothing OrElse Convert.IsDBNull(ID) Then Return -1
+            Return CInt(ID)
+        End Using
+    End Function
 #End Region
 
 #Region "General Matser Function (For DropListBox) "

@@ -69,34 +69,46 @@ Public Class StartTests
         End Using
     End Sub
 
-    ' J04 (add company): the login's first company profile saves the company, and the login's
-    ' company list and lookup find it.
+    ' J04 (add company): the login's first company profile saves the company, the login's company
+    ' list and lookup find it, and the administrator dialog opens for the new company (its ID read
+    ' back by code) and writes the user. It stops there: ClsUserManager.Save gives "0", which the
+    ' user manager screen reads as saved, while ClsAddNewUser.vb:59 expects "ok" (both first commit),
+    ' so the dialog says the save failed and, for a first user, stays open; and no GroupPrivilege
+    ' rows exist for the new company, so VerifyGroupForUser gets none and the user can't log in.
     <Fact>
     Public Sub LoginsFirstCompanyProfileSavesTheCompany()
-        Using server As New SqlServerStandIn()
-            Dim db As New DBsetting With {.SQLServerName = server.ServerName, .DatabaseName = "master", .DataBaseAuthentication = "SQL",
-                                          .LoginUser = server.Login, .Password = server.Password}
-            Assert.NotNull(db.LoginDB())
-            Globals.g_DbConnection = db
+        Using session = ProgramSession.Start()
+            Dim db = session.Db
             Dim frm As New XtraFrmCompanyProfile With {.TableMode = Common.Table_Mode_Add, .FirstTimeCreateCompany = True}
             frm.Show()
             Field(frm, "txtcompanyCode").Text = "ACME"
             Field(frm, "txtcompanyName").Text = "Acme Trading"
-            ' After the save, the new company's ID is looked up with Common.GetIDValue, which knows no
-            ' company table (XtraFrmCompanyProfile.3.vb:104), so the administrator dialog isn't reached.
-            Record.Exception(Sub() Answering(Sub() Press(frm, "cmdSave"),
+            Dim asked As Integer = 0
+            Dim said As New List(Of String)
+            Answering(Sub() Press(frm, "cmdSave"),
                       Function(w)
                           Dim u = TryCast(w, ClsAddNewUser)
+                          said.Add(w.Text)
                           If u Is Nothing Then Return False
+                          asked = u.CompanyID
                           Field(u, "txtUserId").Text = "boss" : Field(u, "txtRealName").Text = "Ann Lee"
                           Field(u, "txtPassword").Text = "secret1" : Field(u, "txtRetypePassword").Text = "secret1"
-                          Press(u, "cmdSave")
+                          ' Pressed once the answer returns, so its message boxes are answered too; the
+                          ' test then lets the first user's dialog go, which the program doesn't.
+                          u.BeginInvoke(New Action(Sub()
+                                                       Press(u, "cmdSave")
+                                                       u.FirstTimeUser = False
+                                                       u.Close()
+                                                   End Sub))
                           Return True
-                      End Function))
+                      End Function)
             Dim id As Integer = Common.getCompanyID(db, "Acme Trading")
             Assert.True(id > 0)
+            Assert.Equal(id, asked)
             Assert.Contains("Acme Trading", Common.LookupCompany(db).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) r("Desc_1").ToString()))
-            Globals.g_DbConnection = Nothing
+            Assert.Equal({"Msg_Title_INFO", "Add New User", "Msg_Title_Critical"}, said) ' saved; the user dialog; "save failed"
+            Assert.Equal(1, CInt(session.Scalar("SELECT COUNT(*) FROM [User] WHERE UserID = 'boss' AND CompanyID = @p0", id)))
+            Assert.False(New ClsUserManager(db).VerifyUserName("boss", "secret1", id))
         End Using
     End Sub
 
