@@ -266,14 +266,39 @@ Public Class StartTests
         End Using
     End Sub
 
-    ' J04: the login's steps find the company and the administrator and read its privileges.
+    ' J04: the login's own steps (XtraFrmLogin.LoginToSystem, the Login button's twin that the free
+    ' edition calls) refuse a wrong password, then find the company, verify the administrator, find
+    ' the new database's schema at the program's version (ClsProcessDDL: nothing to upgrade) and
+    ' read the privileges.
     <Fact>
     Public Sub AdministratorLogsInToTheCompany()
         Using session = ProgramSession.Start()
-            Assert.True(Globals.g_CompanyID > 0)
+            Globals.g_CurrentUserID = Nothing
+            Globals.g_CompanyID = 0
+            Dim login As New XtraFrmLogin()
+            Field(login, "cmbCompany").Text = ProgramSession.CompanyName
+            Field(login, "txtUserID").Text = ProgramSession.UserID
+            Field(login, "txtPassword").Text = "wrong"
+            Dim said As New List(Of String)
+            Dim answer = Function(w As Form)
+                             said.Add(w.Text)
+                             Return False
+                         End Function
+            Answering(Sub() login.LoginToSystem(), answer)
+            Assert.Equal({"Msg_Title_ERR"}, said)
+            Assert.False(login.LoginOK)
+            Assert.Null(Globals.g_CurrentUserID)
+            said.Clear()
+            Field(login, "txtPassword").Text = ProgramSession.Password
+            Answering(Sub() login.LoginToSystem(), answer)
+            Assert.Empty(said)
+            Assert.True(login.LoginOK)
+            Assert.Equal(CInt(session.Scalar("SELECT intCompanyID FROM tblCompany WHERE StrCompanyName = @p0", ProgramSession.CompanyName)), Globals.g_CompanyID)
             Assert.Equal(ProgramSession.UserID, Globals.g_CurrentUser.UserID)
             Assert.True(Globals.g_CurrentUser.IsPrivilegesCodeAllowed("ADMIN"))
             Assert.True(Globals.g_CurrentUser.IsAdministratorGroup(ProgramSession.UserID))
+            Assert.Equal("3.0.0", session.Scalar("SELECT TOP 1 Version FROM LEStockCardType ORDER BY RowID DESC"))
+            login.Dispose()
         End Using
     End Sub
 
