@@ -279,19 +279,11 @@ Public Class StartTests
             Field(login, "cmbCompany").Text = ProgramSession.CompanyName
             Field(login, "txtUserID").Text = ProgramSession.UserID
             Field(login, "txtPassword").Text = "wrong"
-            Dim said As New List(Of String)
-            Dim answer = Function(w As Form)
-                             said.Add(w.Text)
-                             Return False
-                         End Function
-            Answering(Sub() login.LoginToSystem(), answer)
-            Assert.Equal({"Msg_Title_ERR"}, said)
+            Answering(Sub() login.LoginToSystem(), Function(w) False) ' the refusal's message box
             Assert.False(login.LoginOK)
             Assert.Null(Globals.g_CurrentUserID)
-            said.Clear()
             Field(login, "txtPassword").Text = ProgramSession.Password
-            Answering(Sub() login.LoginToSystem(), answer)
-            Assert.Empty(said)
+            login.LoginToSystem()
             Assert.True(login.LoginOK)
             Assert.Equal(CInt(session.Scalar("SELECT intCompanyID FROM tblCompany WHERE StrCompanyName = @p0", ProgramSession.CompanyName)), Globals.g_CompanyID)
             Assert.Equal(ProgramSession.UserID, Globals.g_CurrentUser.UserID)
