@@ -69,32 +69,39 @@ Public Class StartTests
         End Using
     End Sub
 
-    ' J04 (add company): the login's first company profile saves the company, the login's company
-    ' list and lookup find it, and the administrator dialog opens for the new company (its ID read
-    ' back by code) and writes the user. It stops there: ClsUserManager.Save gives "0", which the
-    ' user manager screen reads as saved, while ClsAddNewUser.vb:59 expects "ok" (both first commit),
-    ' so the dialog says the save failed and, for a first user, stays open; and no GroupPrivilege
-    ' rows exist for the new company, so VerifyGroupForUser gets none and the user can't log in.
+    ' J04 (add company): the login's "<Add New Company>" entry opens the company profile, which saves
+    ' the company and opens the administrator dialog for it (its ID read back by code); the dialog
+    ' writes the user and the login lists the new company. It stops there: ClsUserManager.Save gives
+    ' "0", which the user manager screen reads as saved, while ClsAddNewUser.vb:59 expects "ok" (both
+    ' first commit), so the dialog says the save failed and, for a first user, stays open; and nothing
+    ' writes GroupPrivilege rows for a new company, so VerifyGroupForUser gets none and its
+    ' administrator can't log in.
     <Fact>
     Public Sub LoginsFirstCompanyProfileSavesTheCompany()
         Using session = ProgramSession.Start()
-            Dim db = session.Db
-            Dim frm As New XtraFrmCompanyProfile With {.TableMode = Common.Table_Mode_Add, .FirstTimeCreateCompany = True}
-            frm.Show()
-            Field(frm, "txtcompanyCode").Text = "ACME"
-            Field(frm, "txtcompanyName").Text = "Acme Trading"
+            Dim login As New XtraFrmLogin()
+            Dim steps = Function(name As String) GetType(XtraFrmLogin).GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+            steps("LoadCompanyProfile").Invoke(login, Nothing) ' the login's company list (its Load's step)
+            Dim combo = DirectCast(Field(login, "cmbCompany"), ComboBox)
+            combo.SelectedIndex = combo.Items.Count - 1 ' the user picks "<Add New Company>"
             Dim asked As Integer = 0
             Dim said As New List(Of String)
-            Answering(Sub() Press(frm, "cmdSave"),
+            Answering(Sub() steps("cmbCompany_SelectionChangeCommitted").Invoke(login, {combo, EventArgs.Empty}),
                       Function(w)
-                          Dim u = TryCast(w, ClsAddNewUser)
                           said.Add(w.Text)
+                          ' Buttons are pressed once the answer returns, so their message boxes are answered too.
+                          If TypeOf w Is XtraFrmCompanyProfile Then
+                              Field(w, "txtcompanyCode").Text = "ACME"
+                              Field(w, "txtcompanyName").Text = "Acme Trading"
+                              w.BeginInvoke(New Action(Sub() Press(w, "cmdSave")))
+                              Return True
+                          End If
+                          Dim u = TryCast(w, ClsAddNewUser)
                           If u Is Nothing Then Return False
                           asked = u.CompanyID
                           Field(u, "txtUserId").Text = "boss" : Field(u, "txtRealName").Text = "Ann Lee"
                           Field(u, "txtPassword").Text = "secret1" : Field(u, "txtRetypePassword").Text = "secret1"
-                          ' Pressed once the answer returns, so its message boxes are answered too; the
-                          ' test then lets the first user's dialog go, which the program doesn't.
+                          ' The test then lets the first user's dialog go, which the program doesn't.
                           u.BeginInvoke(New Action(Sub()
                                                        Press(u, "cmdSave")
                                                        u.FirstTimeUser = False
@@ -102,13 +109,18 @@ Public Class StartTests
                                                    End Sub))
                           Return True
                       End Function)
-            Dim id As Integer = Common.getCompanyID(db, "Acme Trading")
+            Dim id As Integer = Common.getCompanyID(session.Db, "Acme Trading")
             Assert.True(id > 0)
             Assert.Equal(id, asked)
-            Assert.Contains("Acme Trading", Common.LookupCompany(db).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) r("Desc_1").ToString()))
-            Assert.Equal({"Msg_Title_INFO", "Add New User", "Msg_Title_Critical"}, said) ' saved; the user dialog; "save failed"
+            Assert.Equal({"Msg_Title_INFO", "Add New User", "Msg_Title_Critical"}, said.Skip(1)) ' saved; the user dialog; "save failed"
+            Assert.Contains("Acme Trading", combo.Items.Cast(Of Object).Select(Function(x) x.ToString()))
             Assert.Equal(1, CInt(session.Scalar("SELECT COUNT(*) FROM [User] WHERE UserID = 'boss' AND CompanyID = @p0", id)))
-            Assert.False(New ClsUserManager(db).VerifyUserName("boss", "secret1", id))
+            combo.Text = "Acme Trading"
+            Field(login, "txtUserID").Text = "boss"
+            Field(login, "txtPassword").Text = "secret1"
+            Answering(Sub() login.LoginToSystem(), Function(w) False)
+            Assert.False(login.LoginOK)
+            login.Dispose()
         End Using
     End Sub
 
