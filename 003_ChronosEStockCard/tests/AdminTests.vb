@@ -178,9 +178,10 @@ Public Class AdminTests
         Using session = ProgramSession.Start()
             Dim folder = IO.Path.Combine(session.Server.DataFolder, "backups")
             IO.Directory.CreateDirectory(folder)
-            ' The server the program last used is this machine's instance.
+            ' The server the program last used is this machine's instance (put back afterwards).
+            Dim lastServer = ProgramSettings()("latest_db_server")
             ProgramSettings()("latest_db_server") = Environment.MachineName & "\" & glb.DBMS_INSTANCE_NAME
-            Using answers As New DialogAnswer(DialogResult.Yes)
+            Using answers As New DialogAnswer(DialogResult.Yes), putBack As New DisposeAction(Sub() ProgramSettings()("latest_db_server") = lastServer)
                 Dim frm As New XtraFrmDataTask
                 frm.Show()
                 Dim nextButton = M(frm, "cmdNext")
@@ -218,6 +219,100 @@ Public Class AdminTests
                 frm.Close()
             End Using
             Assert.Equal(0, session.Scalar("SELECT COUNT(*) FROM tb_LogMethod"))
+        End Using
+    End Sub
+
+    ' J60: the sample database window (navigation Install Sample Database) lists the samples of the
+    ' list at the download address (a file:// folder on this machine standing for the web site),
+    ' downloads the one ticked, backs the current database up and restores the sample over it. The
+    ' sample is a backup the product made; the company added after it is gone once it is installed.
+    <Fact>
+    Public Sub SampleDatabaseIsDownloadedAndRestoredOverTheCurrentOne()
+        Using session = ProgramSession.Start()
+            Dim web = IO.Path.Combine(session.Server.DataFolder, "web")
+            Assert.Equal(clsDatabaseMainTask.DBTaskStatus.Success, New clsDatabaseMainTask(session.Db).BackupDatabase(web, "Sample_DB"))
+            Dim sample = New Uri(IO.Path.Combine(web, "Sample_DB.bak")).AbsoluteUri
+            IO.File.WriteAllText(IO.Path.Combine(web, "samples.xml"),
+                "<Databases><eStockCard3><File><Name>Sample_DB.bak</Name><Updated>2026-01-01</Updated><Size>1</Size><Extracted>0</Extracted>" &
+                "<Path>web</Path><Url>" & sample & "</Url></File></eStockCard3></Databases>")
+            session.Execute("INSERT INTO tblCompany (StrCompanyCode, StrCompanyName) VALUES ('AS', 'After sample')")
+            ' The download address and list name are settings; the files land under the user's data folder.
+            Dim settings = ProgramSettings()
+            Dim saved = {"c_downloadPath", "sampleFile", "datafiledir"}.ToDictionary(Function(n) n, Function(n) settings(n))
+            Dim dataHome = Environment.GetEnvironmentVariable("XDG_DATA_HOME")
+            Environment.SetEnvironmentVariable("XDG_DATA_HOME", IO.Path.Combine(session.Server.DataFolder, "home"))
+            settings("c_downloadPath") = New Uri(web & "/").AbsoluteUri
+            settings("sampleFile") = "samples.xml"
+            settings("datafiledir") = "\SQLScripts"
+            Using answers As New DialogAnswer(DialogResult.OK),
+                  putBack As New DisposeAction(Sub()
+                                                   For Each kv In saved : settings(kv.Key) = kv.Value : Next
+                                                   Environment.SetEnvironmentVariable("XDG_DATA_HOME", dataHome)
+                                               End Sub)
+                Dim frm As New XtraFrmSampleDatabaseContainer
+                frm.Show()
+                Application.DoEvents()
+                Dim ctrl = M(frm, "ctrlInstallSample")
+                M(ctrl, "cmdGetSample").PerformClick()
+                Dim grid = CType(M(ctrl, "gvSample"), GridView)
+                Assert.Equal("Sample_DB.bak", grid.GetRowCellValue(0, "DBFileName"))
+                grid.SetRowCellValue(0, "IsSelect", True)
+                M(ctrl, "cmdInstalSample").PerformClick()
+                Dim until = Date.Now.AddSeconds(30)
+                Do Until CStr(ctrl.ProcessState) = "You done so far..." OrElse Date.Now > until
+                    Application.DoEvents()
+                    Threading.Thread.Sleep(10)
+                Loop
+                Assert.Equal({Resource("Msg_Title_INFO") & "|OK"}, answers.Shown.Distinct())
+                frm.Close()
+            End Using
+            ' The database it replaced was backed up first, into the sample folder.
+            Assert.Single(IO.Directory.GetFiles(IO.Path.Combine(session.Server.DataFolder, "home"), "Backup only*.bak", IO.SearchOption.AllDirectories))
+            Assert.Equal(1, session.Scalar("SELECT COUNT(*) FROM tblCompany"))
+        End Using
+    End Sub
+
+    ' J58: the import wizard (navigation Import) reads a comma separated file, offers the tables it
+    ' imports into, maps the file's columns to the product table's and Finish writes the rows.
+    ' Without a path it stays on the settings step; Finish with nothing mapped writes nothing.
+    <Fact>
+    Public Sub ImportWritesTheMappedColumnsOfTheFileIntoTheProducts()
+        Using session = ProgramSession.Start()
+            Dim file = IO.Path.Combine(session.Server.DataFolder, "items.csv")
+            IO.File.WriteAllLines(file, {"Code,Description,Ignored", "A-1,Anchor bolt,x", "B-2,""Bolt, steel"",y"})
+            Globals.g_MainForm = New XtraFrmMain
+            Using answers As New DialogAnswer(DialogResult.OK), noMain As New DisposeAction(Sub() Globals.g_MainForm = Nothing)
+                Dim nav = CType(M(Globals.g_MainForm, "NvImport"), DevExpress.XtraNavBar.NavBarItem)
+                Dim link = If(nav.Links.FirstOrDefault(), New DevExpress.XtraNavBar.NavBarItemLink(nav))
+                link.PerformClick()
+                Dim frm As XtraFrmImport = M(Globals.g_MainForm, "frmImport")
+                Dim fileTypes = CType(M(frm, "lstboxFileType"), DevExpress.XtraEditors.ListBoxControl)
+                fileTypes.SelectedIndex = fileTypes.Items.IndexOf("Comma Separated Value (Windows)")
+                M(frm, "cmdNext").PerformClick()
+                answers.Shown.Clear()
+                M(frm, "cmdNext").PerformClick()
+                Assert.Equal({Resource("Msg_Title_Alert") & "|OK"}, answers.Shown)
+                M(frm, "txtImportPath").Text = file
+                M(frm, "cmdNext").PerformClick()
+                Dim tables = CType(M(frm, "lstboxTable"), DevExpress.XtraEditors.ListBoxControl)
+                tables.SelectedIndex = tables.Items.IndexOf("Product")
+                M(frm, "cmdNext").PerformClick()
+                Dim columns As ListView = M(frm, "lvColumn")
+                Assert.Equal({"Code", "Description", "Ignored"}, columns.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray())
+                answers.Shown.Clear()
+                M(frm, "cmdFinish").PerformClick()
+                Assert.Equal({Resource("Msg_Title_WAR") & "|OK"}, answers.Shown)
+                Dim target = CType(M(frm, "cbxColumn"), DevExpress.XtraEditors.ComboBoxEdit)
+                For Each map In {({0, "item_code"}), ({1, "item_desc"})}
+                    columns.Items(CInt(map(0))).Focused = True
+                    target.SelectedIndex = target.Properties.Items.IndexOf(map(1))
+                    M(frm, "cmdMap").PerformClick()
+                Next
+                M(frm, "cmdFinish").PerformClick()
+                Assert.True(frm.IsDisposed)
+            End Using
+            Dim rows = Sql(session.Server, "SELECT item_code, item_desc FROM item_master ORDER BY item_code").Rows.Cast(Of DataRow)()
+            Assert.Equal({"A-1|Anchor bolt", "B-2|Bolt,steel"}, rows.Select(Function(r) r(0) & "|" & r(1)).ToArray())
         End Using
     End Sub
 
@@ -298,6 +393,25 @@ Public Class AdminTests
             End Using
             Dim built = IO.Path.Combine(clsCommon.GlobalDownPath, "mDatabase.sdf")
             Assert.Equal(IO.File.ReadAllBytes(built), IO.File.ReadAllBytes(IO.Path.Combine(device, "Program Files", "mDatabase.sdf")))
+        End Using
+    End Sub
+
+    ' J61: the handheld centre opens with its settings grids read without a fault, and Sync's first
+    ' step reads back only the stock-info fields marked for the handheld. (The IN and OUT operations'
+    ' settings tables go by the warehouse's ledger names: those reads fail.)
+    <Fact>
+    Public Sub PdaCentreReadsTheFieldsMarkedForTheHandheld()
+        Using session = ProgramSession.Start()
+            session.Execute("INSERT INTO StkInfo (label_name, in_pda, field_name, field_group, company_id) VALUES ('Balance', 1, 'balance_qty', 'Standard', 1), ('Cost', 0, 'cost', 'Standard', 1)")
+            Using answers As New DialogAnswer(DialogResult.OK)
+                Dim frm As New XtraFrmPDACenter With {.TopLevel = False}
+                frm.Show()
+                Assert.Empty(answers.Shown)
+                frm.QueryMarkedSettings()
+                Dim marked = CType(M(frm, "dsStkQty"), DataSet).Tables("StkInfo")
+                Assert.Equal({"Balance"}, marked.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("label_name"))).ToArray())
+                frm.Close()
+            End Using
         End Using
     End Sub
 

@@ -22,8 +22,10 @@ Public Class WarehouseTests
         c.GetType.GetMethod("PerformClick").Invoke(c, Nothing)
     End Sub
 
-    ' The screens tell the user with message boxes; this answers each one and keeps its caption.
+    ' The screens tell the user with message boxes; this answers each one and keeps its caption
+    ' (Said) and its text (Told).
     Private Shared ReadOnly Said As New List(Of String)
+    Private Shared ReadOnly Told As New List(Of String)
     Private Shared WithEvents Answerer As New Timer With {.Interval = 100}
     Public Sub Dispose() Implements IDisposable.Dispose
         Answerer.Stop()
@@ -34,6 +36,7 @@ Public Class WarehouseTests
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If f.Modal AndAlso f.Visible Then
                 Said.Add(f.Text)
+                Told.Add(CStr(f.GetType.GetField("msgbox_text", Any)?.GetValue(f)))
                 f.DialogResult = DialogResult.OK
                 f.Close()
             End If
@@ -46,6 +49,7 @@ Public Class WarehouseTests
         Globals.g_ProductArray = New ProductEditionLimitControl(String.Empty)
         Globals.g_MainForm = New XtraFrmMain
         Said.Clear()
+        Told.Clear()
         Answerer.Start()
         Return New XtraUserCtrlOperationMenu
     End Function
@@ -65,7 +69,9 @@ Public Class WarehouseTests
     End Function
 
     ' J24: the stock found is ticked, given B1 and saved as an open transfer (before and after lines),
-    ' then voided. (Confirm stops where the OUT posting's additional-info table lacks the Field column.)
+    ' then voided. Confirm fails and leaves it open: the OUT posting fills the additional-info table
+    ' of clsStockRelease.CreateAdditionalStockRetrieveTable (clsStockRelease.vb:812, columns Fld1..Remark)
+    ' with columns Field/Type/Mandatory/Value (ClsStockTransfer.vb:1000), both first commit.
     <Fact>
     Public Sub TransferOfFoundStockIsSavedOpenAndVoided()
         Using s = ProgramSession.Start()
@@ -76,6 +82,10 @@ Public Class WarehouseTests
             Assert.Equal(1, CInt(s.Scalar("SELECT StatusCode FROM S_StockTransferMaster WHERE TxnNo = @p0", txn)))
             Assert.Equal("A1", CStr(s.Scalar("SELECT LocationCode FROM S_StockTransferDetailBefore WHERE TxnNo = @p0", txn)))
             Assert.Equal("B1", CStr(s.Scalar("SELECT LocationCode FROM S_StockTransferDetailAfter WHERE TxnNo = @p0", txn)))
+            Press(frm, "cmdConfirm")
+            Assert.Equal({"Msg_Title_INFO", "eStockCard", "Msg_Title_ERR"}, Said.ToArray)
+            Assert.Contains("Field", Told(1))
+            Assert.Equal(1, CInt(s.Scalar("SELECT StatusCode FROM S_StockTransferMaster WHERE TxnNo = @p0", txn)))
             Press(frm, "cmdVoid")
             Assert.Equal(2, CInt(s.Scalar("SELECT StatusCode FROM S_StockTransferMaster WHERE TxnNo = @p0", txn)))
         End Using
@@ -168,18 +178,33 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J20: the advanced search's criteria are the ones the OUT screen's item box and stock search use;
-    ' the advanced search dialog itself stops loading at table TSRSRTxnType (Common.14.vb:74), which
-    ' no schema has (master data).
+    ' J23: the operation menu's cycle-count entry creates the stock-take screen, whose designer
+    ' builds its dock panel's ID from a hidden string (XtraFrmStockTake.Designer.vb:733,
+    ' ResourceStrings.GetString(3512062)): no Guid, so the screen is never made.
+    <Fact>
+    Public Sub StockTakeStopsAtItsHiddenDockPanelId()
+        Using s = ProgramSession.Start()
+            Dim stopped = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Press(OperationMenu(), "cmdCycleCount"))
+            Assert.IsType(Of FormatException)(stopped.InnerException)
+            Assert.Contains("XtraFrmStockTake.InitializeComponent", stopped.InnerException.StackTrace)
+            Assert.Null(Globals.g_MainForm.frmStockTakeAdjustment)
+        End Using
+    End Sub
+
+    ' J20: the advanced search dialog lists the stock transaction types the general editor writes
+    ' (tblSrTxnType, read as TSRSRTxnType); its criteria are the ones the OUT screen's item box and
+    ' stock search use.
     <Fact>
     Public Sub StockOutItemGoesIntoTheAdvancedSearchCriteria()
         Using s = ProgramSession.Start()
             SeedItem(s)
+            s.Execute("INSERT INTO tblSrTxnType (strCode, strDesc, intStatusID, intCompanyID) VALUES ('ISS', 'ISSUE', 1, @p0)", Globals.g_CompanyID)
             Press(OperationMenu(), "cmdOUT")
             Dim frm = Globals.g_MainForm.frmOUTScreen
             Dim adv As New XtraFrmAdvancedSearch With {.TableMode = "SHOWMODE"}
-            Dim load = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() adv.GetType.GetMethod("XtraFrmAdvancedSearch_Load", Any).Invoke(adv, {adv, EventArgs.Empty}))
-            Assert.Contains("TSRSRTxnType", load.InnerException.Message)
+            adv.GetType.GetMethod("XtraFrmAdvancedSearch_Load", Any).Invoke(adv, {adv, EventArgs.Empty})
+            Dim types = Part(Of DevExpress.XtraEditors.Repository.RepositoryItemComboBox)(adv, "oRepositoryComboBoxSRTxnType")
+            Assert.Equal({"ISSUE"}, types.Items.Cast(Of Object).Select(Function(o) o.ToString).ToArray)
             Dim criteria As New AdvancedSearchResult ' what the dialog hands back
             frm.GetType.GetField("m_AdvanceSearchCriteria", Any).SetValue(frm, criteria)
             Part(Of Object)(frm, "ItemLookupEdit").EditValue = "BOLT"
@@ -187,19 +212,43 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J20: the plain stock search needs no advanced search first: it builds its stock filter into the
-    ' criteria (XtraFrmRetrieve.3.vb:29) and stops at the field rows m_DS, which nothing fills (.3.vb:31).
-    ' A location pick on the OUT screen fills the same criteria the search reads.
+    ' J20: the plain search of an item builds its stock-field filter from the search-information
+    ' fields the screen loaded (none defined: no filter) and searches the stock; it stops there:
+    ' clsOUT.SearchStockCommon puts the item filter after "WHERE [LocationCode] = " (clsOUT.vb:464),
+    ' so the stock at A1 is not found, and the empty one-table result is then bound as if it held
+    ' the serial table (XtraFrmRetrieve.4.vb:21). Without an item or field the search is refused.
     <Fact>
-    Public Sub StockOutPlainSearchBuildsItsFilterIntoTheCriteria()
+    Public Sub StockOutPlainSearchRunsTheStockQuery()
         Using s = ProgramSession.Start()
+            SeedItem(s)
+            s.Execute("INSERT INTO StockTable (CompanyID, ItemCode, ItemUOM, LocationCode, Quantity, SerialNo, Status) VALUES (@p0, 'BOLT', 'PCS', 'A1', 5, 'S1', 0)", Globals.g_CompanyID)
+            s.Execute("INSERT INTO LocationBalQtyLimit (CompanyID, LocationCode, ItemCode, ItemUOM, BalanceQty) VALUES (@p0, 'A1', 'BOLT', 'PCS', 5)", Globals.g_CompanyID)
             Press(OperationMenu(), "cmdOUT")
             Dim frm = Globals.g_MainForm.frmOUTScreen
-            Dim criteria = CType(frm.GetType.GetField("m_AdvanceSearchCriteria", Any).GetValue(frm), AdvancedSearchResult)
-            criteria.m_strStockTableFilter.Append("left from before")
+            Press(frm, "cmdSearch")
+            Assert.Equal({"Msg_Title_ERR"}, Said.ToArray)
+            Said.Clear()
+            Part(Of Object)(frm, "ItemLookupEdit").EditValue = "BOLT"
             Dim stopped = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Press(frm, "cmdSearch"))
-            Assert.Contains("BuildStockTableFilter", stopped.InnerException.StackTrace)
-            Assert.Equal(String.Empty, criteria.m_strStockTableFilter.ToString)
+            Assert.Contains("BindDataSetIntoGridView", stopped.InnerException.StackTrace)
+            Assert.Equal({"Msg_Title_INFO"}, Said.ToArray)
+        End Using
+    End Sub
+
+    ' J25: the stock edit screen opened from the utilities tree reads the currencies (tblCurrency and
+    ' tblCurrencyStatus); its set-up then stops at the supplier look-up, whose SQL is blank in the
+    ' first commit (Common.11.vb:198), and shows that error.
+    <Fact>
+    Public Sub StockEditLoadsCurrenciesAndStopsAtTheSupplierLookup()
+        Using s = ProgramSession.Start()
+            s.Execute("INSERT INTO tblCurrency (Code, DESC_1, CompanyID) VALUES ('USD', 'US Dollar', @p0)", Globals.g_CompanyID)
+            s.Execute("INSERT INTO tblCurrencyStatus (CurrencyStatus, Code, DESC_1) VALUES (1, 'ALL', 'All currencies')")
+            OperationMenu()
+            GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", Any).Invoke(Globals.g_MainForm, {New TreeNode("Stock Edit")})
+            Dim currencies = Part(Of DataSet)(Globals.g_MainForm.frmStockEdit, "m_dsCurrency").Tables(0)
+            Assert.Equal({"USD", "ALL"}, currencies.Rows.Cast(Of DataRow).Select(Function(r) r("Code").ToString).Where(Function(c) c <> "").ToArray)
+            Assert.Equal({"Msg_Title_ERR"}, Said.ToArray)
+            Assert.Contains("SourceTable", Told(0)) ' the blank Fill(ds, "") of LookupSupplier
         End Using
     End Sub
 
@@ -226,16 +275,41 @@ Public Class WarehouseTests
         Return ds
     End Function
 
-    ' J26: a sheet row's item is checked against the item master (view Item). Its location is checked
-    ' first against table Location (Common.8.vb:53), which no schema has, and its unit against the
-    ' migration's table UOM, whose columns differ (Common.8.vb:135).
+    ' J26: a sheet row's location, item and unit are checked against the locations the location
+    ' screen writes (view Location), the item master (view Item) and the units (UOM).
     <Fact>
     Public Sub ImportChecksRowsAgainstTheMasterData()
         Using s = ProgramSession.Start()
             SeedItem(s)
+            s.Execute("INSERT INTO nDownLoad_Location (strLocationCode, intStatus) VALUES ('A1', 1)")
+            s.Execute("INSERT INTO nDownLoad_Location (strLocationCode, intStatus) VALUES ('OLD', 0)")
+            s.Execute("INSERT INTO UOM (code, company_id) VALUES ('PCS', @p0)", Globals.g_CompanyID)
             s.Db.OpenDB() ' the import opens the connection before its row checks
+            Assert.True(Common.IsValidLocationCode(s.Db, "A1", False))
+            Assert.False(Common.IsValidLocationCode(s.Db, "OLD", False))
             Assert.True(Common.IsValidItemCode(s.Db, "BOLT", Globals.g_CompanyID, False))
             Assert.False(Common.IsValidItemCode(s.Db, "NUT", Globals.g_CompanyID, False))
+            Assert.True(Common.IsValidUOM(s.Db, "PCS", Globals.g_CompanyID, False))
+            Assert.False(Common.IsValidUOM(s.Db, "BOX", Globals.g_CompanyID, False))
+        End Using
+    End Sub
+
+    ' J26: a row of an unknown location is only logged; a row that passes the checks goes on to
+    ' ValidateLoc and stops where the import reads table ItemBalQty of the location result, which
+    ' ValidateLoc (clsINTran.vb:240) never makes (clsIN.2.vb:148, both first commit): nothing is written.
+    <Fact>
+    Public Sub ImportOfAValidRowStopsAfterTheChecks()
+        Using s = ProgramSession.Start()
+            SeedItem(s)
+            s.Execute("INSERT INTO nDownLoad_Location (strLocationCode, intStatus) VALUES ('A1', 1)")
+            s.Execute("INSERT INTO UOM (code, company_id) VALUES ('PCS', @p0)", Globals.g_CompanyID)
+            Dim ds = Sheet("LocationCode", "ItemCode", "ItemUOM", "Quantity")
+            ds.Tables("IN").Rows.Add("Z9", "BOLT", "PCS", "5")
+            Dim msg As String = String.Empty
+            Assert.Equal(0, New clsIN().ImportInventoryUsingExcelFile(s.Db, ds, msg))
+            ds.Tables("IN").Rows.Add("A1", "BOLT", "PCS", "5")
+            Assert.Throws(Of NullReferenceException)(Sub() Call New clsIN().ImportInventoryUsingExcelFile(s.Db, ds, msg))
+            Assert.Equal(0, CInt(s.Scalar("SELECT COUNT(*) FROM StockTable")))
         End Using
     End Sub
 

@@ -462,3 +462,28 @@ CREATE TABLE setLocation (
     fbstrLocationID nvarchar(255) NULL
 );
 GO
+
+-- The stock transaction types under the name the OUT screen's advanced search and the task look-ups
+-- read them (Common.LookupSRTxnType, GetTxnTaskCodeFromDesc): the types clsSrTxnType writes.
+CREATE VIEW TSRSRTxnType AS
+SELECT intSrTxnTypeID AS RowNum, strDesc AS Description, CAST(NULL AS nvarchar(255)) AS TableName,
+    CAST(NULL AS nvarchar(255)) AS OuterJoinTable, CAST(0 AS bit) AS IsVoidStock, CAST(0 AS bit) AS IsLimited,
+    strCode AS AltDescp, intCompanyID AS CompanyID
+FROM tblSrTxnType;
+GO
+
+-- The locations under the name the opening-inventory import checks each sheet row against
+-- (Common.IsValidLocationCode): the ones clsLocation.InsertLocation writes; none is the initial
+-- location, an active one has status 1 (as tblLocation reads it).
+CREATE VIEW Location AS
+SELECT strLocationCode AS LocationCode, strLocationDesc AS LocationDesc, 0 AS IsLocationInitial,
+    CASE WHEN intStatus IS NULL OR intStatus = 1 THEN 1 ELSE 0 END AS IsActive
+FROM nDownLoad_Location;
+GO
+
+-- The migration's units (UOM: code, company_id) under the names the import's unit check reads
+-- them (Common.IsValidUOM: UOMCode, CompanyID).
+ALTER TABLE UOM ADD UOMCode AS code;
+GO
+ALTER TABLE UOM ADD CompanyID AS company_id;
+GO
