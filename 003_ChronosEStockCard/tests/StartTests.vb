@@ -69,34 +69,58 @@ Public Class StartTests
         End Using
     End Sub
 
-    ' J04 (add company): the login's first company profile saves the company, and the login's
-    ' company list and lookup find it.
+    ' J04 (add company): the login's "<Add New Company>" entry opens the company profile, which saves
+    ' the company and opens the administrator dialog for it (its ID read back by code); the dialog
+    ' writes the user and the login lists the new company. It stops there: ClsUserManager.Save gives
+    ' "0", which the user manager screen reads as saved, while ClsAddNewUser.vb:59 expects "ok" (both
+    ' first commit), so the dialog says the save failed and, for a first user, stays open; and nothing
+    ' writes GroupPrivilege rows for a new company, so VerifyGroupForUser gets none and its
+    ' administrator can't log in.
     <Fact>
     Public Sub LoginsFirstCompanyProfileSavesTheCompany()
-        Using server As New SqlServerStandIn()
-            Dim db As New DBsetting With {.SQLServerName = server.ServerName, .DatabaseName = "master", .DataBaseAuthentication = "SQL",
-                                          .LoginUser = server.Login, .Password = server.Password}
-            Assert.NotNull(db.LoginDB())
-            Globals.g_DbConnection = db
-            Dim frm As New XtraFrmCompanyProfile With {.TableMode = Common.Table_Mode_Add, .FirstTimeCreateCompany = True}
-            frm.Show()
-            Field(frm, "txtcompanyCode").Text = "ACME"
-            Field(frm, "txtcompanyName").Text = "Acme Trading"
-            ' After the save, the new company's ID is looked up with Common.GetIDValue, which knows no
-            ' company table (XtraFrmCompanyProfile.3.vb:104), so the administrator dialog isn't reached.
-            Record.Exception(Sub() Answering(Sub() Press(frm, "cmdSave"),
+        Using session = ProgramSession.Start()
+            Dim login As New XtraFrmLogin()
+            Dim steps = Function(name As String) GetType(XtraFrmLogin).GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+            steps("LoadCompanyProfile").Invoke(login, Nothing) ' the login's company list (its Load's step)
+            Dim combo = DirectCast(Field(login, "cmbCompany"), ComboBox)
+            combo.SelectedIndex = combo.Items.Count - 1 ' the user picks "<Add New Company>"
+            Dim asked As Integer = 0
+            Dim said As New List(Of String)
+            Answering(Sub() steps("cmbCompany_SelectionChangeCommitted").Invoke(login, {combo, EventArgs.Empty}),
                       Function(w)
+                          said.Add(w.Text)
+                          ' Buttons are pressed once the answer returns, so their message boxes are answered too.
+                          If TypeOf w Is XtraFrmCompanyProfile Then
+                              Field(w, "txtcompanyCode").Text = "ACME"
+                              Field(w, "txtcompanyName").Text = "Acme Trading"
+                              w.BeginInvoke(New Action(Sub() Press(w, "cmdSave")))
+                              Return True
+                          End If
                           Dim u = TryCast(w, ClsAddNewUser)
                           If u Is Nothing Then Return False
+                          asked = u.CompanyID
                           Field(u, "txtUserId").Text = "boss" : Field(u, "txtRealName").Text = "Ann Lee"
                           Field(u, "txtPassword").Text = "secret1" : Field(u, "txtRetypePassword").Text = "secret1"
-                          Press(u, "cmdSave")
+                          ' The test then lets the first user's dialog go, which the program doesn't.
+                          u.BeginInvoke(New Action(Sub()
+                                                       Press(u, "cmdSave")
+                                                       u.FirstTimeUser = False
+                                                       u.Close()
+                                                   End Sub))
                           Return True
-                      End Function))
-            Dim id As Integer = Common.getCompanyID(db, "Acme Trading")
+                      End Function)
+            Dim id As Integer = Common.getCompanyID(session.Db, "Acme Trading")
             Assert.True(id > 0)
-            Assert.Contains("Acme Trading", Common.LookupCompany(db).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) r("Desc_1").ToString()))
-            Globals.g_DbConnection = Nothing
+            Assert.Equal(id, asked)
+            Assert.Equal({"Msg_Title_INFO", "Add New User", "Msg_Title_Critical"}, said.Skip(1)) ' saved; the user dialog; "save failed"
+            Assert.Contains("Acme Trading", combo.Items.Cast(Of Object).Select(Function(x) x.ToString()))
+            Assert.Equal(1, CInt(session.Scalar("SELECT COUNT(*) FROM [User] WHERE UserID = 'boss' AND CompanyID = @p0", id)))
+            combo.Text = "Acme Trading"
+            Field(login, "txtUserID").Text = "boss"
+            Field(login, "txtPassword").Text = "secret1"
+            Answering(Sub() login.LoginToSystem(), Function(w) False)
+            Assert.False(login.LoginOK)
+            login.Dispose()
         End Using
     End Sub
 
@@ -136,7 +160,9 @@ Public Class StartTests
     ' M1: the login's migration prompt (Yes: XtraFrmLogin.vb:606, g_migrationTools) opens 002's migration
     ' form with the program's connection as the destination (002's tests cover the copy itself). The
     ' utilities tree builds no node with the caption or key its handler looks for (XtraFrmMain.11.vb:182,
-    ' XtraFrmMain.5.vb:375 DATA_MIGRATION), so that entry isn't reached.
+    ' XtraFrmMain.5.vb:375 DATA_MIGRATION), so that entry isn't reached. The form shows after ~60 s: its
+    ' constructor logs in to the fixed v2.16 source "(Local)" (XtraFrmMain.11.vb:223, DBsetting.Copy),
+    ' and Mono's SqlClient retries the refused connection for the whole Connection TimeOut=60 (DBsetting.vb:197).
     <Fact>
     Public Sub MigrationPromptOpensTheMigrationOnTheProgramsConnection()
         Using session = ProgramSession.Start()
@@ -254,14 +280,31 @@ Public Class StartTests
         End Using
     End Sub
 
-    ' J04: the login's steps find the company and the administrator and read its privileges.
+    ' J04: the login's own steps (XtraFrmLogin.LoginToSystem, the Login button's twin that the free
+    ' edition calls) refuse a wrong password, then find the company, verify the administrator, find
+    ' the new database's schema at the program's version (ClsProcessDDL: nothing to upgrade) and
+    ' read the privileges.
     <Fact>
     Public Sub AdministratorLogsInToTheCompany()
         Using session = ProgramSession.Start()
-            Assert.True(Globals.g_CompanyID > 0)
+            Globals.g_CurrentUserID = Nothing
+            Globals.g_CompanyID = 0
+            Dim login As New XtraFrmLogin()
+            Field(login, "cmbCompany").Text = ProgramSession.CompanyName
+            Field(login, "txtUserID").Text = ProgramSession.UserID
+            Field(login, "txtPassword").Text = "wrong"
+            Answering(Sub() login.LoginToSystem(), Function(w) False) ' the refusal's message box
+            Assert.False(login.LoginOK)
+            Assert.Null(Globals.g_CurrentUserID)
+            Field(login, "txtPassword").Text = ProgramSession.Password
+            login.LoginToSystem()
+            Assert.True(login.LoginOK)
+            Assert.Equal(CInt(session.Scalar("SELECT intCompanyID FROM tblCompany WHERE StrCompanyName = @p0", ProgramSession.CompanyName)), Globals.g_CompanyID)
             Assert.Equal(ProgramSession.UserID, Globals.g_CurrentUser.UserID)
             Assert.True(Globals.g_CurrentUser.IsPrivilegesCodeAllowed("ADMIN"))
             Assert.True(Globals.g_CurrentUser.IsAdministratorGroup(ProgramSession.UserID))
+            Assert.Equal("3.0.0", session.Scalar("SELECT TOP 1 Version FROM LEStockCardType ORDER BY RowID DESC"))
+            login.Dispose()
         End Using
     End Sub
 
