@@ -115,19 +115,19 @@ Partial Public Class clsNewSalesDeliveryOrder
                 MasterCmd.Parameters.Add("@ReserveCol7", SqlDbType.NVarChar).Value = oRev.strReserveCol7
                 MasterCmd.Parameters.Add("@ReserveCol8", SqlDbType.NVarChar).Value = oRev.strReserveCol8
 
-                If oRev.dtReserveCol9 = CDate("") Then
+                If oRev.dtReserveCol9 = CDate(Nothing) Then
                     MasterCmd.Parameters.Add("@dtReserveCol9", SqlDbType.DateTime).Value = DBNull.Value
                 Else
                     MasterCmd.Parameters.Add("@dtReserveCol9", SqlDbType.DateTime).Value = oRev.dtReserveCol9
                 End If
 
-                If oRev.dtReserveCol10 = CDate("") Then
+                If oRev.dtReserveCol10 = CDate(Nothing) Then
                     MasterCmd.Parameters.Add("@dtReserveCol10", SqlDbType.DateTime).Value = DBNull.Value
                 Else
                     MasterCmd.Parameters.Add("@dtReserveCol10", SqlDbType.DateTime).Value = oRev.dtReserveCol10
                 End If
 
-                If oRev.DeliveryDate = CDate("") Then
+                If oRev.DeliveryDate = CDate(Nothing) Then
                     MasterCmd.Parameters.Add("@dtReserveCol11", SqlDbType.DateTime).Value = DBNull.Value
                 Else
                     MasterCmd.Parameters.Add("@dtReserveCol11", SqlDbType.DateTime).Value = oRev.DeliveryDate
@@ -219,19 +219,19 @@ Partial Public Class clsNewSalesDeliveryOrder
                 MasterCmd.Parameters.Add("@ReserveCol7", SqlDbType.NVarChar).Value = oRev.strReserveCol7
                 MasterCmd.Parameters.Add("@ReserveCol8", SqlDbType.NVarChar).Value = oRev.strReserveCol8
 
-                If oRev.dtReserveCol9 = CDate("") Then
+                If oRev.dtReserveCol9 = CDate(Nothing) Then
                     MasterCmd.Parameters.Add("@dtReserveCol9", SqlDbType.DateTime).Value = DBNull.Value
                 Else
                     MasterCmd.Parameters.Add("@dtReserveCol9", SqlDbType.DateTime).Value = oRev.dtReserveCol9
                 End If
 
-                If oRev.dtReserveCol10 = CDate("") Then
+                If oRev.dtReserveCol10 = CDate(Nothing) Then
                     MasterCmd.Parameters.Add("@dtReserveCol10", SqlDbType.DateTime).Value = DBNull.Value
                 Else
                     MasterCmd.Parameters.Add("@dtReserveCol10", SqlDbType.DateTime).Value = oRev.dtReserveCol10
                 End If
 
-                If oRev.DeliveryDate = CDate("") Then
+                If oRev.DeliveryDate = CDate(Nothing) Then
                     MasterCmd.Parameters.Add("@dtReserveCol11", SqlDbType.DateTime).Value = DBNull.Value
                 Else
                     MasterCmd.Parameters.Add("@dtReserveCol11", SqlDbType.DateTime).Value = oRev.DeliveryDate

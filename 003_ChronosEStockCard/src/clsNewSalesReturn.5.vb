@@ -48,10 +48,10 @@ Partial Public Class clsNewSalesReturn
                 .Add("@NumberOfDecimalPlace", SqlDbType.NVarChar).Value = DBNull.Value
                 .Add("@strLookup", SqlDbType.NVarChar).Value = String.Empty
                 .Add("@DeliveredDate", SqlDbType.DateTime).Value = DBNull.Value
-                .Add("@strSerialNo", SqlDbType.NVarChar).Value = String.Empty
+                .Add("@SerialNo", SqlDbType.NVarChar).Value = String.Empty
                 .Add("@strBatchNo", SqlDbType.NVarChar).Value = String.Empty
-                .Add("@strLotNo", SqlDbType.NVarChar).Value = String.Empty
-                .Add("@strMoreDesc", SqlDbType.NText).Value = String.Empty
+                .Add("@LotNo", SqlDbType.NVarChar).Value = String.Empty
+                .Add("@MoreDesc", SqlDbType.NText).Value = String.Empty
                 .Add("@dblPrice", SqlDbType.Float)
                 .Add("@strCurCode", SqlDbType.NVarChar)
                 .Add("@dblCurRate", SqlDbType.Float)
@@ -69,7 +69,7 @@ Partial Public Class clsNewSalesReturn
                 .Add("@bReserveCol10", SqlDbType.Bit)
                 .Add("@strRowGUID", SqlDbType.NVarChar)
                 .Add("@strItemCode", SqlDbType.NVarChar)
-                .Add("@strUOM", SqlDbType.NVarChar)
+                .Add("@UOM", SqlDbType.NVarChar)
                 .Add("@strBaseUOM", SqlDbType.NVarChar)
                 .Add("@strCreatedBy", SqlDbType.NVarChar)
                 .Add("@dtCreatedDate", SqlDbType.DateTime)
@@ -82,6 +82,28 @@ Partial Public Class clsNewSalesReturn
                 .Add("@dblModifier", SqlDbType.NVarChar).Value = DBNull.Value
                 .Add("@dblConvert2Ton", SqlDbType.Float).Value = DBNull.Value
                 .Add("@intCompanyID", SqlDbType.Int)
+                .Add("@intIdx", SqlDbType.Int)
+                .Add("@intRevTxnNo", SqlDbType.Int)
+                .Add("@strTxnNo", SqlDbType.NVarChar)
+                .Add("@strTxnType", SqlDbType.NVarChar)
+                .Add("@DeliveredQty", SqlDbType.Float)
+                .Add("@ReturnedQty", SqlDbType.Float)
+                .Add("@strItemDesc", SqlDbType.NVarChar)
+                .Add("@Action", SqlDbType.NVarChar)
+                .Add("@Reason", SqlDbType.NVarChar)
+                .Add("@BatchNo", SqlDbType.NVarChar)
+                .Add("@Packing", SqlDbType.NVarChar)
+                .Add("@ProdStage", SqlDbType.NVarChar)
+                .Add("@WoNo", SqlDbType.NVarChar)
+                .Add("@ItemType", SqlDbType.NVarChar)
+                .Add("@StoredItemCode", SqlDbType.NVarChar)
+                .Add("@StoredItemUOM", SqlDbType.NVarChar)
+                .Add("@Sono", SqlDbType.NVarChar)
+                .Add("@SotxnNo", SqlDbType.Int)
+                .Add("@GenSerialNo", SqlDbType.NVarChar)
+                .Add("@StoreQty", SqlDbType.Float)
+                .Add("@ExpiryDate", SqlDbType.DateTime)
+                .Add("@ProduceDate", SqlDbType.DateTime)
             End With
 
             ' Each item is cast to SalesReturnRevRelDetailTable. An item of another type ends the

@@ -54,4 +54,9 @@ Partial Public Class clsNewSalesReturn
         Return FixQuote(value)
     End Function
 
+    ''' <summary>The text with each quote doubled; SaveMaster puts the return number inside its own quotes.</summary>
+    Private Shared Function SafeSQL(ByVal value As Object) As String
+        Return FixQuote(value)
+    End Function
+
 End Class

@@ -202,4 +202,187 @@ Public Class SalesTests
         End Using
     End Sub
 
+    ' J30: the packing tab opens from the sales tree; a packing list is saved the way the screen's
+    ' Save (IsSavedSalesPacking) builds it. A new packing list stops where its revision insert names
+    ' @Do_No, which no line adds (clsNewSalesPack.vb:1370), and leaves nothing behind; a revision
+    ' saved before is saved again in place with its lines and its new sales rep.
+    <Fact>
+    Public Sub PackingListIsSavedAgainButANewOneStopsAtItsRevisionInsert()
+        Using s As New Session()
+            Try
+                s.Main.CallSalesModuleScreen("ใบจัดสินค้า")
+                Assert.NotNull(s.Main.CtrlFrmSalesPackList)
+                Assert.False(NewPacking(s, "NEW", -1).Save())
+                Assert.Contains(s.Messages, Function(m) m.Contains("@Do_No"))
+                Assert.Equal(0, CInt(s.Rows("SELECT COUNT(*) FROM DOP").Rows(0)(0)))
+
+                s.Exec("INSERT INTO DOP (DO_No, Company_ID, From_Rev_No) VALUES ('PK-1', " & s.Co & ", 5)")
+                s.Exec("INSERT INTO DOR (Rev_No, DO_No, Revision_No, CompanyID, StatusFld) VALUES (5, 'PK-1', 'I00', " & s.Co & ", 'N')")
+                Assert.True(NewPacking(s, "PK-1", 5).Save())
+                Assert.Equal("C1", CStr(s.Rows("SELECT CustCodeFld FROM DOR WHERE Rev_No = 5").Rows(0)(0)))
+                Dim line = s.Rows("SELECT PackRefNo, Item_Code, Qty, PackNo FROM Sales_SalesPackingDetail WHERE Rev_No = 5").Rows(0)
+                Assert.Equal({"PL-1", "BOLT", "4", "BOX1"}, line.ItemArray.Select(Function(v) CStr(v)).ToArray())
+                Assert.Equal("REP1", CStr(s.Rows("SELECT Val FROM SalesRep WHERE Company_ID = " & s.Co).Rows(0)(0)))
+            Finally
+                Dump(s)
+            End Try
+        End Using
+    End Sub
+
+    Private Shared Function NewPacking(s As Session, txnNo As String, revTxnNo As Integer) As clsNewSalesPack
+        Dim p As New clsNewSalesPack(s.Db)
+        p.MasterRow = New clsNewSalesPack.SalesPackMasterTable With {.strTxnNo = txnNo, .intCompanyID = s.Co, .intRevTxnNo = revTxnNo}
+        p.ClearMasterRev()
+        p.AddMasterRev(New clsNewSalesPack.SalesPackingRevRelTable With {
+            .strRevisionNo = "I00", .strStatus = "N", .dtTxnDate = Today, .strCreator = "admin", .strModUser = "admin", .dtModDate = Today,
+            .strCustCode = "C1", .strCustName = "Customer One", .strBillTo = "", .strContact = "", .strTelNo = "", .strFaxNo = "",
+            .strCustPoNo = "", .strPayTerm = "30", .strSalesRep = "REP1", .strCurrency = "THB", .strShipTo = "", .strRemark = "",
+            .PackBy = "", .Priority = "", .intCompanyID = s.Co, .strReserveCol1 = "", .strReserveCol2 = "", .strReserveCol3 = "",
+            .strReserveCol4 = "", .strReserveCol5 = "", .strReserveCol6 = "", .strReserveCol7 = "", .strReserveCol8 = "", .strReserveCol15 = ""})
+        p.ClearRevDetail()
+        p.AddRevDetail(New clsNewSalesPack.SalesPackRevRelDetailTable With {
+            .intIdx = 1, .strTxnNo = "PL-1", .strTxnType = "PK", .strItemCode = "BOLT", .dlbQty = 4, .strUOM = "PCS", .strPackageNo = "BOX1",
+            .strDimension = "", .strWeight = "", .strReserveCol3 = "", .strReserveCol4 = "", .strReserveCol5 = "", .intCompanyID = s.Co})
+        p.AttachmentTable = New DataTable
+        p.FromConvertToInfo = New SalesModuleConvertToInfo
+        Return p
+    End Function
+
+    ' J32: the delivery order tab opens from the sales tree; a delivery order is saved the way the
+    ' screen's Save (IsSavedSalesDeliveryOrder) builds it, with no reserve or delivery date picked.
+    ' A new order stops at its revision insert (clsNewSalesDeliveryOrder.6.vb:187-199: the values
+    ' stand one line off their names, @bMultipleCust is added twice) and leaves nothing behind; a
+    ' revision saved before is saved again in place with its lines. The screen confirms with the type
+    ' "SalesDeliveryOrder", which ConfirmTxn (case "Submit") does not take: nothing changes.
+    <Fact>
+    Public Sub DeliveryOrderIsSavedAgainButANewOneStopsAtItsRevisionInsert()
+        Using s As New Session()
+            Try
+                s.Main.CallSalesModuleScreen("ใบสั่งจำหน่าย")
+                Assert.NotNull(s.Main.CtrlFrmSalesDeliveryOrder)
+                Assert.False(NewDeliveryOrder(s, "", -1).Save())
+                Assert.Equal(0, CInt(s.Rows("SELECT COUNT(*) FROM DeliveryOrder").Rows(0)(0)))
+
+                s.Exec("INSERT INTO DeliveryOrder (strDONO, intCompanyID, intRevTxnNo) VALUES ('DO-1', " & s.Co & ", 7)")
+                s.Exec("INSERT INTO SALESDELIVERYORDER (TxnID, TxnNo, RevisionNo, Status, intCompanyID) VALUES (7, 'DO-1', '1', 'Draft', " & s.Co & ")")
+                Dim d = NewDeliveryOrder(s, "DO-1", 7)
+                Assert.True(d.Save())
+                Dim rev = s.Rows("SELECT CustomerCode, DeliveryDate FROM SALESDELIVERYORDER WHERE TxnID = 7").Rows(0)
+                Assert.Equal("C1", CStr(rev(0)))
+                Assert.True(IsDBNull(rev(1)))
+                Assert.Equal(4.0, CDbl(s.Rows("SELECT sdrr_product_qty FROM PUR_SDR_B_TXNRELPARTY WHERE sdrr_revision_no = 7 AND prd_product_id = 'BOLT'").Rows(0)(0)))
+
+                Assert.False(d.ConfirmTxn(New ConfirmInfo With {.strType = "SalesDeliveryOrder", .intRevTxnNo = 7}))
+                Assert.Equal("Draft", CStr(s.Rows("SELECT Status FROM SALESDELIVERYORDER WHERE TxnID = 7").Rows(0)(0)))
+            Finally
+                Dump(s)
+            End Try
+        End Using
+    End Sub
+
+    Private Shared Function NewDeliveryOrder(s As Session, txnNo As String, revTxnNo As Integer) As clsNewSalesDeliveryOrder
+        Dim d As New clsNewSalesDeliveryOrder(s.Db)
+        d.MasterRow = New clsNewSalesDeliveryOrder.SalesDeliveryOrderMasterTable With {.strTxnNo = txnNo, .intCompanyID = s.Co, .intRevTxnNo = revTxnNo}
+        d.ClearMasterRev()
+        d.AddMasterRev(New clsNewSalesDeliveryOrder.SalesDeliveryOrderRevRelTable With {
+            .strRevisionNo = "1", .strStatus = "Draft", .dtTxnDate = Today, .strCreator = "admin", .strModUser = "admin", .dtModDate = Today,
+            .strCustCode = "C1", .strCustName = "Customer One", .strBillTo = "", .strContact = "", .strTelNo = "", .strFaxNo = "",
+            .strCustPoNo = "", .strPayTerm = "30", .strSalesRep = "", .strCurrency = "THB", .strShipTo = "", .strRemark = "",
+            .intCompanyID = s.Co, .strReserveCol1 = "", .strReserveCol2 = "", .strReserveCol3 = "", .strReserveCol4 = "",
+            .strReserveCol5 = "", .strReserveCol6 = "", .strReserveCol7 = "", .strReserveCol8 = "", .strReserveCol15 = ""})
+        d.ClearRevDetail()
+        d.AddRevDetail(New clsNewSalesDeliveryOrder.SalesDeliveryOrderRevRelDetailTable With {
+            .intIdx = 1, .ItemCode = "BOLT", .ItemDesc = "Bolt", .Qty = 4, .UOM = "PCS", .SerialNo = "", .BatchNo = "", .LotNo = "",
+            .Packing = "", .ReserveCol3 = "", .ReserveCol4 = "", .ReserveCol5 = "", .CompanyID = s.Co})
+        d.AttachmentTable = New DataTable
+        d.FromConvertToInfo = New SalesModuleConvertToInfo
+        Return d
+    End Function
+
+    ' J34: the return tab opens from the sales tree; a return is saved the way the screen's Save
+    ' (IsSavedSalesReturnOK) builds it: numbered, its revision and its returned line written.
+    <Fact>
+    Public Sub SalesReturnIsNumberedAndSavedWithItsLine()
+        Using s As New Session()
+            Try
+                s.Main.CallSalesModuleScreen("รับคืนสินค้าจากการขาย")
+                Assert.NotNull(s.Main.CtrlFrmSalesReturn)
+                Dim r As New clsNewSalesReturn(s.Db)
+                r.MasterRow = New clsNewSalesReturn.SalesReturnMasterTable With {.strTxnNo = "(NEW)", .intCompanyID = s.Co, .intRevTxnNo = -1}
+                r.ClearMasterRev()
+                r.AddMasterRev(New clsNewSalesReturn.SalesReturnRevRelTable With {
+                    .strRevisionNo = "1", .strStatus = "PREPARED", .dtTxnDate = Today, .strCreator = "admin", .strModUser = "admin", .dtModDate = Today,
+                    .strCustCode = "C1", .strCustName = "Customer One", .strBillTo = "", .strContact = "", .strTelNo = "", .strFaxNo = "",
+                    .strCustPoNo = "", .strPayTerm = "30", .strSalesRep = "", .strCurrency = "THB", .strShipTo = "", .strRemark = "",
+                    .intCompanyID = s.Co, .strReserveCol1 = "", .strReserveCol2 = "", .strReserveCol3 = "", .strReserveCol4 = "",
+                    .strReserveCol5 = "", .strReserveCol6 = "", .strReserveCol7 = "", .strReserveCol8 = "", .strReserveCol15 = "", .ReturnAmount = 10})
+                r.ClearRevDetail()
+                Dim noDate = Common.GetDateTime(DBNull.Value)
+                r.AddRevDetail(New clsNewSalesReturn.SalesReturnRevRelDetailTable With {
+                    .intIdx = 1, .strTxnNo = "DO-1", .strTxnType = "DO", .strItemCode = "BOLT", .strItemDesc = "Bolt", .DeliveredQty = 4,
+                    .ReturnedQty = 2, .UOM = "PCS", .Action = "IN", .Reason = "Broken", .strLctCode = "L1", .ItemType = "I", .intCompanyID = s.Co,
+                    .DeliveredDate = Today, .dtReserveCol7 = noDate, .dtReserveCol8 = noDate, .ExpiryDate = noDate, .ProduceDate = noDate})
+                r.AttachmentTable = New DataTable
+                r.FromConvertToInfo = New SalesModuleConvertToInfo
+                Assert.True(r.Save())
+                Dim rev = r.MasterRow.intRevTxnNo
+                Assert.Equal("SR 1", r.MasterRow.strTxnNo)
+                Assert.Equal(rev, CInt(s.Rows("SELECT RevTxnNo FROM SaleRetMaster WHERE TxnNo = 'SR 1'").Rows(0)(0)))
+                Assert.Equal("C1", CStr(s.Rows("SELECT strCustCode FROM SalesReturn WHERE intRevTxnNo = " & rev).Rows(0)(0)))
+                Dim line = s.Rows("SELECT strTxnNo, strItemCode, ReturnedQty, Action FROM SalesReturn_SLRRRD WHERE intRevTxnNo = " & rev).Rows(0)
+                Assert.Equal({"DO-1", "BOLT", "2", "IN"}, line.ItemArray.Select(Function(v) CStr(v)).ToArray())
+
+                ' A return without lines is refused and leaves nothing behind.
+                r.MasterRow = New clsNewSalesReturn.SalesReturnMasterTable With {.strTxnNo = "(NEW)", .intCompanyID = s.Co, .intRevTxnNo = -1}
+                r.ClearRevDetail()
+                Assert.False(r.Save())
+                Assert.Equal(1, CInt(s.Rows("SELECT COUNT(*) FROM SaleRetMaster").Rows(0)(0)))
+                Assert.Empty(s.Messages)
+            Finally
+                Dump(s)
+            End Try
+        End Using
+    End Sub
+
+    ' J31: the shipping tab opens from the sales tree; a shipping list (driver, truck, ship method) is
+    ' numbered and saved with its revision and line. The screen's own row for a new list stops at
+    ' hidden strings (XtraFrmShipList.6.vb:132 status Decode(3296928), :138 the date's separator), so
+    ' the test gives the status and date itself.
+    <Fact>
+    Public Sub ShippingListIsNumberedAndSavedWithItsDriverAndTruck()
+        Using s As New Session()
+            Try
+                s.Main.CallSalesModuleScreen("ใบส่งสินค้า")
+                Assert.NotNull(s.Main.CtrlFrmSalesShipping)
+                Dim sh As New clsNewSalesShip(s.Db)
+                sh.MasterRow = New clsNewSalesShip.SalesShipMasterTable With {.strTxnNo = "<NEW>", .intCompanyID = s.Co, .intRevTxnNo = -1}
+                sh.ClearMasterRev()
+                sh.AddMasterRev(New clsNewSalesShip.SalesShipRevRelTable With {
+                    .strRevisionNo = "1", .strStatus = "DRAFT", .dtTxnDate = Today, .strCreator = "admin", .strModUser = "admin", .dtModDate = Today,
+                    .strCustCode = "C1", .strCustName = "Customer One", .strBillTo = "", .strContact = "", .strTelNo = "", .strFaxNo = "",
+                    .strCustPoNo = "", .strPayTerm = "30", .strSalesRep = "", .strCurrency = "THB", .strShipTo = "", .strRemark = "",
+                    .Priority = "", .Ship_By = "", .strMultipleSoNo = "",
+                    .intCompanyID = s.Co, .strReserveCol1 = "", .strReserveCol2 = "", .strReserveCol3 = "", .strReserveCol4 = "",
+                    .strReserveCol5 = "", .strReserveCol6 = "", .strReserveCol7 = "", .strReserveCol8 = "", .strReserveCol15 = ""})
+                sh.ClearRevDetail()
+                sh.AddRevDetail(New clsNewSalesShip.SalesShipRevRelDetailTable With {
+                    .intIdx = 1, .dtShippedDate = Today, .strPackageNo = "BOX1", .strShipMethod = "TRUCK", .strTrackingNo = "", .bShip = True,
+                    .strDriverName = "Somchai", .strTruckName = "T1", .strDriverID = "D1", .strRefNo = "PK-1", .strReserveCol3 = "",
+                    .strReserveCol4 = "", .strReserveCol5 = "", .intCompanyID = s.Co})
+                sh.AttachmentTable = New DataTable
+                sh.FromConvertToInfo = New SalesModuleConvertToInfo
+                Assert.True(sh.Save())
+                Dim rev = sh.MasterRow.intRevTxnNo
+                Assert.Equal("SL-1", sh.MasterRow.strTxnNo)
+                Assert.Equal(rev, CInt(s.Rows("SELECT intRevTxnNo FROM T0030_SHIPLIST_MASTER_REL WHERE strTxnNo = 'SL-1'").Rows(0)(0)))
+                Assert.Equal("C1", CStr(s.Rows("SELECT strCustomerCode FROM T0300_Job_MASTER_REL WHERE intRevTxnNo = " & rev).Rows(0)(0)))
+                Dim line = s.Rows("SELECT strUserCol3, strUserCol6, strUserCol8 FROM T0030_SHIPLIST_DETAIL_REL WHERE intSORevTxnNo = " & rev).Rows(0)
+                Assert.Equal({"TRUCK", "Somchai", "T1"}, line.ItemArray.Select(Function(v) CStr(v)).ToArray())
+                Assert.Empty(s.Messages)
+            Finally
+                Dump(s)
+            End Try
+        End Using
+    End Sub
+
 End Class

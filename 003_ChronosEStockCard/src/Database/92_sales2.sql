@@ -213,7 +213,19 @@ CREATE TABLE SalesReturn_SLRRRD (
     BatchNo nvarchar(255) NULL,
     LotNo nvarchar(255) NULL,
     Packing nvarchar(255) NULL,
-    ProdStage nvarchar(255) NULL
+    ProdStage nvarchar(255) NULL,
+    WoNo nvarchar(255) NULL,
+    intCompanyID int NULL,
+    ItemType nvarchar(255) NULL,
+    StoredItemCode nvarchar(255) NULL,
+    StoredItemUOM nvarchar(255) NULL,
+    Sono nvarchar(255) NULL,
+    SotxnNo int NULL,
+    GenSerialNo nvarchar(255) NULL,
+    StoreQty float NULL,
+    MoreDesc ntext NULL,
+    ExpiryDate datetime NULL,
+    ProduceDate datetime NULL
 );
 GO
 
