@@ -6,11 +6,6 @@ Imports Microsoft.SqlServer.Management.Smo
 
 Partial Public Class clsNewSalesOrder
 
-    Private m_MasterTable As SalesOrderMasterTable
-    Private m_ConvertInfo As SalesModuleConvertToInfo
-    Private m_RevRelList As ArrayList
-    Private m_RevRelDetailList As ArrayList
-
 #Region "Save"
     ''' <summary>
     ''' Writes the new attachment rows for this order. A missing or empty attachment table counts as
@@ -74,21 +69,21 @@ Partial Public Class clsNewSalesOrder
 
             Dim cmd As New SqlCommand
 
-            If Not m_ConvertInfo.AlreadyConvert Then
-                If m_ConvertInfo.FromRevNo <> -1 AndAlso m_ConvertInfo.FromTxnNo <> StringDecoder.Decode(2600320) Then
+            If Not m_convertToInfo.AlreadyConvert Then
+                If m_convertToInfo.FromRevNo <> -1 AndAlso m_convertToInfo.FromTxnNo <> StringDecoder.Decode(2600320) Then
                     cmd.CommandText = StringDecoder.Decode(2600328)
 
                     cmd.Connection = dbset.DBConnection
                     cmd.Parameters.Clear()
-                    cmd.Parameters.Add(StringDecoder.Decode(2600898), SqlDbType.NVarChar).Value = m_MasterTable.strTxnNo
-                    cmd.Parameters.Add(StringDecoder.Decode(2600912), SqlDbType.NVarChar).Value = m_ConvertInfo.FromTxnNo
-                    cmd.Parameters.Add(StringDecoder.Decode(2600936), SqlDbType.Int).Value = m_ConvertInfo.FromRevNo
-                    cmd.Parameters.Add(StringDecoder.Decode(2600970), SqlDbType.NVarChar).Value = m_ConvertInfo.FromType
-                    cmd.Parameters.Add(StringDecoder.Decode(2600992), SqlDbType.NVarChar).Value = m_MasterTable.strTxnNo
-                    cmd.Parameters.Add(StringDecoder.Decode(2601012), SqlDbType.Int).Value = m_MasterTable.intRevTxnNo
-                    cmd.Parameters.Add(StringDecoder.Decode(2601042), SqlDbType.NVarChar).Value = m_ConvertInfo.ToType
+                    cmd.Parameters.Add(StringDecoder.Decode(2600898), SqlDbType.NVarChar).Value = m_MasterRow.strTxnNo
+                    cmd.Parameters.Add(StringDecoder.Decode(2600912), SqlDbType.NVarChar).Value = m_convertToInfo.FromTxnNo
+                    cmd.Parameters.Add(StringDecoder.Decode(2600936), SqlDbType.Int).Value = m_convertToInfo.FromRevNo
+                    cmd.Parameters.Add(StringDecoder.Decode(2600970), SqlDbType.NVarChar).Value = m_convertToInfo.FromType
+                    cmd.Parameters.Add(StringDecoder.Decode(2600992), SqlDbType.NVarChar).Value = m_MasterRow.strTxnNo
+                    cmd.Parameters.Add(StringDecoder.Decode(2601012), SqlDbType.Int).Value = m_MasterRow.intRevTxnNo
+                    cmd.Parameters.Add(StringDecoder.Decode(2601042), SqlDbType.NVarChar).Value = m_convertToInfo.ToType
                     cmd.Parameters.Add(StringDecoder.Decode(2601060), SqlDbType.NVarChar).Value = MainModule.MainForm.CurrentUser.UserID
-                    cmd.Parameters.Add(StringDecoder.Decode(2601086), SqlDbType.Int).Value = m_MasterTable.intCompanyID
+                    cmd.Parameters.Add(StringDecoder.Decode(2601086), SqlDbType.Int).Value = m_MasterRow.intCompanyID
                     Dim effectcount As Integer
                     effectcount = cmd.ExecuteNonQuery
 
@@ -98,11 +93,11 @@ Partial Public Class clsNewSalesOrder
 
                     ' Marking the conversion done means a later Save on the same object does not
                     ' write the link a second time.
-                    m_ConvertInfo.AlreadyConvert = True
-                    m_ConvertInfo.ToType = Me.FromConvertToInfo.ToType
-                    m_ConvertInfo.ToTxnNo = m_MasterTable.strTxnNo
-                    m_ConvertInfo.ToRevNo = m_MasterTable.intRevTxnNo
-                    m_ConvertInfo.StrSONO = m_MasterTable.strTxnNo
+                    m_convertToInfo.AlreadyConvert = True
+                    m_convertToInfo.ToType = Me.FromConvertToInfo.ToType
+                    m_convertToInfo.ToTxnNo = m_MasterRow.strTxnNo
+                    m_convertToInfo.ToRevNo = m_MasterRow.intRevTxnNo
+                    m_convertToInfo.StrSONO = m_MasterRow.strTxnNo
                     Return True
 
                 End If
@@ -220,24 +215,24 @@ Partial Public Class clsNewSalesOrder
             Dim SystemLog As New StringBuilder
             Dim cmd As New SqlCommand
             Dim effectcount As Integer
-            If m_MasterTable.intRevTxnNo = -1 Or Me.m_RevRelDetailList.Count = 0 Then
+            If m_MasterRow.intRevTxnNo = -1 Or Me.alRevDetailTableHistory.Count = 0 Then
                 Return False
             End If
 
             Dim sotRelRow As SalesOrderRevRelTable = Nothing
 
-            If Me.m_RevRelList.Count > 0 Then
-                sotRelRow = Me.m_RevRelList(0)
+            If Me.alRevTableHistory.Count > 0 Then
+                sotRelRow = Me.alRevTableHistory(0)
             End If
 
-            If Me.m_RevRelDetailList.Count = 0 Then
+            If Me.alRevDetailTableHistory.Count = 0 Then
                 Return False
             End If
 
             cmd.Connection = dbset.DBConnection
             ' Runs once for this revision before any line is inserted. The revision number is an
             ' integer, so the concatenation only adds digits.
-            cmd.CommandText = StringDecoder.Decode(2603732) & CStr(m_MasterTable.intRevTxnNo) & StringDecoder.Decode(2603848)
+            cmd.CommandText = StringDecoder.Decode(2603732) & CStr(m_MasterRow.intRevTxnNo) & StringDecoder.Decode(2603848)
             cmd.ExecuteNonQuery()
 
             ' Parameters are created once and only their values change per line. The names used in
@@ -265,10 +260,10 @@ Partial Public Class clsNewSalesOrder
             cmd.Parameters.Add(StringDecoder.Decode(2604368), SqlDbType.Float)
 
 
-            For Each salesRelDlRow As SalesOrderRevRelDetailTable In Me.m_RevRelDetailList
+            For Each salesRelDlRow As SalesOrderRevRelDetailTable In Me.alRevDetailTableHistory
                 cmd.CommandText = StringDecoder.Decode(2604402)
 
-                cmd.Parameters(StringDecoder.Decode(2606010)).Value = m_MasterTable.intRevTxnNo
+                cmd.Parameters(StringDecoder.Decode(2606010)).Value = m_MasterRow.intRevTxnNo
                 cmd.Parameters(StringDecoder.Decode(2606036)).Value = salesRelDlRow.strItemCode
                 cmd.Parameters(StringDecoder.Decode(2606060)).Value = salesRelDlRow.dlbQty
                 cmd.Parameters(StringDecoder.Decode(2606090)).Value = salesRelDlRow.strUOM
@@ -289,7 +284,7 @@ Partial Public Class clsNewSalesOrder
                 ' The quantity is bound to two parameters.
                 cmd.Parameters(StringDecoder.Decode(2606476)).Value = salesRelDlRow.dlbQty
                 cmd.Parameters(StringDecoder.Decode(2606510)).Value = salesRelDlRow.MoreDesc
-                cmd.Parameters(StringDecoder.Decode(2606532)).Value = m_MasterTable.intCompanyID
+                cmd.Parameters(StringDecoder.Decode(2606532)).Value = m_MasterRow.intCompanyID
                 effectcount = cmd.ExecuteNonQuery
 
                 If effectcount = -1 Then
@@ -311,7 +306,7 @@ Partial Public Class clsNewSalesOrder
         Dim iFlag As Boolean = True
         Dim SystemLog As New StringBuilder
         ' A company ID of 0 is refused before any connection is opened.
-        If m_MasterTable.intCompanyID = 0 Then
+        If m_MasterRow.intCompanyID = 0 Then
             Return False
         End If
 

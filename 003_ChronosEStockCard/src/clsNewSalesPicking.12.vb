@@ -7,8 +7,6 @@ Partial Public Class clsNewSalesPicking
     ''' void and attachment-removal paths open and use the shared DBConnection.
     ''' </summary>
     Private p_Db As DBsetting
-    Private p_MasterRow As SalesPickingMasterTable
-    Private p_dtAttachment As DataTable
 #End Region
 
 #Region "Function/Subroutine"
@@ -20,13 +18,13 @@ Partial Public Class clsNewSalesPicking
 
         Dim blnSaveSuccess As Boolean = True
         Try
-            If p_dtAttachment Is Nothing OrElse p_dtAttachment.Rows.Count = 0 Then
+            If AttachmentTable Is Nothing OrElse AttachmentTable.Rows.Count = 0 Then
                 Return True
             End If
 
             Dim cmd As New SqlClient.SqlCommand
             Dim intRet As Integer
-            For Each drAttach As DataRow In p_dtAttachment.Rows
+            For Each drAttach As DataRow In AttachmentTable.Rows
                 ' Only rows that are not deleted and whose marker column holds the one matching
                 ' value are written; all other rows are skipped.
                 If drAttach.RowState <> DataRowState.Deleted AndAlso drAttach.Item(cV8pjxMN6(2697312)).ToString.Equals(cV8pjxMN6(2697336)) Then
@@ -91,7 +89,7 @@ TheEnd:
         Save = True
         Dim sbMaterialWarehouseList As New System.Text.StringBuilder
         ' Rejects a master row with no company before any connection is opened.
-        If p_MasterRow.intCompanyID = 0 Then
+        If MasterRow.intCompanyID = 0 Then
             Return False
         End If
         Dim cmd As New SqlClient.SqlCommand

@@ -61,6 +61,8 @@ Partial Public Class clsNewSalesPicking
     ''' </summary>
     Public Sub New(ByRef dbSet As DBsetting)
         pDBSetting = dbSet
+        ' The pieces name the same connection under their own fields.
+        p_Db = dbSet : objDb = dbSet : mobjDB = dbSet : DB = dbSet : m_DBSetting = dbSet : DBConnection = dbSet : CYip7XVFK = dbSet
         pSalesPickingRevRelMasterTable = New ArrayList
         pSalesPickingRevRelDetailTable = New ArrayList
     End Sub

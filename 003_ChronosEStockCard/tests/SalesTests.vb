@@ -385,4 +385,68 @@ Public Class SalesTests
         End Using
     End Sub
 
+    ' J36: the cash sale tab opens from the sales tree; its save writes the header, revision and line,
+    ' then stops where each line's last price for the customer is looked up with hidden SQL
+    ' (clsNewSalesOrder.9.vb:154, Decode(2601208), via clsNewCashSalesOrder.vb:1746): the whole save
+    ' rolls back.
+    <Fact>
+    Public Sub CashSaleStopsAtTheHiddenLastPriceQuery()
+        Using s As New Session()
+            Try
+                s.Main.CallSalesModuleScreen("ขายสด/ชำระเงินสด")
+                Assert.NotNull(s.Main.CtrlFrmCashSales)
+                Dim c As New clsNewCashSalesOrder(s.Db)
+                c.MasterRow = New clsNewCashSalesOrder.CashSalesOrderMasterTable With {.strTxnNo = "", .intCompanyID = s.Co, .intRevTxnNo = -1}
+                c.AddMasterRev(New clsNewCashSalesOrder.CashSalesOrderRevRelTable With {
+                    .strRevisionNo = "1", .strStatus = "Draft", .dtTxnDate = Today, .strCreator = "admin", .strModUser = "admin", .dtModDate = Today,
+                    .strCustCode = "C1", .strCustName = "Customer One", .strBillTo = "", .strContact = "", .strTelNo = "", .strFaxNo = "",
+                    .strCustPoNo = "", .strPayTerm = "30", .strSalesRep = "", .strCurrency = "THB", .strShipTo = "", .strRemark = "",
+                    .dtRequestDeliveryDate = Today, .TaxTxnScheme = "", .intCompanyID = s.Co, .strReserveCol1 = "", .strReserveCol2 = "", .strReserveCol3 = "", .strReserveCol4 = "",
+                    .strReserveCol5 = "", .strReserveCol6 = "", .strReserveCol7 = "", .strReserveCol8 = "", .strReserveCol15 = "", .cRatio = 1, .dblNetAmount = 20})
+                c.AddRevDetail(New clsNewCashSalesOrder.CashSalesOrderRevRelDetailTable With {
+                    .strItemCode = "BOLT", .dlbQty = 4, .strUOM = "PCS", .dblItemPrice = 5, .dblLineTotal = 20, .dblLocalLineTotal = 20,
+                    .strFromCurr = "THB", .strToCurr = "THB", .dblCurrRatio = 1, .strReserveCol3 = "", .strReserveCol4 = "", .strReserveCol5 = "",
+                    .IntCompanyID = s.Co, .TaxScheme = "", .ItemType = "I", .dtExpiryDate = Today, .dtProduceDate = Today})
+                c.AttachmentTable = New DataTable
+                c.FromConvertToInfo = New SalesModuleConvertToInfo
+                Assert.False(c.Save())
+                Assert.Contains("2601208", s.Unsupported())
+                Assert.Equal(0, CInt(s.Rows("SELECT COUNT(*) FROM IN_TXN_MASTER_CASHSALES").Rows(0)(0)))
+            Finally
+                Dump(s)
+            End Try
+        End Using
+    End Sub
+
+    ' J28, J29, J33: the sales order, picking list and invoice saves open their transaction with a
+    ' statement the first commit hides or strips (clsNewSalesOrder.9.vb:321 Decode(2606558),
+    ' clsNewSalesPicking.12.vb:102 cV8pjxMN6(2697958), clsNewSalesInvoice.6.vb:332 "NP"): each save
+    ' stops there and writes nothing; the picking list's and the invoice's Catch run such a statement
+    ' too (clsNewSalesPicking.12.vb:153, clsNewSalesInvoice.6.vb:382 "RB"), whose error reaches the
+    ' caller.
+    <Fact>
+    Public Sub OrderPickingAndInvoiceSavesStopAtTheirOpeningStatement()
+        Using s As New Session()
+            Try
+                For Each entry In {"ใบสั่งขายและเบิกสินค้า", "ใบเบิกสินค้า", "บันทึกขายพร้อมใบกำกับภาษี"}
+                    s.Main.CallSalesModuleScreen(entry)
+                Next
+                Dim order As New clsNewSalesOrder(s.Db)
+                order.MasterRow = New clsNewSalesOrder.SalesOrderMasterTable With {.strTxnNo = "", .intCompanyID = s.Co, .intRevTxnNo = -1}
+                Assert.False(order.Save())
+                Dim picking As New clsNewSalesPicking(s.Db)
+                picking.MasterRow = New clsNewSalesPicking.SalesPickingMasterTable With {.strTxnNo = "", .intCompanyID = s.Co, .intRevTxnNo = -1}
+                Assert.Throws(Of SqlClient.SqlException)(Function() picking.Save())
+                Dim invoice As New clsNewSalesInvoice(s.Db)
+                invoice.MasterRow = New clsNewSalesInvoice.SalesInvoiceMasterTable With {.strTxnNo = "", .intCompanyID = s.Co, .intRevTxnNo = -1}
+                Assert.Throws(Of SqlClient.SqlException)(Function() invoice.Save())
+                Dim log = s.Unsupported()
+                Assert.All({"2606558", "2697958", "NP"}, Sub(statement) Assert.Contains(statement, log))
+                Assert.Equal(0, CInt(s.Rows("SELECT COUNT(*) FROM SalesOrder").Rows(0)(0)))
+            Finally
+                Dump(s)
+            End Try
+        End Using
+    End Sub
+
 End Class
