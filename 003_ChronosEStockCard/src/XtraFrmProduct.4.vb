@@ -7,7 +7,12 @@ Partial Public Class XtraFrmProduct
     Private aUOM As New DataSet, UOMDoM As New DataSet
     Private iQtyInSOUOM As Integer
     Private UOMrounding As Integer
-    Private UOMMatrix As New DataSet
+    ''' <summary>The unit matrix the grid shows is the one the save reads (DsUOMMatrix).</summary>
+    Private ReadOnly Property UOMMatrix As DataSet
+        Get
+            Return DsUOMMatrix
+        End Get
+    End Property
 
     ''' <summary>
     ''' Converts the four stock thresholds into selectUOM by dividing each by the conversion

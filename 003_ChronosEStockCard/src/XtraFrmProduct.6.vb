@@ -8,7 +8,12 @@ Partial Public Class XtraFrmProduct
     Private _Ds As DataSet
     Private _DsAlt, _DsLose As DataSet
     Private _fRowItems As DataRow
-    Private _DsUOMMatrix As DataSet
+    ''' <summary>The checks read the unit matrix the grid fills and the save reads (DsUOMMatrix).</summary>
+    Private ReadOnly Property _DsUOMMatrix As DataSet
+        Get
+            Return DsUOMMatrix
+        End Get
+    End Property
 
 #Region "Validation Function"
 

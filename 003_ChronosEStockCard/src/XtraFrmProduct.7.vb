@@ -12,7 +12,7 @@ Partial Public Class XtraFrmProduct
     Inherits DevExpress.XtraEditors.XtraForm
 
 #Region "Local Variables"
-    Dim DsUOMMatrix As DataSet
+    Dim DsUOMMatrix As New DataSet
     Dim OriginallDs As DataSet
     Dim DsItemUOM As DataSet
     Private oldShelfLife As Integer

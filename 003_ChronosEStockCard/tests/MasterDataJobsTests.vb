@@ -230,8 +230,9 @@ Public Class MasterDataJobsTests
     End Sub
 
     ' J10: New in the items' list opens the item screen (its unit, category and group boxes loaded); an item
-    ' without a type is refused and not written. (With a type the check stops at the unit matrix
-    ' _DsUOMMatrix that nothing fills, XtraFrmProduct.6.vb:127.)
+    ' without a type is refused and not written. With a type the checks read the unit matrix the grid shows
+    ' and refuse an item without units (XtraFrmProduct.6.vb:132); a new item's matrix has no rows, and the
+    ' unit button stops at OriginallDs, which nothing fills (XtraFrmProduct.7.vb:112).
     <Fact>
     Public Sub ItemScreenOpensFromTheItemsListAndRefusesAnItemWithoutType()
         Using session = ProgramSession.Start()
@@ -249,9 +250,12 @@ Public Class MasterDataJobsTests
                            Member(Of Control)(editor, "txtItemdesc").Text = "Bolt"
                            Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdSave").PerformClick()
                            stayedOpen = editor.Visible
+                           Member(Of DevExpress.XtraEditors.BaseEdit)(editor, "cmbItemType").EditValue = "MERCHANDISE"
+                           Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdSave").PerformClick()
                            editor.Close()
                        End Sub, messages)
             Assert.True(stayedOpen, String.Join(" | ", messages))
+            Assert.Equal({"XtraFrmProduct", "Msg_UOM_CNT_BLANK"}, messages.ToArray())
             Assert.Equal(0, CInt(session.Scalar("SELECT COUNT(*) FROM ITEM_MASTER_INFO")))
         End Using
     End Sub
