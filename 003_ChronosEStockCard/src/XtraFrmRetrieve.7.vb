@@ -232,7 +232,7 @@ Partial Public Class XtraFrmRetrieve
             CMultipleScanStock.Reset()
             CMultipleScanStock.InitControl()
         Else
-            FormatComboboxStock(m_ResultStock.m_ReturnDataSet)
+            FormatComboboxStock(m_SearchStockOutResult.m_ReturnDataSet)
         End If
 
     End Sub

@@ -461,7 +461,7 @@ Public Class clsOUT
             Else
                 Cmd.CommandText = DA.SelectCommand.CommandText + " AND Stocktable.LocationCode IN (" & _
                    "SELECT [LocationCode] FROM [LocationBalQtyLimit] " & _
-                   "WHERE [LocationCode] = " & StrFilter.ToString() & _
+                   "WHERE [LocationCode] = Stocktable.LocationCode AND " & StrFilter.ToString() & _
                    " AND [CompanyID] = " & depotCode & " " & _
                    IIf(Params.IncludeZeroQtyStock, " ", " AND [BalanceQty] > 0 ").ToString & _
                    ") AND Stocktable.CompanyID = " & depotCode & _

@@ -126,8 +126,9 @@ Public Class WarehouseTests
     End Sub
 
     ' J19: the locations the picker hands on (XtraFrmSearchLocation's ReturnDataset) are the ones
-    ' Confirm checks: it goes past "no location selected" to ValidateLoc, which stops at table
-    ' dtLocation (clsINTran.vb:255), which nothing writes; past it two queries are hidden.
+    ' Confirm checks: it goes past "no location selected" to ValidateLoc, which reads A1's status
+    ' and lock (view dtLocation) and stops at the next query, blank in the first commit
+    ' (clsINTran.vb:294, and 304 after it): the command sent is the location code alone.
     <Fact>
     Public Sub StockInConfirmTakesThePickedLocation()
         Using s = ProgramSession.Start()
@@ -151,7 +152,9 @@ Public Class WarehouseTests
             Assert.Contains("Product", grid.InnerException.Message)
             Said.Clear()
             Dim check = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Press(frm, "cmdConfirm"))
-            Assert.Contains("dtLocation", check.InnerException.Message)
+            Assert.IsType(Of SqlClient.SqlException)(check.InnerException)
+            Assert.Contains("'A1'", check.InnerException.Message) ' the blank query's text is the location code alone
+            Assert.Contains("ValidateLoc", check.InnerException.StackTrace)
             Assert.Empty(Said)
         End Using
     End Sub
@@ -213,12 +216,13 @@ Public Class WarehouseTests
     End Sub
 
     ' J20: the plain search of an item builds its stock-field filter from the search-information
-    ' fields the screen loaded (none defined: no filter) and searches the stock; it stops there:
-    ' clsOUT.SearchStockCommon puts the item filter after "WHERE [LocationCode] = " (clsOUT.vb:464),
-    ' so the stock at A1 is not found, and the empty one-table result is then bound as if it held
-    ' the serial table (XtraFrmRetrieve.4.vb:21). Without an item or field the search is refused.
+    ' fields the screen loaded (none defined: no filter) and finds the stock at A1; it stops there:
+    ' the one-table result (clsOUT.SearchStockCommon, table StockTable) is bound as if it held a
+    ' second, serial table (XtraFrmRetrieve.4.vb:21), so the grid stays empty and Confirm does
+    ' nothing (it also reads TOTAL_QTY/AVAILABLE_QTY, which the search never returns, .7.vb:28).
+    ' Without an item or field the search is refused.
     <Fact>
-    Public Sub StockOutPlainSearchRunsTheStockQuery()
+    Public Sub StockOutPlainSearchFindsTheStock()
         Using s = ProgramSession.Start()
             SeedItem(s)
             s.Execute("INSERT INTO StockTable (CompanyID, ItemCode, ItemUOM, LocationCode, Quantity, SerialNo, Status) VALUES (@p0, 'BOLT', 'PCS', 'A1', 5, 'S1', 0)", Globals.g_CompanyID)
@@ -231,7 +235,11 @@ Public Class WarehouseTests
             Part(Of Object)(frm, "ItemLookupEdit").EditValue = "BOLT"
             Dim stopped = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Press(frm, "cmdSearch"))
             Assert.Contains("BindDataSetIntoGridView", stopped.InnerException.StackTrace)
-            Assert.Equal({"Msg_Title_INFO"}, Said.ToArray)
+            Assert.Empty(Said)
+            Dim found = Part(Of SearchOUTResult)(frm, "m_SearchStockOutResult").m_ReturnDataSet.Tables("StockTable")
+            Assert.Equal({"S1"}, found.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("SerialNo"))).ToArray)
+            Press(frm, "cmdConfirm")
+            Assert.Equal(5, CInt(s.Scalar("SELECT Quantity FROM StockTable WHERE SerialNo = 'S1'")))
         End Using
     End Sub
 

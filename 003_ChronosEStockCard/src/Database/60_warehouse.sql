@@ -481,6 +481,20 @@ SELECT strLocationCode AS LocationCode, strLocationDesc AS LocationDesc, 0 AS Is
 FROM nDownLoad_Location;
 GO
 
+-- The locations under the name the IN confirm's location check reads them (clsINTran.ValidateLoc:
+-- LocationCode, Status 1 when active, Locked): the ones clsLocation.InsertLocation writes, none locked.
+CREATE VIEW dtLocation AS
+SELECT strLocationCode AS LocationCode, CASE WHEN intStatus IS NULL THEN 1 ELSE intStatus END AS Status, 0 AS Locked
+FROM nDownLoad_Location;
+GO
+
+-- The items under the name the OUT screen's picture look-up reads them (Common.LookupItemPictureID):
+-- the item master's rows and their picture (btImag, the tblImage row clsPublic.SavePhotoData writes).
+CREATE VIEW IN_ITEM AS
+SELECT strItemCode AS ItemCode, intCompanyID AS companyid, btImag AS Pictureid
+FROM ITEM_MASTER_INFO;
+GO
+
 -- The migration's units (UOM: code, company_id) under the names the import's unit check reads
 -- them (Common.IsValidUOM: UOMCode, CompanyID).
 ALTER TABLE UOM ADD UOMCode AS code;
