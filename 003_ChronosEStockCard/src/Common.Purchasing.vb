@@ -41,7 +41,8 @@ Partial Public Class Common
 
     ''' <summary>Purchase document types (revision, attachment, confirm and convert checks).</summary>
     Public NotInheritable Class DocType
-        Public Const GoodsReceiving As String = "GRN"
+        ' the type the receiving's confirm (clsNewGoodsReceiving.ConfirmTxn, the stock IN) handles
+        Public Const GoodsReceiving As String = "STK_UPDATE"
         Public Const GoodsReturn As String = "GRT"
     End Class
 

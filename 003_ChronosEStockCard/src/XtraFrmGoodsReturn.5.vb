@@ -205,9 +205,11 @@ Partial Public Class XtraFrmGoodsReturn
         End If
 
         If DsItemUOM.Tables.Count = 0 Then
-            DsItemUOM.Tables.Add("ItemMS")
-            DsItemUOM.Tables("ItemMS").Columns.Add("strItemCode")
-            DsItemUOM.Tables("ItemMS").Columns.Add("strItemDescription")
+            ' one table of the items' units: the key, the view and the lookup below read "ItemUOM"
+            DsItemUOM.Tables.Add("ItemUOM")
+            DsItemUOM.Tables("ItemUOM").Columns.Add("strItemCode")
+            DsItemUOM.Tables("ItemUOM").Columns.Add("strItemDescription")
+            DsItemUOM.Tables("ItemUOM").Columns.Add("strProductUOM")
         End If
         If DsItemUOM.Tables.Contains("ItemUOM") Then
             DsItemUOM.Tables("ItemUOM").Clear()
@@ -218,11 +220,11 @@ Partial Public Class XtraFrmGoodsReturn
         Dim PK(2) As DataColumn
 
         'Create primary key (3:ItemUOM)
-        PK(0) = DsItemUOM.Tables("ItemMS").Columns("strItemCode")
+        PK(0) = DsItemUOM.Tables("ItemUOM").Columns("strItemCode")
         PK(1) = DsItemUOM.Tables("ItemUOM").Columns("strProductUOM")
 
         'Set Primary key (Parent)
-        DsItemUOM.Tables("ItemMS").PrimaryKey = Nothing
+        DsItemUOM.Tables("ItemUOM").PrimaryKey = Nothing
         DsItemUOM.Tables("ItemUOM").PrimaryKey = PK
 
         Dim dvm As DataViewManager = New DataViewManager(DsItemUOM)

@@ -217,4 +217,50 @@ Public Class PurchasingJobsTests
         End Using
     End Sub
 
+    ' J37 confirm: the screen's Confirm acts on the order its save left open; the open-order check
+    ' reads purchasemaster.Status (clsNewPurchaseOrder.vb:1391), which the three-value insert of
+    ' :1097 leaves no room for, so the order is reported closed and stays a draft.
+    <Fact>
+    Public Sub ConfirmOfASavedOrderStopsAtTheOrderStatus()
+        Using session = ProgramSession.Start(), boxes As New MessageBoxes
+            Dim main = MainWindow()
+            main.CallPurchaseModuleScreen(New XtraUserCtrlPurchaseMenu().Controls.Find("cmdPO", True)(0).Text)
+            Application.DoEvents()
+            Dim po = SavedOrder(session.Db)
+            SetMember(main.CtrlFrmPurchaseOrder, "strTxnNo", po.MasterRow.strTxnNo)
+            SetMember(main.CtrlFrmPurchaseOrder, "intRevTxnNo", po.MasterRow.intRevTxnNo)
+            boxes.Texts.Clear()
+            Click(main.CtrlFrmPurchaseOrder, "cmdConfirm_Click")
+            Application.DoEvents()
+            Assert.Contains("I10000208", boxes.Texts.Last())
+            Assert.Equal(1, CInt(session.Scalar("SELECT Status FROM purchasemasterrev WHERE RevTxnNo = @p0", po.MasterRow.intRevTxnNo)))
+        End Using
+    End Sub
+
+    ' J39, J40, J41 from their screens: the return, bill and payment buttons of the purchase menu
+    ' open their tabs; Save with no supplier chosen (the supplier lookup's SQL is blank in the first
+    ' commit, Common.11.vb:181) is refused by each screen's own check and writes nothing.
+    <Fact>
+    Public Sub ReturnBillAndPaymentTabsOpenFromTheMenuAndRefuseASaveWithoutSupplier()
+        Dim failures As New List(Of Exception)
+        Dim recordFailure As Threading.ThreadExceptionEventHandler = Sub(o, ev) failures.Add(ev.Exception)
+        AddHandler Application.ThreadException, recordFailure
+        Using session = ProgramSession.Start(), boxes As New MessageBoxes
+            For Each entry In {({"cmdGoodsReturn", "Msg_ENTER_SUPPLIER"}), ({"cmdPurchaseBill", "Msg_SO_ENTER_CUSTOMER_NAME"}), ({"cmdPurchasePayment", "Msg_COM_SupplierNK"})}
+                Dim main = MainWindow()
+                main.CallPurchaseModuleScreen(New XtraUserCtrlPurchaseMenu().Controls.Find(entry(0), True)(0).Text)
+                Application.DoEvents()
+                failures.Clear()
+                Dim screen As Form = If(CType(main.CtrlFrmGoodsReturn, Form), If(CType(main.CtrlFrmPurchaseBill, Form), main.CtrlFrmPurchasePayment))
+                Assert.IsType(Of DevExpress.XtraTab.XtraTabPage)(screen.Parent)
+                boxes.Texts.Clear()
+                Click(screen, "cmdSave_Click")
+                Assert.StartsWith(entry(1) & "|", boxes.Texts.Single())
+            Next
+            Assert.Equal(0, CInt(session.Scalar("SELECT COUNT(*) FROM eStockCard_PurchaseReturn")) + CInt(session.Scalar("SELECT COUNT(*) FROM PurchaseBill")) +
+                         CInt(session.Scalar("SELECT COUNT(*) FROM tblPurchasePayTxn_Revision_Master")))
+        End Using
+        RemoveHandler Application.ThreadException, recordFailure
+    End Sub
+
 End Class
