@@ -368,11 +368,11 @@ Partial Class XtraFrmGoodsReturn
         Me.GridColumn18.VisibleIndex = 18
         Me.GridViewTxnList.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.gcTxnNo, Me.gcTSONO, Me.gcStatus, Me.gcTxnDateTime, Me.gcRevTxnNo})
         Me.gcTxnList.RepositoryItems.AddRange(New DevExpress.XtraEditors.Repository.RepositoryItem() {Me.RepositoryItemCheckEdit2})
-        Me.gcTxnNo.FieldName = "TxnNo"
+        Me.gcTxnNo.FieldName = "strTxnNo"
         Me.gcTxnNo.Caption = "Txn No"
         Me.gcTxnNo.Visible = True
         Me.gcTxnNo.VisibleIndex = 0
-        Me.gcTSONO.FieldName = "TSONO"
+        Me.gcTSONO.FieldName = "PONo"
         Me.gcTSONO.Caption = "TSONO"
         Me.gcTSONO.Visible = True
         Me.gcTSONO.VisibleIndex = 1
@@ -380,11 +380,11 @@ Partial Class XtraFrmGoodsReturn
         Me.gcStatus.Caption = "Status"
         Me.gcStatus.Visible = True
         Me.gcStatus.VisibleIndex = 2
-        Me.gcTxnDateTime.FieldName = "TxnDateTime"
+        Me.gcTxnDateTime.FieldName = "DueDate"
         Me.gcTxnDateTime.Caption = "Txn Date Time"
         Me.gcTxnDateTime.Visible = True
         Me.gcTxnDateTime.VisibleIndex = 3
-        Me.gcRevTxnNo.FieldName = "RevTxnNo"
+        Me.gcRevTxnNo.FieldName = "intRevTxnNo"
         Me.gcRevTxnNo.Caption = "Rev Txn No"
         Me.gcRevTxnNo.Visible = True
         Me.gcRevTxnNo.VisibleIndex = 4
