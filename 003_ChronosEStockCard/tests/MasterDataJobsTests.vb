@@ -92,6 +92,29 @@ Public Class MasterDataJobsTests
             Dim list = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView)
             Assert.True(list.Count = 1, String.Join(" | ", messages))
             Assert.Equal({"C001"}, list.Cast(Of DataRowView).Select(Function(r) CStr(r("customer_code"))).ToArray())
+            ' Modify opens the editor on the focused customer, filled from its row. (Its save stops where the
+            ' checks read the list row as cust_code, XtraFrmCustomer.2.vb:142, and the list has customer_code.)
+            Dim shown As String = Nothing
+            Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(viewer, "GridViewData").FocusedRowHandle = 0
+            WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdModify").PerformClick(),
+                       Sub(frm)
+                           Dim editor = TryCast(frm, XtraFrmCustomer)
+                           If editor Is Nothing Then Exit Sub
+                           shown = Member(Of Control)(editor, "txtcustCode").Text & " " & Member(Of Control)(editor, "txtCustName").Text & " " & CStr(Member(Of DevExpress.XtraEditors.BaseEdit)(editor, "LookUpCurrency").EditValue)
+                           Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdClose").PerformClick()
+                       End Sub, messages)
+            Assert.Equal("C001 First Customer MYR", shown)
+            ' Void (for a user with the customer file's privilege) voids the focused customer; the list read
+            ' again no longer holds it among the active ones. The viewer waits for "T" where clsCustomer.Void
+            ' answers in words (XtraUserCtrlGeneralViewer.7.vb:212), so the grid keeps the row until then.
+            session.Execute("INSERT INTO Privileges (Code, Name) VALUES ('Customer', 'Customer')")
+            session.Execute("INSERT INTO VerifyGroupForUser (UserID, CompanyID, GroupName, Code) VALUES (@p0, @p1, 'Administrator', 'Customer')", Globals.g_CurrentUser.UserID, Globals.g_CompanyID)
+            Globals.g_CurrentUser.ReadPrivileges(Globals.g_CompanyID)
+            Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(viewer, "GridViewData").FocusedRowHandle = 0
+            WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdVoid").PerformClick(), Sub(frm) frm.Close(), messages)
+            Assert.True(-10 = CInt(session.Scalar("SELECT intStatusID FROM CustomerInfo WHERE strCustCode = 'C001'")), String.Join(" | ", messages))
+            Click(main, "nvCustomer")
+            Assert.Equal(0, CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView).Count)
         End Using
     End Sub
 
@@ -145,16 +168,19 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
-    ' J11: units and item groups as the general editor's classes write them (tbUOM, tblItemGroup): their lists
-    ' in the resource centre and the look-ups read them. The first unit (ID 1) is the one the unit list leaves out.
+    ' J11: units and item groups as the general editor's classes write them (tbUOM, tblItemGroup), and item
+    ' categories as the migration writes them (item_category; clsItemCategory's SQL is blank in the first
+    ' commit): their lists in the resource centre and the look-ups read them. The first unit (ID 1) is the one the unit list leaves out.
     <Fact>
     Public Sub UnitsAndItemGroupsAreListed()
         Using session = ProgramSession.Start()
             Dim main = LogIn(session)
             session.Execute("INSERT INTO tbUOM (strUOMCode, strDescription, intCompanyID) VALUES ('UNIT', 'Unit', @p0), ('PCS', 'Pieces', @p0)", Globals.g_CompanyID)
             session.Execute("INSERT INTO tblItemGroup (strCode, strDesc, intStatusID, intCompanyID) VALUES ('TOOLS', 'Tools', 1, @p0), ('OLD', 'Old', 0, @p0)", Globals.g_CompanyID)
+            session.Execute("INSERT INTO item_category (code, company_id) VALUES ('HW', @p0)", Globals.g_CompanyID)
             For Each screen In {New With {.Node = "String_FrmMain_tvRC_ndItem_nd14_Text", .Viewer = "frmUOMMaint", .Code = "PCS"},
-                                New With {.Node = "String_FrmMain_tvRC_ndItem_nd09_Text", .Viewer = "frmItemGroupMint", .Code = "OLD"}}
+                                New With {.Node = "String_FrmMain_tvRC_ndItem_nd09_Text", .Viewer = "frmItemGroupMint", .Code = "OLD"},
+                                New With {.Node = "String_FrmMain_tvRC_ndItem_nd10_Text", .Viewer = "frmCtrgMaintenance", .Code = "HW"}}
                 main.CallSettingsScreen(screen.Node)
                 Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, screen.Viewer)
                 Dim list = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView)
@@ -163,6 +189,70 @@ Public Class MasterDataJobsTests
             Assert.Equal("PCS", CStr(Common.LookupUOM(session.Db, Globals.g_CompanyID, "pcs", True)("UOM_code")))
             ' The group boxes list the active groups only.
             Assert.Equal({"TOOLS"}, Common.LookupItemGroup(session.Db, Globals.g_CompanyID, False).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("item_group_code"))).ToArray())
+        End Using
+    End Sub
+
+    ' J11: a unit (resource centre's unit node) and a shipping method (its shipper node) are added in the
+    ' general editor and listed. Both saves write the row and then stop, as the first commit has them: the
+    ' editor takes only "OK" as success and clsUOM.Save answers "Saved" (XtraFrmGeneralEditor.3.vb:300), and
+    ' clsShippingMethod.Save commits a transaction it never began (clsShippingMethod.vb:182).
+    <Fact>
+    Public Sub UnitAndShippingMethodAreAddedInTheGeneralEditorAndListed()
+        Using session = ProgramSession.Start()
+            Dim main = LogIn(session)
+            session.Execute("INSERT INTO tbUOM (strUOMCode, strDescription, intCompanyID) VALUES ('UNIT', 'Unit', @p0)", Globals.g_CompanyID)
+            For Each screen In {New With {.Node = "String_FrmMain_tvRC_ndItem_nd14_Text", .Viewer = "frmUOMMaint", .Code = "PCS", .Table = "tbUOM"},
+                                New With {.Node = "String_FrmMain_tvRC_ndItem_nd21_Text", .Viewer = "frmCstmrMaint", .Code = "AIR", .Table = "ShippingMethod"}}
+                main.CallSettingsScreen(screen.Node)
+                Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, screen.Viewer)
+                Dim messages As New List(Of String)
+                WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdNew").PerformClick(),
+                           Sub(frm)
+                               Dim editor = TryCast(frm, XtraFrmGeneralEditor)
+                               If editor Is Nothing Then Exit Sub
+                               Member(Of Control)(editor, "txtCode").Text = screen.Code
+                               Member(Of Control)(editor, "txtDesc").Text = "Desc " & screen.Code
+                               Try
+                                   Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdSave").PerformClick()
+                               Catch ex As SqlClient.SqlException
+                                   messages.Add(ex.Message)
+                               End Try
+                               If editor.Visible Then Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdClose").PerformClick()
+                           End Sub, messages)
+                Assert.True(1 = CInt(session.Scalar("SELECT COUNT(*) FROM " & screen.Table & " WHERE " & If(screen.Table = "tbUOM", "strUOMCode", "strCode") & " = @p0", screen.Code)), screen.Code & ": " & String.Join(" | ", messages))
+                main.CallSettingsScreen(screen.Node)
+                Dim list = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView)
+                Assert.True(list.Cast(Of DataRowView).Any(Function(r) CStr(r(1)) = screen.Code), String.Join(" | ", messages))
+            Next
+            ' The shipping-method boxes find it by code.
+            Assert.NotNull(Common.LookupShippingMethod(session.Db, Globals.g_CompanyID, "air", True))
+        End Using
+    End Sub
+
+    ' J10: New in the items' list opens the item screen (its unit, category and group boxes loaded); an item
+    ' without a type is refused and not written. (With a type the check stops at the unit matrix
+    ' _DsUOMMatrix that nothing fills, XtraFrmProduct.6.vb:127.)
+    <Fact>
+    Public Sub ItemScreenOpensFromTheItemsListAndRefusesAnItemWithoutType()
+        Using session = ProgramSession.Start()
+            Dim main = LogIn(session)
+            session.Execute("INSERT INTO tbUOM (strUOMCode, strDescription, intCompanyID) VALUES ('UNIT', 'Unit', @p0), ('PCS', 'Pieces', @p0)", Globals.g_CompanyID)
+            Click(main, "nvItemMaster")
+            Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, "ucStockStatus")
+            Dim messages As New List(Of String)
+            Dim stayedOpen As Boolean
+            WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdNew").PerformClick(),
+                       Sub(frm)
+                           Dim editor = TryCast(frm, XtraFrmProduct)
+                           If editor Is Nothing Then Exit Sub
+                           Member(Of Control)(editor, "txtItemCode").Text = "I1"
+                           Member(Of Control)(editor, "txtItemdesc").Text = "Bolt"
+                           Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdSave").PerformClick()
+                           stayedOpen = editor.Visible
+                           editor.Close()
+                       End Sub, messages)
+            Assert.True(stayedOpen, String.Join(" | ", messages))
+            Assert.Equal(0, CInt(session.Scalar("SELECT COUNT(*) FROM ITEM_MASTER_INFO")))
         End Using
     End Sub
 

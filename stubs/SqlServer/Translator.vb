@@ -234,7 +234,9 @@ Public Class Translator
                     End Select
                 Case TokKind.Word, TokKind.Name
                     Dim u = t.Text.ToUpperInvariant()
-                    If i + 1 < b AndAlso tk(i + 1).IsOp("(") AndAlso (t.Kind = TokKind.Name OrElse Not Keywords.Contains(u) OrElse u = "LEFT" OrElse u = "RIGHT") Then
+                    ' a table name in INSERT INTO t (cols) is no function call
+                    Dim intoTarget = items.Count > 0 AndAlso items(items.Count - 1).Text.Equals("INTO", StringComparison.OrdinalIgnoreCase)
+                    If i + 1 < b AndAlso tk(i + 1).IsOp("(") AndAlso Not intoTarget AndAlso (t.Kind = TokKind.Name OrElse Not Keywords.Contains(u) OrElse u = "LEFT" OrElse u = "RIGHT") Then
                         Dim j = MatchParen(tk, i + 1, b)
                         items.Add(New Item(EmitFunction(t.Text, tk, i + 2, j), IK.Atom))
                         i = j + 1
@@ -1085,8 +1087,10 @@ Public Class Translator
         cd.Name = tk(s).Text
         Dim k = s + 1
         Dim sb As New StringBuilder(Q(cd.Name))
-        ' computed column
+        ' computed column; one that is a CAST takes the CAST's type, as SQL Server types it by its expression
         If k < e AndAlso tk(k).IsWord("AS") Then
+            Dim cast = RegularExpressions.Regex.Match(RawText(tk, k + 1, e), "^\(CAST\((.*) AS ([a-z]+(\([0-9, ]+\))?)\)\)$", RegularExpressions.RegexOptions.IgnoreCase)
+            If cast.Success Then sb.Append(" ").Append(cast.Groups(2).Value.ToLowerInvariant())
             sb.Append(" AS (").Append(Emit(tk, k + 1, e)).Append(")")
             cd.Sql = sb.ToString()
             Return cd
