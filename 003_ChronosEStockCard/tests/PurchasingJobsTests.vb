@@ -257,6 +257,7 @@ Public Class PurchasingJobsTests
                 boxes.Texts.Clear()
                 Click(screen, "cmdSave_Click")
                 Assert.StartsWith(entry(1) & "|", boxes.Texts.Single())
+                screen.FindForm().Dispose() ' no half-loaded screen is left to paint after the handler goes
             Next
             Assert.Equal(0, CInt(session.Scalar("SELECT COUNT(*) FROM eStockCard_PurchaseReturn")) + CInt(session.Scalar("SELECT COUNT(*) FROM PurchaseBill")) +
                          CInt(session.Scalar("SELECT COUNT(*) FROM tblPurchasePayTxn_Revision_Master")))
