@@ -346,7 +346,7 @@ Public Class SalesTests
 
     ' J31: the shipping tab opens from the sales tree; a shipping list (driver, truck, ship method) is
     ' numbered and saved with its revision and line. The screen's own row for a new list stops at
-    ' hidden strings (XtraFrmShipList.6.vb:132 status Decode(3296928), :138 the date's separator), so
+    ' hidden strings (XtraFrmShipList.6.vb:132 status Decode(3296928), :139 the date's separator), so
     ' the test gives the status and date itself.
     <Fact>
     Public Sub ShippingListIsNumberedAndSavedWithItsDriverAndTruck()
