@@ -13,6 +13,7 @@ Partial Class XtraFrmPurchasePayment
     Friend WithEvents gcStatus As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents gcTxnDateTime As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents gcRevTxnNo As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcLastRevisionNo As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents RepositoryItemCheckEdit2 As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
     Friend WithEvents RepositoryItemButtonEdit2 As DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit
     Friend WithEvents RepositoryItemDateEdit2 As DevExpress.XtraEditors.Repository.RepositoryItemDateEdit

@@ -77,6 +77,7 @@ Partial Class XtraFrmPurchasePayment
         Me.gcStatus = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.gcTxnDateTime = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.gcRevTxnNo = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.gcLastRevisionNo = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.RepositoryItemCheckEdit2 = New DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit()
         Me.RepositoryItemButtonEdit2 = New DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit()
         Me.RepositoryItemDateEdit2 = New DevExpress.XtraEditors.Repository.RepositoryItemDateEdit()
@@ -180,7 +181,7 @@ Partial Class XtraFrmPurchasePayment
         '
         Me.gcTxnList.MainView = Me.GridViewTxnList
         Me.gc.MainView = Me.gv
-        Me.GridViewTxnList.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.gcMoreDesc, Me.gcDelete, Me.gcDeliveryCharges, Me.gcAlreadyPayAmount, Me.gcTxnNo, Me.gcTSONO, Me.gcStatus, Me.gcTxnDateTime, Me.gcRevTxnNo, Me.gcReserveCol1, Me.gcReserveCol2, Me.gcReserveCol3, Me.gcReserveCol4, Me.gcReserveCol5, Me.gcTick, Me.idx, Me.gcBillNo, Me.gcbillAmount, Me.gcPayAmount, Me.gcBalance, Me.gcBillRevNo})
+        Me.GridViewTxnList.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.gcMoreDesc, Me.gcDelete, Me.gcDeliveryCharges, Me.gcAlreadyPayAmount, Me.gcTxnNo, Me.gcTSONO, Me.gcStatus, Me.gcTxnDateTime, Me.gcRevTxnNo, Me.gcLastRevisionNo, Me.gcReserveCol1, Me.gcReserveCol2, Me.gcReserveCol3, Me.gcReserveCol4, Me.gcReserveCol5, Me.gcTick, Me.idx, Me.gcBillNo, Me.gcbillAmount, Me.gcPayAmount, Me.gcBalance, Me.gcBillRevNo})
         Me.gcTxnList.RepositoryItems.AddRange(New DevExpress.XtraEditors.Repository.RepositoryItem() {Me.RepMoreDesc, Me.RepcmdDelete, Me.Repcheck, Me.RepositoryItemCheckEdit2, Me.RepBillNo})
         Me.gcMoreDesc.FieldName = "MoreDesc"
         Me.gcMoreDesc.Caption = "More Desc"
@@ -222,6 +223,9 @@ Partial Class XtraFrmPurchasePayment
         Me.gcRevTxnNo.Visible = True
         Me.gcRevTxnNo.VisibleIndex = 8
         Me.gcRevTxnNo.ColumnEdit = Me.RepositoryItemCheckEdit2
+        Me.gcLastRevisionNo.FieldName = "lastRevisionNo"
+        Me.gcLastRevisionNo.Caption = "Revision No"
+        Me.gcLastRevisionNo.Visible = True
         Me.gcReserveCol1.FieldName = "ReserveCol1"
         Me.gcReserveCol1.Caption = "Reserve Col1"
         Me.gcReserveCol1.Visible = True
