@@ -563,6 +563,10 @@ Partial Public Class clsNewPurchasePayment
         ds.Tables("Master").Columns("ReserveCol14").DataType = GetType(Double)
         ds.Tables("Master").Columns.Add("ReserveCol15")
 
+        ' The placeholder row's fields that the screen sets when it clears (XtraFrmPurchasePayment.ClearGridDetail).
+        ds.Tables("Master").Columns.Add(My.Resources.Resources.RESOURCE_PURCHASE_TXN_DetailTxnDt)
+        ds.Tables("Master").Columns.Add(My.Resources.Resources.RESOURCE_IS_NEW_ROW, GetType(Boolean))
+
     End Sub
 
 
