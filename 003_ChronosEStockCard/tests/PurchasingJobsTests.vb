@@ -243,9 +243,10 @@ Public Class PurchasingJobsTests
     <Fact>
     Public Sub ReturnBillAndPaymentTabsOpenFromTheMenuAndRefuseASaveWithoutSupplier()
         ' The loads stop part way (return: XtraFrmGoodsReturn.5.vb:26, bill: hidden unit table names,
-        ' payment: its list's columns); the program's start hands such exceptions to its handler
-        ' (modStartup.vb:87) and the screen stays in its tab, as here.
-        Dim recordFailure As Threading.ThreadExceptionEventHandler = Sub(o, ev) Console.WriteLine(ev.Exception.Message)
+        ' payment: the supplier lookup's blank SQL, Common.11.vb:181); the program's start hands such
+        ' exceptions to its handler (modStartup.vb:87) and the screen stays in its tab, as here.
+        Dim failures As New List(Of Exception)
+        Dim recordFailure As Threading.ThreadExceptionEventHandler = Sub(o, ev) failures.Add(ev.Exception)
         AddHandler Application.ThreadException, recordFailure
         Using session = ProgramSession.Start(), boxes As New MessageBoxes
             For Each entry In {({"cmdGoodsReturn", "Msg_ENTER_SUPPLIER"}), ({"cmdPurchaseBill", "Msg_SO_ENTER_CUSTOMER_NAME"}), ({"cmdPurchasePayment", "Msg_COM_SupplierNK"})}
@@ -259,6 +260,7 @@ Public Class PurchasingJobsTests
                 Assert.StartsWith(entry(1) & "|", boxes.Texts.Single())
                 screen.FindForm().Dispose() ' no half-loaded screen is left to paint after the handler goes
             Next
+            Assert.Contains("LookupSupplierBasic", failures.Last().StackTrace) ' the payment's list and placeholder row are built
             Assert.Equal(0, CInt(session.Scalar("SELECT COUNT(*) FROM eStockCard_PurchaseReturn")) + CInt(session.Scalar("SELECT COUNT(*) FROM PurchaseBill")) +
                          CInt(session.Scalar("SELECT COUNT(*) FROM tblPurchasePayTxn_Revision_Master")))
         End Using
