@@ -154,6 +154,24 @@ Public Class ReportJobsTests
         End Using
     End Sub
 
+    ' J44: the empty-location report lists the active locations that hold no available stock
+    ' (locations over nDownLoad_Location, storage bins over StockTable).
+    <Fact>
+    Public Sub EmptyLocationReportListsLocationsWithoutStock()
+        Using s As New Session()
+            s.Exec("INSERT INTO nDownLoad_Location (strLocationCode, strLocationDesc, intStatus) VALUES ('A-01', 'Aisle 1', 1), ('B-01', 'Bay 1', 1), ('C-01', 'Cage', 0), ('D-01', 'Dock', 1)")
+            s.Exec("INSERT INTO StockTable (CompanyID, ItemCode, LocationCode, SerialNo, Quantity, Status) VALUES (@p0, 'I1', 'A-01', 'S1', 4, 0), (@p0, 'I1', 'D-01', 'S2', 2, 1)")
+            s.Main.CallMenuReportToTab("รายงานคลัง", "", "รายงานคลัง", True, False, String.Empty, False)
+            Dim tab = CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC)
+            tab.MenuReportClick(XtraFrmReportList.ReportNameList.InventoryEmptyLocation.ToString)
+
+            Dim rows = Grid(tab, "gc").Rows.Cast(Of DataRow).ToList()
+            Assert.Equal({"B-01", "D-01"}, rows.Select(Function(r) CStr(r("LO_CODE"))).OrderBy(Function(c) c).ToArray())
+            Assert.Equal("Bay 1", CStr(rows.First(Function(r) CStr(r("LO_CODE")) = "B-01")("LO_NAME")))
+            Assert.Empty(s.Messages)
+        End Using
+    End Sub
+
     ' J45: the month-end node opens the month-end tab in the main window (CallMonthEndReportToTabPage);
     ' Find runs RunReportIV007, whose month-end query (clsReports.GetMonthEndReport) sums per item,
     ' store and lot the goods received in the month (goods-receiving lines). The tab then stops where

@@ -474,10 +474,16 @@ GO
 
 -- The locations under the name the opening-inventory import checks each sheet row against
 -- (Common.IsValidLocationCode): the ones clsLocation.InsertLocation writes; none is the initial
--- location, an active one has status 1 (as tblLocation reads it).
+-- location, an active one has status 1 (as tblLocation reads it). The reports and look-ups read
+-- them as LocCode (Common.LookupLocationBasic), location_id/Location_Code (clsReports.4,
+-- XtraUserctrlStkTake) and LO_* (clsReports.7: an inactive location is disabled).
 CREATE VIEW Location AS
 SELECT strLocationCode AS LocationCode, strLocationDesc AS LocationDesc, 0 AS IsLocationInitial,
-    CASE WHEN intStatus IS NULL OR intStatus = 1 THEN 1 ELSE 0 END AS IsActive
+    CASE WHEN intStatus IS NULL OR intStatus = 1 THEN 1 ELSE 0 END AS IsActive,
+    strLocationCode AS LocCode, strLocationCode AS location_id, strLocationCode AS Location_Code,
+    strLocationCode AS LO_CODE, strLocationDesc AS LO_NAME, CAST(NULL AS nvarchar(255)) AS LO_ADDRESS_1,
+    CAST(NULL AS nvarchar(255)) AS LO_ADDRESS_2, CAST(NULL AS nvarchar(255)) AS LO_ADDRESS_3,
+    CASE WHEN intStatus IS NULL OR intStatus = 1 THEN 0 ELSE 1 END AS LO_DISABLED
 FROM nDownLoad_Location;
 GO
 
@@ -489,9 +495,11 @@ FROM nDownLoad_Location;
 GO
 
 -- The items under the name the OUT screen's picture look-up reads them (Common.LookupItemPictureID):
--- the item master's rows and their picture (btImag, the tblImage row clsPublic.SavePhotoData writes).
+-- the item master's rows and their picture (btImag, the tblImage row clsPublic.SavePhotoData writes);
+-- the inventory reports read them as ID, CODE, DESCRIPTION, EXTENDED_DESCRIPTION (clsReports.2).
 CREATE VIEW IN_ITEM AS
-SELECT strItemCode AS ItemCode, intCompanyID AS companyid, btImag AS Pictureid
+SELECT strItemCode AS ItemCode, intCompanyID AS companyid, btImag AS Pictureid,
+    intItemId AS ID, strItemCode AS CODE, strItemDesc AS DESCRIPTION, strItemSpec AS EXTENDED_DESCRIPTION
 FROM ITEM_MASTER_INFO;
 GO
 

@@ -251,3 +251,11 @@ CREATE TABLE general_info (
     company_id int NULL
 );
 GO
+
+-- The storage bins that hold stock (clsReports.GetEmptyLocation, IV010): a location's available
+-- stock rows (StockTable); a location none of them names is empty.
+CREATE VIEW StorageBin AS
+SELECT LocationCode AS SB_LO_CODE
+FROM StockTable
+WHERE Status = 0;
+GO
