@@ -155,9 +155,10 @@ Public Class ReportJobsTests
     End Sub
 
     ' J44: the empty-location report lists the active locations that hold no available stock
-    ' (locations over nDownLoad_Location, storage bins over StockTable).
+    ' (locations over nDownLoad_Location, storage bins over StockTable); the purchases-by-item
+    ' report sums the company's delivered quantity per item of the item master.
     <Fact>
-    Public Sub EmptyLocationReportListsLocationsWithoutStock()
+    Public Sub ReportsListTheLocationsAndItemsOfTheMasterData()
         Using s As New Session()
             s.Exec("INSERT INTO nDownLoad_Location (strLocationCode, strLocationDesc, intStatus) VALUES ('A-01', 'Aisle 1', 1), ('B-01', 'Bay 1', 1), ('C-01', 'Cage', 0), ('D-01', 'Dock', 1)")
             s.Exec("INSERT INTO StockTable (CompanyID, ItemCode, LocationCode, SerialNo, Quantity, Status) VALUES (@p0, 'I1', 'A-01', 'S1', 4, 0), (@p0, 'I1', 'D-01', 'S2', 2, 1)")
@@ -168,6 +169,16 @@ Public Class ReportJobsTests
             Dim rows = Grid(tab, "gc").Rows.Cast(Of DataRow).ToList()
             Assert.Equal({"B-01", "D-01"}, rows.Select(Function(r) CStr(r("LO_CODE"))).OrderBy(Function(c) c).ToArray())
             Assert.Equal("Bay 1", CStr(rows.First(Function(r) CStr(r("LO_CODE")) = "B-01")("LO_NAME")))
+
+            s.Exec("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, strItemUOM, intCompanyID) VALUES ('I1', 'Bolt', 'PCS', @p0)")
+            s.Exec("INSERT INTO tblsupplier (sup_name) VALUES ('Acme')")
+            s.Exec("INSERT INTO tblsupplierteximn (company_id, sup_id) VALUES (@p0, 1), (@p0 + 1, 1)")
+            s.Exec("INSERT INTO tblsupplierteximnDetail (sup_txn_id, item_id, qty_delivered) VALUES (1, 1, 5), (1, 1, 3), (2, 1, 9)")
+            s.Main.CallMenuReportToTab("รายงานคลัง", "", "รายงานคลัง", True, False, String.Empty, False)
+            CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC).MenuReportClick(XtraFrmReportList.ReportNameList.PurchaseByItemSummary.ToString)
+            Dim item = Grid(CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC), "gc").Rows.Cast(Of DataRow).Single()
+            Assert.Equal({"I1", "Bolt", "PCS"}, {CStr(item("ItemNumber")), CStr(item("ItemName")), CStr(item("Unit"))})
+            Assert.Equal(8.0, CDbl(item("qty_delivered")))
             Assert.Empty(s.Messages)
         End Using
     End Sub

@@ -102,10 +102,17 @@ GO
 CREATE TABLE tblsupplierteximnDetail (
     sup_txn_detail_id int IDENTITY(1,1) PRIMARY KEY,
     sup_txn_id int NOT NULL,
+    item_id int NULL,
     currency_price float NULL,
     convertion_rate float NULL,
     qty_delivered float NULL
 );
+GO
+
+-- The items a delivery line names (clsReports.GetPurchaseByItemSumm, RS029): the item master's rows.
+CREATE VIEW tblitem AS
+SELECT intItemId AS item_id, strItemCode AS itm_code, strItemDesc AS itm_name, strItemUOM AS item_unit
+FROM ITEM_MASTER_INFO;
 GO
 
 -- The captions a company gives the stock-in (TBSettingLabel) and stock-out (TBSettingLabelOUT)
