@@ -8,12 +8,6 @@ Partial Public Class XtraFrmPurchaseOrder
     Inherits DevExpress.XtraEditors.XtraForm
     Private m_dsShippingAddress As DataSet
     Private m_dsSupplierList As DataSet
-    ' the open order's revision (the one intRevTxnNo the save sets)
-    Private ReadOnly Property m_intRevisionNo As Integer
-        Get
-            Return intRevTxnNo
-        End Get
-    End Property
     Private m_dtPOAttachment As DataTable
     Private m_infoConvertTo As PurchaseModuleConvertToInfo
     ''' <summary>

@@ -9,23 +9,6 @@ Partial Public Class XtraFrmPurchaseOrder
 
 #Region "Declaration"
     Dim m_dsAllSupplier As DataSet
-    ' the open order's revision and number (the one intRevTxnNo/strTxnNo the save sets and the confirm reads)
-    Private Property m_intId As Integer
-        Get
-            Return intRevTxnNo
-        End Get
-        Set(ByVal value As Integer)
-            intRevTxnNo = value
-        End Set
-    End Property
-    Private Property m_strPONo As String
-        Get
-            Return strTxnNo
-        End Get
-        Set(ByVal value As String)
-            strTxnNo = value
-        End Set
-    End Property
     Dim m_revision As String
     Dim m_attachmentTable As DataTable
     Dim m_intDtlId As Integer

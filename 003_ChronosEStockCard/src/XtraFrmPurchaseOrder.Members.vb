@@ -235,6 +235,14 @@ Partial Public Class XtraFrmPurchaseOrder
             strTxnNo = value
         End Set
     End Property
+    Private Property m_strPONo As String
+        Get
+            Return strTxnNo
+        End Get
+        Set(ByVal value As String)
+            strTxnNo = value
+        End Set
+    End Property
 
     ''' <summary>Revision id of the open order; -1 when none is loaded.</summary>
     Private Property intRevTxnNo As Integer
@@ -268,6 +276,19 @@ Partial Public Class XtraFrmPurchaseOrder
         Set(ByVal value As Integer)
             m_iRevTxnNo = value
         End Set
+    End Property
+    Private Property m_intId As Integer
+        Get
+            Return m_iRevTxnNo
+        End Get
+        Set(ByVal value As Integer)
+            m_iRevTxnNo = value
+        End Set
+    End Property
+    Private ReadOnly Property m_intRevisionNo As Integer
+        Get
+            Return m_iRevTxnNo
+        End Get
     End Property
 
     ''' <summary>Revision number (text) of the open order.</summary>
