@@ -255,7 +255,8 @@ Public Class MasterDataJobsTests
                            editor.Close()
                        End Sub, messages)
             Assert.True(stayedOpen, String.Join(" | ", messages))
-            Assert.Equal({"XtraFrmProduct", "Msg_UOM_CNT_BLANK"}, messages.ToArray())
+            ' The list's wait window (XtrafrmProgress) is seen or not, as it closes before or after the watcher looks.
+            Assert.Equal({"XtraFrmProduct", "Msg_UOM_CNT_BLANK"}, messages.Where(Function(m) m <> "XtrafrmProgress").ToArray())
             Assert.Equal(0, CInt(session.Scalar("SELECT COUNT(*) FROM ITEM_MASTER_INFO")))
         End Using
     End Sub

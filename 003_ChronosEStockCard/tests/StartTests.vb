@@ -228,6 +228,9 @@ Public Class StartTests
     ' answers (the stand-in on 127.0.0.1) is not noticed (XtraFrmMain.19.vb:219).
     <Fact>
     Public Sub LostServerShowsTheReconnectWindowAndTheProgramGoesOn()
+        ' An earlier test's main window still checks the server each second: no connection ends its check.
+        Globals.g_DbConnection = Nothing
+        Threading.Thread.Sleep(1500)
         Using session = ProgramSession.Start()
             Dim main As New XtraFrmMain()
             Dim lost = session.Db.Copy()
