@@ -70,7 +70,9 @@ Partial Public Class Common
         da.SelectCommand.Connection = dbSet.DBConnection
         da.SelectCommand.CommandType = CommandType.Text
         da.SelectCommand.CommandText = "SELECT [Name],[CompanyNo],[ContactPerson],[TelNo] " & _
-                                        ",[TelNo2] ,[FaxNo],[DisplayAddress] FROM [tbCompany] where ID=" & company_id
+                                        ",[TelNo2] ,[FaxNo],[DisplayAddress] " & _
+                                        ",[Name] AS CompanyName,[TelNo] AS Telephone,[FaxNo] AS Fax,[DisplayAddress] AS Address " & _
+                                        ",'' AS Address2,'' AS Address3,'' AS Address4,'' AS Postal,'' AS City,'' AS State,'' AS Region FROM [tbCompany] where ID=" & company_id
 
         da.Fill(ds, "tpCompanyProfile")
         da.Dispose()

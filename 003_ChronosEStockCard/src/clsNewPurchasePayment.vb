@@ -765,7 +765,7 @@ Partial Public Class clsNewPurchasePayment
             Select Case TxnCriteria.strType
                 Case "Purchase Payment"
                     strSql.Append("Select Prd.* ,prd.billno ,prm.PurchaseBillTxnDate ")
-                    strSql.Append(" from tblPurchasePayPTxn_revision_detail prd ")
+                    strSql.Append(" from tblPurchasePayTxn_Revision_Detail prd ")
                     strSql.Append(" inner join tblpurchasebilltxn_revision_master prm ")
                     ' Each line is joined to the bill revision it was paid against. A line whose
                     ' bill revision row is missing is not returned.

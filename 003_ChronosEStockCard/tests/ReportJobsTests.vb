@@ -295,9 +295,9 @@ Public Class ReportJobsTests
 
     ' J42: a supplier payment's print button asks for the template in the document selector, which
     ' offers the layouts saved for the document type (table report) after "None"; the chosen layout
-    ' is read from the layout store. The preview then stops at the company heading: it reads the
-    ' columns CompanyName, Telephone, Fax, Address..Region (Common_StockCard.vb:137), while
-    ' Common.LookupCompanyProfile selects Name, TelNo, FaxNo, DisplayAddress (Common.7.vb:72).
+    ' is read from the layout store. The preview shows the company heading (the company profile,
+    ' Common.LookupCompanyProfile), the chosen layout's title and the payment. Its lines stop at
+    ' the ORDER BY column PurchasePayDetailID, which the payment lines lack (clsNewPurchasePayment.vb:773).
     <Fact>
     Public Sub PrintOffersTheTemplatesOfTheDocumentType()
         Using s As New Session()
@@ -317,12 +317,15 @@ Public Class ReportJobsTests
                              Press(f, "Ok")
                              Return True
                          End Function
+            s.Program.Execute("UPDATE tbCompany SET TelNo = '111', DisplayAddress = '1 Road, Bangkok' WHERE ID = @p0", Globals.g_CompanyID)
             ' As XtraFrmPurchasePayment's print button calls it for the payment shown.
-            Dim halt = Assert.Throws(Of ArgumentException)(Function() New clsPreviewSetting().PrintPrevieweStockCardReport(clsPreviewSetting.ReportTypeEnum.PurchasePayment, "7", s.Main.LookAndFeel))
+            Call New clsPreviewSetting().PrintPrevieweStockCardReport(clsPreviewSetting.ReportTypeEnum.PurchasePayment, "7", s.Main.LookAndFeel)
 
             Assert.Equal({"None", "Plain", "Voucher"}, offered.ToArray())
-            Assert.Contains("'Address'", halt.Message)
-            Assert.Empty(s.Messages)
+            Dim preview = s.Messages.Single()
+            For Each heading In {ProgramSession.CompanyName, "111", "1 Road, Bangkok", "Payment voucher", "Acme Supplies"}
+                Assert.Contains(heading, preview)
+            Next
         End Using
     End Sub
 
