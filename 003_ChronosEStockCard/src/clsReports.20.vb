@@ -20,7 +20,7 @@ Partial Public Class clsReports
         Try
             For rw As Integer = 0 To dt.Rows.Count - 1
                 If ctlFilter.ToString <> String.Empty Then
-                    ctlFilter.Append(" OR ")
+                    ctlFilter.Append(", ")
                 End If
                 ctlFilter.Append("'" & clsSysFuc.SqlString(dt.Rows(rw).Item(ColumnName).ToString) & "'")
             Next
