@@ -164,14 +164,12 @@ Partial Public Class XtraUserctrlGC
 #End Region
 
 #Region "STRANS002 - Stock Transfer By Date"
-    ''' <summary>
-    ''' oReports must already be set by an earlier run on this control, because this method does not
-    ''' create one.
-    ''' </summary>
     Public Sub RunReportSTRANS002(ByRef m_strMasterwhereclause As String)
         gv.Columns.Clear()
         m_dataset = Nothing
         m_dataset = New DataSet
+
+        oReports = New clsReports
 
         If m_strMasterwhereclause.Trim = String.Empty Then
             oReports.GetStockTransferDetail(gCurrentDatabase, gSystemLanguage, m_dataset, _

@@ -133,6 +133,21 @@ Public Class ReportJobsTests
             ' table, which nothing writes.
             tab.RunReportSTRANS001(String.Empty)
             Assert.Contains(s.Messages, Function(m) m.Contains("'Stock_Movement_30000'"))
+
+            ' The stock transfer details node reads the company's transfer lines; the tab then shows
+            ' them only with a criteria table that no query fills (XtraUserctrlGC.40.vb:193).
+            s.Exec("SET IDENTITY_INSERT company ON; INSERT INTO company (company_id, company_name) VALUES (@p0, 'A'); SET IDENTITY_INSERT company OFF")
+            s.Exec("INSERT INTO document_label (company_id, label) VALUES (@p0, 'L')")
+            s.Exec("INSERT INTO document_codes (document_label_id, code) VALUES (1, 'TR')")
+            s.Exec("INSERT INTO application_settings (trans_type_stock_transfer) VALUES ('1')")
+            s.Exec("INSERT INTO document_data (document_codes_id, company_id, document_no, document_date) VALUES (1, @p0, 'TR-1', '2024-01-03')")
+            s.Exec("INSERT INTO document_data_child (document_data_id, item_code, quantity) VALUES (1, 'I2', 3)")
+            s.Messages.Clear()
+            s.Main.CallMenuReportToTab("รายงานคลัง", "", "รายงานคลัง", True, False, String.Empty, False)
+            CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC).MenuReportClick(XtraFrmReportList.ReportNameList.StockTransferDetail.ToString)
+            Dim transfers = CType(GetType(XtraUserctrlGC).GetField("m_dataSet", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(s.Tabs().SelectedTabPage.Tag), DataSet).Tables("StockTransferDetail")
+            Assert.Equal("TR-1", CStr(transfers.Rows.Cast(Of DataRow).Single()("document_no")))
+            Assert.Equal({"Msg_Title_INFO: msg_0012"}, s.Messages.ToArray())
         End Using
     End Sub
 
