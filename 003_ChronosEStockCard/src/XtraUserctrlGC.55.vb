@@ -323,6 +323,12 @@ Partial Public Class XtraUserctrlGC
                 ReportType = "SR003"
             Case XtraFrmReportList.ReportNameList.ItemShelflifeSummary.ToString
                 ReportType = "SL001"
+            Case XtraFrmReportList.ReportNameList.StockCard.ToString
+                ReportType = "SC001"
+            Case XtraFrmReportList.ReportNameList.InventoryAdjustmentSummary.ToString
+                ReportType = "ST037"
+            Case XtraFrmReportList.ReportNameList.InventoryReorderAdvice.ToString
+                ReportType = "ST038"
             Case XtraFrmReportList.ReportNameList.StockTransferSummary.ToString
                 ReportType = "STRANS001"
             Case XtraFrmReportList.ReportNameList.StockTransferDetail.ToString
@@ -339,6 +345,8 @@ Partial Public Class XtraUserctrlGC
                 ReportType = "IV013"
             Case XtraFrmReportList.ReportNameList.SalesByCustomerSummary.ToString
                 ReportType = "NewRS007"
+            Case XtraFrmReportList.ReportNameList.SalesByCustomerDetails.ToString
+                ReportType = "RS007Details"
             Case XtraFrmReportList.ReportNameList.SalesByItemSummary.ToString
                 ReportType = "RS016"
             Case XtraFrmReportList.ReportNameList.SalesByItemDetails.ToString
@@ -359,10 +367,14 @@ Partial Public Class XtraUserctrlGC
                 ReportType = "RS017"
             Case XtraFrmReportList.ReportNameList.SalesOrderSummary.ToString
                 ReportType = "PM001"
+            Case XtraFrmReportList.ReportNameList.SalesOrderDetailsReport.ToString
+                ReportType = "RS044"
             Case XtraFrmReportList.ReportNameList.SalesPickingSummary.ToString
                 ReportType = "PM002"
             Case XtraFrmReportList.ReportNameList.SalesPickingDetail.ToString
                 ReportType = "RS039"
+            Case XtraFrmReportList.ReportNameList.PickSlip.ToString
+                ReportType = "RS042"
             Case XtraFrmReportList.ReportNameList.SalesPickingLock.ToString
                 ReportType = "RS037"
             Case XtraFrmReportList.ReportNameList.SalesPackingSummary.ToString
@@ -381,6 +393,8 @@ Partial Public Class XtraUserctrlGC
                 ReportType = "RS005"
             Case XtraFrmReportList.ReportNameList.SalesBySalespersonSummary.ToString
                 ReportType = "RS015"
+            Case XtraFrmReportList.ReportNameList.SalesBySalespersonDetails.ToString
+                ReportType = "RS015Details"
             Case XtraFrmReportList.ReportNameList.SalesPriceHistory.ToString
                 ReportType = "RS036"
             Case XtraFrmReportList.ReportNameList.PurchaseBySupplierSummary.ToString
@@ -393,8 +407,12 @@ Partial Public Class XtraUserctrlGC
                 ReportType = "RS029Details"
             Case XtraFrmReportList.ReportNameList.PurchaseOrderSummary.ToString
                 ReportType = "RS030"
+            Case XtraFrmReportList.ReportNameList.PurchaseOrderDetailsReport.ToString
+                ReportType = "RS045"
             Case XtraFrmReportList.ReportNameList.GoodsReceiveSummary.ToString
                 ReportType = "RS031"
+            Case XtraFrmReportList.ReportNameList.GRNCost.ToString
+                ReportType = "RS043"
             Case XtraFrmReportList.ReportNameList.PurchaseBillSummary.ToString
                 ReportType = "RS038"
             Case XtraFrmReportList.ReportNameList.PurchaseBillDetail.ToString
@@ -403,6 +421,8 @@ Partial Public Class XtraUserctrlGC
                 ReportType = "RS032"
             Case XtraFrmReportList.ReportNameList.SupplierPaymentDetails.ToString
                 ReportType = "RS032Details"
+            Case XtraFrmReportList.ReportNameList.SupplierStatement.ToString
+                ReportType = "RS041"
             Case XtraFrmReportList.ReportNameList.GoodsRejectSummary.ToString
                 ReportType = "RS033"
             Case XtraFrmReportList.ReportNameList.SupplierList.ToString

@@ -152,7 +152,7 @@ Public Class ReportJobsTests
     End Sub
 
     ' J44: the item shelf-life summary lists the stock on hand per location, item and serial (the
-    ' available stock rows), with the item's description and expiry.
+    ' available stock rows), with the item's description and expiry; the stock card lists it too.
     <Fact>
     Public Sub ShelfLifeReportListsTheStockOnHand()
         Using s As New Session()
@@ -165,6 +165,13 @@ Public Class ReportJobsTests
             Dim row = Grid(tab, "gc").Rows.Cast(Of DataRow).Single()
             Assert.Equal({"A-01", "I1", "Bolt", "S1"}, {CStr(row("LO_NAME")), CStr(row("IT_CODE")), CStr(row("IT_NAME")), CStr(row("IB_SERIAL_NO"))})
             Assert.Equal(4.0, CDbl(row("IB_QUANTITY")))
+
+            ' The stock card node lists the same stock on hand per location and item.
+            s.Main.CallMenuReportToTab("รายงานคลัง", "", "รายงานคลัง", True, False, String.Empty, False)
+            CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC).MenuReportClick(XtraFrmReportList.ReportNameList.StockCard.ToString)
+            Dim card = Grid(CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC), "gc").Rows.Cast(Of DataRow).Single()
+            Assert.Equal({"A-01", "I1", "Bolt"}, {CStr(card("LO_CODE")), CStr(card("IT_CODE")), CStr(card("IT_NAME"))})
+            Assert.Equal(4.0, CDbl(card("IB_QUANTITY")))
             Assert.Empty(s.Messages)
         End Using
     End Sub
