@@ -2443,8 +2443,8 @@ Namespace Global.RAFramework.eStockCard
 
         ''' <summary>Format of dates written into report SQL.</summary>
         Public Const DBDateFormat As String = "yyyy-MM-dd"
-        ''' <summary>Business-partner argument of the sales order balance checks (clsNewSalesOrder): none.</summary>
-        Public Const ep As String = "NULL"
+        ''' <summary>Line break between the parts of a report's SQL text (clsReports.GetLocationItem).</summary>
+        Public Const ep As String = vbCrLf
         ''' <summary>Set when a report query failed.</summary>
         Public Shared ev As Boolean
 

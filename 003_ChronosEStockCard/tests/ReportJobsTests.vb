@@ -192,6 +192,12 @@ Public Class ReportJobsTests
             Assert.Equal({"B-01", "D-01"}, rows.Select(Function(r) CStr(r("LO_CODE"))).OrderBy(Function(c) c).ToArray())
             Assert.Equal("Bay 1", CStr(rows.First(Function(r) CStr(r("LO_CODE")) = "B-01")("LO_NAME")))
 
+            ' The location quantity report stops at its given SQL's empty WHERE (clsReports.7.vb:268).
+            s.Main.CallMenuReportToTab("รายงานคลัง", "", "รายงานคลัง", True, False, String.Empty, False)
+            CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC).MenuReportClick(XtraFrmReportList.ReportNameList.InventoryLocationQuantity.ToString)
+            Assert.StartsWith("Msg_Title_ERR: Incorrect syntax near ')'", s.Messages.First())
+            s.Messages.Clear()
+
             s.Exec("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, strItemUOM, intCompanyID) VALUES ('I1', 'Bolt', 'PCS', @p0)")
             s.Exec("INSERT INTO tblsupplier (sup_name) VALUES ('Acme')")
             s.Exec("INSERT INTO tblsupplierteximn (company_id, sup_id) VALUES (@p0, 1), (@p0 + 1, 1)")
