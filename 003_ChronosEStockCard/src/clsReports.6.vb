@@ -22,7 +22,7 @@ Partial Public Class clsReports
             strSQL.Append("(SELECT ISNULL(SUM(iv.GRQty - iv.IssueQty),0) FROM VW_TRN_Invoice iv ")
             strSQL.Append("WHERE iv.ProductId = TblGRDetail.PrdId AND iv.BatchNo = TblGRDetail.LotNumber ")
             strSQL.Append("AND iv.StorageLocationId = TblGRDetail.StorageLocationId ")
-            strSQL.Append("AND iv.REFERENCEDATE >= '" & Format(DateAdd(DateInterval.Month, -6, CDate(dt6MonthsAgo)), sys_date_format) & "' AND iv.REFERENCEDATE < '" & Format(CDate(dt6MonthsAgo), sys_date_format) & "') AS InitialQty, ")
+            strSQL.Append("AND iv.REFERENCEDATE >= '" & Format(DateAdd(DateInterval.Month, -6, CDate(dt6MonthsAgo)), sys_date_format) & "' AND iv.REFERENCEDATE < '" & Format(CDate(dt6MonthsAgo), sys_date_format) & "') AS OPQty, ")
             strSQL.Append("(SELECT ISNULL(SUM(iv.GRQty),0) ")
             strSQL.Append("FROM VW_TRN_Invoice iv ")
             strSQL.Append("WHERE iv.ProductId = TblGRDetail.PrdId ")

@@ -213,14 +213,14 @@ Public Class ReportJobsTests
 
     ' J45: the month-end node opens the month-end tab in the main window (CallMonthEndReportToTabPage);
     ' Find runs RunReportIV007, whose month-end query (clsReports.GetMonthEndReport) sums per item,
-    ' store and lot the goods received in the month (goods-receiving lines), each line keyed (PKey)
-    ' by its item, store and lot. The tab then asks for the stock card lines of those keys, which
+    ' store and lot the goods received in the month (goods-receiving lines) and before it (its
+    ' opening balance, OPQty), each line keyed (PKey) by its item, store and lot. The tab then asks for the stock card lines of those keys, which
     ' stops: the stock on hand (v_stock_balance) keeps no month-end key, sequence or transaction
     ' date (AutoSeq, TransDate, Ref1Key: XtraUserCtrlMonthEnd.3.vb:102,108,122).
     <Fact>
     Public Sub MonthEndNodeOpensTheMonthEndTab()
         Using s As New Session()
-            s.Exec("INSERT INTO GoodsReceivingRevRelDetail (IDXID, ItemCode, StoreCode, LotNo, Qty, ReceivedDate, CompanyID) VALUES (1, 'I1', 'S1', 'L1', 4, '2024-01-05', @p0), (2, 'I1', 'S1', 'L1', 6, '2024-01-20', @p0), (3, 'I1', 'S1', 'L1', 9, '2024-02-01', @p0), (4, 'I1', 'S1', 'L2', 1, '2024-01-09', @p0)")
+            s.Exec("INSERT INTO GoodsReceivingRevRelDetail (IDXID, ItemCode, StoreCode, LotNo, Qty, ReceivedDate, CompanyID) VALUES (1, 'I1', 'S1', 'L1', 4, '2024-01-05', @p0), (2, 'I1', 'S1', 'L1', 6, '2024-01-20', @p0), (3, 'I1', 'S1', 'L1', 9, '2024-02-01', @p0), (4, 'I1', 'S1', 'L2', 1, '2024-01-09', @p0), (5, 'I1', 'S1', 'L1', 2, '2023-11-10', @p0)")
             s.Main.CallMenuReportToTab("รายงานคลัง", "", "รายงานคลัง", True, False, String.Empty, False)
             Dim tab = CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC)
             tab.MenuReportClick(XtraFrmReportList.ReportNameList.InventoryMonthEndSummary.ToString)
@@ -234,6 +234,7 @@ Public Class ReportJobsTests
             Dim row = monthEnd.Rows.Cast(Of DataRow).First(Function(r) CStr(r("BatchNo")) = "L1")
             Assert.Equal({"I1", "S1", "L1"}, {CStr(row("ProductId")), CStr(row("StorageLocationId")), CStr(row("BatchNo"))})
             Assert.Equal(10.0, CDbl(row("GRQty")))
+            Assert.Equal(2.0, CDbl(row("OPQty")))
             Assert.Equal("I1|S1|L1", CStr(row("PKey")))
             Assert.Equal(2, monthEnd.Rows.Count)
             Assert.StartsWith("Msg_Title_ERR: Invalid column name 'AutoSeq'", s.Messages.First())
