@@ -581,7 +581,9 @@ Partial Public Class Common
     ''' <summary>
     ''' The first branch lists labels of CompanyID. The second lists every non-deleted label as
     ''' company 1, with NULL fbintDeleted counted as 0. Labels of CompanyID therefore appear twice.
-    ''' The final ORDER BY sorts the combined result.
+    ''' The final ORDER BY sorts the combined result. Each row also carries the label summary's
+    ''' columns: the operation the label prints for, its event, name, display name, description and
+    ''' last change.
     ''' </summary>
     Public Shared Function LookupLabelRelation(ByVal dbset As DBsetting, ByVal CompanyID As Integer) As DataSet
         dbset.OpenDB()
@@ -591,9 +593,9 @@ Partial Public Class Common
         da.SelectCommand = New SqlCommand
         da.SelectCommand.Connection = dbset.DBConnection
         da.SelectCommand.CommandType = CommandType.Text
-        da.SelectCommand.CommandText = "SELECT fbintLabelID, fbstrLabelName, fbintCompanyID, fbintDeleted FROM setLabel where fbintDeleted = 0 and fbintCompanyID = " & CompanyID & " " &
+        da.SelectCommand.CommandText = "SELECT fbintLabelID, fbstrLabelName, fbintCompanyID, fbintDeleted, OPERATION, EVENT, LABEL_NAME, DISPLAY_NAME, LABEL_DESC, LAST_MODIFIED FROM setLabel where fbintDeleted = 0 and fbintCompanyID = " & CompanyID & " " &
                                         "UNION ALL " &
-                                        "SELECT top 100 percent fbintLabelID, fbstrLabelName, 1, fbintDeleted FROM setLabel WHERE ISNULL(fbintDeleted,0) = 0 Order by fbintLabelID"
+                                        "SELECT top 100 percent fbintLabelID, fbstrLabelName, 1, fbintDeleted, OPERATION, EVENT, LABEL_NAME, DISPLAY_NAME, LABEL_DESC, LAST_MODIFIED FROM setLabel WHERE ISNULL(fbintDeleted,0) = 0 Order by fbintLabelID"
 
         da.Fill(ds, "LookupLabelRelation")
 

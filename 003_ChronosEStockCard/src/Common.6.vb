@@ -87,6 +87,12 @@ Partial Public Class Common
                 dataAdapter.SelectCommand.CommandText = "SELECT intCustID FROM CustomerInfo WHERE strCustCode=@code AND intCompanyID=@company"
                 dataAdapter.SelectCommand.Parameters.AddWithValue("@code", value.Replace("''", "'").Trim)
                 dataAdapter.SelectCommand.Parameters.AddWithValue("@company", CompanyID)
+
+            Case "LabelActive"
+                ' The label of the library the label summary links to an operation (XtraFrmLabelSummary.SaveLabel).
+                dataAdapter.SelectCommand.CommandText = "SELECT LabelID FROM IN_REPLABEL WHERE LABEL_NAME=@name AND CompanyID=@company"
+                dataAdapter.SelectCommand.Parameters.AddWithValue("@name", value.Replace("''", "'").Trim)
+                dataAdapter.SelectCommand.Parameters.AddWithValue("@company", CompanyID)
         End Select
 
 

@@ -265,12 +265,12 @@ Public Class AlertsLabelsTests
     End Sub
 
     ' J53: the label summary (the utilities tree's label node: StartInitScreen) lists the company's
-    ' designed labels; the operations' label list then stops: the given SQL of
-    ' Common.LookupLabelRelation (Common.3.vb:594) returns setLabel's fb* columns, the screen
-    ' captions OPERATION, EVENT, ... (XtraFrmLabelSummary.vb:304). With no label yet, the screen
-    ' builds its own empty operations list and "<<" asks for a highlighted row.
+    ' designed labels and, on the right, each label under the operation it prints for; ">>" on a
+    ' label links it to that operation and Save writes the link, which the printing engine then
+    ' finds for the operation. With no label yet, the screen builds its own empty operations list
+    ' and "<<" asks for a highlighted row.
     <Fact>
-    Public Sub LabelSummaryListsTheLibraryAndStopsAtTheOperationsList()
+    Public Sub LabelSummaryLinksTheLabelToItsOperation()
         Using session = ProgramSession.Start()
             Dim server = session.Server
             Dim frm As New XtraFrmLabelSummary
@@ -284,11 +284,28 @@ Public Class AlertsLabelsTests
             frm.Dispose()
 
             SeedLabel(server, "ITEMREPRINT")
+            Exec(server, "DELETE FROM CPLABELLIBRARY")
             Dim again As New XtraFrmLabelSummary
-            Assert.Throws(Of NullReferenceException)(Sub() again.StartInitScreen())
-            Dim library = CType(Ctl(Of DevExpress.XtraGrid.GridControl)(again, "GridCtrlActiveLabel").DataSource, DataView)
-            Assert.Equal("STOCKLBL", Assert.Single(library.Cast(Of DataRowView))("LABEL_NAME"))
-            Assert.Equal("ITEMREPRINT", library(0)("DISPLAY_NAME"))
+            again.StartInitScreen()
+            again.Show()
+            Dim library = CType(Ctl(Of DevExpress.XtraGrid.GridControl)(again, "GridCtrlActiveLabel").MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+            Assert.Equal("STOCKLBL", library.GetRowCellValue(0, "LABEL_NAME"))
+            Assert.Equal("ITEMREPRINT", library.GetRowCellValue(0, "DISPLAY_NAME"))
+            operations = CType(Ctl(Of DevExpress.XtraGrid.GridControl)(again, "gridctrloperationLabel").MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+            Assert.Equal("ITEMREPRINT", operations.GetRowCellValue(0, "OPERATION"))
+            Assert.Equal("STOCKLBL", operations.GetRowCellValue(0, "LABEL_NAME"))
+            library.FocusedRowHandle = 0
+            Ctl(Of Button)(again, "cmdAssignLabel").PerformClick()
+            Dim said = Answering(Sub() Ctl(Of Button)(again, "cmdSave").PerformClick())
+            Assert.Equal(1, said.Count)
+            Dim link = Rows(server, "SELECT strLabelName, strOperation FROM CPLABELLIBRARY").Rows.Cast(Of DataRow).Single()
+            Assert.Equal("ITEMREPRINT", link("strOperation"))
+            Assert.Equal(CStr(Rows(server, "SELECT intLabelID FROM CPLABELLIBRARYMaster").Rows(0)(0)), link("strLabelName"))
+            Dim info As New clsPrintLabelInfo With {.intCompanyID = 1, .strOperation = "ITEMREPRINT"}
+            info.PrintValue = New Collections.Specialized.NameValueCollection From {{"LABELCODE", "SN1"}}
+            Globals.g_DbConnection.OpenDB()
+            Assert.Equal(clsLabelPrintingEngine.PrintStatus.PrinterNotFound, New clsLabelPrintingEngine().PrintLabelByName(Globals.g_DbConnection, info))
+            Globals.g_DbConnection.CloseDB()
             again.Dispose()
         End Using
     End Sub

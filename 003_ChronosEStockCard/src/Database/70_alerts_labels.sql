@@ -89,9 +89,12 @@ SELECT intLabelID AS LabelID, strLabelName AS LABEL_NAME, strOperation AS DISPLA
 FROM CPLABELLIBRARYMaster;
 GO
 
--- J53: the label names in use (Common.CheckLabelNameDuplicate, LookupLabelRelation).
+-- J53: the label names in use (Common.CheckLabelNameDuplicate) and, under the label summary's
+-- names, each label with the operation it prints for (Common.LookupLabelRelation).
 CREATE VIEW setLabel AS
-SELECT intLabelID AS fbintLabelID, UPPER(strLabelName) AS fbstrLabelName, intCompanyID AS fbintCompanyID, 0 AS fbintDeleted
+SELECT intLabelID AS fbintLabelID, UPPER(strLabelName) AS fbstrLabelName, intCompanyID AS fbintCompanyID, 0 AS fbintDeleted,
+       strOperation AS OPERATION, CAST('' AS nvarchar(100)) AS EVENT, strLabelName AS LABEL_NAME, strOperation AS DISPLAY_NAME,
+       strLabelDesc AS LABEL_DESC, dtLastModified AS LAST_MODIFIED
 FROM CPLABELLIBRARYMaster;
 GO
 
@@ -111,12 +114,16 @@ FROM CPLABELLIBRARYFORMAT;
 GO
 
 -- J52/J54: the label an operation prints (clsLabelPrintingEngine without a label name; the
--- designer's xtdbLabelPrinter columns).
+-- designer's xtdbLabelPrinter columns). The label summary links a label by its library ID (J53),
+-- read here as the label's name.
 CREATE VIEW tblLabelPrinterConfig AS
 SELECT r.strOperation, r.strLabelName, r.intCompanyID,
        (SELECT MAX(f.strPrinterName) FROM CPLABELLIBRARYFORMAT f WHERE f.strName = r.strLabelName AND f.intCompanyID = r.intCompanyID) AS strPrinterName,
        (SELECT MAX(m.dtLastModified) FROM CPLABELLIBRARYMaster m WHERE m.strLabelName = r.strLabelName AND m.intCompanyID = r.intCompanyID) AS dtModifiedDate
-FROM CPLABELLIBRARY r;
+FROM (SELECT l.strOperation, l.intCompanyID,
+             COALESCE((SELECT MAX(m.strLabelName) FROM CPLABELLIBRARYMaster m WHERE CAST(m.intLabelID AS nvarchar(20)) = l.strLabelName
+                       AND m.intCompanyID = l.intCompanyID), l.strLabelName) AS strLabelName
+      FROM CPLABELLIBRARY l) r;
 GO
 
 -- J52: the operations a label can be designed for (Common.LookupLabelOperation) and the items each
