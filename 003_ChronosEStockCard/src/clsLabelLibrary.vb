@@ -190,7 +190,7 @@ Public Class clsLabelLibrary
                         strSQL.Append("delete from CPLABELLIBRARYMaster where ")
                         strSQL.Append("intCompanyID=" & ActiveTable.intCompanyID & " ")
                         strSQL.Append(" and strLabelName='" & SQLEscape(ActiveTable.strLabelName) & "'")
-                        strSQL.Append(" and strOperation='" & SQLEscape(ActiveTable.strLabelName) & "'")
+                        strSQL.Append(" and strOperation='" & SQLEscape(ActiveTable.strOperation) & "'")
                         strSQL.Append(" and intCompanyID=" & ActiveTable.intCompanyID & " ")
 
                     ElseIf ActiveTable.strType = DataSetOperation.Modified Or ActiveTable.strType = DataSetOperation.Modified Then

@@ -310,6 +310,25 @@ Public Class AlertsLabelsTests
         End Using
     End Sub
 
+    ' J53 rule: a label still linked to an operation is deleted from the summary only after the
+    ' user agrees to unlink it; Save then removes it from the library and the link.
+    <Fact>
+    Public Sub LabelInUseIsDeletedFromTheLibraryOnceUnlinked()
+        Using session = ProgramSession.Start()
+            Dim server = session.Server
+            SeedLabel(server, "ITEMREPRINT")
+            Dim frm As New XtraFrmLabelSummary
+            frm.StartInitScreen()
+            frm.Show()
+            CType(Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "GridCtrlActiveLabel").MainView, DevExpress.XtraGrid.Views.Grid.GridView).FocusedRowHandle = 0
+            Assert.Equal(1, Answering(Sub() Ctl(Of Button)(frm, "cmdRemoveLabel").PerformClick(), reply:=DialogResult.Yes).Count)
+            Assert.Equal(1, Answering(Sub() Ctl(Of Button)(frm, "cmdSave").PerformClick()).Count)
+            Assert.Equal(0, Rows(server, "SELECT COUNT(*) FROM CPLABELLIBRARYMaster").Rows(0)(0))
+            Assert.Equal(0, Rows(server, "SELECT COUNT(*) FROM CPLABELLIBRARY").Rows(0)(0))
+            frm.Dispose()
+        End Using
+    End Sub
+
     ' J49, J51 rules: with e-mail alerts on, a blank mail server stops the save; with workstation
     ' alerts off, the viewer lists nothing.
     <Fact>
