@@ -54,9 +54,8 @@ Partial Public Class ClsAddNewUser
 
         xClsUserMngt.AddUserRow(xSAddNewUserProperty)
         xClsUserMngt.AddUserGroup(xSAddNewUserGroupProperty)
-        ' Only the exact string "ok" counts as success. On failure the dialog stays open with its
-        ' input, so the user can retry.
-        If xClsUserMngt.Save() = "ok" Then
+        ' On failure the dialog stays open with its input, so the user can retry.
+        If xClsUserMngt.Save() = Common.RESULT_SAVED Then
             XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_SAVE_OK, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
             XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_SAVE_FAILED, My.Resources.Msg_Title_Critical, MessageBoxButtons.OK, MessageBoxIcon.Error)

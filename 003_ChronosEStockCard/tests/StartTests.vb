@@ -71,11 +71,10 @@ Public Class StartTests
 
     ' J04 (add company): the login's "<Add New Company>" entry opens the company profile, which saves
     ' the company and opens the administrator dialog for it (its ID read back by code); the dialog
-    ' writes the user and the login lists the new company. It stops there: ClsUserManager.Save gives
-    ' "0", which the user manager screen reads as saved, while ClsAddNewUser.vb:59 expects "ok" (both
-    ' first commit), so the dialog says the save failed and, for a first user, stays open; and nothing
-    ' writes GroupPrivilege rows for a new company, so VerifyGroupForUser gets none and its
-    ' administrator can't log in.
+    ' saves the user, says so and closes, the login lists the new company and its administrator logs
+    ' in. Nothing plain writes the new company's GroupPrivilege rows (only the registration's hidden
+    ' WriteAdminUserToDB SQL, XtraFrmMiniCompanyProfile.vb:296-297), which the user's save turns into
+    ' VerifyGroupForUser rows: the test seeds the administrator's privilege before the save.
     <Fact>
     Public Sub LoginsFirstCompanyProfileSavesTheCompany()
         Using session = ProgramSession.Start()
@@ -99,27 +98,25 @@ Public Class StartTests
                           Dim u = TryCast(w, ClsAddNewUser)
                           If u Is Nothing Then Return False
                           asked = u.CompanyID
+                          session.Execute("INSERT INTO GroupPrivilege (CompanyID, OwnerCompanyID, GroupName, PrivilegesCode) VALUES (@p0, @p0, 'Administrator', 'ADMIN')", asked)
                           Field(u, "txtUserId").Text = "boss" : Field(u, "txtRealName").Text = "Ann Lee"
                           Field(u, "txtPassword").Text = "secret1" : Field(u, "txtRetypePassword").Text = "secret1"
-                          ' The test then lets the first user's dialog go, which the program doesn't.
-                          u.BeginInvoke(New Action(Sub()
-                                                       Press(u, "cmdSave")
-                                                       u.FirstTimeUser = False
-                                                       u.Close()
-                                                   End Sub))
+                          u.BeginInvoke(New Action(Sub() Press(u, "cmdSave")))
                           Return True
                       End Function)
             Dim id As Integer = Common.getCompanyID(session.Db, "Acme Trading")
             Assert.True(id > 0)
             Assert.Equal(id, asked)
-            Assert.Equal({"Msg_Title_INFO", "Add New User", "Msg_Title_Critical"}, said.Skip(1)) ' saved; the user dialog; "save failed"
+            Assert.Equal({"Msg_Title_INFO", "Add New User", "Msg_Title_INFO"}, said.Skip(1)) ' company saved; the user dialog; user saved
             Assert.Contains("Acme Trading", combo.Items.Cast(Of Object).Select(Function(x) x.ToString()))
             Assert.Equal(1, CInt(session.Scalar("SELECT COUNT(*) FROM [User] WHERE UserID = 'boss' AND CompanyID = @p0", id)))
             combo.Text = "Acme Trading"
             Field(login, "txtUserID").Text = "boss"
             Field(login, "txtPassword").Text = "secret1"
-            Answering(Sub() login.LoginToSystem(), Function(w) False)
-            Assert.False(login.LoginOK)
+            login.LoginToSystem()
+            Assert.True(login.LoginOK)
+            Assert.Equal(id, Globals.g_CompanyID)
+            Assert.True(Globals.g_CurrentUser.IsPrivilegesCodeAllowed("ADMIN"))
             login.Dispose()
         End Using
     End Sub
