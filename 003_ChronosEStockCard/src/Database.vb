@@ -21,7 +21,7 @@ Partial Public Class Database
         Dim adp As New SqlClient.SqlDataAdapter
 
         Try
-            sql = "SELECT control_name, control_type, map_fld FROM sett_so_integ WHERE active = 1 ORDER BY control_name"
+            sql = "SELECT control_name AS label_name, active AS in_pda, map_fld AS field_name, control_type AS field_group FROM sett_so_integ WHERE active = 1 ORDER BY control_name"
             dbset.OpenDB()
 
             adp.SelectCommand = New SqlClient.SqlCommand
@@ -49,7 +49,7 @@ Partial Public Class Database
         Dim adp As New SqlClient.SqlDataAdapter
 
         Try
-            sql = "SELECT control_name, control_type, map_fld FROM sett_so_integ_out WHERE active = 1 ORDER BY control_name"
+            sql = "SELECT control_name AS label_name, active AS in_pda, map_fld AS field_name, control_type AS field_group FROM sett_so_integ_out WHERE active = 1 ORDER BY control_name"
             dbset.OpenDB()
 
             adp.SelectCommand = New SqlClient.SqlCommand
@@ -104,7 +104,7 @@ Partial Public Class Database
         Dim adp As New SqlClient.SqlDataAdapter
 
         Try
-            sql = "SELECT control_name, map_fld, control_type FROM sett_stock_transfer WHERE active = 1 ORDER BY control_name"
+            sql = "SELECT control_name AS label_name, active AS in_pda, map_fld AS field_name, control_type AS field_group FROM sett_stock_transfer WHERE active = 1 ORDER BY control_name"
             dbset.OpenDB()
 
             adp.SelectCommand = New SqlClient.SqlCommand
@@ -133,7 +133,7 @@ Partial Public Class Database
         Dim adp As New SqlClient.SqlDataAdapter
 
         Try
-            sql = "SELECT control_name, map_fld, control_type FROM sett_cycle_count WHERE active = 1 "
+            sql = "SELECT control_name AS label_name, active AS in_pda, map_fld AS field_name, control_type AS field_group FROM sett_cycle_count WHERE active = 1 "
             dbset.OpenDB()
 
             adp.SelectCommand = New SqlClient.SqlCommand

@@ -335,7 +335,7 @@ Partial Public Class XtraFrmPDACenter
 
         Dim i As Integer
         For i = 0 To gv.RowCount - 1
-            str_set.label_name = gv.GetRowCellValue(i, "display_name").ToString
+            str_set.label_name = gv.GetRowCellValue(i, "label_name").ToString
             ' The cell is compared as text, so a DBNull or empty cell counts as not shown on the
             ' PDA.
             If gv.GetRowCellValue(i, "in_pda").ToString = "True" Then

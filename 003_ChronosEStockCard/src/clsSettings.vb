@@ -84,7 +84,7 @@ Public Class clsSettings
                     cmd.InsertCommand.ExecuteNonQuery()
                     cmd.Dispose()
                     db.CloseDB()
-                    Return "Settings were successfully updated"
+                    Return "Success"
                 End If
 
             End If

@@ -415,6 +415,52 @@ Public Class AdminTests
         End Using
     End Sub
 
+    ' J61: Refresh lists each operation's active fields in the settings grids, the user unticks
+    ' one and Save writes each operation's fields with their ticks, which the handheld database's
+    ' build reads back (only the ticked). Save is called as its button does: the button waits for
+    ' SQL Server Compact on this PC (the host's). The build stops at GenerateInsert: the IN
+    ' operation's settings are read from table IN, the warehouse's ledger name (no table comes back).
+    <Fact>
+    Public Sub PdaCentreSavesTheFieldsTickedForEachOperation()
+        Using session = ProgramSession.Start()
+            session.Execute("INSERT INTO sett_info (label_name, in_pda, field_name, field_group, type) VALUES ('Balance', 1, 'balance_qty', 'Standard', 'Text')")
+            session.Execute("INSERT INTO sett_stock_transfer (control_name, control_type, map_fld, active) VALUES ('From', 'Default', 'from_loc', 1), ('Note', 'Standard', 'remark', 1), ('Old', 'Standard', 'old', 0)")
+            Using answers As New DialogAnswer(DialogResult.OK)
+                Dim frm As New XtraFrmPDACenter With {.TopLevel = False}
+                frm.Show()
+                M(frm, "cmbIP").Text = "127.0.0.1"
+                M(frm, "btnRefresh").PerformClick()
+                Dim transfer = CType(M(frm, "gvStkTransSetting"), GridView)
+                Assert.Equal({"From", "Note"}, Enumerable.Range(0, transfer.RowCount).Select(Function(i) CStr(transfer.GetRowCellValue(i, "label_name"))).ToArray())
+                transfer.SetRowCellValue(1, "in_pda", False)
+                Assert.Throws(Of IndexOutOfRangeException)(Sub() Run(frm, "btnSave_Click", Nothing, EventArgs.Empty))
+                Dim marked = CType(M(frm, "dsStkTrans"), DataSet).Tables("StkTrans")
+                Assert.Equal({"From"}, marked.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("label_name"))).Distinct().ToArray())
+                Assert.Equal({"Balance"}, CType(M(frm, "dsStkQty"), DataSet).Tables("StkInfo").Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("label_name"))).Distinct().ToArray())
+                frm.Close()
+            End Using
+            Dim saved = Sql(session.Server, "SELECT DISTINCT label_name, in_pda, field_name, field_group FROM StkTrans ORDER BY label_name").Rows.Cast(Of DataRow)()
+            Assert.Equal({"From|True|from_loc|Default", "Note|False|remark|Standard"}, saved.Select(Function(r) String.Join("|", r.ItemArray)).ToArray())
+        End Using
+    End Sub
+
+    ' J61: Restore Default reads the IN operation's fields again and ticks them by their group: the
+    ' default and mandatory ones start unticked, the others ticked.
+    <Fact>
+    Public Sub PdaCentreRestoresTheDefaultTicksOfTheInFields()
+        Using session = ProgramSession.Start()
+            session.Execute("INSERT INTO sett_so_integ (control_name, control_type, map_fld, active) VALUES ('Qty', 'Mandatory', 'qty', 1), ('Remark', 'Standard', 'remark', 1)")
+            Using answers As New DialogAnswer(DialogResult.OK)
+                Dim frm As New XtraFrmPDACenter With {.TopLevel = False}
+                frm.Show()
+                M(frm, "btnRestoreDefault").PerformClick()
+                Dim grid = CType(M(frm, "gvINSetting"), GridView)
+                Assert.Equal({"Qty|False", "Remark|True"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetRowCellValue(i, "label_name") & "|" & grid.GetRowCellValue(i, "in_pda")).ToArray())
+                frm.Close()
+            End Using
+        End Using
+    End Sub
+
     ' J62: the about box (main window's About link) shows its localized texts and closes on Close.
     <Fact>
     Public Sub AboutBoxShowsItsTextsAndCloses()
