@@ -254,23 +254,23 @@ Partial Public Class XtraFrmPDACenter
         Dim sArr() As String
         Dim objConfig As New Config
         ' Returns Nothing when the file is missing, so callers must check before using the result.
-        ' The path is kQoDwSu68C, then "\config.ini", then pw.
-        If File.Exists(kQoDwSu68C & "\config.ini" & pw) = False Then Return Nothing
+        ' The path is kQoDwSu68C, then "\WebService.Config.", then pw (the file SaveToConfigFile writes).
+        If File.Exists(kQoDwSu68C & "\WebService.Config." & pw) = False Then Return Nothing
 
         Dim objReader As StreamReader
         Dim sLine As String
 
-        objReader = File.OpenText(kQoDwSu68C & "\config.ini" & pw)
+        objReader = File.OpenText(kQoDwSu68C & "\WebService.Config." & pw)
         sLine = objReader.ReadLine()
 
         ' Keys are matched with StartsWith on the raw line, so leading spaces stop a match. A key
         ' that appears again overwrites the earlier value. A key that never appears leaves the
         ' Config default.
         Do While sLine IsNot Nothing
-            If sLine.StartsWith("Server IP") Then
+            If sLine.StartsWith("ServerIP") Then
                 sArr = sLine.Split("="c)
                 objConfig.ServerIP = sArr(1).Trim
-            ElseIf sLine.StartsWith("Web ServiceURL") Then
+            ElseIf sLine.StartsWith("WebServiceURL") Then
                 sArr = sLine.Split("="c)
                 objConfig.WebServiceURL = sArr(1).Trim
             ElseIf sLine.StartsWith("EncryptVal") Then

@@ -416,19 +416,26 @@ Public Class AdminTests
     End Sub
 
     ' J61: Refresh lists each operation's active fields in the settings grids, the user unticks
-    ' one and Save writes each operation's fields with their ticks, which the handheld database's
-    ' build reads back (only the ticked). Save is called as its button does: the button waits for
-    ' SQL Server Compact on this PC (the host's). The build stops at GenerateInsert: the IN
-    ' operation's settings are read from table IN, the warehouse's ledger name (no table comes back).
+    ' one and Save writes each operation's fields with their ticks (each row stands twice:
+    ' UpdateSettings copies the table into itself, clsSettings.vb:83), which the handheld database's
+    ' build reads back (only the ticked), and the server address typed, which the centre shows when
+    ' opened again. Save is called as its button does: the button waits for SQL Server Compact on
+    ' this PC (the host's). The build stops at GenerateInsert: the IN operation's settings are read
+    ' from table IN, the warehouse's ledger name (no table comes back).
     <Fact>
     Public Sub PdaCentreSavesTheFieldsTickedForEachOperation()
         Using session = ProgramSession.Start()
             session.Execute("INSERT INTO sett_info (label_name, in_pda, field_name, field_group, type) VALUES ('Balance', 1, 'balance_qty', 'Standard', 'Text')")
             session.Execute("INSERT INTO sett_stock_transfer (control_name, control_type, map_fld, active) VALUES ('From', 'Default', 'from_loc', 1), ('Note', 'Standard', 'remark', 1), ('Old', 'Standard', 'old', 0)")
-            Using answers As New DialogAnswer(DialogResult.OK)
+            ' The address file lands in the root folder (the folder field is never set).
+            Dim config = IO.Path.GetFullPath("/WebService.Config.")
+            Dim before = If(IO.File.Exists(config), IO.File.ReadAllBytes(config), Nothing)
+            Using answers As New DialogAnswer(DialogResult.OK),
+                  putBack As New DisposeAction(Sub() If before Is Nothing Then IO.File.Delete(config) Else IO.File.WriteAllBytes(config, before))
                 Dim frm As New XtraFrmPDACenter With {.TopLevel = False}
                 frm.Show()
                 M(frm, "cmbIP").Text = "127.0.0.1"
+                M(frm, "txtURL").Text = "http://127.0.0.1/eStockCardMobile/eStockCardMobileWebSrv.asmx"
                 M(frm, "btnRefresh").PerformClick()
                 Dim transfer = CType(M(frm, "gvStkTransSetting"), GridView)
                 Assert.Equal({"From", "Note"}, Enumerable.Range(0, transfer.RowCount).Select(Function(i) CStr(transfer.GetRowCellValue(i, "label_name"))).ToArray())
@@ -438,6 +445,10 @@ Public Class AdminTests
                 Assert.Equal({"From"}, marked.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("label_name"))).Distinct().ToArray())
                 Assert.Equal({"Balance"}, CType(M(frm, "dsStkQty"), DataSet).Tables("StkInfo").Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("label_name"))).Distinct().ToArray())
                 frm.Close()
+                Dim again As New XtraFrmPDACenter
+                again.Show()
+                Assert.Equal({"127.0.0.1", "http://127.0.0.1/eStockCardMobile/eStockCardMobileWebSrv.asmx"}, {M(again, "cmbIP").Text, M(again, "txtURL").Text})
+                again.Close()
             End Using
             Dim saved = Sql(session.Server, "SELECT DISTINCT label_name, in_pda, field_name, field_group FROM StkTrans ORDER BY label_name").Rows.Cast(Of DataRow)()
             Assert.Equal({"From|True|from_loc|Default", "Note|False|remark|Standard"}, saved.Select(Function(r) String.Join("|", r.ItemArray)).ToArray())
