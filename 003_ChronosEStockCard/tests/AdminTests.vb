@@ -415,8 +415,8 @@ Public Class AdminTests
         End Using
     End Sub
 
-    ' J61: Refresh lists each operation's active fields in the settings grids, the user unticks
-    ' one and Save writes each operation's fields with their ticks (each row stands twice:
+    ' J61: Refresh lists each operation's active fields in the settings grids, the user ticks
+    ' the one wanted and Save writes each operation's fields with their ticks (each row stands twice:
     ' UpdateSettings copies the table into itself, clsSettings.vb:83), which the handheld database's
     ' build reads back (only the ticked), and the server address typed, which the centre shows when
     ' opened again. Save is called as its button does: the button waits for SQL Server Compact on
@@ -439,7 +439,10 @@ Public Class AdminTests
                 M(frm, "btnRefresh").PerformClick()
                 Dim transfer = CType(M(frm, "gvStkTransSetting"), GridView)
                 Assert.Equal({"From", "Note"}, Enumerable.Range(0, transfer.RowCount).Select(Function(i) CStr(transfer.GetRowCellValue(i, "label_name"))).ToArray())
-                transfer.SetRowCellValue(1, "in_pda", False)
+                ' Check all, then none, then the first field ticked by hand.
+                M(frm, "chkStkTransSetAll").Checked = True
+                M(frm, "chkStkTransSetAll").Checked = False
+                transfer.SetRowCellValue(0, "in_pda", True)
                 Assert.Throws(Of IndexOutOfRangeException)(Sub() Run(frm, "btnSave_Click", Nothing, EventArgs.Empty))
                 Dim marked = CType(M(frm, "dsStkTrans"), DataSet).Tables("StkTrans")
                 Assert.Equal({"From"}, marked.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("label_name"))).Distinct().ToArray())
