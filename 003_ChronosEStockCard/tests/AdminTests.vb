@@ -430,10 +430,12 @@ Public Class AdminTests
             ' The address file lands in the root folder (the folder field is never set).
             Dim config = IO.Path.GetFullPath("/WebService.Config.")
             Dim before = If(IO.File.Exists(config), IO.File.ReadAllBytes(config), Nothing)
-            Using answers As New DialogAnswer(DialogResult.OK),
+            Globals.g_MainForm = New XtraFrmMain
+            Using answers As New DialogAnswer(DialogResult.OK), noMain As New DisposeAction(Sub() Globals.g_MainForm = Nothing),
                   putBack As New DisposeAction(Sub() If before Is Nothing Then IO.File.Delete(config) Else IO.File.WriteAllBytes(config, before))
-                Dim frm As New XtraFrmPDACenter With {.TopLevel = False}
-                frm.Show()
+                ' The utilities tree's PDA Center node opens the centre in its tab.
+                Run(Globals.g_MainForm, "tvUtil_ClickNode", New TreeNode("PDA Center"))
+                Dim frm As XtraFrmPDACenter = M(Globals.g_MainForm, "frmPDACenter")
                 M(frm, "cmbIP").Text = "127.0.0.1"
                 M(frm, "txtURL").Text = "http://127.0.0.1/eStockCardMobile/eStockCardMobileWebSrv.asmx"
                 M(frm, "btnRefresh").PerformClick()
