@@ -9,7 +9,7 @@ Partial Public Class XtraFrmPurchaseOrder
     Private m_dsShippingAddress As DataSet
     Private m_dsSupplierList As DataSet
     Private m_dtPOAttachment As DataTable
-    Private m_infoConvertTo As PurchaseModuleConvertToInfo
+    Private m_infoConvertTo As New PurchaseModuleConvertToInfo
     ''' <summary>
     '''  ShipToAddress as one line string, for displaying on UI
     ''' </summary>

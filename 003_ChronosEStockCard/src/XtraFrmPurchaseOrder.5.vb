@@ -269,6 +269,11 @@ Partial Public Class XtraFrmPurchaseOrder
             dsLHSList.Tables("ListTable").Columns.Add("Description")
             dsLHSList.Tables("ListTable").Columns.Add("TxnDate")
             dsLHSList.Tables("ListTable").Columns.Add("Amount")
+            ' the columns UpdateBackTOLHSList fills for a saved or confirmed order
+            dsLHSList.Tables("ListTable").Columns.Add("DocNo")
+            dsLHSList.Tables("ListTable").Columns.Add("TransactionNo")
+            dsLHSList.Tables("ListTable").Columns.Add("Status")
+            dsLHSList.Tables("ListTable").Columns.Add("Date")
         End If
 
 

@@ -1091,10 +1091,10 @@ Partial Public Class clsNewPurchaseOrder
             SQLCmd.Connection = dbset.DBConnection
             SQLCmd.CommandText = "Select Count(*) From purchasemaster Where txnno = N'" & QuoteFilter(Me._MasterRow.strTxnNo) & "' AND CompanyID = " & Me._MasterRow.intCompanyID & vbCrLf
             rValue = SQLCmd.ExecuteScalar
-            ' The insert is positional, so txnno, CompanyID and revtxnno must stay the table's
-            ' column order.
+            ' The insert names txnno, CompanyID and revtxnno; Status takes the table's default
+            ' (the draft's) until a confirm sets it.
             If CInt(rValue) = 0 Then
-                SQLstring.Append("Insert Into purchasemaster" & vbCrLf)
+                SQLstring.Append("Insert Into purchasemaster (txnno, CompanyID, revtxnno)" & vbCrLf)
                 SQLstring.Append("VALUES(N'" & QuoteFilter(Me._MasterRow.strTxnNo) & "'")
                 SQLstring.Append(", " & Me._MasterRow.intCompanyID & "")
                 SQLstring.Append(", " & Me._MasterRow.intRevTxnNo & ")" & vbCrLf)
@@ -1922,6 +1922,8 @@ Partial Public Class clsNewPurchaseOrder
         Try
             SQLCmd = New SqlCommand
             SQLstring = New StringBuilder
+            ' the transaction the COMMIT below ends
+            SQLstring.Append("BEGIN TRAN" & vbCrLf)
             Select Case _ConfirmInfo.strType
                 Case "PONO"
                     SQLstring.Append("Update purchasemasterrev Set" & vbCrLf)

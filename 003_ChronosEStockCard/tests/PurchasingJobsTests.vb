@@ -217,23 +217,32 @@ Public Class PurchasingJobsTests
         End Using
     End Sub
 
-    ' J37 confirm: the screen's Confirm acts on the order its save left open; the open-order check
-    ' reads purchasemaster.Status (clsNewPurchaseOrder.vb:1391), which the three-value insert of
-    ' :1097 leaves no room for, so the order is reported closed and stays a draft.
+    ' J37 confirm: the screen's Confirm acts on the order its save left open. An order whose
+    ' revision is not the one purchasemaster points at is refused as closed (I10000208); the open
+    ' one (a new order's purchasemaster.Status is the draft's) is set 'GD' in both tables, and the
+    ' screen shows it confirmed and keeps it for a conversion.
     <Fact>
-    Public Sub ConfirmOfASavedOrderStopsAtTheOrderStatus()
+    Public Sub ConfirmOfASavedOrderSetsItConfirmedAndRefusesAnOldRevision()
         Using session = ProgramSession.Start(), boxes As New MessageBoxes
             Dim main = MainWindow()
             main.CallPurchaseModuleScreen(New XtraUserCtrlPurchaseMenu().Controls.Find("cmdPO", True)(0).Text)
             Application.DoEvents()
+            Dim screen = main.CtrlFrmPurchaseOrder
             Dim po = SavedOrder(session.Db)
-            SetMember(main.CtrlFrmPurchaseOrder, "strTxnNo", po.MasterRow.strTxnNo)
-            SetMember(main.CtrlFrmPurchaseOrder, "intRevTxnNo", po.MasterRow.intRevTxnNo)
-            boxes.Texts.Clear()
-            Click(main.CtrlFrmPurchaseOrder, "cmdConfirm_Click")
-            Application.DoEvents()
+            Dim rev = po.MasterRow.intRevTxnNo
+            SetMember(screen, "strTxnNo", po.MasterRow.strTxnNo)
+            SetMember(screen, "intRevTxnNo", rev + 1)
+            Click(screen, "cmdConfirm_Click")
             Assert.Contains("I10000208", boxes.Texts.Last())
-            Assert.Equal(1, CInt(session.Scalar("SELECT Status FROM purchasemasterrev WHERE RevTxnNo = @p0", po.MasterRow.intRevTxnNo)))
+
+            SetMember(screen, "intRevTxnNo", rev)
+            Click(screen, "cmdConfirm_Click")
+            Assert.Contains("Msg_COM_CONFIRM_OKAY", boxes.Texts.Last())
+            Assert.Equal(2, CInt(session.Scalar("SELECT Status FROM purchasemasterrev WHERE RevTxnNo = @p0", rev)))
+            Assert.Equal(2, CInt(session.Scalar("SELECT Status FROM purchasemaster WHERE RevTxnNo = @p0", rev)))
+            Assert.Equal("Confirmed", CType(GetType(XtraFrmPurchaseOrder).GetProperty("txtStatus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), Control).Text)
+            Dim convert = CType(GetType(XtraFrmPurchaseOrder).GetField("m_infoConvertTo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), PurchaseModuleConvertToInfo)
+            Assert.Equal(rev, convert.FromRevNo)
         End Using
     End Sub
 

@@ -11,6 +11,7 @@ CREATE TABLE Status_Table (
 );
 GO
 INSERT INTO Status_Table (ID_field, ID_value, Description) VALUES ('PurchaseMaster.Status', 1, 'Draft');
+INSERT INTO Status_Table (ID_field, ID_value, Description) VALUES ('PurchaseMaster.Status', 1, 'ND');
 INSERT INTO Status_Table (ID_field, ID_value, Description) VALUES ('PurchaseMaster.Status', 2, 'GD');
 INSERT INTO Status_Table (ID_field, ID_value, Description) VALUES ('PurchaseMaster.Status', 3, 'Confirmed');
 INSERT INTO Status_Table (ID_field, ID_value, Description) VALUES ('PurchaseMaster.Status', 9, 'Void');
@@ -18,11 +19,13 @@ INSERT INTO Status_Table (ID_field, ID_value, Description) VALUES ('PurchaseMast
 GO
 
 -- ---------------------------------------------------------------- purchase order (clsNewPurchaseOrder)
--- One row per order number: the revision it now points at (positional insert: txnno, CompanyID, revtxnno).
+-- One row per order number: the revision it now points at and the order's status (a new order's is
+-- the draft's, 1, which the open-order check counts as 'ND'; the confirm sets 'GD').
 CREATE TABLE purchasemaster (
     txnno nvarchar(50) NOT NULL,
     CompanyID int NOT NULL,
-    revtxnno int NOT NULL
+    revtxnno int NOT NULL,
+    Status int NULL DEFAULT 1
 );
 GO
 
