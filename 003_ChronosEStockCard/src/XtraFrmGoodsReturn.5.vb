@@ -19,12 +19,12 @@ Partial Public Class XtraFrmGoodsReturn
         DX9DsPAsJA = Nothing
         FillGoodsReturnMasterScheme(DX9DsPAsJA)
 
-        ' The master table gets exactly one row: all values null except an empty cost centre and a
-        ' False ship-to flag.
+        ' The master table gets exactly one row: all values null except no cost centre (-1, as the
+        ' save writes an empty one) and a False ship-to flag.
         Dim drMaster As DataRow = DX9DsPAsJA.Tables(0).NewRow
         AddDBNullValueIntoDataRow(drMaster)
-        drMaster.Item("strCostCenterCode") = String.Empty
-        drMaster.Item("blnShipToSameBillTo") = False
+        drMaster.Item("CostCenter") = -1
+        drMaster.Item("ShipToSame") = False
 
         DX9DsPAsJA.Tables(0).Rows.Add(drMaster)
 
