@@ -51,10 +51,11 @@ Partial Public Class clsPurchaseBill
         Public Const PurchaseBill As String = "PurchaseBill"
     End Class
 
-    ''' <summary>Statuses of a bill (PurchaseBillRev.Status).</summary>
+    ''' <summary>Statuses of a bill (PurchaseBillRev.Status); a saved bill not yet confirmed is open ('O', as
+    ''' IsPurchaseBillStillOpen reads it).</summary>
     Public NotInheritable Class PurchaseBillStatus
         Public Const OnHold As String = "H"
-        Public Const Pending As String = "P"
+        Public Const Pending As String = "O"
         Public Const Completed As String = "C"
         Public Const Void As String = "V"
     End Class

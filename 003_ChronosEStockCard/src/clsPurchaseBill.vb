@@ -939,12 +939,12 @@ Partial Public Class clsPurchaseBill
                 strSQL.Append("(TxnID,RevTxnNo,RevisionNo,StatusID,TxnDate,CreatorUserID,ModifyUserID,ModifyDate, ")
                 strSQL.Append("SuppCode,SuppName,BillTo,Contact,FaxNo,TelNo,PayTerm,Currency,ShipTo,PONO,ShipToSameAsAbove,Remark,DeliveryCharges, ")
                 strSQL.Append("TotalAmount,BalanceAmount,NetAmount,ExchangeRate,CompanyID,CostCenter, ")
-                strSQL.Append("ReserveCol1, ReserveCol2, ReserveCol3, ReserveCol4, ReserveCol5 , ReserveCol6 , ReserveCol7 , ReserveCol8 , ReserveCol9 , ReserveCol10 ,Reservecol11 , Reservecol12 , Reservecol13 ,Reservecol14,Reservecol15 ) ")
+                strSQL.Append("ReserveCol1, ReserveCol2, ReserveCol3, ReserveCol4, ReserveCol5 , ReserveCol6 , ReserveCol7 , ReserveCol8 , ReserveCol9 , ReserveCol10 ,Reservecol11 , Reservecol12 , Reservecol13 ,Reservecol14,Reservecol15, TxnNo, Status ) ")
                 strSQL.Append("VALUES ")
                 strSQL.Append("(@A1, @A2, @A3, @A4, @A5, @A6, @A7, @A8, ")
                 strSQL.Append("@A9, @A10, @A11, @A12, @A13, @A14, @A15, @A16, @A17, @A18, @A19, @A20, @A21, ")
                 strSQL.Append("@A22, @A23, @A24, @A25, @A26, @A27, ")
-                strSQL.Append("@A28, @A29, @A30, @A31, @A32, @A33, @A34, @A35, @A36, @A37, @A38, @A39, @A40, @A41, @A42 )")
+                strSQL.Append("@A28, @A29, @A30, @A31, @A32, @A33, @A34, @A35, @A36, @A37, @A38, @A39, @A40, @A41, @A42, @A43, @A44 )")
 
                 ' This relies on SaveMaster having already written, in the same transaction, a
                 ' PurchaseBill row whose RevTxnNo is this revision.
@@ -959,8 +959,8 @@ Partial Public Class clsPurchaseBill
                     Exit Try
                 End If
 
-                ' The insert stores the StatusID looked up from the status code, while the update
-                ' branch above writes the Status column directly.
+                ' The insert stores the StatusID looked up from the status code and, as the update
+                ' branch above, the code itself in Status (what the open check and the confirm read).
                 objCmd.CommandText = "SELECT StatusID FROM TxnStatus WHERE StatusCode = @LookupStatus"
                 objCmd.Parameters.Add("@LookupStatus", SqlDbType.NVarChar).Value = If(rowMasterRev.strStatus, String.Empty)
                 Dim objStatusID As Object = objCmd.ExecuteScalar()
@@ -1029,6 +1029,8 @@ Partial Public Class clsPurchaseBill
                 objCmd.Parameters.Add("@A40", SqlDbType.Float).Value = rowMasterRev.dblReservecol13
                 objCmd.Parameters.Add("@A41", SqlDbType.Float).Value = rowMasterRev.dblReservecol14
                 objCmd.Parameters.Add("@A42", SqlDbType.NVarChar).Value = rowMasterRev.strReserveCol15
+                objCmd.Parameters.Add("@A43", SqlDbType.NVarChar).Value = Me._MasterRow.strTxnNo
+                objCmd.Parameters.Add("@A44", SqlDbType.NVarChar).Value = rowMasterRev.strStatus
 
                 rowAffected = objCmd.ExecuteNonQuery
 

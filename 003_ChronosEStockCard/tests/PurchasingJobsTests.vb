@@ -246,13 +246,45 @@ Public Class PurchasingJobsTests
         End Using
     End Sub
 
+    ' J40 confirm: the bill tab's Confirm (its load stops at hidden unit table names,
+    ' XtraFrmPurchaseBill.5.vb:176) on a saved bill. A revision that is no bill's is refused; the
+    ' saved bill is open ('O', its revision's TxnNo and Status written by the insert), its revision
+    ' is completed, then the order's paid amounts are updated in table PurchaseOrder, which no
+    ' order save writes (clsPurchaseBill.vb:1529): the confirm rolls back and reports the failure.
+    <Fact>
+    Public Sub SupplierBillConfirmPassesItsOpenCheckAndStopsAtTheOrdersPaidAmounts()
+        Dim failures As New List(Of Exception)
+        Dim recordFailure As Threading.ThreadExceptionEventHandler = Sub(o, ev) failures.Add(ev.Exception)
+        AddHandler Application.ThreadException, recordFailure
+        Using session = ProgramSession.Start(), boxes As New MessageBoxes
+            Dim main = MainWindow()
+            main.CallPurchaseModuleScreen(New XtraUserCtrlPurchaseMenu().Controls.Find("cmdPurchaseBill", True)(0).Text)
+            Application.DoEvents()
+            Dim screen = main.CtrlFrmPurchaseBill
+            Dim bill = SavedBill(session.Db, SavedOrder(session.Db))
+            Dim rev = bill.MasterRow.intRevTxnNo
+            SetMember(screen, "m_TxnNo", bill.MasterRow.strTxnNo)
+            SetMember(screen, "m_RevTxnNo", rev + 1)
+            Click(screen, "cmdConfirm_Click")
+            Assert.Contains("Msg_TXN_NO_LONGER_AVAILABLE", boxes.Texts.Last())
+
+            SetMember(screen, "m_RevTxnNo", rev)
+            boxes.Texts.Clear()
+            Click(screen, "cmdConfirm_Click")
+            Assert.Contains("Invalid object name 'PurchaseOrder'", boxes.Texts.First())
+            Assert.Contains("Msg_COM_CONFIRM_FAILED", boxes.Texts.Last())
+            Assert.Equal("O", CStr(session.Scalar("SELECT Status FROM PurchaseBillRev WHERE RevTxnNo = @p0", rev)))
+        End Using
+        RemoveHandler Application.ThreadException, recordFailure
+    End Sub
+
     ' J39, J40, J41 from their screens: the return, bill and payment buttons of the purchase menu
     ' open their tabs; Save with no supplier chosen (the supplier lookup's SQL is blank in the first
     ' commit, Common.11.vb:181) is refused by each screen's own check and writes nothing.
     <Fact>
     Public Sub ReturnBillAndPaymentTabsOpenFromTheMenuAndRefuseASaveWithoutSupplier()
-        ' The loads stop part way (return: XtraFrmGoodsReturn.5.vb:26, bill: hidden unit table names,
-        ' payment: the supplier lookup's blank SQL, Common.11.vb:181); the program's start hands such
+        ' The loads stop part way (return and payment: the supplier lookup's blank SQL, Common.11.vb:181,
+        ' bill: hidden unit table names, XtraFrmPurchaseBill.5.vb:176); the program's start hands such
         ' exceptions to its handler (modStartup.vb:87) and the screen stays in its tab, as here.
         Dim failures As New List(Of Exception)
         Dim recordFailure As Threading.ThreadExceptionEventHandler = Sub(o, ev) failures.Add(ev.Exception)
@@ -269,7 +301,9 @@ Public Class PurchasingJobsTests
                 Assert.StartsWith(entry(1) & "|", boxes.Texts.Single())
                 screen.FindForm().Dispose() ' no half-loaded screen is left to paint after the handler goes
             Next
-            Assert.Contains("LookupSupplierBasic", failures.Last().StackTrace) ' the payment's list and placeholder row are built
+            ' the return's and the payment's lists and placeholder rows are built up to the supplier lookup
+            Assert.Contains("LookupSupplierBasic", failures.First().StackTrace)
+            Assert.Contains("LookupSupplierBasic", failures.Last().StackTrace)
             Assert.Equal(0, CInt(session.Scalar("SELECT COUNT(*) FROM eStockCard_PurchaseReturn")) + CInt(session.Scalar("SELECT COUNT(*) FROM PurchaseBill")) +
                          CInt(session.Scalar("SELECT COUNT(*) FROM tblPurchasePayTxn_Revision_Master")))
         End Using

@@ -403,12 +403,13 @@ CREATE TABLE eStockCard_Purchase_Pay_grp_rel (
 GO
 
 -- ---------------------------------------------------------------- supplier bill (clsPurchaseBill)
+-- Status: nothing writes it; a new bill's is open ('O': the confirm's open check wants it other than 'P').
 CREATE TABLE PurchaseBill (
     TxnID int IDENTITY(1,1) PRIMARY KEY,
     TxnNo nvarchar(50) NOT NULL,
     CompanyID int NOT NULL,
     RevTxnNo int NOT NULL,
-    Status nvarchar(10) NULL
+    Status nvarchar(10) NULL DEFAULT 'O'
 );
 GO
 
@@ -456,7 +457,10 @@ CREATE TABLE PurchaseBillRev (
     Reservecol13 float NULL,
     Reservecol14 float NULL,
     Reservecol15 nvarchar(1000) NULL,
-    Status nvarchar(10) NULL
+    Status nvarchar(10) NULL,
+    TxnNo nvarchar(50) NULL,
+    NextRevTxnNo int NULL,
+    FinalUpdate bit NULL
 );
 GO
 
@@ -468,7 +472,7 @@ CREATE TABLE TxnStatus (
 );
 GO
 INSERT INTO TxnStatus (StatusID, StatusCode) VALUES (1, 'H');
-INSERT INTO TxnStatus (StatusID, StatusCode) VALUES (2, 'P');
+INSERT INTO TxnStatus (StatusID, StatusCode) VALUES (2, 'O');
 INSERT INTO TxnStatus (StatusID, StatusCode) VALUES (3, 'C');
 INSERT INTO TxnStatus (StatusID, StatusCode) VALUES (4, 'V');
 GO
@@ -527,7 +531,7 @@ GO
 
 -- The latest revision of each bill, as the bill screen lists and loads it.
 CREATE VIEW vwLatestPurchaseBillRev AS
-    SELECT b.TxnNo, r.RevTxnNo, r.RevisionNo, r.StatusID AS Status, r.TxnDate, r.CreatorUserID,
+    SELECT b.TxnNo, r.RevTxnNo, r.RevisionNo, r.Status, r.TxnDate, r.CreatorUserID,
            r.ModifyUserID, r.ModifyUserID AS ModUserID, r.ModifyDate, r.SuppCode, r.SuppName, r.BillTo, r.Contact,
            r.TelNo, r.FaxNo, r.PayTerm, r.CostCenter, r.PONO, r.Currency, r.ShipTo, r.ShipToSameAsAbove,
            r.Remark, r.DeliveryCharges, r.TotalAmount, r.PaidAmount, r.NetAmount, r.ExchangeRate, r.CompanyID,
