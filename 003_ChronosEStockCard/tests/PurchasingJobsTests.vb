@@ -217,24 +217,65 @@ Public Class PurchasingJobsTests
         End Using
     End Sub
 
-    ' J37 confirm: the screen's Confirm acts on the order its save left open; the open-order check
-    ' reads purchasemaster.Status (clsNewPurchaseOrder.vb:1391), which the three-value insert of
-    ' :1097 leaves no room for, so the order is reported closed and stays a draft.
+    ' J37 confirm: the screen's Confirm acts on the order its save left open. An order whose
+    ' revision is not the one purchasemaster points at is refused as closed (I10000208); the open
+    ' one (a new order's purchasemaster.Status is the draft's) is set 'GD' in both tables, and the
+    ' screen shows it confirmed and keeps it for a conversion.
     <Fact>
-    Public Sub ConfirmOfASavedOrderStopsAtTheOrderStatus()
+    Public Sub ConfirmOfASavedOrderSetsItConfirmedAndRefusesAnOldRevision()
         Using session = ProgramSession.Start(), boxes As New MessageBoxes
             Dim main = MainWindow()
             main.CallPurchaseModuleScreen(New XtraUserCtrlPurchaseMenu().Controls.Find("cmdPO", True)(0).Text)
             Application.DoEvents()
+            Dim screen = main.CtrlFrmPurchaseOrder
             Dim po = SavedOrder(session.Db)
-            SetMember(main.CtrlFrmPurchaseOrder, "strTxnNo", po.MasterRow.strTxnNo)
-            SetMember(main.CtrlFrmPurchaseOrder, "intRevTxnNo", po.MasterRow.intRevTxnNo)
-            boxes.Texts.Clear()
-            Click(main.CtrlFrmPurchaseOrder, "cmdConfirm_Click")
-            Application.DoEvents()
+            Dim rev = po.MasterRow.intRevTxnNo
+            SetMember(screen, "strTxnNo", po.MasterRow.strTxnNo)
+            SetMember(screen, "intRevTxnNo", rev + 1)
+            Click(screen, "cmdConfirm_Click")
             Assert.Contains("I10000208", boxes.Texts.Last())
-            Assert.Equal(1, CInt(session.Scalar("SELECT Status FROM purchasemasterrev WHERE RevTxnNo = @p0", po.MasterRow.intRevTxnNo)))
+
+            SetMember(screen, "intRevTxnNo", rev)
+            Click(screen, "cmdConfirm_Click")
+            Assert.Contains("Msg_COM_CONFIRM_OKAY", boxes.Texts.Last())
+            Assert.Equal(2, CInt(session.Scalar("SELECT Status FROM purchasemasterrev WHERE RevTxnNo = @p0", rev)))
+            Assert.Equal(2, CInt(session.Scalar("SELECT Status FROM purchasemaster WHERE RevTxnNo = @p0", rev)))
+            Assert.Equal("Confirmed", CType(GetType(XtraFrmPurchaseOrder).GetProperty("txtStatus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), Control).Text)
+            Dim convert = CType(GetType(XtraFrmPurchaseOrder).GetField("m_infoConvertTo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), PurchaseModuleConvertToInfo)
+            Assert.Equal(rev, convert.FromRevNo)
         End Using
+    End Sub
+
+    ' J40 confirm: the bill tab's Confirm (its load stops at hidden unit table names,
+    ' XtraFrmPurchaseBill.5.vb:176) on a saved bill. A revision that is no bill's is refused; the
+    ' saved bill is open ('O', its revision's TxnNo and Status written by the insert), its revision
+    ' is completed, then the order's paid amounts are updated in table PurchaseOrder, which no
+    ' order save writes (clsPurchaseBill.vb:1529): the confirm rolls back and reports the failure.
+    <Fact>
+    Public Sub SupplierBillConfirmPassesItsOpenCheckAndStopsAtTheOrdersPaidAmounts()
+        Dim failures As New List(Of Exception)
+        Dim recordFailure As Threading.ThreadExceptionEventHandler = Sub(o, ev) failures.Add(ev.Exception)
+        AddHandler Application.ThreadException, recordFailure
+        Using session = ProgramSession.Start(), boxes As New MessageBoxes
+            Dim main = MainWindow()
+            main.CallPurchaseModuleScreen(New XtraUserCtrlPurchaseMenu().Controls.Find("cmdPurchaseBill", True)(0).Text)
+            Application.DoEvents()
+            Dim screen = main.CtrlFrmPurchaseBill
+            Dim bill = SavedBill(session.Db, SavedOrder(session.Db))
+            Dim rev = bill.MasterRow.intRevTxnNo
+            SetMember(screen, "m_TxnNo", bill.MasterRow.strTxnNo)
+            SetMember(screen, "m_RevTxnNo", rev + 1)
+            Click(screen, "cmdConfirm_Click")
+            Assert.Contains("Msg_TXN_NO_LONGER_AVAILABLE", boxes.Texts.Last())
+
+            SetMember(screen, "m_RevTxnNo", rev)
+            boxes.Texts.Clear()
+            Click(screen, "cmdConfirm_Click")
+            Assert.Contains("Invalid object name 'PurchaseOrder'", boxes.Texts.First())
+            Assert.Contains("Msg_COM_CONFIRM_FAILED", boxes.Texts.Last())
+            Assert.Equal("O", CStr(session.Scalar("SELECT Status FROM PurchaseBillRev WHERE RevTxnNo = @p0", rev)))
+        End Using
+        RemoveHandler Application.ThreadException, recordFailure
     End Sub
 
     ' J39, J40, J41 from their screens: the return, bill and payment buttons of the purchase menu
@@ -242,8 +283,8 @@ Public Class PurchasingJobsTests
     ' commit, Common.11.vb:181) is refused by each screen's own check and writes nothing.
     <Fact>
     Public Sub ReturnBillAndPaymentTabsOpenFromTheMenuAndRefuseASaveWithoutSupplier()
-        ' The loads stop part way (return: XtraFrmGoodsReturn.5.vb:26, bill: hidden unit table names,
-        ' payment: the supplier lookup's blank SQL, Common.11.vb:181); the program's start hands such
+        ' The loads stop part way (return and payment: the supplier lookup's blank SQL, Common.11.vb:181,
+        ' bill: hidden unit table names, XtraFrmPurchaseBill.5.vb:176); the program's start hands such
         ' exceptions to its handler (modStartup.vb:87) and the screen stays in its tab, as here.
         Dim failures As New List(Of Exception)
         Dim recordFailure As Threading.ThreadExceptionEventHandler = Sub(o, ev) failures.Add(ev.Exception)
@@ -260,7 +301,9 @@ Public Class PurchasingJobsTests
                 Assert.StartsWith(entry(1) & "|", boxes.Texts.Single())
                 screen.FindForm().Dispose() ' no half-loaded screen is left to paint after the handler goes
             Next
-            Assert.Contains("LookupSupplierBasic", failures.Last().StackTrace) ' the payment's list and placeholder row are built
+            ' the return's and the payment's lists and placeholder rows are built up to the supplier lookup
+            Assert.Contains("LookupSupplierBasic", failures.First().StackTrace)
+            Assert.Contains("LookupSupplierBasic", failures.Last().StackTrace)
             Assert.Equal(0, CInt(session.Scalar("SELECT COUNT(*) FROM eStockCard_PurchaseReturn")) + CInt(session.Scalar("SELECT COUNT(*) FROM PurchaseBill")) +
                          CInt(session.Scalar("SELECT COUNT(*) FROM tblPurchasePayTxn_Revision_Master")))
         End Using
