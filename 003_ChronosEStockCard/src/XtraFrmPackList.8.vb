@@ -11,11 +11,10 @@ Partial Public Class XtraFrmPackList
     Inherits DevExpress.XtraEditors.XtraForm
 
     ''' <summary>
-    ''' Neither DataSet is created in this code. Both must be assigned before PopulateTxnMasterData
-    ''' or GetSalesPackDetail runs, since both call Tables.Clear on them.
+    ''' PopulateTxnMasterData and GetSalesPackDetail clear and refill these on each load.
     ''' </summary>
-    Dim dsTxnMaster As DataSet
-    Dim dsTxnList As DataSet
+    Dim dsTxnMaster As New DataSet
+    Dim dsTxnList As New DataSet
     ''' <summary>
     ''' Nothing means no advanced search is in effect.
     ''' </summary>
@@ -33,8 +32,8 @@ Partial Public Class XtraFrmPackList
         dsTxnMaster.Tables.Add(dsMaster.Tables(0).Copy())
         If dsTxnMaster.Tables.Count > 0 AndAlso dsTxnMaster.Tables(0).Rows.Count > 0 Then
             With dsTxnMaster.Tables(0).Rows(0)
-                If .Item("strSONO").ToString() <> String.Empty Then
-                    txtSoNo.Text = .Item("strSONO").ToString()
+                If .Item("So_no").ToString() <> String.Empty Then
+                    txtSoNo.Text = .Item("So_no").ToString()
                 Else
                     txtSoNo.Text = String.Empty
                 End If

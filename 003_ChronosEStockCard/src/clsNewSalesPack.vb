@@ -1093,8 +1093,8 @@ Public Class clsNewSalesPack
             sb = New StringBuilder
             cmd = New SqlClient.SqlCommand
             ' strTxnNo must not be Nothing. Trim would throw NullReferenceException, which escapes
-            ' this Catch and is handled by Save's.
-            If Me.m_MasterRow.strTxnNo.Trim = String.Empty Then
+            ' this Catch and is handled by Save's. The screen marks a new packing list "NEW".
+            If Me.m_MasterRow.strTxnNo.Trim = String.Empty Or Me.m_MasterRow.strTxnNo = "NEW" Then
 
                 Me.m_MasterRow.strTxnNo = GetSeqByName(dbset.DBConnection, SalesPackingTXN, m_MasterRow.intCompanyID, Nothing)
 
@@ -1346,7 +1346,7 @@ Public Class clsNewSalesPack
             Else
 
                 sb.Append("INSERT INTO " & SalesPackingRevRelTBL)
-                sb.Append(" (Rev_No,DO_No,Revision_No,CompanyID,Status")
+                sb.Append(" (Rev_No,DO_No,Revision_No,CompanyID,StatusFld")
                 sb.Append(",Txn_Date,TxnCreator,ModUserFld,ModDateFld")
                 sb.Append(",MultiCustFld,BillToFld,ContactFld,FaxNoFld,TelNoFld")
                 sb.Append(",CustPOFld,PayTermFld,SalesRepFld,CurrencyFld,ShipToFld")
@@ -1406,13 +1406,15 @@ Public Class clsNewSalesPack
 
                 cmd.CommandText = sb.ToString
                 cmd.Parameters.Add("@Rev_No", SqlDbType.Int)
-                cmd.Parameters("@Rev_No").Value = CInt(LastTxnDate)
+                cmd.Parameters("@Rev_No").Value = Me.m_MasterRow.intRevTxnNo
+                cmd.Parameters.Add("@Do_No", SqlDbType.NVarChar)
+                cmd.Parameters("@Do_No").Value = Me.m_MasterRow.strTxnNo
                 cmd.Parameters.Add("@FromRev_No", SqlDbType.Int)
-                cmd.Parameters("@FromRev_No").Value = Me.m_MasterRow.intRevTxnNo
+                cmd.Parameters("@FromRev_No").Value = CInt(LastTxnDate)
                 cmd.Parameters.Add("@Revision_No", SqlDbType.NVarChar)
                 cmd.Parameters("@Revision_No").Value = SalesPackingRevRelTable.strRevisionNo
-                cmd.Parameters.Add("@Status", SqlDbType.Int)
-                cmd.Parameters("@Status").Value = CInt(LastStatus)
+                cmd.Parameters.Add("@Status", SqlDbType.NVarChar)
+                cmd.Parameters("@Status").Value = SalesPackingRevRelTable.strStatus
                 cmd.Parameters.Add("@Txn_Date", SqlDbType.DateTime)
                 cmd.Parameters("@Txn_Date").Value = SalesPackingRevRelTable.dtTxnDate
                 cmd.Parameters.Add("@TxnCreator", SqlDbType.NVarChar)

@@ -203,26 +203,30 @@ Public Class SalesTests
     End Sub
 
     ' J30: the packing tab opens from the sales tree; a packing list is saved the way the screen's
-    ' Save (IsSavedSalesPacking) builds it. A new packing list stops where its revision insert names
-    ' @Do_No, which no line adds (clsNewSalesPack.vb:1370), and leaves nothing behind; a revision
-    ' saved before is saved again in place with its lines and its new sales rep.
+    ' Save (IsSavedSalesPacking) builds it. A new one ("NEW", as the screen marks it) is numbered and
+    ' written with its revision, status and line; saved again it is updated in place, its sales rep
+    ' listed once.
     <Fact>
-    Public Sub PackingListIsSavedAgainButANewOneStopsAtItsRevisionInsert()
+    Public Sub NewPackingListIsNumberedSavedAndSavedAgainInPlace()
         Using s As New Session()
             Try
                 s.Main.CallSalesModuleScreen("ใบจัดสินค้า")
                 Assert.NotNull(s.Main.CtrlFrmSalesPackList)
-                Assert.False(NewPacking(s, "NEW", -1).Save())
-                Assert.Contains(s.Messages, Function(m) m.Contains("@Do_No"))
-                Assert.Equal(0, CInt(s.Rows("SELECT COUNT(*) FROM DOP").Rows(0)(0)))
-
-                s.Exec("INSERT INTO DOP (DO_No, Company_ID, From_Rev_No) VALUES ('PK-1', " & s.Co & ", 5)")
-                s.Exec("INSERT INTO DOR (Rev_No, DO_No, Revision_No, CompanyID, StatusFld) VALUES (5, 'PK-1', 'I00', " & s.Co & ", 'N')")
-                Assert.True(NewPacking(s, "PK-1", 5).Save())
-                Assert.Equal("C1", CStr(s.Rows("SELECT CustCodeFld FROM DOR WHERE Rev_No = 5").Rows(0)(0)))
-                Dim line = s.Rows("SELECT PackRefNo, Item_Code, Qty, PackNo FROM Sales_SalesPackingDetail WHERE Rev_No = 5").Rows(0)
+                Dim p = NewPacking(s, "NEW", -1)
+                Assert.True(p.Save())
+                Dim no = p.MasterRow.strTxnNo, rev = p.MasterRow.intRevTxnNo
+                Assert.NotEqual("NEW", no)
+                Assert.Equal(rev, CInt(s.Rows("SELECT From_Rev_No FROM DOP WHERE DO_No = '" & no & "'").Rows(0)(0)))
+                Dim revRow = s.Rows("SELECT DO_No, Status, CustCodeFld FROM DOR WHERE Rev_No = " & rev).Rows(0)
+                Assert.Equal({no, "N", "C1"}, revRow.ItemArray.Select(Function(v) CStr(v)).ToArray())
+                Dim line = s.Rows("SELECT PackRefNo, Item_Code, Qty, PackNo FROM Sales_SalesPackingDetail WHERE Rev_No = " & rev).Rows(0)
                 Assert.Equal({"PL-1", "BOLT", "4", "BOX1"}, line.ItemArray.Select(Function(v) CStr(v)).ToArray())
+
+                Assert.True(NewPacking(s, no, rev).Save())
+                Assert.Equal(1, CInt(s.Rows("SELECT COUNT(*) FROM DOR").Rows(0)(0)))
+                Assert.Equal(1, CInt(s.Rows("SELECT COUNT(*) FROM Sales_SalesPackingDetail").Rows(0)(0)))
                 Assert.Equal("REP1", CStr(s.Rows("SELECT Val FROM SalesRep WHERE Company_ID = " & s.Co).Rows(0)(0)))
+                Assert.Empty(s.Messages)
             Finally
                 Dump(s)
             End Try

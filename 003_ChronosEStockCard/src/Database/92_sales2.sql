@@ -43,7 +43,7 @@ CREATE TABLE DOR (
     Revision_No nvarchar(255) NULL,
     CompanyID int NULL,
     Company_ID int NULL,
-    [Status] nvarchar(255) NULL,
+    [Status] AS (StatusFld),
     StatusFld nvarchar(255) NULL,
     Txn_Date datetime NULL,
     TxnCreator nvarchar(255) NULL,
