@@ -184,14 +184,14 @@ Partial Public Class clsNewSalesDeliveryOrder
                 ' @SelStatus stay in its collection alongside the insert parameters.
                 MasterCmd.CommandText = CmdText.ToString
 
-                MasterCmd.Parameters.Add("@TxnNo", SqlDbType.Int).Value = CInt(CurRevID)
-                MasterCmd.Parameters.Add("@RevisionNo", SqlDbType.Int).Value = Me._MasterTable.intRevTxnNo
-                MasterCmd.Parameters.Add("@Status", SqlDbType.NVarChar).Value = oRev.strRevisionNo
-                MasterCmd.Parameters.Add("@TxnDate", SqlDbType.Int).Value = CInt(CurStaID)
-                MasterCmd.Parameters.Add("@Creator", SqlDbType.DateTime).Value = oRev.dtTxnDate
-                MasterCmd.Parameters.Add("@ModUser", SqlDbType.NVarChar).Value = oRev.strCreator
-                MasterCmd.Parameters.Add("@ModDate", SqlDbType.NVarChar).Value = oRev.strModUser
-                MasterCmd.Parameters.Add("@bMultipleCust", SqlDbType.DateTime).Value = oRev.dtModDate
+                ' As in the update above, TxnNo holds the revision's number (TxnID).
+                MasterCmd.Parameters.Add("@TxnNo", SqlDbType.Int).Value = Me._MasterTable.intRevTxnNo
+                MasterCmd.Parameters.Add("@RevisionNo", SqlDbType.NVarChar).Value = oRev.strRevisionNo
+                MasterCmd.Parameters.Add("@Status", SqlDbType.NVarChar).Value = oRev.strStatus
+                MasterCmd.Parameters.Add("@TxnDate", SqlDbType.DateTime).Value = oRev.dtTxnDate
+                MasterCmd.Parameters.Add("@Creator", SqlDbType.NVarChar).Value = oRev.strCreator
+                MasterCmd.Parameters.Add("@ModUser", SqlDbType.NVarChar).Value = oRev.strModUser
+                MasterCmd.Parameters.Add("@ModDate", SqlDbType.DateTime).Value = oRev.dtModDate
                 If oRev.bMultipleCust Then
                     MasterCmd.Parameters.Add("@bMultipleCust", SqlDbType.Bit).Value = 1
                 Else

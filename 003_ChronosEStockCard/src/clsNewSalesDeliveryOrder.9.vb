@@ -193,7 +193,8 @@ Partial Public Class clsNewSalesDeliveryOrder
 
 
     ''' <summary>
-    ''' Only "Submit" does any work; any other strType returns False without touching the database.
+    ''' Only "SalesDeliveryOrder" (the screen's type) does any work; any other strType returns False
+    ''' without touching the database.
     ''' </summary>
     Public Function ConfirmTxn(ByVal _ConfirmInfo As ConfirmInfo) As Boolean
         Dim bAns As Boolean = False
@@ -203,7 +204,7 @@ Partial Public Class clsNewSalesDeliveryOrder
             m_sqlcommand = New SqlClient.SqlCommand
             strMsg = New StringBuilder
             Select Case _ConfirmInfo.strType
-                Case "Submit"
+                Case "SalesDeliveryOrder"
                     _DB.OpenDB()
                     m_sqlcommand.Connection = _DB.DBConnection
 

@@ -254,30 +254,31 @@ Public Class SalesTests
 
     ' J32: the delivery order tab opens from the sales tree; a delivery order is saved the way the
     ' screen's Save (IsSavedSalesDeliveryOrder) builds it, with no reserve or delivery date picked.
-    ' A new order stops at its revision insert (clsNewSalesDeliveryOrder.6.vb:187-199: the values
-    ' stand one line off their names, @bMultipleCust is added twice) and leaves nothing behind; a
-    ' revision saved before is saved again in place with its lines. The screen confirms with the type
-    ' "SalesDeliveryOrder", which ConfirmTxn (case "Submit") does not take: nothing changes.
+    ' A new one ("UCT", as the screen marks it) is numbered and written with its revision and line;
+    ' saved again it is updated in place. The screen's confirm ("SalesDeliveryOrder") is taken and
+    ' stops at its first statement, given SQL no server runs (INSERT PUR_SDR without values,
+    ' clsNewSalesDeliveryOrder.7.vb:350-360): the order stays a draft.
     <Fact>
-    Public Sub DeliveryOrderIsSavedAgainButANewOneStopsAtItsRevisionInsert()
+    Public Sub NewDeliveryOrderIsNumberedSavedAgainInPlaceAndItsConfirmStopsAtItsGivenSql()
         Using s As New Session()
             Try
                 s.Main.CallSalesModuleScreen("ใบสั่งจำหน่าย")
                 Assert.NotNull(s.Main.CtrlFrmSalesDeliveryOrder)
-                Assert.False(NewDeliveryOrder(s, "", -1).Save())
-                Assert.Equal(0, CInt(s.Rows("SELECT COUNT(*) FROM DeliveryOrder").Rows(0)(0)))
-
-                s.Exec("INSERT INTO DeliveryOrder (strDONO, intCompanyID, intRevTxnNo) VALUES ('DO-1', " & s.Co & ", 7)")
-                s.Exec("INSERT INTO SALESDELIVERYORDER (TxnID, TxnNo, RevisionNo, Status, intCompanyID) VALUES (7, 'DO-1', '1', 'Draft', " & s.Co & ")")
-                Dim d = NewDeliveryOrder(s, "DO-1", 7)
+                Dim d = NewDeliveryOrder(s, "UCT", -1)
                 Assert.True(d.Save())
-                Dim rev = s.Rows("SELECT CustomerCode, DeliveryDate FROM SALESDELIVERYORDER WHERE TxnID = 7").Rows(0)
-                Assert.Equal("C1", CStr(rev(0)))
-                Assert.True(IsDBNull(rev(1)))
-                Assert.Equal(4.0, CDbl(s.Rows("SELECT sdrr_product_qty FROM PUR_SDR_B_TXNRELPARTY WHERE sdrr_revision_no = 7 AND prd_product_id = 'BOLT'").Rows(0)(0)))
+                Dim no = d.MasterRow.strTxnNo, rev = d.MasterRow.intRevTxnNo
+                Assert.NotEqual("UCT", no)
+                Assert.Equal(rev, CInt(s.Rows("SELECT intRevTxnNo FROM DeliveryOrder WHERE strDONO = '" & no & "'").Rows(0)(0)))
+                Dim revRow = s.Rows("SELECT RevisionNo, Status, CustomerCode, Creator, DeliveryDate FROM SALESDELIVERYORDER WHERE TxnID = " & rev).Rows(0)
+                Assert.Equal({"1", "Draft", "C1", "admin", ""}, revRow.ItemArray.Select(Function(v) If(IsDBNull(v), "", CStr(v))).ToArray())
+                Assert.Equal(4.0, CDbl(s.Rows("SELECT sdrr_product_qty FROM PUR_SDR_B_TXNRELPARTY WHERE sdrr_revision_no = " & rev & " AND prd_product_id = 'BOLT'").Rows(0)(0)))
 
-                Assert.False(d.ConfirmTxn(New ConfirmInfo With {.strType = "SalesDeliveryOrder", .intRevTxnNo = 7}))
-                Assert.Equal("Draft", CStr(s.Rows("SELECT Status FROM SALESDELIVERYORDER WHERE TxnID = 7").Rows(0)(0)))
+                Assert.True(NewDeliveryOrder(s, no, rev).Save())
+                Assert.Equal(1, CInt(s.Rows("SELECT COUNT(*) FROM SALESDELIVERYORDER").Rows(0)(0)))
+
+                Assert.False(d.ConfirmTxn(New ConfirmInfo With {.strType = "SalesDeliveryOrder", .strTxnNo = no, .intRevTxnNo = rev, .intCompanyID = s.Co, .UserID = "admin"}))
+                Assert.Contains("INSERT PUR_SDR", s.Unsupported())
+                Assert.Equal("Draft", CStr(s.Rows("SELECT Status FROM SALESDELIVERYORDER WHERE TxnID = " & rev).Rows(0)(0)))
             Finally
                 Dump(s)
             End Try

@@ -789,6 +789,8 @@ CREATE TABLE Sales_MASTER (
 );
 GO
 
+-- The delivery order's revisions: its saves write the revision's number as TxnNo and find the row by
+-- TxnID, one value.
 CREATE TABLE SALESDELIVERYORDER (
     BillTo nvarchar(255) NULL,
     bMultipleCust bit NULL,
@@ -820,14 +822,14 @@ CREATE TABLE SALESDELIVERYORDER (
     ReserveCol6 nvarchar(255) NULL,
     ReserveCol7 nvarchar(255) NULL,
     ReserveCol8 nvarchar(255) NULL,
-    RevisionNo int NULL,
+    RevisionNo nvarchar(255) NULL,
     SalesRep nvarchar(255) NULL,
     ShipTo nvarchar(255) NULL,
     [Status] nvarchar(255) NULL,
     strRemark nvarchar(255) NULL,
     TelNo nvarchar(255) NULL,
     TxnDate datetime NULL,
-    TxnID int NULL,
+    TxnID AS (TxnNo),
     TxnNo int NULL
 );
 GO
