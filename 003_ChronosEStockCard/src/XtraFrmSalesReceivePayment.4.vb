@@ -273,10 +273,10 @@ Partial Public Class XtraFrmSalesReceivePayment
 
         detailRow = Nothing
         objSaveData.ClearRevDetail()
-        ' Only rows ticked in "Selected" become detail rows; with none ticked the save carries an
+        ' Only rows ticked in "Check" become detail rows; with none ticked the save carries an
         ' empty detail set.
         For intRow As Integer = 0 To Me.gv.RowCount - 1
-            If CBool(Me.gv.GetRowCellValue(intRow, "Selected")) = True Then
+            If CBool(Me.gv.GetRowCellValue(intRow, "Check")) = True Then
                 detailRow = New clsNewSalesReceivePayment.SalesReceivePaymentRevRelDetailTable
                 ' Every detail row uses the same rate taken once above.
                 Call Me.ContructValueForRevDetail(detailRow, intRow, dCurrRatio)

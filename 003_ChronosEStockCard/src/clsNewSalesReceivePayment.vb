@@ -1874,8 +1874,8 @@ Public Class clsNewSalesReceivePayment
 
     ''' <summary>
     ''' Confirms a payment. All invoices are checked first, then updated, and then the payment
-    ''' status is set to Confirm, all in one transaction. Only type "SRPSplit" does anything. Any
-    ''' other type returns False without opening a transaction.
+    ''' status is set to Confirm, all in one transaction. Only type "SARP" (the screen's) does
+    ''' anything. Any other type returns False without opening a transaction.
     ''' </summary>
     Public Function ConfirmTxn(ByVal _ConfirmInfo As ConfirmInfo, ByVal ds As DataSet) As Boolean
         Dim successfullySaved As Boolean = False
@@ -1886,7 +1886,7 @@ Public Class clsNewSalesReceivePayment
             mySqlCmd = New SqlCommand
             sb = New StringBuilder
             Select Case _ConfirmInfo.strType
-                Case "SRPSplit"
+                Case "SARP"
 
                     m_dbSetting.OpenDB()
                     mySqlCmd.Connection = m_dbSetting.DBConnection

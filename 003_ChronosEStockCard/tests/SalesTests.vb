@@ -153,9 +153,13 @@ Public Class SalesTests
         End Using
     End Sub
 
-    ' J35: a customer payment against an invoice is numbered and saved with its lines.
+    ' J35: a customer payment against an invoice is numbered and saved with its lines. Its confirm
+    ' takes the screen's type "SARP"; given lines with the columns it reads (the screen's grid set
+    ' plus the invoice number as txns_si_rev_rel_dtl_Reserved_Col2: the screen passes intRowHandle,
+    ' AmtAllocated, AmtOutstanding instead, XtraFrmSalesReceivePayment.9.vb:251-255), it is refused
+    ' while the invoice's receiving ratio is 0, then confirms and closes the invoice paid in full.
     <Fact>
-    Public Sub ReceivePaymentIsSaved()
+    Public Sub ReceivePaymentIsSavedAndConfirmedAgainstItsInvoice()
         Using s As New Session()
             Try
                 s.Main.CallSalesModuleScreen("ใบรับชำระค่าสินค้า")
@@ -179,6 +183,21 @@ Public Class SalesTests
                 Assert.Equal("SI-1", CStr(s.Rows("SELECT txns_srp_rev_rel_dtl_SINo FROM txns_srp_rev_rel_dtl WHERE txns_srp_rev_rel_dtl_rev_txn_no = " & rev).Rows(0)(0)))
                 Assert.Equal(1, CInt(s.Rows("SELECT COUNT(*) FROM AuditTrailMain WHERE TxnNo = '" & r.MasterRow.strTxnNo & "'").Rows(0)(0)))
                 Assert.Empty(s.Messages)
+
+                s.Exec("INSERT INTO txns_si_rev_rel (txns_si_rev_rel_id, txns_si_rev_rel_fr_txn_no, txns_si_rev_rel_company_id, txns_si_rev_rel_due_amt, txns_si_rev_rel_receiving_ratio) VALUES (1, 'SI-1', " & s.Co & ", 20, 0)")
+                Dim lines As New DataSet
+                clsNewSalesReceivePayment.FillSalesReceivePaymentDetailScheme(lines)
+                lines.Tables(0).Columns.Add("txns_si_rev_rel_dtl_Reserved_Col2")
+                Dim line = lines.Tables(0).NewRow()
+                line("txns_si_rev_rel_dtl_Reserved_Col2") = "SI-1" : line("txns_srp_rev_rel_dtl_Rcv_amt") = 20 : line("txns_srp_rev_rel_dtl_InvDueAmt") = 20
+                lines.Tables(0).Rows.Add(line)
+                Dim confirm As New ConfirmInfo With {.strType = "SARP", .strTxnNo = r.MasterRow.strTxnNo, .intRevTxnNo = rev, .UserID = "admin", .intCompanyID = s.Co}
+                Assert.False(r.ConfirmTxn(confirm, lines))
+                s.Exec("UPDATE txns_si_rev_rel SET txns_si_rev_rel_receiving_ratio = 1")
+                Assert.True(r.ConfirmTxn(confirm, lines))
+                Assert.Equal("Confirm", CStr(s.Rows("SELECT txns_srp_rev_status FROM txns_srp_rev WHERE txns_srp_rev_rev_txn_no = " & rev).Rows(0)(0)))
+                Dim invoice = s.Rows("SELECT txns_si_rev_rel_status, txns_si_rev_rel_rcv_amt, txns_si_rev_rel_due_amt FROM txns_si_rev_rel").Rows(0)
+                Assert.Equal({"close", "20", "0"}, invoice.ItemArray.Select(Function(v) CStr(v)).ToArray())
             Finally
                 Dump(s)
             End Try

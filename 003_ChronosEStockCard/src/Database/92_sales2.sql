@@ -1770,6 +1770,7 @@ CREATE TABLE txns_si_rev_rel (
     txns_si_rev_rel_fr_txn_no nvarchar(255) NULL,
     txns_si_rev_rel_id int NULL,
     txns_si_rev_rel_rcv_amt float NULL,
+    txns_si_rev_rel_receiving_ratio float NULL,
     txns_si_rev_rel_rev_txn_no int NULL,
     txns_si_rev_rel_status nvarchar(255) NULL,
     txns_si_rev_rel_to_rev_no int NULL,
