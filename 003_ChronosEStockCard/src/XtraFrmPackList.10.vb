@@ -147,7 +147,7 @@ Partial Public Class XtraFrmPackList
         Dim ConfirmInfo As New ConfirmInfo
         ConfirmInfo.strTxnNo = m_strLastTransaction
         ConfirmInfo.intRevTxnNo = m_intCurrentRevisionTxnNo
-        ConfirmInfo.strType = "SO"
+        ConfirmInfo.strType = cSALES_PACKING
         ConfirmInfo.UserID = Users.UserID
         ConfirmInfo.intCompanyID = glbCompID
         ConfirmInfo.sono = txtSoNo.Text.Trim

@@ -224,9 +224,9 @@ Public Class SalesTests
     ' J30: the packing tab opens from the sales tree; a packing list is saved the way the screen's
     ' Save (IsSavedSalesPacking) builds it. A new one ("NEW", as the screen marks it) is numbered and
     ' written with its revision, status and line; saved again it is updated in place, its sales rep
-    ' listed once.
+    ' listed once; confirmed with the screen's type, its revision is confirmed.
     <Fact>
-    Public Sub NewPackingListIsNumberedSavedAndSavedAgainInPlace()
+    Public Sub NewPackingListIsNumberedSavedAgainInPlaceAndConfirmed()
         Using s As New Session()
             Try
                 s.Main.CallSalesModuleScreen("ใบจัดสินค้า")
@@ -245,6 +245,10 @@ Public Class SalesTests
                 Assert.Equal(1, CInt(s.Rows("SELECT COUNT(*) FROM DOR").Rows(0)(0)))
                 Assert.Equal(1, CInt(s.Rows("SELECT COUNT(*) FROM Sales_SalesPackingDetail").Rows(0)(0)))
                 Assert.Equal("REP1", CStr(s.Rows("SELECT Val FROM SalesRep WHERE Company_ID = " & s.Co).Rows(0)(0)))
+
+                Assert.True(clsNewSalesPack.IsSalesPackingStillOpen(s.Db, rev))
+                Assert.True(p.ConfirmTxn(New ConfirmInfo With {.strType = clsNewSalesPack.SalesPackingTXN, .strTxnNo = no, .intRevTxnNo = rev, .intCompanyID = s.Co, .sono = ""}))
+                Assert.Equal("Confirmed", CStr(s.Rows("SELECT Status FROM DOR WHERE Rev_No = " & rev).Rows(0)(0)))
                 Assert.Empty(s.Messages)
             Finally
                 Dump(s)
