@@ -224,13 +224,17 @@ Public Class SalesTests
     ' J30: the packing tab opens from the sales tree; a packing list is saved the way the screen's
     ' Save (IsSavedSalesPacking) builds it. A new one ("NEW", as the screen marks it) is numbered and
     ' written with its revision, status and line; saved again it is updated in place, its sales rep
-    ' listed once; confirmed with the screen's type, its revision is confirmed.
+    ' listed once; confirmed with the screen's type, its revision is confirmed. The screen's Save
+    ' without a customer asks for one and writes nothing.
     <Fact>
     Public Sub NewPackingListIsNumberedSavedAgainInPlaceAndConfirmed()
         Using s As New Session()
             Try
                 s.Main.CallSalesModuleScreen("ใบจัดสินค้า")
-                Assert.NotNull(s.Main.CtrlFrmSalesPackList)
+                CType(s.Main.CtrlFrmSalesPackList.Controls.Find("cmdSave", True).Single(), DevExpress.XtraEditors.SimpleButton).PerformClick()
+                Assert.Equal({"Msg_ENTER_CUSTOMER"}, s.Messages)
+                Assert.Equal(0, CInt(s.Rows("SELECT COUNT(*) FROM DOP").Rows(0)(0)))
+                s.Messages.Clear()
                 Dim p = NewPacking(s, "NEW", -1)
                 Assert.True(p.Save())
                 Dim no = p.MasterRow.strTxnNo, rev = p.MasterRow.intRevTxnNo
