@@ -1660,7 +1660,7 @@ Public Class clsNewSalesReceivePayment
 #Region "Confirm Void Txn"
 
     ''' <summary>
-    ''' Marks one payment revision as 'void'. SQL is built only for type "SRPSplit". Voided
+    ''' Marks one payment revision as 'void'. SQL is built only for type "SARP" (the screen's). Voided
     ''' revisions are left out of Lookup_Receive_Pay_List.
     ''' </summary>
     Public Function VoidTxn(ByVal _voidInfo As VoidInfo) As Boolean
@@ -1674,7 +1674,7 @@ Public Class clsNewSalesReceivePayment
 
             Select Case _voidInfo.strType
 
-                Case "SRPSplit"
+                Case "SARP"
 
                     sb.Append("UPDATE txns_srp_rev SET txns_srp_rev_status = 'void'  ")
                     sb.Append("WHERE txns_srp_rev_rev_txn_no =" & _voidInfo.intRevTxnNo & " ; ")
