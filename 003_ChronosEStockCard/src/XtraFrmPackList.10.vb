@@ -9,7 +9,6 @@ Partial Public Class XtraFrmPackList
 
 #Region " Constants / Variables "
     Dim m_objDataSet As DataSet
-    Dim m_strLastTransaction As String
     Dim m_intCurrentRevisionTxnNo As Integer
     Dim m_strCurrentRevisionNo As String
     Dim m_dtAttachment As DataTable

@@ -17,10 +17,6 @@ Partial Public Class XtraFrmPackList
     ''' </summary>
     Private dsCustomerInfo As DataSet
     Private dsTxnItem As DataSet
-    ''' <summary>
-    ''' -1 means there is no revision to void.
-    ''' </summary>
-    Private m_intRevision As Int32
     Private m_strTxnNo As String
     Private m_searchCriteria As clsResultAdvancedSearchSales
 

@@ -197,6 +197,18 @@ Partial Public Class XtraFrmPackList
             m_intCurrentRevisionTxnNo = value
         End Set
     End Property
+    ''' <summary>The revision the void sends; -1 means there is no revision to void.</summary>
+    Private ReadOnly Property m_intRevision As Integer
+        Get
+            Return m_intCurrentRevisionTxnNo
+        End Get
+    End Property
+    ''' <summary>The packing list number the confirm, revision and attachment calls send.</summary>
+    Private ReadOnly Property m_strLastTransaction As String
+        Get
+            Return m_strTxnNo
+        End Get
+    End Property
     Private Property m_decRevTxnNo As Integer
         Get
             Return m_intCurrentRevisionTxnNo

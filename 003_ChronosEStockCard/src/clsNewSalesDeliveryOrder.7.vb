@@ -307,10 +307,10 @@ Partial Public Class clsNewSalesDeliveryOrder
         Try
             sqlcmd = New SqlCommand
             strBuilder = New StringBuilder
-            ' Only "Sales delivery order" builds statements. Any other strType leaves the batch
-            ' empty.
+            ' Only "SalesDeliveryOrder" (the screen's type) builds statements. Any other strType
+            ' leaves the batch empty.
             Select Case _voidInfo.strType
-                Case "Sales delivery order"
+                Case "SalesDeliveryOrder"
                     strBuilder.Append("UPDATE PUR_SDR_REVISIONHISTORY SET Flag='D' from   PUR_SDR_REVISIONHISTORY WHERE sdra_no='' AND sdra_revision_no in(SELECT sdra_revision_no FROM PUR_SDR_REV WHERE sdra_no='');")
                     strBuilder.Append("UPDATE PUR_SDR_REV SET Flag='D' WHERE sdra_no='';")
                     strBuilder.Append("UPDATE PUR_SDR_B SET Flag='D' WHERE sdra_no='';")

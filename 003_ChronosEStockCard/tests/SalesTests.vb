@@ -1,4 +1,4 @@
-Imports System.Data
+﻿Imports System.Data
 Imports System.IO
 Imports Chronos.EStockCard
 Imports Chronos.EStockCard.clsMigrationTools
@@ -229,10 +229,13 @@ Public Class SalesTests
     ' J30: the packing tab opens from the sales tree; a packing list is saved the way the screen's
     ' Save (IsSavedSalesPacking) builds it. A new one ("NEW", as the screen marks it) is numbered and
     ' written with its revision, status and line; saved again it is updated in place, its sales rep
-    ' listed once; confirmed with the screen's type, its revision is confirmed. The screen's Save
-    ' without a customer asks for one and writes nothing.
+    ' listed once; confirmed with the screen's type, its revision is confirmed. The screen's Void
+    ' voids the revision its save left open, then stops refreshing the list panel: the table it
+    ' builds (SO_NO, TXN_NO, ...) meets none of the designer's list columns (TxnNo, Status,
+    ' ...), XtraFrmPackList.5.vb:198. The screen's Save without a customer asks for one and writes
+    ' nothing.
     <Fact>
-    Public Sub NewPackingListIsNumberedSavedAgainInPlaceAndConfirmed()
+    Public Sub NewPackingListIsNumberedSavedConfirmedAndVoided()
         Using s As New Session()
             Try
                 s.Main.CallSalesModuleScreen("ใบจัดสินค้า")
@@ -259,6 +262,15 @@ Public Class SalesTests
                 Assert.True(p.ConfirmTxn(New ConfirmInfo With {.strType = clsNewSalesPack.SalesPackingTXN, .strTxnNo = no, .intRevTxnNo = rev, .intCompanyID = s.Co, .sono = ""}))
                 Assert.Equal("Confirmed", CStr(s.Rows("SELECT Status FROM DOR WHERE Rev_No = " & rev).Rows(0)(0)))
                 Assert.Empty(s.Messages)
+
+                Dim screen = s.Main.CtrlFrmSalesPackList
+                Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                screen.GetType().GetField("m_intCurrentRevisionTxnNo", flags).SetValue(screen, rev)
+                screen.GetType().GetField("m_strTxnNo", flags).SetValue(screen, no)
+                Dim void = CType(screen.Controls.Find("cmdVoid", True).Single(), DevExpress.XtraEditors.SimpleButton)
+                Assert.Throws(Of NullReferenceException)(Sub() void.PerformClick())
+                Assert.Equal("Void", CStr(s.Rows("SELECT Status FROM DOR WHERE Rev_No = " & rev).Rows(0)(0)))
+                Assert.False(IsDBNull(s.Rows("SELECT DeletedBy FROM DOP WHERE DO_No = '" & no & "'").Rows(0)(0)))
             Finally
                 Dump(s)
             End Try
