@@ -1676,6 +1676,8 @@ Public Class clsNewSalesReceivePayment
 
                 Case "SARP"
 
+                    ' the transaction the COMMIT below ends
+                    sb.Append("BEGIN TRAN ")
                     sb.Append("UPDATE txns_srp_rev SET txns_srp_rev_status = 'void'  ")
                     sb.Append("WHERE txns_srp_rev_rev_txn_no =" & _voidInfo.intRevTxnNo & " ; ")
 

@@ -158,6 +158,7 @@ Public Class SalesTests
     ' plus the invoice number as txns_si_rev_rel_dtl_Reserved_Col2: the screen passes intRowHandle,
     ' AmtAllocated, AmtOutstanding instead, XtraFrmSalesReceivePayment.9.vb:251-255), it is refused
     ' while the invoice's receiving ratio is 0, then confirms and closes the invoice paid in full.
+    ' Its void (the screen's type too) marks the revision void.
     <Fact>
     Public Sub ReceivePaymentIsSavedAndConfirmedAgainstItsInvoice()
         Using s As New Session()
@@ -199,9 +200,7 @@ Public Class SalesTests
                 Dim invoice = s.Rows("SELECT txns_si_rev_rel_status, txns_si_rev_rel_rcv_amt, txns_si_rev_rel_due_amt FROM txns_si_rev_rel").Rows(0)
                 Assert.Equal({"close", "20", "0"}, invoice.ItemArray.Select(Function(v) CStr(v)).ToArray())
 
-                ' The void (screen's type "SARP") marks the revision void, then commits a transaction
-                ' it never began (clsNewSalesReceivePayment.vb:1695): the error reaches the caller.
-                Assert.Throws(Of SqlClient.SqlException)(Function() r.VoidTxn(New VoidInfo With {.strType = "SARP", .strTxnNo = r.MasterRow.strTxnNo, .intRevTxnNo = rev}))
+                Assert.True(r.VoidTxn(New VoidInfo With {.strType = "SARP", .strTxnNo = r.MasterRow.strTxnNo, .intRevTxnNo = rev}))
                 Assert.Equal("void", CStr(s.Rows("SELECT txns_srp_rev_status FROM txns_srp_rev WHERE txns_srp_rev_rev_txn_no = " & rev).Rows(0)(0)))
             Finally
                 Dump(s)
