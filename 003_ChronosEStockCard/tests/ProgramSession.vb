@@ -36,7 +36,6 @@ Public Class ProgramSession
         Globals.g_DbConnection = Db
         Execute("INSERT INTO tblCompany (StrCompanyCode, StrCompanyName) VALUES ('TC', @p0)", CompanyName)
         Dim id As Integer = Common.getCompanyID(Db, CompanyName)
-        Execute("SET IDENTITY_INSERT tbCompany ON; INSERT INTO tbCompany (ID, Name, CompanyNo) VALUES (@p0, @p1, 'TC'); SET IDENTITY_INSERT tbCompany OFF", id, CompanyName)
         Execute("INSERT INTO tbUser (UserName, FirstName, LastName, CompanyID, Active) VALUES (@p0, 'Admin', 'User', @p1, 'Y')", UserID, id)
         Dim users As New ClsUserManager(Db)
         users.AddGroupRow(New ClsUserManager.GroupTable With {.strGroupName = "Administrator", .intCompanyID = id, .strType = DataSetOperation.Added})

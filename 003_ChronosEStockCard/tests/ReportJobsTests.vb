@@ -349,7 +349,7 @@ Public Class ReportJobsTests
                              Press(f, "Ok")
                              Return True
                          End Function
-            s.Program.Execute("UPDATE tbCompany SET TelNo = '111', DisplayAddress = '1 Road, Bangkok' WHERE ID = @p0", Globals.g_CompanyID)
+            s.Program.Execute("UPDATE tblCompany SET StrPhoneNo = '111', StrStreet1 = '1 Road, Bangkok' WHERE intCompanyID = @p0", Globals.g_CompanyID)
             ' As XtraFrmPurchasePayment's print button calls it for the payment shown.
             Call New clsPreviewSetting().PrintPrevieweStockCardReport(clsPreviewSetting.ReportTypeEnum.PurchasePayment, "7", s.Main.LookAndFeel)
 

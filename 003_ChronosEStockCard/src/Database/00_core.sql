@@ -61,19 +61,6 @@ BEGIN
 END
 GO
 
--- A company as the login reads its profile (Common.LookupCompanyProfile, by ID).
-CREATE TABLE tbCompany (
-    ID int IDENTITY(1,1) PRIMARY KEY,
-    Name nvarchar(255) NULL,
-    CompanyNo nvarchar(50) NULL,
-    ContactPerson nvarchar(255) NULL,
-    TelNo nvarchar(50) NULL,
-    TelNo2 nvarchar(50) NULL,
-    FaxNo nvarchar(50) NULL,
-    DisplayAddress nvarchar(500) NULL
-);
-GO
-
 -- A company's user as the free edition's automatic login reads its first active one
 -- (Common.LookupExistAdmin).
 CREATE TABLE tbUser (

@@ -567,6 +567,14 @@ SELECT intCompanyID AS Company_ID, StrCompanyName AS Company, StrCompanyCode AS 
 FROM tblCompany;
 GO
 
+-- The company as the login, the main window and the documents' heading read its profile
+-- (Common.LookupCompanyProfile, by ID).
+CREATE VIEW tbCompany AS
+SELECT intCompanyID AS ID, StrCompanyName AS Name, StrCompanyCode AS CompanyNo, StrContactPerson AS ContactPerson,
+    StrPhoneNo AS TelNo, CAST(NULL AS nvarchar(50)) AS TelNo2, StrFaxNo AS FaxNo, StrStreet1 AS DisplayAddress
+FROM tblCompany;
+GO
+
 -- The company under the names the company profile's duplicate checks read (XtraFrmCompanyProfile).
 CREATE VIEW TBLCOMPANYPROFILE AS
 SELECT intCompanyID AS COMPANY_ID, StrCompanyCode AS COMPANY_CODE, StrCompanyName AS COMPANY_NAME
