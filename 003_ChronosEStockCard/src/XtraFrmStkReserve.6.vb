@@ -129,25 +129,25 @@ Partial Public Class XtraFrmStkReserve
                 If CType(gv.GetRowCellValue(intRow, "Chk"), Object).ToString = "True" Then
                     Dim strRowSRD As New clsStockReserve.StockReserveDetailsTable
                     strRowSRD.intTxnNo = intSeq
-                    strRowSRD.strItemCode = CType(gv.GetRowCellValue(intRow, "cHECKitemcode"), Object).ToString
-                    strRowSRD.strItemDesc = CType(gv.GetRowCellValue(intRow, "dESCRIPTION"), Object).ToString
-                    strRowSRD.strSerialNo = CType(gv.GetRowCellValue(intRow, "serialNo"), Object).ToString
-                    strRowSRD.strLocationCode = CType(gv.GetRowCellValue(intRow, "ItemLocationCodeVirtual"), Object).ToString
+                    strRowSRD.strItemCode = CType(gv.GetRowCellValue(intRow, "strItemCode"), Object).ToString
+                    strRowSRD.strItemDesc = CType(gv.GetRowCellValue(intRow, "strItemDesc"), Object).ToString
+                    strRowSRD.strSerialNo = CType(gv.GetRowCellValue(intRow, "strSerialNo"), Object).ToString
+                    strRowSRD.strLocationCode = CType(gv.GetRowCellValue(intRow, "strLocationCode"), Object).ToString
                     ' A blank available or reserve quantity cell is stored as 0. Any other value
                     ' is assigned from the cell as it is.
-                    If CType(gv.GetRowCellValue(intRow, "AvlbQty"), Object).ToString <> String.Empty Then
-                        strRowSRD.dblAvailableQty = CType(gv.GetRowCellValue(intRow, "AvlbQty"), Object)
+                    If CType(gv.GetRowCellValue(intRow, "dblAvailableQty"), Object).ToString <> String.Empty Then
+                        strRowSRD.dblAvailableQty = CType(gv.GetRowCellValue(intRow, "dblAvailableQty"), Object)
                     Else
                         strRowSRD.dblAvailableQty = 0
                     End If
-                    If CType(gv.GetRowCellValue(intRow, "Reserve"), Object).ToString <> String.Empty Then
-                        strRowSRD.dblReserveQty = CType(gv.GetRowCellValue(intRow, "Reserve"), Object)
+                    If CType(gv.GetRowCellValue(intRow, "ReservedQtyB"), Object).ToString <> String.Empty Then
+                        strRowSRD.dblReserveQty = CType(gv.GetRowCellValue(intRow, "ReservedQtyB"), Object)
                     Else
                         strRowSRD.dblReserveQty = 0
                     End If
-                    strRowSRD.strUOM = CType(gv.GetRowCellValue(intRow, "UOMCol"), Object).ToString
-                    strRowSRD.strItemRemark = CType(gv.GetRowCellValue(intRow, "Remark"), Object).ToString
-                    strRowSRD.strTxnTask = CType(gv.GetRowCellValue(intRow, "status"), Object).ToString
+                    strRowSRD.strUOM = CType(gv.GetRowCellValue(intRow, "strUOM"), Object).ToString
+                    strRowSRD.strItemRemark = CType(gv.GetRowCellValue(intRow, "strItemRemark"), Object).ToString
+                    strRowSRD.strTxnTask = CType(gv.GetRowCellValue(intRow, "strItemStatusID"), Object).ToString
                     strRowSRD.strItemStatusID = 5
 
                     objSR.AddDetailsRow(strRowSRD)
@@ -219,7 +219,7 @@ Partial Public Class XtraFrmStkReserve
                     strValue.Set("intTxnNo", CType(gv.GetRowCellValue(intRow, "txtTxnNo"), Object).ToString.Trim)
                     strValue.Set("intSeq", CType(gv.GetRowCellValue(intRow, "cHECKREF"), Object).ToString.Trim)
                     strValue.Set("strCustomerID", CType(gv.GetRowCellValue(intRow, "Customer"), Object).ToString.Trim)
-                    strValue.Set("strItemCode", CType(gv.GetRowCellValue(intRow, "cHECKitemcode"), Object).ToString.Trim)
+                    strValue.Set("strItemCode", CType(gv.GetRowCellValue(intRow, "strItemCode"), Object).ToString.Trim)
                     strValue.Set("strItemDesc", CType(gv.GetRowCellValue(intRow, "DESCRIPTION"), Object).ToString.Trim)
                     strValue.Set("strProdSegment", CType(gv.GetRowCellValue(intRow, "ItemSegmentColumn1"), Object).ToString.Trim)
                     strValue.Set("strPolicySegment", CType(gv.GetRowCellValue(intRow, "ItemSegmentColumn2"), Object).ToString.Trim)

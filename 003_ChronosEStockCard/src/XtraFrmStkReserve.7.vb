@@ -65,7 +65,7 @@ Partial Public Class XtraFrmStkReserve
             colReservedQtyB_Calculation()
             ' Math.Round defaults to banker's rounding, so with 0 decimals 2.5 becomes 2 and 3.5
             ' becomes 4. The rounded value is stored as text.
-            gv.GetDataRow(e.RowHandle)("ReservedQtyEdit") = CStr(Math.Round(CDbl(e.Value), f.intQtyDecimal))
+            gv.GetDataRow(e.RowHandle)("ReservedQtyB") = CStr(Math.Round(CDbl(e.Value), f.intQtyDecimal))
             ' Redraws the row so the rounded value written straight to the data row shows up.
             gv.RefreshRow(e.RowHandle)
         End If

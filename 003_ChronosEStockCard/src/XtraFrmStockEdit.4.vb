@@ -18,10 +18,6 @@ Partial Public Class XtraFrmStockEdit
     Private _dsSR As DataSet
 
     Private _strItemCode As StringBuilder
-    Private _strLocationFilter As String
-    Private _strItemCodeFilter As String
-    Private _strSerialNoFilter As String
-    Private _strStockFilter As String
 
     Private _repositoryStatus As RepositoryItemComboBox
     Private _repositoryIsActive As RepositoryItemComboBox
@@ -153,10 +149,10 @@ Partial Public Class XtraFrmStockEdit
             cboRTxnNO.EditValue = ""
             Me.Cursor = Cursors.Default
         Else
-            Dim sbStockFilter As String = _strStockFilter
-            Dim sbItemCodeFilter As String = _strItemCodeFilter
-            Dim sbSerialNoFilter As String = _strSerialNoFilter
-            Dim sbLocationFilter As String = _strLocationFilter
+            Dim sbStockFilter As String = m_strStockTableFilter
+            Dim sbItemCodeFilter As String = m_strItemCodeFilter
+            Dim sbSerialNoFilter As String = m_strSerialNoFilter
+            Dim sbLocationFilter As String = m_strLocationCodeFilter
 
             objSP = New SearchOUTParams
 

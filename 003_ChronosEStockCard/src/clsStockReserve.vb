@@ -56,8 +56,8 @@ Public Class clsStockReserve
             sSQL = New StringBuilder
             sSQL.Append("SELECT intTxnNo, strItemCode, strItemDesc, strSerialNo,")
             sSQL.Append(" strLocationCode, dblAvailableQty, strUOM,")
-            sSQL.Append(" strItemStatusID, strItemRemark")
-            sSQL.Append(" FROM Stock WHERE intStockQty > 0 AND intCompanyID=" & company_id)
+            sSQL.Append(" strItemStatusID, strItemRemark, CAST(0 AS bit) AS Chk, 0.0 AS ReservedQtyB")
+            sSQL.Append(" FROM Stock a WHERE intStockQty > 0 AND intCompanyID=" & company_id)
             If whereclause.Trim <> "" Then
                 sSQL.Append(" AND " & whereclause)
             End If
@@ -100,7 +100,7 @@ Public Class clsStockReserve
             da2Load.InsertCommand = New SqlCommand
             da2Load.InsertCommand.Connection = dbconn.DBConnection
             da2Load.InsertCommand.CommandType = CommandType.Text
-            da2Load.InsertCommand.CommandText = "SET DATEFORMAT dmy " & sInsertSQL
+            da2Load.InsertCommand.CommandText = "BEGIN TRAN SET DATEFORMAT dmy " & sInsertSQL
             intRowAff = da2Load.InsertCommand.ExecuteNonQuery
 
             If intRowAff > 0 Then ' update Completed

@@ -170,6 +170,32 @@ Public Class WarehouseTests
         End Using
     End Sub
 
+    ' J21: Find lists the stock of the item picked (table stock, filtered as alias a); a ticked row
+    ' with a quantity is saved as a reservation, its header and its line.
+    <Fact>
+    Public Sub ReserveFindsTheStockAndSavesTheReservation()
+        Using s = ProgramSession.Start()
+            SeedItem(s)
+            s.Execute("INSERT INTO stock (item_code, strItemCode, strItemDesc, strSerialNo, strLocationCode, dblAvailableQty, strUOM, intStockQty, intCompanyID) VALUES ('BOLT', 'BOLT', 'Bolt', 'S1', 'A1', 5, 'PCS', 5, @p0)", Globals.g_CompanyID)
+            Press(OperationMenu(), "cmdLock")
+            Dim frm = Globals.g_MainForm.frmStockReserve
+            Dim item = Part(Of DevExpress.XtraEditors.GridLookUpEdit)(frm, "cboItemCode")
+            item.EditValue = CType(item.Properties.DataSource, DataTable).Select("[Item Code] = 'BOLT'")(0)("id") ' picked in its list
+            Press(frm, "cmdFind")
+            Dim gv = Part(Of DevExpress.XtraGrid.Views.Grid.GridView)(frm, "gv")
+            Assert.Equal(1, gv.RowCount)
+            Assert.Equal("S1", CStr(gv.GetRowCellValue(0, "strSerialNo")))
+            gv.SetRowCellValue(0, "Chk", True)
+            gv.SetRowCellValue(0, "ReservedQtyB", 2)
+            Said.Clear()
+            Press(frm, "cmdReserve")
+            Assert.Equal({"Msg_Title_INFO"}, Said.ToArray)
+            Dim txn = CInt(Part(Of Control)(frm, "txtTxnNo").Text)
+            Assert.Equal(1, CInt(s.Scalar("SELECT COUNT(*) FROM StockReserveHeader WHERE intTxnNo = @p0", txn)))
+            Assert.Equal(2.0, CDbl(s.Scalar("SELECT dblReserveQty FROM StockReserveDetails WHERE intTxnNo = @p0 AND strSerialNo = 'S1'", txn)))
+        End Using
+    End Sub
+
     ' J22: the release screen opened from the operation menu finds no reserved stock when none is reserved.
     <Fact>
     Public Sub ReleaseFindsNothingWhenNothingIsReserved()

@@ -892,6 +892,14 @@ Public Class Exec
             fromIdx += 1
         End While
         If listStart >= fromIdx Then Return
+        ' an item that is CAST(x AS type) [[AS] alias] (here tsql_convert('type', x)) takes the CAST's type, as on SQL Server
+        Dim items = Translator.SplitArgs(tk, listStart, fromIdx)
+        For i = 0 To Math.Min(items.Count, types.Length) - 1
+            Dim s = items(i).Item1, e = items(i).Item2
+            If types(i) IsNot Nothing OrElse e - s < 5 OrElse Not tk(s).IsWord("TSQL_CONVERT") OrElse Not tk(s + 1).IsOp("(") OrElse tk(s + 2).Kind <> TokKind.Str Then Continue For
+            Dim c = Translator.MatchParen(tk, s + 1, e)
+            If c >= 0 AndAlso (c + 1 >= e OrElse tk(c + 1).IsWord("AS") OrElse c + 2 = e) Then types(i) = SqlType.FromDeclared(tk(s + 2).Text)
+        Next
         Dim probe As New List(Of Tok)(tk.GetRange(0, listStart))
         Dim fns As New List(Of String)
         For Each part In Translator.SplitArgs(tk, listStart, fromIdx)
