@@ -5,7 +5,6 @@ Partial Public Class XtraFrmRetrieve
     Inherits DevExpress.XtraEditors.XtraForm
 
     Private m_ItemUOMTable As DataSet
-    Private m_XtraFrmProgress As XtrafrmProgress
     Private m_dblQty As Double
     'LookUpEdit 
     Private reiGLE_uom As DevExpress.XtraEditors.Repository.RepositoryItemGridLookUpEdit
@@ -16,17 +15,16 @@ Partial Public Class XtraFrmRetrieve
     ''' </summary>
     Public Sub BindDataSetIntoGridView(ByRef ds As DataSet, Optional ByVal ShowProgress As Boolean = True)
         Dim myKey(1) As DataColumn
-        ' Tables(1) is keyed by SerialNo while the grid shows Tables(0), so ds must hold at least
-        ' two tables.
-        myKey(0) = ds.Tables(1).Columns("SerialNo")
-        ds.Tables(1).PrimaryKey = myKey
+        ' The stock rows the grid shows (the search's one table) are keyed by SerialNo.
+        myKey(0) = ds.Tables(0).Columns("SerialNo")
+        ds.Tables(0).PrimaryKey = myKey
 
         Dim myView As DataView
         Dim myManager As DataViewManager
         myManager = New DataViewManager(ds)
 
         myView = myManager.CreateDataView(ds.Tables(0))
-        If ShowProgress Then m_XtraFrmProgress.SetProgressValue(75)
+        If ShowProgress Then mProgressForm.SetProgressValue(75)
 
         'Purpose:Data binding
         Me.GridControlStock.DataSource = Nothing

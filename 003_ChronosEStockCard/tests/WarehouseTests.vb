@@ -242,10 +242,10 @@ Public Class WarehouseTests
     End Sub
 
     ' J20: the plain search of an item builds its stock-field filter from the search-information
-    ' fields the screen loaded (none defined: no filter) and finds the stock at A1; it stops there:
-    ' the one-table result (clsOUT.SearchStockCommon, table StockTable) is bound as if it held a
-    ' second, serial table (XtraFrmRetrieve.4.vb:21), so the grid stays empty and Confirm does
-    ' nothing (it also reads TOTAL_QTY/AVAILABLE_QTY, which the search never returns, .7.vb:28).
+    ' fields the screen loaded (none defined: no filter) and finds the stock at A1; the grid shows
+    ' the search's one table (StockTable, keyed by SerialNo). It stops there: the grid's formatting
+    ' names columns no search returns (StockQty, XtraFrmRetrieve.4.vb:34), and Confirm selects
+    ' TOTAL_QTY/AVAILABLE_QTY (.7.vb:28), which no search returns either, and nothing is written.
     ' Without an item or field the search is refused.
     <Fact>
     Public Sub StockOutPlainSearchFindsTheStock()
@@ -260,11 +260,14 @@ Public Class WarehouseTests
             Said.Clear()
             Part(Of Object)(frm, "ItemLookupEdit").EditValue = "BOLT"
             Dim stopped = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Press(frm, "cmdSearch"))
+            Assert.IsType(Of NullReferenceException)(stopped.InnerException) ' Columns("StockQty") is Nothing
             Assert.Contains("BindDataSetIntoGridView", stopped.InnerException.StackTrace)
             Assert.Empty(Said)
-            Dim found = Part(Of SearchOUTResult)(frm, "m_SearchStockOutResult").m_ReturnDataSet.Tables("StockTable")
-            Assert.Equal({"S1"}, found.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("SerialNo"))).ToArray)
-            Press(frm, "cmdConfirm")
+            Dim grid = Part(Of DevExpress.XtraGrid.Views.Grid.GridView)(frm, "GridViewStockResult")
+            Assert.Equal({"S1"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) CStr(grid.GetRowCellValue(i, "SerialNo"))).ToArray)
+            Assert.Null(grid.Columns("StockQty"))
+            Dim confirm = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Press(frm, "cmdConfirm"))
+            Assert.IsType(Of EvaluateException)(confirm.InnerException) ' TOTAL_QTY
             Assert.Equal(5, CInt(s.Scalar("SELECT Quantity FROM StockTable WHERE SerialNo = 'S1'")))
         End Using
     End Sub
