@@ -992,7 +992,7 @@ Public Class ClsStockTransfer
             If Not INDataset Is Nothing Then
                 If INDataset.Tables.Contains("StockTransferBeforeDt") AndAlso INDataset.Tables("StockTransferBeforeDt").Rows.Count > 0 Then
                     dsClsSR = New clsStockRelease
-                    AddInfo = dsClsSR.CreateAdditionalStockRetrieveTable
+                    AddInfo = ds.Clone
 
                     If Not AddInfo Is Nothing Then
                         If AddInfo.Tables.Count > 0 Then

@@ -274,7 +274,7 @@ Partial Public Class Common
         das.SelectCommand.Connection = dbconn.DBConnection
         das.SelectCommand.CommandType = CommandType.Text
         das.SelectCommand.CommandText = "SELECT * FROM vw_SerialNumberComplete Where CompanyID=" & CompanyID & " AND SerialNo='" & SerialNo.Replace("'", "''") & "'"
-        das.Fill(dslist, "T_Serial")
+        das.Fill(dslist, "ScanSerialNo")
         das.Dispose()
         If OpenConnection Then
             dbconn.CloseDB()

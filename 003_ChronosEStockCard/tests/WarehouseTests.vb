@@ -69,9 +69,11 @@ Public Class WarehouseTests
     End Function
 
     ' J24: the stock found is ticked, given B1 and saved as an open transfer (before and after lines),
-    ' then voided. Confirm fails and leaves it open: the OUT posting fills the additional-info table
-    ' of clsStockRelease.CreateAdditionalStockRetrieveTable (clsStockRelease.vb:812, columns Fld1..Remark)
-    ' with columns Field/Type/Mandatory/Value (ClsStockTransfer.vb:1000), both first commit.
+    ' then voided. Confirm fills its field rows (Field/Type/Mandatory/Value, the IN field table's
+    ' shape) and reads the serial (view vw_SerialNumberComplete); it fails and leaves the transfer
+    ' open where the IN posting reads location rows as table SearchResults (clsIN.3.vb:22) while the
+    ' transfer hands it table myDefaultNew of serials (ClsStockTransfer.vb:865/938). The OUT half
+    ' posts nothing: its rows are StockTransferBeforeDt (:991), the posting reads StockOutDetail (clsOUT.vb:1329).
     <Fact>
     Public Sub TransferOfFoundStockIsSavedOpenAndVoided()
         Using s = ProgramSession.Start()
@@ -84,7 +86,7 @@ Public Class WarehouseTests
             Assert.Equal("B1", CStr(s.Scalar("SELECT LocationCode FROM S_StockTransferDetailAfter WHERE TxnNo = @p0", txn)))
             Press(frm, "cmdConfirm")
             Assert.Equal({"Msg_Title_INFO", "eStockCard", "Msg_Title_ERR"}, Said.ToArray)
-            Assert.Contains("Field", Told(1))
+            Assert.Contains("Object reference", Told(1))
             Assert.Equal(1, CInt(s.Scalar("SELECT StatusCode FROM S_StockTransferMaster WHERE TxnNo = @p0", txn)))
             Press(frm, "cmdVoid")
             Assert.Equal(2, CInt(s.Scalar("SELECT StatusCode FROM S_StockTransferMaster WHERE TxnNo = @p0", txn)))
@@ -332,8 +334,10 @@ Public Class WarehouseTests
     End Sub
 
     ' J26: a row of an unknown location is only logged; a row that passes the checks goes on to
-    ' ValidateLoc and stops where the import reads table ItemBalQty of the location result, which
-    ' ValidateLoc (clsINTran.vb:240) never makes (clsIN.2.vb:148, both first commit): nothing is written.
+    ' ValidateLoc and stops where the import reads table ItemBalQty (LocationCode, ItemCode,
+    ' BalQuantity) of the location result (clsIN.2.vb:148): no code makes it under any name
+    ' (ValidateLoc, clsINTran.vb:240, only marks the rows of table dtLocationCode, which the
+    ' import's result, table ld, lacks too): nothing is written.
     <Fact>
     Public Sub ImportOfAValidRowStopsAfterTheChecks()
         Using s = ProgramSession.Start()

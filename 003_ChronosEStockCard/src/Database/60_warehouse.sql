@@ -134,6 +134,10 @@ SELECT CompanyID, CAST(NULL AS float) AS PRICE, SerialNo, LocationCode, ItemCode
 FROM StockTable WHERE Status = 0;
 GO
 
+-- A serial with all it carries (Common.LookupSerialCompleteInfo, which the transfer's confirm reads): the stock on hand.
+CREATE VIEW vw_SerialNumberComplete AS SELECT * FROM StockTable;
+GO
+
 -- Ledger of the stock OUT postings per serial.
 -- Ledger of the stock OUT postings per serial.
 CREATE TABLE [OUT] (
@@ -446,7 +450,12 @@ CREATE TABLE IN_CUSTOMFIELD (
     OUT_L_EXCLUDELIST int NULL,
     OUT_R_EXCLUDELIST int NULL,
     Parameter int NULL,
-    TableID int NULL
+    TableID int NULL,
+    -- a field as the IN/OUT postings and the IN screen read it (clsIN Comment_fld "Field", "Type"; the transfer's rows)
+    Field nvarchar(255) NULL,
+    Type nvarchar(50) NULL,
+    Mandatory nvarchar(1) NULL,
+    Value nvarchar(255) NULL
 );
 GO
 
