@@ -56,7 +56,7 @@ Public Class clsStockReserve
             sSQL = New StringBuilder
             sSQL.Append("SELECT intTxnNo, strItemCode, strItemDesc, strSerialNo,")
             sSQL.Append(" strLocationCode, dblAvailableQty, strUOM,")
-            sSQL.Append(" strItemStatusID, strItemRemark, CAST(0 AS bit) AS Chk, 0.0 AS ReservedQtyB")
+            sSQL.Append(" strItemStatusID, strItemRemark, CAST(0 AS bit) AS Chk, CAST(0 AS float) AS ReservedQtyB")
             sSQL.Append(" FROM Stock a WHERE intStockQty > 0 AND intCompanyID=" & company_id)
             If whereclause.Trim <> "" Then
                 sSQL.Append(" AND " & whereclause)

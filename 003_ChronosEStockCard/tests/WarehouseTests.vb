@@ -173,7 +173,8 @@ Public Class WarehouseTests
     End Sub
 
     ' J21: Find lists the stock of the item picked (table stock, filtered as alias a); a ticked row
-    ' with a quantity is saved as a reservation, its header and its line.
+    ' with more than its available quantity is refused, with a quantity it is saved as a
+    ' reservation, its header and its line.
     <Fact>
     Public Sub ReserveFindsTheStockAndSavesTheReservation()
         Using s = ProgramSession.Start()
@@ -188,6 +189,11 @@ Public Class WarehouseTests
             Assert.Equal(1, gv.RowCount)
             Assert.Equal("S1", CStr(gv.GetRowCellValue(0, "strSerialNo")))
             gv.SetRowCellValue(0, "Chk", True)
+            gv.SetRowCellValue(0, "ReservedQtyB", 9) ' more than the 5 available: refused, nothing saved
+            Said.Clear()
+            Press(frm, "cmdReserve")
+            Assert.Equal({"Msg_Title_WAR"}, Said.ToArray)
+            Assert.Equal(0, CInt(s.Scalar("SELECT COUNT(*) FROM StockReserveHeader")))
             gv.SetRowCellValue(0, "ReservedQtyB", 2)
             Said.Clear()
             Press(frm, "cmdReserve")
