@@ -219,7 +219,7 @@ Partial Public Class XtraFrmStkReserve
                     strValue.Set("intTxnNo", CType(gv.GetRowCellValue(intRow, "txtTxnNo"), Object).ToString.Trim)
                     strValue.Set("intSeq", CType(gv.GetRowCellValue(intRow, "cHECKREF"), Object).ToString.Trim)
                     strValue.Set("strCustomerID", CType(gv.GetRowCellValue(intRow, "Customer"), Object).ToString.Trim)
-                    strValue.Set("strItemCode", CType(gv.GetRowCellValue(intRow, "strItemCode"), Object).ToString.Trim)
+                    strValue.Set("strItemCode", CType(gv.GetRowCellValue(intRow, "cHECKitemcode"), Object).ToString.Trim)
                     strValue.Set("strItemDesc", CType(gv.GetRowCellValue(intRow, "DESCRIPTION"), Object).ToString.Trim)
                     strValue.Set("strProdSegment", CType(gv.GetRowCellValue(intRow, "ItemSegmentColumn1"), Object).ToString.Trim)
                     strValue.Set("strPolicySegment", CType(gv.GetRowCellValue(intRow, "ItemSegmentColumn2"), Object).ToString.Trim)
