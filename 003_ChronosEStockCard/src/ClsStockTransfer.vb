@@ -986,11 +986,11 @@ Public Class ClsStockTransfer
             cmd.Connection = dbset.DBConnection
             da.SelectCommand = cmd
             'fill stock transfer before dt
-            cmd.CommandText = "SELECT TxnNo,SerialNo,ItemCode,UOM,TransferQty,CompanyID FROM S_StockTransferDetailBefore" & vbCrLf & _
+            cmd.CommandText = "SELECT TxnNo,SerialNo,ItemCode,UOM AS ItemUOM,UOM AS SelectedUOM,TransferQty AS RetrieveQty,LocationCode,CompanyID FROM S_StockTransferDetailBefore" & vbCrLf & _
                                 "WHERE TxnNo='" & oPS(_ConfirmInfo.TxnNo) & "' AND CompanyID = " & _ConfirmInfo.CompanyID & vbCrLf
-            da.Fill(INDataset, "StockTransferBeforeDt")
+            da.Fill(INDataset, "StockOutDetail")
             If Not INDataset Is Nothing Then
-                If INDataset.Tables.Contains("StockTransferBeforeDt") AndAlso INDataset.Tables("StockTransferBeforeDt").Rows.Count > 0 Then
+                If INDataset.Tables.Contains("StockOutDetail") AndAlso INDataset.Tables("StockOutDetail").Rows.Count > 0 Then
                     dsClsSR = New clsStockRelease
                     AddInfo = ds.Clone
 

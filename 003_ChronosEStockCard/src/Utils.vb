@@ -12,8 +12,8 @@ Public Class Utils
 
     Public Shared Function FrDBLToInvariantString(value As Double) As String
         ' No group separators, and trailing zeros are dropped: 1234.50 gives "1234.5" and 3.0
-        ' gives "3". Zero gives an empty string because the pattern has no 0 placeholder.
-        Return Format(value, "########################################.############################")
+        ' gives "3". Zero gives "0" (the 0 placeholder before the point).
+        Return Format(value, "#######################################0.############################")
     End Function
 
     ''' <summary>

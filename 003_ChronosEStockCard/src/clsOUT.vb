@@ -574,6 +574,8 @@ Public Class clsOUT
         sqlcmd.Parameters.Add("@intStatus", SqlDbType.Bit).Value = DBNull.Value
         sqlcmd.Parameters.Add("@dblSrvID", SqlDbType.Float).Value = DBNull.Value
         sqlcmd.Parameters.Add("@dtExpDate", SqlDbType.DateTime).Value = DBNull.Value
+        sqlcmd.Parameters.Add("@strSN", SqlDbType.NVarChar, NVARCHAR_SIZE).Value = DBNull.Value
+        sqlcmd.Parameters.Add("@intCompanyID", SqlDbType.Int).Value = DBNull.Value
 
         sqlcmd.Parameters("@strSN").Value = EncodeString(UpdateInfo.strSerialNo)
         sqlcmd.Parameters("@intCompanyID").Value = UpdateInfo.intCompanyID
@@ -587,6 +589,7 @@ Public Class clsOUT
 
         If dr.HasRows Then
             dblStockQty = dr.GetDouble(1)
+            sqlcmd.Parameters("@strItemCode").Value = dr.GetString(0)
 
             If (dblStockQty - UpdateInfo.dblRetrieveQty > 0) Then
                 dblStockQty = dblStockQty - UpdateInfo.dblRetrieveQty
@@ -598,6 +601,8 @@ Public Class clsOUT
 
             sqlcmd.Parameters("@dblQuantity").Value = Math.Round(dblStockQty, UpdateInfo.intAllowedDecimal)
             sqlcmd.Parameters("@strLastModified").Value = EncodeString(UpdateInfo.strUser)
+            sqlcmd.Parameters("@strLastTxnType").Value = UpdateInfo.strTxnType
+            sqlcmd.Parameters("@intLastTxnNo").Value = UpdateInfo.intTxnNo
 
             strSQL.Append("UPDATE [StockTable] SET [Quantity] = @dblQuantity, ")
             strSQL.Append("[LastTxnType] = @strLastTxnType, [LastTxnNo] = @intLastTxnNo, [ItemCode] = @strItemCode, " & _
@@ -687,14 +692,14 @@ Public Class clsOUT
             End If
 
             sqlcmd.Parameters("@strSN").Value = EncodeString(UpdateInfo.strSerialNo)
-            strSQL.Append(" WHERE SerialNo = @strSN")
 
             If (dblStockQty <= 0) Then
                 sqlcmd.Parameters("@strLocationCode").Value = EncodeString(UpdateInfo.strLocationCode)
-                strSQL.Append(",LocationCode = @strLocationCode")
+                strSQL.Append("LocationCode = @strLocationCode")
             Else
-                strSQL.Append(",LocationCode = LocationCode")
+                strSQL.Append("LocationCode = LocationCode")
             End If
+            strSQL.Append(" WHERE SerialNo = @strSN")
 
         Else
             dr.Close()
@@ -919,7 +924,7 @@ Public Class clsOUT
         sqlcmd.CommandType = CommandType.Text
 
         sqlcmd.CommandText = "SELECT [Quantity] FROM [StockTable] " & _
-            "WHERE [SerialNo] = " & EncodeString(UpdateInfo.strSerialNo) & " " & _
+            "WHERE [SerialNo] = '" & EncodeString(UpdateInfo.strSerialNo) & "' " & _
             "AND [CompanyID] = " & UpdateInfo.intCompanyID & " "
         dr = sqlcmd.ExecuteReader
         dr.Read()
@@ -931,7 +936,7 @@ Public Class clsOUT
         dr.Close()
 
         sqlcmd.CommandText = "SELECT [Quantity] * [OtherRefNo] FROM [InventoryMovement]  " & _
-                             "WHERE [ItemCode] = " & EncodeString(UpdateInfo.strItemCode) & " " & _
+                             "WHERE [ItemCode] = '" & EncodeString(UpdateInfo.strItemCode) & "' " & _
                              "AND [CompanyID] = " & UpdateInfo.intCompanyID & " "
         dr = sqlcmd.ExecuteReader
         dr.Read()
@@ -949,10 +954,10 @@ Public Class clsOUT
 
         strValues.Append("SELECT " & UpdateInfo.intTxnNo & ", " & _
             UpdateInfo.intSeqNo & ", " & _
-            EncodeString(UpdateInfo.strTxnType) & ", " & _
-            EncodeString(UpdateInfo.strSerialNo))
-        strValues.Append(", " & EncodeString(UpdateInfo.strItemCode) & ", " & _
-            EncodeString(UpdateInfo.strItemUOM) & ", ")
+            "'" & EncodeString(UpdateInfo.strTxnType) & "', " & _
+            "'" & EncodeString(UpdateInfo.strSerialNo) & "'")
+        strValues.Append(", '" & EncodeString(UpdateInfo.strItemCode) & "', " & _
+            "'" & EncodeString(UpdateInfo.strItemUOM) & "', ")
         strValues.Append(UpdateInfo.dblRetrieveQty)
         strValues.Append(", '" & EncodeString(UpdateInfo.strLocationCode) & "', '" & _
             EncodeString(UpdateInfo.strUser) & "', ")
@@ -1033,7 +1038,7 @@ Public Class clsOUT
 
         strFields.Append(") ")
         strValues.Append(" FROM [StockTable] WHERE [CompanyID] = " & UpdateInfo.intCompanyID & _
-            " AND [SerialNo] = " & EncodeString(UpdateInfo.strSerialNo) & " ")
+            " AND [SerialNo] = '" & EncodeString(UpdateInfo.strSerialNo) & "' ")
 
         strSQL.Append(strFields.ToString & strValues.ToString)
 
@@ -1060,7 +1065,7 @@ Public Class clsOUT
 
         sqlcmd.Connection = sqlconn
         sqlcmd.CommandType = CommandType.Text
-        sqlcmd.CommandText = "SELECT [LocationLength] FROM [Warehouse] WHERE [WarehouseCode] = " & EncodeString(UpdateInfo.strLocationCode) & " "
+        sqlcmd.CommandText = "SELECT [LocationLength] FROM [Warehouse] WHERE [WarehouseCode] = '" & EncodeString(UpdateInfo.strLocationCode) & "' "
         dataReader = sqlcmd.ExecuteReader
         dataReader.Read()
         If Not dataReader.HasRows Then
@@ -1080,7 +1085,7 @@ Public Class clsOUT
         'CURRENT OCCUPY
         sqlcmd.CommandText = "SELECT SUM(CASE WHEN [Quantity] = 0 OR [STATUS] = 0 " & _
             "THEN 0 ELSE 1 END) FROM [StockTable] " & _
-            "WHERE [LocationCode] = " & EncodeString(UpdateInfo.strLocationCode) & " "
+            "WHERE [LocationCode] = '" & EncodeString(UpdateInfo.strLocationCode) & "' "
         dataReader = sqlcmd.ExecuteReader
         dataReader.Read()
         If dataReader.HasRows Then
@@ -1097,31 +1102,31 @@ Public Class clsOUT
         End If
 
         strSQL.Append("UPDATE [WarehouseStockLimit] SET [Capacity] = " & inLocationMaxQty & _
-            " WHERE [WarehouseCode] = " & EncodeString(UpdateInfo.strLocationCode) & " ")
+            " WHERE [WarehouseCode] = '" & EncodeString(UpdateInfo.strLocationCode) & "' ")
 
         If inLocationMaxQty = 0 Then
-            strSQL.Append(" , [Status] = 1 WHERE [WarehouseCode] = " & EncodeString(UpdateInfo.strLocationCode) & " ")
+            strSQL.Append(" , [Status] = 1 WHERE [WarehouseCode] = '" & EncodeString(UpdateInfo.strLocationCode) & "' ")
         ElseIf intLocationFullQty = 0 Then
-            strSQL.Append(" , [Status] = 0 WHERE [WarehouseCode] = " & EncodeString(UpdateInfo.strLocationCode) & " ")
+            strSQL.Append(" , [Status] = 0 WHERE [WarehouseCode] = '" & EncodeString(UpdateInfo.strLocationCode) & "' ")
         Else
-            strSQL.Append(" WHERE [WarehouseCode] = " & EncodeString(UpdateInfo.strLocationCode) & " ")
+            strSQL.Append(" WHERE [WarehouseCode] = '" & EncodeString(UpdateInfo.strLocationCode) & "' ")
         End If
 
         'CURRENT BALANCEQTY
-        sqlcmd.CommandText = "SELECT [LimitID], [BalanceQty] FROM [LocationBalQtyLimit] WHERE [ItemCode] = " & EncodeString(UpdateInfo.strItemCode) & _
-            " AND [ItemUOM] = " & EncodeString(UpdateInfo.strItemUOM) & _
-            " AND [CompanyID] = " & UpdateInfo.intCompanyID & " "
+        sqlcmd.CommandText = "SELECT [LimitID], [BalanceQty] FROM [LocationBalQtyLimit] WHERE [ItemCode] = '" & EncodeString(UpdateInfo.strItemCode) & _
+            "' AND [ItemUOM] = '" & EncodeString(UpdateInfo.strItemUOM) & _
+            "' AND [CompanyID] = " & UpdateInfo.intCompanyID & " "
         dataReader = sqlcmd.ExecuteReader
         dataReader.Read()
         If dataReader.HasRows Then
             strSQL.Append(" UPDATE [LocationBalQtyLimit] SET [BalanceQty] = " & UpdateInfo.dblRetrieveQty & " WHERE ")
-            strSQL.Append("[ItemCode] = " & EncodeString(UpdateInfo.strItemCode) & _
-                " AND [ItemUOM] = " & EncodeString(UpdateInfo.strItemUOM) & _
-                " AND [CompanyID] = " & UpdateInfo.intCompanyID & " ")
+            strSQL.Append("[ItemCode] = '" & EncodeString(UpdateInfo.strItemCode) & _
+                "' AND [ItemUOM] = '" & EncodeString(UpdateInfo.strItemUOM) & _
+                "' AND [CompanyID] = " & UpdateInfo.intCompanyID & " ")
         Else
             strSQL.Append(" INSERT INTO [LocationBalQtyLimit] ( [ItemCode], [ItemUOM], [BalanceQty], [CompanyID] ) VALUES (")
-            strSQL.Append(EncodeString(UpdateInfo.strItemCode) & ", " & _
-                EncodeString(UpdateInfo.strItemUOM) & ", " & _
+            strSQL.Append("'" & EncodeString(UpdateInfo.strItemCode) & "', " & _
+                "'" & EncodeString(UpdateInfo.strItemUOM) & "', " & _
                 UpdateInfo.dblRetrieveQty & ", " & _
                 UpdateInfo.intCompanyID & ")")
         End If
@@ -1150,9 +1155,9 @@ Public Class clsOUT
 
         sqlcmd.Connection = sqlconn
         sqlcmd.CommandType = CommandType.Text
-        sqlcmd.CommandText = "SELECT [Quantity], [ReserveQty] FROM [InventoryMovement] WHERE [ItemCode] = " & EncodeString(UpdateInfo.strItemCode) & _
-            " AND [UOM] = " & EncodeString(UpdateInfo.strItemUOM) & _
-            " AND [CompanyID] = " & UpdateInfo.intCompanyID & " "
+        sqlcmd.CommandText = "SELECT [Quantity], [ReserveQty] FROM [InventoryMovement] WHERE [ItemCode] = '" & EncodeString(UpdateInfo.strItemCode) & _
+            "' AND [UOM] = '" & EncodeString(UpdateInfo.strItemUOM) & _
+            "' AND [CompanyID] = " & UpdateInfo.intCompanyID & " "
         dataReader = sqlcmd.ExecuteReader
         dataReader.Read()
         If dataReader.HasRows Then
@@ -1166,10 +1171,11 @@ Public Class clsOUT
             strSQL.Append("UPDATE [InventoryMovement] SET [QuantityOut] = " & UpdateInfo.dblRetrieveQty & _
                 ",[ReserveQtyOut] = " & UpdateInfo.dblReserveQty & _
                 ", [Quantity] = " & Math.Round(intAfterTxnQty, UpdateInfo.intAllowedDecimal) & " ")
-            strSQL.Append(" WHERE [ItemCode] = " & EncodeString(UpdateInfo.strItemCode) & _
-                " AND [UOM] = " & EncodeString(UpdateInfo.strItemUOM) & _
-                " AND [CompanyID] = " & UpdateInfo.intCompanyID & "")
+            strSQL.Append(" WHERE [ItemCode] = '" & EncodeString(UpdateInfo.strItemCode) & _
+                "' AND [UOM] = '" & EncodeString(UpdateInfo.strItemUOM) & _
+                "' AND [CompanyID] = " & UpdateInfo.intCompanyID & "")
         Else
+            dataReader.Close()
             Return -2
         End If
         dataReader.Close()
@@ -1199,15 +1205,15 @@ Public Class clsOUT
 
         sqlcmd.Connection = sqlconn
         sqlcmd.CommandType = CommandType.Text
-        sqlcmd.CommandText = "SELECT * FROM [Inventory] WHERE [CompanyID] = " & UpdateInfo.intCompanyID & " AND [ItemCode] = " & EncodeString(UpdateInfo.strItemCode) & " AND [UOM] = " & EncodeString(UpdateInfo.strItemUOM) & " "
+        sqlcmd.CommandText = "SELECT * FROM [Inventory] WHERE [CompanyID] = " & UpdateInfo.intCompanyID & " AND [ItemCode] = '" & EncodeString(UpdateInfo.strItemCode) & "' AND [UOM] = '" & EncodeString(UpdateInfo.strItemUOM) & "' "
         DA.SelectCommand = sqlcmd
         DA.Fill(DS, "Inventory")
 
         If DS.Tables.Count > 0 AndAlso DS.Tables(0).Rows.Count > 0 Then
             For Each drInventory In DS.Tables(0).Rows
-                sqlcmd.CommandText = "SELECT * FROM [InventoryMovement] WHERE [ItemCode] = " & EncodeString(UpdateInfo.strItemCode) & _
-                                        " AND [UOM] = " & EncodeString(drInventory("UOM").ToString()) & _
-                                        " AND [CompanyID] = " & UpdateInfo.intCompanyID & ""
+                sqlcmd.CommandText = "SELECT * FROM [InventoryMovement] WHERE [ItemCode] = '" & EncodeString(UpdateInfo.strItemCode) & _
+                                        "' AND [UOM] = '" & EncodeString(drInventory("UOM").ToString()) & _
+                                        "' AND [CompanyID] = " & UpdateInfo.intCompanyID & ""
                 dataReader = sqlcmd.ExecuteReader
                 dataReader.Read()
                 If dataReader.HasRows Then
@@ -1223,11 +1229,12 @@ Public Class clsOUT
                     strSQL.Append("UPDATE [Inventory] SET [FullStock] = " & Math.Round(intQuantity, UpdateInfo.intAllowedDecimal) & _
                         ", [ReserveStock] = " & Math.Round(intReserveQty, UpdateInfo.intAllowedDecimal) & _
                         ", [Stock] = " & Math.Round(intAfterTxnQty, UpdateInfo.intAllowedDecimal) & "")
-                    strSQL.Append(" WHERE [ItemCode] = " & EncodeString(drInventory("ItemCode").ToString()) & _
-                        " AND [UOM] = " & EncodeString(drInventory("UOM").ToString()) & _
-                        " AND [CompanyID] = " & UpdateInfo.intCompanyID & "")
+                    strSQL.Append(" WHERE [ItemCode] = '" & EncodeString(drInventory("ItemCode").ToString()) & _
+                        "' AND [UOM] = '" & EncodeString(drInventory("UOM").ToString()) & _
+                        "' AND [CompanyID] = " & UpdateInfo.intCompanyID & "")
 
                 Else
+                    dataReader.Close()
                     Return -2
                 End If
                 dataReader.Close()
@@ -1271,21 +1278,21 @@ Public Class clsOUT
 
                 If drCustomer.Length > 0 Then
                     sqlcmd.CommandText = "SELECT * FROM [Customer] WHERE [CompanyID] = " & _
-                        EncodeString(drCustomer(0)("FieldValue").ToString()) & _
-                        " AND CustomerCode = " & UpdateInfo.intCompanyID & ""
+                        UpdateInfo.intCompanyID & _
+                        " AND CustomerCode = '" & EncodeString(drCustomer(0)("FieldValue").ToString()) & "'"
 
                     dataReader = sqlcmd.ExecuteReader
                     dataReader.Read()
 
                     If Not dataReader.HasRows Then
                         strSQL.Append("INSERT INTO [Customer] ([CustomerCode] ,[CustomerName], [CompanyID] ) ")
-                        strSQL.Append(" VALUES ( " & EncodeString(drCustomer(0)("FieldValue").ToString()) & ", " & _
-                            EncodeString(drCustomer(0)("FieldValue").ToString()) & ", " & _
+                        strSQL.Append(" VALUES ( '" & EncodeString(drCustomer(0)("FieldValue").ToString()) & "', " & _
+                            "'" & EncodeString(drCustomer(0)("FieldValue").ToString()) & "', " & _
                             UpdateInfo.intCompanyID & ")")
                         strSQL.Append(" UPDATE [Depot] ")
                         strSQL.Append("SET CustomerCode = " & UpdateInfo.intCompanyID & _
-                            " WHERE CustomerCode = " & EncodeString(drCustomer(0)("FieldValue").ToString()) & _
-                            " AND [CompanyID] = " & UpdateInfo.intCompanyID & " ")
+                            " WHERE CustomerCode = '" & EncodeString(drCustomer(0)("FieldValue").ToString()) & _
+                            "' AND [CompanyID] = " & UpdateInfo.intCompanyID & " ")
                     End If
                     dataReader.Close()
                 End If
@@ -1331,7 +1338,7 @@ Public Class clsOUT
             sqlcmd.Connection = sqlconn
             sqlcmd.CommandType = CommandType.Text
 
-            OUTConfirmInfo.dsRetrieveList.Tables("StockOutDetail").Columns.Add("CompanyID")
+            OUTConfirmInfo.dsRetrieveList.Tables("StockOutDetail").Columns.Add("Status")
 
             For Each _drRetrieveList As DataRow In OUTConfirmInfo.dsRetrieveList.Tables("StockOutDetail").Rows
                 intTxnNo = CInt(Common.GetSeqByName(sqlconn, "StockOutTxnNo", OUTConfirmInfo.intCompanyID, Nothing))
@@ -1348,8 +1355,8 @@ Public Class clsOUT
                     Return OUTConfirmResult
                 End If
 
-                If _drRetrieveList("CustomField3").ToString.Trim() <> String.Empty Then
-                    OUTConfirmInfo.strLocationCode = _drRetrieveList("CustomField3").ToString
+                If _drRetrieveList("LocationCode").ToString.Trim() <> String.Empty Then
+                    OUTConfirmInfo.strLocationCode = _drRetrieveList("LocationCode").ToString
                 End If
 
                 If _drRetrieveList("ItemCode").ToString.Trim() <> String.Empty Then

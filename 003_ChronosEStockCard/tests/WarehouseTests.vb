@@ -54,10 +54,12 @@ Public Class WarehouseTests
         Return New XtraUserCtrlOperationMenu
     End Function
 
-    ' The transfer screen opened from the operation menu, with serial S1 (5 PCS of BOLT at A1) found and ticked for B1.
+    ' The transfer screen opened from the operation menu, with serial S1 (5 PCS of BOLT at A1, the item's
+    ' balance 5) found and ticked for B1.
     Private Shared Function TransferScreenWithStockFound(s As ProgramSession) As XtraFrmStockTransfer
         s.Execute("INSERT INTO StockTable (CompanyID, ItemCode, ItemUOM, LocationCode, Quantity, SerialNo, Status) VALUES (@p0, 'BOLT', 'PCS', 'A1', 5, 'S1', 0)", Globals.g_CompanyID)
         s.Execute("INSERT INTO LocationBalQtyLimit (CompanyID, LocationCode, ItemCode, ItemUOM, BalanceQty) VALUES (@p0, 'A1', 'BOLT', 'PCS', 5)", Globals.g_CompanyID)
+        s.Execute("INSERT INTO InventoryMovement (Quantity, ReserveQty, OtherRefNo, ItemCode, UOM, CompanyID) VALUES (5, 0, 1, 'BOLT', 'PCS', @p0)", Globals.g_CompanyID)
         Press(OperationMenu(), "cmdStockTrans")
         Dim frm = Globals.g_MainForm.frmStockTransfer
         Press(frm, "cmdFind")
@@ -72,8 +74,8 @@ Public Class WarehouseTests
     ' then voided. Confirm fills its field rows (Field/Type/Mandatory/Value, the IN field table's
     ' shape) and reads the serial (view vw_SerialNumberComplete); it fails and leaves the transfer
     ' open where the IN posting reads location rows as table SearchResults (clsIN.3.vb:22) while the
-    ' transfer hands it table myDefaultNew of serials (ClsStockTransfer.vb:865/938). The OUT half
-    ' posts nothing: its rows are StockTransferBeforeDt (:991), the posting reads StockOutDetail (clsOUT.vb:1329).
+    ' transfer hands it table myDefaultNew of serials (ClsStockTransfer.vb:865/938); the OUT half,
+    ' which posts before it, is rolled back with it.
     <Fact>
     Public Sub TransferOfFoundStockIsSavedOpenAndVoided()
         Using s = ProgramSession.Start()
@@ -88,8 +90,28 @@ Public Class WarehouseTests
             Assert.Equal({"Msg_Title_INFO", "eStockCard", "Msg_Title_ERR"}, Said.ToArray)
             Assert.Contains("Object reference", Told(1))
             Assert.Equal(1, CInt(s.Scalar("SELECT StatusCode FROM S_StockTransferMaster WHERE TxnNo = @p0", txn)))
+            Assert.Equal(5, CInt(s.Scalar("SELECT Quantity FROM StockTable WHERE SerialNo = 'S1'")))
             Press(frm, "cmdVoid")
             Assert.Equal(2, CInt(s.Scalar("SELECT StatusCode FROM S_StockTransferMaster WHERE TxnNo = @p0", txn)))
+        End Using
+    End Sub
+
+    ' J24's OUT half (clsOUT.InsertOUTTransaction, shared with J20/J22 and goods return): the saved
+    ' transfer's before row is posted out of A1: the serial's stock and the item's balance go down
+    ' and the OUT ledger row (SrMovementHistory) is written.
+    <Fact>
+    Public Sub TransferOutHalfPostsTheStockOut()
+        Using s = ProgramSession.Start()
+            Dim frm = TransferScreenWithStockFound(s)
+            Part(Of DevExpress.XtraGrid.Views.Grid.GridView)(frm, "gv").SetRowCellValue(0, "TransferQty", 2)
+            Press(frm, "cmdSave")
+            Dim transfer = Part(Of ClsStockTransfer)(frm, "objTransfer")
+            Dim info As New ClsStockTransfer.ConfirmTransferInfo With {.TxnNo = Part(Of Control)(frm, "txtTxnNo").Text, .CompanyID = Globals.g_CompanyID}
+            transfer.DBSetting.OpenDB()
+            Assert.True(transfer.UpdateStockTransferOUTOnly(transfer.DBSetting, info))
+            Assert.Equal("BOLT 3", CStr(s.Scalar("SELECT ItemCode + ' ' + CAST(Quantity AS nvarchar) FROM StockTable WHERE SerialNo = 'S1'")))
+            Assert.Equal(3, CInt(s.Scalar("SELECT Quantity FROM InventoryMovement")))
+            Assert.Equal("STO 2 A1", CStr(s.Scalar("SELECT LastTxnStockType + ' ' + CAST(Qty AS nvarchar) + ' ' + LocationCode FROM SrMovementHistory WHERE SerialNo = 'S1'")))
         End Using
     End Sub
 

@@ -205,6 +205,98 @@ CREATE TABLE LocationBalQtyLimit (
 );
 GO
 
+-- The OUT posting (clsOUT.InsertOUTTransaction): the item balance it takes the quantity out of,
+-- the OUT ledger per serial, the location capacity and the depot it reads.
+CREATE TABLE InventoryMovement (
+    Quantity float NULL,
+    ReserveQty float NULL,
+    QuantityOut float NULL,
+    ReserveQtyOut float NULL,
+    OtherRefNo float NULL,
+    ItemCode nvarchar(255) NULL,
+    UOM nvarchar(255) NULL,
+    CompanyID int NULL
+);
+GO
+
+CREATE TABLE SrMovementHistory (
+    LastTxnNo int NULL,
+    LastTxnLineNo int NULL,
+    LastTxnStockType nvarchar(255) NULL,
+    SerialNo nvarchar(255) NULL,
+    ItemCode nvarchar(255) NULL,
+    UOM nvarchar(255) NULL,
+    Qty float NULL,
+    LocationCode nvarchar(255) NULL,
+    WarehouseCode nvarchar(255) NULL,
+    LastModified nvarchar(255) NULL,
+    SvrStockQty float NULL,
+    StockQty float NULL,
+    CompanyID int NULL,
+    CustomField1 nvarchar(255) NULL,
+    CustomField2 nvarchar(255) NULL,
+    CustomField3 nvarchar(255) NULL,
+    CustomField4 nvarchar(255) NULL,
+    CustomField5 nvarchar(255) NULL
+);
+GO
+
+CREATE TABLE WarehouseStockLimit (
+    WarehouseCode nvarchar(255) NULL,
+    Capacity float NULL,
+    Status int NULL
+);
+GO
+
+CREATE TABLE Depot (
+    CompanyID int NULL,
+    IsCustomer bit NULL,
+    CustomerCode nvarchar(255) NULL
+);
+GO
+
+-- The average cost per item and UOM, the IN ledger's cost columns and the container transactions
+-- the IN and OUT postings re-cost (clsIN.CalculateAverageCost).
+CREATE TABLE IC (
+    ItemCode nvarchar(255) NULL,
+    UOM nvarchar(255) NULL,
+    AvgCos float NULL,
+    AvgPrice float NULL,
+    Modified datetime NULL,
+    ModifiedBy nvarchar(255) NULL,
+    CreatedBy nvarchar(255) NULL
+);
+GO
+
+CREATE TABLE InLog (
+    TxnNo int NULL,
+    SeqNo int NULL,
+    InBalAvgCos float NULL,
+    InBalPrice float NULL,
+    OutCost float NULL,
+    NewAvgPrice float NULL
+);
+GO
+
+CREATE TABLE IN_Container_Txn (
+    ItemCode nvarchar(255) NULL,
+    UOM nvarchar(255) NULL,
+    CompanyID int NULL,
+    InBalAvgCos float NULL
+);
+GO
+
+-- The location's serial balance the postings recount (clsLocation.RecalculateBalSerialNo).
+CREATE PROCEDURE spu_ec_recalculate_bal_sn @LocationCode nvarchar(255)
+AS
+BEGIN
+    UPDATE LocationBalQtyLimit SET BalanceQty = (SELECT SUM(Quantity) FROM StockTable
+        WHERE StockTable.LocationCode = LocationBalQtyLimit.LocationCode AND StockTable.ItemCode = LocationBalQtyLimit.ItemCode
+        AND StockTable.CompanyID = LocationBalQtyLimit.CompanyID)
+    WHERE LocationCode = @LocationCode;
+END
+GO
+
 CREATE TABLE eSC_MS00_Reserve (
     Company_id int NULL,
     Reserve_Active int NULL,
@@ -455,7 +547,9 @@ CREATE TABLE IN_CUSTOMFIELD (
     Field nvarchar(255) NULL,
     Type nvarchar(50) NULL,
     Mandatory nvarchar(1) NULL,
-    Value nvarchar(255) NULL
+    Value nvarchar(255) NULL,
+    -- the kind of field (Placement, Processing, Customer, AdvancedSearchBy...) the OUT posting picks its fields by
+    StrType nvarchar(255) NULL
 );
 GO
 
