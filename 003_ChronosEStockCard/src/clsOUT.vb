@@ -580,7 +580,7 @@ Public Class clsOUT
         sqlcmd.Parameters("@strSN").Value = EncodeString(UpdateInfo.strSerialNo)
         sqlcmd.Parameters("@intCompanyID").Value = UpdateInfo.intCompanyID
 
-        sqlcmd.CommandText = "SELECT [ItemCode], [Quantity] FROM [StockTable] " & _
+        sqlcmd.CommandText = "SELECT [ItemCode], [Quantity], [Status], [ID], [Created] FROM [StockTable] " & _
                             "WHERE [SerialNo] = @strSN AND [CompanyID] = @intCompanyID"
 
         dr = sqlcmd.ExecuteReader
@@ -589,7 +589,10 @@ Public Class clsOUT
 
         If dr.HasRows Then
             dblStockQty = dr.GetDouble(1)
-            sqlcmd.Parameters("@strItemCode").Value = dr.GetString(0)
+            sqlcmd.Parameters("@strItemCode").Value = dr.GetValue(0)
+            sqlcmd.Parameters("@intStatus").Value = dr.GetValue(2)
+            sqlcmd.Parameters("@dblSrvID").Value = dr.GetValue(3)
+            sqlcmd.Parameters("@strCreated").Value = dr.GetValue(4)
 
             If (dblStockQty - UpdateInfo.dblRetrieveQty > 0) Then
                 dblStockQty = dblStockQty - UpdateInfo.dblRetrieveQty
@@ -1101,8 +1104,7 @@ Public Class clsOUT
             inLocationMaxQty = 0
         End If
 
-        strSQL.Append("UPDATE [WarehouseStockLimit] SET [Capacity] = " & inLocationMaxQty & _
-            " WHERE [WarehouseCode] = '" & EncodeString(UpdateInfo.strLocationCode) & "' ")
+        strSQL.Append("UPDATE [WarehouseStockLimit] SET [Capacity] = " & inLocationMaxQty)
 
         If inLocationMaxQty = 0 Then
             strSQL.Append(" , [Status] = 1 WHERE [WarehouseCode] = '" & EncodeString(UpdateInfo.strLocationCode) & "' ")

@@ -105,12 +105,16 @@ Public Class WarehouseTests
             Dim frm = TransferScreenWithStockFound(s)
             Part(Of DevExpress.XtraGrid.Views.Grid.GridView)(frm, "gv").SetRowCellValue(0, "TransferQty", 2)
             Press(frm, "cmdSave")
+            s.Execute("INSERT INTO Warehouse (WarehouseCode, LocationLength, BinLocation, Companyid) VALUES ('A1', '10', 'N', @p0)", Globals.g_CompanyID)
+            s.Execute("INSERT INTO WarehouseStockLimit (WarehouseCode, Capacity, Status) VALUES ('A1', 0, 1)")
             Dim transfer = Part(Of ClsStockTransfer)(frm, "objTransfer")
             Dim info As New ClsStockTransfer.ConfirmTransferInfo With {.TxnNo = Part(Of Control)(frm, "txtTxnNo").Text, .CompanyID = Globals.g_CompanyID}
             transfer.DBSetting.OpenDB()
             Assert.True(transfer.UpdateStockTransferOUTOnly(transfer.DBSetting, info))
-            Assert.Equal("BOLT 3", CStr(s.Scalar("SELECT ItemCode + ' ' + CAST(Quantity AS nvarchar) FROM StockTable WHERE SerialNo = 'S1'")))
+            Assert.Equal("BOLT 3 0", CStr(s.Scalar("SELECT ItemCode + ' ' + CAST(Quantity AS nvarchar) + ' ' + CAST(Status AS nvarchar) FROM StockTable WHERE SerialNo = 'S1'")))
             Assert.Equal(3, CInt(s.Scalar("SELECT Quantity FROM InventoryMovement")))
+            Assert.Equal(3, CInt(s.Scalar("SELECT BalanceQty FROM LocationBalQtyLimit WHERE LocationCode = 'A1'")))
+            Assert.Equal("10 0", CStr(s.Scalar("SELECT CAST(Capacity AS nvarchar) + ' ' + CAST(Status AS nvarchar) FROM WarehouseStockLimit")))
             Assert.Equal("STO 2 A1", CStr(s.Scalar("SELECT LastTxnStockType + ' ' + CAST(Qty AS nvarchar) + ' ' + LocationCode FROM SrMovementHistory WHERE SerialNo = 'S1'")))
         End Using
     End Sub
