@@ -297,6 +297,15 @@ BEGIN
 END
 GO
 
+-- The migration's inventory (item_code, uom, company_id) under the names the OUT posting reads it
+-- (clsOUT.UpdateInventoryTable: ItemCode, CompanyID) and the stock figures it writes.
+ALTER TABLE inventory ADD ItemCode AS item_code;
+GO
+ALTER TABLE inventory ADD CompanyID AS company_id;
+GO
+ALTER TABLE inventory ADD Ratio float NULL, FullStock float NULL, ReserveStock float NULL, Stock float NULL;
+GO
+
 CREATE TABLE eSC_MS00_Reserve (
     Company_id int NULL,
     Reserve_Active int NULL,
