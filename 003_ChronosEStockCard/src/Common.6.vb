@@ -122,7 +122,7 @@ Partial Public Class Common
     ''' Get ID value by passing Value of the named field (the company profile reads its new company's ID by code)
     ''' </summary>
     Public Shared Function GetIDValue(ByRef dbset As DBsetting, ByVal TableName As String, ByVal value As String, ByVal FieldName As String) As Integer
-        If TableName <> "tblCompany" Then Return GetIDValue(dbset, TableName, value, CInt(FieldName))
+        If TableName <> "Company" Then Return GetIDValue(dbset, TableName, value, CInt(FieldName))
         dbset.OpenDB()
         Using cmd As New SqlClient.SqlCommand("SELECT intCompanyID FROM tblCompany WHERE " & FieldName & " = @value", dbset.DBConnection)
             cmd.Parameters.AddWithValue("@value", value.Trim)

@@ -14,8 +14,17 @@ Partial Public Class XtraFrmCompanyProfile
     End Property
     Dim t6PpBZAWFS As String
     Dim EeppZ0OSQZ As Boolean
-    Dim art As DataRow
-    Dim qZkpnf9Roh As DataSet
+    ' The company's row and list are the ones the caller hands in (FocusedRow, OriginalDs).
+    Private ReadOnly Property art As DataRow
+        Get
+            Return FocusedRow
+        End Get
+    End Property
+    Private ReadOnly Property qZkpnf9Roh As DataSet
+        Get
+            Return OriginalDs
+        End Get
+    End Property
     Dim Ig1puJvUCo As String
     Dim yR3plttIM6 As Boolean
 
@@ -54,10 +63,10 @@ Partial Public Class XtraFrmCompanyProfile
         tbl.StrPhoneNo = txtPhoneStart.Text.Trim & "-" & txtPhoneNo.Text.Trim
         tbl.StrFaxNo = txtfaxStart.Text.Trim & "-" & txtFaxNo.Text.Trim
 
-        ' art is only set when an existing row was handed in, so only then is its COMPANY_ID
+        ' art is only set when an existing row was handed in, so only then is its ID
         ' carried into tbl.
         If Not art Is Nothing Then
-            tbl.intCompanyID = CInt(art("COMPANY_ID").ToString)
+            tbl.intCompanyID = CInt(art("ID").ToString)
         End If
 
 

@@ -24,9 +24,7 @@ Partial Public Class XtraFrmCompanyProfile
     Inherits DevExpress.XtraEditors.XtraForm
 
 #Region "Variables"
-    Private m_clsBLCompanyProfile As clsCompanyProfile
     Private m_canceled As Boolean
-    Private m_drProfileRecord As DataRow
 
     Private m_strPhotoPath As String
     Private m_blnIsPhotoDirty As Boolean
@@ -209,7 +207,7 @@ Partial Public Class XtraFrmCompanyProfile
         End Try
     End Sub
     ''' <summary>
-    ''' Sets the title and fills the fields for the given mode ("View", "Delete", "New", "Modify" or
+    ''' Sets the title and fills the fields for the given mode ("View", "Delete", "New", "Edit" or
     ''' "Reuse"). Any other value leaves the form unchanged.
     ''' </summary>
     Private Sub LoadProfiles(ByVal intAction As String)
@@ -259,22 +257,22 @@ Partial Public Class XtraFrmCompanyProfile
 
                 Me.txtcompanyCode.Text = String.Empty
                 Me.txtcompanyName.Text = String.Empty
-                ' LoadStateCountryList reads m_drProfileRecord("RecID"), so a profile row must be
+                ' LoadStateCountryList reads FocusedRow("ID"), so a profile row must be
                 ' set even for "New".
                 LoadStateCountryList()
 
-            Case "Modify", "Reuse"
-                If intAction = "Modify" Then
+            Case "Edit", "Reuse"
+                If intAction = "Edit" Then
                     Me.Text = My.Resources.String_XtraFrmCompanyProfile_Modify_Company_Profile_Text
                 Else
                     Me.Text = My.Resources.String_XtraFrmCompanyProfile_Reuse_Company_Profile_Text
                 End If
 
-                ' "Modify" and "Reuse" need m_drProfileRecord with CompanyCode and CompanyName.
+                ' "Edit" and "Reuse" need FocusedRow (the company list's row) with Code and Desc_1.
                 ' The code is locked so the record key cannot change.
-                Me.txtcompanyCode.Text = m_drProfileRecord.Item("CompanyCode").ToString
+                Me.txtcompanyCode.Text = FocusedRow.Item("Code").ToString
                 Me.txtcompanyCode.Enabled = False
-                Me.txtcompanyName.Text = m_drProfileRecord.Item("CompanyName").ToString
+                Me.txtcompanyName.Text = FocusedRow.Item("Desc_1").ToString
                 Me.txtcompanyName.Enabled = True
                 LoadStateCountryList()
                 Me.txtCompanyURL.Focus()
@@ -286,7 +284,7 @@ Partial Public Class XtraFrmCompanyProfile
     Private Sub LoadStateCountryList()
         ' Only non-empty database values overwrite a control, so an empty column leaves the
         ' control's current text as it is.
-        Dim ds As DataSet = m_clsBLCompanyProfile.LookupCompanyDetail(m_drProfileRecord.Item("RecID"))
+        Dim ds As DataSet = moCompanyProfile.LookupCompanyDetail(FocusedRow.Item("ID"))
         If ds.Tables(TABLE_NAME).Rows.Count > 0 Then
             Dim dr As DataRow = ds.Tables(TABLE_NAME).Rows(0)
             If dr.Item("Address1").ToString <> String.Empty Then Me.txtAddress1.Text = dr.Item("Address1").ToString

@@ -14,11 +14,12 @@ Partial Public Class XtraFrmCompanyProfile
     ''' <summary>What clsCompanyProfile.Save and Update return on success.</summary>
     Private Const FORM_ACTION_SUCCESS As String = "Successfully save record."
 
-    ' The company table and its columns.
-    Private Const TABLE_NAME_COMPANY_PROFILE As String = "tblCompany"
-    Private Const FIELD_NAME_COMPANY_ID As String = "intCompanyID"
-    Private Const FIELD_NAME_COMPANY_CODE As String = "StrCompanyCode"
-    Private Const FIELD_NAME_COMPANY_NAME As String = "StrCompanyName"
+    ' The company list's table and columns (Common.LookupCompany fills OriginalDs and FocusedRow under
+    ' these names; tblCompany has Code too, which the look-up of a new company's ID reads).
+    Private Const TABLE_NAME_COMPANY_PROFILE As String = "Company"
+    Private Const FIELD_NAME_COMPANY_ID As String = "ID"
+    Private Const FIELD_NAME_COMPANY_CODE As String = "Code"
+    Private Const FIELD_NAME_COMPANY_NAME As String = "Desc_1"
 
     Private ReadOnly Property IBaseDB As DBsetting
         Get

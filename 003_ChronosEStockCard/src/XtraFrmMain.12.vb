@@ -138,9 +138,9 @@ Partial Public Class XtraFrmMain
 
                 Dim _drCompany() As DataRow
                 ' The filter is built by concatenation; for example, gCompanyID = 3 gives
-                ' "[AutoIndex] = 3". When no row matches, the profile dialog is not shown and
+                ' "[ID] = 3". When no row matches, the profile dialog is not shown and
                 ' nothing is reported.
-                _drCompany = _ds.Tables(0).Select("[AutoIndex] = " & gCompanyID & "")
+                _drCompany = _ds.Tables(0).Select("[ID] = " & gCompanyID & "")
 
                 If Not _drCompany Is Nothing Then
                     If _drCompany.Length > 0 Then

@@ -288,4 +288,30 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
+    ' J17: the resource centre's company-profile node opens the current company's profile; the changed
+    ' fields are saved to tblCompany and the profile opened again shows them.
+    <Fact>
+    Public Sub CompanyProfileIsEditedSavedAndReadBack()
+        Using session = ProgramSession.Start()
+            Dim main = LogIn(session)
+            Dim messages As New List(Of String)
+            Dim seen As New List(Of String)
+            For Each change In {True, False}
+                WhileModal(Sub() main.CallSettingsScreen("String_FrmMain_tvRC_ndSYS_nd19_Text"),
+                           Sub(frm)
+                               If Not TypeOf frm Is XtraFrmCompanyProfile Then Exit Sub
+                               Dim field = Function(name As String) Member(Of Control)(frm, name)
+                               seen.Add(String.Join("|", {"txtcompanyCode", "txtcompanyName", "txtCity", "txtPhoneStart", "txtPhoneNo"}.Select(Function(n) field(n).Text)))
+                               If change Then
+                                   field("txtcompanyName").Text = "Test Company Sdn Bhd" : field("txtCity").Text = "Ipoh"
+                                   field("txtPhoneStart").Text = "05" : field("txtPhoneNo").Text = "2541234"
+                               End If
+                               Member(Of DevExpress.XtraEditors.SimpleButton)(frm, If(change, "cmdSave", "cmdClose")).PerformClick()
+                           End Sub, messages)
+            Next
+            Assert.Equal({"TC|Test Company|||", "TC|Test Company Sdn Bhd|Ipoh|05|2541234"}, seen)
+            Assert.Equal({"XtraFrmCompanyProfile", "Msg_COMPANY_ADD_COMPANY_OK_UPDATE", "XtraFrmCompanyProfile"}, messages)
+        End Using
+    End Sub
+
 End Class

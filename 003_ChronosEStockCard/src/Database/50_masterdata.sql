@@ -541,7 +541,12 @@ CREATE TABLE tblCompany (
     Desc_1 AS (StrCompanyName),
     Desc_2 nvarchar(255) NULL,
     Desc_3 nvarchar(255) NULL,
-    Desc_4 nvarchar(255) NULL
+    Desc_4 nvarchar(255) NULL,
+    -- the company profile's fields (XtraFrmCompanyProfile.LoadStateCountryList reads SELECT * under these names)
+    Address1 AS (StrStreet1), Address2 AS (StrStreet2), Address3 AS (StrStreet3), Address4 AS (StrStreet4),
+    City AS (StrCity), State AS (StrState), Country AS (StrCountry), PostCode AS (StrPostCode),
+    PhoneNo1 AS (StrPhoneNo), FaxNo1 AS (StrFaxNo), ContactPerson AS (StrContactPerson), Email AS (StrContactEmail),
+    Position AS (StrContactPosition), CompanyURL AS (StrCompanyURL), Note AS (NULLIF(btImag, 0)), RecGUID AS (btImag)
 );
 GO
 
