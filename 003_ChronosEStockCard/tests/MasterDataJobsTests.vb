@@ -288,8 +288,8 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
-    ' J17: the resource centre's company-profile node opens the current company's profile; the changed
-    ' fields are saved to tblCompany and the profile opened again shows them.
+    ' J17: the resource centre's company-profile node opens the current company's profile; an emptied
+    ' name is refused, the changed fields are saved to tblCompany and the profile opened again shows them.
     <Fact>
     Public Sub CompanyProfileIsEditedSavedAndReadBack()
         Using session = ProgramSession.Start()
@@ -302,7 +302,9 @@ Public Class MasterDataJobsTests
                                If Not TypeOf frm Is XtraFrmCompanyProfile Then Exit Sub
                                Dim field = Function(name As String) Member(Of Control)(frm, name)
                                seen.Add(String.Join("|", {"txtcompanyCode", "txtcompanyName", "txtCity", "txtPhoneStart", "txtPhoneNo"}.Select(Function(n) field(n).Text)))
+                               Dim save = Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdSave")
                                If change Then
+                                   field("txtcompanyName").Text = "" : save.PerformClick()
                                    field("txtcompanyName").Text = "Test Company Sdn Bhd" : field("txtCity").Text = "Ipoh"
                                    field("txtPhoneStart").Text = "05" : field("txtPhoneNo").Text = "2541234"
                                End If
@@ -310,7 +312,7 @@ Public Class MasterDataJobsTests
                            End Sub, messages)
             Next
             Assert.Equal({"TC|Test Company|||", "TC|Test Company Sdn Bhd|Ipoh|05|2541234"}, seen)
-            Assert.Equal({"XtraFrmCompanyProfile", "Msg_COMPANY_ADD_COMPANY_OK_UPDATE", "XtraFrmCompanyProfile"}, messages)
+            Assert.Equal({"XtraFrmCompanyProfile", "Msg_COMPANY_NAME_CANNOT_EMPTY", "Msg_COMPANY_ADD_COMPANY_OK_UPDATE", "XtraFrmCompanyProfile"}, messages)
         End Using
     End Sub
 
