@@ -133,11 +133,26 @@ Public Class ReportJobsTests
             ' table, which nothing writes.
             tab.RunReportSTRANS001(String.Empty)
             Assert.Contains(s.Messages, Function(m) m.Contains("'Stock_Movement_30000'"))
+
+            ' The stock transfer details node reads the company's transfer lines; the tab then shows
+            ' them only with a criteria table that no query fills (XtraUserctrlGC.40.vb:193).
+            s.Exec("SET IDENTITY_INSERT company ON; INSERT INTO company (company_id, company_name) VALUES (@p0, 'A'); SET IDENTITY_INSERT company OFF")
+            s.Exec("INSERT INTO document_label (company_id, label) VALUES (@p0, 'L')")
+            s.Exec("INSERT INTO document_codes (document_label_id, code) VALUES (1, 'TR')")
+            s.Exec("INSERT INTO application_settings (trans_type_stock_transfer) VALUES ('1')")
+            s.Exec("INSERT INTO document_data (document_codes_id, company_id, document_no, document_date) VALUES (1, @p0, 'TR-1', '2024-01-03')")
+            s.Exec("INSERT INTO document_data_child (document_data_id, item_code, quantity) VALUES (1, 'I2', 3)")
+            s.Messages.Clear()
+            s.Main.CallMenuReportToTab("รายงานคลัง", "", "รายงานคลัง", True, False, String.Empty, False)
+            CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC).MenuReportClick(XtraFrmReportList.ReportNameList.StockTransferDetail.ToString)
+            Dim transfers = CType(GetType(XtraUserctrlGC).GetField("m_dataSet", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(s.Tabs().SelectedTabPage.Tag), DataSet).Tables("StockTransferDetail")
+            Assert.Equal("TR-1", CStr(transfers.Rows.Cast(Of DataRow).Single()("document_no")))
+            Assert.Equal({"Msg_Title_INFO: msg_0012"}, s.Messages.ToArray())
         End Using
     End Sub
 
     ' J44: the item shelf-life summary lists the stock on hand per location, item and serial (the
-    ' available stock rows), with the item's description and expiry.
+    ' available stock rows), with the item's description and expiry; the stock card lists it too.
     <Fact>
     Public Sub ShelfLifeReportListsTheStockOnHand()
         Using s As New Session()
@@ -150,6 +165,13 @@ Public Class ReportJobsTests
             Dim row = Grid(tab, "gc").Rows.Cast(Of DataRow).Single()
             Assert.Equal({"A-01", "I1", "Bolt", "S1"}, {CStr(row("LO_NAME")), CStr(row("IT_CODE")), CStr(row("IT_NAME")), CStr(row("IB_SERIAL_NO"))})
             Assert.Equal(4.0, CDbl(row("IB_QUANTITY")))
+
+            ' The stock card node lists the same stock on hand per location and item.
+            s.Main.CallMenuReportToTab("รายงานคลัง", "", "รายงานคลัง", True, False, String.Empty, False)
+            CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC).MenuReportClick(XtraFrmReportList.ReportNameList.StockCard.ToString)
+            Dim card = Grid(CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC), "gc").Rows.Cast(Of DataRow).Single()
+            Assert.Equal({"A-01", "I1", "Bolt"}, {CStr(card("LO_CODE")), CStr(card("IT_CODE")), CStr(card("IT_NAME"))})
+            Assert.Equal(4.0, CDbl(card("IB_QUANTITY")))
             Assert.Empty(s.Messages)
         End Using
     End Sub
@@ -170,6 +192,12 @@ Public Class ReportJobsTests
             Assert.Equal({"B-01", "D-01"}, rows.Select(Function(r) CStr(r("LO_CODE"))).OrderBy(Function(c) c).ToArray())
             Assert.Equal("Bay 1", CStr(rows.First(Function(r) CStr(r("LO_CODE")) = "B-01")("LO_NAME")))
 
+            ' The location quantity report stops at its given SQL's empty WHERE (clsReports.7.vb:268).
+            s.Main.CallMenuReportToTab("รายงานคลัง", "", "รายงานคลัง", True, False, String.Empty, False)
+            CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC).MenuReportClick(XtraFrmReportList.ReportNameList.InventoryLocationQuantity.ToString)
+            Assert.StartsWith("Msg_Title_ERR: Incorrect syntax near ')'", s.Messages.First())
+            s.Messages.Clear()
+
             s.Exec("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, strItemUOM, intCompanyID) VALUES ('I1', 'Bolt', 'PCS', @p0)")
             s.Exec("INSERT INTO tblsupplier (sup_name) VALUES ('Acme')")
             s.Exec("INSERT INTO tblsupplierteximn (company_id, sup_id) VALUES (@p0, 1), (@p0 + 1, 1)")
@@ -185,13 +213,14 @@ Public Class ReportJobsTests
 
     ' J45: the month-end node opens the month-end tab in the main window (CallMonthEndReportToTabPage);
     ' Find runs RunReportIV007, whose month-end query (clsReports.GetMonthEndReport) sums per item,
-    ' store and lot the goods received in the month (goods-receiving lines). The tab then stops where
-    ' it reads the month-end rows' PKey column, which the month-end query does not select
-    ' (XtraUserCtrlMonthEnd.3.vb:102,121 vs clsReports.6.vb:20).
+    ' store and lot the goods received in the month (goods-receiving lines) and before it (its
+    ' opening balance, OPQty), each line keyed (PKey) by its item, store and lot. The tab then asks for the stock card lines of those keys, which
+    ' stops: the stock on hand (v_stock_balance) keeps no month-end key, sequence or transaction
+    ' date (AutoSeq, TransDate, Ref1Key: XtraUserCtrlMonthEnd.3.vb:102,108,122).
     <Fact>
     Public Sub MonthEndNodeOpensTheMonthEndTab()
         Using s As New Session()
-            s.Exec("INSERT INTO GoodsReceivingRevRelDetail (IDXID, ItemCode, StoreCode, LotNo, Qty, ReceivedDate, CompanyID) VALUES (1, 'I1', 'S1', 'L1', 4, '2024-01-05', @p0), (2, 'I1', 'S1', 'L1', 6, '2024-01-20', @p0), (3, 'I1', 'S1', 'L1', 9, '2024-02-01', @p0)")
+            s.Exec("INSERT INTO GoodsReceivingRevRelDetail (IDXID, ItemCode, StoreCode, LotNo, Qty, ReceivedDate, CompanyID) VALUES (1, 'I1', 'S1', 'L1', 4, '2024-01-05', @p0), (2, 'I1', 'S1', 'L1', 6, '2024-01-20', @p0), (3, 'I1', 'S1', 'L1', 9, '2024-02-01', @p0), (4, 'I1', 'S1', 'L2', 1, '2024-01-09', @p0), (5, 'I1', 'S1', 'L1', 2, '2023-11-10', @p0)")
             s.Main.CallMenuReportToTab("รายงานคลัง", "", "รายงานคลัง", True, False, String.Empty, False)
             Dim tab = CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC)
             tab.MenuReportClick(XtraFrmReportList.ReportNameList.InventoryMonthEndSummary.ToString)
@@ -202,10 +231,13 @@ Public Class ReportJobsTests
             Press(ctrl, "cmdFind")
 
             Dim monthEnd = CType(GetType(XtraUserCtrlMonthEnd).GetField("Cjp4rHGS8T", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(ctrl), DataSet).Tables("p_GetMonthEndReport")
-            Dim row = monthEnd.Rows.Cast(Of DataRow).Single()
+            Dim row = monthEnd.Rows.Cast(Of DataRow).First(Function(r) CStr(r("BatchNo")) = "L1")
             Assert.Equal({"I1", "S1", "L1"}, {CStr(row("ProductId")), CStr(row("StorageLocationId")), CStr(row("BatchNo"))})
             Assert.Equal(10.0, CDbl(row("GRQty")))
-            Assert.StartsWith("Msg_Title_ERR: 'column' argument cannot be null", s.Messages.First())
+            Assert.Equal(2.0, CDbl(row("OPQty")))
+            Assert.Equal("I1|S1|L1", CStr(row("PKey")))
+            Assert.Equal(2, monthEnd.Rows.Count)
+            Assert.StartsWith("Msg_Title_ERR: Invalid column name 'AutoSeq'", s.Messages.First())
         End Using
     End Sub
 
@@ -295,9 +327,9 @@ Public Class ReportJobsTests
 
     ' J42: a supplier payment's print button asks for the template in the document selector, which
     ' offers the layouts saved for the document type (table report) after "None"; the chosen layout
-    ' is read from the layout store. The preview then stops at the company heading: it reads the
-    ' columns CompanyName, Telephone, Fax, Address..Region (Common_StockCard.vb:137), while
-    ' Common.LookupCompanyProfile selects Name, TelNo, FaxNo, DisplayAddress (Common.7.vb:72).
+    ' is read from the layout store. The preview shows the company heading (the company profile,
+    ' Common.LookupCompanyProfile), the chosen layout's title and the payment. Its lines stop at
+    ' the ORDER BY column PurchasePayDetailID, which the payment lines lack (clsNewPurchasePayment.vb:773).
     <Fact>
     Public Sub PrintOffersTheTemplatesOfTheDocumentType()
         Using s As New Session()
@@ -317,12 +349,15 @@ Public Class ReportJobsTests
                              Press(f, "Ok")
                              Return True
                          End Function
+            s.Program.Execute("UPDATE tblCompany SET StrPhoneNo = '111', StrStreet1 = '1 Road, Bangkok' WHERE intCompanyID = @p0", Globals.g_CompanyID)
             ' As XtraFrmPurchasePayment's print button calls it for the payment shown.
-            Dim halt = Assert.Throws(Of ArgumentException)(Function() New clsPreviewSetting().PrintPrevieweStockCardReport(clsPreviewSetting.ReportTypeEnum.PurchasePayment, "7", s.Main.LookAndFeel))
+            Call New clsPreviewSetting().PrintPrevieweStockCardReport(clsPreviewSetting.ReportTypeEnum.PurchasePayment, "7", s.Main.LookAndFeel)
 
             Assert.Equal({"None", "Plain", "Voucher"}, offered.ToArray())
-            Assert.Contains("'Address'", halt.Message)
-            Assert.Empty(s.Messages)
+            Dim preview = s.Messages.Single()
+            For Each heading In {ProgramSession.CompanyName, "111", "1 Road, Bangkok", "Payment voucher", "Acme Supplies"}
+                Assert.Contains(heading, preview)
+            Next
         End Using
     End Sub
 
