@@ -71,10 +71,10 @@ Partial Public Class XtraFrmGeneralEditor
                 If strMode = "Add" Or strMode = "Copy" Then
 
                     pack.AddRow(packTbl)
-                    ' An insert counts as successful only when the result is exactly "OK". Any
-                    ' other result shows the failure message and exits before the refresh and
-                    ' close.
-                    If pack.Save <> "OK" Then
+                    ' An insert counts as successful only when the result is the class's own
+                    ' success answer. Any other result shows the failure message and exits
+                    ' before the refresh and close.
+                    If pack.Save <> "Packing table has been updated" Then
                         XtraMessageBox.Show(MyClass.LookAndFeel, Msg_COM_SAVE_FAILED, Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
 
@@ -92,16 +92,16 @@ Partial Public Class XtraFrmGeneralEditor
                     Dim UpdateRet As String
 
                     ' Update() returns a status string that is read differently from Save().
-                    ' "BadCon" shows the failure message, "OK" shows the no-record-updated
-                    ' message, and any other value counts as a successful save.
+                    ' The class's failure answer shows the failure message, its no-data answer
+                    ' the no-record-updated message, and any other value counts as a successful save.
                     UpdateRet = pack.Update()
 
                     ' Both early exits below skip CustomInfoOperation, the list refresh and the
                     ' close. The form stays open with the user's input intact.
-                    If UpdateRet = "BadCon" Then
+                    If UpdateRet = "Error While Updating Packing" Then
                         XtraMessageBox.Show(MyClass.LookAndFeel, Msg_COM_SAVE_FAILED, Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
-                    ElseIf UpdateRet = "OK" Then
+                    ElseIf UpdateRet = "No data need update" Then
                         XtraMessageBox.Show(MyClass.LookAndFeel, Msg_COM_NO_RECORD_UPDATE, Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
                         Exit Sub
                     End If
@@ -152,7 +152,7 @@ Partial Public Class XtraFrmGeneralEditor
                 If strMode = "Add" Or strMode = "Copy" Then
 
                     objPaymentTerm.AddInsertRow(objPaymentTermTbl)
-                    If objPaymentTerm.Save <> "OK" Then
+                    If objPaymentTerm.Save <> "Save payment term setting completed." Then
                         XtraMessageBox.Show(MyClass.LookAndFeel, Msg_COM_SAVE_FAILED, Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     End If
@@ -172,10 +172,10 @@ Partial Public Class XtraFrmGeneralEditor
 
                     UpdateRet = objPaymentTerm.Update()
 
-                    If UpdateRet = "BadCon" Then
+                    If UpdateRet = "Cannot Update payment term setting." Then
                         XtraMessageBox.Show(MyClass.LookAndFeel, Msg_COM_SAVE_FAILED, Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
-                    ElseIf UpdateRet = "OK" Then
+                    ElseIf UpdateRet = "There are found no payment term row to update." Then
                         XtraMessageBox.Show(MyClass.LookAndFeel, Msg_COM_NO_RECORD_UPDATE, Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
                         Exit Sub
                     End If
@@ -250,7 +250,7 @@ Partial Public Class XtraFrmGeneralEditor
                     If UpdateRet = "BadCon" Then
                         XtraMessageBox.Show(MyClass.LookAndFeel, Msg_COM_SAVE_FAILED, Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
-                    ElseIf UpdateRet = "OK" Then
+                    ElseIf UpdateRet = "Nothing" Then
                         XtraMessageBox.Show(MyClass.LookAndFeel, Msg_COM_NO_RECORD_UPDATE, Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
                         Exit Sub
                     End If
@@ -297,7 +297,7 @@ Partial Public Class XtraFrmGeneralEditor
 
 
                     objUOM.AddRow(objUOMTbl)
-                    If objUOM.Save <> "OK" Then
+                    If objUOM.Save <> "Saved" Then
                         XtraMessageBox.Show(MyClass.LookAndFeel, Msg_COM_SAVE_FAILED, Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     End If
@@ -314,10 +314,10 @@ Partial Public Class XtraFrmGeneralEditor
 
                     UpdateRet = objUOM.Update()
 
-                    If UpdateRet = "BadCon" Then
+                    If UpdateRet = "Rollback" Then
                         XtraMessageBox.Show(MyClass.LookAndFeel, Msg_COM_SAVE_FAILED, Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
-                    ElseIf UpdateRet = "OK" Then
+                    ElseIf UpdateRet = "NoRow" Then
                         XtraMessageBox.Show(MyClass.LookAndFeel, Msg_COM_NO_RECORD_UPDATE, Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
                         Exit Sub
                     End If
@@ -449,7 +449,7 @@ Partial Public Class XtraFrmGeneralEditor
 
 
                     objItemGroup.AddInsertRow(objItemGroupTbl)
-                    If objItemGroup.Save <> "OK" Then
+                    If objItemGroup.Save <> "Success" Then
                         XtraMessageBox.Show(MyClass.LookAndFeel, Msg_COM_SAVE_FAILED, Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     End If
@@ -466,7 +466,7 @@ Partial Public Class XtraFrmGeneralEditor
 
                     UpdateRet = objItemGroup.Update()
 
-                    If UpdateRet = "BadCon" Then
+                    If UpdateRet = "Fail" Then
                         XtraMessageBox.Show(MyClass.LookAndFeel, Msg_COM_SAVE_FAILED, Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     ElseIf UpdateRet = "OK" Then
@@ -518,7 +518,7 @@ Partial Public Class XtraFrmGeneralEditor
                 If strMode = "Add" Or strMode = "Copy" Then
 
                     objShippingMethod.AddInsertRow(objShippingMethodTbl)
-                    If objShippingMethod.Save <> "OK" Then
+                    If objShippingMethod.Save <> "eSC_SaveSuccessful" Then
                         XtraMessageBox.Show(MyClass.LookAndFeel, Msg_COM_SAVE_FAILED, Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     End If
@@ -535,10 +535,10 @@ Partial Public Class XtraFrmGeneralEditor
 
                     UpdateRet = objShippingMethod.Update()
 
-                    If UpdateRet = "BadCon" Then
+                    If UpdateRet = "eSC_PleaseResumeLater" Then
                         XtraMessageBox.Show(MyClass.LookAndFeel, Msg_COM_SAVE_FAILED, Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
-                    ElseIf UpdateRet = "OK" Then
+                    ElseIf UpdateRet = "eSC_NoChange" Then
                         XtraMessageBox.Show(MyClass.LookAndFeel, Msg_COM_NO_RECORD_UPDATE, Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
                         Exit Sub
                     End If
@@ -587,7 +587,7 @@ Partial Public Class XtraFrmGeneralEditor
 
 
                     objShipmentTerm.AddInsertRow(objShipmentTermTbl)
-                    If objShipmentTerm.Save <> "OK" Then
+                    If objShipmentTerm.Save <> "TR_OK" Then
                         XtraMessageBox.Show(MyClass.LookAndFeel, Msg_COM_SAVE_FAILED, Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     End If
@@ -604,7 +604,7 @@ Partial Public Class XtraFrmGeneralEditor
 
                     UpdateRet = objShipmentTerm.Update()
 
-                    If UpdateRet = "BadCon" Then
+                    If UpdateRet = "Problems writing to Database, Please contact your Administrator." Then
                         XtraMessageBox.Show(MyClass.LookAndFeel, Msg_COM_SAVE_FAILED, Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     ElseIf UpdateRet = "OK" Then
