@@ -118,9 +118,9 @@ Partial Public Class XtraFrmCustomer
     ''' 0 when the entry may be saved.
     ''' </summary>
     Private Function ShowMessage_Load() As Integer
-        ' "Create" and "DUPLICATE" count as new records, so any code already in the company is
+        ' "Add" and "DUPLICATE" count as new records, so any code already in the company is
         ' rejected. Any other mode is treated as an edit.
-        If m_mode = "Create" Or m_mode = "DUPLICATE" Then
+        If m_mode = "Add" Or m_mode = "DUPLICATE" Then
             If txtcustCode.Text.Trim = String.Empty Then
                 ToolTipCustomer.ShowHint(My.Resources.Msg_CUSTOMER_CODE_CANNOT_EMPTY, My.Resources.Msg_Title_ERR, txtcustCode, DevExpress.Utils.ToolTipLocation.RightBottom)
                 Return -1
@@ -136,10 +136,10 @@ Partial Public Class XtraFrmCustomer
                 Return -1
             Else
                 ' In edit mode, the duplicate lookup runs only when the trimmed code differs from
-                ' the loaded row's cust_code. Keeping the record's own code therefore never counts
+                ' the loaded row's customer_code. Keeping the record's own code therefore never counts
                 ' as a duplicate. With no FocusedRow, no duplicate lookup is made.
                 If Not OriginalDr Is Nothing Then
-                    If OriginalDr.Item("cust_code").ToString.Trim <> txtcustCode.Text.Trim Then
+                    If OriginalDr.Item("customer_code").ToString.Trim <> txtcustCode.Text.Trim Then
                         If Common.IsCustomerCodeDuplicate(App.DB, txtcustCode.Text, App.CompanyID) Then
                             ToolTipCustomer.ShowHint(My.Resources.Msg_CUSTOMER_DUPLICATE_CODE, My.Resources.Msg_Title_ERR, txtcustCode, DevExpress.Utils.ToolTipLocation.RightBottom)
                             Return -1
@@ -205,7 +205,7 @@ Partial Public Class XtraFrmCustomer
     End Property
 
     ''' <summary>
-    ''' The row being edited. Its cust_code is the baseline for the duplicate check in edit modes.
+    ''' The row being edited. Its customer_code is the baseline for the duplicate check in edit modes.
     ''' </summary>
     Public Property FocusedRow() As DataRow
         Set(ByVal value As DataRow)
@@ -260,7 +260,7 @@ Partial Public Class XtraFrmCustomer
 #End Region
 
     ''' <summary>
-    ''' "Create" and "DUPLICATE" (exact text) make ShowMessage_Load treat the entry as new. Any
+    ''' "Add" and "DUPLICATE" (exact text) make ShowMessage_Load treat the entry as new. Any
     ''' other value is treated as an edit.
     ''' </summary>
     Public Property TableMode() As String

@@ -37,9 +37,7 @@ Partial Public Class XtraFrmCustomer
         ElseIf EstrFromWhere = "ReUse" Then
             Me.Text = My.Resources.String_XtraFrmCustomer_Reuse_Customer_Text
             If EobjInfo IsNot Nothing Then
-                ' In reuse mode the code box shows the stored description, but the ID is still
-                ' resolved from Cu_Code.
-                Me.txtcustCode.Text = EobjInfo("Cu_Edesc").ToString
+                Me.txtcustCode.Text = EobjInfo("Cu_Code").ToString
                 If Convert.IsDBNull(EobjInfo("CustomerID")) OrElse (EobjInfo("CustomerID").ToString.Trim = String.Empty) Then
                     EobjInfo("CustomerID") = CStr(GetIDValue(g_dbConn, "CustomerID", EobjInfo("Cu_Code").ToString, g_dbTrans))
                 End If

@@ -237,16 +237,16 @@ Partial Public Class XtraFrmCustomer
 
                 Dim strSave As String = objCustomerOp.Save()
 
-                ' "Error" and "CodeExisted" both show the same failure and leave the form open.
-                If strSave = "Error" Then
+                ' "Save Customer Fail" and "CodeExisted" both show the same failure and leave the form open.
+                If strSave = "Save Customer Fail" Then
                     XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_COM_SAVE_FAILED, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
                 ElseIf strSave = "CodeExisted" Then
                     XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_COM_SAVE_FAILED, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
-                ElseIf strSave = "Successful." Then
+                ElseIf strSave = "Save Customer Successful" Then
                     ' The customer count is raised by one only when the result is exactly
-                    ' "Successful.".
+                    ' "Save Customer Successful".
                     IsSaved = True
                     gEnv.Engine.SetCustCount(1)
                     XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_COM_SAVE_OK, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -254,18 +254,18 @@ Partial Public Class XtraFrmCustomer
                 End If
 
             ElseIf Me.tbState = "Edit" Or Me.tbState = "E" Then
-                ' Edit needs CurPosDr loaded with the customer's intCustID.
-                objCustomer.intCustID = CInt(CurPosDr.Item("intCustID").ToString)
+                ' Edit needs CurPosDr loaded with the customer's customer_id.
+                objCustomer.intCustID = CInt(CurPosDr.Item("customer_id").ToString)
                 objCustomerOp.AddUpdateRow(objCustomer)
 
                 Dim strEdit As String = objCustomerOp.Update
-                If strEdit = "Error" Then
+                If strEdit = "Update Customer Fail" Then
                     XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_COM_SAVE_FAILED, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Exit Sub
                 ElseIf strEdit = "ModifiedDateChanged" Then
                     XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_COM_SAVE_FAILED, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Exit Sub
-                ElseIf strEdit = "Successful." Then
+                ElseIf strEdit = "Update Customer Successful" Then
                     XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_COM_SAVE_OK, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
 
@@ -287,7 +287,7 @@ Partial Public Class XtraFrmCustomer
             Dim dr As DataRow = Me.dsCust.Tables(0).NewRow
             ' The ID is read back by customer code, so this must run after the insert has been
             ' saved.
-            dr.Item("intCustID") = Common.GetIDValue(gCompConnectionString, "intCustID", txtcustCode.Text.Trim, gCompID)
+            dr.Item("customer_id") = Common.GetIDValue(gCompConnectionString, "intCustID", txtcustCode.Text.Trim, gCompID)
             Me.getDatatoDaTa(dr)
             dsCust.Tables(0).Rows.Add(dr)
             ' Accepts the new row so dsCust does not treat it as a pending insert.
@@ -316,54 +316,18 @@ Partial Public Class XtraFrmCustomer
     End Sub
 
     ''' <summary>
-    ''' Copies form values into a list row. Currency and payment term take the lookups' display
-    ''' text, not the saved EditValue. A Nothing row is ignored.
+    ''' Copies form values into a row of the customer list (Common.LookupCustomer), which holds the
+    ''' code, name, contact, phone, fax and e-mail of what the form shows. A Nothing row is ignored.
     ''' </summary>
     Private Sub getDatatoDaTa(ByRef getDr As DataRow)
 
         If Not getDr Is Nothing Then
-            getDr.Item("strCustCode") = txtcustCode.Text.Trim
-            getDr.Item("strCustName") = txtCustName.Text.Trim
-            If Not LookUpCustGroup.EditValue Is Nothing Then
-                getDr.Item("strCustGroup") = LookUpCustGroup.EditValue.ToString
-            Else
-                getDr.Item("strCustGroup") = String.Empty
-            End If
-            If Not LookUpCurrency.EditValue Is Nothing Then
-                getDr.Item("strCustCurr") = LookUpCurrency.Text.Trim
-            Else
-                getDr.Item("strCustCurr") = String.Empty
-            End If
-            If Not LookUpPaymentTerm.EditValue Is Nothing Then
-                getDr.Item("strPaymentTerm") = LookUpPaymentTerm.Text.Trim
-            Else
-                getDr.Item("strPaymentTerm") = String.Empty
-            End If
-            getDr.Item("strStreet1") = txtAddress1.Text.Trim
-            getDr.Item("strStreet2") = txtAddress2.Text.Trim
-            getDr.Item("strStreet3") = txtAddress3.Text.Trim
-            getDr.Item("strStreet4") = txtAddress4.Text.Trim
-
-            getDr.Item("strCity") = txtCity.Text.Trim
-            If cmbCountry.EditValue Is Nothing Then
-                getDr.Item("strCountry") = String.Empty
-            Else
-                getDr.Item("strCountry") = cmbCountry.EditValue.ToString.Trim
-            End If
-
-            If cmbState.EditValue Is Nothing Then
-                getDr.Item("strState") = String.Empty
-            Else
-                getDr.Item("strState") = cmbState.EditValue.ToString.Trim
-            End If
-
-            getDr.Item("strPhoneNo") = txtPhoneStart.Text.Trim & "-" & txtPhoneno.Text.Trim
-            getDr.Item("strFaxNo") = txtfaxStart.Text.Trim & "-" & txtfaxno.Text.Trim
-            getDr.Item("strUrl") = txtUrl.Text.Trim
-            getDr.Item("strContactPerson") = txtContactPerson.Text.Trim
-            getDr.Item("strContactEmail") = txtEmail.Text.Trim
-            getDr.Item("strContactPosition") = txtPosition.Text.Trim
-            getDr.Item("strPostCode") = txtPostCode.Text.Trim
+            getDr.Item("customer_code") = txtcustCode.Text.Trim
+            getDr.Item("customer_name") = txtCustName.Text.Trim
+            getDr.Item("phone_no_1_contact") = txtPhoneStart.Text.Trim & "-" & txtPhoneno.Text.Trim
+            getDr.Item("fax_no_1_contact") = txtfaxStart.Text.Trim & "-" & txtfaxno.Text.Trim
+            getDr.Item("contact_person") = txtContactPerson.Text.Trim
+            getDr.Item("email") = txtEmail.Text.Trim
         End If
     End Sub
 

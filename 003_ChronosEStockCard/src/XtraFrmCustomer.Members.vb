@@ -47,9 +47,13 @@ Partial Public Class XtraFrmCustomer
         End Get
     End Property
 
+    ''' <summary>
+    ''' The customer's row in the list (FocusedRow, a row of the active or the void list) that the save
+    ''' writes the saved values into and loads into the list (SaveCurPos).
+    ''' </summary>
     Private ReadOnly Property CurPosDr As DataRow
         Get
-            Return EobjInfo
+            Return OriginalDr
         End Get
     End Property
 
@@ -98,11 +102,11 @@ Partial Public Class XtraFrmCustomer
         Get
             If m_dsView Is Nothing Then
                 m_dsView = New DataSet
-                If OriginalDr IsNot Nothing AndAlso OriginalDr.Table.Columns.Contains("intCustID") Then
-                    Using cmd As New SqlCommand("SELECT c.intItemID, i.strItemCode AS StrItemCode, i.strItemDesc AS StrItemDesc, c.ItemUOM AS uom, u.strCode AS StrUOM, c.LocalItemPrice " & _
+                If OriginalDr IsNot Nothing Then
+                    Using cmd As New SqlCommand("SELECT c.intItemID, i.strItemCode AS StrItemCode, i.strItemDesc AS StrItemDesc, c.ItemUOM AS uom, u.strUOMCode AS StrUOM, c.LocalItemPrice " & _
                                                 "FROM CustomerItemInfo c LEFT JOIN ITEM_MASTER_INFO i ON i.intItemId = c.intItemID LEFT JOIN tbUOM u ON u.intUOMID = c.ItemUOM " & _
                                                 "WHERE c.intCustID = @CustID AND c.intCompanyID = @CompanyID")
-                        cmd.Parameters.AddWithValue("@CustID", OriginalDr("intCustID"))
+                        cmd.Parameters.AddWithValue("@CustID", OriginalDr(clsCustomer.Column.RUN_NO))
                         cmd.Parameters.AddWithValue("@CompanyID", g_CompanyID)
                         m_eStock.OpenDB()
                         cmd.Connection = m_eStock.DBConnection

@@ -184,10 +184,10 @@ Partial Public Class XtraUserCtrlGeneralViewer
                 f.TableMode = ActionMode
                 f.ShowDialog()
                 If Not XtraTabCtrlViewer.SelectedTabPage Is XtraTabPageActiveList Then
-                    Dim obj As DataRow() = _ds.Tables("itemcustomer").Select("customerid='" + EscapeQuote(_dr("customerid").ToString) + "'")
+                    Dim obj As DataRow() = _ds.Tables(Tables.LookupCustomer).Select(LookupCustomerCols.customerId + "='" + EscapeQuote(_dr(LookupCustomerCols.customerId).ToString) + "'")
                     If obj.Length > 0 Then
-                        If _voidDs.Tables.Contains("itemcustomer") Then
-                            _voidDs.Tables("itemcustomer").Rows.Remove(_dr)
+                        If _voidDs.Tables.Contains(Tables.LookupCustomer) Then
+                            _voidDs.Tables(Tables.LookupCustomer).Rows.Remove(_dr)
                         End If
                     End If
                     obj = Nothing

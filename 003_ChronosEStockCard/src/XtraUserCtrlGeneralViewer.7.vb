@@ -209,13 +209,13 @@ Partial Class XtraUserCtrlGeneralViewer
                     Exit Sub
                 End If
 
-                If xCustomerBiz.Void(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).Item(xCustomerBiz.Column.RUN_NO)) = "T" Then
+                If xCustomerBiz.Void(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).Item(xCustomerBiz.Column.RUN_NO)) = "Void Customer Successful" Then
                     XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_GENERAL_VIEWER_VOID_CUSTOMER, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Dim newRow As DataRow
-                    newRow = Me.xDataSet.Tables("vew_TxData_11").NewRow()
+                    newRow = Me.xDataSet.Tables(Tables.LookupCustomer).NewRow()
                     newRow.ItemArray = Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).ItemArray
-                    Me.xDataSet.Tables("vew_TxData_11").Rows.Add(newRow)
-                    Me.xDataSet.Tables("vew_TxData_11").AcceptChanges()
+                    Me.xDataSet.Tables(Tables.LookupCustomer).Rows.Add(newRow)
+                    Me.xDataSet.Tables(Tables.LookupCustomer).AcceptChanges()
 
                     Me.xGridDataSet.Tables(0).Rows.Remove(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle))
                     Me.xGridDataSet.Tables(0).AcceptChanges()

@@ -410,7 +410,7 @@ Public Class clsCustomer
         da.InsertCommand.CommandType = CommandType.Text
         da.InsertCommand.CommandText = "UPDATE CustomerInfo SET intStatusID=-10 WHERE intCustID=" & CustomerID & "  UPDATE CustomerInfo SET intStatusID=-10 WHERE strCustCode=(SELECT strCustCode FROM CustomerInfo WHERE intCustID=" & CustomerID & ")"
         iRowEffect = da.InsertCommand.ExecuteNonQuery
-        If iRowEffect <> -1 Then
+        If iRowEffect = -1 Then
             da.Dispose()
             Me.myDBSetting.CloseDB()
             Return "Void Customer Fail"

@@ -65,11 +65,12 @@ Public Class MasterDataJobsTests
     End Sub
 
     <Fact>
-    Public Sub CustomerIsAddedInTheEditorAndListed()
+    Public Sub CustomerIsAddedEditedAndVoided()
         Using session = ProgramSession.Start()
             Dim main = LogIn(session)
             Click(main, "nvCustomer")
             Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, "ucCOG")
+            Dim grid = Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData")
             Dim messages As New List(Of String)
             WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdNew").PerformClick(),
                        Sub(frm)
@@ -78,54 +79,72 @@ Public Class MasterDataJobsTests
                            Member(Of Control)(editor, "txtcustCode").Text = "C001"
                            Member(Of Control)(editor, "txtCustName").Text = "First Customer"
                            Member(Of DevExpress.XtraEditors.BaseEdit)(editor, "LookUpCurrency").EditValue = "MYR"
-                           Try
-                               Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdSave").PerformClick()
-                           Catch ex As ArgumentException
-                               ' The save mirrors the row into the list under CustomerInfo's column
-                               ' names (SaveCurPos), which the list (Common.LookupCustomer) does not have.
-                               messages.Add(ex.Message)
-                           End Try
+                           Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdSave").PerformClick()
                            If editor.Visible Then Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdClose").PerformClick()
                        End Sub, messages)
-            ' The list is read again when its entry is clicked again.
-            Click(main, "nvCustomer")
-            Dim list = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView)
-            Assert.True(list.Count = 1, String.Join(" | ", messages))
-            Assert.Equal({"C001"}, list.Cast(Of DataRowView).Select(Function(r) CStr(r("customer_code"))).ToArray())
-            ' Modify opens the editor on the focused customer, filled from its row. (Its save stops where the
-            ' checks read the list row as cust_code, XtraFrmCustomer.2.vb:142, and the list has customer_code.)
+            ' The save mirrors the new customer into the list the grid shows.
+            Dim list = CType(grid.DataSource, DataView)
+            Assert.True(messages.Contains("Msg_COM_SAVE_OK"), String.Join(" | ", messages))
+            Assert.Equal({"C001 First Customer"}, list.Cast(Of DataRowView).Select(Function(r) r("customer_code").ToString() & " " & r("customer_name").ToString()).ToArray())
+            ' Modify opens the editor on the focused customer, filled from its row; a new name is saved
+            ' and shown in the list.
             Dim shown As String = Nothing
+            messages.Clear()
             Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(viewer, "GridViewData").FocusedRowHandle = 0
             WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdModify").PerformClick(),
                        Sub(frm)
                            Dim editor = TryCast(frm, XtraFrmCustomer)
                            If editor Is Nothing Then Exit Sub
                            shown = Member(Of Control)(editor, "txtcustCode").Text & " " & Member(Of Control)(editor, "txtCustName").Text & " " & CStr(Member(Of DevExpress.XtraEditors.BaseEdit)(editor, "LookUpCurrency").EditValue)
-                           Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdClose").PerformClick()
+                           Member(Of Control)(editor, "txtCustName").Text = "Renamed Customer"
+                           Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdSave").PerformClick()
+                           If editor.Visible Then Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdClose").PerformClick()
                        End Sub, messages)
             Assert.Equal("C001 First Customer MYR", shown)
-            ' Void (for a user with the customer file's privilege) voids the focused customer; the list read
-            ' again no longer holds it among the active ones. The viewer waits for "T" where clsCustomer.Void
-            ' answers in words (XtraUserCtrlGeneralViewer.7.vb:212), so the grid keeps the row until then.
+            Assert.True(messages.Contains("Msg_COM_SAVE_OK"), String.Join(" | ", messages))
+            Assert.Equal("Renamed Customer", CStr(session.Scalar("SELECT strCustName FROM CustomerInfo WHERE strCustCode = 'C001'")))
+            Assert.Equal({"Renamed Customer"}, list.Cast(Of DataRowView).Select(Function(r) r("customer_name").ToString()).ToArray())
+            ' Void (for a user with the customer file's privilege) voids the focused customer: the row
+            ' leaves the active list and stays out of it when the list is read again.
             session.Execute("INSERT INTO Privileges (Code, Name) VALUES ('Customer', 'Customer')")
             session.Execute("INSERT INTO VerifyGroupForUser (UserID, CompanyID, GroupName, Code) VALUES (@p0, @p1, 'Administrator', 'Customer')", Globals.g_CurrentUser.UserID, Globals.g_CompanyID)
             Globals.g_CurrentUser.ReadPrivileges(Globals.g_CompanyID)
+            messages.Clear()
             Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(viewer, "GridViewData").FocusedRowHandle = 0
             WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdVoid").PerformClick(), Sub(frm) frm.Close(), messages)
             Assert.True(-10 = CInt(session.Scalar("SELECT intStatusID FROM CustomerInfo WHERE strCustCode = 'C001'")), String.Join(" | ", messages))
+            Assert.Equal(0, CType(grid.DataSource, DataView).Count)
             Click(main, "nvCustomer")
-            Assert.Equal(0, CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView).Count)
+            Assert.Equal(0, CType(grid.DataSource, DataView).Count)
+            ' Reuse on the void tab opens the editor on the void customer (its code kept); saving it makes
+            ' it active again, in the active list.
+            Member(Of DevExpress.XtraTab.XtraTabControl)(viewer, "XtraTabCtrlViewer").SelectedTabPage = Member(Of DevExpress.XtraTab.XtraTabPage)(viewer, "XtraTabPageVoidList")
+            Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(viewer, "GridViewVoidItemList").FocusedRowHandle = 0
+            messages.Clear()
+            WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdReuse").PerformClick(),
+                       Sub(frm)
+                           Dim editor = TryCast(frm, XtraFrmCustomer)
+                           If editor Is Nothing Then Exit Sub
+                           shown = Member(Of Control)(editor, "txtcustCode").Text
+                           Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdSave").PerformClick()
+                           If editor.Visible Then Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdClose").PerformClick()
+                       End Sub, messages)
+            Assert.True("C001" = shown, String.Join(" | ", messages))
+            Assert.True(1 = CInt(session.Scalar("SELECT intStatusID FROM CustomerInfo WHERE strCustCode = 'C001'")), String.Join(" | ", messages))
+            Assert.Equal({"C001"}, CType(grid.DataSource, DataView).Cast(Of DataRowView).Select(Function(r) CStr(r("customer_code"))).ToArray())
         End Using
     End Sub
 
-    ' A customer without a code is not saved: the editor shows its hint and stays open.
+    ' A customer without a code, or with a code the company already has, is not saved: the editor
+    ' shows its hint and stays open.
     <Fact>
-    Public Sub CustomerWithoutCodeIsNotSaved()
+    Public Sub CustomerWithoutCodeOrWithATakenCodeIsNotSaved()
         Using session = ProgramSession.Start()
             Dim main = LogIn(session)
+            session.Execute("INSERT INTO CustomerInfo (strCustCode, strCustName, intCompanyID, intStatusID) VALUES ('C001', 'First', @p0, 1)", Globals.g_CompanyID)
             Click(main, "nvCustomer")
             Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, "ucCOG")
-            Dim stayedOpen As Boolean
+            Dim stayedOpen As New List(Of Boolean)
             WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdNew").PerformClick(),
                        Sub(frm)
                            Dim editor = TryCast(frm, XtraFrmCustomer)
@@ -133,11 +152,14 @@ Public Class MasterDataJobsTests
                            Member(Of Control)(editor, "txtCustName").Text = "No Code"
                            Member(Of DevExpress.XtraEditors.BaseEdit)(editor, "LookUpCurrency").EditValue = "MYR"
                            Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdSave").PerformClick()
-                           stayedOpen = editor.Visible
+                           stayedOpen.Add(editor.Visible)
+                           Member(Of Control)(editor, "txtcustCode").Text = "c001"
+                           Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdSave").PerformClick()
+                           stayedOpen.Add(editor.Visible)
                            Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdClose").PerformClick()
                        End Sub, New List(Of String))
-            Assert.True(stayedOpen)
-            Assert.Equal(0, CInt(session.Scalar("SELECT COUNT(*) FROM CustomerInfo")))
+            Assert.Equal({True, True}, stayedOpen.ToArray())
+            Assert.Equal(1, CInt(session.Scalar("SELECT COUNT(*) FROM CustomerInfo")))
         End Using
     End Sub
 
@@ -193,9 +215,8 @@ Public Class MasterDataJobsTests
     End Sub
 
     ' J11: a unit (resource centre's unit node) and a shipping method (its shipper node) are added in the
-    ' general editor and listed. Both saves write the row and then stop, as the first commit has them: the
-    ' editor takes only "OK" as success and clsUOM.Save answers "Saved" (XtraFrmGeneralEditor.3.vb:300), and
-    ' clsShippingMethod.Save commits a transaction it never began (clsShippingMethod.vb:182).
+    ' general editor and listed. The unit's save is told as saved; the shipping method's save writes the
+    ' row and then stops: its SQL commits a transaction it never began (clsShippingMethod.vb:182).
     <Fact>
     Public Sub UnitAndShippingMethodAreAddedInTheGeneralEditorAndListed()
         Using session = ProgramSession.Start()
@@ -219,6 +240,7 @@ Public Class MasterDataJobsTests
                                End Try
                                If editor.Visible Then Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdClose").PerformClick()
                            End Sub, messages)
+                If screen.Code = "PCS" Then Assert.True(messages.Contains("Msg_COM_SAVE_OK"), String.Join(" | ", messages))
                 Assert.True(1 = CInt(session.Scalar("SELECT COUNT(*) FROM " & screen.Table & " WHERE " & If(screen.Table = "tbUOM", "strUOMCode", "strCode") & " = @p0", screen.Code)), screen.Code & ": " & String.Join(" | ", messages))
                 main.CallSettingsScreen(screen.Node)
                 Dim list = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView)

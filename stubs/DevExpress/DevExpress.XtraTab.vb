@@ -251,7 +251,8 @@ Namespace DevExpress.XtraTab
                 Return TryCast(MyBase.SelectedTab, XtraTabPage)
             End Get
             Set(value As XtraTabPage)
-                If value IsNot Nothing AndAlso MyBase.TabPages.Contains(value) Then MyBase.SelectedTab = value
+                ' Mono's TabControl tells of a new selection only once its window exists.
+                If value IsNot Nothing AndAlso MyBase.TabPages.Contains(value) Then MyBase.SelectedTab = value : CheckSelectionChanged()
             End Set
         End Property
         Public Property SelectedTabPageIndex As Integer

@@ -728,7 +728,8 @@ SELECT intCustID AS customer_id, strCustCode AS customer_code, strCustName AS cu
     CAST(NULL AS nvarchar(50)) AS created_by, dtModifiedDate AS updated_date, CAST(NULL AS nvarchar(50)) AS updated_by,
     intCompanyID AS company_id,
     -- the customer screen's names for the customer it edits (XtraFrmCustomer.InitializeData, GetCustInformation, the save's intCustID)
-    intCustID, intCustID AS CustomerID, strCustCode AS Cu_Code, strCustName AS Cu_Edesc,
+    -- and for the code check of its save (Common.IsCustomerCodeDuplicate)
+    intCustID, intCustID AS CustomerID, intCustID AS ID, strCustCode AS CustCode, intCompanyID AS CompanyId, strCustCode AS Cu_Code, strCustName AS Cu_Edesc,
     strStreet1 AS Address1, strStreet2 AS Address2, strStreet3 AS Address3, strStreet4 AS Address4, strCity AS City,
     strState AS Region, strCustGroup AS Class, strPaymentTerm AS [Payment Terms], strCustCurr AS Currency, strUrl AS WebSite,
     strCountry AS Country, strPostCode AS ZIPCode, strPhoneNo AS Telephone, strFaxNo AS Fax, strContactPerson AS Attention,
