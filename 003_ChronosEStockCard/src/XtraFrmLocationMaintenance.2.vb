@@ -4,7 +4,12 @@ Imports DevExpress.XtraEditors
 Partial Public Class XtraFrmLocationMaintenance
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Private DS As DataSet
+    ''' <summary>The location list the rack dialog edits is the one the grid shows (dsLocation).</summary>
+    Private ReadOnly Property DS As DataSet
+        Get
+            Return dsLocation
+        End Get
+    End Property
     Private m_mnuDeleteRack As System.Windows.Forms.MenuItem
     Private LocationDS As DataSet
     Private LocationDV As DataView

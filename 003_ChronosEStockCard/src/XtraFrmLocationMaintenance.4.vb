@@ -16,7 +16,12 @@ Imports System.IO
 Partial Public Class XtraFrmLocationMaintenance
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Private datsLocation As DataSet
+    ''' <summary>The location list the save checks and writes is the one the grid edits (dsLocation).</summary>
+    Private ReadOnly Property datsLocation As DataSet
+        Get
+            Return dsLocation
+        End Get
+    End Property
 
 
     Private IsDataChanged As Boolean
