@@ -118,9 +118,9 @@ Partial Public Class XtraFrmCustomer
     ''' 0 when the entry may be saved.
     ''' </summary>
     Private Function ShowMessage_Load() As Integer
-        ' "Add" and "DUPLICATE" count as new records, so any code already in the company is
+        ' "Add" and "Copy" count as new records, so any code already in the company is
         ' rejected. Any other mode is treated as an edit.
-        If m_mode = "Add" Or m_mode = "DUPLICATE" Then
+        If m_mode = "Add" Or m_mode = "Copy" Then
             If txtcustCode.Text.Trim = String.Empty Then
                 ToolTipCustomer.ShowHint(My.Resources.Msg_CUSTOMER_CODE_CANNOT_EMPTY, My.Resources.Msg_Title_ERR, txtcustCode, DevExpress.Utils.ToolTipLocation.RightBottom)
                 Return -1
@@ -260,7 +260,7 @@ Partial Public Class XtraFrmCustomer
 #End Region
 
     ''' <summary>
-    ''' "Add" and "DUPLICATE" (exact text) make ShowMessage_Load treat the entry as new. Any
+    ''' "Add" and "Copy" (exact text) make ShowMessage_Load treat the entry as new. Any
     ''' other value is treated as an edit.
     ''' </summary>
     Public Property TableMode() As String

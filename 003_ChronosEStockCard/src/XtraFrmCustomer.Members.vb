@@ -72,12 +72,13 @@ Partial Public Class XtraFrmCustomer
     End Property
 
     ''' <summary>
-    ''' The editing mode (TableMode) as the save reads it: Add, Edit or Copy; reusing a void
-    ''' customer saves it as an edit.
+    ''' The editing mode (TableMode) as the save reads it: Add or Edit; reusing a void customer
+    ''' saves it as an edit, a copy is saved as a new customer.
     ''' </summary>
     Private ReadOnly Property tbState As String
         Get
             If m_mode = "Reuse" Then Return "Edit"
+            If m_mode = "Copy" Then Return "Add"
             Return m_mode
         End Get
     End Property

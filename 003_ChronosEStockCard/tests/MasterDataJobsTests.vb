@@ -163,6 +163,36 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
+    ' Copy opens the editor filled from the focused customer; under the same code it is refused, under
+    ' a new code it is saved as a new customer and listed beside the first.
+    <Fact>
+    Public Sub CopiedCustomerIsSavedUnderItsNewCode()
+        Using session = ProgramSession.Start()
+            Dim main = LogIn(session)
+            session.Execute("INSERT INTO CustomerInfo (strCustCode, strCustName, strCustCurr, intCompanyID, intStatusID) VALUES ('C001', 'First', 'MYR', @p0, 1)", Globals.g_CompanyID)
+            Click(main, "nvCustomer")
+            Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, "ucCOG")
+            Dim messages As New List(Of String)
+            Dim stayedOpen As Boolean
+            Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(viewer, "GridViewData").FocusedRowHandle = 0
+            WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdCopy").PerformClick(),
+                       Sub(frm)
+                           Dim editor = TryCast(frm, XtraFrmCustomer)
+                           If editor Is Nothing Then Exit Sub
+                           Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdSave").PerformClick()
+                           stayedOpen = editor.Visible
+                           Member(Of Control)(editor, "txtcustCode").Text = "C002"
+                           Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdSave").PerformClick()
+                           If editor.Visible Then Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdClose").PerformClick()
+                       End Sub, messages)
+            Assert.True(stayedOpen)
+            Assert.True(messages.Contains("Msg_COM_SAVE_OK"), String.Join(" | ", messages))
+            Assert.Equal("First", CStr(session.Scalar("SELECT strCustName FROM CustomerInfo WHERE strCustCode = 'C002'")))
+            Dim list = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView)
+            Assert.Equal({"C001", "C002"}, list.Cast(Of DataRowView).Select(Function(r) CStr(r("customer_code"))).ToArray())
+        End Using
+    End Sub
+
     ' J11: the payment terms of the resource centre's tree: New opens the general editor, which saves
     ' the term (clsPaymentTerm); the list and the customer screen's payment-term box list it.
     <Fact>
