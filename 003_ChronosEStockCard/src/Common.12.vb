@@ -200,7 +200,7 @@ Partial Public Class Common
                         "fax_no_2_contact, email, address_id_delivery1, phone_no_1_delivery1, phone_no_2_delivery1, fax_no_1_delivery1, fax_no_2_delivery1, email_delivery1, " & _
                         "address_id_delivery2, phone_no_1_delivery2, phone_no_2_delivery2, fax_no_1_delivery2, fax_no_2_delivery2, email_delivery2, future_date, active, purchaser_bussiness_entity, " & _
                         "created_date, created_by, updated_date, updated_by FROM " & tbCustomer & _
-                        " WHERE company_id = " & CompanyID & " ORDER BY customer_code ASC"
+                        " WHERE active = 0 AND company_id = " & CompanyID & " ORDER BY customer_code ASC"
             da.SelectCommand.CommandText = SQLstr
             da.Fill(ds, strCustomer)
         End If

@@ -109,6 +109,7 @@ Public Class MasterDataJobsTests
             session.Execute("INSERT INTO Privileges (Code, Name) VALUES ('Customer', 'Customer')")
             session.Execute("INSERT INTO VerifyGroupForUser (UserID, CompanyID, GroupName, Code) VALUES (@p0, @p1, 'Administrator', 'Customer')", Globals.g_CurrentUser.UserID, Globals.g_CompanyID)
             Globals.g_CurrentUser.ReadPrivileges(Globals.g_CompanyID)
+            Click(main, "nvCustomer")
             messages.Clear()
             Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(viewer, "GridViewData").FocusedRowHandle = 0
             WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdVoid").PerformClick(), Sub(frm) frm.Close(), messages)
