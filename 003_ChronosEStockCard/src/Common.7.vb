@@ -72,7 +72,7 @@ Partial Public Class Common
         da.SelectCommand.CommandText = "SELECT [Name],[CompanyNo],[ContactPerson],[TelNo] " & _
                                         ",[TelNo2] ,[FaxNo],[DisplayAddress] " & _
                                         ",[Name] AS CompanyName,[TelNo] AS Telephone,[FaxNo] AS Fax,[DisplayAddress] AS Address " & _
-                                        ",'' AS Address2,'' AS Address3,'' AS Address4,'' AS Postal,'' AS City,'' AS State,'' AS Region FROM [tbCompany] where ID=" & company_id
+                                        ",[Address2],[Address3],[Address4],[Postal],[City],[State],[Region] FROM [tbCompany] where ID=" & company_id
 
         da.Fill(ds, "tpCompanyProfile")
         da.Dispose()

@@ -18,7 +18,7 @@ Partial Public Class clsReports
             Dim etd As String = GetEndOfMonth(ReferenceDate, sys_date_format)
             objDBAdp = New SqlClient.SqlDataAdapter
             strSQL = New System.Text.StringBuilder
-            strSQL.Append("SELECT " & strRowLimit & " PrdId + '|' + ISNULL(StorageLocationId,'') + '|' + ISNULL(LotNumber,'') as PKey, PrdId as ProductId , StorageLocationId, LotNumber as BatchNo, ")
+            strSQL.Append("SELECT " & strRowLimit & " PrdId as ProductId , StorageLocationId, LotNumber as BatchNo, ")
             strSQL.Append("(SELECT ISNULL(SUM(iv.GRQty - iv.IssueQty),0) FROM VW_TRN_Invoice iv ")
             strSQL.Append("WHERE iv.ProductId = TblGRDetail.PrdId AND iv.BatchNo = TblGRDetail.LotNumber ")
             strSQL.Append("AND iv.StorageLocationId = TblGRDetail.StorageLocationId ")

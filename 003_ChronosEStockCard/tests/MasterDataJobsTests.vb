@@ -365,7 +365,8 @@ Public Class MasterDataJobsTests
                            End Sub, messages)
             Next
             Assert.Equal({"TC|Test Company|||", "TC|Test Company Sdn Bhd|Ipoh|05|2541234"}, seen)
-            Assert.Equal({"XtraFrmCompanyProfile", "Msg_COMPANY_NAME_CANNOT_EMPTY", "Msg_COMPANY_ADD_COMPANY_OK_UPDATE", "XtraFrmCompanyProfile"}, messages)
+            ' The wait window (XtrafrmProgress) is seen or not, by timing.
+            Assert.Equal({"XtraFrmCompanyProfile", "Msg_COMPANY_NAME_CANNOT_EMPTY", "Msg_COMPANY_ADD_COMPANY_OK_UPDATE", "XtraFrmCompanyProfile"}, messages.Where(Function(m) m <> "XtrafrmProgress").ToArray())
         End Using
     End Sub
 

@@ -214,9 +214,9 @@ Public Class ReportJobsTests
     ' J45: the month-end node opens the month-end tab in the main window (CallMonthEndReportToTabPage);
     ' Find runs RunReportIV007, whose month-end query (clsReports.GetMonthEndReport) sums per item,
     ' store and lot the goods received in the month (goods-receiving lines) and before it (its
-    ' opening balance, OPQty), each line keyed (PKey) by its item, store and lot. The tab then asks for the stock card lines of those keys, which
-    ' stops: the stock on hand (v_stock_balance) keeps no month-end key, sequence or transaction
-    ' date (AutoSeq, TransDate, Ref1Key: XtraUserCtrlMonthEnd.3.vb:102,108,122).
+    ' opening balance, OPQty). The tab then relates the lines to their stock card lines, which
+    ' stops: the month-end lines have no key (PKey) and the stock on hand (v_stock_balance) no
+    ' sequence, transaction date or key (AutoSeq, TransDate, Ref1Key: XtraUserCtrlMonthEnd.3.vb:102-122).
     <Fact>
     Public Sub MonthEndNodeOpensTheMonthEndTab()
         Using s As New Session()
@@ -235,9 +235,8 @@ Public Class ReportJobsTests
             Assert.Equal({"I1", "S1", "L1"}, {CStr(row("ProductId")), CStr(row("StorageLocationId")), CStr(row("BatchNo"))})
             Assert.Equal(10.0, CDbl(row("GRQty")))
             Assert.Equal(2.0, CDbl(row("OPQty")))
-            Assert.Equal("I1|S1|L1", CStr(row("PKey")))
             Assert.Equal(2, monthEnd.Rows.Count)
-            Assert.StartsWith("Msg_Title_ERR: Invalid column name 'AutoSeq'", s.Messages.First())
+            Assert.StartsWith("Msg_Title_ERR: 'column' argument cannot be null", s.Messages.First())
         End Using
     End Sub
 

@@ -546,7 +546,7 @@ CREATE TABLE tblCompany (
     Address1 AS (StrStreet1), Address2 AS (StrStreet2), Address3 AS (StrStreet3), Address4 AS (StrStreet4),
     City AS (StrCity), State AS (StrState), Country AS (StrCountry), PostCode AS (StrPostCode),
     PhoneNo1 AS (StrPhoneNo), FaxNo1 AS (StrFaxNo), ContactPerson AS (StrContactPerson), Email AS (StrContactEmail),
-    Position AS (StrContactPosition), CompanyURL AS (StrCompanyURL), Note AS (NULLIF(btImag, 0)), RecGUID AS (btImag)
+    Position AS (StrContactPosition), CompanyURL AS (StrCompanyURL), Note nvarchar(255) NULL, RecGUID AS (btImag)
 );
 GO
 
@@ -576,7 +576,9 @@ GO
 -- (Common.LookupCompanyProfile, by ID).
 CREATE VIEW tbCompany AS
 SELECT intCompanyID AS ID, StrCompanyName AS Name, StrCompanyCode AS CompanyNo, StrContactPerson AS ContactPerson,
-    StrPhoneNo AS TelNo, CAST(NULL AS nvarchar(50)) AS TelNo2, StrFaxNo AS FaxNo, StrStreet1 AS DisplayAddress
+    StrPhoneNo AS TelNo, CAST(NULL AS nvarchar(50)) AS TelNo2, StrFaxNo AS FaxNo, StrStreet1 AS DisplayAddress,
+    StrStreet2 AS Address2, StrStreet3 AS Address3, StrStreet4 AS Address4, StrPostCode AS Postal, StrCity AS City,
+    StrState AS State, CAST(NULL AS nvarchar(255)) AS Region
 FROM tblCompany;
 GO
 
