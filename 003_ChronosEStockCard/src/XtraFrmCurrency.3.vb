@@ -12,8 +12,17 @@ Partial Public Class XtraFrmCurrency
     ''' Selects which save results count as failure and which messages are shown.
     ''' </summary>
     Dim strMasterCode As String
-    Dim drMaster As DataRow
-    Dim dsMaster As DataSet
+    ''' <summary>The currency the caller focused (FocusedRow) and the list it came from (OriginalDs).</summary>
+    Private ReadOnly Property drMaster As DataRow
+        Get
+            Return m_FocusedRow
+        End Get
+    End Property
+    Private ReadOnly Property dsMaster As DataSet
+        Get
+            Return m_OriginalDs
+        End Get
+    End Property
     Dim dsDetail As DataSet
 
     ''' <summary>

@@ -47,8 +47,8 @@ Partial Public Class XtraFrmCurrency
     Private Const TABLE_CURRENCY_DESC As String = "Desc_1"
     Private Const COL_MASTER_ID As String = "master_id"
     Private Const COL_ALREADY_SET_FLAG As String = "already_set"
-    Private Const COL_CURRENCY_CODE As String = "currency_code"
-    Private Const COL_DESCRIPTION As String = "description"
+    Private Const COL_CURRENCY_CODE As String = TABLE_CURRENCY_CODE
+    Private Const COL_DESCRIPTION As String = TABLE_CURRENCY_DESC
     Private Const COL_ENTITY_TYPE_ID As String = "entity_type_id"
 
     ' The duplicate checks on the currency list: a description, or a code, already used in the

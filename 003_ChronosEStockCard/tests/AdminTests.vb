@@ -170,6 +170,92 @@ Public Class AdminTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The main window (g_MainForm) with its tab control on a shown window, so the screens its
+    ''' navigation puts in tabs load; faults their Load raises are kept in faults. Disposing puts it away.
+    ''' </summary>
+    Private Shared Function MainWindowWithTabs(faults As List(Of Exception)) As DisposeAction
+        Dim main As New XtraFrmMain
+        Globals.g_MainForm = main
+        Dim host As New Form
+        host.Controls.Add(CType(M(main, "XtraTabControlMain"), Control))
+        host.Show()
+        Dim keep As Threading.ThreadExceptionEventHandler = Sub(o, ev) faults.Add(ev.Exception)
+        AddHandler Application.ThreadException, keep
+        Return New DisposeAction(Sub()
+                                     RemoveHandler Application.ThreadException, keep
+                                     host.Dispose()
+                                     Globals.g_MainForm = Nothing
+                                 End Sub)
+    End Function
+
+    ' J56: the resource centre's System Setting node opens the settings in their tab. Load stops at
+    ' the tax schemes' blank SQL (Common.LookupTaxScheme, Common.11.vb:461), so the saved settings
+    ' are not read and the buttons keep the main window's captions (cmdClose reads Save). Save
+    ' first wants a language; with one chosen it stops at the sequence check's SQL
+    ' (Common.LookupSequenceNoTable, Common.8.vb:200: `Like <prefix>% AND` with nothing after),
+    ' before Table_System is written.
+    <Fact>
+    Public Sub SystemSettingsOpenFromTheTreeAndTheirSaveStopsAtTheSequenceCheck()
+        Using session = ProgramSession.Start()
+            Globals.gUserProgramData = session.Server.DataFolder
+            Dim faults As New List(Of Exception)
+            Using answers As New DialogAnswer(DialogResult.OK), tabs = MainWindowWithTabs(faults)
+                Dim main = Globals.g_MainForm
+                main.CallSettingsScreen("String_FrmMain_tvRC_ndSYS_nd17_Text")
+                Dim frm As XtraFrmSystemSetting = M(main, "frmSysSetting")
+                Assert.True(frm.Visible)
+                Assert.Contains("LookupTaxScheme", Assert.Single(faults).StackTrace)
+                Dim save = M(frm, "cmdClose")
+                Assert.Equal("Save", save.Text)
+                save.PerformClick()
+                Assert.Equal({Resource("Msg_Title_ERR") & "|OK"}, answers.Shown)
+                M(frm, "cmbLanguage").Text = "English (English)"
+                M(frm, "txtQuotePrefix").Text = "QT"
+                Assert.Contains("'%'", Assert.Throws(Of SqlException)(Sub() save.PerformClick()).Message)
+            End Using
+            Assert.Equal(0, session.Scalar("SELECT COUNT(*) FROM Table_System"))
+        End Using
+    End Sub
+
+    ' J18: the system settings' IN add-info button opens the field setup with the company's IN
+    ' fields (vewCustomField) as the chosen ones. Its grid set-up stops at the Code and Name columns the view lacks
+    ' (XtraFrmStorageAddInfoSetupScreen.4.vb:71); moving and saving fields go by hidden names
+    ' (MagicStringEnum), so Accept without changes closes the setup and writes nothing.
+    <Fact>
+    Public Sub InAddInfoSetupOpensFromTheSystemSettingsWithTheCompanysFields()
+        Using session = ProgramSession.Start()
+            Globals.gUserProgramData = session.Server.DataFolder
+            session.Execute("INSERT INTO IN_CUSTOMFIELD (CompanyID, FIELDDB, FieldName, Parameter) VALUES (@p0, 1, 'Colour', 1)", Globals.g_CompanyID)
+            Dim faults As New List(Of Exception)
+            Using answers As New DialogAnswer(DialogResult.OK), tabs = MainWindowWithTabs(faults)
+                Dim main = Globals.g_MainForm
+                main.CallSettingsScreen("String_FrmMain_tvRC_ndSYS_nd17_Text")
+                Dim frm As XtraFrmSystemSetting = M(main, "frmSysSetting")
+                faults.Clear()
+                Dim offered As String() = Nothing
+                Dim setupClosed As Boolean
+                Using watch As New Timer With {.Interval = 20}
+                    AddHandler watch.Tick,
+                        Sub()
+                            Dim setup = Application.OpenForms.OfType(Of XtraFrmStorageAddInfoSetupScreen)().FirstOrDefault(Function(f) f.Visible)
+                            If setup Is Nothing OrElse offered IsNot Nothing Then Return
+                            offered = setup.dsSelectedField.Tables(0).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("FieldName"))).ToArray()
+                            setup.BeginInvoke(Sub()
+                                                  M(setup, "cmdAccept").PerformClick()
+                                                  setupClosed = Not setup.Visible
+                                              End Sub)
+                        End Sub
+                    watch.Start()
+                    M(frm, "cmdINAddInfo").PerformClick()
+                End Using
+                Assert.Equal({"Colour"}, offered)
+                Assert.True(setupClosed)
+                Assert.Contains("LoadSQLInDatagrid", Assert.Single(faults).StackTrace)
+            End Using
+        End Using
+    End Sub
+
     ' J57: the data task wizard backs the database up now into a folder (a backup file lands
     ' there), saves the automatic backup plan as the row the scheduler service (005) reads, and
     ' restores the backup (the SQL Server service's stop and start are the host's and do nothing).

@@ -774,6 +774,16 @@ CREATE TABLE tblCurrency (
 );
 GO
 
+-- Currencies typed in but not yet set up, listed after tblCurrency's by the currency rate
+-- dialog (Common.LookupCurrencyConvert).
+CREATE TABLE tblCurrency_temp (
+    desc_1 nvarchar(255) NULL,
+    blank_1 nvarchar(255) NULL,
+    Desc_2 nvarchar(255) NULL,
+    Blank_2 nvarchar(100) NULL
+);
+GO
+
 CREATE TABLE tblCurrencyStatus (
     CurrencyStatus int NULL,
     Code nvarchar(50) NULL,

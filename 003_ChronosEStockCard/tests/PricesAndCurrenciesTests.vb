@@ -1,0 +1,139 @@
+Imports System.Collections.Generic
+Imports System.Data
+Imports System.Reflection
+Imports TestSupport
+Imports Chronos.EStockCard
+
+' Purchase and selling prices (J12) and currencies with their exchange rates (J13), opened where
+' the program opens them: the navigation bar's price links, and the currency rate dialog the
+' customer editor opens for a currency without a rate.
+Public Class PricesAndCurrenciesTests
+
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    ''' <summary>A control or field of a screen (the designer's fields are Friend).</summary>
+    Private Shared Function M(o As Object, name As String) As Object
+        Dim t As Type = o.GetType()
+        Do While t IsNot Nothing
+            Dim p = t.GetProperty(name, Flags Or BindingFlags.DeclaredOnly)
+            If p IsNot Nothing Then Return p.GetValue(o)
+            Dim f = t.GetField(name, Flags Or BindingFlags.DeclaredOnly)
+            If f IsNot Nothing Then Return f.GetValue(o)
+            t = t.BaseType
+        Loop
+        Throw New MissingMemberException(o.GetType().Name, name)
+    End Function
+
+    ''' <summary>
+    ''' While an action runs, each window it opens is handed to act once; message boxes are
+    ''' answered OK and their captions and texts kept in shown.
+    ''' </summary>
+    Private Shared Sub WhileOpen(action As Action, act As Action(Of Form), shown As List(Of String))
+        Dim seen As New HashSet(Of Form)
+        Using ticker As New Timer With {.Interval = 20}
+            AddHandler ticker.Tick,
+                Sub()
+                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                        If f.IsDisposed OrElse Not f.Visible OrElse seen.Contains(f) Then Continue For
+                        seen.Add(f)
+                        If f.GetType().Name = "MessageBoxForm" Then
+                            shown.Add(f.Text & "|" & CStr(f.GetType().GetField("msgbox_text", Flags).GetValue(f)))
+                            f.DialogResult = DialogResult.OK
+                        Else
+                            Dim opened = f
+                            f.BeginInvoke(Sub() act(opened))
+                        End If
+                    Next
+                End Sub
+            ticker.Start()
+            action()
+        End Using
+    End Sub
+
+    ''' <summary>The main window of the logged-in session, its navigation bar's links reachable.</summary>
+    Private Shared Function MainWindow(session As ProgramSession) As XtraFrmMain
+        Globals.gUserProgramData = session.Server.DataFolder
+        Globals.g_MainForm = New XtraFrmMain
+        Return Globals.g_MainForm
+    End Function
+
+    Private Shared Sub Click(main As XtraFrmMain, item As String)
+        Dim navItem = CType(M(main, item), DevExpress.XtraNavBar.NavBarItem)
+        Dim link = If(navItem.Links.FirstOrDefault(), New DevExpress.XtraNavBar.NavBarItemLink(navItem))
+        link.PerformClick()
+    End Sub
+
+    ' J12: the resource centre's product price node opens the price screen in a tab and reads it
+    ' (StartInitScreen). The first step binds the currency box and captions its Value column,
+    ' which the currency list (Common.LookupCurrency, Common.6.vb:339) does not select
+    ' (ResourceCommon.vb:114): the read stops there and no price is listed or saved. (Behind it
+    ' the list is chosen by comparing the table name with hidden texts, GetText(2415374)/(2415718),
+    ' XtraFrmProductPrice.vb:292/309; the navigation bar's price links show the screen without
+    ' reading it.)
+    <Fact>
+    Public Sub ProductPriceTabStopsAtTheCurrencyBox()
+        Using session = ProgramSession.Start()
+            session.Execute("INSERT INTO tblPurchasePrice (Cost1) VALUES (2.5)")
+            Dim main = MainWindow(session)
+            Dim fault = Assert.Throws(Of NullReferenceException)(Sub() main.CallSettingsScreen("String_FrmMain_tvRC_ndItem_nd11_Text"))
+            Assert.Contains("PopulateCurrencyLookup", fault.StackTrace)
+            Dim frm As XtraFrmProductPrice = M(main, "frmPriceMaintViewer")
+            Assert.Equal("Table2", frm.TableName)
+            Assert.Null(CType(M(frm, "GridCtrlItemPrice"), DevExpress.XtraGrid.GridControl).DataSource)
+            Assert.Equal(2.5, CDbl(session.Scalar("SELECT Cost1 FROM tblPurchasePrice")))
+        End Using
+    End Sub
+
+    ' J13: a customer saved with a currency that has no rate for today gets the product's notice
+    ' and the currency rate dialog (XtraFrmCurrency.AddCurrencyOnFly) on that currency of the list
+    ' (tblCurrency, and tblCurrency_temp for those typed in). The dialog reads the currency's
+    ' rates through Common.LookupCurrencyConvertDetail, whose given SQL returns the currency's own
+    ' row as table CurrencyCodeList (Common.6.vb:409) where the rate grid and its save read
+    ' tbCurrencyConvert's rates (XtraFrmCurrency.3.vb:387): the grid stays empty, closing it saves
+    ' nothing and the customer is told the currency is still not defined.
+    <Fact>
+    Public Sub CustomerCurrencyWithoutRateOpensTheRateDialog()
+        Using session = ProgramSession.Start()
+            Globals.g_BaseCurrency = "MYR"
+            session.Execute("INSERT INTO tblCurrency (Code, DESC_1, DESC_2, CompanyID) VALUES ('MYR', 'MYR', 'Ringgit', @p0), ('USD', 'USD', 'US dollar', @p0)", Globals.g_CompanyID)
+            Globals.g_ProductArray = New ProductEditionLimitControl("")
+            Dim main = MainWindow(session)
+            Click(main, "nvCustomer")
+            Dim viewer = M(main, "ucCOG")
+            Dim shown As New List(Of String)
+            Dim dialog As XtraFrmCurrency = Nothing
+            Dim faults As New List(Of Exception)
+            Dim keep As Threading.ThreadExceptionEventHandler = Sub(o, ev) faults.Add(ev.Exception)
+            AddHandler Application.ThreadException, keep
+            Try
+                WhileOpen(Sub() M(viewer, "cmdNew").PerformClick(),
+                          Sub(f)
+                              If TypeOf f Is XtraFrmCurrency Then
+                                  dialog = CType(f, XtraFrmCurrency)
+                                  shown.Add("rates of " & CStr(dialog.FocusedRow("Code")))
+                                  M(dialog, "cmdClose").PerformClick()
+                                  Return
+                              End If
+                              Dim editor = TryCast(f, XtraFrmCustomer)
+                              If editor Is Nothing Then Return
+                              M(editor, "txtcustCode").Text = "C001"
+                              M(editor, "txtCustName").Text = "Dollar Customer"
+                              M(editor, "LookUpCurrency").EditValue = "USD"
+                              Try
+                                  M(editor, "cmdSave").PerformClick()
+                              Catch ex As ArgumentException
+                                  ' the customer's own save stops after the currency check (J08)
+                              End Try
+                              If editor.Visible Then M(editor, "cmdClose").PerformClick()
+                          End Sub, shown)
+            Finally
+                RemoveHandler Application.ThreadException, keep
+            End Try
+            Assert.Equal("rates of USD", shown.Single(Function(t) t.StartsWith("rates of")))
+            Assert.IsType(Of DataException)(faults.Single())
+            Assert.Equal(3, shown.Count)
+            Assert.EndsWith("Currency 'USD' not defined in Company 1. Transaction is fail.", shown.Last())
+            Assert.Equal(0, CInt(session.Scalar("SELECT COUNT(*) FROM tbCurrencyConvert")))
+        End Using
+    End Sub
+End Class
