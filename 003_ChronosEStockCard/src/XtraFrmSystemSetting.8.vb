@@ -324,7 +324,7 @@ SkipHere:
                     End If
                     ' A missing or empty layout writes nothing and leaves any existing local file
                     ' in place.
-                    Dim data As Byte() = GetLayout(CLng(dRow("GridID")))
+                    Dim data As Byte() = GetLayout(CLng(dRow("LayoutData")))
                     If Not data Is Nothing AndAlso data.Length > 0 Then
                         ' FileMode.OpenOrCreate does not truncate, so an old file is deleted
                         ' first. Otherwise a shorter layout would keep trailing bytes from the

@@ -218,6 +218,53 @@ Public Class AdminTests
         End Using
     End Sub
 
+    ' J56: the system settings' layout tools keep the user's layouts on the server: Save Grid
+    ' Layout stores each layout file of the user's GridView folder (named grid|edition) as a blob
+    ' with its grid, Remove Grid Layout empties the folder and Load Grid Layout writes each stored
+    ' layout back under the grid's name; screen layouts likewise (VAScreenLayout reads what Save
+    ' Layout wrote). They run although Load stopped at the tax schemes.
+    <Fact>
+    Public Sub LayoutsAreSavedOnTheServerAndLoadedBack()
+        Using session = ProgramSession.Start()
+            Globals.gUserProgramData = session.Server.DataFolder
+            Dim dataHome = Environment.GetEnvironmentVariable("XDG_DATA_HOME")
+            Environment.SetEnvironmentVariable("XDG_DATA_HOME", IO.Path.Combine(session.Server.DataFolder, "home"))
+            Dim faults As New List(Of Exception)
+            Using answers As New DialogAnswer(DialogResult.Yes), tabs = MainWindowWithTabs(faults),
+                  putBack As New DisposeAction(Sub() Environment.SetEnvironmentVariable("XDG_DATA_HOME", dataHome))
+                Globals.g_MainForm.CallSettingsScreen("String_FrmMain_tvRC_ndSYS_nd17_Text")
+                Dim frm As XtraFrmSystemSetting = M(Globals.g_MainForm, "frmSysSetting")
+                Dim grids = IO.Path.Combine(CStr(GetType(XtraFrmSystemSetting).GetProperty("gstrUserFolder", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)), "GridView")
+                IO.Directory.CreateDirectory(grids)
+                IO.File.WriteAllText(IO.Path.Combine(grids, "7|1_dvDesktop.xml"), "<layout grid='7'/>")
+                IO.File.WriteAllText(IO.Path.Combine(grids, "8|2_dvDesktop.xml"), "<layout edition='2'/>")
+                M(frm, "cmdSaveGridLayoutIntoServer").PerformClick()
+                Assert.Equal(7L, session.Scalar("SELECT GridID FROM tblUserGridLayout WHERE EditionID = 1"))
+                Assert.Equal(1, session.Scalar("SELECT COUNT(*) FROM tblUserGridLayout"))
+                M(frm, "cmdRemoveGridLayout").PerformClick()
+                Assert.False(IO.Directory.Exists(grids))
+                M(frm, "cmdLoadGridLayoutFromServer").PerformClick()
+                Dim loaded = IO.Directory.GetFiles(grids).Single()
+                Assert.StartsWith("7admin1", IO.Path.GetFileName(loaded))
+                Assert.Equal("<layout grid='7'/>", IO.File.ReadAllText(loaded))
+
+                ' Screen layouts the same way: saved from the ScreenLayout folder, loaded into the
+                ' program's SavedLayout folder under the screen's name.
+                Dim screens = IO.Path.Combine(IO.Path.GetDirectoryName(grids), "ScreenLayout")
+                IO.Directory.CreateDirectory(screens)
+                IO.File.WriteAllText(IO.Path.Combine(screens, "StockIn|1_dvDesktop.xml"), "<layout screen='in'/>")
+                M(frm, "cmdSaveLayoutIntoServer").PerformClick()
+                Dim saved = IO.Path.Combine(Application.StartupPath, "SavedLayout")
+                If IO.Directory.Exists(saved) Then IO.Directory.Delete(saved, True)
+                M(frm, "cmdLoadScreenLayoutFromServer").PerformClick()
+                Dim screen = IO.Directory.GetFiles(saved).Single()
+                Assert.StartsWith("StockInadmin1", IO.Path.GetFileName(screen))
+                Assert.Equal("<layout screen='in'/>", IO.File.ReadAllText(screen))
+                IO.Directory.Delete(saved, True)
+            End Using
+        End Using
+    End Sub
+
     ' J18: the system settings' IN add-info button opens the field setup with the company's IN
     ' fields (vewCustomField) as the chosen ones. Its grid set-up stops at the Code and Name columns the view lacks
     ' (XtraFrmStorageAddInfoSetupScreen.4.vb:71); moving and saving fields go by hidden names

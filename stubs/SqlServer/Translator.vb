@@ -808,6 +808,61 @@ Public Class Translator
     End Function
 
     ' ================= statements =================
+    ''' <summary>
+    ''' INSERT INTO t (c1, c2) VALUES (DEFAULT, v2): SQLite takes no DEFAULT in VALUES, so the
+    ''' column and its DEFAULT are left out (the column then takes its default).
+    ''' </summary>
+    Private Function WithoutDefaultValues(tk As List(Of Tok)) As List(Of Tok)
+        If tk.Count < 4 OrElse Not tk(3).IsOp("(") Then Return tk
+        Dim colsEnd = MatchingParen(tk, 3)
+        If colsEnd < 0 OrElse colsEnd + 2 >= tk.Count OrElse Not tk(colsEnd + 1).IsWord("VALUES") OrElse Not tk(colsEnd + 2).IsOp("(") Then Return tk
+        Dim valsEnd = MatchingParen(tk, colsEnd + 2)
+        If valsEnd <> tk.Count - 1 Then Return tk
+        Dim cols = SplitTop(tk, 4, colsEnd)
+        Dim vals = SplitTop(tk, colsEnd + 3, valsEnd)
+        If cols.Count <> vals.Count OrElse Not vals.Any(Function(v) v.Count = 1 AndAlso v(0).IsWord("DEFAULT")) Then Return tk
+        Dim r As New List(Of Tok)(tk.Take(4))
+        Dim keptCols As New List(Of List(Of Tok)), keptVals As New List(Of List(Of Tok))
+        For i = 0 To cols.Count - 1
+            If vals(i).Count = 1 AndAlso vals(i)(0).IsWord("DEFAULT") Then Continue For
+            keptCols.Add(cols(i)) : keptVals.Add(vals(i))
+        Next
+        For i = 0 To keptCols.Count - 1
+            If i > 0 Then r.Add(New Tok(TokKind.Op, ","))
+            r.AddRange(keptCols(i))
+        Next
+        r.Add(New Tok(TokKind.Op, ")")) : r.Add(tk(colsEnd + 1)) : r.Add(New Tok(TokKind.Op, "("))
+        For i = 0 To keptVals.Count - 1
+            If i > 0 Then r.Add(New Tok(TokKind.Op, ","))
+            r.AddRange(keptVals(i))
+        Next
+        r.Add(New Tok(TokKind.Op, ")"))
+        Return r
+    End Function
+
+    ''' <summary>Index of the ")" closing the "(" at open, or -1.</summary>
+    Private Shared Function MatchingParen(tk As List(Of Tok), open As Integer) As Integer
+        Dim depth = 0
+        For k = open To tk.Count - 1
+            If tk(k).IsOp("(") Then depth += 1
+            If tk(k).IsOp(")") Then depth -= 1 : If depth = 0 Then Return k
+        Next
+        Return -1
+    End Function
+
+    ''' <summary>The comma separated items of tk(a) .. tk(b - 1) at parenthesis depth 0.</summary>
+    Private Shared Function SplitTop(tk As List(Of Tok), a As Integer, b As Integer) As List(Of List(Of Tok))
+        Dim items As New List(Of List(Of Tok)) From {New List(Of Tok)}
+        Dim depth = 0
+        For k = a To b - 1
+            If tk(k).IsOp("(") Then depth += 1
+            If tk(k).IsOp(")") Then depth -= 1
+            If depth = 0 AndAlso tk(k).IsOp(",") Then items.Add(New List(Of Tok)) : Continue For
+            items(items.Count - 1).Add(tk(k))
+        Next
+        Return items
+    End Function
+
     ''' <summary>Translates one statement (already normalized) into one or more SQLite statements.</summary>
     Public Function Statement(tk As List(Of Tok)) As List(Of String)
         Dim r As New List(Of String)
@@ -839,6 +894,7 @@ Public Class Translator
                     tk = t2
                 End If
                 ' INSERT INTO t (...) EXEC proc is not supported
+                tk = WithoutDefaultValues(tk)
             Case "DELETE"
                 If Not tk(1).IsWord("FROM") Then
                     Dim t2 As New List(Of Tok)(tk)

@@ -154,15 +154,12 @@ CREATE TABLE tblUserGridLayout (
 );
 GO
 
--- Company-wide screen layouts loaded by the system settings (ScreenID is the blob's number).
-CREATE TABLE VAScreenLayout (
-    ScreenID bigint NULL,
-    ScreenTypeID nvarchar(100) NULL,
-    ScreenLayoutBlob varbinary(max) NULL,
-    ScreenTitle nvarchar(200) NULL,
-    CompanyID int NULL,
-    userIP nvarchar(50) NULL
-);
+-- The screen layouts saved on the server as the system settings load them back (ScreenID is the
+-- blob's number, ScreenTitle and ScreenTypeID the screen's): the ones Save Layout wrote.
+CREATE VIEW VAScreenLayout AS
+SELECT LayoutData AS ScreenID, ScreenID AS ScreenTypeID, CAST(NULL AS varbinary(max)) AS ScreenLayoutBlob,
+    ScreenID AS ScreenTitle, EditionID AS CompanyID, CAST(NULL AS nvarchar(50)) AS userIP
+FROM tblUserScreenLayout;
 GO
 
 -- The tables and columns the export wizard offers (XtraFrmExport).
