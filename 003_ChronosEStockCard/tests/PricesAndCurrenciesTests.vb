@@ -94,46 +94,67 @@ Public Class PricesAndCurrenciesTests
     <Fact>
     Public Sub CustomerCurrencyWithoutRateOpensTheRateDialog()
         Using session = ProgramSession.Start()
-            Globals.g_BaseCurrency = "MYR"
-            session.Execute("INSERT INTO tblCurrency (Code, DESC_1, DESC_2, CompanyID) VALUES ('MYR', 'MYR', 'Ringgit', @p0), ('USD', 'USD', 'US dollar', @p0)", Globals.g_CompanyID)
-            Globals.g_ProductArray = New ProductEditionLimitControl("")
-            Dim main = MainWindow(session)
-            Click(main, "nvCustomer")
-            Dim viewer = M(main, "ucCOG")
-            Dim shown As New List(Of String)
-            Dim dialog As XtraFrmCurrency = Nothing
             Dim faults As New List(Of Exception)
-            Dim keep As Threading.ThreadExceptionEventHandler = Sub(o, ev) faults.Add(ev.Exception)
-            AddHandler Application.ThreadException, keep
-            Try
-                WhileOpen(Sub() M(viewer, "cmdNew").PerformClick(),
-                          Sub(f)
-                              If TypeOf f Is XtraFrmCurrency Then
-                                  dialog = CType(f, XtraFrmCurrency)
-                                  shown.Add("rates of " & CStr(dialog.FocusedRow("Code")))
-                                  M(dialog, "cmdClose").PerformClick()
-                                  Return
-                              End If
-                              Dim editor = TryCast(f, XtraFrmCustomer)
-                              If editor Is Nothing Then Return
-                              M(editor, "txtcustCode").Text = "C001"
-                              M(editor, "txtCustName").Text = "Dollar Customer"
-                              M(editor, "LookUpCurrency").EditValue = "USD"
-                              Try
-                                  M(editor, "cmdSave").PerformClick()
-                              Catch ex As ArgumentException
-                                  ' the customer's own save stops after the currency check (J08)
-                              End Try
-                              If editor.Visible Then M(editor, "cmdClose").PerformClick()
-                          End Sub, shown)
-            Finally
-                RemoveHandler Application.ThreadException, keep
-            End Try
-            Assert.Equal("rates of USD", shown.Single(Function(t) t.StartsWith("rates of")))
+            Dim shown = SaveCustomerInDollars(session, faults)
+            Assert.Equal({"Msg_Title_INFO|Msg_COMPANY_CURRENCY_CODE_NOT_ACTIVE", "rates of USD"}, shown.Take(2).ToArray())
             Assert.IsType(Of DataException)(faults.Single())
-            Assert.Equal(3, shown.Count)
             Assert.EndsWith("Currency 'USD' not defined in Company 1. Transaction is fail.", shown.Last())
             Assert.Equal(0, CInt(session.Scalar("SELECT COUNT(*) FROM tbCurrencyConvert")))
         End Using
     End Sub
+
+    ' J13: with a dollar rate to the base currency that covers today (tbCurrencyConvert, as
+    ' clsCurrency.IsCurrencyDefined reads it) the customer is saved without notice or dialog.
+    <Fact>
+    Public Sub CustomerCurrencyWithTodaysRateNeedsNoRateDialog()
+        Using session = ProgramSession.Start()
+            session.Execute("INSERT INTO tbCurrencyConvert (strFromCurrency, strToCurrency, dblConvertRatio, dtFromDate, dtToDate, intCompanyID) VALUES ('USD', 'MYR', 4.2, @p0, @p1, @p2)",
+                            Today.AddDays(-10), Today.AddDays(60), Globals.g_CompanyID)
+            Dim faults As New List(Of Exception)
+            Assert.Empty(SaveCustomerInDollars(session, faults))
+            Assert.Empty(faults)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' New in the customer list, a customer in US dollars (base currency MYR) saved; the rate
+    ''' dialog, if it opens, is closed at once. Returns the message boxes and "rates of" the
+    ''' dialog's currency; faults the dialog's Load raises are kept in faults.
+    ''' </summary>
+    Private Shared Function SaveCustomerInDollars(session As ProgramSession, faults As List(Of Exception)) As List(Of String)
+        Globals.g_BaseCurrency = "MYR"
+        session.Execute("INSERT INTO tblCurrency (Code, DESC_1, DESC_2, CompanyID) VALUES ('MYR', 'MYR', 'Ringgit', @p0), ('USD', 'USD', 'US dollar', @p0)", Globals.g_CompanyID)
+        Globals.g_ProductArray = New ProductEditionLimitControl("")
+        Dim main = MainWindow(session)
+        Click(main, "nvCustomer")
+        Dim viewer = M(main, "ucCOG")
+        Dim shown As New List(Of String)
+        Dim keep As Threading.ThreadExceptionEventHandler = Sub(o, ev) faults.Add(ev.Exception)
+        AddHandler Application.ThreadException, keep
+        Try
+            WhileOpen(Sub() M(viewer, "cmdNew").PerformClick(),
+                      Sub(f)
+                          If TypeOf f Is XtraFrmCurrency Then
+                              shown.Add("rates of " & CStr(CType(f, XtraFrmCurrency).FocusedRow("Code")))
+                              M(f, "cmdClose").PerformClick()
+                              Return
+                          End If
+                          Dim editor = TryCast(f, XtraFrmCustomer)
+                          If editor Is Nothing Then Return
+                          M(editor, "txtcustCode").Text = "C001"
+                          M(editor, "txtCustName").Text = "Dollar Customer"
+                          M(editor, "LookUpCurrency").EditValue = "USD"
+                          Try
+                              M(editor, "cmdSave").PerformClick()
+                          Catch ex As ArgumentException
+                              ' the customer's own save stops after the currency check (J08)
+                          End Try
+                          If editor.Visible Then M(editor, "cmdClose").PerformClick()
+                      End Sub, shown)
+        Finally
+            RemoveHandler Application.ThreadException, keep
+            Globals.g_MainForm = Nothing
+        End Try
+        Return shown
+    End Function
 End Class
