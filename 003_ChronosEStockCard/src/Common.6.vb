@@ -87,6 +87,12 @@ Partial Public Class Common
                 dataAdapter.SelectCommand.CommandText = "SELECT intCustID FROM CustomerInfo WHERE strCustCode=@code AND intCompanyID=@company"
                 dataAdapter.SelectCommand.Parameters.AddWithValue("@code", value.Replace("''", "'").Trim)
                 dataAdapter.SelectCommand.Parameters.AddWithValue("@company", CompanyID)
+
+            Case "LabelActive"
+                ' The label of the library the label summary links to an operation (XtraFrmLabelSummary.SaveLabel).
+                dataAdapter.SelectCommand.CommandText = "SELECT LabelID FROM IN_REPLABEL WHERE LABEL_NAME=@name AND CompanyID=@company"
+                dataAdapter.SelectCommand.Parameters.AddWithValue("@name", value.Replace("''", "'").Trim)
+                dataAdapter.SelectCommand.Parameters.AddWithValue("@company", CompanyID)
         End Select
 
 
@@ -116,7 +122,7 @@ Partial Public Class Common
     ''' Get ID value by passing Value of the named field (the company profile reads its new company's ID by code)
     ''' </summary>
     Public Shared Function GetIDValue(ByRef dbset As DBsetting, ByVal TableName As String, ByVal value As String, ByVal FieldName As String) As Integer
-        If TableName <> "tblCompany" Then Return GetIDValue(dbset, TableName, value, CInt(FieldName))
+        If TableName <> "Company" Then Return GetIDValue(dbset, TableName, value, CInt(FieldName))
         dbset.OpenDB()
         Using cmd As New SqlClient.SqlCommand("SELECT intCompanyID FROM tblCompany WHERE " & FieldName & " = @value", dbset.DBConnection)
             cmd.Parameters.AddWithValue("@value", value.Trim)

@@ -9,7 +9,6 @@ Partial Public Class XtraFrmPackList
 
 #Region " Constants / Variables "
     Dim m_objDataSet As DataSet
-    Dim m_strLastTransaction As String
     Dim m_intCurrentRevisionTxnNo As Integer
     Dim m_strCurrentRevisionNo As String
     Dim m_dtAttachment As DataTable
@@ -147,7 +146,7 @@ Partial Public Class XtraFrmPackList
         Dim ConfirmInfo As New ConfirmInfo
         ConfirmInfo.strTxnNo = m_strLastTransaction
         ConfirmInfo.intRevTxnNo = m_intCurrentRevisionTxnNo
-        ConfirmInfo.strType = "SO"
+        ConfirmInfo.strType = cSALES_PACKING
         ConfirmInfo.UserID = Users.UserID
         ConfirmInfo.intCompanyID = glbCompID
         ConfirmInfo.sono = txtSoNo.Text.Trim

@@ -1660,7 +1660,7 @@ Public Class clsNewSalesReceivePayment
 #Region "Confirm Void Txn"
 
     ''' <summary>
-    ''' Marks one payment revision as 'void'. SQL is built only for type "SRPSplit". Voided
+    ''' Marks one payment revision as 'void'. SQL is built only for type "SARP" (the screen's). Voided
     ''' revisions are left out of Lookup_Receive_Pay_List.
     ''' </summary>
     Public Function VoidTxn(ByVal _voidInfo As VoidInfo) As Boolean
@@ -1674,8 +1674,10 @@ Public Class clsNewSalesReceivePayment
 
             Select Case _voidInfo.strType
 
-                Case "SRPSplit"
+                Case "SARP"
 
+                    ' the transaction the COMMIT below ends
+                    sb.Append("BEGIN TRAN ")
                     sb.Append("UPDATE txns_srp_rev SET txns_srp_rev_status = 'void'  ")
                     sb.Append("WHERE txns_srp_rev_rev_txn_no =" & _voidInfo.intRevTxnNo & " ; ")
 
@@ -1874,8 +1876,8 @@ Public Class clsNewSalesReceivePayment
 
     ''' <summary>
     ''' Confirms a payment. All invoices are checked first, then updated, and then the payment
-    ''' status is set to Confirm, all in one transaction. Only type "SRPSplit" does anything. Any
-    ''' other type returns False without opening a transaction.
+    ''' status is set to Confirm, all in one transaction. Only type "SARP" (the screen's) does
+    ''' anything. Any other type returns False without opening a transaction.
     ''' </summary>
     Public Function ConfirmTxn(ByVal _ConfirmInfo As ConfirmInfo, ByVal ds As DataSet) As Boolean
         Dim successfullySaved As Boolean = False
@@ -1886,7 +1888,7 @@ Public Class clsNewSalesReceivePayment
             mySqlCmd = New SqlCommand
             sb = New StringBuilder
             Select Case _ConfirmInfo.strType
-                Case "SRPSplit"
+                Case "SARP"
 
                     m_dbSetting.OpenDB()
                     mySqlCmd.Connection = m_dbSetting.DBConnection

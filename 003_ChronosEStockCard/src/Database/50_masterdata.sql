@@ -541,7 +541,12 @@ CREATE TABLE tblCompany (
     Desc_1 AS (StrCompanyName),
     Desc_2 nvarchar(255) NULL,
     Desc_3 nvarchar(255) NULL,
-    Desc_4 nvarchar(255) NULL
+    Desc_4 nvarchar(255) NULL,
+    -- the company profile's fields (XtraFrmCompanyProfile.LoadStateCountryList reads SELECT * under these names)
+    Address1 AS (StrStreet1), Address2 AS (StrStreet2), Address3 AS (StrStreet3), Address4 AS (StrStreet4),
+    City AS (StrCity), State AS (StrState), Country AS (StrCountry), PostCode AS (StrPostCode),
+    PhoneNo1 AS (StrPhoneNo), FaxNo1 AS (StrFaxNo), ContactPerson AS (StrContactPerson), Email AS (StrContactEmail),
+    Position AS (StrContactPosition), CompanyURL AS (StrCompanyURL), Note AS (NULLIF(btImag, 0)), RecGUID AS (btImag)
 );
 GO
 
@@ -564,6 +569,14 @@ SELECT intCompanyID AS Company_ID, StrCompanyName AS Company, StrCompanyCode AS 
     StrPostCode AS Postcode, StrCity AS City, StrState AS State, StrCountry AS Country,
     StrPhoneNo AS Company_phone_no, StrFaxNo AS Company_fax_no, StrContactEmail AS Company_email,
     btImag AS Company_Logo
+FROM tblCompany;
+GO
+
+-- The company as the login, the main window and the documents' heading read its profile
+-- (Common.LookupCompanyProfile, by ID).
+CREATE VIEW tbCompany AS
+SELECT intCompanyID AS ID, StrCompanyName AS Name, StrCompanyCode AS CompanyNo, StrContactPerson AS ContactPerson,
+    StrPhoneNo AS TelNo, CAST(NULL AS nvarchar(50)) AS TelNo2, StrFaxNo AS FaxNo, StrStreet1 AS DisplayAddress
 FROM tblCompany;
 GO
 
