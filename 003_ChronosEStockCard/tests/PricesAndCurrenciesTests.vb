@@ -89,7 +89,7 @@ Public Class PricesAndCurrenciesTests
     ' (tblCurrency, and tblCurrency_temp for those typed in). The dialog reads the currency's
     ' rates through Common.LookupCurrencyConvertDetail, whose given SQL returns the currency's own
     ' row as table CurrencyCodeList (Common.6.vb:409) where the rate grid and its save read
-    ' tbCurrencyConvert's rates (XtraFrmCurrency.3.vb:387): the grid stays empty, closing it saves
+    ' tbCurrencyConvert's rates (XtraFrmCurrency.3.vb:391): the grid stays empty, closing it saves
     ' nothing and the customer is told the currency is still not defined.
     <Fact>
     Public Sub CustomerCurrencyWithoutRateOpensTheRateDialog()
