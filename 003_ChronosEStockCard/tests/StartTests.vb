@@ -304,6 +304,10 @@ Public Class StartTests
             Assert.True(Globals.g_CurrentUser.IsPrivilegesCodeAllowed("ADMIN"))
             Assert.True(Globals.g_CurrentUser.IsAdministratorGroup(ProgramSession.UserID))
             Assert.Equal("3.0.0", session.Scalar("SELECT TOP 1 Version FROM LEStockCardType ORDER BY RowID DESC"))
+            ' After the login the start takes the edition counts (modStartup.Main); suppliers as clsSupplier writes them.
+            session.Execute("INSERT INTO Chronos_Supplier (strSuppCode, strSuppName, intStatusID, intCompanyID) VALUES ('S1', 'Supplier One', 1, @p0)", Globals.g_CompanyID)
+            Globals.g_ProductArray.ReadValueAfterLoginForms()
+            Assert.Equal(1, Globals.g_LimitCheck.GetInitialSupplierCountFromDB(session.Db))
             login.Dispose()
         End Using
     End Sub

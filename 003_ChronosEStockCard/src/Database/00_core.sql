@@ -86,6 +86,19 @@ CREATE TABLE tbUser (
 );
 GO
 
+-- The supplier and transaction counts the edition limits take at the login and after it
+-- (ProductEditionLimitControl: Common.GetSupplierCount, Common.GetTxnCountFromSrMovement); the
+-- suppliers are those clsSupplier writes (Chronos_Supplier, 50_masterdata.sql; 1 = active).
+CREATE VIEW tableSupplier AS
+SELECT strSuppName AS Description, intCompanyID AS companyIDRpt, intStatusID AS Active FROM Chronos_Supplier;
+GO
+
+CREATE TABLE tableSRMovement (
+    TransactionID int NULL,
+    CompanyIDRpt int NULL
+);
+GO
+
 -- The company's branches and users as the company profile's save reads them (clsCompanyProfile:
 -- the main branch and the admin user its customer/supplier and bank rows belong to).
 CREATE TABLE tblBranch (
