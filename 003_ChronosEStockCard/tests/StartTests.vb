@@ -136,6 +136,13 @@ Public Class StartTests
             Assert.Equal(8, tree("tvRC").Nodes.Count)
             Assert.Equal(4, tree("tvUtil").Nodes.Count)
             Assert.True(tree("tvSales").Nodes.Count > 0 AndAlso tree("tvreport").Nodes.Count > 0)
+            ' The Operation group's header opens the operation menu in its tab (NavBarControl.MouseClick).
+            Dim nav = Field(main, "NavBarControl")
+            Dim header = nav.Controls.Cast(Of Control).SelectMany(Function(c) c.Controls.Cast(Of Control)).OfType(Of Button).
+                First(Function(b) TypeOf b.Tag Is DevExpress.XtraNavBar.NavBarGroup AndAlso CType(b.Tag, DevExpress.XtraNavBar.NavBarGroup).Name = "NavBarGroupOperation")
+            GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(header, {EventArgs.Empty})
+            Assert.NotNull(main.UserCtrlOperationMenu)
+            Assert.IsType(Of DevExpress.XtraTab.XtraTabPage)(main.UserCtrlOperationMenu.Parent)
             Answering(Sub() main.Close(), Function(w) Pick(w, DialogResult.Yes))
             Globals.g_MainForm = Nothing
         End Using

@@ -386,6 +386,8 @@ Namespace DevExpress.XtraNavBar
                                              If grp.Expanded Then _active = grp
                                              RaiseEvent ActiveGroupChanged(Me, New NavBarGroupEventArgs(grp))
                                              If grp.Expanded Then RaiseEvent GroupExpanded(Me, New NavBarGroupEventArgs(grp)) Else RaiseEvent GroupCollapsed(Me, New NavBarGroupEventArgs(grp))
+                                             ' The header is part of the control: its click is the control's MouseClick too.
+                                             OnMouseClick(New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
                                          End Sub
                 _stack.Controls.Add(header)
                 If Not g.Expanded Then Continue For
