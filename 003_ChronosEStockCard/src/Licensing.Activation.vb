@@ -46,7 +46,8 @@ Namespace Licensing
         End Property
 
         ''' <summary>
-        ''' Reads the licence files of the active manager and sets g_IsFreeVersion: True when there is
+        ''' Reads the licence files of the active manager, checks their expiry (VerifyExpired, which marks
+        ''' a licence inside its period valid) and sets g_IsFreeVersion: True when there is
         ''' no licence file, it is of no known type or expired, or the licence was transferred away.
         ''' </summary>
         Public Shared Sub RunLicenseReader()
@@ -57,6 +58,7 @@ Namespace Licensing
                 Return
             End If
             mgr.ReadCounterFiles()
+            mgr.VerifyExpired()
             If mgr.IsEvalution Then mgr.ReadTrialLicenseFile()
             g_IsFreeVersion = KeyVault.SetupDone OrElse mgr.IsLicenseTransferred(mgr.GetInstalledID)
         End Sub

@@ -52,6 +52,8 @@ Public Class LicensingTests
         Licensing.Activation.RunLicenseReader()
         Assert.False(Licensing.Activation.g_IsFreeVersion)
         Assert.True(manager.IsEvalution)
+        ' Inside the trial the licence is valid: the login's downgrade check reads it.
+        Assert.True(manager.IsLicenseValid)
     End Sub
 
 End Class
