@@ -119,6 +119,22 @@ Public Class WarehouseTests
         End Using
     End Sub
 
+    ' A serial that no longer holds the quantity (taken out meanwhile) is refused by the OUT posting's
+    ' check and nothing of it is written.
+    <Fact>
+    Public Sub TransferOutHalfRefusesASerialTakenMeanwhile()
+        Using s = ProgramSession.Start()
+            Dim frm = TransferScreenWithStockFound(s)
+            Press(frm, "cmdSave")
+            s.Execute("UPDATE StockTable SET Quantity = 1 WHERE SerialNo = 'S1'")
+            Dim transfer = Part(Of ClsStockTransfer)(frm, "objTransfer")
+            transfer.DBSetting.OpenDB()
+            Assert.False(transfer.UpdateStockTransferOUTOnly(transfer.DBSetting, New ClsStockTransfer.ConfirmTransferInfo With {.TxnNo = Part(Of Control)(frm, "txtTxnNo").Text, .CompanyID = Globals.g_CompanyID}))
+            Assert.Equal(1, CInt(s.Scalar("SELECT Quantity FROM StockTable WHERE SerialNo = 'S1'")))
+            Assert.Equal(0, CInt(s.Scalar("SELECT COUNT(*) FROM SrMovementHistory")))
+        End Using
+    End Sub
+
     ' More than the serial holds is refused with a warning and nothing is saved.
     <Fact>
     Public Sub TransferOfMoreThanTheBalanceIsRefused()
