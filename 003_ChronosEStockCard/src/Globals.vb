@@ -1326,17 +1326,17 @@ Namespace Global
     Public NotInheritable Class EnumDocType
         Public Const QT As String = "QT"
         Public Const SO As String = "SO"
-        Public Const SK As String = "SK"
+        Public Const SK As String = clsNewSalesPack.SalesPackingTXN
         Public Const SP As String = "SP"
-        Public Const SHP As String = "SHP"
+        Public Const SHP As String = "SHIPLIST"
         Public Const [DO] As String = "DO"
         Public Const IV As String = "IV"
         Public Const CS As String = "CS"
         Public Const SLR As String = "Normal"
         Public Const RP As String = "RP"
-        Public Const PO As String = "PO"
+        Public Const PO As String = "ByDO"
         Public Const GRN As String = "GRN"
-        Public Const GRT As String = "GRT"
+        Public Const GRT As String = clsNewGoodsReturn.TransactionMaster
         Public Const PB As String = "PB"
         Public Const PPY As String = "Purchase Payment"
     End Class

@@ -8,7 +8,7 @@ Public Class XtraRptPurchasePayment
     Public Sub New()
         MyBase.New("Purchase Payment", _
                    New String() {"PurchasePayNo", "TxnDate", "SuppCode", "SuppName", "BillTo", "Contact", "TelNo", "FaxNo", "BankName", "ChequeNo", "VoucherNo", "Currency", "Remark", "DueAmount", "LessCredit", "PaidAmount"}, _
-                   New String() {"bill_no", "bill_amount", "already_pay_amount", "pay_amount", "balance"})
+                   New String() {"BillNo", "PurchaseBillTxnDate", "BillAmount", "PayAmount", "Balance"})
     End Sub
 
 End Class

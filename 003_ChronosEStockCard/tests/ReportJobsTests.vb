@@ -328,12 +328,14 @@ Public Class ReportJobsTests
     ' J42: a supplier payment's print button asks for the template in the document selector, which
     ' offers the layouts saved for the document type (table report) after "None"; the chosen layout
     ' is read from the layout store. The preview shows the company heading (the company profile,
-    ' Common.LookupCompanyProfile), the chosen layout's title and the payment. Its lines stop at
-    ' the ORDER BY column PurchasePayDetailID, which the payment lines lack (clsNewPurchasePayment.vb:773).
+    ' Common.LookupCompanyProfile), the chosen layout's title, the payment and its bill lines (joined
+    ' to the bill's revision over view tblpurchasebilltxn_revision_master).
     <Fact>
     Public Sub PrintOffersTheTemplatesOfTheDocumentType()
         Using s As New Session()
             s.Program.Execute("INSERT INTO tblPurchasePayTxn_Revision_Master (PurchasePaytRevisionNo, PurchasePayNo, RevisionNo, SuppCode, SuppName, PaidAmount, CompanyID) VALUES (7, 'PP-0007', '0', 'S1', 'Acme Supplies', 250, @p0)", Globals.g_CompanyID)
+            s.Program.Execute("INSERT INTO PurchaseBillRev (TxnID, RevTxnNo, TxnNo, TxnDate) VALUES (1, 3, 'PB-0003', '2026-12-01')")
+            s.Program.Execute("INSERT INTO tblPurchasePayTxn_Revision_Detail (PurchasePayTxnNo, BillNo, BillNoRevNo, BillAmount, PayAmount, Balance) VALUES (7, 'PB-0003', 3, 400, 250, 150)")
             Dim designed As New XtraRptPurchasePayment
             designed.Bands.OfType(Of PageHeaderBand)().Single().Controls("XrLabelTitle").Text = "Payment voucher"
             Dim layout As New IO.MemoryStream
@@ -355,8 +357,33 @@ Public Class ReportJobsTests
 
             Assert.Equal({"None", "Plain", "Voucher"}, offered.ToArray())
             Dim preview = s.Messages.Single()
-            For Each heading In {ProgramSession.CompanyName, "111", "1 Road, Bangkok", "Payment voucher", "Acme Supplies"}
+            For Each heading In {ProgramSession.CompanyName, "111", "1 Road, Bangkok", "Payment voucher", "Acme Supplies", "PB-0003"}
                 Assert.Contains(heading, preview)
+            Next
+        End Using
+    End Sub
+
+    ' J42: a sales return's print (XtraFrmSalesReturn) previews the return with its lines: the lines the
+    ' save writes (SalesReturn_SLRRRD) are the ones the preview reads (view SaleRetDetail).
+    <Fact>
+    Public Sub SalesReturnPreviewShowsItsLines()
+        Using s As New Session()
+            s.Program.Execute("INSERT INTO SaleRetMaster (CompanyID, RevTxnNo, TxnNo) VALUES (@p0, 5, 'SR 5')", Globals.g_CompanyID)
+            s.Program.Execute("INSERT INTO SalesReturn_SLRRRD (intRevTxnNo, strTxnNo, Sono, strItemCode, strItemDesc, DeliveredQty, ReturnedQty, UOM, Reason, [Action]) VALUES (5, 'SR 5', 'SO 1', 'BOLT', 'Bolt', 4, 2, 'PCS', 'Broken', 'Restock')")
+            Dim layout As New IO.MemoryStream
+            Call New XtraRptSalesReturn().SaveLayout(layout)
+            s.Program.Execute("INSERT INTO report (document, type, layout) VALUES ('Plain', 'SalesReturn', NULL), ('Return slip', 'SalesReturn', @p0)", layout.ToArray())
+            s.OnDialog = Function(f)
+                             If Not TypeOf f Is XtraFrmDocSelector Then Return False
+                             All(f).OfType(Of RadioButton).Single(Function(r) r.Text = "Return slip").Checked = True
+                             Press(f, "Ok")
+                             Return True
+                         End Function
+            Call New clsPreviewSetting().PrintPrevieweStockCardReport(clsPreviewSetting.ReportTypeEnum.SalesReturn, "5", s.Main.LookAndFeel)
+
+            Dim preview = s.Messages.Last()
+            For Each expected In {"Sales Return", "SR 5", String.Join(vbTab, "SO 1", "BOLT", "Bolt", 4, 2, "PCS", "Broken", "Restock")}
+                Assert.Contains(expected, preview)
             Next
         End Using
     End Sub

@@ -46,3 +46,16 @@ CREATE TABLE RPT_SAV_TB (
     ACTIVE nvarchar(1) NULL
 );
 GO
+
+-- J42: the previews' reads under the names the saves write. The supplier payment's lines join the
+-- bill revisions (written to PurchaseBillRev); the sales return's lines are SalesReturn_SLRRRD, by
+-- revision; the goods return's header is its revision (eStockCard_PurchaseReturn_rev).
+CREATE VIEW tblpurchasebilltxn_revision_master AS
+SELECT TxnNo AS NewPurchaseBillNo, RevTxnNo AS PurchaseBillRevisionNo, TxnDate AS PurchaseBillTxnDate FROM PurchaseBillRev;
+GO
+CREATE VIEW SaleRetDetail AS
+SELECT *, intRevTxnNo AS RevTxnNo FROM SalesReturn_SLRRRD;
+GO
+CREATE VIEW eStockCard_PurchaseReturn_rev_release AS
+SELECT * FROM eStockCard_PurchaseReturn_rev;
+GO

@@ -603,6 +603,7 @@ GO
 
 -- The bills a payment pays.
 CREATE TABLE tblPurchasePayTxn_Revision_Detail (
+    PurchasePayDetailID int IDENTITY(1,1) PRIMARY KEY,
     PurchasePayTxnNo int NOT NULL,
     BillNo nvarchar(50) NULL,
     BillNoRevNo int NULL,
