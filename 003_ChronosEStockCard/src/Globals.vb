@@ -1324,7 +1324,7 @@ Namespace Global
     ''' its GetTransactionMaster/GetTransactionDetail, the code is that case's name.
     ''' </summary>
     Public NotInheritable Class EnumDocType
-        Public Const QT As String = "QT"
+        Public Const QT As String = clsSystemConstant.TxnIntegerType.typeMaster
         Public Const SO As String = "SO"
         Public Const SK As String = clsNewSalesPack.SalesPackingTXN
         Public Const SP As String = "SP"
@@ -1333,11 +1333,11 @@ Namespace Global
         Public Const IV As String = "IV"
         Public Const CS As String = "CS"
         Public Const SLR As String = "Normal"
-        Public Const RP As String = "RP"
+        Public Const RP As String = "SRPCombine"
         Public Const PO As String = "ByDO"
         Public Const GRN As String = "GRN"
         Public Const GRT As String = clsNewGoodsReturn.TransactionMaster
-        Public Const PB As String = "PB"
+        Public Const PB As String = clsPurchaseBill.PurchaseBillMaster.TABLE
         Public Const PPY As String = "Purchase Payment"
     End Class
 
