@@ -198,7 +198,7 @@ Partial Public Class XtraFrmPurchaseOrder
         Dim options As New clsNewPurchaseOrder.GetTxnCriteria
         options.intRevTxnNo = iRevTxn
         options.strPONoNo = strTxnNumber
-        options.strType = "PurchaseOrder"
+        options.strType = "ByPONo"
 
         options.Duplicated = Duplicated
 
