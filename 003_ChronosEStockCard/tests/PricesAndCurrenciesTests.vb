@@ -90,7 +90,7 @@ Public Class PricesAndCurrenciesTests
     ' rates through Common.LookupCurrencyConvertDetail, whose given SQL returns the currency's own
     ' row as table CurrencyCodeList (Common.6.vb:409) where the rate grid and its save read
     ' tbCurrencyConvert's rates (XtraFrmCurrency.3.vb:391): the grid stays empty, closing it saves
-    ' nothing and the customer is told the currency is still not defined.
+    ' nothing and the customer is told the currency is still not defined; the customer is saved.
     <Fact>
     Public Sub CustomerCurrencyWithoutRateOpensTheRateDialog()
         Using session = ProgramSession.Start()
@@ -98,20 +98,21 @@ Public Class PricesAndCurrenciesTests
             Dim shown = SaveCustomerInDollars(session, faults)
             Assert.Equal({"Msg_Title_INFO|Msg_COMPANY_CURRENCY_CODE_NOT_ACTIVE", "rates of USD"}, shown.Take(2).ToArray())
             Assert.IsType(Of DataException)(faults.Single())
-            Assert.EndsWith("Currency 'USD' not defined in Company 1. Transaction is fail.", shown.Last())
+            Assert.EndsWith("Currency 'USD' not defined in Company 1. Transaction is fail.", shown(shown.Count - 2))
+            Assert.Equal("Msg_Title_INFO|Msg_COM_SAVE_OK", shown.Last())
             Assert.Equal(0, CInt(session.Scalar("SELECT COUNT(*) FROM tbCurrencyConvert")))
         End Using
     End Sub
 
     ' J13: with a dollar rate to the base currency that covers today (tbCurrencyConvert, as
-    ' clsCurrency.IsCurrencyDefined reads it) the customer is saved without notice or dialog.
+    ' clsCurrency.IsCurrencyDefined reads it) the customer is saved with no other notice or dialog.
     <Fact>
     Public Sub CustomerCurrencyWithTodaysRateNeedsNoRateDialog()
         Using session = ProgramSession.Start()
             session.Execute("INSERT INTO tbCurrencyConvert (strFromCurrency, strToCurrency, dblConvertRatio, dtFromDate, dtToDate, intCompanyID) VALUES ('USD', 'MYR', 4.2, @p0, @p1, @p2)",
                             Today.AddDays(-10), Today.AddDays(60), Globals.g_CompanyID)
             Dim faults As New List(Of Exception)
-            Assert.Empty(SaveCustomerInDollars(session, faults))
+            Assert.Equal({"Msg_Title_INFO|Msg_COM_SAVE_OK"}, SaveCustomerInDollars(session, faults).ToArray())
             Assert.Empty(faults)
         End Using
     End Sub
