@@ -46,10 +46,10 @@ Public Class AdminTests
         End Sub
     End Class
 
-    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+    Friend Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
 
     ''' <summary>A control or field of a screen (the designer's fields are Friend).</summary>
-    Private Shared Function M(o As Object, name As String) As Object
+    Friend Shared Function M(o As Object, name As String) As Object
         Dim t As Type = o.GetType()
         Do While t IsNot Nothing
             Dim p = t.GetProperty(name, Flags Or BindingFlags.DeclaredOnly)

@@ -3,26 +3,12 @@ Imports System.Data
 Imports System.Reflection
 Imports TestSupport
 Imports Chronos.EStockCard
+Imports Chronos.EStockCard.Tests.AdminTests
 
 ' Purchase and selling prices (J12) and currencies with their exchange rates (J13), opened where
 ' the program opens them: the navigation bar's price links, and the currency rate dialog the
 ' customer editor opens for a currency without a rate.
 Public Class PricesAndCurrenciesTests
-
-    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
-
-    ''' <summary>A control or field of a screen (the designer's fields are Friend).</summary>
-    Private Shared Function M(o As Object, name As String) As Object
-        Dim t As Type = o.GetType()
-        Do While t IsNot Nothing
-            Dim p = t.GetProperty(name, Flags Or BindingFlags.DeclaredOnly)
-            If p IsNot Nothing Then Return p.GetValue(o)
-            Dim f = t.GetField(name, Flags Or BindingFlags.DeclaredOnly)
-            If f IsNot Nothing Then Return f.GetValue(o)
-            t = t.BaseType
-        Loop
-        Throw New MissingMemberException(o.GetType().Name, name)
-    End Function
 
     ''' <summary>
     ''' While an action runs, each window it opens is handed to act once; message boxes are
