@@ -4,16 +4,6 @@ Imports Chronos.EStockCard.clsCustomizationsOp
 Partial Public Class XtraFrmCostCenter
     Inherits DevExpress.XtraEditors.XtraForm
 
-    ''' <summary>
-    ''' OVfpaOGX50 is compared with "Add", "Edit" and "Duplicate". No query or save runs unless
-    ''' f6tpLHXmqU equals _CostCenter. SoapS6F7Gy is the row that Edit reads its stored code,
-    ''' description and ID from. cqlpJsEGMR holds the table updated after a save.
-    ''' </summary>
-    Dim OVfpaOGX50 As String
-    Dim f6tpLHXmqU As String
-    Dim SoapS6F7Gy As DataRow
-    Dim cqlpJsEGMR As DataSet
-
 #Region "Final 1.2.01 Custom Report Implementations"
 
     Private Sub sbCustomization_Click(ByVal c As Object, ByVal e As System.EventArgs) Handles sbCustomization.Click

@@ -104,7 +104,7 @@ Partial Public Class XtraFrmSupplier
 
         'Insert record
         'Prepare the data
-        If validate() <> -1 Then
+        If EntryValidation() <> -1 Then
 
             Dim objSupp As New clsSupplier.SupplierTable
 

@@ -4,10 +4,6 @@ Imports DevExpress.XtraEditors
 Partial Public Class XtraFrmTaxScheme
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Private strMode As String
-    Private strFromForm As String
-    Private TaxSchemeRow As DataRow
-    Private dsData As DataSet
 
 #Region "Event"
     Private Sub sbCustomization_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles sbCustomization.Click
@@ -24,7 +20,7 @@ Partial Public Class XtraFrmTaxScheme
 
         'Save CustomInfo 
         objclsCustomInfo.DeleteCustomInfo("TAX_SCHEME_SETUP", LE)
-        arlCustomInfoOp = objclsCustomInfo.UpdateCustomInfo("clsTaxScheme", Me)
+        arlCustomInfoOp = objclsCustomInfo.UpdateCustomInfo("TAX_SCHEME_SETUP", Me)
         objclsCustomInfo.InsertCustomInfo(arlCustomInfoOp, LE)
         ' ValidateData shows a hint at the first failing field and returns -1; each early exit
         ' here leaves the form open for correction.
@@ -77,11 +73,10 @@ Partial Public Class XtraFrmTaxScheme
 
             ' Copy inserts a new record just like New, so a copied scheme never reuses the source
             ' row's ID.
-            If Me.strMode = "New" Or Me.strMode = "Copy" Then
+            If Me.strMode = "Add" Or Me.strMode = "Copy" Then
                 objclsTaxScheme.AddRow(TaxSchemeStr)
-                ' Save reports its result as text, and only the exact string "Save Completed"
-                ' counts as success.
-                If objclsTaxScheme.Save() <> "Save Completed" Then
+                ' Save reports its result as text; "done insert into TaxScheme" is success.
+                If objclsTaxScheme.Save() <> "done insert into TaxScheme" Then
                     XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_SAVE_FAILED, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
                 Else
@@ -188,7 +183,7 @@ Partial Public Class XtraFrmTaxScheme
             Return -1
         End If
 
-        If (strMode = "New" Or strMode = "Copy") AndAlso CheckDuplicateCode() = -1 Then
+        If (strMode = "Add" Or strMode = "Copy") AndAlso CheckDuplicateCode() = -1 Then
             ToolTipGeneral.ShowHint(My.Resources.Msg_GENERAL_EDITOR_DUPLICATE_CODE, My.Resources.Msg_Title_ERR, txtCode, DevExpress.Utils.ToolTipLocation.RightBottom)
             Return -1
         End If
@@ -198,7 +193,7 @@ Partial Public Class XtraFrmTaxScheme
             Return -1
         End If
 
-        If (strMode = "New" Or strMode = "Copy") AndAlso CheckDuplicateDesc() = -1 Then
+        If (strMode = "Add" Or strMode = "Copy") AndAlso CheckDuplicateDesc() = -1 Then
             ToolTipGeneral.ShowHint(My.Resources.Msg_GENERAL_EDITOR_DUPLICATE_DESC, My.Resources.Msg_Title_ERR, txtDesc, DevExpress.Utils.ToolTipLocation.RightBottom)
             Return -1
         End If
@@ -232,7 +227,7 @@ Partial Public Class XtraFrmTaxScheme
     Private Sub RefreshDataGrid()
         Dim drDataRow As DataRow
 
-        If Me.strMode = "New" Or Me.strMode = "Copy" Then
+        If Me.strMode = "Add" Or Me.strMode = "Copy" Then
             'New Row
             drDataRow = dsData.Tables(0).NewRow()
             'Fill data with dataset

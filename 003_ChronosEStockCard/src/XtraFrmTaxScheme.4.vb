@@ -6,9 +6,7 @@ Imports DevExpress.XtraReports.UI
 Partial Public Class XtraFrmTaxScheme
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Private MyFormState As String
     Private MyXmlName As String
-    Private MyRow As DataRow
     Private MyDsTax As DataSet
 
     ''' <summary>

@@ -10,6 +10,46 @@ Partial Public Class XtraFrmTaxScheme
     ''' <summary>The padding the layout gets on its first load.</summary>
     Private GeneralEditorPad As Integer = 2
 
+    ''' <summary>
+    ''' What the list hands over, under the names the save (strMode, strFromForm, TaxSchemeRow,
+    ''' dsData) and the load (MyFormState, MyRow) read.
+    ''' </summary>
+    Private ReadOnly Property strMode As String
+        Get
+            Return TableMode
+        End Get
+    End Property
+
+    Private ReadOnly Property MyFormState As String
+        Get
+            Return TableMode
+        End Get
+    End Property
+
+    Private ReadOnly Property strFromForm As String
+        Get
+            Return TableName
+        End Get
+    End Property
+
+    Private ReadOnly Property TaxSchemeRow As DataRow
+        Get
+            Return FocusedRow
+        End Get
+    End Property
+
+    Private ReadOnly Property MyRow As DataRow
+        Get
+            Return FocusedRow
+        End Get
+    End Property
+
+    Private ReadOnly Property dsData As DataSet
+        Get
+            Return OriginalDs
+        End Get
+    End Property
+
     Private ReadOnly Property LE As DBsetting
         Get
             Return g_DbConnection

@@ -42,7 +42,8 @@ Partial Public Class XtraUserCtrlGeneralViewer
     Private Const co_Supplier As String = "itemsupplier"
     Private Const co_Customer As String = "itemcustomer"
     Private Const co_Company As String = "company"
-    Private Const co_Tax As String = "tax"
+    ' The tax scheme editor saves only when opened from the setup list (its TableName "Setup").
+    Private Const co_Tax As String = "Setup"
     Private Const co_CostCenter As String = "department"
     Private Const co_Currency As String = "itemcurrency"
     Private Const co_linemaster As String = "linemaster"

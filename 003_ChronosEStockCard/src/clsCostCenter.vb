@@ -27,7 +27,7 @@ Public Class clsCostCenter
             CostCenterSet.InsertCommand = New SqlClient.SqlCommand
             CostCenterSet.InsertCommand.Connection = conString.DBConnection
             CostCenterSet.InsertCommand.CommandType = CommandType.Text
-            CostCenterSet.InsertCommand.CommandText = "SET DATEFORMAT DMY"
+            CostCenterSet.InsertCommand.CommandText = "SET DATEFORMAT DMY BEGIN TRANSACTION"
             CostCenterSet.InsertCommand.ExecuteNonQuery()
 
             For i As Integer = 0 To AddList.Count - 1
@@ -112,7 +112,7 @@ Public Class clsCostCenter
             CostCenterSet.InsertCommand = New SqlClient.SqlCommand
             CostCenterSet.InsertCommand.Connection = conString.DBConnection
             CostCenterSet.InsertCommand.CommandType = CommandType.Text
-            CostCenterSet.InsertCommand.CommandText = "SET DATEFORMAT DMY"
+            CostCenterSet.InsertCommand.CommandText = "SET DATEFORMAT DMY BEGIN TRANSACTION"
             CostCenterSet.InsertCommand.ExecuteNonQuery()
 
             For i As Integer = 0 To AddListUpdate.Count - 1

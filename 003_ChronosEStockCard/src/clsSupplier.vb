@@ -257,8 +257,7 @@ Public Class clsSupplier
 
                 strB.Append(row.StrReserveCol13.ToString & ", ")
                 strB.Append(row.StrReserveCol14.ToString & ", ")
-                strB.Append(Common.parseSQL(row.StrReserveCol15) + ", ")
-                strB.Append(row.intCompanyID)
+                strB.Append(Common.parseSQL(row.StrReserveCol15))
                 strB.Append(");")
 
 
@@ -266,7 +265,7 @@ Public Class clsSupplier
 
                 strB.Append("SELECT  @@IDENTITY" & _
                             " DECLARE @Record_ID INT " & _
-                            "SELECT @Record_ID = id FROM Chronos_Supplier where strSuppCode=" & Common.parseSQL(row.strSuppCode.Trim.ToUpper()) & _
+                            "SELECT @Record_ID = intSupplierID FROM Chronos_Supplier where strSuppCode=" & Common.parseSQL(row.strSuppCode.Trim.ToUpper()) & _
                             " INSERT INTO Chronos_AutoNumber" & _
                             "(intFormID, intYear, intCompanyID, strKey ) VALUES " & _
                             "(59, 0, " & row.intCompanyID & ", @Record_ID)" & _

@@ -128,7 +128,7 @@ Public Class clsTaxScheme
             myInsrtCmd.InsertCommand = New SqlCommand
             myInsrtCmd.InsertCommand.Connection = objDBSet.DBConnection
             myInsrtCmd.InsertCommand.CommandType = CommandType.Text
-            myInsrtCmd.InsertCommand.CommandText = "select count(intTaxSchemeID) from TaxScheme"
+            myInsrtCmd.InsertCommand.CommandText = "select count(intTaxSchemeID) from TaxScheme begin tran"
             myInsrtCmd.InsertCommand.ExecuteNonQuery()
 
             Dim xReturnValue As Integer
@@ -207,7 +207,7 @@ Public Class clsTaxScheme
                 strSQL.Append(xTaxScheme.dblValue)
                 strSQL.Append(", '")
                 strSQL.Append(FixQuote(xTaxScheme.StrValueType))
-                strSQL.Append("'), ")
+                strSQL.Append("'); ")
             Next
 
 
@@ -254,7 +254,7 @@ Public Class clsTaxScheme
             myInsrtCmd.InsertCommand.Connection = objDBSet.DBConnection
 
             myInsrtCmd.InsertCommand.CommandType = CommandType.Text
-            myInsrtCmd.InsertCommand.CommandText = "Select count(*) from TaxScheme"
+            myInsrtCmd.InsertCommand.CommandText = "Select count(*) from TaxScheme begin tran"
             myInsrtCmd.InsertCommand.ExecuteNonQuery()
 
             Dim xReturnValue As Integer

@@ -131,6 +131,11 @@ CREATE TABLE Chronos_Supplier (
 );
 GO
 
+-- The suppliers as the supplier code checks read them (Common.IsSupplierCodeDuplicate).
+CREATE VIEW tbSupplier AS
+SELECT intSupplierID AS ID, strSuppCode AS SuppCode, intCompanyID AS CompanyId FROM Chronos_Supplier;
+GO
+
 -- A supplier's contact.
 CREATE TABLE Chronos_Contact (
     intContactID int IDENTITY(1,1) PRIMARY KEY,
@@ -476,6 +481,11 @@ CREATE TABLE TaxScheme (
 );
 GO
 
+-- The tax schemes as the tax scheme screen's code and description checks read them.
+CREATE VIEW TAX_SCHEME AS
+SELECT intTaxSchemeID AS IntID, strTaxCode AS IntCode, strTaxDesc AS StrDescription, intCompanyID AS IntCompanyID FROM TaxScheme;
+GO
+
 -- Cost centres (clsCostCenter).
 CREATE TABLE CostCenter (
     CostCenterID int IDENTITY(1,1) PRIMARY KEY,
@@ -792,6 +802,15 @@ CREATE TABLE T_CustomerGroup (
 );
 GO
 
+-- Supplier groups (the supplier's group box, Common.LookupSupplierGroup), as T_CustomerGroup.
+CREATE TABLE T_SupplierGroup (
+    Code nvarchar(50) NULL,
+    GroupCode nvarchar(50) NULL,
+    Description nvarchar(255) NULL,
+    CompanyID int NULL
+);
+GO
+
 -- The salespeople as the sales-in-charge box lists them (Common.LookupSalesInCharge): the ones the
 -- customer save adds to SalesPerson.
 CREATE VIEW T_Staff AS
@@ -833,6 +852,14 @@ CREATE TABLE PRODUCT_SETUP (
     userID nvarchar(50) NULL,
     companyID int NULL
 );
+GO
+
+-- The supplier, tax scheme and cost centre screens' custom fields (clsCustomInfoOp), as CUSTOMER_SETUP.
+CREATE TABLE SUPPLIER_SETUP (ReserveCol nvarchar(50) NULL, Name nvarchar(255) NULL, userID nvarchar(50) NULL, companyID int NULL);
+GO
+CREATE TABLE TAX_SCHEME_SETUP (ReserveCol nvarchar(50) NULL, Name nvarchar(255) NULL, userID nvarchar(50) NULL, companyID int NULL);
+GO
+CREATE TABLE K_REPORT (ReserveCol nvarchar(50) NULL, Name nvarchar(255) NULL, userID nvarchar(50) NULL, companyID int NULL);
 GO
 
 -- The exchange rates as the day's rate is read (Common.getTodayCurrencyRate): the ones clsCurrency

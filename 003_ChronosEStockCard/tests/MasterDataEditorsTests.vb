@@ -1,0 +1,160 @@
+Imports System.Data
+Imports System.Reflection
+Imports Chronos.EStockCard
+
+' The master-data editors of suppliers (J09), tax schemes (J14) and cost centres (J15): the list
+' (XtraUserCtrlGeneralViewer) with its TableName, New, the editor filled and saved, the row its
+' class writes read back. The lists' own queries are blank in the first commit (Common.11.vb:181-202
+' LookupSupplier, :413/416 LookupCostCenter, :461/464 LookupTaxScheme), so the list stops loading
+' there and each save stops afterwards where it mirrors the new row into that never-loaded list.
+Public Class MasterDataEditorsTests
+
+    Private Shared Function LogIn(session As ProgramSession) As XtraFrmMain
+        Globals.g_BaseCurrency = "MYR"
+        session.Execute("INSERT INTO tblCurrency (Code, DESC_1, CompanyID) VALUES ('MYR', 'Ringgit', @p0)", Globals.g_CompanyID)
+        Globals.gUserProgramData = session.Server.DataFolder
+        Globals.g_ProductArray = New ProductEditionLimitControl("")
+        Globals.g_MainForm = New XtraFrmMain
+        Return Globals.g_MainForm
+    End Function
+
+    Private Shared Function Member(Of T)(owner As Object, name As String) As T
+        Const flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+        Dim p = owner.GetType().GetProperty(name, flags)
+        If p IsNot Nothing Then Return CType(p.GetValue(owner), T)
+        Return CType(owner.GetType().GetField(name, flags).GetValue(owner), T)
+    End Function
+
+    ''' <summary>Runs the list's loading, which stops at its blank query; the message is kept.</summary>
+    Private Shared Sub LoadList(load As Action, messages As List(Of String))
+        Try
+            load()
+        Catch ex As Exception
+            messages.Add(ex.GetBaseException().Message)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Presses New on the list; the editor of type TEditor that opens is handed to fill, then its
+    ''' Save is pressed (message boxes are closed and their texts kept) and it is closed.
+    ''' </summary>
+    Private Shared Sub AddInEditor(Of TEditor As Form)(viewer As XtraUserCtrlGeneralViewer, fill As Action(Of TEditor), messages As List(Of String))
+        Dim seen As New HashSet(Of Form)
+        Dim ticker As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler ticker.Tick, Sub()
+                                   For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                       If frm.IsDisposed OrElse Not frm.Visible OrElse seen.Contains(frm) Then Continue For
+                                       seen.Add(frm)
+                                       Dim shown = frm
+                                       If frm.GetType().Name.Contains("MessageBox") Then
+                                           messages.Add(CStr(frm.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm)))
+                                           frm.BeginInvoke(Sub() shown.Close())
+                                       ElseIf TypeOf frm Is TEditor Then
+                                           frm.BeginInvoke(Sub()
+                                                               fill(CType(shown, TEditor))
+                                                               Try
+                                                                   Member(Of DevExpress.XtraEditors.SimpleButton)(shown, "cmdSave").PerformClick()
+                                                               Catch ex As Exception
+                                                                   messages.Add(ex.GetType().Name & ": " & ex.Message)
+                                                               End Try
+                                                               If shown.Visible Then shown.Close()
+                                                           End Sub)
+                                       End If
+                                   Next
+                               End Sub
+        ticker.Start()
+        Try
+            Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdNew").PerformClick()
+        Finally
+            ticker.Stop()
+        End Try
+    End Sub
+
+    ' J09: the suppliers' link of the navigation bar opens the supplier list; New opens the supplier
+    ' editor, which saves the supplier (clsSupplier) into Chronos_Supplier.
+    <Fact>
+    Public Sub SupplierIsAddedInTheEditor()
+        Using session = ProgramSession.Start()
+            Dim main = LogIn(session)
+            ' The administrator holds the supplier file's privilege (the editor's Save is enabled by it).
+            session.Execute("INSERT INTO Privileges (Code, Name) VALUES ('Supplier', 'Supplier')")
+            session.Execute("INSERT INTO VerifyGroupForUser (UserID, CompanyID, GroupName, Code) VALUES (@p0, @p1, 'Administrator', 'Supplier')", Globals.g_CurrentUser.UserID, Globals.g_CompanyID)
+            Globals.g_CurrentUser.ReadPrivileges(Globals.g_CompanyID)
+            Dim messages As New List(Of String)
+            Dim navItem = Member(Of DevExpress.XtraNavBar.NavBarItem)(main, "nvSupplier")
+            Dim link = If(navItem.Links.FirstOrDefault(), New DevExpress.XtraNavBar.NavBarItemLink(navItem))
+            LoadList(AddressOf link.PerformClick, messages)
+            Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, "ucTransactionSummary")
+            AddInEditor(Of XtraFrmSupplier)(viewer, Sub(editor)
+                                                        Member(Of Control)(editor, "txtSuppCode").Text = "S001"
+                                                        Member(Of Control)(editor, "txtSuppName").Text = "First Supplier"
+                                                        Member(Of DevExpress.XtraEditors.BaseEdit)(editor, "LookUpCurrency").EditValue = "MYR"
+                                                    End Sub, messages)
+            Assert.True("First Supplier|MYR" = CStr(session.Scalar("SELECT strSuppName + '|' + strSuppCurr FROM Chronos_Supplier WHERE strSuppCode = 'S001'")), String.Join(" | ", messages))
+        End Using
+    End Sub
+
+    ' J14: the tax scheme list (TableName TAXSCHEME; no navigation entry of the main window gives it);
+    ' New opens the tax scheme editor, which saves the scheme (clsTaxScheme) into TaxScheme.
+    <Fact>
+    Public Sub TaxSchemeIsAddedInTheEditor()
+        Using session = ProgramSession.Start()
+            LogIn(session)
+            Dim messages As New List(Of String)
+            Dim viewer As New XtraUserCtrlGeneralViewer With {.TableName = "TAXSCHEME"}
+            LoadList(AddressOf viewer.InitScreen, messages)
+            AddInEditor(Of XtraFrmTaxScheme)(viewer, Sub(editor)
+                                                         Member(Of Control)(editor, "txtCode").Text = "SST6"
+                                                         Member(Of Control)(editor, "txtDesc").Text = "Sales tax 6%"
+                                                         Member(Of Control)(editor, "txtValue").Text = "6"
+                                                     End Sub, messages)
+            Assert.True("Sales tax 6%" = CStr(session.Scalar("SELECT strTaxDesc FROM TaxScheme WHERE strTaxCode = 'SST6' AND dblValue = 6 AND intStatusID = 1")), String.Join(" | ", messages))
+            Assert.Contains("Msg_COM_SAVE_OK", messages)
+        End Using
+    End Sub
+
+    ' J15: the cost centre list (TableName COSTCENTER; no navigation entry gives it); New opens the
+    ' cost centre editor, which saves the centre (clsCostCenter) into CostCenter.
+    <Fact>
+    Public Sub CostCenterIsAddedInTheEditor()
+        Using session = ProgramSession.Start()
+            LogIn(session)
+            Dim messages As New List(Of String)
+            Dim viewer As New XtraUserCtrlGeneralViewer With {.TableName = "COSTCENTER"}
+            LoadList(AddressOf viewer.InitScreen, messages)
+            AddInEditor(Of XtraFrmCostCenter)(viewer, Sub(editor)
+                                                          Member(Of Control)(editor, "txtCode").Text = "100"
+                                                          Member(Of Control)(editor, "txtDesc").Text = "Stores"
+                                                          Member(Of Control)(editor, "txtCostIN").Text = "12"
+                                                      End Sub, messages)
+            Assert.True("Stores" = CStr(session.Scalar("SELECT Department FROM CostCenter WHERE CostCenterCode = 100 AND CostIN = 12 AND sCompanyId = @p0", Globals.g_CompanyID)), String.Join(" | ", messages))
+            Assert.Contains("Msg_COM_SAVE_OK", messages)
+        End Using
+    End Sub
+
+    ' A tax scheme whose code the company already uses is refused and the editor stays open; with
+    ' another code the same entry is saved.
+    <Fact>
+    Public Sub TaxSchemeWithATakenCodeIsRefused()
+        Using session = ProgramSession.Start()
+            LogIn(session)
+            session.Execute("INSERT INTO TaxScheme (strTaxCode, strTaxDesc, dblValue, intStatusID, intCompanyID) VALUES ('SST6', 'Sales tax 6%', 6, 1, @p0)", Globals.g_CompanyID)
+            Dim messages As New List(Of String)
+            Dim viewer As New XtraUserCtrlGeneralViewer With {.TableName = "TAXSCHEME"}
+            LoadList(AddressOf viewer.InitScreen, messages)
+            Dim refusedAndOpen As Boolean
+            AddInEditor(Of XtraFrmTaxScheme)(viewer, Sub(editor)
+                                                         Member(Of Control)(editor, "txtCode").Text = "SST6"
+                                                         Member(Of Control)(editor, "txtDesc").Text = "Service tax 8%"
+                                                         Member(Of Control)(editor, "txtValue").Text = "8"
+                                                         Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdSave").PerformClick()
+                                                         refusedAndOpen = editor.Visible AndAlso 1 = CInt(session.Scalar("SELECT COUNT(*) FROM TaxScheme"))
+                                                         Member(Of Control)(editor, "txtCode").Text = "SVT8"
+                                                     End Sub, messages)
+            Assert.True(refusedAndOpen, String.Join(" | ", messages))
+            Assert.Equal(2, CInt(session.Scalar("SELECT COUNT(*) FROM TaxScheme")))
+            Assert.Equal("Service tax 8%", CStr(session.Scalar("SELECT strTaxDesc FROM TaxScheme WHERE strTaxCode = 'SVT8'")))
+        End Using
+    End Sub
+
+End Class
