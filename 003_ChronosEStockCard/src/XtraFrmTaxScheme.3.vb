@@ -4,7 +4,6 @@ Imports DevExpress.XtraEditors
 Partial Public Class XtraFrmTaxScheme
     Inherits DevExpress.XtraEditors.XtraForm
 
-
 #Region "Event"
     Private Sub sbCustomization_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles sbCustomization.Click
         ' The tag must match the key that cmdSave_Click deletes and reinserts custom info under,
