@@ -1,4 +1,4 @@
-Imports System.Data
+﻿Imports System.Data
 Imports System.IO
 Imports Chronos.EStockCard
 Imports Chronos.EStockCard.clsMigrationTools
@@ -153,9 +153,14 @@ Public Class SalesTests
         End Using
     End Sub
 
-    ' J35: a customer payment against an invoice is numbered and saved with its lines.
+    ' J35: a customer payment against an invoice is numbered and saved with its lines. Its confirm
+    ' takes the screen's type "SARP"; given lines with the columns it reads (the screen's grid set
+    ' plus the invoice number as txns_si_rev_rel_dtl_Reserved_Col2: the screen passes intRowHandle,
+    ' AmtAllocated, AmtOutstanding instead, XtraFrmSalesReceivePayment.9.vb:251-255), it is refused
+    ' while the invoice's receiving ratio is 0, then confirms and closes the invoice paid in full.
+    ' Its void (the screen's type too) marks the revision void.
     <Fact>
-    Public Sub ReceivePaymentIsSaved()
+    Public Sub ReceivePaymentIsSavedAndConfirmedAgainstItsInvoice()
         Using s As New Session()
             Try
                 s.Main.CallSalesModuleScreen("ใบรับชำระค่าสินค้า")
@@ -179,6 +184,24 @@ Public Class SalesTests
                 Assert.Equal("SI-1", CStr(s.Rows("SELECT txns_srp_rev_rel_dtl_SINo FROM txns_srp_rev_rel_dtl WHERE txns_srp_rev_rel_dtl_rev_txn_no = " & rev).Rows(0)(0)))
                 Assert.Equal(1, CInt(s.Rows("SELECT COUNT(*) FROM AuditTrailMain WHERE TxnNo = '" & r.MasterRow.strTxnNo & "'").Rows(0)(0)))
                 Assert.Empty(s.Messages)
+
+                s.Exec("INSERT INTO txns_si_rev_rel (txns_si_rev_rel_id, txns_si_rev_rel_fr_txn_no, txns_si_rev_rel_company_id, txns_si_rev_rel_due_amt, txns_si_rev_rel_receiving_ratio) VALUES (1, 'SI-1', " & s.Co & ", 20, 0)")
+                Dim lines As New DataSet
+                clsNewSalesReceivePayment.FillSalesReceivePaymentDetailScheme(lines)
+                lines.Tables(0).Columns.Add("txns_si_rev_rel_dtl_Reserved_Col2")
+                Dim line = lines.Tables(0).NewRow()
+                line("txns_si_rev_rel_dtl_Reserved_Col2") = "SI-1" : line("txns_srp_rev_rel_dtl_Rcv_amt") = 20 : line("txns_srp_rev_rel_dtl_InvDueAmt") = 20
+                lines.Tables(0).Rows.Add(line)
+                Dim confirm As New ConfirmInfo With {.strType = "SARP", .strTxnNo = r.MasterRow.strTxnNo, .intRevTxnNo = rev, .UserID = "admin", .intCompanyID = s.Co}
+                Assert.False(r.ConfirmTxn(confirm, lines))
+                s.Exec("UPDATE txns_si_rev_rel SET txns_si_rev_rel_receiving_ratio = 1")
+                Assert.True(r.ConfirmTxn(confirm, lines))
+                Assert.Equal("Confirm", CStr(s.Rows("SELECT txns_srp_rev_status FROM txns_srp_rev WHERE txns_srp_rev_rev_txn_no = " & rev).Rows(0)(0)))
+                Dim invoice = s.Rows("SELECT txns_si_rev_rel_status, txns_si_rev_rel_rcv_amt, txns_si_rev_rel_due_amt FROM txns_si_rev_rel").Rows(0)
+                Assert.Equal({"close", "20", "0"}, invoice.ItemArray.Select(Function(v) CStr(v)).ToArray())
+
+                Assert.True(r.VoidTxn(New VoidInfo With {.strType = "SARP", .strTxnNo = r.MasterRow.strTxnNo, .intRevTxnNo = rev}))
+                Assert.Equal("void", CStr(s.Rows("SELECT txns_srp_rev_status FROM txns_srp_rev WHERE txns_srp_rev_rev_txn_no = " & rev).Rows(0)(0)))
             Finally
                 Dump(s)
             End Try
@@ -203,26 +226,50 @@ Public Class SalesTests
     End Sub
 
     ' J30: the packing tab opens from the sales tree; a packing list is saved the way the screen's
-    ' Save (IsSavedSalesPacking) builds it. A new packing list stops where its revision insert names
-    ' @Do_No, which no line adds (clsNewSalesPack.vb:1370), and leaves nothing behind; a revision
-    ' saved before is saved again in place with its lines and its new sales rep.
+    ' Save (IsSavedSalesPacking) builds it. A new one ("NEW", as the screen marks it) is numbered and
+    ' written with its revision, status and line; saved again it is updated in place, its sales rep
+    ' listed once; confirmed with the screen's type, its revision is confirmed. The screen's Void
+    ' voids the revision its save left open, then stops refreshing the list panel: the table it
+    ' builds (SO_NO, TXN_NO, ...) meets none of the designer's list columns (TxnNo, Status,
+    ' ...), XtraFrmPackList.5.vb:198. The screen's Save without a customer asks for one and writes
+    ' nothing.
     <Fact>
-    Public Sub PackingListIsSavedAgainButANewOneStopsAtItsRevisionInsert()
+    Public Sub NewPackingListIsNumberedSavedConfirmedAndVoided()
         Using s As New Session()
             Try
                 s.Main.CallSalesModuleScreen("ใบจัดสินค้า")
-                Assert.NotNull(s.Main.CtrlFrmSalesPackList)
-                Assert.False(NewPacking(s, "NEW", -1).Save())
-                Assert.Contains(s.Messages, Function(m) m.Contains("@Do_No"))
+                CType(s.Main.CtrlFrmSalesPackList.Controls.Find("cmdSave", True).Single(), DevExpress.XtraEditors.SimpleButton).PerformClick()
+                Assert.Equal({"Msg_ENTER_CUSTOMER"}, s.Messages)
                 Assert.Equal(0, CInt(s.Rows("SELECT COUNT(*) FROM DOP").Rows(0)(0)))
-
-                s.Exec("INSERT INTO DOP (DO_No, Company_ID, From_Rev_No) VALUES ('PK-1', " & s.Co & ", 5)")
-                s.Exec("INSERT INTO DOR (Rev_No, DO_No, Revision_No, CompanyID, StatusFld) VALUES (5, 'PK-1', 'I00', " & s.Co & ", 'N')")
-                Assert.True(NewPacking(s, "PK-1", 5).Save())
-                Assert.Equal("C1", CStr(s.Rows("SELECT CustCodeFld FROM DOR WHERE Rev_No = 5").Rows(0)(0)))
-                Dim line = s.Rows("SELECT PackRefNo, Item_Code, Qty, PackNo FROM Sales_SalesPackingDetail WHERE Rev_No = 5").Rows(0)
+                s.Messages.Clear()
+                Dim p = NewPacking(s, "NEW", -1)
+                Assert.True(p.Save())
+                Dim no = p.MasterRow.strTxnNo, rev = p.MasterRow.intRevTxnNo
+                Assert.NotEqual("NEW", no)
+                Assert.Equal(rev, CInt(s.Rows("SELECT From_Rev_No FROM DOP WHERE DO_No = '" & no & "'").Rows(0)(0)))
+                Dim revRow = s.Rows("SELECT DO_No, Status, CustCodeFld FROM DOR WHERE Rev_No = " & rev).Rows(0)
+                Assert.Equal({no, "N", "C1"}, revRow.ItemArray.Select(Function(v) CStr(v)).ToArray())
+                Dim line = s.Rows("SELECT PackRefNo, Item_Code, Qty, PackNo FROM Sales_SalesPackingDetail WHERE Rev_No = " & rev).Rows(0)
                 Assert.Equal({"PL-1", "BOLT", "4", "BOX1"}, line.ItemArray.Select(Function(v) CStr(v)).ToArray())
+
+                Assert.True(NewPacking(s, no, rev).Save())
+                Assert.Equal(1, CInt(s.Rows("SELECT COUNT(*) FROM DOR").Rows(0)(0)))
+                Assert.Equal(1, CInt(s.Rows("SELECT COUNT(*) FROM Sales_SalesPackingDetail").Rows(0)(0)))
                 Assert.Equal("REP1", CStr(s.Rows("SELECT Val FROM SalesRep WHERE Company_ID = " & s.Co).Rows(0)(0)))
+
+                Assert.True(clsNewSalesPack.IsSalesPackingStillOpen(s.Db, rev))
+                Assert.True(p.ConfirmTxn(New ConfirmInfo With {.strType = clsNewSalesPack.SalesPackingTXN, .strTxnNo = no, .intRevTxnNo = rev, .intCompanyID = s.Co, .sono = ""}))
+                Assert.Equal("Confirmed", CStr(s.Rows("SELECT Status FROM DOR WHERE Rev_No = " & rev).Rows(0)(0)))
+                Assert.Empty(s.Messages)
+
+                Dim screen = s.Main.CtrlFrmSalesPackList
+                Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                screen.GetType().GetField("m_intCurrentRevisionTxnNo", flags).SetValue(screen, rev)
+                screen.GetType().GetField("m_strTxnNo", flags).SetValue(screen, no)
+                Dim void = CType(screen.Controls.Find("cmdVoid", True).Single(), DevExpress.XtraEditors.SimpleButton)
+                Assert.Throws(Of NullReferenceException)(Sub() void.PerformClick())
+                Assert.Equal("Void", CStr(s.Rows("SELECT Status FROM DOR WHERE Rev_No = " & rev).Rows(0)(0)))
+                Assert.False(IsDBNull(s.Rows("SELECT DeletedBy FROM DOP WHERE DO_No = '" & no & "'").Rows(0)(0)))
             Finally
                 Dump(s)
             End Try
@@ -250,30 +297,31 @@ Public Class SalesTests
 
     ' J32: the delivery order tab opens from the sales tree; a delivery order is saved the way the
     ' screen's Save (IsSavedSalesDeliveryOrder) builds it, with no reserve or delivery date picked.
-    ' A new order stops at its revision insert (clsNewSalesDeliveryOrder.6.vb:187-199: the values
-    ' stand one line off their names, @bMultipleCust is added twice) and leaves nothing behind; a
-    ' revision saved before is saved again in place with its lines. The screen confirms with the type
-    ' "SalesDeliveryOrder", which ConfirmTxn (case "Submit") does not take: nothing changes.
+    ' A new one ("UCT", as the screen marks it) is numbered and written with its revision and line;
+    ' saved again it is updated in place. The screen's confirm ("SalesDeliveryOrder") is taken and
+    ' stops at its first statement, given SQL no server runs (INSERT PUR_SDR without values,
+    ' clsNewSalesDeliveryOrder.7.vb:350-360): the order stays a draft.
     <Fact>
-    Public Sub DeliveryOrderIsSavedAgainButANewOneStopsAtItsRevisionInsert()
+    Public Sub NewDeliveryOrderIsNumberedSavedAgainInPlaceAndItsConfirmStopsAtItsGivenSql()
         Using s As New Session()
             Try
                 s.Main.CallSalesModuleScreen("ใบสั่งจำหน่าย")
                 Assert.NotNull(s.Main.CtrlFrmSalesDeliveryOrder)
-                Assert.False(NewDeliveryOrder(s, "", -1).Save())
-                Assert.Equal(0, CInt(s.Rows("SELECT COUNT(*) FROM DeliveryOrder").Rows(0)(0)))
-
-                s.Exec("INSERT INTO DeliveryOrder (strDONO, intCompanyID, intRevTxnNo) VALUES ('DO-1', " & s.Co & ", 7)")
-                s.Exec("INSERT INTO SALESDELIVERYORDER (TxnID, TxnNo, RevisionNo, Status, intCompanyID) VALUES (7, 'DO-1', '1', 'Draft', " & s.Co & ")")
-                Dim d = NewDeliveryOrder(s, "DO-1", 7)
+                Dim d = NewDeliveryOrder(s, "UCT", -1)
                 Assert.True(d.Save())
-                Dim rev = s.Rows("SELECT CustomerCode, DeliveryDate FROM SALESDELIVERYORDER WHERE TxnID = 7").Rows(0)
-                Assert.Equal("C1", CStr(rev(0)))
-                Assert.True(IsDBNull(rev(1)))
-                Assert.Equal(4.0, CDbl(s.Rows("SELECT sdrr_product_qty FROM PUR_SDR_B_TXNRELPARTY WHERE sdrr_revision_no = 7 AND prd_product_id = 'BOLT'").Rows(0)(0)))
+                Dim no = d.MasterRow.strTxnNo, rev = d.MasterRow.intRevTxnNo
+                Assert.NotEqual("UCT", no)
+                Assert.Equal(rev, CInt(s.Rows("SELECT intRevTxnNo FROM DeliveryOrder WHERE strDONO = '" & no & "'").Rows(0)(0)))
+                Dim revRow = s.Rows("SELECT RevisionNo, Status, CustomerCode, Creator, DeliveryDate FROM SALESDELIVERYORDER WHERE TxnID = " & rev).Rows(0)
+                Assert.Equal({"1", "Draft", "C1", "admin", ""}, revRow.ItemArray.Select(Function(v) If(IsDBNull(v), "", CStr(v))).ToArray())
+                Assert.Equal(4.0, CDbl(s.Rows("SELECT sdrr_product_qty FROM PUR_SDR_B_TXNRELPARTY WHERE sdrr_revision_no = " & rev & " AND prd_product_id = 'BOLT'").Rows(0)(0)))
 
-                Assert.False(d.ConfirmTxn(New ConfirmInfo With {.strType = "SalesDeliveryOrder", .intRevTxnNo = 7}))
-                Assert.Equal("Draft", CStr(s.Rows("SELECT Status FROM SALESDELIVERYORDER WHERE TxnID = 7").Rows(0)(0)))
+                Assert.True(NewDeliveryOrder(s, no, rev).Save())
+                Assert.Equal(1, CInt(s.Rows("SELECT COUNT(*) FROM SALESDELIVERYORDER").Rows(0)(0)))
+
+                Assert.False(d.ConfirmTxn(New ConfirmInfo With {.strType = "SalesDeliveryOrder", .strTxnNo = no, .intRevTxnNo = rev, .intCompanyID = s.Co, .UserID = "admin"}))
+                Assert.Contains("INSERT PUR_SDR", s.Unsupported())
+                Assert.Equal("Draft", CStr(s.Rows("SELECT Status FROM SALESDELIVERYORDER WHERE TxnID = " & rev).Rows(0)(0)))
             Finally
                 Dump(s)
             End Try

@@ -43,7 +43,7 @@ CREATE TABLE DOR (
     Revision_No nvarchar(255) NULL,
     CompanyID int NULL,
     Company_ID int NULL,
-    [Status] nvarchar(255) NULL,
+    [Status] AS (StatusFld),
     StatusFld nvarchar(255) NULL,
     Txn_Date datetime NULL,
     TxnCreator nvarchar(255) NULL,
@@ -789,6 +789,8 @@ CREATE TABLE Sales_MASTER (
 );
 GO
 
+-- The delivery order's revisions: its saves write the revision's number as TxnNo and find the row by
+-- TxnID, one value.
 CREATE TABLE SALESDELIVERYORDER (
     BillTo nvarchar(255) NULL,
     bMultipleCust bit NULL,
@@ -820,14 +822,14 @@ CREATE TABLE SALESDELIVERYORDER (
     ReserveCol6 nvarchar(255) NULL,
     ReserveCol7 nvarchar(255) NULL,
     ReserveCol8 nvarchar(255) NULL,
-    RevisionNo int NULL,
+    RevisionNo nvarchar(255) NULL,
     SalesRep nvarchar(255) NULL,
     ShipTo nvarchar(255) NULL,
     [Status] nvarchar(255) NULL,
     strRemark nvarchar(255) NULL,
     TelNo nvarchar(255) NULL,
     TxnDate datetime NULL,
-    TxnID int NULL,
+    TxnID AS (TxnNo),
     TxnNo int NULL
 );
 GO
@@ -1768,6 +1770,7 @@ CREATE TABLE txns_si_rev_rel (
     txns_si_rev_rel_fr_txn_no nvarchar(255) NULL,
     txns_si_rev_rel_id int NULL,
     txns_si_rev_rel_rcv_amt float NULL,
+    txns_si_rev_rel_receiving_ratio float NULL,
     txns_si_rev_rel_rev_txn_no int NULL,
     txns_si_rev_rel_status nvarchar(255) NULL,
     txns_si_rev_rel_to_rev_no int NULL,
