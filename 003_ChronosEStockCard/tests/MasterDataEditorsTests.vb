@@ -25,13 +25,19 @@ Public Class MasterDataEditorsTests
         Return CType(owner.GetType().GetField(name, flags).GetValue(owner), T)
     End Function
 
-    ''' <summary>Runs the list's loading, which stops at its blank query; the message is kept.</summary>
+    ''' <summary>
+    ''' Runs the list's loading, which stops at its blank query; the message is kept, and the progress
+    ''' window the load left open is closed (later tests see the open windows).
+    ''' </summary>
     Private Shared Sub LoadList(load As Action, messages As List(Of String))
         Try
             load()
         Catch ex As Exception
             messages.Add(ex.GetBaseException().Message)
         End Try
+        For Each frm In Application.OpenForms.Cast(Of Form).Where(Function(f) TypeOf f Is XtrafrmProgress).ToList()
+            frm.Close()
+        Next
     End Sub
 
     ''' <summary>
