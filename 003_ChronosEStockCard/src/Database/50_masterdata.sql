@@ -556,7 +556,7 @@ CREATE TABLE tblCompany (
     Address1 AS (StrStreet1), Address2 AS (StrStreet2), Address3 AS (StrStreet3), Address4 AS (StrStreet4),
     City AS (StrCity), State AS (StrState), Country AS (StrCountry), PostCode AS (StrPostCode),
     PhoneNo1 AS (StrPhoneNo), FaxNo1 AS (StrFaxNo), ContactPerson AS (StrContactPerson), Email AS (StrContactEmail),
-    Position AS (StrContactPosition), CompanyURL AS (StrCompanyURL), Note AS (NULLIF(btImag, 0)), RecGUID AS (btImag)
+    Position AS (StrContactPosition), CompanyURL AS (StrCompanyURL), Note nvarchar(255) NULL, RecGUID AS (btImag)
 );
 GO
 
@@ -586,7 +586,9 @@ GO
 -- (Common.LookupCompanyProfile, by ID).
 CREATE VIEW tbCompany AS
 SELECT intCompanyID AS ID, StrCompanyName AS Name, StrCompanyCode AS CompanyNo, StrContactPerson AS ContactPerson,
-    StrPhoneNo AS TelNo, CAST(NULL AS nvarchar(50)) AS TelNo2, StrFaxNo AS FaxNo, StrStreet1 AS DisplayAddress
+    StrPhoneNo AS TelNo, CAST(NULL AS nvarchar(50)) AS TelNo2, StrFaxNo AS FaxNo, StrStreet1 AS DisplayAddress,
+    StrStreet2 AS Address2, StrStreet3 AS Address3, StrStreet4 AS Address4, StrPostCode AS Postal, StrCity AS City,
+    StrState AS State, CAST(NULL AS nvarchar(255)) AS Region
 FROM tblCompany;
 GO
 
@@ -751,7 +753,8 @@ SELECT intCustID AS customer_id, strCustCode AS customer_code, strCustName AS cu
     CAST(NULL AS nvarchar(50)) AS created_by, dtModifiedDate AS updated_date, CAST(NULL AS nvarchar(50)) AS updated_by,
     intCompanyID AS company_id,
     -- the customer screen's names for the customer it edits (XtraFrmCustomer.InitializeData, GetCustInformation, the save's intCustID)
-    intCustID, intCustID AS CustomerID, strCustCode AS Cu_Code, strCustName AS Cu_Edesc,
+    -- and for the code check of its save (Common.IsCustomerCodeDuplicate)
+    intCustID, intCustID AS CustomerID, intCustID AS ID, strCustCode AS CustCode, intCompanyID AS CompanyId, strCustCode AS Cu_Code, strCustName AS Cu_Edesc,
     strStreet1 AS Address1, strStreet2 AS Address2, strStreet3 AS Address3, strStreet4 AS Address4, strCity AS City,
     strState AS Region, strCustGroup AS Class, strPaymentTerm AS [Payment Terms], strCustCurr AS Currency, strUrl AS WebSite,
     strCountry AS Country, strPostCode AS ZIPCode, strPhoneNo AS Telephone, strFaxNo AS Fax, strContactPerson AS Attention,
@@ -793,6 +796,16 @@ CREATE TABLE tblCurrency (
     CompanyID int NULL,
     -- the names the purchase screens read (94_purchasing.sql)
     CurrencyCode nvarchar(10) NULL,
+    Blank_2 nvarchar(100) NULL
+);
+GO
+
+-- Currencies typed in but not yet set up, listed after tblCurrency's by the currency rate
+-- dialog (Common.LookupCurrencyConvert).
+CREATE TABLE tblCurrency_temp (
+    desc_1 nvarchar(255) NULL,
+    blank_1 nvarchar(255) NULL,
+    Desc_2 nvarchar(255) NULL,
     Blank_2 nvarchar(100) NULL
 );
 GO
