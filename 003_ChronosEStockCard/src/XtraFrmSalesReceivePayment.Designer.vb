@@ -927,7 +927,7 @@ Partial Class XtraFrmSalesReceivePayment
         Me.gcReceiveAmt.Visible = True
         Me.gcReceiveAmt.VisibleIndex = 6
         Me.gcTick.Caption = "Tick"
-        Me.gcTick.FieldName = "Tick"
+        Me.gcTick.FieldName = "Check"
         Me.gcTick.Name = "gcTick"
         Me.gcTick.Visible = True
         Me.gcTick.VisibleIndex = 7

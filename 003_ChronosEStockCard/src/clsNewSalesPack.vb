@@ -822,7 +822,7 @@ Public Class clsNewSalesPack
 
                     sb.Append(" FROM " & SalesPackingTBL)
 
-                    sb.Append(" WHERE DOP.Rev_No=" & TxnCriteria.intRevTxnNo)
+                    sb.Append(" WHERE DOP.From_Rev_No=" & TxnCriteria.intRevTxnNo)
 
                 Case ViewPackRevisionTXN
                     Dim customOpj As New clsCustomInfoOp

@@ -228,7 +228,10 @@ Public Class SalesTests
     ' J30: the packing tab opens from the sales tree; a packing list is saved the way the screen's
     ' Save (IsSavedSalesPacking) builds it. A new one ("NEW", as the screen marks it) is numbered and
     ' written with its revision, status and line; saved again it is updated in place, its sales rep
-    ' listed once; confirmed with the screen's type, its revision is confirmed. The screen's Void
+    ' listed once; confirmed with the screen's type, its revision is confirmed. Opened the way a list row
+    ' opens it (GetTxnMasterRow), its header is found by the revision the save keeps, and filling
+    ' the screen stops: the header query's columns (So_no, PackNo, CurrencyCode, ...) meet none of
+    ' the names it reads (lngCustomerID, ...), XtraFrmPackList.8.vb:51. The screen's Void
     ' voids the revision its save left open, then stops refreshing the list panel: the table it
     ' builds (SO_NO, TXN_NO, ...) meets none of the designer's list columns (TxnNo, Status,
     ' ...), XtraFrmPackList.5.vb:198. The screen's Save without a customer asks for one and writes
@@ -264,6 +267,10 @@ Public Class SalesTests
 
                 Dim screen = s.Main.CtrlFrmSalesPackList
                 Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                Dim listRow As New DataTable
+                listRow.Columns.Add("pack_no") : listRow.Columns.Add("rev_txn_no") : listRow.Columns.Add("sono")
+                Dim open = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("GetTxnMasterRow", flags).Invoke(screen, {listRow.Rows.Add(no, rev, "")}))
+                Assert.Contains("lngCustomerID", open.InnerException.Message)
                 screen.GetType().GetField("m_intCurrentRevisionTxnNo", flags).SetValue(screen, rev)
                 screen.GetType().GetField("m_strTxnNo", flags).SetValue(screen, no)
                 Dim void = CType(screen.Controls.Find("cmdVoid", True).Single(), DevExpress.XtraEditors.SimpleButton)
@@ -298,9 +305,10 @@ Public Class SalesTests
     ' J32: the delivery order tab opens from the sales tree; a delivery order is saved the way the
     ' screen's Save (IsSavedSalesDeliveryOrder) builds it, with no reserve or delivery date picked.
     ' A new one ("UCT", as the screen marks it) is numbered and written with its revision and line;
-    ' saved again it is updated in place. The screen's confirm ("SalesDeliveryOrder") is taken and
-    ' stops at its first statement, given SQL no server runs (INSERT PUR_SDR without values,
-    ' clsNewSalesDeliveryOrder.7.vb:350-360): the order stays a draft.
+    ' saved again it is updated in place. The screen's Confirm finds the order's lines still open
+    ' and its confirm ("SalesDeliveryOrder") is taken and stops at its first statement, given SQL
+    ' no server runs (INSERT PUR_SDR without values, clsNewSalesDeliveryOrder.7.vb:350-360): the
+    ' order stays a draft.
     <Fact>
     Public Sub NewDeliveryOrderIsNumberedSavedAgainInPlaceAndItsConfirmStopsAtItsGivenSql()
         Using s As New Session()
@@ -322,6 +330,15 @@ Public Class SalesTests
                 Assert.False(d.ConfirmTxn(New ConfirmInfo With {.strType = "SalesDeliveryOrder", .strTxnNo = no, .intRevTxnNo = rev, .intCompanyID = s.Co, .UserID = "admin"}))
                 Assert.Contains("INSERT PUR_SDR", s.Unsupported())
                 Assert.Equal("Draft", CStr(s.Rows("SELECT Status FROM SALESDELIVERYORDER WHERE TxnID = " & rev).Rows(0)(0)))
+
+                Dim screen = s.Main.CtrlFrmSalesDeliveryOrder
+                Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                screen.GetType().GetField("intRevTxnNo", flags).SetValue(screen, rev)
+                screen.GetType().GetField("strTxnNo", flags).SetValue(screen, no)
+                s.Messages.Clear()
+                CType(screen.Controls.Find("cmdConfirm", True).Single(), DevExpress.XtraEditors.SimpleButton).PerformClick()
+                Assert.Contains("Msg_COM_CONFIRM_FAILED", s.Messages)
+                Assert.DoesNotContain("This document is confirmed.", s.Messages)
             Finally
                 Dump(s)
             End Try

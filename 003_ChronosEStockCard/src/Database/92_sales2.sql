@@ -1636,10 +1636,10 @@ CREATE TABLE tblsalesrep (
 );
 GO
 
-CREATE TABLE tblsd_rvdtl (
-    OpenQty float NULL,
-    txn_no nvarchar(255) NULL
-);
+-- The delivery order's lines (IsSalesDeliveryStillOpen), by revision: each line's quantity is
+-- still open (nothing records a part of it delivered).
+CREATE VIEW tblsd_rvdtl AS
+SELECT sdrr_revision_no AS txn_no, sdrr_product_qty AS OpenQty FROM PUR_SDR_B_TXNRELPARTY;
 GO
 
 CREATE TABLE tblsda (
