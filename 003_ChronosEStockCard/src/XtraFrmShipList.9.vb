@@ -17,11 +17,6 @@ Partial Public Class XtraFrmShipList
     ''' adds a fresh copy.
     ''' </summary>
     Private dsFrmShipList As DataSet
-    ''' <summary>
-    ''' The value -1 means no transaction is loaded, and VoidTxn then does nothing.
-    ''' </summary>
-    Private intRev As Integer
-    Private strTxnNo As String
 
     Private advancedSearch As clsResultAdvancedSearchSales
 
@@ -335,10 +330,10 @@ Partial Public Class XtraFrmShipList
         End If
 
         ' With no loaded transaction, nothing is voided and no message follows the confirmation.
-        If intRev <> -1 Then
+        If m_intRevTxnNo <> -1 Then
             Dim _objProperty As New VoidInfo()
-            _objProperty.strTxnNo = strTxnNo
-            _objProperty.intRevTxnNo = intRev
+            _objProperty.strTxnNo = m_strTxnNo
+            _objProperty.intRevTxnNo = m_intRevTxnNo
             _objProperty.strType = TXN_TYPE_SO
 
             Dim txnSalesShipping As clsNewSalesShip

@@ -1606,6 +1606,8 @@ Public Class clsNewSalesShip
             StrSQLStr = New StringBuilder
             Select Case _voidInfo.strType
                 Case "SHIPLIST"
+                    ' the transaction the COMMIT below ends
+                    StrSQLStr.Append("BEGIN TRAN ")
                     StrSQLStr.Append("Update T0030_SHIPLIST_MASTER_REL ")
                     StrSQLStr.Append("Set  strStatusCode = 'VOID'  ")
                     StrSQLStr.Append("Where intRevTxnNo = " & _voidInfo.intRevTxnNo & " ")

@@ -412,7 +412,9 @@ Public Class SalesTests
     ' J31: the shipping tab opens from the sales tree; a shipping list (driver, truck, ship method) is
     ' numbered and saved with its revision and line. The screen's own row for a new list stops at
     ' hidden strings (XtraFrmShipList.6.vb:132 status Decode(3296928), :139 the date's separator), so
-    ' the test gives the status and date itself.
+    ' the test gives the status and date itself. The tab's Load (raised as the program shows it)
+    ' builds the list panel, then stops clearing the document: the master scheme it fills has no
+    ' SONo, ShipSameBillTo (XtraFrmShipList.4.vb:327). The screen's Void voids the open list.
     <Fact>
     Public Sub ShippingListIsNumberedAndSavedWithItsDriverAndTruck()
         Using s As New Session()
@@ -444,6 +446,16 @@ Public Class SalesTests
                 Dim line = s.Rows("SELECT strUserCol3, strUserCol6, strUserCol8 FROM T0030_SHIPLIST_DETAIL_REL WHERE intSORevTxnNo = " & rev).Rows(0)
                 Assert.Equal({"TRUCK", "Somchai", "T1"}, line.ItemArray.Select(Function(v) CStr(v)).ToArray())
                 Assert.Empty(s.Messages)
+
+                Dim screen = s.Main.CtrlFrmSalesShipping
+                Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                screen.GetType().GetProperty("m_intRevTxnNo", flags).SetValue(screen, rev)
+                screen.GetType().GetProperty("m_strTxnNo", flags).SetValue(screen, "SL-1")
+                Dim load = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("frmShipping_Load", flags).Invoke(screen, {screen, EventArgs.Empty}))
+                Assert.Contains("'SONo'", load.InnerException.Message)
+                CType(screen.Controls.Find("cmdVoid", True).Single(), DevExpress.XtraEditors.SimpleButton).PerformClick()
+                Assert.Equal("VOID", CStr(s.Rows("SELECT strStatusCode FROM T0030_SHIPLIST_MASTER_REL WHERE intRevTxnNo = " & rev).Rows(0)(0)))
+                Assert.Contains("Msg_COM_VOID_OKAY", s.Messages)
             Finally
                 Dump(s)
             End Try
