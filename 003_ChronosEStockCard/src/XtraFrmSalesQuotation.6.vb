@@ -239,18 +239,18 @@ Partial Public Class XtraFrmSalesQuotation
         _detailRow.strUOM = gv.GetRowCellValue(RowNumber, gcItemUOM).ToString
 
         ' A blank cell leaves the field at its default instead of parsing an empty string.
-        If gv.GetRowCellValue(RowNumber, "ITEM_DISCOUNT").ToString <> String.Empty Then
-            _detailRow.dblDiscount = GetDouble(gv.GetRowCellValue(RowNumber, "ITEM_DISCOUNT").ToString())
+        If gv.GetRowCellValue(RowNumber, "dblDiscount").ToString <> String.Empty Then
+            _detailRow.dblDiscount = GetDouble(gv.GetRowCellValue(RowNumber, "dblDiscount").ToString())
         End If
 
-        If gv.GetRowCellValue(RowNumber, "ITEM_UNIT_PRICE").ToString() <> String.Empty Then
-            _detailRow.dblItemPrice = GetDouble(gv.GetRowCellValue(RowNumber, "ITEM_UNIT_PRICE").ToString)
+        If gv.GetRowCellValue(RowNumber, "dblItemPrice").ToString() <> String.Empty Then
+            _detailRow.dblItemPrice = GetDouble(gv.GetRowCellValue(RowNumber, "dblItemPrice").ToString)
         End If
         System.Console.WriteLine(_detailRow.dblItemPrice.ToString)
 
 
-        If gv.GetRowCellValue(RowNumber, "ITEM_TOTAL_PRICE").ToString() <> String.Empty Then
-            _detailRow.dblLineTotal = GetDouble(gv.GetRowCellValue(RowNumber, "ITEM_TOTAL_PRICE").ToString)
+        If gv.GetRowCellValue(RowNumber, "dblLineTotal").ToString() <> String.Empty Then
+            _detailRow.dblLineTotal = GetDouble(gv.GetRowCellValue(RowNumber, "dblLineTotal").ToString)
         End If
 
         ' Unlike the master revision, this does not fall back to _ENCur, so a currency must be
@@ -259,29 +259,29 @@ Partial Public Class XtraFrmSalesQuotation
         _detailRow.strToCurr = _ENCur
         _detailRow.dblCurrRatio = CurrRatio
 
-        If gv.GetRowCellValue(RowNumber, "ITEM_LOCAL_LINE_TOTAL").ToString <> String.Empty Then
+        If gv.GetRowCellValue(RowNumber, "dblLocalLineTotal").ToString <> String.Empty Then
             ' The grid value is scaled by the ratio. For example, 50 at a ratio of 1.35 is
             ' saved as 67.5.
-            _detailRow.dblLocalLineTotal = GetDouble(gv.GetRowCellValue(RowNumber, "ITEM_LOCAL_LINE_TOTAL").ToString) * CurrRatio
+            _detailRow.dblLocalLineTotal = GetDouble(gv.GetRowCellValue(RowNumber, "dblLocalLineTotal").ToString) * CurrRatio
         End If
 
-        If gv.GetRowCellValue(RowNumber, "DETAIL_COL1").ToString <> String.Empty Then
-            _detailRow.dblReserveCol1 = GetDouble(gv.GetRowCellValue(RowNumber, "DETAIL_COL1").ToString)
+        If gv.GetRowCellValue(RowNumber, "dblReserveCol1").ToString <> String.Empty Then
+            _detailRow.dblReserveCol1 = GetDouble(gv.GetRowCellValue(RowNumber, "dblReserveCol1").ToString)
         End If
 
-        If gv.GetRowCellValue(RowNumber, "DETAIL_COL2").ToString <> String.Empty Then
-            _detailRow.dblReserveCol2 = GetDouble(gv.GetRowCellValue(RowNumber, "DETAIL_COL2").ToString)
+        If gv.GetRowCellValue(RowNumber, "dblReserveCol2").ToString <> String.Empty Then
+            _detailRow.dblReserveCol2 = GetDouble(gv.GetRowCellValue(RowNumber, "dblReserveCol2").ToString)
         End If
 
-        _detailRow.strReserveCol3 = gv.GetRowCellValue(RowNumber, "DETAIL_COL3").ToString
-        _detailRow.strReserveCol4 = gv.GetRowCellValue(RowNumber, "DETAIL_COL4").ToString
-        _detailRow.strReserveCol5 = gv.GetRowCellValue(RowNumber, "DETAIL_COL5").ToString
+        _detailRow.strReserveCol3 = gv.GetRowCellValue(RowNumber, "strReserveCol3").ToString
+        _detailRow.strReserveCol4 = gv.GetRowCellValue(RowNumber, "strReserveCol4").ToString
+        _detailRow.strReserveCol5 = gv.GetRowCellValue(RowNumber, "strReserveCol5").ToString
 
         _detailRow.IntCompanyID = _CompanyID
 
         ' Tax fields go through GetString and GetDouble on the raw value rather than ToString.
-        _detailRow.TaxScheme = GetString(gv.GetRowCellValue(RowNumber, "ITEM_TAX_SCHEME"))
-        _detailRow.TaxAmount = GetDouble(gv.GetRowCellValue(RowNumber, "ITEM_TAX_AMOUNT"))
+        _detailRow.TaxScheme = GetString(gv.GetRowCellValue(RowNumber, "strTaxScheme"))
+        _detailRow.TaxAmount = GetDouble(gv.GetRowCellValue(RowNumber, "dblTaxAmount"))
         _detailRow.Moredesc = GetString(gv.GetRowCellValue(RowNumber, "ITEM_MORE_DESC"))
     End Sub
 

@@ -236,7 +236,7 @@ Partial Public Class XtraFrmSalesQuotation
     End Property
     Private ReadOnly Property dsMaster As DataSet
         Get
-            Return bnq
+            Return dsSOItem
         End Get
     End Property
     Private Property m_dtAttachment As DataTable

@@ -134,6 +134,36 @@ Public Class SalesTests
         End Using
     End Sub
 
+    ' J27 from its screen: the tab's first tick clears it (ClearScreen, as here), then stops at the
+    ' customer lookup's stripped SQL (Common.11.vb:291). Its Save, given customer, currency, payment term, a
+    ' line and the net amount (CalculateNetAmount reads a "NetAmount" summary the grid has not,
+    ' XtraFrmSalesQuotation.8.vb:259), writes the quotation with the line's price and total, then
+    ' stops marking its header set unchanged: bnq (read as QUOTE_VCH_SHIP_TO, ...) is filled by
+    ' nothing, XtraFrmSalesQuotation.6.vb:152.
+    <Fact>
+    Public Sub QuotationScreenSavesItsLines()
+        Using s As New Session()
+            Try
+                s.Main.CallSalesModuleScreen("ใบเสนอราคา")
+                Dim screen = s.Main.CtrlFrmSalesQuote
+                Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                screen.GetType().GetMethod("ClearScreen", flags).Invoke(screen, Nothing)
+                For Each field In {"GlkCustomer:C1", "glkCurrency:THB", "glkPaymentTerm:30"}
+                    CType(screen.Controls.Find(field.Split(":"c)(0), True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = field.Split(":"c)(1)
+                Next
+                CType(screen.GetType().GetField("dsSOItem", flags).GetValue(screen), DataSet).Tables(0).Rows.Add(Nothing, "BOLT", 4, "PCS", 5, 0, 20, 20)
+                screen.Controls.Find("txtNetAmount", True).Single().Text = "20"
+                Dim save = CType(screen.Controls.Find("cmdSave", True).Single(), DevExpress.XtraEditors.SimpleButton)
+                Assert.Throws(Of NullReferenceException)(Sub() save.PerformClick())
+                Dim line = s.Rows("SELECT strItemCode, dblItemPrice, dblLineTotal FROM SQuote_Tran_Rev_Rel_MItemDetail_aue").Rows(0)
+                Assert.Equal({"BOLT", "5", "20"}, line.ItemArray.Select(Function(v) CStr(v)).ToArray())
+                Assert.Equal("C1", CStr(s.Rows("SELECT strCustCode FROM SQuote_Tran_Rev_aue").Rows(0)(0)))
+            Finally
+                Dump(s)
+            End Try
+        End Using
+    End Sub
+
     ' The rule delivery order and invoice lines rest on (J32, J33): a line may take an item up to what
     ' the sales order revision ordered, less what its delivery orders delivered or its invoices
     ' invoiced already.
