@@ -120,6 +120,10 @@ Public Class SalesTests
                 Assert.Equal("C1", CStr(s.Rows("SELECT strCustCode FROM SQuote_Tran_Rev_aue WHERE intRevTxnNo = " & rev).Rows(0)(0)))
                 Assert.Equal(20.0, CDbl(s.Rows("SELECT dblLineTotal FROM SQuote_Tran_Rev_Rel_MItemDetail_aue WHERE intRevTxnNo = " & rev).Rows(0)(0)))
 
+                ' The screen's Confirm goes on only while the quotation is open: not past its expiry date.
+                Assert.True(clsSalesQuotation.IsSalesQuoteStillOpen(s.Db, rev))
+                s.Exec("UPDATE SQuote_Tran_Rev_aue SET dt_expirydate = '2000-01-01'")
+                Assert.False(clsSalesQuotation.IsSalesQuoteStillOpen(s.Db, rev))
                 Assert.True(q.ConfirmTxn(New ConfirmInfo With {.strType = "SALES_QUOTATION", .intRevTxnNo = rev}))
                 Assert.Equal("2", CStr(s.Rows("SELECT strStatus FROM SQuote_Tran_Rev_aue WHERE intRevTxnNo = " & rev).Rows(0)(0)))
 
@@ -139,7 +143,7 @@ Public Class SalesTests
     ' line and the net amount (CalculateNetAmount reads a "NetAmount" summary the grid has not,
     ' XtraFrmSalesQuotation.8.vb:259), writes the quotation with the line's price and total, then
     ' stops marking its header set unchanged: bnq (read as QUOTE_VCH_SHIP_TO, ...) is filled by
-    ' nothing, XtraFrmSalesQuotation.6.vb:152.
+    ' nothing, XtraFrmSalesQuotation.6.vb:152 (so its buttons stay as for a new quotation).
     <Fact>
     Public Sub QuotationScreenSavesItsLines()
         Using s As New Session()

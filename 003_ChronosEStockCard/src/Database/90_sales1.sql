@@ -252,11 +252,6 @@ CREATE TABLE fisales (
 );
 GO
 
-CREATE TABLE GRN_tran_rev_aue (
-    intRevTxnNo int NULL
-);
-GO
-
 CREATE TABLE In_txn_detail (
     dbBalQty float NULL,
     dbQty float NULL,
@@ -983,6 +978,21 @@ CREATE TABLE SQuote_Tran_Rev_aue (
     strTelNo nvarchar(255) NULL,
     TxnTaxAmount decimal(18,4) NULL
 );
+GO
+
+-- The quotation's open check (clsSalesQuotation.IsSalesQuoteStillOpen) reads its revisions under
+-- this name; a revision stays open until the day after its expiry date.
+CREATE VIEW GRN_tran_rev_aue AS SELECT * FROM SQuote_Tran_Rev_aue;
+GO
+
+CREATE FUNCTION dbo.IsSalesQuoteStillOpen (@RevTxnNo int)
+RETURNS int
+AS
+BEGIN
+    IF EXISTS (SELECT 1 FROM SQuote_Tran_Rev_aue WHERE intRevTxnNo = @RevTxnNo
+               AND (dt_expirydate IS NULL OR dt_expirydate >= CONVERT(date, GETDATE()))) RETURN 1
+    RETURN 0
+END
 GO
 
 CREATE TABLE SQuote_Tran_Rev_Rel_MItemDetail_aue (
