@@ -54,10 +54,12 @@ Public Class WarehouseTests
         Return New XtraUserCtrlOperationMenu
     End Function
 
-    ' The transfer screen opened from the operation menu, with serial S1 (5 PCS of BOLT at A1) found and ticked for B1.
+    ' The transfer screen opened from the operation menu, with serial S1 (5 PCS of BOLT at A1, the item's
+    ' balance 5) found and ticked for B1.
     Private Shared Function TransferScreenWithStockFound(s As ProgramSession) As XtraFrmStockTransfer
         s.Execute("INSERT INTO StockTable (CompanyID, ItemCode, ItemUOM, LocationCode, Quantity, SerialNo, Status) VALUES (@p0, 'BOLT', 'PCS', 'A1', 5, 'S1', 0)", Globals.g_CompanyID)
         s.Execute("INSERT INTO LocationBalQtyLimit (CompanyID, LocationCode, ItemCode, ItemUOM, BalanceQty) VALUES (@p0, 'A1', 'BOLT', 'PCS', 5)", Globals.g_CompanyID)
+        s.Execute("INSERT INTO InventoryMovement (Quantity, ReserveQty, OtherRefNo, ItemCode, UOM, CompanyID) VALUES (5, 0, 1, 'BOLT', 'PCS', @p0)", Globals.g_CompanyID)
         Press(OperationMenu(), "cmdStockTrans")
         Dim frm = Globals.g_MainForm.frmStockTransfer
         Press(frm, "cmdFind")
@@ -69,9 +71,11 @@ Public Class WarehouseTests
     End Function
 
     ' J24: the stock found is ticked, given B1 and saved as an open transfer (before and after lines),
-    ' then voided. Confirm fails and leaves it open: the OUT posting fills the additional-info table
-    ' of clsStockRelease.CreateAdditionalStockRetrieveTable (clsStockRelease.vb:812, columns Fld1..Remark)
-    ' with columns Field/Type/Mandatory/Value (ClsStockTransfer.vb:1000), both first commit.
+    ' then voided. Confirm fills its field rows (Field/Type/Mandatory/Value, the IN field table's
+    ' shape) and reads the serial (view vw_SerialNumberComplete); it fails and leaves the transfer
+    ' open where the IN posting reads location rows as table SearchResults (clsIN.3.vb:22) while the
+    ' transfer hands it table myDefaultNew of serials (ClsStockTransfer.vb:865/938); the OUT half,
+    ' which posts before it, is rolled back with it.
     <Fact>
     Public Sub TransferOfFoundStockIsSavedOpenAndVoided()
         Using s = ProgramSession.Start()
@@ -84,10 +88,50 @@ Public Class WarehouseTests
             Assert.Equal("B1", CStr(s.Scalar("SELECT LocationCode FROM S_StockTransferDetailAfter WHERE TxnNo = @p0", txn)))
             Press(frm, "cmdConfirm")
             Assert.Equal({"Msg_Title_INFO", "eStockCard", "Msg_Title_ERR"}, Said.ToArray)
-            Assert.Contains("Field", Told(1))
+            Assert.Contains("Object reference", Told(1))
             Assert.Equal(1, CInt(s.Scalar("SELECT StatusCode FROM S_StockTransferMaster WHERE TxnNo = @p0", txn)))
+            Assert.Equal(5, CInt(s.Scalar("SELECT Quantity FROM StockTable WHERE SerialNo = 'S1'")))
             Press(frm, "cmdVoid")
             Assert.Equal(2, CInt(s.Scalar("SELECT StatusCode FROM S_StockTransferMaster WHERE TxnNo = @p0", txn)))
+        End Using
+    End Sub
+
+    ' J24's OUT half (clsOUT.InsertOUTTransaction, shared with J20/J22 and goods return): the saved
+    ' transfer's before row is posted out of A1: the serial's stock and the item's balance go down
+    ' and the OUT ledger row (SrMovementHistory) is written.
+    <Fact>
+    Public Sub TransferOutHalfPostsTheStockOut()
+        Using s = ProgramSession.Start()
+            Dim frm = TransferScreenWithStockFound(s)
+            Part(Of DevExpress.XtraGrid.Views.Grid.GridView)(frm, "gv").SetRowCellValue(0, "TransferQty", 2)
+            Press(frm, "cmdSave")
+            s.Execute("INSERT INTO Warehouse (WarehouseCode, LocationLength, BinLocation, Companyid) VALUES ('A1', '10', 'N', @p0)", Globals.g_CompanyID)
+            s.Execute("INSERT INTO WarehouseStockLimit (WarehouseCode, Capacity, Status) VALUES ('A1', 0, 1)")
+            Dim transfer = Part(Of ClsStockTransfer)(frm, "objTransfer")
+            Dim info As New ClsStockTransfer.ConfirmTransferInfo With {.TxnNo = Part(Of Control)(frm, "txtTxnNo").Text, .CompanyID = Globals.g_CompanyID}
+            transfer.DBSetting.OpenDB()
+            Assert.True(transfer.UpdateStockTransferOUTOnly(transfer.DBSetting, info))
+            Assert.Equal("BOLT 3 0", CStr(s.Scalar("SELECT ItemCode + ' ' + CAST(Quantity AS nvarchar) + ' ' + CAST(Status AS nvarchar) FROM StockTable WHERE SerialNo = 'S1'")))
+            Assert.Equal(3, CInt(s.Scalar("SELECT Quantity FROM InventoryMovement")))
+            Assert.Equal(3, CInt(s.Scalar("SELECT BalanceQty FROM LocationBalQtyLimit WHERE LocationCode = 'A1'")))
+            Assert.Equal("10 0", CStr(s.Scalar("SELECT CAST(Capacity AS nvarchar) + ' ' + CAST(Status AS nvarchar) FROM WarehouseStockLimit")))
+            Assert.Equal("STO 2 A1", CStr(s.Scalar("SELECT LastTxnStockType + ' ' + CAST(Qty AS nvarchar) + ' ' + LocationCode FROM SrMovementHistory WHERE SerialNo = 'S1'")))
+        End Using
+    End Sub
+
+    ' A serial that no longer holds the quantity (taken out meanwhile) is refused by the OUT posting's
+    ' check and nothing of it is written.
+    <Fact>
+    Public Sub TransferOutHalfRefusesASerialTakenMeanwhile()
+        Using s = ProgramSession.Start()
+            Dim frm = TransferScreenWithStockFound(s)
+            Press(frm, "cmdSave")
+            s.Execute("UPDATE StockTable SET Quantity = 1 WHERE SerialNo = 'S1'")
+            Dim transfer = Part(Of ClsStockTransfer)(frm, "objTransfer")
+            transfer.DBSetting.OpenDB()
+            Assert.False(transfer.UpdateStockTransferOUTOnly(transfer.DBSetting, New ClsStockTransfer.ConfirmTransferInfo With {.TxnNo = Part(Of Control)(frm, "txtTxnNo").Text, .CompanyID = Globals.g_CompanyID}))
+            Assert.Equal(1, CInt(s.Scalar("SELECT Quantity FROM StockTable WHERE SerialNo = 'S1'")))
+            Assert.Equal(0, CInt(s.Scalar("SELECT COUNT(*) FROM SrMovementHistory")))
         End Using
     End Sub
 
@@ -170,6 +214,38 @@ Public Class WarehouseTests
         End Using
     End Sub
 
+    ' J21: Find lists the stock of the item picked (table stock, filtered as alias a); a ticked row
+    ' with more than its available quantity is refused, with a quantity it is saved as a
+    ' reservation, its header and its line.
+    <Fact>
+    Public Sub ReserveFindsTheStockAndSavesTheReservation()
+        Using s = ProgramSession.Start()
+            SeedItem(s)
+            s.Execute("INSERT INTO stock (item_code, strItemCode, strItemDesc, strSerialNo, strLocationCode, dblAvailableQty, strUOM, intStockQty, intCompanyID) VALUES ('BOLT', 'BOLT', 'Bolt', 'S1', 'A1', 5, 'PCS', 5, @p0)", Globals.g_CompanyID)
+            Press(OperationMenu(), "cmdLock")
+            Dim frm = Globals.g_MainForm.frmStockReserve
+            Dim item = Part(Of DevExpress.XtraEditors.GridLookUpEdit)(frm, "cboItemCode")
+            item.EditValue = CType(item.Properties.DataSource, DataTable).Select("[Item Code] = 'BOLT'")(0)("id") ' picked in its list
+            Press(frm, "cmdFind")
+            Dim gv = Part(Of DevExpress.XtraGrid.Views.Grid.GridView)(frm, "gv")
+            Assert.Equal(1, gv.RowCount)
+            Assert.Equal("S1", CStr(gv.GetRowCellValue(0, "strSerialNo")))
+            gv.SetRowCellValue(0, "Chk", True)
+            gv.SetRowCellValue(0, "ReservedQtyB", 9) ' more than the 5 available: refused, nothing saved
+            Said.Clear()
+            Press(frm, "cmdReserve")
+            Assert.Equal({"Msg_Title_WAR"}, Said.ToArray)
+            Assert.Equal(0, CInt(s.Scalar("SELECT COUNT(*) FROM StockReserveHeader")))
+            gv.SetRowCellValue(0, "ReservedQtyB", 2)
+            Said.Clear()
+            Press(frm, "cmdReserve")
+            Assert.Equal({"Msg_Title_INFO"}, Said.ToArray)
+            Dim txn = CInt(Part(Of Control)(frm, "txtTxnNo").Text)
+            Assert.Equal(1, CInt(s.Scalar("SELECT COUNT(*) FROM StockReserveHeader WHERE intTxnNo = @p0", txn)))
+            Assert.Equal(2.0, CDbl(s.Scalar("SELECT dblReserveQty FROM StockReserveDetails WHERE intTxnNo = @p0 AND strSerialNo = 'S1'", txn)))
+        End Using
+    End Sub
+
     ' J22: the release screen opened from the operation menu finds no reserved stock when none is reserved.
     <Fact>
     Public Sub ReleaseFindsNothingWhenNothingIsReserved()
@@ -216,10 +292,10 @@ Public Class WarehouseTests
     End Sub
 
     ' J20: the plain search of an item builds its stock-field filter from the search-information
-    ' fields the screen loaded (none defined: no filter) and finds the stock at A1; it stops there:
-    ' the one-table result (clsOUT.SearchStockCommon, table StockTable) is bound as if it held a
-    ' second, serial table (XtraFrmRetrieve.4.vb:21), so the grid stays empty and Confirm does
-    ' nothing (it also reads TOTAL_QTY/AVAILABLE_QTY, which the search never returns, .7.vb:28).
+    ' fields the screen loaded (none defined: no filter) and finds the stock at A1; the grid shows
+    ' the search's one table (StockTable, keyed by SerialNo). It stops there: the grid's formatting
+    ' names columns no search returns (StockQty, XtraFrmRetrieve.4.vb:34), and Confirm selects
+    ' TOTAL_QTY/AVAILABLE_QTY (.7.vb:28), which no search returns either, and nothing is written.
     ' Without an item or field the search is refused.
     <Fact>
     Public Sub StockOutPlainSearchFindsTheStock()
@@ -234,11 +310,14 @@ Public Class WarehouseTests
             Said.Clear()
             Part(Of Object)(frm, "ItemLookupEdit").EditValue = "BOLT"
             Dim stopped = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Press(frm, "cmdSearch"))
+            Assert.IsType(Of NullReferenceException)(stopped.InnerException) ' Columns("StockQty") is Nothing
             Assert.Contains("BindDataSetIntoGridView", stopped.InnerException.StackTrace)
             Assert.Empty(Said)
-            Dim found = Part(Of SearchOUTResult)(frm, "m_SearchStockOutResult").m_ReturnDataSet.Tables("StockTable")
-            Assert.Equal({"S1"}, found.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("SerialNo"))).ToArray)
-            Press(frm, "cmdConfirm")
+            Dim grid = Part(Of DevExpress.XtraGrid.Views.Grid.GridView)(frm, "GridViewStockResult")
+            Assert.Equal({"S1"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) CStr(grid.GetRowCellValue(i, "SerialNo"))).ToArray)
+            Assert.Null(grid.Columns("StockQty"))
+            Dim confirm = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Press(frm, "cmdConfirm"))
+            Assert.IsType(Of EvaluateException)(confirm.InnerException) ' TOTAL_QTY
             Assert.Equal(5, CInt(s.Scalar("SELECT Quantity FROM StockTable WHERE SerialNo = 'S1'")))
         End Using
     End Sub
@@ -303,8 +382,10 @@ Public Class WarehouseTests
     End Sub
 
     ' J26: a row of an unknown location is only logged; a row that passes the checks goes on to
-    ' ValidateLoc and stops where the import reads table ItemBalQty of the location result, which
-    ' ValidateLoc (clsINTran.vb:240) never makes (clsIN.2.vb:148, both first commit): nothing is written.
+    ' ValidateLoc and stops where the import reads table ItemBalQty (LocationCode, ItemCode,
+    ' BalQuantity) of the location result (clsIN.2.vb:148): no code makes it under any name
+    ' (ValidateLoc, clsINTran.vb:240, only marks the rows of table dtLocationCode, which the
+    ' import's result, table ld, lacks too): nothing is written.
     <Fact>
     Public Sub ImportOfAValidRowStopsAfterTheChecks()
         Using s = ProgramSession.Start()

@@ -61,19 +61,6 @@ BEGIN
 END
 GO
 
--- A company as the login reads its profile (Common.LookupCompanyProfile, by ID).
-CREATE TABLE tbCompany (
-    ID int IDENTITY(1,1) PRIMARY KEY,
-    Name nvarchar(255) NULL,
-    CompanyNo nvarchar(50) NULL,
-    ContactPerson nvarchar(255) NULL,
-    TelNo nvarchar(50) NULL,
-    TelNo2 nvarchar(50) NULL,
-    FaxNo nvarchar(50) NULL,
-    DisplayAddress nvarchar(500) NULL
-);
-GO
-
 -- A company's user as the free edition's automatic login reads its first active one
 -- (Common.LookupExistAdmin).
 CREATE TABLE tbUser (
@@ -83,6 +70,19 @@ CREATE TABLE tbUser (
     LastName nvarchar(100) NULL,
     CompanyID int NULL,
     Active varchar(1) NULL
+);
+GO
+
+-- The supplier and transaction counts the edition limits take at the login and after it
+-- (ProductEditionLimitControl: Common.GetSupplierCount, Common.GetTxnCountFromSrMovement); the
+-- suppliers are those clsSupplier writes (Chronos_Supplier, 50_masterdata.sql; 1 = active).
+CREATE VIEW tableSupplier AS
+SELECT strSuppName AS Description, intCompanyID AS companyIDRpt, intStatusID AS Active FROM Chronos_Supplier;
+GO
+
+CREATE TABLE tableSRMovement (
+    TransactionID int NULL,
+    CompanyIDRpt int NULL
 );
 GO
 

@@ -134,6 +134,10 @@ SELECT CompanyID, CAST(NULL AS float) AS PRICE, SerialNo, LocationCode, ItemCode
 FROM StockTable WHERE Status = 0;
 GO
 
+-- A serial with all it carries (Common.LookupSerialCompleteInfo, which the transfer's confirm reads): the stock on hand.
+CREATE VIEW vw_SerialNumberComplete AS SELECT * FROM StockTable;
+GO
+
 -- Ledger of the stock OUT postings per serial.
 -- Ledger of the stock OUT postings per serial.
 CREATE TABLE [OUT] (
@@ -199,6 +203,107 @@ CREATE TABLE LocationBalQtyLimit (
     LocationCode nvarchar(255) NULL,
     Status int NULL
 );
+GO
+
+-- The OUT posting (clsOUT.InsertOUTTransaction): the item balance it takes the quantity out of,
+-- the OUT ledger per serial, the location capacity and the depot it reads.
+CREATE TABLE InventoryMovement (
+    Quantity float NULL,
+    ReserveQty float NULL,
+    QuantityOut float NULL,
+    ReserveQtyOut float NULL,
+    OtherRefNo float NULL,
+    ItemCode nvarchar(255) NULL,
+    UOM nvarchar(255) NULL,
+    CompanyID int NULL
+);
+GO
+
+CREATE TABLE SrMovementHistory (
+    LastTxnNo int NULL,
+    LastTxnLineNo int NULL,
+    LastTxnStockType nvarchar(255) NULL,
+    SerialNo nvarchar(255) NULL,
+    ItemCode nvarchar(255) NULL,
+    UOM nvarchar(255) NULL,
+    Qty float NULL,
+    LocationCode nvarchar(255) NULL,
+    WarehouseCode nvarchar(255) NULL,
+    LastModified nvarchar(255) NULL,
+    SvrStockQty float NULL,
+    StockQty float NULL,
+    CompanyID int NULL,
+    CustomField1 nvarchar(255) NULL,
+    CustomField2 nvarchar(255) NULL,
+    CustomField3 nvarchar(255) NULL,
+    CustomField4 nvarchar(255) NULL,
+    CustomField5 nvarchar(255) NULL
+);
+GO
+
+CREATE TABLE WarehouseStockLimit (
+    WarehouseCode nvarchar(255) NULL,
+    Capacity float NULL,
+    Status int NULL
+);
+GO
+
+CREATE TABLE Depot (
+    CompanyID int NULL,
+    IsCustomer bit NULL,
+    CustomerCode nvarchar(255) NULL
+);
+GO
+
+-- The average cost per item and UOM, the IN ledger's cost columns and the container transactions
+-- the IN and OUT postings re-cost (clsIN.CalculateAverageCost).
+CREATE TABLE IC (
+    ItemCode nvarchar(255) NULL,
+    UOM nvarchar(255) NULL,
+    AvgCos float NULL,
+    AvgPrice float NULL,
+    Modified datetime NULL,
+    ModifiedBy nvarchar(255) NULL,
+    CreatedBy nvarchar(255) NULL
+);
+GO
+
+CREATE TABLE InLog (
+    TxnNo int NULL,
+    SeqNo int NULL,
+    InBalAvgCos float NULL,
+    InBalPrice float NULL,
+    OutCost float NULL,
+    NewAvgPrice float NULL
+);
+GO
+
+CREATE TABLE IN_Container_Txn (
+    ItemCode nvarchar(255) NULL,
+    UOM nvarchar(255) NULL,
+    CompanyID int NULL,
+    InBalAvgCos float NULL
+);
+GO
+
+-- The location's serial balance the postings recount (clsLocation.RecalculateBalSerialNo).
+CREATE PROCEDURE spu_ec_recalculate_bal_sn @LocationCode nvarchar(255)
+AS
+BEGIN
+    UPDATE LocationBalQtyLimit SET BalanceQty = (SELECT SUM(Quantity) FROM StockTable
+        WHERE StockTable.LocationCode = LocationBalQtyLimit.LocationCode AND StockTable.ItemCode = LocationBalQtyLimit.ItemCode
+        AND StockTable.CompanyID = LocationBalQtyLimit.CompanyID)
+    WHERE LocationCode = @LocationCode;
+END
+GO
+
+-- The migration's inventory (item_code, uom, company_id) under the names the OUT posting reads it
+-- (clsOUT.UpdateInventoryTable: ItemCode, CompanyID) and the stock figures it writes.
+ALTER TABLE inventory ADD ItemCode AS item_code;
+GO
+ALTER TABLE inventory ADD CompanyID AS company_id;
+GO
+ALTER TABLE inventory ADD Ratio float NULL, FullStock float NULL, ReserveStock float NULL, Stock float NULL;
 GO
 
 CREATE TABLE eSC_MS00_Reserve (
@@ -446,7 +551,14 @@ CREATE TABLE IN_CUSTOMFIELD (
     OUT_L_EXCLUDELIST int NULL,
     OUT_R_EXCLUDELIST int NULL,
     Parameter int NULL,
-    TableID int NULL
+    TableID int NULL,
+    -- a field as the IN/OUT postings and the IN screen read it (clsIN Comment_fld "Field", "Type"; the transfer's rows)
+    Field nvarchar(255) NULL,
+    Type nvarchar(50) NULL,
+    Mandatory nvarchar(1) NULL,
+    Value nvarchar(255) NULL,
+    -- the kind of field (Placement, Processing, Customer, AdvancedSearchBy...) the OUT posting picks its fields by
+    StrType nvarchar(255) NULL
 );
 GO
 
