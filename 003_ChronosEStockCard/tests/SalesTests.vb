@@ -120,6 +120,10 @@ Public Class SalesTests
                 Assert.Equal("C1", CStr(s.Rows("SELECT strCustCode FROM SQuote_Tran_Rev_aue WHERE intRevTxnNo = " & rev).Rows(0)(0)))
                 Assert.Equal(20.0, CDbl(s.Rows("SELECT dblLineTotal FROM SQuote_Tran_Rev_Rel_MItemDetail_aue WHERE intRevTxnNo = " & rev).Rows(0)(0)))
 
+                ' The screen's Confirm goes on only while the quotation is open: not past its expiry date.
+                Assert.True(clsSalesQuotation.IsSalesQuoteStillOpen(s.Db, rev))
+                s.Exec("UPDATE SQuote_Tran_Rev_aue SET dt_expirydate = '2000-01-01'")
+                Assert.False(clsSalesQuotation.IsSalesQuoteStillOpen(s.Db, rev))
                 Assert.True(q.ConfirmTxn(New ConfirmInfo With {.strType = "SALES_QUOTATION", .intRevTxnNo = rev}))
                 Assert.Equal("2", CStr(s.Rows("SELECT strStatus FROM SQuote_Tran_Rev_aue WHERE intRevTxnNo = " & rev).Rows(0)(0)))
 
@@ -128,6 +132,36 @@ Public Class SalesTests
                 q.ClearRevDetail()
                 Assert.False(q.Save())
                 Assert.Equal(1, CInt(s.Rows("SELECT COUNT(*) FROM SQuote_Tran_aue").Rows(0)(0)))
+            Finally
+                Dump(s)
+            End Try
+        End Using
+    End Sub
+
+    ' J27 from its screen: the tab's first tick clears it (ClearScreen, as here), then stops at the
+    ' customer lookup's stripped SQL (Common.11.vb:291). Its Save, given customer, currency, payment term, a
+    ' line and the net amount (CalculateNetAmount reads a "NetAmount" summary the grid has not,
+    ' XtraFrmSalesQuotation.8.vb:259), writes the quotation with the line's price and total, then
+    ' stops marking its header set unchanged: bnq (read as QUOTE_VCH_SHIP_TO, ...) is filled by
+    ' nothing, XtraFrmSalesQuotation.6.vb:152 (so its buttons stay as for a new quotation).
+    <Fact>
+    Public Sub QuotationScreenSavesItsLines()
+        Using s As New Session()
+            Try
+                s.Main.CallSalesModuleScreen("ใบเสนอราคา")
+                Dim screen = s.Main.CtrlFrmSalesQuote
+                Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                screen.GetType().GetMethod("ClearScreen", flags).Invoke(screen, Nothing)
+                For Each field In {"GlkCustomer:C1", "glkCurrency:THB", "glkPaymentTerm:30"}
+                    CType(screen.Controls.Find(field.Split(":"c)(0), True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = field.Split(":"c)(1)
+                Next
+                CType(screen.GetType().GetField("dsSOItem", flags).GetValue(screen), DataSet).Tables(0).Rows.Add(Nothing, "BOLT", 4, "PCS", 5, 0, 20, 20)
+                screen.Controls.Find("txtNetAmount", True).Single().Text = "20"
+                Dim save = CType(screen.Controls.Find("cmdSave", True).Single(), DevExpress.XtraEditors.SimpleButton)
+                Assert.Throws(Of NullReferenceException)(Sub() save.PerformClick())
+                Dim line = s.Rows("SELECT strItemCode, dblItemPrice, dblLineTotal FROM SQuote_Tran_Rev_Rel_MItemDetail_aue").Rows(0)
+                Assert.Equal({"BOLT", "5", "20"}, line.ItemArray.Select(Function(v) CStr(v)).ToArray())
+                Assert.Equal("C1", CStr(s.Rows("SELECT strCustCode FROM SQuote_Tran_Rev_aue").Rows(0)(0)))
             Finally
                 Dump(s)
             End Try
@@ -228,7 +262,10 @@ Public Class SalesTests
     ' J30: the packing tab opens from the sales tree; a packing list is saved the way the screen's
     ' Save (IsSavedSalesPacking) builds it. A new one ("NEW", as the screen marks it) is numbered and
     ' written with its revision, status and line; saved again it is updated in place, its sales rep
-    ' listed once; confirmed with the screen's type, its revision is confirmed. The screen's Void
+    ' listed once; confirmed with the screen's type, its revision is confirmed. Opened the way a list row
+    ' opens it (GetTxnMasterRow), its header is found by the revision the save keeps, and filling
+    ' the screen stops: the header query's columns (So_no, PackNo, CurrencyCode, ...) meet none of
+    ' the names it reads (lngCustomerID, ...), XtraFrmPackList.8.vb:51. The screen's Void
     ' voids the revision its save left open, then stops refreshing the list panel: the table it
     ' builds (SO_NO, TXN_NO, ...) meets none of the designer's list columns (TxnNo, Status,
     ' ...), XtraFrmPackList.5.vb:198. The screen's Save without a customer asks for one and writes
@@ -264,6 +301,10 @@ Public Class SalesTests
 
                 Dim screen = s.Main.CtrlFrmSalesPackList
                 Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                Dim listRow As New DataTable
+                listRow.Columns.Add("pack_no") : listRow.Columns.Add("rev_txn_no") : listRow.Columns.Add("sono")
+                Dim open = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("GetTxnMasterRow", flags).Invoke(screen, {listRow.Rows.Add(no, rev, "")}))
+                Assert.Contains("lngCustomerID", open.InnerException.Message)
                 screen.GetType().GetField("m_intCurrentRevisionTxnNo", flags).SetValue(screen, rev)
                 screen.GetType().GetField("m_strTxnNo", flags).SetValue(screen, no)
                 Dim void = CType(screen.Controls.Find("cmdVoid", True).Single(), DevExpress.XtraEditors.SimpleButton)
@@ -298,9 +339,10 @@ Public Class SalesTests
     ' J32: the delivery order tab opens from the sales tree; a delivery order is saved the way the
     ' screen's Save (IsSavedSalesDeliveryOrder) builds it, with no reserve or delivery date picked.
     ' A new one ("UCT", as the screen marks it) is numbered and written with its revision and line;
-    ' saved again it is updated in place. The screen's confirm ("SalesDeliveryOrder") is taken and
-    ' stops at its first statement, given SQL no server runs (INSERT PUR_SDR without values,
-    ' clsNewSalesDeliveryOrder.7.vb:350-360): the order stays a draft.
+    ' saved again it is updated in place. The screen's Confirm finds the order's lines still open
+    ' and its confirm ("SalesDeliveryOrder") is taken and stops at its first statement, given SQL
+    ' no server runs (INSERT PUR_SDR without values, clsNewSalesDeliveryOrder.7.vb:350-360): the
+    ' order stays a draft.
     <Fact>
     Public Sub NewDeliveryOrderIsNumberedSavedAgainInPlaceAndItsConfirmStopsAtItsGivenSql()
         Using s As New Session()
@@ -322,6 +364,15 @@ Public Class SalesTests
                 Assert.False(d.ConfirmTxn(New ConfirmInfo With {.strType = "SalesDeliveryOrder", .strTxnNo = no, .intRevTxnNo = rev, .intCompanyID = s.Co, .UserID = "admin"}))
                 Assert.Contains("INSERT PUR_SDR", s.Unsupported())
                 Assert.Equal("Draft", CStr(s.Rows("SELECT Status FROM SALESDELIVERYORDER WHERE TxnID = " & rev).Rows(0)(0)))
+
+                Dim screen = s.Main.CtrlFrmSalesDeliveryOrder
+                Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                screen.GetType().GetField("intRevTxnNo", flags).SetValue(screen, rev)
+                screen.GetType().GetField("strTxnNo", flags).SetValue(screen, no)
+                s.Messages.Clear()
+                CType(screen.Controls.Find("cmdConfirm", True).Single(), DevExpress.XtraEditors.SimpleButton).PerformClick()
+                Assert.Contains("Msg_COM_CONFIRM_FAILED", s.Messages)
+                Assert.DoesNotContain("This document is confirmed.", s.Messages)
             Finally
                 Dump(s)
             End Try
@@ -395,7 +446,9 @@ Public Class SalesTests
     ' J31: the shipping tab opens from the sales tree; a shipping list (driver, truck, ship method) is
     ' numbered and saved with its revision and line. The screen's own row for a new list stops at
     ' hidden strings (XtraFrmShipList.6.vb:132 status Decode(3296928), :139 the date's separator), so
-    ' the test gives the status and date itself.
+    ' the test gives the status and date itself. The tab's Load (raised as the program shows it)
+    ' builds the list panel, then stops clearing the document: the master scheme it fills has no
+    ' SONo, ShipSameBillTo (XtraFrmShipList.4.vb:327). The screen's Void voids the open list.
     <Fact>
     Public Sub ShippingListIsNumberedAndSavedWithItsDriverAndTruck()
         Using s As New Session()
@@ -427,6 +480,16 @@ Public Class SalesTests
                 Dim line = s.Rows("SELECT strUserCol3, strUserCol6, strUserCol8 FROM T0030_SHIPLIST_DETAIL_REL WHERE intSORevTxnNo = " & rev).Rows(0)
                 Assert.Equal({"TRUCK", "Somchai", "T1"}, line.ItemArray.Select(Function(v) CStr(v)).ToArray())
                 Assert.Empty(s.Messages)
+
+                Dim screen = s.Main.CtrlFrmSalesShipping
+                Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                screen.GetType().GetProperty("m_intRevTxnNo", flags).SetValue(screen, rev)
+                screen.GetType().GetProperty("m_strTxnNo", flags).SetValue(screen, "SL-1")
+                Dim load = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("frmShipping_Load", flags).Invoke(screen, {screen, EventArgs.Empty}))
+                Assert.Contains("'SONo'", load.InnerException.Message)
+                CType(screen.Controls.Find("cmdVoid", True).Single(), DevExpress.XtraEditors.SimpleButton).PerformClick()
+                Assert.Equal("VOID", CStr(s.Rows("SELECT strStatusCode FROM T0030_SHIPLIST_MASTER_REL WHERE intRevTxnNo = " & rev).Rows(0)(0)))
+                Assert.Contains("Msg_COM_VOID_OKAY", s.Messages)
             Finally
                 Dump(s)
             End Try
