@@ -1,6 +1,7 @@
 Imports System.Data
 Imports System.Reflection
 Imports Chronos.EStockCard
+Imports Chronos.EStockCard.Tests.MasterDataJobsTests
 
 ' The master-data editors of suppliers (J09), tax schemes (J14) and cost centres (J15): the list
 ' (XtraUserCtrlGeneralViewer) with its TableName, New, the editor filled and saved, the row its
@@ -8,22 +9,6 @@ Imports Chronos.EStockCard
 ' LookupSupplier, :413/416 LookupCostCenter, :461/464 LookupTaxScheme), so the list stops loading
 ' there and each save stops afterwards where it mirrors the new row into that never-loaded list.
 Public Class MasterDataEditorsTests
-
-    Private Shared Function LogIn(session As ProgramSession) As XtraFrmMain
-        Globals.g_BaseCurrency = "MYR"
-        session.Execute("INSERT INTO tblCurrency (Code, DESC_1, CompanyID) VALUES ('MYR', 'Ringgit', @p0)", Globals.g_CompanyID)
-        Globals.gUserProgramData = session.Server.DataFolder
-        Globals.g_ProductArray = New ProductEditionLimitControl("")
-        Globals.g_MainForm = New XtraFrmMain
-        Return Globals.g_MainForm
-    End Function
-
-    Private Shared Function Member(Of T)(owner As Object, name As String) As T
-        Const flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
-        Dim p = owner.GetType().GetProperty(name, flags)
-        If p IsNot Nothing Then Return CType(p.GetValue(owner), T)
-        Return CType(owner.GetType().GetField(name, flags).GetValue(owner), T)
-    End Function
 
     ''' <summary>
     ''' Runs the list's loading, which stops at its blank query; the message is kept, and the progress

@@ -10,7 +10,7 @@ Imports Chronos.EStockCard.clsMigrationTools
 Public Class MasterDataJobsTests
 
     ''' <summary>The logged-in session (ProgramSession) with the edition's counts, the base currency and the main window.</summary>
-    Private Shared Function LogIn(session As ProgramSession) As XtraFrmMain
+    Friend Shared Function LogIn(session As ProgramSession) As XtraFrmMain
         Globals.g_BaseCurrency = "MYR"
         session.Execute("INSERT INTO tblCurrency (Code, DESC_1, CompanyID) VALUES ('MYR', 'Ringgit', @p0)", Globals.g_CompanyID)
         Globals.gUserProgramData = session.Server.DataFolder
@@ -20,7 +20,7 @@ Public Class MasterDataJobsTests
     End Function
 
     ''' <summary>A member of a form that only the form's own code reaches (controls, fields).</summary>
-    Private Shared Function Member(Of T)(owner As Object, name As String) As T
+    Friend Shared Function Member(Of T)(owner As Object, name As String) As T
         Const flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
         Dim p = owner.GetType().GetProperty(name, flags)
         If p IsNot Nothing Then Return CType(p.GetValue(owner), T)
