@@ -15,7 +15,7 @@ Partial Public Class XtraFrmSalesQuotation
     'Required by the Windows Form Designer
     Private DZdho0B72 As System.ComponentModel.IContainer
     Private bnp As DataSet = Nothing
-    Private bnq As DataSet = Nothing
+    Private bnq As New DataSet
     Private pbLrSfetFc As DataSet = Nothing
     Private kX5rRM9Was As DataSet = Nothing
     Private pIQreOok9K As DataSet = Nothing

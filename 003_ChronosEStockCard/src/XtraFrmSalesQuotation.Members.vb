@@ -220,8 +220,12 @@ Partial Public Class XtraFrmSalesQuotation
         End Get
     End Property
 
-    ''' <summary>The loaded quotation's header (PopulateTxnMasterData).</summary>
-    Private dsOpenQuote As New DataSet
+    ''' <summary>The loaded quotation's header (PopulateTxnMasterData): the set the save reads and accepts.</summary>
+    Private ReadOnly Property dsOpenQuote As DataSet
+        Get
+            Return bnq
+        End Get
+    End Property
     Private PboClosedQuote As New DataSet
     ''' <summary>The header, lines and attachments the screen edits.</summary>
     Private ReadOnly Property dsTxnData As DataSet

@@ -141,9 +141,7 @@ Public Class SalesTests
     ' J27 from its screen: the tab's first tick clears it (ClearScreen, as here), then stops at the
     ' customer lookup's stripped SQL (Common.11.vb:291). Its Save, given customer, currency, payment term, a
     ' line and the net amount (CalculateNetAmount reads a "NetAmount" summary the grid has not,
-    ' XtraFrmSalesQuotation.8.vb:259), writes the quotation with the line's price and total, then
-    ' stops marking its header set unchanged: bnq (read as QUOTE_VCH_SHIP_TO, ...) is filled by
-    ' nothing, XtraFrmSalesQuotation.6.vb:152 (so its buttons stay as for a new quotation).
+    ' XtraFrmSalesQuotation.8.vb:259), writes the quotation with the line's price and total and says so.
     <Fact>
     Public Sub QuotationScreenSavesItsLines()
         Using s As New Session()
@@ -158,7 +156,8 @@ Public Class SalesTests
                 CType(screen.GetType().GetField("dsSOItem", flags).GetValue(screen), DataSet).Tables(0).Rows.Add(Nothing, "BOLT", 4, "PCS", 5, 0, 20, 20)
                 screen.Controls.Find("txtNetAmount", True).Single().Text = "20"
                 Dim save = CType(screen.Controls.Find("cmdSave", True).Single(), DevExpress.XtraEditors.SimpleButton)
-                Assert.Throws(Of NullReferenceException)(Sub() save.PerformClick())
+                save.PerformClick()
+                Assert.Contains("Msg_COM_SAVE_OK", s.Messages)
                 Dim line = s.Rows("SELECT strItemCode, dblItemPrice, dblLineTotal FROM SQuote_Tran_Rev_Rel_MItemDetail_aue").Rows(0)
                 Assert.Equal({"BOLT", "5", "20"}, line.ItemArray.Select(Function(v) CStr(v)).ToArray())
                 Assert.Equal("C1", CStr(s.Rows("SELECT strCustCode FROM SQuote_Tran_Rev_aue").Rows(0)(0)))
