@@ -814,53 +814,27 @@ Public Class Translator
     ''' </summary>
     Private Function WithoutDefaultValues(tk As List(Of Tok)) As List(Of Tok)
         If tk.Count < 4 OrElse Not tk(3).IsOp("(") Then Return tk
-        Dim colsEnd = MatchingParen(tk, 3)
-        If colsEnd < 0 OrElse colsEnd + 2 >= tk.Count OrElse Not tk(colsEnd + 1).IsWord("VALUES") OrElse Not tk(colsEnd + 2).IsOp("(") Then Return tk
-        Dim valsEnd = MatchingParen(tk, colsEnd + 2)
+        Dim colsEnd = MatchParen(tk, 3, tk.Count)
+        If colsEnd + 2 >= tk.Count OrElse Not tk(colsEnd + 1).IsWord("VALUES") OrElse Not tk(colsEnd + 2).IsOp("(") Then Return tk
+        Dim valsEnd = MatchParen(tk, colsEnd + 2, tk.Count)
         If valsEnd <> tk.Count - 1 Then Return tk
-        Dim cols = SplitTop(tk, 4, colsEnd)
-        Dim vals = SplitTop(tk, colsEnd + 3, valsEnd)
-        If cols.Count <> vals.Count OrElse Not vals.Any(Function(v) v.Count = 1 AndAlso v(0).IsWord("DEFAULT")) Then Return tk
+        Dim cols = SplitArgs(tk, 4, colsEnd)
+        Dim vals = SplitArgs(tk, colsEnd + 3, valsEnd)
+        Dim isDefault = Function(v As (Integer, Integer)) v.Item2 - v.Item1 = 1 AndAlso tk(v.Item1).IsWord("DEFAULT")
+        If cols.Count <> vals.Count OrElse Not vals.Any(isDefault) Then Return tk
+        Dim kept = Enumerable.Range(0, cols.Count).Where(Function(i) Not isDefault(vals(i))).ToList()
         Dim r As New List(Of Tok)(tk.Take(4))
-        Dim keptCols As New List(Of List(Of Tok)), keptVals As New List(Of List(Of Tok))
-        For i = 0 To cols.Count - 1
-            If vals(i).Count = 1 AndAlso vals(i)(0).IsWord("DEFAULT") Then Continue For
-            keptCols.Add(cols(i)) : keptVals.Add(vals(i))
-        Next
-        For i = 0 To keptCols.Count - 1
-            If i > 0 Then r.Add(New Tok(TokKind.Op, ","))
-            r.AddRange(keptCols(i))
+        For n = 0 To kept.Count - 1
+            If n > 0 Then r.Add(New Tok(TokKind.Op, ","))
+            r.AddRange(tk.GetRange(cols(kept(n)).Item1, cols(kept(n)).Item2 - cols(kept(n)).Item1))
         Next
         r.Add(New Tok(TokKind.Op, ")")) : r.Add(tk(colsEnd + 1)) : r.Add(New Tok(TokKind.Op, "("))
-        For i = 0 To keptVals.Count - 1
-            If i > 0 Then r.Add(New Tok(TokKind.Op, ","))
-            r.AddRange(keptVals(i))
+        For n = 0 To kept.Count - 1
+            If n > 0 Then r.Add(New Tok(TokKind.Op, ","))
+            r.AddRange(tk.GetRange(vals(kept(n)).Item1, vals(kept(n)).Item2 - vals(kept(n)).Item1))
         Next
         r.Add(New Tok(TokKind.Op, ")"))
         Return r
-    End Function
-
-    ''' <summary>Index of the ")" closing the "(" at open, or -1.</summary>
-    Private Shared Function MatchingParen(tk As List(Of Tok), open As Integer) As Integer
-        Dim depth = 0
-        For k = open To tk.Count - 1
-            If tk(k).IsOp("(") Then depth += 1
-            If tk(k).IsOp(")") Then depth -= 1 : If depth = 0 Then Return k
-        Next
-        Return -1
-    End Function
-
-    ''' <summary>The comma separated items of tk(a) .. tk(b - 1) at parenthesis depth 0.</summary>
-    Private Shared Function SplitTop(tk As List(Of Tok), a As Integer, b As Integer) As List(Of List(Of Tok))
-        Dim items As New List(Of List(Of Tok)) From {New List(Of Tok)}
-        Dim depth = 0
-        For k = a To b - 1
-            If tk(k).IsOp("(") Then depth += 1
-            If tk(k).IsOp(")") Then depth -= 1
-            If depth = 0 AndAlso tk(k).IsOp(",") Then items.Add(New List(Of Tok)) : Continue For
-            items(items.Count - 1).Add(tk(k))
-        Next
-        Return items
     End Function
 
     ''' <summary>Translates one statement (already normalized) into one or more SQLite statements.</summary>
