@@ -979,7 +979,6 @@ Public Class ClsStockTransfer
             Dim AddInfo As New DataSet
             Dim ds As DataSet = Common.LookupINField(dbset.DBConnection, iEnumTaskPrior, False, True, False)
 
-            Dim dsClsSR As clsStockRelease
             Dim drImptQty As DataRow
             ' Holds the before rows, which become the retrieve list of the OUT posting.
             Dim INDataset As New DataSet
@@ -991,7 +990,6 @@ Public Class ClsStockTransfer
             da.Fill(INDataset, "StockOutDetail")
             If Not INDataset Is Nothing Then
                 If INDataset.Tables.Contains("StockOutDetail") AndAlso INDataset.Tables("StockOutDetail").Rows.Count > 0 Then
-                    dsClsSR = New clsStockRelease
                     AddInfo = ds.Clone
 
                     If Not AddInfo Is Nothing Then
