@@ -10,7 +10,7 @@ Imports DevExpress.Utils
 Partial Public Class XtraFrmStockEdit
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Private _clsStockEdit As clsStockEdit
+    Private _clsStockEdit As New clsStockEdit
     Private _StockEdit As DataSet
     Private _dsStockEdit As DataSet
     Private _dsStockEditInOut As DataSet

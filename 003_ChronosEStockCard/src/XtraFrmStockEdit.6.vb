@@ -18,10 +18,10 @@ Partial Public Class XtraFrmStockEdit
     ''' <summary>
     ''' These filters are kept between searches until ResetStockEdit empties them.
     ''' </summary>
-    Private m_strLocationCodeFilter As String
-    Private m_strItemCodeFilter As String
-    Private m_strSerialNoFilter As String
-    Private m_strStockTableFilter As String
+    Private m_strLocationCodeFilter As String = String.Empty
+    Private m_strItemCodeFilter As String = String.Empty
+    Private m_strSerialNoFilter As String = String.Empty
+    Private m_strStockTableFilter As String = String.Empty
     Private m_AdvancedSearch As AdvancedSearchResult
 
 

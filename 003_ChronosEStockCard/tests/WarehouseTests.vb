@@ -324,18 +324,30 @@ Public Class WarehouseTests
 
     ' J25: the stock edit screen opened from the utilities tree reads the currencies (tblCurrency and
     ' tblCurrencyStatus); its set-up then stops at the supplier look-up, whose SQL is blank in the
-    ' first commit (Common.11.vb:198), and shows that error.
+    ' first commit (Common.11.vb:198), and shows that error; the screen stays open. Find without a
+    ' filter runs the stock search, which reads StockBatchCode joined to items, ItemGroups and
+    ' itemCategory (clsStockEdit.4.vb:185-206), tables of another shape that nothing in 003 writes:
+    ' it shows that error and finds nothing. Save reads the edited rows from dsStockEdit, which
+    ' nothing fills (XtraFrmStockEdit.7.vb:138, columns serial_No, batch_no, ... where the search
+    ' returns SerialNo, BatchNo, ...), and fails before writing.
     <Fact>
-    Public Sub StockEditLoadsCurrenciesAndStopsAtTheSupplierLookup()
+    Public Sub StockEditFindAndSaveStopAtTablesNothingWrites()
         Using s = ProgramSession.Start()
             s.Execute("INSERT INTO tblCurrency (Code, DESC_1, CompanyID) VALUES ('USD', 'US Dollar', @p0)", Globals.g_CompanyID)
             s.Execute("INSERT INTO tblCurrencyStatus (CurrencyStatus, Code, DESC_1) VALUES (1, 'ALL', 'All currencies')")
             OperationMenu()
             GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", Any).Invoke(Globals.g_MainForm, {New TreeNode("Stock Edit")})
-            Dim currencies = Part(Of DataSet)(Globals.g_MainForm.frmStockEdit, "m_dsCurrency").Tables(0)
+            Dim frm = Globals.g_MainForm.frmStockEdit
+            Dim currencies = Part(Of DataSet)(frm, "m_dsCurrency").Tables(0)
             Assert.Equal({"USD", "ALL"}, currencies.Rows.Cast(Of DataRow).Select(Function(r) r("Code").ToString).Where(Function(c) c <> "").ToArray)
             Assert.Equal({"Msg_Title_ERR"}, Said.ToArray)
             Assert.Contains("SourceTable", Told(0)) ' the blank Fill(ds, "") of LookupSupplier
+            Press(frm, "cmdFind")
+            Assert.Equal({"Msg_Title_ERR", "Msg_Title_ERR", "Msg_Title_INFO"}, Said.ToArray)
+            Assert.Contains("StockBatchCode", Told(1))
+            Assert.Equal("msg_0012", Told(2)) ' no record
+            Press(frm, "cmdSave")
+            Assert.Equal("Cannot find table 0.", Told.Last)
         End Using
     End Sub
 
