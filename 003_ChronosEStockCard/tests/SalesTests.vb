@@ -140,8 +140,9 @@ Public Class SalesTests
 
     ' J27 from its screen: the tab's first tick clears it (ClearScreen, as here), then stops at the
     ' customer lookup's stripped SQL (Common.11.vb:291). Its Save, given customer, currency, payment term, a
-    ' line and the net amount (CalculateNetAmount reads a "NetAmount" summary the grid has not,
-    ' XtraFrmSalesQuotation.8.vb:259), writes the quotation with the line's price and total and says so.
+    ' line and the net amount (CalculateNetAmount reads a "NetAmount" summary; the grid defines no
+    ' summary on any column, XtraFrmSalesQuotation.8.vb:259), writes the quotation with the line's
+    ' price and total and says so.
     <Fact>
     Public Sub QuotationScreenSavesItsLines()
         Using s As New Session()
@@ -189,7 +190,8 @@ Public Class SalesTests
     ' J35: a customer payment against an invoice is numbered and saved with its lines. Its confirm
     ' takes the screen's type "SARP"; given lines with the columns it reads (the screen's grid set
     ' plus the invoice number as txns_si_rev_rel_dtl_Reserved_Col2: the screen passes intRowHandle,
-    ' AmtAllocated, AmtOutstanding instead, XtraFrmSalesReceivePayment.9.vb:251-255), it is refused
+    ' AmtAllocated, AmtOutstanding instead, read from cells RowHandle, Amt Outstanding, Invoice No
+    ' that neither its grid's scheme nor its invoice query has, XtraFrmSalesReceivePayment.9.vb:251-255), it is refused
     ' while the invoice's receiving ratio is 0, then confirms and closes the invoice paid in full.
     ' Its void (the screen's type too) marks the revision void.
     <Fact>
@@ -266,9 +268,9 @@ Public Class SalesTests
     ' the screen stops: the header query's columns (So_no, PackNo, CurrencyCode, ...) meet none of
     ' the names it reads (lngCustomerID, ...), XtraFrmPackList.8.vb:51. The screen's Void
     ' voids the revision its save left open, then stops refreshing the list panel: the table it
-    ' builds (SO_NO, TXN_NO, ...) meets none of the designer's list columns (TxnNo, Status,
-    ' ...), XtraFrmPackList.5.vb:198. The screen's Save without a customer asks for one and writes
-    ' nothing.
+    ' builds (SO_NO, TXN_NO, ...) meets none of the designer's list columns (TxnNo, "1", Status,
+    ' ...) and it captions a CUSTOMER_ID neither has, XtraFrmPackList.5.vb:198. The screen's Save
+    ' without a customer asks for one and writes nothing.
     <Fact>
     Public Sub NewPackingListIsNumberedSavedConfirmedAndVoided()
         Using s As New Session()
