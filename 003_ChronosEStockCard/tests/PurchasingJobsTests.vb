@@ -146,9 +146,15 @@ Public Class PurchasingJobsTests
     End Sub
 
     ' J41: a supplier payment of the bill, saved as the payment screen's save builds it: numbered, its
-    ' revision with the amount paid and its line against the bill.
+    ' revision with the amount paid and its line against the bill. The payment tab's Confirm on it
+    ' stops at the open check (clsNewPurchasePayment.vb:285), which counts rows of column
+    ' PurchasePaytNo (the save writes PurchasePaytRevisionNo) whose status is 'Closed' (a saved
+    ' payment is 'Active'): its blank message shows and the payment stays as saved.
     <Fact>
     Public Sub SupplierPaymentOfABillIsSavedWithItsBillLine()
+        Dim failures As New List(Of Exception)
+        Dim recordFailure As Threading.ThreadExceptionEventHandler = Sub(o, ev) failures.Add(ev.Exception)
+        AddHandler Application.ThreadException, recordFailure
         Using session = ProgramSession.Start(), boxes As New MessageBoxes
             Dim bill = SavedBill(session.Db, SavedOrder(session.Db))
             Dim pay As New clsNewPurchasePayment(session.Db)
@@ -166,7 +172,19 @@ Public Class PurchasingJobsTests
             Dim rev = pay.MasterRow.intRevTxnNo
             Assert.Equal(10.0, CDbl(session.Scalar("SELECT PaidAmount FROM tblPurchasePayTxn_Revision_Master WHERE PurchasePaytRevisionNo = @p0", rev)))
             Assert.Equal(10.0, CDbl(session.Scalar("SELECT PayAmount FROM tblPurchasePayTxn_Revision_Detail WHERE PurchasePayTxnNo = @p0 AND BillNo = @p1", rev, bill.MasterRow.strTxnNo)))
+
+            Dim main = MainWindow()
+            main.CallPurchaseModuleScreen(New XtraUserCtrlPurchaseMenu().Controls.Find("cmdPurchasePayment", True)(0).Text)
+            Application.DoEvents()
+            Dim screen = main.CtrlFrmPurchasePayment
+            GetType(XtraFrmPurchasePayment).GetField("m_lngTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, rev)
+            GetType(XtraFrmPurchasePayment).GetField("m_strTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, pay.MasterRow.strTxnNo)
+            boxes.Texts.Clear()
+            Click(screen, "cmdConfirm_Click")
+            Assert.StartsWith("|", boxes.Texts.Single())
+            Assert.Equal("Active", CStr(session.Scalar("SELECT RecordStatus FROM tblPurchasePayTxn_Revision_Master WHERE PurchasePaytRevisionNo = @p0", rev)))
         End Using
+        RemoveHandler Application.ThreadException, recordFailure
     End Sub
 
     ' J39: a goods return to the supplier, saved as the return screen's save builds it: numbered, its
