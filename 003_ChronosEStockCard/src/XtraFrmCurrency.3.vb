@@ -5,9 +5,13 @@ Partial Public Class XtraFrmCurrency
 
     ''' <summary>
     ''' Selects whether the save sequence runs at all, and forms part of the key for the saved
-    ''' layout.
+    ''' layout: the mode the caller hands over (TableMode).
     ''' </summary>
-    Dim strModeCurrency As String
+    Private ReadOnly Property strModeCurrency As String
+        Get
+            Return m_TableMode
+        End Get
+    End Property
     ''' <summary>
     ''' Selects which save results count as failure and which messages are shown.
     ''' </summary>

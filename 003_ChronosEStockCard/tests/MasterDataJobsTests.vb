@@ -329,6 +329,28 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
+    ' J16: the locations' navigation link shows the maintenance screen, whose Load reads the locations
+    ' clsLocation writes (tblLocation) and relates them to a parent-child copy (dsParentChild) that no
+    ' line fills, by a locParentID no list has (XtraFrmLocationMaintenance.3.vb:158): the screen stops there.
+    <Fact>
+    Public Sub LocationLinkStopsAtTheParentChildRelation()
+        Using session = ProgramSession.Start()
+            Dim main = LogIn(session)
+            session.Execute("INSERT INTO nDownLoad_Location (strLocationCode, strLocationDesc, intStatus) VALUES ('A01', 'Aisle 1', 1)")
+            Dim faults As New List(Of Exception)
+            Dim keep As Threading.ThreadExceptionEventHandler = Sub(o, ev) faults.Add(ev.Exception)
+            AddHandler Application.ThreadException, keep
+            Try
+                Click(main, "nvLocation")
+            Finally
+                RemoveHandler Application.ThreadException, keep
+            End Try
+            Dim fault = Assert.IsType(Of NullReferenceException)(faults.Single())
+            Assert.Contains("InstantiateParentChildRelation", fault.StackTrace)
+            Assert.Equal({"A01"}, Member(Of DataSet)(main.frmLocationMaintenance, "dsLocation").Tables(0).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("locCode"))).ToArray())
+        End Using
+    End Sub
+
     ' J17: the company profile's navigation link lists the companies in the viewer's company list.
     <Fact>
     Public Sub CompanyProfileLinkListsTheCompanies()
