@@ -13,7 +13,6 @@ Partial Public Class XtraFrmGoodsReceiving
 
     Private m_dsPurchaseOrderLookup As DataSet
     Private m_strInvoiceNo As String
-    Private dtAttachedFiles As DataTable
     Private m_FromConvertToInfo As PurchaseModuleConvertToInfo
     Private m_inCurrentRow As Integer
 

@@ -21,7 +21,7 @@ Partial Public Class XtraFrmGoodsReceiving
     Private m_CurTxnNoNoString As String
     Private m_RevisionNo As String
 
-    Private m_dtAttachment As DataTable
+    Private m_dtAttachment As New DataTable("Attachment")
 
 
     Protected Sub LoadPacking()

@@ -311,6 +311,20 @@ Partial Public Class XtraFrmGoodsReceiving
             Return mdsTxn
         End Get
     End Property
+    ''' <summary>The note's attachments, as the link and the closing name them.</summary>
+    Private Property dtAttachment As DataTable
+        Get
+            Return m_dtAttachment
+        End Get
+        Set(ByVal value As DataTable)
+            m_dtAttachment = value
+        End Set
+    End Property
+    Private ReadOnly Property dtAttachedFiles As DataTable
+        Get
+            Return m_dtAttachment
+        End Get
+    End Property
     Private GridLookupEditSupplierView As DataSet
     Private GridLookupEditSearchSupplierView As DataSet
     Private CompanyInfoVar As String
@@ -335,10 +349,10 @@ Partial Public Class XtraFrmGoodsReceiving
         Public Const TXN_UOM As String = "UOM"
         Public Const TxnNo As String = "TxnNo"
         Public Const TxnCreatedTxnNo As String = "GRNNo"
-        Public Const PONo As String = "PONo"
-        Public Const RevisionNo As String = "RevisionNo"
+        Public Const PONo As String = "TPONO"
+        Public Const RevisionNo As String = "RevTxnNo"
         Public Const Status As String = "Status"
-        Public Const DateModified As String = "TxnDate"
+        Public Const DateModified As String = "TxnDateTime"
     End Class
     Private NotInheritable Class DocState
         Public Const ACTIVE As String = COMConst.OUTSTANDING

@@ -25,9 +25,7 @@ Partial Public Class XtraFrmGoodsReturn
     ''' revision id.
     ''' </summary>
     Dim strOriTxnNo As String
-    Dim dtAttachmentList As DataTable
 
-    Dim objResult As clsResultAdvancedSearchPurchase
 
 #Region "Common Function"
 

@@ -19,7 +19,6 @@ Partial Public Class XtraFrmGoodsReturn
     Private intRevTxnCode As Integer
     Private strTxnCode, strRevTxnNo As String
 
-    Private GrnResultSearch As clsResultAdvancedSearchPurchase
     Private _ConvertFrObj As PurchaseModuleConvertToInfo
     Private intRowNo As Integer
 #End Region

@@ -269,6 +269,14 @@ Partial Public Class XtraFrmGoodsReturn
             Return mDtAttachment
         End Get
     End Property
+    Private Property dtAttachmentList As DataTable
+        Get
+            Return TempAttachment
+        End Get
+        Set(ByVal value As DataTable)
+            TempAttachment = value
+        End Set
+    End Property
     ''' <summary>The receipt a conversion starts from.</summary>
     Private Property m_strFromConvertTo As PurchaseModuleConvertToInfo
         Get
@@ -288,6 +296,23 @@ Partial Public Class XtraFrmGoodsReturn
         Get
             Return mResultAdvancedSearchPurchase
         End Get
+    End Property
+    ''' <summary>The same criteria, as the search panel's clear and the advanced search dialog name them.</summary>
+    Private Property GrnResultSearch As clsResultAdvancedSearchPurchase
+        Get
+            Return mResultAdvancedSearchPurchase
+        End Get
+        Set(ByVal value As clsResultAdvancedSearchPurchase)
+            mResultAdvancedSearchPurchase = value
+        End Set
+    End Property
+    Private Property objResult As clsResultAdvancedSearchPurchase
+        Get
+            Return mResultAdvancedSearchPurchase
+        End Get
+        Set(ByVal value As clsResultAdvancedSearchPurchase)
+            mResultAdvancedSearchPurchase = value
+        End Set
     End Property
     ''' <summary>Header of the open return, its address and the lists and lookups of the screen.</summary>
     Private Property DX9DsPAsJA As DataSet

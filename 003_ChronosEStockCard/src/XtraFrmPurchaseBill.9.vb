@@ -329,7 +329,7 @@ Partial Public Class XtraFrmPurchaseBill
         objAttach.TxnStatus = Me.txtStatus.Text.Trim
         ' The dialog works on a copy, and m_dtAttachment is replaced only when the dialog hands
         ' back a table.
-        objAttach.dtAttachment = m_dtAttachment.Copy()
+        objAttach.dtAttachment = mdtAttachment.Copy()
         objAttach = XtraFrmAddAttachment.AddAttachment(objAttach)
         If IsNothing(objAttach.dtAttachment) = False Then
             m_dtAttachment = objAttach.dtAttachment.Copy

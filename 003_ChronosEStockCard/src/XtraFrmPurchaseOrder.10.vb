@@ -8,7 +8,6 @@ Partial Public Class XtraFrmPurchaseOrder
     Inherits DevExpress.XtraEditors.XtraForm
     Private m_dsShippingAddress As DataSet
     Private m_dsSupplierList As DataSet
-    Private m_dtPOAttachment As DataTable
     Private m_infoConvertTo As New PurchaseModuleConvertToInfo
     ''' <summary>
     '''  ShipToAddress as one line string, for displaying on UI

@@ -316,6 +316,14 @@ Partial Public Class XtraFrmPurchaseOrder
             Return m_attachmentTable
         End Get
     End Property
+    Private Property m_dtPOAttachment As DataTable
+        Get
+            Return dsAttachment
+        End Get
+        Set(ByVal value As DataTable)
+            dsAttachment = value
+        End Set
+    End Property
 
     ''' <summary>The order a conversion starts from, and where the save links it.</summary>
     Private Property sFromConvertToInfo As PurchaseModuleConvertToInfo

@@ -218,7 +218,7 @@ Partial Public Class XtraFrmPurchasePayment
         AttachmentInfo.strTxnNo = m_strTxnNo
         AttachmentInfo.TxnStatus = txtStatus.Text.Trim
         ' The dialog gets a copy, so m_dtAttachment changes only when the dialog returns a table.
-        AttachmentInfo.dtAttachment = m_dtAttachment.Copy
+        AttachmentInfo.dtAttachment = dsAttachmentTable.Copy
         AttachmentInfo = XtraFrmAddAttachment.AddAttachment(AttachmentInfo)
         If AttachmentInfo.dtAttachment IsNot Nothing Then
             m_dtAttachment = AttachmentInfo.dtAttachment.Copy

@@ -11,12 +11,20 @@ Public Class PurchasingJobsTests
         Implements IDisposable
         Public ReadOnly Texts As New List(Of String)
         Public Answer As DialogResult = DialogResult.OK
+        ''' <summary>Fills a dialog of the screen (other than a message box) before it is closed.</summary>
+        Public OnDialog As Action(Of Form)
+        Private ReadOnly Handled As New HashSet(Of Form)
         Private WithEvents Clock As New Timer With {.Interval = 50, .Enabled = True}
         Private Sub Clock_Tick(sender As Object, e As EventArgs) Handles Clock.Tick
             For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()
                 Texts.Add(String.Join("|", box.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
                     Where(Function(fi) fi.FieldType Is GetType(String)).Select(Function(fi) CStr(fi.GetValue(box)))))
                 box.DialogResult = Answer
+            Next
+            For Each dialog In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal AndAlso OnDialog IsNot Nothing AndAlso Handled.Add(f)).ToList()
+                Texts.Add(dialog.GetType().Name)
+                OnDialog(dialog)
+                dialog.Close()
             Next
         End Sub
         Public Sub Dispose() Implements IDisposable.Dispose
@@ -292,6 +300,50 @@ Public Class PurchasingJobsTests
             Assert.Contains("Invalid object name 'PurchaseOrder'", boxes.Texts.First())
             Assert.Contains("Msg_COM_CONFIRM_FAILED", boxes.Texts.Last())
             Assert.Equal("O", CStr(session.Scalar("SELECT Status FROM PurchaseBillRev WHERE RevTxnNo = @p0", rev)))
+        End Using
+        RemoveHandler Application.ThreadException, recordFailure
+    End Sub
+
+    ' Each tab's attachment link (J37-J41) starts the dialog from the table the screen's save sends
+    ' and hands the files back to it (the links kept tables of their own that nothing created). The
+    ' return's advanced search fills the criteria its list search reads (they were three objects, the
+    ' dialog's never created). The receiving tab's list on the left takes its designer's columns; its
+    ' load then stops at the header table built with other column names (XtraFrmGoodsReceiving.4.vb:292).
+    <Fact>
+    Public Sub AttachmentLinksHandTheirFilesToTheSaveAndTheReturnsAdvancedSearchFillsItsCriteria()
+        Dim failures As New List(Of Exception)
+        Dim recordFailure As Threading.ThreadExceptionEventHandler = Sub(o, ev) failures.Add(ev.Exception)
+        AddHandler Application.ThreadException, recordFailure
+        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Using session = ProgramSession.Start(), boxes As New MessageBoxes
+            boxes.OnDialog = Sub(dialog)
+                                 If TypeOf dialog Is XtraFrmAddAttachment Then
+                                     Dim files = CType(dialog, XtraFrmAddAttachment).AttachmentInfo.dtAttachment
+                                     If Not files.Columns.Contains("FileName") Then files.Columns.Add("FileName")
+                                     Dim row = files.NewRow() : row("FileName") = "offer.pdf" : files.Rows.Add(row)
+                                 Else
+                                     CType(dialog.GetType().GetField("m_CriteriaInfo", flags).GetValue(dialog), clsResultAdvancedSearchPurchase).CreatorUser = "clerk"
+                                 End If
+                             End Sub
+            For Each entry In {({"cmdPO", "dsAttachment"}), ({"cmdGoodsReceive", "m_dtAttachment"}), ({"cmdGoodsReturn", "TempAttachment"}),
+                               ({"cmdPurchaseBill", "mdtAttachment"}), ({"cmdPurchasePayment", "dsAttachmentTable"})}
+                Dim main = MainWindow()
+                main.CallPurchaseModuleScreen(New XtraUserCtrlPurchaseMenu().Controls.Find(entry(0), True)(0).Text)
+                Application.DoEvents()
+                Dim screen As Form = If(CType(main.CtrlFrmPurchaseOrder, Form), If(CType(main.CtrlFrmGoodsReceiving, Form),
+                    If(CType(main.CtrlFrmGoodsReturn, Form), If(CType(main.CtrlFrmPurchaseBill, Form), main.CtrlFrmPurchasePayment))))
+                Click(screen, "HyperLinkEditAttachment_Click")
+                Dim saved = CType(If(screen.GetType().GetField(entry(1), flags)?.GetValue(screen), screen.GetType().GetProperty(entry(1), flags).GetValue(screen)), DataTable)
+                Assert.Equal("offer.pdf", CStr(saved.Rows.Cast(Of DataRow).Single()("FileName")))
+                If TypeOf screen Is XtraFrmGoodsReturn Then
+                    Click(screen, "cmdASearch_Click")
+                    Assert.Equal("clerk", CType(screen.GetType().GetProperty("objAdvanceSearch", flags).GetValue(screen), clsResultAdvancedSearchPurchase).CreatorUser)
+                End If
+                screen.FindForm().Dispose()
+            Next
+            Assert.Equal({"XtraFrmAddAttachment", "XtraFrmAddAttachment", "XtraFrmAddAttachment", "XtraFrmAdvancedSearchP", "XtraFrmAddAttachment", "XtraFrmAddAttachment"}, boxes.Texts.Where(Function(t) t.StartsWith("XtraFrm")))
+            Assert.DoesNotContain(boxes.Texts, Function(t) t.Contains("PurchasePaymentDetail")) ' the payment's custom field captions are read
+            Assert.Contains(failures, Function(f) f.Message.Contains("'POTxnNo' does not belong to table TB_GOODS_RECEIVING_MASTER") AndAlso f.StackTrace.Contains("ClearGridDetail"))
         End Using
         RemoveHandler Application.ThreadException, recordFailure
     End Sub
