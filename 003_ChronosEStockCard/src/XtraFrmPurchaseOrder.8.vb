@@ -232,7 +232,7 @@ Partial Public Class XtraFrmPurchaseOrder
             m_attachmentTable = dsAttachment.Tables(0).Copy
         Else
             'there is no attachment
-            m_attachmentTable.Rows.Clear()
+            Me.dsAttachment.Rows.Clear()
         End If
 
 

@@ -100,6 +100,14 @@ Public Class PurchasingJobsTests
 
             Dim po = SavedOrder(db)
             Dim rev = po.MasterRow.intRevTxnNo
+            ' a row of the list on the left, as its click hands it over: the header's and the lines'
+            ' reads find nothing (they read PurchasePaymentMaster and purchasemaster_Extra_Rev_Rel,
+            ' clsNewPurchaseOrder.vb:760/1014) and the order's attachments are emptied in the table
+            ' the save sends (they were emptied in a table nothing had created)
+            Dim list As New DataTable : list.Columns.Add("PONO") : list.Columns.Add("revision")
+            Dim listRow = list.Rows.Add(po.MasterRow.strTxnNo, rev)
+            GetType(XtraFrmPurchaseOrder).GetMethod("GetTxnMasterRow", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {listRow, False})
+            Assert.Empty(CType(GetType(XtraFrmPurchaseOrder).GetField("m_attachmentTable", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataTable).Rows)
 
             SetMember(screen, "mstrTxnNo", po.MasterRow.strTxnNo)
             SetMember(screen, "mintRevTxnNo", rev)
