@@ -12,7 +12,7 @@ Partial Public Class XtraFrmGoodsReceiving
     Dim mintRevNo As Integer
     Dim mstrTxnNo As String
     Dim mstrCurrRevNo As String
-    Dim srConvert As PurchaseModuleConvertToInfo
+    Dim srConvert As New PurchaseModuleConvertToInfo
     Dim msBillingAddr As String
     ''' <summary>
     ''' Extra detail columns that must be filled on inventory rows with no item code.

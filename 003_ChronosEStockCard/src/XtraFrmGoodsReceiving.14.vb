@@ -15,7 +15,6 @@ Partial Public Class XtraFrmGoodsReceiving
     ' Declare non Static variable 
     Private m_lngGoodsReceivingTxnNo As Int32
     Private m_strTxnNo As String
-    Private objConvertToInfo As PurchaseModuleConvertToInfo
 
     Protected Sub UpdateQtyStatus()
         'check on budget, use budget qty to update

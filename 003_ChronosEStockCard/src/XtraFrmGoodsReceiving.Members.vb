@@ -290,6 +290,12 @@ Partial Public Class XtraFrmGoodsReceiving
             m_FromConvertToInfo = value
         End Set
     End Property
+    ''' <summary>The open note as the convert menu hands it on (filled when the note is loaded).</summary>
+    Private ReadOnly Property objConvertToInfo As PurchaseModuleConvertToInfo
+        Get
+            Return srConvert
+        End Get
+    End Property
     ''' <summary>The advanced search's criteria.</summary>
     Private Property myAdvancedSearchResult As clsResultAdvancedSearchPurchase
         Get

@@ -123,6 +123,9 @@ Public Class PurchasingJobsTests
     ' numbered, its header revision and its line written through the pieces' one connection and header.
     <Fact>
     Public Sub GoodsReceivedAgainstAnOrderAreSavedWithTheirLine()
+        Dim failures As New List(Of Exception)
+        Dim recordFailure As Threading.ThreadExceptionEventHandler = Sub(o, ev) failures.Add(ev.Exception)
+        AddHandler Application.ThreadException, recordFailure
         Using session = ProgramSession.Start(), boxes As New MessageBoxes
             Dim po = SavedOrder(session.Db)
             Dim grn As New clsNewGoodsReceiving(session.Db)
@@ -144,7 +147,24 @@ Public Class PurchasingJobsTests
             Assert.Equal(rev, CInt(session.Scalar("SELECT intRevTxnNo FROM tblTrnTransactionHd WHERE strTxnNo = @p0", grn.MasterRow.strTxnNo)))
             Assert.Equal("INV-9", CStr(session.Scalar("SELECT strSupplierInvoiceNo FROM m_GoodsReceivingRev WHERE intRevTxnNo = @p0", rev)))
             Assert.Equal(5.0, CDbl(session.Scalar("SELECT Qty FROM GoodsReceivingRevRelDetail WHERE IDXID = @p0 AND ItemCode = 'BOLT'", rev)))
+
+            ' the tab loads the note as its list's row hands it over and its Convert To menu hands
+            ' the loaded note on to the goods return tab (the load filled one object, the menu read
+            ' another, neither created). The row's header read (clsNewGoodsReceiving.4.vb:150)
+            ' finds nothing yet, so the note's number stays blank.
+            Dim main = MainWindow()
+            main.CallPurchaseModuleScreen(New XtraUserCtrlPurchaseMenu().Controls.Find("cmdGoodsReceive", True)(0).Text)
+            Application.DoEvents()
+            Dim screen = main.CtrlFrmGoodsReceiving
+            Dim list As New DataTable : list.Columns.Add("GRNNo") : list.Columns.Add("RevTxnNo") : list.Columns.Add("PONo")
+            GetType(XtraFrmGoodsReceiving).GetMethod("GetTxnMasterRow", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {list.Rows.Add(grn.MasterRow.strTxnNo, rev, po.MasterRow.strTxnNo)})
+            GetType(XtraFrmGoodsReceiving).GetMethod("ConvertToMenuItem_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {New ToolStripMenuItem With {.Tag = Common.DocType.GoodsReturn}, EventArgs.Empty})
+            Application.DoEvents()
+            Dim convert = main.CtrlFrmGoodsReturn.FromConvertToInfo
+            Assert.Same(GetType(XtraFrmGoodsReceiving).GetField("srConvert", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), convert)
+            Assert.Equal(Common.DocType.GoodsReturn, convert.ToType)
         End Using
+        RemoveHandler Application.ThreadException, recordFailure
     End Sub
 
     ' J40: a supplier bill made from the order, saved as the bill screen's save builds it: numbered,
@@ -223,6 +243,7 @@ Public Class PurchasingJobsTests
             Dim rev = ret.MasterRow.intRevTxnNo
             Assert.Equal(rev, CInt(session.Scalar("SELECT RevTxnNo FROM eStockCard_PurchaseReturn WHERE TxnNo = @p0", ret.MasterRow.strTxnNo)))
             Assert.Equal(2.0, CDbl(session.Scalar("SELECT ReturnQty FROM eStockCard_PurchaseReturn_rev_release_Det WHERE RevTxnNo = @p0 AND ItemCode = 'BOLT'", rev)))
+
         End Using
     End Sub
 
