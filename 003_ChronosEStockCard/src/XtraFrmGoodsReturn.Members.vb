@@ -425,8 +425,8 @@ Partial Public Class XtraFrmGoodsReturn
         End Get
     End Property
     Private Const AddressList As Integer = 0
-    Private Const ShipSameBillAddr As String = "ShipToSameBillAdd"
-    Private Const Col_ShipAddress As String = "delivery_address"
+    Private Const ShipSameBillAddr As String = "ShipToSame"
+    Private Const Col_ShipAddress As String = "ShipTo"
 
     ''' <summary>Columns of a line.</summary>
     Private Const TABLE_GOODSRETURNDETAIL As String = "GoodsReturnDetail"

@@ -336,7 +336,7 @@ Public Class PurchasingJobsTests
     ' Each tab's attachment link (J37-J41) starts the dialog from the table the screen's save sends
     ' and hands the files back to it (the links kept tables of their own that nothing created). The
     ' return's advanced search fills the criteria its list search reads (they were three objects, the
-    ' dialog's never created). The receiving tab's list on the left takes its designer's columns; its
+    ' dialog's never created) and its ship-to box writes the header's columns. The receiving tab's list on the left takes its designer's columns; its
     ' load then stops at the header table built with other column names (XtraFrmGoodsReceiving.4.vb:292).
     <Fact>
     Public Sub AttachmentLinksHandTheirFilesToTheSaveAndTheReturnsAdvancedSearchFillsItsCriteria()
@@ -367,6 +367,11 @@ Public Class PurchasingJobsTests
                 If TypeOf screen Is XtraFrmGoodsReturn Then
                     Click(screen, "cmdASearch_Click")
                     Assert.Equal("clerk", CType(screen.GetType().GetProperty("objAdvanceSearch", flags).GetValue(screen), clsResultAdvancedSearchPurchase).CreatorUser)
+                    ' "ship to the billing address" copies the address into the header's ShipTo
+                    CType(screen.GetType().GetProperty("MemoAddress", flags).GetValue(screen), Control).Text = "1 Dock Road"
+                    CType(screen.GetType().GetProperty("ChkShipSameBill", flags).GetValue(screen), DevExpress.XtraEditors.CheckEdit).Checked = True
+                    Dim header = CType(screen.GetType().GetProperty("DX9DsPAsJA", flags).GetValue(screen), DataSet).Tables(0).Rows(0)
+                    Assert.Equal({"1 Dock Road", "True"}, {CStr(header("ShipTo")), CStr(header("ShipToSame"))})
                 End If
                 screen.FindForm().Dispose()
             Next
