@@ -11,7 +11,6 @@ Partial Public Class XtraFrmPurchaseBill
     Dim m_iRevTxnNo As Integer
     Dim m_strTxnNo As String
     Dim m_strDefaultRevNo As String
-    Dim m_ResultAdvancedSearchPurchase As clsResultAdvancedSearchPurchase
     Dim m_PurchaseModuleConvertToInfo As PurchaseModuleConvertToInfo
 
 #End Region

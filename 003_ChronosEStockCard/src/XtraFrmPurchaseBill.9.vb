@@ -22,7 +22,6 @@ Partial Public Class XtraFrmPurchaseBill
     'FOr Attachment Tab
     Private m_dtAttachment As DataTable
     Private objConvertToInfo As PurchaseModuleConvertToInfo
-    Private objResultAdvancedSearch As clsResultAdvancedSearchPurchase
 
 
 #End Region

@@ -228,6 +228,23 @@ Partial Public Class XtraFrmPurchaseBill
             Return objResultAdvancedSearch
         End Get
     End Property
+    ''' <summary>The same criteria, as the advanced search dialog and the search panel's clear name them.</summary>
+    Private Property objResultAdvancedSearch As clsResultAdvancedSearchPurchase
+        Get
+            Return m_objAdvancedSearchResult
+        End Get
+        Set(ByVal value As clsResultAdvancedSearchPurchase)
+            m_objAdvancedSearchResult = value
+        End Set
+    End Property
+    Private Property m_ResultAdvancedSearchPurchase As clsResultAdvancedSearchPurchase
+        Get
+            Return m_objAdvancedSearchResult
+        End Get
+        Set(ByVal value As clsResultAdvancedSearchPurchase)
+            m_objAdvancedSearchResult = value
+        End Set
+    End Property
     ''' <summary>Header and lines of the open bill, the lists and lookups of the screen.</summary>
     Private Property m_dsPurchaseBillMaster As DataSet
         Get

@@ -335,9 +335,10 @@ Public Class PurchasingJobsTests
 
     ' Each tab's attachment link (J37-J41) starts the dialog from the table the screen's save sends
     ' and hands the files back to it (the links kept tables of their own that nothing created). The
-    ' return's advanced search fills the criteria its list search reads (they were three objects, the
-    ' dialog's never created) and its ship-to box writes the header's columns. The receiving tab's list on the left takes its designer's columns; its
-    ' load then stops at the header table built with other column names (XtraFrmGoodsReceiving.4.vb:292).
+    ' return's and the bill's advanced search fill the criteria their list search reads (they were
+    ' three objects each, the dialog's never created) and the return's ship-to box writes the
+    ' header's columns. The receiving tab's list on the left takes its designer's columns; its load
+    ' then stops at the header table built with other column names (XtraFrmGoodsReceiving.4.vb:292).
     <Fact>
     Public Sub AttachmentLinksHandTheirFilesToTheSaveAndTheReturnsAdvancedSearchFillsItsCriteria()
         Dim failures As New List(Of Exception)
@@ -364,9 +365,11 @@ Public Class PurchasingJobsTests
                 Click(screen, "HyperLinkEditAttachment_Click")
                 Dim saved = CType(If(screen.GetType().GetField(entry(1), flags)?.GetValue(screen), screen.GetType().GetProperty(entry(1), flags).GetValue(screen)), DataTable)
                 Assert.Equal("offer.pdf", CStr(saved.Rows.Cast(Of DataRow).Single()("FileName")))
-                If TypeOf screen Is XtraFrmGoodsReturn Then
+                If TypeOf screen Is XtraFrmGoodsReturn OrElse TypeOf screen Is XtraFrmPurchaseBill Then
                     Click(screen, "cmdASearch_Click")
-                    Assert.Equal("clerk", CType(screen.GetType().GetProperty("objAdvanceSearch", flags).GetValue(screen), clsResultAdvancedSearchPurchase).CreatorUser)
+                    Assert.Equal("clerk", CType(screen.GetType().GetProperty(If(TypeOf screen Is XtraFrmGoodsReturn, "objAdvanceSearch", "m_FormInformation"), flags).GetValue(screen), clsResultAdvancedSearchPurchase).CreatorUser)
+                End If
+                If TypeOf screen Is XtraFrmGoodsReturn Then
                     ' "ship to the billing address" copies the address into the header's ShipTo
                     CType(screen.GetType().GetProperty("MemoAddress", flags).GetValue(screen), Control).Text = "1 Dock Road"
                     CType(screen.GetType().GetProperty("ChkShipSameBill", flags).GetValue(screen), DevExpress.XtraEditors.CheckEdit).Checked = True
@@ -375,7 +378,7 @@ Public Class PurchasingJobsTests
                 End If
                 screen.FindForm().Dispose()
             Next
-            Assert.Equal({"XtraFrmAddAttachment", "XtraFrmAddAttachment", "XtraFrmAddAttachment", "XtraFrmAdvancedSearchP", "XtraFrmAddAttachment", "XtraFrmAddAttachment"}, boxes.Texts.Where(Function(t) t.StartsWith("XtraFrm")))
+            Assert.Equal({"XtraFrmAddAttachment", "XtraFrmAddAttachment", "XtraFrmAddAttachment", "XtraFrmAdvancedSearchP", "XtraFrmAddAttachment", "XtraFrmAdvancedSearchP", "XtraFrmAddAttachment"}, boxes.Texts.Where(Function(t) t.StartsWith("XtraFrm")))
             Assert.Contains(failures, Function(f) f.Message.Contains("'POTxnNo' does not belong to table TB_GOODS_RECEIVING_MASTER") AndAlso f.StackTrace.Contains("ClearGridDetail"))
         End Using
         RemoveHandler Application.ThreadException, recordFailure
