@@ -90,6 +90,9 @@ Public Class PurchasingJobsTests
     ' is voided by the screen's Void, which now sends the order's type.
     <Fact>
     Public Sub PurchaseOrderIsSavedAndVoidedFromItsTab()
+        Dim failures As New List(Of Exception)
+        Dim recordFailure As Threading.ThreadExceptionEventHandler = Sub(o, ev) failures.Add(ev.Exception)
+        AddHandler Application.ThreadException, recordFailure
         Using session = ProgramSession.Start(), boxes As New MessageBoxes
             Dim main = MainWindow()
             Dim db = session.Db
@@ -117,6 +120,7 @@ Public Class PurchasingJobsTests
             Assert.Equal(9, CInt(session.Scalar("SELECT Status FROM purchasemasterrev WHERE RevTxnNo = @p0", rev)))
             Assert.Contains("Msg_COM_VOID_OKAY", boxes.Texts.Last())
         End Using
+        RemoveHandler Application.ThreadException, recordFailure
     End Sub
 
     ' J38: a goods receiving note against the order, saved as the receiving screen's save builds it:
@@ -163,6 +167,7 @@ Public Class PurchasingJobsTests
             Dim convert = main.CtrlFrmGoodsReturn.FromConvertToInfo
             Assert.Same(GetType(XtraFrmGoodsReceiving).GetField("srConvert", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), convert)
             Assert.Equal(Common.DocType.GoodsReturn, convert.ToType)
+            screen.FindForm().Dispose() ' no half-loaded screen is left to paint after the handler goes
         End Using
         RemoveHandler Application.ThreadException, recordFailure
     End Sub
@@ -251,6 +256,9 @@ Public Class PurchasingJobsTests
     ' bill without a company is refused before anything is written.
     <Fact>
     Public Sub VoidAnsweredNoAndDocumentsWithoutACompanyChangeNothing()
+        Dim failures As New List(Of Exception)
+        Dim recordFailure As Threading.ThreadExceptionEventHandler = Sub(o, ev) failures.Add(ev.Exception)
+        AddHandler Application.ThreadException, recordFailure
         Using session = ProgramSession.Start(), boxes As New MessageBoxes
             Dim main = MainWindow()
             main.CallPurchaseOrderToTabPage(XtraFrmMain.PurchaseModule.ViewPurchaseOrder, main.CtrlFrmPurchaseOrder, main.TpPurchaseOrder)
@@ -270,6 +278,7 @@ Public Class PurchasingJobsTests
             Assert.False(bill.Save())
             Assert.Equal(0, CInt(session.Scalar("SELECT COUNT(*) FROM tblTrnTransactionHd")) + CInt(session.Scalar("SELECT COUNT(*) FROM PurchaseBill")))
         End Using
+        RemoveHandler Application.ThreadException, recordFailure
     End Sub
 
     ' J37 confirm: the screen's Confirm acts on the order its save left open. An order whose
@@ -278,6 +287,9 @@ Public Class PurchasingJobsTests
     ' screen shows it confirmed and keeps it for a conversion.
     <Fact>
     Public Sub ConfirmOfASavedOrderSetsItConfirmedAndRefusesAnOldRevision()
+        Dim failures As New List(Of Exception)
+        Dim recordFailure As Threading.ThreadExceptionEventHandler = Sub(o, ev) failures.Add(ev.Exception)
+        AddHandler Application.ThreadException, recordFailure
         Using session = ProgramSession.Start(), boxes As New MessageBoxes
             Dim main = MainWindow()
             main.CallPurchaseModuleScreen(New XtraUserCtrlPurchaseMenu().Controls.Find("cmdPO", True)(0).Text)
@@ -299,6 +311,7 @@ Public Class PurchasingJobsTests
             Dim convert = CType(GetType(XtraFrmPurchaseOrder).GetField("m_infoConvertTo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), PurchaseModuleConvertToInfo)
             Assert.Equal(rev, convert.FromRevNo)
         End Using
+        RemoveHandler Application.ThreadException, recordFailure
     End Sub
 
     ' J40 confirm: the bill tab's Confirm (its load stops at hidden unit table names,
