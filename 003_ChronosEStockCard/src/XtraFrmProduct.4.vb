@@ -250,7 +250,7 @@ Partial Public Class XtraFrmProduct
         ElseIf action = "UPD" Then
             Me.Text = oLang.GetLocalizeText("Update Product")
             txtItemCode.Text = siRow("item_code").ToString
-            txtItemdesc.Text = siRow("item_desc").ToString
+            txtItemdesc.Text = siRow("ITEMDESCRIPTION").ToString
             txtItemSpec.Text = siRow("item_spec").ToString
             cmbItemCategory.EditValue = siRow("item_cat").ToString
             cmbItemGroup.EditValue = siRow("item_group").ToString
@@ -270,7 +270,7 @@ Partial Public Class XtraFrmProduct
                 txtItemCode.Text = siRow("item_code").ToString
             Else
                 txtItemCode.Text = siRow("item_code").ToString
-                txtItemdesc.Text = siRow("item_desc").ToString
+                txtItemdesc.Text = siRow("ITEMDESCRIPTION").ToString
                 txtItemSpec.Text = siRow("item_spec").ToString
                 cmbItemCategory.EditValue = siRow("item_cat").ToString
                 cmbItemGroup.EditValue = siRow("item_group").ToString

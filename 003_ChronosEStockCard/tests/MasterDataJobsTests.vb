@@ -315,17 +315,33 @@ Public Class MasterDataJobsTests
     End Sub
 
     ' J10: the items' navigation link lists the items clsItemMaster keeps (a voided one on the void tab).
+    ' Modify opens the item screen filled from the list's row; its details' load then stops at
+    ' LookupItemDetail's given SQL (Common.4.vb:386: alias d joined nowhere, in_ictrn_c/in_soptemp written by nothing).
     <Fact>
     Public Sub ItemLinkListsTheItems()
         Using session = ProgramSession.Start()
             Dim main = LogIn(session)
-            session.Execute("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, strItemUOM, intCompanyID, bVoid) VALUES ('I1', 'Bolt', 'PCS', @p0, 0), ('I2', 'Nut', 'PCS', @p0, 1)", Globals.g_CompanyID)
+            session.Execute("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, strItemSpec, strItemUOM, intCompanyID, bVoid) VALUES ('I1', 'Bolt', 'M8', 'PCS', @p0, 0), ('I2', 'Nut', '', 'PCS', @p0, 1)", Globals.g_CompanyID)
             Click(main, "nvItemMaster")
             Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, "ucStockStatus")
             Dim active = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView)
             Dim void = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlVoidItem").DataSource, DataView)
             Assert.Equal({"I1"}, active.Cast(Of DataRowView).Select(Function(r) CStr(r(1))).ToArray())
             Assert.Equal({"I2"}, void.Cast(Of DataRowView).Select(Function(r) CStr(r(1))).ToArray())
+            Dim shown As String = Nothing
+            Dim faults As New List(Of Exception)
+            Dim keep As Threading.ThreadExceptionEventHandler = Sub(o, ev) faults.Add(ev.Exception)
+            AddHandler Application.ThreadException, keep
+            Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(viewer, "GridViewData").FocusedRowHandle = 0
+            WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdModify").PerformClick(),
+                       Sub(frm)
+                           If Not TypeOf frm Is XtraFrmProduct Then Exit Sub
+                           shown = String.Join("|", {"txtItemCode", "txtItemdesc", "txtItemSpec"}.Select(Function(n) Member(Of Control)(frm, n).Text))
+                           frm.Close()
+                       End Sub, New List(Of String))
+            RemoveHandler Application.ThreadException, keep
+            Assert.Equal("I1|Bolt|M8", shown)
+            Assert.Contains("in_ictrn_c", Assert.IsType(Of SqlClient.SqlException)(faults.Single().GetBaseException()).Message)
         End Using
     End Sub
 

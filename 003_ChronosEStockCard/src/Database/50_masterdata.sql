@@ -913,7 +913,10 @@ SELECT intItemId AS productid, strItemCode AS ITEMCODE, strItemDesc AS ITEMDESCR
     intItemId AS ID, strEPC AS EPC, strItemCode AS item_c, strItemDesc AS item_name, strItemCategory AS cat_c,
     strItemGroup AS grp_c, strItemUOM AS stock_unit, strItemUOM AS conv_unit, StrDefOUTUOM AS selling_unit,
     intItemId AS ITEMPK, strItemCode AS ITEMDESC, strItemManufacturer AS PRINCIPAL, StrItemType AS ITEM_TYPE,
-    strItemCode AS ITEM_DESC, strItemManufacturer AS PRINCIPAL_NAME
+    strItemCode AS ITEM_DESC, strItemManufacturer AS PRINCIPAL_NAME,
+    -- the names the item screen reads from the list's row (XtraFrmProduct.LoadUOM; ITEM_DESC above is the
+    -- warehouse boxes' code, so the screen reads the description as ITEMDESCRIPTION)
+    strItemCode AS item_code, strItemSpec AS item_spec, strItemCategory AS item_cat, strItemGroup AS item_group
 FROM ITEM_MASTER_INFO;
 GO
 
