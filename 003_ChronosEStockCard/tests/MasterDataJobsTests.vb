@@ -282,6 +282,42 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
+    ' J11: Modify in the unit and item-group lists opens the general editor on the focused entry (its code
+    ' locked); a new description is saved. The unit's save is told as saved; the item group's writes the
+    ' row and then stops: it drops a procedure SP_UP_item_group that nothing makes (clsItemGroup.vb:277).
+    <Fact>
+    Public Sub UnitAndItemGroupAreModifiedInTheGeneralEditor()
+        Using session = ProgramSession.Start()
+            Dim main = LogIn(session)
+            session.Execute("INSERT INTO tbUOM (strUOMCode, strDescription, intCompanyID) VALUES ('UNIT', 'Unit', @p0), ('PCS', 'Pieces', @p0)", Globals.g_CompanyID)
+            session.Execute("INSERT INTO tblItemGroup (strCode, strDesc, intStatusID, intCompanyID) VALUES ('TOOLS', 'Tools', 1, @p0)", Globals.g_CompanyID)
+            For Each screen In {New With {.Node = "String_FrmMain_tvRC_ndItem_nd14_Text", .Viewer = "frmUOMMaint", .Shown = "PCS|Pieces|False", .Sql = "SELECT strDescription FROM tbUOM WHERE strUOMCode = 'PCS'"},
+                                New With {.Node = "String_FrmMain_tvRC_ndItem_nd09_Text", .Viewer = "frmItemGroupMint", .Shown = "TOOLS|Tools|False", .Sql = "SELECT strDesc FROM tblItemGroup WHERE strCode = 'TOOLS'"}}
+                main.CallSettingsScreen(screen.Node)
+                Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, screen.Viewer)
+                Dim shown As String = Nothing
+                Dim messages As New List(Of String)
+                Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(viewer, "GridViewData").FocusedRowHandle = 0
+                WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdModify").PerformClick(),
+                           Sub(frm)
+                               If Not TypeOf frm Is XtraFrmGeneralEditor Then Exit Sub
+                               Dim code = Member(Of Control)(frm, "txtCode")
+                               shown = code.Text & "|" & Member(Of Control)(frm, "txtDesc").Text & "|" & code.Enabled.ToString()
+                               Member(Of Control)(frm, "txtDesc").Text = "Changed"
+                               Try
+                                   Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdSave").PerformClick()
+                               Catch ex As SqlClient.SqlException
+                                   messages.Add(ex.Message)
+                               End Try
+                               If frm.Visible Then frm.Close()
+                           End Sub, messages)
+                Assert.Equal(screen.Shown, shown)
+                Assert.True("Changed" = CStr(session.Scalar(screen.Sql)), String.Join(" | ", messages))
+                Assert.Contains(If(screen.Viewer = "frmUOMMaint", "Msg_COM_SAVE_OK", "SP_UP_item_group"), String.Join(" | ", messages))
+            Next
+        End Using
+    End Sub
+
     ' J10: New in the items' list opens the item screen (its unit, category and group boxes loaded); an item
     ' without a type is refused and not written. With a type the checks read the unit matrix the grid shows
     ' and refuse an item without units (XtraFrmProduct.6.vb:132); a new item's matrix has no rows, and the

@@ -287,7 +287,11 @@ CREATE TABLE tbUOM (
     CompanyID AS (intCompanyID),
     company_id AS (intCompanyID),
     Void AS (CASE WHEN intRecordStatus >= 128 THEN 1 ELSE 0 END),
-    active AS (CASE WHEN intRecordStatus >= 128 THEN 0 ELSE 1 END)
+    active AS (CASE WHEN intRecordStatus >= 128 THEN 0 ELSE 1 END),
+    -- the general editor's Modify, Copy and Reuse read the list's row as Code and Desc (XtraFrmGeneralEditor.5.vb:45), its save the key (.3.vb:310)
+    Code AS (strUOMCode),
+    [Desc] AS (strDescription),
+    [UOM Id] AS (intUOMID)
 );
 GO
 
@@ -372,7 +376,11 @@ CREATE TABLE tblItemGroup (
     -- the item screen's group box (XtraFrmProduct.LoadLookups)
     xItmID AS (CAST(intItemGroupID AS int)),
     xCode AS (CAST(strCode AS nvarchar(255))),
-    xItmName AS (CAST(strDesc AS nvarchar(255)))
+    xItmName AS (CAST(strDesc AS nvarchar(255))),
+    -- the general editor's Modify, Copy and Reuse (XtraFrmGeneralEditor.5.vb:45, .3.vb:462)
+    Code AS (strCode),
+    [Desc] AS (strDesc),
+    [Item Group ID] AS (intItemGroupID)
 );
 GO
 
