@@ -192,7 +192,7 @@ Partial Public Class Common
             da.SelectCommand.Parameters.AddWithValue("@PackingCode", PackingCode)
         End If
 
-        da.Fill(ds, "Ds")
+        da.Fill(ds, "ITEM")
         da.Dispose()
         dbSet.CloseDB()
         Return ds

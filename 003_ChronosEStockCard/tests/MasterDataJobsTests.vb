@@ -318,6 +318,33 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
+    ' J11: the packings' navigation link lists the packings clsPacking writes (Packing, read as tblPacking);
+    ' New in the list adds one in the general editor, Modify changes its name.
+    <Fact>
+    Public Sub PackingIsAddedAndModifiedInTheGeneralEditor()
+        Using session = ProgramSession.Start()
+            Dim main = LogIn(session)
+            Dim messages As New List(Of String)
+            For Each press In {New With {.Button = "cmdNew", .Name = "Box of 10"}, New With {.Button = "cmdModify", .Name = "Carton of 10"}}
+                Click(main, "nvPacking")
+                Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, "ucDoor")
+                Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(viewer, "GridViewData").FocusedRowHandle = 0
+                WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, press.Button).PerformClick(),
+                           Sub(frm)
+                               If Not TypeOf frm Is XtraFrmGeneralEditor Then Exit Sub
+                               If press.Button = "cmdNew" Then Member(Of Control)(frm, "txtCode").Text = "BX10"
+                               Member(Of Control)(frm, "txtDesc").Text = press.Name
+                               Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdSave").PerformClick()
+                               If frm.Visible Then frm.Close()
+                           End Sub, messages)
+                Click(main, "nvPacking")
+                Dim list = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView)
+                Assert.True({"BX10 " & press.Name}.SequenceEqual(list.Cast(Of DataRowView).Select(Function(r) r("PackCode").ToString() & " " & r("PackName").ToString())), String.Join(" | ", messages))
+            Next
+            Assert.Equal(2, messages.Where(Function(m) m = "Msg_COM_SAVE_OK").Count())
+        End Using
+    End Sub
+
     ' J10: New in the items' list opens the item screen (its unit, category and group boxes loaded); an item
     ' without a type is refused and not written. With a type the checks read the unit matrix the grid shows
     ' and refuse an item without units (XtraFrmProduct.6.vb:132); a new item's matrix has no rows, and the

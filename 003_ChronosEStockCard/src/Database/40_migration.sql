@@ -348,7 +348,18 @@ GO
 CREATE TABLE Packing (
     id int IDENTITY(1,1),
     code nvarchar(50) NULL,
-    company_id int NULL
+    company_id int NULL,
+    -- the packings as clsPacking writes them (the general editor's packing list)
+    PackID AS (id),
+    PackCode nvarchar(50) NULL,
+    PackName nvarchar(255) NULL,
+    StatusID int NULL,
+    ReserveCol1 nvarchar(255) NULL, ReserveCol2 nvarchar(255) NULL, ReserveCol3 nvarchar(255) NULL,
+    ReserveCol4 nvarchar(255) NULL, ReserveCol5 nvarchar(255) NULL, ReserveCol6 nvarchar(255) NULL,
+    ReserveCol7 nvarchar(255) NULL, ReserveCol8 nvarchar(255) NULL, ReserveCol9 bit NULL, ReserveCol10 bit NULL,
+    ReserveCol11 nvarchar(50) NULL, ReserveCol12 nvarchar(50) NULL, ReserveCol13 float NULL, ReserveCol14 float NULL,
+    ReserveCol15 nvarchar(255) NULL,
+    CompanyID int NULL
 );
 GO
 

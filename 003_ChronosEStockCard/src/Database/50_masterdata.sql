@@ -391,6 +391,14 @@ SELECT id, code, company_id, code AS item_category_code, id AS xCatID, code AS x
 FROM item_category;
 GO
 
+-- The packings as the packing list and the packing boxes read them (Common.LookupPacking,
+-- LookupPackingByStatus; the general editor's Code, Desc and Pack ID): the rows clsPacking writes.
+CREATE VIEW tblPacking AS
+SELECT PackID, PackCode, PackName, StatusID, CompanyID AS COMPANYID, PackCode AS PACKINGCODE, PackName AS PackingDesc,
+    PackCode AS Code, PackName AS [Desc], PackID AS [Pack ID]
+FROM Packing;
+GO
+
 -- Shipping methods (clsShippingMethod).
 CREATE TABLE ShippingMethod (
     intShippingMethodID int IDENTITY(1,1) PRIMARY KEY,
