@@ -442,6 +442,33 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
+    ' J17: New in the company list opens an empty profile; the saved company is given its first user
+    ' (ClsAddNewUser) and the list shows it. The user's login check joins the group privileges
+    ' (VerifyGroupForUser, ClsUserManager.vb:145), which nothing writes for a new company.
+    <Fact>
+    Public Sub NewCompanyIsSavedWithItsFirstUser()
+        Using session = ProgramSession.Start()
+            Dim main = LogIn(session)
+            Click(main, "nvCompanyProfile")
+            Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, "ucLcoationMerge")
+            Dim messages As New List(Of String)
+            WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdNew").PerformClick(),
+                       Sub(frm)
+                           Dim fields = If(TypeOf frm Is XtraFrmCompanyProfile, {"txtcompanyCode", "NC", "txtcompanyName", "New Co"},
+                                        If(TypeOf frm Is ClsAddNewUser, {"txtUserId", "boss", "txtRealName", "The Boss", "txtPassword", "secret1", "txtRetypePassword", "secret1"}, Nothing))
+                           If fields Is Nothing Then Exit Sub
+                           For i = 0 To fields.Length - 1 Step 2
+                               Member(Of Control)(frm, fields(i)).Text = fields(i + 1)
+                           Next
+                           Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdSave").PerformClick()
+                           If TypeOf frm Is XtraFrmCompanyProfile AndAlso frm.Visible Then frm.Close()
+                       End Sub, messages)
+            Dim id = Common.getCompanyID(session.Db, "New Co")
+            Assert.True(1 = CInt(session.Scalar("SELECT COUNT(*) FROM [User] WHERE UserID = 'boss' AND CompanyID = @p0", id)), String.Join(" | ", messages))
+            Assert.Contains(id, CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView).Cast(Of DataRowView).Select(Function(r) CInt(r("ID"))))
+        End Using
+    End Sub
+
     ' J17: the resource centre's company-profile node opens the current company's profile; an emptied
     ' name is refused, the changed fields are saved to tblCompany and the profile opened again shows them.
     <Fact>
