@@ -170,6 +170,39 @@ Public Class AdminTests
         End Using
     End Sub
 
+    ' J55: a new password typed twice on the user's Password tab is applied and saved: the login
+    ' takes the new one and refuses the old. A group removed goes with its privileges and members.
+    ' (Remove User does nothing: its guard reads mrowSelectUser, which only the guarded block
+    ' assigns, XtraFrmUserManager.6.vb:244/295.)
+    <Fact>
+    Public Sub ChangedPasswordAndRemovedGroupAreSaved()
+        Using session = ProgramSession.Start()
+            session.Execute("INSERT INTO UserGroup (GroupName, GroupDesc, CompanyID) VALUES ('Counters', 'c', @p0)", Globals.g_CompanyID)
+            session.Execute("INSERT INTO GroupPrivilege (CompanyID, OwnerCompanyID, GroupName, PrivilegesCode) VALUES (@p0, @p0, 'Counters', 'STOCK_TAKE_NEW')", Globals.g_CompanyID)
+            session.Execute("INSERT INTO VerifyGroupForUser SELECT @p1, @p0, 'Counters', 'New stock take', 'STOCK_TAKE_NEW'", Globals.g_CompanyID, ProgramSession.UserID)
+            Using answers As New DialogAnswer(DialogResult.Yes)
+                Dim frm As New XtraFrmUserManager
+                frm.Show()
+                CType(M(frm, "GridViewUser"), GridView).FocusedRowHandle = 0
+                M(frm, "XtraTabControlUserDetail").SelectedTabPage = M(frm, "XtraTabPagePassword")
+                M(frm, "txtNewPassword").Text = "new-pw"
+                M(frm, "txtretypePassword").Text = "new-pw"
+                M(frm, "cmdApplyNewPass").PerformClick()
+                Dim groups = CType(M(frm, "GridViewGroup"), GridView)
+                groups.FocusedRowHandle = Enumerable.Range(0, groups.RowCount).Single(Function(i) CStr(groups.GetRowCellValue(i, "GroupName")) = "Counters")
+                M(frm, "cmdRemoveGroup").PerformClick()
+                M(frm, "cmdSave").PerformClick()
+                frm.Close()
+            End Using
+            Dim login As New ClsUserManager(session.Db)
+            Assert.False(login.VerifyUserName(ProgramSession.UserID, ProgramSession.Password, Globals.g_CompanyID))
+            Assert.True(login.VerifyUserName(ProgramSession.UserID, "new-pw", Globals.g_CompanyID))
+            Assert.Equal(0, session.Scalar("SELECT COUNT(*) FROM UserGroup WHERE GroupName = 'Counters'"))
+            Assert.Equal(0, session.Scalar("SELECT COUNT(*) FROM GroupPrivilege WHERE GroupName = 'Counters'"))
+            Assert.Equal(0, session.Scalar("SELECT COUNT(*) FROM VerifyGroupForUser WHERE GroupName = 'Counters'"))
+        End Using
+    End Sub
+
     ''' <summary>
     ''' The main window (g_MainForm) with its tab control on a shown window, so the screens its
     ''' navigation puts in tabs load; faults their Load raises are kept in faults. Disposing puts it away.
