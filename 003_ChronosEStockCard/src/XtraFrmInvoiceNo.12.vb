@@ -348,7 +348,7 @@ Partial Public Class XtraFrmInvoiceNo
             Dim oVoid As VoidInfo = New VoidInfo()
             oVoid.strTxnNo = strTxnNo
             oVoid.intRevTxnNo = RevTxnNo
-            oVoid.strType = "4"
+            oVoid.strType = "Invoicing"
             oSalesInvoice = New clsNewSalesInvoice(oAppVar)
 
             If oSalesInvoice.VoidTxn(oVoid) = True Then

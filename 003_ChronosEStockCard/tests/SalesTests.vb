@@ -168,6 +168,22 @@ Public Class SalesTests
         End Using
     End Sub
 
+    ' The quotation and sales order tabs' Advanced Search hands the dialog the criteria object the
+    ' tab keeps (created with the tab, as the other documents' tabs create theirs); the dialog
+    ' then stops at its customer lookup's stripped SQL (XtraFrmAdvancedSearchS.vb:66, Common.11.vb:291).
+    <Fact>
+    Public Sub AdvancedSearchOpensItsDialogFromTheQuotationAndOrderTabs()
+        Using s As New Session()
+            For Each entry In {"ใบเสนอราคา", "ใบสั่งขายและเบิกสินค้า"}
+                s.Main.CallSalesModuleScreen(entry)
+                Dim screen As Form = If(entry = "ใบเสนอราคา", CType(s.Main.CtrlFrmSalesQuote, Form), s.Main.CtrlFrmSalesOrder)
+                Dim search = CType(screen.Controls.Find("cmdASearch", True).Single(), DevExpress.XtraEditors.SimpleButton)
+                Dim stop_ = Assert.Throws(Of ObjectDisposedException)(Sub() search.PerformClick())
+                Assert.Contains("XtraFrmAdvancedSearchS", stop_.ObjectName)
+            Next
+        End Using
+    End Sub
+
     ' The rule delivery order and invoice lines rest on (J32, J33): a line may take an item up to what
     ' the sales order revision ordered, less what its delivery orders delivered or its invoices
     ' invoiced already.
@@ -441,6 +457,22 @@ Public Class SalesTests
             Finally
                 Dump(s)
             End Try
+        End Using
+    End Sub
+
+    ' J33: the invoice tab's Void (the type its class handles, "Invoicing") marks the revision's
+    ' rows deleted; the class then commits a transaction it never began (clsNewSalesInvoice.7.vb:29,
+    ' given SQL no server runs), and its Catch's rollback fails the same way up to the screen.
+    <Fact>
+    Public Sub InvoiceVoidMarksTheRevisionDeletedAndStopsAtItsCommit()
+        Using s As New Session()
+            s.Main.CallSalesModuleScreen("บันทึกขายพร้อมใบกำกับภาษี")
+            s.Exec("INSERT INTO tblInvoiceTxn (Rev_TXN_NO, RecordStatus) VALUES (5, 'A')")
+            Dim screen = s.Main.CtrlFrmSalesInvoice
+            screen.GetType().GetField("RevTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, 5)
+            Dim void = CType(screen.Controls.Find("cmdVoid", True).Single(), DevExpress.XtraEditors.SimpleButton)
+            Assert.Contains("ROLLBACK", Assert.Throws(Of SqlClient.SqlException)(Sub() void.PerformClick()).Message)
+            Assert.Equal("D", CStr(s.Rows("SELECT RecordStatus FROM tblInvoiceTxn WHERE Rev_TXN_NO = 5").Rows(0)(0)))
         End Using
     End Sub
 
