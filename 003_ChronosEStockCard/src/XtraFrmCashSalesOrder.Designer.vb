@@ -1322,6 +1322,8 @@ Partial Class XtraFrmCashSalesOrder
         'Handlers the pieces name for these events
         '
         AddHandler Me.Load, AddressOf Me.XtraFrmCashSalesOrder_Load
+        AddHandler Me.FormClosing, AddressOf Me.XtraFrmSalesOrder_FormClosing
+        AddHandler Me.FormClosed, AddressOf Me.XtraFrmSalesOrder_FormClosed
         '
         'XtraFrmCashSalesOrder
         '

@@ -562,6 +562,30 @@ Public Class SalesTests
         End Using
     End Sub
 
+    ' J36: closing the cash sale tab's screen (its Close button's Me.Close, raised here as the shown
+    ' window raises it) with unsaved lines asks whether to save them (its closing handler, joined as
+    ' the other documents' are): Cancel keeps the tab, No closes it.
+    <Fact>
+    Public Sub CashSaleCloseAsksAboutUnsavedLines()
+        Using s As New Session()
+            s.Main.CallSalesModuleScreen("ขายสด/ชำระเงินสด")
+            Dim screen = s.Main.CtrlFrmCashSales
+            screen.m_dsCashSalesOrderDetail = New DataSet
+            screen.m_dsCashSalesOrderDetail.Tables.Add().Columns.Add("ItemCode")
+            screen.m_dsCashSalesOrderDetail.Tables(0).Rows.Add("BOLT")
+            Dim closing = screen.GetType().GetMethod("OnFormClosing", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Dim userClose = New FormClosingEventArgs(CloseReason.UserClosing, False)
+            s.Answer = DialogResult.Cancel
+            closing.Invoke(screen, {userClose})
+            Assert.Equal({"Msg_COM_DISCARD"}, s.Messages)
+            Assert.True(userClose.Cancel)
+            Assert.Same(screen, s.Main.CtrlFrmCashSales)
+            s.Answer = DialogResult.No
+            closing.Invoke(screen, {New FormClosingEventArgs(CloseReason.UserClosing, False)})
+            Assert.Null(s.Main.CtrlFrmCashSales)
+        End Using
+    End Sub
+
     ' J28, J29, J33: the sales order, picking list and invoice saves open their transaction with a
     ' statement the first commit hides or strips (clsNewSalesOrder.9.vb:321 Decode(2606558),
     ' clsNewSalesPicking.12.vb:102 cV8pjxMN6(2697958), clsNewSalesInvoice.6.vb:332 "NP"): each save
