@@ -203,7 +203,9 @@ Public Class SalesTests
         End Using
     End Sub
 
-    ' J35: a customer payment against an invoice is numbered and saved with its lines. Its confirm
+    ' J35: the tab's Load (raised as the program shows it) builds its list panel (the columns it
+    ' captions) and stops at the bank name lookup, a table nothing writes (Bank_Credit_Card,
+    ' Common.16.vb:168). A customer payment against an invoice is numbered and saved with its lines. Its confirm
     ' takes the screen's type "SARP"; given lines with the columns it reads (the screen's grid set
     ' plus the invoice number as txns_si_rev_rel_dtl_Reserved_Col2: the screen passes intRowHandle,
     ' AmtAllocated, AmtOutstanding instead, read from cells RowHandle, Amt Outstanding, Invoice No
@@ -215,7 +217,13 @@ Public Class SalesTests
         Using s As New Session()
             Try
                 s.Main.CallSalesModuleScreen("ใบรับชำระค่าสินค้า")
-                Assert.NotNull(s.Main.CtrlFrmSalesReceivePay)
+                Dim screen = s.Main.CtrlFrmSalesReceivePay
+                Dim load = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("OnLoad", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {EventArgs.Empty}))
+                Assert.Contains("Bank_Credit_Card", load.InnerException.Message)
+                Dim listPanel = CType(screen.Controls.Find("gcSearch", True).Single(), DevExpress.XtraGrid.GridControl).MainView
+                Assert.Equal({"Rec No", "Txn No", "Rev Txn No", "Assign To", "Current Action"},
+                             {"Recno", "TxnNo", "RevTxnNo", "AssignTo", "CurrentAct"}.Select(Function(c) CType(listPanel, DevExpress.XtraGrid.Views.Grid.GridView).Columns(c).Caption).ToArray())
+                s.Messages.Clear()
                 Dim r As New clsNewSalesReceivePayment(s.Db)
                 r.MasterRow = New clsNewSalesReceivePayment.SalesReceivePaymentMasterTable With {.strTxnNo = "NEW", .intCompanyID = s.Co, .intRevTxnNo = -1}
                 r.AddMasterRev(New clsNewSalesReceivePayment.SalesReceivePaymentRevRelTable With {
