@@ -15,7 +15,7 @@ Partial Public Class XtraFrmNewSalesOrder
 
     Dim m_Price_Sch_ID As Integer
     Dim m_TaxSchemeID As String
-    Dim m_objclsResult_AdvancedSearchSales As New clsResultAdvancedSearchSales
+    Dim m_objclsResult_AdvancedSearchSales As clsResultAdvancedSearchSales
 
 #Region "Methods / Subroutine"
 

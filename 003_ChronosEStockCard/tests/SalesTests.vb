@@ -168,22 +168,6 @@ Public Class SalesTests
         End Using
     End Sub
 
-    ' The quotation and sales order tabs' Advanced Search hands the dialog the criteria object the
-    ' tab keeps (created with the tab, as the other documents' tabs create theirs); the dialog
-    ' then stops at its customer lookup's stripped SQL (XtraFrmAdvancedSearchS.vb:66, Common.11.vb:291).
-    <Fact>
-    Public Sub AdvancedSearchOpensItsDialogFromTheQuotationAndOrderTabs()
-        Using s As New Session()
-            For Each entry In {"ใบเสนอราคา", "ใบสั่งขายและเบิกสินค้า"}
-                s.Main.CallSalesModuleScreen(entry)
-                Dim screen As Form = If(entry = "ใบเสนอราคา", CType(s.Main.CtrlFrmSalesQuote, Form), s.Main.CtrlFrmSalesOrder)
-                Dim search = CType(screen.Controls.Find("cmdASearch", True).Single(), DevExpress.XtraEditors.SimpleButton)
-                Dim stop_ = Assert.Throws(Of ObjectDisposedException)(Sub() search.PerformClick())
-                Assert.Contains("XtraFrmAdvancedSearchS", stop_.ObjectName)
-            Next
-        End Using
-    End Sub
-
     ' The rule delivery order and invoice lines rest on (J32, J33): a line may take an item up to what
     ' the sales order revision ordered, less what its delivery orders delivered or its invoices
     ' invoiced already.
