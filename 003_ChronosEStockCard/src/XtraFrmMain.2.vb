@@ -345,7 +345,7 @@ Partial Public Class XtraFrmMain
         SkinSetting.Current.RefreshSkin()
         ReloadSkinOnMain()
         ' The menu tree is rebuilt and the edition set up before privileges are applied below.
-        RebuildAllTree()
+        RebuildNavigation()
         SetupProductEdition()
         SetupMenuAccessLevelByUserManagerPrivileges()
         ' Each of these menu controls is updated only when it exists. A control that is Nothing is

@@ -102,6 +102,16 @@ Partial Public Class XtraFrmMain
         If IO.File.Exists(navFile) Then ReadNavCfg(navFile)
     End Sub
 
+    ''' <summary>The navigation trees built again as the window's Load leaves them (after an activation or
+    ''' an edition change): built, localized, and the report tree's report nodes kept.</summary>
+    Public Sub RebuildNavigation()
+        Dim reports As TreeNode() = tvreport.Nodes.Cast(Of TreeNode).ToArray()
+        _SetupComponents()
+        Call New clsChronosLocalization(Me, False).Localize()
+        tvreport.Nodes.Clear()
+        tvreport.Nodes.AddRange(reports)
+    End Sub
+
     Private Shared Sub NodeShape(ByVal tree As TreeView, ByVal ParamArray children As Integer())
         tree.Nodes.Clear()
         For Each count As Integer In children
@@ -187,7 +197,7 @@ Partial Public Class XtraFrmMain
     ''' <summary>After an activation: the skin, trees, edition and privileges are set again for the new licence.</summary>
     Public Sub NGBg86HxL()
         ReloadSkinOnMain()
-        RebuildAllTree()
+        RebuildNavigation()
         SetupProductEdition()
         SetupMenuAccessLevelByUserManagerPrivileges()
     End Sub

@@ -489,7 +489,7 @@ Partial Public Class XtraFrmSystemSetting
         End Sub
 
         Public Sub RebuildAllTree()
-            g_MainForm.RebuildAllTree()
+            g_MainForm.RebuildNavigation()
         End Sub
 
         Public Sub SetupProductEdition()

@@ -136,6 +136,12 @@ Public Class StartTests
             Assert.Equal(8, tree("tvRC").Nodes.Count)
             Assert.Equal(4, tree("tvUtil").Nodes.Count)
             Assert.True(tree("tvSales").Nodes.Count > 0 AndAlso tree("tvreport").Nodes.Count > 0)
+            ' The product registration (nav bar) rebuilds the trees when it closes, as the Load built them.
+            Dim shape = Function() String.Join(",", {"tvOperation", "tvRC", "tvUtil", "tvreport"}.Select(Function(t) String.Join("|", tree(t).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text & n.Nodes.Count))))
+            Dim loaded = shape()
+            Answering(Sub() CType(GetType(XtraFrmMain).GetProperty("nvProductRegister", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(main), DevExpress.XtraNavBar.NavBarItem).Links(0).PerformClick(),
+                      Function(w) w.GetType() Is GetType(XtraFrmUpgrade) AndAlso w.BeginInvoke(New Action(Sub() Press(w, "cmdCancel"))) IsNot Nothing)
+            Assert.Equal(loaded, shape())
             ' The Operation group's header opens the operation menu in its tab (NavBarControl.MouseClick).
             Dim nav = Field(main, "NavBarControl")
             Dim header = nav.Controls.Cast(Of Control).SelectMany(Function(c) c.Controls.Cast(Of Control)).OfType(Of Button).
