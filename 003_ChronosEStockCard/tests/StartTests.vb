@@ -38,8 +38,9 @@ Public Class StartTests
         DirectCast(Field(frm, name), Button).PerformClick()
     End Sub
 
-    ' J01: the first-time server setup connects with what the user typed (SQL sign-in), and that
-    ' connection becomes the program's and is saved; a wrong password is refused and the setup stays.
+    ' J01: the first-time server setup lists this machine's instance through its browse dialog and connects
+    ' with what the user typed (SQL sign-in); that connection becomes the program's and is saved; a wrong
+    ' password is refused and the setup stays.
     <Fact>
     Public Sub ServerSetupConnectsWithWhatTheUserTyped()
         Using server As New SqlServerStandIn()
@@ -47,6 +48,16 @@ Public Class StartTests
             Dim frm = DirectCast(StartModule("NewDbSetupForm"), Form)
             frm.Show()
             Application.DoEvents()
+            ' "<Browse for more>" lists this machine's instance (the stand-in's registry keys); OK puts it in the box.
+            Dim servers = DirectCast(Field(frm, "cmbLocalSqlServerInstance"), ComboBox)
+            servers.SelectedIndex = servers.Items.Count - 1
+            Answering(Sub() GetType(XtraFrmSetupforFirst).GetMethod("cmbLocalSqlServerInstance_SelectionChangeCommitted", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(frm, {servers, EventArgs.Empty}),
+                      Function(w)
+                          DirectCast(Field(w, "lsLocalServer"), ListBox).SelectedIndex = 0
+                          w.BeginInvoke(New Action(Sub() Press(w, "cmdOK")))
+                          Return True
+                      End Function)
+            Assert.Equal(Environment.MachineName & "\ESTOCKCARD3", servers.Text)
             DirectCast(Field(frm, "cmbAuthenticationMode"), ComboBox).SelectedIndex = 1
             Field(frm, "cmbLocalSqlServerInstance").Text = server.ServerName
             Field(frm, "cmbUser").Text = server.Login
