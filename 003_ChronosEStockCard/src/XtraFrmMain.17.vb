@@ -106,7 +106,7 @@ Partial Public Class XtraFrmMain
         ' client area.
         Me.TapCtrl.BringToFront()
         ' The window title is taken from the dashboard tab's caption.
-        frm.Text = tabAlert.Text
+        frm.Text = TpSO.Text
         TapCtrl.Dock = DockStyle.Fill
         ' Show is non-modal, so each request opens another independent window.
         frm.Show()
@@ -165,7 +165,7 @@ Partial Public Class XtraFrmMain
 
         frm.Controls.Add(UserCtrlMthEnd)
         UserCtrlMthEnd.BringToFront()
-        frm.Text = tabMthEnd.Text
+        frm.Text = TpMonthEnd.Text
         UserCtrlMthEnd.Dock = DockStyle.Fill
 
         ApplyDefaultSkinGridView(UserCtrlMthEnd.gv, UserCtrlMthEnd.gc, False, False)
@@ -191,18 +191,18 @@ Partial Public Class XtraFrmMain
 
         UserCtrlStkTakeMaxView = New XtraUserCtrlStkTakeMaxView
 
-        objDataSource = ctrlStockTake.gc.DataSource
-        objDataSet = CType(CType(ctrlStockTake.gc.MainView, Grid.GridView).DataSource, DataView).Table.DataSet
+        objDataSource = ctrlStkTake.gc.DataSource
+        objDataSet = CType(CType(ctrlStkTake.gc.MainView, Grid.GridView).DataSource, DataView).Table.DataSet
 
         UserCtrlStkTakeMaxView.gc.DataSource = objDataSet.Tables(0)
         UserCtrlStkTakeMaxView.gc.ForceInitialize()
 
-        ctrlStockTake.FormatReportgridViewST002(UserCtrlStkTakeMaxView.gv)
+        ctrlStkTake.FormatReportgridViewST002(UserCtrlStkTakeMaxView.gv)
 
         UserCtrlStkTakeMaxView.Dock = DockStyle.Fill
         frm.Controls.Add(UserCtrlStkTakeMaxView)
         UserCtrlStkTakeMaxView.BringToFront()
-        frm.Text = TabStkTake.Text
+        frm.Text = TpStkTake.Text
         ApplyDefaultSkinGridView(UserCtrlStkTakeMaxView.gv, UserCtrlStkTakeMaxView.gc, False, False)
 
         UserCtrlStkTakeMaxView.gv.Columns.View.OptionsBehavior.Editable = False

@@ -119,13 +119,13 @@ Partial Public Class XtraUserCtrlMonthEnd
                     Dim compItem As New DevExpress.XtraEditors.Controls.ImageComboBoxItem
                     ' Item values are today shifted back 0 to 11 months. The day part does not
                     ' matter, because GEN_SQL keeps only the year and month.
-                    compItem.Value = Format(Now.AddMonths(-intCounter), "MM/dd/yyyy")
+                    compItem.Value = Now.Date.AddMonths(-intCounter)
                     compItem.Description = Format(CDate(compItem.Value), "MMMM yyyy")
                     monthEdit.Properties.Items.Add(compItem)
                 Next
-                ' This must equal the value string of the first item (counter 0) so that the
+                ' This must equal the value of the first item (counter 0) so that the
                 ' current month is preselected.
-                monthEdit.EditValue = Format(Now, "MM/dd/yyyy")
+                monthEdit.EditValue = Now.Date
                 lycMonth.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Always
                 lycItemCode.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Always
                 lycItemFilter.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Always

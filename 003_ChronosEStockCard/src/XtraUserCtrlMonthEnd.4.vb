@@ -126,7 +126,7 @@ Partial Public Class XtraUserCtrlMonthEnd
         AddHandler gv.ColumnWidthChanged, AddressOf OnGridView1_ColumnWidthChanged
 
         CloseReportColumnChooser()
-        CustomizeFilterDisplay(_constNameTextFilter)
+        CustomizeFilterDisplay(sReportType)
 
         ' Without a primary database connection this returns early. The SQL generation, grid skin,
         ' nav caption and tree selection below are then skipped, but the layout-saving handlers

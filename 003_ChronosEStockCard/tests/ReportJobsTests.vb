@@ -96,6 +96,13 @@ Public Class ReportJobsTests
         Return owner.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(owner, args)
     End Function
 
+    ''' <summary>A lookup box's rows as the box lists them once the user enters it (its Enter handler).</summary>
+    Private Shared Function Entered(owner As Control, name As String) As DataTable
+        Invoke(owner, name & "_Enter", owner, EventArgs.Empty)
+        Dim box = CType(owner.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(owner), DevExpress.XtraEditors.GridLookUpEdit)
+        Return CType(box.Properties.DataSource, DataTable)
+    End Function
+
     ''' <summary>Types a value into an editor of a screen (its EditValue).</summary>
     Private Shared Sub Fill(owner As Control, name As String, value As Object)
         Dim editor = owner.Controls.Find(name, True).First()
@@ -177,7 +184,8 @@ Public Class ReportJobsTests
     End Sub
 
     ' J44: the empty-location report lists the active locations that hold no available stock
-    ' (locations over nDownLoad_Location, storage bins over StockTable); the purchases-by-item
+    ' (locations over nDownLoad_Location, storage bins over StockTable), the location box all
+    ' locations with their descriptions (view Location); the purchases-by-item
     ' report sums the company's delivered quantity per item of the item master.
     <Fact>
     Public Sub ReportsListTheLocationsAndItemsOfTheMasterData()
@@ -191,6 +199,10 @@ Public Class ReportJobsTests
             Dim rows = Grid(tab, "gc").Rows.Cast(Of DataRow).ToList()
             Assert.Equal({"B-01", "D-01"}, rows.Select(Function(r) CStr(r("LO_CODE"))).OrderBy(Function(c) c).ToArray())
             Assert.Equal("Bay 1", CStr(rows.First(Function(r) CStr(r("LO_CODE")) = "B-01")("LO_NAME")))
+            ' The tab's location box lists the locations with their descriptions after a blank choice.
+            Dim locations = Entered(tab, "cboLctCode").Rows.Cast(Of DataRow).ToList()
+            Assert.Equal({"", "A-01", "B-01", "C-01", "D-01"}, locations.Select(Function(r) CStr(r("Location_Code"))).ToArray())
+            Assert.Equal("Aisle 1", CStr(locations(1)("Description")))
 
             ' The location quantity report stops at its given SQL's empty WHERE (clsReports.7.vb:268).
             s.Main.CallMenuReportToTab("รายงานคลัง", "", "รายงานคลัง", True, False, String.Empty, False)
@@ -211,8 +223,8 @@ Public Class ReportJobsTests
         End Using
     End Sub
 
-    ' J45: the month-end node opens the month-end tab in the main window (CallMonthEndReportToTabPage);
-    ' Find runs RunReportIV007, whose month-end query (clsReports.GetMonthEndReport) sums per item,
+    ' J45: the month-end node opens the month-end tab in the main window (CallMonthEndReportToTabPage),
+    ' its month box offering the last twelve months (dates, read back as dates); Find runs RunReportIV007, whose month-end query (clsReports.GetMonthEndReport) sums per item,
     ' store and lot the goods received in the month (goods-receiving lines) and before it (its
     ' opening balance, OPQty). The tab then relates the lines to their stock card lines, which
     ' stops: the month-end lines have no key (PKey) and the stock on hand (v_stock_balance) no
@@ -226,6 +238,11 @@ Public Class ReportJobsTests
             tab.MenuReportClick(XtraFrmReportList.ReportNameList.InventoryMonthEndSummary.ToString)
             Dim ctrl = CType(s.Tabs().SelectedTabPage.Controls(0), XtraUserCtrlMonthEnd)
             Shown(ctrl)
+            ' The tab opens on its month box (the report type's filter), the current month chosen.
+            Dim month = CType(ctrl.Controls.Find("monthEdit", True).Single(), DevExpress.XtraScheduler.UI.MonthEdit)
+            Assert.Equal(Now.Date, CDate(month.EditValue))
+            Assert.Equal(Now.Date.AddMonths(-11), CDate(month.Properties.Items.Cast(Of DevExpress.XtraEditors.Controls.ImageComboBoxItem).Last().Value))
+            Assert.DoesNotContain(s.Messages, Function(m) m.Contains("DateTime"))
             Fill(ctrl, "monthEdit", #1/15/2024#)
             s.Messages.Clear()
             Press(ctrl, "cmdFind")
@@ -242,7 +259,7 @@ Public Class ReportJobsTests
 
     ' J46: the cycle count summary node opens the stock-take statistics tab; Find runs the count
     ' summary query (clsReports.GetCycleCountSummary) with no filter and lists the company's counted
-    ' lines of its count transactions (type 58), in units and loose pieces.
+    ' lines of its count transactions (type 58), in units and loose pieces; Max View shows them.
     <Fact>
     Public Sub StockTakeNodeOpensTheStockTakeTab()
         Using s As New Session()
@@ -266,10 +283,18 @@ Public Class ReportJobsTests
             Assert.Equal("Verified", CStr(row("Record Status")))
             Assert.Equal(2, CInt(row("Counted Unit Qty")))
             Assert.Equal(3, CInt(row("Counted Loose Qty")))
+
+            ' Max View opens the tab's rows in a window of their own, titled as the tab.
+            Press(s.Main, "Max View")
+            Dim maxView = Application.OpenForms.OfType(Of XtraFrmMaxView)().Single()
+            Assert.Equal(s.Tabs().SelectedTabPage.Text, maxView.Text)
+            Assert.Equal("CC-0001", CStr(Grid(maxView, "").Rows(0)("Inventory Cycle NO.")))
+            maxView.Close()
         End Using
     End Sub
 
-    ' J47: the alert details node opens the alert tab; Find (cmdFind.Click) runs the alert query,
+    ' J47: the alert details node opens the alert tab, its event box listing the alerts defined;
+    ' Find (cmdFind.Click) runs the alert query,
     ' which the resources hold hidden (Rpt_AlertInventory_SQL1.., clsReports.18.vb:31).
     <Fact>
     Public Sub AlertDetailsFindRunsTheReport()
@@ -279,6 +304,11 @@ Public Class ReportJobsTests
             tab.MenuReportClick(XtraFrmReportList.ReportNameList.AlertDetails.ToString)
             Dim ctrl = CType(s.Tabs().SelectedTabPage.Controls(0), XtraUserctrlAlertDetails)
             Shown(ctrl)
+            ' The event box lists the alerts defined (tbl_Alert, view Tsralertmaster) after a blank choice.
+            s.Exec("INSERT INTO tbl_Alert (EventName, Company_ID) VALUES ('Low stock', @p0)")
+            Dim events = Entered(ctrl, "cboEventCode").Rows.Cast(Of DataRow).Select(Function(r) r("AlertDesc").ToString()).ToList()
+            Assert.Equal("", events.First())
+            Assert.Contains("Low stock", events)
             s.Messages.Clear()
             Press(ctrl, "cmdFind")
             Assert.Contains(s.Messages, Function(m) m.Contains("Rpt_AlertInventory_SQL1"))
@@ -427,5 +457,7 @@ Public Class ReportJobsTests
             Assert.Contains("LookupReport", halt.InnerException.StackTrace)
         End Using
     End Sub
+
+
 
 End Class

@@ -588,9 +588,10 @@ GO
 -- (Common.IsValidLocationCode): the ones clsLocation.InsertLocation writes; none is the initial
 -- location, an active one has status 1 (as tblLocation reads it). The reports and look-ups read
 -- them as LocCode (Common.LookupLocationBasic), location_id/Location_Code (clsReports.4,
--- XtraUserctrlStkTake) and LO_* (clsReports.7: an inactive location is disabled).
+-- XtraUserctrlStkTake), Description (the report tab's location box) and LO_* (clsReports.7: an
+-- inactive location is disabled).
 CREATE VIEW Location AS
-SELECT strLocationCode AS LocationCode, strLocationDesc AS LocationDesc, 0 AS IsLocationInitial,
+SELECT strLocationCode AS LocationCode, strLocationDesc AS LocationDesc, strLocationDesc AS Description, 0 AS IsLocationInitial,
     CASE WHEN intStatus IS NULL OR intStatus = 1 THEN 1 ELSE 0 END AS IsActive,
     strLocationCode AS LocCode, strLocationCode AS location_id, strLocationCode AS Location_Code,
     strLocationCode AS LO_CODE, strLocationDesc AS LO_NAME, CAST(NULL AS nvarchar(255)) AS LO_ADDRESS_1,

@@ -266,3 +266,10 @@ SELECT LocationCode AS SB_LO_CODE
 FROM StockTable
 WHERE Status = 0;
 GO
+
+-- The alert events the report tab's and alert details' event box lists (Common.LookupAlertEvent:
+-- AlertDesc): the alerts defined (tbl_Alert).
+CREATE VIEW Tsralertmaster AS
+SELECT Alert_ID, EventName AS AlertDesc
+FROM tbl_Alert;
+GO
