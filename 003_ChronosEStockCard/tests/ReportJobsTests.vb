@@ -224,8 +224,8 @@ Public Class ReportJobsTests
     End Sub
 
     ' J45: the month-end node opens the month-end tab in the main window (CallMonthEndReportToTabPage),
-    ' its month box offering the last twelve months (dates, read back as dates); Find runs RunReportIV007, whose month-end query (clsReports.GetMonthEndReport) sums per item,
-    ' store and lot the goods received in the month (goods-receiving lines) and before it (its
+    ' its month box offering the last twelve months (dates, read back as dates); Find runs
+    ' RunReportIV007, whose month-end query (clsReports.GetMonthEndReport) sums per item, store and lot the goods received in the month (goods-receiving lines) and before it (its
     ' opening balance, OPQty). The tab then relates the lines to their stock card lines, which
     ' stops: the month-end lines have no key (PKey) and the stock on hand (v_stock_balance) no
     ' sequence, transaction date or key (AutoSeq, TransDate, Ref1Key: XtraUserCtrlMonthEnd.3.vb:102-122).
@@ -457,7 +457,5 @@ Public Class ReportJobsTests
             Assert.Contains("LookupReport", halt.InnerException.StackTrace)
         End Using
     End Sub
-
-
 
 End Class
