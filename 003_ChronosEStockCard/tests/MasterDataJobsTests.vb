@@ -348,6 +348,7 @@ Public Class MasterDataJobsTests
             Dim fault = Assert.IsType(Of NullReferenceException)(faults.Single())
             Assert.Contains("InstantiateParentChildRelation", fault.StackTrace)
             Assert.Equal({"A01"}, Member(Of DataSet)(main.frmLocationMaintenance, "dsLocation").Tables(0).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("locCode"))).ToArray())
+            main.frmLocationMaintenance.Dispose() ' its closing would stop at the same unfilled relation
         End Using
     End Sub
 
