@@ -73,6 +73,7 @@ Partial Public Class ClsUserManager
 				"Where (VerifyGroupForUser.UserID = " & clsSQL.ReplaceString(UserID) & ") and " & _
 				"(VerifyGroupForUser.Code = '" & mrkAdmin & "') and (UserGroup.CompanyID = " & clsSQL.CompanyID & ")"
 			ResultExecute = myCommand.ExecuteScalar
+			Call clsSQL.MainDB.CloseDB()
 			If Common.GetInteger(ResultExecute) > 0 Then
 				IsAdministratorGroup = True
 			Else

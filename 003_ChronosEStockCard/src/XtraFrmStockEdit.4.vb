@@ -12,7 +12,7 @@ Partial Public Class XtraFrmStockEdit
 
     Private _clsStockEdit As New clsStockEdit
     Private _StockEdit As DataSet
-    Private _dsStockEdit As DataSet
+    Private _dsStockEdit As New DataSet
     Private _dsStockEditInOut As DataSet
     Private _dsStockEditData As DataSet
     Private _dsSR As DataSet

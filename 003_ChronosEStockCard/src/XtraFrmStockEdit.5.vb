@@ -26,7 +26,7 @@ Partial Public Class XtraFrmStockEdit
     Private Sub RefreshData(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdClear.Click
         ' ClearText runs only once a search has loaded tables. If it returns False, the reset is
         ' abandoned and the item codes are not rebound.
-        If (mds.Tables.Count > 0) Then
+        If (_dsStockEdit.Tables.Count > 0) Then
             If Not ClearText() Then
                 Exit Sub
             End If
@@ -41,7 +41,7 @@ Partial Public Class XtraFrmStockEdit
     Private Sub PrintPrintList(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdPrintList.Click
         ' An empty report dataset means nothing has been searched yet, so there is nothing to
         ' print.
-        If mds_Report.Tables.Count = 0 Then
+        If _dsStockEdit.Tables.Count = 0 Then
             XtraMessageBox.Show(Me.LookAndFeel, My.Resources.msg_0012, My.Resources.Msg_Title_WAR, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If

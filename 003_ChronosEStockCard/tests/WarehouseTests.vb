@@ -329,10 +329,12 @@ Public Class WarehouseTests
     ' itemCategory (clsStockEdit.4.vb:185-206), tables of another shape that nothing in 003 writes:
     ' it shows that error and finds nothing. Save reads the edited rows from dsStockEdit, which
     ' nothing fills (XtraFrmStockEdit.7.vb:138, columns serial_No, batch_no, ... where the search
-    ' returns SerialNo, BatchNo, ...), and fails before writing.
+    ' returns SerialNo, BatchNo, ...), and fails before writing. With nothing found (the search's
+    ' tables empty), Print List says there is nothing to print and Clear lists the items again.
     <Fact>
     Public Sub StockEditFindAndSaveStopAtTablesNothingWrites()
         Using s = ProgramSession.Start()
+            SeedItem(s)
             s.Execute("INSERT INTO tblCurrency (Code, DESC_1, CompanyID) VALUES ('USD', 'US Dollar', @p0)", Globals.g_CompanyID)
             s.Execute("INSERT INTO tblCurrencyStatus (CurrencyStatus, Code, DESC_1) VALUES (1, 'ALL', 'All currencies')")
             OperationMenu()
@@ -348,14 +350,23 @@ Public Class WarehouseTests
             Assert.Equal("msg_0012", Told(2)) ' no record
             Press(frm, "cmdSave")
             Assert.Equal("Cannot find table 0.", Told.Last)
+            Press(frm, "cmdPrintList")
+            Assert.Equal({"Msg_Title_WAR", "msg_0012"}, {Said.Last, Told.Last})
+            Dim items = Part(Of DevExpress.XtraEditors.GridLookUpEdit)(frm, "cboItemCode")
+            items.Properties.DataSource = Nothing
+            Press(frm, "cmdClear")
+            Assert.Contains("BOLT", CType(items.Properties.DataSource, DataTable).Rows(0).ItemArray.Select(Function(v) v.ToString))
         End Using
     End Sub
 
-    ' J20 and J25: the OUT screen (operation menu) and the stock edit screen (utilities tree) open in their tabs.
+    ' J20 and J25: the OUT screen (operation menu) and the stock edit screen (utilities tree) open in their
+    ' tabs; the OUT screen also after the IN screen, whose administrator check closes its connection.
     <Fact>
     Public Sub StockOutAndStockEditOpenInTabs()
         Using s = ProgramSession.Start()
-            Press(OperationMenu(), "cmdOUT")
+            Dim menu = OperationMenu()
+            Press(menu, "cmdIN")
+            Press(menu, "cmdOUT")
             GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", Any).Invoke(Globals.g_MainForm, {New TreeNode("Stock Edit")})
             Dim main = Globals.g_MainForm
             Assert.Same(main.TpOUT, main.frmOUTScreen.Parent)
