@@ -301,11 +301,11 @@ Partial Public Class CMultipleScan
     ''' <summary>Picture kind of the item picture shown for a found serial.</summary>
     Private Const RootElementHasSubDir As String = "item"
 
-    ''' <summary>Name of the screen the scan box sits on.</summary>
+    ''' <summary>Class name of the screen the scan box sits on (the designer leaves the form's Name blank).</summary>
     Private ReadOnly Property gsFormCaption As String
         Get
             Dim frm As Form = Me.FindForm()
-            Return If(frm Is Nothing, String.Empty, frm.Name)
+            Return If(frm Is Nothing, String.Empty, frm.GetType.Name)
         End Get
     End Property
 

@@ -322,6 +322,26 @@ Public Class WarehouseTests
         End Using
     End Sub
 
+    ' J20 multi-scan: Enter in the OUT screen's scan box without a serial is refused; with serial S1 the
+    ' scan looks it up (only on the OUT screen, known by its class: the designer blanks the form's
+    ' Name) and stops in the stock search, which wraps the scan's condition in EXISTS ( ) as if it
+    ' were a subquery (clsOUT.vb:360; the condition also names StockID and vwOutDoc* views nothing makes).
+    <Fact>
+    Public Sub StockOutScanLooksTheSerialUp()
+        Using s = ProgramSession.Start()
+            Press(OperationMenu(), "cmdOUT")
+            Dim scan = Part(Of CMultipleScan)(Globals.g_MainForm.frmOUTScreen, "CMultipleScanStock")
+            Dim box = Part(Of Control)(scan, "txtSerialNo")
+            Dim enter As Action = Sub() box.GetType.GetMethod("OnKeyPress", Any).Invoke(box, {New KeyPressEventArgs(ChrW(13))})
+            enter()
+            Assert.Equal({"Msg_Title_ERR"}, Said.ToArray)
+            box.Text = "S1"
+            Dim stopped = Assert.Throws(Of Reflection.TargetInvocationException)(enter)
+            Assert.IsType(Of SqlClient.SqlException)(stopped.InnerException)
+            Assert.Contains("SearchStockCommon", stopped.InnerException.StackTrace)
+        End Using
+    End Sub
+
     ' J25: the stock edit screen opened from the utilities tree reads the currencies (tblCurrency and
     ' tblCurrencyStatus); its set-up then stops at the supplier look-up, whose SQL is blank in the
     ' first commit (Common.11.vb:198), and shows that error; the screen stays open. Find without a
