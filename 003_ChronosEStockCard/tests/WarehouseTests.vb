@@ -322,6 +322,26 @@ Public Class WarehouseTests
         End Using
     End Sub
 
+    ' J20 multi-scan: Enter in the OUT screen's scan box without a serial is refused; with serial S1 the
+    ' scan looks it up (only on the OUT screen, known by its class: the designer blanks the form's
+    ' Name) and stops in the stock search, which wraps the scan's condition in EXISTS ( ) as if it
+    ' were a subquery (clsOUT.vb:360; the condition also names StockID and vwOutDoc* views nothing makes).
+    <Fact>
+    Public Sub StockOutScanLooksTheSerialUp()
+        Using s = ProgramSession.Start()
+            Press(OperationMenu(), "cmdOUT")
+            Dim scan = Part(Of CMultipleScan)(Globals.g_MainForm.frmOUTScreen, "CMultipleScanStock")
+            Dim box = Part(Of Control)(scan, "txtSerialNo")
+            Dim enter As Action = Sub() box.GetType.GetMethod("OnKeyPress", Any).Invoke(box, {New KeyPressEventArgs(ChrW(13))})
+            enter()
+            Assert.Equal({"Msg_Title_ERR"}, Said.ToArray)
+            box.Text = "S1"
+            Dim stopped = Assert.Throws(Of Reflection.TargetInvocationException)(enter)
+            Assert.IsType(Of SqlClient.SqlException)(stopped.InnerException)
+            Assert.Contains("SearchStockCommon", stopped.InnerException.StackTrace)
+        End Using
+    End Sub
+
     ' J25: the stock edit screen opened from the utilities tree reads the currencies (tblCurrency and
     ' tblCurrencyStatus); its set-up then stops at the supplier look-up, whose SQL is blank in the
     ' first commit (Common.11.vb:198), and shows that error; the screen stays open. Find without a
@@ -329,10 +349,12 @@ Public Class WarehouseTests
     ' itemCategory (clsStockEdit.4.vb:185-206), tables of another shape that nothing in 003 writes:
     ' it shows that error and finds nothing. Save reads the edited rows from dsStockEdit, which
     ' nothing fills (XtraFrmStockEdit.7.vb:138, columns serial_No, batch_no, ... where the search
-    ' returns SerialNo, BatchNo, ...), and fails before writing.
+    ' returns SerialNo, BatchNo, ...), and fails before writing. With nothing found (the search's
+    ' tables empty), Print List says there is nothing to print and Clear lists the items again.
     <Fact>
     Public Sub StockEditFindAndSaveStopAtTablesNothingWrites()
         Using s = ProgramSession.Start()
+            SeedItem(s)
             s.Execute("INSERT INTO tblCurrency (Code, DESC_1, CompanyID) VALUES ('USD', 'US Dollar', @p0)", Globals.g_CompanyID)
             s.Execute("INSERT INTO tblCurrencyStatus (CurrencyStatus, Code, DESC_1) VALUES (1, 'ALL', 'All currencies')")
             OperationMenu()
@@ -348,14 +370,23 @@ Public Class WarehouseTests
             Assert.Equal("msg_0012", Told(2)) ' no record
             Press(frm, "cmdSave")
             Assert.Equal("Cannot find table 0.", Told.Last)
+            Press(frm, "cmdPrintList")
+            Assert.Equal({"Msg_Title_WAR", "msg_0012"}, {Said.Last, Told.Last})
+            Dim items = Part(Of DevExpress.XtraEditors.GridLookUpEdit)(frm, "cboItemCode")
+            items.Properties.DataSource = Nothing
+            Press(frm, "cmdClear")
+            Assert.Contains("BOLT", CType(items.Properties.DataSource, DataTable).Rows(0).ItemArray.Select(Function(v) v.ToString))
         End Using
     End Sub
 
-    ' J20 and J25: the OUT screen (operation menu) and the stock edit screen (utilities tree) open in their tabs.
+    ' J20 and J25: the OUT screen (operation menu) and the stock edit screen (utilities tree) open in their
+    ' tabs; the OUT screen also after the IN screen, whose administrator check closes its connection.
     <Fact>
     Public Sub StockOutAndStockEditOpenInTabs()
         Using s = ProgramSession.Start()
-            Press(OperationMenu(), "cmdOUT")
+            Dim menu = OperationMenu()
+            Press(menu, "cmdIN")
+            Press(menu, "cmdOUT")
             GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", Any).Invoke(Globals.g_MainForm, {New TreeNode("Stock Edit")})
             Dim main = Globals.g_MainForm
             Assert.Same(main.TpOUT, main.frmOUTScreen.Parent)
