@@ -38,8 +38,9 @@ Public Class StartTests
         DirectCast(Field(frm, name), Button).PerformClick()
     End Sub
 
-    ' J01: the first-time server setup connects with what the user typed (SQL sign-in), and that
-    ' connection becomes the program's and is saved; a wrong password is refused and the setup stays.
+    ' J01: the first-time server setup lists this machine's instance through its browse dialog and connects
+    ' with what the user typed (SQL sign-in); that connection becomes the program's and is saved; a wrong
+    ' password is refused and the setup stays.
     <Fact>
     Public Sub ServerSetupConnectsWithWhatTheUserTyped()
         Using server As New SqlServerStandIn()
@@ -47,6 +48,16 @@ Public Class StartTests
             Dim frm = DirectCast(StartModule("NewDbSetupForm"), Form)
             frm.Show()
             Application.DoEvents()
+            ' "<Browse for more>" lists this machine's instance (the stand-in's registry keys); OK puts it in the box.
+            Dim servers = DirectCast(Field(frm, "cmbLocalSqlServerInstance"), ComboBox)
+            servers.SelectedIndex = servers.Items.Count - 1
+            Answering(Sub() GetType(XtraFrmSetupforFirst).GetMethod("cmbLocalSqlServerInstance_SelectionChangeCommitted", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(frm, {servers, EventArgs.Empty}),
+                      Function(w)
+                          DirectCast(Field(w, "lsLocalServer"), ListBox).SelectedIndex = 0
+                          w.BeginInvoke(New Action(Sub() Press(w, "cmdOK")))
+                          Return True
+                      End Function)
+            Assert.Equal(Environment.MachineName & "\ESTOCKCARD3", servers.Text)
             DirectCast(Field(frm, "cmbAuthenticationMode"), ComboBox).SelectedIndex = 1
             Field(frm, "cmbLocalSqlServerInstance").Text = server.ServerName
             Field(frm, "cmbUser").Text = server.Login
@@ -136,6 +147,12 @@ Public Class StartTests
             Assert.Equal(8, tree("tvRC").Nodes.Count)
             Assert.Equal(4, tree("tvUtil").Nodes.Count)
             Assert.True(tree("tvSales").Nodes.Count > 0 AndAlso tree("tvreport").Nodes.Count > 0)
+            ' The product registration (nav bar) rebuilds the trees when it closes, as the Load built them.
+            Dim shape = Function() String.Join(",", {"tvOperation", "tvRC", "tvUtil", "tvreport"}.Select(Function(t) String.Join("|", tree(t).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text & n.Nodes.Count))))
+            Dim loaded = shape()
+            Answering(Sub() CType(GetType(XtraFrmMain).GetProperty("nvProductRegister", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(main), DevExpress.XtraNavBar.NavBarItem).Links(0).PerformClick(),
+                      Function(w) w.GetType() Is GetType(XtraFrmUpgrade) AndAlso w.BeginInvoke(New Action(Sub() Press(w, "cmdCancel"))) IsNot Nothing)
+            Assert.Equal(loaded, shape())
             ' The Operation group's header opens the operation menu in its tab (NavBarControl.MouseClick).
             Dim nav = Field(main, "NavBarControl")
             Dim header = nav.Controls.Cast(Of Control).SelectMany(Function(c) c.Controls.Cast(Of Control)).OfType(Of Button).
