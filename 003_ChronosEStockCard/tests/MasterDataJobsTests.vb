@@ -282,6 +282,69 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
+    ' J11: Modify in the unit and item-group lists opens the general editor on the focused entry (its code
+    ' locked); a new description is saved. The unit's save is told as saved; the item group's writes the
+    ' row and then stops: it drops a procedure SP_UP_item_group that nothing makes (clsItemGroup.vb:277).
+    <Fact>
+    Public Sub UnitAndItemGroupAreModifiedInTheGeneralEditor()
+        Using session = ProgramSession.Start()
+            Dim main = LogIn(session)
+            session.Execute("INSERT INTO tbUOM (strUOMCode, strDescription, intCompanyID) VALUES ('UNIT', 'Unit', @p0), ('PCS', 'Pieces', @p0)", Globals.g_CompanyID)
+            session.Execute("INSERT INTO tblItemGroup (strCode, strDesc, intStatusID, intCompanyID) VALUES ('TOOLS', 'Tools', 1, @p0)", Globals.g_CompanyID)
+            For Each screen In {New With {.Node = "String_FrmMain_tvRC_ndItem_nd14_Text", .Viewer = "frmUOMMaint", .Shown = "PCS|Pieces|False", .Sql = "SELECT strDescription FROM tbUOM WHERE strUOMCode = 'PCS'"},
+                                New With {.Node = "String_FrmMain_tvRC_ndItem_nd09_Text", .Viewer = "frmItemGroupMint", .Shown = "TOOLS|Tools|False", .Sql = "SELECT strDesc FROM tblItemGroup WHERE strCode = 'TOOLS'"}}
+                main.CallSettingsScreen(screen.Node)
+                Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, screen.Viewer)
+                Dim shown As String = Nothing
+                Dim messages As New List(Of String)
+                Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(viewer, "GridViewData").FocusedRowHandle = 0
+                WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdModify").PerformClick(),
+                           Sub(frm)
+                               If Not TypeOf frm Is XtraFrmGeneralEditor Then Exit Sub
+                               Dim code = Member(Of Control)(frm, "txtCode")
+                               shown = code.Text & "|" & Member(Of Control)(frm, "txtDesc").Text & "|" & code.Enabled.ToString()
+                               Member(Of Control)(frm, "txtDesc").Text = "Changed"
+                               Try
+                                   Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdSave").PerformClick()
+                               Catch ex As SqlClient.SqlException
+                                   messages.Add(ex.Message)
+                               End Try
+                               If frm.Visible Then frm.Close()
+                           End Sub, messages)
+                Assert.Equal(screen.Shown, shown)
+                Assert.True("Changed" = CStr(session.Scalar(screen.Sql)), String.Join(" | ", messages))
+                Assert.Contains(If(screen.Viewer = "frmUOMMaint", "Msg_COM_SAVE_OK", "SP_UP_item_group"), String.Join(" | ", messages))
+            Next
+        End Using
+    End Sub
+
+    ' J11: the packings' navigation link lists the packings clsPacking writes (Packing, read as tblPacking);
+    ' New in the list adds one in the general editor, Modify changes its name.
+    <Fact>
+    Public Sub PackingIsAddedAndModifiedInTheGeneralEditor()
+        Using session = ProgramSession.Start()
+            Dim main = LogIn(session)
+            Dim messages As New List(Of String)
+            For Each press In {New With {.Button = "cmdNew", .Name = "Box of 10"}, New With {.Button = "cmdModify", .Name = "Carton of 10"}}
+                Click(main, "nvPacking")
+                Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, "ucDoor")
+                Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(viewer, "GridViewData").FocusedRowHandle = 0
+                WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, press.Button).PerformClick(),
+                           Sub(frm)
+                               If Not TypeOf frm Is XtraFrmGeneralEditor Then Exit Sub
+                               If press.Button = "cmdNew" Then Member(Of Control)(frm, "txtCode").Text = "BX10"
+                               Member(Of Control)(frm, "txtDesc").Text = press.Name
+                               Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdSave").PerformClick()
+                               If frm.Visible Then frm.Close()
+                           End Sub, messages)
+                Click(main, "nvPacking")
+                Dim list = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView)
+                Assert.True({"BX10 " & press.Name}.SequenceEqual(list.Cast(Of DataRowView).Select(Function(r) r("PackCode").ToString() & " " & r("PackName").ToString())), String.Join(" | ", messages))
+            Next
+            Assert.Equal(2, messages.Where(Function(m) m = "Msg_COM_SAVE_OK").Count())
+        End Using
+    End Sub
+
     ' J10: New in the items' list opens the item screen (its unit, category and group boxes loaded); an item
     ' without a type is refused and not written. With a type the checks read the unit matrix the grid shows
     ' and refuse an item without units (XtraFrmProduct.6.vb:132); a new item's matrix has no rows, and the
@@ -315,17 +378,33 @@ Public Class MasterDataJobsTests
     End Sub
 
     ' J10: the items' navigation link lists the items clsItemMaster keeps (a voided one on the void tab).
+    ' Modify opens the item screen filled from the list's row; its details' load then stops at
+    ' LookupItemDetail's given SQL (Common.4.vb:386: alias d joined nowhere, in_ictrn_c/in_soptemp written by nothing).
     <Fact>
     Public Sub ItemLinkListsTheItems()
         Using session = ProgramSession.Start()
             Dim main = LogIn(session)
-            session.Execute("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, strItemUOM, intCompanyID, bVoid) VALUES ('I1', 'Bolt', 'PCS', @p0, 0), ('I2', 'Nut', 'PCS', @p0, 1)", Globals.g_CompanyID)
+            session.Execute("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, strItemSpec, strItemUOM, intCompanyID, bVoid) VALUES ('I1', 'Bolt', 'M8', 'PCS', @p0, 0), ('I2', 'Nut', '', 'PCS', @p0, 1)", Globals.g_CompanyID)
             Click(main, "nvItemMaster")
             Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, "ucStockStatus")
             Dim active = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView)
             Dim void = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlVoidItem").DataSource, DataView)
             Assert.Equal({"I1"}, active.Cast(Of DataRowView).Select(Function(r) CStr(r(1))).ToArray())
             Assert.Equal({"I2"}, void.Cast(Of DataRowView).Select(Function(r) CStr(r(1))).ToArray())
+            Dim shown As String = Nothing
+            Dim faults As New List(Of Exception)
+            Dim keep As Threading.ThreadExceptionEventHandler = Sub(o, ev) faults.Add(ev.Exception)
+            AddHandler Application.ThreadException, keep
+            Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(viewer, "GridViewData").FocusedRowHandle = 0
+            WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdModify").PerformClick(),
+                       Sub(frm)
+                           If Not TypeOf frm Is XtraFrmProduct Then Exit Sub
+                           shown = String.Join("|", {"txtItemCode", "txtItemdesc", "txtItemSpec"}.Select(Function(n) Member(Of Control)(frm, n).Text))
+                           frm.Close()
+                       End Sub, New List(Of String))
+            RemoveHandler Application.ThreadException, keep
+            Assert.Equal("I1|Bolt|M8", shown)
+            Assert.Contains("in_ictrn_c", Assert.IsType(Of SqlClient.SqlException)(faults.Single().GetBaseException()).Message)
         End Using
     End Sub
 
@@ -348,6 +427,7 @@ Public Class MasterDataJobsTests
             Dim fault = Assert.IsType(Of NullReferenceException)(faults.Single())
             Assert.Contains("InstantiateParentChildRelation", fault.StackTrace)
             Assert.Equal({"A01"}, Member(Of DataSet)(main.frmLocationMaintenance, "dsLocation").Tables(0).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("locCode"))).ToArray())
+            main.frmLocationMaintenance.Dispose() ' its closing would stop at the same unfilled relation
         End Using
     End Sub
 
@@ -360,6 +440,33 @@ Public Class MasterDataJobsTests
             Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, "ucLcoationMerge")
             Dim list = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView)
             Assert.Contains(Globals.g_CompanyID, list.Cast(Of DataRowView).Select(Function(r) CInt(r("ID"))))
+        End Using
+    End Sub
+
+    ' J17: New in the company list opens an empty profile; the saved company is given its first user
+    ' (ClsAddNewUser) and the list shows it. The user's login check joins the group privileges
+    ' (VerifyGroupForUser, ClsUserManager.vb:145), which nothing writes for a new company.
+    <Fact>
+    Public Sub NewCompanyIsSavedWithItsFirstUser()
+        Using session = ProgramSession.Start()
+            Dim main = LogIn(session)
+            Click(main, "nvCompanyProfile")
+            Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, "ucLcoationMerge")
+            Dim messages As New List(Of String)
+            WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdNew").PerformClick(),
+                       Sub(frm)
+                           Dim fields = If(TypeOf frm Is XtraFrmCompanyProfile, {"txtcompanyCode", "NC", "txtcompanyName", "New Co"},
+                                        If(TypeOf frm Is ClsAddNewUser, {"txtUserId", "boss", "txtRealName", "The Boss", "txtPassword", "secret1", "txtRetypePassword", "secret1"}, Nothing))
+                           If fields Is Nothing Then Exit Sub
+                           For i = 0 To fields.Length - 1 Step 2
+                               Member(Of Control)(frm, fields(i)).Text = fields(i + 1)
+                           Next
+                           Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdSave").PerformClick()
+                           If TypeOf frm Is XtraFrmCompanyProfile AndAlso frm.Visible Then frm.Close()
+                       End Sub, messages)
+            Dim id = Common.getCompanyID(session.Db, "New Co")
+            Assert.True(1 = CInt(session.Scalar("SELECT COUNT(*) FROM [User] WHERE UserID = 'boss' AND CompanyID = @p0", id)), String.Join(" | ", messages))
+            Assert.Contains(id, CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView).Cast(Of DataRowView).Select(Function(r) CInt(r("ID"))))
         End Using
     End Sub
 
