@@ -154,7 +154,7 @@ Partial Public Class XtraFrmAlertModule
     ''' exit, skip the prompt and discard unapplied changes.
     ''' </summary>
     Private Sub XtraFrmAlertModule_FormClosing(ByVal sender As Object, _
-                                               ByVal e As System.Windows.Forms.FormClosingEventArgs)
+                                               ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         If e.CloseReason = CloseReason.UserClosing Then
 
@@ -186,7 +186,7 @@ Partial Public Class XtraFrmAlertModule
 
     End Sub
 
-    Private Sub XtraFrmAlertModule_Activated(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub XtraFrmAlertModule_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
 
         lycSummary.Focus()
 
@@ -293,7 +293,7 @@ Partial Public Class XtraFrmAlertModule
     End Sub
 
     'Press Escape to quick close screen
-    Private Sub XtraFrmAlertModule_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub XtraFrmAlertModule_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         'Escape Key
         If e.KeyChar = Chr(27) Then
             ' Close raises FormClosing, so Escape still brings up the unsaved-parameter prompt.
@@ -302,7 +302,7 @@ Partial Public Class XtraFrmAlertModule
     End Sub
 
     Private Sub XtraFrmAlertModule_FormClosed(ByVal sender As Object, _
-                                   ByVal e As System.Windows.Forms.FormClosedEventArgs)
+                                   ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
         'Khi dong form phai luu layout cua no
         SaveLayoutControlInfo(lycMain, Me.Name, gUserInfo.UserID, gDBConnectionString)
@@ -376,9 +376,9 @@ Partial Public Class XtraFrmAlertModule
 
         For i = 0 To RowSelect.Length - 1
 
-            ' Each selected row contributes its AlertCode, and the codes are deleted together in
+            ' Each selected row contributes its alert ID, and the IDs are deleted together in
             ' one call.
-            AlertCode.Add(gvAlertSum.GetRowCellValue(RowSelect(i), "AlertCode"))
+            AlertCode.Add(gvAlertSum.GetRowCellValue(RowSelect(i), "alert_id"))
 
         Next
 

@@ -84,7 +84,7 @@ Partial Public Class XtraFrmAlertModule
 
     End Sub
 
-    Private Sub SaveAllSettings(ByVal c As Object, ByVal e As System.EventArgs) Handles cmdSave.Click
+    Private Sub SaveAllSettings(ByVal c As Object, ByVal e As System.EventArgs)
         If ValidateEmailAddress() = False Then
             Me.Cursor = Cursors.Default
             Exit Sub

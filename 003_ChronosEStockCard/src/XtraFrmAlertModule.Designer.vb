@@ -381,7 +381,7 @@ Partial Class XtraFrmAlertModule
         Me.check.AppearanceHeader.Options.UseFont = True
         Me.check.Caption = "  "
         Me.check.ColumnEdit = Me.RepCheck
-        Me.check.FieldName = "check"
+        Me.check.FieldName = "Activate"
         Me.check.Name = "check"
         Me.check.ToolTip = "Delete Email"
         Me.check.Visible = True

@@ -193,8 +193,8 @@ Partial Public Class XtraFrmAlertModule
         _ParamCheck = True
     End Sub
 
-    ''' <summary>Saves the settings as the Save button does; the close goes on when they were saved.</summary>
-    Private Sub cmdSave_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    ''' <summary>The Save button: saves the settings and keeps the saved parameter, so the close goes on when they were saved.</summary>
+    Private Sub cmdSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdSave.Click
         g_bNeedReloadAlert = False
         SaveAllSettings(sender, e)
         _ParamCheck = g_bNeedReloadAlert

@@ -172,7 +172,36 @@ Public Class AlertsLabelsTests
             Assert.Equal("buyer@example.test", link("email"))
             ' The listed item is saved again (the save adds rows, it clears none).
             Assert.Equal(2, Rows(server, "SELECT ItemCode FROM tbl_AlertItem WHERE ItemCode = 'A100' AND Item_ID > 0 AND Alert_ID = " & id).Rows.Count)
-            frm.Close()
+            ' Saved, the module closes without asking.
+            Assert.Empty(Answering(AddressOf frm.Close))
+        End Using
+    End Sub
+
+    ' J50: the alert module opened in its tab from the utilities tree shows each event's
+    ' activation in its check column; Delete removes the ticked event with its rows, and Close asks
+    ' before it drops a parameter typed but not saved.
+    <Fact>
+    Public Sub AlertEventIsDeletedAndTheModuleTabClosed()
+        Using session = ProgramSession.Start()
+            Dim server = session.Server
+            Dim main = MasterDataJobsTests.LogIn(session)
+            Dim host As New Form
+            host.Controls.Add(CType(GetType(XtraFrmMain).GetProperty("XtraTabControlMain", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(main), Control))
+            host.Show()
+            Exec(server, "INSERT INTO tbl_Alert (Activate, EventCode, EventName, CreatorUserID, Status_ID, Company_ID) VALUES (1, 'Item', 'Item stock', 'admin', 1, 1)")
+            Exec(server, "INSERT INTO tbl_AlertParameter (Alert_ID, Parameter1, Status_ID, Company_ID) VALUES (1, 5, 1, 1)")
+            main.CallSettingsScreen("String_FrmMain_tvRC_ndAlert_nd16_Text")
+            Dim frm = MasterDataJobsTests.Member(Of XtraFrmAlertModule)(main, "frmAlertModule")
+            Dim events = CType(Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcAlertSum").MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+            Assert.True(CBool(events.GetRowCellValue(0, events.Columns(0))))
+            Assert.Equal("5", Ctl(Of DevExpress.XtraEditors.TextEdit)(frm, "txtParameter").Text)
+            Answering(Sub() Ctl(Of Button)(frm, "cmdDeleteEvent").PerformClick(), reply:=DialogResult.Yes)
+            Assert.Equal(0, Rows(server, "SELECT COUNT(*) FROM tbl_Alert WHERE Company_ID = 1").Rows(0)(0))
+            Assert.Equal(0, Rows(server, "SELECT COUNT(*) FROM tbl_AlertParameter").Rows(0)(0))
+            Ctl(Of DevExpress.XtraEditors.TextEdit)(frm, "txtParameter").Text = "7"
+            Assert.Equal(1, Answering(Sub() Ctl(Of Button)(frm, "cmdClose").PerformClick(), reply:=DialogResult.No).Count)
+            Assert.Null(MasterDataJobsTests.Member(Of XtraFrmAlertModule)(main, "frmAlertModule"))
+            host.Dispose()
         End Using
     End Sub
 
