@@ -178,7 +178,7 @@ Public Class AlertsLabelsTests
     End Sub
 
     ' J50: the alert module opened in its tab from the utilities tree shows each event's
-    ' activation in its check column; Delete removes the ticked event with its rows, and Close asks
+    ' activation in its check column, where a click switches it; Delete removes the ticked event with its rows, and Close asks
     ' before it drops a parameter typed but not saved.
     <Fact>
     Public Sub AlertEventIsDeletedAndTheModuleTabClosed()
@@ -194,6 +194,10 @@ Public Class AlertsLabelsTests
             Dim frm = MasterDataJobsTests.Member(Of XtraFrmAlertModule)(main, "frmAlertModule")
             Dim events = CType(Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcAlertSum").MainView, DevExpress.XtraGrid.Views.Grid.GridView)
             Assert.True(CBool(events.GetRowCellValue(0, events.Columns(0))))
+            ' A click on the check cell switches the event off at once.
+            Dim cells = Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcAlertSum").Controls.OfType(Of DataGridView)().Single()
+            GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(cells, {New DataGridViewCellEventArgs(0, 0)})
+            Assert.False(CBool(Rows(server, "SELECT Activate FROM tbl_Alert").Rows(0)(0)))
             Assert.Equal("5", Ctl(Of DevExpress.XtraEditors.TextEdit)(frm, "txtParameter").Text)
             Answering(Sub() Ctl(Of Button)(frm, "cmdDeleteEvent").PerformClick(), reply:=DialogResult.Yes)
             Assert.Equal(0, Rows(server, "SELECT COUNT(*) FROM tbl_Alert WHERE Company_ID = 1").Rows(0)(0))

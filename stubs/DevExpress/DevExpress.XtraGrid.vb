@@ -424,6 +424,10 @@ Namespace DevExpress.XtraGrid
             Dim check = If(TryCast(c.ColumnEdit, DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit), New DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit())
             Dim isChecked As Boolean = check.CheckStateOf(View.GetRowCellValue(rowIndex, c)) = CheckState.Checked
             View.OnUserCellChanged(rowIndex, c, If(isChecked, check.ValueUnchecked, check.ValueChecked))
+            ' The cell's in-place editor: its click tells the handlers of the column's check item.
+            Dim editor As New DevExpress.XtraEditors.CheckEdit With {.EditValue = If(isChecked, check.ValueChecked, check.ValueUnchecked)}
+            editor.UseProperties(check)
+            editor.Toggle()
             _grid.InvalidateCell(columnIndex, rowIndex)
             UpdateFooter()
         End Sub
