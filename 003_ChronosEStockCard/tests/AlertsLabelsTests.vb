@@ -226,8 +226,12 @@ Public Class AlertsLabelsTests
             Dim server = session.Server
             SeedLabel(server, "ITEMREPRINT")
             Exec(server, "INSERT INTO StockTable (CompanyID, ItemCode, ItemUOM, LocationCode, Quantity, SerialNo, Status) VALUES (1, 'A100', 'PCS', 'R1', 5, 'SN1', 0)")
+            Exec(server, "INSERT INTO nDownLoad_Location (strLocationCode, strLocationDesc, intStatus) VALUES ('R1', 'Rack one', 1)")
             Dim frm As New XtraFrmLabelReprint
             frm.Show()
+            ' The location box lists the locations after a blank row.
+            Dim places = CType(Ctl(Of DevExpress.XtraEditors.GridLookUpEdit)(frm, "glkLocation").Properties.DataSource, DataTable)
+            Assert.Equal({"", "R1"}, places.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Code"))).ToArray())
             ' By item: the stock of the item in the one lookup this mode leaves open.
             Ctl(Of DevExpress.XtraEditors.RadioGroup)(frm, "rdPrint").EditValue = "Item"
             Dim pick = Ctl(Of Control)(frm, "glkLocation")
