@@ -860,14 +860,14 @@ Partial Public Class ResourceCommon
         ds = Common.LookupSerialNoBasic(dbConn, CurrentCompanyId, -1, False)
 
         dr = ds.Tables(0).NewRow
-        dr.Item("SerialNo") = ""
+        dr.Item("SN") = ""
         ds.Tables(0).Rows.InsertAt(dr, 0)
-        ' "" matches the blank row's SerialNo, so the editor starts on that row.
+        ' "" matches the blank row's SN, so the editor starts on that row.
         LookupList.EditValue = ""
         LookupList.Properties.View.Columns.Clear()
         LookupList.Properties.DataSource = ds.Tables(0)
-        LookupList.Properties.DisplayMember = "SerialNo"
-        LookupList.Properties.ValueMember = "SerialNo"
+        LookupList.Properties.DisplayMember = "SN"
+        LookupList.Properties.ValueMember = "SN"
 
     End Sub
 

@@ -229,9 +229,11 @@ Public Class AlertsLabelsTests
             Exec(server, "INSERT INTO nDownLoad_Location (strLocationCode, strLocationDesc, intStatus) VALUES ('R1', 'Rack one', 1)")
             Dim frm As New XtraFrmLabelReprint
             frm.Show()
-            ' The location box lists the locations after a blank row.
+            ' The location and serial boxes list the locations and the serials on hand after a blank row.
             Dim places = CType(Ctl(Of DevExpress.XtraEditors.GridLookUpEdit)(frm, "glkLocation").Properties.DataSource, DataTable)
             Assert.Equal({"", "R1"}, places.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Code"))).ToArray())
+            Dim serials = CType(Ctl(Of DevExpress.XtraEditors.GridLookUpEdit)(frm, "glkSerial").Properties.DataSource, DataTable)
+            Assert.Equal({"", "SN1"}, serials.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("SN"))).ToArray())
             ' By item: the stock of the item in the one lookup this mode leaves open.
             Ctl(Of DevExpress.XtraEditors.RadioGroup)(frm, "rdPrint").EditValue = "Item"
             Dim pick = Ctl(Of Control)(frm, "glkLocation")

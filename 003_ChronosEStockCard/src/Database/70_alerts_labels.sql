@@ -189,3 +189,10 @@ FROM ITEM_MASTER_INFO i
 WHERE i.bVoid IS NULL OR i.bVoid = 0;
 GO
 
+-- The serials on hand, as the serial look-ups read them (Common.LookupSerialNoBasic: the label
+-- reprint's serial box): one row per stock row of a serial, with its item's description.
+CREATE VIEW TSRSerialNo AS
+SELECT s.SerialNo AS SN, s.ItemCode, i.strItemDesc AS Description, s.Quantity AS CurQty, s.CompanyID AS Companyid
+FROM StockTable s
+LEFT JOIN ITEM_MASTER_INFO i ON i.strItemCode = s.ItemCode AND i.intCompanyID = s.CompanyID;
+GO
