@@ -131,6 +131,25 @@ Public Class AlertsLabelsTests
         End Using
     End Sub
 
+    ' J51: the operations tree's alert entry opens the viewer in a tab of the main window; its
+    ' Close closes the tab.
+    <Fact>
+    Public Sub AlertViewerTabOpensAndCloses()
+        Using session = ProgramSession.Start()
+            Dim main = MasterDataJobsTests.LogIn(session)
+            Dim host As New Form
+            host.Controls.Add(CType(GetType(XtraFrmMain).GetProperty("XtraTabControlMain", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(main), Control))
+            host.Show()
+            main.CallOperationScreenByName("string_alert_event")
+            Dim frm = MasterDataJobsTests.Member(Of XtraFrmAlertMessageViewer)(main, "frmOpAlerMsgViewer")
+            Assert.True(frm.Visible)
+            Ctl(Of Button)(frm, "cmdClose").PerformClick()
+            Assert.Null(MasterDataJobsTests.Member(Of XtraFrmAlertMessageViewer)(main, "frmOpAlerMsgViewer"))
+            Assert.Equal(0, CType(host.Controls(0), DevExpress.XtraTab.XtraTabControl).TabPages.Count)
+            host.Dispose()
+        End Using
+    End Sub
+
     ' J50: in the alert module (the utilities tree's alert node) an event is picked from the
     ' catalogue; its limit and the users' addresses picked from the address book are saved for it.
     <Fact>

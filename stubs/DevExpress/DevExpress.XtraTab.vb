@@ -231,7 +231,13 @@ Namespace DevExpress.XtraTab
                 Dim want = TabPages.All.Where(Function(p) p.PageVisible).ToList()
                 Dim have = MyBase.TabPages.Cast(Of TabPage).ToList()
                 If Not want.SequenceEqual(have.Cast(Of XtraTabPage)()) Then
-                    For Each p In have.Where(Function(x) Not want.Contains(DirectCast(x, XtraTabPage))) : MyBase.TabPages.Remove(p) : Next
+                    For Each p In have.Where(Function(x) Not want.Contains(DirectCast(x, XtraTabPage)))
+                        ' Mono's TabControl fails when the window's active control leaves with the page
+                        ' (it re-enters the tab control while it has no page): the tab control takes it first.
+                        Dim host = TryCast(GetContainerControl(), ContainerControl)
+                        If host IsNot Nothing AndAlso host.ActiveControl IsNot Nothing AndAlso p.Contains(host.ActiveControl) Then host.ActiveControl = Me
+                        MyBase.TabPages.Remove(p)
+                    Next
                     For i = 0 To want.Count - 1
                         Dim idx = MyBase.TabPages.IndexOf(want(i))
                         If idx <> i Then
