@@ -187,7 +187,9 @@ Public Class SalesTests
         End Using
     End Sub
 
-    ' J35: a customer payment against an invoice is numbered and saved with its lines. Its confirm
+    ' J35: the tab's Load (raised as the program shows it) builds its list panel (the columns it
+    ' captions) and stops at the bank name lookup, a table nothing writes (Bank_Credit_Card,
+    ' Common.16.vb:168). A customer payment against an invoice is numbered and saved with its lines. Its confirm
     ' takes the screen's type "SARP"; given lines with the columns it reads (the screen's grid set
     ' plus the invoice number as txns_si_rev_rel_dtl_Reserved_Col2: the screen passes intRowHandle,
     ' AmtAllocated, AmtOutstanding instead, read from cells RowHandle, Amt Outstanding, Invoice No
@@ -199,7 +201,13 @@ Public Class SalesTests
         Using s As New Session()
             Try
                 s.Main.CallSalesModuleScreen("ใบรับชำระค่าสินค้า")
-                Assert.NotNull(s.Main.CtrlFrmSalesReceivePay)
+                Dim screen = s.Main.CtrlFrmSalesReceivePay
+                Dim load = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("OnLoad", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {EventArgs.Empty}))
+                Assert.Contains("Bank_Credit_Card", load.InnerException.Message)
+                Dim listPanel = CType(screen.Controls.Find("gcSearch", True).Single(), DevExpress.XtraGrid.GridControl).MainView
+                Assert.Equal({"Rec No", "Txn No", "Rev Txn No", "Assign To", "Current Action"},
+                             {"Recno", "TxnNo", "RevTxnNo", "AssignTo", "CurrentAct"}.Select(Function(c) CType(listPanel, DevExpress.XtraGrid.Views.Grid.GridView).Columns(c).Caption).ToArray())
+                s.Messages.Clear()
                 Dim r As New clsNewSalesReceivePayment(s.Db)
                 r.MasterRow = New clsNewSalesReceivePayment.SalesReceivePaymentMasterTable With {.strTxnNo = "NEW", .intCompanyID = s.Co, .intRevTxnNo = -1}
                 r.AddMasterRev(New clsNewSalesReceivePayment.SalesReceivePaymentRevRelTable With {
@@ -444,6 +452,22 @@ Public Class SalesTests
         End Using
     End Sub
 
+    ' J33: the invoice tab's Void (the type its class handles, "Invoicing") marks the revision's
+    ' rows deleted; the class then commits a transaction it never began (clsNewSalesInvoice.7.vb:29,
+    ' given SQL no server runs), and its Catch's rollback fails the same way up to the screen.
+    <Fact>
+    Public Sub InvoiceVoidMarksTheRevisionDeletedAndStopsAtItsCommit()
+        Using s As New Session()
+            s.Main.CallSalesModuleScreen("บันทึกขายพร้อมใบกำกับภาษี")
+            s.Exec("INSERT INTO tblInvoiceTxn (Rev_TXN_NO, RecordStatus) VALUES (5, 'A')")
+            Dim screen = s.Main.CtrlFrmSalesInvoice
+            screen.GetType().GetField("RevTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, 5)
+            Dim void = CType(screen.Controls.Find("cmdVoid", True).Single(), DevExpress.XtraEditors.SimpleButton)
+            Assert.Contains("ROLLBACK", Assert.Throws(Of SqlClient.SqlException)(Sub() void.PerformClick()).Message)
+            Assert.Equal("D", CStr(s.Rows("SELECT RecordStatus FROM tblInvoiceTxn WHERE Rev_TXN_NO = 5").Rows(0)(0)))
+        End Using
+    End Sub
+
     ' J31: the shipping tab opens from the sales tree; a shipping list (driver, truck, ship method) is
     ' numbered and saved with its revision and line. The screen's own row for a new list stops at
     ' hidden strings (XtraFrmShipList.6.vb:132 status Decode(3296928), :139 the date's separator), so
@@ -527,6 +551,30 @@ Public Class SalesTests
             Finally
                 Dump(s)
             End Try
+        End Using
+    End Sub
+
+    ' J36: closing the cash sale tab's screen (its Close button's Me.Close, raised here as the shown
+    ' window raises it) with unsaved lines asks whether to save them (its closing handler, joined as
+    ' the other documents' are): Cancel keeps the tab, No closes it.
+    <Fact>
+    Public Sub CashSaleCloseAsksAboutUnsavedLines()
+        Using s As New Session()
+            s.Main.CallSalesModuleScreen("ขายสด/ชำระเงินสด")
+            Dim screen = s.Main.CtrlFrmCashSales
+            screen.m_dsCashSalesOrderDetail = New DataSet
+            screen.m_dsCashSalesOrderDetail.Tables.Add().Columns.Add("ItemCode")
+            screen.m_dsCashSalesOrderDetail.Tables(0).Rows.Add("BOLT")
+            Dim closing = screen.GetType().GetMethod("OnFormClosing", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Dim userClose = New FormClosingEventArgs(CloseReason.UserClosing, False)
+            s.Answer = DialogResult.Cancel
+            closing.Invoke(screen, {userClose})
+            Assert.Equal({"Msg_COM_DISCARD"}, s.Messages)
+            Assert.True(userClose.Cancel)
+            Assert.Same(screen, s.Main.CtrlFrmCashSales)
+            s.Answer = DialogResult.No
+            closing.Invoke(screen, {New FormClosingEventArgs(CloseReason.UserClosing, False)})
+            Assert.Null(s.Main.CtrlFrmCashSales)
         End Using
     End Sub
 

@@ -287,7 +287,11 @@ CREATE TABLE tbUOM (
     CompanyID AS (intCompanyID),
     company_id AS (intCompanyID),
     Void AS (CASE WHEN intRecordStatus >= 128 THEN 1 ELSE 0 END),
-    active AS (CASE WHEN intRecordStatus >= 128 THEN 0 ELSE 1 END)
+    active AS (CASE WHEN intRecordStatus >= 128 THEN 0 ELSE 1 END),
+    -- the general editor's Modify, Copy and Reuse read the list's row as Code and Desc (XtraFrmGeneralEditor.5.vb:45), its save the key (.3.vb:310)
+    Code AS (strUOMCode),
+    [Desc] AS (strDescription),
+    [UOM Id] AS (intUOMID)
 );
 GO
 
@@ -372,7 +376,11 @@ CREATE TABLE tblItemGroup (
     -- the item screen's group box (XtraFrmProduct.LoadLookups)
     xItmID AS (CAST(intItemGroupID AS int)),
     xCode AS (CAST(strCode AS nvarchar(255))),
-    xItmName AS (CAST(strDesc AS nvarchar(255)))
+    xItmName AS (CAST(strDesc AS nvarchar(255))),
+    -- the general editor's Modify, Copy and Reuse (XtraFrmGeneralEditor.5.vb:45, .3.vb:462)
+    Code AS (strCode),
+    [Desc] AS (strDesc),
+    [Item Group ID] AS (intItemGroupID)
 );
 GO
 
@@ -381,6 +389,14 @@ GO
 CREATE VIEW tblItemCategory AS
 SELECT id, code, company_id, code AS item_category_code, id AS xCatID, code AS xCode, code AS xCatName
 FROM item_category;
+GO
+
+-- The packings as the packing list and the packing boxes read them (Common.LookupPacking,
+-- LookupPackingByStatus; the general editor's Code, Desc and Pack ID): the rows clsPacking writes.
+CREATE VIEW tblPacking AS
+SELECT PackID, PackCode, PackName, StatusID, CompanyID AS COMPANYID, PackCode AS PACKINGCODE, PackName AS PackingDesc,
+    PackCode AS Code, PackName AS [Desc], PackID AS [Pack ID]
+FROM Packing;
 GO
 
 -- Shipping methods (clsShippingMethod).
@@ -913,7 +929,10 @@ SELECT intItemId AS productid, strItemCode AS ITEMCODE, strItemDesc AS ITEMDESCR
     intItemId AS ID, strEPC AS EPC, strItemCode AS item_c, strItemDesc AS item_name, strItemCategory AS cat_c,
     strItemGroup AS grp_c, strItemUOM AS stock_unit, strItemUOM AS conv_unit, StrDefOUTUOM AS selling_unit,
     intItemId AS ITEMPK, strItemCode AS ITEMDESC, strItemManufacturer AS PRINCIPAL, StrItemType AS ITEM_TYPE,
-    strItemCode AS ITEM_DESC, strItemManufacturer AS PRINCIPAL_NAME
+    strItemCode AS ITEM_DESC, strItemManufacturer AS PRINCIPAL_NAME,
+    -- the names the item screen reads from the list's row (XtraFrmProduct.LoadUOM; ITEM_DESC above is the
+    -- warehouse boxes' code, so the screen reads the description as ITEMDESCRIPTION)
+    strItemCode AS item_code, strItemSpec AS item_spec, strItemCategory AS item_cat, strItemGroup AS item_group
 FROM ITEM_MASTER_INFO;
 GO
 
