@@ -597,7 +597,7 @@ SELECT strLocationCode AS LocationCode, strLocationDesc AS LocationDesc, strLoca
     strLocationCode AS LO_CODE, strLocationDesc AS LO_NAME, CAST(NULL AS nvarchar(255)) AS LO_ADDRESS_1,
     CAST(NULL AS nvarchar(255)) AS LO_ADDRESS_2, CAST(NULL AS nvarchar(255)) AS LO_ADDRESS_3,
     CASE WHEN intStatus IS NULL OR intStatus = 1 THEN 0 ELSE 1 END AS LO_DISABLED,
-    CAST(NULL AS int) AS Id, strLocationCode AS Code, strLocationDesc AS Description, CAST(NULL AS nvarchar(255)) AS Description2
+    CAST(NULL AS int) AS Id, strLocationCode AS Code, CAST(NULL AS nvarchar(255)) AS Description2
 FROM nDownLoad_Location;
 GO
 
