@@ -131,6 +131,25 @@ Public Class AlertsLabelsTests
         End Using
     End Sub
 
+    ' J51: the operations tree's alert entry opens the viewer in a tab of the main window; its
+    ' Close closes the tab.
+    <Fact>
+    Public Sub AlertViewerTabOpensAndCloses()
+        Using session = ProgramSession.Start()
+            Dim main = MasterDataJobsTests.LogIn(session)
+            Dim host As New Form
+            host.Controls.Add(CType(GetType(XtraFrmMain).GetProperty("XtraTabControlMain", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(main), Control))
+            host.Show()
+            main.CallOperationScreenByName("string_alert_event")
+            Dim frm = MasterDataJobsTests.Member(Of XtraFrmAlertMessageViewer)(main, "frmOpAlerMsgViewer")
+            Assert.True(frm.Visible)
+            Ctl(Of Button)(frm, "cmdClose").PerformClick()
+            Assert.Null(MasterDataJobsTests.Member(Of XtraFrmAlertMessageViewer)(main, "frmOpAlerMsgViewer"))
+            Assert.Equal(0, CType(host.Controls(0), DevExpress.XtraTab.XtraTabControl).TabPages.Count)
+            host.Dispose()
+        End Using
+    End Sub
+
     ' J50: in the alert module (the utilities tree's alert node) an event is picked from the
     ' catalogue; its limit and the users' addresses picked from the address book are saved for it.
     <Fact>
@@ -172,7 +191,40 @@ Public Class AlertsLabelsTests
             Assert.Equal("buyer@example.test", link("email"))
             ' The listed item is saved again (the save adds rows, it clears none).
             Assert.Equal(2, Rows(server, "SELECT ItemCode FROM tbl_AlertItem WHERE ItemCode = 'A100' AND Item_ID > 0 AND Alert_ID = " & id).Rows.Count)
-            frm.Close()
+            ' Saved, the module closes without asking.
+            Assert.Empty(Answering(AddressOf frm.Close))
+        End Using
+    End Sub
+
+    ' J50: the alert module opened in its tab from the utilities tree shows each event's
+    ' activation in its check column, where a click switches it; Delete removes the ticked event with its rows, and Close asks
+    ' before it drops a parameter typed but not saved.
+    <Fact>
+    Public Sub AlertEventIsDeletedAndTheModuleTabClosed()
+        Using session = ProgramSession.Start()
+            Dim server = session.Server
+            Dim main = MasterDataJobsTests.LogIn(session)
+            Dim host As New Form
+            host.Controls.Add(CType(GetType(XtraFrmMain).GetProperty("XtraTabControlMain", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(main), Control))
+            host.Show()
+            Exec(server, "INSERT INTO tbl_Alert (Activate, EventCode, EventName, CreatorUserID, Status_ID, Company_ID) VALUES (1, 'Item', 'Item stock', 'admin', 1, 1)")
+            Exec(server, "INSERT INTO tbl_AlertParameter (Alert_ID, Parameter1, Status_ID, Company_ID) VALUES (1, 5, 1, 1)")
+            main.CallSettingsScreen("String_FrmMain_tvRC_ndAlert_nd16_Text")
+            Dim frm = MasterDataJobsTests.Member(Of XtraFrmAlertModule)(main, "frmAlertModule")
+            Dim events = CType(Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcAlertSum").MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+            Assert.True(CBool(events.GetRowCellValue(0, events.Columns(0))))
+            ' A click on the check cell switches the event off at once.
+            Dim cells = Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcAlertSum").Controls.OfType(Of DataGridView)().Single()
+            GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(cells, {New DataGridViewCellEventArgs(0, 0)})
+            Assert.False(CBool(Rows(server, "SELECT Activate FROM tbl_Alert").Rows(0)(0)))
+            Assert.Equal("5", Ctl(Of DevExpress.XtraEditors.TextEdit)(frm, "txtParameter").Text)
+            Answering(Sub() Ctl(Of Button)(frm, "cmdDeleteEvent").PerformClick(), reply:=DialogResult.Yes)
+            Assert.Equal(0, Rows(server, "SELECT COUNT(*) FROM tbl_Alert WHERE Company_ID = 1").Rows(0)(0))
+            Assert.Equal(0, Rows(server, "SELECT COUNT(*) FROM tbl_AlertParameter").Rows(0)(0))
+            Ctl(Of DevExpress.XtraEditors.TextEdit)(frm, "txtParameter").Text = "7"
+            Assert.Equal(1, Answering(Sub() Ctl(Of Button)(frm, "cmdClose").PerformClick(), reply:=DialogResult.No).Count)
+            Assert.Null(MasterDataJobsTests.Member(Of XtraFrmAlertModule)(main, "frmAlertModule"))
+            host.Dispose()
         End Using
     End Sub
 
@@ -193,8 +245,14 @@ Public Class AlertsLabelsTests
             Dim server = session.Server
             SeedLabel(server, "ITEMREPRINT")
             Exec(server, "INSERT INTO StockTable (CompanyID, ItemCode, ItemUOM, LocationCode, Quantity, SerialNo, Status) VALUES (1, 'A100', 'PCS', 'R1', 5, 'SN1', 0)")
+            Exec(server, "INSERT INTO nDownLoad_Location (strLocationCode, strLocationDesc, intStatus) VALUES ('R1', 'Rack one', 1)")
             Dim frm As New XtraFrmLabelReprint
             frm.Show()
+            ' The location and serial boxes list the locations and the serials on hand after a blank row.
+            Dim places = CType(Ctl(Of DevExpress.XtraEditors.GridLookUpEdit)(frm, "glkLocation").Properties.DataSource, DataTable)
+            Assert.Equal({"", "R1"}, places.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Code"))).ToArray())
+            Dim serials = CType(Ctl(Of DevExpress.XtraEditors.GridLookUpEdit)(frm, "glkSerial").Properties.DataSource, DataTable)
+            Assert.Equal({"", "SN1"}, serials.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("SN"))).ToArray())
             ' By item: the stock of the item in the one lookup this mode leaves open.
             Ctl(Of DevExpress.XtraEditors.RadioGroup)(frm, "rdPrint").EditValue = "Item"
             Dim pick = Ctl(Of Control)(frm, "glkLocation")
