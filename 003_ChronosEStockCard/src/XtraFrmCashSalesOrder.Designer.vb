@@ -1269,7 +1269,7 @@ Partial Class XtraFrmCashSalesOrder
         Me.GridViewTxnList.Name = "GridViewTxnList"
         Me.GridViewTxnList.OptionsView.ShowGroupPanel = False
         Me.gcTxnNo.Caption = "Cash Sales No"
-        Me.gcTxnNo.FieldName = "strTxnNo"
+        Me.gcTxnNo.FieldName = "fld_CashNo"
         Me.gcTxnNo.Name = "gcTxnNo"
         Me.gcTxnNo.Visible = True
         Me.gcTxnNo.VisibleIndex = 0
@@ -1284,7 +1284,7 @@ Partial Class XtraFrmCashSalesOrder
         Me.gcTxnDateTime.Visible = True
         Me.gcTxnDateTime.VisibleIndex = 2
         Me.gcRevTxnNo.Caption = "Rev"
-        Me.gcRevTxnNo.FieldName = "intRevTxnNo"
+        Me.gcRevTxnNo.FieldName = "strRevisionNo"
         Me.gcRevTxnNo.Name = "gcRevTxnNo"
         Me.gcRevTxnNo.Visible = True
         Me.gcRevTxnNo.VisibleIndex = 3

@@ -93,8 +93,20 @@ Public Class SalesTests
             Assert.Equal(10, screens.Select(Function(f) f.Parent).Distinct().Count())
             s.Main.CallSalesModuleScreen("ใบเสนอราคา")
             Assert.Same(s.Main.CtrlFrmSalesQuote.Parent, CType(s.Main.Controls.Find("XtraTabControlMain", True).Single(), DevExpress.XtraTab.XtraTabControl).SelectedTabPage)
+            ' Picking, sales return and cash sale loads build their list panels (the columns they caption)
+            ' and stop clearing the document: its blank header row takes a column its scheme lacks.
+            For Each t In {Tuple.Create(CType(s.Main.CtrlFrmSalesPicking, Form), "DocNo", "Sales Picking List No"),
+                           Tuple.Create(CType(s.Main.CtrlFrmSalesReturn, Form), "TxnID", "SO. Return No."),
+                           Tuple.Create(CType(s.Main.CtrlFrmCashSales, Form), "strItemCode", "WOR No.")}
+                Assert.Contains("'" & t.Item2 & "'", LoadStop(t.Item1).Message)
+                Assert.Contains(t.Item3, CType(CType(t.Item1.Controls.Find("gcTxnList", True).Single(), DevExpress.XtraGrid.GridControl).MainView, DevExpress.XtraGrid.Views.Grid.GridView).Columns.Cast(Of DevExpress.XtraGrid.Columns.GridColumn).Select(Function(c) c.Caption))
+            Next
         End Using
     End Sub
+
+    Private Shared Function LoadStop(screen As Form) As Exception
+        Return Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("OnLoad", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {EventArgs.Empty})).InnerException
+    End Function
 
     ' J27: the quotation tab opens from the sales tree; its save numbers the quotation and writes
     ' header, revision and lines; confirm marks the revision confirmed.
