@@ -332,7 +332,7 @@ Partial Public Class XtraFrmInvoiceNo
     Private Const GCT_LHS_CREATED_DATE As String = "Created Date"
     Private Const GCT_LHS_MODIFIED_BY As String = "Modified By"
     Private Const GCT_LHS_MODIFIED_DATE As String = "Modified Date"
-    Private Const ITEM_BASE_UOM As String = "ItemBaseUOM"
+    Private Const ITEM_BASE_UOM As String = "UOM"
     Private Const INDEX_ITEM_CODE As String = "ItemCode"
     Private Const UNIT_OF_MEASURE As String = "UOM"
     Private Const [MODULE] As String = "SalesInvoiceDetail"
