@@ -495,7 +495,7 @@ Partial Public Class XtraFrmCashSalesOrder
     Private Const TABLE_SALES_PAYSLIP_DETAIL_COL_LOCATION As String = "strLocation"
     Private Const TABLE_SALES_PAYSLIP_DETAIL_COL_BATCHNUMBER As String = "strBatchNo"
     Private Const TABLE_SALES_PAYSLIP_DETAIL_COL_SERIALNUMBER As String = "strSerialNo"
-    Private Const ITEM_CODE As String = "strTxnNo"
+    Private Const ITEM_CODE As String = "strItemCode"
     Private Const IS_CHANGED As String = "bShipToSame"
     Private Const col_attachmentid As String = "intAttachID"
     Private Const GetUnitTypeInfoTable As String = "UOM"

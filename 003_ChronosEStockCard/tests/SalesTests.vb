@@ -94,12 +94,12 @@ Public Class SalesTests
             s.Main.CallSalesModuleScreen("ใบเสนอราคา")
             Assert.Same(s.Main.CtrlFrmSalesQuote.Parent, CType(s.Main.Controls.Find("XtraTabControlMain", True).Single(), DevExpress.XtraTab.XtraTabControl).SelectedTabPage)
             ' Picking, sales return, cash sale and invoice loads build their list panels (the columns they
-            ' caption). Picking and return stop clearing the document: the blank header row takes a column
-            ' its scheme lacks (DocNo, TxnID); the cash sale's blank number goes on to the customer lookup;
-            ' the invoice builds its unit lookup and clears its document.
+            ' caption). Picking, return and cash sale stop clearing the document: the blank header row takes
+            ' a column its scheme lacks (DocNo, TxnID, the quotation scheme's strItemCode); the invoice builds
+            ' its unit lookup and clears its document.
             For Each t In {Tuple.Create(CType(s.Main.CtrlFrmSalesPicking, Form), "'DocNo'", "Sales Picking List No"),
                            Tuple.Create(CType(s.Main.CtrlFrmSalesReturn, Form), "'TxnID'", "SO. Return No."),
-                           Tuple.Create(CType(s.Main.CtrlFrmCashSales, Form), "Common.LookupCustomerBasic", "WOR No."),
+                           Tuple.Create(CType(s.Main.CtrlFrmCashSales, Form), "'strItemCode'", "WOR No."),
                            Tuple.Create(CType(s.Main.CtrlFrmSalesInvoice, Form), "XtraFrmInvoiceNo.AddFormatToGridColumn", "Revision")}
                 Assert.Contains(t.Item2, LoadStop(t.Item1).ToString())
                 Assert.Contains(t.Item3, CType(CType(t.Item1.Controls.Find("gcTxnList", True).Single(), DevExpress.XtraGrid.GridControl).MainView, DevExpress.XtraGrid.Views.Grid.GridView).Columns.Cast(Of DevExpress.XtraGrid.Columns.GridColumn).Select(Function(c) c.Caption))
