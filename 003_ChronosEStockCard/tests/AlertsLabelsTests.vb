@@ -191,6 +191,12 @@ Public Class AlertsLabelsTests
             Assert.Equal("buyer@example.test", link("email"))
             ' The listed item is saved again (the save adds rows, it clears none).
             Assert.Equal(2, Rows(server, "SELECT ItemCode FROM tbl_AlertItem WHERE ItemCode = 'A100' AND Item_ID > 0 AND Alert_ID = " & id).Rows.Count)
+            ' Each layout's customization window opens centred on the screen.
+            Ctl(Of Button)(frm, "cmdShowCustForm").PerformClick()
+            Ctl(Of Button)(frm, "cmdShowCustFormDP").PerformClick()
+            For Each lyc In {"lycMain", "lycSummary"}
+                Assert.Equal(FormStartPosition.CenterScreen, Ctl(Of DevExpress.XtraLayout.LayoutControl)(frm, lyc).CustomizationForm.StartPosition)
+            Next
             ' Saved, the module closes without asking.
             Assert.Empty(Answering(AddressOf frm.Close))
         End Using

@@ -654,10 +654,11 @@ Namespace DevExpress.XtraLayout
                 Return Appearance.Control
             End Get
         End Property
-        ''' <summary>No customization form is shown; this is Nothing.</summary>
+        Private _customization As Form
+        ''' <summary>The open customization window (it lists the hidden items), or Nothing.</summary>
         Public ReadOnly Property CustomizationForm As Form
             Get
-                Return Nothing
+                Return If(_customization Is Nothing OrElse _customization.IsDisposed, Nothing, _customization)
             End Get
         End Property
         Public ReadOnly Property OptionsView As New OptionsView
@@ -712,10 +713,21 @@ Namespace DevExpress.XtraLayout
             RequestLayout()
         End Sub
         Public Sub ShowCustomizationForm()
+            If CustomizationForm Is Nothing Then
+                _customization = New Form With {.Text = "Customization", .FormBorderStyle = FormBorderStyle.SizableToolWindow, .ShowInTaskbar = False, .Size = New Size(220, 300)}
+                Dim list As New ListBox With {.Dock = DockStyle.Fill}
+                For Each i In HiddenItems : list.Items.Add(If(String.IsNullOrEmpty(i.Text), i.Name, i.Text)) : Next
+                _customization.Controls.Add(list)
+            End If
+            _customization.Owner = FindForm()
+            _customization.Show()
+            _customization.BringToFront()
             RaiseEvent ShowCustomization(Me, EventArgs.Empty)
         End Sub
         Public Sub HideCustomizationForm()
+            If CustomizationForm Is Nothing Then Return
             RaiseEvent HideCustomization(Me, EventArgs.Empty)
+            _customization.Close()
         End Sub
         ''' <summary>Layout files are not kept: saving writes nothing, restoring keeps the designed layout.</summary>
         Public Sub SaveLayoutToXml(path As String)
