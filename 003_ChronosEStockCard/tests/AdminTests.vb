@@ -483,7 +483,8 @@ Public Class AdminTests
     End Sub
 
     ' J59: the export wizard writes the checked columns of a table its catalogue (tblGLTable,
-    ' tblGLColumn) offers to a CSV file, header (database column names) first; the catalogue and its table are seeded.
+    ' tblGLColumn) offers to a file, header (database column names) first; clicked through with the first file type and
+    ' table as shown (plain text, comma between fields); the catalogue and its table are seeded.
     <Fact>
     Public Sub ExportWritesTheCheckedColumnsToCsv()
         Using session = ProgramSession.Start()
@@ -491,13 +492,10 @@ Public Class AdminTests
             session.Execute("INSERT INTO cat VALUES ('B', 'Bolts, steel', 2); INSERT INTO cat VALUES ('A', 'Anchors', 1)")
             session.Execute("INSERT INTO tblGLTable (tbl_code, desc_en, cat_code, sort_order, is_active) VALUES ('cat', 'Categories', 'M', 1, '1')")
             session.Execute("INSERT INTO tblGLColumn (col_tablecode, col_dbname, desc_en, col_recnum, col_expose, is_active) VALUES ('cat', 'cat_code', 'Code', 1, 1, '1'), ('cat', 'cat_desc', 'Description', 2, 1, '1')")
-            Dim file = IO.Path.Combine(session.Server.DataFolder, "categories.csv")
+            Dim file = IO.Path.Combine(session.Server.DataFolder, "categories.txt")
             Using answers As New DialogAnswer(DialogResult.OK)
                 Dim frm As New XtraFrmExport
                 frm.Show()
-                Dim fileTypes = CType(M(frm, "lstboxFileType"), DevExpress.XtraEditors.ListBoxControl)
-                fileTypes.SelectedIndex = fileTypes.Items.IndexOf("Comma Separated Value (Windows)")
-                CType(M(frm, "lstboxTable"), DevExpress.XtraEditors.ListBoxControl).SelectedIndex = 0
                 M(frm, "cmdNext").PerformClick()
                 M(frm, "cmdNext").PerformClick()
                 M(frm, "chkAll").Checked = True

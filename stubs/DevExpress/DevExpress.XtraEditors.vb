@@ -1856,6 +1856,11 @@ Namespace DevExpress.XtraEditors
         Public Property SortOrder As SortOrder
         Public Property ToolTip As String
         Public Property ItemAutoHeight As Boolean
+        ''' <summary>In single selection the focused item is the selected one: shown with items and none picked, the first is.</summary>
+        Protected Overrides Sub OnVisibleChanged(e As EventArgs)
+            MyBase.OnVisibleChanged(e)
+            If Visible AndAlso SelectionMode = SelectionMode.One AndAlso SelectedIndex < 0 AndAlso Items.Count > 0 Then SelectedIndex = 0
+        End Sub
     End Class
 
     Public Class ImageListBoxControl
