@@ -77,7 +77,7 @@ Partial Public Class XtraFrmGoodsReturn
             ' copy is handed to the link below.
             mDtAttachment = dsAttachment.Tables(0).Copy
         Else
-            mDtAttachment.Rows.Clear()
+            TempAttachment.Rows.Clear()
         End If
         PopulateAttachmentAndLink(HyperLinkEditAttachment, mDtAttachment.Copy)
         PopulateConvertToInfo()

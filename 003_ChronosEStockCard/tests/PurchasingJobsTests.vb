@@ -248,6 +248,21 @@ Public Class PurchasingJobsTests
             Dim rev = ret.MasterRow.intRevTxnNo
             Assert.Equal(rev, CInt(session.Scalar("SELECT RevTxnNo FROM eStockCard_PurchaseReturn WHERE TxnNo = @p0", ret.MasterRow.strTxnNo)))
             Assert.Equal(2.0, CDbl(session.Scalar("SELECT ReturnQty FROM eStockCard_PurchaseReturn_rev_release_Det WHERE RevTxnNo = @p0 AND ItemCode = 'BOLT'", rev)))
+            ' picked in the return tab's list: its lines stop at the line number no detail query returns
+            ' (XtraFrmGoodsReturn.4.vb:120); with none, its (empty) attachments load
+            Dim main = MainWindow()
+            main.CallPurchaseModuleScreen(New XtraUserCtrlPurchaseMenu().Controls.Find("cmdGoodsReturn", True)(0).Text)
+            Application.DoEvents()
+            Dim screen = main.CtrlFrmGoodsReturn
+            Dim load = GetType(XtraFrmGoodsReturn).GetMethod("GetTxnMasterRow", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Dim picked As New DataTable : picked.Columns.AddRange({New DataColumn("gr_no"), New DataColumn("rev_txn_no"), New DataColumn("PoNo")})
+            picked.Rows.Add(ret.MasterRow.strTxnNo, rev, "PO-1")
+            Dim halt = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() load.Invoke(screen, {picked.Rows(0)}))
+            Assert.Contains("'No' does not belong", halt.InnerException.Message)
+            session.Execute("DELETE FROM eStockCard_PurchaseReturn_rev_release_Det WHERE RevTxnNo = @p0", rev)
+            load.Invoke(screen, {picked.Rows(0)})
+            Assert.Equal(0, CType(GetType(XtraFrmGoodsReturn).GetProperty("TempAttachment", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataTable).Rows.Count)
+            screen.FindForm().Dispose()
 
         End Using
     End Sub
