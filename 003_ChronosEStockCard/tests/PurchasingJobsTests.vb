@@ -407,6 +407,7 @@ Public Class PurchasingJobsTests
                 screen.FindForm().Dispose()
             Next
             Assert.Equal({"XtraFrmAddAttachment", "XtraFrmAddAttachment", "XtraFrmAddAttachment", "XtraFrmAdvancedSearchP", "XtraFrmAddAttachment", "XtraFrmAdvancedSearchP", "XtraFrmAddAttachment"}, boxes.Texts.Where(Function(t) t.StartsWith("XtraFrm")))
+            Assert.DoesNotContain(boxes.Texts, Function(t) t.Contains("PurchasePaymentDetail")) ' the payment's custom field captions are read
             Assert.Contains(failures, Function(f) f.Message.Contains("'POTxnNo' does not belong to table TB_GOODS_RECEIVING_MASTER") AndAlso f.StackTrace.Contains("ClearGridDetail"))
         End Using
         RemoveHandler Application.ThreadException, recordFailure

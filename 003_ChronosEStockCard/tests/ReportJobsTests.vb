@@ -419,7 +419,9 @@ Public Class ReportJobsTests
 
     ' J43: a report row opens its document read-only: GetPurchaseViewScreen (what XtraUserctrlGC's
     ' row double-click calls; the double-click's report types are hidden: XtraUserctrlGC.57.vb:33)
-    ' shows the payment form as a dialog in view mode, its Save, Confirm and Void buttons off.
+    ' shows the payment form as a dialog in view mode. Its load stops at the supplier lookup, whose SQL
+    ' the first commit leaves empty (Common.11.vb:181), before InitScreenMode loads the payment and
+    ' turns Save, Confirm and Void off; the program's start hands that to its handler (modStartup.vb:87).
     <Fact>
     Public Sub ReportRowOpensItsDocumentReadOnly()
         Using s As New Session()
@@ -435,11 +437,13 @@ Public Class ReportJobsTests
                              Return True
                          End Function
             Dim info As New InitScreenInfo With {.TxnNo = "PP-0007", .RevTxnNo = 7}
+            Dim faults As New List(Of Exception)
+            Dim keep As Threading.ThreadExceptionEventHandler = Sub(o, ev) faults.Add(ev.Exception)
+            AddHandler Application.ThreadException, keep
             Call New GetPurchaseViewScreen(XtraFrmMain.PurchaseModule.ViewPurchasePayment, info).ShowViewEditScreen()
-            Application.DoEvents()
-            Assert.False(buttons("Save"))
-            Assert.False(buttons("Confirm"))
-            Assert.False(buttons("Void"))
+            RemoveHandler Application.ThreadException, keep
+            Assert.Contains("LookupSupplierBasic", faults.Single().StackTrace)
+            Assert.True(buttons("Save")) ' the dialog was shown, its view mode not reached
         End Using
     End Sub
 

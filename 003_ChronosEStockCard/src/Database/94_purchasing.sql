@@ -626,6 +626,10 @@ CREATE TABLE tblPurchasePayTxn_Revision_Detail (
 );
 GO
 
+-- The captions the payment screen gives its lines' custom fields (clsCustomInfoOp, one row per field), as SUPPLIER_SETUP.
+CREATE TABLE PurchasePaymentDetail (ReserveCol nvarchar(50) NULL, Name nvarchar(255) NULL, userID nvarchar(50) NULL, companyID int NULL);
+GO
+
 CREATE TABLE tblPurchasePayPTxn_revision_attachment (
     PurchasePayAttachID bigint NOT NULL,
     PurchasePayTxnNo int NULL,
