@@ -7,7 +7,6 @@ Partial Public Class XtraFrmGoodsReceiving
 
 #Region "Variable"
 
-    Dim dsGR As DataSet
     Dim dsItemDetail As DataSet
     Dim mintRevNo As Integer
     Dim mstrTxnNo As String

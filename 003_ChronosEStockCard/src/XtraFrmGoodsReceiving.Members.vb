@@ -317,6 +317,12 @@ Partial Public Class XtraFrmGoodsReceiving
             Return mdsTxn
         End Get
     End Property
+    ''' <summary>The same header, as the more-info link and the ship-to box name it.</summary>
+    Private ReadOnly Property dsGR As DataSet
+        Get
+            Return mdsTxn
+        End Get
+    End Property
     ''' <summary>The note's attachments, as the link and the closing name them.</summary>
     Private Property dtAttachment As DataTable
         Get

@@ -365,7 +365,7 @@ Public Class PurchasingJobsTests
     ' and hands the files back to it (the links kept tables of their own that nothing created). The
     ' return's and the bill's advanced search fill the criteria their list search reads (they were
     ' three objects each, the dialog's never created) and the return's ship-to box writes the
-    ' header's columns. The receiving tab's list on the left takes its designer's columns; its load
+    ' header's columns; the receiving's More Info opens on the note's header (its own set was never set). The receiving tab's list on the left takes its designer's columns; its load
     ' then stops at the header table built with other column names (XtraFrmGoodsReceiving.4.vb:292).
     <Fact>
     Public Sub AttachmentLinksHandTheirFilesToTheSaveAndTheReturnsAdvancedSearchFillsItsCriteria()
@@ -379,7 +379,7 @@ Public Class PurchasingJobsTests
                                      Dim files = CType(dialog, XtraFrmAddAttachment).AttachmentInfo.dtAttachment
                                      If Not files.Columns.Contains("FileName") Then files.Columns.Add("FileName")
                                      Dim row = files.NewRow() : row("FileName") = "offer.pdf" : files.Rows.Add(row)
-                                 Else
+                                 ElseIf TypeOf dialog Is XtraFrmAdvancedSearchP Then
                                      CType(dialog.GetType().GetField("m_CriteriaInfo", flags).GetValue(dialog), clsResultAdvancedSearchPurchase).CreatorUser = "clerk"
                                  End If
                              End Sub
@@ -393,6 +393,7 @@ Public Class PurchasingJobsTests
                 Click(screen, "HyperLinkEditAttachment_Click")
                 Dim saved = CType(If(screen.GetType().GetField(entry(1), flags)?.GetValue(screen), screen.GetType().GetProperty(entry(1), flags).GetValue(screen)), DataTable)
                 Assert.Equal("offer.pdf", CStr(saved.Rows.Cast(Of DataRow).Single()("FileName")))
+                If TypeOf screen Is XtraFrmGoodsReceiving Then Click(screen, "HyperLinkAddMoreInfo_Click") ' opens on the note's header
                 If TypeOf screen Is XtraFrmGoodsReturn OrElse TypeOf screen Is XtraFrmPurchaseBill Then
                     Click(screen, "cmdASearch_Click")
                     Assert.Equal("clerk", CType(screen.GetType().GetProperty(If(TypeOf screen Is XtraFrmGoodsReturn, "objAdvanceSearch", "m_FormInformation"), flags).GetValue(screen), clsResultAdvancedSearchPurchase).CreatorUser)
@@ -406,7 +407,7 @@ Public Class PurchasingJobsTests
                 End If
                 screen.FindForm().Dispose()
             Next
-            Assert.Equal({"XtraFrmAddAttachment", "XtraFrmAddAttachment", "XtraFrmAddAttachment", "XtraFrmAdvancedSearchP", "XtraFrmAddAttachment", "XtraFrmAdvancedSearchP", "XtraFrmAddAttachment"}, boxes.Texts.Where(Function(t) t.StartsWith("XtraFrm")))
+            Assert.Equal({"XtraFrmAddAttachment", "XtraFrmAddAttachment", "XtraFrmCustAddMoreInfo", "XtraFrmAddAttachment", "XtraFrmAdvancedSearchP", "XtraFrmAddAttachment", "XtraFrmAdvancedSearchP", "XtraFrmAddAttachment"}, boxes.Texts.Where(Function(t) t.StartsWith("XtraFrm")))
             Assert.DoesNotContain(boxes.Texts, Function(t) t.Contains("PurchasePaymentDetail")) ' the payment's custom field captions are read
             Assert.Contains(failures, Function(f) f.Message.Contains("'POTxnNo' does not belong to table TB_GOODS_RECEIVING_MASTER") AndAlso f.StackTrace.Contains("ClearGridDetail"))
         End Using
