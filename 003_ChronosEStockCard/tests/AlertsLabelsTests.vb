@@ -196,6 +196,7 @@ Public Class AlertsLabelsTests
             Ctl(Of Button)(frm, "cmdShowCustFormDP").PerformClick()
             For Each lyc In {"lycMain", "lycSummary"}
                 Assert.Equal(FormStartPosition.CenterScreen, Ctl(Of DevExpress.XtraLayout.LayoutControl)(frm, lyc).CustomizationForm.StartPosition)
+                Ctl(Of DevExpress.XtraLayout.LayoutControl)(frm, lyc).HideCustomizationForm()
             Next
             ' Saved, the module closes without asking.
             Assert.Empty(Answering(AddressOf frm.Close))
