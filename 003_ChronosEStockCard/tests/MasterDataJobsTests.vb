@@ -39,7 +39,7 @@ Public Class MasterDataJobsTests
     ''' (message boxes are closed, their texts kept in messages).
     ''' </summary>
     Private Shared Sub WhileModal(press As Action, act As Action(Of Form), messages As List(Of String))
-        Dim seen As New HashSet(Of Form)
+        Dim seen As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)()) ' only the windows the press opens
         Dim ticker As New System.Windows.Forms.Timer With {.Interval = 50}
         AddHandler ticker.Tick, Sub()
                                    For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList()
