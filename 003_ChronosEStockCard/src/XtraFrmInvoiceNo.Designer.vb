@@ -804,7 +804,7 @@ Partial Class XtraFrmInvoiceNo
         Me.gcDelete.Visible = True
         Me.gcDelete.VisibleIndex = 1
         Me.gcItem.Caption = "Item"
-        Me.gcItem.FieldName = "Item"
+        Me.gcItem.FieldName = "ItemCode"
         Me.gcItem.Name = "gcItem"
         Me.gcItem.Visible = True
         Me.gcItem.VisibleIndex = 2
@@ -814,7 +814,7 @@ Partial Class XtraFrmInvoiceNo
         Me.gcItemDesc.Visible = True
         Me.gcItemDesc.VisibleIndex = 3
         Me.gcItemUOM.Caption = "Item UOM"
-        Me.gcItemUOM.FieldName = "ItemUOM"
+        Me.gcItemUOM.FieldName = "UOM"
         Me.gcItemUOM.Name = "gcItemUOM"
         Me.gcItemUOM.Visible = True
         Me.gcItemUOM.VisibleIndex = 4
