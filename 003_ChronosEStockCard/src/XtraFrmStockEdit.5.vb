@@ -13,9 +13,7 @@ Partial Public Class XtraFrmStockEdit
     Inherits DevExpress.XtraEditors.XtraForm
 
 #Region "Members"
-    Private mds As DataSet
     Private dsAllTxn As DataSet
-    Private mds_Report As DataSet
     Private strLCT As String
     Private strITEM As String
     Private strSERIAL As String
