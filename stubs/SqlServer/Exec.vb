@@ -902,7 +902,7 @@ Public Class Exec
         Next
         Dim probe As New List(Of Tok)(tk.GetRange(0, listStart))
         Dim fns As New List(Of String)
-        For Each part In Translator.SplitArgs(tk, listStart, fromIdx)
+        For Each part In items
             Dim s = part.Item1, e = part.Item2
             If probe.Count > listStart Then probe.Add(New Tok(TokKind.Op, ","))
             Dim a = s, fn As String = Nothing
