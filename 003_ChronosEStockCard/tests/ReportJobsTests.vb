@@ -393,7 +393,9 @@ Public Class ReportJobsTests
     End Sub
 
     ' J42: a sales return's print (XtraFrmSalesReturn) previews the return with its lines: the lines the
-    ' save writes (SalesReturn_SLRRRD) are the ones the preview reads (view SaleRetDetail).
+    ' save writes (SalesReturn_SLRRRD) are the ones the preview reads (view SaleRetDetail). The first
+    ' layout of a new database is the one chosen (its id is not the selector's 1, "the default
+    ' document"); Cancel in the selector previews nothing.
     <Fact>
     Public Sub SalesReturnPreviewShowsItsLines()
         Using s As New Session()
@@ -401,13 +403,17 @@ Public Class ReportJobsTests
             s.Program.Execute("INSERT INTO SalesReturn_SLRRRD (intRevTxnNo, strTxnNo, Sono, strItemCode, strItemDesc, DeliveredQty, ReturnedQty, UOM, Reason, [Action]) VALUES (5, 'SR 5', 'SO 1', 'BOLT', 'Bolt', 4, 2, 'PCS', 'Broken', 'Restock')")
             Dim layout As New IO.MemoryStream
             Call New XtraRptSalesReturn().SaveLayout(layout)
-            s.Program.Execute("INSERT INTO report (document, type, layout) VALUES ('Plain', 'SalesReturn', NULL), ('Return slip', 'SalesReturn', @p0)", layout.ToArray())
+            s.Program.Execute("INSERT INTO report (document, type, layout) VALUES ('Return slip', 'SalesReturn', @p0)", layout.ToArray())
+            Dim choice = "Cancel"
             s.OnDialog = Function(f)
                              If Not TypeOf f Is XtraFrmDocSelector Then Return False
-                             All(f).OfType(Of RadioButton).Single(Function(r) r.Text = "Return slip").Checked = True
-                             Press(f, "Ok")
+                             If choice <> "Cancel" Then All(f).OfType(Of RadioButton).Single(Function(r) r.Text = choice).Checked = True
+                             Press(f, If(choice = "Cancel", "Cancel", "Ok"))
                              Return True
                          End Function
+            Assert.True(New clsPreviewSetting().PrintPrevieweStockCardReport(clsPreviewSetting.ReportTypeEnum.SalesReturn, "5", s.Main.LookAndFeel))
+            Assert.Empty(s.Messages)
+            choice = "Return slip"
             Call New clsPreviewSetting().PrintPrevieweStockCardReport(clsPreviewSetting.ReportTypeEnum.SalesReturn, "5", s.Main.LookAndFeel)
 
             Dim preview = s.Messages.Last()

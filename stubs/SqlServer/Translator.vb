@@ -1046,6 +1046,7 @@ Public Class Translator
         Dim cols As New List(Of String)
         Dim tableCons As New List(Of String)
         Dim identityCol As String = Nothing
+        Dim identitySeed As Long = 1
         Dim pkCols As List(Of String) = Nothing
         Dim colDefs As New List(Of (String, ColumnDef))
         For Each d In defs
@@ -1064,7 +1065,7 @@ Public Class Translator
             End If
             If tk(s).IsWord("FOREIGN", "CHECK", "INDEX", "PERIOD") Then Continue For
             Dim cd = ColumnDefinition(tk, s, e, False)
-            If cd.IsIdentity Then identityCol = cd.Name
+            If cd.IsIdentity Then identityCol = cd.Name : identitySeed = cd.Seed
             If cd.IsPk AndAlso pkCols Is Nothing Then pkCols = New List(Of String) From {cd.Name}
             colDefs.Add((cd.Name, cd))
         Next
@@ -1087,7 +1088,9 @@ Public Class Translator
             tableCons.Add("UNIQUE (" & Q(pkCols(0)) & ")")
         End If
         cols.AddRange(tableCons)
-        Return "CREATE " & If(isTemp, "TEMP ", "") & "TABLE " & Q(name) & " (" & String.Join(", ", cols) & ")"
+        ' IDENTITY(seed, 1): the first row takes the seed (AUTOINCREMENT goes on from sqlite_sequence)
+        Dim seed = If(identitySeed <> 1 AndAlso Not isTemp, "; INSERT INTO sqlite_sequence (name, seq) VALUES ('" & name.Replace("'", "''") & "', " & (identitySeed - 1) & ")", "")
+        Return "CREATE " & If(isTemp, "TEMP ", "") & "TABLE " & Q(name) & " (" & String.Join(", ", cols) & ")" & seed
     End Function
 
     Private Shared Function ParenNames(tk As List(Of Tok), s As Integer, e As Integer) As List(Of String)
@@ -1106,6 +1109,7 @@ Public Class Translator
         Public Name As String
         Public Sql As String
         Public IsIdentity As Boolean
+        Public Seed As Long = 1
         Public IsPk As Boolean
         Public HasDefault As Boolean
         Public NotNull As Boolean
@@ -1150,6 +1154,7 @@ Public Class Translator
             If t.IsWord("IDENTITY") Then
                 cd.IsIdentity = True
                 k += 1
+                If k + 1 < e AndAlso tk(k).IsOp("(") AndAlso tk(k + 1).Kind = TokKind.Num Then cd.Seed = CLng(tk(k + 1).Text)
                 If k < e AndAlso tk(k).IsOp("(") Then k = MatchParen(tk, k, e) + 1
                 Continue While
             End If
