@@ -53,7 +53,7 @@ Partial Public Class Common
 
     ''' <summary>Master tables the common search opens.</summary>
     Public NotInheritable Class TABLE
-        Public Const msSupplier As String = "Supplier"
+        Public Const msSupplier As String = XtraFrmCommonSearch.strSupplierSearchType
     End Class
 
     ''' <summary>Privilege codes of the purchasing screens (Privileges.Code).</summary>

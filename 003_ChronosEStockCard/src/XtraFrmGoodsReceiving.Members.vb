@@ -393,7 +393,7 @@ Partial Public Class XtraFrmGoodsReceiving
     Private Const SEARCH_GRN As String = SearchPOorGRN.SearchGRN
     Private Const SEARCH_PURCHASE_ORDER As String = SearchPOorGRN.SearchPO
     Private NotInheritable Class SearchType
-        Public Const SearchSupplier As String = "Supplier"
+        Public Const SearchSupplier As String = XtraFrmCommonSearch.strSupplierSearchType
         Public Const SearchSupplierCode As String = "SuppCode"
     End Class
     Private NotInheritable Class POPFromList

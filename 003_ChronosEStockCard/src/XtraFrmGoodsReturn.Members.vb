@@ -369,7 +369,7 @@ Partial Public Class XtraFrmGoodsReturn
     Private Const TXN_GRT As String = "GRT"
     Private Const strNewTxn As String = TXN_GR
     Private Const strEditTxn As String = TXN_GRT
-    Private Const SEARCH_TYPE_SUPPLIER As String = "Supplier"
+    Private Const SEARCH_TYPE_SUPPLIER As String = XtraFrmCommonSearch.strSupplierSearchType
     Private Const SEARCH_CAPTION_SUPPLIER As String = "Supplier"
     Private Const frm_GOODSRETURN As String = "Goods Return"
 

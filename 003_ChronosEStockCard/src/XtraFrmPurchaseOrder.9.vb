@@ -361,7 +361,7 @@ Partial Public Class XtraFrmPurchaseOrder
     'Select supplier from common search screen
     Private Sub cmdSupplierFil_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSupplierFil.Click
         Dim objResult As SearchRecordResult
-        objResult = XtraFrmCommonSearch.SearchRecordResults("Supplier", "Supplier", False)
+        objResult = XtraFrmCommonSearch.SearchRecordResults(XtraFrmCommonSearch.strSupplierSearchType, "Supplier", False)
         If objResult.bStatus Then
             ' Only a single selected code is accepted. No selection or several selections leave
             ' the supplier unchanged.

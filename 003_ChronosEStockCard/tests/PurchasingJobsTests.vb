@@ -414,6 +414,48 @@ Public Class PurchasingJobsTests
         RemoveHandler Application.ThreadException, recordFailure
     End Sub
 
+    ' The supplier pick of each tab (J37-J41) lists the suppliers the supplier editor wrote (T_Supplier,
+    ' a view over them) for the search type every tab now passes (the dialog's "SUPPLIER"; four tabs
+    ' passed "Supplier", which lists nothing) and hands the chosen one to the tab's supplier box. The
+    ' supplier's details are then read by LookupSupplier, whose SQL the first commit leaves empty
+    ' (Common.11.vb:262).
+    <Fact>
+    Public Sub SupplierPickOfEachTabHandsTheChosenSupplierToItsSupplierBox()
+        Dim failures As New List(Of Exception)
+        Dim recordFailure As Threading.ThreadExceptionEventHandler = Sub(o, ev) failures.Add(ev.Exception)
+        AddHandler Application.ThreadException, recordFailure
+        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Using session = ProgramSession.Start(), boxes As New MessageBoxes
+            session.Execute("INSERT INTO Chronos_Supplier (strSuppCode, strSuppName, intCompanyID, intStatusID) VALUES ('S1', 'Supplier One', @p0, 1)", Globals.g_CompanyID)
+            session.Execute("INSERT INTO Chronos_Supplier (strSuppCode, strSuppName, intCompanyID, intStatusID) VALUES ('S2', 'Other Company', @p0, 1)", Globals.g_CompanyID + 1)
+            Dim listed As New List(Of String)
+            boxes.OnDialog = Sub(dialog)
+                                 If TypeOf dialog Is XtraFrmCommonSearch Then
+                                     CType(dialog.GetType().GetProperty("txtKeyword", flags).GetValue(dialog), Control).Text = "S"
+                                     dialog.GetType().GetMethod("doSearch", flags).Invoke(dialog, Nothing)
+                                     Dim list = CType(dialog.GetType().GetProperty("chklist", flags).GetValue(dialog), CheckedListBox)
+                                     listed.AddRange(list.Items.Cast(Of Object).Select(Function(i) i.ToString()))
+                                     list.SetSelected(1, True)
+                                     Click(dialog, "cmdAccept_Click")
+                                 End If
+                             End Sub
+            For Each entry In {"cmdPO", "cmdGoodsReceive", "cmdGoodsReturn", "cmdPurchaseBill", "cmdPurchasePayment"}
+                Dim main = MainWindow()
+                main.CallPurchaseModuleScreen(New XtraUserCtrlPurchaseMenu().Controls.Find(entry, True)(0).Text)
+                Application.DoEvents()
+                Dim screen As Form = If(CType(main.CtrlFrmPurchaseOrder, Form), If(CType(main.CtrlFrmGoodsReceiving, Form),
+                    If(CType(main.CtrlFrmGoodsReturn, Form), If(CType(main.CtrlFrmPurchaseBill, Form), main.CtrlFrmPurchasePayment))))
+                Dim halt = Record.Exception(Sub() Click(screen, "cmdSupplierFil_Click"))
+                Assert.Contains("LookupSupplier", halt.InnerException.StackTrace)
+                Assert.Equal("S1", CStr(CType(screen.GetType().GetProperty("glkSupplier", flags).GetValue(screen), DevExpress.XtraEditors.GridLookUpEdit).EditValue))
+                screen.FindForm().Dispose()
+            Next
+            Assert.Equal(5, boxes.Texts.Where(Function(t) t = "XtraFrmCommonSearch").Count)
+            Assert.Equal({"---", "S1 | Supplier One"}, listed.Take(2))
+        End Using
+        RemoveHandler Application.ThreadException, recordFailure
+    End Sub
+
     ' J39, J40, J41 from their screens: the return, bill and payment buttons of the purchase menu
     ' open their tabs; Save with no supplier chosen (the supplier lookup's SQL is blank in the first
     ' commit, Common.11.vb:181) is refused by each screen's own check and writes nothing.

@@ -102,6 +102,12 @@ CREATE TABLE purchasemasterdetail (
 );
 GO
 
+-- The suppliers as the supplier pick of each purchase screen lists them (XtraFrmCommonSearch,
+-- Common.LookupSupplierbyKeyword: code and name first): those the supplier editor writes.
+CREATE VIEW T_Supplier AS
+SELECT strSuppCode AS SupplierCode, strSuppName AS SupplierName, intSupplierID AS SupplierID, intCompanyID AS CompanyID FROM Chronos_Supplier;
+GO
+
 -- The supplier's items and last purchase price (written by each order line).
 CREATE TABLE supplieritem (
     ItemCode nvarchar(50) NOT NULL,
