@@ -155,7 +155,7 @@ Partial Public Class XtraFrmAlertModule
         ' Negative handles, such as the new-item row, have no data row to check.
         If e.RowHandle < 0 Then Exit Sub
 
-        Dim filteredRows() As DataRow = AlertEmailMasterDataSet.Tables(0).Select("EMAIL_ADDRESS = " & SqlQuote(gvEmail.GetRowCellValue(e.RowHandle, "EMAIL").ToString) & " AND NAME = " & SqlQuote(gvEmail.GetRowCellValue(e.RowHandle, "NAME").ToString))
+        Dim filteredRows() As DataRow = AlertEmailMasterDataSet.Tables(0).Select("EMAIL_ADDRESS = " & SqlQuote(gvEmail.GetRowCellValue(e.RowHandle, "EMAIL").ToString) & " AND NAME = " & SqlQuote(gvEmail.GetRowCellValue(e.RowHandle, "USERID").ToString))
         ' The duplicate is only reported and the row selected. The row is still accepted.
         If filteredRows.Length > 0 Then
             DevExpress.XtraEditors.XtraMessageBox.Show(LookAndFeel, My.Resources.msg_0056, My.Resources.Msg_Title_DUPLICATE_VALUE, MessageBoxButtons.OK, MessageBoxIcon.Information)

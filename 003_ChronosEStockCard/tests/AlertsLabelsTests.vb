@@ -204,7 +204,8 @@ Public Class AlertsLabelsTests
     End Sub
 
     ' J50: the alert module opened in its tab from the utilities tree shows each event's
-    ' activation in its check column, where a click switches it; Delete removes the ticked event with its rows, and Close asks
+    ' activation in its check column, where a click switches it; a recipient edited to an address
+    ' already saved for the event is reported; Delete removes the ticked event with its rows, and Close asks
     ' before it drops a parameter typed but not saved.
     <Fact>
     Public Sub AlertEventIsDeletedAndTheModuleTabClosed()
@@ -216,6 +217,7 @@ Public Class AlertsLabelsTests
             host.Show()
             Exec(server, "INSERT INTO tbl_Alert (Activate, EventCode, EventName, CreatorUserID, Status_ID, Company_ID) VALUES (1, 'Item', 'Item stock', 'admin', 1, 1)")
             Exec(server, "INSERT INTO tbl_AlertParameter (Alert_ID, Parameter1, Status_ID, Company_ID) VALUES (1, 5, 1, 1)")
+            Exec(server, "INSERT INTO tbl_AlertUserEmailLink (Alert_ID, userid, email, Status_ID, Company_ID) VALUES (1, 'buyer', 'buyer@example.test', 1, 1)")
             main.CallSettingsScreen("String_FrmMain_tvRC_ndAlert_nd16_Text")
             Dim frm = MasterDataJobsTests.Member(Of XtraFrmAlertModule)(main, "frmAlertModule")
             Dim events = CType(Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcAlertSum").MainView, DevExpress.XtraGrid.Views.Grid.GridView)
@@ -225,6 +227,10 @@ Public Class AlertsLabelsTests
             GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(cells, {New DataGridViewCellEventArgs(0, 0)})
             Assert.False(CBool(Rows(server, "SELECT Activate FROM tbl_Alert").Rows(0)(0)))
             Assert.Equal("5", Ctl(Of DevExpress.XtraEditors.TextEdit)(frm, "txtParameter").Text)
+            Dim mails = CType(Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcAlertEmail").MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+            mails.FocusedRowHandle = 0
+            mails.SetRowCellValue(0, "EMAIL", "buyer@example.test")
+            Assert.Equal(1, Answering(Sub() mails.UpdateCurrentRow()).Count)
             Answering(Sub() Ctl(Of Button)(frm, "cmdDeleteEvent").PerformClick(), reply:=DialogResult.Yes)
             Assert.Equal(0, Rows(server, "SELECT COUNT(*) FROM tbl_Alert WHERE Company_ID = 1").Rows(0)(0))
             Assert.Equal(0, Rows(server, "SELECT COUNT(*) FROM tbl_AlertParameter").Rows(0)(0))
