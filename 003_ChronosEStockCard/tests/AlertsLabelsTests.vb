@@ -251,7 +251,8 @@ Public Class AlertsLabelsTests
     End Sub
 
     ' J54: the label reprint (the utilities tree's reprint node), by item, lists the item's stock on
-    ' hand ticked, and Print lays out the label assigned to the reprint for each ticked row.
+    ' hand ticked, and Print lays out the label assigned to the reprint for each ticked row; its
+    ' serial search lists the serials on hand.
     <Fact>
     Public Sub StockLabelsAreListedAndReprinted()
         Using session = ProgramSession.Start()
@@ -292,6 +293,20 @@ Public Class AlertsLabelsTests
             stock = CType(Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcStockInfo").MainView, DevExpress.XtraGrid.Views.Grid.GridView)
             Assert.Equal(1, stock.RowCount)
             Assert.Equal("SN1", stock.GetRowCellValue(0, "LabelCode"))
+            ' The serial search lists each serial with its item, and the ticked one fills the serial box.
+            Dim listed As String() = Nothing
+            Answering(Sub() Ctl(Of Button)(frm, "cmdMultiSerialNo").PerformClick(),
+                      onScreen:=Sub(search)
+                                    Ctl(Of Control)(search, "txtKeyword").Text = "SN"
+                                    search.GetType().GetMethod("doSearch", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(search, Nothing)
+                                    Dim found = Ctl(Of CheckedListBox)(search, "chklist")
+                                    listed = found.Items.Cast(Of Object).Select(Function(o) o.ToString()).ToArray()
+                                    found.SetItemChecked(0, False)
+                                    found.SetItemChecked(1, True)
+                                    Ctl(Of Button)(search, "cmdAccept").PerformClick()
+                                End Sub)
+            Assert.Equal("SN1 | A100", listed(1))
+            Assert.Equal("SN1", Ctl(Of DevExpress.XtraEditors.GridLookUpEdit)(frm, "glkSerial").Properties.NullText)
             frm.Close()
         End Using
     End Sub

@@ -135,7 +135,11 @@ FROM StockTable WHERE Status = 0;
 GO
 
 -- A serial with all it carries (Common.LookupSerialCompleteInfo, which the transfer's confirm reads): the stock on hand.
-CREATE VIEW vw_SerialNumberComplete AS SELECT * FROM StockTable;
+-- The serial and its item come first: the common search's serial list (LookupSerialNobyKeyword) shows columns 0 and 1.
+CREATE VIEW vw_SerialNumberComplete AS
+SELECT SerialNo, ItemCode, CompanyID, Created, CustomField1, CustomField2, CustomField3, CustomField4, CustomField5, ExpDate, ID,
+       ItemUOM, LastModified, LastTxnNo, LastTxnType, LocationCode, Quantity, Status
+FROM StockTable;
 GO
 
 -- Ledger of the stock OUT postings per serial.
