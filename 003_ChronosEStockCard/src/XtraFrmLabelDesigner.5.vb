@@ -9,7 +9,12 @@ Partial Public Class XtraFrmLabelDesigner
     ''' strings.
     ''' </summary>
     Private FormMode As String
-    Private RecordRow As DataRow    'record which is selected from the listview
+    ''' <summary>The record selected in the label summary's list (the row it hands over as FocusedRow).</summary>
+    Private ReadOnly Property RecordRow As DataRow
+        Get
+            Return FocusedRow
+        End Get
+    End Property
 
     Private oDataSetFormatInfo As New DataSet
     ''' <summary>

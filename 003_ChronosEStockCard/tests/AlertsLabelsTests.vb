@@ -353,7 +353,7 @@ Public Class AlertsLabelsTests
     ' J53: the label summary (the utilities tree's label node: StartInitScreen) lists the company's
     ' designed labels and, on the right, each label under the operation it prints for; ">>" on a
     ' label links it to that operation and Save writes the link, which the printing engine then
-    ' finds for the operation. With no label yet, the screen builds its own empty operations list
+    ' finds for the operation; Modify opens the designer on the selected label. With no label yet, the screen builds its own empty operations list
     ' and "<<" asks for a highlighted row.
     <Fact>
     Public Sub LabelSummaryLinksTheLabelToItsOperation()
@@ -380,6 +380,20 @@ Public Class AlertsLabelsTests
             operations = CType(Ctl(Of DevExpress.XtraGrid.GridControl)(again, "gridctrloperationLabel").MainView, DevExpress.XtraGrid.Views.Grid.GridView)
             Assert.Equal("ITEMREPRINT", operations.GetRowCellValue(0, "OPERATION"))
             Assert.Equal("STOCKLBL", operations.GetRowCellValue(0, "LABEL_NAME"))
+            ' Modify opens the designer on the label selected in the list: a name changed there is a
+            ' change the designer's close asks about.
+            library.SelectRow(0)
+            Dim renamed As Boolean
+            Dim asked = Answering(Sub() Ctl(Of Button)(again, "cmdEditLabel").PerformClick(), reply:=DialogResult.No,
+                                  onScreen:=Sub(designer)
+                                                Dim name = Ctl(Of Control)(designer, "txtLabelName")
+                                                name.Text = "OTHERLBL"
+                                                GetType(Control).GetMethod("OnValidated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(name, {EventArgs.Empty})
+                                                renamed = MasterDataJobsTests.Member(Of Boolean)(designer, "bDirtyRecord")
+                                                designer.Close()
+                                            End Sub)
+            Assert.True(renamed)
+            Assert.Single(asked)
             library.FocusedRowHandle = 0
             Ctl(Of Button)(again, "cmdAssignLabel").PerformClick()
             Dim said = Answering(Sub() Ctl(Of Button)(again, "cmdSave").PerformClick())

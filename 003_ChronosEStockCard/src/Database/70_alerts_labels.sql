@@ -85,7 +85,10 @@ GO
 -- LookupLabelFormatByLabelName, GetLabelDesignCount).
 CREATE VIEW IN_REPLABEL AS
 SELECT intLabelID AS LabelID, strLabelName AS LABEL_NAME, strOperation AS DISPLAY_NAME, strLabelDesc AS LABEL_DESC,
-       dtLastModified AS LAST_MODIFIED, UPPER(strLabelName) AS dispname, intCompanyID AS CompanyID
+       dtLastModified AS LAST_MODIFIED, UPPER(strLabelName) AS dispname, intCompanyID AS CompanyID,
+       -- the printer its design was saved for (the designer compares it when opened on the label)
+       (SELECT MAX(f.strPrinterName) FROM CPLABELLIBRARYFORMAT f WHERE f.strName = CPLABELLIBRARYMaster.strLabelName
+        AND f.intCompanyID = CPLABELLIBRARYMaster.intCompanyID) AS PRINTER_NAME
 FROM CPLABELLIBRARYMaster;
 GO
 
