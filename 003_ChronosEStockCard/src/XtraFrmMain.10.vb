@@ -801,6 +801,20 @@ Partial Public Class XtraFrmMain
                     XtraTabControlMain.TabPages.Remove(XtraTabControlMain.SelectedTabPage)          'Close TabPage
                 End If
 
+            ElseIf .SelectedTabPage Is TpLabelSummary Then
+                frmLabelSummary.Close()
+                If frmLabelSummary.IsDisposed Then
+                    frmLabelSummary = Nothing
+                    XtraTabControlMain.TabPages.Remove(XtraTabControlMain.SelectedTabPage)          'Close TabPage
+                End If
+
+            ElseIf .SelectedTabPage Is tbAlertConfiguration Then
+                frmAlertConfiguration.Close()
+                If frmAlertConfiguration.IsDisposed Then
+                    frmAlertConfiguration = Nothing
+                    XtraTabControlMain.TabPages.Remove(XtraTabControlMain.SelectedTabPage)          'Close TabPage
+                End If
+
             ElseIf .SelectedTabPage Is XtraTabPageReportDesignerCenter Then
                 frmReportDesignerCenter.Close()
                 If frmReportDesignerCenter.IsDisposed Then

@@ -150,6 +150,32 @@ Public Class AlertsLabelsTests
         End Using
     End Sub
 
+    ' J49, J53: the alert settings and label summary tabs close from the main window's tab close
+    ' and open again from their tree nodes.
+    <Fact>
+    Public Sub AlertSettingsAndLabelSummaryTabsOpenAgainAfterTheyAreClosed()
+        Using session = ProgramSession.Start()
+            Dim main = MasterDataJobsTests.LogIn(session)
+            Dim tabs = CType(GetType(XtraFrmMain).GetProperty("XtraTabControlMain", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(main), DevExpress.XtraTab.XtraTabControl)
+            Dim host As New Form
+            host.Controls.Add(tabs)
+            host.Show()
+            Dim nodeText = CStr(GetType(XtraFrmMain).Assembly.GetType("Chronos.EStockCard.My.Resources.Resources").GetProperty("String_FrmMain_tvUtil_ndBarcode_nd20_Text", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing))
+            For Each screen In {New With {.Open = CType(Sub() main.CallSettingsScreen("String_FrmMain_tvRC_ndAlert_nd24_Text"), Action), .Field = "frmAlertConfiguration"},
+                                New With {.Open = CType(Sub() GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, {New TreeNode(nodeText)}), Action), .Field = "frmLabelSummary"}}
+                For Each time In {1, 2}
+                    screen.Open.Invoke()
+                    Dim frm = MasterDataJobsTests.Member(Of Form)(main, screen.Field)
+                    Assert.Same(frm.Parent, tabs.SelectedTabPage)
+                    main.XtraTabControlMain_CloseButtonClick(tabs, EventArgs.Empty)
+                    Assert.True(frm.IsDisposed)
+                    Assert.Equal(0, tabs.TabPages.Count)
+                Next
+            Next
+            host.Dispose()
+        End Using
+    End Sub
+
     ' J50: in the alert module (the utilities tree's alert node) an event is picked from the
     ' catalogue; its limit and the users' addresses picked from the address book are saved for it.
     <Fact>
