@@ -5,7 +5,6 @@ Imports DevExpress.Utils
 Partial Public Class XtraFrmSalesQuotation
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Dim mintQuotationID As Integer
 
 
     Private Sub cmdMultipleServices_Click(ByVal sender As Object, ByVal e As EventArgs) _
@@ -37,15 +36,15 @@ Partial Public Class XtraFrmSalesQuotation
     End Sub
 
     Private Sub cmdPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdPrint.Click
-        ' Printing is skipped for -1, meaning no quotation ID is held.
-        If mintQuotationID = -1 Then Exit Sub
+        ' Printing is skipped for -1, meaning no quotation is saved yet.
+        If intRevNo = -1 Then Exit Sub
         Me.Cursor = Cursors.WaitCursor
         Dim oPreviewSetting As New clsPreviewSetting
 
 
         'Print Report
         If (oPreviewSetting.PrintPrevieweStockCardReport(clsPreviewSetting.ReportTypeEnum.SalesQuote, _
-                                                               mintQuotationID.ToString(), _
+                                                               intRevNo.ToString(), _
                                                                Me.LookAndFeel) = False) Then
             ' The cursor is restored before the error box so the message is not shown under a wait
             ' cursor.

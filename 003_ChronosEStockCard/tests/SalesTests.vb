@@ -17,6 +17,8 @@ Public Class SalesTests
         Public ReadOnly Main As XtraFrmMain
         Public ReadOnly Messages As New List(Of String)
         Public Answer As DialogResult = DialogResult.Yes
+        ''' <summary>Answers a dialog other than a message box (True: answered); others are cancelled, their type kept.</summary>
+        Public OnDialog As Func(Of Form, Boolean)
         Private WithEvents Closer As New Timer With {.Interval = 50}
 
         Public Sub New()
@@ -60,6 +62,9 @@ Public Class SalesTests
                     Dim text = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                     Messages.Add(If(text Is Nothing, f.Text, CStr(text.GetValue(f))))
                     f.DialogResult = Answer
+                ElseIf f.Modal AndAlso Not (OnDialog IsNot Nothing AndAlso OnDialog(f)) Then
+                    Messages.Add(f.GetType().Name)
+                    f.DialogResult = DialogResult.Cancel
                 End If
             Next
         End Sub
@@ -70,6 +75,15 @@ Public Class SalesTests
             Program.Dispose()
         End Sub
     End Class
+
+    Private Shared Function Descendants(owner As Control) As IEnumerable(Of Control)
+        Return owner.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(Descendants(c)))
+    End Function
+
+    ''' <summary>Clicks a control of a screen that is not shown (PerformClick needs a shown, enabled button).</summary>
+    Private Shared Sub Click(c As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
+    End Sub
 
     Private Shared Sub Dump(s As Session)
         Console.WriteLine(String.Join(vbLf, s.Messages))
@@ -158,7 +172,7 @@ Public Class SalesTests
     ' customer lookup's stripped SQL (Common.11.vb:291). Its Save, given customer, currency, payment term, a
     ' line and the net amount (CalculateNetAmount reads a "NetAmount" summary; the grid defines no
     ' summary on any column, XtraFrmSalesQuotation.8.vb:259), writes the quotation with the line's
-    ' price and total and says so.
+    ' price and total and says so; then Print previews it.
     <Fact>
     Public Sub QuotationScreenSavesItsLines()
         Using s As New Session()
@@ -172,12 +186,39 @@ Public Class SalesTests
                 Next
                 CType(screen.GetType().GetField("dsSOItem", flags).GetValue(screen), DataSet).Tables(0).Rows.Add(Nothing, "BOLT", 4, "PCS", 5, 0, 20, 20)
                 screen.Controls.Find("txtNetAmount", True).Single().Text = "20"
+                Click(screen.Controls.Find("cmdPrint", True).Single()) ' not saved yet: nothing to print
+                Assert.DoesNotContain("XtraFrmDocSelector", s.Messages)
                 Dim save = CType(screen.Controls.Find("cmdSave", True).Single(), DevExpress.XtraEditors.SimpleButton)
                 save.PerformClick()
                 Assert.Contains("Msg_COM_SAVE_OK", s.Messages)
                 Dim line = s.Rows("SELECT strItemCode, dblItemPrice, dblLineTotal FROM SQuote_Tran_Rev_Rel_MItemDetail_aue").Rows(0)
                 Assert.Equal({"BOLT", "5", "20"}, line.ItemArray.Select(Function(v) CStr(v)).ToArray())
                 Assert.Equal("C1", CStr(s.Rows("SELECT strCustCode FROM SQuote_Tran_Rev_aue").Rows(0)(0)))
+
+                ' Print previews the saved revision (it read a quotation ID that nothing set, so an unsaved
+                ' quotation printed too): the template choice opens, the chosen template previews with the
+                ' company heading (its lines: GetTableForReportPreview asks the quotation's class for type
+                ' QT, which its queries do not take: documents).
+                s.Exec("INSERT INTO report (document, type, layout) VALUES ('Plain', 'SalesQuotation', NULL)")
+                Dim layout As New IO.MemoryStream
+                Call New XtraRptSalesQuotation().SaveLayout(layout)
+                s.Program.Execute("INSERT INTO report (document, type, layout) VALUES ('Quote', 'SalesQuotation', @p0)", layout.ToArray())
+                Dim shown As New List(Of String)
+                s.OnDialog = Function(f)
+                                 shown.Add(f.GetType().Name & ": " & String.Join("|", Descendants(f).Select(Function(c) c.Text)))
+                                 If TypeOf f Is XtraFrmDocSelector Then
+                                     Descendants(f).OfType(Of RadioButton).Single(Function(r) r.Text = "Quote").Checked = True
+                                     Click(Descendants(f).OfType(Of Button).Single(Function(r) r.Text = "Ok"))
+                                 Else
+                                     f.DialogResult = DialogResult.Cancel
+                                 End If
+                                 Return True
+                             End Function
+                Click(screen.Controls.Find("cmdPrint", True).Single())
+                Assert.Equal(2, shown.Count)
+                Assert.StartsWith("XtraFrmDocSelector", shown(0))
+                Assert.Contains("Sales Quotation", shown(1))
+                Assert.Contains(ProgramSession.CompanyName, shown(1))
             Finally
                 Dump(s)
             End Try
