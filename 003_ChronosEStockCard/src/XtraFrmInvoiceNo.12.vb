@@ -16,7 +16,6 @@ Partial Public Class XtraFrmInvoiceNo
 #Region " Declaration "
     Dim dsSetBindSourceCustAddInfo As DataSet
     Dim oSalesInvoiceInfo As DataSet
-    Dim RevTxnNo As Integer
     Private oSearchResult As clsResultAdvancedSearchSales
     Private oThread As clsDataLookupThread
     Private strSelectedStatus As String
@@ -341,13 +340,13 @@ Partial Public Class XtraFrmInvoiceNo
         If XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_COM_SO_VOID, My.Resources.Msg_Title_QUES, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then
             Exit Sub
         End If
-        ' With RevTxnNo at -1 nothing is voided and no message is shown, even after the user
+        ' With intRevNo at -1 nothing is voided and no message is shown, even after the user
         ' confirmed.
-        If Not RevTxnNo = -1 Then
+        If Not intRevNo = -1 Then
             Dim oSalesInvoice As clsNewSalesInvoice
             Dim oVoid As VoidInfo = New VoidInfo()
             oVoid.strTxnNo = strTxnNo
-            oVoid.intRevTxnNo = RevTxnNo
+            oVoid.intRevTxnNo = intRevNo
             oVoid.strType = "Invoicing"
             oSalesInvoice = New clsNewSalesInvoice(oAppVar)
 

@@ -13,9 +13,6 @@ Partial Public Class XtraFrmInvoiceNo
     Private dsMaster As DataSet
     Private dsQueryLHS As DataSet
 
-    Private IntCurrentRevNo As Integer
-    Private strCurrentTxnNo As String
-    Private strRevisionNo As String
 
     Private ConvertToInfo As SalesModuleConvertToInfo
 
@@ -141,7 +138,7 @@ Partial Public Class XtraFrmInvoiceNo
         Dim CheckRevisionInfo As New CheckRevisionInfo
         CheckRevisionInfo.intCompanyID = EnterpriseID
         CheckRevisionInfo.intRevTxnNo = -1
-        CheckRevisionInfo.strTxnNo = strCurrentTxnNo
+        CheckRevisionInfo.strTxnNo = strTxnNo
         CheckRevisionInfo.strRevisionNo = txtRevision.Text.Trim
         CheckRevisionInfo.strType = My.Resources.DB_TABLE_SALESINVOICE
         '4. Call The Form and return the Revision User Selected
@@ -157,7 +154,7 @@ Partial Public Class XtraFrmInvoiceNo
     ''' </summary>
     Protected Sub GetRevision(ByVal _RevisionInfo As CheckRevisionInfo)
         '5. Check if didn't change revision
-        If _RevisionInfo.strRevisionNo.ToUpper.Trim.Equals(strRevisionNo.ToUpper.Trim) Then Exit Sub
+        If _RevisionInfo.strRevisionNo.ToUpper.Trim.Equals(strRevNo.ToUpper.Trim) Then Exit Sub
         Dim objSalesComm As New SalesComm(Terminal.DBConnection)
         ' 6. Check if is valid revision
         If Not objSalesComm.IsValidRevision(_RevisionInfo) Then
@@ -168,7 +165,7 @@ Partial Public Class XtraFrmInvoiceNo
         ' NewRow takes the list's schema but is never added to the table. It only carries the
         ' transaction number and revision key into GetTxnMasterRow.
         Dim dr As DataRow = Me.dsQueryLHS.Tables(0).NewRow
-        dr(My.Resources.COL_TXNNO) = strCurrentTxnNo
+        dr(My.Resources.COL_TXNNO) = strTxnNo
         dr(My.Resources.COL_REVNO) = _RevisionInfo.intRevTxnNo
 
         ' Get The Txn Master Row
@@ -199,7 +196,7 @@ Partial Public Class XtraFrmInvoiceNo
         ConvertToInfo.AlreadyConvert = False
         ConvertToInfo.StrSONO = Me.txtSoNo.Text.Trim
         ConvertToInfo.FromTxnNo = Me.txtTxnNo.Text.Trim
-        ConvertToInfo.FromRevNo = Me.IntCurrentRevNo
+        ConvertToInfo.FromRevNo = Me.intRevNo
         ConvertToInfo.FromType = My.Resources.DB_TABLE_SALESINVOICE
         ConvertToInfo.ToType = ""
     End Sub
@@ -208,16 +205,16 @@ Partial Public Class XtraFrmInvoiceNo
     ''' A revision number of -1 means no saved invoice is loaded, so there is nothing to confirm.
     ''' </summary>
     Protected Sub ConfirmTxn()
-        If IntCurrentRevNo = -1 Then Exit Sub
+        If intRevNo = -1 Then Exit Sub
 
-        If clsNewSalesInvoice.IsSalesInvoiceStillOpen(Terminal.DBConnection, Me.IntCurrentRevNo) = False Then
+        If clsNewSalesInvoice.IsSalesInvoiceStillOpen(Terminal.DBConnection, Me.intRevNo) = False Then
             XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_SI_NOT_OPEN, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
 
         Dim ConfirmInfo As New ConfirmInfo
-        ConfirmInfo.strTxnNo = strCurrentTxnNo
-        ConfirmInfo.intRevTxnNo = IntCurrentRevNo
+        ConfirmInfo.strTxnNo = strTxnNo
+        ConfirmInfo.intRevTxnNo = intRevNo
         ConfirmInfo.strType = My.Resources.DB_TABLE_SALESINVOICE
         ConfirmInfo.UserID = Terminal.globaluser.UserID
         ConfirmInfo.intCompanyID = EnterpriseID
@@ -253,7 +250,7 @@ Partial Public Class XtraFrmInvoiceNo
             Dim CheckRevisionInfo As New CheckRevisionInfo
             CheckRevisionInfo.intCompanyID = EnterpriseID
             CheckRevisionInfo.intRevTxnNo = -1
-            CheckRevisionInfo.strTxnNo = strCurrentTxnNo
+            CheckRevisionInfo.strTxnNo = strTxnNo
             CheckRevisionInfo.strRevisionNo = txtRevision.Text.Trim
             CheckRevisionInfo.strType = My.Resources.DB_TABLE_SALESINVOICE
             Me.GetRevision(CheckRevisionInfo)
@@ -268,10 +265,10 @@ Partial Public Class XtraFrmInvoiceNo
     Private Sub HyperLinkEditAttachment_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles HyperLinkEditAttachment.Click
         Dim AttachmentCheck As New CheckAttachmentInfo
         AttachmentCheck.intCompanyID = EnterpriseID
-        AttachmentCheck.intRevTxnNo = IntCurrentRevNo
+        AttachmentCheck.intRevTxnNo = intRevNo
         AttachmentCheck.strRevisionNo = txtRevision.Text.Trim
         AttachmentCheck.strType = My.Resources.DB_TABLE_SALESINVOICE
-        AttachmentCheck.strTxnNo = strCurrentTxnNo
+        AttachmentCheck.strTxnNo = strTxnNo
         AttachmentCheck.TxnStatus = txtStatus.Text.Trim
         AttachmentCheck.dtAttachment = dtAttachment.Copy()
 
@@ -301,7 +298,7 @@ Partial Public Class XtraFrmInvoiceNo
 
         Select Case CType(sender, ToolStripMenuItem).Tag.ToString
             Case DB_TABLE_SALESDELIVERYORDER
-                If clsNewSalesInvoice.IsInvoiceFullyDeliver(Terminal.DBConnection, EnterpriseID, IntCurrentRevNo.ToString) Then
+                If clsNewSalesInvoice.IsInvoiceFullyDeliver(Terminal.DBConnection, EnterpriseID, intRevNo.ToString) Then
                     XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_SI_INVOICE_FULLY_DELIVER, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
                 End If
@@ -309,7 +306,7 @@ Partial Public Class XtraFrmInvoiceNo
                     XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_SI_ALLOCATED_ALL_INVOICE, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
                 End If
-                If clsNewSalesInvoice.IsInvoiceAlreadyConvertFromDOBefore(Terminal.DBConnection, EnterpriseID, IntCurrentRevNo.ToString) Then
+                If clsNewSalesInvoice.IsInvoiceAlreadyConvertFromDOBefore(Terminal.DBConnection, EnterpriseID, intRevNo.ToString) Then
                     XtraMessageBox.Show(Me.LookAndFeel, myResources.DO_HAS_INVOICE_EXIST_BEFORE, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
                 End If
@@ -425,10 +422,10 @@ Partial Public Class XtraFrmInvoiceNo
     ''' message is shown.
     ''' </summary>
     Private Sub cmdPrint_Click(sender As System.Object, e As System.EventArgs) Handles cmdPrint.Click
-        If IntCurrentRevNo = -1 Then Exit Sub
+        If intRevNo = -1 Then Exit Sub
         Me.Cursor = Cursors.WaitCursor
         Dim objClsReport As New clsPreviewSetting
-        If Not objClsReport.PrintPrevieweStockCardReport(clsPreviewSetting.ReportTypeEnum.Invoice, IntCurrentRevNo.ToString, LookAndFeel) Then
+        If Not objClsReport.PrintPrevieweStockCardReport(clsPreviewSetting.ReportTypeEnum.Invoice, intRevNo.ToString, LookAndFeel) Then
             Me.Cursor = Cursors.Default
             XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_REPORT_SETTING_ISSUE, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Else

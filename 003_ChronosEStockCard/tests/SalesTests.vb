@@ -509,7 +509,8 @@ Public Class SalesTests
         End Using
     End Sub
 
-    ' J33: the invoice tab's Void (the type its class handles, "Invoicing") marks the revision's
+    ' J33: the invoice tab's Confirm and Void take the open invoice (intRevNo, strTxnNo: the ones its
+    ' save fills). Void (the type its class handles, "Invoicing") marks the revision's
     ' rows deleted; the class then commits a transaction it never began (clsNewSalesInvoice.7.vb:29,
     ' given SQL no server runs), and its Catch's rollback fails the same way up to the screen.
     <Fact>
@@ -518,7 +519,15 @@ Public Class SalesTests
             s.Main.CallSalesModuleScreen("บันทึกขายพร้อมใบกำกับภาษี")
             s.Exec("INSERT INTO tblInvoiceTxn (Rev_TXN_NO, RecordStatus) VALUES (5, 'A')")
             Dim screen = s.Main.CtrlFrmSalesInvoice
-            screen.GetType().GetField("RevTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, 5)
+            For Each field In {"intRevNo:5", "strTxnNo:INV 5"}
+                Dim f = screen.GetType().GetField(field.Split(":"c)(0), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                f.SetValue(screen, Convert.ChangeType(field.Split(":"c)(1), f.FieldType))
+            Next
+            ' Confirm takes the open invoice (it read a revision of its own that nothing set): past its
+            ' open check, the class is handed DB_TABLE_SALESINVOICE where it takes "Invoicing".
+            s.Exec("INSERT INTO tb_SIV2SI (fld_RevTxnNo, fld_Status) VALUES (5, '4')")
+            Click(screen.Controls.Find("cmdConfirm", True).Single())
+            Assert.Equal({"Msg_COM_CONFIRM_FAILED"}, s.Messages)
             Dim void = CType(screen.Controls.Find("cmdVoid", True).Single(), DevExpress.XtraEditors.SimpleButton)
             Assert.Contains("ROLLBACK", Assert.Throws(Of SqlClient.SqlException)(Sub() void.PerformClick()).Message)
             Assert.Equal("D", CStr(s.Rows("SELECT RecordStatus FROM tblInvoiceTxn WHERE Rev_TXN_NO = 5").Rows(0)(0)))
