@@ -11,10 +11,6 @@ Partial Public Class XtraFrmSalesDeliveryOrder
 
     Private dsTransaction As DataSet
     Private dsTxnList As DataSet
-    ''' <summary>
-    ''' -1 means no saved revision is loaded. Void and confirm do nothing in that state.
-    ''' </summary>
-    Private intRevTxnNo As Integer
     Private revisionNo As String
     Private dtAttachment As DataTable
     Private bnlConvertToInfo As SalesModuleConvertToInfo

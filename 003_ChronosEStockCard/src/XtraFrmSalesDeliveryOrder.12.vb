@@ -4,7 +4,6 @@ Imports Chronos.EStockCard.clsConvertTo
 Partial Public Class XtraFrmSalesDeliveryOrder
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Dim molDRV38GY As Integer    'Store DeliveryOrderToken
     Dim bln As SalesModuleConvertToInfo
 
     Private Sub ConvertToMenuStripItem_Click(ByVal sender As Object, ByVal e As EventArgs)

@@ -12,7 +12,6 @@ Partial Public Class XtraFrmSalesDeliveryOrder
     Dim m_dsUOM As DataSet
     Dim m_dsListing As DataSet
 
-    Dim iRevTxnNo As Integer
     Dim strTxnNo As String
     Dim strRevisionNo As String
     Dim m_dtAttachment As DataTable

@@ -192,6 +192,31 @@ Partial Public Class XtraFrmSalesDeliveryOrder
             Return m_nCurrentRevTxnNo
         End Get
     End Property
+    ''' <summary>
+    ''' -1 means no saved revision is loaded. Void and confirm do nothing in that state. The save
+    ''' (iRevTxnNo), void, confirm and convert (intRevTxnNo) and print (molDRV38GY) read it.
+    ''' </summary>
+    Private Property intRevTxnNo As Integer
+        Get
+            Return m_nCurrentRevTxnNo
+        End Get
+        Set(ByVal value As Integer)
+            m_nCurrentRevTxnNo = value
+        End Set
+    End Property
+    Private Property iRevTxnNo As Integer
+        Get
+            Return m_nCurrentRevTxnNo
+        End Get
+        Set(ByVal value As Integer)
+            m_nCurrentRevTxnNo = value
+        End Set
+    End Property
+    Private ReadOnly Property molDRV38GY As Integer
+        Get
+            Return m_nCurrentRevTxnNo
+        End Get
+    End Property
     ''' <summary>The advanced search's criteria.</summary>
     Private Property __AdvancedSearchOption As clsResultAdvancedSearchSales
         Get

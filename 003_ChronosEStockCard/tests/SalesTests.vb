@@ -433,12 +433,21 @@ Public Class SalesTests
 
                 Dim screen = s.Main.CtrlFrmSalesDeliveryOrder
                 Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
-                screen.GetType().GetField("intRevTxnNo", flags).SetValue(screen, rev)
-                screen.GetType().GetField("strTxnNo", flags).SetValue(screen, no)
+                ' The tab's confirm and print take the revision its save keeps (iRevTxnNo; void, confirm,
+                ' convert and print read it under other names): none while new, then the saved one.
+                screen.GetType().GetMethod("InitNewTransactionValue", flags).Invoke(screen, Nothing)
                 s.Messages.Clear()
-                CType(screen.Controls.Find("cmdConfirm", True).Single(), DevExpress.XtraEditors.SimpleButton).PerformClick()
-                Assert.Contains("Msg_COM_CONFIRM_FAILED", s.Messages)
-                Assert.DoesNotContain("This document is confirmed.", s.Messages)
+                For Each button In {"cmdConfirm", "cmdPrint"}
+                    Click(screen.Controls.Find(button, True).Single())
+                Next
+                Assert.Empty(s.Messages)
+                screen.GetType().GetProperty("iRevTxnNo", flags).SetValue(screen, rev)
+                screen.GetType().GetField("strTxnNo", flags).SetValue(screen, no)
+                For Each button In {"cmdConfirm", "cmdPrint"}
+                    Click(screen.Controls.Find(button, True).Single())
+                Next
+                Assert.StartsWith("Incorrect syntax", s.Messages(0)) ' the confirm's given INSERT PUR_SDR
+                Assert.Equal({"Msg_COM_CONFIRM_FAILED", "XtraFrmDocSelector"}, s.Messages.Skip(1))
             Finally
                 Dump(s)
             End Try
