@@ -241,8 +241,6 @@ Partial Public Class XtraFrmPackList
 
     End Sub
 
-    Dim intSalesID As Integer
-
     ''' <summary>
     ''' All columns are untyped and hold strings. The names must match those written in
     ''' SetHeaderData.

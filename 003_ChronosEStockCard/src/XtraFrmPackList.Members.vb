@@ -203,6 +203,12 @@ Partial Public Class XtraFrmPackList
             Return m_intCurrentRevisionTxnNo
         End Get
     End Property
+    ''' <summary>The revision Print previews; -1 means there is none.</summary>
+    Private ReadOnly Property intSalesID As Integer
+        Get
+            Return m_intCurrentRevisionTxnNo
+        End Get
+    End Property
     ''' <summary>The packing list number the confirm, revision and attachment calls send.</summary>
     Private ReadOnly Property m_strLastTransaction As String
         Get
