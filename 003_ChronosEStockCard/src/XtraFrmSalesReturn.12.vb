@@ -19,11 +19,6 @@ Partial Public Class XtraFrmSalesReturn
     ''' Every search calls Tables.Clear on this set, so it must be created before any search runs.
     ''' </summary>
     Dim dsAllTxnInfo As DataSet
-    ''' <summary>
-    ''' -1 is checked in VoidTxn to skip voiding.
-    ''' </summary>
-    Dim intRevTxnNo As Integer
-    Dim strOrgTxnNo As String
     Dim clsResultAdvancedSearch As clsResultAdvancedSearchSales
 
     ''' <summary>

@@ -8,9 +8,6 @@ Partial Public Class XtraFrmSalesReturn
 
     Private dsTxnAddress As DataSet
     Private dsTxnMaster As DataSet
-    Private m_CurrentRevisionNo As Integer
-    Private m_CurrentTxnNo As String
-    Private m_CurrentRevisionText As String
 
     Private oConvertToInfo As SalesModuleConvertToInfo
 

@@ -230,6 +230,38 @@ Partial Public Class XtraFrmSalesReturn
             m_intRevTxnNo = value
         End Set
     End Property
+    ''' <summary>The open revision as the void (-1: nothing to void), confirm, convert, print and attachment read it.</summary>
+    Private ReadOnly Property intRevTxnNo As Integer
+        Get
+            Return m_intRevTxnNo
+        End Get
+    End Property
+    Private ReadOnly Property m_CurrentRevisionNo As Integer
+        Get
+            Return m_intRevTxnNo
+        End Get
+    End Property
+    Private ReadOnly Property m_intTxnIDForUpd As Integer
+        Get
+            Return m_intRevTxnNo
+        End Get
+    End Property
+    ''' <summary>The open return number as the void, confirm and revision checks read it.</summary>
+    Private ReadOnly Property strOrgTxnNo As String
+        Get
+            Return m_strTxnNo
+        End Get
+    End Property
+    Private ReadOnly Property m_CurrentTxnNo As String
+        Get
+            Return m_strTxnNo
+        End Get
+    End Property
+    Private ReadOnly Property m_CurrentRevisionText As String
+        Get
+            Return m_strRevisionNo
+        End Get
+    End Property
     Private Property rev As String
         Get
             Return m_strRevisionNo

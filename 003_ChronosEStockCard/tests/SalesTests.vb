@@ -518,6 +518,25 @@ Public Class SalesTests
                 Assert.False(r.Save())
                 Assert.Equal(1, CInt(s.Rows("SELECT COUNT(*) FROM SaleRetMaster").Rows(0)(0)))
                 Assert.Empty(s.Messages)
+
+                ' The tab's print, confirm and void take the open return the save fills (RevTxnNo,
+                ' TxnNo; three pieces read copies nothing set): nothing while new.
+                Dim screen = s.Main.CtrlFrmSalesReturn
+                Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                screen.GetType().GetMethod("InitNewTransactionValue", flags).Invoke(screen, Nothing)
+                For Each button In {"cmdPrint", "cmdConfirm"}
+                    Click(screen.Controls.Find(button, True).Single())
+                Next
+                Assert.Empty(s.Messages)
+                screen.GetType().GetProperty("RevTxnNo", flags).SetValue(screen, rev)
+                screen.GetType().GetProperty("TxnNo", flags).SetValue(screen, "SR 1")
+                For Each button In {"cmdPrint", "cmdConfirm"}
+                    Click(screen.Controls.Find(button, True).Single())
+                Next
+                ' Print opens the template choice; Confirm's open check reads SalesReturn columns of
+                ' another design (active_flag, Revision, PrevTxnNo: clsNewSalesReturn.vb:197) and finds
+                ' the return closed.
+                Assert.Equal({"XtraFrmDocSelector", "Msg_SalesTxnndThereafterClosed"}, s.Messages.Where(Function(m) Not m.StartsWith("Fail to load customize label")))
             Finally
                 Dump(s)
             End Try
