@@ -9,9 +9,6 @@ Partial Public Class XtraFrmNewSalesOrder
     Private dsSO As DataSet
     Private ds As DataSet
 
-    Private RevTxnNo As Integer
-    Private TxnNo As String
-    Private Revision As String
     Private dtAttachment As DataTable
     Private ConvertToInfo As SalesModuleConvertToInfo
 #End Region

@@ -13,7 +13,6 @@ Imports DevExpress.XtraGrid.Columns
 Partial Public Class XtraFrmNewSalesOrder
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Private RGkYrWYUt8 As Integer
     Private j4lYyAIN4D As String
 
     Private Sub cmdASearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdASearch.Click

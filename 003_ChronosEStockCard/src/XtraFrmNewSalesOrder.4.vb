@@ -15,8 +15,6 @@ Partial Public Class XtraFrmNewSalesOrder
 
     Dim m_dsGeneral As DataSet
 
-    Dim intRevTxnNo As Integer
-
     Dim strTxnNo As String
 
     Dim strStatus As String

@@ -189,6 +189,36 @@ Partial Public Class XtraFrmNewSalesOrder
         End Set
     End Property
     Private m_strRevisioNo As String = String.Empty
+    ''' <summary>The open revision as the clear and the report/convert opening (intRevTxnNo), confirm, convert and attachment (RevTxnNo) and print (RGkYrWYUt8) read it.</summary>
+    Private Property intRevTxnNo As Integer
+        Get
+            Return m_intRevTxnNo
+        End Get
+        Set(ByVal value As Integer)
+            m_intRevTxnNo = value
+        End Set
+    End Property
+    Private ReadOnly Property RevTxnNo As Integer
+        Get
+            Return m_intRevTxnNo
+        End Get
+    End Property
+    Private ReadOnly Property RGkYrWYUt8 As Integer
+        Get
+            Return m_intRevTxnNo
+        End Get
+    End Property
+    ''' <summary>The open order number and revision text as confirm, convert and the revision checks read them.</summary>
+    Private ReadOnly Property TxnNo As String
+        Get
+            Return m_strTxnNo
+        End Get
+    End Property
+    Private ReadOnly Property Revision As String
+        Get
+            Return m_strRevisioNo
+        End Get
+    End Property
     ''' <summary>Status filter of the order list.</summary>
     Private mStatus As String = String.Empty
 

@@ -694,6 +694,20 @@ Public Class SalesTests
                 Dim order As New clsNewSalesOrder(s.Db)
                 order.MasterRow = New clsNewSalesOrder.SalesOrderMasterTable With {.strTxnNo = "", .intCompanyID = s.Co, .intRevTxnNo = -1}
                 Assert.False(order.Save())
+                ' The order tab's print, confirm and convert take the revision the save keeps (m_iRevTxnNo;
+                ' three pieces read copies): none while new (print then stopped in the preview's order query,
+                ' clsNewSalesOrder.5.vb, documents), then the open one, which the confirm checks.
+                Dim screen = s.Main.CtrlFrmSalesOrder
+                Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                screen.GetType().GetMethod("InitNewTransactionValue", flags).Invoke(screen, Nothing)
+                s.Messages.Clear()
+                For Each button In {"cmdPrint", "cmdConfirm"}
+                    Click(screen.Controls.Find(button, True).Single())
+                Next
+                Assert.Empty(s.Messages)
+                screen.GetType().GetProperty("m_iRevTxnNo", flags).SetValue(screen, 7)
+                Click(screen.Controls.Find("cmdConfirm", True).Single())
+                Assert.Equal({"Fail to confirm! The Sales Order already fully process by Delivery Order and Credit Note/Invoice"}, s.Messages) ' no open order 7
                 Dim picking As New clsNewSalesPicking(s.Db)
                 picking.MasterRow = New clsNewSalesPicking.SalesPickingMasterTable With {.strTxnNo = "", .intCompanyID = s.Co, .intRevTxnNo = -1}
                 Assert.Throws(Of SqlClient.SqlException)(Function() picking.Save())
