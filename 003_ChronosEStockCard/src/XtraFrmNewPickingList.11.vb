@@ -6,8 +6,6 @@ Partial Public Class XtraFrmNewPickingList
 
     Dim dsCustomerDetail As DataSet
     Dim dsTxnList As DataSet
-    Private llnPickNo As Integer
-    Private lstrTxnNo As String
     Private objSearchResultAdvanced As clsResultAdvancedSearchSales
 
     Private _thdGetPick As clsDataLookupThread

@@ -14,9 +14,6 @@ Partial Public Class XtraFrmNewPickingList
 #Region "Declarations"
     Private dsCust As DataSet
     Private ds As DataSet
-    Private mintRevisionNo As Integer
-    Private mstrTxnNo As String
-    Private mstrRevisionNo As String
     Private mConvertToInfo As SalesModuleConvertToInfo
     Private mListOfUDF As ArrayList
 

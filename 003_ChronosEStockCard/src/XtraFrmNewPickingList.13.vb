@@ -11,8 +11,6 @@ Partial Public Class XtraFrmNewPickingList
     Inherits DevExpress.XtraEditors.XtraForm
 
 #Region "Global Variable"
-    Dim m_intRevTxnNo As Integer
-    Dim m_strTxnNo As String
     Dim m_tmpAttachment As DataTable
     Dim m_tmpConvertToInfo As SalesModuleConvertToInfo
 #End Region

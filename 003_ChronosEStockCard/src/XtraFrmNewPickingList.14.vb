@@ -6,7 +6,6 @@ Imports DevExpress.XtraEditors.Controls
 Partial Public Class XtraFrmNewPickingList
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Dim m_lngIndex As Int32
 
     ''' <summary>
     ''' Returns 0 when every row passes and -1 at the first failing row, which is focused and

@@ -242,6 +242,48 @@ Partial Public Class XtraFrmNewPickingList
             Return dsCust
         End Get
     End Property
+    ''' <summary>The open revision the save fills (mlRevTxnNo) as void (llnPickNo), convert and reload (mintRevisionNo), confirm and attachment (m_intRevTxnNo) and print (m_lngIndex) read it.</summary>
+    Private ReadOnly Property llnPickNo As Integer
+        Get
+            Return mlRevTxnNo
+        End Get
+    End Property
+    Private ReadOnly Property mintRevisionNo As Integer
+        Get
+            Return mlRevTxnNo
+        End Get
+    End Property
+    Private ReadOnly Property m_intRevTxnNo As Integer
+        Get
+            Return mlRevTxnNo
+        End Get
+    End Property
+    Private ReadOnly Property m_lngIndex As Integer
+        Get
+            Return mlRevTxnNo
+        End Get
+    End Property
+    ''' <summary>The open picking list number and revision text the save fills, under the names the other pieces read.</summary>
+    Private ReadOnly Property lstrTxnNo As String
+        Get
+            Return msTxnNo
+        End Get
+    End Property
+    Private ReadOnly Property mstrTxnNo As String
+        Get
+            Return msTxnNo
+        End Get
+    End Property
+    Private ReadOnly Property m_strTxnNo As String
+        Get
+            Return msTxnNo
+        End Get
+    End Property
+    Private ReadOnly Property mstrRevisionNo As String
+        Get
+            Return msRevisionNo
+        End Get
+    End Property
     Private Const strNewStatus As String = "New"
 #End Region
 

@@ -708,6 +708,19 @@ Public Class SalesTests
                 screen.GetType().GetProperty("m_iRevTxnNo", flags).SetValue(screen, 7)
                 Click(screen.Controls.Find("cmdConfirm", True).Single())
                 Assert.Equal({"Fail to confirm! The Sales Order already fully process by Delivery Order and Credit Note/Invoice"}, s.Messages) ' no open order 7
+                ' The picking tab's print choice (and its void, confirm, convert) take the revision the save
+                ' keeps (mlRevTxnNo; four pieces read copies).
+                Dim picks = s.Main.CtrlFrmSalesPicking
+                Dim printing As ClsPrintingOptionsInfo = Nothing
+                s.OnDialog = Function(f)
+                                 If Not TypeOf f Is XtraFrmSPPrintOptions Then Return False
+                                 printing = CType(f.GetType().GetField("m_PrintingOptionsInfo", flags).GetValue(f), ClsPrintingOptionsInfo)
+                                 f.DialogResult = DialogResult.Cancel
+                                 Return True
+                             End Function
+                picks.GetType().GetField("mlRevTxnNo", flags).SetValue(picks, 9)
+                Click(picks.Controls.Find("cmdPrint", True).Single())
+                Assert.Equal({"9", "PL"}, {printing.RevNo, printing.Type})
                 Dim picking As New clsNewSalesPicking(s.Db)
                 picking.MasterRow = New clsNewSalesPicking.SalesPickingMasterTable With {.strTxnNo = "", .intCompanyID = s.Co, .intRevTxnNo = -1}
                 Assert.Throws(Of SqlClient.SqlException)(Function() picking.Save())
