@@ -14,7 +14,6 @@ Partial Public Class XtraFrmSalesQuotation
 
     Private ds As DataSet
     Private dsTemplate As DataSet
-    Private CurrentRevTxnNo As Integer
     Private CurrentTxnNo As String
     Private CurrentRevision As String
     Private AdvancedSearchResult As clsResultAdvancedSearchSales

@@ -205,6 +205,15 @@ Partial Public Class XtraFrmSalesQuotation
             intTxnNo = value
         End Set
     End Property
+    ''' <summary>The same revision as the clear (-1) and the report/convert opening set it.</summary>
+    Private Property CurrentRevTxnNo As Integer
+        Get
+            Return intTxnNo
+        End Get
+        Set(ByVal value As Integer)
+            intTxnNo = value
+        End Set
+    End Property
     ''' <summary>The open quotation's revision as last saved or loaded.</summary>
     Private Property _CurrentRev As String
         Get

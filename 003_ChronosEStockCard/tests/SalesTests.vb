@@ -219,6 +219,10 @@ Public Class SalesTests
                 Assert.StartsWith("XtraFrmDocSelector", shown(0))
                 Assert.Contains("Sales Quotation", shown(1))
                 Assert.Contains(ProgramSession.CompanyName, shown(1))
+                ' Clear starts a new quotation (its -1 was set under another name): nothing to print.
+                Click(screen.Controls.Find("cmdClear", True).Single())
+                Click(screen.Controls.Find("cmdPrint", True).Single())
+                Assert.Equal(2, shown.Count)
             Finally
                 Dump(s)
             End Try
