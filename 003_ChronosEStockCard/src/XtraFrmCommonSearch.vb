@@ -333,6 +333,8 @@ Partial Public Class XtraFrmCommonSearch
 
     ''' <summary>Search type that lists the suppliers (m_TableName "SUPPLIER").</summary>
     Public Const strSupplierSearchType As String = "SUPPLIER"
+    ''' <summary>Search type that lists the customers (m_TableName "CUSTOMER").</summary>
+    Public Const strCustomerSearchType As String = "CUSTOMER"
 #End Region
 
 End Class

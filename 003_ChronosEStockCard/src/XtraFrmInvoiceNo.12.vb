@@ -298,7 +298,7 @@ Partial Public Class XtraFrmInvoiceNo
     End Sub
 
     Private Sub cmdCustomerFilter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCustomerFilter.Click
-        Dim result As SearchRecordResult = XtraFrmCommonSearch.SearchRecordResults("Customer", "MENU_TXN_SALES_INVOICENO", False)
+        Dim result As SearchRecordResult = XtraFrmCommonSearch.SearchRecordResults(XtraFrmCommonSearch.strCustomerSearchType, "MENU_TXN_SALES_INVOICENO", False)
         ' Only a single selected code is accepted. Cancelling or choosing several leaves the
         ' customer unchanged.
         If (result.bStatus = True AndAlso result.arrCode.Count = 1) Then

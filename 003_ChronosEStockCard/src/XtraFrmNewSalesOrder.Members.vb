@@ -290,7 +290,7 @@ Partial Public Class XtraFrmNewSalesOrder
     Private Const strFTN_TXN_ITEM_LINE As String = "XtraFrmNewSalesOrder_gv"
     Private Const strFTN_TXN_ORD_HDR As String = "XtraFrmNewSalesOrder_lycMain"
     Private Const strFTN_TXN_LIST As String = "XtraFrmNewSalesOrder_GridViewTxnList"
-    Private Const ENTITY_CUSTOMER As String = "Customer"
+    Private Const ENTITY_CUSTOMER As String = XtraFrmCommonSearch.strCustomerSearchType
     ''' <summary>The customer screen's editing mode (XtraFrmCustomer.TableMode) for an edit.</summary>
     Private Const MODE_EDIT As String = "Edit"
     Private Const Msg_COM_VOID_TXN As String = "Void this sales order?"

@@ -455,7 +455,7 @@ Partial Public Class XtraFrmPackList
     End Class
 
     Private NotInheritable Class Tables
-        Public Const TABLE_CUSTOMER As String = "Customer"
+        Public Const TABLE_CUSTOMER As String = XtraFrmCommonSearch.strCustomerSearchType
     End Class
 
     ''' <summary>The customer screen's editing mode for a new customer.</summary>

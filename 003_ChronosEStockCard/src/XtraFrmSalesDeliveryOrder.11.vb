@@ -108,7 +108,7 @@ Partial Public Class XtraFrmSalesDeliveryOrder
     Private Sub GetSelectedCustomer(ByVal c As Object, ByVal e As System.EventArgs) Handles cmdCustomerFilter.Click
         Dim SearchRecordReturn As SearchRecordResult
 
-        SearchRecordReturn = XtraFrmCommonSearch.SearchRecordResults("Customer", "Customer Code", False)
+        SearchRecordReturn = XtraFrmCommonSearch.SearchRecordResults(XtraFrmCommonSearch.strCustomerSearchType, "Customer Code", False)
 
         ' Only a single confirmed selection is taken. A cancelled or multiple selection leaves the
         ' customer unchanged.

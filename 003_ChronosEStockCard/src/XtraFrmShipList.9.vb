@@ -281,7 +281,7 @@ Partial Public Class XtraFrmShipList
 
 #Region "Button"
     Private Sub cmdCustomerFilter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCustomerFilter.Click
-        Dim frm As SearchRecordResult = XtraFrmCommonSearch.SearchRecordResults("Customer", Msg_SO_SEARCH_CUSTOMER, False)
+        Dim frm As SearchRecordResult = XtraFrmCommonSearch.SearchRecordResults(XtraFrmCommonSearch.strCustomerSearchType, Msg_SO_SEARCH_CUSTOMER, False)
         If frm.bStatus = True Then
             ' Only a single selection is applied. Picking none or several leaves the customer
             ' unchanged.

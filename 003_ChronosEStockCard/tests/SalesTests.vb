@@ -122,6 +122,43 @@ Public Class SalesTests
         End Using
     End Sub
 
+    ' J28, J30-J33: the customer pick of the order, packing, shipping, delivery order and invoice tabs
+    ' lists the customers the customer editor wrote (T_Customer, a view over them) for the search type
+    ' the dialog lists customers for (they passed "Customer", which lists nothing), and hands the chosen
+    ' one to the tab's customer box. Each screen's GetSelectedCustomerInfo then stops: the order,
+    ' packing, shipping and delivery order read the customer row Common.LookupCustomer returns under
+    ' names of their own (TelNo, cTel, Telephone, Telno1) that it does not select; the invoice reads
+    ' what its load, stopped at the blank LookupCustomerBasic (Common.11.vb:291), never filled.
+    <Fact>
+    Public Sub CustomerPickOfEachTabHandsTheChosenCustomerToItsCustomerBox()
+        Using s As New Session()
+            s.Exec("INSERT INTO CustomerInfo (strCustCode, strCustName, intCompanyID) VALUES ('C1', 'Customer One', " & s.Co & ")")
+            s.Exec("INSERT INTO CustomerInfo (strCustCode, strCustName, intCompanyID) VALUES ('C2', 'Other Company', " & (s.Co + 1) & ")")
+            Dim listed As New List(Of String)
+            s.OnDialog = Function(f)
+                             If TypeOf f Is XtraFrmCommonSearch AndAlso f.Visible Then
+                                 f.Controls.Find("txtKeyword", True).Single().Text = "C"
+                                 f.GetType().GetMethod("doSearch", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, Nothing)
+                                 Dim list = CType(f.Controls.Find("chklist", True).Single(), CheckedListBox)
+                                 listed.AddRange(list.Items.Cast(Of Object).Select(Function(i) i.ToString()))
+                                 list.SetSelected(1, True)
+                                 Click(f.Controls.Find("cmdAccept", True).Single())
+                             End If
+                             Return TypeOf f Is XtraFrmCommonSearch
+                         End Function
+            For Each entry In {"ใบสั่งขายและเบิกสินค้า", "ใบจัดสินค้า", "ใบส่งสินค้า", "ใบสั่งจำหน่าย", "บันทึกขายพร้อมใบกำกับภาษี"}
+                s.Main.CallSalesModuleScreen(entry)
+            Next
+            For Each screen As Form In {s.Main.CtrlFrmSalesOrder, s.Main.CtrlFrmSalesPackList, s.Main.CtrlFrmSalesShipping, s.Main.CtrlFrmSalesDeliveryOrder, s.Main.CtrlFrmSalesInvoice}
+                Dim halt = Record.Exception(Sub() Click(screen.Controls.Find("cmdCustomerFilter", True).Single()))
+                Assert.Contains("GetSelectedCustomerInfo", halt.InnerException.StackTrace)
+                Assert.Equal("C1", CStr(CType(screen.Controls.Find("glkCustomer", True).Single(), DevExpress.XtraEditors.GridLookUpEdit).EditValue))
+            Next
+            Assert.Equal(5 * 2, listed.Count)
+            Assert.Equal({"---", "C1 | Customer One"}, listed.Take(2))
+        End Using
+    End Sub
+
     Private Shared Function LoadStop(screen As Form) As Exception
         Return Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("OnLoad", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {EventArgs.Empty})).InnerException
     End Function

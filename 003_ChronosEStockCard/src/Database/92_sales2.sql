@@ -2019,6 +2019,12 @@ SELECT intCustID AS ID, strCustCode AS Code, intCompanyID AS CompanyID,
 FROM CustomerInfo;
 GO
 
+-- The customers as the sales screens' customer pick lists them (XtraFrmCommonSearch,
+-- Common.LookupCustomerbyKeyword: code and name first): those the customer editor writes.
+CREATE VIEW T_Customer AS
+SELECT strCustCode AS CustomerCode, strCustName AS CustomerName, intCustID AS CustomerID, intCompanyID AS CompanyID FROM CustomerInfo;
+GO
+
 CREATE TABLE tblSy_RunningNumber (
     ModuleID nvarchar(10) NULL,
     EN int NOT NULL DEFAULT 0
