@@ -63,12 +63,12 @@ Partial Public Class XtraFrmAdvancedSearch
     End Sub
 
     ''' <summary>
-    ''' When no rows come back, the code adds a table and its columns so that later code reading
-    ''' Tables(0) has a table to work with. The C_Str_OH column is removed only when rows exist.
+    ''' When no table comes back, the code adds a table and its columns so that later code reading
+    ''' Tables(0) has a table to work with. The C_Str_OH column is removed from the table that comes back.
     ''' </summary>
     Private Sub GetSRTxnType()
         oSRtxntype = Common.LookupSRTxnType(oAppServer, gc_Company, False, "")
-        If oSRtxntype.Tables.Count > 0 AndAlso oSRtxntype.Tables(0).Rows.Count > 0 Then
+        If oSRtxntype.Tables.Count > 0 Then
             oSRtxntype.Tables(0).Columns.Remove(C_Str_OH)
         Else
             oSRtxntype.Tables.Add(c_STR_oSrTxnTyp)

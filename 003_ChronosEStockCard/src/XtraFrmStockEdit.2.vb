@@ -16,7 +16,7 @@ Partial Public Class XtraFrmStockEdit
     ''' are not saved while the form stays open. Each layout is keyed by user and language, so each
     ''' user keeps a separate layout per language.
     ''' </summary>
-    Private Sub XtraFrmStockEdit_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub XtraFrmStockEdit_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Call CP.SaveLayout(Me.lycMain, M_LAY.sGridName_StockMain, gUser.UserID, gLanguageID)
         Call CP.SaveLayout(Me.lycFilter, M_LAY.sGridName_StockFilter, gUser.UserID, gLanguageID)
         Call CP.SaveDockPanelLayout(Me.dpFilter, Me.Name, gUser.UserID, gLanguageID)
@@ -28,7 +28,7 @@ Partial Public Class XtraFrmStockEdit
     ''' Asks about unsaved stock edits before the form closes. The form stays open when the user
     ''' cancels or when saving fails. Choosing No lets the close go ahead without saving.
     ''' </summary>
-    Private Sub XtraFrmStockEdit_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub XtraFrmStockEdit_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         ' With no data loaded there is nothing to lose, so the form closes without asking. Once
         ' any table is present, the next check reads Tables(1), so the set must then hold at least

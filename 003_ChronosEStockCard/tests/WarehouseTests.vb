@@ -379,6 +379,46 @@ Public Class WarehouseTests
         End Using
     End Sub
 
+    ' J25: the stock edit screen's Close button closes it through the main window, which leaves the
+    ' asking to the screen's own closing: with nothing loaded it closes at once; with edits pending
+    ' (the set dsStockEdit, which no search fills yet, .7.vb:138) it asks first.
+    <Fact>
+    Public Sub StockEditAsksBeforeClosingWithPendingEdits()
+        Using s = ProgramSession.Start()
+            OperationMenu()
+            Dim open As Action = Sub() GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", Any).Invoke(Globals.g_MainForm, {New TreeNode("Stock Edit")})
+            open()
+            Dim frm = Globals.g_MainForm.frmStockEdit
+            Dim h = frm.Handle ' shown, as in the main window's tab
+            Said.Clear()
+            Press(frm, "cmdClose")
+            Assert.Empty(Said)
+            Assert.Null(Globals.g_MainForm.frmStockEdit)
+            open()
+            frm = Globals.g_MainForm.frmStockEdit
+            h = frm.Handle
+            Dim pending = Part(Of DataSet)(frm, "dsStockEdit")
+            pending.Tables.Add().Columns.Add("serial_No")
+            pending.Tables.Add()
+            pending.Tables(0).Rows.Add("S1")
+            Said.Clear()
+            Press(frm, "cmdClose")
+            Assert.Equal({"Msg_Title_QUES"}, Said.ToArray)
+            Assert.Equal("Msg_COM_DISCARD", Told.Last)
+        End Using
+    End Sub
+
+    ' J20: the OUT screen's advanced search opens for a company with no stock transaction types yet
+    ' (the empty list the look-up returns is kept, XtraFrmAdvancedSearch.vb:71).
+    <Fact>
+    Public Sub StockOutAdvancedSearchOpensWithoutTransactionTypes()
+        Using s = ProgramSession.Start()
+            Press(OperationMenu(), "cmdOUT")
+            Press(Globals.g_MainForm.frmOUTScreen, "cmdASearch")
+            Assert.Equal({"String_COM_AdvancedSearch_Text"}, Said.ToArray)
+        End Using
+    End Sub
+
     ' J20 and J25: the OUT screen (operation menu) and the stock edit screen (utilities tree) open in their
     ' tabs; the OUT screen also after the IN screen, whose administrator check closes its connection.
     <Fact>
