@@ -52,7 +52,7 @@ Partial Public Class XtraFrmStkReserve
             chkAll.Checked = False
         Else
             For intA As Integer = 0 To gv.RowCount - 1
-                gv.SetRowCellValue(intA, "colcheck", chkAll.Checked)
+                gv.SetRowCellValue(intA, COM_FieldName_Checked, chkAll.Checked)
             Next
             Call colReservedQtyB_Calculation()
         End If

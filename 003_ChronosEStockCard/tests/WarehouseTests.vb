@@ -214,8 +214,8 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J21: Find lists the stock of the item picked (table stock, filtered as alias a); a ticked row
-    ' with more than its available quantity is refused, with a quantity it is saved as a
+    ' J21: Find lists the stock of the item picked (table stock, filtered as alias a); Select All
+    ' ticks its rows; a ticked row with more than its available quantity is refused, with a quantity it is saved as a
     ' reservation, its header and its line.
     <Fact>
     Public Sub ReserveFindsTheStockAndSavesTheReservation()
@@ -230,7 +230,8 @@ Public Class WarehouseTests
             Dim gv = Part(Of DevExpress.XtraGrid.Views.Grid.GridView)(frm, "gv")
             Assert.Equal(1, gv.RowCount)
             Assert.Equal("S1", CStr(gv.GetRowCellValue(0, "strSerialNo")))
-            gv.SetRowCellValue(0, "Chk", True)
+            Part(Of DevExpress.XtraEditors.CheckEdit)(frm, "chkAll").Checked = True ' ticks every row
+            Assert.True(CBool(gv.GetRowCellValue(0, "Chk")))
             gv.SetRowCellValue(0, "ReservedQtyB", 9) ' more than the 5 available: refused, nothing saved
             Said.Clear()
             Press(frm, "cmdReserve")
