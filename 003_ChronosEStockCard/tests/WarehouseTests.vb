@@ -26,15 +26,18 @@ Public Class WarehouseTests
     ' (Said) and its text (Told).
     Private Shared ReadOnly Said As New List(Of String)
     Private Shared ReadOnly Told As New List(Of String)
+    Private Shared Accept As String ' the button pressed on a dialog that has it, instead of closing it
     Private Shared WithEvents Answerer As New Timer With {.Interval = 100}
     Public Sub Dispose() Implements IDisposable.Dispose
         Answerer.Stop()
+        Accept = Nothing
         Globals.g_MainForm = Nothing
         Globals.g_ProductArray = Nothing
     End Sub
     Private Shared Sub Answer(sender As Object, e As EventArgs) Handles Answerer.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If f.Modal AndAlso f.Visible Then
+                If Accept IsNot Nothing AndAlso f.GetType.GetProperty(Accept, Any) IsNot Nothing Then Press(f, Accept) : Continue For
                 Said.Add(f.Text)
                 Told.Add(CStr(f.GetType.GetField("msgbox_text", Any)?.GetValue(f)))
                 f.DialogResult = DialogResult.OK
@@ -247,6 +250,24 @@ Public Class WarehouseTests
         End Using
     End Sub
 
+    ' J21: the advanced filter's dialog (opening for a company with no stock transaction types yet:
+    ' the empty list its look-up returns is kept, XtraFrmAdvancedSearch.vb:71), accepted without
+    ' criteria, lists the company's stock.
+    <Fact>
+    Public Sub ReserveAdvancedFilterListsTheStock()
+        Using s = ProgramSession.Start()
+            SeedItem(s)
+            s.Execute("INSERT INTO stock (item_code, strItemCode, strItemDesc, strSerialNo, strLocationCode, dblAvailableQty, strUOM, intStockQty, intCompanyID) VALUES ('BOLT', 'BOLT', 'Bolt', 'S1', 'A1', 5, 'PCS', 5, @p0)", Globals.g_CompanyID)
+            Press(OperationMenu(), "cmdLock")
+            Dim frm = Globals.g_MainForm.frmStockReserve
+            Accept = "cmdAccept"
+            Press(frm, "cmdAdvFilter")
+            Assert.Empty(Said)
+            Dim gv = Part(Of DevExpress.XtraGrid.Views.Grid.GridView)(frm, "gv")
+            Assert.Equal({"S1"}, Enumerable.Range(0, gv.RowCount).Select(Function(i) CStr(gv.GetRowCellValue(i, "strSerialNo"))).ToArray)
+        End Using
+    End Sub
+
     ' J22: the release screen opened from the operation menu finds no reserved stock when none is reserved.
     <Fact>
     Public Sub ReleaseFindsNothingWhenNothingIsReserved()
@@ -406,17 +427,6 @@ Public Class WarehouseTests
             Press(frm, "cmdClose")
             Assert.Equal({"Msg_Title_QUES"}, Said.ToArray)
             Assert.Equal("Msg_COM_DISCARD", Told.Last)
-        End Using
-    End Sub
-
-    ' J20: the OUT screen's advanced search opens for a company with no stock transaction types yet
-    ' (the empty list the look-up returns is kept, XtraFrmAdvancedSearch.vb:71).
-    <Fact>
-    Public Sub StockOutAdvancedSearchOpensWithoutTransactionTypes()
-        Using s = ProgramSession.Start()
-            Press(OperationMenu(), "cmdOUT")
-            Press(Globals.g_MainForm.frmOUTScreen, "cmdASearch")
-            Assert.Equal({"String_COM_AdvancedSearch_Text"}, Said.ToArray)
         End Using
     End Sub
 
