@@ -204,7 +204,8 @@ Public Class AlertsLabelsTests
     End Sub
 
     ' J50: the alert module opened in its tab from the utilities tree shows each event's
-    ' activation in its check column, where a click switches it; Delete removes the ticked event with its rows, and Close asks
+    ' activation in its check column, where a click switches it; a recipient edited to an address
+    ' already saved for the event is reported; Delete removes the ticked event with its rows, and Close asks
     ' before it drops a parameter typed but not saved.
     <Fact>
     Public Sub AlertEventIsDeletedAndTheModuleTabClosed()
@@ -216,6 +217,7 @@ Public Class AlertsLabelsTests
             host.Show()
             Exec(server, "INSERT INTO tbl_Alert (Activate, EventCode, EventName, CreatorUserID, Status_ID, Company_ID) VALUES (1, 'Item', 'Item stock', 'admin', 1, 1)")
             Exec(server, "INSERT INTO tbl_AlertParameter (Alert_ID, Parameter1, Status_ID, Company_ID) VALUES (1, 5, 1, 1)")
+            Exec(server, "INSERT INTO tbl_AlertUserEmailLink (Alert_ID, userid, email, Status_ID, Company_ID) VALUES (1, 'buyer', 'buyer@example.test', 1, 1)")
             main.CallSettingsScreen("String_FrmMain_tvRC_ndAlert_nd16_Text")
             Dim frm = MasterDataJobsTests.Member(Of XtraFrmAlertModule)(main, "frmAlertModule")
             Dim events = CType(Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcAlertSum").MainView, DevExpress.XtraGrid.Views.Grid.GridView)
@@ -225,6 +227,10 @@ Public Class AlertsLabelsTests
             GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(cells, {New DataGridViewCellEventArgs(0, 0)})
             Assert.False(CBool(Rows(server, "SELECT Activate FROM tbl_Alert").Rows(0)(0)))
             Assert.Equal("5", Ctl(Of DevExpress.XtraEditors.TextEdit)(frm, "txtParameter").Text)
+            Dim mails = CType(Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcAlertEmail").MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+            mails.FocusedRowHandle = 0
+            mails.SetRowCellValue(0, "EMAIL", "buyer@example.test")
+            Assert.Equal(1, Answering(Sub() mails.UpdateCurrentRow()).Count)
             Answering(Sub() Ctl(Of Button)(frm, "cmdDeleteEvent").PerformClick(), reply:=DialogResult.Yes)
             Assert.Equal(0, Rows(server, "SELECT COUNT(*) FROM tbl_Alert WHERE Company_ID = 1").Rows(0)(0))
             Assert.Equal(0, Rows(server, "SELECT COUNT(*) FROM tbl_AlertParameter").Rows(0)(0))
@@ -245,7 +251,8 @@ Public Class AlertsLabelsTests
     End Sub
 
     ' J54: the label reprint (the utilities tree's reprint node), by item, lists the item's stock on
-    ' hand ticked, and Print lays out the label assigned to the reprint for each ticked row.
+    ' hand ticked, and Print lays out the label assigned to the reprint for each ticked row; its
+    ' serial search lists the serials on hand.
     <Fact>
     Public Sub StockLabelsAreListedAndReprinted()
         Using session = ProgramSession.Start()
@@ -286,6 +293,20 @@ Public Class AlertsLabelsTests
             stock = CType(Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcStockInfo").MainView, DevExpress.XtraGrid.Views.Grid.GridView)
             Assert.Equal(1, stock.RowCount)
             Assert.Equal("SN1", stock.GetRowCellValue(0, "LabelCode"))
+            ' The serial search lists each serial with its item, and the ticked one fills the serial box.
+            Dim listed As String() = Nothing
+            Answering(Sub() Ctl(Of Button)(frm, "cmdMultiSerialNo").PerformClick(),
+                      onScreen:=Sub(search)
+                                    Ctl(Of Control)(search, "txtKeyword").Text = "SN"
+                                    search.GetType().GetMethod("doSearch", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(search, Nothing)
+                                    Dim found = Ctl(Of CheckedListBox)(search, "chklist")
+                                    listed = found.Items.Cast(Of Object).Select(Function(o) o.ToString()).ToArray()
+                                    found.SetItemChecked(0, False)
+                                    found.SetItemChecked(1, True)
+                                    Ctl(Of Button)(search, "cmdAccept").PerformClick()
+                                End Sub)
+            Assert.Equal("SN1 | A100", listed(1))
+            Assert.Equal("SN1", Ctl(Of DevExpress.XtraEditors.GridLookUpEdit)(frm, "glkSerial").Properties.NullText)
             frm.Close()
         End Using
     End Sub
@@ -332,7 +353,7 @@ Public Class AlertsLabelsTests
     ' J53: the label summary (the utilities tree's label node: StartInitScreen) lists the company's
     ' designed labels and, on the right, each label under the operation it prints for; ">>" on a
     ' label links it to that operation and Save writes the link, which the printing engine then
-    ' finds for the operation. With no label yet, the screen builds its own empty operations list
+    ' finds for the operation; Modify opens the designer on the selected label. With no label yet, the screen builds its own empty operations list
     ' and "<<" asks for a highlighted row.
     <Fact>
     Public Sub LabelSummaryLinksTheLabelToItsOperation()
@@ -359,6 +380,20 @@ Public Class AlertsLabelsTests
             operations = CType(Ctl(Of DevExpress.XtraGrid.GridControl)(again, "gridctrloperationLabel").MainView, DevExpress.XtraGrid.Views.Grid.GridView)
             Assert.Equal("ITEMREPRINT", operations.GetRowCellValue(0, "OPERATION"))
             Assert.Equal("STOCKLBL", operations.GetRowCellValue(0, "LABEL_NAME"))
+            ' Modify opens the designer on the label selected in the list: a name changed there is a
+            ' change the designer's close asks about.
+            library.SelectRow(0)
+            Dim renamed As Boolean
+            Dim asked = Answering(Sub() Ctl(Of Button)(again, "cmdEditLabel").PerformClick(), reply:=DialogResult.No,
+                                  onScreen:=Sub(designer)
+                                                Dim name = Ctl(Of Control)(designer, "txtLabelName")
+                                                name.Text = "OTHERLBL"
+                                                GetType(Control).GetMethod("OnValidated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(name, {EventArgs.Empty})
+                                                renamed = MasterDataJobsTests.Member(Of Boolean)(designer, "bDirtyRecord")
+                                                designer.Close()
+                                            End Sub)
+            Assert.True(renamed)
+            Assert.Single(asked)
             library.FocusedRowHandle = 0
             Ctl(Of Button)(again, "cmdAssignLabel").PerformClick()
             Dim said = Answering(Sub() Ctl(Of Button)(again, "cmdSave").PerformClick())
