@@ -26,15 +26,18 @@ Public Class WarehouseTests
     ' (Said) and its text (Told).
     Private Shared ReadOnly Said As New List(Of String)
     Private Shared ReadOnly Told As New List(Of String)
+    Private Shared Accept As String ' the button pressed on a dialog that has it, instead of closing it
     Private Shared WithEvents Answerer As New Timer With {.Interval = 100}
     Public Sub Dispose() Implements IDisposable.Dispose
         Answerer.Stop()
+        Accept = Nothing
         Globals.g_MainForm = Nothing
         Globals.g_ProductArray = Nothing
     End Sub
     Private Shared Sub Answer(sender As Object, e As EventArgs) Handles Answerer.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If f.Modal AndAlso f.Visible Then
+                If Accept IsNot Nothing AndAlso f.GetType.GetProperty(Accept, Any) IsNot Nothing Then Press(f, Accept) : Continue For
                 Said.Add(f.Text)
                 Told.Add(CStr(f.GetType.GetField("msgbox_text", Any)?.GetValue(f)))
                 f.DialogResult = DialogResult.OK
@@ -214,8 +217,8 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J21: Find lists the stock of the item picked (table stock, filtered as alias a); a ticked row
-    ' with more than its available quantity is refused, with a quantity it is saved as a
+    ' J21: Find lists the stock of the item picked (table stock, filtered as alias a); Select All
+    ' ticks its rows; a ticked row with more than its available quantity is refused, with a quantity it is saved as a
     ' reservation, its header and its line.
     <Fact>
     Public Sub ReserveFindsTheStockAndSavesTheReservation()
@@ -230,7 +233,8 @@ Public Class WarehouseTests
             Dim gv = Part(Of DevExpress.XtraGrid.Views.Grid.GridView)(frm, "gv")
             Assert.Equal(1, gv.RowCount)
             Assert.Equal("S1", CStr(gv.GetRowCellValue(0, "strSerialNo")))
-            gv.SetRowCellValue(0, "Chk", True)
+            Part(Of DevExpress.XtraEditors.CheckEdit)(frm, "chkAll").Checked = True ' ticks every row
+            Assert.True(CBool(gv.GetRowCellValue(0, "Chk")))
             gv.SetRowCellValue(0, "ReservedQtyB", 9) ' more than the 5 available: refused, nothing saved
             Said.Clear()
             Press(frm, "cmdReserve")
@@ -243,6 +247,24 @@ Public Class WarehouseTests
             Dim txn = CInt(Part(Of Control)(frm, "txtTxnNo").Text)
             Assert.Equal(1, CInt(s.Scalar("SELECT COUNT(*) FROM StockReserveHeader WHERE intTxnNo = @p0", txn)))
             Assert.Equal(2.0, CDbl(s.Scalar("SELECT dblReserveQty FROM StockReserveDetails WHERE intTxnNo = @p0 AND strSerialNo = 'S1'", txn)))
+        End Using
+    End Sub
+
+    ' J21: the advanced filter's dialog (opening for a company with no stock transaction types yet:
+    ' the empty list its look-up returns is kept, XtraFrmAdvancedSearch.vb:71), accepted without
+    ' criteria, lists the company's stock.
+    <Fact>
+    Public Sub ReserveAdvancedFilterListsTheStock()
+        Using s = ProgramSession.Start()
+            SeedItem(s)
+            s.Execute("INSERT INTO stock (item_code, strItemCode, strItemDesc, strSerialNo, strLocationCode, dblAvailableQty, strUOM, intStockQty, intCompanyID) VALUES ('BOLT', 'BOLT', 'Bolt', 'S1', 'A1', 5, 'PCS', 5, @p0)", Globals.g_CompanyID)
+            Press(OperationMenu(), "cmdLock")
+            Dim frm = Globals.g_MainForm.frmStockReserve
+            Accept = "cmdAccept"
+            Press(frm, "cmdAdvFilter")
+            Assert.Empty(Said)
+            Dim gv = Part(Of DevExpress.XtraGrid.Views.Grid.GridView)(frm, "gv")
+            Assert.Equal({"S1"}, Enumerable.Range(0, gv.RowCount).Select(Function(i) CStr(gv.GetRowCellValue(i, "strSerialNo"))).ToArray)
         End Using
     End Sub
 
@@ -376,6 +398,35 @@ Public Class WarehouseTests
             items.Properties.DataSource = Nothing
             Press(frm, "cmdClear")
             Assert.Contains("BOLT", CType(items.Properties.DataSource, DataTable).Rows(0).ItemArray.Select(Function(v) v.ToString))
+        End Using
+    End Sub
+
+    ' J25: the stock edit screen's Close button closes it through the main window, which leaves the
+    ' asking to the screen's own closing: with nothing loaded it closes at once; with edits pending
+    ' (the set dsStockEdit, which no search fills yet, .7.vb:138) it asks first.
+    <Fact>
+    Public Sub StockEditAsksBeforeClosingWithPendingEdits()
+        Using s = ProgramSession.Start()
+            OperationMenu()
+            Dim open As Action = Sub() GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", Any).Invoke(Globals.g_MainForm, {New TreeNode("Stock Edit")})
+            open()
+            Dim frm = Globals.g_MainForm.frmStockEdit
+            Dim h = frm.Handle ' shown, as in the main window's tab
+            Said.Clear()
+            Press(frm, "cmdClose")
+            Assert.Empty(Said)
+            Assert.Null(Globals.g_MainForm.frmStockEdit)
+            open()
+            frm = Globals.g_MainForm.frmStockEdit
+            h = frm.Handle
+            Dim pending = Part(Of DataSet)(frm, "dsStockEdit")
+            pending.Tables.Add().Columns.Add("serial_No")
+            pending.Tables.Add()
+            pending.Tables(0).Rows.Add("S1")
+            Said.Clear()
+            Press(frm, "cmdClose")
+            Assert.Equal({"Msg_Title_QUES"}, Said.ToArray)
+            Assert.Equal("Msg_COM_DISCARD", Told.Last)
         End Using
     End Sub
 
