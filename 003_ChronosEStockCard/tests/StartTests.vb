@@ -80,6 +80,31 @@ Public Class StartTests
         End Using
     End Sub
 
+    ' J01 (from the login): the login's DB setup button opens the same setup; the server and SQL
+    ' sign-in the user types become the login's connection (master, as the login connects), and
+    ' the company list is read again from it.
+    <Fact>
+    Public Sub LoginsDbSetupSwitchesToTheServerTyped()
+        Using session = ProgramSession.Start()
+            Dim login As New XtraFrmLogin()
+            Answering(Sub() GetType(XtraFrmLogin).GetMethod("cmdDbSetup_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(login, {login, EventArgs.Empty}),
+                      Function(w)
+                          If TypeOf w IsNot XtraFrmSetupforFirst Then Return False
+                          DirectCast(Field(w, "cmbAuthenticationMode"), ComboBox).SelectedIndex = 1
+                          Field(w, "cmbLocalSqlServerInstance").Text = session.Server.ServerName
+                          Field(w, "cmbUser").Text = session.Server.Login
+                          Field(w, "txtPassword").Text = session.Server.Password
+                          w.BeginInvoke(New Action(Sub() Press(w, "cmdConnect")))
+                          Return True
+                      End Function)
+            Assert.NotSame(session.Db, Globals.g_DbConnection)
+            Assert.Equal(session.Server.ServerName, Globals.g_DbConnection.SQLServerName)
+            Assert.Equal("master", Globals.g_DbConnection.DatabaseName)
+            Assert.Equal({ProgramSession.CompanyName, "<Add New Company>"}, DirectCast(Field(login, "cmbCompany"), ComboBox).Items.Cast(Of Object).Select(Function(x) x.ToString()))
+            login.Dispose()
+        End Using
+    End Sub
+
     ' J04 (add company): the login's "<Add New Company>" entry opens the company profile, which saves
     ' the company and opens the administrator dialog for it (its ID read back by code); the dialog
     ' saves the user, says so and closes, the login lists the new company and its administrator logs
