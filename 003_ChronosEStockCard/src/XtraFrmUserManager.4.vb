@@ -334,7 +334,7 @@ Partial Public Class XtraFrmUserManager
 
 #Region " Event Handlers "
 
-    Private Sub frmUserManager_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub frmUserManager_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' Clears the main form's reference so a closed form is not reused.
         gMainForm.frmUserManager = Nothing
     End Sub

@@ -99,6 +99,23 @@ Public Class AdminTests
         End Using
     End Function
 
+    ''' <summary>
+    ''' The user manager as the main window's User Manager link opens it (the main window in
+    ''' g_MainForm, which its closing clears); disposing puts the main window away.
+    ''' </summary>
+    Private Shared Function OpenUserManager(ByRef frm As XtraFrmUserManager) As DisposeAction
+        Globals.g_MainForm = New XtraFrmMain
+        ClickUserManagerLink()
+        frm = Globals.g_MainForm.frmUserManager
+        Return New DisposeAction(Sub() Globals.g_MainForm = Nothing)
+    End Function
+
+    Private Shared Sub ClickUserManagerLink()
+        Dim nav = CType(M(Globals.g_MainForm, "NvUserManager"), DevExpress.XtraNavBar.NavBarItem)
+        Dim link = If(nav.Links.FirstOrDefault(), New DevExpress.XtraNavBar.NavBarItemLink(nav))
+        link.PerformClick()
+    End Sub
+
     ' J55: a group is given a privilege, a new user is put in it, and Save writes them; the new
     ' user then logs in (as XtraFrmLogin does) and holds the privilege.
     <Fact>
@@ -106,9 +123,8 @@ Public Class AdminTests
         Using server As New SqlServerStandIn()
             Dim db = Connect(server)
             Sql(server, "INSERT INTO Privileges (Code, Name) VALUES ('STOCK_TAKE_NEW', 'New stock take')")
-            Using answers As New DialogAnswer(DialogResult.Yes)
-                Dim frm As New XtraFrmUserManager
-                frm.Show()
+            Dim frm As XtraFrmUserManager = Nothing
+            Using answers As New DialogAnswer(DialogResult.Yes), main = OpenUserManager(frm)
                 M(frm, "txtGroupName").Text = "Counters"
                 M(frm, "txtGroupDesc").Text = "Stock counters"
                 M(frm, "cmdAddGroup").PerformClick()
@@ -131,8 +147,13 @@ Public Class AdminTests
                 allGroups.SelectedIndex = 0
                 M(frm, "cmdMoveRight").PerformClick()
                 M(frm, "cmdSave").PerformClick()
+                ' Closed, the main window lets it go; the link opens a new one.
                 frm.Close()
                 Assert.True(frm.IsDisposed)
+                Assert.Null(Globals.g_MainForm.frmUserManager)
+                ClickUserManagerLink()
+                Assert.True(Globals.g_MainForm.frmUserManager.Visible)
+                Globals.g_MainForm.frmUserManager.Close()
             End Using
 
             Dim login As New ClsUserManager(db)
@@ -151,9 +172,8 @@ Public Class AdminTests
         Using server As New SqlServerStandIn()
             Connect(server)
             Sql(server, "INSERT INTO [User] (UserID, UserPasswd, RealName, CompanyID) VALUES ('bob', 'pw', 'Bob', 1)")
-            Using answers As New DialogAnswer(DialogResult.Yes)
-                Dim frm As New XtraFrmUserManager
-                frm.Show()
+            Dim frm As XtraFrmUserManager = Nothing
+            Using answers As New DialogAnswer(DialogResult.Yes), main = OpenUserManager(frm)
                 For Each typed In {({"carl", "pw1", "pw2"}), ({"bob", "pw1", "pw1"}), ({"dora", "pw1", "pw1"})}
                     M(frm, "cmdClearUser").PerformClick()
                     M(frm, "txtUserId").Text = typed(0)
@@ -172,6 +192,7 @@ Public Class AdminTests
 
     ' J55: a new password typed twice on the user's Password tab is applied and saved: the login
     ' takes the new one and refuses the old. A group removed goes with its privileges and members.
+    ' Closing with the changes unsaved asks, and Yes saves them.
     ' (Remove User does nothing: its guard reads mrowSelectUser, which only the guarded block
     ' assigns, XtraFrmUserManager.6.vb:244/295.)
     <Fact>
@@ -180,9 +201,8 @@ Public Class AdminTests
             session.Execute("INSERT INTO UserGroup (GroupName, GroupDesc, CompanyID) VALUES ('Counters', 'c', @p0)", Globals.g_CompanyID)
             session.Execute("INSERT INTO GroupPrivilege (CompanyID, OwnerCompanyID, GroupName, PrivilegesCode) VALUES (@p0, @p0, 'Counters', 'STOCK_TAKE_NEW')", Globals.g_CompanyID)
             session.Execute("INSERT INTO VerifyGroupForUser SELECT @p1, @p0, 'Counters', 'New stock take', 'STOCK_TAKE_NEW'", Globals.g_CompanyID, ProgramSession.UserID)
-            Using answers As New DialogAnswer(DialogResult.Yes)
-                Dim frm As New XtraFrmUserManager
-                frm.Show()
+            Dim frm As XtraFrmUserManager = Nothing
+            Using answers As New DialogAnswer(DialogResult.Yes), main = OpenUserManager(frm)
                 CType(M(frm, "GridViewUser"), GridView).FocusedRowHandle = 0
                 M(frm, "XtraTabControlUserDetail").SelectedTabPage = M(frm, "XtraTabPagePassword")
                 M(frm, "txtNewPassword").Text = "new-pw"
@@ -191,8 +211,9 @@ Public Class AdminTests
                 Dim groups = CType(M(frm, "GridViewGroup"), GridView)
                 groups.FocusedRowHandle = Enumerable.Range(0, groups.RowCount).Single(Function(i) CStr(groups.GetRowCellValue(i, "GroupName")) = "Counters")
                 M(frm, "cmdRemoveGroup").PerformClick()
-                M(frm, "cmdSave").PerformClick()
+                answers.Shown.Clear()
                 frm.Close()
+                Assert.Equal({Resource("Msg_Title_QUES") & "|Yes No Cancel", Resource("Msg_Title_INFO") & "|OK"}, answers.Shown)
             End Using
             Dim login As New ClsUserManager(session.Db)
             Assert.False(login.VerifyUserName(ProgramSession.UserID, ProgramSession.Password, Globals.g_CompanyID))
