@@ -196,6 +196,24 @@ Partial Public Class XtraFrmMain
                     TpStockEdit = Nothing
                 End If
 
+            ElseIf .SelectedTabPage Is tbUserManager Then
+                ' The user manager's FormClosed lets frmUserManager go; a close it cancels keeps the tab.
+                frmUserManager.Close()
+                If frmUserManager Is Nothing Then
+                    XtraTabControlMain.TabPages.Remove(XtraTabControlMain.SelectedTabPage)
+                    tbUserManager.Dispose()
+                    tbUserManager = Nothing
+                End If
+
+            ElseIf .SelectedTabPage Is TpPDACenter Then
+                frmPDACenter.Close()
+                If frmPDACenter.IsDisposed Then
+                    frmPDACenter = Nothing
+                    XtraTabControlMain.TabPages.Remove(XtraTabControlMain.SelectedTabPage)
+                    TpPDACenter.Dispose()
+                    TpPDACenter = Nothing
+                End If
+
             ElseIf .SelectedTabPage Is TpStockTansfer Then
                 frmStockTransfer.Close()
                 If frmStockTransfer.IsDisposed Then

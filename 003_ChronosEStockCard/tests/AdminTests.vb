@@ -192,7 +192,8 @@ Public Class AdminTests
 
     ' J55: a new password typed twice on the user's Password tab is applied and saved: the login
     ' takes the new one and refuses the old. A group removed goes with its privileges and members.
-    ' Closing with the changes unsaved asks, and Yes saves them.
+    ' Opened from the resource centre's User Manager node, in its tab: the tab's Close with the
+    ' changes unsaved asks, and Yes saves them; the node then opens a new one.
     ' (Remove User does nothing: its guard reads mrowSelectUser, which only the guarded block
     ' assigns, XtraFrmUserManager.6.vb:244/295.)
     <Fact>
@@ -201,8 +202,10 @@ Public Class AdminTests
             session.Execute("INSERT INTO UserGroup (GroupName, GroupDesc, CompanyID) VALUES ('Counters', 'c', @p0)", Globals.g_CompanyID)
             session.Execute("INSERT INTO GroupPrivilege (CompanyID, OwnerCompanyID, GroupName, PrivilegesCode) VALUES (@p0, @p0, 'Counters', 'STOCK_TAKE_NEW')", Globals.g_CompanyID)
             session.Execute("INSERT INTO VerifyGroupForUser SELECT @p1, @p0, 'Counters', 'New stock take', 'STOCK_TAKE_NEW'", Globals.g_CompanyID, ProgramSession.UserID)
-            Dim frm As XtraFrmUserManager = Nothing
-            Using answers As New DialogAnswer(DialogResult.Yes), main = OpenUserManager(frm)
+            Using answers As New DialogAnswer(DialogResult.Yes), tabs = MainWindowWithTabs(New List(Of Exception))
+                Dim main = Globals.g_MainForm
+                main.CallSettingsScreen("String_FrmMain_tvRC_ndSYS_nd18_Text")
+                Dim frm = main.frmUserManager
                 CType(M(frm, "GridViewUser"), GridView).FocusedRowHandle = 0
                 M(frm, "XtraTabControlUserDetail").SelectedTabPage = M(frm, "XtraTabPagePassword")
                 M(frm, "txtNewPassword").Text = "new-pw"
@@ -212,8 +215,11 @@ Public Class AdminTests
                 groups.FocusedRowHandle = Enumerable.Range(0, groups.RowCount).Single(Function(i) CStr(groups.GetRowCellValue(i, "GroupName")) = "Counters")
                 M(frm, "cmdRemoveGroup").PerformClick()
                 answers.Shown.Clear()
-                frm.Close()
+                M(frm, "cmdClose").PerformClick()
                 Assert.Equal({Resource("Msg_Title_QUES") & "|Yes No Cancel", Resource("Msg_Title_INFO") & "|OK"}, answers.Shown)
+                Assert.True(frm.IsDisposed)
+                main.CallSettingsScreen("String_FrmMain_tvRC_ndSYS_nd18_Text")
+                Assert.True(main.frmUserManager.Visible)
             End Using
             Dim login As New ClsUserManager(session.Db)
             Assert.False(login.VerifyUserName(ProgramSession.UserID, ProgramSession.Password, Globals.g_CompanyID))
@@ -615,8 +621,7 @@ Public Class AdminTests
             ' The address file lands in the root folder (the folder field is never set).
             Dim config = IO.Path.GetFullPath("/WebService.Config.")
             Dim before = If(IO.File.Exists(config), IO.File.ReadAllBytes(config), Nothing)
-            Globals.g_MainForm = New XtraFrmMain
-            Using answers As New DialogAnswer(DialogResult.OK), noMain As New DisposeAction(Sub() Globals.g_MainForm = Nothing),
+            Using answers As New DialogAnswer(DialogResult.OK), tabs = MainWindowWithTabs(New List(Of Exception)),
                   putBack As New DisposeAction(Sub() If before Is Nothing Then IO.File.Delete(config) Else IO.File.WriteAllBytes(config, before))
                 ' The utilities tree's PDA Center node opens the centre in its tab.
                 Run(Globals.g_MainForm, "tvUtil_ClickNode", New TreeNode("PDA Center"))
@@ -634,9 +639,11 @@ Public Class AdminTests
                 Dim marked = CType(M(frm, "dsStkTrans"), DataSet).Tables("StkTrans")
                 Assert.Equal({"From"}, marked.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("label_name"))).Distinct().ToArray())
                 Assert.Equal({"Balance"}, CType(M(frm, "dsStkQty"), DataSet).Tables("StkInfo").Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("label_name"))).Distinct().ToArray())
-                frm.Close()
-                Dim again As New XtraFrmPDACenter
-                again.Show()
+                ' Its Close closes the centre; the node opens a new one, which shows the address.
+                M(frm, "btnClose").PerformClick()
+                Assert.True(frm.IsDisposed)
+                Run(Globals.g_MainForm, "tvUtil_ClickNode", New TreeNode("PDA Center"))
+                Dim again As XtraFrmPDACenter = M(Globals.g_MainForm, "frmPDACenter")
                 Assert.Equal({"127.0.0.1", "http://127.0.0.1/eStockCardMobile/eStockCardMobileWebSrv.asmx"}, {M(again, "cmbIP").Text, M(again, "txtURL").Text})
                 again.Close()
             End Using
