@@ -236,9 +236,10 @@ Partial Public Class XtraFrmMain
         frmScheduleSetting.StartPosition = FormStartPosition.CenterScreen
         frmScheduleSetting.WindowState = FormWindowState.Normal
         ' ShowDialog returns only when the dialog closes, so the main window cannot be used
-        ' meanwhile. A form closed from ShowDialog is hidden, not disposed, so the cached instance
-        ' and its state are reused on the next click.
+        ' meanwhile. A form closed from ShowDialog is hidden, not disposed, and its FormClosed has
+        ' let its steps go, so it is disposed here and the next click builds a new one.
         frmScheduleSetting.ShowDialog()
+        frmScheduleSetting.Dispose()
         Me.Cursor = System.Windows.Forms.Cursors.Default
     End Sub
     Private Sub yaB3eUaXY(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles NvImport.LinkClicked

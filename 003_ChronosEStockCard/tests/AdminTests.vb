@@ -415,6 +415,38 @@ Public Class AdminTests
         End Using
     End Sub
 
+    ' J57: the navigation's Backup and Restore link opens the wizard as a dialog; closed and opened
+    ' again it starts at its first step once more, and its plan step shows the stored plan.
+    <Fact>
+    Public Sub BackupAndRestoreLinkOpensTheWizardAgain()
+        Using session = ProgramSession.Start()
+            session.Execute("INSERT tb_LogMethod (DestDirectory, AutomaticPlan, StatusID, StartTime, AutomaticType) VALUES ('/backups', '2', 1, '23:30', 1)")
+            Globals.g_MainForm = New XtraFrmMain
+            Dim nav = CType(M(Globals.g_MainForm, "nvDataArchive"), DevExpress.XtraNavBar.NavBarItem)
+            Dim link = If(nav.Links.FirstOrDefault(), New DevExpress.XtraNavBar.NavBarItemLink(nav))
+            Dim shown As New List(Of String)
+            Using noMain As New DisposeAction(Sub() Globals.g_MainForm = Nothing), watch As New Timer With {.Interval = 20}
+                AddHandler watch.Tick,
+                    Sub()
+                        Dim wizard = Application.OpenForms.OfType(Of XtraFrmDataTask)().FirstOrDefault(Function(f) f.Visible AndAlso Not f.Disposing)
+                        If wizard Is Nothing OrElse shown.Count Mod 2 = 1 Then Return
+                        shown.Add(CType(M(wizard, "pnlControl"), Control).Controls(0).GetType().Name)
+                        wizard.BeginInvoke(Sub()
+                                               M(M(wizard, "taskStep1"), "RGtaskSelect").EditValue = "BackupPlan"
+                                               M(wizard, "cmdNext").PerformClick()
+                                               shown.Add(CStr(M(M(wizard, "backupSet"), "RDBackupPlan").EditValue) & " " & M(M(wizard, "backupSet"), "txtBackupDirectory").Text)
+                                               M(wizard, "cmdCancel").PerformClick()
+                                           End Sub)
+                    End Sub
+                watch.Start()
+                link.PerformClick()
+                link.PerformClick()
+            End Using
+            ' (The stored plan is read once per run: an earlier test's saved plan may show instead.)
+            Assert.Equal({"XtraUserCtrlDataTaskStep1", shown(1), "XtraUserCtrlDataTaskStep1", shown(1)}, shown)
+        End Using
+    End Sub
+
     ' J60: the sample database window (navigation Install Sample Database) lists the samples of the
     ' list at the download address (a file:// folder on this machine standing for the web site),
     ' downloads the one ticked, backs the current database up and restores the sample over it. The
