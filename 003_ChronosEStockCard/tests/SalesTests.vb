@@ -17,6 +17,8 @@ Public Class SalesTests
         Public ReadOnly Main As XtraFrmMain
         Public ReadOnly Messages As New List(Of String)
         Public Answer As DialogResult = DialogResult.Yes
+        ''' <summary>Answers a dialog other than a message box (True: answered); others are cancelled, their type kept.</summary>
+        Public OnDialog As Func(Of Form, Boolean)
         Private WithEvents Closer As New Timer With {.Interval = 50}
 
         Public Sub New()
@@ -60,6 +62,9 @@ Public Class SalesTests
                     Dim text = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                     Messages.Add(If(text Is Nothing, f.Text, CStr(text.GetValue(f))))
                     f.DialogResult = Answer
+                ElseIf f.Modal AndAlso Not (OnDialog IsNot Nothing AndAlso OnDialog(f)) Then
+                    Messages.Add(f.GetType().Name)
+                    f.DialogResult = DialogResult.Cancel
                 End If
             Next
         End Sub
@@ -70,6 +75,15 @@ Public Class SalesTests
             Program.Dispose()
         End Sub
     End Class
+
+    Private Shared Function Descendants(owner As Control) As IEnumerable(Of Control)
+        Return owner.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(Descendants(c)))
+    End Function
+
+    ''' <summary>Clicks a control of a screen that is not shown (PerformClick needs a shown, enabled button).</summary>
+    Private Shared Sub Click(c As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
+    End Sub
 
     Private Shared Sub Dump(s As Session)
         Console.WriteLine(String.Join(vbLf, s.Messages))
@@ -158,7 +172,7 @@ Public Class SalesTests
     ' customer lookup's stripped SQL (Common.11.vb:291). Its Save, given customer, currency, payment term, a
     ' line and the net amount (CalculateNetAmount reads a "NetAmount" summary; the grid defines no
     ' summary on any column, XtraFrmSalesQuotation.8.vb:259), writes the quotation with the line's
-    ' price and total and says so.
+    ' price and total and says so; then Print previews it.
     <Fact>
     Public Sub QuotationScreenSavesItsLines()
         Using s As New Session()
@@ -172,12 +186,43 @@ Public Class SalesTests
                 Next
                 CType(screen.GetType().GetField("dsSOItem", flags).GetValue(screen), DataSet).Tables(0).Rows.Add(Nothing, "BOLT", 4, "PCS", 5, 0, 20, 20)
                 screen.Controls.Find("txtNetAmount", True).Single().Text = "20"
+                Click(screen.Controls.Find("cmdPrint", True).Single()) ' not saved yet: nothing to print
+                Assert.DoesNotContain("XtraFrmDocSelector", s.Messages)
                 Dim save = CType(screen.Controls.Find("cmdSave", True).Single(), DevExpress.XtraEditors.SimpleButton)
                 save.PerformClick()
                 Assert.Contains("Msg_COM_SAVE_OK", s.Messages)
                 Dim line = s.Rows("SELECT strItemCode, dblItemPrice, dblLineTotal FROM SQuote_Tran_Rev_Rel_MItemDetail_aue").Rows(0)
                 Assert.Equal({"BOLT", "5", "20"}, line.ItemArray.Select(Function(v) CStr(v)).ToArray())
                 Assert.Equal("C1", CStr(s.Rows("SELECT strCustCode FROM SQuote_Tran_Rev_aue").Rows(0)(0)))
+
+                ' Print previews the saved revision (it read a quotation ID that nothing set, so an unsaved
+                ' quotation printed too): the template choice opens, the chosen template previews with the
+                ' company heading (its lines: GetTableForReportPreview asks the quotation's class for type
+                ' QT, which its queries do not take: documents).
+                s.Exec("INSERT INTO report (document, type, layout) VALUES ('Plain', 'SalesQuotation', NULL)")
+                Dim layout As New IO.MemoryStream
+                Call New XtraRptSalesQuotation().SaveLayout(layout)
+                s.Program.Execute("INSERT INTO report (document, type, layout) VALUES ('Quote', 'SalesQuotation', @p0)", layout.ToArray())
+                Dim shown As New List(Of String)
+                s.OnDialog = Function(f)
+                                 shown.Add(f.GetType().Name & ": " & String.Join("|", Descendants(f).Select(Function(c) c.Text)))
+                                 If TypeOf f Is XtraFrmDocSelector Then
+                                     Descendants(f).OfType(Of RadioButton).Single(Function(r) r.Text = "Quote").Checked = True
+                                     Click(Descendants(f).OfType(Of Button).Single(Function(r) r.Text = "Ok"))
+                                 Else
+                                     f.DialogResult = DialogResult.Cancel
+                                 End If
+                                 Return True
+                             End Function
+                Click(screen.Controls.Find("cmdPrint", True).Single())
+                Assert.Equal(2, shown.Count)
+                Assert.StartsWith("XtraFrmDocSelector", shown(0))
+                Assert.Contains("Sales Quotation", shown(1))
+                Assert.Contains(ProgramSession.CompanyName, shown(1))
+                ' Clear starts a new quotation (its -1 was set under another name): nothing to print.
+                Click(screen.Controls.Find("cmdClear", True).Single())
+                Click(screen.Controls.Find("cmdPrint", True).Single())
+                Assert.Equal(2, shown.Count)
             Finally
                 Dump(s)
             End Try
@@ -330,8 +375,14 @@ Public Class SalesTests
                 listRow.Columns.Add("pack_no") : listRow.Columns.Add("rev_txn_no") : listRow.Columns.Add("sono")
                 Dim open = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("GetTxnMasterRow", flags).Invoke(screen, {listRow.Rows.Add(no, rev, "")}))
                 Assert.Contains("lngCustomerID", open.InnerException.Message)
+                ' Print previews the open revision (it read an ID nothing set): none while new.
+                screen.GetType().GetMethod("InitNewTransactionValue", flags).Invoke(screen, Nothing)
+                Click(screen.Controls.Find("cmdPrint", True).Single())
+                Assert.Empty(s.Messages)
                 screen.GetType().GetField("m_intCurrentRevisionTxnNo", flags).SetValue(screen, rev)
                 screen.GetType().GetField("m_strTxnNo", flags).SetValue(screen, no)
+                Click(screen.Controls.Find("cmdPrint", True).Single())
+                Assert.Equal({"XtraFrmDocSelector"}, s.Messages)
                 Dim void = CType(screen.Controls.Find("cmdVoid", True).Single(), DevExpress.XtraEditors.SimpleButton)
                 Assert.Throws(Of NullReferenceException)(Sub() void.PerformClick())
                 Assert.Equal("Void", CStr(s.Rows("SELECT Status FROM DOR WHERE Rev_No = " & rev).Rows(0)(0)))
@@ -392,12 +443,21 @@ Public Class SalesTests
 
                 Dim screen = s.Main.CtrlFrmSalesDeliveryOrder
                 Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
-                screen.GetType().GetField("intRevTxnNo", flags).SetValue(screen, rev)
-                screen.GetType().GetField("strTxnNo", flags).SetValue(screen, no)
+                ' The tab's confirm and print take the revision its save keeps (iRevTxnNo; void, confirm,
+                ' convert and print read it under other names): none while new, then the saved one.
+                screen.GetType().GetMethod("InitNewTransactionValue", flags).Invoke(screen, Nothing)
                 s.Messages.Clear()
-                CType(screen.Controls.Find("cmdConfirm", True).Single(), DevExpress.XtraEditors.SimpleButton).PerformClick()
-                Assert.Contains("Msg_COM_CONFIRM_FAILED", s.Messages)
-                Assert.DoesNotContain("This document is confirmed.", s.Messages)
+                For Each button In {"cmdConfirm", "cmdPrint"}
+                    Click(screen.Controls.Find(button, True).Single())
+                Next
+                Assert.Empty(s.Messages)
+                screen.GetType().GetProperty("iRevTxnNo", flags).SetValue(screen, rev)
+                screen.GetType().GetField("strTxnNo", flags).SetValue(screen, no)
+                For Each button In {"cmdConfirm", "cmdPrint"}
+                    Click(screen.Controls.Find(button, True).Single())
+                Next
+                Assert.StartsWith("Incorrect syntax", s.Messages(0)) ' the confirm's given INSERT PUR_SDR
+                Assert.Equal({"Msg_COM_CONFIRM_FAILED", "XtraFrmDocSelector"}, s.Messages.Skip(1))
             Finally
                 Dump(s)
             End Try
@@ -462,13 +522,33 @@ Public Class SalesTests
                 Assert.False(r.Save())
                 Assert.Equal(1, CInt(s.Rows("SELECT COUNT(*) FROM SaleRetMaster").Rows(0)(0)))
                 Assert.Empty(s.Messages)
+
+                ' The tab's print, confirm and void take the open return the save fills (RevTxnNo,
+                ' TxnNo; three pieces read copies nothing set): nothing while new.
+                Dim screen = s.Main.CtrlFrmSalesReturn
+                Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                screen.GetType().GetMethod("InitNewTransactionValue", flags).Invoke(screen, Nothing)
+                For Each button In {"cmdPrint", "cmdConfirm"}
+                    Click(screen.Controls.Find(button, True).Single())
+                Next
+                Assert.Empty(s.Messages)
+                screen.GetType().GetProperty("RevTxnNo", flags).SetValue(screen, rev)
+                screen.GetType().GetProperty("TxnNo", flags).SetValue(screen, "SR 1")
+                For Each button In {"cmdPrint", "cmdConfirm"}
+                    Click(screen.Controls.Find(button, True).Single())
+                Next
+                ' Print opens the template choice; Confirm's open check reads SalesReturn columns of
+                ' another design (active_flag, Revision, PrevTxnNo: clsNewSalesReturn.vb:197) and finds
+                ' the return closed.
+                Assert.Equal({"XtraFrmDocSelector", "Msg_SalesTxnndThereafterClosed"}, s.Messages.Where(Function(m) Not m.StartsWith("Fail to load customize label")))
             Finally
                 Dump(s)
             End Try
         End Using
     End Sub
 
-    ' J33: the invoice tab's Void (the type its class handles, "Invoicing") marks the revision's
+    ' J33: the invoice tab's Confirm and Void take the open invoice (intRevNo, strTxnNo: the ones its
+    ' save fills). Void (the type its class handles, "Invoicing") marks the revision's
     ' rows deleted; the class then commits a transaction it never began (clsNewSalesInvoice.7.vb:29,
     ' given SQL no server runs), and its Catch's rollback fails the same way up to the screen.
     <Fact>
@@ -477,7 +557,15 @@ Public Class SalesTests
             s.Main.CallSalesModuleScreen("บันทึกขายพร้อมใบกำกับภาษี")
             s.Exec("INSERT INTO tblInvoiceTxn (Rev_TXN_NO, RecordStatus) VALUES (5, 'A')")
             Dim screen = s.Main.CtrlFrmSalesInvoice
-            screen.GetType().GetField("RevTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, 5)
+            For Each field In {"intRevNo:5", "strTxnNo:INV 5"}
+                Dim f = screen.GetType().GetField(field.Split(":"c)(0), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                f.SetValue(screen, Convert.ChangeType(field.Split(":"c)(1), f.FieldType))
+            Next
+            ' Confirm takes the open invoice (it read a revision of its own that nothing set): past its
+            ' open check, the class is handed DB_TABLE_SALESINVOICE where it takes "Invoicing".
+            s.Exec("INSERT INTO tb_SIV2SI (fld_RevTxnNo, fld_Status) VALUES (5, '4')")
+            Click(screen.Controls.Find("cmdConfirm", True).Single())
+            Assert.Equal({"Msg_COM_CONFIRM_FAILED"}, s.Messages)
             Dim void = CType(screen.Controls.Find("cmdVoid", True).Single(), DevExpress.XtraEditors.SimpleButton)
             Assert.Contains("ROLLBACK", Assert.Throws(Of SqlClient.SqlException)(Sub() void.PerformClick()).Message)
             Assert.Equal("D", CStr(s.Rows("SELECT RecordStatus FROM tblInvoiceTxn WHERE Rev_TXN_NO = 5").Rows(0)(0)))
@@ -610,6 +698,33 @@ Public Class SalesTests
                 Dim order As New clsNewSalesOrder(s.Db)
                 order.MasterRow = New clsNewSalesOrder.SalesOrderMasterTable With {.strTxnNo = "", .intCompanyID = s.Co, .intRevTxnNo = -1}
                 Assert.False(order.Save())
+                ' The order tab's print, confirm and convert take the revision the save keeps (m_iRevTxnNo;
+                ' three pieces read copies): none while new (print then stopped in the preview's order query,
+                ' clsNewSalesOrder.5.vb, documents), then the open one, which the confirm checks.
+                Dim screen = s.Main.CtrlFrmSalesOrder
+                Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                screen.GetType().GetMethod("InitNewTransactionValue", flags).Invoke(screen, Nothing)
+                s.Messages.Clear()
+                For Each button In {"cmdPrint", "cmdConfirm"}
+                    Click(screen.Controls.Find(button, True).Single())
+                Next
+                Assert.Empty(s.Messages)
+                screen.GetType().GetProperty("m_iRevTxnNo", flags).SetValue(screen, 7)
+                Click(screen.Controls.Find("cmdConfirm", True).Single())
+                Assert.Equal({"Fail to confirm! The Sales Order already fully process by Delivery Order and Credit Note/Invoice"}, s.Messages) ' no open order 7
+                ' The picking tab's print choice (and its void, confirm, convert) take the revision the save
+                ' keeps (mlRevTxnNo; four pieces read copies).
+                Dim picks = s.Main.CtrlFrmSalesPicking
+                Dim printing As ClsPrintingOptionsInfo = Nothing
+                s.OnDialog = Function(f)
+                                 If Not TypeOf f Is XtraFrmSPPrintOptions Then Return False
+                                 printing = CType(f.GetType().GetField("m_PrintingOptionsInfo", flags).GetValue(f), ClsPrintingOptionsInfo)
+                                 f.DialogResult = DialogResult.Cancel
+                                 Return True
+                             End Function
+                picks.GetType().GetField("mlRevTxnNo", flags).SetValue(picks, 9)
+                Click(picks.Controls.Find("cmdPrint", True).Single())
+                Assert.Equal({"9", "PL"}, {printing.RevNo, printing.Type})
                 Dim picking As New clsNewSalesPicking(s.Db)
                 picking.MasterRow = New clsNewSalesPicking.SalesPickingMasterTable With {.strTxnNo = "", .intCompanyID = s.Co, .intRevTxnNo = -1}
                 Assert.Throws(Of SqlClient.SqlException)(Function() picking.Save())
