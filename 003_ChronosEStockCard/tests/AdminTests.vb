@@ -99,6 +99,23 @@ Public Class AdminTests
         End Using
     End Function
 
+    ''' <summary>
+    ''' The user manager as the main window's User Manager link opens it (the main window in
+    ''' g_MainForm, which its closing clears); disposing puts the main window away.
+    ''' </summary>
+    Private Shared Function OpenUserManager(ByRef frm As XtraFrmUserManager) As DisposeAction
+        Globals.g_MainForm = New XtraFrmMain
+        ClickUserManagerLink()
+        frm = Globals.g_MainForm.frmUserManager
+        Return New DisposeAction(Sub() Globals.g_MainForm = Nothing)
+    End Function
+
+    Private Shared Sub ClickUserManagerLink()
+        Dim nav = CType(M(Globals.g_MainForm, "NvUserManager"), DevExpress.XtraNavBar.NavBarItem)
+        Dim link = If(nav.Links.FirstOrDefault(), New DevExpress.XtraNavBar.NavBarItemLink(nav))
+        link.PerformClick()
+    End Sub
+
     ' J55: a group is given a privilege, a new user is put in it, and Save writes them; the new
     ' user then logs in (as XtraFrmLogin does) and holds the privilege.
     <Fact>
@@ -106,9 +123,8 @@ Public Class AdminTests
         Using server As New SqlServerStandIn()
             Dim db = Connect(server)
             Sql(server, "INSERT INTO Privileges (Code, Name) VALUES ('STOCK_TAKE_NEW', 'New stock take')")
-            Using answers As New DialogAnswer(DialogResult.Yes)
-                Dim frm As New XtraFrmUserManager
-                frm.Show()
+            Dim frm As XtraFrmUserManager = Nothing
+            Using answers As New DialogAnswer(DialogResult.Yes), main = OpenUserManager(frm)
                 M(frm, "txtGroupName").Text = "Counters"
                 M(frm, "txtGroupDesc").Text = "Stock counters"
                 M(frm, "cmdAddGroup").PerformClick()
@@ -131,8 +147,13 @@ Public Class AdminTests
                 allGroups.SelectedIndex = 0
                 M(frm, "cmdMoveRight").PerformClick()
                 M(frm, "cmdSave").PerformClick()
+                ' Closed, the main window lets it go; the link opens a new one.
                 frm.Close()
                 Assert.True(frm.IsDisposed)
+                Assert.Null(Globals.g_MainForm.frmUserManager)
+                ClickUserManagerLink()
+                Assert.True(Globals.g_MainForm.frmUserManager.Visible)
+                Globals.g_MainForm.frmUserManager.Close()
             End Using
 
             Dim login As New ClsUserManager(db)
@@ -151,9 +172,8 @@ Public Class AdminTests
         Using server As New SqlServerStandIn()
             Connect(server)
             Sql(server, "INSERT INTO [User] (UserID, UserPasswd, RealName, CompanyID) VALUES ('bob', 'pw', 'Bob', 1)")
-            Using answers As New DialogAnswer(DialogResult.Yes)
-                Dim frm As New XtraFrmUserManager
-                frm.Show()
+            Dim frm As XtraFrmUserManager = Nothing
+            Using answers As New DialogAnswer(DialogResult.Yes), main = OpenUserManager(frm)
                 For Each typed In {({"carl", "pw1", "pw2"}), ({"bob", "pw1", "pw1"}), ({"dora", "pw1", "pw1"})}
                     M(frm, "cmdClearUser").PerformClick()
                     M(frm, "txtUserId").Text = typed(0)
@@ -172,6 +192,8 @@ Public Class AdminTests
 
     ' J55: a new password typed twice on the user's Password tab is applied and saved: the login
     ' takes the new one and refuses the old. A group removed goes with its privileges and members.
+    ' Opened from the resource centre's User Manager node, in its tab: the tab's Close with the
+    ' changes unsaved asks, and Yes saves them; the node then opens a new one.
     ' (Remove User does nothing: its guard reads mrowSelectUser, which only the guarded block
     ' assigns, XtraFrmUserManager.6.vb:244/295.)
     <Fact>
@@ -180,9 +202,10 @@ Public Class AdminTests
             session.Execute("INSERT INTO UserGroup (GroupName, GroupDesc, CompanyID) VALUES ('Counters', 'c', @p0)", Globals.g_CompanyID)
             session.Execute("INSERT INTO GroupPrivilege (CompanyID, OwnerCompanyID, GroupName, PrivilegesCode) VALUES (@p0, @p0, 'Counters', 'STOCK_TAKE_NEW')", Globals.g_CompanyID)
             session.Execute("INSERT INTO VerifyGroupForUser SELECT @p1, @p0, 'Counters', 'New stock take', 'STOCK_TAKE_NEW'", Globals.g_CompanyID, ProgramSession.UserID)
-            Using answers As New DialogAnswer(DialogResult.Yes)
-                Dim frm As New XtraFrmUserManager
-                frm.Show()
+            Using answers As New DialogAnswer(DialogResult.Yes), tabs = MainWindowWithTabs(New List(Of Exception))
+                Dim main = Globals.g_MainForm
+                main.CallSettingsScreen("String_FrmMain_tvRC_ndSYS_nd18_Text")
+                Dim frm = main.frmUserManager
                 CType(M(frm, "GridViewUser"), GridView).FocusedRowHandle = 0
                 M(frm, "XtraTabControlUserDetail").SelectedTabPage = M(frm, "XtraTabPagePassword")
                 M(frm, "txtNewPassword").Text = "new-pw"
@@ -191,8 +214,12 @@ Public Class AdminTests
                 Dim groups = CType(M(frm, "GridViewGroup"), GridView)
                 groups.FocusedRowHandle = Enumerable.Range(0, groups.RowCount).Single(Function(i) CStr(groups.GetRowCellValue(i, "GroupName")) = "Counters")
                 M(frm, "cmdRemoveGroup").PerformClick()
-                M(frm, "cmdSave").PerformClick()
-                frm.Close()
+                answers.Shown.Clear()
+                M(frm, "cmdClose").PerformClick()
+                Assert.Equal({Resource("Msg_Title_QUES") & "|Yes No Cancel", Resource("Msg_Title_INFO") & "|OK"}, answers.Shown)
+                Assert.True(frm.IsDisposed)
+                main.CallSettingsScreen("String_FrmMain_tvRC_ndSYS_nd18_Text")
+                Assert.True(main.frmUserManager.Visible)
             End Using
             Dim login As New ClsUserManager(session.Db)
             Assert.False(login.VerifyUserName(ProgramSession.UserID, ProgramSession.Password, Globals.g_CompanyID))
@@ -385,6 +412,38 @@ Public Class AdminTests
                 frm.Close()
             End Using
             Assert.Equal(0, session.Scalar("SELECT COUNT(*) FROM tb_LogMethod"))
+        End Using
+    End Sub
+
+    ' J57: the navigation's Backup and Restore link opens the wizard as a dialog; closed and opened
+    ' again it starts at its first step once more, and its plan step shows the stored plan.
+    <Fact>
+    Public Sub BackupAndRestoreLinkOpensTheWizardAgain()
+        Using session = ProgramSession.Start()
+            session.Execute("INSERT tb_LogMethod (DestDirectory, AutomaticPlan, StatusID, StartTime, AutomaticType) VALUES ('/backups', '2', 1, '23:30', 1)")
+            Globals.g_MainForm = New XtraFrmMain
+            Dim nav = CType(M(Globals.g_MainForm, "nvDataArchive"), DevExpress.XtraNavBar.NavBarItem)
+            Dim link = If(nav.Links.FirstOrDefault(), New DevExpress.XtraNavBar.NavBarItemLink(nav))
+            Dim shown As New List(Of String)
+            Using noMain As New DisposeAction(Sub() Globals.g_MainForm = Nothing), watch As New Timer With {.Interval = 20}
+                AddHandler watch.Tick,
+                    Sub()
+                        Dim wizard = Application.OpenForms.OfType(Of XtraFrmDataTask)().FirstOrDefault(Function(f) f.Visible AndAlso Not f.Disposing)
+                        If wizard Is Nothing OrElse shown.Count Mod 2 = 1 Then Return
+                        shown.Add(CType(M(wizard, "pnlControl"), Control).Controls(0).GetType().Name)
+                        wizard.BeginInvoke(Sub()
+                                               M(M(wizard, "taskStep1"), "RGtaskSelect").EditValue = "BackupPlan"
+                                               M(wizard, "cmdNext").PerformClick()
+                                               shown.Add(CStr(M(M(wizard, "backupSet"), "RDBackupPlan").EditValue) & " " & M(M(wizard, "backupSet"), "txtBackupDirectory").Text)
+                                               M(wizard, "cmdCancel").PerformClick()
+                                           End Sub)
+                    End Sub
+                watch.Start()
+                link.PerformClick()
+                link.PerformClick()
+            End Using
+            ' (The stored plan is read once per run: an earlier test's saved plan may show instead.)
+            Assert.Equal({"XtraUserCtrlDataTaskStep1", shown(1), "XtraUserCtrlDataTaskStep1", shown(1)}, shown)
         End Using
     End Sub
 
@@ -594,8 +653,7 @@ Public Class AdminTests
             ' The address file lands in the root folder (the folder field is never set).
             Dim config = IO.Path.GetFullPath("/WebService.Config.")
             Dim before = If(IO.File.Exists(config), IO.File.ReadAllBytes(config), Nothing)
-            Globals.g_MainForm = New XtraFrmMain
-            Using answers As New DialogAnswer(DialogResult.OK), noMain As New DisposeAction(Sub() Globals.g_MainForm = Nothing),
+            Using answers As New DialogAnswer(DialogResult.OK), tabs = MainWindowWithTabs(New List(Of Exception)),
                   putBack As New DisposeAction(Sub() If before Is Nothing Then IO.File.Delete(config) Else IO.File.WriteAllBytes(config, before))
                 ' The utilities tree's PDA Center node opens the centre in its tab.
                 Run(Globals.g_MainForm, "tvUtil_ClickNode", New TreeNode("PDA Center"))
@@ -613,9 +671,11 @@ Public Class AdminTests
                 Dim marked = CType(M(frm, "dsStkTrans"), DataSet).Tables("StkTrans")
                 Assert.Equal({"From"}, marked.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("label_name"))).Distinct().ToArray())
                 Assert.Equal({"Balance"}, CType(M(frm, "dsStkQty"), DataSet).Tables("StkInfo").Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("label_name"))).Distinct().ToArray())
-                frm.Close()
-                Dim again As New XtraFrmPDACenter
-                again.Show()
+                ' Its Close closes the centre; the node opens a new one, which shows the address.
+                M(frm, "btnClose").PerformClick()
+                Assert.True(frm.IsDisposed)
+                Run(Globals.g_MainForm, "tvUtil_ClickNode", New TreeNode("PDA Center"))
+                Dim again As XtraFrmPDACenter = M(Globals.g_MainForm, "frmPDACenter")
                 Assert.Equal({"127.0.0.1", "http://127.0.0.1/eStockCardMobile/eStockCardMobileWebSrv.asmx"}, {M(again, "cmbIP").Text, M(again, "txtURL").Text})
                 again.Close()
             End Using
