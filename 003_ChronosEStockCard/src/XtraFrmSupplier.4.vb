@@ -13,7 +13,6 @@ Partial Public Class XtraFrmSupplier
 
     Private formMode As String
     Private drSupplierBind As DataRow
-    Private dsOutstandingDN As DataSet
 
     Private Sub txtSuppCode_Validated(ByVal sender As Object, ByVal e As EventArgs) Handles txtSuppCode.Validated
         If formMode = EnumDescription.GetEnumDescription(EnumFormMode.Add) Or formMode = EnumDescription.GetEnumDescription(EnumFormMode.Insert) AndAlso txtSuppCode.Text.Trim <> String.Empty Then
@@ -43,14 +42,14 @@ Partial Public Class XtraFrmSupplier
         Else
             If e.DisplayValue.ToString.Trim <> String.Empty Then
                 If DevExpress.XtraEditors.XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_ADD_LIST_START & e.DisplayValue.ToString & My.Resources.Msg_COM_ADD_LIST_END, My.Resources.Msg_Title_QUES, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button3) = Windows.Forms.DialogResult.Yes Then
-                    Dim nr As DataRow = Me.dsOutstandingDN.Tables(0).NewRow
+                    Dim nr As DataRow = Me.objSuppGroupList.Tables(0).NewRow
                     ' Only the description column is filled, and it holds the text as typed,
                     ' untrimmed. Other columns keep their defaults.
                     nr.Item(CONST_TABLE_HDR.C_DESCRIPTION) = e.DisplayValue
-                    Me.dsOutstandingDN.Tables(0).Rows.Add(nr)
+                    Me.objSuppGroupList.Tables(0).Rows.Add(nr)
                     ' AcceptChanges marks the new row Unchanged, so it will not show up as a
                     ' pending insert in this DataSet.
-                    Me.dsOutstandingDN.Tables(0).AcceptChanges()
+                    Me.objSuppGroupList.Tables(0).AcceptChanges()
                     e.Handled = True
                 Else
                     ' Handled = False rejects the typed group. Clearing EditValue drops the text

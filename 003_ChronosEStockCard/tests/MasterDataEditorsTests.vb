@@ -85,6 +85,32 @@ Public Class MasterDataEditorsTests
         End Using
     End Sub
 
+    ' J09: a group typed into the supplier editor's group box is offered for the list; answered Yes,
+    ' it joins the groups the box lists (objSuppGroupList, which the editor's Load fills).
+    <Fact>
+    Public Sub SupplierGroupTypedInTheEditorJoinsItsList()
+        Using session = ProgramSession.Start()
+            Dim main = LogIn(session)
+            session.Execute("INSERT INTO T_SupplierGroup (Code, GroupCode, Description, CompanyID) VALUES ('W', 'W', 'Wholesale', @p0)", Globals.g_CompanyID)
+            Dim messages As New List(Of String)
+            Dim navItem = Member(Of DevExpress.XtraNavBar.NavBarItem)(main, "nvSupplier")
+            Dim link = If(navItem.Links.FirstOrDefault(), New DevExpress.XtraNavBar.NavBarItemLink(navItem))
+            LoadList(AddressOf link.PerformClick, messages)
+            Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, "ucTransactionSummary")
+            Dim listed As String() = Nothing
+            WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdNew").PerformClick(),
+                       Sub(frm)
+                           If Not TypeOf frm Is XtraFrmSupplier Then Exit Sub
+                           Dim box = Member(Of DevExpress.XtraEditors.LookUpEdit)(frm, "LookUpSuppGroup")
+                           box.Text = "Local"
+                           listed = CType(box.Properties.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) Convert.ToString(r("Description"))).ToArray()
+                           frm.Close()
+                       End Sub, messages, DialogResult.Yes)
+            Assert.True({"", "Wholesale", "Local"}.SequenceEqual(If(listed, {})), String.Join(" | ", messages))
+            Assert.Contains(messages, Function(m) m.Contains("Local"))
+        End Using
+    End Sub
+
     ' J14: the tax scheme list (TableName TAXSCHEME; no navigation entry of the main window gives it);
     ' New opens the tax scheme editor, which saves the scheme (clsTaxScheme) into TaxScheme.
     <Fact>

@@ -36,9 +36,9 @@ Public Class MasterDataJobsTests
 
     ''' <summary>
     ''' While a button's handler shows modal windows, each window that opens is handed to act once
-    ''' (message boxes are closed, their texts kept in messages).
+    ''' (message boxes are closed, or given answer, their texts kept in messages).
     ''' </summary>
-    Private Shared Sub WhileModal(press As Action, act As Action(Of Form), messages As List(Of String))
+    Friend Shared Sub WhileModal(press As Action, act As Action(Of Form), messages As List(Of String), Optional answer As DialogResult = DialogResult.None)
         Dim seen As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)()) ' only the windows the press opens
         Dim ticker As New System.Windows.Forms.Timer With {.Interval = 50}
         AddHandler ticker.Tick, Sub()
@@ -48,7 +48,7 @@ Public Class MasterDataJobsTests
                                        If frm.GetType().Name.Contains("MessageBox") Then
                                            messages.Add(CStr(frm.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm)))
                                            Dim box = frm
-                                           frm.BeginInvoke(Sub() box.Close())
+                                           frm.BeginInvoke(Sub() If answer = DialogResult.None Then box.Close() Else box.DialogResult = answer)
                                        Else
                                            messages.Add(frm.GetType().Name)
                                            Dim shown = frm
