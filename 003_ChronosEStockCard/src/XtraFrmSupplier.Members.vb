@@ -187,13 +187,13 @@ Partial Public Class XtraFrmSupplier
         ''' <summary>The columns of the company profile (LookupCompanyProfile).</summary>
         Public NotInheritable Class COMPANY
             Public Const C_COMP_NAME As String = "Name"
-            Public Const C_COMP_ADD1 As String = "Address1"
+            Public Const C_COMP_ADD1 As String = "Address"
             Public Const C_COMP_ADD2 As String = "Address2"
             Public Const C_COMP_ADD3 As String = "Address3"
             Public Const C_COMP_ADD4 As String = "Address4"
             Public Const C_COMP_CITY As String = "City"
-            Public Const C_COMP_COUNTRY As String = "Country"
-            Public Const C_COMP_POSTCODE As String = "PostCode"
+            Public Const C_COMP_COUNTRY As String = "Region"
+            Public Const C_COMP_POSTCODE As String = "Postal"
             Public Const C_COMP_STATE As String = "State"
             Public Const C_COMP_CONTACT_PERSON As String = "ContactPerson"
             Public Const C_COMP_HP_NO As String = "TelNo"

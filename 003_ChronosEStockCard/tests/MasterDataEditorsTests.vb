@@ -85,29 +85,35 @@ Public Class MasterDataEditorsTests
         End Using
     End Sub
 
-    ' J09: a group typed into the supplier editor's group box is offered for the list; answered Yes,
-    ' it joins the groups the box lists (objSuppGroupList, which the editor's Load fills).
+    ' J09: in the supplier editor, a group typed into the group box is offered for the list and,
+    ' answered Yes, joins the groups the box lists (objSuppGroupList, which the editor's Load fills);
+    ' "same as company address" copies the company's profile (LookupCompanyProfile) into the ship-to fields.
     <Fact>
-    Public Sub SupplierGroupTypedInTheEditorJoinsItsList()
+    Public Sub SupplierEditorTakesATypedGroupAndTheCompanyAddress()
         Using session = ProgramSession.Start()
             Dim main = LogIn(session)
             session.Execute("INSERT INTO T_SupplierGroup (Code, GroupCode, Description, CompanyID) VALUES ('W', 'W', 'Wholesale', @p0)", Globals.g_CompanyID)
+            session.Execute("UPDATE tblCompany SET StrStreet1 = '1 Jalan Besar', StrPostCode = '30000', StrCountry = 'Malaysia' WHERE intCompanyID = @p0", Globals.g_CompanyID)
             Dim messages As New List(Of String)
             Dim navItem = Member(Of DevExpress.XtraNavBar.NavBarItem)(main, "nvSupplier")
             Dim link = If(navItem.Links.FirstOrDefault(), New DevExpress.XtraNavBar.NavBarItemLink(navItem))
             LoadList(AddressOf link.PerformClick, messages)
             Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, "ucTransactionSummary")
             Dim listed As String() = Nothing
+            Dim shipTo As String = Nothing
             WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdNew").PerformClick(),
                        Sub(frm)
                            If Not TypeOf frm Is XtraFrmSupplier Then Exit Sub
                            Dim box = Member(Of DevExpress.XtraEditors.LookUpEdit)(frm, "LookUpSuppGroup")
                            box.Text = "Local"
                            listed = CType(box.Properties.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) Convert.ToString(r("Description"))).ToArray()
+                           Member(Of DevExpress.XtraEditors.CheckEdit)(frm, "chkCheckSameAsCompanyAddress").Checked = True
+                           shipTo = String.Join("|", {"txtShipCompName", "txtShipAddress1", "txtShipPostCode", "cmbShipCountry"}.Select(Function(n) Member(Of Control)(frm, n).Text))
                            frm.Close()
                        End Sub, messages, DialogResult.Yes)
             Assert.True({"", "Wholesale", "Local"}.SequenceEqual(If(listed, {})), String.Join(" | ", messages))
             Assert.Contains(messages, Function(m) m.Contains("Local"))
+            Assert.Equal("Test Company|1 Jalan Besar|30000|Malaysia", shipTo)
         End Using
     End Sub
 

@@ -604,7 +604,7 @@ CREATE VIEW tbCompany AS
 SELECT intCompanyID AS ID, StrCompanyName AS Name, StrCompanyCode AS CompanyNo, StrContactPerson AS ContactPerson,
     StrPhoneNo AS TelNo, CAST(NULL AS nvarchar(50)) AS TelNo2, StrFaxNo AS FaxNo, StrStreet1 AS DisplayAddress,
     StrStreet2 AS Address2, StrStreet3 AS Address3, StrStreet4 AS Address4, StrPostCode AS Postal, StrCity AS City,
-    StrState AS State, CAST(NULL AS nvarchar(255)) AS Region
+    StrState AS State, StrCountry AS Region
 FROM tblCompany;
 GO
 
