@@ -8,7 +8,12 @@ Partial Public Class XtraFrmCurrency
     Inherits DevExpress.XtraEditors.XtraForm
 
 #Region "Variables & Declare"
-    Private DPYpFalbyP As DataSet
+    ''' <summary>The rates the dialog's Load reads (dsDetail), as the rate buttons and checks name them.</summary>
+    Private ReadOnly Property DPYpFalbyP As DataSet
+        Get
+            Return dsDetail
+        End Get
+    End Property
 
 #End Region
 

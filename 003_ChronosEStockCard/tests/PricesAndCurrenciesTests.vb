@@ -77,12 +77,14 @@ Public Class PricesAndCurrenciesTests
     ' row as table CurrencyCodeList (Common.6.vb:409) where the rate grid and its save read
     ' tbCurrencyConvert's rates (XtraFrmCurrency.3.vb:391): the grid stays empty, closing it saves
     ' nothing and the customer is told the currency is still not defined; the customer is saved.
+    ' The dialog's New adds a rate row to those rates (dsDetail) under a hidden table name
+    ' (XtraFrmCurrency.4.vb:33, cV8pjxMN6(2320760)): it stops there.
     <Fact>
     Public Sub CustomerCurrencyWithoutRateOpensTheRateDialog()
         Using session = ProgramSession.Start()
             Dim faults As New List(Of Exception)
             Dim shown = SaveCustomerInDollars(session, faults)
-            Assert.Equal({"Msg_Title_INFO|Msg_COMPANY_CURRENCY_CODE_NOT_ACTIVE", "rates of USD"}, shown.Take(2).ToArray())
+            Assert.Equal({"Msg_Title_INFO|Msg_COMPANY_CURRENCY_CODE_NOT_ACTIVE", "rates of USD", "new rate stops in cmdAddNew_Click"}, shown.Take(3).ToArray())
             Assert.IsType(Of DataException)(faults.Single())
             Assert.EndsWith("Currency 'USD' not defined in Company 1. Transaction is fail.", shown(shown.Count - 2))
             Assert.Equal("Msg_Title_INFO|Msg_COM_SAVE_OK", shown.Last())
@@ -123,6 +125,11 @@ Public Class PricesAndCurrenciesTests
                       Sub(f)
                           If TypeOf f Is XtraFrmCurrency Then
                               shown.Add("rates of " & CStr(CType(f, XtraFrmCurrency).FocusedRow("Code")))
+                              Try
+                                  CType(M(f, "cmdAddNew"), DevExpress.XtraEditors.SimpleButton).PerformClick()
+                              Catch ex As NullReferenceException
+                                  shown.Add("new rate stops in " & New Diagnostics.StackTrace(ex).GetFrame(0).GetMethod().Name)
+                              End Try
                               M(f, "cmdClose").PerformClick()
                               Return
                           End If
