@@ -1070,6 +1070,9 @@ Public Class Translator
         Next
         For Each cdp In colDefs
             Dim cd = cdp.Item2
+            ' a computed column that repeats another column has that column's type (as SQL Server types it), also in empty results
+            Dim repeated = colDefs.FirstOrDefault(Function(c) cd.ComputedOf IsNot Nothing AndAlso c.Item1.Equals(cd.ComputedOf, StringComparison.OrdinalIgnoreCase)).Item2
+            If repeated IsNot Nothing AndAlso Not String.IsNullOrEmpty(repeated.TypeName) Then cd.Sql = cd.Sql.Insert(Q(cd.Name).Length, " " & repeated.TypeName)
             If identityCol IsNot Nothing AndAlso cd.Name = identityCol Then
                 cols.Add(Q(cd.Name) & " INTEGER PRIMARY KEY AUTOINCREMENT")
             Else
@@ -1109,6 +1112,9 @@ Public Class Translator
         Public IsPk As Boolean
         Public HasDefault As Boolean
         Public NotNull As Boolean
+        ''' <summary>The declared type (plain columns), and the column a computed column only repeats.</summary>
+        Public TypeName As String
+        Public ComputedOf As String
     End Class
 
     ''' <summary>One column definition: name type [IDENTITY] [NULL|NOT NULL] [DEFAULT x] [PRIMARY KEY] ...</summary>
@@ -1121,6 +1127,7 @@ Public Class Translator
         If k < e AndAlso tk(k).IsWord("AS") Then
             Dim cast = RegularExpressions.Regex.Match(RawText(tk, k + 1, e), "^\(CAST\((.*) AS ([a-z]+(\([0-9, ]+\))?)\)\)$", RegularExpressions.RegexOptions.IgnoreCase)
             If cast.Success Then sb.Append(" ").Append(cast.Groups(2).Value.ToLowerInvariant())
+            If Not cast.Success AndAlso e - k = 4 AndAlso tk(k + 1).IsOp("(") AndAlso tk(k + 3).IsOp(")") Then cd.ComputedOf = tk(k + 2).Text
             sb.Append(" AS (").Append(Emit(tk, k + 1, e)).Append(")")
             cd.Sql = sb.ToString()
             Return cd
@@ -1143,6 +1150,7 @@ Public Class Translator
             End If
             sb.Append(" ").Append(typeName)
         End If
+        cd.TypeName = typeName
         Dim baseType = typeName.Split("("c)(0)
         Dim isText = TextTypes.Contains(baseType)
         While k < e
