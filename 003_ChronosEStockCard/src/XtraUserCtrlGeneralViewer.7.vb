@@ -84,13 +84,13 @@ Partial Class XtraUserCtrlGeneralViewer
         ElseIf Me._MasterFile = Me.MasterFile.Packing Then
             Dim xPackingBiz As New clsPacking(gApp.DbServer)
             If Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle) IsNot Nothing Then
-                If xPackingBiz.Void(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).Item(xPackingBiz.Column.RUN_NO)) = "T" Then
+                If xPackingBiz.Void(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).Item(xPackingBiz.Column.RUN_NO)) = " Packing Table is updated" Then
                     XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_GENERAL_VIEWER_VOID_PACKING, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Dim newRow As DataRow
-                    newRow = Me.xDataSet.Tables("lkp_UOMSet").NewRow()
+                    newRow = Me.xDataSet.Tables(Tables.LookupPacking).NewRow()
                     newRow.ItemArray = Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).ItemArray
-                    Me.xDataSet.Tables("lkp_UOMSet").Rows.Add(newRow)
-                    Me.xDataSet.Tables("lkp_UOMSet").AcceptChanges()
+                    Me.xDataSet.Tables(Tables.LookupPacking).Rows.Add(newRow)
+                    Me.xDataSet.Tables(Tables.LookupPacking).AcceptChanges()
 
                     Me.xGridDataSet.Tables(0).Rows.Remove(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle))
                     Me.xGridDataSet.Tables(0).AcceptChanges()
@@ -106,13 +106,13 @@ Partial Class XtraUserCtrlGeneralViewer
         ElseIf Me._MasterFile = Me.MasterFile.PaymentTerm Then
             Dim xPaymentTermBiz As New clsPaymentTerm(gApp.DbServer)
             If Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle) IsNot Nothing Then
-                If xPaymentTermBiz.Void(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).Item(xPaymentTermBiz.Column.RUN_NO)) = "T" Then
+                If xPaymentTermBiz.Void(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).Item(xPaymentTermBiz.Column.RUN_NO)) = "Delete payment term completed." Then
                     XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_GENERAL_VIEWER_VOID_PAYMENT_TERM, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Dim newRow As DataRow
-                    newRow = Me.xDataSet.Tables("vew_TxData_76").NewRow()
+                    newRow = Me.xDataSet.Tables(Tables.LookupPayTerm).NewRow()
                     newRow.ItemArray = Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).ItemArray
-                    Me.xDataSet.Tables("vew_TxData_76").Rows.Add(newRow)
-                    Me.xDataSet.Tables("vew_TxData_76").AcceptChanges()
+                    Me.xDataSet.Tables(Tables.LookupPayTerm).Rows.Add(newRow)
+                    Me.xDataSet.Tables(Tables.LookupPayTerm).AcceptChanges()
 
                     Me.xGridDataSet.Tables(0).Rows.Remove(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle))
                     Me.xGridDataSet.Tables(0).AcceptChanges()
@@ -155,13 +155,13 @@ Partial Class XtraUserCtrlGeneralViewer
                     Exit Sub
                 End If
 
-                If xUOMBiz.Void(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).Item(xUOMBiz.Column.RUN_NO)) = "T" Then
+                If xUOMBiz.Void(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).Item(xUOMBiz.Column.RUN_NO)) = "Changed" Then
                     XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_GENERAL_VIEWER_VOID_UOM, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Dim newRow As DataRow
-                    newRow = Me.xDataSet.Tables("vew_TxData_67").NewRow()
+                    newRow = Me.xDataSet.Tables(Tables.LookupUom).NewRow()
                     newRow.ItemArray = Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).ItemArray
-                    Me.xDataSet.Tables("vew_TxData_67").Rows.Add(newRow)
-                    Me.xDataSet.Tables("vew_TxData_67").AcceptChanges()
+                    Me.xDataSet.Tables(Tables.LookupUom).Rows.Add(newRow)
+                    Me.xDataSet.Tables(Tables.LookupUom).AcceptChanges()
 
                     Me.xGridDataSet.Tables(0).Rows.Remove(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle))
                     Me.xGridDataSet.Tables(0).AcceptChanges()

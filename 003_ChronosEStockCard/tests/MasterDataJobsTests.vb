@@ -345,6 +345,45 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
+    ' J11: Void in the unit, packing and payment-term lists voids the focused entry: the list reads
+    ' each class's own success answer (not "T", which none gives) and moves the entry to the void tab
+    ' (the void list's own table); the row is written void (a unit's status starts at 0 for Void to add
+    ' 128 to; a voided term is status 3, as clsPaymentTerm writes it).
+    <Fact>
+    Public Sub UnitPackingAndPaymentTermAreVoidedFromTheirLists()
+        Using session = ProgramSession.Start()
+            Dim main = LogIn(session)
+            session.Execute("INSERT INTO tbUOM (strUOMCode, strDescription, intCompanyID) VALUES ('UNIT', 'Unit', @p0), ('PCS', 'Pieces', @p0)", Globals.g_CompanyID)
+            session.Execute("INSERT INTO Packing (PackCode, PackName, StatusID, CompanyID) VALUES ('BX', 'Box', 1, @p0)", Globals.g_CompanyID)
+            session.Execute("INSERT INTO tbPaymentTerm (strCode, strDesc, intStatusID, intCompanyID) VALUES ('N30', 'Net 30', 1, @p0)", Globals.g_CompanyID)
+            session.Execute("INSERT INTO Privileges (Code, Name) VALUES ('UOM', 'UOM')")
+            session.Execute("INSERT INTO VerifyGroupForUser (UserID, CompanyID, GroupName, Code) VALUES (@p0, @p1, 'Administrator', 'UOM')", Globals.g_CurrentUser.UserID, Globals.g_CompanyID)
+            Globals.g_CurrentUser.ReadPrivileges(Globals.g_CompanyID)
+            For Each list In {New With {.Open = CType(Sub() main.CallSettingsScreen("String_FrmMain_tvRC_ndItem_nd14_Text"), Action), .Viewer = "frmUOMMaint", .Said = "Msg_GENERAL_VIEWER_VOID_UOM", .Sql = "SELECT COUNT(*) FROM tbUOM WHERE Void = 1"},
+                              New With {.Open = CType(Sub() main.CallSettingsScreen("String_COM_Payment_Term_Text"), Action), .Viewer = "frmCtrlTerm", .Said = "Msg_GENERAL_VIEWER_VOID_PAYMENT_TERM", .Sql = "SELECT COUNT(*) FROM tblPaymentTermStatus"}}
+                list.Open.Invoke()
+                Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, list.Viewer)
+                Dim active = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView)
+                Dim void = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlVoidItem").DataSource, DataView)
+                Dim voidBefore = void.Count
+                Dim messages As New List(Of String)
+                Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(viewer, "GridViewData").FocusedRowHandle = 0
+                WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdVoid").PerformClick(), Sub(f) f.Close(), messages)
+                Assert.Equal({list.Said}, messages.ToArray())
+                Assert.Equal({0, voidBefore + 1, 1}, {active.Count, void.Count, CInt(session.Scalar(list.Sql))})
+            Next
+            ' The packing is voided and said so; moving it to the void tab then stops: the void list's given
+            ' SQL reads the same rows as the active one (Common.10.vb:165-170), so the packing is there already.
+            Click(main, "nvPacking")
+            Dim packings = Member(Of XtraUserCtrlGeneralViewer)(main, "ucDoor")
+            Dim said As New List(Of String)
+            Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(packings, "GridViewData").FocusedRowHandle = 0
+            Assert.Throws(Of ConstraintException)(Sub() WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(packings, "cmdVoid").PerformClick(), Sub(f) f.Close(), said))
+            Assert.Equal({"Msg_GENERAL_VIEWER_VOID_PACKING"}, said.ToArray())
+            Assert.Equal(1, CInt(session.Scalar("SELECT COUNT(*) FROM Packing WHERE StatusID = 8")))
+        End Using
+    End Sub
+
     ' J10: New in the items' list opens the item screen (its unit, category and group boxes loaded); an item
     ' without a type is refused and not written. With a type the checks read the unit matrix the grid shows
     ' and refuse an item without units (XtraFrmProduct.6.vb:132); a new item's matrix has no rows, and the

@@ -260,7 +260,7 @@ CREATE TABLE tbUOM (
     intUOMID int IDENTITY(1,1) PRIMARY KEY,
     strUOMCode nvarchar(255) NULL,
     strDescription nvarchar(255) NULL,
-    intRecordStatus int NULL,
+    intRecordStatus int NULL DEFAULT 0, -- clsUOM.Void adds 128 to it; its insert leaves it out
     intStatusID int NULL,
     intCompanyID int NULL,
     StrReserveCol1 nvarchar(255) NULL,
@@ -863,19 +863,19 @@ GO
 
 -- The payment terms as the payment-term boxes list them (Common.LookupPaymentTerm): the ones
 -- clsPaymentTerm writes, keyed by text (the boxes put an empty key first); a voided term
--- (intStatusID -10) is listed among the status rows.
+-- (intStatusID 3, as clsPaymentTerm.Void writes it) is listed among the status rows.
 CREATE VIEW tblPaymentTerm AS
 SELECT CAST(intPaymentTermID AS nvarchar(20)) AS PaymentTermID, strCode AS Code, strDesc AS Desc_1,
     CAST(NULL AS nvarchar(255)) AS Desc_2, CAST(NULL AS nvarchar(255)) AS DESC_3, intCompanyID AS CompanyID
 FROM tbPaymentTerm
-WHERE intStatusID IS NULL OR intStatusID <> -10;
+WHERE intStatusID IS NULL OR intStatusID <> 3;
 GO
 
 CREATE VIEW tblPaymentTermStatus AS
 SELECT CAST(intPaymentTermID AS nvarchar(20)) AS PaymentTermsStatus, CAST(intPaymentTermID AS nvarchar(20)) AS PaymentTermID, strCode AS Code, strDesc AS Desc_1,
     CAST(NULL AS nvarchar(255)) AS Desc_2, CAST(NULL AS nvarchar(255)) AS DESC_3, intCompanyID AS CompanyID
 FROM tbPaymentTerm
-WHERE intStatusID = -10;
+WHERE intStatusID = 3;
 GO
 
 -- The captions the customer screen gives its reserve fields (clsCustomInfoOp, one row per field).
