@@ -253,13 +253,13 @@ Partial Class XtraUserCtrlGeneralViewer
         ElseIf Me._MasterFile = Me.MasterFile.ItemGroup Then
             Dim xItemGroupBiz As New clsItemGroup(gApp.DbServer)
             If Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle) IsNot Nothing Then
-                If xItemGroupBiz.Void(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).Item(xItemGroupBiz.Column.RUN_NO)) = "T" Then
+                If xItemGroupBiz.Void(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).Item(xItemGroupBiz.Column.RUN_NO)) = "Success" Then
                     XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_GENERAL_VIEWER_VOID_ITEM_GROUP, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Dim newRow As DataRow
-                    newRow = Me.xDataSet.Tables("vew_TxData_101").NewRow()
+                    newRow = Me.xDataSet.Tables(Tables.LookupGroup).NewRow()
                     newRow.ItemArray = Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).ItemArray
-                    Me.xDataSet.Tables("vew_TxData_101").Rows.Add(newRow)
-                    Me.xDataSet.Tables("vew_TxData_101").AcceptChanges()
+                    Me.xDataSet.Tables(Tables.LookupGroup).Rows.Add(newRow)
+                    Me.xDataSet.Tables(Tables.LookupGroup).AcceptChanges()
 
                     Me.xGridDataSet.Tables(0).Rows.Remove(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle))
                     Me.xGridDataSet.Tables(0).AcceptChanges()

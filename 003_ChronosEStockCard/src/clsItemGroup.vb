@@ -323,7 +323,7 @@ Public Class clsItemGroup
         affectedRow = dbAccess.InsertCommand.ExecuteNonQuery()
 
         ' Checks if query excuted.
-        If affectedRow <> -1 Then
+        If affectedRow = -1 Then
 
             ' Delete.
             dbAccess.Dispose()

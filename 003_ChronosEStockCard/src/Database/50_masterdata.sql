@@ -369,6 +369,7 @@ CREATE TABLE tblItemGroup (
     StrReserveCol14 nvarchar(255) NULL,
     StrReserveCol15 nvarchar(255) NULL,
     -- the group list and look-ups (Common.LookupItemGroup, GlobalVariable.tbItemGroup; Void sets intStatusID 0)
+    item_group_id AS (intItemGroupID),
     item_group_code AS (strCode),
     item_group_desc AS (strDesc),
     company_id AS (intCompanyID),
