@@ -297,13 +297,13 @@ Partial Class XtraUserCtrlGeneralViewer
         ElseIf Me._MasterFile = Me.MasterFile.ShipTerm Then
             Dim xShipTermBiz As New clsShippingTerm(gApp.DbServer)
             If Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle) IsNot Nothing Then
-                If xShipTermBiz.Void(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).Item(xShipTermBiz.Column.RUN_NO)) = "T" Then
+                If xShipTermBiz.Void(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).Item(xShipTermBiz.Column.RUN_NO)) = "TR_OK" Then
                     XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_GENERAL_VIEWER_VOID_SHIP_TERM, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Dim newRow As DataRow
-                    newRow = Me.xDataSet.Tables("vew_TxData_74").NewRow()
+                    newRow = Me.xDataSet.Tables(Tables.LookupShippingTerm).NewRow()
                     newRow.ItemArray = Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).ItemArray
-                    Me.xDataSet.Tables("vew_TxData_74").Rows.Add(newRow)
-                    Me.xDataSet.Tables("vew_TxData_74").AcceptChanges()
+                    Me.xDataSet.Tables(Tables.LookupShippingTerm).Rows.Add(newRow)
+                    Me.xDataSet.Tables(Tables.LookupShippingTerm).AcceptChanges()
 
                     Me.xGridDataSet.Tables(0).Rows.Remove(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle))
                     Me.xGridDataSet.Tables(0).AcceptChanges()

@@ -345,25 +345,29 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
-    ' J11: Void in the unit, item-group, packing and payment-term lists voids the focused entry: the list
+    ' J11: Void in the unit, item-group, packing, payment-term and shipping-term lists voids the focused entry: the list
     ' reads each class's own success answer (not "T", which none gives; clsItemGroup's was inverted) and
     ' moves the entry to the void tab (the void list's own table); the row is written void (a unit's
     ' status starts at 0 for Void to add 128 to; a voided term is status 3, as clsPaymentTerm writes it).
     <Fact>
-    Public Sub UnitGroupPackingAndPaymentTermAreVoidedFromTheirLists()
+    Public Sub LookupListEntriesAreVoidedFromTheirLists()
         Using session = ProgramSession.Start()
             Dim main = LogIn(session)
             session.Execute("INSERT INTO tbUOM (strUOMCode, strDescription, intCompanyID) VALUES ('UNIT', 'Unit', @p0), ('PCS', 'Pieces', @p0)", Globals.g_CompanyID)
             session.Execute("INSERT INTO Packing (PackCode, PackName, StatusID, CompanyID) VALUES ('BX', 'Box', 1, @p0)", Globals.g_CompanyID)
             session.Execute("INSERT INTO tbPaymentTerm (strCode, strDesc, intStatusID, intCompanyID) VALUES ('N30', 'Net 30', 1, @p0)", Globals.g_CompanyID)
+            session.Execute("INSERT INTO tbShippingTerm (ShippingTermCode, ShippingTermDescription, ShippingTermVoid, IntCompany) VALUES ('FOB', 'Free on board', 0, @p0)", Globals.g_CompanyID)
             session.Execute("INSERT INTO tblItemGroup (strCode, strDesc, intStatusID, intCompanyID) VALUES ('TOOLS', 'Tools', 1, @p0)", Globals.g_CompanyID)
             session.Execute("INSERT INTO Privileges (Code, Name) VALUES ('UOM', 'UOM')")
             session.Execute("INSERT INTO VerifyGroupForUser (UserID, CompanyID, GroupName, Code) VALUES (@p0, @p1, 'Administrator', 'UOM')", Globals.g_CurrentUser.UserID, Globals.g_CompanyID)
             Globals.g_CurrentUser.ReadPrivileges(Globals.g_CompanyID)
-            For Each list In {New With {.Open = CType(Sub() main.CallSettingsScreen("String_FrmMain_tvRC_ndItem_nd14_Text"), Action), .Viewer = "frmUOMMaint", .Said = "Msg_GENERAL_VIEWER_VOID_UOM", .Sql = "SELECT COUNT(*) FROM tbUOM WHERE Void = 1"},
-                              New With {.Open = CType(Sub() main.CallSettingsScreen("String_COM_Payment_Term_Text"), Action), .Viewer = "frmCtrlTerm", .Said = "Msg_GENERAL_VIEWER_VOID_PAYMENT_TERM", .Sql = "SELECT COUNT(*) FROM tblPaymentTermStatus"}}
-                list.Open.Invoke()
-                Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, list.Viewer)
+            Dim listed = Function(node As String, name As String) As XtraUserCtrlGeneralViewer
+                             main.CallSettingsScreen(node)
+                             Return Member(Of XtraUserCtrlGeneralViewer)(main, name)
+                         End Function
+            For Each list In {New With {.Open = CType(Function() listed("String_FrmMain_tvRC_ndItem_nd14_Text", "frmUOMMaint"), Func(Of XtraUserCtrlGeneralViewer)), .Said = "Msg_GENERAL_VIEWER_VOID_UOM", .Sql = "SELECT COUNT(*) FROM tbUOM WHERE Void = 1"},
+                              New With {.Open = CType(Function() listed("String_COM_Payment_Term_Text", "frmCtrlTerm"), Func(Of XtraUserCtrlGeneralViewer)), .Said = "Msg_GENERAL_VIEWER_VOID_PAYMENT_TERM", .Sql = "SELECT COUNT(*) FROM tblPaymentTermStatus"}}
+                Dim viewer = list.Open.Invoke()
                 Dim active = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView)
                 Dim void = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlVoidItem").DataSource, DataView)
                 Dim voidBefore = void.Count
@@ -373,13 +377,20 @@ Public Class MasterDataJobsTests
                 Assert.Equal({list.Said}, messages.ToArray())
                 Assert.Equal({0, voidBefore + 1, 1}, {active.Count, void.Count, CInt(session.Scalar(list.Sql))})
             Next
-            ' The packing and the item group are voided and said so; moving them to the void tab then stops:
-            ' the void lists' given SQL reads the active rows too (Common.10.vb:165-170, Common.12.vb:298-301),
-            ' so the entry is there already.
-            For Each list In {New With {.Open = CType(Sub() Click(main, "nvPacking"), Action), .Viewer = "ucDoor", .Said = "Msg_GENERAL_VIEWER_VOID_PACKING", .Sql = "SELECT COUNT(*) FROM Packing WHERE StatusID = 8"},
-                              New With {.Open = CType(Sub() main.CallSettingsScreen("String_FrmMain_tvRC_ndItem_nd09_Text"), Action), .Viewer = "frmItemGroupMint", .Said = "Msg_GENERAL_VIEWER_VOID_ITEM_GROUP", .Sql = "SELECT COUNT(*) FROM tblItemGroup WHERE intStatusID = 0"}}
-                list.Open.Invoke()
-                Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, list.Viewer)
+            ' The packing, item group and shipping term are voided and said so; moving them to the void tab
+            ' then stops: the void lists' given SQL reads the active rows too (Common.10.vb:165-170,
+            ' Common.12.vb:298-301, 64-65), so the entry is there already.
+            Dim terms As New XtraUserCtrlGeneralViewer With {.TableName = "SHIPPINGTERM"} ' no navigation entry gives it
+            For Each list In {New With {.Open = CType(Function()
+                                                          Click(main, "nvPacking")
+                                                          Return Member(Of XtraUserCtrlGeneralViewer)(main, "ucDoor")
+                                                      End Function, Func(Of XtraUserCtrlGeneralViewer)), .Said = "Msg_GENERAL_VIEWER_VOID_PACKING", .Sql = "SELECT COUNT(*) FROM Packing WHERE StatusID = 8"},
+                              New With {.Open = CType(Function() listed("String_FrmMain_tvRC_ndItem_nd09_Text", "frmItemGroupMint"), Func(Of XtraUserCtrlGeneralViewer)), .Said = "Msg_GENERAL_VIEWER_VOID_ITEM_GROUP", .Sql = "SELECT COUNT(*) FROM tblItemGroup WHERE intStatusID = 0"},
+                              New With {.Open = CType(Function()
+                                                          terms.InitScreen()
+                                                          Return terms
+                                                      End Function, Func(Of XtraUserCtrlGeneralViewer)), .Said = "Msg_GENERAL_VIEWER_VOID_SHIP_TERM", .Sql = "SELECT COUNT(*) FROM tbShippingTerm WHERE ShippingTermVoid = 1"}}
+                Dim viewer = list.Open.Invoke()
                 Dim said As New List(Of String)
                 Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(viewer, "GridViewData").FocusedRowHandle = 0
                 Assert.Throws(Of ConstraintException)(Sub() WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdVoid").PerformClick(), Sub(f) f.Close(), said))
