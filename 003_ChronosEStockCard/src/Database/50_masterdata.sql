@@ -260,7 +260,7 @@ CREATE TABLE tbUOM (
     intUOMID int IDENTITY(1,1) PRIMARY KEY,
     strUOMCode nvarchar(255) NULL,
     strDescription nvarchar(255) NULL,
-    intRecordStatus int NULL,
+    intRecordStatus int NULL DEFAULT 0, -- clsUOM.Void adds 128 to it; its insert leaves it out
     intStatusID int NULL,
     intCompanyID int NULL,
     StrReserveCol1 nvarchar(255) NULL,
@@ -369,6 +369,7 @@ CREATE TABLE tblItemGroup (
     StrReserveCol14 nvarchar(255) NULL,
     StrReserveCol15 nvarchar(255) NULL,
     -- the group list and look-ups (Common.LookupItemGroup, GlobalVariable.tbItemGroup; Void sets intStatusID 0)
+    item_group_id AS (intItemGroupID),
     item_group_code AS (strCode),
     item_group_desc AS (strDesc),
     company_id AS (intCompanyID),
@@ -604,7 +605,7 @@ CREATE VIEW tbCompany AS
 SELECT intCompanyID AS ID, StrCompanyName AS Name, StrCompanyCode AS CompanyNo, StrContactPerson AS ContactPerson,
     StrPhoneNo AS TelNo, CAST(NULL AS nvarchar(50)) AS TelNo2, StrFaxNo AS FaxNo, StrStreet1 AS DisplayAddress,
     StrStreet2 AS Address2, StrStreet3 AS Address3, StrStreet4 AS Address4, StrPostCode AS Postal, StrCity AS City,
-    StrState AS State, CAST(NULL AS nvarchar(255)) AS Region
+    StrState AS State, StrCountry AS Region
 FROM tblCompany;
 GO
 
@@ -863,19 +864,19 @@ GO
 
 -- The payment terms as the payment-term boxes list them (Common.LookupPaymentTerm): the ones
 -- clsPaymentTerm writes, keyed by text (the boxes put an empty key first); a voided term
--- (intStatusID -10) is listed among the status rows.
+-- (intStatusID 3, as clsPaymentTerm.Void writes it) is listed among the status rows.
 CREATE VIEW tblPaymentTerm AS
 SELECT CAST(intPaymentTermID AS nvarchar(20)) AS PaymentTermID, strCode AS Code, strDesc AS Desc_1,
     CAST(NULL AS nvarchar(255)) AS Desc_2, CAST(NULL AS nvarchar(255)) AS DESC_3, intCompanyID AS CompanyID
 FROM tbPaymentTerm
-WHERE intStatusID IS NULL OR intStatusID <> -10;
+WHERE intStatusID IS NULL OR intStatusID <> 3;
 GO
 
 CREATE VIEW tblPaymentTermStatus AS
 SELECT CAST(intPaymentTermID AS nvarchar(20)) AS PaymentTermsStatus, CAST(intPaymentTermID AS nvarchar(20)) AS PaymentTermID, strCode AS Code, strDesc AS Desc_1,
     CAST(NULL AS nvarchar(255)) AS Desc_2, CAST(NULL AS nvarchar(255)) AS DESC_3, intCompanyID AS CompanyID
 FROM tbPaymentTerm
-WHERE intStatusID = -10;
+WHERE intStatusID = 3;
 GO
 
 -- The captions the customer screen gives its reserve fields (clsCustomInfoOp, one row per field).
