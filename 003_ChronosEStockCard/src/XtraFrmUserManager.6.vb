@@ -6,7 +6,6 @@ Partial Public Class XtraFrmUserManager
 
 #Region "Local Variable"
 
-    Private mrowSelectUser As DataRow
     Private mdsUserManager As DataSet
 
     Private mstrTempUserID As String
@@ -241,7 +240,7 @@ Partial Public Class XtraFrmUserManager
         Dim intRowHandle As Integer
 
         ' Removal needs a selected user row and at least one selected grid row.
-        If Not IsNothing(mrowSelectUser) Then
+        If Not IsNothing(SelectedUser) Then
             If GridViewUser.GetSelectedRows.Length > 0 Then
                 For intRowHandle = 0 To GridViewUser.GetSelectedRows.Length - 1
                     Row = GridViewUser.GetDataRow(GridViewUser.GetSelectedRows(intRowHandle))
@@ -292,7 +291,7 @@ Partial Public Class XtraFrmUserManager
                 Next
 
                 'temp clear
-                mrowSelectUser = GridViewUser.GetDataRow(GridViewUser.FocusedRowHandle)
+                SelectedUser = GridViewUser.GetDataRow(GridViewUser.FocusedRowHandle)
 
                 ' Rows are only marked deleted in the DataSet; nothing reaches the database until
                 ' SaveUserManager runs.

@@ -166,7 +166,10 @@ Public Class AdminTests
     End Sub
 
     ' The user manager's checks: a password typed twice differently adds no user, nor does a login
-    ' already taken; only the user typed right is written by the save.
+    ' already taken; only the user typed right is written by the save. Remove User takes the
+    ' focused user and stops at its check that the user removed is not the last: it reads a Group
+    ' column the user rows lack and IDs nothing assigns (mstrTempUserID, mstrCurrentUserID,
+    ' XtraFrmUserManager.6.vb:255-258), so nothing is removed.
     <Fact>
     Public Sub MistypedPasswordOrTakenLoginAddsNoUser()
         Using server As New SqlServerStandIn()
@@ -183,6 +186,8 @@ Public Class AdminTests
                     M(frm, "cmdAddUser").PerformClick()
                 Next
                 M(frm, "cmdSave").PerformClick()
+                CType(M(frm, "GridViewUser"), GridView).FocusedRowHandle = 0
+                Assert.Contains("Group", Assert.Throws(Of ArgumentException)(Sub() M(frm, "cmdRemoveUser").PerformClick()).Message)
                 frm.Close()
             End Using
             Dim users = Sql(server, "SELECT UserID FROM [User] ORDER BY UserID").Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString())
@@ -194,8 +199,6 @@ Public Class AdminTests
     ' takes the new one and refuses the old. A group removed goes with its privileges and members.
     ' Opened from the resource centre's User Manager node, in its tab: the tab's Close with the
     ' changes unsaved asks, and Yes saves them; the node then opens a new one.
-    ' (Remove User does nothing: its guard reads mrowSelectUser, which only the guarded block
-    ' assigns, XtraFrmUserManager.6.vb:244/295.)
     <Fact>
     Public Sub ChangedPasswordAndRemovedGroupAreSaved()
         Using session = ProgramSession.Start()
