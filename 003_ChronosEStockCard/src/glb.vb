@@ -4,7 +4,7 @@ Imports System.Data.SqlClient
 ''' The database server and backup settings the data task wizard (XtraFrmDataTask) works with: the
 ''' local instance, the services stopped around a restore, and the automatic backup plan. The plan
 ''' is the row the wizard writes to tb_LogMethod (AutomaticType = 1), which the scheduler service
-''' reads; until the wizard sets them in this session, the two INI_DB_* values are read from it.
+''' reads; until the wizard sets them in this session, the INI_DB_* values are read from it.
 ''' </summary>
 Public NotInheritable Class glb
 
@@ -26,6 +26,7 @@ Public NotInheritable Class glb
 
     Private Shared m_DataDirectory As String
     Private Shared m_AutoBackupPlan As String
+    Private Shared m_StartTime As Object
 
     ''' <summary>Folder the backups go to.</summary>
     Public Shared Property INI_DB_DATA_DIRECTORY As String
@@ -49,6 +50,17 @@ Public NotInheritable Class glb
         End Set
     End Property
 
+    ''' <summary>Time of day the plan starts (the data task's gInitTime); Nothing when none is stored.</summary>
+    Public Shared Property INI_DB_START_TIME As Object
+        Get
+            If m_StartTime Is Nothing Then ReadStoredPlan()
+            Return m_StartTime
+        End Get
+        Set(ByVal value As Object)
+            m_StartTime = value
+        End Set
+    End Property
+
     ''' <summary>
     ''' Reads the stored automatic plan (the first by StatusID, as the scheduler does). No plan, or no
     ''' database, gives empty values.
@@ -56,15 +68,17 @@ Public NotInheritable Class glb
     Private Shared Sub ReadStoredPlan()
         Dim directory As String = String.Empty
         Dim plan As String = String.Empty
+        Dim startTime As Object = Nothing
         Try
             If g_DbConnection IsNot Nothing Then
                 Using conn As New SqlConnection(g_DbConnection.DBConnectionString)
                     conn.Open()
-                    Using cmd As New SqlCommand("SELECT TOP 1 DestDirectory, AutomaticPlan FROM tb_LogMethod WHERE AutomaticType = 1 ORDER BY StatusID", conn)
+                    Using cmd As New SqlCommand("SELECT TOP 1 DestDirectory, AutomaticPlan, StartTime FROM tb_LogMethod WHERE AutomaticType = 1 ORDER BY StatusID", conn)
                         Using reader As SqlDataReader = cmd.ExecuteReader()
                             If reader.Read() Then
                                 If Not reader.IsDBNull(0) Then directory = reader.GetString(0).Trim
                                 If Not reader.IsDBNull(1) Then plan = reader.GetString(1).Trim
+                                If Not reader.IsDBNull(2) Then startTime = CDate(reader.GetString(2))
                             End If
                         End Using
                     End Using
@@ -75,6 +89,7 @@ Public NotInheritable Class glb
         End Try
         If m_DataDirectory Is Nothing Then m_DataDirectory = directory
         If m_AutoBackupPlan Is Nothing Then m_AutoBackupPlan = plan
+        If m_StartTime Is Nothing Then m_StartTime = startTime
     End Sub
 
 End Class

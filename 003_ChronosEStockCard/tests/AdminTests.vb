@@ -398,6 +398,19 @@ Public Class AdminTests
                 Assert.NotEmpty(IO.Directory.GetFiles(folder))
                 Assert.Equal("1", session.Scalar("SELECT AutomaticPlan FROM tb_LogMethod WHERE AutomaticType = 1"))
                 Assert.Equal(folder, session.Scalar("SELECT DestDirectory FROM tb_LogMethod WHERE AutomaticType = 1"))
+                Assert.Equal(New TimeSpan(23, 30, 0), CDate(session.Scalar("SELECT StartTime FROM tb_LogMethod WHERE AutomaticType = 1")).TimeOfDay)
+                ' After a restart (nothing kept in memory) the plan step shows the stored plan and time.
+                For Each kept In {"m_DataDirectory", "m_AutoBackupPlan", "m_StartTime"}
+                    GetType(glb).GetField(kept, BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Nothing)
+                Next
+                Using again As New XtraFrmDataTask
+                    again.Show()
+                    M(M(again, "taskStep1"), "RGtaskSelect").EditValue = "BackupPlan"
+                    M(again, "cmdNext").PerformClick()
+                    Dim shown = M(again, "backupSet")
+                    Assert.Equal({"1", folder}, {CStr(M(shown, "RDBackupPlan").EditValue), M(shown, "txtBackupDirectory").Text})
+                    Assert.Equal(New TimeSpan(23, 30, 0), CDate(M(shown, "tmBackup").EditValue).TimeOfDay)
+                End Using
 
                 ' Restore: the folder's backup, listed by file name, brings the database back to
                 ' the time of the backup (before the plan was saved).
