@@ -27,17 +27,19 @@ Public Class WarehouseTests
     Private Shared ReadOnly Said As New List(Of String)
     Private Shared ReadOnly Told As New List(Of String)
     Private Shared Accept As String ' the button pressed on a dialog that has it, instead of closing it
+    Private Shared Fill As Action(Of Form) ' what the user types into that dialog first
     Private Shared WithEvents Answerer As New Timer With {.Interval = 100}
     Public Sub Dispose() Implements IDisposable.Dispose
         Answerer.Stop()
         Accept = Nothing
+        Fill = Nothing
         Globals.g_MainForm = Nothing
         Globals.g_ProductArray = Nothing
     End Sub
     Private Shared Sub Answer(sender As Object, e As EventArgs) Handles Answerer.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If f.Modal AndAlso f.Visible Then
-                If Accept IsNot Nothing AndAlso f.GetType.GetProperty(Accept, Any) IsNot Nothing Then Press(f, Accept) : Continue For
+                If Accept IsNot Nothing AndAlso f.GetType.GetProperty(Accept, Any) IsNot Nothing Then Fill?.Invoke(f) : Press(f, Accept) : Continue For
                 Said.Add(f.Text)
                 Told.Add(CStr(f.GetType.GetField("msgbox_text", Any)?.GetValue(f)))
                 f.DialogResult = DialogResult.OK
@@ -224,7 +226,7 @@ Public Class WarehouseTests
     Public Sub ReserveFindsTheStockAndSavesTheReservation()
         Using s = ProgramSession.Start()
             SeedItem(s)
-            s.Execute("INSERT INTO stock (item_code, strItemCode, strItemDesc, strSerialNo, strLocationCode, dblAvailableQty, strUOM, intStockQty, intCompanyID) VALUES ('BOLT', 'BOLT', 'Bolt', 'S1', 'A1', 5, 'PCS', 5, @p0)", Globals.g_CompanyID)
+            s.Execute("INSERT INTO stock (item_code, strItemCode, strItemDesc, serial_no, strLocationCode, dblAvailableQty, strUOM, intStockQty, intCompanyID) VALUES ('BOLT', 'BOLT', 'Bolt', 'S1', 'A1', 5, 'PCS', 5, @p0)", Globals.g_CompanyID)
             Press(OperationMenu(), "cmdLock")
             Dim frm = Globals.g_MainForm.frmStockReserve
             Dim item = Part(Of DevExpress.XtraEditors.GridLookUpEdit)(frm, "cboItemCode")
@@ -252,19 +254,31 @@ Public Class WarehouseTests
 
     ' J21: the advanced filter's dialog (opening for a company with no stock transaction types yet:
     ' the empty list its look-up returns is kept, XtraFrmAdvancedSearch.vb:71), accepted without
-    ' criteria, lists the company's stock.
+    ' criteria, lists the company's stock; with a serial typed (checked against the serials on hand,
+    ' view Serial) it lists that serial's stock (a.Serial_No, the serial the list shows).
     <Fact>
     Public Sub ReserveAdvancedFilterListsTheStock()
         Using s = ProgramSession.Start()
             SeedItem(s)
-            s.Execute("INSERT INTO stock (item_code, strItemCode, strItemDesc, strSerialNo, strLocationCode, dblAvailableQty, strUOM, intStockQty, intCompanyID) VALUES ('BOLT', 'BOLT', 'Bolt', 'S1', 'A1', 5, 'PCS', 5, @p0)", Globals.g_CompanyID)
+            s.Execute("INSERT INTO stock (item_code, strItemCode, strItemDesc, serial_no, strLocationCode, dblAvailableQty, strUOM, intStockQty, intCompanyID) VALUES ('BOLT', 'BOLT', 'Bolt', 'S1', 'A1', 5, 'PCS', 5, @p0)", Globals.g_CompanyID)
+            s.Execute("INSERT INTO stock (item_code, strItemCode, strItemDesc, serial_no, strLocationCode, dblAvailableQty, strUOM, intStockQty, intCompanyID) VALUES ('BOLT', 'BOLT', 'Bolt', 'S2', 'A1', 5, 'PCS', 5, @p0)", Globals.g_CompanyID)
+            s.Execute("INSERT INTO StockTable (CompanyID, ItemCode, ItemUOM, LocationCode, Quantity, SerialNo, Status) VALUES (@p0, 'BOLT', 'PCS', 'A1', 5, 'S2', 0)", Globals.g_CompanyID)
             Press(OperationMenu(), "cmdLock")
             Dim frm = Globals.g_MainForm.frmStockReserve
             Accept = "cmdAccept"
             Press(frm, "cmdAdvFilter")
             Assert.Empty(Said)
             Dim gv = Part(Of DevExpress.XtraGrid.Views.Grid.GridView)(frm, "gv")
-            Assert.Equal({"S1"}, Enumerable.Range(0, gv.RowCount).Select(Function(i) CStr(gv.GetRowCellValue(i, "strSerialNo"))).ToArray)
+            Dim listed As Func(Of String()) = Function() Enumerable.Range(0, gv.RowCount).Select(Function(i) CStr(gv.GetRowCellValue(i, "strSerialNo"))).ToArray
+            Assert.Equal({"S1", "S2"}, listed())
+            Fill = Sub(f)
+                       Dim box = Part(Of Control)(f, "txtSerialNo")
+                       box.Text = "S2"
+                       f.GetType.GetMethod("txtSerialNo_Validated", Any).Invoke(f, {box, EventArgs.Empty})
+                   End Sub
+            Press(frm, "cmdAdvFilter")
+            Assert.Empty(Said)
+            Assert.Equal({"S2"}, listed())
         End Using
     End Sub
 

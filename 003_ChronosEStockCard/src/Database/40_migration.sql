@@ -439,12 +439,14 @@ CREATE TABLE stock (
     produce_date datetime NULL,
     warranty_start datetime NULL,
     warranty_end datetime NULL,
-    -- what the stock reserve screen lists and books (clsStockReserve.Get_Stock_Info, reserve quantity)
+    -- what the stock reserve screen lists and books (clsStockReserve.Get_Stock_Info, reserve quantity);
+    -- the serial and location it lists are the ones its advanced filter reads (Serial_No, Location_Code)
     intTxnNo int NULL,
     strItemCode nvarchar(100) NULL,
     strItemDesc nvarchar(255) NULL,
-    strSerialNo nvarchar(100) NULL,
+    strSerialNo AS serial_no,
     strLocationCode nvarchar(50) NULL,
+    Location_Code AS strLocationCode,
     dblAvailableQty float NULL,
     strUOM nvarchar(50) NULL,
     strItemStatusID int NULL,

@@ -142,6 +142,12 @@ SELECT SerialNo, ItemCode, CompanyID, Created, CustomField1, CustomField2, Custo
 FROM StockTable;
 GO
 
+-- The serials a typed serial is checked against (Common.IsValidSerialNo: the advanced search's serial box): the stock's serials.
+CREATE VIEW Serial AS
+SELECT SerialNo, ItemCode, CompanyID, LocationCode, Quantity, Status
+FROM StockTable;
+GO
+
 -- Ledger of the stock OUT postings per serial.
 -- Ledger of the stock OUT postings per serial.
 CREATE TABLE [OUT] (
