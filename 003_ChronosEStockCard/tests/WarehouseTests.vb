@@ -221,12 +221,13 @@ Public Class WarehouseTests
 
     ' J21: Find lists the stock of the item picked (table stock, filtered as alias a); Select All
     ' ticks its rows; a ticked row with more than its available quantity is refused, with a quantity it is saved as a
-    ' reservation, its header and its line.
+    ' reservation, its header and its line, and the listed serial's reserved quantity is raised (read as serial_no).
     <Fact>
     Public Sub ReserveFindsTheStockAndSavesTheReservation()
         Using s = ProgramSession.Start()
             SeedItem(s)
             s.Execute("INSERT INTO stock (item_code, strItemCode, strItemDesc, serial_no, strLocationCode, dblAvailableQty, strUOM, intStockQty, intCompanyID) VALUES ('BOLT', 'BOLT', 'Bolt', 'S1', 'A1', 5, 'PCS', 5, @p0)", Globals.g_CompanyID)
+            s.Execute("INSERT INTO StockUOMDetails (intCompanyID, item_code, serial_no, unit_qty, uom) VALUES (@p0, 'BOLT', 'S1', 1, 'PCS')", Globals.g_CompanyID)
             Press(OperationMenu(), "cmdLock")
             Dim frm = Globals.g_MainForm.frmStockReserve
             Dim item = Part(Of DevExpress.XtraEditors.GridLookUpEdit)(frm, "cboItemCode")
@@ -249,6 +250,7 @@ Public Class WarehouseTests
             Dim txn = CInt(Part(Of Control)(frm, "txtTxnNo").Text)
             Assert.Equal(1, CInt(s.Scalar("SELECT COUNT(*) FROM StockReserveHeader WHERE intTxnNo = @p0", txn)))
             Assert.Equal(2.0, CDbl(s.Scalar("SELECT dblReserveQty FROM StockReserveDetails WHERE intTxnNo = @p0 AND strSerialNo = 'S1'", txn)))
+            Assert.Equal(2, CInt(s.Scalar("SELECT intReservedQty FROM stock WHERE strSerialNo = 'S1'")))
         End Using
     End Sub
 

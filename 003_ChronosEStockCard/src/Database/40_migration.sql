@@ -440,7 +440,7 @@ CREATE TABLE stock (
     warranty_start datetime NULL,
     warranty_end datetime NULL,
     -- what the stock reserve screen lists and books (clsStockReserve.Get_Stock_Info, reserve quantity);
-    -- the serial and location it lists are the ones its advanced filter reads (Serial_No, Location_Code)
+    -- the serial and location it lists are the ones its advanced filter and its reserved-quantity update read (serial_no, Location_Code)
     intTxnNo int NULL,
     strItemCode nvarchar(100) NULL,
     strItemDesc nvarchar(255) NULL,
