@@ -257,14 +257,15 @@ Public Class WarehouseTests
     ' J21: the advanced filter's dialog (opening for a company with no stock transaction types yet:
     ' the empty list its look-up returns is kept, XtraFrmAdvancedSearch.vb:71), accepted without
     ' criteria, lists the company's stock; with a serial typed (checked against the serials on hand,
-    ' view Serial) it lists that serial's stock (a.Serial_No, the serial the list shows).
+    ' view Serial) and a location picked it lists that stock (a.Serial_No, a.Location_Code: the serial
+    ' and location the list shows).
     <Fact>
     Public Sub ReserveAdvancedFilterListsTheStock()
         Using s = ProgramSession.Start()
             SeedItem(s)
             s.Execute("INSERT INTO stock (item_code, strItemCode, strItemDesc, serial_no, strLocationCode, dblAvailableQty, strUOM, intStockQty, intCompanyID) VALUES ('BOLT', 'BOLT', 'Bolt', 'S1', 'A1', 5, 'PCS', 5, @p0)", Globals.g_CompanyID)
-            s.Execute("INSERT INTO stock (item_code, strItemCode, strItemDesc, serial_no, strLocationCode, dblAvailableQty, strUOM, intStockQty, intCompanyID) VALUES ('BOLT', 'BOLT', 'Bolt', 'S2', 'A1', 5, 'PCS', 5, @p0)", Globals.g_CompanyID)
-            s.Execute("INSERT INTO StockTable (CompanyID, ItemCode, ItemUOM, LocationCode, Quantity, SerialNo, Status) VALUES (@p0, 'BOLT', 'PCS', 'A1', 5, 'S2', 0)", Globals.g_CompanyID)
+            s.Execute("INSERT INTO stock (item_code, strItemCode, strItemDesc, serial_no, strLocationCode, dblAvailableQty, strUOM, intStockQty, intCompanyID) VALUES ('BOLT', 'BOLT', 'Bolt', 'S2', 'B1', 5, 'PCS', 5, @p0)", Globals.g_CompanyID)
+            s.Execute("INSERT INTO StockTable (CompanyID, ItemCode, ItemUOM, LocationCode, Quantity, SerialNo, Status) VALUES (@p0, 'BOLT', 'PCS', 'B1', 5, 'S2', 0)", Globals.g_CompanyID)
             Press(OperationMenu(), "cmdLock")
             Dim frm = Globals.g_MainForm.frmStockReserve
             Accept = "cmdAccept"
@@ -277,6 +278,7 @@ Public Class WarehouseTests
                        Dim box = Part(Of Control)(f, "txtSerialNo")
                        box.Text = "S2"
                        f.GetType.GetMethod("txtSerialNo_Validated", Any).Invoke(f, {box, EventArgs.Empty})
+                       Part(Of AdvancedSearchResult)(f, "m_AdvancedSearchResult").m_strLocationCodeFilter.Append("'B1'") ' as its location pick hands it
                    End Sub
             Press(frm, "cmdAdvFilter")
             Assert.Empty(Said)
