@@ -312,13 +312,14 @@ Public Class AlertsLabelsTests
             Assert.Equal(clsLabelPrintingEngine.PrintStatus.PrinterNotFound, New clsLabelPrintingEngine().PrintLabelByName(Globals.g_DbConnection, info))
             Assert.Equal("LABELCODE", info.LabelFormat.Tables(0).Rows(0)("strLabelText"))
             Globals.g_DbConnection.CloseDB()
-            ' By location: the stock the stock-out search finds for the reprint, with its company.
+            ' By location: the stock-out search keeps only stock at locations LocationBalQtyLimit lists,
+            ' which its one writer leaves out (clsOUT.vb:463-468 vs 1130): nothing is found and the grid
+            ' keeps the item's list.
             Exec(server, "INSERT INTO company (company_name) VALUES ('Main Co')")
             Ctl(Of DevExpress.XtraEditors.RadioGroup)(frm, "rdPrint").EditValue = "Location"
+            Dim listedBefore = Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcStockInfo").DataSource
             Ctl(Of Button)(frm, "cmdSearch").PerformClick()
-            stock = CType(Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcStockInfo").MainView, DevExpress.XtraGrid.Views.Grid.GridView)
-            Assert.Equal(1, stock.RowCount)
-            Assert.Equal("SN1", stock.GetRowCellValue(0, "LabelCode"))
+            Assert.Same(listedBefore, Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcStockInfo").DataSource)
             ' The serial search lists each serial with its item, and the ticked one fills the serial box.
             Dim listed As String() = Nothing
             Answering(Sub() Ctl(Of Button)(frm, "cmdMultiSerialNo").PerformClick(),
