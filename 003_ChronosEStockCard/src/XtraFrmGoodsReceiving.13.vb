@@ -8,9 +8,6 @@ Partial Public Class XtraFrmGoodsReceiving
 #Region "Variable"
 
     Dim dsItemDetail As DataSet
-    Dim mintRevNo As Integer
-    Dim mstrTxnNo As String
-    Dim mstrCurrRevNo As String
     Dim srConvert As New PurchaseModuleConvertToInfo
     Dim msBillingAddr As String
     ''' <summary>

@@ -281,6 +281,22 @@ Partial Public Class XtraFrmGoodsReceiving
             m_lastRevisionNo = value
         End Set
     End Property
+    ''' <summary>The open note's number, revision id and revision text under the names the void, revision and convert piece reads.</summary>
+    Private ReadOnly Property mstrTxnNo As String
+        Get
+            Return m_strTxnNo
+        End Get
+    End Property
+    Private ReadOnly Property mintRevNo As Integer
+        Get
+            Return m_lngGoodsReceivingTxnNo
+        End Get
+    End Property
+    Private ReadOnly Property mstrCurrRevNo As String
+        Get
+            Return m_lastRevisionNo
+        End Get
+    End Property
     ''' <summary>The purchase order a conversion starts from.</summary>
     Private Property PurchaseConvertInfo As PurchaseModuleConvertToInfo
         Get

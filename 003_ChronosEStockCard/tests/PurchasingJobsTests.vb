@@ -167,6 +167,16 @@ Public Class PurchasingJobsTests
             Dim convert = main.CtrlFrmGoodsReturn.FromConvertToInfo
             Assert.Same(GetType(XtraFrmGoodsReceiving).GetField("srConvert", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), convert)
             Assert.Equal(Common.DocType.GoodsReturn, convert.ToType)
+
+            ' a new note, as the tab's load sets it after the step it stops at (XtraFrmGoodsReceiving.4.vb:292):
+            ' the revision box and Void read the open note the load and Clear fill (they read copies nothing set)
+            GetType(XtraFrmGoodsReceiving).GetMethod("InitDefaultValue", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, Nothing)
+            CType(GetType(XtraFrmGoodsReceiving).GetProperty("txtRevision", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), Control).Text = "7"
+            Click(screen, "txtRevision_Validated") ' no such revision of a new note: nothing is loaded
+            boxes.Texts.Clear()
+            boxes.Answer = DialogResult.Yes
+            Click(screen, "cmdVoid_Click") ' a note never saved: asked, nothing voided
+            Assert.StartsWith("Msg_COM_VOIDREQ|", boxes.Texts.Single())
             screen.FindForm().Dispose() ' no half-loaded screen is left to paint after the handler goes
         End Using
         RemoveHandler Application.ThreadException, recordFailure
