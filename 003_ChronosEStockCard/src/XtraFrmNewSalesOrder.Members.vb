@@ -355,9 +355,9 @@ Partial Public Class XtraFrmNewSalesOrder
     ''' <summary>Columns of the customer lookup (Common.LookupCustomer).</summary>
     Private NotInheritable Class DBCustomer
         Public Const TableName As String = "Customer"
-        Public Const TelNo As String = "TelNo"
-        Public Const Fax As String = "Fax"
-        Public Const AttentionTo As String = "AttentionTo"
+        Public Const TelNo As String = "phone_no_1_contact"
+        Public Const Fax As String = "fax_no_1_contact"
+        Public Const AttentionTo As String = "contact_person"
         Public Const Term As String = "Term"
         Public Const Currency As String = "Currency"
         Public Const SalesAgent As String = "SalesAgent"

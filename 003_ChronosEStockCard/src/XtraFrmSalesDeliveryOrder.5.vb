@@ -39,18 +39,18 @@ Partial Public Class XtraFrmSalesDeliveryOrder
 
             ' Phone and fax are only overwritten when the customer has a value. Otherwise the
             ' previous entry stays.
-            If Not Convert.IsDBNull(DsCustInfo.Tables(0).Rows(0)("Telno1")) Then
-                If DsCustInfo.Tables(0).Rows(0)("Telno1").ToString.Trim <> String.Empty Then
-                    Me.txtCustTelNo.EditValue = DsCustInfo.Tables(0).Rows(0)("Telno1").ToString.Trim
+            If Not Convert.IsDBNull(DsCustInfo.Tables(0).Rows(0)("phone_no_1_contact")) Then
+                If DsCustInfo.Tables(0).Rows(0)("phone_no_1_contact").ToString.Trim <> String.Empty Then
+                    Me.txtCustTelNo.EditValue = DsCustInfo.Tables(0).Rows(0)("phone_no_1_contact").ToString.Trim
                 End If
             End If
-            If Not Convert.IsDBNull(DsCustInfo.Tables(0).Rows(0)("FaxNo").ToString) Then
-                If DsCustInfo.Tables(0).Rows(0)("FaxNo").ToString.Trim <> String.Empty Then
-                    Me.txtFaxNo.EditValue = DsCustInfo.Tables(0).Rows(0)("FaxNo").ToString.Trim
+            If Not Convert.IsDBNull(DsCustInfo.Tables(0).Rows(0)("fax_no_1_contact").ToString) Then
+                If DsCustInfo.Tables(0).Rows(0)("fax_no_1_contact").ToString.Trim <> String.Empty Then
+                    Me.txtFaxNo.EditValue = DsCustInfo.Tables(0).Rows(0)("fax_no_1_contact").ToString.Trim
                 End If
             End If
             ' Contact is always assigned, so an empty contact clears the previous attention-to.
-            Me.cboAttentionTo.EditValue = DsCustInfo.Tables(0).Rows(0)("contact").ToString
+            Me.cboAttentionTo.EditValue = DsCustInfo.Tables(0).Rows(0)("contact_person").ToString
 
             ' Non-empty parts are joined with CRLF, and empty parts leave no blank line. For
             ' example, Address1 "1 High St", Address2 empty, City "Leeds" gives "1 High St", CRLF,
@@ -107,8 +107,8 @@ Partial Public Class XtraFrmSalesDeliveryOrder
                 Me.glkCurrency.EditValue = DsCustInfo.Tables(0).Rows(0)("Currency").ToString
             End If
 
-            If DsCustInfo.Tables(0).Rows(0)("contact").ToString <> String.Empty Then
-                Me.cboAttentionTo.EditValue = DsCustInfo.Tables(0).Rows(0)("contact").ToString
+            If DsCustInfo.Tables(0).Rows(0)("contact_person").ToString <> String.Empty Then
+                Me.cboAttentionTo.EditValue = DsCustInfo.Tables(0).Rows(0)("contact_person").ToString
             End If
 
 

@@ -99,19 +99,19 @@ Partial Public Class XtraFrmShipList
 
             ' Telephone is overwritten only when the customer has a non-blank value, so an
             ' earlier entry otherwise stays.
-            If Not Convert.IsDBNull(dsCust.Tables(0).Rows(0)("Telephone")) Then
-                If Not dsCust.Tables(0).Rows(0)("Telephone").ToString().Trim = String.Empty Then
-                    txtCustTelNo.EditValue = dsCust.Tables(0).Rows(0)("Telephone").ToString().Trim
+            If Not Convert.IsDBNull(dsCust.Tables(0).Rows(0)("phone_no_1_contact")) Then
+                If Not dsCust.Tables(0).Rows(0)("phone_no_1_contact").ToString().Trim = String.Empty Then
+                    txtCustTelNo.EditValue = dsCust.Tables(0).Rows(0)("phone_no_1_contact").ToString().Trim
                 End If
             End If
 
-            If Not Convert.IsDBNull(dsCust.Tables(0).Rows(0)("FaxNo").ToString()) Then
-                If Not dsCust.Tables(0).Rows(0)("FaxNo").ToString().Trim = String.Empty Then
-                    txtFaxNo.EditValue = dsCust.Tables(0).Rows(0)("FaxNo").ToString().Trim
+            If Not Convert.IsDBNull(dsCust.Tables(0).Rows(0)("fax_no_1_contact").ToString()) Then
+                If Not dsCust.Tables(0).Rows(0)("fax_no_1_contact").ToString().Trim = String.Empty Then
+                    txtFaxNo.EditValue = dsCust.Tables(0).Rows(0)("fax_no_1_contact").ToString().Trim
                 End If
             End If
 
-            cboAttentionTo.EditValue = dsCust.Tables(0).Rows(0)("AttentionTo").ToString
+            cboAttentionTo.EditValue = dsCust.Tables(0).Rows(0)("contact_person").ToString
             ' Non-empty street lines are joined with line breaks, with no break before the
             ' first one. Street "1 Main", Street2 empty and Street3 "Unit 5" give "1 Main" &
             ' vbCrLf & "Unit 5".
@@ -145,8 +145,8 @@ Partial Public Class XtraFrmShipList
                 glkCurrency.EditValue = dsCust.Tables(0).Rows(0)("Currency").ToString
             End If
 
-            If dsCust.Tables(0).Rows(0)("AttentionTo").ToString <> String.Empty Then
-                cboAttentionTo.EditValue = dsCust.Tables(0).Rows(0)("AttentionTo").ToString
+            If dsCust.Tables(0).Rows(0)("contact_person").ToString <> String.Empty Then
+                cboAttentionTo.EditValue = dsCust.Tables(0).Rows(0)("contact_person").ToString
             End If
 
             If dsCust.Tables(0).Rows(0)("PaymentTerms").ToString <> String.Empty Then

@@ -125,14 +125,15 @@ Public Class SalesTests
     ' J28, J30-J33: the customer pick of the order, packing, shipping, delivery order and invoice tabs
     ' lists the customers the customer editor wrote (T_Customer, a view over them) for the search type
     ' the dialog lists customers for (they passed "Customer", which lists nothing), and hands the chosen
-    ' one to the tab's customer box. Each screen's GetSelectedCustomerInfo then stops: the order,
-    ' packing, shipping and delivery order read the customer row Common.LookupCustomer returns under
-    ' names of their own (TelNo, cTel, Telephone, Telno1) that it does not select; the invoice reads
-    ' what its load, stopped at the blank LookupCustomerBasic (Common.11.vb:291), never filled.
+    ' one to the tab's customer box. The order, packing, shipping and delivery order then show the
+    ' customer's phone, fax and contact under the names Common.LookupCustomer selects them
+    ' (phone_no_1_contact, fax_no_1_contact, contact_person) and stop at the address lines, which it
+    ' does not select (only address_id); the invoice reads what its load, stopped at the blank
+    ' LookupCustomerBasic (Common.11.vb:291), never filled.
     <Fact>
     Public Sub CustomerPickOfEachTabHandsTheChosenCustomerToItsCustomerBox()
         Using s As New Session()
-            s.Exec("INSERT INTO CustomerInfo (strCustCode, strCustName, intCompanyID) VALUES ('C1', 'Customer One', " & s.Co & ")")
+            s.Exec("INSERT INTO CustomerInfo (strCustCode, strCustName, intCompanyID, strPhoneNo, strFaxNo, strContactPerson) VALUES ('C1', 'Customer One', " & s.Co & ", '555-1', '555-2', 'Ann')")
             s.Exec("INSERT INTO CustomerInfo (strCustCode, strCustName, intCompanyID) VALUES ('C2', 'Other Company', " & (s.Co + 1) & ")")
             Dim listed As New List(Of String)
             s.OnDialog = Function(f)
@@ -153,6 +154,9 @@ Public Class SalesTests
                 Dim halt = Record.Exception(Sub() Click(screen.Controls.Find("cmdCustomerFilter", True).Single()))
                 Assert.Contains("GetSelectedCustomerInfo", halt.InnerException.StackTrace)
                 Assert.Equal("C1", CStr(CType(screen.Controls.Find("glkCustomer", True).Single(), DevExpress.XtraEditors.GridLookUpEdit).EditValue))
+                If screen IsNot s.Main.CtrlFrmSalesInvoice Then
+                    Assert.Equal({"555-1", "555-2", "Ann"}, {"txtCustTelNo", "txtFaxNo", "cboAttentionTo"}.Select(Function(n) CStr(CType(screen.Controls.Find(n, True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue)))
+                End If
             Next
             Assert.Equal(5 * 2, listed.Count)
             Assert.Equal({"---", "C1 | Customer One"}, listed.Take(2))
