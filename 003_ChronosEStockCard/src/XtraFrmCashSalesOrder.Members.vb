@@ -481,7 +481,7 @@ Partial Public Class XtraFrmCashSalesOrder
     Private Const MASTER_SEARCH_COL_TXNDATE As String = "dtTxnDate"
     Private Const MASTER_SEARCH_COL_TXNNO As String = "strTxnNo"
     Private Const MASTER_SEARCH_COL_REVTXNNO As String = "intRevTxnNo"
-    Private Const view_VwCustomerInfoForDropDown As String = "Customer"
+    Private Const view_VwCustomerInfoForDropDown As String = XtraFrmCommonSearch.strCustomerSearchType
     Private Const TABLE_BDL_CUSTOMERINFO As String = "Customer"
     Private Const TABLE_BDL_CUSTOMERINFO_COL_CREDITTERMVALUE As String = "Term"
     Private Const TABLE_BDL_CUSTOMERINFO_COL_SHIPTO_SAME_BILLTO As String = "ShipSameBill"

@@ -526,7 +526,7 @@ Partial Public Class XtraFrmSalesQuotation
 
     Private NotInheritable Class clsCommon
         Public NotInheritable Class DataSource
-            Public Const CustomerControlMaster As String = "CustMast"
+            Public Const CustomerControlMaster As String = XtraFrmCommonSearch.strCustomerSearchType
         End Class
     End Class
 

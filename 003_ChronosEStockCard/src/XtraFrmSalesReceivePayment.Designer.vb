@@ -1040,7 +1040,7 @@ Partial Class XtraFrmSalesReceivePayment
         Me.gvSearch.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.colCustCode, Me.GridColumn1, Me.GridColumn2, Me.GridColumn3, Me.GridColumn4, Me.GridColumn5})
         Me.gvSearch.Name = "gvSearch"
         Me.colCustCode.Caption = "Customer"
-        Me.colCustCode.FieldName = "Customer"
+        Me.colCustCode.FieldName = "CUSTOMER"
         Me.colCustCode.Name = "colCustCode"
         Me.colCustCode.Visible = True
         Me.colCustCode.VisibleIndex = 0

@@ -163,6 +163,41 @@ Public Class SalesTests
         End Using
     End Sub
 
+    ' J27, J29, J35, J36: the quotation, picking list, receive payment and cash sale tabs' customer pick
+    ' passes the search type the dialog lists customers for (each passed a name of its own) and hands
+    ' the chosen customer to the tab's customer box. The picking list then shows the customer's phone,
+    ' fax and contact under the names Common.LookupCustomer selects and stops at the address lines it
+    ' does not select; the quotation stops at its hidden column names (ScreenID.GetText), the receive
+    ' payment at Mobile, the cash sale at "Customer Telephone 2".
+    <Fact>
+    Public Sub CustomerPickOfTheOtherTabsListsTheCustomers()
+        Using s As New Session()
+            s.Exec("INSERT INTO CustomerInfo (strCustCode, strCustName, intCompanyID, strPhoneNo, strFaxNo, strContactPerson) VALUES ('C1', 'Customer One', " & s.Co & ", '555-1', '555-2', 'Ann')")
+            Dim listed As New List(Of String)
+            s.OnDialog = Function(f)
+                             If TypeOf f Is XtraFrmCommonSearch AndAlso f.Visible Then
+                                 f.Controls.Find("txtKeyword", True).Single().Text = "C"
+                                 f.GetType().GetMethod("doSearch", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, Nothing)
+                                 Dim list = CType(f.Controls.Find("chklist", True).Single(), CheckedListBox)
+                                 listed.Add(list.Items(1).ToString())
+                                 list.SetSelected(1, True)
+                                 Click(f.Controls.Find("cmdAccept", True).Single())
+                             End If
+                             Return TypeOf f Is XtraFrmCommonSearch
+                         End Function
+            For Each entry In {"ใบเสนอราคา", "ใบเบิกสินค้า", "ใบรับชำระค่าสินค้า", "ขายสด/ชำระเงินสด"}
+                s.Main.CallSalesModuleScreen(entry)
+            Next
+            For Each screen As Form In {s.Main.CtrlFrmSalesQuote, s.Main.CtrlFrmSalesPicking, s.Main.CtrlFrmSalesReceivePay, s.Main.CtrlFrmCashSales}
+                Dim halt = Record.Exception(Sub() Click(screen.Controls.Find("cmdCustomerFilter", True).Single()))
+                Assert.Contains("GetSelectedCustomerInfo", halt.InnerException.StackTrace)
+                Assert.Equal("C1", CStr(CType(screen.Controls.Find("glkCustomer", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue))
+            Next
+            Assert.Equal(Enumerable.Repeat("C1 | Customer One", 4), listed)
+            Assert.Equal({"555-1", "555-2", "Ann"}, {"txtCustTelNo", "txtFaxNo", "cboAttentionTo"}.Select(Function(n) CStr(CType(s.Main.CtrlFrmSalesPicking.Controls.Find(n, True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue)))
+        End Using
+    End Sub
+
     Private Shared Function LoadStop(screen As Form) As Exception
         Return Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("OnLoad", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {EventArgs.Empty})).InnerException
     End Function
