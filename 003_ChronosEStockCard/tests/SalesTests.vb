@@ -295,6 +295,10 @@ Public Class SalesTests
                 Assert.StartsWith("XtraFrmDocSelector", shown(0))
                 Assert.Contains("Sales Quotation", shown(1))
                 Assert.Contains(ProgramSession.CompanyName, shown(1))
+                ' Confirm and Void take the saved revision too.
+                Click(screen.Controls.Find("cmdConfirm", True).Single())
+                Click(screen.Controls.Find("cmdVoid", True).Single())
+                Assert.Equal({"Msg_COM_CONFIRM_OKAY", "Msg_COM_VOID_OKAY"}, s.Messages.Where(Function(m) m.EndsWith("_OKAY")))
                 ' Clear starts a new quotation (its -1 was set under another name): nothing to print.
                 Click(screen.Controls.Find("cmdClear", True).Single())
                 Click(screen.Controls.Find("cmdPrint", True).Single())
