@@ -125,14 +125,15 @@ Public Class SalesTests
     ' J28, J30-J33: the customer pick of the order, packing, shipping, delivery order and invoice tabs
     ' lists the customers the customer editor wrote (T_Customer, a view over them) for the search type
     ' the dialog lists customers for (they passed "Customer", which lists nothing), and hands the chosen
-    ' one to the tab's customer box. Each screen's GetSelectedCustomerInfo then stops: the order,
-    ' packing, shipping and delivery order read the customer row Common.LookupCustomer returns under
-    ' names of their own (TelNo, cTel, Telephone, Telno1) that it does not select; the invoice reads
-    ' what its load, stopped at the blank LookupCustomerBasic (Common.11.vb:291), never filled.
+    ' one to the tab's customer box. The order, packing, shipping and delivery order then show the
+    ' customer's phone, fax and contact under the names Common.LookupCustomer selects them
+    ' (phone_no_1_contact, fax_no_1_contact, contact_person) and stop at the address lines, which it
+    ' does not select (only address_id); the invoice reads what its load, stopped at the blank
+    ' LookupCustomerBasic (Common.11.vb:291), never filled.
     <Fact>
     Public Sub CustomerPickOfEachTabHandsTheChosenCustomerToItsCustomerBox()
         Using s As New Session()
-            s.Exec("INSERT INTO CustomerInfo (strCustCode, strCustName, intCompanyID) VALUES ('C1', 'Customer One', " & s.Co & ")")
+            s.Exec("INSERT INTO CustomerInfo (strCustCode, strCustName, intCompanyID, strPhoneNo, strFaxNo, strContactPerson) VALUES ('C1', 'Customer One', " & s.Co & ", '555-1', '555-2', 'Ann')")
             s.Exec("INSERT INTO CustomerInfo (strCustCode, strCustName, intCompanyID) VALUES ('C2', 'Other Company', " & (s.Co + 1) & ")")
             Dim listed As New List(Of String)
             s.OnDialog = Function(f)
@@ -153,9 +154,47 @@ Public Class SalesTests
                 Dim halt = Record.Exception(Sub() Click(screen.Controls.Find("cmdCustomerFilter", True).Single()))
                 Assert.Contains("GetSelectedCustomerInfo", halt.InnerException.StackTrace)
                 Assert.Equal("C1", CStr(CType(screen.Controls.Find("glkCustomer", True).Single(), DevExpress.XtraEditors.GridLookUpEdit).EditValue))
+                If screen IsNot s.Main.CtrlFrmSalesInvoice Then
+                    Assert.Equal({"555-1", "555-2", "Ann"}, {"txtCustTelNo", "txtFaxNo", "cboAttentionTo"}.Select(Function(n) CStr(CType(screen.Controls.Find(n, True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue)))
+                End If
             Next
             Assert.Equal(5 * 2, listed.Count)
             Assert.Equal({"---", "C1 | Customer One"}, listed.Take(2))
+        End Using
+    End Sub
+
+    ' J27, J29, J35, J36: the quotation, picking list, receive payment and cash sale tabs' customer pick
+    ' passes the search type the dialog lists customers for (each passed a name of its own) and hands
+    ' the chosen customer to the tab's customer box. The picking list then shows the customer's phone,
+    ' fax and contact under the names Common.LookupCustomer selects and stops at the address lines it
+    ' does not select; the quotation stops at its hidden column names (ScreenID.GetText), the receive
+    ' payment at Mobile, the cash sale at "Customer Telephone 2".
+    <Fact>
+    Public Sub CustomerPickOfTheOtherTabsListsTheCustomers()
+        Using s As New Session()
+            s.Exec("INSERT INTO CustomerInfo (strCustCode, strCustName, intCompanyID, strPhoneNo, strFaxNo, strContactPerson) VALUES ('C1', 'Customer One', " & s.Co & ", '555-1', '555-2', 'Ann')")
+            Dim listed As New List(Of String)
+            s.OnDialog = Function(f)
+                             If TypeOf f Is XtraFrmCommonSearch AndAlso f.Visible Then
+                                 f.Controls.Find("txtKeyword", True).Single().Text = "C"
+                                 f.GetType().GetMethod("doSearch", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, Nothing)
+                                 Dim list = CType(f.Controls.Find("chklist", True).Single(), CheckedListBox)
+                                 listed.Add(list.Items(1).ToString())
+                                 list.SetSelected(1, True)
+                                 Click(f.Controls.Find("cmdAccept", True).Single())
+                             End If
+                             Return TypeOf f Is XtraFrmCommonSearch
+                         End Function
+            For Each entry In {"ใบเสนอราคา", "ใบเบิกสินค้า", "ใบรับชำระค่าสินค้า", "ขายสด/ชำระเงินสด"}
+                s.Main.CallSalesModuleScreen(entry)
+            Next
+            For Each screen As Form In {s.Main.CtrlFrmSalesQuote, s.Main.CtrlFrmSalesPicking, s.Main.CtrlFrmSalesReceivePay, s.Main.CtrlFrmCashSales}
+                Dim halt = Record.Exception(Sub() Click(screen.Controls.Find("cmdCustomerFilter", True).Single()))
+                Assert.Contains("GetSelectedCustomerInfo", halt.InnerException.StackTrace)
+                Assert.Equal("C1", CStr(CType(screen.Controls.Find("glkCustomer", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue))
+            Next
+            Assert.Equal(Enumerable.Repeat("C1 | Customer One", 4), listed)
+            Assert.Equal({"555-1", "555-2", "Ann"}, {"txtCustTelNo", "txtFaxNo", "cboAttentionTo"}.Select(Function(n) CStr(CType(s.Main.CtrlFrmSalesPicking.Controls.Find(n, True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue)))
         End Using
     End Sub
 
@@ -256,6 +295,10 @@ Public Class SalesTests
                 Assert.StartsWith("XtraFrmDocSelector", shown(0))
                 Assert.Contains("Sales Quotation", shown(1))
                 Assert.Contains(ProgramSession.CompanyName, shown(1))
+                ' Confirm and Void take the saved revision too.
+                Click(screen.Controls.Find("cmdConfirm", True).Single())
+                Click(screen.Controls.Find("cmdVoid", True).Single())
+                Assert.Equal({"Msg_COM_CONFIRM_OKAY", "Msg_COM_VOID_OKAY"}, s.Messages.Where(Function(m) m.EndsWith("_OKAY")))
                 ' Clear starts a new quotation (its -1 was set under another name): nothing to print.
                 Click(screen.Controls.Find("cmdClear", True).Single())
                 Click(screen.Controls.Find("cmdPrint", True).Single())
