@@ -51,6 +51,65 @@ Partial Public Class XtraFrmMain
                 XtraTabPageCtrlGV.Dispose()
                 XtraTabPageCtrlGV = Nothing
 
+            ' The maintenance lists the settings tree and the nav bar open in the general viewer: the
+            ' viewer is let go with its page, so its node opens it again.
+            ElseIf .SelectedTabPage Is tbCustomer Then
+                XtraTabControlMain.TabPages.Remove(XtraTabControlMain.SelectedTabPage)          'Close TabPage
+                frmUserCtrlCustomer.Dispose()
+                frmUserCtrlCustomer = Nothing
+            ElseIf .SelectedTabPage Is tbItemGroupMint Then
+                XtraTabControlMain.TabPages.Remove(XtraTabControlMain.SelectedTabPage)          'Close TabPage
+                frmItemGroupMint.Dispose()
+                frmItemGroupMint = Nothing
+            ElseIf .SelectedTabPage Is tbCtgrMaint Then
+                XtraTabControlMain.TabPages.Remove(XtraTabControlMain.SelectedTabPage)          'Close TabPage
+                frmCtrgMaintenance.Dispose()
+                frmCtrgMaintenance = Nothing
+            ElseIf .SelectedTabPage Is tbUOMMaint Then
+                XtraTabControlMain.TabPages.Remove(XtraTabControlMain.SelectedTabPage)          'Close TabPage
+                frmUOMMaint.Dispose()
+                frmUOMMaint = Nothing
+            ElseIf .SelectedTabPage Is tbPackingMaintenance Then
+                XtraTabControlMain.TabPages.Remove(XtraTabControlMain.SelectedTabPage)          'Close TabPage
+                frmPackingMaintenance.Dispose()
+                frmPackingMaintenance = Nothing
+            ElseIf .SelectedTabPage Is tbShipperMint Then
+                XtraTabControlMain.TabPages.Remove(XtraTabControlMain.SelectedTabPage)          'Close TabPage
+                frmCtrlShipper.Dispose()
+                frmCtrlShipper = Nothing
+            ElseIf .SelectedTabPage Is tbOpTaskMaint Then
+                XtraTabControlMain.TabPages.Remove(XtraTabControlMain.SelectedTabPage)          'Close TabPage
+                frmOperationTaskMaint.Dispose()
+                frmOperationTaskMaint = Nothing
+            ElseIf .SelectedTabPage Is tbTerm Then
+                XtraTabControlMain.TabPages.Remove(XtraTabControlMain.SelectedTabPage)          'Close TabPage
+                frmCtrlTerm.Dispose()
+                frmCtrlTerm = Nothing
+            ElseIf .SelectedTabPage Is tbCUTOffListing Then
+                XtraTabControlMain.TabPages.Remove(XtraTabControlMain.SelectedTabPage)          'Close TabPage
+                ucCOG.Dispose()
+                ucCOG = Nothing
+            ElseIf .SelectedTabPage Is tbStockStatus Then
+                XtraTabControlMain.TabPages.Remove(XtraTabControlMain.SelectedTabPage)          'Close TabPage
+                ucStockStatus.Dispose()
+                ucStockStatus = Nothing
+            ElseIf .SelectedTabPage Is tbDoor Then
+                XtraTabControlMain.TabPages.Remove(XtraTabControlMain.SelectedTabPage)          'Close TabPage
+                ucDoor.Dispose()
+                ucDoor = Nothing
+            ElseIf .SelectedTabPage Is tbTagRepackAdjustment Then
+                XtraTabControlMain.TabPages.Remove(XtraTabControlMain.SelectedTabPage)          'Close TabPage
+                ucProduct.Dispose()
+                ucProduct = Nothing
+            ElseIf .SelectedTabPage Is tbProductPricing Then
+                XtraTabControlMain.TabPages.Remove(XtraTabControlMain.SelectedTabPage)          'Close TabPage
+                ucItemPricing.Dispose()
+                ucItemPricing = Nothing
+            ElseIf .SelectedTabPage Is tbLocationMerge Then
+                XtraTabControlMain.TabPages.Remove(XtraTabControlMain.SelectedTabPage)          'Close TabPage
+                ucLcoationMerge.Dispose()
+                ucLcoationMerge = Nothing
+
             ElseIf .SelectedTabPage Is XtraTabPageAlertDetail Then
                 ' The report column chooser is closed while the alert detail control still exists,
                 ' before the page is removed and disposed.

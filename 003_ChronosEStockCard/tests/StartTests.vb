@@ -190,6 +190,40 @@ Public Class StartTests
         End Using
     End Sub
 
+    ' The maintenance lists the settings tree (its nodes' captions, as tvRC's click hands them on) and
+    ' the nav bar open in the general viewer: closing a list's tab lets its viewer go, so the entry
+    ' opens it again in a new tab.
+    <Fact>
+    Public Sub MaintenanceListTabsOpenAgainAfterTheyAreClosed()
+        Using session = ProgramSession.Start()
+            Dim main = MasterDataJobsTests.LogIn(session)
+            Dim tabs = CType(GetType(XtraFrmMain).GetProperty("XtraTabControlMain", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(main), DevExpress.XtraTab.XtraTabControl)
+            Dim host As New Form
+            host.Controls.Add(tabs)
+            host.Show()
+            Dim nodes = {"String_FrmMain_tvRC_ndItem_nd08_Text:frmUserCtrlCustomer", "String_FrmMain_tvRC_ndItem_nd09_Text:frmItemGroupMint", "String_FrmMain_tvRC_ndItem_nd10_Text:frmCtrgMaintenance",
+                         "String_FrmMain_tvRC_ndItem_nd14_Text:frmUOMMaint", "String_COM_Packing_Text:frmPackingMaintenance", "String_COM_Customer_Text:frmCtrlShipper",
+                         "String_FrmMain_tvRC_nd15_Text:frmOperationTaskMaint", "String_COM_Payment_Term_Text:frmCtrlTerm", "nvCustomer:ucCOG", "nvItemMaster:ucStockStatus",
+                         "nvPacking:ucDoor", "nvSrTxnType:ucProduct", "nvUOM:ucItemPricing", "nvCompanyProfile:ucLcoationMerge"}
+            For Each entry In nodes.Select(Function(n) n.Split(":"c))
+                For Each time In {1, 2}
+                    If entry(0).StartsWith("nv") Then
+                        Dim item = MasterDataJobsTests.Member(Of DevExpress.XtraNavBar.NavBarItem)(main, entry(0))
+                        Call If(item.Links.FirstOrDefault(), New DevExpress.XtraNavBar.NavBarItemLink(item)).PerformClick()
+                    Else
+                        main.CallSettingsScreen(CStr(GetType(XtraFrmMain).Assembly.GetType("Chronos.EStockCard.My.Resources.Resources").GetProperty(entry(0), Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).GetValue(Nothing)))
+                    End If
+                    Dim viewer = MasterDataJobsTests.Member(Of XtraUserCtrlGeneralViewer)(main, entry(1))
+                    Assert.Same(viewer.Parent, tabs.SelectedTabPage)
+                    main.XtraTabControlMain_CloseButtonClick(tabs, EventArgs.Empty)
+                    Assert.True(viewer.IsDisposed)
+                    Assert.Equal(0, tabs.TabPages.Count)
+                Next
+            Next
+            host.Dispose()
+        End Using
+    End Sub
+
     ''' <summary>Calls a function of the start module (modStartup, which the program keeps to itself).</summary>
     Private Shared Function StartModule(name As String) As Object
         Return GetType(XtraFrmLogin).Assembly.GetType("Startup.modStartup", True).GetMethod(name).Invoke(Nothing, Nothing)
