@@ -121,6 +121,17 @@ Partial Public Class XtraFrmMain
                 XtraTabPageAlertDetail.Dispose()
                 XtraTabPageAlertDetail = Nothing
 
+            ' The month-end and stock-take report tabs let their report go with the page, so the
+            ' report list opens them again.
+            ElseIf .SelectedTabPage Is DGB7D2txdi Then
+                XtraTabControlMain.TabPages.Remove(XtraTabControlMain.SelectedTabPage)          'Close TabPage
+                apnA0xwZk8.Dispose()
+                apnA0xwZk8 = Nothing
+            ElseIf .SelectedTabPage Is Vh076iODGZ Then
+                XtraTabControlMain.TabPages.Remove(XtraTabControlMain.SelectedTabPage)          'Close TabPage
+                sgoZmBnnpX.Dispose()
+                sgoZmBnnpX = Nothing
+
             ' Nothing is saved for the menu and administration pages; they are only removed and
             ' disposed.
             ElseIf .SelectedTabPage Is XtraTabPageMenuScreen Then

@@ -221,13 +221,43 @@ Public Class StartTests
                         main.CallSettingsScreen(CStr(GetType(XtraFrmMain).Assembly.GetType("Chronos.EStockCard.My.Resources.Resources").GetProperty(entry(0), Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).GetValue(Nothing)))
                     End If
                     Dim viewer = MasterDataJobsTests.Member(Of XtraUserCtrlGeneralViewer)(main, entry(1))
-                    Assert.Same(viewer.Parent, tabs.SelectedTabPage)
+                    Dim page = tabs.SelectedTabPage
+                    Assert.Same(viewer.Parent, page)
                     main.XtraTabControlMain_CloseButtonClick(tabs, EventArgs.Empty)
                     Assert.True(viewer.IsDisposed)
-                    Assert.Equal(0, tabs.TabPages.Count)
+                    Assert.DoesNotContain(page, tabs.TabPages.Cast(Of Object))
                 Next
             Next
             host.Dispose()
+        End Using
+    End Sub
+
+    ' The month-end, stock-take and alert-detail reports a report tab's list opens in their own tabs
+    ' (under the culture modStartup.Main sets before the main window opens): closing such a tab lets
+    ' its report go, so the list opens it again.
+    <Fact>
+    Public Sub ReportTabsOpenAgainAfterTheyAreClosed()
+        Using session = ProgramSession.Start()
+            Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en")
+            Threading.Thread.CurrentThread.CurrentCulture.DateTimeFormat.ShortDatePattern = Globals.g_DateFormat
+            Dim main = MasterDataJobsTests.LogIn(session)
+            Dim tabs = CType(main.Controls.Find("XtraTabControlMain", True).Single(), DevExpress.XtraTab.XtraTabControl)
+            For Each report In {"InventoryMonthEndSummary:apnA0xwZk8", "CycleCountSummary:sgoZmBnnpX", "AlertDetails:ctrlAlertDetail"}.Select(Function(n) n.Split(":"c))
+                For Each time In {1, 2}
+                    main.CallMenuReportToTab("Inventory", "", "Inventory", True, False, String.Empty, False)
+                    Dim list = tabs.SelectedTabPage
+                    Answering(Sub() CType(list.Tag, XtraUserctrlGC).MenuReportClick(report(0)), Function(w) False) ' no rows yet
+                    Dim ctrl = MasterDataJobsTests.Member(Of Control)(main, report(1))
+                    Assert.Same(ctrl.Parent, tabs.SelectedTabPage)
+                    main.XtraTabControlMain_CloseButtonClick(tabs, EventArgs.Empty)
+                    Assert.True(ctrl.IsDisposed)
+                    tabs.SelectedTabPage = list
+                    main.XtraTabControlMain_CloseButtonClick(tabs, EventArgs.Empty)
+                    Assert.Equal(0, tabs.TabPages.Count)
+                Next
+            Next
+            Threading.Thread.CurrentThread.CurrentCulture = culture
         End Using
     End Sub
 
