@@ -86,7 +86,15 @@ Partial Public Class XtraFrmMain
 
     ' Pages and screens.
     Private XtraTabPageAdministration As DevExpress.XtraTab.XtraTabPage
-    Private XtraTabPageAlertDetail As DevExpress.XtraTab.XtraTabPage
+    ''' <summary>The alert detail report's page, which LoadAlertDetailTab fills (slG7Klg6qc).</summary>
+    Private Property XtraTabPageAlertDetail As DevExpress.XtraTab.XtraTabPage
+        Get
+            Return slG7Klg6qc
+        End Get
+        Set(value As DevExpress.XtraTab.XtraTabPage)
+            slG7Klg6qc = value
+        End Set
+    End Property
     Private XtraTabPageCtrlGCSalesCategory As DevExpress.XtraTab.XtraTabPage
     Private XtraTabPageCtrlGCSalesGroup As DevExpress.XtraTab.XtraTabPage
     Private XtraTabPageCtrlGV As DevExpress.XtraTab.XtraTabPage
@@ -106,14 +114,11 @@ Partial Public Class XtraFrmMain
     Private XtraTabPageCtrlGVServiceInfoBlank As DevExpress.XtraTab.XtraTabPage
     Private XtraTabPageCtrlGVServiceWarranty As DevExpress.XtraTab.XtraTabPage
     Private XtraTabPageCtrlStockUsage As DevExpress.XtraTab.XtraTabPage
-    Private XtraTabPageMenu As DevExpress.XtraTab.XtraTabPage
     Private XtraTabPageMenuScreen As DevExpress.XtraTab.XtraTabPage
     Private XtraTabPageORAdministrator As DevExpress.XtraTab.XtraTabPage
     Private XtraTabPageOnlineSvr As DevExpress.XtraTab.XtraTabPage
     Private XtraTabPagePropertiesViewer As DevExpress.XtraTab.XtraTabPage
-    Private XtraTabPagePurchaseMenu As DevExpress.XtraTab.XtraTabPage
     Private XtraTabPageReportDesignerCenter As DevExpress.XtraTab.XtraTabPage
-    Private XtraTabPageSalesMenu As DevExpress.XtraTab.XtraTabPage
     Private XtraTabPageSmartMenu As DevExpress.XtraTab.XtraTabPage
     Private XtraTabPageToolForm1 As DevExpress.XtraTab.XtraTabPage
     Private XtraTabPageToolForm2 As DevExpress.XtraTab.XtraTabPage

@@ -178,15 +178,86 @@ Public Class StartTests
             Answering(Sub() CType(GetType(XtraFrmMain).GetProperty("nvProductRegister", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(main), DevExpress.XtraNavBar.NavBarItem).Links(0).PerformClick(),
                       Function(w) w.GetType() Is GetType(XtraFrmUpgrade) AndAlso w.BeginInvoke(New Action(Sub() Press(w, "cmdCancel"))) IsNot Nothing)
             Assert.Equal(loaded, shape())
-            ' The Operation group's header opens the operation menu in its tab (NavBarControl.MouseClick).
+            ' The Operation group's header opens the operation menu in its tab (NavBarControl.MouseClick);
+            ' the tab closes with the menu and the header opens it again.
             Dim nav = Field(main, "NavBarControl")
             Dim header = nav.Controls.Cast(Of Control).SelectMany(Function(c) c.Controls.Cast(Of Control)).OfType(Of Button).
                 First(Function(b) TypeOf b.Tag Is DevExpress.XtraNavBar.NavBarGroup AndAlso CType(b.Tag, DevExpress.XtraNavBar.NavBarGroup).Name = "NavBarGroupOperation")
-            GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(header, {EventArgs.Empty})
-            Assert.NotNull(main.UserCtrlOperationMenu)
-            Assert.IsType(Of DevExpress.XtraTab.XtraTabPage)(main.UserCtrlOperationMenu.Parent)
+            Dim tabs = CType(GetType(XtraFrmMain).GetProperty("XtraTabControlMain", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(main), DevExpress.XtraTab.XtraTabControl)
+            For Each time In {1, 2}
+                GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(header, {EventArgs.Empty})
+                Dim menu = main.UserCtrlOperationMenu
+                Assert.Same(menu.Parent, tabs.SelectedTabPage)
+                main.XtraTabControlMain_CloseButtonClick(tabs, EventArgs.Empty)
+                Assert.True(menu.IsDisposed)
+                Assert.DoesNotContain(menu.Parent, tabs.TabPages.Cast(Of Object))
+            Next
             Answering(Sub() main.Close(), Function(w) Pick(w, DialogResult.Yes))
             Globals.g_MainForm = Nothing
+        End Using
+    End Sub
+
+    ' The maintenance lists the settings tree (its nodes' captions, as tvRC's click hands them on) and
+    ' the nav bar open in the general viewer: closing a list's tab lets its viewer go, so the entry
+    ' opens it again in a new tab.
+    <Fact>
+    Public Sub MaintenanceListTabsOpenAgainAfterTheyAreClosed()
+        Using session = ProgramSession.Start()
+            Dim main = MasterDataJobsTests.LogIn(session)
+            Dim tabs = CType(GetType(XtraFrmMain).GetProperty("XtraTabControlMain", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(main), DevExpress.XtraTab.XtraTabControl)
+            Dim host As New Form
+            host.Controls.Add(tabs)
+            host.Show()
+            Dim nodes = {"String_FrmMain_tvRC_ndItem_nd08_Text:frmUserCtrlCustomer", "String_FrmMain_tvRC_ndItem_nd09_Text:frmItemGroupMint", "String_FrmMain_tvRC_ndItem_nd10_Text:frmCtrgMaintenance",
+                         "String_FrmMain_tvRC_ndItem_nd14_Text:frmUOMMaint", "String_COM_Packing_Text:frmPackingMaintenance", "String_COM_Customer_Text:frmCtrlShipper",
+                         "String_FrmMain_tvRC_nd15_Text:frmOperationTaskMaint", "String_COM_Payment_Term_Text:frmCtrlTerm", "nvCustomer:ucCOG", "nvItemMaster:ucStockStatus",
+                         "nvPacking:ucDoor", "nvSrTxnType:ucProduct", "nvUOM:ucItemPricing", "nvCompanyProfile:ucLcoationMerge"}
+            For Each entry In nodes.Select(Function(n) n.Split(":"c))
+                For Each time In {1, 2}
+                    If entry(0).StartsWith("nv") Then
+                        Dim item = MasterDataJobsTests.Member(Of DevExpress.XtraNavBar.NavBarItem)(main, entry(0))
+                        Call If(item.Links.FirstOrDefault(), New DevExpress.XtraNavBar.NavBarItemLink(item)).PerformClick()
+                    Else
+                        main.CallSettingsScreen(CStr(GetType(XtraFrmMain).Assembly.GetType("Chronos.EStockCard.My.Resources.Resources").GetProperty(entry(0), Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).GetValue(Nothing)))
+                    End If
+                    Dim viewer = MasterDataJobsTests.Member(Of XtraUserCtrlGeneralViewer)(main, entry(1))
+                    Dim page = tabs.SelectedTabPage
+                    Assert.Same(viewer.Parent, page)
+                    main.XtraTabControlMain_CloseButtonClick(tabs, EventArgs.Empty)
+                    Assert.True(viewer.IsDisposed)
+                    Assert.DoesNotContain(page, tabs.TabPages.Cast(Of Object))
+                Next
+            Next
+            host.Dispose()
+        End Using
+    End Sub
+
+    ' The month-end, stock-take and alert-detail reports a report tab's list opens in their own tabs
+    ' (under the culture modStartup.Main sets before the main window opens): closing such a tab lets
+    ' its report go, so the list opens it again.
+    <Fact>
+    Public Sub ReportTabsOpenAgainAfterTheyAreClosed()
+        Using session = ProgramSession.Start()
+            Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en")
+            Threading.Thread.CurrentThread.CurrentCulture.DateTimeFormat.ShortDatePattern = Globals.g_DateFormat
+            Dim main = MasterDataJobsTests.LogIn(session)
+            Dim tabs = CType(main.Controls.Find("XtraTabControlMain", True).Single(), DevExpress.XtraTab.XtraTabControl)
+            For Each report In {"InventoryMonthEndSummary:apnA0xwZk8", "CycleCountSummary:sgoZmBnnpX", "AlertDetails:ctrlAlertDetail"}.Select(Function(n) n.Split(":"c))
+                For Each time In {1, 2}
+                    main.CallMenuReportToTab("Inventory", "", "Inventory", True, False, String.Empty, False)
+                    Dim list = tabs.SelectedTabPage
+                    Answering(Sub() CType(list.Tag, XtraUserctrlGC).MenuReportClick(report(0)), Function(w) False) ' no rows yet
+                    Dim ctrl = MasterDataJobsTests.Member(Of Control)(main, report(1))
+                    Assert.Same(ctrl.Parent, tabs.SelectedTabPage)
+                    main.XtraTabControlMain_CloseButtonClick(tabs, EventArgs.Empty)
+                    Assert.True(ctrl.IsDisposed)
+                    tabs.SelectedTabPage = list
+                    main.XtraTabControlMain_CloseButtonClick(tabs, EventArgs.Empty)
+                    Assert.Equal(0, tabs.TabPages.Count)
+                Next
+            Next
+            Threading.Thread.CurrentThread.CurrentCulture = culture
         End Using
     End Sub
 
