@@ -207,8 +207,8 @@ Partial Public Class XtraUserCtrlGeneralViewer
                 f.ShowDialog()
                 If Not XtraTabCtrlViewer.SelectedTabPage Is XtraTabPageActiveList Then
                     ' All four lookup kinds share one lookup: the first table of each dataset,
-                    ' keyed by the linecode column.
-                    Dim obj As DataRow() = _ds.Tables(0).Select("linecode='" + EscapeQuote(_dr("linecode").ToString) + "'")
+                    ' keyed by the Code column (the code the editor reads).
+                    Dim obj As DataRow() = _ds.Tables(0).Select("Code='" + EscapeQuote(_dr("Code").ToString) + "'")
                     If obj.Length > 0 Then
                         If _voidDs.Tables.Count > 0 Then
                             _voidDs.Tables(0).Rows.Remove(_dr)

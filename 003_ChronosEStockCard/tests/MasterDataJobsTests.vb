@@ -400,6 +400,46 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
+    ' J11: Reuse on the void tab opens the general editor on the voided entry; its save (as an edit) brings
+    ' a voided packing back (status 1) and the list takes it off the void tab, matching the entry by its
+    ' code (Code). A reused unit is saved but stays void: clsUOM.Update writes no record status (Void adds
+    ' 128 to it), and its custom fields go to table UOM, the migration's unit table (XtraFrmGeneralEditor.3.vb:327).
+    <Fact>
+    Public Sub VoidedEntryIsReusedFromTheVoidTab()
+        Using session = ProgramSession.Start()
+            Dim main = LogIn(session)
+            session.Execute("INSERT INTO tbUOM (strUOMCode, strDescription, intCompanyID) VALUES ('UNIT', 'Unit', @p0), ('PCS', 'Pieces', @p0)", Globals.g_CompanyID)
+            session.Execute("INSERT INTO Packing (PackCode, PackName, StatusID, CompanyID) VALUES ('BX', 'Box', 1, @p0)", Globals.g_CompanyID)
+            session.Execute("INSERT INTO Privileges (Code, Name) VALUES ('UOM', 'UOM')")
+            session.Execute("INSERT INTO VerifyGroupForUser (UserID, CompanyID, GroupName, Code) VALUES (@p0, @p1, 'Administrator', 'UOM')", Globals.g_CurrentUser.UserID, Globals.g_CompanyID)
+            Globals.g_CurrentUser.ReadPrivileges(Globals.g_CompanyID)
+            For Each list In {New With {.Open = CType(Sub() Click(main, "nvPacking"), Action), .Viewer = "ucDoor", .Code = "BX", .Sql = "SELECT StatusID FROM Packing", .Left = 0},
+                              New With {.Open = CType(Sub() main.CallSettingsScreen("String_FrmMain_tvRC_ndItem_nd14_Text"), Action), .Viewer = "frmUOMMaint", .Code = "PCS", .Sql = "SELECT CAST(Void AS int) FROM tbUOM WHERE strUOMCode = 'PCS'", .Left = 1}}
+                list.Open.Invoke()
+                Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, list.Viewer)
+                Dim messages As New List(Of String)
+                Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(viewer, "GridViewData").FocusedRowHandle = 0
+                Try ' the packing's move into the void tab stops (see LookupListEntriesAreVoidedFromTheirLists)
+                    WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdVoid").PerformClick(), Sub(f) f.Close(), messages)
+                Catch ex As ConstraintException
+                End Try
+                Member(Of DevExpress.XtraTab.XtraTabControl)(viewer, "XtraTabCtrlViewer").SelectedTabPage = Member(Of DevExpress.XtraTab.XtraTabPage)(viewer, "XtraTabPageVoidList")
+                Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(viewer, "GridViewVoidItemList").FocusedRowHandle = 0
+                Dim shown As String = Nothing
+                WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdReuse").PerformClick(),
+                           Sub(frm)
+                               If Not TypeOf frm Is XtraFrmGeneralEditor Then Exit Sub
+                               shown = Member(Of Control)(frm, "txtCode").Text
+                               Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdSave").PerformClick()
+                               If frm.Visible Then frm.Close()
+                           End Sub, messages)
+                Assert.Contains("Msg_COM_SAVE_OK", messages)
+                Assert.Equal({list.Code, "1"}, {shown, CStr(session.Scalar(list.Sql))})
+                Assert.Equal(list.Left, CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlVoidItem").DataSource, DataView).Count)
+            Next
+        End Using
+    End Sub
+
     ' J10: New in the items' list opens the item screen (its unit, category and group boxes loaded); an item
     ' without a type is refused and not written. With a type the checks read the unit matrix the grid shows
     ' and refuse an item without units (XtraFrmProduct.6.vb:132); a new item's matrix has no rows, and the

@@ -904,6 +904,15 @@ CREATE TABLE TAX_SCHEME_SETUP (ReserveCol nvarchar(50) NULL, Name nvarchar(255) 
 GO
 CREATE TABLE K_REPORT (ReserveCol nvarchar(50) NULL, Name nvarchar(255) NULL, userID nvarchar(50) NULL, companyID int NULL);
 GO
+-- The lookup-list editor's custom fields (XtraFrmGeneralEditor.CustomInfoOperation), as CUSTOMER_SETUP.
+CREATE TABLE Pack (ReserveCol nvarchar(50) NULL, Name nvarchar(255) NULL, userID nvarchar(50) NULL, companyID int NULL);
+GO
+CREATE TABLE PaymentTerm (ReserveCol nvarchar(50) NULL, Name nvarchar(255) NULL, userID nvarchar(50) NULL, companyID int NULL);
+GO
+CREATE TABLE SrTxnType (ReserveCol nvarchar(50) NULL, Name nvarchar(255) NULL, userID nvarchar(50) NULL, companyID int NULL);
+GO
+CREATE TABLE ShippingTerm (ReserveCol nvarchar(50) NULL, Name nvarchar(255) NULL, userID nvarchar(50) NULL, companyID int NULL);
+GO
 
 -- The exchange rates as the day's rate is read (Common.getTodayCurrencyRate): the ones clsCurrency
 -- writes, each from the date it starts.
