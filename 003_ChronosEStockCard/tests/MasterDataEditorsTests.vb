@@ -87,11 +87,17 @@ Public Class MasterDataEditorsTests
 
     ' J09: in the supplier editor, a group typed into the group box is offered for the list and,
     ' answered Yes, joins the groups the box lists (objSuppGroupList, which the editor's Load fills);
-    ' "same as company address" copies the company's profile (LookupCompanyProfile) into the ship-to fields.
+    ' "same as company address" copies the company's profile (LookupCompanyProfile) into the ship-to fields,
+    ' which the save writes. The typed group is listed with its description only (XtraFrmSupplier.4.vb:45-49):
+    ' it has no SupplierGroupId for the box's value, so the supplier is saved without a group and no save
+    ' writes the group; the save's second statement then stops (clsSupplier.vb:311, addSAPsupItem).
     <Fact>
     Public Sub SupplierEditorTakesATypedGroupAndTheCompanyAddress()
         Using session = ProgramSession.Start()
             Dim main = LogIn(session)
+            session.Execute("INSERT INTO Privileges (Code, Name) VALUES ('Supplier', 'Supplier')")
+            session.Execute("INSERT INTO VerifyGroupForUser (UserID, CompanyID, GroupName, Code) VALUES (@p0, @p1, 'Administrator', 'Supplier')", Globals.g_CurrentUser.UserID, Globals.g_CompanyID)
+            Globals.g_CurrentUser.ReadPrivileges(Globals.g_CompanyID)
             session.Execute("INSERT INTO T_SupplierGroup (Code, GroupCode, Description, CompanyID) VALUES ('W', 'W', 'Wholesale', @p0)", Globals.g_CompanyID)
             session.Execute("UPDATE tblCompany SET StrStreet1 = '1 Jalan Besar', StrPostCode = '30000', StrCountry = 'Malaysia' WHERE intCompanyID = @p0", Globals.g_CompanyID)
             Dim messages As New List(Of String)
@@ -109,11 +115,21 @@ Public Class MasterDataEditorsTests
                            listed = CType(box.Properties.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) Convert.ToString(r("Description"))).ToArray()
                            Member(Of DevExpress.XtraEditors.CheckEdit)(frm, "chkCheckSameAsCompanyAddress").Checked = True
                            shipTo = String.Join("|", {"txtShipCompName", "txtShipAddress1", "txtShipPostCode", "cmbShipCountry"}.Select(Function(n) Member(Of Control)(frm, n).Text))
+                           Member(Of Control)(frm, "txtSuppCode").Text = "S001"
+                           Member(Of Control)(frm, "txtSuppName").Text = "First Supplier"
+                           Member(Of DevExpress.XtraEditors.BaseEdit)(frm, "LookUpCurrency").EditValue = "MYR"
+                           Try
+                               Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdSave").PerformClick()
+                           Catch ex As SqlClient.SqlException
+                               messages.Add(ex.Message)
+                           End Try
                            frm.Close()
                        End Sub, messages, DialogResult.Yes)
             Assert.True({"", "Wholesale", "Local"}.SequenceEqual(If(listed, {})), String.Join(" | ", messages))
             Assert.Contains(messages, Function(m) m.Contains("Local"))
             Assert.Equal("Test Company|1 Jalan Besar|30000|Malaysia", shipTo)
+            Assert.Equal("|Test Company|1 Jalan Besar|30000|Malaysia|1", CStr(session.Scalar("SELECT strSuppGroup + '|' + ShipCompany + '|' + ShipAddress1 + '|' + ShipPostCode + '|' + ShipCountry + '|' + CAST((SELECT COUNT(*) FROM T_SupplierGroup) AS nvarchar(9)) FROM Chronos_Supplier WHERE strSuppCode = 'S001'")))
+            Assert.Contains(messages, Function(m) m.StartsWith("Incorrect syntax near ')'."))
         End Using
     End Sub
 
