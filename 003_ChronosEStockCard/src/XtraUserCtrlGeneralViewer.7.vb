@@ -128,13 +128,13 @@ Partial Class XtraUserCtrlGeneralViewer
         ElseIf Me._MasterFile = Me.MasterFile.TransactionTask Then
             Dim xTxnTypeBiz As New clsSrTxnType(gApp.DbServer)
             If Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle) IsNot Nothing Then
-                If xTxnTypeBiz.Void(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).Item(xTxnTypeBiz.Column.RUN_NO)) = "T" Then
+                If xTxnTypeBiz.Void(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).Item(xTxnTypeBiz.Column.RUN_NO)) = "OK" Then
                     XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_GENERAL_VIEWER_VOID_TXN_TASK, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Dim newRow As DataRow
-                    newRow = Me.xDataSet.Tables("vew_TxData_25").NewRow()
+                    newRow = Me.xDataSet.Tables(Tables.LookupSrTxnType).NewRow()
                     newRow.ItemArray = Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).ItemArray
-                    Me.xDataSet.Tables("vew_TxData_25").Rows.Add(newRow)
-                    Me.xDataSet.Tables("vew_TxData_25").AcceptChanges()
+                    Me.xDataSet.Tables(Tables.LookupSrTxnType).Rows.Add(newRow)
+                    Me.xDataSet.Tables(Tables.LookupSrTxnType).AcceptChanges()
 
                     Me.xGridDataSet.Tables(0).Rows.Remove(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle))
                     Me.xGridDataSet.Tables(0).AcceptChanges()
@@ -275,13 +275,13 @@ Partial Class XtraUserCtrlGeneralViewer
         ElseIf Me._MasterFile = Me.MasterFile.ShipMethod Then
             Dim xShipMethodBiz As New clsShippingMethod(gApp.DbServer)
             If Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle) IsNot Nothing Then
-                If xShipMethodBiz.Void(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).Item(xShipMethodBiz.Column.RUN_NO)) = "T" Then
+                If xShipMethodBiz.Void(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).Item(xShipMethodBiz.Column.RUN_NO)) = "" Then
                     XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_GENERAL_VIEWER_VOID_SHIP_METHOD, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Dim newRow As DataRow
-                    newRow = Me.xDataSet.Tables("vew_TxData_73").NewRow()
+                    newRow = Me.xDataSet.Tables(Tables.LookupShippingMethod).NewRow()
                     newRow.ItemArray = Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).ItemArray
-                    Me.xDataSet.Tables("vew_TxData_73").Rows.Add(newRow)
-                    Me.xDataSet.Tables("vew_TxData_73").AcceptChanges()
+                    Me.xDataSet.Tables(Tables.LookupShippingMethod).Rows.Add(newRow)
+                    Me.xDataSet.Tables(Tables.LookupShippingMethod).AcceptChanges()
 
                     Me.xGridDataSet.Tables(0).Rows.Remove(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle))
                     Me.xGridDataSet.Tables(0).AcceptChanges()

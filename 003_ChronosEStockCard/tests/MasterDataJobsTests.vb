@@ -358,6 +358,8 @@ Public Class MasterDataJobsTests
             session.Execute("INSERT INTO tbPaymentTerm (strCode, strDesc, intStatusID, intCompanyID) VALUES ('N30', 'Net 30', 1, @p0)", Globals.g_CompanyID)
             session.Execute("INSERT INTO tbShippingTerm (ShippingTermCode, ShippingTermDescription, ShippingTermVoid, IntCompany) VALUES ('FOB', 'Free on board', 0, @p0)", Globals.g_CompanyID)
             session.Execute("INSERT INTO tblItemGroup (strCode, strDesc, intStatusID, intCompanyID) VALUES ('TOOLS', 'Tools', 1, @p0)", Globals.g_CompanyID)
+            session.Execute("INSERT INTO ShippingMethod (strCode, strDesc, intStatusID, IntCompany) VALUES ('AIR', 'Air', 1, @p0)", Globals.g_CompanyID)
+            session.Execute("INSERT INTO tblSrTxnType (strCode, strDesc, intStatusID, intCompanyID) VALUES ('ISS', 'Issue', 1, @p0)", Globals.g_CompanyID)
             session.Execute("INSERT INTO Privileges (Code, Name) VALUES ('UOM', 'UOM')")
             session.Execute("INSERT INTO VerifyGroupForUser (UserID, CompanyID, GroupName, Code) VALUES (@p0, @p1, 'Administrator', 'UOM')", Globals.g_CurrentUser.UserID, Globals.g_CompanyID)
             Globals.g_CurrentUser.ReadPrivileges(Globals.g_CompanyID)
@@ -377,23 +379,27 @@ Public Class MasterDataJobsTests
                 Assert.Equal({list.Said}, messages.ToArray())
                 Assert.Equal({0, voidBefore + 1, 1}, {active.Count, void.Count, CInt(session.Scalar(list.Sql))})
             Next
-            ' The packing, item group and shipping term are voided and said so; moving them to the void tab
-            ' then stops: the void lists' given SQL reads the active rows too (Common.10.vb:165-170,
-            ' Common.12.vb:298-301, 64-65), so the entry is there already.
+            ' The packing, item group, shipping term, shipping method and transaction type are voided and said
+            ' so (clsShippingMethod answers "" and clsSrTxnType "OK" when their update ran); moving them to the
+            ' void tab then stops: the void lists' given SQL reads the active rows too (Common.10.vb:165-170,
+            ' Common.12.vb:298-301, 64-65, 163-164), so the entry is there already; the transaction types' selects
+            ' four of the active list's seven columns (Common.14.vb:79 and 99), so the row does not fit.
             Dim terms As New XtraUserCtrlGeneralViewer With {.TableName = "SHIPPINGTERM"} ' no navigation entry gives it
             For Each list In {New With {.Open = CType(Function()
                                                           Click(main, "nvPacking")
                                                           Return Member(Of XtraUserCtrlGeneralViewer)(main, "ucDoor")
-                                                      End Function, Func(Of XtraUserCtrlGeneralViewer)), .Said = "Msg_GENERAL_VIEWER_VOID_PACKING", .Sql = "SELECT COUNT(*) FROM Packing WHERE StatusID = 8"},
-                              New With {.Open = CType(Function() listed("String_FrmMain_tvRC_ndItem_nd09_Text", "frmItemGroupMint"), Func(Of XtraUserCtrlGeneralViewer)), .Said = "Msg_GENERAL_VIEWER_VOID_ITEM_GROUP", .Sql = "SELECT COUNT(*) FROM tblItemGroup WHERE intStatusID = 0"},
+                                                      End Function, Func(Of XtraUserCtrlGeneralViewer)), .Said = "Msg_GENERAL_VIEWER_VOID_PACKING", .Sql = "SELECT COUNT(*) FROM Packing WHERE StatusID = 8", .Fault = CType(Nothing, Type)},
+                              New With {.Open = CType(Function() listed("String_FrmMain_tvRC_ndItem_nd09_Text", "frmItemGroupMint"), Func(Of XtraUserCtrlGeneralViewer)), .Said = "Msg_GENERAL_VIEWER_VOID_ITEM_GROUP", .Sql = "SELECT COUNT(*) FROM tblItemGroup WHERE intStatusID = 0", .Fault = CType(Nothing, Type)},
+                              New With {.Open = CType(Function() listed("String_FrmMain_tvRC_ndItem_nd21_Text", "frmCstmrMaint"), Func(Of XtraUserCtrlGeneralViewer)), .Said = "Msg_GENERAL_VIEWER_VOID_SHIP_METHOD", .Sql = "SELECT COUNT(*) FROM ShippingMethod WHERE intStatusID = 0", .Fault = CType(Nothing, Type)},
+                              New With {.Open = CType(Function() listed("String_FrmMain_tvRC_nd15_Text", "frmOperationTaskMaint"), Func(Of XtraUserCtrlGeneralViewer)), .Said = "Msg_GENERAL_VIEWER_VOID_TXN_TASK", .Sql = "SELECT COUNT(*) FROM tblSrTxnType WHERE Deleted = 1", .Fault = GetType(ArgumentException)},
                               New With {.Open = CType(Function()
                                                           terms.InitScreen()
                                                           Return terms
-                                                      End Function, Func(Of XtraUserCtrlGeneralViewer)), .Said = "Msg_GENERAL_VIEWER_VOID_SHIP_TERM", .Sql = "SELECT COUNT(*) FROM tbShippingTerm WHERE ShippingTermVoid = 1"}}
+                                                      End Function, Func(Of XtraUserCtrlGeneralViewer)), .Said = "Msg_GENERAL_VIEWER_VOID_SHIP_TERM", .Sql = "SELECT COUNT(*) FROM tbShippingTerm WHERE ShippingTermVoid = 1", .Fault = CType(Nothing, Type)}}
                 Dim viewer = list.Open.Invoke()
                 Dim said As New List(Of String)
                 Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(viewer, "GridViewData").FocusedRowHandle = 0
-                Assert.Throws(Of ConstraintException)(Sub() WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdVoid").PerformClick(), Sub(f) f.Close(), said))
+                Assert.Throws(If(list.Fault, GetType(ConstraintException)), Sub() WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdVoid").PerformClick(), Sub(f) f.Close(), said))
                 Assert.Equal({list.Said}, said.ToArray())
                 Assert.Equal(1, CInt(session.Scalar(list.Sql)))
             Next
