@@ -37,13 +37,13 @@ Partial Class XtraUserCtrlGeneralViewer
                     Exit Sub
                 End If
 
-                If xCompBiz.Void(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).Item(xCompBiz.Column.RUN_NO)) = "T" Then
+                If xCompBiz.Void(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).Item(xCompBiz.Column.RUN_NO)) = "Successfully delete record." Then
                     XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_GENERAL_VIEWER_VOID_COMPANY, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Dim newRow As DataRow
-                    newRow = Me.xDataSet.Tables("vew_TxData_33").NewRow()
+                    newRow = Me.xDataSet.Tables(Tables.LookupCompany).NewRow()
                     newRow.ItemArray = Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).ItemArray
-                    Me.xDataSet.Tables("vew_TxData_33").Rows.Add(newRow)
-                    Me.xDataSet.Tables("vew_TxData_33").AcceptChanges()
+                    Me.xDataSet.Tables(Tables.LookupCompany).Rows.Add(newRow)
+                    Me.xDataSet.Tables(Tables.LookupCompany).AcceptChanges()
 
                     Me.xGridDataSet.Tables(0).Rows.Remove(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle))
                     Me.xGridDataSet.Tables(0).AcceptChanges()

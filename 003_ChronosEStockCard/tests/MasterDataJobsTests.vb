@@ -345,9 +345,10 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
-    ' J11: Void in the unit, item-group, packing, payment-term and shipping-term lists voids the focused entry: the list
-    ' reads each class's own success answer (not "T", which none gives; clsItemGroup's was inverted) and
-    ' moves the entry to the void tab (the void list's own table); the row is written void (a unit's
+    ' J11: Void in the unit, item-group, packing, payment-term, shipping-term, shipping-method and
+    ' transaction-type lists voids the focused entry: the list reads each class's own success answer (not
+    ' "T", which none gives; clsItemGroup's was inverted) and moves the entry to the void tab (the void
+    ' list's own table); the row is written void (a unit's
     ' status starts at 0 for Void to add 128 to; a voided term is status 3, as clsPaymentTerm writes it).
     <Fact>
     Public Sub LookupListEntriesAreVoidedFromTheirLists()
@@ -532,15 +533,27 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
-    ' J17: the company profile's navigation link lists the companies in the viewer's company list.
+    ' J17: the company profile's navigation link lists the companies in the viewer's company list; Void there
+    ' removes a company (clsCompanyProfile.Void deletes its row) and moves it to the void tab.
     <Fact>
     Public Sub CompanyProfileLinkListsTheCompanies()
         Using session = ProgramSession.Start()
             Dim main = LogIn(session)
+            session.Execute("INSERT INTO tblCompany (StrCompanyCode, StrCompanyName) VALUES ('OLD', 'Old Company')")
+            session.Execute("INSERT INTO Privileges (Code, Name) VALUES ('Company', 'Company')")
+            session.Execute("INSERT INTO VerifyGroupForUser (UserID, CompanyID, GroupName, Code) VALUES (@p0, @p1, 'Administrator', 'Company')", Globals.g_CurrentUser.UserID, Globals.g_CompanyID)
+            Globals.g_CurrentUser.ReadPrivileges(Globals.g_CompanyID)
             Click(main, "nvCompanyProfile")
             Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, "ucLcoationMerge")
             Dim list = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView)
             Assert.Contains(Globals.g_CompanyID, list.Cast(Of DataRowView).Select(Function(r) CInt(r("ID"))))
+            ' Void removes the focused company (clsCompanyProfile.Void deletes it and answers so) and moves it to the void tab.
+            Dim grid = Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(viewer, "GridViewData")
+            grid.FocusedRowHandle = Enumerable.Range(0, grid.DataRowCount).First(Function(h) CStr(grid.GetDataRow(h)("ID")) <> CStr(Globals.g_CompanyID))
+            Dim said As New List(Of String)
+            WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdVoid").PerformClick(), Sub(f) f.Close(), said)
+            Assert.Equal({"Msg_GENERAL_VIEWER_VOID_COMPANY"}, said.ToArray())
+            Assert.Equal({1, 1, 0}, {list.Count, CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlVoidItem").DataSource, DataView).Count, CInt(session.Scalar("SELECT COUNT(*) FROM tblCompany WHERE StrCompanyCode = 'OLD'"))})
         End Using
     End Sub
 
