@@ -232,7 +232,7 @@ Partial Public Class XtraUserCtrlGeneralViewer
 
 
                 If Not XtraTabCtrlViewer.SelectedTabPage Is XtraTabPageActiveList Then
-                    Dim obj As DataRow() = _ds.Tables(co_Company).Select("companycode='" + EscapeQuote(_dr("companycode").ToString) + "'")
+                    Dim obj As DataRow() = _ds.Tables(co_Company).Select("Code='" + EscapeQuote(_dr("Code").ToString) + "'")
                     If obj.Length > 0 Then
 
                         If _voidDs.Tables.Contains(co_Company) Then

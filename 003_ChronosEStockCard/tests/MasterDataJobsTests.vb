@@ -534,7 +534,8 @@ Public Class MasterDataJobsTests
     End Sub
 
     ' J17: the company profile's navigation link lists the companies in the viewer's company list; Void there
-    ' removes a company (clsCompanyProfile.Void deletes its row) and moves it to the void tab.
+    ' removes a company (clsCompanyProfile.Void deletes its row) and moves it to the void tab; Reuse there
+    ' finds the entry by its code (Code, as the profile reads it).
     <Fact>
     Public Sub CompanyProfileLinkListsTheCompanies()
         Using session = ProgramSession.Start()
@@ -554,6 +555,19 @@ Public Class MasterDataJobsTests
             WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdVoid").PerformClick(), Sub(f) f.Close(), said)
             Assert.Equal({"Msg_GENERAL_VIEWER_VOID_COMPANY"}, said.ToArray())
             Assert.Equal({1, 1, 0}, {list.Count, CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlVoidItem").DataSource, DataView).Count, CInt(session.Scalar("SELECT COUNT(*) FROM tblCompany WHERE StrCompanyCode = 'OLD'"))})
+            ' Reuse on the void tab opens the profile on it and its save is told as an update, but the row is gone
+            ' (Void deletes it, the reuse's save updates it), so it stays on the void tab.
+            Member(Of DevExpress.XtraTab.XtraTabControl)(viewer, "XtraTabCtrlViewer").SelectedTabPage = Member(Of DevExpress.XtraTab.XtraTabPage)(viewer, "XtraTabPageVoidList")
+            Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(viewer, "GridViewVoidItemList").FocusedRowHandle = 0
+            WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdReuse").PerformClick(),
+                       Sub(frm)
+                           If Not TypeOf frm Is XtraFrmCompanyProfile Then Exit Sub
+                           said.Add(Member(Of Control)(frm, "txtcompanyCode").Text)
+                           Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdSave").PerformClick()
+                           If frm.Visible Then frm.Close()
+                       End Sub, said)
+            Assert.Equal({"OLD", "Msg_COMPANY_ADD_COMPANY_OK_UPDATE"}, said.Skip(2).ToArray())
+            Assert.Equal(1, CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlVoidItem").DataSource, DataView).Count)
         End Using
     End Sub
 
