@@ -62,15 +62,15 @@ Partial Class XtraUserCtrlGeneralViewer
                 End If
 
                 If xItemBiz.Void(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).Item(xItemBiz.Column.RUN_NO), _
-                                   gApp.xGenBiz.UserID, Now) = "T" Then
+                                   gApp.xGenBiz.UserID, Now) = "Data has been void" Then
                     XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_GENERAL_VIEWER_VOID_ITEM, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Dim newRow As DataRow
-                    newRow = Me.xDataSet.Tables("vew_TxData_34").NewRow()
+                    newRow = Me.xDataSet.Tables(Tables.LookupProduct).NewRow()
                     newRow.ItemArray = Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).ItemArray
                     newRow.Item("RejectedBy") = gApp.xGenBiz.UserID
                     newRow.Item("RejectedDate") = Now
-                    Me.xDataSet.Tables("vew_TxData_34").Rows.Add(newRow)
-                    Me.xDataSet.Tables("vew_TxData_34").AcceptChanges()
+                    Me.xDataSet.Tables(Tables.LookupProduct).Rows.Add(newRow)
+                    Me.xDataSet.Tables(Tables.LookupProduct).AcceptChanges()
 
                     Me.xGridDataSet.Tables(0).Rows.Remove(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle))
                     Me.xGridDataSet.Tables(0).AcceptChanges()

@@ -482,6 +482,7 @@ Public Class MasterDataJobsTests
     ' J10: the items' navigation link lists the items clsItemMaster keeps (a voided one on the void tab).
     ' Modify opens the item screen filled from the list's row; its details' load then stops at
     ' LookupItemDetail's given SQL (Common.4.vb:386: alias d joined nowhere, in_ictrn_c/in_soptemp written by nothing).
+    ' Void reads clsItemMaster's own answer (Data has been void) and moves the item to the void tab.
     <Fact>
     Public Sub ItemLinkListsTheItems()
         Using session = ProgramSession.Start()
@@ -507,6 +508,14 @@ Public Class MasterDataJobsTests
             RemoveHandler Application.ThreadException, keep
             Assert.Equal("I1|Bolt|M8", shown)
             Assert.Contains("in_ictrn_c", Assert.IsType(Of SqlClient.SqlException)(faults.Single().GetBaseException()).Message)
+            ' Void moves the item to the void tab with who voided it and when.
+            session.Execute("INSERT INTO Privileges (Code, Name) VALUES ('Item', 'Item')")
+            session.Execute("INSERT INTO VerifyGroupForUser (UserID, CompanyID, GroupName, Code) VALUES (@p0, @p1, 'Administrator', 'Item')", Globals.g_CurrentUser.UserID, Globals.g_CompanyID)
+            Globals.g_CurrentUser.ReadPrivileges(Globals.g_CompanyID)
+            Dim said As New List(Of String)
+            WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdVoid").PerformClick(), Sub(f) f.Close(), said)
+            Assert.Equal({"Msg_GENERAL_VIEWER_VOID_ITEM"}, said.ToArray())
+            Assert.Equal({0, 2, 1}, {active.Count, void.Count, CInt(session.Scalar("SELECT COUNT(*) FROM ITEM_MASTER_INFO WHERE strItemCode = 'I1' AND bVoid = 1"))})
         End Using
     End Sub
 

@@ -942,7 +942,9 @@ SELECT intItemId AS productid, strItemCode AS ITEMCODE, strItemDesc AS ITEMDESCR
     strItemCode AS ITEM_DESC, strItemManufacturer AS PRINCIPAL_NAME,
     -- the names the item screen reads from the list's row (XtraFrmProduct.LoadUOM; ITEM_DESC above is the
     -- warehouse boxes' code, so the screen reads the description as ITEMDESCRIPTION)
-    strItemCode AS item_code, strItemSpec AS item_spec, strItemCategory AS item_cat, strItemGroup AS item_group
+    strItemCode AS item_code, strItemSpec AS item_spec, strItemCategory AS item_cat, strItemGroup AS item_group,
+    -- who voided the item and when (clsItemMaster.Void), as the list's Void fills them in its void tab
+    strVoidUser AS RejectedBy, dtVoidDate AS RejectedDate
 FROM ITEM_MASTER_INFO;
 GO
 
