@@ -138,11 +138,11 @@ Partial Public Class XtraUserCtrlGeneralViewer
                     ' and Modify exit early there. If the id is now present in the active set, the
                     ' reused row is dropped from the void set so it stops showing in the void
                     ' list.
-                    Dim obj As DataRow() = _ds.Tables("itemproduct").Select("productid='" + EscapeQuote(_dr("productid").ToString) + "'")
+                    Dim obj As DataRow() = _ds.Tables(Tables.LookupProduct).Select("productid='" + EscapeQuote(_dr("productid").ToString) + "'")
 
                     If obj.Length > 0 Then
-                        If _voidDs.Tables.Contains("itemproduct") Then
-                            _voidDs.Tables("itemproduct").Rows.Remove(_dr)
+                        If _voidDs.Tables.Contains(Tables.LookupProduct) Then
+                            _voidDs.Tables(Tables.LookupProduct).Rows.Remove(_dr)
                         End If
 
                     End If

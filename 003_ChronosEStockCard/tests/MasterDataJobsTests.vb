@@ -482,7 +482,8 @@ Public Class MasterDataJobsTests
     ' J10: the items' navigation link lists the items clsItemMaster keeps (a voided one on the void tab).
     ' Modify opens the item screen filled from the list's row; its details' load then stops at
     ' LookupItemDetail's given SQL (Common.4.vb:386: alias d joined nowhere, in_ictrn_c/in_soptemp written by nothing).
-    ' Void reads clsItemMaster's own answer (Data has been void) and moves the item to the void tab.
+    ' Void reads clsItemMaster's own answer (Data has been void) and moves the item to the void tab; Reuse
+    ' there opens the item screen and then looks for the item in the list's own table (ITEM).
     <Fact>
     Public Sub ItemLinkListsTheItems()
         Using session = ProgramSession.Start()
@@ -516,6 +517,18 @@ Public Class MasterDataJobsTests
             WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdVoid").PerformClick(), Sub(f) f.Close(), said)
             Assert.Equal({"Msg_GENERAL_VIEWER_VOID_ITEM"}, said.ToArray())
             Assert.Equal({0, 2, 1}, {active.Count, void.Count, CInt(session.Scalar("SELECT COUNT(*) FROM ITEM_MASTER_INFO WHERE strItemCode = 'I1' AND bVoid = 1"))})
+            ' Reuse on the void tab opens the item screen on the voided item; closed unsaved, the item stays void.
+            Member(Of DevExpress.XtraTab.XtraTabControl)(viewer, "XtraTabCtrlViewer").SelectedTabPage = Member(Of DevExpress.XtraTab.XtraTabPage)(viewer, "XtraTabPageVoidList")
+            Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(viewer, "GridViewVoidItemList").FocusedRowHandle = 0
+            AddHandler Application.ThreadException, keep
+            WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdReuse").PerformClick(),
+                       Sub(frm)
+                           If Not TypeOf frm Is XtraFrmProduct Then Exit Sub
+                           shown = Member(Of Control)(frm, "txtItemCode").Text
+                           frm.Close()
+                       End Sub, said)
+            RemoveHandler Application.ThreadException, keep
+            Assert.Equal({"I2", "2"}, {shown, CStr(void.Count)})
         End Using
     End Sub
 
