@@ -138,11 +138,11 @@ Partial Public Class XtraUserCtrlGeneralViewer
                     ' and Modify exit early there. If the id is now present in the active set, the
                     ' reused row is dropped from the void set so it stops showing in the void
                     ' list.
-                    Dim obj As DataRow() = _ds.Tables("itemproduct").Select("productid='" + EscapeQuote(_dr("productid").ToString) + "'")
+                    Dim obj As DataRow() = _ds.Tables(Tables.LookupProduct).Select("productid='" + EscapeQuote(_dr("productid").ToString) + "'")
 
                     If obj.Length > 0 Then
-                        If _voidDs.Tables.Contains("itemproduct") Then
-                            _voidDs.Tables("itemproduct").Rows.Remove(_dr)
+                        If _voidDs.Tables.Contains(Tables.LookupProduct) Then
+                            _voidDs.Tables(Tables.LookupProduct).Rows.Remove(_dr)
                         End If
 
                     End If
@@ -207,8 +207,8 @@ Partial Public Class XtraUserCtrlGeneralViewer
                 f.ShowDialog()
                 If Not XtraTabCtrlViewer.SelectedTabPage Is XtraTabPageActiveList Then
                     ' All four lookup kinds share one lookup: the first table of each dataset,
-                    ' keyed by the linecode column.
-                    Dim obj As DataRow() = _ds.Tables(0).Select("linecode='" + EscapeQuote(_dr("linecode").ToString) + "'")
+                    ' keyed by the Code column (the code the editor reads).
+                    Dim obj As DataRow() = _ds.Tables(0).Select("Code='" + EscapeQuote(_dr("Code").ToString) + "'")
                     If obj.Length > 0 Then
                         If _voidDs.Tables.Count > 0 Then
                             _voidDs.Tables(0).Rows.Remove(_dr)
@@ -232,7 +232,7 @@ Partial Public Class XtraUserCtrlGeneralViewer
 
 
                 If Not XtraTabCtrlViewer.SelectedTabPage Is XtraTabPageActiveList Then
-                    Dim obj As DataRow() = _ds.Tables(co_Company).Select("companycode='" + EscapeQuote(_dr("companycode").ToString) + "'")
+                    Dim obj As DataRow() = _ds.Tables(co_Company).Select("Code='" + EscapeQuote(_dr("Code").ToString) + "'")
                     If obj.Length > 0 Then
 
                         If _voidDs.Tables.Contains(co_Company) Then

@@ -37,13 +37,13 @@ Partial Class XtraUserCtrlGeneralViewer
                     Exit Sub
                 End If
 
-                If xCompBiz.Void(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).Item(xCompBiz.Column.RUN_NO)) = "T" Then
+                If xCompBiz.Void(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).Item(xCompBiz.Column.RUN_NO)) = "Successfully delete record." Then
                     XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_GENERAL_VIEWER_VOID_COMPANY, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Dim newRow As DataRow
-                    newRow = Me.xDataSet.Tables("vew_TxData_33").NewRow()
+                    newRow = Me.xDataSet.Tables(Tables.LookupCompany).NewRow()
                     newRow.ItemArray = Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).ItemArray
-                    Me.xDataSet.Tables("vew_TxData_33").Rows.Add(newRow)
-                    Me.xDataSet.Tables("vew_TxData_33").AcceptChanges()
+                    Me.xDataSet.Tables(Tables.LookupCompany).Rows.Add(newRow)
+                    Me.xDataSet.Tables(Tables.LookupCompany).AcceptChanges()
 
                     Me.xGridDataSet.Tables(0).Rows.Remove(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle))
                     Me.xGridDataSet.Tables(0).AcceptChanges()
@@ -62,15 +62,15 @@ Partial Class XtraUserCtrlGeneralViewer
                 End If
 
                 If xItemBiz.Void(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).Item(xItemBiz.Column.RUN_NO), _
-                                   gApp.xGenBiz.UserID, Now) = "T" Then
+                                   gApp.xGenBiz.UserID, Now) = "Data has been void" Then
                     XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_GENERAL_VIEWER_VOID_ITEM, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Dim newRow As DataRow
-                    newRow = Me.xDataSet.Tables("vew_TxData_34").NewRow()
+                    newRow = Me.xDataSet.Tables(Tables.LookupProduct).NewRow()
                     newRow.ItemArray = Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).ItemArray
                     newRow.Item("RejectedBy") = gApp.xGenBiz.UserID
                     newRow.Item("RejectedDate") = Now
-                    Me.xDataSet.Tables("vew_TxData_34").Rows.Add(newRow)
-                    Me.xDataSet.Tables("vew_TxData_34").AcceptChanges()
+                    Me.xDataSet.Tables(Tables.LookupProduct).Rows.Add(newRow)
+                    Me.xDataSet.Tables(Tables.LookupProduct).AcceptChanges()
 
                     Me.xGridDataSet.Tables(0).Rows.Remove(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle))
                     Me.xGridDataSet.Tables(0).AcceptChanges()
@@ -128,13 +128,13 @@ Partial Class XtraUserCtrlGeneralViewer
         ElseIf Me._MasterFile = Me.MasterFile.TransactionTask Then
             Dim xTxnTypeBiz As New clsSrTxnType(gApp.DbServer)
             If Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle) IsNot Nothing Then
-                If xTxnTypeBiz.Void(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).Item(xTxnTypeBiz.Column.RUN_NO)) = "T" Then
+                If xTxnTypeBiz.Void(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).Item(xTxnTypeBiz.Column.RUN_NO)) = "OK" Then
                     XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_GENERAL_VIEWER_VOID_TXN_TASK, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Dim newRow As DataRow
-                    newRow = Me.xDataSet.Tables("vew_TxData_25").NewRow()
+                    newRow = Me.xDataSet.Tables(Tables.LookupSrTxnType).NewRow()
                     newRow.ItemArray = Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).ItemArray
-                    Me.xDataSet.Tables("vew_TxData_25").Rows.Add(newRow)
-                    Me.xDataSet.Tables("vew_TxData_25").AcceptChanges()
+                    Me.xDataSet.Tables(Tables.LookupSrTxnType).Rows.Add(newRow)
+                    Me.xDataSet.Tables(Tables.LookupSrTxnType).AcceptChanges()
 
                     Me.xGridDataSet.Tables(0).Rows.Remove(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle))
                     Me.xGridDataSet.Tables(0).AcceptChanges()
@@ -275,13 +275,13 @@ Partial Class XtraUserCtrlGeneralViewer
         ElseIf Me._MasterFile = Me.MasterFile.ShipMethod Then
             Dim xShipMethodBiz As New clsShippingMethod(gApp.DbServer)
             If Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle) IsNot Nothing Then
-                If xShipMethodBiz.Void(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).Item(xShipMethodBiz.Column.RUN_NO)) = "T" Then
+                If xShipMethodBiz.Void(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).Item(xShipMethodBiz.Column.RUN_NO)) = "" Then
                     XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_GENERAL_VIEWER_VOID_SHIP_METHOD, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Dim newRow As DataRow
-                    newRow = Me.xDataSet.Tables("vew_TxData_73").NewRow()
+                    newRow = Me.xDataSet.Tables(Tables.LookupShippingMethod).NewRow()
                     newRow.ItemArray = Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle).ItemArray
-                    Me.xDataSet.Tables("vew_TxData_73").Rows.Add(newRow)
-                    Me.xDataSet.Tables("vew_TxData_73").AcceptChanges()
+                    Me.xDataSet.Tables(Tables.LookupShippingMethod).Rows.Add(newRow)
+                    Me.xDataSet.Tables(Tables.LookupShippingMethod).AcceptChanges()
 
                     Me.xGridDataSet.Tables(0).Rows.Remove(Me.GridViewData.GetDataRow(Me.GridViewData.FocusedRowHandle))
                     Me.xGridDataSet.Tables(0).AcceptChanges()

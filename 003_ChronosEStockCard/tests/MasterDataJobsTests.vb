@@ -345,9 +345,10 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
-    ' J11: Void in the unit, item-group, packing, payment-term and shipping-term lists voids the focused entry: the list
-    ' reads each class's own success answer (not "T", which none gives; clsItemGroup's was inverted) and
-    ' moves the entry to the void tab (the void list's own table); the row is written void (a unit's
+    ' J11: Void in the unit, item-group, packing, payment-term, shipping-term, shipping-method and
+    ' transaction-type lists voids the focused entry: the list reads each class's own success answer (not
+    ' "T", which none gives; clsItemGroup's was inverted) and moves the entry to the void tab (the void
+    ' list's own table); the row is written void (a unit's
     ' status starts at 0 for Void to add 128 to; a voided term is status 3, as clsPaymentTerm writes it).
     <Fact>
     Public Sub LookupListEntriesAreVoidedFromTheirLists()
@@ -358,6 +359,8 @@ Public Class MasterDataJobsTests
             session.Execute("INSERT INTO tbPaymentTerm (strCode, strDesc, intStatusID, intCompanyID) VALUES ('N30', 'Net 30', 1, @p0)", Globals.g_CompanyID)
             session.Execute("INSERT INTO tbShippingTerm (ShippingTermCode, ShippingTermDescription, ShippingTermVoid, IntCompany) VALUES ('FOB', 'Free on board', 0, @p0)", Globals.g_CompanyID)
             session.Execute("INSERT INTO tblItemGroup (strCode, strDesc, intStatusID, intCompanyID) VALUES ('TOOLS', 'Tools', 1, @p0)", Globals.g_CompanyID)
+            session.Execute("INSERT INTO ShippingMethod (strCode, strDesc, intStatusID, IntCompany) VALUES ('AIR', 'Air', 1, @p0)", Globals.g_CompanyID)
+            session.Execute("INSERT INTO tblSrTxnType (strCode, strDesc, intStatusID, intCompanyID) VALUES ('ISS', 'Issue', 1, @p0)", Globals.g_CompanyID)
             session.Execute("INSERT INTO Privileges (Code, Name) VALUES ('UOM', 'UOM')")
             session.Execute("INSERT INTO VerifyGroupForUser (UserID, CompanyID, GroupName, Code) VALUES (@p0, @p1, 'Administrator', 'UOM')", Globals.g_CurrentUser.UserID, Globals.g_CompanyID)
             Globals.g_CurrentUser.ReadPrivileges(Globals.g_CompanyID)
@@ -377,25 +380,69 @@ Public Class MasterDataJobsTests
                 Assert.Equal({list.Said}, messages.ToArray())
                 Assert.Equal({0, voidBefore + 1, 1}, {active.Count, void.Count, CInt(session.Scalar(list.Sql))})
             Next
-            ' The packing, item group and shipping term are voided and said so; moving them to the void tab
-            ' then stops: the void lists' given SQL reads the active rows too (Common.10.vb:165-170,
-            ' Common.12.vb:298-301, 64-65), so the entry is there already.
+            ' The packing, item group, shipping term, shipping method and transaction type are voided and said
+            ' so (clsShippingMethod answers "" and clsSrTxnType "OK" when their update ran); moving them to the
+            ' void tab then stops: the void lists' given SQL reads the active rows too (Common.10.vb:165-170,
+            ' Common.12.vb:298-301, 64-65, 163-164), so the entry is there already; the transaction types' selects
+            ' four of the active list's seven columns (Common.14.vb:79 and 99), so the row does not fit.
             Dim terms As New XtraUserCtrlGeneralViewer With {.TableName = "SHIPPINGTERM"} ' no navigation entry gives it
             For Each list In {New With {.Open = CType(Function()
                                                           Click(main, "nvPacking")
                                                           Return Member(Of XtraUserCtrlGeneralViewer)(main, "ucDoor")
-                                                      End Function, Func(Of XtraUserCtrlGeneralViewer)), .Said = "Msg_GENERAL_VIEWER_VOID_PACKING", .Sql = "SELECT COUNT(*) FROM Packing WHERE StatusID = 8"},
-                              New With {.Open = CType(Function() listed("String_FrmMain_tvRC_ndItem_nd09_Text", "frmItemGroupMint"), Func(Of XtraUserCtrlGeneralViewer)), .Said = "Msg_GENERAL_VIEWER_VOID_ITEM_GROUP", .Sql = "SELECT COUNT(*) FROM tblItemGroup WHERE intStatusID = 0"},
+                                                      End Function, Func(Of XtraUserCtrlGeneralViewer)), .Said = "Msg_GENERAL_VIEWER_VOID_PACKING", .Sql = "SELECT COUNT(*) FROM Packing WHERE StatusID = 8", .Fault = CType(Nothing, Type)},
+                              New With {.Open = CType(Function() listed("String_FrmMain_tvRC_ndItem_nd09_Text", "frmItemGroupMint"), Func(Of XtraUserCtrlGeneralViewer)), .Said = "Msg_GENERAL_VIEWER_VOID_ITEM_GROUP", .Sql = "SELECT COUNT(*) FROM tblItemGroup WHERE intStatusID = 0", .Fault = CType(Nothing, Type)},
+                              New With {.Open = CType(Function() listed("String_FrmMain_tvRC_ndItem_nd21_Text", "frmCstmrMaint"), Func(Of XtraUserCtrlGeneralViewer)), .Said = "Msg_GENERAL_VIEWER_VOID_SHIP_METHOD", .Sql = "SELECT COUNT(*) FROM ShippingMethod WHERE intStatusID = 0", .Fault = CType(Nothing, Type)},
+                              New With {.Open = CType(Function() listed("String_FrmMain_tvRC_nd15_Text", "frmOperationTaskMaint"), Func(Of XtraUserCtrlGeneralViewer)), .Said = "Msg_GENERAL_VIEWER_VOID_TXN_TASK", .Sql = "SELECT COUNT(*) FROM tblSrTxnType WHERE Deleted = 1", .Fault = GetType(ArgumentException)},
                               New With {.Open = CType(Function()
                                                           terms.InitScreen()
                                                           Return terms
-                                                      End Function, Func(Of XtraUserCtrlGeneralViewer)), .Said = "Msg_GENERAL_VIEWER_VOID_SHIP_TERM", .Sql = "SELECT COUNT(*) FROM tbShippingTerm WHERE ShippingTermVoid = 1"}}
+                                                      End Function, Func(Of XtraUserCtrlGeneralViewer)), .Said = "Msg_GENERAL_VIEWER_VOID_SHIP_TERM", .Sql = "SELECT COUNT(*) FROM tbShippingTerm WHERE ShippingTermVoid = 1", .Fault = CType(Nothing, Type)}}
                 Dim viewer = list.Open.Invoke()
                 Dim said As New List(Of String)
                 Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(viewer, "GridViewData").FocusedRowHandle = 0
-                Assert.Throws(Of ConstraintException)(Sub() WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdVoid").PerformClick(), Sub(f) f.Close(), said))
+                Assert.Throws(If(list.Fault, GetType(ConstraintException)), Sub() WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdVoid").PerformClick(), Sub(f) f.Close(), said))
                 Assert.Equal({list.Said}, said.ToArray())
                 Assert.Equal(1, CInt(session.Scalar(list.Sql)))
+            Next
+        End Using
+    End Sub
+
+    ' J11: Reuse on the void tab opens the general editor on the voided entry; its save (as an edit) brings
+    ' a voided packing back (status 1) and the list takes it off the void tab, matching the entry by its
+    ' code (Code). A reused unit is saved but stays void: clsUOM.Update writes no record status (Void adds
+    ' 128 to it), and its custom fields go to table UOM, the migration's unit table (XtraFrmGeneralEditor.3.vb:327).
+    <Fact>
+    Public Sub VoidedEntryIsReusedFromTheVoidTab()
+        Using session = ProgramSession.Start()
+            Dim main = LogIn(session)
+            session.Execute("INSERT INTO tbUOM (strUOMCode, strDescription, intCompanyID) VALUES ('UNIT', 'Unit', @p0), ('PCS', 'Pieces', @p0)", Globals.g_CompanyID)
+            session.Execute("INSERT INTO Packing (PackCode, PackName, StatusID, CompanyID) VALUES ('BX', 'Box', 1, @p0)", Globals.g_CompanyID)
+            session.Execute("INSERT INTO Privileges (Code, Name) VALUES ('UOM', 'UOM')")
+            session.Execute("INSERT INTO VerifyGroupForUser (UserID, CompanyID, GroupName, Code) VALUES (@p0, @p1, 'Administrator', 'UOM')", Globals.g_CurrentUser.UserID, Globals.g_CompanyID)
+            Globals.g_CurrentUser.ReadPrivileges(Globals.g_CompanyID)
+            For Each list In {New With {.Open = CType(Sub() Click(main, "nvPacking"), Action), .Viewer = "ucDoor", .Code = "BX", .Sql = "SELECT StatusID FROM Packing", .Left = 0},
+                              New With {.Open = CType(Sub() main.CallSettingsScreen("String_FrmMain_tvRC_ndItem_nd14_Text"), Action), .Viewer = "frmUOMMaint", .Code = "PCS", .Sql = "SELECT CAST(Void AS int) FROM tbUOM WHERE strUOMCode = 'PCS'", .Left = 1}}
+                list.Open.Invoke()
+                Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, list.Viewer)
+                Dim messages As New List(Of String)
+                Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(viewer, "GridViewData").FocusedRowHandle = 0
+                Try ' the packing's move into the void tab stops (see LookupListEntriesAreVoidedFromTheirLists)
+                    WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdVoid").PerformClick(), Sub(f) f.Close(), messages)
+                Catch ex As ConstraintException
+                End Try
+                Member(Of DevExpress.XtraTab.XtraTabControl)(viewer, "XtraTabCtrlViewer").SelectedTabPage = Member(Of DevExpress.XtraTab.XtraTabPage)(viewer, "XtraTabPageVoidList")
+                Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(viewer, "GridViewVoidItemList").FocusedRowHandle = 0
+                Dim shown As String = Nothing
+                WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdReuse").PerformClick(),
+                           Sub(frm)
+                               If Not TypeOf frm Is XtraFrmGeneralEditor Then Exit Sub
+                               shown = Member(Of Control)(frm, "txtCode").Text
+                               Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdSave").PerformClick()
+                               If frm.Visible Then frm.Close()
+                           End Sub, messages)
+                Assert.Contains("Msg_COM_SAVE_OK", messages)
+                Assert.Equal({list.Code, "1"}, {shown, CStr(session.Scalar(list.Sql))})
+                Assert.Equal(list.Left, CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlVoidItem").DataSource, DataView).Count)
             Next
         End Using
     End Sub
@@ -435,6 +482,8 @@ Public Class MasterDataJobsTests
     ' J10: the items' navigation link lists the items clsItemMaster keeps (a voided one on the void tab).
     ' Modify opens the item screen filled from the list's row; its details' load then stops at
     ' LookupItemDetail's given SQL (Common.4.vb:386: alias d joined nowhere, in_ictrn_c/in_soptemp written by nothing).
+    ' Void reads clsItemMaster's own answer (Data has been void) and moves the item to the void tab; Reuse
+    ' there opens the item screen and then looks for the item in the list's own table (ITEM).
     <Fact>
     Public Sub ItemLinkListsTheItems()
         Using session = ProgramSession.Start()
@@ -460,6 +509,26 @@ Public Class MasterDataJobsTests
             RemoveHandler Application.ThreadException, keep
             Assert.Equal("I1|Bolt|M8", shown)
             Assert.Contains("in_ictrn_c", Assert.IsType(Of SqlClient.SqlException)(faults.Single().GetBaseException()).Message)
+            ' Void moves the item to the void tab with who voided it and when.
+            session.Execute("INSERT INTO Privileges (Code, Name) VALUES ('Item', 'Item')")
+            session.Execute("INSERT INTO VerifyGroupForUser (UserID, CompanyID, GroupName, Code) VALUES (@p0, @p1, 'Administrator', 'Item')", Globals.g_CurrentUser.UserID, Globals.g_CompanyID)
+            Globals.g_CurrentUser.ReadPrivileges(Globals.g_CompanyID)
+            Dim said As New List(Of String)
+            WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdVoid").PerformClick(), Sub(f) f.Close(), said)
+            Assert.Equal({"Msg_GENERAL_VIEWER_VOID_ITEM"}, said.ToArray())
+            Assert.Equal({0, 2, 1}, {active.Count, void.Count, CInt(session.Scalar("SELECT COUNT(*) FROM ITEM_MASTER_INFO WHERE strItemCode = 'I1' AND bVoid = 1"))})
+            ' Reuse on the void tab opens the item screen on the voided item; closed unsaved, the item stays void.
+            Member(Of DevExpress.XtraTab.XtraTabControl)(viewer, "XtraTabCtrlViewer").SelectedTabPage = Member(Of DevExpress.XtraTab.XtraTabPage)(viewer, "XtraTabPageVoidList")
+            Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(viewer, "GridViewVoidItemList").FocusedRowHandle = 0
+            AddHandler Application.ThreadException, keep
+            WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdReuse").PerformClick(),
+                       Sub(frm)
+                           If Not TypeOf frm Is XtraFrmProduct Then Exit Sub
+                           shown = Member(Of Control)(frm, "txtItemCode").Text
+                           frm.Close()
+                       End Sub, said)
+            RemoveHandler Application.ThreadException, keep
+            Assert.Equal({"I2", "2"}, {shown, CStr(void.Count)})
         End Using
     End Sub
 
@@ -486,15 +555,41 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
-    ' J17: the company profile's navigation link lists the companies in the viewer's company list.
+    ' J17: the company profile's navigation link lists the companies in the viewer's company list; Void there
+    ' removes a company (clsCompanyProfile.Void deletes its row) and moves it to the void tab; Reuse there
+    ' finds the entry by its code (Code, as the profile reads it).
     <Fact>
     Public Sub CompanyProfileLinkListsTheCompanies()
         Using session = ProgramSession.Start()
             Dim main = LogIn(session)
+            session.Execute("INSERT INTO tblCompany (StrCompanyCode, StrCompanyName) VALUES ('OLD', 'Old Company')")
+            session.Execute("INSERT INTO Privileges (Code, Name) VALUES ('Company', 'Company')")
+            session.Execute("INSERT INTO VerifyGroupForUser (UserID, CompanyID, GroupName, Code) VALUES (@p0, @p1, 'Administrator', 'Company')", Globals.g_CurrentUser.UserID, Globals.g_CompanyID)
+            Globals.g_CurrentUser.ReadPrivileges(Globals.g_CompanyID)
             Click(main, "nvCompanyProfile")
             Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, "ucLcoationMerge")
             Dim list = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView)
             Assert.Contains(Globals.g_CompanyID, list.Cast(Of DataRowView).Select(Function(r) CInt(r("ID"))))
+            ' Void removes the focused company (clsCompanyProfile.Void deletes it and answers so) and moves it to the void tab.
+            Dim grid = Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(viewer, "GridViewData")
+            grid.FocusedRowHandle = Enumerable.Range(0, grid.DataRowCount).First(Function(h) CStr(grid.GetDataRow(h)("ID")) <> CStr(Globals.g_CompanyID))
+            Dim said As New List(Of String)
+            WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdVoid").PerformClick(), Sub(f) f.Close(), said)
+            Assert.Equal({"Msg_GENERAL_VIEWER_VOID_COMPANY"}, said.ToArray())
+            Assert.Equal({1, 1, 0}, {list.Count, CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlVoidItem").DataSource, DataView).Count, CInt(session.Scalar("SELECT COUNT(*) FROM tblCompany WHERE StrCompanyCode = 'OLD'"))})
+            ' Reuse on the void tab opens the profile on it and its save is told as an update, but the row is gone
+            ' (Void deletes it, the reuse's save updates it), so it stays on the void tab.
+            Member(Of DevExpress.XtraTab.XtraTabControl)(viewer, "XtraTabCtrlViewer").SelectedTabPage = Member(Of DevExpress.XtraTab.XtraTabPage)(viewer, "XtraTabPageVoidList")
+            Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(viewer, "GridViewVoidItemList").FocusedRowHandle = 0
+            WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdReuse").PerformClick(),
+                       Sub(frm)
+                           If Not TypeOf frm Is XtraFrmCompanyProfile Then Exit Sub
+                           said.Add(Member(Of Control)(frm, "txtcompanyCode").Text)
+                           Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdSave").PerformClick()
+                           If frm.Visible Then frm.Close()
+                       End Sub, said)
+            Assert.Equal({"OLD", "Msg_COMPANY_ADD_COMPANY_OK_UPDATE"}, said.Skip(2).ToArray())
+            Assert.Equal(1, CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlVoidItem").DataSource, DataView).Count)
         End Using
     End Sub
 

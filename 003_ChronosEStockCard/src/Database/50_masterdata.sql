@@ -904,6 +904,15 @@ CREATE TABLE TAX_SCHEME_SETUP (ReserveCol nvarchar(50) NULL, Name nvarchar(255) 
 GO
 CREATE TABLE K_REPORT (ReserveCol nvarchar(50) NULL, Name nvarchar(255) NULL, userID nvarchar(50) NULL, companyID int NULL);
 GO
+-- The lookup-list editor's custom fields (XtraFrmGeneralEditor.CustomInfoOperation), as CUSTOMER_SETUP.
+CREATE TABLE Pack (ReserveCol nvarchar(50) NULL, Name nvarchar(255) NULL, userID nvarchar(50) NULL, companyID int NULL);
+GO
+CREATE TABLE PaymentTerm (ReserveCol nvarchar(50) NULL, Name nvarchar(255) NULL, userID nvarchar(50) NULL, companyID int NULL);
+GO
+CREATE TABLE SrTxnType (ReserveCol nvarchar(50) NULL, Name nvarchar(255) NULL, userID nvarchar(50) NULL, companyID int NULL);
+GO
+CREATE TABLE ShippingTerm (ReserveCol nvarchar(50) NULL, Name nvarchar(255) NULL, userID nvarchar(50) NULL, companyID int NULL);
+GO
 
 -- The exchange rates as the day's rate is read (Common.getTodayCurrencyRate): the ones clsCurrency
 -- writes, each from the date it starts.
@@ -933,7 +942,9 @@ SELECT intItemId AS productid, strItemCode AS ITEMCODE, strItemDesc AS ITEMDESCR
     strItemCode AS ITEM_DESC, strItemManufacturer AS PRINCIPAL_NAME,
     -- the names the item screen reads from the list's row (XtraFrmProduct.LoadUOM; ITEM_DESC above is the
     -- warehouse boxes' code, so the screen reads the description as ITEMDESCRIPTION)
-    strItemCode AS item_code, strItemSpec AS item_spec, strItemCategory AS item_cat, strItemGroup AS item_group
+    strItemCode AS item_code, strItemSpec AS item_spec, strItemCategory AS item_cat, strItemGroup AS item_group,
+    -- who voided the item and when (clsItemMaster.Void), as the list's Void fills them in its void tab
+    strVoidUser AS RejectedBy, dtVoidDate AS RejectedDate
 FROM ITEM_MASTER_INFO;
 GO
 
