@@ -204,56 +204,11 @@ Partial Public Class XtraFrmMain
 #End Region
 
 #Region "Menu start pages"
-    ' The start page each navigation group opens: one page under the names the nav bar (Operation),
-    ' the tab close handler (XtraTabPageMenu) and the edition's tab rules (Zjvn5ZiSxU) call it.
-    Private Property Operation As DevExpress.XtraTab.XtraTabPage
-        Get
-            Return Zjvn5ZiSxU
-        End Get
-        Set(value As DevExpress.XtraTab.XtraTabPage)
-            Zjvn5ZiSxU = value
-        End Set
-    End Property
-    Private Property XtraTabPageMenu As DevExpress.XtraTab.XtraTabPage
-        Get
-            Return Zjvn5ZiSxU
-        End Get
-        Set(value As DevExpress.XtraTab.XtraTabPage)
-            Zjvn5ZiSxU = value
-        End Set
-    End Property
-    Private Property Sales As DevExpress.XtraTab.XtraTabPage
-        Get
-            Return OVNnsRgkty
-        End Get
-        Set(value As DevExpress.XtraTab.XtraTabPage)
-            OVNnsRgkty = value
-        End Set
-    End Property
-    Private Property XtraTabPageSalesMenu As DevExpress.XtraTab.XtraTabPage
-        Get
-            Return OVNnsRgkty
-        End Get
-        Set(value As DevExpress.XtraTab.XtraTabPage)
-            OVNnsRgkty = value
-        End Set
-    End Property
-    Private Property Purchasing As DevExpress.XtraTab.XtraTabPage
-        Get
-            Return eGFn03cKPi
-        End Get
-        Set(value As DevExpress.XtraTab.XtraTabPage)
-            eGFn03cKPi = value
-        End Set
-    End Property
-    Private Property XtraTabPagePurchaseMenu As DevExpress.XtraTab.XtraTabPage
-        Get
-            Return eGFn03cKPi
-        End Get
-        Set(value As DevExpress.XtraTab.XtraTabPage)
-            eGFn03cKPi = value
-        End Set
-    End Property
+    ' The start page each navigation group opens, under the names the nav bar and the edition's
+    ' tab rules call them.
+    Private Operation As DevExpress.XtraTab.XtraTabPage
+    Private Sales As DevExpress.XtraTab.XtraTabPage
+    Private Purchasing As DevExpress.XtraTab.XtraTabPage
 
     Private Sub UserCtrlOperationMenu_ClickMenuGroup(ByRef c As XtraUserCtrlOperationMenu, ByRef e As DevExpress.XtraTab.XtraTabPage)
         CallOperationMenu(c, e)

@@ -114,11 +114,14 @@ Partial Public Class XtraFrmMain
     Private XtraTabPageCtrlGVServiceInfoBlank As DevExpress.XtraTab.XtraTabPage
     Private XtraTabPageCtrlGVServiceWarranty As DevExpress.XtraTab.XtraTabPage
     Private XtraTabPageCtrlStockUsage As DevExpress.XtraTab.XtraTabPage
+    Private XtraTabPageMenu As DevExpress.XtraTab.XtraTabPage
     Private XtraTabPageMenuScreen As DevExpress.XtraTab.XtraTabPage
     Private XtraTabPageORAdministrator As DevExpress.XtraTab.XtraTabPage
     Private XtraTabPageOnlineSvr As DevExpress.XtraTab.XtraTabPage
     Private XtraTabPagePropertiesViewer As DevExpress.XtraTab.XtraTabPage
+    Private XtraTabPagePurchaseMenu As DevExpress.XtraTab.XtraTabPage
     Private XtraTabPageReportDesignerCenter As DevExpress.XtraTab.XtraTabPage
+    Private XtraTabPageSalesMenu As DevExpress.XtraTab.XtraTabPage
     Private XtraTabPageSmartMenu As DevExpress.XtraTab.XtraTabPage
     Private XtraTabPageToolForm1 As DevExpress.XtraTab.XtraTabPage
     Private XtraTabPageToolForm2 As DevExpress.XtraTab.XtraTabPage

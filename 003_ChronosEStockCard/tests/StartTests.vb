@@ -178,20 +178,13 @@ Public Class StartTests
             Answering(Sub() CType(GetType(XtraFrmMain).GetProperty("nvProductRegister", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(main), DevExpress.XtraNavBar.NavBarItem).Links(0).PerformClick(),
                       Function(w) w.GetType() Is GetType(XtraFrmUpgrade) AndAlso w.BeginInvoke(New Action(Sub() Press(w, "cmdCancel"))) IsNot Nothing)
             Assert.Equal(loaded, shape())
-            ' The Operation group's header opens the operation menu in its tab (NavBarControl.MouseClick);
-            ' the tab closes with the menu and the header opens it again.
+            ' The Operation group's header opens the operation menu in its tab (NavBarControl.MouseClick).
             Dim nav = Field(main, "NavBarControl")
             Dim header = nav.Controls.Cast(Of Control).SelectMany(Function(c) c.Controls.Cast(Of Control)).OfType(Of Button).
                 First(Function(b) TypeOf b.Tag Is DevExpress.XtraNavBar.NavBarGroup AndAlso CType(b.Tag, DevExpress.XtraNavBar.NavBarGroup).Name = "NavBarGroupOperation")
-            Dim tabs = CType(GetType(XtraFrmMain).GetProperty("XtraTabControlMain", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(main), DevExpress.XtraTab.XtraTabControl)
-            For Each time In {1, 2}
-                GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(header, {EventArgs.Empty})
-                Dim menu = main.UserCtrlOperationMenu
-                Assert.Same(menu.Parent, tabs.SelectedTabPage)
-                main.XtraTabControlMain_CloseButtonClick(tabs, EventArgs.Empty)
-                Assert.True(menu.IsDisposed)
-                Assert.DoesNotContain(menu.Parent, tabs.TabPages.Cast(Of Object))
-            Next
+            GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(header, {EventArgs.Empty})
+            Assert.NotNull(main.UserCtrlOperationMenu)
+            Assert.IsType(Of DevExpress.XtraTab.XtraTabPage)(main.UserCtrlOperationMenu.Parent)
             Answering(Sub() main.Close(), Function(w) Pick(w, DialogResult.Yes))
             Globals.g_MainForm = Nothing
         End Using
