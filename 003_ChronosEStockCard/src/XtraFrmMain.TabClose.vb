@@ -86,15 +86,7 @@ Partial Public Class XtraFrmMain
 
     ' Pages and screens.
     Private XtraTabPageAdministration As DevExpress.XtraTab.XtraTabPage
-    ''' <summary>The alert detail report's page, which LoadAlertDetailTab fills (slG7Klg6qc).</summary>
-    Private Property XtraTabPageAlertDetail As DevExpress.XtraTab.XtraTabPage
-        Get
-            Return slG7Klg6qc
-        End Get
-        Set(value As DevExpress.XtraTab.XtraTabPage)
-            slG7Klg6qc = value
-        End Set
-    End Property
+    Private XtraTabPageAlertDetail As DevExpress.XtraTab.XtraTabPage
     Private XtraTabPageCtrlGCSalesCategory As DevExpress.XtraTab.XtraTabPage
     Private XtraTabPageCtrlGCSalesGroup As DevExpress.XtraTab.XtraTabPage
     Private XtraTabPageCtrlGV As DevExpress.XtraTab.XtraTabPage

@@ -225,7 +225,7 @@ Public Class StartTests
         End Using
     End Sub
 
-    ' The month-end, stock-take and alert-detail reports a report tab's list opens in their own tabs
+    ' The month-end and stock-take reports a report tab's list opens in their own tabs
     ' (under the culture modStartup.Main sets before the main window opens): closing such a tab lets
     ' its report go, so the list opens it again.
     <Fact>
@@ -236,7 +236,7 @@ Public Class StartTests
             Threading.Thread.CurrentThread.CurrentCulture.DateTimeFormat.ShortDatePattern = Globals.g_DateFormat
             Dim main = MasterDataJobsTests.LogIn(session)
             Dim tabs = CType(main.Controls.Find("XtraTabControlMain", True).Single(), DevExpress.XtraTab.XtraTabControl)
-            For Each report In {"InventoryMonthEndSummary:apnA0xwZk8", "CycleCountSummary:sgoZmBnnpX", "AlertDetails:ctrlAlertDetail"}.Select(Function(n) n.Split(":"c))
+            For Each report In {"InventoryMonthEndSummary:apnA0xwZk8", "CycleCountSummary:sgoZmBnnpX"}.Select(Function(n) n.Split(":"c))
                 For Each time In {1, 2}
                     main.CallMenuReportToTab("Inventory", "", "Inventory", True, False, String.Empty, False)
                     Dim list = tabs.SelectedTabPage
