@@ -357,7 +357,7 @@ Public Class clsOUT
                 StrFilter.Append(" AND ")
             End If
 
-            StrFilter.Append(" EXISTS (")
+            StrFilter.Append(" (")
             StrFilter.Append(Params.m_StrStockFilter)
             StrFilter.Append(")")
         End If

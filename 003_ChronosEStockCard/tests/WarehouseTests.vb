@@ -362,10 +362,31 @@ Public Class WarehouseTests
         End Using
     End Sub
 
+    ' J20: the advanced search's stock-field condition (as its Accept builds it, " CustomField1 LIKE
+    ' 'RED%'") narrows the OUT search to the stock that carries it (the search took it in brackets,
+    ' it wrapped it in EXISTS ( ) as if it were a subquery, clsOUT.vb:360).
+    <Fact>
+    Public Sub StockOutAdvancedSearchByStockFieldFindsTheStock()
+        Using s = ProgramSession.Start()
+            SeedItem(s)
+            s.Execute("INSERT INTO StockTable (CompanyID, ItemCode, ItemUOM, LocationCode, Quantity, SerialNo, Status, CustomField1) VALUES (@p0, 'BOLT', 'PCS', 'A1', 5, 'S1', 0, 'RED')", Globals.g_CompanyID)
+            s.Execute("INSERT INTO StockTable (CompanyID, ItemCode, ItemUOM, LocationCode, Quantity, SerialNo, Status, CustomField1) VALUES (@p0, 'BOLT', 'PCS', 'A1', 5, 'S2', 0, 'BLUE')", Globals.g_CompanyID)
+            s.Execute("INSERT INTO LocationBalQtyLimit (CompanyID, LocationCode, ItemCode, ItemUOM, BalanceQty) VALUES (@p0, 'A1', 'BOLT', 'PCS', 10)", Globals.g_CompanyID)
+            Press(OperationMenu(), "cmdOUT")
+            Dim frm = Globals.g_MainForm.frmOUTScreen
+            Dim criteria As New AdvancedSearchResult With {.m_SearchOK = True}
+            criteria.m_strStockTableFilter.Append(" CustomField1 LIKE 'RED%'")
+            frm.GetType.GetField("m_AdvanceSearchCriteria", Any).SetValue(frm, criteria)
+            Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Press(frm, "cmdSearch")) ' the grid's StockQty, as in the plain search
+            Dim grid = Part(Of DevExpress.XtraGrid.Views.Grid.GridView)(frm, "GridViewStockResult")
+            Assert.Equal({"S1"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) CStr(grid.GetRowCellValue(i, "SerialNo"))).ToArray)
+        End Using
+    End Sub
+
     ' J20 multi-scan: Enter in the OUT screen's scan box without a serial is refused; with serial S1 the
     ' scan looks it up (only on the OUT screen, known by its class: the designer blanks the form's
-    ' Name) and stops in the stock search, which wraps the scan's condition in EXISTS ( ) as if it
-    ' were a subquery (clsOUT.vb:360; the condition also names StockID and vwOutDoc* views nothing makes).
+    ' Name) and stops in the stock search at the documents that issued a serial: the scan's condition
+    ' names views vwOutDoc2... and their StockID columns (CMultipleScan.vb:193-215), which nothing makes.
     <Fact>
     Public Sub StockOutScanLooksTheSerialUp()
         Using s = ProgramSession.Start()
@@ -379,6 +400,7 @@ Public Class WarehouseTests
             Dim stopped = Assert.Throws(Of Reflection.TargetInvocationException)(enter)
             Assert.IsType(Of SqlClient.SqlException)(stopped.InnerException)
             Assert.Contains("SearchStockCommon", stopped.InnerException.StackTrace)
+            Assert.StartsWith("Invalid object name 'vwOutDoc2'", stopped.InnerException.Message)
         End Using
     End Sub
 
