@@ -247,7 +247,9 @@ Public Class MasterDataJobsTests
 
     ' J11: a unit (resource centre's unit node) and a shipping method (its shipper node) are added in the
     ' general editor and listed. The unit's save is told as saved; the shipping method's save writes the
-    ' row and then stops: its SQL commits a transaction it never began (clsShippingMethod.vb:182).
+    ' row and then stops: its SQL commits a transaction it never began (clsShippingMethod.vb:182). Left so:
+    ' past it the editor's custom fields go to table "ShippingMethod" (XtraFrmGeneralEditor.3.vb:548), the
+    ' list's own table, whose DELETE (clsCustomInfoOp.vb:65) would empty the list after every save.
     <Fact>
     Public Sub UnitAndShippingMethodAreAddedInTheGeneralEditorAndListed()
         Using session = ProgramSession.Start()
@@ -284,7 +286,8 @@ Public Class MasterDataJobsTests
 
     ' J11: Modify in the unit and item-group lists opens the general editor on the focused entry (its code
     ' locked); a new description is saved. The unit's save is told as saved; the item group's writes the
-    ' row and then stops: it drops a procedure SP_UP_item_group that nothing makes (clsItemGroup.vb:277).
+    ' row and then stops: it drops a procedure SP_UP_item_group that nothing makes or calls (clsItemGroup.vb:277;
+    ' no shape follows from it, and a copy in the schema would be gone after the first save).
     <Fact>
     Public Sub UnitAndItemGroupAreModifiedInTheGeneralEditor()
         Using session = ProgramSession.Start()
