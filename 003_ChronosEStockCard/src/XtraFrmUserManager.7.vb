@@ -6,7 +6,12 @@ Imports DevExpress.XtraEditors
 Partial Public Class XtraFrmUserManager
     Inherits XtraForm
 
-    Dim UserRowView As DataRow
+    ''' <summary>The user row the grid's focus is on.</summary>
+    Private ReadOnly Property UserRowView As DataRow
+        Get
+            Return SelectedUser
+        End Get
+    End Property
     Private GrantUser As DataSet
 
     Private Sub SetDefaultActive(ByVal sender As Object, ByVal e As EventArgs) Handles cmdRemovePic.Click
@@ -94,11 +99,11 @@ Partial Public Class XtraFrmUserManager
                 If txtUserId.Text.Trim <> String.Empty Then
                     UserSearch = txtUserId.Text.Trim
                 End If
-                Dim dset() As DataRow = GrantUser.Tables("User").Select("UserId  = '" & UserSearch.Replace("'", "''") & "'")
+                Dim dset() As DataRow = GrantUser.Tables(TABLE_USER).Select("UserId  = '" & UserSearch.Replace("'", "''") & "'")
                 If dset.Length > 0 Then
                     For Each DRR As DataRow In dset
-                        DRR.Item("PicID") = PicID
-                        UserRowView.Item("PicID") = PicID
+                        DRR.Item("PictureID") = PicID
+                        UserRowView.Item("PictureID") = PicID
                     Next
                 End If
 

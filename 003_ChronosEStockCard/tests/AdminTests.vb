@@ -34,6 +34,26 @@ Public Class AdminTests
         End Sub
     End Class
 
+    ''' <summary>Picks the file in the open-file dialog the screen shows, as a user typing its name and pressing Open.</summary>
+    Private NotInheritable Class FilePick
+        Implements IDisposable
+        Private ReadOnly m_timer As New Timer With {.Interval = 10}
+        Public Sub New(file As String)
+            AddHandler m_timer.Tick,
+                Sub()
+                    For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(w) w.GetType().Name = "DialogForm").ToArray()
+                        Dim dialog = f.GetType().GetField("owner", Flags).GetValue(f)
+                        CType(GetType(FileDialog).GetField("fileNameComboBox", Flags).GetValue(dialog), ComboBox).Text = file
+                        f.Controls.OfType(Of Button)().Single(Function(b) b.Text = "Open").PerformClick()
+                    Next
+                End Sub
+            m_timer.Start()
+        End Sub
+        Public Sub Dispose() Implements IDisposable.Dispose
+            m_timer.Dispose()
+        End Sub
+    End Class
+
     ''' <summary>Runs an action once, when disposed.</summary>
     Private NotInheritable Class DisposeAction
         Implements IDisposable
@@ -195,13 +215,19 @@ Public Class AdminTests
         End Using
     End Sub
 
-    ' J55: a new password typed twice on the user's Password tab is applied and saved: the login
-    ' takes the new one and refuses the old. A group removed goes with its privileges and members.
-    ' Opened from the resource centre's User Manager node, in its tab: the tab's Close with the
-    ' changes unsaved asks, and Yes saves them; the node then opens a new one.
+    ' J55: a picture set for the user (Set Picture, a file picked) and a new password typed twice on
+    ' the user's Password tab are applied and saved: the login takes the new password and refuses
+    ' the old, and the user manager opened again shows the picture. A group removed goes with its
+    ' privileges and members. Opened from the resource centre's User Manager node, in its tab: the
+    ' tab's Close with the changes unsaved asks, and Yes saves them; the node then opens a new one.
+    ' Remove Picture stops at an IsDefault column the user rows lack (XtraFrmUserManager.7.vb:19).
     <Fact>
     Public Sub ChangedPasswordAndRemovedGroupAreSaved()
         Using session = ProgramSession.Start()
+            Dim picture = IO.Path.Combine(session.Server.DataFolder, "face.png")
+            Using bmp As New Drawing.Bitmap(4, 4)
+                bmp.Save(picture, Drawing.Imaging.ImageFormat.Png)
+            End Using
             session.Execute("INSERT INTO UserGroup (GroupName, GroupDesc, CompanyID) VALUES ('Counters', 'c', @p0)", Globals.g_CompanyID)
             session.Execute("INSERT INTO GroupPrivilege (CompanyID, OwnerCompanyID, GroupName, PrivilegesCode) VALUES (@p0, @p0, 'Counters', 'STOCK_TAKE_NEW')", Globals.g_CompanyID)
             session.Execute("INSERT INTO VerifyGroupForUser SELECT @p1, @p0, 'Counters', 'New stock take', 'STOCK_TAKE_NEW'", Globals.g_CompanyID, ProgramSession.UserID)
@@ -210,6 +236,9 @@ Public Class AdminTests
                 main.CallSettingsScreen("String_FrmMain_tvRC_ndSYS_nd18_Text")
                 Dim frm = main.frmUserManager
                 CType(M(frm, "GridViewUser"), GridView).FocusedRowHandle = 0
+                Using pick As New FilePick(picture)
+                    M(frm, "cmdSetPic").PerformClick()
+                End Using
                 M(frm, "XtraTabControlUserDetail").SelectedTabPage = M(frm, "XtraTabPagePassword")
                 M(frm, "txtNewPassword").Text = "new-pw"
                 M(frm, "txtretypePassword").Text = "new-pw"
@@ -223,7 +252,11 @@ Public Class AdminTests
                 Assert.True(frm.IsDisposed)
                 main.CallSettingsScreen("String_FrmMain_tvRC_ndSYS_nd18_Text")
                 Assert.True(main.frmUserManager.Visible)
+                CType(M(main.frmUserManager, "GridViewUser"), GridView).FocusedRowHandle = 0
+                Assert.NotNull(M(main.frmUserManager, "UserPic").Image)
+                Assert.Contains("IsDefault", Assert.Throws(Of ArgumentException)(Sub() M(main.frmUserManager, "cmdRemovePic").PerformClick()).Message)
             End Using
+            Assert.NotEqual(0L, CLng(session.Scalar("SELECT PictureID FROM [User] WHERE UserID = @p0", ProgramSession.UserID)))
             Dim login As New ClsUserManager(session.Db)
             Assert.False(login.VerifyUserName(ProgramSession.UserID, ProgramSession.Password, Globals.g_CompanyID))
             Assert.True(login.VerifyUserName(ProgramSession.UserID, "new-pw", Globals.g_CompanyID))
