@@ -228,10 +228,14 @@ Public Class AdminTests
             Using bmp As New Drawing.Bitmap(4, 4)
                 bmp.Save(picture, Drawing.Imaging.ImageFormat.Png)
             End Using
+            ' The picture is kept under the user's data folder.
+            Dim dataHome = Environment.GetEnvironmentVariable("XDG_DATA_HOME")
+            Environment.SetEnvironmentVariable("XDG_DATA_HOME", IO.Path.Combine(session.Server.DataFolder, "home"))
             session.Execute("INSERT INTO UserGroup (GroupName, GroupDesc, CompanyID) VALUES ('Counters', 'c', @p0)", Globals.g_CompanyID)
             session.Execute("INSERT INTO GroupPrivilege (CompanyID, OwnerCompanyID, GroupName, PrivilegesCode) VALUES (@p0, @p0, 'Counters', 'STOCK_TAKE_NEW')", Globals.g_CompanyID)
             session.Execute("INSERT INTO VerifyGroupForUser SELECT @p1, @p0, 'Counters', 'New stock take', 'STOCK_TAKE_NEW'", Globals.g_CompanyID, ProgramSession.UserID)
-            Using answers As New DialogAnswer(DialogResult.Yes), tabs = MainWindowWithTabs(New List(Of Exception))
+            Using answers As New DialogAnswer(DialogResult.Yes), tabs = MainWindowWithTabs(New List(Of Exception)),
+                  putBack As New DisposeAction(Sub() Environment.SetEnvironmentVariable("XDG_DATA_HOME", dataHome))
                 Dim main = Globals.g_MainForm
                 main.CallSettingsScreen("String_FrmMain_tvRC_ndSYS_nd18_Text")
                 Dim frm = main.frmUserManager
