@@ -121,9 +121,10 @@ Partial Public Class XtraFrmDocSelector
             SetDocID(1)
         Else
             If Not default_doc = "" Then
-                ' "-1" marks the default entry and "-3" marks None. GetSelectedOption returns
+                ' "1" marks the default entry (the id the previews read as the default document,
+                ' as direct print sets it) and "-3" marks None. GetSelectedOption returns
                 ' whichever is checked as the id.
-                another_radioBtn.Name = "-1"
+                another_radioBtn.Name = "1"
                 another_radioBtn.Text = default_doc + " (Default)"
                 another_radioBtn.AutoSize = True
                 another_radioBtn.Checked = True
@@ -156,7 +157,7 @@ Partial Public Class XtraFrmDocSelector
         Dim sql As String
         Dim Ok As Integer = 0
 
-        sql = "select (select report.document from report inner join report_setting where report.report_id = report_setting.default_document_id) as default_doc from report_setting where report_type = @doctype"
+        sql = "select (select report.document from report where report.report_id = report_setting.default_document_id) as default_doc from report_setting where report_type = @doctype"
         sqldelete = "delete from report_setting where report_setting.default_document_id = 0"
         comm.Parameters.AddWithValue("@doctype", If(doctype, String.Empty))
 

@@ -392,6 +392,25 @@ Public Class ReportJobsTests
         End Using
     End Sub
 
+    ' J42: a document type with a default layout (report_setting) offers its own default first as
+    ' "(Default)" (not another type's); choosing it hands the previews 1, the id they read as the
+    ' default document.
+    <Fact>
+    Public Sub DefaultLayoutIsOfferedFirstAsTheDefaultDocument()
+        Using s As New Session()
+            s.Program.Execute("INSERT INTO report (document, type, layout) VALUES ('Quote', 'SalesQuotation', NULL), ('Plain', 'PurchasePayment', NULL), ('Voucher', 'PurchasePayment', NULL)")
+            s.Program.Execute("INSERT INTO report_setting (report_type, default_document_id) VALUES ('SalesQuotation', 2), ('PurchasePayment', 4)")
+            Dim selector As New XtraFrmDocSelector
+            selector.initDocumentSelector("PurchasePayment", False)
+            Dim choices = All(selector).OfType(Of RadioButton).ToList()
+            Assert.Equal({"Voucher (Default)", "Voucher"}, choices.Select(Function(r) r.Text).ToArray())
+            Assert.True(choices(0).Checked)
+            Invoke(selector, "InitializeDocSelector", selector, EventArgs.Empty)
+            Press(selector, "Ok")
+            Assert.Equal(1, selector.GetDocID())
+        End Using
+    End Sub
+
     ' J42: a sales return's print (XtraFrmSalesReturn) previews the return with its lines: the lines the
     ' save writes (SalesReturn_SLRRRD) are the ones the preview reads (view SaleRetDetail). The first
     ' layout of a new database is the one chosen (its id is not the selector's 1, "the default
