@@ -265,7 +265,7 @@ Partial Public Class clsReports
                                             " (" & GlobalVariable.ep & _
                                             " SELECT DISTINCT SB_LO_CODE" & GlobalVariable.ep & _
                                             " FROM v_Stock_Balance" & _
-                                            " WHERE " & StrWhereString & _
+                                            " WHERE 1=1" & StrWhereString & _
                                             ")"
             _da.SelectCommand.CommandTimeout = GlobalVariable.TransCommandTimeOut
             _da.Fill(ds, "StockLocation")

@@ -204,11 +204,12 @@ Public Class ReportJobsTests
             Assert.Equal({"", "A-01", "B-01", "C-01", "D-01"}, locations.Select(Function(r) CStr(r("Location_Code"))).ToArray())
             Assert.Equal("Aisle 1", CStr(locations(1)("Description")))
 
-            ' The location quantity report stops at its given SQL's empty WHERE (clsReports.7.vb:268).
+            ' The location quantity report lists the locations that hold available stock.
             s.Main.CallMenuReportToTab("รายงานคลัง", "", "รายงานคลัง", True, False, String.Empty, False)
             CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC).MenuReportClick(XtraFrmReportList.ReportNameList.InventoryLocationQuantity.ToString)
-            Assert.StartsWith("Msg_Title_ERR: Incorrect syntax near ')'", s.Messages.First())
-            s.Messages.Clear()
+            Dim held = Grid(CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC), "gc").Rows.Cast(Of DataRow).Single()
+            Assert.Equal({"A-01", "Aisle 1"}, {CStr(held("LO_CODE")), CStr(held("LO_NAME"))})
+            Assert.Empty(s.Messages)
 
             s.Exec("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, strItemUOM, intCompanyID) VALUES ('I1', 'Bolt', 'PCS', @p0)")
             s.Exec("INSERT INTO tblsupplier (sup_name) VALUES ('Acme')")

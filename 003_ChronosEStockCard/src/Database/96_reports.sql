@@ -147,9 +147,10 @@ FROM GoodsReceivingRevRelDetail;
 GO
 
 -- Stock balance per location, item and serial (clsReports.GetShelfLife, GetStockCard): the stock on
--- hand (StockTable, available rows) with the item's description and its expiry as its shelf life.
+-- hand (StockTable, available rows) with the item's description and its expiry as its shelf life;
+-- its storage bin's location (SB_LO_CODE, as StorageBin) for GetLocationItem.
 CREATE VIEW v_stock_balance AS
-SELECT s.CompanyID AS LO_COMP_ID, s.LocationCode AS LO_NAME, s.LocationCode AS LO_CODE, s.LocationCode AS LO_BARCODE,
+SELECT s.CompanyID AS LO_COMP_ID, s.LocationCode AS LO_NAME, s.LocationCode AS LO_CODE, s.LocationCode AS LO_BARCODE, s.LocationCode AS SB_LO_CODE,
        CAST(NULL AS nvarchar(255)) AS LO_ADDRESS_1, CAST(NULL AS nvarchar(255)) AS LO_ADDRESS_2, CAST(NULL AS nvarchar(255)) AS LO_ADDRESS_3,
        s.ItemCode AS IT_CODE, i.strItemDesc AS IT_NAME, s.ItemCode AS IT_BARCODE, CAST(NULL AS nvarchar(255)) AS IT_ALT_BARCODE,
        i.strItemSpec AS IT_REMARK, s.ItemUOM AS IT_STK_UOM, s.ItemUOM AS UM_DESC, CAST(NULL AS nvarchar(255)) AS LT_DESC,
