@@ -204,11 +204,12 @@ Public Class ReportJobsTests
             Assert.Equal({"", "A-01", "B-01", "C-01", "D-01"}, locations.Select(Function(r) CStr(r("Location_Code"))).ToArray())
             Assert.Equal("Aisle 1", CStr(locations(1)("Description")))
 
-            ' The location quantity report stops at its given SQL's empty WHERE (clsReports.7.vb:268).
+            ' The location quantity report lists the locations that hold available stock.
             s.Main.CallMenuReportToTab("รายงานคลัง", "", "รายงานคลัง", True, False, String.Empty, False)
             CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC).MenuReportClick(XtraFrmReportList.ReportNameList.InventoryLocationQuantity.ToString)
-            Assert.StartsWith("Msg_Title_ERR: Incorrect syntax near ')'", s.Messages.First())
-            s.Messages.Clear()
+            Dim held = Grid(CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC), "gc").Rows.Cast(Of DataRow).Single()
+            Assert.Equal({"A-01", "Aisle 1"}, {CStr(held("LO_CODE")), CStr(held("LO_NAME"))})
+            Assert.Empty(s.Messages)
 
             s.Exec("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, strItemUOM, intCompanyID) VALUES ('I1', 'Bolt', 'PCS', @p0)")
             s.Exec("INSERT INTO tblsupplier (sup_name) VALUES ('Acme')")
@@ -389,6 +390,25 @@ Public Class ReportJobsTests
             For Each heading In {ProgramSession.CompanyName, "111", "1 Road, Bangkok", "Payment voucher", "Acme Supplies", "PB-0003"}
                 Assert.Contains(heading, preview)
             Next
+        End Using
+    End Sub
+
+    ' J42: a document type with a default layout (report_setting) offers its own default first as
+    ' "(Default)" (not another type's); choosing it hands the previews 1, the id they read as the
+    ' default document.
+    <Fact>
+    Public Sub DefaultLayoutIsOfferedFirstAsTheDefaultDocument()
+        Using s As New Session()
+            s.Program.Execute("INSERT INTO report (document, type, layout) VALUES ('Quote', 'SalesQuotation', NULL), ('Plain', 'PurchasePayment', NULL), ('Voucher', 'PurchasePayment', NULL)")
+            s.Program.Execute("INSERT INTO report_setting (report_type, default_document_id) VALUES ('SalesQuotation', 2), ('PurchasePayment', 4)")
+            Dim selector As New XtraFrmDocSelector
+            selector.initDocumentSelector("PurchasePayment", False)
+            Dim choices = All(selector).OfType(Of RadioButton).ToList()
+            Assert.Equal({"Voucher (Default)", "Voucher"}, choices.Select(Function(r) r.Text).ToArray())
+            Assert.True(choices(0).Checked)
+            Invoke(selector, "InitializeDocSelector", selector, EventArgs.Empty)
+            Press(selector, "Ok")
+            Assert.Equal(1, selector.GetDocID())
         End Using
     End Sub
 
