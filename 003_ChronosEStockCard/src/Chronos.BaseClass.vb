@@ -99,9 +99,9 @@ Public Class SalesComm
             Comm.Connection = conn
             Comm.CommandTimeout = 3600
             ' Entries with this reference are deleted first, so a repost replaces them instead of
-            ' adding duplicates. The ROLLBACKs below only undo this delete if a transaction is
-            ' already open on this connection.
-            Comm.CommandText = " Delete from tblCusterStatement where RefNo=@RefNo"
+            ' adding duplicates. The ROLLBACKs below undo this delete too: the transaction begins
+            ' with it.
+            Comm.CommandText = " BEGIN TRANSACTION Delete from tblCusterStatement where RefNo=@RefNo"
             Comm.Parameters.Add("@RefNo", SqlDbType.NVarChar, 200).Value = If(refno, String.Empty)
             Comm.ExecuteNonQuery()
             Comm.Parameters.Clear()
@@ -245,8 +245,8 @@ Public Class SalesComm
                 End If
 
                 m_result = True
-                ' COMMIT and ROLLBACK are sent as plain SQL, so they end the transaction already
-                ' open on this connection. The caller must have begun one.
+                ' COMMIT and ROLLBACK are sent as plain SQL and end the transaction begun with the
+                ' delete above.
                 Comm.CommandText = " COMMIT"
                 Comm.ExecuteNonQuery()
            

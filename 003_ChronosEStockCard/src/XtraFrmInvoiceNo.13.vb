@@ -14,7 +14,7 @@ Partial Public Class XtraFrmInvoiceNo
     Private dsQueryLHS As DataSet
 
 
-    Private ConvertToInfo As SalesModuleConvertToInfo
+    Private ConvertToInfo As New SalesModuleConvertToInfo
 
     ''' <summary>
     ''' Returns -1 at the first failure, after showing its message and focusing the field, and 0
@@ -215,7 +215,7 @@ Partial Public Class XtraFrmInvoiceNo
         Dim ConfirmInfo As New ConfirmInfo
         ConfirmInfo.strTxnNo = strTxnNo
         ConfirmInfo.intRevTxnNo = intRevNo
-        ConfirmInfo.strType = My.Resources.DB_TABLE_SALESINVOICE
+        ConfirmInfo.strType = "Invoicing"
         ConfirmInfo.UserID = Terminal.globaluser.UserID
         ConfirmInfo.intCompanyID = EnterpriseID
 

@@ -15,7 +15,7 @@ Partial Public Class clsNewSalesInvoice
                 Case "Invoicing"
                     ' Voiding is a soft delete: every row of this invoice revision stays in the
                     ' table, with its status set to Deleted and Updated_On stamped.
-                    strSQL.Append("Update tblInvoiceTxn Set RecordStatus = '" & Common.RecStatus.Deleted & "', ")
+                    strSQL.Append("Begin Transaction Update tblInvoiceTxn Set RecordStatus = '" & Common.RecStatus.Deleted & "', ")
                     strSQL.Append("Updated_On = getdate() ")
                     strSQL.Append("where ")
                     strSQL.Append("Rev_TXN_NO = " & _voidInfo.intRevTxnNo & ";")

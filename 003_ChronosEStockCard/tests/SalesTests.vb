@@ -406,6 +406,7 @@ Public Class SalesTests
             Assert.Equal({"SI-1", "RP-1"}, rows.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
             Assert.Equal(70.0, CDbl(rows.Rows(1)(1)))
             Assert.Equal(1, CInt(s.Rows("SELECT EN FROM tblSy_RunningNumber WHERE ModuleID = '019'").Rows(0)(0)))
+            Assert.Empty(s.Messages) ' each posting commits the transaction it begins
         End Using
     End Sub
 
@@ -628,27 +629,32 @@ Public Class SalesTests
     End Sub
 
     ' J33: the invoice tab's Confirm and Void take the open invoice (intRevNo, strTxnNo: the ones its
-    ' save fills). Void (the type its class handles, "Invoicing") marks the revision's
-    ' rows deleted; the class then commits a transaction it never began (clsNewSalesInvoice.7.vb:29,
-    ' given SQL no server runs), and its Catch's rollback fails the same way up to the screen.
+    ' save fills) and pass the type their class handles ("Invoicing"). Confirm, past its open check,
+    ' stamps the revision confirmed and posts the customer statement; Void marks the revision's
+    ' rows deleted in the transaction it now begins.
     <Fact>
-    Public Sub InvoiceVoidMarksTheRevisionDeletedAndStopsAtItsCommit()
+    Public Sub InvoiceIsConfirmedAndVoidedFromItsTab()
         Using s As New Session()
-            s.Main.CallSalesModuleScreen("บันทึกขายพร้อมใบกำกับภาษี")
-            s.Exec("INSERT INTO tblInvoiceTxn (Rev_TXN_NO, RecordStatus) VALUES (5, 'A')")
-            Dim screen = s.Main.CtrlFrmSalesInvoice
-            For Each field In {"intRevNo:5", "strTxnNo:INV 5"}
-                Dim f = screen.GetType().GetField(field.Split(":"c)(0), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                f.SetValue(screen, Convert.ChangeType(field.Split(":"c)(1), f.FieldType))
-            Next
-            ' Confirm takes the open invoice (it read a revision of its own that nothing set): past its
-            ' open check, the class is handed DB_TABLE_SALESINVOICE where it takes "Invoicing".
-            s.Exec("INSERT INTO tb_SIV2SI (fld_RevTxnNo, fld_Status) VALUES (5, '4')")
-            Click(screen.Controls.Find("cmdConfirm", True).Single())
-            Assert.Equal({"Msg_COM_CONFIRM_FAILED"}, s.Messages)
-            Dim void = CType(screen.Controls.Find("cmdVoid", True).Single(), DevExpress.XtraEditors.SimpleButton)
-            Assert.Contains("ROLLBACK", Assert.Throws(Of SqlClient.SqlException)(Sub() void.PerformClick()).Message)
-            Assert.Equal("D", CStr(s.Rows("SELECT RecordStatus FROM tblInvoiceTxn WHERE Rev_TXN_NO = 5").Rows(0)(0)))
+            Try
+                s.Main.CallSalesModuleScreen("บันทึกขายพร้อมใบกำกับภาษี")
+                s.Exec("INSERT INTO tblInvoiceTxn (Rev_TXN_NO, RecordStatus) VALUES (5, 'A')")
+                Dim screen = s.Main.CtrlFrmSalesInvoice
+                For Each field In {"intRevNo:5", "strTxnNo:INV 5"}
+                    Dim f = screen.GetType().GetField(field.Split(":"c)(0), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                    f.SetValue(screen, Convert.ChangeType(field.Split(":"c)(1), f.FieldType))
+                Next
+                s.Exec("INSERT INTO tb_SIV2SI (fld_RevTxnNo, fld_Status) VALUES (5, '4')")
+                Click(screen.Controls.Find("cmdConfirm", True).Single())
+                Assert.Equal({"Msg_COM_CONFIRM_OKAY"}, s.Messages)
+                Assert.False(IsDBNull(s.Rows("SELECT Confirmed_On FROM tblInvoiceTxn WHERE Rev_TXN_NO = 5").Rows(0)(0)))
+                Assert.Equal(1, CInt(s.Rows("SELECT COUNT(*) FROM tblCusterStatement").Rows(0)(0)))
+                s.Messages.Clear()
+                Click(screen.Controls.Find("cmdVoid", True).Single())
+                Assert.Equal({"Msg_COM_SO_VOID", "Msg_COM_VOID_OKAY"}, s.Messages)
+                Assert.Equal("D", CStr(s.Rows("SELECT RecordStatus FROM tblInvoiceTxn WHERE Rev_TXN_NO = 5").Rows(0)(0)))
+            Finally
+                Dump(s)
+            End Try
         End Using
     End Sub
 
