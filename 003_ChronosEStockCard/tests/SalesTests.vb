@@ -165,10 +165,10 @@ Public Class SalesTests
 
     ' J27, J29, J35, J36: the quotation, picking list, receive payment and cash sale tabs' customer pick
     ' passes the search type the dialog lists customers for (each passed a name of its own) and hands
-    ' the chosen customer to the tab's customer box. The picking list then shows the customer's phone,
-    ' fax and contact under the names Common.LookupCustomer selects and stops at the address lines it
-    ' does not select; the quotation stops at its hidden column names (ScreenID.GetText), the receive
-    ' payment at Mobile, the cash sale at "Customer Telephone 2".
+    ' the chosen customer to the tab's customer box. The picking list and the receive payment then
+    ' show the customer's phone, fax and contact under the names Common.LookupCustomer selects and stop
+    ' at the address lines it does not select; the quotation stops at its hidden column names
+    ' (ScreenID.GetText), the cash sale at "Customer Telephone 2".
     <Fact>
     Public Sub CustomerPickOfTheOtherTabsListsTheCustomers()
         Using s As New Session()
@@ -194,7 +194,9 @@ Public Class SalesTests
                 Assert.Equal("C1", CStr(CType(screen.Controls.Find("glkCustomer", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue))
             Next
             Assert.Equal(Enumerable.Repeat("C1 | Customer One", 4), listed)
-            Assert.Equal({"555-1", "555-2", "Ann"}, {"txtCustTelNo", "txtFaxNo", "cboAttentionTo"}.Select(Function(n) CStr(CType(s.Main.CtrlFrmSalesPicking.Controls.Find(n, True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue)))
+            For Each screen As Form In {s.Main.CtrlFrmSalesPicking, s.Main.CtrlFrmSalesReceivePay}
+                Assert.Equal({"555-1", "555-2", "Ann"}, {"txtCustTelNo", "txtFaxNo", "cboAttentionTo"}.Select(Function(n) CStr(CType(screen.Controls.Find(n, True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue)))
+            Next
         End Using
     End Sub
 
