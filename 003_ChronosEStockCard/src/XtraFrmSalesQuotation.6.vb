@@ -316,7 +316,7 @@ Partial Public Class XtraFrmSalesQuotation
         ' A loaded quotation record supplies the ship-to. The memo and checkbox are used only
         ' when no record is loaded.
         If Not bnq Is Nothing AndAlso bnq.Tables.Count > 0 AndAlso bnq.Tables(0).Rows.Count > 0 Then
-            _MasterRevInFo.strShipTo = bnq.Tables(0).Rows(0)("QUOTE_VCH_SHIP_TO").ToString
+            _MasterRevInFo.strShipTo = bnq.Tables(0).Rows(0)("strShipTo").ToString
         Else
             If ChkShipSameBill.CheckState = Windows.Forms.CheckState.Checked Then
                 _MasterRevInFo.strShipTo = MemoBilLTo.Text
@@ -334,10 +334,10 @@ Partial Public Class XtraFrmSalesQuotation
         If Not bnq Is Nothing AndAlso bnq.Tables.Count > 0 AndAlso bnq.Tables(0).Rows.Count > 0 Then
 
             ' A null flag in the loaded record falls back to the checkbox.
-            If Convert.IsDBNull(bnq.Tables(0).Rows(0)("QUOTE_BIT_SHIP_TO_SAME")) Then
+            If Convert.IsDBNull(bnq.Tables(0).Rows(0)(SQ.ship_bill_address_same)) Then
                 _MasterRevInFo.bShipToSame = ChkShipSameBill.Checked
             Else
-                _MasterRevInFo.bShipToSame = CBool(bnq.Tables(0).Rows(0)("QUOTE_BIT_SHIP_TO_SAME"))
+                _MasterRevInFo.bShipToSame = CBool(bnq.Tables(0).Rows(0)(SQ.ship_bill_address_same))
             End If
         Else
             _MasterRevInFo.bShipToSame = ChkShipSameBill.Checked

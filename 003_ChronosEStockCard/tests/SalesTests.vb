@@ -250,7 +250,7 @@ Public Class SalesTests
     ' customer lookup's stripped SQL (Common.11.vb:291). Its Save, given customer, currency, payment term, a
     ' line and the net amount (CalculateNetAmount reads a "NetAmount" summary; the grid defines no
     ' summary on any column, XtraFrmSalesQuotation.8.vb:259), writes the quotation with the line's
-    ' price and total and says so; then Print previews it.
+    ' price and total and says so; reopened and saved again it keeps its ship-to; then Print previews it.
     <Fact>
     Public Sub QuotationScreenSavesItsLines()
         Using s As New Session()
@@ -272,6 +272,24 @@ Public Class SalesTests
                 Dim line = s.Rows("SELECT strItemCode, dblItemPrice, dblLineTotal FROM SQuote_Tran_Rev_Rel_MItemDetail_aue").Rows(0)
                 Assert.Equal({"BOLT", "5", "20"}, line.ItemArray.Select(Function(v) CStr(v)).ToArray())
                 Assert.Equal("C1", CStr(s.Rows("SELECT strCustCode FROM SQuote_Tran_Rev_aue").Rows(0)(0)))
+
+                ' Reopened (its header as the list row's load hands it to PopulateTxnMasterData; the
+                ' header query itself puts its filter before its SELECT, clsSalesQuotation.vb:597),
+                ' saved again it keeps the ship-to the header carries (strShipTo, bShipToSame). With
+                ' lines in the grid the load stops at the net amount's "NetAmount" summary, so the
+                ' line goes back in after the header.
+                Dim lines = CType(screen.GetType().GetField("dsSOItem", flags).GetValue(screen), DataSet).Tables(0)
+                Dim kept = lines.Rows(0).ItemArray
+                lines.Rows.Clear()
+                s.Exec("UPDATE SQuote_Tran_Rev_aue SET strShipTo = 'Dock 2', bShipToSame = 0")
+                Dim header = Common.SelectCommand(s.Db, "SELECT ST.strSoNum, ST.strTxnNo, STR.* FROM SQuote_Tran_aue ST INNER JOIN SQuote_Tran_Rev_aue STR ON ST.intRevTxnNo = STR.intRevTxnNo")
+                s.Db.CloseDB()
+                screen.GetType().GetMethod("PopulateTxnMasterData", flags).Invoke(screen, {header})
+                lines.Rows.Add(kept)
+                s.Messages.Clear()
+                save.PerformClick()
+                Assert.Contains("Msg_COM_SAVE_OK", s.Messages)
+                Assert.Equal("Dock 2", CStr(s.Rows("SELECT strShipTo FROM SQuote_Tran_Rev_aue ORDER BY intRevTxnNo DESC").Rows(0)(0)))
 
                 ' Print previews the saved revision (it read a quotation ID that nothing set, so an unsaved
                 ' quotation printed too): the template choice opens, the chosen template previews with the
