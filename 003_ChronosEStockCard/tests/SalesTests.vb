@@ -165,10 +165,10 @@ Public Class SalesTests
 
     ' J27, J29, J35, J36: the quotation, picking list, receive payment and cash sale tabs' customer pick
     ' passes the search type the dialog lists customers for (each passed a name of its own) and hands
-    ' the chosen customer to the tab's customer box. The picking list then shows the customer's phone,
-    ' fax and contact under the names Common.LookupCustomer selects and stops at the address lines it
-    ' does not select; the quotation stops at its hidden column names (ScreenID.GetText), the receive
-    ' payment at Mobile, the cash sale at "Customer Telephone 2".
+    ' the chosen customer to the tab's customer box. The picking list and the receive payment then
+    ' show the customer's phone, fax and contact under the names Common.LookupCustomer selects and stop
+    ' at the address lines it does not select; the quotation stops at its hidden column names
+    ' (ScreenID.GetText), the cash sale at "Customer Telephone 2".
     <Fact>
     Public Sub CustomerPickOfTheOtherTabsListsTheCustomers()
         Using s As New Session()
@@ -194,7 +194,9 @@ Public Class SalesTests
                 Assert.Equal("C1", CStr(CType(screen.Controls.Find("glkCustomer", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue))
             Next
             Assert.Equal(Enumerable.Repeat("C1 | Customer One", 4), listed)
-            Assert.Equal({"555-1", "555-2", "Ann"}, {"txtCustTelNo", "txtFaxNo", "cboAttentionTo"}.Select(Function(n) CStr(CType(s.Main.CtrlFrmSalesPicking.Controls.Find(n, True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue)))
+            For Each screen As Form In {s.Main.CtrlFrmSalesPicking, s.Main.CtrlFrmSalesReceivePay}
+                Assert.Equal({"555-1", "555-2", "Ann"}, {"txtCustTelNo", "txtFaxNo", "cboAttentionTo"}.Select(Function(n) CStr(CType(screen.Controls.Find(n, True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue)))
+            Next
         End Using
     End Sub
 
@@ -248,7 +250,7 @@ Public Class SalesTests
     ' customer lookup's stripped SQL (Common.11.vb:291). Its Save, given customer, currency, payment term, a
     ' line and the net amount (CalculateNetAmount reads a "NetAmount" summary; the grid defines no
     ' summary on any column, XtraFrmSalesQuotation.8.vb:259), writes the quotation with the line's
-    ' price and total and says so; then Print previews it.
+    ' price and total and says so; reopened and saved again it keeps its ship-to; then Print previews it.
     <Fact>
     Public Sub QuotationScreenSavesItsLines()
         Using s As New Session()
@@ -270,6 +272,24 @@ Public Class SalesTests
                 Dim line = s.Rows("SELECT strItemCode, dblItemPrice, dblLineTotal FROM SQuote_Tran_Rev_Rel_MItemDetail_aue").Rows(0)
                 Assert.Equal({"BOLT", "5", "20"}, line.ItemArray.Select(Function(v) CStr(v)).ToArray())
                 Assert.Equal("C1", CStr(s.Rows("SELECT strCustCode FROM SQuote_Tran_Rev_aue").Rows(0)(0)))
+
+                ' Reopened (its header as the list row's load hands it to PopulateTxnMasterData; the
+                ' header query itself puts its filter before its SELECT, clsSalesQuotation.vb:597),
+                ' saved again it keeps the ship-to the header carries (strShipTo, bShipToSame). With
+                ' lines in the grid the load stops at the net amount's "NetAmount" summary, so the
+                ' line goes back in after the header.
+                Dim lines = CType(screen.GetType().GetField("dsSOItem", flags).GetValue(screen), DataSet).Tables(0)
+                Dim kept = lines.Rows(0).ItemArray
+                lines.Rows.Clear()
+                s.Exec("UPDATE SQuote_Tran_Rev_aue SET strShipTo = 'Dock 2', bShipToSame = 0")
+                Dim header = Common.SelectCommand(s.Db, "SELECT ST.strSoNum, ST.strTxnNo, STR.* FROM SQuote_Tran_aue ST INNER JOIN SQuote_Tran_Rev_aue STR ON ST.intRevTxnNo = STR.intRevTxnNo")
+                s.Db.CloseDB()
+                screen.GetType().GetMethod("PopulateTxnMasterData", flags).Invoke(screen, {header})
+                lines.Rows.Add(kept)
+                s.Messages.Clear()
+                save.PerformClick()
+                Assert.Contains("Msg_COM_SAVE_OK", s.Messages)
+                Assert.Equal("Dock 2", CStr(s.Rows("SELECT strShipTo FROM SQuote_Tran_Rev_aue ORDER BY intRevTxnNo DESC").Rows(0)(0)))
 
                 ' Print previews the saved revision (it read a quotation ID that nothing set, so an unsaved
                 ' quotation printed too): the template choice opens, the chosen template previews with the
@@ -406,6 +426,7 @@ Public Class SalesTests
             Assert.Equal({"SI-1", "RP-1"}, rows.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
             Assert.Equal(70.0, CDbl(rows.Rows(1)(1)))
             Assert.Equal(1, CInt(s.Rows("SELECT EN FROM tblSy_RunningNumber WHERE ModuleID = '019'").Rows(0)(0)))
+            Assert.Empty(s.Messages) ' each posting commits the transaction it begins
         End Using
     End Sub
 
@@ -628,27 +649,32 @@ Public Class SalesTests
     End Sub
 
     ' J33: the invoice tab's Confirm and Void take the open invoice (intRevNo, strTxnNo: the ones its
-    ' save fills). Void (the type its class handles, "Invoicing") marks the revision's
-    ' rows deleted; the class then commits a transaction it never began (clsNewSalesInvoice.7.vb:29,
-    ' given SQL no server runs), and its Catch's rollback fails the same way up to the screen.
+    ' save fills) and pass the type their class handles ("Invoicing"). Confirm, past its open check,
+    ' stamps the revision confirmed and posts the customer statement; Void marks the revision's
+    ' rows deleted in the transaction it now begins.
     <Fact>
-    Public Sub InvoiceVoidMarksTheRevisionDeletedAndStopsAtItsCommit()
+    Public Sub InvoiceIsConfirmedAndVoidedFromItsTab()
         Using s As New Session()
-            s.Main.CallSalesModuleScreen("บันทึกขายพร้อมใบกำกับภาษี")
-            s.Exec("INSERT INTO tblInvoiceTxn (Rev_TXN_NO, RecordStatus) VALUES (5, 'A')")
-            Dim screen = s.Main.CtrlFrmSalesInvoice
-            For Each field In {"intRevNo:5", "strTxnNo:INV 5"}
-                Dim f = screen.GetType().GetField(field.Split(":"c)(0), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                f.SetValue(screen, Convert.ChangeType(field.Split(":"c)(1), f.FieldType))
-            Next
-            ' Confirm takes the open invoice (it read a revision of its own that nothing set): past its
-            ' open check, the class is handed DB_TABLE_SALESINVOICE where it takes "Invoicing".
-            s.Exec("INSERT INTO tb_SIV2SI (fld_RevTxnNo, fld_Status) VALUES (5, '4')")
-            Click(screen.Controls.Find("cmdConfirm", True).Single())
-            Assert.Equal({"Msg_COM_CONFIRM_FAILED"}, s.Messages)
-            Dim void = CType(screen.Controls.Find("cmdVoid", True).Single(), DevExpress.XtraEditors.SimpleButton)
-            Assert.Contains("ROLLBACK", Assert.Throws(Of SqlClient.SqlException)(Sub() void.PerformClick()).Message)
-            Assert.Equal("D", CStr(s.Rows("SELECT RecordStatus FROM tblInvoiceTxn WHERE Rev_TXN_NO = 5").Rows(0)(0)))
+            Try
+                s.Main.CallSalesModuleScreen("บันทึกขายพร้อมใบกำกับภาษี")
+                s.Exec("INSERT INTO tblInvoiceTxn (Rev_TXN_NO, RecordStatus) VALUES (5, 'A')")
+                Dim screen = s.Main.CtrlFrmSalesInvoice
+                For Each field In {"intRevNo:5", "strTxnNo:INV 5"}
+                    Dim f = screen.GetType().GetField(field.Split(":"c)(0), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                    f.SetValue(screen, Convert.ChangeType(field.Split(":"c)(1), f.FieldType))
+                Next
+                s.Exec("INSERT INTO tb_SIV2SI (fld_RevTxnNo, fld_Status) VALUES (5, '4')")
+                Click(screen.Controls.Find("cmdConfirm", True).Single())
+                Assert.Equal({"Msg_COM_CONFIRM_OKAY"}, s.Messages)
+                Assert.False(IsDBNull(s.Rows("SELECT Confirmed_On FROM tblInvoiceTxn WHERE Rev_TXN_NO = 5").Rows(0)(0)))
+                Assert.Equal(1, CInt(s.Rows("SELECT COUNT(*) FROM tblCusterStatement").Rows(0)(0)))
+                s.Messages.Clear()
+                Click(screen.Controls.Find("cmdVoid", True).Single())
+                Assert.Equal({"Msg_COM_SO_VOID", "Msg_COM_VOID_OKAY"}, s.Messages)
+                Assert.Equal("D", CStr(s.Rows("SELECT RecordStatus FROM tblInvoiceTxn WHERE Rev_TXN_NO = 5").Rows(0)(0)))
+            Finally
+                Dump(s)
+            End Try
         End Using
     End Sub
 
