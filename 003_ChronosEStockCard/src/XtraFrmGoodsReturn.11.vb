@@ -173,7 +173,7 @@ Partial Public Class XtraFrmGoodsReturn
     Private Sub cmdMultiScan_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdMultiScan.Click
         Dim objSearchRecordResult As SearchRecordResult
 
-        objSearchRecordResult = XtraFrmCommonSearch.SearchRecordResults("SerialNo", "SearchAvailableSerialNo", True)
+        objSearchRecordResult = XtraFrmCommonSearch.SearchRecordResults("SERIAL", "SearchAvailableSerialNo", True)
 
         If objSearchRecordResult.bStatus = True Then
             ' EditValue is cleared, so NullText is what the box shows. For example, three codes

@@ -272,7 +272,7 @@ Partial Public Class XtraFrmPurchaseOrder
         m_infoConvertTo.StrPONO = txtPoNo.Text.Trim
         m_infoConvertTo.FromTxnNo = txtPoNo.Text.Trim
         m_infoConvertTo.FromRevNo = m_intRevisionNo
-        m_infoConvertTo.FromType = Comm.Type_PurchaseOrder
+        m_infoConvertTo.FromType = "PO"
         ' ToType stays empty until a Convert-To menu item sets it from its Tag.
         m_infoConvertTo.ToType = ""
     End Sub

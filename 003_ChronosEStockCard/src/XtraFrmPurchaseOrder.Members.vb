@@ -429,7 +429,7 @@ Partial Public Class XtraFrmPurchaseOrder
     ''' <summary>Document types, statuses and the columns of an order and its lines.</summary>
     Private NotInheritable Class Comm
         Public Const Type_PurchaseOrder As String = "PONO"
-        Public Const Type_GoodsReceiving As String = "GR"
+        Public Const Type_GoodsReceiving As String = "CONV_TO_PI"
         Public Const Sts_Confirm As String = STATUS_CONFIRM
         Public Const Sts_Void As String = STATUS_CANCEL
         Public Const DBCol_Common_TxnNo As String = "PONO"

@@ -80,7 +80,7 @@ Public Class PurchasingJobsTests
             .PONO = po.MasterRow.strTxnNo, .SuppInvoiceNo = "INV-9", .SuppDONO = "DO-9", .InvoiceAmount = 10, .InvoiceDate = Today,
             .dblLineTotal = 10, .dblLocalLineTotal = 10, .strFromCurr = "THB", .strToCurr = "THB", .dblCurrRatio = 1, .IntCompanyID = Globals.g_CompanyID})
         bill.FromConvertToInfo = New PurchaseModuleConvertToInfo With {.StrPONO = po.MasterRow.strTxnNo, .FromTxnNo = po.MasterRow.strTxnNo,
-            .FromRevNo = po.MasterRow.intRevTxnNo, .FromType = "PONO"}
+            .FromRevNo = po.MasterRow.intRevTxnNo, .FromType = "PO"}
         Assert.True(bill.Save())
         Return bill
     End Function
@@ -143,7 +143,7 @@ Public Class PurchasingJobsTests
                 .strPONO = po.MasterRow.strTxnNo, .intPoRevTxnNo = po.MasterRow.intRevTxnNo, .strItemCode = "BOLT", .strItemDesc = "Bolt",
                 .strSuppItemCode = "", .dblReceivedQty = 5, .dblPurchaseQty = 5, .PurchaseUOM = "PCS", .ReceivedUOM = "PCS", .ReceivedDate = Today, .strLctCode = "", .strSerialNo = ""})
             grn.FromConvertToInfo = New PurchaseModuleConvertToInfo With {.StrPONO = po.MasterRow.strTxnNo, .FromTxnNo = po.MasterRow.strTxnNo,
-                .FromRevNo = po.MasterRow.intRevTxnNo, .FromType = "PONO"}
+                .FromRevNo = po.MasterRow.intRevTxnNo, .FromType = "PO"}
             boxes.Texts.Clear()
             Assert.True(grn.Save())
             Assert.Empty(boxes.Texts)
@@ -197,10 +197,10 @@ Public Class PurchasingJobsTests
     End Sub
 
     ' J41: a supplier payment of the bill, saved as the payment screen's save builds it: numbered, its
-    ' revision with the amount paid and its line against the bill. The payment tab's Confirm on it
-    ' stops at the open check (clsNewPurchasePayment.vb:285), which counts rows of column
-    ' PurchasePaytNo (the save writes PurchasePaytRevisionNo) whose status is 'Closed' (a saved
-    ' payment is 'Active'): its blank message shows and the payment stays as saved.
+    ' revision with the amount paid and its line against the bill. The payment tab's Confirm refuses
+    ' a revision that is no open payment's (the open check read PurchasePaytNo and 'Closed' where the
+    ' save writes PurchasePaytRevisionNo and 'Active'); the saved one passes it and the class confirm
+    ' fails at a currency rate tblCurrency does not hold (clsNewPurchasePayment.vb:1777): the payment stays as saved.
     <Fact>
     Public Sub SupplierPaymentOfABillIsSavedWithItsBillLine()
         Dim failures As New List(Of Exception)
@@ -231,8 +231,13 @@ Public Class PurchasingJobsTests
             GetType(XtraFrmPurchasePayment).GetField("m_lngTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, rev)
             GetType(XtraFrmPurchasePayment).GetField("m_strTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, pay.MasterRow.strTxnNo)
             boxes.Texts.Clear()
+            GetType(XtraFrmPurchasePayment).GetField("m_lngTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, rev + 1)
             Click(screen, "cmdConfirm_Click")
-            Assert.StartsWith("|", boxes.Texts.Single())
+            GetType(XtraFrmPurchasePayment).GetField("m_lngTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, rev)
+            Click(screen, "cmdConfirm_Click")
+            Assert.Equal(2, boxes.Texts.Count)
+            Assert.StartsWith("|", boxes.Texts.First())
+            Assert.StartsWith("Msg_COM_CONFIRM_FAILED|", boxes.Texts.Last())
             Assert.Equal("Active", CStr(session.Scalar("SELECT RecordStatus FROM tblPurchasePayTxn_Revision_Master WHERE PurchasePaytRevisionNo = @p0", rev)))
         End Using
         RemoveHandler Application.ThreadException, recordFailure
@@ -264,6 +269,21 @@ Public Class PurchasingJobsTests
             main.CallPurchaseModuleScreen(New XtraUserCtrlPurchaseMenu().Controls.Find("cmdGoodsReturn", True)(0).Text)
             Application.DoEvents()
             Dim screen = main.CtrlFrmGoodsReturn
+            ' the serial scan's search lists the serials in stock (it passed "SerialNo", which lists
+            ' nothing, where the dialog's type is "SERIAL"); the picked serial then goes to the receipt
+            ' lines' query as the quoted list "'SN1'" where it takes one serial, from tables of another
+            ' design the schema lacks (XtraFrmGoodsReturn.11.vb:191, clsNewGoodsReturn.vb:307-311)
+            session.Execute("INSERT INTO StockTable (CompanyID, SerialNo, ItemCode, ItemUOM, LocationCode, Quantity, Status) VALUES (@p0, 'SN1', 'BOLT', 'PCS', 'A1', 1, 0)", Globals.g_CompanyID)
+            Dim listed As New List(Of String)
+            boxes.OnDialog = Sub(dialog)
+                                 CType(dialog.GetType().GetProperty("txtKeyword", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(dialog), Control).Text = "SN"
+                                 dialog.GetType().GetMethod("doSearch", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dialog, Nothing)
+                                 listed.AddRange(CType(dialog.GetType().GetProperty("chklist", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(dialog), CheckedListBox).Items.Cast(Of Object).Select(Function(i) i.ToString()))
+                                 Click(dialog, "cmdAccept_Click")
+                             End Sub
+            Click(screen, "cmdMultiScan_Click")
+            Assert.Equal({"All", "SN1 | BOLT"}, listed)
+            Assert.Equal("SN1", CType(GetType(XtraFrmGoodsReturn).GetProperty("glkSerial", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DevExpress.XtraEditors.GridLookUpEdit).Properties.NullText)
             Dim load = GetType(XtraFrmGoodsReturn).GetMethod("GetTxnMasterRow", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
             Dim picked As New DataTable : picked.Columns.AddRange({New DataColumn("gr_no"), New DataColumn("rev_txn_no"), New DataColumn("PoNo")})
             picked.Rows.Add(ret.MasterRow.strTxnNo, rev, "PO-1")
@@ -334,7 +354,21 @@ Public Class PurchasingJobsTests
             Assert.Equal(2, CInt(session.Scalar("SELECT Status FROM purchasemaster WHERE RevTxnNo = @p0", rev)))
             Assert.Equal("Confirmed", CType(GetType(XtraFrmPurchaseOrder).GetProperty("txtStatus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), Control).Text)
             Dim convert = CType(GetType(XtraFrmPurchaseOrder).GetField("m_infoConvertTo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), PurchaseModuleConvertToInfo)
-            Assert.Equal(rev, convert.FromRevNo)
+            Assert.Equal({rev.ToString(), "PO"}, {convert.FromRevNo.ToString(), convert.FromType})
+
+            ' Convert To's menu entry (its tag "CONV_TO_PI", the case its handler opens the receiving
+            ' for) goes on past the earlier-conversion check (a query for "PI" only) to the balance
+            ' check, which reads a table of another schema nothing writes (CheckExistReference.vb:370)
+            GetType(XtraFrmPurchaseOrder).GetMethod("mnuConvertToPurchaseInvoiceClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {New ToolStripMenuItem With {.Tag = "CONV_TO_PI"}, EventArgs.Empty})
+            Assert.Contains("Msg_NO_BALANCE_TO_CONVERT", boxes.Texts.Last())
+            ' an open receiving tab handed the order (as the handler does past its checks) takes it as
+            ' an order to receive ("PO"); it stops at the order lookup nothing fills (XtraFrmGoodsReceiving.3.vb:344)
+            main.CallPurchaseModuleScreen(New XtraUserCtrlPurchaseMenu().Controls.Find("cmdGoodsReceive", True)(0).Text)
+            Application.DoEvents()
+            Dim halt = Record.Exception(Sub() main.CallGoodsReceivingToTabPage(XtraFrmMain.PurchaseModule.ViewGoodsReceiving, main.CtrlFrmGoodsReceiving, main.TpGoodsReceiving, convert, ""))
+            Assert.IsType(Of NullReferenceException)(halt)
+            Assert.Contains("InitConvertFromData", halt.StackTrace)
+            main.CtrlFrmGoodsReceiving.FindForm().Dispose()
         End Using
         RemoveHandler Application.ThreadException, recordFailure
     End Sub
