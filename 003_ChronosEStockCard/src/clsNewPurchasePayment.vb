@@ -273,7 +273,7 @@ Partial Public Class clsNewPurchasePayment
     End Function
 
     ''' <summary>
-    ''' Returns True when the revision's record status is 'Active' (as the save writes it), and False on error.
+    ''' Returns True when the revision's record status is 'Closed', and False on error.
     ''' Opens and closes the connection itself.
     ''' </summary>
     Public Shared Function IsPurchasePaymentStillOpen(ByRef dbset As DBsetting, ByVal RevTxnNo As Integer) As Boolean
@@ -282,7 +282,7 @@ Partial Public Class clsNewPurchasePayment
             dbset.OpenDB()
             Dim cmd As New SqlCommand
             cmd.Connection = dbset.DBConnection
-            cmd.CommandText = "select count(PurchasePaytRevisionNo) from tblpurchasepaytxn_revision_master where PurchasePaytRevisionNo =" & RevTxnNo & " and recordstatus ='Active' "
+            cmd.CommandText = "select count(PurchasePaytRevisionNo) from tblpurchasepaytxn_revision_master where PurchasePaytRevisionNo =" & RevTxnNo & " and recordstatus ='Closed' "
 
             Dim count As Integer = Common.GetInteger(cmd.ExecuteScalar)
             If count = 0 Then

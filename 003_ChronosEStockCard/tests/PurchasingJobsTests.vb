@@ -197,10 +197,10 @@ Public Class PurchasingJobsTests
     End Sub
 
     ' J41: a supplier payment of the bill, saved as the payment screen's save builds it: numbered, its
-    ' revision with the amount paid and its line against the bill. The payment tab's Confirm refuses
-    ' a revision that is no open payment's (the open check read PurchasePaytNo and 'Closed' where the
-    ' save writes PurchasePaytRevisionNo and 'Active'); the saved one passes it and the class confirm
-    ' fails at a currency rate tblCurrency does not hold (clsNewPurchasePayment.vb:1777): the payment stays as saved.
+    ' revision with the amount paid and its line against the bill. The payment tab's Confirm on it
+    ' stops at the open check (clsNewPurchasePayment.vb:285), which counts the revision's rows (it read
+    ' PurchasePaytNo, the save writes PurchasePaytRevisionNo) whose status is 'Closed' (a saved payment
+    ' is 'Active', and nothing writes 'Closed'): its blank message shows and the payment stays as saved.
     <Fact>
     Public Sub SupplierPaymentOfABillIsSavedWithItsBillLine()
         Dim failures As New List(Of Exception)
@@ -231,13 +231,8 @@ Public Class PurchasingJobsTests
             GetType(XtraFrmPurchasePayment).GetField("m_lngTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, rev)
             GetType(XtraFrmPurchasePayment).GetField("m_strTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, pay.MasterRow.strTxnNo)
             boxes.Texts.Clear()
-            GetType(XtraFrmPurchasePayment).GetField("m_lngTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, rev + 1)
             Click(screen, "cmdConfirm_Click")
-            GetType(XtraFrmPurchasePayment).GetField("m_lngTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, rev)
-            Click(screen, "cmdConfirm_Click")
-            Assert.Equal(2, boxes.Texts.Count)
-            Assert.StartsWith("|", boxes.Texts.First())
-            Assert.StartsWith("Msg_COM_CONFIRM_FAILED|", boxes.Texts.Last())
+            Assert.StartsWith("|", boxes.Texts.Single())
             Assert.Equal("Active", CStr(session.Scalar("SELECT RecordStatus FROM tblPurchasePayTxn_Revision_Master WHERE PurchasePaytRevisionNo = @p0", rev)))
         End Using
         RemoveHandler Application.ThreadException, recordFailure
