@@ -41,10 +41,10 @@ Partial Public Class XtraFrmStkReserve
         ' Set the culture before InitializeComponent so that controls built there, such as the
         ' date edits, format dates and numbers for the configured language from the start. Only
         ' CurrentCulture changes, so resource lookup still follows CurrentUICulture. The change
-        ' applies to the whole constructing thread, including forms opened on it later. An empty
-        ' or unknown culture name makes this constructor throw.
+        ' applies to the whole constructing thread, including forms opened on it later: the
+        ' program's culture, which also carries the configured date pattern.
         System.Threading.Thread.CurrentThread.CurrentCulture = _
-         New CultureInfo(My.Settings.language)
+         g_USFormatInfo
 
         'This call is required by the Windows Form Designer.
         InitializeComponent()

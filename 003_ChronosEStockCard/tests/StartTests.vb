@@ -178,6 +178,19 @@ Public Class StartTests
             Answering(Sub() CType(GetType(XtraFrmMain).GetProperty("nvProductRegister", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(main), DevExpress.XtraNavBar.NavBarItem).Links(0).PerformClick(),
                       Function(w) w.GetType() Is GetType(XtraFrmUpgrade) AndAlso w.BeginInvoke(New Action(Sub() Press(w, "cmdCancel"))) IsNot Nothing)
             Assert.Equal(loaded, shape())
+            ' The operation tree's first node opens the reserve in its tab; the program's culture
+            ' (modStartup.Main: the language with the program's date pattern) stays, so a date is read
+            ' afterwards with its day and month as the program writes them.
+            Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+            Dim programCulture = Globals.g_USFormatInfo
+            Globals.g_USFormatInfo = New Globalization.CultureInfo("en")
+            Globals.g_USFormatInfo.DateTimeFormat.ShortDatePattern = Globals.g_DateFormat
+            Threading.Thread.CurrentThread.CurrentCulture = Globals.g_USFormatInfo
+            main.CallOperationScreenByName(tree("tvOperation").Nodes(0).Nodes(0).Text)
+            Assert.NotNull(main.frmStockReserve)
+            Assert.Equal(New Date(2026, 12, 14), CDate(Format(New Date(2026, 12, 14), Globals.g_DateFormat)))
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+            Globals.g_USFormatInfo = programCulture
             ' The Operation group's header opens the operation menu in its tab (NavBarControl.MouseClick).
             Dim nav = Field(main, "NavBarControl")
             Dim header = nav.Controls.Cast(Of Control).SelectMany(Function(c) c.Controls.Cast(Of Control)).OfType(Of Button).
