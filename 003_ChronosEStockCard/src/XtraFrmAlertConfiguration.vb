@@ -133,13 +133,14 @@ Partial Public Class XtraFrmAlertConfiguration
     End Sub
     ''' <summary>
     ''' The action depends on the button caption matching a resource string. With the Close caption,
-    ''' any FromScreen other than the two names listed does nothing.
+    ''' the main window's tab (frmAdminConsole) closes through the main window and the alert
+    ''' module's dialog (XtraFrmAlertModule) closes itself; any other FromScreen does nothing.
     ''' </summary>
     Public Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
         If cmdClose.Text = My.Resources.String_COM_cmdClose_Text Then
             If FromScreen = "frmAdminConsole" Then
                 AdminConsoleGlb.XtraTabControlMain_CloseButtonClick(Me, e)
-            ElseIf FromScreen = "frmMenuWorkstationLoader" Then
+            ElseIf FromScreen = "XtraFrmAlertModule" Then
                 Me.Close()
             End If
         ElseIf cmdClose.Text = My.Resources.String_COM_cmdSave_Text Then

@@ -370,6 +370,7 @@ Partial Public Class XtraFrmMain
             TabPage.Text = strTheTabHeader
 
             With frmAlertConfiguration
+                .FromScreen = "frmAdminConsole"
                 .TopLevel = False
                 .Parent = Me.XtraTabControlMain.TabPages(XtraTabControlMain.TabPages.IndexOf(TabPage))
                 .FormBorderStyle = Windows.Forms.FormBorderStyle.None

@@ -70,7 +70,7 @@ Public Class AlertsLabelsTests
     Public Sub AlertSettingsAreSavedAndTheTestMailIsSent()
         Using session = ProgramSession.Start(), smtp As New SmtpStandIn()
             Dim server = session.Server
-            Dim frm As New XtraFrmAlertConfiguration With {.FromScreen = "frmMenuWorkstationLoader"}
+            Dim frm As New XtraFrmAlertConfiguration With {.FromScreen = "XtraFrmAlertModule"}
             frm.Show()
             Ctl(Of DevExpress.XtraEditors.CheckEdit)(frm, "chkEnableAlertEmail").Checked = True
             Ctl(Of DevExpress.XtraEditors.TimeEdit)(frm, "updScanTime").Time = Today.AddHours(8.5)
@@ -90,7 +90,7 @@ Public Class AlertsLabelsTests
             Assert.Equal("SECRET42", New clsEncode_Decode().Decode(CStr(row("strPassword"))))
             frm.Close()
 
-            Dim again As New XtraFrmAlertConfiguration With {.FromScreen = "frmMenuWorkstationLoader"}
+            Dim again As New XtraFrmAlertConfiguration With {.FromScreen = "XtraFrmAlertModule"}
             again.Show()
             Assert.Equal("SECRET42", Ctl(Of DevExpress.XtraEditors.TextEdit)(again, "txtPwd").Text)
             Assert.Equal("Stock alerts", Ctl(Of DevExpress.XtraEditors.TextEdit)(again, "txtEmailSubject").Text)
@@ -167,7 +167,12 @@ Public Class AlertsLabelsTests
                     screen.Open.Invoke()
                     Dim frm = MasterDataJobsTests.Member(Of Form)(main, screen.Field)
                     Assert.Same(frm.Parent, tabs.SelectedTabPage)
-                    main.XtraTabControlMain_CloseButtonClick(tabs, EventArgs.Empty)
+                    ' The second time the alert settings close from their own Close button.
+                    If time = 2 AndAlso TypeOf frm Is XtraFrmAlertConfiguration Then
+                        Ctl(Of Button)(frm, "cmdClose").PerformClick()
+                    Else
+                        main.XtraTabControlMain_CloseButtonClick(tabs, EventArgs.Empty)
+                    End If
                     Assert.True(frm.IsDisposed)
                     Assert.Equal(0, tabs.TabPages.Count)
                 Next
@@ -224,6 +229,15 @@ Public Class AlertsLabelsTests
                 Assert.Equal(FormStartPosition.CenterScreen, Ctl(Of DevExpress.XtraLayout.LayoutControl)(frm, lyc).CustomizationForm.StartPosition)
                 Ctl(Of DevExpress.XtraLayout.LayoutControl)(frm, lyc).HideCustomizationForm()
             Next
+            ' The settings the Config button opens close from their own Close button.
+            Dim closed As Boolean
+            Answering(Sub() Ctl(Of Button)(frm, "cmdConfig").PerformClick(),
+                      onScreen:=Sub(cfg)
+                                    Ctl(Of Button)(cfg, "cmdClose").PerformClick()
+                                    closed = Not cfg.Visible
+                                    If Not closed Then cfg.DialogResult = DialogResult.Cancel
+                                End Sub)
+            Assert.True(closed)
             ' Saved, the module closes without asking.
             Assert.Empty(Answering(AddressOf frm.Close))
         End Using
@@ -462,7 +476,7 @@ Public Class AlertsLabelsTests
     Public Sub BlankMailServerIsRefusedAndSwitchedOffViewerListsNothing()
         Using session = ProgramSession.Start()
             Dim server = session.Server
-            Dim frm As New XtraFrmAlertConfiguration With {.FromScreen = "frmMenuWorkstationLoader"}
+            Dim frm As New XtraFrmAlertConfiguration With {.FromScreen = "XtraFrmAlertModule"}
             frm.Show()
             Ctl(Of DevExpress.XtraEditors.CheckEdit)(frm, "chkEnableAlertEmail").Checked = True
             Ctl(Of DevExpress.XtraEditors.CheckEdit)(frm, "chkEnableWorkstation").Checked = False
