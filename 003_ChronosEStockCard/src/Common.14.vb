@@ -278,7 +278,7 @@ Partial Public Class Common
             Next
         End If
 
-        sql.Append("SELECT A.ItemCode, A.CreateDate,A.BaseLevel,A.ItemLevel, ")
+        sql.Append("SELECT A.ItemCode AS ITEM_CODE, A.Item_ID, A.CreateDate,A.BaseLevel,A.ItemLevel, ")
         sql.Append("A.LastUpdateDate, A.DateMonitorDisplay  from vw_ItemLevelAndShelfLife A ")
         sql.Append("WHERE A.Companyid = " & CompanyID)
         If strItemCode.ToString <> String.Empty Then

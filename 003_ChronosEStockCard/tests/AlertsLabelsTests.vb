@@ -202,11 +202,19 @@ Public Class AlertsLabelsTests
             Dim grid = Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcAlertSum")
             Dim events = CType(grid.MainView, DevExpress.XtraGrid.Views.Grid.GridView)
             Assert.Equal(1, events.RowCount)
-            ' The event's item (as the item search adds it) is listed when the event is focused.
+            ' An item ticked in the item search is listed for the focused event.
             Exec(server, "INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, intCompanyID) VALUES ('A100', 'Bolt', 1)")
-            Exec(server, "INSERT INTO tbl_AlertItem (Alert_ID, Item_ID, ItemCode, Status_ID, Company_ID) SELECT " & CInt(alert("Alert_ID")) & ", intItemId, strItemCode, 1, 1 FROM ITEM_MASTER_INFO")
             events.FocusedRowHandle = DevExpress.XtraGrid.GridControl.InvalidRowHandle
             events.FocusedRowHandle = 0
+            ' The item is ticked in the item search as its list shows it (the search's own lists read
+            ' T_Item/TSRItem, which no schema has).
+            Answering(Sub() Ctl(Of Button)(frm, "cmdAddItem").PerformClick(),
+                      onScreen:=Sub(search)
+                                    Dim list = Ctl(Of CheckedListBox)(search, "chklistItemCode")
+                                    list.Items.Add("[All]", CheckState.Unchecked)
+                                    list.Items.Add("A100", CheckState.Checked)
+                                    Ctl(Of Button)(search, "cmdAccept").PerformClick()
+                                End Sub)
             Assert.Equal(1, CType(Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcItemDetails").DataSource, DataView).Count)
 
             Ctl(Of DevExpress.XtraEditors.TextEdit)(frm, "txtParameter").Text = "10"
@@ -220,8 +228,7 @@ Public Class AlertsLabelsTests
             Dim link = Rows(server, "SELECT userid, email FROM tbl_AlertUserEmailLink WHERE Alert_ID = " & id).Rows.Cast(Of DataRow).Single()
             Assert.Equal("buyer", link("userid"))
             Assert.Equal("buyer@example.test", link("email"))
-            ' The listed item is saved again (the save adds rows, it clears none).
-            Assert.Equal(2, Rows(server, "SELECT ItemCode FROM tbl_AlertItem WHERE ItemCode = 'A100' AND Item_ID > 0 AND Alert_ID = " & id).Rows.Count)
+            Assert.Equal(1, Rows(server, "SELECT ItemCode FROM tbl_AlertItem WHERE ItemCode = 'A100' AND Item_ID > 0 AND Alert_ID = " & id).Rows.Count)
             ' Each layout's customization window opens centred on the screen.
             Ctl(Of Button)(frm, "cmdShowCustForm").PerformClick()
             Ctl(Of Button)(frm, "cmdShowCustFormDP").PerformClick()

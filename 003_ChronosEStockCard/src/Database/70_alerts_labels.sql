@@ -177,10 +177,10 @@ WHERE Quantity > 0 AND (Status = 0 OR Status IS NULL);
 GO
 
 -- J50 and the alert service (004 clsAlertScanner, Common.LookupItemLevelAndShelfLife): each item's
--- stock level (available stock on hand, StockTable), its base level (the item's reorder level),
--- and the earliest expiry of its stock as the shelf-life date to watch.
+-- id (the alert item's Item_ID), stock level (available stock on hand, StockTable), its base level
+-- (the item's reorder level), and the earliest expiry of its stock as the shelf-life date to watch.
 CREATE VIEW vw_ItemLevelAndShelfLife AS
-SELECT i.strItemCode AS ItemCode, i.intCompanyID AS Companyid,
+SELECT i.strItemCode AS ItemCode, i.intItemId AS Item_ID, i.intCompanyID AS Companyid,
        (SELECT MIN(s.Created) FROM StockTable s WHERE s.ItemCode = i.strItemCode AND s.CompanyID = i.intCompanyID) AS CreateDate,
        i.SIItemReorder AS BaseLevel,
        COALESCE((SELECT SUM(s.Quantity) FROM StockTable s WHERE s.ItemCode = i.strItemCode AND s.CompanyID = i.intCompanyID
