@@ -70,7 +70,7 @@ Public Class AlertsLabelsTests
     Public Sub AlertSettingsAreSavedAndTheTestMailIsSent()
         Using session = ProgramSession.Start(), smtp As New SmtpStandIn()
             Dim server = session.Server
-            Dim frm As New XtraFrmAlertConfiguration With {.FromScreen = "frmMenuWorkstationLoader"}
+            Dim frm As New XtraFrmAlertConfiguration With {.FromScreen = "XtraFrmAlertModule"}
             frm.Show()
             Ctl(Of DevExpress.XtraEditors.CheckEdit)(frm, "chkEnableAlertEmail").Checked = True
             Ctl(Of DevExpress.XtraEditors.TimeEdit)(frm, "updScanTime").Time = Today.AddHours(8.5)
@@ -90,7 +90,7 @@ Public Class AlertsLabelsTests
             Assert.Equal("SECRET42", New clsEncode_Decode().Decode(CStr(row("strPassword"))))
             frm.Close()
 
-            Dim again As New XtraFrmAlertConfiguration With {.FromScreen = "frmMenuWorkstationLoader"}
+            Dim again As New XtraFrmAlertConfiguration With {.FromScreen = "XtraFrmAlertModule"}
             again.Show()
             Assert.Equal("SECRET42", Ctl(Of DevExpress.XtraEditors.TextEdit)(again, "txtPwd").Text)
             Assert.Equal("Stock alerts", Ctl(Of DevExpress.XtraEditors.TextEdit)(again, "txtEmailSubject").Text)
@@ -167,7 +167,12 @@ Public Class AlertsLabelsTests
                     screen.Open.Invoke()
                     Dim frm = MasterDataJobsTests.Member(Of Form)(main, screen.Field)
                     Assert.Same(frm.Parent, tabs.SelectedTabPage)
-                    main.XtraTabControlMain_CloseButtonClick(tabs, EventArgs.Empty)
+                    ' The second time the alert settings close from their own Close button.
+                    If time = 2 AndAlso TypeOf frm Is XtraFrmAlertConfiguration Then
+                        Ctl(Of Button)(frm, "cmdClose").PerformClick()
+                    Else
+                        main.XtraTabControlMain_CloseButtonClick(tabs, EventArgs.Empty)
+                    End If
                     Assert.True(frm.IsDisposed)
                     Assert.Equal(0, tabs.TabPages.Count)
                 Next
@@ -197,11 +202,19 @@ Public Class AlertsLabelsTests
             Dim grid = Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcAlertSum")
             Dim events = CType(grid.MainView, DevExpress.XtraGrid.Views.Grid.GridView)
             Assert.Equal(1, events.RowCount)
-            ' The event's item (as the item search adds it) is listed when the event is focused.
+            ' An item ticked in the item search is listed for the focused event.
             Exec(server, "INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, intCompanyID) VALUES ('A100', 'Bolt', 1)")
-            Exec(server, "INSERT INTO tbl_AlertItem (Alert_ID, Item_ID, ItemCode, Status_ID, Company_ID) SELECT " & CInt(alert("Alert_ID")) & ", intItemId, strItemCode, 1, 1 FROM ITEM_MASTER_INFO")
             events.FocusedRowHandle = DevExpress.XtraGrid.GridControl.InvalidRowHandle
             events.FocusedRowHandle = 0
+            ' The item is ticked in the item search as its list shows it (the search's own lists read
+            ' T_Item/TSRItem, which no schema has).
+            Answering(Sub() Ctl(Of Button)(frm, "cmdAddItem").PerformClick(),
+                      onScreen:=Sub(search)
+                                    Dim list = Ctl(Of CheckedListBox)(search, "chklistItemCode")
+                                    list.Items.Add("[All]", CheckState.Unchecked)
+                                    list.Items.Add("A100", CheckState.Checked)
+                                    Ctl(Of Button)(search, "cmdAccept").PerformClick()
+                                End Sub)
             Assert.Equal(1, CType(Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcItemDetails").DataSource, DataView).Count)
 
             Ctl(Of DevExpress.XtraEditors.TextEdit)(frm, "txtParameter").Text = "10"
@@ -215,8 +228,7 @@ Public Class AlertsLabelsTests
             Dim link = Rows(server, "SELECT userid, email FROM tbl_AlertUserEmailLink WHERE Alert_ID = " & id).Rows.Cast(Of DataRow).Single()
             Assert.Equal("buyer", link("userid"))
             Assert.Equal("buyer@example.test", link("email"))
-            ' The listed item is saved again (the save adds rows, it clears none).
-            Assert.Equal(2, Rows(server, "SELECT ItemCode FROM tbl_AlertItem WHERE ItemCode = 'A100' AND Item_ID > 0 AND Alert_ID = " & id).Rows.Count)
+            Assert.Equal(1, Rows(server, "SELECT ItemCode FROM tbl_AlertItem WHERE ItemCode = 'A100' AND Item_ID > 0 AND Alert_ID = " & id).Rows.Count)
             ' Each layout's customization window opens centred on the screen.
             Ctl(Of Button)(frm, "cmdShowCustForm").PerformClick()
             Ctl(Of Button)(frm, "cmdShowCustFormDP").PerformClick()
@@ -224,6 +236,15 @@ Public Class AlertsLabelsTests
                 Assert.Equal(FormStartPosition.CenterScreen, Ctl(Of DevExpress.XtraLayout.LayoutControl)(frm, lyc).CustomizationForm.StartPosition)
                 Ctl(Of DevExpress.XtraLayout.LayoutControl)(frm, lyc).HideCustomizationForm()
             Next
+            ' The settings the Config button opens close from their own Close button.
+            Dim closed As Boolean
+            Answering(Sub() Ctl(Of Button)(frm, "cmdConfig").PerformClick(),
+                      onScreen:=Sub(cfg)
+                                    Ctl(Of Button)(cfg, "cmdClose").PerformClick()
+                                    closed = Not cfg.Visible
+                                    If Not closed Then cfg.DialogResult = DialogResult.Cancel
+                                End Sub)
+            Assert.True(closed)
             ' Saved, the module closes without asking.
             Assert.Empty(Answering(AddressOf frm.Close))
         End Using
@@ -462,7 +483,7 @@ Public Class AlertsLabelsTests
     Public Sub BlankMailServerIsRefusedAndSwitchedOffViewerListsNothing()
         Using session = ProgramSession.Start()
             Dim server = session.Server
-            Dim frm As New XtraFrmAlertConfiguration With {.FromScreen = "frmMenuWorkstationLoader"}
+            Dim frm As New XtraFrmAlertConfiguration With {.FromScreen = "XtraFrmAlertModule"}
             frm.Show()
             Ctl(Of DevExpress.XtraEditors.CheckEdit)(frm, "chkEnableAlertEmail").Checked = True
             Ctl(Of DevExpress.XtraEditors.CheckEdit)(frm, "chkEnableWorkstation").Checked = False
