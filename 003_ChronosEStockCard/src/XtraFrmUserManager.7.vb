@@ -20,8 +20,8 @@ Partial Public Class XtraFrmUserManager
 
                 UserPic.EditValue = Nothing
                 UserPic.Image = Nothing
-                ' Both the bound row and each matching row in the User table get IsDefault 0.
-                UserRowView.Item("IsDefault") = 0L
+                ' Both the bound row and each matching row in the User table get PictureID 0 (no picture).
+                UserRowView.Item("PictureID") = 0L
                 Dim UserSearch As String
                 UserSearch = String.Empty
                 If txtUserId.Text.Trim <> String.Empty Then
@@ -30,10 +30,10 @@ Partial Public Class XtraFrmUserManager
                 ' Single quotes are doubled so the user id stays one string literal in the Select
                 ' filter, so ab'c becomes 'ab''c'. A blank id matches only rows whose UserId is
                 ' empty.
-                Dim dset() As DataRow = GrantUser.Tables("User").Select("UserId  = '" & UserSearch.Replace("'", "''") & "'")
+                Dim dset() As DataRow = GrantUser.Tables(TABLE_USER).Select("UserId  = '" & UserSearch.Replace("'", "''") & "'")
                 If dset.Length > 0 Then
                     For Each DRR As DataRow In dset
-                        DRR.Item("IsDefault") = 0L
+                        DRR.Item("PictureID") = 0L
                     Next
                 End If
 

@@ -137,18 +137,19 @@ Public Class AdminTests
     End Sub
 
     ' J55: a group is given a privilege, a new user is put in it, and Save writes them; the new
-    ' user then logs in (as XtraFrmLogin does) and holds the privilege.
+    ' user then logs in at the login window (XtraFrmLogin.LoginToSystem: a wrong password is
+    ' refused) and holds the group's privilege, not the administrator's.
     <Fact>
     Public Sub NewUserLogsInWithTheGroupsPrivileges()
-        Using server As New SqlServerStandIn()
-            Dim db = Connect(server)
-            Sql(server, "INSERT INTO Privileges (Code, Name) VALUES ('STOCK_TAKE_NEW', 'New stock take')")
+        Using session = ProgramSession.Start()
+            session.Execute("INSERT INTO Privileges (Code, Name) VALUES ('STOCK_TAKE_NEW', 'New stock take')")
             Dim frm As XtraFrmUserManager = Nothing
             Using answers As New DialogAnswer(DialogResult.Yes), main = OpenUserManager(frm)
                 M(frm, "txtGroupName").Text = "Counters"
                 M(frm, "txtGroupDesc").Text = "Stock counters"
                 M(frm, "cmdAddGroup").PerformClick()
-                CType(M(frm, "GridViewGroup"), GridView).FocusedRowHandle = 0
+                Dim groups = CType(M(frm, "GridViewGroup"), GridView)
+                groups.FocusedRowHandle = Enumerable.Range(0, groups.RowCount).Single(Function(i) CStr(groups.GetRowCellValue(i, "GroupName")) = "Counters")
                 ' The privilege tree's node for the code, ticked (tvPrivileges_AfterCheck).
                 Run(frm, "AddRemovePrivileges", New TreeNode("New stock take") With {.Tag = "STOCK_TAKE_NEW"}, "Add")
                 ' Saved first: a membership is written as the group's privileges already saved.
@@ -160,11 +161,11 @@ Public Class AdminTests
                 M(frm, "txtUserRetypePassword").Text = "pw1"
                 M(frm, "txtRealName").Text = "Ann Smith"
                 M(frm, "cmdAddUser").PerformClick()
-                CType(M(frm, "GridViewUser"), GridView).FocusedRowHandle = 0
+                Dim users = CType(M(frm, "GridViewUser"), GridView)
+                users.FocusedRowHandle = Enumerable.Range(0, users.RowCount).Single(Function(i) CStr(users.GetRowCellValue(i, "userID")) = "ann")
                 M(frm, "XtraTabControlUserDetail").SelectedTabPage = M(frm, "XtraTabPageGroup")
                 Dim allGroups = M(frm, "lsAllGroup")
-                Assert.Equal("Counters", allGroups.Items(0).ToString())
-                allGroups.SelectedIndex = 0
+                allGroups.SelectedIndex = Enumerable.Range(0, allGroups.Items.Count).Single(Function(i) allGroups.Items(i).ToString() = "Counters")
                 M(frm, "cmdMoveRight").PerformClick()
                 M(frm, "cmdSave").PerformClick()
                 ' Closed, the main window lets it go; the link opens a new one.
@@ -175,13 +176,24 @@ Public Class AdminTests
                 Assert.True(Globals.g_MainForm.frmUserManager.Visible)
                 Globals.g_MainForm.frmUserManager.Close()
             End Using
+            Assert.Equal("Ann Smith", session.Scalar("SELECT RealName FROM [User] WHERE UserID = 'ann'"))
 
-            Dim login As New ClsUserManager(db)
-            Assert.False(login.VerifyUserName("ann", "wrong", 1))
-            Assert.True(login.VerifyUserName("ann", "pw1", 1))
-            login.ReadPrivileges(1)
-            Assert.True(login.IsPrivilegesCodeAllowed("STOCK_TAKE_NEW"))
-            Assert.Equal("Ann Smith", Sql(server, "SELECT RealName FROM [User] WHERE UserID = 'ann'").Rows(0)(0))
+            Globals.g_CurrentUserID = Nothing
+            Globals.g_CompanyID = 0
+            Using login As New XtraFrmLogin(), answers As New DialogAnswer(DialogResult.OK)
+                M(login, "cmbCompany").Text = ProgramSession.CompanyName
+                M(login, "txtUserID").Text = "ann"
+                M(login, "txtPassword").Text = "wrong"
+                login.LoginToSystem()
+                Assert.False(login.LoginOK)
+                Assert.Null(Globals.g_CurrentUserID)
+                M(login, "txtPassword").Text = "pw1"
+                login.LoginToSystem()
+                Assert.True(login.LoginOK)
+            End Using
+            Assert.Equal("ann", Globals.g_CurrentUser.UserID)
+            Assert.True(Globals.g_CurrentUser.IsPrivilegesCodeAllowed("STOCK_TAKE_NEW"))
+            Assert.False(Globals.g_CurrentUser.IsPrivilegesCodeAllowed("ADMIN"))
         End Using
     End Sub
 
@@ -220,7 +232,7 @@ Public Class AdminTests
     ' the old, and the user manager opened again shows the picture. A group removed goes with its
     ' privileges and members. Opened from the resource centre's User Manager node, in its tab: the
     ' tab's Close with the changes unsaved asks, and Yes saves them; the node then opens a new one.
-    ' Remove Picture stops at an IsDefault column the user rows lack (XtraFrmUserManager.7.vb:19).
+    ' Remove Picture then clears the picture, and the save keeps the user without one.
     <Fact>
     Public Sub ChangedPasswordAndRemovedGroupAreSaved()
         Using session = ProgramSession.Start()
@@ -258,9 +270,12 @@ Public Class AdminTests
                 Assert.True(main.frmUserManager.Visible)
                 CType(M(main.frmUserManager, "GridViewUser"), GridView).FocusedRowHandle = 0
                 Assert.NotNull(M(main.frmUserManager, "UserPic").Image)
-                Assert.Contains("IsDefault", Assert.Throws(Of ArgumentException)(Sub() M(main.frmUserManager, "cmdRemovePic").PerformClick()).Message)
+                Assert.NotEqual(0L, CLng(session.Scalar("SELECT PictureID FROM [User] WHERE UserID = @p0", ProgramSession.UserID)))
+                M(main.frmUserManager, "cmdRemovePic").PerformClick()
+                Assert.Null(M(main.frmUserManager, "UserPic").Image)
+                M(main.frmUserManager, "cmdSave").PerformClick()
             End Using
-            Assert.NotEqual(0L, CLng(session.Scalar("SELECT PictureID FROM [User] WHERE UserID = @p0", ProgramSession.UserID)))
+            Assert.Equal(0L, CLng(session.Scalar("SELECT PictureID FROM [User] WHERE UserID = @p0", ProgramSession.UserID)))
             Dim login As New ClsUserManager(session.Db)
             Assert.False(login.VerifyUserName(ProgramSession.UserID, ProgramSession.Password, Globals.g_CompanyID))
             Assert.True(login.VerifyUserName(ProgramSession.UserID, "new-pw", Globals.g_CompanyID))
