@@ -409,6 +409,17 @@ Public Class ReportJobsTests
             Invoke(selector, "InitializeDocSelector", selector, EventArgs.Empty)
             Press(selector, "Ok")
             Assert.Equal(1, selector.GetDocID())
+
+            ' The preview given that choice asks for the type's default layout, which stops at the
+            ' look-up of the document type's id: Common.GetIDValue has no case for it (frmStockCardNew),
+            ' before LookupDefaultDoc's blank SQL (Common.11.vb:117).
+            s.OnDialog = Function(f)
+                             If Not TypeOf f Is XtraFrmDocSelector Then Return False
+                             Press(f, "Ok")
+                             Return True
+                         End Function
+            Dim halt = Assert.Throws(Of InvalidOperationException)(Function() New clsPreviewSetting().PrintPrevieweStockCardReport(clsPreviewSetting.ReportTypeEnum.PurchasePayment, "7", s.Main.LookAndFeel))
+            Assert.Contains("Common.GetIDValue", halt.StackTrace)
         End Using
     End Sub
 
