@@ -427,6 +427,12 @@ Public Class SalesTests
             Assert.Equal(70.0, CDbl(rows.Rows(1)(1)))
             Assert.Equal(1, CInt(s.Rows("SELECT EN FROM tblSy_RunningNumber WHERE ModuleID = '019'").Rows(0)(0)))
             Assert.Empty(s.Messages) ' each posting commits the transaction it begins
+            ' A repost (the invoice, return and receive payment saves pass RePOST) reads the earlier
+            ' amounts through tblNewSalesOrder, which nothing writes (Chronos.BaseClass.vb:137).
+            Using conn As New SqlClient.SqlConnection(s.Program.Server.ConnectionString())
+                Assert.False(SalesComm.AddCustomerStatement(conn, "C1", 100, 0, 0, "SI-1", "Invoice", True, True))
+            End Using
+            Assert.Contains("tblNewSalesOrder", s.Messages.Single())
         End Using
     End Sub
 
@@ -650,8 +656,9 @@ Public Class SalesTests
 
     ' J33: the invoice tab's Confirm and Void take the open invoice (intRevNo, strTxnNo: the ones its
     ' save fills) and pass the type their class handles ("Invoicing"). Confirm, past its open check,
-    ' stamps the revision confirmed and posts the customer statement; Void marks the revision's
-    ' rows deleted in the transaction it now begins.
+    ' stamps the revision confirmed and posts the customer statement; Print previews it; Convert To
+    ' stops at a stripped table name; Void marks the revision's rows deleted in the transaction it
+    ' now begins.
     <Fact>
     Public Sub InvoiceIsConfirmedAndVoidedFromItsTab()
         Using s As New Session()
@@ -668,6 +675,30 @@ Public Class SalesTests
                 Assert.Equal({"Msg_COM_CONFIRM_OKAY"}, s.Messages)
                 Assert.False(IsDBNull(s.Rows("SELECT Confirmed_On FROM tblInvoiceTxn WHERE Rev_TXN_NO = 5").Rows(0)(0)))
                 Assert.Equal(1, CInt(s.Rows("SELECT COUNT(*) FROM tblCusterStatement").Rows(0)(0)))
+                s.Messages.Clear()
+                ' Print previews the confirmed invoice with the chosen template and the company heading.
+                Dim layout As New IO.MemoryStream
+                Call New XtraRptInvoiceNo().SaveLayout(layout)
+                s.Program.Execute("INSERT INTO report (document, type, layout) VALUES ('Inv', 'Invoice', @p0)", layout.ToArray())
+                Dim shown As New List(Of String)
+                s.OnDialog = Function(f)
+                                 shown.Add(f.GetType().Name & ": " & String.Join("|", Descendants(f).Select(Function(c) c.Text)))
+                                 If TypeOf f Is XtraFrmDocSelector Then
+                                     Descendants(f).OfType(Of RadioButton).Single(Function(r) r.Text = "Inv").Checked = True
+                                     Click(Descendants(f).OfType(Of Button).Single(Function(r) r.Text = "Ok"))
+                                 Else
+                                     f.DialogResult = DialogResult.Cancel
+                                 End If
+                                 Return True
+                             End Function
+                Click(screen.Controls.Find("cmdPrint", True).Single())
+                Assert.Equal(2, shown.Count)
+                Assert.Contains("Invoice", shown(1))
+                Assert.Contains(ProgramSession.CompanyName, shown(1))
+                ' Convert To's delivery order asks the picking's remaining lines of a table named by the
+                ' stripped resource DB_TABLE_SALESINVOICE (clsNewSalesPicking.vb:244) and finds none.
+                screen.GetType().GetMethod("ConvertToMenu_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {New ToolStripMenuItem With {.Tag = "Delivery Order"}, EventArgs.Empty})
+                Assert.Equal({"Msg_SI_ALLOCATED_ALL_INVOICE"}, s.Messages)
                 s.Messages.Clear()
                 Click(screen.Controls.Find("cmdVoid", True).Single())
                 Assert.Equal({"Msg_COM_SO_VOID", "Msg_COM_VOID_OKAY"}, s.Messages)
