@@ -765,7 +765,8 @@ Public Class SalesTests
     ' J36: the cash sale tab opens from the sales tree; its save writes the header, revision and line,
     ' then stops where each line's last price for the customer is looked up with hidden SQL
     ' (clsNewSalesOrder.9.vb:154, Decode(2601208), via clsNewCashSalesOrder.vb:1746): the whole save
-    ' rolls back.
+    ' rolls back. The tab's Save & Confirm of an open sale posts its customer statement first (each
+    ' posting now commits the transaction it begins), then its save asks for the currency.
     <Fact>
     Public Sub CashSaleStopsAtTheHiddenLastPriceQuery()
         Using s As New Session()
@@ -789,6 +790,19 @@ Public Class SalesTests
                 Assert.False(c.Save())
                 Assert.Contains("2601208", s.Unsupported())
                 Assert.Equal(0, CInt(s.Rows("SELECT COUNT(*) FROM IN_TXN_MASTER_CASHSALES").Rows(0)(0)))
+                s.Exec("INSERT INTO CustomerInfo (strCustCode, strCustName, intCompanyID) VALUES ('C1', 'Customer One', " & s.Co & ")")
+                Dim screen = s.Main.CtrlFrmCashSales
+                ' (the customer pick, raised last, stops at "Customer Telephone 2", XtraFrmCashSalesOrder.4.vb:28)
+                For Each fld In {"txtStatus:Open", "txtNetAmount:20", "txtTxnNo:CS-1", "glkCustomer:C1"}
+                    Try
+                        CType(screen.Controls.Find(fld.Split(":"c)(0), True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = fld.Split(":"c)(1)
+                    Catch ex As ArgumentException
+                    End Try
+                Next
+                s.Messages.Clear()
+                Click(screen.Controls.Find("cmdSaveConfirm", True).Single())
+                Assert.Equal({"Msg_ENTER_CURRENCY"}, s.Messages)
+                Assert.Equal("CS-1", CStr(s.Rows("SELECT RefNo FROM tblCusterStatement").Rows(0)(0)))
             Finally
                 Dump(s)
             End Try
