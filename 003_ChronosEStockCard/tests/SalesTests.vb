@@ -657,7 +657,7 @@ Public Class SalesTests
     ' J33: the invoice tab's Confirm and Void take the open invoice (intRevNo, strTxnNo: the ones its
     ' save fills) and pass the type their class handles ("Invoicing"). Confirm, past its open check,
     ' stamps the revision confirmed and posts the customer statement; Print previews it; Convert To
-    ' stops at a stripped table name; Void marks the revision's rows deleted in the transaction it
+    ' stops at a placeholder table name; Void marks the revision's rows deleted in the transaction it
     ' now begins.
     <Fact>
     Public Sub InvoiceIsConfirmedAndVoidedFromItsTab()
@@ -696,7 +696,8 @@ Public Class SalesTests
                 Assert.Contains("Invoice", shown(1))
                 Assert.Contains(ProgramSession.CompanyName, shown(1))
                 ' Convert To's delivery order asks the picking's remaining lines of a table named by the
-                ' stripped resource DB_TABLE_SALESINVOICE (clsNewSalesPicking.vb:244) and finds none.
+                ' resource DB_TABLE_SALESINVOICE, which holds its own name, and would count them with SQL
+                ' no server runs (clsNewSalesPicking.vb:244-256): it finds none.
                 screen.GetType().GetMethod("ConvertToMenu_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {New ToolStripMenuItem With {.Tag = "Delivery Order"}, EventArgs.Empty})
                 Assert.Equal({"Msg_SI_ALLOCATED_ALL_INVOICE"}, s.Messages)
                 s.Messages.Clear()
