@@ -162,11 +162,11 @@ Public Class PurchaseComm
             sqlCmd.CommandTimeout = 3600
 
             'lock 
-            sqlCmd.CommandText = "Select Supp_Code from Supp_Statement_Lock with (UPDLOCK,ROWLOCK)"
+            sqlCmd.CommandText = "BEGIN TRAN Select Supp_Code from Supp_Statement_Lock with (UPDLOCK,ROWLOCK)"
             sqlCmd.ExecuteNonQuery()
 
             suppstmid = 0
-            sqlCmd.CommandText = "Select Supp_Statement_Key from Supplier_Statement where Supp_Code='" & ToSQL(SuppCode).ToString.ToUpper.Trim & "' and CompanyID=" & CompanyId & ""
+            sqlCmd.CommandText = "Select Supp_Statement_Key from Supplier_Statement where Supp_Code=" & ToSQL(SuppCode).ToString.ToUpper.Trim & " and CompanyID=" & CompanyId & ""
 
             suppstmid = Common.GetInteger(sqlCmd.ExecuteScalar)
             ChangeTo = String.Empty
@@ -274,9 +274,8 @@ Public Class PurchaseComm
             End If
 
             AddSupplierStatement = True
-            ' Commit and the rollbacks are sent as plain SQL, so the caller must already have
-            ' begun a transaction on conn; without one SQL Server raises an error, which the
-            ' catch turns into a message and a False result.
+            ' Commit and the rollbacks are sent as plain SQL and end the transaction begun with
+            ' the lock select above.
             sqlCmd.CommandText = "Commit Transaction"
             sqlCmd.ExecuteNonQuery()
 

@@ -201,6 +201,7 @@ Public Class PurchasingJobsTests
     ' stops at the open check (clsNewPurchasePayment.vb:285), which counts the revision's rows (it read
     ' PurchasePaytNo, the save writes PurchasePaytRevisionNo) whose status is 'Closed' (a saved payment
     ' is 'Active', and nothing writes 'Closed'): its blank message shows and the payment stays as saved.
+    ' Saved again once confirmed, it reposts the supplier's statement (PurchaseComm.AddSupplierStatement).
     <Fact>
     Public Sub SupplierPaymentOfABillIsSavedWithItsBillLine()
         Dim failures As New List(Of Exception)
@@ -234,6 +235,21 @@ Public Class PurchasingJobsTests
             Click(screen, "cmdConfirm_Click")
             Assert.StartsWith("|", boxes.Texts.Single())
             Assert.Equal("Active", CStr(session.Scalar("SELECT RecordStatus FROM tblPurchasePayTxn_Revision_Master WHERE PurchasePaytRevisionNo = @p0", rev)))
+
+            ' a confirmed payment saved again reposts its statement entry: the supplier's balance of 100,
+            ' its earlier debit of 4 under this payment taken off, then the payment's 10 credited
+            session.Execute("INSERT INTO Supplier_Statement (Supp_Code, CompanyID, Supp_Debit, Supp_Credit, Supp_Balance, Supp_Reference) VALUES ('S1', @p0, 4, 0, 100, @p1)", Globals.g_CompanyID, pay.MasterRow.strTxnNo)
+            For Each field In {({"txtStatus", "CONFIRMED"}), ({"glkSupplier", "S1"}), ({"txtPayAmount", 10}), ({"txtPayAmt", 10}), ({"txtTxnNo", pay.MasterRow.strTxnNo})}
+                Dim box = CType(GetType(XtraFrmPurchasePayment).GetProperty(CStr(field(0)), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DevExpress.XtraEditors.BaseEdit)
+                Record.Exception(Sub() box.EditValue = field(1)) ' the supplier's pick stops at its blank lookup SQL (Common.11.vb:262)
+            Next
+            session.Db.CloseDB() ' which leaves the program's connection open
+            boxes.Texts.Clear()
+            Click(screen, "cmdSave_Click")
+            Assert.Equal(106.0, CDbl(session.Scalar("SELECT Supp_Balance FROM Supplier_Statement WHERE Supp_Code = 'S1'")))
+            Assert.Equal(10.0, CDbl(session.Scalar("SELECT Supp_Credit FROM Supplier_Statement WHERE Supp_Code = 'S1'")))
+            ' the save then asks for the bills to pay, which the supplier's pick lists (it stopped above)
+            Assert.StartsWith("Msg_Purchase_NoBill|", boxes.Texts.Single())
         End Using
         RemoveHandler Application.ThreadException, recordFailure
     End Sub

@@ -670,3 +670,28 @@ GO
 CREATE VIEW eStockCard_GRN_rev AS
     SELECT strTxnNo AS txnno, intRevTxnNo AS RevTxnNo, strStatus AS status, intCompanyID AS CompanyID FROM m_GoodsReceivingRev;
 GO
+
+-- ---------------------------------------------------------------- supplier statement (PurchaseComm.AddSupplierStatement)
+-- The row its lock select holds (UPDLOCK) while a posting runs; nothing writes it.
+CREATE TABLE Supp_Statement_Lock (
+    Supp_Code nvarchar(50) NULL
+);
+GO
+
+-- A supplier's statement: the last posting (debit or credit, reference, description) and the
+-- running balance, updated in place by each posting of the bill, payment and goods return.
+CREATE TABLE Supplier_Statement (
+    Supp_Statement_Key int IDENTITY(1,1) PRIMARY KEY,
+    Supp_Code nvarchar(50) NULL,
+    CompanyID int NULL,
+    Supp_Debit decimal(18, 2) NULL,
+    Supp_Credit decimal(18, 2) NULL,
+    Supp_Balance decimal(18, 2) NULL,
+    Supp_DebitTemp decimal(18, 2) NULL,
+    Supp_CreditTemp decimal(18, 2) NULL,
+    Supp_Reference nvarchar(50) NULL,
+    Supp_TxnDescription nvarchar(50) NULL,
+    Supp_User_Who nvarchar(50) NULL,
+    Supp_TS datetime NULL
+);
+GO
