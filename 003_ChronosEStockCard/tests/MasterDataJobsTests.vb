@@ -535,6 +535,55 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
+    ' J10: the item search (XtraFrmSearchItem, here from the OUT screen's advanced search) lists the
+    ' items clsItemMaster writes (T_Item; not a voided one) and hands the picked one back. Its inventory
+    ' filter reads the item type's group (T_ItemType, T_ItemTypeGroup code INV), which no screen writes:
+    ' until a row gives the item's type a group, it lists nothing. The group/category search puts AND
+    ' before a clause that starts with AND, or is empty (Common.14.vb:239-253), and throws.
+    <Fact>
+    Public Sub ItemSearchListsTheItemsAndHandsThePickOn()
+        Using session = ProgramSession.Start()
+            LogIn(session)
+            session.Execute("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, StrItemType, intCompanyID, bVoid) VALUES ('A100', 'Bolt', 'MERCHANDISE', @p0, 0), ('A200', 'Nut', 'MERCHANDISE', @p0, 1)", Globals.g_CompanyID)
+            session.Execute("INSERT INTO tblItemGroup (strCode, strDesc, intStatusID, intCompanyID) VALUES ('HW', 'Hardware', 1, @p0)", Globals.g_CompanyID)
+            Dim adv As New XtraFrmAdvancedSearch With {.TableMode = "SHOWMODE", .m_AdvancedSearchResult = New AdvancedSearchResult}
+            Dim listed As New List(Of String)
+            Dim groups As String = Nothing
+            Dim faults As New List(Of Exception)
+            Dim search = Function() As List(Of String)
+                             Dim said As New List(Of String)
+                             listed.Clear()
+                             WhileModal(Sub() adv.GetType().GetMethod("txtItemCode_ButtonClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(adv, {adv, Nothing}),
+                                        Sub(frm)
+                                            If Not TypeOf frm Is XtraFrmSearchItem Then Exit Sub
+                                            groups = String.Join("|", Member(Of CheckedListBox)(frm, "chkListGroup").Items.Cast(Of Object))
+                                            Member(Of Control)(frm, "txtKeyword").Text = "A"
+                                            frm.GetType().GetMethod("txtKeyword_KeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm, {frm, New KeyPressEventArgs(ChrW(13))})
+                                            listed.AddRange(Member(Of CheckedListBox)(frm, "chklistItemCode").Items.Cast(Of Object).Select(Function(o) o.ToString))
+                                            Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdAccept").PerformClick()
+                                            If frm.Visible Then
+                                                Member(Of RadioButton)(frm, "radAdvSearch").Checked = True
+                                                Try
+                                                    Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdSearch").PerformClick()
+                                                Catch ex As Exception
+                                                    faults.Add(ex)
+                                                End Try
+                                                frm.Close()
+                                            End If
+                                        End Sub, said)
+                             Return said
+                         End Function
+            Assert.Equal({"XtraFrmSearchItem", "msg_0012"}, search().ToArray())
+            Assert.Equal({"[All]|HW | Hardware", ""}, {groups, String.Join("|", listed)})
+            Assert.Contains("Incorrect syntax near 'AND'", Assert.IsType(Of SqlClient.SqlException)(faults.Single().GetBaseException()).Message)
+            session.Execute("INSERT INTO T_ItemType (ItemTypeID, GroupID) VALUES ('MERCHANDISE', 1)")
+            session.Execute("INSERT INTO T_ItemTypeGroup (GroupID, Code) VALUES (1, 'INV')")
+            search()
+            Assert.Equal({"[All]", "A100 | Bolt"}, listed.ToArray())
+            Assert.Equal({"A100", "A100"}, {Member(Of Control)(adv, "txtItemCode").Text, adv.m_AdvancedSearchResult.m_strDisplayItemCodeFilter.ToString})
+        End Using
+    End Sub
+
     ' J16: the locations' navigation link shows the maintenance screen, whose Load reads the locations
     ' clsLocation writes (tblLocation) and relates them to a parent-child copy (dsParentChild) that no
     ' line fills, by a locParentID no list has (XtraFrmLocationMaintenance.3.vb:158): the screen stops there.

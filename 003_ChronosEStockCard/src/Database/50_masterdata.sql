@@ -381,14 +381,18 @@ CREATE TABLE tblItemGroup (
     -- the general editor's Modify, Copy and Reuse (XtraFrmGeneralEditor.5.vb:45, .3.vb:462)
     Code AS (strCode),
     [Desc] AS (strDesc),
-    [Item Group ID] AS (intItemGroupID)
+    [Item Group ID] AS (intItemGroupID),
+    -- the item search's group list (XtraFrmSearchItem.LoadItemGroup: Code and Name)
+    Name AS (strDesc)
 );
 GO
 
 -- Item categories: the v3 table of 40_migration.sql under the names the category list and look-ups
--- (Common.LookupItemCategory, GlobalVariable.tbItemCategory) and the item screen's category box read.
+-- (Common.LookupItemCategory, GlobalVariable.tbItemCategory), the item screen's category box and the
+-- item search read.
 CREATE VIEW tblItemCategory AS
-SELECT id, code, company_id, code AS item_category_code, id AS xCatID, code AS xCode, code AS xCatName
+SELECT id, code, company_id, code AS item_category_code, id AS xCatID, code AS xCode, code AS xCatName,
+    code AS Name
 FROM item_category;
 GO
 
@@ -955,6 +959,37 @@ SELECT strItemCode AS Item_Code, intCompanyID AS Company_Code, 'True' AS Normal_
     strItemCode AS ItemCode, intCompanyID AS CompanyID, 1 AS IsActive
 FROM ITEM_MASTER_INFO
 WHERE bVoid IS NULL OR bVoid = 0;
+GO
+
+-- The items as the item search reads them (Common.LookupItembyKeyword, LookupItembyGroupAndCategory;
+-- XtraFrmSearchItem lists Code and Name): the ones clsItemMaster writes, TypeID being the item's type
+-- as the item screen writes it (StrItemType: MERCHANDISE, SERVICE, CHARGES).
+CREATE VIEW T_Item AS
+SELECT intCompanyID AS CompanyID, strItemCode AS ItemCode, strItemDesc AS ItemDescription, StrItemType AS TypeID,
+    strItemCode AS Code, strItemDesc AS Name
+FROM ITEM_MASTER_INFO
+WHERE bVoid IS NULL OR bVoid = 0;
+GO
+
+CREATE VIEW TSRItem AS
+SELECT intCompanyID AS CompanyID, strItemCategory AS CategoryCode, strItemGroup AS GroupCode,
+    strItemCode AS Code, strItemDesc AS Name
+FROM ITEM_MASTER_INFO
+WHERE bVoid IS NULL OR bVoid = 0;
+GO
+
+-- The item types and their groups (Code INV, NI, SI) the item search filters on: no screen writes
+-- them, and an item's type is kept as text (StrItemType above), not in a group.
+CREATE TABLE T_ItemType (
+    ItemTypeID nvarchar(255) NULL,
+    GroupID int NULL
+);
+GO
+
+CREATE TABLE T_ItemTypeGroup (
+    GroupID int NULL,
+    Code nvarchar(50) NULL
+);
 GO
 
 -- The locations as the location screen lists them (Common.LookupLocation, LookupLocationFixedItem):
