@@ -85,6 +85,27 @@ Public Class SalesTests
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
     End Sub
 
+    ''' <summary>Presses the screen's Print with a template of the report's layout stored under the name given, choosing it
+    ''' in the template choice and cancelling the preview; returns each window shown (its type and texts).</summary>
+    Private Shared Function PrintWith(s As Session, screen As Control, document As String, type As String, report As DevExpress.XtraReports.UI.XtraReport) As List(Of String)
+        Dim layout As New IO.MemoryStream
+        report.SaveLayout(layout)
+        s.Program.Execute("INSERT INTO report (document, type, layout) VALUES (@p0, @p1, @p2)", document, type, layout.ToArray())
+        Dim shown As New List(Of String)
+        s.OnDialog = Function(f)
+                         shown.Add(f.GetType().Name & ": " & String.Join("|", Descendants(f).Select(Function(c) c.Text)))
+                         If TypeOf f Is XtraFrmDocSelector Then
+                             Descendants(f).OfType(Of RadioButton).Single(Function(r) r.Text = document).Checked = True
+                             Click(Descendants(f).OfType(Of Button).Single(Function(r) r.Text = "Ok"))
+                         Else
+                             f.DialogResult = DialogResult.Cancel
+                         End If
+                         Return True
+                     End Function
+        Click(screen.Controls.Find("cmdPrint", True).Single())
+        Return shown
+    End Function
+
     Private Shared Sub Dump(s As Session)
         Console.WriteLine(String.Join(vbLf, s.Messages))
         Console.WriteLine(s.Unsupported())
@@ -296,21 +317,7 @@ Public Class SalesTests
                 ' company heading (its lines: GetTableForReportPreview asks the quotation's class for type
                 ' QT, which its queries do not take: documents).
                 s.Exec("INSERT INTO report (document, type, layout) VALUES ('Plain', 'SalesQuotation', NULL)")
-                Dim layout As New IO.MemoryStream
-                Call New XtraRptSalesQuotation().SaveLayout(layout)
-                s.Program.Execute("INSERT INTO report (document, type, layout) VALUES ('Quote', 'SalesQuotation', @p0)", layout.ToArray())
-                Dim shown As New List(Of String)
-                s.OnDialog = Function(f)
-                                 shown.Add(f.GetType().Name & ": " & String.Join("|", Descendants(f).Select(Function(c) c.Text)))
-                                 If TypeOf f Is XtraFrmDocSelector Then
-                                     Descendants(f).OfType(Of RadioButton).Single(Function(r) r.Text = "Quote").Checked = True
-                                     Click(Descendants(f).OfType(Of Button).Single(Function(r) r.Text = "Ok"))
-                                 Else
-                                     f.DialogResult = DialogResult.Cancel
-                                 End If
-                                 Return True
-                             End Function
-                Click(screen.Controls.Find("cmdPrint", True).Single())
+                Dim shown = PrintWith(s, screen, "Quote", "SalesQuotation", New XtraRptSalesQuotation())
                 Assert.Equal(2, shown.Count)
                 Assert.StartsWith("XtraFrmDocSelector", shown(0))
                 Assert.Contains("Sales Quotation", shown(1))
@@ -677,21 +684,7 @@ Public Class SalesTests
                 Assert.Equal(1, CInt(s.Rows("SELECT COUNT(*) FROM tblCusterStatement").Rows(0)(0)))
                 s.Messages.Clear()
                 ' Print previews the confirmed invoice with the chosen template and the company heading.
-                Dim layout As New IO.MemoryStream
-                Call New XtraRptInvoiceNo().SaveLayout(layout)
-                s.Program.Execute("INSERT INTO report (document, type, layout) VALUES ('Inv', 'Invoice', @p0)", layout.ToArray())
-                Dim shown As New List(Of String)
-                s.OnDialog = Function(f)
-                                 shown.Add(f.GetType().Name & ": " & String.Join("|", Descendants(f).Select(Function(c) c.Text)))
-                                 If TypeOf f Is XtraFrmDocSelector Then
-                                     Descendants(f).OfType(Of RadioButton).Single(Function(r) r.Text = "Inv").Checked = True
-                                     Click(Descendants(f).OfType(Of Button).Single(Function(r) r.Text = "Ok"))
-                                 Else
-                                     f.DialogResult = DialogResult.Cancel
-                                 End If
-                                 Return True
-                             End Function
-                Click(screen.Controls.Find("cmdPrint", True).Single())
+                Dim shown = PrintWith(s, screen, "Inv", "Invoice", New XtraRptInvoiceNo())
                 Assert.Equal(2, shown.Count)
                 Assert.Contains("Invoice", shown(1))
                 Assert.Contains(ProgramSession.CompanyName, shown(1))
