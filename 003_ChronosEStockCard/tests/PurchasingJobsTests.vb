@@ -183,9 +183,13 @@ Public Class PurchasingJobsTests
     End Sub
 
     ' J40: a supplier bill made from the order, saved as the bill screen's save builds it: numbered,
-    ' its header revision with the amounts and its line for the supplier's invoice.
+    ' its header revision with the amounts and its line for the supplier's invoice. Saved again from
+    ' its tab once confirmed, it reposts the supplier's statement.
     <Fact>
     Public Sub SupplierBillFromAnOrderIsSavedWithItsInvoiceLine()
+        Dim failures As New List(Of Exception)
+        Dim recordFailure As Threading.ThreadExceptionEventHandler = Sub(o, ev) failures.Add(ev.Exception)
+        AddHandler Application.ThreadException, recordFailure
         Using session = ProgramSession.Start(), boxes As New MessageBoxes
             Dim po = SavedOrder(session.Db)
             Dim bill = SavedBill(session.Db, po)
@@ -193,7 +197,29 @@ Public Class PurchasingJobsTests
             Assert.Equal(rev, CInt(session.Scalar("SELECT RevTxnNo FROM PurchaseBill WHERE TxnNo = @p0", bill.MasterRow.strTxnNo)))
             Assert.Equal(10.0, CDbl(session.Scalar("SELECT NetAmount FROM PurchaseBillRev WHERE RevTxnNo = @p0", rev)))
             Assert.Equal("INV-9", CStr(session.Scalar("SELECT SuppInvoice FROM PurchaseBillRevRel WHERE RevTxnNo = @p0", rev)))
+
+            ' the bill tab's Save on a confirmed bill reposts its statement entry (PurchaseComm.AddSupplierStatement):
+            ' the supplier's balance of 100 takes the bill's 10 as a credit
+            Dim main = MainWindow()
+            main.CallPurchaseModuleScreen(New XtraUserCtrlPurchaseMenu().Controls.Find("cmdPurchaseBill", True)(0).Text)
+            Application.DoEvents()
+            Dim screen = main.CtrlFrmPurchaseBill
+            session.Execute("INSERT INTO Supplier_Statement (Supp_Code, CompanyID, Supp_Debit, Supp_Credit, Supp_Balance, Supp_Reference) VALUES ('S1', @p0, 0, 0, 100, @p1)", Globals.g_CompanyID, bill.MasterRow.strTxnNo)
+            SetMember(screen, "m_RevTxnNo", rev)
+            For Each field In {({"txtStatus", clsPurchaseBill.PurchaseBillStatus.Completed}), ({"glkSupplier", "S1"}), ({"txtBillAmount", 10}), ({"txtTxnNo", bill.MasterRow.strTxnNo})}
+                Dim box = CType(GetType(XtraFrmPurchaseBill).GetProperty(CStr(field(0)), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DevExpress.XtraEditors.BaseEdit)
+                Record.Exception(Sub() box.EditValue = field(1))
+            Next
+            session.Db.CloseDB()
+            boxes.Answer = DialogResult.Yes ' the bill's 10 against nothing paid yet asks whether to go on
+            Click(screen, "cmdSave_Click")
+            Assert.Equal(110.0, CDbl(session.Scalar("SELECT Supp_Balance FROM Supplier_Statement WHERE Supp_Code = 'S1'")))
+            Assert.Equal(10.0, CDbl(session.Scalar("SELECT Supp_Credit FROM Supplier_Statement WHERE Supp_Code = 'S1'")))
+            ' the save then stops at the currency the tab's load would list (it stops at the unit tables first)
+            Assert.Equal({"ALERT_NEGATIVE_SUPPLIER_STMT_EQUAL", "Msg_ENTER_CURRENCY"}, boxes.Texts.Select(Function(t) t.Split("|"c)(0)))
+            screen.FindForm().Dispose()
         End Using
+        RemoveHandler Application.ThreadException, recordFailure
     End Sub
 
     ' J41: a supplier payment of the bill, saved as the payment screen's save builds it: numbered, its
