@@ -27,6 +27,7 @@ Public NotInheritable Class glb
     Private Shared m_DataDirectory As String
     Private Shared m_AutoBackupPlan As String
     Private Shared m_StartTime As Object
+    Private Shared m_StartTimeRead As Boolean
 
     ''' <summary>Folder the backups go to.</summary>
     Public Shared Property INI_DB_DATA_DIRECTORY As String
@@ -53,11 +54,12 @@ Public NotInheritable Class glb
     ''' <summary>Time of day the plan starts (the data task's gInitTime); Nothing when none is stored.</summary>
     Public Shared Property INI_DB_START_TIME As Object
         Get
-            If m_StartTime Is Nothing Then ReadStoredPlan()
+            If Not m_StartTimeRead Then ReadStoredPlan()
             Return m_StartTime
         End Get
         Set(ByVal value As Object)
             m_StartTime = value
+            m_StartTimeRead = True
         End Set
     End Property
 
@@ -89,7 +91,8 @@ Public NotInheritable Class glb
         End Try
         If m_DataDirectory Is Nothing Then m_DataDirectory = directory
         If m_AutoBackupPlan Is Nothing Then m_AutoBackupPlan = plan
-        If m_StartTime Is Nothing Then m_StartTime = startTime
+        If Not m_StartTimeRead Then m_StartTime = startTime
+        m_StartTimeRead = True
     End Sub
 
 End Class

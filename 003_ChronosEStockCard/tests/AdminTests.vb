@@ -455,6 +455,7 @@ Public Class AdminTests
                 For Each kept In {"m_DataDirectory", "m_AutoBackupPlan", "m_StartTime"}
                     GetType(glb).GetField(kept, BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Nothing)
                 Next
+                GetType(glb).GetField("m_StartTimeRead", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, False)
                 Using again As New XtraFrmDataTask
                     again.Show()
                     M(M(again, "taskStep1"), "RGtaskSelect").EditValue = "BackupPlan"
