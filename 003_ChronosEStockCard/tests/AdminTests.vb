@@ -1,3 +1,4 @@
+Imports System.Collections
 Imports System.Collections.Generic
 Imports System.Data
 Imports System.Data.SqlClient
@@ -282,6 +283,45 @@ Public Class AdminTests
             Assert.Equal(0, session.Scalar("SELECT COUNT(*) FROM UserGroup WHERE GroupName = 'Counters'"))
             Assert.Equal(0, session.Scalar("SELECT COUNT(*) FROM GroupPrivilege WHERE GroupName = 'Counters'"))
             Assert.Equal(0, session.Scalar("SELECT COUNT(*) FROM VerifyGroupForUser WHERE GroupName = 'Counters'"))
+        End Using
+    End Sub
+
+    ' J55: the group's Members page puts a user into the group, and Save gives the user the group's
+    ' privileges; the administrator can't be taken out of the Administrator group (the user
+    ' manager's own check against the default user; the test host's Mono user.config keeps that
+    ' setting blank, so it is read at its shipped default).
+    <Fact>
+    Public Sub GroupsMembersPageAddsAUserAndTheAdministratorStaysInItsGroup()
+        Using session = ProgramSession.Start()
+            session.Execute("INSERT INTO Privileges (Code, Name) VALUES ('STOCK_TAKE_NEW', 'New stock take')")
+            session.Execute("INSERT INTO UserGroup (GroupName, GroupDesc, CompanyID) VALUES ('Counters', 'c', @p0)", Globals.g_CompanyID)
+            session.Execute("INSERT INTO GroupPrivilege (CompanyID, OwnerCompanyID, GroupName, PrivilegesCode) VALUES (@p0, @p0, 'Counters', 'STOCK_TAKE_NEW')", Globals.g_CompanyID)
+            session.Execute("INSERT INTO [User] (UserID, UserName, UserPasswd, RealName, CompanyID) VALUES ('bob', 'bob', 'pw', 'Bob', @p0)", Globals.g_CompanyID)
+            Dim settings = ProgramSettings()
+            settings("default_user") = settings.Properties("default_user").DefaultValue
+            Dim frm As XtraFrmUserManager = Nothing
+            Using answers As New DialogAnswer(DialogResult.OK), main = OpenUserManager(frm)
+                CType(M(frm, "GridViewUser"), GridView).FocusedRowHandle = 0
+                M(frm, "XtraTabControlUserDetail").SelectedTabPage = M(frm, "XtraTabPageGroup")
+                Dim userGroups = M(frm, "lsSelectedGroup")
+                userGroups.SelectedIndex = 0
+                M(frm, "cmdMoveLeft").PerformClick()
+                Assert.Equal({Resource("Msg_Title_ERR") & "|OK"}, answers.Shown)
+                Assert.Equal("Administrator", CStr(Assert.Single(CType(userGroups.Items, IEnumerable).Cast(Of Object)())))
+
+                M(frm, "XtraTabControl").SelectedTabPage = M(frm, "XtraTabPageMainGroup")
+                M(frm, "XtraTabControlGroup").SelectedTabPage = M(frm, "XtraTabPageGroupMember")
+                Dim groups = CType(M(frm, "GridViewGroup"), GridView)
+                groups.FocusedRowHandle = Enumerable.Range(0, groups.RowCount).Single(Function(i) CStr(groups.GetRowCellValue(i, "GroupName")) = "Counters")
+                Dim allUsers = M(frm, "LsAlluser")
+                allUsers.SelectedItem = "bob"
+                M(frm, "cmdGrpMoveRight").PerformClick()
+                Assert.Equal("bob", CStr(Assert.Single(CType(M(frm, "LsSelectedUser").Items, IEnumerable).Cast(Of Object)())))
+                M(frm, "cmdSave").PerformClick()
+                frm.Close()
+            End Using
+            Assert.Equal("STOCK_TAKE_NEW", session.Scalar("SELECT Code FROM VerifyGroupForUser WHERE UserID = 'bob' AND GroupName = 'Counters'"))
+            Assert.NotEqual(0, session.Scalar("SELECT COUNT(*) FROM VerifyGroupForUser WHERE UserID = @p0 AND GroupName = 'Administrator'", ProgramSession.UserID))
         End Using
     End Sub
 
