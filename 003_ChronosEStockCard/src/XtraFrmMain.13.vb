@@ -237,7 +237,8 @@ Partial Public Class XtraFrmMain
 
 #Region "Screen Navigator"
     ''' <summary>
-    ''' Opens a sales document screen by its Thai menu caption. The caption must match exactly, and
+    ''' Opens a sales document screen by its Thai menu caption or the sales start page's button
+    ''' caption (XtraUserCtrlSalesMenu). The caption must match exactly, and
     ''' an unknown caption does nothing. Layout is suspended while the tab is added and resumed at
     ''' the end.
     ''' </summary>
@@ -245,27 +246,27 @@ Partial Public Class XtraFrmMain
         SuspendLayout()
 
         Select Case MenuName
-            Case Is = "ใบเสนอราคา"
+            Case Is = "ใบเสนอราคา", "Sales Quote"
                 Me.Cursor = Cursors.WaitCursor
                 CallSalesQuotationToTabPage(SalesModule.ViewSalesQuote, CtrlFrmSalesQuote, TpSalesQuote)
                 Me.Cursor = Cursors.Default
-            Case Is = "ใบสั่งขายและเบิกสินค้า"
+            Case Is = "ใบสั่งขายและเบิกสินค้า", "Sales Order"
                 Me.Cursor = Cursors.WaitCursor
                 CallSalesOrderToTabPage(SalesModule.ViewSalesOrder, CtrlFrmSalesOrder, TpSalesOrder)
                 Me.Cursor = Cursors.Default
-            Case Is = "ใบเบิกสินค้า"
+            Case Is = "ใบเบิกสินค้า", "Pick List"
                 Me.Cursor = Cursors.WaitCursor
                 CallSalesPickingToTabPage(SalesModule.ViewSalesPicking, CtrlFrmSalesPicking, TpSalesPicking)
                 Me.Cursor = Cursors.Default
-            Case Is = "ใบจัดสินค้า"
+            Case Is = "ใบจัดสินค้า", "Packing"
                 Me.Cursor = Cursors.WaitCursor
                 CallSalesPackListToTabPage(SalesModule.ViewSalesPackList, CtrlFrmSalesPackList, TpSalesPackList)
                 Me.Cursor = Cursors.Default
-            Case Is = "ใบส่งสินค้า"
+            Case Is = "ใบส่งสินค้า", "Shipment"
                 Me.Cursor = Cursors.WaitCursor
                 CallSalesShippingToTabPage(SalesModule.ViewSalesShipping, CtrlFrmSalesShipping, TpSalesShipping)
                 Me.Cursor = Cursors.Default
-            Case Is = "ใบสั่งจำหน่าย"
+            Case Is = "ใบสั่งจำหน่าย", "Delivery Order"
                 Me.Cursor = Cursors.WaitCursor
                 CallSalesDeliveryOrderToTabPage(SalesModule.ViewSalesDeliveryOrder, CtrlFrmSalesDeliveryOrder, TpSalesDeliveryOrder)
                 Me.Cursor = Cursors.Default
@@ -273,7 +274,7 @@ Partial Public Class XtraFrmMain
                 Me.Cursor = Cursors.WaitCursor
                 CallSalesInvoiceToTabPage(SalesModule.ViewSalesInvoice, CtrlFrmSalesInvoice, TpSalesInvoice)
                 Me.Cursor = Cursors.Default
-            Case Is = "รับคืนสินค้าจากการขาย"
+            Case Is = "รับคืนสินค้าจากการขาย", "Sales  Return"
                 Me.Cursor = Cursors.WaitCursor
                 CallSalesReturnToTabPage(SalesModule.ViewSalesReturn, CtrlFrmSalesReturn, TpSalesReturn)
                 Me.Cursor = Cursors.Default
@@ -281,7 +282,7 @@ Partial Public Class XtraFrmMain
                 Me.Cursor = Cursors.WaitCursor
                 CallSalesReceivePayToTabPage(SalesModule.ViewSalesReceivePay, CtrlFrmSalesReceivePay, TpSalesReceivePay)
                 Me.Cursor = Cursors.Default
-            Case Is = "ขายสด/ชำระเงินสด" '<REV#8>
+            Case Is = "ขายสด/ชำระเงินสด", "Cash Sales" '<REV#8>
                 Me.Cursor = Cursors.WaitCursor
                 CallCashSalesToTabPage(SalesModule.ViewCashSales, CtrlFrmCashSales, TpCashSales)
                 Me.Cursor = Cursors.Default
@@ -297,11 +298,11 @@ Partial Public Class XtraFrmMain
         SuspendLayout()
         Me.Cursor = Cursors.WaitCursor
         Select Case MenuName
-            Case Is = "ใบสั่งขายและเบิกสินค้า"
+            Case Is = "ใบสั่งขายและเบิกสินค้า", "Sales Order"
                 CallSalesOrderToTabPage(SalesModule.ViewSalesOrder, CtrlFrmSalesOrder, TpSalesOrder, , sqlfilter)
-            Case Is = "ใบสั่งจำหน่าย"
+            Case Is = "ใบสั่งจำหน่าย", "Delivery Order"
                 CallSalesDeliveryOrderToTabPage(SalesModule.ViewSalesDeliveryOrder, CtrlFrmSalesDeliveryOrder, TpSalesDeliveryOrder, , sqlfilter)
-            Case Is = "ใบเบิกสินค้า"
+            Case Is = "ใบเบิกสินค้า", "Pick List"
                 CallSalesPickingToTabPage(SalesModule.ViewSalesPicking, CtrlFrmSalesPicking, TpSalesPicking, , sqlfilter)
             Case Is = "บันทึกขายพร้อมใบกำกับภาษี"
                 CallSalesInvoiceToTabPage(SalesModule.ViewSalesInvoice, CtrlFrmSalesInvoice, TpSalesInvoice, , sqlfilter)

@@ -26,7 +26,7 @@ Public Class StartTests
     End Sub
 
     ''' <summary>A control of a form by its name, as the user finds it on the screen.</summary>
-    Private Shared Function Field(frm As Form, name As String) As Control
+    Private Shared Function Field(frm As Control, name As String) As Control
         Return frm.Controls.Find(name, True).Single()
     End Function
 
@@ -34,7 +34,7 @@ Public Class StartTests
         Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(AllOf(x)))
     End Function
 
-    Private Shared Sub Press(frm As Form, name As String)
+    Private Shared Sub Press(frm As Control, name As String)
         DirectCast(Field(frm, name), Button).PerformClick()
     End Sub
 
@@ -199,6 +199,33 @@ Public Class StartTests
             Assert.NotNull(main.UserCtrlOperationMenu)
             Assert.IsType(Of DevExpress.XtraTab.XtraTabPage)(main.UserCtrlOperationMenu.Parent)
             Answering(Sub() main.Close(), Function(w) Pick(w, DialogResult.Yes))
+            Globals.g_MainForm = Nothing
+        End Using
+    End Sub
+
+    ' The sales start page's buttons (XtraUserCtrlSalesMenu) hand their captions to the main window,
+    ' which opens the document in its tab (CallSalesModuleScreen compared only the Thai tree texts).
+    ' Each screen's load then stops at its own first stop (the sales area's; its message is closed,
+    ' its fault kept).
+    <Fact>
+    Public Sub SalesStartPageButtonsOpenTheirDocumentsInTabs()
+        Using session = ProgramSession.Start()
+            Dim main As New XtraFrmMain()
+            Globals.g_MainForm = main
+            Dim tabs = CType(GetType(XtraFrmMain).GetProperty("XtraTabControlMain", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(main), DevExpress.XtraTab.XtraTabControl)
+            Dim host As New Form
+            host.Controls.Add(tabs)
+            host.Show()
+            Dim faults As New List(Of Exception)
+            Dim keep As Threading.ThreadExceptionEventHandler = Sub(o, ev) faults.Add(ev.Exception)
+            AddHandler Application.ThreadException, keep
+            Dim menu As New XtraUserCtrlSalesMenu
+            Answering(Sub() Press(menu, "cmdSalesQuote"), Function(w) False)
+            Assert.Same(main.CtrlFrmSalesQuote.Parent, tabs.SelectedTabPage)
+            Answering(Sub() Press(menu, "cmdSO"), Function(w) False)
+            Assert.Same(main.CtrlFrmSalesOrder.Parent, tabs.SelectedTabPage)
+            RemoveHandler Application.ThreadException, keep
+            host.Dispose()
             Globals.g_MainForm = Nothing
         End Using
     End Sub
