@@ -224,8 +224,15 @@ Public Class StartTests
             Assert.Same(main.CtrlFrmSalesQuote.Parent, tabs.SelectedTabPage)
             Answering(Sub() Press(menu, "cmdSO"), Function(w) False)
             Assert.Same(main.CtrlFrmSalesOrder.Parent, tabs.SelectedTabPage)
+            ' Put away with the screens, answering what their loads still show.
+            Answering(Sub()
+                          host.Dispose() : main.Dispose()
+                          Dim until = Date.Now.AddSeconds(1)
+                          While Date.Now < until
+                              Application.DoEvents()
+                          End While
+                      End Sub, Function(w) False)
             RemoveHandler Application.ThreadException, keep
-            host.Dispose()
             Globals.g_MainForm = Nothing
         End Using
     End Sub
