@@ -150,8 +150,8 @@ Public Class AlertsLabelsTests
         End Using
     End Sub
 
-    ' J49, J53: the alert settings and label summary tabs close from the main window's tab close
-    ' and open again from their tree nodes.
+    ' J49, J53, J54: the alert settings, label summary and label reprint tabs close from the main
+    ' window's tab close and open again from their tree nodes.
     <Fact>
     Public Sub AlertSettingsAndLabelSummaryTabsOpenAgainAfterTheyAreClosed()
         Using session = ProgramSession.Start()
@@ -162,13 +162,14 @@ Public Class AlertsLabelsTests
             host.Show()
             Dim nodeText = CStr(GetType(XtraFrmMain).Assembly.GetType("Chronos.EStockCard.My.Resources.Resources").GetProperty("String_FrmMain_tvUtil_ndBarcode_nd20_Text", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing))
             For Each screen In {New With {.Open = CType(Sub() main.CallSettingsScreen("String_FrmMain_tvRC_ndAlert_nd24_Text"), Action), .Field = "frmAlertConfiguration"},
-                                New With {.Open = CType(Sub() GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, {New TreeNode(nodeText)}), Action), .Field = "frmLabelSummary"}}
+                                New With {.Open = CType(Sub() GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, {New TreeNode(nodeText)}), Action), .Field = "frmLabelSummary"},
+                                New With {.Open = CType(Sub() GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, {New TreeNode("Label Reprint")}), Action), .Field = "frmLabelReprint"}}
                 For Each time In {1, 2}
                     screen.Open.Invoke()
                     Dim frm = MasterDataJobsTests.Member(Of Form)(main, screen.Field)
                     Assert.Same(frm.Parent, tabs.SelectedTabPage)
-                    ' The second time the alert settings close from their own Close button.
-                    If time = 2 AndAlso TypeOf frm Is XtraFrmAlertConfiguration Then
+                    ' The second time the alert settings and the reprint close from their own Close button.
+                    If time = 2 AndAlso Not TypeOf frm Is XtraFrmLabelSummary Then
                         Ctl(Of Button)(frm, "cmdClose").PerformClick()
                     Else
                         main.XtraTabControlMain_CloseButtonClick(tabs, EventArgs.Empty)
@@ -206,8 +207,8 @@ Public Class AlertsLabelsTests
             Exec(server, "INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, intCompanyID) VALUES ('A100', 'Bolt', 1)")
             events.FocusedRowHandle = DevExpress.XtraGrid.GridControl.InvalidRowHandle
             events.FocusedRowHandle = 0
-            ' The item is ticked in the item search as its list shows it (the search's own lists read
-            ' T_Item/TSRItem, which no schema has).
+            ' The item is ticked in the item search as its list shows it (the search's inventory
+            ' filter needs a type linked to a group, which nothing writes: Common.15.vb:174).
             Answering(Sub() Ctl(Of Button)(frm, "cmdAddItem").PerformClick(),
                       onScreen:=Sub(search)
                                     Dim list = Ctl(Of CheckedListBox)(search, "chklistItemCode")
@@ -442,6 +443,8 @@ Public Class AlertsLabelsTests
                                             End Sub)
             Assert.True(renamed)
             Assert.Single(asked)
+            ' Preview finds the selected label's layout for its operation; the host has no printer.
+            Assert.Single(Answering(Sub() Ctl(Of Button)(again, "cmdPreviewLbl").PerformClick()))
             library.FocusedRowHandle = 0
             Ctl(Of Button)(again, "cmdAssignLabel").PerformClick()
             Dim said = Answering(Sub() Ctl(Of Button)(again, "cmdSave").PerformClick())
