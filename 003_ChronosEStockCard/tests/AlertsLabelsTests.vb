@@ -183,7 +183,8 @@ Public Class AlertsLabelsTests
     End Sub
 
     ' J50: in the alert module (the utilities tree's alert node) an event is picked from the
-    ' catalogue; its limit and the users' addresses picked from the address book are saved for it.
+    ' catalogue (and is offered no more); its limit and the users' addresses picked from the
+    ' address book are saved for it.
     <Fact>
     Public Sub AlertEventIsPickedAndItsLimitAndRecipientsSaved()
         Using session = ProgramSession.Start()
@@ -203,6 +204,14 @@ Public Class AlertsLabelsTests
             Dim grid = Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcAlertSum")
             Dim events = CType(grid.MainView, DevExpress.XtraGrid.Views.Grid.GridView)
             Assert.Equal(1, events.RowCount)
+            ' An event defined once is no longer offered.
+            Dim offered = -1
+            Answering(Sub() Ctl(Of Button)(frm, "cmdAddAlert").PerformClick(),
+                      onScreen:=Sub(picker)
+                                    offered = Ctl(Of DevExpress.XtraEditors.ImageListBoxControl)(picker, "lstEvents").Items.Count
+                                    Ctl(Of Button)(picker, "cmdCancel").PerformClick()
+                                End Sub)
+            Assert.Equal(0, offered)
             ' An item ticked in the item search is listed for the focused event.
             Exec(server, "INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, intCompanyID) VALUES ('A100', 'Bolt', 1)")
             events.FocusedRowHandle = DevExpress.XtraGrid.GridControl.InvalidRowHandle
