@@ -411,7 +411,7 @@ Public Class AlertsLabelsTests
     ' J53: the label summary (the utilities tree's label node: StartInitScreen) lists the company's
     ' designed labels and, on the right, each label under the operation it prints for; ">>" on a
     ' label links it to that operation and Save writes the link, which the printing engine then
-    ' finds for the operation; Modify opens the designer on the selected label. With no label yet, the screen builds its own empty operations list
+    ' finds for the operation, and "<<" with Save drops it again; Modify opens the designer on the selected label. With no label yet, the screen builds its own empty operations list
     ' and "<<" asks for a highlighted row.
     <Fact>
     Public Sub LabelSummaryLinksTheLabelToItsOperation()
@@ -466,6 +466,13 @@ Public Class AlertsLabelsTests
             Globals.g_DbConnection.OpenDB()
             Assert.Equal(clsLabelPrintingEngine.PrintStatus.PrinterNotFound, New clsLabelPrintingEngine().PrintLabelByName(Globals.g_DbConnection, info))
             Globals.g_DbConnection.CloseDB()
+            ' "<<" on the operation's row unlinks the label; Save drops the link and keeps the label.
+            operations.FocusedRowHandle = 0
+            operations.SelectRow(0)
+            Ctl(Of Button)(again, "cmdRemovePrintingLabel").PerformClick()
+            Assert.Single(Answering(Sub() Ctl(Of Button)(again, "cmdSave").PerformClick()))
+            Assert.Equal(0, Rows(server, "SELECT COUNT(*) FROM CPLABELLIBRARY").Rows(0)(0))
+            Assert.Equal(1, Rows(server, "SELECT COUNT(*) FROM CPLABELLIBRARYMaster").Rows(0)(0))
             again.Dispose()
         End Using
     End Sub
