@@ -239,6 +239,10 @@ Public Class AlertsLabelsTests
             Assert.Equal("buyer", link("userid"))
             Assert.Equal("buyer@example.test", link("email"))
             Assert.Equal(1, Rows(server, "SELECT ItemCode FROM tbl_AlertItem WHERE ItemCode = 'A100' AND Item_ID > 0 AND Alert_ID = " & id).Rows.Count)
+            ' Focused again, the event shows the item read back from the database.
+            events.FocusedRowHandle = DevExpress.XtraGrid.GridControl.InvalidRowHandle
+            events.FocusedRowHandle = 0
+            Assert.Equal("A100", CType(Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcItemDetails").DataSource, DataView)(0)("ITEM_CODE"))
             ' Each layout's customization window opens centred on the screen.
             Ctl(Of Button)(frm, "cmdShowCustForm").PerformClick()
             Ctl(Of Button)(frm, "cmdShowCustFormDP").PerformClick()
