@@ -151,7 +151,7 @@ Public Class AlertsLabelsTests
     End Sub
 
     ' J49, J53, J54: the alert settings, label summary and label reprint tabs close from the main
-    ' window's tab close and open again from their tree nodes.
+    ' window's tab close and from their own Close, and open again from their tree nodes.
     <Fact>
     Public Sub AlertSettingsAndLabelSummaryTabsOpenAgainAfterTheyAreClosed()
         Using session = ProgramSession.Start()
@@ -168,8 +168,8 @@ Public Class AlertsLabelsTests
                     screen.Open.Invoke()
                     Dim frm = MasterDataJobsTests.Member(Of Form)(main, screen.Field)
                     Assert.Same(frm.Parent, tabs.SelectedTabPage)
-                    ' The second time the alert settings and the reprint close from their own Close button.
-                    If time = 2 AndAlso Not TypeOf frm Is XtraFrmLabelSummary Then
+                    ' The second time each closes from its own Close button.
+                    If time = 2 Then
                         Ctl(Of Button)(frm, "cmdClose").PerformClick()
                     Else
                         main.XtraTabControlMain_CloseButtonClick(tabs, EventArgs.Empty)
