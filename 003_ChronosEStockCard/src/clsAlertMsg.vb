@@ -373,7 +373,7 @@ Public Class clsAlertMsg
             daAlert.InsertCommand = New SqlClient.SqlCommand
             daAlert.InsertCommand.Connection = dbconn.DBConnection
             AddIdParameters(daAlert.InsertCommand, arrMsgID)
-            daAlert.InsertCommand.CommandText = "INSERT " & sbSQL.ToString
+            daAlert.InsertCommand.CommandText = sbSQL.ToString
             intInsert = daAlert.InsertCommand.ExecuteNonQuery
             ' The live rows are touched only after the copy reported rows, so no row leaves the
             ' live table without an archived copy.
@@ -453,7 +453,7 @@ Public Class clsAlertMsg
             daAlert.InsertCommand = New SqlClient.SqlCommand
             daAlert.InsertCommand.Connection = dbconn.DBConnection
             AddIdParameters(daAlert.InsertCommand, arrMsgID)
-            daAlert.InsertCommand.CommandText = "INSERT " & sbSQL.ToString
+            daAlert.InsertCommand.CommandText = sbSQL.ToString
             intInsert = daAlert.InsertCommand.ExecuteNonQuery
             If intInsert > 0 Then
                 sbSQL = New StringBuilder
@@ -529,7 +529,7 @@ Public Class clsAlertMsg
             daAlert.InsertCommand = New SqlClient.SqlCommand
             daAlert.InsertCommand.Connection = dbconn.DBConnection
             AddIdParameters(daAlert.InsertCommand, arrMsgID)
-            daAlert.InsertCommand.CommandText = "INSERT " & sbSQL.ToString
+            daAlert.InsertCommand.CommandText = sbSQL.ToString
             intInsert = daAlert.InsertCommand.ExecuteNonQuery
             If intInsert > 0 Then
                 sbSQL = New StringBuilder

@@ -126,6 +126,8 @@ Public Class AlertsLabelsTests
             Dim said = Answering(Sub() Ctl(Of Button)(frm, "cmdDelete").PerformClick())
             Assert.Equal(1, said.Count)
             Assert.Equal("A100", Rows(server, "SELECT ref2 FROM alert_message_archive_Inventory").Rows.Cast(Of DataRow).Single()(0))
+            ' The copy went through, so the archive goes on to the live row's UPDATE, stripped.
+            Assert.Contains("UPDATE alert_message_Inventory", IO.File.ReadAllText(IO.Path.Combine(server.DataFolder, "unsupported.log")))
             Assert.Equal(2, CType(grid.DataSource, DataView).Count)
             frm.Close()
         End Using
