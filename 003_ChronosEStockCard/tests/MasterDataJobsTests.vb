@@ -285,7 +285,7 @@ Public Class MasterDataJobsTests
     End Sub
 
     ' J11: Modify in the unit and item-group lists opens the general editor on the focused entry (its code
-    ' locked); a new description is saved. The unit's save is told as saved; the item group's writes the
+    ' locked); a new description is saved; Copy in the unit list saves the entry under a new code. The unit's save is told as saved; the item group's writes the
     ' row and then stops: it drops a procedure SP_UP_item_group that nothing makes or calls (clsItemGroup.vb:277;
     ' no shape follows from it, and a copy in the schema would be gone after the first save).
     <Fact>
@@ -318,6 +318,23 @@ Public Class MasterDataJobsTests
                 Assert.True("Changed" = CStr(session.Scalar(screen.Sql)), String.Join(" | ", messages))
                 Assert.Contains(If(screen.Viewer = "frmUOMMaint", "Msg_COM_SAVE_OK", "SP_UP_item_group"), String.Join(" | ", messages))
             Next
+            ' Copy in the unit list opens the editor on the focused unit (its code open to change); saved
+            ' under a new code, it is a new unit with the description the list row holds (the list, in no
+            ' shown window here, was not refreshed after the Modify: Pieces).
+            Dim units = Member(Of XtraUserCtrlGeneralViewer)(main, "frmUOMMaint")
+            Dim copied As New List(Of String)
+            Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(units, "GridViewData").FocusedRowHandle = 0
+            WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(units, "cmdCopy").PerformClick(),
+                       Sub(frm)
+                           If Not TypeOf frm Is XtraFrmGeneralEditor Then Exit Sub
+                           Dim code = Member(Of Control)(frm, "txtCode")
+                           copied.Add(code.Text & "|" & code.Enabled.ToString())
+                           code.Text = "BOX"
+                           Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdSave").PerformClick()
+                           If frm.Visible Then frm.Close()
+                       End Sub, copied)
+            Assert.Equal({"XtraFrmGeneralEditor", "PCS|True", "Msg_COM_SAVE_OK"}, copied.Take(3).ToArray())
+            Assert.Equal("Pieces|3", CStr(session.Scalar("SELECT strDescription + '|' + CAST((SELECT COUNT(*) FROM tbUOM) AS nvarchar(9)) FROM tbUOM WHERE strUOMCode = 'BOX'")))
         End Using
     End Sub
 
