@@ -91,6 +91,10 @@ Public Class WarehouseTests
             Assert.Equal(1, CInt(s.Scalar("SELECT StatusCode FROM S_StockTransferMaster WHERE TxnNo = @p0", txn)))
             Assert.Equal("A1", CStr(s.Scalar("SELECT LocationCode FROM S_StockTransferDetailBefore WHERE TxnNo = @p0", txn)))
             Assert.Equal("B1", CStr(s.Scalar("SELECT LocationCode FROM S_StockTransferDetailAfter WHERE TxnNo = @p0", txn)))
+            Press(frm, "cmdClear") ' Load shows the saved transfer again
+            Part(Of Control)(frm, "txtTxnNo").Text = txn
+            Press(frm, "cmdLoad")
+            Assert.Equal("B1", CStr(Part(Of DevExpress.XtraGrid.Views.Grid.GridView)(frm, "gv").GetRowCellValue(0, "NewLocation")))
             Press(frm, "cmdConfirm")
             Assert.Equal({"Msg_Title_INFO", "eStockCard", "Msg_Title_ERR"}, Said.ToArray)
             Assert.Contains("Object reference", Told(1))
@@ -283,6 +287,28 @@ Public Class WarehouseTests
             Press(frm, "cmdAdvFilter")
             Assert.Empty(Said)
             Assert.Equal({"S2"}, listed())
+        End Using
+    End Sub
+
+    ' J21: the customer filter's search (type "CUSTOMER", as the dialog names it) lists the customers
+    ' the customer editor writes; the one picked is shown in the customer box.
+    <Fact>
+    Public Sub ReserveCustomerFilterShowsThePickedCustomer()
+        Using s = ProgramSession.Start()
+            s.Execute("INSERT INTO CustomerInfo (strCustCode, strCustName, intCompanyID) VALUES ('C1', 'Customer One', @p0)", Globals.g_CompanyID)
+            Press(OperationMenu(), "cmdLock")
+            Dim listed As New List(Of String)
+            Accept = "cmdAccept"
+            Fill = Sub(f)
+                       Part(Of Control)(f, "txtKeyword").Text = "C"
+                       f.GetType.GetMethod("doSearch", Any).Invoke(f, Nothing)
+                       Dim list = Part(Of CheckedListBox)(f, "chklist")
+                       listed.AddRange(list.Items.Cast(Of Object).Select(Function(i) i.ToString))
+                       list.SetSelected(1, True)
+                   End Sub
+            Press(Globals.g_MainForm.frmStockReserve, "cmdCustomerFilter")
+            Assert.Contains(listed, Function(i) i.StartsWith("C1"))
+            Assert.Equal("C1", Part(Of DevExpress.XtraEditors.GridLookUpEdit)(Globals.g_MainForm.frmStockReserve, "cboCustomerID").Properties.NullText)
         End Using
     End Sub
 
