@@ -223,8 +223,8 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J21: Find lists the stock of the item picked (table stock, filtered as alias a); Select All
-    ' ticks its rows; a ticked row with more than its available quantity is refused, with a quantity it is saved as a
+    ' J21: Find lists the stock of the item picked (table stock, filtered as alias a), which Print
+    ' List previews; Select All ticks its rows; a ticked row with more than its available quantity is refused, with a quantity it is saved as a
     ' reservation, its header and its line, and the listed serial's reserved quantity is raised (read as serial_no).
     <Fact>
     Public Sub ReserveFindsTheStockAndSavesTheReservation()
@@ -240,6 +240,9 @@ Public Class WarehouseTests
             Dim gv = Part(Of DevExpress.XtraGrid.Views.Grid.GridView)(frm, "gv")
             Assert.Equal(1, gv.RowCount)
             Assert.Equal("S1", CStr(gv.GetRowCellValue(0, "strSerialNo")))
+            Said.Clear()
+            Press(frm, "cmdPrintList") ' previews the list under the screen's title
+            Assert.Equal({"String_XtraFrmStkReserve_Text"}, Said.ToArray)
             Part(Of DevExpress.XtraEditors.CheckEdit)(frm, "chkAll").Checked = True ' ticks every row
             Assert.True(CBool(gv.GetRowCellValue(0, "Chk")))
             gv.SetRowCellValue(0, "ReservedQtyB", 9) ' more than the 5 available: refused, nothing saved
