@@ -12,7 +12,8 @@ End Enum
 ''' Merges the rows of a document's line table that share the same values in the key fields into
 ''' one row, adding up the sum fields; the first row of each group keeps the others' totals and
 ''' the others are deleted. A filter (DataTable.Select syntax) limits which rows take part;
-''' Nothing or an empty filter takes every live row.
+''' Nothing or an empty filter takes every live row. A blank name among the sum fields names no
+''' column and is passed over (the cash sale passes one).
 ''' </summary>
 Public NotInheritable Class SummarizeRows
 
@@ -21,6 +22,7 @@ Public NotInheritable Class SummarizeRows
 
     Public Shared Function Summarize(ByVal table As DataTable, ByVal keyFields() As String, ByVal sumFields() As String, ByVal filter As Object) As Summarize_Status
         If table Is Nothing Then Return Summarize_Status.Summarize_NoTable
+        sumFields = Array.FindAll(sumFields, Function(name) name <> String.Empty)
         For Each name As String In keyFields
             If Not table.Columns.Contains(name) Then Return Summarize_Status.Summarize_MissingColumn
         Next

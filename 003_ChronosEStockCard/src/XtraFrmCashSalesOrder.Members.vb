@@ -492,7 +492,7 @@ Partial Public Class XtraFrmCashSalesOrder
     Private Const TABLE_SALES_PAYSLIP_DETAIL_COL_ITEMUOM As String = "strUOM"
     Private Const TABLE_SALES_PAYSLIP_DETAIL_COL_ITEMUNITPRICE As String = "dblItemPrice"
     Private Const TABLE_SALES_PAYSLIP_DETAIL_COL_LINETOTAL As String = "dblLineTotal"
-    Private Const TABLE_SALES_PAYSLIP_DETAIL_COL_LOCATION As String = "strLocation"
+    Private Const TABLE_SALES_PAYSLIP_DETAIL_COL_LOCATION As String = "strLocationCode"
     Private Const TABLE_SALES_PAYSLIP_DETAIL_COL_BATCHNUMBER As String = "strBatchNo"
     Private Const TABLE_SALES_PAYSLIP_DETAIL_COL_SERIALNUMBER As String = "strSerialNo"
     Private Const ITEM_CODE As String = "strItemCode"

@@ -760,7 +760,8 @@ Public Class SalesTests
     ' then stops where each line's last price for the customer is looked up with hidden SQL
     ' (clsNewSalesOrder.9.vb:154, Decode(2601208), via clsNewCashSalesOrder.vb:1746): the whole save
     ' rolls back. The tab's Save & Confirm of an open sale posts its customer statement first (each
-    ' posting now commits the transaction it begins), then its save asks for the currency.
+    ' posting now commits the transaction it begins), then its save asks for the currency; given one,
+    ' it stops at the header's hidden date separator.
     <Fact>
     Public Sub CashSaleStopsAtTheHiddenLastPriceQuery()
         Using s As New Session()
@@ -797,6 +798,20 @@ Public Class SalesTests
                 Click(screen.Controls.Find("cmdSaveConfirm", True).Single())
                 Assert.Equal({"Msg_ENTER_CURRENCY"}, s.Messages)
                 Assert.Equal("CS-1", CStr(s.Rows("SELECT RefNo FROM tblCusterStatement").Rows(0)(0)))
+                ' With a currency, a term and a line in the screen's line set, the checks pass (the lines are
+                ' merged by item, location (strLocationCode, as the set names it), batch, serial and unit); the
+                ' save then builds its date with a hidden separator (XtraFrmCashSalesOrder.6.vb:190, 3034548).
+                For Each fld In {"glkCurrency:THB", "glkPaymentTerm:30"}
+                    CType(screen.Controls.Find(fld.Split(":"c)(0), True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = fld.Split(":"c)(1)
+                Next
+                clsNewCashSalesOrder.FillCashSalesOrderDetailScheme(screen.m_dsCashSalesOrderDetail)
+                screen.m_dsCashSalesOrderDetail.Tables(0).Rows.Add(Nothing, "BOLT", "Bolt", 4, "PCS", 5, 0, 20)
+                screen.GetType().GetMethod("AddFormatToGridColumn", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, Nothing)
+                s.Messages.Clear()
+                Dim halt = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Click(screen.Controls.Find("cmdSaveConfirm", True).Single()))
+                Assert.IsType(Of FormatException)(halt.InnerException)
+                Assert.Contains("ConstructValueForMasterRev", halt.InnerException.StackTrace)
+                Assert.Empty(s.Messages)
             Finally
                 Dump(s)
             End Try
