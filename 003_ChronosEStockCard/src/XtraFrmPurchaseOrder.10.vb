@@ -7,7 +7,7 @@ Imports DevExpress.XtraGrid.Views.Grid.ViewInfo
 Partial Public Class XtraFrmPurchaseOrder
     Inherits DevExpress.XtraEditors.XtraForm
     Private m_dsShippingAddress As DataSet
-    Private m_dsSupplierList As DataSet
+    Private m_dsSupplierList As DataSet = NewTxnKeyList()
     Private m_infoConvertTo As New PurchaseModuleConvertToInfo
     ''' <summary>
     '''  ShipToAddress as one line string, for displaying on UI

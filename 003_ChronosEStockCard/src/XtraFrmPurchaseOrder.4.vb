@@ -6,7 +6,7 @@ Partial Public Class XtraFrmPurchaseOrder
 #Region "Declaration"
 
     Private m_dsPurchaseOrderMaster As DataSet
-    Private m_dsTxnList As DataSet
+    Private m_dsTxnList As DataSet = NewTxnKeyList()
     Private m_strTaxScheme As String
     Private m_iRevTxnNo As Integer
     Private m_strTxnNo As String

@@ -532,6 +532,13 @@ Partial Public Class XtraFrmPurchaseOrder
         e.Handled = True
     End Sub
 
+    ''' <summary>A list of the order's number and revision, whose new row the duplicate, revision and view loads hand to GetTxnMasterRow.</summary>
+    Private Shared Function NewTxnKeyList() As DataSet
+        Dim ds As New DataSet
+        ds.Tables.Add("ListTable").Columns.AddRange({New DataColumn(TableMaster.ColName.TxnNo), New DataColumn(TableMaster.ColName.RevTxnNo)})
+        Return ds
+    End Function
+
     ''' <summary>An empty attachment list (what the attachment dialog and the save read).</summary>
     Private Shared Function NewAttachmentTable() As DataTable
         Dim dt As New DataTable("AttachmentTable")

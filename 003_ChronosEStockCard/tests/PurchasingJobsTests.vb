@@ -119,6 +119,13 @@ Public Class PurchasingJobsTests
             Record.Exception(Sub() Click(screen, "cmdVoid_Click"))
             Assert.Equal(9, CInt(session.Scalar("SELECT Status FROM purchasemasterrev WHERE RevTxnNo = @p0", rev)))
             Assert.Contains("Msg_COM_VOID_OKAY", boxes.Texts.Last())
+
+            ' Duplicate on the open order hands its number and revision to the load through the key
+            ' list (nothing had created it) and leaves a new order (its reads stop as the list row's do)
+            SetMember(screen, "mstrTxnNo", po.MasterRow.strTxnNo)
+            SetMember(screen, "mintRevTxnNo", rev)
+            Click(screen, "GetTxnInfoFromLastHighlightedRowInLHS")
+            Assert.Equal(-1, CInt(GetType(XtraFrmPurchaseOrder).GetProperty("mintRevTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen)))
         End Using
         RemoveHandler Application.ThreadException, recordFailure
     End Sub
