@@ -1601,7 +1601,7 @@ Partial Public Class clsNewPurchasePayment
                 Select Case _voidInfo.strType
 
                     Case gc_strVoidType
-                        strSql.Append("Update tblPurchasePayTxn_Revision_Master ")
+                        strSql.Append("BEGIN TRANSACTION Update tblPurchasePayTxn_Revision_Master ")
                         strSql.Append(" Set RecordStatus = '" & gc_VOIDED & "',")
                         strSql.Append(" ModDate = getdate()")
                         strSql.Append(" where PurchasePaytRevisionNo = " & _voidInfo.intRevTxnNo & " ")

@@ -224,6 +224,14 @@ Public Class PurchasingJobsTests
             Assert.Equal(10.0, CDbl(session.Scalar("SELECT Supp_Credit FROM Supplier_Statement WHERE Supp_Code = 'S1'")))
             ' the save then stops at the currency the tab's load would list (it stops at the unit tables first)
             Assert.Equal({"ALERT_NEGATIVE_SUPPLIER_STMT_EQUAL", "Msg_ENTER_CURRENCY"}, boxes.Texts.Select(Function(t) t.Split("|"c)(0)))
+
+            ' Void, answered Yes, ends the bill's revisions (no next revision, no final update); the list
+            ' refresh after it runs in hidden column names (XtraFrmPurchaseBill.5.vb:386-392)
+            SetMember(screen, "m_TxnNo", bill.MasterRow.strTxnNo)
+            boxes.Texts.Clear()
+            Record.Exception(Sub() Click(screen, "cmdVoid_Click"))
+            Assert.StartsWith("Msg_COM_VOID_OKAY|", boxes.Texts.Last())
+            Assert.Equal(-2, CInt(session.Scalar("SELECT NextRevTxnNo FROM PurchaseBillRev WHERE RevTxnNo = @p0", rev)))
             screen.FindForm().Dispose()
         End Using
         RemoveHandler Application.ThreadException, recordFailure
@@ -283,6 +291,12 @@ Public Class PurchasingJobsTests
             Assert.Equal(10.0, CDbl(session.Scalar("SELECT Supp_Credit FROM Supplier_Statement WHERE Supp_Code = 'S1'")))
             ' the save then asks for the bills to pay, which the supplier's pick lists (it stopped above)
             Assert.StartsWith("Msg_Purchase_NoBill|", boxes.Texts.Single())
+
+            ' Void sets the payment's revision VOID
+            boxes.Texts.Clear()
+            Record.Exception(Sub() Click(screen, "cmdVoid_Click"))
+            Assert.StartsWith("Msg_COM_VOID_OKAY|", boxes.Texts.Single())
+            Assert.Equal("VOID", CStr(session.Scalar("SELECT RecordStatus FROM tblPurchasePayTxn_Revision_Master WHERE PurchasePaytRevisionNo = @p0", rev)))
         End Using
         RemoveHandler Application.ThreadException, recordFailure
     End Sub
