@@ -1819,7 +1819,7 @@ Partial Public Class clsNewGoodsReturn
 
             Select Case _voidInfo.strType
                 Case VoidingPayments
-                    strSQL.Append("UPDATE eStockCard_PurchaseReturn_rev ")
+                    strSQL.Append("BEGIN TRANSACTION UPDATE eStockCard_PurchaseReturn_rev ")
                     strSQL.Append("SET ")
                     strSQL.Append("Status='VOID' ")
                     strSQL.Append("WHERE RevTxnNo=" & _voidInfo.intRevTxnNo & " ")

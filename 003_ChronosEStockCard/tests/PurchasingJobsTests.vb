@@ -350,6 +350,14 @@ Public Class PurchasingJobsTests
             session.Execute("DELETE FROM eStockCard_PurchaseReturn_rev_release_Det WHERE RevTxnNo = @p0", rev)
             load.Invoke(screen, {picked.Rows(0)})
             Assert.Equal(0, CType(GetType(XtraFrmGoodsReturn).GetProperty("TempAttachment", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataTable).Rows.Count)
+            ' Void, answered Yes, sets the return's revision VOID (its COMMIT had no BEGIN, so the tab showed it failed)
+            SetMember(screen, "strTxnNo", ret.MasterRow.strTxnNo)
+            SetMember(screen, "intRevision", rev)
+            boxes.Answer = DialogResult.Yes
+            boxes.Texts.Clear()
+            Record.Exception(Sub() Click(screen, "cmdVoid_Click"))
+            Assert.StartsWith("Msg_COM_VOID_OKAY|", boxes.Texts.Last())
+            Assert.Equal("VOID", CStr(session.Scalar("SELECT Status FROM eStockCard_PurchaseReturn_rev WHERE RevTxnNo = @p0", rev)))
             screen.FindForm().Dispose()
 
         End Using
