@@ -119,6 +119,13 @@ Public Class PurchasingJobsTests
             Record.Exception(Sub() Click(screen, "cmdVoid_Click"))
             Assert.Equal(9, CInt(session.Scalar("SELECT Status FROM purchasemasterrev WHERE RevTxnNo = @p0", rev)))
             Assert.Contains("Msg_COM_VOID_OKAY", boxes.Texts.Last())
+
+            ' Duplicate on the open order hands its number and revision to the load through the key
+            ' list (nothing had created it) and leaves a new order (its reads stop as the list row's do)
+            SetMember(screen, "mstrTxnNo", po.MasterRow.strTxnNo)
+            SetMember(screen, "mintRevTxnNo", rev)
+            Click(screen, "GetTxnInfoFromLastHighlightedRowInLHS")
+            Assert.Equal(-1, CInt(GetType(XtraFrmPurchaseOrder).GetProperty("mintRevTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen)))
         End Using
         RemoveHandler Application.ThreadException, recordFailure
     End Sub
@@ -217,6 +224,14 @@ Public Class PurchasingJobsTests
             Assert.Equal(10.0, CDbl(session.Scalar("SELECT Supp_Credit FROM Supplier_Statement WHERE Supp_Code = 'S1'")))
             ' the save then stops at the currency the tab's load would list (it stops at the unit tables first)
             Assert.Equal({"ALERT_NEGATIVE_SUPPLIER_STMT_EQUAL", "Msg_ENTER_CURRENCY"}, boxes.Texts.Select(Function(t) t.Split("|"c)(0)))
+
+            ' Void, answered Yes, ends the bill's revisions (no next revision, no final update); the list
+            ' refresh after it runs in hidden column names (XtraFrmPurchaseBill.5.vb:386-392)
+            SetMember(screen, "m_TxnNo", bill.MasterRow.strTxnNo)
+            boxes.Texts.Clear()
+            Record.Exception(Sub() Click(screen, "cmdVoid_Click"))
+            Assert.StartsWith("Msg_COM_VOID_OKAY|", boxes.Texts.Last())
+            Assert.Equal(-2, CInt(session.Scalar("SELECT NextRevTxnNo FROM PurchaseBillRev WHERE RevTxnNo = @p0", rev)))
             screen.FindForm().Dispose()
         End Using
         RemoveHandler Application.ThreadException, recordFailure
@@ -276,6 +291,12 @@ Public Class PurchasingJobsTests
             Assert.Equal(10.0, CDbl(session.Scalar("SELECT Supp_Credit FROM Supplier_Statement WHERE Supp_Code = 'S1'")))
             ' the save then asks for the bills to pay, which the supplier's pick lists (it stopped above)
             Assert.StartsWith("Msg_Purchase_NoBill|", boxes.Texts.Single())
+
+            ' Void sets the payment's revision VOID
+            boxes.Texts.Clear()
+            Record.Exception(Sub() Click(screen, "cmdVoid_Click"))
+            Assert.StartsWith("Msg_COM_VOID_OKAY|", boxes.Texts.Single())
+            Assert.Equal("VOID", CStr(session.Scalar("SELECT RecordStatus FROM tblPurchasePayTxn_Revision_Master WHERE PurchasePaytRevisionNo = @p0", rev)))
         End Using
         RemoveHandler Application.ThreadException, recordFailure
     End Sub
@@ -329,6 +350,14 @@ Public Class PurchasingJobsTests
             session.Execute("DELETE FROM eStockCard_PurchaseReturn_rev_release_Det WHERE RevTxnNo = @p0", rev)
             load.Invoke(screen, {picked.Rows(0)})
             Assert.Equal(0, CType(GetType(XtraFrmGoodsReturn).GetProperty("TempAttachment", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataTable).Rows.Count)
+            ' Void, answered Yes, sets the return's revision VOID (its COMMIT had no BEGIN, so the tab showed it failed)
+            SetMember(screen, "strTxnNo", ret.MasterRow.strTxnNo)
+            SetMember(screen, "intRevision", rev)
+            boxes.Answer = DialogResult.Yes
+            boxes.Texts.Clear()
+            Record.Exception(Sub() Click(screen, "cmdVoid_Click"))
+            Assert.StartsWith("Msg_COM_VOID_OKAY|", boxes.Texts.Last())
+            Assert.Equal("VOID", CStr(session.Scalar("SELECT Status FROM eStockCard_PurchaseReturn_rev WHERE RevTxnNo = @p0", rev)))
             screen.FindForm().Dispose()
 
         End Using

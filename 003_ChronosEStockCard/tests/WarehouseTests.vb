@@ -91,6 +91,10 @@ Public Class WarehouseTests
             Assert.Equal(1, CInt(s.Scalar("SELECT StatusCode FROM S_StockTransferMaster WHERE TxnNo = @p0", txn)))
             Assert.Equal("A1", CStr(s.Scalar("SELECT LocationCode FROM S_StockTransferDetailBefore WHERE TxnNo = @p0", txn)))
             Assert.Equal("B1", CStr(s.Scalar("SELECT LocationCode FROM S_StockTransferDetailAfter WHERE TxnNo = @p0", txn)))
+            Press(frm, "cmdClear") ' Load shows the saved transfer again
+            Part(Of Control)(frm, "txtTxnNo").Text = txn
+            Press(frm, "cmdLoad")
+            Assert.Equal("B1", CStr(Part(Of DevExpress.XtraGrid.Views.Grid.GridView)(frm, "gv").GetRowCellValue(0, "NewLocation")))
             Press(frm, "cmdConfirm")
             Assert.Equal({"Msg_Title_INFO", "eStockCard", "Msg_Title_ERR"}, Said.ToArray)
             Assert.Contains("Object reference", Told(1))
@@ -219,8 +223,8 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J21: Find lists the stock of the item picked (table stock, filtered as alias a); Select All
-    ' ticks its rows; a ticked row with more than its available quantity is refused, with a quantity it is saved as a
+    ' J21: Find lists the stock of the item picked (table stock, filtered as alias a), which Print
+    ' List previews; Select All ticks its rows; a ticked row with more than its available quantity is refused, with a quantity it is saved as a
     ' reservation, its header and its line, and the listed serial's reserved quantity is raised (read as serial_no).
     <Fact>
     Public Sub ReserveFindsTheStockAndSavesTheReservation()
@@ -236,6 +240,9 @@ Public Class WarehouseTests
             Dim gv = Part(Of DevExpress.XtraGrid.Views.Grid.GridView)(frm, "gv")
             Assert.Equal(1, gv.RowCount)
             Assert.Equal("S1", CStr(gv.GetRowCellValue(0, "strSerialNo")))
+            Said.Clear()
+            Press(frm, "cmdPrintList") ' previews the list under the screen's title
+            Assert.Equal({"String_XtraFrmStkReserve_Text"}, Said.ToArray)
             Part(Of DevExpress.XtraEditors.CheckEdit)(frm, "chkAll").Checked = True ' ticks every row
             Assert.True(CBool(gv.GetRowCellValue(0, "Chk")))
             gv.SetRowCellValue(0, "ReservedQtyB", 9) ' more than the 5 available: refused, nothing saved
@@ -283,6 +290,28 @@ Public Class WarehouseTests
             Press(frm, "cmdAdvFilter")
             Assert.Empty(Said)
             Assert.Equal({"S2"}, listed())
+        End Using
+    End Sub
+
+    ' J21: the customer filter's search (type "CUSTOMER", as the dialog names it) lists the customers
+    ' the customer editor writes; the one picked is shown in the customer box.
+    <Fact>
+    Public Sub ReserveCustomerFilterShowsThePickedCustomer()
+        Using s = ProgramSession.Start()
+            s.Execute("INSERT INTO CustomerInfo (strCustCode, strCustName, intCompanyID) VALUES ('C1', 'Customer One', @p0)", Globals.g_CompanyID)
+            Press(OperationMenu(), "cmdLock")
+            Dim listed As New List(Of String)
+            Accept = "cmdAccept"
+            Fill = Sub(f)
+                       Part(Of Control)(f, "txtKeyword").Text = "C"
+                       f.GetType.GetMethod("doSearch", Any).Invoke(f, Nothing)
+                       Dim list = Part(Of CheckedListBox)(f, "chklist")
+                       listed.AddRange(list.Items.Cast(Of Object).Select(Function(i) i.ToString))
+                       list.SetSelected(1, True)
+                   End Sub
+            Press(Globals.g_MainForm.frmStockReserve, "cmdCustomerFilter")
+            Assert.Contains(listed, Function(i) i.StartsWith("C1"))
+            Assert.Equal("C1", Part(Of DevExpress.XtraEditors.GridLookUpEdit)(Globals.g_MainForm.frmStockReserve, "cboCustomerID").Properties.NullText)
         End Using
     End Sub
 
