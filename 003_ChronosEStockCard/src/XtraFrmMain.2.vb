@@ -278,6 +278,7 @@ Partial Public Class XtraFrmMain
         If frmLabelListing.IsDisposed Then
             frmLabelListing = New XtraFrmLabelSummary
         End If
+        frmLabelListing.StartInitScreen()
         frmLabelListing.StartPosition = FormStartPosition.CenterScreen
         ' The label listing and label designer open maximized, unlike the other screens.
         frmLabelListing.WindowState = FormWindowState.Maximized

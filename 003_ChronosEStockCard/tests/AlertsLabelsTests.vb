@@ -483,16 +483,19 @@ Public Class AlertsLabelsTests
         End Using
     End Sub
 
-    ' J53 rule: a label still linked to an operation is deleted from the summary only after the
-    ' user agrees to unlink it; Save then removes it from the library and the link.
+    ' J53 rule: a label still linked to an operation is deleted from the summary (here the
+    ' navigation bar's label listing) only after the user agrees to unlink it; Save then removes
+    ' it from the library and the link.
     <Fact>
     Public Sub LabelInUseIsDeletedFromTheLibraryOnceUnlinked()
         Using session = ProgramSession.Start()
             Dim server = session.Server
             SeedLabel(server, "ITEMREPRINT")
-            Dim frm As New XtraFrmLabelSummary
-            frm.StartInitScreen()
-            frm.Show()
+            Dim main = MasterDataJobsTests.LogIn(session)
+            Dim item = MasterDataJobsTests.Member(Of DevExpress.XtraNavBar.NavBarItem)(main, "NvLabelListing")
+            Dim link = If(item.Links.FirstOrDefault(), New DevExpress.XtraNavBar.NavBarItemLink(item))
+            link.PerformClick()
+            Dim frm = MasterDataJobsTests.Member(Of XtraFrmLabelSummary)(main, "frmLabelListing")
             CType(Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "GridCtrlActiveLabel").MainView, DevExpress.XtraGrid.Views.Grid.GridView).FocusedRowHandle = 0
             Assert.Equal(1, Answering(Sub() Ctl(Of Button)(frm, "cmdRemoveLabel").PerformClick(), reply:=DialogResult.Yes).Count)
             Assert.Equal(1, Answering(Sub() Ctl(Of Button)(frm, "cmdSave").PerformClick()).Count)
