@@ -126,6 +126,8 @@ Public Class AlertsLabelsTests
             Dim said = Answering(Sub() Ctl(Of Button)(frm, "cmdDelete").PerformClick())
             Assert.Equal(1, said.Count)
             Assert.Equal("A100", Rows(server, "SELECT ref2 FROM alert_message_archive_Inventory").Rows.Cast(Of DataRow).Single()(0))
+            ' The copy went through, so the archive goes on to the live row's UPDATE, stripped.
+            Assert.Contains("UPDATE alert_message_Inventory", IO.File.ReadAllText(IO.Path.Combine(server.DataFolder, "unsupported.log")))
             Assert.Equal(2, CType(grid.DataSource, DataView).Count)
             frm.Close()
         End Using
@@ -150,8 +152,8 @@ Public Class AlertsLabelsTests
         End Using
     End Sub
 
-    ' J49, J53: the alert settings and label summary tabs close from the main window's tab close
-    ' and open again from their tree nodes.
+    ' J49, J53, J54: the alert settings, label summary and label reprint tabs close from the main
+    ' window's tab close and from their own Close, and open again from their tree nodes.
     <Fact>
     Public Sub AlertSettingsAndLabelSummaryTabsOpenAgainAfterTheyAreClosed()
         Using session = ProgramSession.Start()
@@ -162,13 +164,14 @@ Public Class AlertsLabelsTests
             host.Show()
             Dim nodeText = CStr(GetType(XtraFrmMain).Assembly.GetType("Chronos.EStockCard.My.Resources.Resources").GetProperty("String_FrmMain_tvUtil_ndBarcode_nd20_Text", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing))
             For Each screen In {New With {.Open = CType(Sub() main.CallSettingsScreen("String_FrmMain_tvRC_ndAlert_nd24_Text"), Action), .Field = "frmAlertConfiguration"},
-                                New With {.Open = CType(Sub() GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, {New TreeNode(nodeText)}), Action), .Field = "frmLabelSummary"}}
+                                New With {.Open = CType(Sub() GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, {New TreeNode(nodeText)}), Action), .Field = "frmLabelSummary"},
+                                New With {.Open = CType(Sub() GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, {New TreeNode("Label Reprint")}), Action), .Field = "frmLabelReprint"}}
                 For Each time In {1, 2}
                     screen.Open.Invoke()
                     Dim frm = MasterDataJobsTests.Member(Of Form)(main, screen.Field)
                     Assert.Same(frm.Parent, tabs.SelectedTabPage)
-                    ' The second time the alert settings close from their own Close button.
-                    If time = 2 AndAlso TypeOf frm Is XtraFrmAlertConfiguration Then
+                    ' The second time each closes from its own Close button.
+                    If time = 2 Then
                         Ctl(Of Button)(frm, "cmdClose").PerformClick()
                     Else
                         main.XtraTabControlMain_CloseButtonClick(tabs, EventArgs.Empty)
@@ -182,7 +185,8 @@ Public Class AlertsLabelsTests
     End Sub
 
     ' J50: in the alert module (the utilities tree's alert node) an event is picked from the
-    ' catalogue; its limit and the users' addresses picked from the address book are saved for it.
+    ' catalogue (and is offered no more); its limit and the users' addresses picked from the
+    ' address book are saved for it.
     <Fact>
     Public Sub AlertEventIsPickedAndItsLimitAndRecipientsSaved()
         Using session = ProgramSession.Start()
@@ -202,12 +206,20 @@ Public Class AlertsLabelsTests
             Dim grid = Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcAlertSum")
             Dim events = CType(grid.MainView, DevExpress.XtraGrid.Views.Grid.GridView)
             Assert.Equal(1, events.RowCount)
+            ' An event defined once is no longer offered.
+            Dim offered = -1
+            Answering(Sub() Ctl(Of Button)(frm, "cmdAddAlert").PerformClick(),
+                      onScreen:=Sub(picker)
+                                    offered = Ctl(Of DevExpress.XtraEditors.ImageListBoxControl)(picker, "lstEvents").Items.Count
+                                    Ctl(Of Button)(picker, "cmdCancel").PerformClick()
+                                End Sub)
+            Assert.Equal(0, offered)
             ' An item ticked in the item search is listed for the focused event.
             Exec(server, "INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, intCompanyID) VALUES ('A100', 'Bolt', 1)")
             events.FocusedRowHandle = DevExpress.XtraGrid.GridControl.InvalidRowHandle
             events.FocusedRowHandle = 0
-            ' The item is ticked in the item search as its list shows it (the search's own lists read
-            ' T_Item/TSRItem, which no schema has).
+            ' The item is ticked in the item search as its list shows it (the search's inventory
+            ' filter needs a type linked to a group, which nothing writes: Common.15.vb:174).
             Answering(Sub() Ctl(Of Button)(frm, "cmdAddItem").PerformClick(),
                       onScreen:=Sub(search)
                                     Dim list = Ctl(Of CheckedListBox)(search, "chklistItemCode")
@@ -229,6 +241,10 @@ Public Class AlertsLabelsTests
             Assert.Equal("buyer", link("userid"))
             Assert.Equal("buyer@example.test", link("email"))
             Assert.Equal(1, Rows(server, "SELECT ItemCode FROM tbl_AlertItem WHERE ItemCode = 'A100' AND Item_ID > 0 AND Alert_ID = " & id).Rows.Count)
+            ' Focused again, the event shows the item read back from the database.
+            events.FocusedRowHandle = DevExpress.XtraGrid.GridControl.InvalidRowHandle
+            events.FocusedRowHandle = 0
+            Assert.Equal("A100", CType(Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcItemDetails").DataSource, DataView)(0)("ITEM_CODE"))
             ' Each layout's customization window opens centred on the screen.
             Ctl(Of Button)(frm, "cmdShowCustForm").PerformClick()
             Ctl(Of Button)(frm, "cmdShowCustFormDP").PerformClick()
@@ -401,7 +417,7 @@ Public Class AlertsLabelsTests
     ' J53: the label summary (the utilities tree's label node: StartInitScreen) lists the company's
     ' designed labels and, on the right, each label under the operation it prints for; ">>" on a
     ' label links it to that operation and Save writes the link, which the printing engine then
-    ' finds for the operation; Modify opens the designer on the selected label. With no label yet, the screen builds its own empty operations list
+    ' finds for the operation, and "<<" with Save drops it again; Modify opens the designer on the selected label. With no label yet, the screen builds its own empty operations list
     ' and "<<" asks for a highlighted row.
     <Fact>
     Public Sub LabelSummaryLinksTheLabelToItsOperation()
@@ -442,6 +458,8 @@ Public Class AlertsLabelsTests
                                             End Sub)
             Assert.True(renamed)
             Assert.Single(asked)
+            ' Preview finds the selected label's layout for its operation; the host has no printer.
+            Assert.Single(Answering(Sub() Ctl(Of Button)(again, "cmdPreviewLbl").PerformClick()))
             library.FocusedRowHandle = 0
             Ctl(Of Button)(again, "cmdAssignLabel").PerformClick()
             Dim said = Answering(Sub() Ctl(Of Button)(again, "cmdSave").PerformClick())
@@ -454,20 +472,30 @@ Public Class AlertsLabelsTests
             Globals.g_DbConnection.OpenDB()
             Assert.Equal(clsLabelPrintingEngine.PrintStatus.PrinterNotFound, New clsLabelPrintingEngine().PrintLabelByName(Globals.g_DbConnection, info))
             Globals.g_DbConnection.CloseDB()
+            ' "<<" on the operation's row unlinks the label; Save drops the link and keeps the label.
+            operations.FocusedRowHandle = 0
+            operations.SelectRow(0)
+            Ctl(Of Button)(again, "cmdRemovePrintingLabel").PerformClick()
+            Assert.Single(Answering(Sub() Ctl(Of Button)(again, "cmdSave").PerformClick()))
+            Assert.Equal(0, Rows(server, "SELECT COUNT(*) FROM CPLABELLIBRARY").Rows(0)(0))
+            Assert.Equal(1, Rows(server, "SELECT COUNT(*) FROM CPLABELLIBRARYMaster").Rows(0)(0))
             again.Dispose()
         End Using
     End Sub
 
-    ' J53 rule: a label still linked to an operation is deleted from the summary only after the
-    ' user agrees to unlink it; Save then removes it from the library and the link.
+    ' J53 rule: a label still linked to an operation is deleted from the summary (here the
+    ' navigation bar's label listing) only after the user agrees to unlink it; Save then removes
+    ' it from the library and the link.
     <Fact>
     Public Sub LabelInUseIsDeletedFromTheLibraryOnceUnlinked()
         Using session = ProgramSession.Start()
             Dim server = session.Server
             SeedLabel(server, "ITEMREPRINT")
-            Dim frm As New XtraFrmLabelSummary
-            frm.StartInitScreen()
-            frm.Show()
+            Dim main = MasterDataJobsTests.LogIn(session)
+            Dim item = MasterDataJobsTests.Member(Of DevExpress.XtraNavBar.NavBarItem)(main, "NvLabelListing")
+            Dim link = If(item.Links.FirstOrDefault(), New DevExpress.XtraNavBar.NavBarItemLink(item))
+            link.PerformClick()
+            Dim frm = MasterDataJobsTests.Member(Of XtraFrmLabelSummary)(main, "frmLabelListing")
             CType(Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "GridCtrlActiveLabel").MainView, DevExpress.XtraGrid.Views.Grid.GridView).FocusedRowHandle = 0
             Assert.Equal(1, Answering(Sub() Ctl(Of Button)(frm, "cmdRemoveLabel").PerformClick(), reply:=DialogResult.Yes).Count)
             Assert.Equal(1, Answering(Sub() Ctl(Of Button)(frm, "cmdSave").PerformClick()).Count)
