@@ -135,6 +135,12 @@ Public Class ReportJobsTests
             Dim maxView = Application.OpenForms.OfType(Of XtraFrmMaxView)().Single()
             Assert.Equal(2, Grid(maxView, "").Rows.Count)
             maxView.Close()
+            ' Refresh runs the tab's report again: a delivery recorded since is listed.
+            s.Exec("INSERT INTO tblsupplier (sup_name) VALUES ('Cog Ltd')")
+            s.Exec("INSERT INTO tblsupplierteximn (company_id, sup_id, sup_txn_date) VALUES (@p0, 3, '2024-01-05')")
+            s.Exec("INSERT INTO tblsupplierteximnDetail (sup_txn_id, currency_price, convertion_rate, qty_delivered) VALUES (4, 1, 1, 1)")
+            Press(s.Main, "Refresh")
+            Assert.Contains("Cog Ltd", Grid(tab, "gc").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Supplier"))))
 
             ' The stock transfer summary, as GEN_SQL runs it for its report code, stops at its movement
             ' table, which nothing writes.
@@ -291,6 +297,10 @@ Public Class ReportJobsTests
             Assert.Equal(s.Tabs().SelectedTabPage.Text, maxView.Text)
             Assert.Equal("CC-0001", CStr(Grid(maxView, "").Rows(0)("Inventory Cycle NO.")))
             maxView.Close()
+            ' Refresh runs the count summary again: a line counted since is listed.
+            s.Exec("INSERT INTO transaction_balance (company_id, term_id, entry_id, item_id, qty, record_status, created_by, updated_by) VALUES (@p0, 1, 1, 1, 12, 2, 'counter', 'admin')")
+            Press(s.Main, "Refresh")
+            Assert.Equal(2, Grid(ctrl, "gc").Rows.Count)
         End Using
     End Sub
 
