@@ -315,7 +315,7 @@ Partial Public Class XtraFrmCompanyProfile
             If dr.Item("Email").ToString <> String.Empty Then Me.txtEmail.Text = dr.Item("Email").ToString
             If dr.Item("Position").ToString <> String.Empty Then Me.txtPosition.Text = dr.Item("Position").ToString
             If dr.Item("CompanyURL").ToString <> String.Empty Then Me.txtCompanyURL.Text = dr.Item("CompanyURL").ToString
-            ' The logo is only loaded when Note holds a path. Its bytes are looked up by RecGUID,
+            ' The logo is only loaded when Note holds its id. Its bytes are looked up by RecGUID,
             ' which must convert to Int64 or this throws.
             If dr.Item("Note").ToString <> String.Empty Then
                 m_strPhotoPath = dr.Item("Note").ToString.Trim

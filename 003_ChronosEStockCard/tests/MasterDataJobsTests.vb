@@ -690,7 +690,8 @@ Public Class MasterDataJobsTests
     End Sub
 
     ' J17: the resource centre's company-profile node opens the current company's profile; an emptied
-    ' name is refused, the changed fields are saved to tblCompany and the profile opened again shows them.
+    ' name is refused, the changed fields and a logo are saved to tblCompany and the profile opened again
+    ' shows them (the load shows the logo when Note, the logo's id, is set).
     <Fact>
     Public Sub CompanyProfileIsEditedSavedAndReadBack()
         Using session = ProgramSession.Start()
@@ -702,17 +703,18 @@ Public Class MasterDataJobsTests
                            Sub(frm)
                                If Not TypeOf frm Is XtraFrmCompanyProfile Then Exit Sub
                                Dim field = Function(name As String) Member(Of Control)(frm, name)
-                               seen.Add(String.Join("|", {"txtcompanyCode", "txtcompanyName", "txtCity", "txtPhoneStart", "txtPhoneNo"}.Select(Function(n) field(n).Text)))
+                               seen.Add(String.Join("|", {"txtcompanyCode", "txtcompanyName", "txtCity", "txtPhoneStart", "txtPhoneNo"}.Select(Function(n) field(n).Text)) & "|" & (Member(Of DevExpress.XtraEditors.PictureEdit)(frm, "PicLogo").Image IsNot Nothing).ToString())
                                Dim save = Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdSave")
                                If change Then
                                    field("txtcompanyName").Text = "" : save.PerformClick()
                                    field("txtcompanyName").Text = "Test Company Sdn Bhd" : field("txtCity").Text = "Ipoh"
                                    field("txtPhoneStart").Text = "05" : field("txtPhoneNo").Text = "2541234"
+                                   Member(Of DevExpress.XtraEditors.PictureEdit)(frm, "PicLogo").Image = New Drawing.Bitmap(4, 4)
                                End If
                                Member(Of DevExpress.XtraEditors.SimpleButton)(frm, If(change, "cmdSave", "cmdClose")).PerformClick()
                            End Sub, messages)
             Next
-            Assert.Equal({"TC|Test Company|||", "TC|Test Company Sdn Bhd|Ipoh|05|2541234"}, seen)
+            Assert.Equal({"TC|Test Company||||False", "TC|Test Company Sdn Bhd|Ipoh|05|2541234|True"}, seen) ' the logo is shown again
             ' The wait window (XtrafrmProgress) is seen or not, by timing.
             Assert.Equal({"XtraFrmCompanyProfile", "Msg_COMPANY_NAME_CANNOT_EMPTY", "Msg_COMPANY_ADD_COMPANY_OK_UPDATE", "XtraFrmCompanyProfile"}, messages.Where(Function(m) m <> "XtrafrmProgress").ToArray())
         End Using

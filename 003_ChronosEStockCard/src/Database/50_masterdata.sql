@@ -577,7 +577,7 @@ CREATE TABLE tblCompany (
     Address1 AS (StrStreet1), Address2 AS (StrStreet2), Address3 AS (StrStreet3), Address4 AS (StrStreet4),
     City AS (StrCity), State AS (StrState), Country AS (StrCountry), PostCode AS (StrPostCode),
     PhoneNo1 AS (StrPhoneNo), FaxNo1 AS (StrFaxNo), ContactPerson AS (StrContactPerson), Email AS (StrContactEmail),
-    Position AS (StrContactPosition), CompanyURL AS (StrCompanyURL), Note nvarchar(255) NULL, RecGUID AS (btImag)
+    Position AS (StrContactPosition), CompanyURL AS (StrCompanyURL), Note AS (NULLIF(btImag, 0)), RecGUID AS (btImag)
 );
 GO
 
