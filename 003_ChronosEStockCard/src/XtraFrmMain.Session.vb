@@ -95,6 +95,8 @@ Partial Public Class XtraFrmMain
         ' The trees the localization names node by node take its shape (localizeMainFrm fills
         ' the texts the click handlers compare with): top nodes with this many children each.
         NodeShape(tvOperation, 6)
+        ' Its one top node has no text, so it stays open: its entries are what the group shows.
+        tvOperation.Nodes(0).Expand()
         NodeShape(tvRC, 7, 0, 0, 0, 0, 0, 3, 2)
         NodeShape(tvUtil, 0, 2, 3, 1)
         NodeShape(tvreport, 11, 1, 3, 4, 11, 2, 8, 5, 0)

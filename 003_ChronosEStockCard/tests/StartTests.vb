@@ -168,6 +168,7 @@ Public Class StartTests
             Application.DoEvents()
             Dim tree = Function(name As String) DirectCast(GetType(XtraFrmMain).GetProperty(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(main), TreeView)
             Assert.Equal(6, tree("tvOperation").Nodes(0).Nodes.Count)
+            Assert.True(tree("tvOperation").Nodes(0).IsExpanded) ' its top node has no text: the group shows its entries
             Assert.All(tree("tvOperation").Nodes(0).Nodes.Cast(Of TreeNode), Sub(n) Assert.NotEqual("", n.Text))
             Assert.Equal(8, tree("tvRC").Nodes.Count)
             Assert.Equal(4, tree("tvUtil").Nodes.Count)
