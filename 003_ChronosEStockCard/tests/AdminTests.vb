@@ -56,7 +56,7 @@ Public Class AdminTests
     End Class
 
     ''' <summary>Runs an action once, when disposed.</summary>
-    Private NotInheritable Class DisposeAction
+    Friend NotInheritable Class DisposeAction
         Implements IDisposable
         Private m_action As Action
         Public Sub New(action As Action)
@@ -329,7 +329,7 @@ Public Class AdminTests
     ''' The main window (g_MainForm) with its tab control on a shown window, so the screens its
     ''' navigation puts in tabs load; faults their Load raises are kept in faults. Disposing puts it away.
     ''' </summary>
-    Private Shared Function MainWindowWithTabs(faults As List(Of Exception)) As DisposeAction
+    Friend Shared Function MainWindowWithTabs(faults As List(Of Exception)) As DisposeAction
         Dim main As New XtraFrmMain
         Globals.g_MainForm = main
         Dim host As New Form

@@ -211,15 +211,10 @@ Public Class StartTests
     <Fact>
     Public Sub SalesStartPageButtonsOpenTheirDocumentsInTabs()
         Using session = ProgramSession.Start()
-            Dim main As New XtraFrmMain()
-            Globals.g_MainForm = main
-            Dim tabs = CType(GetType(XtraFrmMain).GetProperty("XtraTabControlMain", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(main), DevExpress.XtraTab.XtraTabControl)
-            Dim host As New Form
-            host.Controls.Add(tabs)
-            host.Show()
             Dim faults As New List(Of Exception)
-            Dim keep As Threading.ThreadExceptionEventHandler = Sub(o, ev) faults.Add(ev.Exception)
-            AddHandler Application.ThreadException, keep
+            Dim window = AdminTests.MainWindowWithTabs(faults)
+            Dim main = Globals.g_MainForm
+            Dim tabs = CType(AdminTests.M(main, "XtraTabControlMain"), DevExpress.XtraTab.XtraTabControl)
             Dim menu As New XtraUserCtrlSalesMenu
             Answering(Sub() Press(menu, "cmdSalesQuote"), Function(w) False)
             Assert.Same(main.CtrlFrmSalesQuote.Parent, tabs.SelectedTabPage)
@@ -227,14 +222,12 @@ Public Class StartTests
             Assert.Same(main.CtrlFrmSalesOrder.Parent, tabs.SelectedTabPage)
             ' Put away with the screens, answering what their loads still show.
             Answering(Sub()
-                          host.Dispose() : main.Dispose()
+                          window.Dispose() : main.Dispose()
                           Dim until = Date.Now.AddSeconds(1)
                           While Date.Now < until
                               Application.DoEvents()
                           End While
                       End Sub, Function(w) False)
-            RemoveHandler Application.ThreadException, keep
-            Globals.g_MainForm = Nothing
         End Using
     End Sub
 
