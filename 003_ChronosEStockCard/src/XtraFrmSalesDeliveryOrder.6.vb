@@ -149,8 +149,8 @@ Partial Public Class XtraFrmSalesDeliveryOrder
         End If
 
         ' Clears old rows so the unit list is not duplicated when it is reloaded.
-        If m_dsUOM.Tables.Contains("ListMainUOM") Then
-            m_dsUOM.Tables("ListMainUOM").Clear()
+        If m_dsUOM.Tables.Contains("CHRONOS") Then
+            m_dsUOM.Tables("CHRONOS").Clear()
         End If
 
         'Incoming 
@@ -158,14 +158,14 @@ Partial Public Class XtraFrmSalesDeliveryOrder
 
         dcChild(0) = m_dsUOM.Tables("CHRONOS").Columns("intCompanyID")
         dcChild(1) = m_dsUOM.Tables("CHRONOS").Columns("intUOMID")
-        m_dsUOM.Tables("ListMainUOM").PrimaryKey = Nothing
+        m_dsUOM.Tables("CHRONOS").PrimaryKey = Nothing
         ' Company and UOM ID together form the key.
         m_dsUOM.Tables("CHRONOS").PrimaryKey = dcChild
 
 
         Dim dsview As DataView
         Dim myDSManager As New DataViewManager(m_dsUOM)
-        dsview = myDSManager.CreateDataView(m_dsUOM.Tables("ListMainUOM"))
+        dsview = myDSManager.CreateDataView(m_dsUOM.Tables("CHRONOS"))
         ' Setting the data source to Nothing first forces the lookup to rebind to the new view.
         Me.RepUOM.DataSource = Nothing
         Me.RepUOM.DataSource = dsview

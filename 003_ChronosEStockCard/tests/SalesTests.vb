@@ -128,15 +128,18 @@ Public Class SalesTests
             Assert.Equal(10, screens.Select(Function(f) f.Parent).Distinct().Count())
             s.Main.CallSalesModuleScreen("ใบเสนอราคา")
             Assert.Same(s.Main.CtrlFrmSalesQuote.Parent, CType(s.Main.Controls.Find("XtraTabControlMain", True).Single(), DevExpress.XtraTab.XtraTabControl).SelectedTabPage)
-            ' Picking, sales return, cash sale and invoice loads build their list panels (the columns they
-            ' caption). Picking, return and cash sale stop clearing the document: the blank header row takes
-            ' a column its scheme lacks (DocNo, TxnID, the quotation scheme's strItemCode); the invoice builds
+            ' Picking, sales return, cash sale, invoice and delivery order loads build their list panels (the
+            ' columns they caption). Picking, return and cash sale stop clearing the document: the blank
+            ' header row takes a column its scheme lacks (DocNo, TxnID, the quotation scheme's strItemCode); the invoice builds
             ' its unit lookup, clears its document, formats its line grid and stops at the customer lookup,
-            ' whose SQL and table name are blank (Common.11.vb:291).
+            ' whose SQL and table name are blank (Common.11.vb:291). The delivery order builds its unit
+            ' lookup and list panel, clears its document and stops at the currency lookup, which reads a
+            ' rate column "Value" the currency query (Common.LookupCurrency) does not select.
             For Each t In {Tuple.Create(CType(s.Main.CtrlFrmSalesPicking, Form), "'DocNo'", "Sales Picking List No"),
                            Tuple.Create(CType(s.Main.CtrlFrmSalesReturn, Form), "'TxnID'", "SO. Return No."),
                            Tuple.Create(CType(s.Main.CtrlFrmCashSales, Form), "'strItemCode'", "WOR No."),
-                           Tuple.Create(CType(s.Main.CtrlFrmSalesInvoice, Form), "Common.LookupCustomerBasic", "Revision")}
+                           Tuple.Create(CType(s.Main.CtrlFrmSalesInvoice, Form), "Common.LookupCustomerBasic", "Revision"),
+                           Tuple.Create(CType(s.Main.CtrlFrmSalesDeliveryOrder, Form), "ResourceCommon.PopulateCurrencyLookup", "Sales Delivery Order No")}
                 Assert.Contains(t.Item2, LoadStop(t.Item1).ToString())
                 Assert.Contains(t.Item3, CType(CType(t.Item1.Controls.Find("gcTxnList", True).Single(), DevExpress.XtraGrid.GridControl).MainView, DevExpress.XtraGrid.Views.Grid.GridView).Columns.Cast(Of DevExpress.XtraGrid.Columns.GridColumn).Select(Function(c) c.Caption))
             Next
