@@ -453,10 +453,9 @@ Public Class SalesTests
     ' opens it (GetTxnMasterRow), its header is found by the revision the save keeps, and filling
     ' the screen stops: the header query's columns (So_no, PackNo, CurrencyCode, ...) meet none of
     ' the names it reads (lngCustomerID, ...), XtraFrmPackList.8.vb:51. The screen's Void
-    ' voids the revision its save left open, then stops refreshing the list panel: the table it
-    ' builds (SO_NO, TXN_NO, ...) meets none of the designer's list columns (TxnNo, "1", Status,
-    ' ...) and it captions a CUSTOMER_ID neither has, XtraFrmPackList.5.vb:198. The screen's Save
-    ' without a customer asks for one and writes nothing.
+    ' voids the revision its save left open, says so and rebuilds its list panel (its columns carry
+    ' the names the list table and its captions use). The screen's Save without a customer asks
+    ' for one and writes nothing.
     <Fact>
     Public Sub NewPackingListIsNumberedSavedConfirmedAndVoided()
         Using s As New Session()
@@ -501,7 +500,11 @@ Public Class SalesTests
                 Click(screen.Controls.Find("cmdPrint", True).Single())
                 Assert.Equal({"XtraFrmDocSelector"}, s.Messages)
                 Dim void = CType(screen.Controls.Find("cmdVoid", True).Single(), DevExpress.XtraEditors.SimpleButton)
-                Assert.Throws(Of NullReferenceException)(Sub() void.PerformClick())
+                s.Messages.Clear()
+                void.PerformClick()
+                Assert.Equal({"Void this packing list?", "Msg_COM_VOID_OKAY"}, s.Messages)
+                Dim list = CType(CType(screen.Controls.Find("gcTxnList", True).Single(), DevExpress.XtraGrid.GridControl).MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+                Assert.Equal("Packing List No.", list.Columns("TXN_NO").Caption)
                 Assert.Equal("Void", CStr(s.Rows("SELECT Status FROM DOR WHERE Rev_No = " & rev).Rows(0)(0)))
                 Assert.False(IsDBNull(s.Rows("SELECT DeletedBy FROM DOP WHERE DO_No = '" & no & "'").Rows(0)(0)))
             Finally
