@@ -308,6 +308,12 @@ Partial Public Class XtraFrmMain
             writer.WriteStartElement("SoftwareInfo")
             writer.WriteString(nvSoftwareInfo)
             writer.WriteEndElement()
+            writer.WriteStartElement("Sales")
+            writer.WriteString(nvSales)
+            writer.WriteEndElement()
+            writer.WriteStartElement("Purchasing")
+            writer.WriteString(nvPurchasing)
+            writer.WriteEndElement()
 
             writer.WriteEndElement()
 
@@ -358,7 +364,7 @@ Partial Public Class XtraFrmMain
             nodes = doc.SelectNodes("NavigationCfg")
 
             ' Children are read by position, not by element name. The order written in
-            ' WriteNaviCfg (Width, Height, Group, Operation, Report, Utilities, Rc, SoftwareInfo)
+            ' WriteNaviCfg (Width, Height, Group, Operation, Report, Utilities, Rc, SoftwareInfo, Sales, Purchasing)
             ' must not change, or values land in the wrong variables. A missing child leaves that
             ' variable at its default.
             For Each newnode In nodes
@@ -387,10 +393,10 @@ Partial Public Class XtraFrmMain
                     nvSoftwareInfo = newnode.ChildNodes.Item(7).InnerText
                 End If
                 If newnode.ChildNodes.Item(8) Is Nothing = False Then
-                    nvSalesNode = newnode.ChildNodes.Item(8).InnerText
+                    nvSales = newnode.ChildNodes.Item(8).InnerText
                 End If
                 If newnode.ChildNodes.Item(9) Is Nothing = False Then
-                    nvPurchasingNode = newnode.ChildNodes.Item(9).InnerText
+                    nvPurchasing = newnode.ChildNodes.Item(9).InnerText
                 End If
             Next
 

@@ -419,17 +419,26 @@ Public Class StartTests
     <Fact>
     Public Sub ExitAsksAndSavesTheNavigationLayout()
         Using session = ProgramSession.Start()
+            Dim layout = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\eStockCard\" & ProgramSession.UserID & ".xml"
+            If IO.File.Exists(layout) Then IO.File.Delete(layout)
             Dim main As New XtraFrmMain()
             Globals.g_MainForm = main
             main.Show()
             Application.DoEvents()
-            Dim layout = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\eStockCard\" & ProgramSession.UserID & ".xml"
-            If IO.File.Exists(layout) Then IO.File.Delete(layout)
             Answering(Sub() main.Close(), Function(w) Pick(w, DialogResult.No))
             Assert.True(main.Visible)
             Answering(Sub() main.Close(), Function(w) Pick(w, DialogResult.Yes))
             Assert.False(main.Visible)
             Assert.True(IO.File.Exists(layout))
+            ' The next start's main window reads it back: every group stays in the pane (the sales and
+            ' purchasing groups were read under names the file never wrote, so a restore hid them).
+            Dim [next] As New XtraFrmMain()
+            Globals.g_MainForm = [next]
+            [next].Show()
+            Application.DoEvents()
+            Dim groups = CType(Field([next], "NavBarControl"), DevExpress.XtraNavBar.NavBarControl).Groups.Cast(Of DevExpress.XtraNavBar.NavBarGroup)
+            Assert.Equal(7, groups.Count(Function(g) g.NavigationPaneVisible))
+            Answering(Sub() [next].Close(), Function(w) Pick(w, DialogResult.Yes))
             Globals.g_MainForm = Nothing
         End Using
     End Sub
