@@ -96,7 +96,11 @@ Partial Public Class XtraFrmMain
         ' the texts the click handlers compare with): top nodes with this many children each.
         NodeShape(tvOperation, 6)
         ' Its one top node has no text, so it stays open: its entries are what the group shows.
+        ' Opened inside an update, which lays the tree out once instead of scrolling its window
+        ' (Mono waits there on the display, which another thread's open message box holds).
+        tvOperation.BeginUpdate()
         tvOperation.Nodes(0).Expand()
+        tvOperation.EndUpdate()
         NodeShape(tvRC, 7, 0, 0, 0, 0, 0, 3, 2)
         NodeShape(tvUtil, 0, 2, 3, 1)
         NodeShape(tvreport, 11, 1, 3, 4, 11, 2, 8, 5, 0)
