@@ -200,9 +200,11 @@ Public Class WarehouseTests
             Dim result As New SearchResult
             result.ReturnDataSet.Tables.Add(picked)
             frm.GetType.GetField("tmpSearchResult", Any).SetValue(frm, result)
-            ' The picked rows' grid stops at the item lookup's table Product (Common.9.vb:385), which no schema has.
+            ' The picked rows' label grid reads the item (view Product, Common.9.vb:385), then each row's
+            ' From_User, IN_SERIAL_NO, LOCATION_CODE: a posted IN's result, not the picker's rows.
             Dim grid = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() frm.GetType.GetMethod("InitialGridStorageInGridview", Any, Nothing, {GetType(Integer)}, Nothing).Invoke(frm, {1}))
-            Assert.Contains("Product", grid.InnerException.Message)
+            Assert.Contains("From_User", grid.InnerException.Message)
+            Assert.Equal("Bolt", Common.LookupItem(s.Db, Globals.g_CompanyID, "bolt", True)("ItemName"))
             Said.Clear()
             Dim check = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Press(frm, "cmdConfirm"))
             Assert.IsType(Of SqlClient.SqlException)(check.InnerException)

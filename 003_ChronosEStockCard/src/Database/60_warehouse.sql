@@ -627,6 +627,16 @@ SELECT strItemCode AS ItemCode, intCompanyID AS companyid, btImag AS Pictureid,
 FROM ITEM_MASTER_INFO;
 GO
 
+-- The items under the name the IN screen's item check reads them (Common.LookupItem: PRO_CP_FK,
+-- PRO_Code, PRO_Sts 3 when active; XtraFrmStorage's label rows and item box read ItemName, ItemUOM,
+-- ItemSpec, ItemCategory, ItemGroup): the item master's rows, a voided one not active.
+CREATE VIEW Product AS
+SELECT intCompanyID AS PRO_CP_FK, strItemCode AS PRO_Code, CASE WHEN bVoid = 1 THEN 2 ELSE 3 END AS PRO_Sts,
+    strItemCode AS ItemCode, strItemDesc AS ItemName, strItemUOM AS ItemUOM, strItemSpec AS ItemSpec,
+    strItemCategory AS ItemCategory, strItemGroup AS ItemGroup
+FROM ITEM_MASTER_INFO;
+GO
+
 -- The migration's units (UOM: code, company_id) under the names the import's unit check reads
 -- them (Common.IsValidUOM: UOMCode, CompanyID).
 ALTER TABLE UOM ADD UOMCode AS code;
