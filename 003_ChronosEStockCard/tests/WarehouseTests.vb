@@ -161,17 +161,22 @@ Public Class WarehouseTests
         s.Execute("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemUOM, strItemDesc, intCompanyID, bVoid) VALUES ('BOLT', 'PCS', 'Bolt', @p0, 0)", Globals.g_CompanyID)
     End Sub
 
-    ' J19: the IN screen opened from the operation menu lists the company's items; an IN without a
-    ' quantity is refused before the location search (the search itself is hidden SQL, clsINlookup).
+    ' J19: the IN screen opened from the operation menu lists the company's items; the item picked
+    ' looks its units up (view item_package) and stops at the hidden names of their columns
+    ' (XtraFrmStorage.7.vb:206); an IN without a quantity is refused before the location search
+    ' (the search itself is hidden SQL, clsINlookup).
     <Fact>
     Public Sub StockInListsItemsAndRefusesSearchWithoutQuantity()
         Using s = ProgramSession.Start()
             SeedItem(s)
+            s.Execute("INSERT INTO ITEM_UOM_INFO (strItemCode, strItemUOM, intCompanyID) VALUES ('BOLT', 'PCS', @p0)", Globals.g_CompanyID)
             Press(OperationMenu(), "cmdIN")
             Dim frm = Globals.g_MainForm.frmStorage
             Dim items = CType(Part(Of DevExpress.XtraEditors.LookUpEditBase)(frm, "ItemLookupEdit").Properties.DataSource, DataTable)
             Assert.Equal({"BOLT"}, items.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("ITEM_DESC"))).ToArray)
             Part(Of Object)(frm, "ItemLookupEdit").EditValue = "BOLT"
+            Dim units = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() frm.GetType.GetMethod("ItemLookupEdit_Validated", Any).Invoke(frm, {frm, EventArgs.Empty}))
+            Assert.Contains("809822", units.InnerException.Message)
             Part(Of Object)(frm, "itemUOMLookup").EditValue = "PCS"
             Press(frm, "cmdsearch")
             Assert.Equal({"Msg_Title_ERR"}, Said.ToArray)

@@ -637,6 +637,15 @@ SELECT intCompanyID AS PRO_CP_FK, strItemCode AS PRO_Code, CASE WHEN bVoid = 1 T
 FROM ITEM_MASTER_INFO;
 GO
 
+-- The units an item is kept in, under the name the item unit look-up reads them (Common.LookupItemUOM:
+-- item_code, company_id, uom_id, in order of primary_package_qty; its readers take UOM, Description,
+-- and IC on the OUT screen): the item's units the item screen writes (ITEM_UOM_INFO) with their unit row.
+CREATE VIEW item_package AS
+SELECT i.strItemCode AS item_code, i.intCompanyID AS company_id, u.intUOMID AS uom_id, CAST(1 AS float) AS primary_package_qty,
+    i.strItemUOM AS UOM, u.strDescription AS Description, i.strItemCode AS IC
+FROM ITEM_UOM_INFO i LEFT JOIN tbUOM u ON u.strUOMCode = i.strItemUOM AND u.intCompanyID = i.intCompanyID;
+GO
+
 -- The migration's units (UOM: code, company_id) under the names the import's unit check reads
 -- them (Common.IsValidUOM: UOMCode, CompanyID).
 ALTER TABLE UOM ADD UOMCode AS code;
