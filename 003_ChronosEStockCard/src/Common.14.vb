@@ -238,19 +238,19 @@ Partial Public Class Common
         If strItemCategoryCode.ToString <> String.Empty And strItemGroupCode.ToString <> String.Empty Then
             da.SelectCommand.CommandText = "SELECT * FROM TSRItem WHERE CompanyID = " & CompanyID & " AND UPPER(CategoryCode) in (" & _
                                             strItemCategoryCode.ToString & ") AND GroupCode in(" & _
-                                             strItemGroupCode.ToString & ") AND " & GetIItemTypeWhereClauseString(ItemType) & " Order By Code Asc"
+                                             strItemGroupCode.ToString & ") " & GetIItemTypeWhereClauseString(ItemType) & " Order By Code Asc"
 
         ElseIf strItemCategoryCode.ToString <> String.Empty And strItemGroupCode.ToString = String.Empty Then
             da.SelectCommand.CommandText = "SELECT * FROM TSRItem WHERE CompanyID = " & CompanyID & _
-                                             " AND UPPER(CategoryCode) in (" & strItemCategoryCode.ToString & ") AND " & _
+                                             " AND UPPER(CategoryCode) in (" & strItemCategoryCode.ToString & ") " & _
                                              GetIItemTypeWhereClauseString(ItemType) & " Order By Code Asc"
         ElseIf strItemCategoryCode.ToString = String.Empty And strItemGroupCode.ToString <> String.Empty Then
             da.SelectCommand.CommandText = "SELECT * FROM TSRItem WHERE CompanyID = " & CompanyID & _
-                                       " AND UPPER(GroupCode) in (" & strItemGroupCode.ToString & ") AND " & _
+                                       " AND UPPER(GroupCode) in (" & strItemGroupCode.ToString & ") " & _
                                        GetIItemTypeWhereClauseString(ItemType) & " Order By Code Asc"
         Else
             da.SelectCommand.CommandText = "SELECT * FROM TSRItem WHERE CompanyID = " & CompanyID & _
-                                        " AND " & GetIItemTypeWhereClauseString(ItemType) & " Order By Code Asc"
+                                        " " & GetIItemTypeWhereClauseString(ItemType) & " Order By Code Asc"
         End If
 
 

@@ -592,7 +592,7 @@ Public Class MasterDataJobsTests
                          End Function
             Assert.Equal({"XtraFrmSearchItem", "msg_0012"}, search().ToArray())
             Assert.Equal({"[All]|HW | Hardware", ""}, {groups, String.Join("|", listed)})
-            Assert.Contains("Incorrect syntax near 'AND'", Assert.IsType(Of SqlClient.SqlException)(faults.Single().GetBaseException()).Message)
+            Assert.Contains("T_ItemTypeGroup", Assert.IsType(Of SqlClient.SqlException)(faults.Single().GetBaseException()).Message)
             session.Execute("INSERT INTO T_ItemType (ItemTypeID, GroupID) VALUES ('MERCHANDISE', 1)")
             session.Execute("INSERT INTO T_ItemTypeGroup (GroupID, Code) VALUES (1, 'INV')")
             search()

@@ -89,4 +89,46 @@ Public Class MasterDataTests
         End Using
     End Sub
 
+    ' J10: the item search of all types (the reports' item filter, XtraUserctrlGC.cmdItemFilter) by group lists
+    ' the group's items and hands the ticked one on: its SQL had AND twice before the type clause
+    ' (Common.14.vb). The typed searches then stop at a type clause naming T_ItemTypeGroup, which their
+    ' FROM lacks (Common.15.vb:174; the keyword search joins it).
+    <Fact>
+    Public Sub ItemSearchOfAllTypesByGroupHandsTheItemOn()
+        Using session = ProgramSession.Start()
+            MasterDataJobsTests.LogIn(session)
+            session.Execute("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, strItemGroup, StrItemType, intCompanyID, bVoid) VALUES ('A100', 'Bolt', 'HW', 'MERCHANDISE', @p0, 0), ('B100', 'Glue', 'CH', 'MERCHANDISE', @p0, 0)", Globals.g_CompanyID)
+            session.Execute("INSERT INTO tblItemGroup (strCode, strDesc, intStatusID, intCompanyID) VALUES ('HW', 'Hardware', 1, @p0), ('CH', 'Chemicals', 1, @p0)", Globals.g_CompanyID)
+            For Each type In {ItemType.All, ItemType.Inventory}
+                Dim result As SearchItemResult = Nothing
+                Dim listed As New List(Of String)
+                Dim faults As New List(Of String)
+                MasterDataJobsTests.WhileModal(Sub() result = XtraFrmSearchItem.SearchItemResults("", True, type),
+                    Sub(frm)
+                        If Not TypeOf frm Is XtraFrmSearchItem Then Exit Sub
+                        MasterDataJobsTests.Member(Of RadioButton)(frm, "radAdvSearch").Checked = True
+                        Dim groups = MasterDataJobsTests.Member(Of CheckedListBox)(frm, "chkListGroup")
+                        groups.SetItemChecked(0, False)
+                        groups.SetItemChecked(groups.Items.Cast(Of Object).ToList().FindIndex(Function(o) o.ToString().StartsWith("HW")), True)
+                        Try
+                            MasterDataJobsTests.Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdSearch").PerformClick()
+                        Catch ex As Exception
+                            faults.Add(ex.GetBaseException().Message)
+                        End Try
+                        Dim items = MasterDataJobsTests.Member(Of CheckedListBox)(frm, "chklistItemCode")
+                        listed.AddRange(items.Items.Cast(Of Object).Select(Function(o) o.ToString()))
+                        If items.Items.Count > 1 Then items.SetItemChecked(1, True)
+                        MasterDataJobsTests.Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdAccept").PerformClick()
+                        If frm.Visible Then frm.Close()
+                    End Sub, New List(Of String))
+                If type = ItemType.All Then
+                    Assert.Equal({"[All]", "A100 | Bolt"}, listed.ToArray())
+                    Assert.Equal({"A100"}, result.arrItemCode.Cast(Of String).ToArray())
+                Else
+                    Assert.Contains("T_ItemTypeGroup", String.Join(" | ", faults))
+                End If
+            Next
+        End Using
+    End Sub
+
 End Class
