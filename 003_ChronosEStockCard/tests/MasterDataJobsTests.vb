@@ -555,8 +555,8 @@ Public Class MasterDataJobsTests
     ' J10: the item search (XtraFrmSearchItem, here from the OUT screen's advanced search) lists the
     ' items clsItemMaster writes (T_Item; not a voided one) and hands the picked one back. Its inventory
     ' filter reads the item type's group (T_ItemType, T_ItemTypeGroup code INV), which no screen writes:
-    ' until a row gives the item's type a group, it lists nothing. The group/category search puts AND
-    ' before a clause that starts with AND, or is empty (Common.14.vb:239-253), and throws.
+    ' until a row gives the item's type a group, it lists nothing. The group/category search's inventory
+    ' filter names T_ItemTypeGroup, which its FROM lacks (Common.14.vb:239-253), and throws.
     <Fact>
     Public Sub ItemSearchListsTheItemsAndHandsThePickOn()
         Using session = ProgramSession.Start()
