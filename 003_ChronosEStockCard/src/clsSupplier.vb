@@ -300,7 +300,7 @@ Public Class clsSupplier
                 For i = 0 To itemrows.Count - 1
                     itemrow = CType(itemrows(i), SupplierItemTable)
                     If i = 0 Then
-                        If i = itemrows.Count - 1 And itemrow.strType = "item" Then
+                        If i = itemrows.Count - 1 And itemrow.strType = "Header" Then
                             strB.Append("exec addSAPsupItem " & _
                             Common.parseSQL(itemrow.strSuppCode.Trim.ToUpper()) & "," & itemrow.intCompanyID & "")
                         Else
@@ -502,7 +502,7 @@ Public Class clsSupplier
                 For i = 0 To itemrows.Count - 1
                     itemrow = CType(itemrows(i), SupplierItemTable)
                     If i = 0 Then
-                        If i = itemrows.Count - 1 And itemrow.strType = "item" Then
+                        If i = itemrows.Count - 1 And itemrow.strType = "Header" Then
                             strB.Append("exec addSAPsupItem " & _
                             Common.parseSQL(itemrow.strSuppCode.Trim.ToUpper()) & "," & itemrow.intCompanyID & "")
                         Else ' first record without item supplier 

@@ -90,7 +90,9 @@ Public Class MasterDataEditorsTests
     ' "same as company address" copies the company's profile (LookupCompanyProfile) into the ship-to fields,
     ' which the save writes. The typed group is listed with its description only (XtraFrmSupplier.4.vb:45-49):
     ' it has no SupplierGroupId for the box's value, so the supplier is saved without a group and no save
-    ' writes the group; the save's second statement then stops (clsSupplier.vb:311, addSAPsupItem).
+    ' writes the group. With no linked items the save queues one "Header" row, which its second statement
+    ' now reads as "Header" (it compared "item", which no screen sends, and built the items' broken SQL);
+    ' that statement then stops at procedure addSAPsupItem, which exists nowhere (clsSupplier.vb:303-305).
     <Fact>
     Public Sub SupplierEditorTakesATypedGroupAndTheCompanyAddress()
         Using session = ProgramSession.Start()
@@ -129,7 +131,7 @@ Public Class MasterDataEditorsTests
             Assert.Contains(messages, Function(m) m.Contains("Local"))
             Assert.Equal("Test Company|1 Jalan Besar|30000|Malaysia", shipTo)
             Assert.Equal("|Test Company|1 Jalan Besar|30000|Malaysia|1", CStr(session.Scalar("SELECT strSuppGroup + '|' + ShipCompany + '|' + ShipAddress1 + '|' + ShipPostCode + '|' + ShipCountry + '|' + CAST((SELECT COUNT(*) FROM T_SupplierGroup) AS nvarchar(9)) FROM Chronos_Supplier WHERE strSuppCode = 'S001'")))
-            Assert.Contains(messages, Function(m) m.StartsWith("Incorrect syntax near ')'."))
+            Assert.Contains(messages, Function(m) m.Contains("addSAPsupItem"))
         End Using
     End Sub
 
