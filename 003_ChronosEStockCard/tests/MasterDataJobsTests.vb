@@ -555,8 +555,8 @@ Public Class MasterDataJobsTests
     ' J10: the item search (XtraFrmSearchItem, here from the OUT screen's advanced search) lists the
     ' items clsItemMaster writes (T_Item; not a voided one) and hands the picked one back. Its inventory
     ' filter reads the item type's group (T_ItemType, T_ItemTypeGroup code INV), which no screen writes:
-    ' until a row gives the item's type a group, it lists nothing. The group/category search puts AND
-    ' before a clause that starts with AND, or is empty (Common.14.vb:239-253), and throws.
+    ' until a row gives the item's type a group, it lists nothing. The group/category search's inventory
+    ' filter names T_ItemTypeGroup, which its FROM lacks (Common.14.vb:239-253), and throws.
     <Fact>
     Public Sub ItemSearchListsTheItemsAndHandsThePickOn()
         Using session = ProgramSession.Start()
@@ -592,7 +592,7 @@ Public Class MasterDataJobsTests
                          End Function
             Assert.Equal({"XtraFrmSearchItem", "msg_0012"}, search().ToArray())
             Assert.Equal({"[All]|HW | Hardware", ""}, {groups, String.Join("|", listed)})
-            Assert.Contains("Incorrect syntax near 'AND'", Assert.IsType(Of SqlClient.SqlException)(faults.Single().GetBaseException()).Message)
+            Assert.Contains("T_ItemTypeGroup", Assert.IsType(Of SqlClient.SqlException)(faults.Single().GetBaseException()).Message)
             session.Execute("INSERT INTO T_ItemType (ItemTypeID, GroupID) VALUES ('MERCHANDISE', 1)")
             session.Execute("INSERT INTO T_ItemTypeGroup (GroupID, Code) VALUES (1, 'INV')")
             search()
