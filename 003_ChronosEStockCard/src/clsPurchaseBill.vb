@@ -428,6 +428,7 @@ Partial Public Class clsPurchaseBill
         ds.Tables("PurchaseBillMaster").Columns("PaidAmount").DataType = GetType(Double)
         ds.Tables("PurchaseBillMaster").Columns.Add("NetAmount")
         ds.Tables("PurchaseBillMaster").Columns("NetAmount").DataType = GetType(Double)
+        ds.Tables("PurchaseBillMaster").Columns.Add("IsEdit", GetType(Boolean))
 
         ds.Tables("PurchaseBillMaster").Columns.Add("ReserveCol1")          'String
         ds.Tables("PurchaseBillMaster").Columns.Add("ReserveCol2")          'String

@@ -232,6 +232,9 @@ Public Class PurchasingJobsTests
             Record.Exception(Sub() Click(screen, "cmdVoid_Click"))
             Assert.StartsWith("Msg_COM_VOID_OKAY|", boxes.Texts.Last())
             Assert.Equal(-2, CInt(session.Scalar("SELECT NextRevTxnNo FROM PurchaseBillRev WHERE RevTxnNo = @p0", rev)))
+            ' Clear leaves a new bill (its blank header row wrote IsEdit, a column the header lacked)
+            Click(screen, "cmdClear_Click")
+            Assert.Equal({"", "", "01"}, {"txtTxnNo", "txtBillAmount", "txtRevision"}.Select(Function(n) CType(GetType(XtraFrmPurchaseBill).GetProperty(n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), Control).Text))
             screen.FindForm().Dispose()
         End Using
         RemoveHandler Application.ThreadException, recordFailure
