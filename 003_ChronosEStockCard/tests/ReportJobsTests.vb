@@ -436,7 +436,8 @@ Public Class ReportJobsTests
     ' J42: a sales return's print (XtraFrmSalesReturn) previews the return with its lines: the lines the
     ' save writes (SalesReturn_SLRRRD) are the ones the preview reads (view SaleRetDetail). The first
     ' layout of a new database is the one chosen (its id is not the selector's 1, "the default
-    ' document"); Cancel in the selector previews nothing.
+    ' document"); Cancel in the selector previews nothing. The preview's Export writes the return to
+    ' the file the user names.
     <Fact>
     Public Sub SalesReturnPreviewShowsItsLines()
         Using s As New Session()
@@ -455,11 +456,37 @@ Public Class ReportJobsTests
             Assert.True(New clsPreviewSetting().PrintPrevieweStockCardReport(clsPreviewSetting.ReportTypeEnum.SalesReturn, "5", s.Main.LookAndFeel))
             Assert.Empty(s.Messages)
             choice = "Return slip"
+            ' In the preview the user presses Export and saves the return as a CSV file under a name.
+            Dim file = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".csv")
+            Dim pick = s.OnDialog
+            s.OnDialog = Function(f)
+                             If pick(f) Then Return True
+                             Dim bar = All(f).OfType(Of ToolStrip)().FirstOrDefault()
+                             If bar IsNot Nothing AndAlso f.Tag Is Nothing Then
+                                 f.Tag = bar.Items.Cast(Of ToolStripItem)().Single(Function(i) i.Text = "Export...")
+                                 f.BeginInvoke(New Action(AddressOf CType(f.Tag, ToolStripItem).PerformClick))
+                                 Return True
+                             End If
+                             If f.Tag IsNot Nothing Then Return Not IO.File.Exists(file)
+                             Dim boxes = All(f).OfType(Of ComboBox)().ToList()
+                             If boxes.Any(Function(b) b.Items.Contains("CSV file")) Then
+                                 boxes.Single(Function(b) b.Items.Contains("CSV file")).SelectedItem = "CSV file"
+                                 boxes.First(Function(b) b.GetType() Is GetType(ComboBox) AndAlso Not b.Items.Contains("CSV file")).Text = file
+                                 Press(f, "Save")
+                                 Return True
+                             End If
+                             Return False
+                         End Function
             Call New clsPreviewSetting().PrintPrevieweStockCardReport(clsPreviewSetting.ReportTypeEnum.SalesReturn, "5", s.Main.LookAndFeel)
 
             Dim preview = s.Messages.Last()
             For Each expected In {"Sales Return", "SR 5", String.Join(vbTab, "SO 1", "BOLT", "Bolt", 4, 2, "PCS", "Broken", "Restock")}
                 Assert.Contains(expected, preview)
+            Next
+            Dim exported = IO.File.ReadAllText(file)
+            IO.File.Delete(file)
+            For Each expected In {"SR 5", "BOLT", "Broken"}
+                Assert.Contains(expected, exported)
             Next
         End Using
     End Sub
