@@ -230,6 +230,24 @@ Public Class ReportJobsTests
         End Using
     End Sub
 
+    ' J44: the audit trail node lists the lines the document saves and confirmations write
+    ' (Audit.SaveAuditTrail), in the order written.
+    <Fact>
+    Public Sub AuditTrailNodeListsTheSavedRevisions()
+        Using s As New Session()
+            Audit.SaveAuditTrail(Globals.g_DbConnection, Audit.auditmodule.purchasebill, "PB-1", 3, "admin", "Purchase Bill Save")
+            Threading.Thread.Sleep(20)
+            Audit.SaveAuditTrail(Globals.g_DbConnection, Audit.auditmodule.goodsreturn, "GR-2", 4, "admin", "Confirm Goods Return")
+            s.Main.CallMenuReportToTab("รายงานคลัง", "", "รายงานคลัง", True, False, String.Empty, False)
+            Dim tab = CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC)
+            tab.MenuReportClick(XtraFrmReportList.ReportNameList.AuditTrail.ToString)
+
+            Dim rows = Grid(tab, "gc").Rows.Cast(Of DataRow).ToList()
+            Assert.Equal({"purchasebill PB-1 Purchase Bill Save", "goodsreturn GR-2 Confirm Goods Return"}, rows.Select(Function(r) r("ModuleName") & " " & r("TxnNo") & " " & r("Description")).ToArray())
+            Assert.Empty(s.Messages)
+        End Using
+    End Sub
+
     ' J45: the month-end node opens the month-end tab in the main window (CallMonthEndReportToTabPage),
     ' its month box offering the last twelve months (dates, read back as dates); Find runs
     ' RunReportIV007, whose month-end query (clsReports.GetMonthEndReport) sums per item, store and lot the goods received in the month (goods-receiving lines) and before it (its

@@ -274,3 +274,10 @@ CREATE VIEW Tsralertmaster AS
 SELECT Alert_ID, EventName AS AlertDesc
 FROM tbl_Alert;
 GO
+
+-- The audit trail report (clsReports.GetAuditTrail, HR005: every column, in the order written by ID):
+-- the lines the document saves and confirmations write (Audit.SaveAuditTrail, AuditTrailMain).
+CREATE VIEW view_audit_trail AS
+SELECT ROW_NUMBER() OVER (ORDER BY ModDate) AS ID, ModuleName, TxnNo, RevTxnNo, ModUser, ModDate, Description
+FROM AuditTrailMain;
+GO
