@@ -161,17 +161,22 @@ Public Class WarehouseTests
         s.Execute("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemUOM, strItemDesc, intCompanyID, bVoid) VALUES ('BOLT', 'PCS', 'Bolt', @p0, 0)", Globals.g_CompanyID)
     End Sub
 
-    ' J19: the IN screen opened from the operation menu lists the company's items; an IN without a
-    ' quantity is refused before the location search (the search itself is hidden SQL, clsINlookup).
+    ' J19: the IN screen opened from the operation menu lists the company's items; the item picked
+    ' looks its units up (view item_package) and stops at the hidden names of their columns
+    ' (XtraFrmStorage.7.vb:206); an IN without a quantity is refused before the location search
+    ' (the search itself is hidden SQL, clsINlookup).
     <Fact>
     Public Sub StockInListsItemsAndRefusesSearchWithoutQuantity()
         Using s = ProgramSession.Start()
             SeedItem(s)
+            s.Execute("INSERT INTO ITEM_UOM_INFO (strItemCode, strItemUOM, intCompanyID) VALUES ('BOLT', 'PCS', @p0)", Globals.g_CompanyID)
             Press(OperationMenu(), "cmdIN")
             Dim frm = Globals.g_MainForm.frmStorage
             Dim items = CType(Part(Of DevExpress.XtraEditors.LookUpEditBase)(frm, "ItemLookupEdit").Properties.DataSource, DataTable)
             Assert.Equal({"BOLT"}, items.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("ITEM_DESC"))).ToArray)
             Part(Of Object)(frm, "ItemLookupEdit").EditValue = "BOLT"
+            Dim units = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() frm.GetType.GetMethod("ItemLookupEdit_Validated", Any).Invoke(frm, {frm, EventArgs.Empty}))
+            Assert.Contains("809822", units.InnerException.Message)
             Part(Of Object)(frm, "itemUOMLookup").EditValue = "PCS"
             Press(frm, "cmdsearch")
             Assert.Equal({"Msg_Title_ERR"}, Said.ToArray)
@@ -200,9 +205,11 @@ Public Class WarehouseTests
             Dim result As New SearchResult
             result.ReturnDataSet.Tables.Add(picked)
             frm.GetType.GetField("tmpSearchResult", Any).SetValue(frm, result)
-            ' The picked rows' grid stops at the item lookup's table Product (Common.9.vb:385), which no schema has.
+            ' The picked rows' label grid reads the item (view Product, Common.9.vb:385), then each row's
+            ' From_User, IN_SERIAL_NO, LOCATION_CODE: a posted IN's result, not the picker's rows.
             Dim grid = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() frm.GetType.GetMethod("InitialGridStorageInGridview", Any, Nothing, {GetType(Integer)}, Nothing).Invoke(frm, {1}))
-            Assert.Contains("Product", grid.InnerException.Message)
+            Assert.Contains("From_User", grid.InnerException.Message)
+            Assert.Equal("Bolt", Common.LookupItem(s.Db, Globals.g_CompanyID, "bolt", True)("ItemName"))
             Said.Clear()
             Dim check = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Press(frm, "cmdConfirm"))
             Assert.IsType(Of SqlClient.SqlException)(check.InnerException)
