@@ -139,6 +139,7 @@ Partial Public Class XtraFrmMain
         Me.NavBarControl.Name = "NavBarControl"
         Me.NavBarControl.Dock = DockStyle.Left
         Me.NavBarControl.Width = 230
+        Me.NavBarControl.PaintStyleKind = DevExpress.XtraNavBar.NavBarViewKind.NavigationPane
         Me.NavBarControl.Groups.AddRange(New DevExpress.XtraNavBar.NavBarGroup() {Me.NavBarGroupOperation, Me.NavBarGroupSales, Me.NavBarGroupPurchasing, Me.NavBarGroupRc, Me.NavBarGroupReport, Me.NavBarGroupUtilities, Me.NavBarGroupSoftwareInfo})
         Me.NavBarControl.Items.AddRange(New DevExpress.XtraNavBar.NavBarItem() {Me.nvItemMaster, Me.nvItemCategory, Me.nvItemGroup, Me.nvItemSellPrice, Me.nvItemPurchasePrice, Me.nvCustomer, Me.nvPacking, Me.nvUOM, Me.nvSupplier, Me.nvSrTxnType, Me.nvLocation, Me.nvSystemSetting, Me.nvCompanyProfile, Me.nvAlertConfig, Me.NvUserManager, Me.nvLabelDesigner, Me.NvLabelListing, Me.NvInventoryReport, Me.NvAlertViewer, Me.nvDataArchive, Me.NvImport, Me.nvExport, Me.nvInstallSampleDatabase, Me.nvCheckForUpdate, Me.nvUpgradeProduct, Me.nvProductRegister, Me.nvDeactivate, Me.nvHelp, Me.nvKnowledgeBase, Me.nvTutorial, Me.nvAboutDialog})
         Me.NavBarControl.Controls.AddRange(New Control() {Me.NavBarGrpContainerOp, Me.NavBarGroupControlContainerSales, Me.NavBarGroupControlContainerPurchase, Me.NavBarGrpContainerRC, Me.NavBarGrpContainerReport, Me.NavBarGrpContainerUtil})

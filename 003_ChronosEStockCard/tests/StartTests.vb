@@ -415,7 +415,8 @@ Public Class StartTests
     End Sub
 
     ' J07: closing the main window asks first; No keeps it open, Yes saves the navigation layout
-    ' (the file the next start reads back) and closes it.
+    ' (the file the next start reads back: the pane's width, how many group buttons it shows, the
+    ' open group) and closes it.
     <Fact>
     Public Sub ExitAsksAndSavesTheNavigationLayout()
         Using session = ProgramSession.Start()
@@ -425,6 +426,13 @@ Public Class StartTests
             Globals.g_MainForm = main
             main.Show()
             Application.DoEvents()
+            Dim pane = CType(Field(main, "NavBarControl"), DevExpress.XtraNavBar.NavBarControl)
+            pane.Width = 300
+            pane.NavigationPaneMaxVisibleGroups = 4
+            ' The user opens the resource centre group (its header): the pane shows one group at a time.
+            Dim header = pane.Controls.Cast(Of Control).SelectMany(Function(c) c.Controls.Cast(Of Control)).OfType(Of Button).
+                First(Function(b) CType(b.Tag, DevExpress.XtraNavBar.NavBarGroup).Name = "NavBarGroupRc")
+            GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(header, {EventArgs.Empty})
             Answering(Sub() main.Close(), Function(w) Pick(w, DialogResult.No))
             Assert.True(main.Visible)
             Answering(Sub() main.Close(), Function(w) Pick(w, DialogResult.Yes))
@@ -436,8 +444,13 @@ Public Class StartTests
             Globals.g_MainForm = [next]
             [next].Show()
             Application.DoEvents()
-            Dim groups = CType(Field([next], "NavBarControl"), DevExpress.XtraNavBar.NavBarControl).Groups.Cast(Of DevExpress.XtraNavBar.NavBarGroup)
+            Dim restored = CType(Field([next], "NavBarControl"), DevExpress.XtraNavBar.NavBarControl)
+            Dim groups = restored.Groups.Cast(Of DevExpress.XtraNavBar.NavBarGroup)
             Assert.Equal(7, groups.Count(Function(g) g.NavigationPaneVisible))
+            ' The group the user left open is the one open again (the file kept the first open group,
+            ' and the operation group stayed open under any other), with the pane as it was.
+            Assert.Equal({"NavBarGroupRc"}, groups.Where(Function(g) g.Expanded).Select(Function(g) g.Name))
+            Assert.Equal({300, 4}, {restored.Width, restored.NavigationPaneMaxVisibleGroups})
             Answering(Sub() [next].Close(), Function(w) Pick(w, DialogResult.Yes))
             Globals.g_MainForm = Nothing
         End Using

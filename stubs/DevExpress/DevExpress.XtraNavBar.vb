@@ -19,6 +19,14 @@ Namespace DevExpress.XtraNavBar
         ControlContainer
     End Enum
 
+    ''' <summary>How the control shows its groups: the side bar and navigation pane open one group at a time (the active one).</summary>
+    Public Enum NavBarViewKind
+        [Default]
+        ExplorerBar
+        SideBar
+        NavigationPane
+    End Enum
+
     Public Class NavBarLinkEventArgs
         Inherits EventArgs
         Public Sub New(link As NavBarItemLink)
@@ -334,7 +342,7 @@ Namespace DevExpress.XtraNavBar
         Public Property AllowSelectedLink As Boolean
         Public Property LinkSelectionMode As Integer
         Public Property View As Object
-        Public Property PaintStyleKind As Integer
+        Public Property PaintStyleKind As NavBarViewKind
         Public Property PaintStyleName As String
         Public Property ShowGroupHint As Boolean
         Public Property ShowLinkHint As Boolean
@@ -357,10 +365,23 @@ Namespace DevExpress.XtraNavBar
             Set(value As NavBarGroup)
                 If _active Is value Then Return
                 _active = value
+                _init += 1
+                If OneGroupOpen Then
+                    For Each g In Groups.Where(Function(x) x IsNot value)
+                        g.Expanded = False
+                    Next
+                End If
                 If value IsNot Nothing Then value.Expanded = True
+                _init -= 1
                 Rebuild()
                 RaiseEvent ActiveGroupChanged(Me, New NavBarGroupEventArgs(value))
             End Set
+        End Property
+        ''' <summary>The side bar and navigation pane show only the active group's contents.</summary>
+        Private ReadOnly Property OneGroupOpen As Boolean
+            Get
+                Return PaintStyleKind = NavBarViewKind.SideBar OrElse PaintStyleKind = NavBarViewKind.NavigationPane
+            End Get
         End Property
         Friend Sub OnNavPaneStateChanged()
             RaiseEvent NavPaneStateChanged(Me, EventArgs.Empty)
@@ -382,6 +403,12 @@ Namespace DevExpress.XtraNavBar
                 Dim header As New Button With {.Text = g.Caption, .Width = w, .Height = 24, .TextAlign = ContentAlignment.MiddleLeft, .Tag = g, .Image = g.SmallImage, .ImageAlign = ContentAlignment.MiddleLeft, .TextImageRelation = TextImageRelation.ImageBeforeText}
                 AddHandler header.Click, Sub()
                                              PressedGroup = grp
+                                             If OneGroupOpen Then
+                                                 ' A pressed header makes its group the active (open) one.
+                                                 ActiveGroup = grp
+                                                 OnMouseClick(New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+                                                 Return
+                                             End If
                                              grp.Expanded = Not grp.Expanded
                                              If grp.Expanded Then _active = grp
                                              RaiseEvent ActiveGroupChanged(Me, New NavBarGroupEventArgs(grp))
