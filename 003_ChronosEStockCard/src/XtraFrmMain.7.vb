@@ -82,6 +82,9 @@ Partial Public Class XtraFrmMain
 
 
         _SetupComponents()
+        ' The user's navigation layout, when one was saved (WriteNaviCfg, at the exit).
+        Dim navFile As String = m_UserPath & Settings.ProgramFolder & CurrentUser.UserID & ".xml"
+        If IO.File.Exists(navFile) Then ReadNavCfg(navFile)
         ' The trees are built; the licence check, look and localization follow.
         CustomizeLookAndFeel(sender, e)
 

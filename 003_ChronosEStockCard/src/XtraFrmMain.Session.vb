@@ -89,7 +89,7 @@ Partial Public Class XtraFrmMain
 #End Region
 
 #Region "Window"
-    ''' <summary>Builds the navigation trees' nodes and restores the user's navigation layout (ReadNavCfg), when one was saved.</summary>
+    ''' <summary>Builds the navigation trees' nodes.</summary>
     Private Sub _SetupComponents()
         RebuildAllTree()
         ' The trees the localization names node by node take its shape (localizeMainFrm fills
@@ -104,8 +104,6 @@ Partial Public Class XtraFrmMain
         NodeShape(tvRC, 7, 0, 0, 0, 0, 0, 3, 2)
         NodeShape(tvUtil, 0, 2, 3, 1)
         NodeShape(tvreport, 11, 1, 3, 4, 11, 2, 8, 5, 0)
-        Dim navFile As String = m_UserPath & Settings.ProgramFolder & CurrentUser.UserID & ".xml"
-        If IO.File.Exists(navFile) Then ReadNavCfg(navFile)
     End Sub
 
     ''' <summary>The navigation trees built again as the window's Load leaves them (after an activation or

@@ -451,6 +451,14 @@ Public Class StartTests
             ' and the operation group stayed open under any other), with the pane as it was.
             Assert.Equal({"NavBarGroupRc"}, groups.Where(Function(g) g.Expanded).Select(Function(g) g.Name))
             Assert.Equal({300, 4}, {restored.Width, restored.NavigationPaneMaxVisibleGroups})
+            ' The product registration (software info group) rebuilds the trees when it closes; the
+            ' pane stays on the group the user opened since.
+            header = restored.Controls.Cast(Of Control).SelectMany(Function(c) c.Controls.Cast(Of Control)).OfType(Of Button).
+                First(Function(b) CType(b.Tag, DevExpress.XtraNavBar.NavBarGroup).Name = "NavBarGroupSoftwareInfo")
+            GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(header, {EventArgs.Empty})
+            Answering(Sub() CType(GetType(XtraFrmMain).GetProperty("nvProductRegister", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue([next]), DevExpress.XtraNavBar.NavBarItem).Links(0).PerformClick(),
+                      Function(w) w.GetType() Is GetType(XtraFrmUpgrade) AndAlso w.BeginInvoke(New Action(Sub() Press(w, "cmdCancel"))) IsNot Nothing)
+            Assert.Equal({"NavBarGroupSoftwareInfo"}, groups.Where(Function(g) g.Expanded).Select(Function(g) g.Name))
             Answering(Sub() [next].Close(), Function(w) Pick(w, DialogResult.Yes))
             Globals.g_MainForm = Nothing
         End Using
