@@ -275,7 +275,12 @@ Partial Public Class XtraFrmSalesQuotation
     End Property
     Private dsSO As DataSet
     Private dsSOItem As DataSet
-    Private dsReference As New DataSet
+    ''' <summary>The unit lookup's set (ds) the item pick fills.</summary>
+    Private ReadOnly Property dsReference As DataSet
+        Get
+            Return ds
+        End Get
+    End Property
     Private dtSettings As DataSet
     Private intBeforeCode As Integer
     Private intLinNo As Integer
@@ -418,14 +423,15 @@ Partial Public Class XtraFrmSalesQuotation
     End Class
 
     ''' <summary>
-    ''' The item/UOM lookup's one table: item name and UOM, keyed by both (CreateItemUOMTableStyle
-    ''' names it through all four holders).
+    ''' The item/UOM lookup's one table: item code and UOM, keyed by both (CreateItemUOMTableStyle
+    ''' names it through all four holders), under the names the item pick fills it (AddUOMIntoHashTbl)
+    ''' and the unit box filters it (SetUOMFilterForSelectedRow).
     ''' </summary>
     Private NotInheritable Class ItemUOM
-        Public Const TableName As String = "ItemUOM"
-        Public Const ItemFullName As String = "ItemFullName"
-        Public Const UOMName As String = "UOMName"
-        Public Const InvtItemID As String = "ItemFullName"
+        Public Const TableName As String = "focused_itemcode_tbl"
+        Public Const ItemFullName As String = "ItemCode"
+        Public Const UOMName As String = "UOM"
+        Public Const InvtItemID As String = "ItemCode"
     End Class
     Private NotInheritable Class InventoryUOM
         Public Const TableName As String = ItemUOM.TableName
@@ -436,9 +442,9 @@ Partial Public Class XtraFrmSalesQuotation
         Public Const TableName As String = ItemUOM.TableName
     End Class
     Private NotInheritable Class ItemScheme
-        Public Const TableName As String = "ItemUOM"
-        Public Const ItemID As String = "ItemFullName"
-        Public Const ItemUOM As String = "UOMName"
+        Public Const TableName As String = "focused_itemcode_tbl"
+        Public Const ItemID As String = "ItemCode"
+        Public Const ItemUOM As String = "UOM"
     End Class
 
     ''' <summary>Columns of the quotation lines (FillSalesQuoteDetailScheme, GetTransactionDetail).</summary>

@@ -906,4 +906,24 @@ Public Class SalesTests
         End Using
     End Sub
 
+    ' J27: the quotation's item pick puts the item's units (Common.LookupItemUOM, the item_package view over
+    ' the units the item screen writes) into the unit box's table, the one its load builds (it filled a set
+    ' of its own that nothing built); the line's query then stops at itemMaster, which the schema lacks, and
+    ' joins VendorItemOthersCharges, which nothing writes (clsSalesQuotation.GetSOQuoteItemInfobyItemCodeByCustomer).
+    <Fact>
+    Public Sub QuotationItemPickListsTheItemsUnits()
+        Using s As New Session()
+            s.Exec("INSERT INTO ITEM_UOM_INFO (strItemCode, strItemUOM, intCompanyID) VALUES ('BOLT', 'PCS', " & s.Co & "), ('BOLT', 'BOX', " & s.Co & ")")
+            s.Main.CallSalesModuleScreen("ใบเสนอราคา")
+            Dim screen = s.Main.CtrlFrmSalesQuote
+            Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+            screen.GetType().GetMethod("ClearScreen", flags).Invoke(screen, Nothing)
+            CType(screen.Controls.Find("glkItem", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "BOLT"
+            Dim units = CType(CType(screen.GetType().GetProperty("RepUOM", flags).GetValue(screen), DevExpress.XtraEditors.Repository.RepositoryItemGridLookUpEdit).DataSource, DataView)
+            Assert.Equal({"BOLT BOX", "BOLT PCS"}, units.Cast(Of DataRowView).Select(Function(r) r("ItemCode").ToString() & " " & r("UOM").ToString()).OrderBy(Function(u) u))
+            Assert.Empty(CType(screen.GetType().GetField("dsSOItem", flags).GetValue(screen), DataSet).Tables(0).Rows)
+            Assert.Contains("itemMaster", s.Unsupported())
+        End Using
+    End Sub
+
 End Class
