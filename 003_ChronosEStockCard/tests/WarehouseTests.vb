@@ -28,11 +28,13 @@ Public Class WarehouseTests
     Private Shared ReadOnly Told As New List(Of String)
     Private Shared Accept As String ' the button pressed on a dialog that has it, instead of closing it
     Private Shared Fill As Action(Of Form) ' what the user types into that dialog first
+    Private Shared Reply As DialogResult = DialogResult.OK ' the answer to a question
     Private Shared WithEvents Answerer As New Timer With {.Interval = 100}
     Public Sub Dispose() Implements IDisposable.Dispose
         Answerer.Stop()
         Accept = Nothing
         Fill = Nothing
+        Reply = DialogResult.OK
         Globals.g_MainForm = Nothing
         Globals.g_ProductArray = Nothing
     End Sub
@@ -42,7 +44,7 @@ Public Class WarehouseTests
                 If Accept IsNot Nothing AndAlso f.GetType.GetProperty(Accept, Any) IsNot Nothing Then Fill?.Invoke(f) : Press(f, Accept) : Continue For
                 Said.Add(f.Text)
                 Told.Add(CStr(f.GetType.GetField("msgbox_text", Any)?.GetValue(f)))
-                f.DialogResult = DialogResult.OK
+                f.DialogResult = Reply
                 f.Close()
             End If
         Next
@@ -206,7 +208,8 @@ Public Class WarehouseTests
             result.ReturnDataSet.Tables.Add(picked)
             frm.GetType.GetField("tmpSearchResult", Any).SetValue(frm, result)
             ' The picked rows' label grid reads the item (view Product, Common.9.vb:385), then each row's
-            ' From_User, IN_SERIAL_NO, LOCATION_CODE: a posted IN's result, not the picker's rows.
+            ' From_User/To_User (named nowhere else in 003), IN_SERIAL_NO, LOCATION_CODE (a posted IN's
+            ' result has SerialNo/LocationCode) and the grid's IN_SERIAL_NOS/IN_OLD_QUANTITY (nowhere).
             Dim grid = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() frm.GetType.GetMethod("InitialGridStorageInGridview", Any, Nothing, {GetType(Integer)}, Nothing).Invoke(frm, {1}))
             Assert.Contains("From_User", grid.InnerException.Message)
             Assert.Equal("Bolt", Common.LookupItem(s.Db, Globals.g_CompanyID, "bolt", True)("ItemName"))
@@ -216,6 +219,37 @@ Public Class WarehouseTests
             Assert.Contains("'A1'", check.InnerException.Message) ' the blank query's text is the location code alone
             Assert.Contains("ValidateLoc", check.InnerException.StackTrace)
             Assert.Empty(Said)
+        End Using
+    End Sub
+
+    ' J19: a code typed into the IN screen's item box that the item master holds (here voided) is
+    ' refused as already there; a new one is offered to the item master (view Product, Common.9.vb:386)
+    ' and, answered Yes, stops in the item save, an UPDATE of columns ITEM_MASTER_INFO lacks
+    ' (strmanufacturer, ..., clsItemMaster.vb:743-818; no line of 003 inserts an item row). Enter in
+    ' the quantity box looks the item up and stops at the item list ItemDataSet, filled by nothing
+    ' (XtraFrmStorage.4.vb:310; the box's own list has other columns).
+    <Fact>
+    Public Sub StockInOffersATypedNewItemToTheItemMaster()
+        Using s = ProgramSession.Start()
+            SeedItem(s)
+            s.Execute("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemUOM, strItemDesc, intCompanyID, bVoid) VALUES ('OLD', 'PCS', 'Old', @p0, 1)", Globals.g_CompanyID)
+            Press(OperationMenu(), "cmdIN")
+            Dim frm = Globals.g_MainForm.frmStorage
+            Dim typed = Sub(code As String) frm.GetType.GetMethod("ItemLookupEdit_ProcessNewValue", Any).Invoke(frm, {frm, New DevExpress.XtraEditors.Controls.ProcessNewValueEventArgs(code)})
+            typed("OLD")
+            Assert.Equal({"OLDMsg_COM_ADD_LIST_ALD_VOID"}, Told.Select(Function(t) t.Replace(vbCrLf, "")).ToArray)
+            Said.Clear()
+            Told.Clear()
+            Reply = DialogResult.Yes
+            Dim save = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() typed("NUT"))
+            Assert.Equal({"Msg_Title_CFM"}, Said.ToArray)
+            Assert.Contains("strmanufacturer", save.InnerException.Message)
+            Assert.Contains("clsItemMaster.Save", save.InnerException.StackTrace)
+            Assert.Equal(0, CInt(s.Scalar("SELECT COUNT(*) FROM ITEM_MASTER_INFO WHERE strItemCode = 'NUT'")))
+            Part(Of Object)(frm, "ItemLookupEdit").EditValue = "BOLT"
+            Dim enter = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() frm.GetType.GetMethod("TxtQty_KeyPress", Any).Invoke(frm, {frm, New KeyPressEventArgs(ChrW(Keys.Enter))}))
+            Assert.IsType(Of NullReferenceException)(enter.InnerException)
+            Assert.Contains("AddItemCodeToLookupTable", enter.InnerException.StackTrace)
         End Using
     End Sub
 
