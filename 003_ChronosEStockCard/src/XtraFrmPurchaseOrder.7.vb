@@ -1,7 +1,7 @@
 Partial Public Class XtraFrmPurchaseOrder
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Dim m_dsLookupItemUOM As DataSet
+    Dim m_dsLookupItemUOM As DataSet = NewItemUOMList()
     Dim m_counter As Integer
 
     Protected Sub AddFormatToGridColumn()
@@ -257,7 +257,7 @@ Partial Public Class XtraFrmPurchaseOrder
                     For Each drLookup In ds.Tables(0).Rows
                         ' Fields of a Deleted row cannot be read, so those rows are skipped.
                         If Not (drLookup.RowState = DataRowState.Deleted) Then
-                            AddUOMToHash(drLookup("uomcode").ToString, drLookup("uomdesc").ToString)
+                            AddUOMToHash(drLookup("UOM").ToString, drLookup("Description").ToString)
                         End If
                     Next
                 End If

@@ -539,6 +539,15 @@ Partial Public Class XtraFrmPurchaseOrder
         Return ds
     End Function
 
+    ''' <summary>The units the item look-up finds for the picked items (tbl_ItemUOM), keyed by unit code and description as AddUOMToHash finds them.</summary>
+    Private Shared Function NewItemUOMList() As DataSet
+        Dim ds As New DataSet
+        Dim dt As DataTable = ds.Tables.Add("tbl_ItemUOM")
+        dt.Columns.AddRange({New DataColumn("uomcode"), New DataColumn("uomdesc"), New DataColumn("itemcode")})
+        dt.PrimaryKey = {dt.Columns("uomcode"), dt.Columns("uomdesc")}
+        Return ds
+    End Function
+
     ''' <summary>An empty attachment list (what the attachment dialog and the save read).</summary>
     Private Shared Function NewAttachmentTable() As DataTable
         Dim dt As New DataTable("AttachmentTable")

@@ -101,6 +101,16 @@ Public Class PurchasingJobsTests
             Assert.NotNull(screen)
             Application.DoEvents()
 
+            ' picking an item looks up its units (item_package over the units the item screen writes)
+            ' into the unit list (nothing had created it; the look-up names its columns UOM and
+            ' Description); the line's add then asks for the item under the supplier, whom the blank
+            ' supplier lookup never offers (Common.11.vb:181), and adds nothing
+            session.Execute("INSERT INTO ITEM_UOM_INFO (strItemCode, strItemUOM, intCompanyID) VALUES ('BOLT', 'PCS', @p0)", Globals.g_CompanyID)
+            session.Execute("INSERT INTO tbUOM (strUOMCode, strDescription, intCompanyID) VALUES ('PCS', 'Pieces', @p0)", Globals.g_CompanyID)
+            CType(GetType(XtraFrmPurchaseOrder).GetProperty("glkItem", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DevExpress.XtraEditors.GridLookUpEdit).EditValue = "BOLT"
+            Dim units = CType(GetType(XtraFrmPurchaseOrder).GetField("m_dsLookupItemUOM", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataSet).Tables("tbl_ItemUOM")
+            Assert.Equal({"PCS|Pieces"}, units.Rows.Cast(Of DataRow).Select(Function(r) r("uomcode") & "|" & r("uomdesc")))
+
             Dim po = SavedOrder(db)
             Dim rev = po.MasterRow.intRevTxnNo
             ' a row of the list on the left, as its click hands it over: the header's and the lines'
