@@ -257,7 +257,7 @@ Partial Public Class XtraFrmPurchaseOrder
                     For Each drLookup In ds.Tables(0).Rows
                         ' Fields of a Deleted row cannot be read, so those rows are skipped.
                         If Not (drLookup.RowState = DataRowState.Deleted) Then
-                            AddUOMToHash(drLookup("UOM").ToString, drLookup("Description").ToString)
+                            AddUOMToHash(drLookup("uomcode").ToString, drLookup("uomdesc").ToString)
                         End If
                     Next
                 End If

@@ -639,11 +639,12 @@ GO
 
 -- The units an item is kept in, under the name the item unit look-up reads them (Common.LookupItemUOM:
 -- item_code, company_id, uom_id, in order of primary_package_qty; its readers take UOM, Description,
--- and IC on the OUT screen, ItemCode on the sales screens): the item's units the item screen writes
--- (ITEM_UOM_INFO) with their unit row.
+-- IC on the OUT screen, ItemCode on the sales screens, uomcode/uomdesc on the purchase order): the item's
+-- units the item screen writes (ITEM_UOM_INFO) with their unit row.
 CREATE VIEW item_package AS
 SELECT i.strItemCode AS item_code, i.intCompanyID AS company_id, u.intUOMID AS uom_id, CAST(1 AS float) AS primary_package_qty,
-    i.strItemUOM AS UOM, u.strDescription AS Description, i.strItemCode AS IC, i.strItemCode AS ItemCode
+    i.strItemUOM AS UOM, u.strDescription AS Description, i.strItemCode AS IC, i.strItemCode AS ItemCode,
+    i.strItemUOM AS uomcode, u.strDescription AS uomdesc
 FROM ITEM_UOM_INFO i LEFT JOIN tbUOM u ON u.strUOMCode = i.strItemUOM AND u.intCompanyID = i.intCompanyID;
 GO
 
