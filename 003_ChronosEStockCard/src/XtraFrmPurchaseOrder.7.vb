@@ -1,7 +1,7 @@
 Partial Public Class XtraFrmPurchaseOrder
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Dim m_dsLookupItemUOM As DataSet
+    Dim m_dsLookupItemUOM As DataSet = NewItemUOMList()
     Dim m_counter As Integer
 
     Protected Sub AddFormatToGridColumn()
