@@ -190,8 +190,7 @@ Partial Public Class XtraFrmMain
                 Exit Select
         End Select
 
-        ' Only the first expanded group in this order is saved. Sales and Purchasing are recorded
-        ' as "Operation", so a restore opens the Operation group instead.
+        ' Only the first expanded group in this order is saved, under the name ReadNavCfg opens.
         If NavBarGroupOperation.Expanded Then
             ngroup = "Operation"
 
@@ -208,10 +207,10 @@ Partial Public Class XtraFrmMain
             ngroup = "SoftwareInfo"
 
         ElseIf NavBarGroupSales.Expanded Then
-            ngroup = "Operation"
+            ngroup = "Sales"
 
         ElseIf NavBarGroupPurchasing.Expanded Then
-            ngroup = "Operation"
+            ngroup = "Purchasing"
         End If
 
         Dim nVOperation As String = "Operation_notVisible"

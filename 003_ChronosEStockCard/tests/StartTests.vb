@@ -422,6 +422,10 @@ Public Class StartTests
         Using session = ProgramSession.Start()
             Dim layout = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\eStockCard\" & ProgramSession.UserID & ".xml"
             If IO.File.Exists(layout) Then IO.File.Delete(layout)
+            ' The edition the program starts with (the user's settings may hold another's).
+            Dim settings = GetType(XtraFrmLogin).Assembly.GetType("Chronos.EStockCard.My.MySettings", True).GetProperty("Default").GetValue(Nothing)
+            Dim edition = settings("package_module")
+            settings("package_module") = ""
             Dim main As New XtraFrmMain()
             Globals.g_MainForm = main
             main.Show()
@@ -429,9 +433,12 @@ Public Class StartTests
             Dim pane = CType(Field(main, "NavBarControl"), DevExpress.XtraNavBar.NavBarControl)
             pane.Width = 300
             pane.NavigationPaneMaxVisibleGroups = 4
-            ' The user opens the resource centre group (its header): the pane shows one group at a time.
+            ' The user opens the sales group (its header; shown as the pc and lite editions show it,
+            ' XtraFrmMain.5.vb:64): the pane shows one group at a time.
+            pane.Groups.Cast(Of DevExpress.XtraNavBar.NavBarGroup).Single(Function(g) g.Name = "NavBarGroupSales").Visible = True
+            Application.DoEvents()
             Dim header = pane.Controls.Cast(Of Control).SelectMany(Function(c) c.Controls.Cast(Of Control)).OfType(Of Button).
-                First(Function(b) CType(b.Tag, DevExpress.XtraNavBar.NavBarGroup).Name = "NavBarGroupRc")
+                First(Function(b) CType(b.Tag, DevExpress.XtraNavBar.NavBarGroup).Name = "NavBarGroupSales")
             GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(header, {EventArgs.Empty})
             Answering(Sub() main.Close(), Function(w) Pick(w, DialogResult.No))
             Assert.True(main.Visible)
@@ -447,9 +454,9 @@ Public Class StartTests
             Dim restored = CType(Field([next], "NavBarControl"), DevExpress.XtraNavBar.NavBarControl)
             Dim groups = restored.Groups.Cast(Of DevExpress.XtraNavBar.NavBarGroup)
             Assert.Equal(7, groups.Count(Function(g) g.NavigationPaneVisible))
-            ' The group the user left open is the one open again (the file kept the first open group,
-            ' and the operation group stayed open under any other), with the pane as it was.
-            Assert.Equal({"NavBarGroupRc"}, groups.Where(Function(g) g.Expanded).Select(Function(g) g.Name))
+            ' The group the user left open is the one open again (the file kept the sales group as
+            ' "Operation"), with the pane as it was.
+            Assert.Equal({"NavBarGroupSales"}, groups.Where(Function(g) g.Expanded).Select(Function(g) g.Name))
             Assert.Equal({300, 4}, {restored.Width, restored.NavigationPaneMaxVisibleGroups})
             ' The product registration (software info group) rebuilds the trees when it closes; the
             ' pane stays on the group the user opened since.
@@ -461,6 +468,7 @@ Public Class StartTests
             Assert.Equal({"NavBarGroupSoftwareInfo"}, groups.Where(Function(g) g.Expanded).Select(Function(g) g.Name))
             Answering(Sub() [next].Close(), Function(w) Pick(w, DialogResult.Yes))
             Globals.g_MainForm = Nothing
+            settings("package_module") = edition
         End Using
     End Sub
 
