@@ -30,6 +30,14 @@ Public Class StartTests
         Return frm.Controls.Find(name, True).Single()
     End Function
 
+    ' The edition the main window reads (My.Settings.package_module, Friend; the user's settings file may
+    ' hold another run's), set; answers the one it replaces.
+    Private Shared Function Edition(value As String) As String
+        Dim settings = GetType(XtraFrmLogin).Assembly.GetType("Chronos.EStockCard.My.MySettings", True).GetProperty("Default").GetValue(Nothing)
+        Edition = CStr(settings("package_module"))
+        settings("package_module") = value
+    End Function
+
     Private Shared Function AllOf(c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(AllOf(x)))
     End Function
@@ -162,6 +170,7 @@ Public Class StartTests
     <Fact>
     Public Sub MainWindowOpensWithItsNavigationTreesBuilt()
         Using session = ProgramSession.Start()
+            Dim before = Edition("")
             Dim main As New XtraFrmMain()
             Globals.g_MainForm = main
             main.Show()
@@ -201,6 +210,7 @@ Public Class StartTests
             Assert.IsType(Of DevExpress.XtraTab.XtraTabPage)(main.UserCtrlOperationMenu.Parent)
             Answering(Sub() main.Close(), Function(w) Pick(w, DialogResult.Yes))
             Globals.g_MainForm = Nothing
+            Edition(before)
         End Using
     End Sub
 
@@ -422,10 +432,7 @@ Public Class StartTests
         Using session = ProgramSession.Start()
             Dim layout = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\eStockCard\" & ProgramSession.UserID & ".xml"
             If IO.File.Exists(layout) Then IO.File.Delete(layout)
-            ' The edition the program starts with (the user's settings may hold another's).
-            Dim settings = GetType(XtraFrmLogin).Assembly.GetType("Chronos.EStockCard.My.MySettings", True).GetProperty("Default").GetValue(Nothing)
-            Dim edition = settings("package_module")
-            settings("package_module") = ""
+            Dim before = Edition("")
             Dim main As New XtraFrmMain()
             Globals.g_MainForm = main
             main.Show()
@@ -468,7 +475,7 @@ Public Class StartTests
             Assert.Equal({"NavBarGroupSoftwareInfo"}, groups.Where(Function(g) g.Expanded).Select(Function(g) g.Name))
             Answering(Sub() [next].Close(), Function(w) Pick(w, DialogResult.Yes))
             Globals.g_MainForm = Nothing
-            settings("package_module") = edition
+            Edition(before)
         End Using
     End Sub
 
