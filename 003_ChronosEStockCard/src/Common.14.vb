@@ -231,25 +231,28 @@ Partial Public Class Common
             Next
         End If
 
+        ' the item types' groups that GetIItemTypeWhereClauseString names, joined as LookupItembyKeyword joins them
+        Dim strItemTypeJoin As String = "left join T_ItemType on TSRItem.TypeID = T_ItemType.ItemTypeID " & _
+                                     "left join T_ItemTypeGroup on T_ItemType.GroupID = T_ItemTypeGroup.GroupID "
         'Begin Lookup
         da.SelectCommand = New SqlCommand
         da.SelectCommand.Connection = dbconn.DBConnection
         da.SelectCommand.CommandType = CommandType.Text
         If strItemCategoryCode.ToString <> String.Empty And strItemGroupCode.ToString <> String.Empty Then
-            da.SelectCommand.CommandText = "SELECT * FROM TSRItem WHERE CompanyID = " & CompanyID & " AND UPPER(CategoryCode) in (" & _
+            da.SelectCommand.CommandText = "SELECT TSRItem.* FROM TSRItem " & strItemTypeJoin & "WHERE CompanyID = " & CompanyID & " AND UPPER(CategoryCode) in (" & _
                                             strItemCategoryCode.ToString & ") AND GroupCode in(" & _
                                              strItemGroupCode.ToString & ") " & GetIItemTypeWhereClauseString(ItemType) & " Order By Code Asc"
 
         ElseIf strItemCategoryCode.ToString <> String.Empty And strItemGroupCode.ToString = String.Empty Then
-            da.SelectCommand.CommandText = "SELECT * FROM TSRItem WHERE CompanyID = " & CompanyID & _
+            da.SelectCommand.CommandText = "SELECT TSRItem.* FROM TSRItem " & strItemTypeJoin & "WHERE CompanyID = " & CompanyID & _
                                              " AND UPPER(CategoryCode) in (" & strItemCategoryCode.ToString & ") " & _
                                              GetIItemTypeWhereClauseString(ItemType) & " Order By Code Asc"
         ElseIf strItemCategoryCode.ToString = String.Empty And strItemGroupCode.ToString <> String.Empty Then
-            da.SelectCommand.CommandText = "SELECT * FROM TSRItem WHERE CompanyID = " & CompanyID & _
+            da.SelectCommand.CommandText = "SELECT TSRItem.* FROM TSRItem " & strItemTypeJoin & "WHERE CompanyID = " & CompanyID & _
                                        " AND UPPER(GroupCode) in (" & strItemGroupCode.ToString & ") " & _
                                        GetIItemTypeWhereClauseString(ItemType) & " Order By Code Asc"
         Else
-            da.SelectCommand.CommandText = "SELECT * FROM TSRItem WHERE CompanyID = " & CompanyID & _
+            da.SelectCommand.CommandText = "SELECT TSRItem.* FROM TSRItem " & strItemTypeJoin & "WHERE CompanyID = " & CompanyID & _
                                         " " & GetIItemTypeWhereClauseString(ItemType) & " Order By Code Asc"
         End If
 

@@ -554,9 +554,7 @@ Public Class MasterDataJobsTests
 
     ' J10: the item search (XtraFrmSearchItem, here from the OUT screen's advanced search) lists the
     ' items clsItemMaster writes (T_Item; not a voided one) and hands the picked one back. Its inventory
-    ' filter reads the item type's group (T_ItemType, T_ItemTypeGroup code INV), which no screen writes:
-    ' until a row gives the item's type a group, it lists nothing. The group/category search's inventory
-    ' filter names T_ItemTypeGroup, which its FROM lacks (Common.14.vb:239-253), and throws.
+    ' filter reads the item type's group (T_ItemType: MERCHANDISE in group INV).
     <Fact>
     Public Sub ItemSearchListsTheItemsAndHandsThePickOn()
         Using session = ProgramSession.Start()
@@ -590,13 +588,9 @@ Public Class MasterDataJobsTests
                                         End Sub, said)
                              Return said
                          End Function
-            Assert.Equal({"XtraFrmSearchItem", "msg_0012"}, search().ToArray())
-            Assert.Equal({"[All]|HW | Hardware", ""}, {groups, String.Join("|", listed)})
-            Assert.Contains("T_ItemTypeGroup", Assert.IsType(Of SqlClient.SqlException)(faults.Single().GetBaseException()).Message)
-            session.Execute("INSERT INTO T_ItemType (ItemTypeID, GroupID) VALUES ('MERCHANDISE', 1)")
-            session.Execute("INSERT INTO T_ItemTypeGroup (GroupID, Code) VALUES (1, 'INV')")
-            search()
-            Assert.Equal({"[All]", "A100 | Bolt"}, listed.ToArray())
+            Assert.Equal({"XtraFrmSearchItem"}, search().ToArray())
+            Assert.Equal({"[All]|HW | Hardware", "[All]|A100 | Bolt"}, {groups, String.Join("|", listed)})
+            Assert.Empty(faults)
             Assert.Equal({"A100", "A100"}, {Member(Of Control)(adv, "txtItemCode").Text, adv.m_AdvancedSearchResult.m_strDisplayItemCodeFilter.ToString})
         End Using
     End Sub

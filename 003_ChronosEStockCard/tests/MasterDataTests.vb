@@ -89,15 +89,15 @@ Public Class MasterDataTests
         End Using
     End Sub
 
-    ' J10: the item search of all types (the reports' item filter, XtraUserctrlGC.cmdItemFilter) by group lists
-    ' the group's items and hands the ticked one on: its SQL had AND twice before the type clause
-    ' (Common.14.vb). The typed searches then stop at a type clause naming T_ItemTypeGroup, which their
-    ' FROM lacks (Common.15.vb:174; the keyword search joins it).
+    ' J10: the item search by group (all types: the reports' item filter, XtraUserctrlGC.cmdItemFilter;
+    ' inventory: the transaction screens' item search) lists the group's items of that type and hands the
+    ' ticked one on: its SQL had AND twice before the type clause, and its FROM lacked the item type groups
+    ' the type clause names (Common.14.vb; joined as the keyword search joins them).
     <Fact>
-    Public Sub ItemSearchOfAllTypesByGroupHandsTheItemOn()
+    Public Sub ItemSearchByGroupListsTheItemsOfTheTypeAndHandsOneOn()
         Using session = ProgramSession.Start()
             MasterDataJobsTests.LogIn(session)
-            session.Execute("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, strItemGroup, StrItemType, intCompanyID, bVoid) VALUES ('A100', 'Bolt', 'HW', 'MERCHANDISE', @p0, 0), ('B100', 'Glue', 'CH', 'MERCHANDISE', @p0, 0)", Globals.g_CompanyID)
+            session.Execute("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, strItemGroup, StrItemType, intCompanyID, bVoid) VALUES ('A100', 'Bolt', 'HW', 'MERCHANDISE', @p0, 0), ('B100', 'Glue', 'CH', 'MERCHANDISE', @p0, 0), ('S100', 'Fitting', 'HW', 'SERVICE', @p0, 0)", Globals.g_CompanyID)
             session.Execute("INSERT INTO tblItemGroup (strCode, strDesc, intStatusID, intCompanyID) VALUES ('HW', 'Hardware', 1, @p0), ('CH', 'Chemicals', 1, @p0)", Globals.g_CompanyID)
             For Each type In {ItemType.All, ItemType.Inventory}
                 Dim result As SearchItemResult = Nothing
@@ -121,11 +121,13 @@ Public Class MasterDataTests
                         MasterDataJobsTests.Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdAccept").PerformClick()
                         If frm.Visible Then frm.Close()
                     End Sub, New List(Of String))
+                Assert.Empty(faults)
                 If type = ItemType.All Then
+                    Assert.Equal({"[All]", "A100 | Bolt", "S100 | Fitting"}, listed.ToArray())
+                    Assert.Equal({"A100", "S100"}, result.arrItemCode.Cast(Of String).ToArray())
+                Else
                     Assert.Equal({"[All]", "A100 | Bolt"}, listed.ToArray())
                     Assert.Equal({"A100"}, result.arrItemCode.Cast(Of String).ToArray())
-                Else
-                    Assert.Contains("T_ItemTypeGroup", String.Join(" | ", faults))
                 End If
             Next
         End Using

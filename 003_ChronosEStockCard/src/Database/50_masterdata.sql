@@ -973,23 +973,33 @@ GO
 
 CREATE VIEW TSRItem AS
 SELECT intCompanyID AS CompanyID, strItemCategory AS CategoryCode, strItemGroup AS GroupCode,
-    strItemCode AS Code, strItemDesc AS Name
+    strItemCode AS Code, strItemDesc AS Name, StrItemType AS TypeID
 FROM ITEM_MASTER_INFO
 WHERE bVoid IS NULL OR bVoid = 0;
 GO
 
--- The item types and their groups (Code INV, NI, SI) the item search filters on: no screen writes
--- them, and an item's type is kept as text (StrItemType above), not in a group.
+-- The item types and their groups (Code INV, NI, SI: ItemType Inventory, NonInventoryItems, Services)
+-- the item search filters on: an item's type is the item screen's text (StrItemType above: its list
+-- MERCHANDISE, SERVICE, CHARGES), merchandise the stocked kind, a service the kind goods receiving
+-- takes from the services search.
 CREATE TABLE T_ItemType (
     ItemTypeID nvarchar(255) NULL,
     GroupID int NULL
 );
+GO
+INSERT INTO T_ItemType (ItemTypeID, GroupID) VALUES ('MERCHANDISE', 1);
+INSERT INTO T_ItemType (ItemTypeID, GroupID) VALUES ('CHARGES', 2);
+INSERT INTO T_ItemType (ItemTypeID, GroupID) VALUES ('SERVICE', 3);
 GO
 
 CREATE TABLE T_ItemTypeGroup (
     GroupID int NULL,
     Code nvarchar(50) NULL
 );
+GO
+INSERT INTO T_ItemTypeGroup (GroupID, Code) VALUES (1, 'INV');
+INSERT INTO T_ItemTypeGroup (GroupID, Code) VALUES (2, 'NI');
+INSERT INTO T_ItemTypeGroup (GroupID, Code) VALUES (3, 'SI');
 GO
 
 -- The locations as the location screen lists them (Common.LookupLocation, LookupLocationFixedItem):
