@@ -2235,7 +2235,7 @@ Namespace Global
         Public Const SALES_ORDER_SEARCH_OPEN_SALES_RETURN_SOB As String = "SALES_ORDER_SEARCH_OPEN_SALES_RETURN_SOB"
         Public Const SALES_ORDER_SEARCH_RETURN As String = "SALES_ORDER_SEARCH_RETURN"
         Public Const SalesOrder As String = "SalesOrder"
-        Public Const SalesQuotation As String = "SalesQuotation"
+        Public Const SalesQuotation As String = "SALES_QUOTATION"
         Public Const TXNTYPE_CODE As String = "TXNTYPE_CODE"
         Public Const TXNTYPE_DESC As String = "TXNTYPE_DESC"
         Public Const WG_SALES_RETURN_NO_SEARCH_GRID As String = "WG_SALES_RETURN_NO_SEARCH_GRID"

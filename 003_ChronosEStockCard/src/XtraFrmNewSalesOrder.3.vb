@@ -22,6 +22,13 @@ Partial Public Class XtraFrmNewSalesOrder
 #Region "Public Property"
 
     Public Property FromConvertToInfo As SalesModuleConvertToInfo
+        Get
+            Return objConvertToInfo
+        End Get
+        Set(ByVal value As SalesModuleConvertToInfo)
+            objConvertToInfo = value
+        End Set
+    End Property
 
     Public Property SQLFilter As String
 

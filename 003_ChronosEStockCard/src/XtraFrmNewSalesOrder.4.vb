@@ -189,6 +189,8 @@ Partial Public Class XtraFrmNewSalesOrder
 
                 objConvertToInfo.ToType = clsConstant.SalesOrder
 
+                m_dsGeneral = New DataSet
+                m_dsGeneral.Tables.Add().Columns.AddRange({New DataColumn(DBSalesOrder.SONO), New DataColumn(DBSalesOrder.QuoteNo), New DataColumn(DBSalesOrder.RevNo)})
                 Dim drTemp As DataRow = m_dsGeneral.Tables(0).NewRow
 
                 drTemp(DBSalesOrder.SONO) = objConvertToInfo.StrSONO

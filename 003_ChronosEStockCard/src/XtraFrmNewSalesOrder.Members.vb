@@ -420,8 +420,8 @@ Partial Public Class XtraFrmNewSalesOrder
     End Class
     Private NotInheritable Class DBSalesOrder
         Public Const SONO As String = "SONO"
-        Public Const QuoteNo As String = "QuoteNo"
-        Public Const RevNo As String = "RevNo"
+        Public Const QuoteNo As String = ResultSetting.DBCol.QuoteNo
+        Public Const RevNo As String = ResultSetting.DBCol.RevTxnNo
     End Class
     Private NotInheritable Class PrimaryKey
         Public Const TxnNo As String = "strTxnNo"

@@ -926,4 +926,39 @@ Public Class SalesTests
         End Using
     End Sub
 
+    ' J27 to J28: a confirmed quotation's Convert To (Sales Order) hands the quotation to the open order
+    ' tab (whose load stops at the customer lookup's blank SQL, Common.11.vb:291): the order read its
+    ' conversion from a field of its own that nothing set, compared the source with a name no screen
+    ' sends, and built its key row in a set nothing created. It now asks the quotation's class for the
+    ' quotation and stops at the header query, whose filter lands before its SELECT and which joins no
+    ' UR/URR (clsSalesQuotation.vb:597-611); its lines are read through the quotation's order (none yet).
+    <Fact>
+    Public Sub QuotationConvertToHandsTheConfirmedQuotationToTheOrderTab()
+        Using s As New Session()
+            Try
+                s.Main.CallSalesModuleScreen("ใบสั่งขายและเบิกสินค้า")
+                LoadStop(s.Main.CtrlFrmSalesOrder)
+                s.Main.CallSalesModuleScreen("ใบเสนอราคา")
+                Dim screen = s.Main.CtrlFrmSalesQuote
+                Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                screen.GetType().GetMethod("ClearScreen", flags).Invoke(screen, Nothing)
+                For Each field In {"GlkCustomer:C1", "glkCurrency:THB", "glkPaymentTerm:30"}
+                    CType(screen.Controls.Find(field.Split(":"c)(0), True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = field.Split(":"c)(1)
+                Next
+                CType(screen.GetType().GetField("dsSOItem", flags).GetValue(screen), DataSet).Tables(0).Rows.Add(Nothing, "BOLT", 4, "PCS", 5, 0, 20, 20)
+                screen.Controls.Find("txtNetAmount", True).Single().Text = "20"
+                CType(screen.Controls.Find("cmdSave", True).Single(), DevExpress.XtraEditors.SimpleButton).PerformClick()
+                Click(screen.Controls.Find("cmdConfirm", True).Single())
+                screen.GetType().GetMethod("ConvertTo_Click", flags).Invoke(screen, {New ToolStripMenuItem("Sales Order") With {.Tag = "SALES_ORDER"}, EventArgs.Empty})
+                Dim info = s.Main.CtrlFrmSalesOrder.FromConvertToInfo
+                Dim quote = s.Rows("SELECT strTxnNo, intRevTxnNo FROM SQuote_Tran_aue").Rows(0)
+                Assert.Equal({CStr(quote(0)), CStr(quote(1)), clsConstant.SalesOrder}, {info.FromTxnNo, CStr(info.FromRevNo), info.ToType})
+                Assert.Contains("ST . strTxnNo = '" & CStr(quote(0)) & "'", s.Unsupported())
+                Assert.Contains("Unable to summarize the order quantities.", s.Messages)
+            Finally
+                Dump(s)
+            End Try
+        End Using
+    End Sub
+
 End Class
