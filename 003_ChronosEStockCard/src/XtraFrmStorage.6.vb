@@ -306,6 +306,8 @@ Partial Public Class XtraFrmStorage
         ItemLookupEdit.Properties.DataSource = VxV4ptTpdo.Tables(0)
         ItemLookupEdit.Properties.DisplayMember = "ITEM_SKU"
         ItemLookupEdit.Properties.ValueMember = "ITEM_DESC"
+        ' The list AddItemCodeToLookupTable adds a new item to.
+        ItemDataSet = VxV4ptTpdo
     End Sub
 
     Private Sub PopulateItemUOM()

@@ -427,12 +427,13 @@ Partial Public Class XtraFrmStorage
     Private Const TABLE_ValidationResult As String = "dtLocationCode"
     Private Const COLUMN_LocationCode As String = "LocationCode"
     Private Const COLUMN_SerialNo As String = "SerialNo"
-    Private Const COLUMN_SKUCode As String = "ItemCode"
-    Private Const COLUMN_ProductName As String = "ItemName"
-    Private Const COLUMN_ProductUOM As String = "ItemUOM"
-    Private Const COLUMN_ProductSpec As String = "ItemSpec"
-    Private Const COLUMN_ProductCategory As String = "ItemCategory"
-    Private Const COLUMN_ProductGroup As String = "ItemGroup"
+    ''' <summary>The item box's list (tblCompanyItem's names, as PopulateItemComboBox binds it) and the item row it is filled from.</summary>
+    Private Const COLUMN_SKUCode As String = "ITEM_DESC"
+    Private Const COLUMN_ProductName As String = "ITEMDESCRIPTION"
+    Private Const COLUMN_ProductUOM As String = "UOM"
+    Private Const COLUMN_ProductSpec As String = "item_spec"
+    Private Const COLUMN_ProductCategory As String = "CATEGORY"
+    Private Const COLUMN_ProductGroup As String = "ITEMGROUP"
 
     ''' <summary>The IN screen's working state: the location search, the items and what the setup screen changed.</summary>
     Private mSearchResult As SearchResult
@@ -466,7 +467,7 @@ Partial Public Class XtraFrmStorage
         Public Const Trans_Cost As String = "Trans_Cost"
         Public Const Trans_Curr As String = "Trans_Curr"
         Public Const Trans_Operator As String = "Trans_Operator"
-        Public Const ItemDisplayMem As String = "ItemCode"
+        Public Const ItemDisplayMem As String = "ITEM_SKU"
     End Class
     Private Enum enumReviseFieldOp
         ADD_VARIATION

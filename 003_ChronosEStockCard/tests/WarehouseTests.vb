@@ -226,14 +226,15 @@ Public Class WarehouseTests
     ' refused as already there; a new one is offered to the item master (view Product, Common.9.vb:386)
     ' and, answered Yes, stops in the item save, an UPDATE of columns ITEM_MASTER_INFO lacks
     ' (strmanufacturer, ..., clsItemMaster.vb:743-818; no line of 003 inserts an item row). Enter in
-    ' the quantity box looks the item up and stops at the item list ItemDataSet, filled by nothing
-    ' (XtraFrmStorage.4.vb:310; the box's own list has other columns).
+    ' the quantity box adds an active item the box does not list yet (once) and clears the quantity;
+    ' a voided one is not added and its quantity stays.
     <Fact>
     Public Sub StockInOffersATypedNewItemToTheItemMaster()
         Using s = ProgramSession.Start()
             SeedItem(s)
             s.Execute("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemUOM, strItemDesc, intCompanyID, bVoid) VALUES ('OLD', 'PCS', 'Old', @p0, 1)", Globals.g_CompanyID)
             Press(OperationMenu(), "cmdIN")
+            s.Execute("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemUOM, strItemDesc, intCompanyID, bVoid) VALUES ('NEW', 'PCS', 'New', @p0, 0)", Globals.g_CompanyID)
             Dim frm = Globals.g_MainForm.frmStorage
             Dim typed = Sub(code As String) frm.GetType.GetMethod("ItemLookupEdit_ProcessNewValue", Any).Invoke(frm, {frm, New DevExpress.XtraEditors.Controls.ProcessNewValueEventArgs(code)})
             typed("OLD")
@@ -246,10 +247,20 @@ Public Class WarehouseTests
             Assert.Contains("strmanufacturer", save.InnerException.Message)
             Assert.Contains("clsItemMaster.Save", save.InnerException.StackTrace)
             Assert.Equal(0, CInt(s.Scalar("SELECT COUNT(*) FROM ITEM_MASTER_INFO WHERE strItemCode = 'NUT'")))
-            Part(Of Object)(frm, "ItemLookupEdit").EditValue = "BOLT"
-            Dim enter = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() frm.GetType.GetMethod("TxtQty_KeyPress", Any).Invoke(frm, {frm, New KeyPressEventArgs(ChrW(Keys.Enter))}))
-            Assert.IsType(Of NullReferenceException)(enter.InnerException)
-            Assert.Contains("AddItemCodeToLookupTable", enter.InnerException.StackTrace)
+            Dim box = Part(Of DevExpress.XtraEditors.LookUpEditBase)(frm, "ItemLookupEdit")
+            Dim enter = Sub(code As String, qty As String)
+                            box.EditValue = code
+                            Part(Of Control)(frm, "TxtQty").Text = qty
+                            frm.GetType.GetMethod("TxtQty_KeyPress", Any).Invoke(frm, {frm, New KeyPressEventArgs(ChrW(Keys.Enter))})
+                        End Sub
+            enter("OLD", "2")
+            Assert.Equal("2", Part(Of Control)(frm, "TxtQty").Text) ' a voided item is not added: the quantity stays
+            enter("NEW", "3")
+            enter("NEW", "4")
+            Assert.Equal("", Part(Of Control)(frm, "TxtQty").Text)
+            Dim items = CType(box.Properties.DataSource, DataTable).Rows.Cast(Of DataRow)
+            Assert.Equal({"BOLT", "NEW"}, items.Select(Function(r) CStr(r("ITEM_DESC"))).ToArray)
+            Assert.Equal("New", items.Last()("ITEMDESCRIPTION"))
         End Using
     End Sub
 

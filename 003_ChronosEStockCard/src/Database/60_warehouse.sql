@@ -628,12 +628,14 @@ FROM ITEM_MASTER_INFO;
 GO
 
 -- The items under the name the IN screen's item check reads them (Common.LookupItem: PRO_CP_FK,
--- PRO_Code, PRO_Sts 3 when active; XtraFrmStorage's label rows and item box read ItemName, ItemUOM,
--- ItemSpec, ItemCategory, ItemGroup): the item master's rows, a voided one not active.
+-- PRO_Code, PRO_Sts 3 when active; XtraFrmStorage's label rows read ItemName, ItemUOM, ItemSpec,
+-- ItemCategory, ItemGroup, its item box's list ITEMDESCRIPTION, UOM, item_spec, CATEGORY, ITEMGROUP as
+-- tblCompanyItem names them): the item master's rows, a voided one not active.
 CREATE VIEW Product AS
 SELECT intCompanyID AS PRO_CP_FK, strItemCode AS PRO_Code, CASE WHEN bVoid = 1 THEN 2 ELSE 3 END AS PRO_Sts,
     strItemCode AS ItemCode, strItemDesc AS ItemName, strItemUOM AS ItemUOM, strItemSpec AS ItemSpec,
-    strItemCategory AS ItemCategory, strItemGroup AS ItemGroup
+    strItemCategory AS ItemCategory, strItemGroup AS ItemGroup,
+    strItemDesc AS ITEMDESCRIPTION, strItemUOM AS UOM, strItemSpec AS item_spec, strItemCategory AS CATEGORY, strItemGroup AS ITEMGROUP
 FROM ITEM_MASTER_INFO;
 GO
 
