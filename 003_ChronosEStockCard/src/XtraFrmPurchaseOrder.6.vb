@@ -304,8 +304,7 @@ Partial Public Class XtraFrmPurchaseOrder
         End If
 
         If Not glkItem.EditValue Is Nothing Then Me.AddUOMIntoHashTbl(glkItem.EditValue.ToString)
-        ' Doubling quotes keeps an item code like O'Neil literal inside the filter, as 'O''Neil'.
-        If Not glkItem.EditValue Is Nothing Then Me.AddRecordIntoGrid("ItemCode = '" & glkItem.EditValue.ToString.Replace("'", "''") & "'")
+        If Not glkItem.EditValue Is Nothing Then Me.AddRecordIntoGrid(glkItem.EditValue.ToString)
         ' Clearing lets the same item be picked again and raise this event. The re-entry caused by
         ' this line exits at the Nothing check.
         glkItem.EditValue = Nothing

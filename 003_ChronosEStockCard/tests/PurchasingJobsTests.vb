@@ -50,6 +50,7 @@ Public Class PurchasingJobsTests
         form.GetType().GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(form, value)
     End Sub
 
+
     ''' <summary>A purchase order of 5 BOLT at 2, saved as the order screen's save builds it.</summary>
     Private Shared Function SavedOrder(db As DBsetting) As clsNewPurchaseOrder
         Dim po As New clsNewPurchaseOrder(db)
@@ -103,11 +104,16 @@ Public Class PurchasingJobsTests
 
             ' picking an item looks up its units (item_package over the units the item screen writes)
             ' into the unit list (nothing had created it; the look-up names its columns UOM and
-            ' Description); the line's add then asks for the item under the supplier, whom the blank
-            ' supplier lookup never offers (Common.11.vb:181), and adds nothing
+            ' Description); the line's add then asks for the item code (it was handed a filter text)
+            ' under the supplier (the box keeps the code before the blank detail lookup stops,
+            ' Common.11.vb:262), and finds it with its unit: the numbering then writes rowCount, which
+            ' neither the item's row nor the order's lines carry (XtraFrmPurchaseOrder.4.vb:262)
+            session.Execute("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, strItemUOM, intCompanyID) VALUES ('BOLT', 'Bolt', 'PCS', @p0)", Globals.g_CompanyID)
             session.Execute("INSERT INTO ITEM_UOM_INFO (strItemCode, strItemUOM, intCompanyID) VALUES ('BOLT', 'PCS', @p0)", Globals.g_CompanyID)
             session.Execute("INSERT INTO tbUOM (strUOMCode, strDescription, intCompanyID) VALUES ('PCS', 'Pieces', @p0)", Globals.g_CompanyID)
-            CType(GetType(XtraFrmPurchaseOrder).GetProperty("glkItem", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DevExpress.XtraEditors.GridLookUpEdit).EditValue = "BOLT"
+            Record.Exception(Sub() CType(GetType(XtraFrmPurchaseOrder).GetProperty("glkSupplier", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DevExpress.XtraEditors.GridLookUpEdit).EditValue = "S1")
+            Dim halt = Record.Exception(Sub() CType(GetType(XtraFrmPurchaseOrder).GetProperty("glkItem", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DevExpress.XtraEditors.GridLookUpEdit).EditValue = "BOLT")
+            Assert.Contains("'rowCount' does not belong to table ItemInfo", halt.Message)
             Dim units = CType(GetType(XtraFrmPurchaseOrder).GetField("m_dsLookupItemUOM", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataSet).Tables("tbl_ItemUOM")
             Assert.Equal({"PCS|Pieces"}, units.Rows.Cast(Of DataRow).Select(Function(r) r("uomcode") & "|" & r("uomdesc")))
 

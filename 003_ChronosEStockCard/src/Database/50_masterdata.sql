@@ -953,10 +953,11 @@ FROM ITEM_MASTER_INFO;
 GO
 
 -- The items under the name the edition's item count reads them (Common.GetItemCount) and the
--- opening-inventory import checks each sheet row against (Common.IsValidItemCode).
+-- opening-inventory import checks each sheet row against (Common.IsValidItemCode), and the order's item
+-- pick reads with its unit and latest price (clsNewPurchaseOrder.GetPOItemInfobyItemCode; no save keeps one).
 CREATE VIEW Item AS
 SELECT strItemCode AS Item_Code, intCompanyID AS Company_Code, 'True' AS Normal_Stock, 'False' AS Non_Stock,
-    strItemCode AS ItemCode, intCompanyID AS CompanyID, 1 AS IsActive
+    strItemCode AS ItemCode, intCompanyID AS CompanyID, 1 AS IsActive, strItemUOM AS UOM, CAST(NULL AS float) AS LatestItemPrice
 FROM ITEM_MASTER_INFO
 WHERE bVoid IS NULL OR bVoid = 0;
 GO
