@@ -19,7 +19,7 @@ Partial Public Class XtraFrmPurchaseOrder
         If glkServices.EditValue.ToString.Trim = String.Empty Then Exit Sub
 
         If glkServices.EditValue IsNot Nothing Then
-            AddRecordIntoGrid("AND IM.CODE = " & FixStr(glkServices.EditValue.ToString) & ")")
+            AddRecordIntoGrid(glkServices.EditValue.ToString)
         End If
 
         If glkServices.EditValue IsNot Nothing Then

@@ -114,6 +114,9 @@ Public Class PurchasingJobsTests
             Record.Exception(Sub() CType(GetType(XtraFrmPurchaseOrder).GetProperty("glkSupplier", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DevExpress.XtraEditors.GridLookUpEdit).EditValue = "S1")
             Dim halt = Record.Exception(Sub() CType(GetType(XtraFrmPurchaseOrder).GetProperty("glkItem", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DevExpress.XtraEditors.GridLookUpEdit).EditValue = "BOLT")
             Assert.Contains("'rowCount' does not belong to table ItemInfo", halt.Message)
+            ' a service pick hands its code the same way (it passed "AND IM.CODE = N'X')")
+            halt = Record.Exception(Sub() CType(GetType(XtraFrmPurchaseOrder).GetProperty("glkServices", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DevExpress.XtraEditors.GridLookUpEdit).EditValue = "BOLT")
+            Assert.Contains("'rowCount' does not belong to table ItemInfo", halt.Message)
             Dim units = CType(GetType(XtraFrmPurchaseOrder).GetField("m_dsLookupItemUOM", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataSet).Tables("tbl_ItemUOM")
             Assert.Equal({"PCS|Pieces"}, units.Rows.Cast(Of DataRow).Select(Function(r) r("uomcode") & "|" & r("uomdesc")))
 
