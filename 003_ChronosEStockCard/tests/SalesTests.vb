@@ -270,6 +270,17 @@ Public Class SalesTests
         End Using
     End Sub
 
+    ' A new quotation on the screen: customer C1 in THB on 30 days, one line of 4 BOLT at 5.
+    Private Shared Sub FillQuotation(screen As XtraFrmSalesQuotation)
+        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        screen.GetType().GetMethod("ClearScreen", flags).Invoke(screen, Nothing)
+        For Each field In {"GlkCustomer:C1", "glkCurrency:THB", "glkPaymentTerm:30"}
+            CType(screen.Controls.Find(field.Split(":"c)(0), True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = field.Split(":"c)(1)
+        Next
+        CType(screen.GetType().GetField("dsSOItem", flags).GetValue(screen), DataSet).Tables(0).Rows.Add(Nothing, "BOLT", 4, "PCS", 5, 0, 20, 20)
+        screen.Controls.Find("txtNetAmount", True).Single().Text = "20"
+    End Sub
+
     ' J27 from its screen: the tab's first tick clears it (ClearScreen, as here), then stops at the
     ' customer lookup's stripped SQL (Common.11.vb:291). Its Save, given customer, currency, payment term, a
     ' line and the net amount (CalculateNetAmount reads a "NetAmount" summary; the grid defines no
@@ -282,12 +293,7 @@ Public Class SalesTests
                 s.Main.CallSalesModuleScreen("ใบเสนอราคา")
                 Dim screen = s.Main.CtrlFrmSalesQuote
                 Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
-                screen.GetType().GetMethod("ClearScreen", flags).Invoke(screen, Nothing)
-                For Each field In {"GlkCustomer:C1", "glkCurrency:THB", "glkPaymentTerm:30"}
-                    CType(screen.Controls.Find(field.Split(":"c)(0), True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = field.Split(":"c)(1)
-                Next
-                CType(screen.GetType().GetField("dsSOItem", flags).GetValue(screen), DataSet).Tables(0).Rows.Add(Nothing, "BOLT", 4, "PCS", 5, 0, 20, 20)
-                screen.Controls.Find("txtNetAmount", True).Single().Text = "20"
+                FillQuotation(screen)
                 Click(screen.Controls.Find("cmdPrint", True).Single()) ' not saved yet: nothing to print
                 Assert.DoesNotContain("XtraFrmDocSelector", s.Messages)
                 Dim save = CType(screen.Controls.Find("cmdSave", True).Single(), DevExpress.XtraEditors.SimpleButton)
@@ -941,12 +947,7 @@ Public Class SalesTests
                 s.Main.CallSalesModuleScreen("ใบเสนอราคา")
                 Dim screen = s.Main.CtrlFrmSalesQuote
                 Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
-                screen.GetType().GetMethod("ClearScreen", flags).Invoke(screen, Nothing)
-                For Each field In {"GlkCustomer:C1", "glkCurrency:THB", "glkPaymentTerm:30"}
-                    CType(screen.Controls.Find(field.Split(":"c)(0), True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = field.Split(":"c)(1)
-                Next
-                CType(screen.GetType().GetField("dsSOItem", flags).GetValue(screen), DataSet).Tables(0).Rows.Add(Nothing, "BOLT", 4, "PCS", 5, 0, 20, 20)
-                screen.Controls.Find("txtNetAmount", True).Single().Text = "20"
+                FillQuotation(screen)
                 CType(screen.Controls.Find("cmdSave", True).Single(), DevExpress.XtraEditors.SimpleButton).PerformClick()
                 Click(screen.Controls.Find("cmdConfirm", True).Single())
                 screen.GetType().GetMethod("ConvertTo_Click", flags).Invoke(screen, {New ToolStripMenuItem("Sales Order") With {.Tag = "SALES_ORDER"}, EventArgs.Empty})
