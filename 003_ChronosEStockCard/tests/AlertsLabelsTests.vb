@@ -219,7 +219,7 @@ Public Class AlertsLabelsTests
             events.FocusedRowHandle = DevExpress.XtraGrid.GridControl.InvalidRowHandle
             events.FocusedRowHandle = 0
             ' The item is ticked in the item search as its list shows it (the search's inventory
-            ' filter needs a type linked to a group, which nothing writes: Common.15.vb:174).
+            ' filter lists items by their type's group, Common.15.vb:174; this item has no type).
             Answering(Sub() Ctl(Of Button)(frm, "cmdAddItem").PerformClick(),
                       onScreen:=Sub(search)
                                     Dim list = Ctl(Of CheckedListBox)(search, "chklistItemCode")
