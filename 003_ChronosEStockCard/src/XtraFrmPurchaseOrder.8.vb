@@ -166,7 +166,9 @@ Partial Public Class XtraFrmPurchaseOrder
 
         resSearch = XtraFrmSearchItem.SearchItemResults(strSelItemCode, True, ItemType.Inventory)
         If resSearch.bStatus Then
-            AddRecordIntoGrid(resSearch.strWhereClause)
+            For Each code As Object In resSearch.arrItemCode
+                AddRecordIntoGrid(code.ToString)
+            Next
             glkItem.EditValue = Nothing
             ' The item lookup is cleared after adding, so its NullText shows the first chosen
             ' code, with "..." when several were picked.

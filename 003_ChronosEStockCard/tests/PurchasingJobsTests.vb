@@ -117,6 +117,21 @@ Public Class PurchasingJobsTests
             ' a service pick hands its code the same way (it passed "AND IM.CODE = N'X')")
             halt = Record.Exception(Sub() CType(GetType(XtraFrmPurchaseOrder).GetProperty("glkServices", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DevExpress.XtraEditors.GridLookUpEdit).EditValue = "BOLT")
             Assert.Contains("'rowCount' does not belong to table ItemInfo", halt.Message)
+            ' Multiple Item hands each ticked code as the pick does (it passed the search's filter text)
+            session.Execute("UPDATE ITEM_MASTER_INFO SET strItemGroup = 'HW', StrItemType = 'MERCHANDISE', bVoid = 0 WHERE strItemCode = 'BOLT'")
+            session.Execute("INSERT INTO tblItemGroup (strCode, strDesc, intStatusID, intCompanyID) VALUES ('HW', 'Hardware', 1, @p0)", Globals.g_CompanyID)
+            MasterDataJobsTests.WhileModal(Sub() halt = Record.Exception(Sub() MasterDataJobsTests.Member(Of DevExpress.XtraEditors.SimpleButton)(screen, "cmdMultipleItem").PerformClick()),
+                Sub(frm)
+                    If Not TypeOf frm Is XtraFrmSearchItem Then Exit Sub
+                    MasterDataJobsTests.Member(Of RadioButton)(frm, "radAdvSearch").Checked = True
+                    Dim groups = MasterDataJobsTests.Member(Of CheckedListBox)(frm, "chkListGroup")
+                    groups.SetItemChecked(0, False)
+                    groups.SetItemChecked(groups.Items.Cast(Of Object).ToList().FindIndex(Function(o) o.ToString().StartsWith("HW")), True)
+                    MasterDataJobsTests.Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdSearch").PerformClick()
+                    MasterDataJobsTests.Member(Of CheckedListBox)(frm, "chklistItemCode").SetItemChecked(1, True)
+                    MasterDataJobsTests.Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdAccept").PerformClick()
+                End Sub, New List(Of String))
+            Assert.Contains("'rowCount' does not belong to table ItemInfo", halt.Message)
             Dim units = CType(GetType(XtraFrmPurchaseOrder).GetField("m_dsLookupItemUOM", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataSet).Tables("tbl_ItemUOM")
             Assert.Equal({"PCS|Pieces"}, units.Rows.Cast(Of DataRow).Select(Function(r) r("uomcode") & "|" & r("uomdesc")))
 
