@@ -127,8 +127,8 @@ Partial Public Class XtraFrmSalesQuotation
         Dim objSearchResult As SearchItemResult = XtraFrmSearchItem.SearchItemResults(strCriteria, True, ItemType.Inventory)
 
         If objSearchResult.bStatus Then
-            '-- if criteria found then assign back to the grid view
-            AddRecordIntoGrid(objSearchResult.strWhereClause)
+            '-- if criteria found then assign back to the grid view: the codes as the line query's IN list takes them, as the item pick hands one
+            AddRecordIntoGrid("'" & String.Join("','", objSearchResult.arrItemCode.Cast(Of Object).Select(Function(c) EscapeSingleQuote(c))) & "'")
 
             '-- Reset item lookup
             glkItem.EditValue = Nothing

@@ -916,6 +916,8 @@ Public Class SalesTests
     ' the units the item screen writes) into the unit box's table, the one its load builds (it filled a set
     ' of its own that nothing built); the line's query then stops at itemMaster, which the schema lacks, and
     ' joins VendorItemOthersCharges, which nothing writes (clsSalesQuotation.GetSOQuoteItemInfobyItemCodeByCustomer).
+    ' Multiple Items hands the items picked in the item search to that query's IN list as the item pick hands
+    ' one (it handed the search's "ItemCode = 'X' OR ..." text into IN ( ), which no server runs).
     <Fact>
     Public Sub QuotationItemPickListsTheItemsUnits()
         Using s As New Session()
@@ -929,6 +931,19 @@ Public Class SalesTests
             Assert.Equal({"BOLT BOX", "BOLT PCS"}, units.Cast(Of DataRowView).Select(Function(r) r("ItemCode").ToString() & " " & r("UOM").ToString()).OrderBy(Function(u) u))
             Assert.Empty(CType(screen.GetType().GetField("dsSOItem", flags).GetValue(screen), DataSet).Tables(0).Rows)
             Assert.Contains("itemMaster", s.Unsupported())
+            s.Exec("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, strItemGroup, StrItemType, intCompanyID, bVoid) VALUES ('BOLT', 'Bolt', 'HW', 'MERCHANDISE', " & s.Co & ", 0), ('NUT', 'Nut', 'HW', 'MERCHANDISE', " & s.Co & ", 0)")
+            s.OnDialog = Function(frm)
+                             If Not TypeOf frm Is XtraFrmSearchItem Then Return False
+                             MasterDataJobsTests.Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdSearch").PerformClick()
+                             Dim items = MasterDataJobsTests.Member(Of CheckedListBox)(frm, "chklistItemCode")
+                             For i = 1 To items.Items.Count - 1
+                                 items.SetItemChecked(i, True)
+                             Next
+                             MasterDataJobsTests.Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdAccept").PerformClick()
+                             Return True
+                         End Function
+            Click(screen.Controls.Find("cmdMultipleItem", True).Single())
+            Assert.Contains("'BOLT','NUT'", s.Unsupported().Replace(" ", ""))
         End Using
     End Sub
 
