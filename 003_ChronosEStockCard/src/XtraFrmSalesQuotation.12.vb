@@ -18,7 +18,7 @@ Partial Public Class XtraFrmSalesQuotation
         result = XtraFrmSearchItem.SearchItemResults(strServices, True, ItemType.Services)
 
         If result.bStatus Then
-            Me.AddRecordIntoGrid(result.strWhereClause)
+            Me.AddRecordIntoGrid("'" & String.Join("','", result.arrItemCode.Cast(Of Object).Select(Function(c) EscapeSingleQuote(c))) & "'")
             Me.glkServices.EditValue = Nothing
             ' The lookup is cleared, and its NullText shows what was added. Codes A and B show as
             ' "A...".

@@ -325,7 +325,7 @@ Partial Public Class XtraFrmSalesQuotation
             Exit Sub
         End If
         If Not glkServices.EditValue Is Nothing Then
-            AddRecordIntoGrid("Service Code = '" & EscapeSingleQuote(glkServices.EditValue.ToString()) & "'")
+            AddRecordIntoGrid("'" & EscapeSingleQuote(glkServices.EditValue.ToString()) & "'")
         End If
 
         If Not glkServices.EditValue Is Nothing Then

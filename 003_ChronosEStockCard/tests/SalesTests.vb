@@ -916,8 +916,9 @@ Public Class SalesTests
     ' the units the item screen writes) into the unit box's table, the one its load builds (it filled a set
     ' of its own that nothing built); the line's query then stops at itemMaster, which the schema lacks, and
     ' joins VendorItemOthersCharges, which nothing writes (clsSalesQuotation.GetSOQuoteItemInfobyItemCodeByCustomer).
-    ' Multiple Items hands the items picked in the item search to that query's IN list as the item pick hands
-    ' one (it handed the search's "ItemCode = 'X' OR ..." text into IN ( ), which no server runs).
+    ' Multiple Items and Multiple Services hand the items picked in the item search to that query's IN list as
+    ' the item pick hands one (they handed the search's "ItemCode = 'X' OR ..." text into IN ( ), which no
+    ' server runs), and so does the service pick (it handed "Service Code = 'X'").
     <Fact>
     Public Sub QuotationItemPickListsTheItemsUnits()
         Using s As New Session()
@@ -944,6 +945,11 @@ Public Class SalesTests
                          End Function
             Click(screen.Controls.Find("cmdMultipleItem", True).Single())
             Assert.Contains("'BOLT','NUT'", s.Unsupported().Replace(" ", ""))
+            s.Exec("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, StrItemType, intCompanyID, bVoid) VALUES ('FIT', 'Fitting', 'SERVICE', " & s.Co & ", 0)")
+            Click(screen.Controls.Find("cmdMultipleServices", True).Single())
+            CType(screen.Controls.Find("glkServices", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "FIX"
+            Assert.Contains("in('FIT')", s.Unsupported().Replace(" ", ""))
+            Assert.Contains("in('FIX')", s.Unsupported().Replace(" ", ""))
         End Using
     End Sub
 
