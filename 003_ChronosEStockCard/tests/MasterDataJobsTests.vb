@@ -34,14 +34,6 @@ Public Class MasterDataJobsTests
         link.PerformClick()
     End Sub
 
-    ' The item search's advanced search with only the group whose entry starts with the given code ticked.
-    Friend Shared Sub TickOnlyGroup(frm As Form, group As String)
-        Member(Of RadioButton)(frm, "radAdvSearch").Checked = True
-        Dim groups = Member(Of CheckedListBox)(frm, "chkListGroup")
-        groups.SetItemChecked(0, False)
-        groups.SetItemChecked(groups.Items.Cast(Of Object).ToList().FindIndex(Function(o) o.ToString().StartsWith(group)), True)
-    End Sub
-
     ''' <summary>
     ''' While a button's handler shows modal windows, each window that opens is handed to act once
     ''' (message boxes are closed, or given answer, their texts kept in messages).

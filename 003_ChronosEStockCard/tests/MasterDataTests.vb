@@ -106,7 +106,10 @@ Public Class MasterDataTests
                 MasterDataJobsTests.WhileModal(Sub() result = XtraFrmSearchItem.SearchItemResults("", True, type),
                     Sub(frm)
                         If Not TypeOf frm Is XtraFrmSearchItem Then Exit Sub
-                        MasterDataJobsTests.TickOnlyGroup(frm, "HW")
+                        MasterDataJobsTests.Member(Of RadioButton)(frm, "radAdvSearch").Checked = True
+                        Dim groups = MasterDataJobsTests.Member(Of CheckedListBox)(frm, "chkListGroup")
+                        groups.SetItemChecked(0, False)
+                        groups.SetItemChecked(groups.Items.Cast(Of Object).ToList().FindIndex(Function(o) o.ToString().StartsWith("HW")), True)
                         Try
                             MasterDataJobsTests.Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdSearch").PerformClick()
                         Catch ex As Exception

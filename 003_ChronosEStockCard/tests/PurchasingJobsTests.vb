@@ -123,7 +123,10 @@ Public Class PurchasingJobsTests
             MasterDataJobsTests.WhileModal(Sub() halt = Record.Exception(Sub() MasterDataJobsTests.Member(Of DevExpress.XtraEditors.SimpleButton)(screen, "cmdMultipleItem").PerformClick()),
                 Sub(frm)
                     If Not TypeOf frm Is XtraFrmSearchItem Then Exit Sub
-                    MasterDataJobsTests.TickOnlyGroup(frm, "HW")
+                    MasterDataJobsTests.Member(Of RadioButton)(frm, "radAdvSearch").Checked = True
+                    Dim groups = MasterDataJobsTests.Member(Of CheckedListBox)(frm, "chkListGroup")
+                    groups.SetItemChecked(0, False)
+                    groups.SetItemChecked(groups.Items.Cast(Of Object).ToList().FindIndex(Function(o) o.ToString().StartsWith("HW")), True)
                     MasterDataJobsTests.Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdSearch").PerformClick()
                     MasterDataJobsTests.Member(Of CheckedListBox)(frm, "chklistItemCode").SetItemChecked(1, True)
                     MasterDataJobsTests.Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdAccept").PerformClick()
