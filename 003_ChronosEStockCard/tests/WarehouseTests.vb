@@ -303,11 +303,12 @@ Public Class WarehouseTests
             Assert.Equal({"Msg_Title_WAR"}, Said.ToArray)
             Assert.Equal(0, CInt(s.Scalar("SELECT COUNT(*) FROM StockReserveHeader")))
             gv.SetRowCellValue(0, "ReservedQtyB", 2)
+            PickCustomerC1(s, frm) ' the customer filter's pick, shown in the box, is the reservation's customer
             Said.Clear()
             Press(frm, "cmdReserve")
             Assert.Equal({"Msg_Title_INFO"}, Said.ToArray)
             Dim txn = CInt(Part(Of Control)(frm, "txtTxnNo").Text)
-            Assert.Equal(1, CInt(s.Scalar("SELECT COUNT(*) FROM StockReserveHeader WHERE intTxnNo = @p0", txn)))
+            Assert.Equal("C1", CStr(s.Scalar("SELECT strCustomerID FROM StockReserveHeader WHERE intTxnNo = @p0", txn)))
             Assert.Equal(2.0, CDbl(s.Scalar("SELECT dblReserveQty FROM StockReserveDetails WHERE intTxnNo = @p0 AND strSerialNo = 'S1'", txn)))
             Assert.Equal(2, CInt(s.Scalar("SELECT intReservedQty FROM stock WHERE strSerialNo = 'S1'")))
         End Using
@@ -346,24 +347,31 @@ Public Class WarehouseTests
     End Sub
 
     ' J21: the customer filter's search (type "CUSTOMER", as the dialog names it) lists the customers
-    ' the customer editor writes; the one picked is shown in the customer box.
+    ' the customer editor writes; the one picked is shown in the customer box (its null text, the
+    ' box's text while it holds no value, which Reserve saves).
+    Private Shared Function PickCustomerC1(s As ProgramSession, frm As Form) As List(Of String)
+        s.Execute("INSERT INTO CustomerInfo (strCustCode, strCustName, intCompanyID) VALUES ('C1', 'Customer One', @p0)", Globals.g_CompanyID)
+        Dim listed As New List(Of String)
+        Accept = "cmdAccept"
+        Fill = Sub(f)
+                   Part(Of Control)(f, "txtKeyword").Text = "C"
+                   f.GetType.GetMethod("doSearch", Any).Invoke(f, Nothing)
+                   Dim list = Part(Of CheckedListBox)(f, "chklist")
+                   listed.AddRange(list.Items.Cast(Of Object).Select(Function(i) i.ToString))
+                   list.SetSelected(1, True)
+               End Sub
+        Press(frm, "cmdCustomerFilter")
+        Accept = Nothing
+        Return listed
+    End Function
     <Fact>
     Public Sub ReserveCustomerFilterShowsThePickedCustomer()
         Using s = ProgramSession.Start()
-            s.Execute("INSERT INTO CustomerInfo (strCustCode, strCustName, intCompanyID) VALUES ('C1', 'Customer One', @p0)", Globals.g_CompanyID)
             Press(OperationMenu(), "cmdLock")
-            Dim listed As New List(Of String)
-            Accept = "cmdAccept"
-            Fill = Sub(f)
-                       Part(Of Control)(f, "txtKeyword").Text = "C"
-                       f.GetType.GetMethod("doSearch", Any).Invoke(f, Nothing)
-                       Dim list = Part(Of CheckedListBox)(f, "chklist")
-                       listed.AddRange(list.Items.Cast(Of Object).Select(Function(i) i.ToString))
-                       list.SetSelected(1, True)
-                   End Sub
-            Press(Globals.g_MainForm.frmStockReserve, "cmdCustomerFilter")
-            Assert.Contains(listed, Function(i) i.StartsWith("C1"))
-            Assert.Equal("C1", Part(Of DevExpress.XtraEditors.GridLookUpEdit)(Globals.g_MainForm.frmStockReserve, "cboCustomerID").Properties.NullText)
+            Assert.Contains(PickCustomerC1(s, Globals.g_MainForm.frmStockReserve), Function(i) i.StartsWith("C1"))
+            Dim box = Part(Of DevExpress.XtraEditors.GridLookUpEdit)(Globals.g_MainForm.frmStockReserve, "cboCustomerID")
+            Assert.Equal("C1", box.Properties.NullText)
+            Assert.Equal("C1", box.Text)
         End Using
     End Sub
 

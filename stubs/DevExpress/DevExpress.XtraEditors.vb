@@ -1256,6 +1256,16 @@ Namespace DevExpress.XtraEditors
         Private Sub DataSourceChanged(sender As Object, e As EventArgs)
             UpdateDisplay()
         End Sub
+        ''' <summary>The text the edit box shows: with no value, the null text.</summary>
+        Public Overrides Property Text As String
+            Get
+                If MyBase.Properties IsNot Nothing AndAlso IsNullValue AndAlso Not IsEditingText Then Return If(MyBase.Properties.NullText, "")
+                Return MyBase.Text
+            End Get
+            Set(value As String)
+                MyBase.Text = value
+            End Set
+        End Property
         ''' <summary>Typed text: the key of the row showing it; else ProcessNewValue may add it; else the value stays.</summary>
         Protected Overrides Function ParseTextCore(text As String) As Object
             If text = "" Then Return Nothing
