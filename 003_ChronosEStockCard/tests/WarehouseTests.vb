@@ -201,6 +201,12 @@ Public Class WarehouseTests
             ' What the search leaves when it finds locations (its SQL is hidden, clsINlookup): its result, Confirm on.
             frm.GetType.GetField("mSearchResult", Any).SetValue(frm, New SearchResult)
             frm.GetType.GetMethod("EnableMoveMode", Any).Invoke(frm, {True})
+            ' Select Location first inserts the line into a session table (dropped at once, read by
+            ' nothing) under seven parameters it never adds, two (StockID, TranTypeID) with no source
+            ' on the screen (XtraFrmStorage.8.vb:420): it says so and the picker does not open.
+            Press(frm, "cmdSelectLoc")
+            Assert.Contains("@CompanyID", Told.Single)
+            Said.Clear()
             Dim picked As New DataTable("Location")
             picked.Columns.Add("LocationCode")
             picked.Rows.Add("A1")
