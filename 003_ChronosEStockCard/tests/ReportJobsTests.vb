@@ -514,14 +514,21 @@ Public Class ReportJobsTests
     ' shows the payment form as a dialog in view mode. Its load stops at the supplier lookup, whose SQL
     ' the first commit leaves empty (Common.11.vb:181), before InitScreenMode loads the payment and
     ' turns Save, Confirm and Void off; the program's start hands that to its handler (modStartup.vb:87).
+    ' A sales return's row opens the return form the same way (GetSalesViewScreen); its load stops
+    ' sooner, at the blank header row's TxnID, a column the return's header set lacks
+    ' (XtraFrmSalesReturn.5.vb:34, clsNewSalesReturn.2.vb:13).
     <Fact>
     Public Sub ReportRowOpensItsDocumentReadOnly()
         Using s As New Session()
             s.Program.Execute("INSERT INTO tblPurchasePayTxn_Master (PurchasePayNo, CompanyID) VALUES ('PP-0007', @p0)", Globals.g_CompanyID)
             s.Program.Execute("INSERT INTO tblPurchasePayTxn_Revision_Master (PurchasePaytRevisionNo, PurchasePayNo, RevisionNo, SuppCode, SuppName, PaidAmount, CompanyID) VALUES (7, 'PP-0007', '0', 'S1', 'Acme Supplies', 250, @p0)", Globals.g_CompanyID)
+            s.Program.Execute("INSERT INTO SaleRetMaster (CompanyID, RevTxnNo, TxnNo) VALUES (@p0, 5, 'SR 5')", Globals.g_CompanyID)
             Dim buttons As New Dictionary(Of String, Boolean)
+            Dim shown As New List(Of String)
             s.OnDialog = Function(f)
-                             If Not TypeOf f Is XtraFrmPurchasePayment Then Return False
+                             If Not TypeOf f Is XtraFrmPurchasePayment AndAlso Not TypeOf f Is XtraFrmSalesReturn Then Return False
+                             If Not f.Enabled Then Return True ' a message over it is closed first
+                             shown.Add(f.GetType().Name)
                              For Each b In All(f).OfType(Of Button)().Where(Function(c) c.Text <> "")
                                  buttons(b.Text) = b.Enabled
                              Next
@@ -533,9 +540,16 @@ Public Class ReportJobsTests
             Dim keep As Threading.ThreadExceptionEventHandler = Sub(o, ev) faults.Add(ev.Exception)
             AddHandler Application.ThreadException, keep
             Call New GetPurchaseViewScreen(XtraFrmMain.PurchaseModule.ViewPurchasePayment, info).ShowViewEditScreen()
-            RemoveHandler Application.ThreadException, keep
             Assert.Contains("LookupSupplierBasic", faults.Single().StackTrace)
             Assert.True(buttons("Save")) ' the dialog was shown, its view mode not reached
+
+            faults.Clear()
+            buttons.Clear()
+            Call New GetSalesViewScreen(XtraFrmMain.SalesModule.ViewSalesReturn, New InitScreenInfo With {.TxnNo = "SR 5", .RevTxnNo = 5}).ShowViewEditScreen()
+            RemoveHandler Application.ThreadException, keep
+            Assert.Equal({"XtraFrmPurchasePayment", "XtraFrmSalesReturn"}, shown.ToArray())
+            Assert.Contains("'TxnID'", faults.Single().Message)
+            Assert.True(buttons("Save"))
         End Using
     End Sub
 
