@@ -231,7 +231,7 @@ Public Class ReportJobsTests
     End Sub
 
     ' J44: the audit trail node lists the lines the document saves and confirmations write
-    ' (Audit.SaveAuditTrail), in the order written.
+    ' (Audit.SaveAuditTrail), in the order written; the main window's Preview previews the tab's grid.
     <Fact>
     Public Sub AuditTrailNodeListsTheSavedRevisions()
         Using s As New Session()
@@ -245,6 +245,8 @@ Public Class ReportJobsTests
             Dim rows = Grid(tab, "gc").Rows.Cast(Of DataRow).ToList()
             Assert.Equal({"purchasebill PB-1 Purchase Bill Save", "goodsreturn GR-2 Confirm Goods Return"}, rows.Select(Function(r) r("ModuleName") & " " & r("TxnNo") & " " & r("Description")).ToArray())
             Assert.Empty(s.Messages)
+            Press(s.Main, "Preview")
+            Assert.Contains(String.Join(vbTab, "goodsreturn", "GR-2", 4, "admin"), s.Messages.Single())
         End Using
     End Sub
 
