@@ -231,7 +231,7 @@ Public Class ReportJobsTests
     End Sub
 
     ' J44: the audit trail node lists the lines the document saves and confirmations write
-    ' (Audit.SaveAuditTrail), in the order written.
+    ' (Audit.SaveAuditTrail), in the order written; the main window's Preview previews the tab's grid.
     <Fact>
     Public Sub AuditTrailNodeListsTheSavedRevisions()
         Using s As New Session()
@@ -245,6 +245,8 @@ Public Class ReportJobsTests
             Dim rows = Grid(tab, "gc").Rows.Cast(Of DataRow).ToList()
             Assert.Equal({"purchasebill PB-1 Purchase Bill Save", "goodsreturn GR-2 Confirm Goods Return"}, rows.Select(Function(r) r("ModuleName") & " " & r("TxnNo") & " " & r("Description")).ToArray())
             Assert.Empty(s.Messages)
+            Press(s.Main, "Preview")
+            Assert.Contains(String.Join(vbTab, "goodsreturn", "GR-2", 4, "admin"), s.Messages.Single())
         End Using
     End Sub
 
@@ -514,14 +516,21 @@ Public Class ReportJobsTests
     ' shows the payment form as a dialog in view mode. Its load stops at the supplier lookup, whose SQL
     ' the first commit leaves empty (Common.11.vb:181), before InitScreenMode loads the payment and
     ' turns Save, Confirm and Void off; the program's start hands that to its handler (modStartup.vb:87).
+    ' A sales return's row opens the return form the same way (GetSalesViewScreen); its load stops
+    ' sooner, at the blank header row's TxnID, a column the return's header set lacks
+    ' (XtraFrmSalesReturn.5.vb:34, clsNewSalesReturn.2.vb:13).
     <Fact>
     Public Sub ReportRowOpensItsDocumentReadOnly()
         Using s As New Session()
             s.Program.Execute("INSERT INTO tblPurchasePayTxn_Master (PurchasePayNo, CompanyID) VALUES ('PP-0007', @p0)", Globals.g_CompanyID)
             s.Program.Execute("INSERT INTO tblPurchasePayTxn_Revision_Master (PurchasePaytRevisionNo, PurchasePayNo, RevisionNo, SuppCode, SuppName, PaidAmount, CompanyID) VALUES (7, 'PP-0007', '0', 'S1', 'Acme Supplies', 250, @p0)", Globals.g_CompanyID)
+            s.Program.Execute("INSERT INTO SaleRetMaster (CompanyID, RevTxnNo, TxnNo) VALUES (@p0, 5, 'SR 5')", Globals.g_CompanyID)
             Dim buttons As New Dictionary(Of String, Boolean)
+            Dim shown As New List(Of String)
             s.OnDialog = Function(f)
-                             If Not TypeOf f Is XtraFrmPurchasePayment Then Return False
+                             If Not TypeOf f Is XtraFrmPurchasePayment AndAlso Not TypeOf f Is XtraFrmSalesReturn Then Return False
+                             If Not f.Enabled Then Return True ' a message over it is closed first
+                             shown.Add(f.GetType().Name)
                              For Each b In All(f).OfType(Of Button)().Where(Function(c) c.Text <> "")
                                  buttons(b.Text) = b.Enabled
                              Next
@@ -533,9 +542,16 @@ Public Class ReportJobsTests
             Dim keep As Threading.ThreadExceptionEventHandler = Sub(o, ev) faults.Add(ev.Exception)
             AddHandler Application.ThreadException, keep
             Call New GetPurchaseViewScreen(XtraFrmMain.PurchaseModule.ViewPurchasePayment, info).ShowViewEditScreen()
-            RemoveHandler Application.ThreadException, keep
             Assert.Contains("LookupSupplierBasic", faults.Single().StackTrace)
             Assert.True(buttons("Save")) ' the dialog was shown, its view mode not reached
+
+            faults.Clear()
+            buttons.Clear()
+            Call New GetSalesViewScreen(XtraFrmMain.SalesModule.ViewSalesReturn, New InitScreenInfo With {.TxnNo = "SR 5", .RevTxnNo = 5}).ShowViewEditScreen()
+            RemoveHandler Application.ThreadException, keep
+            Assert.Equal({"XtraFrmPurchasePayment", "XtraFrmSalesReturn"}, shown.ToArray())
+            Assert.Contains("'TxnID'", faults.Single().Message)
+            Assert.True(buttons("Save"))
         End Using
     End Sub
 
