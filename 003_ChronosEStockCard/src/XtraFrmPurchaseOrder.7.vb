@@ -148,10 +148,10 @@ Partial Public Class XtraFrmPurchaseOrder
                             m_dsPurchaseOrderDetail.Tables(0).ImportRow(dr)
                         Else
                             ' An existing line for the same item is kept as is. The new line is
-                            ' imported only when its ConvFactor differs from that line's gcItemUOM
-                            ' value, compared trimmed and case-insensitively, so re-adding an item
-                            ' with the same value adds nothing.
-                            If Not gv.GetRowCellValue(Row, gcItemUOM).ToString.Trim.ToUpper.Equals(Common.GetString(dr("ConvFactor")).ToUpper.Trim) Then
+                            ' imported only when its UOM differs from that line's UOM, compared
+                            ' trimmed and case-insensitively, so re-adding an item with the same
+                            ' unit adds nothing.
+                            If Not gv.GetRowCellValue(Row, Comm.DBCol_Common_UOM).ToString.Trim.ToUpper.Equals(Common.GetString(dr(Comm.DBCol_Common_UOM)).ToUpper.Trim) Then
                                 m_dsPurchaseOrderDetail.Tables(0).ImportRow(dr)
                             End If
                         End If

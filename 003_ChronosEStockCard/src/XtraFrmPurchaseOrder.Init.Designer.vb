@@ -261,7 +261,7 @@ Partial Class XtraFrmPurchaseOrder
         Me.gcDelete.Visible = True
         Me.gcDelete.VisibleIndex = 11
         Me.gcDelete.ColumnEdit = Me.RepcmdDelete
-        Me.gcItem.FieldName = "Item"
+        Me.gcItem.FieldName = "ItemCode"
         Me.gcItem.Caption = "Item"
         Me.gcItem.Visible = True
         Me.gcItem.VisibleIndex = 12

@@ -607,7 +607,7 @@ Partial Public Class XtraFrmPurchaseOrder
         If glkSupplier.EditValue Is Nothing Then Return
         Dim ds As DataSet = New clsNewPurchaseOrder(g_DbConnection).GetPOItemInfobyItemCodeBySupplierCode(g_CompanyID, itemCode, glkSupplier.EditValue.ToString, uom)
         If ds IsNot Nothing AndAlso ds.Tables.Count > 0 AndAlso ds.Tables(0).Rows.Count > 0 Then
-            m_dblLastPurchasePrice = Common.GetDouble(ds.Tables(0).Rows(0)("Price"))
+            m_dblLastPurchasePrice = Common.GetDouble(ds.Tables(0).Rows(0)("ItemPrice"))
         End If
     End Sub
 

@@ -99,6 +99,7 @@ Partial Public Class clsNewPurchaseOrder
     ''' Price lookup limited to items the supplier carries. With a UOM it reads the ItemOtherUOM row
     ''' for that purchase unit; without one it reads the base unit from Item. When the supplier
     ''' filter finds nothing, it falls back to GetPOItemInfobyItemCode, which ignores the supplier.
+    ''' The rows carry the names of the order's lines (UOM, ItemPrice) and their line number (rowCount).
     ''' Errors are swallowed, so the caller gets an empty or partial DataSet.
     ''' </summary>
     Public Function GetPOItemInfobyItemCodeBySupplierCode(ByVal company_id As Integer, ByVal strItemCode As String, ByVal SupplierCode As String, Optional ByVal UOM As String = Nothing) As DataSet
@@ -139,7 +140,7 @@ Partial Public Class clsNewPurchaseOrder
             strSQLString.Append("AND CompanyID = " & company_id & " AND ItemCode IN (Select ItemCode From supplieritem Where CompanyID = " & company_id & "")
             strSQLString.Append(" AND suppcode = N'" & QuoteFilter(SupplierCode).ToUpper.Trim & "'" & vbCrLf)
             strSQLString.Append("AND itemcode = N'" & QuoteFilter(strItemCode) & "')" & vbCrLf)
-            strSQLString.Append("Select ItemCode, PUOM, Price From @tmpItem" & vbCrLf)
+            strSQLString.Append("Select ItemCode, PUOM AS UOM, Price AS ItemPrice, 0 AS [rowCount] From @tmpItem" & vbCrLf)
             Me.m_DBSetting.OpenDB()
             SQLAdapter.SelectCommand = New SqlCommand
             SQLAdapter.SelectCommand.Connection = Me.m_DBSetting.DBConnection
@@ -198,7 +199,7 @@ Partial Public Class clsNewPurchaseOrder
             End If
             strSQLString.Append(vbCrLf)
             strSQLString.Append("AND CompanyID = " & company_id & vbCrLf)
-            strSQLString.Append("AND ItemCode = N'" & QuoteFilter(strItemCode) & "'" & vbCrLf & "Select ItemCode, PUOM, Price From @tmpItem" & vbCrLf)
+            strSQLString.Append("AND ItemCode = N'" & QuoteFilter(strItemCode) & "'" & vbCrLf & "Select ItemCode, PUOM AS UOM, Price AS ItemPrice, 0 AS [rowCount] From @tmpItem" & vbCrLf)
             Me.m_DBSetting.OpenDB()
             SQLAdapter.SelectCommand = New SqlCommand
             SQLAdapter.SelectCommand.Connection = Me.m_DBSetting.DBConnection
@@ -556,6 +557,7 @@ Partial Public Class clsNewPurchaseOrder
         ds = New DataSet
         ds.Tables.Add("DetailTable")
         ds.Tables("DetailTable").Columns.Add("RevTxnNo", GetType(Integer))
+        ds.Tables("DetailTable").Columns.Add("rowCount", GetType(Integer))
         ds.Tables("DetailTable").Columns.Add("ItemCode")
         ds.Tables("DetailTable").Columns.Add("Description")
         ds.Tables("DetailTable").Columns.Add("SuppItemCode")

@@ -87,8 +87,9 @@ Public Class PurchasingJobsTests
     End Function
 
     ' J37: the order tab opens from the purchase menu's button (its load stops at the supplier lookup,
-    ' whose SQL the first commit leaves empty: Common.11.vb:181); an order saved as its save builds it
-    ' is voided by the screen's Void, which now sends the order's type.
+    ' whose SQL the first commit leaves empty: Common.11.vb:181); an item picked becomes a line with its
+    ' unit; an order saved as its save builds it is voided by the screen's Void, which now sends the
+    ' order's type.
     <Fact>
     Public Sub PurchaseOrderIsSavedAndVoidedFromItsTab()
         Dim failures As New List(Of Exception)
@@ -97,6 +98,7 @@ Public Class PurchasingJobsTests
         Using session = ProgramSession.Start(), boxes As New MessageBoxes
             Dim main = MainWindow()
             Dim db = session.Db
+            session.Execute("INSERT INTO tblCurrency (Code, DESC_1, CompanyID) VALUES ('THB', 'Baht', @p0)", Globals.g_CompanyID)
             main.CallPurchaseModuleScreen(New XtraUserCtrlPurchaseMenu().Controls.Find("cmdPO", True)(0).Text)
             Dim screen = main.CtrlFrmPurchaseOrder
             Assert.NotNull(screen)
@@ -106,20 +108,33 @@ Public Class PurchasingJobsTests
             ' into the unit list (nothing had created it; the look-up names its columns UOM and
             ' Description); the line's add then asks for the item code (it was handed a filter text)
             ' under the supplier (the box keeps the code before the blank detail lookup stops,
-            ' Common.11.vb:262), and finds it with its unit: the numbering then writes rowCount, which
-            ' neither the item's row nor the order's lines carry (XtraFrmPurchaseOrder.4.vb:262)
+            ' Common.11.vb:262), finds it with its unit, numbers it (rowCount, which neither the
+            ' look-up nor the line table had) and adds it as a line under the line table's names
+            ' (the look-up named the unit and price PUOM and Price)
             session.Execute("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, strItemUOM, intCompanyID) VALUES ('BOLT', 'Bolt', 'PCS', @p0)", Globals.g_CompanyID)
             session.Execute("INSERT INTO ITEM_UOM_INFO (strItemCode, strItemUOM, intCompanyID) VALUES ('BOLT', 'PCS', @p0)", Globals.g_CompanyID)
             session.Execute("INSERT INTO tbUOM (strUOMCode, strDescription, intCompanyID) VALUES ('PCS', 'Pieces', @p0)", Globals.g_CompanyID)
-            Record.Exception(Sub() CType(GetType(XtraFrmPurchaseOrder).GetProperty("glkSupplier", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DevExpress.XtraEditors.GridLookUpEdit).EditValue = "S1")
-            Dim halt = Record.Exception(Sub() CType(GetType(XtraFrmPurchaseOrder).GetProperty("glkItem", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DevExpress.XtraEditors.GridLookUpEdit).EditValue = "BOLT")
-            Assert.Contains("'rowCount' does not belong to table ItemInfo", halt.Message)
-            ' a service pick hands its code the same way (it passed "AND IM.CODE = N'X')")
-            halt = Record.Exception(Sub() CType(GetType(XtraFrmPurchaseOrder).GetProperty("glkServices", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DevExpress.XtraEditors.GridLookUpEdit).EditValue = "BOLT")
-            Assert.Contains("'rowCount' does not belong to table ItemInfo", halt.Message)
+            Dim box = Function(name As String) MasterDataJobsTests.Member(Of DevExpress.XtraEditors.BaseEdit)(screen, name)
+            Record.Exception(Sub() box("glkSupplier").EditValue = "S1")
+            box("glkItem").EditValue = "BOLT"
+            Dim lines = MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(screen, "gv")
+            Assert.Equal({"BOLT|PCS|0"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "ItemCode") & "|" & lines.GetRowCellValue(i, "UOM") & "|" & lines.GetRowCellValue(i, "rowCount")))
+            ' the quantity typed in stops at the line total, which reads and writes another design's
+            ' columns (PRICE, QUANTITY, GST_ID, LINE_AMOUNT: XtraFrmPurchaseOrder.8.vb:75-100), so the
+            ' save, given its currency, term and price, refuses the line without a total
+            Assert.IsType(Of NullReferenceException)(Record.Exception(Sub() lines.SetRowCellValue(0, "Qty", 5)))
+            lines.SetRowCellValue(0, "ItemPrice", 2)
+            box("glkCurrency").EditValue = "THB" : box("glkPaymentTerm").EditValue = "30"
+            boxes.Texts.Clear()
+            Click(screen, "cmdSave_Click")
+            Assert.StartsWith("Msg_SO_CAL_LINE_TOTAL_FAILED|", boxes.Texts.Single())
+            ' a service pick hands its code the same way (it passed "AND IM.CODE = N'X')"): the same
+            ' item in the same unit adds no second line
+            box("glkServices").EditValue = "BOLT"
             ' Multiple Item hands each ticked code as the pick does (it passed the search's filter text)
             session.Execute("UPDATE ITEM_MASTER_INFO SET strItemGroup = 'HW', StrItemType = 'MERCHANDISE', bVoid = 0 WHERE strItemCode = 'BOLT'")
             session.Execute("INSERT INTO tblItemGroup (strCode, strDesc, intStatusID, intCompanyID) VALUES ('HW', 'Hardware', 1, @p0)", Globals.g_CompanyID)
+            Dim halt As Exception = Nothing
             MasterDataJobsTests.WhileModal(Sub() halt = Record.Exception(Sub() MasterDataJobsTests.Member(Of DevExpress.XtraEditors.SimpleButton)(screen, "cmdMultipleItem").PerformClick()),
                 Sub(frm)
                     If Not TypeOf frm Is XtraFrmSearchItem Then Exit Sub
@@ -131,7 +146,8 @@ Public Class PurchasingJobsTests
                     MasterDataJobsTests.Member(Of CheckedListBox)(frm, "chklistItemCode").SetItemChecked(1, True)
                     MasterDataJobsTests.Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdAccept").PerformClick()
                 End Sub, New List(Of String))
-            Assert.Contains("'rowCount' does not belong to table ItemInfo", halt.Message)
+            Assert.Null(halt)
+            Assert.Equal(1, lines.RowCount)
             Dim units = CType(GetType(XtraFrmPurchaseOrder).GetField("m_dsLookupItemUOM", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataSet).Tables("tbl_ItemUOM")
             Assert.Equal({"PCS|Pieces"}, units.Rows.Cast(Of DataRow).Select(Function(r) r("uomcode") & "|" & r("uomdesc")))
 
