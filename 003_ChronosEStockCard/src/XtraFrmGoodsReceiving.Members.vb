@@ -428,7 +428,7 @@ Partial Public Class XtraFrmGoodsReceiving
     Private Const TABLE_GR As String = "GoodsReceivingMaster"
     Private ReadOnly tblGoodsReceivingDetail As String = "GoodsReceivingDetail"
     Private ReadOnly tblNonInventoryDetail As String = "NonInventoryDetail"
-    Private ReadOnly tblItemUOM As String = "ItemUOM"
+    Private ReadOnly tblItemUOM As String = COMConst.UOM
 
     ''' <summary>Columns of the header.</summary>
     Private Const COL_BILL_CODE As String = "BillTo"

@@ -225,6 +225,14 @@ Public Class PurchasingJobsTests
             Assert.Same(GetType(XtraFrmGoodsReceiving).GetField("srConvert", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), convert)
             Assert.Equal(Common.DocType.GoodsReturn, convert.ToType)
 
+            ' an item picked on the tab caches its units in the unit list the load built (the cache was
+            ' built as UOM and read as ItemUOM); its line's look-up reads plt_grn_* tables of another
+            ' design (clsNewGoodsReceiving.vb:87-125), so no line is added
+            session.Execute("INSERT INTO ITEM_UOM_INFO (strItemCode, strItemUOM, intCompanyID) VALUES ('BOLT', 'PCS', @p0)", Globals.g_CompanyID)
+            MasterDataJobsTests.Member(Of DevExpress.XtraEditors.BaseEdit)(screen, "glkItem").EditValue = "BOLT"
+            Dim units = MasterDataJobsTests.Member(Of DataSet)(screen, "m_dsUOM").Tables("UOM")
+            Assert.Equal({"BOLT|PCS"}, units.Rows.Cast(Of DataRow).Select(Function(r) r("ItemCode") & "|" & r("UOM")))
+
             ' a new note, as the tab's load sets it after the step it stops at (XtraFrmGoodsReceiving.4.vb:292):
             ' the revision box and Void read the open note the load and Clear fill (they read copies nothing set)
             GetType(XtraFrmGoodsReceiving).GetMethod("InitDefaultValue", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, Nothing)
