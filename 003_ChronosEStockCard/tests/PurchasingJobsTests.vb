@@ -119,9 +119,10 @@ Public Class PurchasingJobsTests
             box("glkItem").EditValue = "BOLT"
             Dim lines = MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(screen, "gv")
             Assert.Equal({"BOLT|PCS|0"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "ItemCode") & "|" & lines.GetRowCellValue(i, "UOM") & "|" & lines.GetRowCellValue(i, "rowCount")))
-            ' the quantity typed in stops at the line total, which reads and writes another design's
-            ' columns (PRICE, QUANTITY, GST_ID, LINE_AMOUNT: XtraFrmPurchaseOrder.8.vb:75-100), so the
-            ' save, given its currency, term and price, refuses the line without a total
+            ' the grid locks every column but those of another design (po_R_*, XtraFrmPurchaseOrder.7.vb:104);
+            ' a quantity set anyway stops at the line total, which reads and writes another design's
+            ' columns (PRICE, QUANTITY, GST_ID, LINE_AMOUNT: .8.vb:75-100), so the save, given its
+            ' currency, term and price, refuses the line without a total
             Assert.IsType(Of NullReferenceException)(Record.Exception(Sub() lines.SetRowCellValue(0, "Qty", 5)))
             lines.SetRowCellValue(0, "ItemPrice", 2)
             box("glkCurrency").EditValue = "THB" : box("glkPaymentTerm").EditValue = "30"
