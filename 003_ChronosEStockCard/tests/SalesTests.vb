@@ -914,25 +914,30 @@ Public Class SalesTests
 
     ' J27: the quotation's item pick puts the item's units (Common.LookupItemUOM, the item_package view over
     ' the units the item screen writes) into the unit box's table, the one its load builds (it filled a set
-    ' of its own that nothing built); the line's query then stops at itemMaster, which the schema lacks, and
-    ' joins VendorItemOthersCharges, which nothing writes (clsSalesQuotation.GetSOQuoteItemInfobyItemCodeByCustomer).
+    ' of its own that nothing built); the line's query finds no customer price (VendorItemOthersCharges,
+    ' which nothing writes) and reads the item from the item master (itemMaster, a view over the items the
+    ' item screen writes), and numbering the line stops at its hidden column name
+    ' (XtraFrmSalesQuotation.4.vb:341, ScreenID.GetText(3208602)), which the query's table lacks.
     ' Multiple Items and Multiple Services hand the items picked in the item search to that query's IN list as
     ' the item pick hands one (they handed the search's "ItemCode = 'X' OR ..." text into IN ( ), which no
-    ' server runs), and so does the service pick (it handed "Service Code = 'X'").
+    ' server runs), and so does the service pick (it handed "Service Code = 'X'"): each line is found.
     <Fact>
     Public Sub QuotationItemPickListsTheItemsUnits()
         Using s As New Session()
             s.Exec("INSERT INTO ITEM_UOM_INFO (strItemCode, strItemUOM, intCompanyID) VALUES ('BOLT', 'PCS', " & s.Co & "), ('BOLT', 'BOX', " & s.Co & ")")
+            s.Exec("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, strItemUOM, strItemGroup, StrItemType, intCompanyID, bVoid) VALUES ('BOLT', 'Bolt', 'PCS', 'HW', 'MERCHANDISE', " & s.Co & ", 0), ('NUT', 'Nut', 'PCS', 'HW', 'MERCHANDISE', " & s.Co & ", 0), ('FIT', 'Fitting', 'JOB', NULL, 'SERVICE', " & s.Co & ", 0)")
             s.Main.CallSalesModuleScreen("ใบเสนอราคา")
             Dim screen = s.Main.CtrlFrmSalesQuote
             Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
             screen.GetType().GetMethod("ClearScreen", flags).Invoke(screen, Nothing)
-            CType(screen.Controls.Find("glkItem", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "BOLT"
+            CType(screen.Controls.Find("GlkCustomer", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "C1"
+            Dim item = Assert.ThrowsAny(Of ArgumentException)(Sub() CType(screen.Controls.Find("glkItem", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "BOLT")
+            Assert.Contains("3208602", item.Message)
             Dim units = CType(CType(screen.GetType().GetProperty("RepUOM", flags).GetValue(screen), DevExpress.XtraEditors.Repository.RepositoryItemGridLookUpEdit).DataSource, DataView)
             Assert.Equal({"BOLT BOX", "BOLT PCS"}, units.Cast(Of DataRowView).Select(Function(r) r("ItemCode").ToString() & " " & r("UOM").ToString()).OrderBy(Function(u) u))
+            Dim line = New clsSalesQuotation(s.Db).GetSOQuoteItemInfobyItemCodeByCustomer(s.Co, "'BOLT'", "C1").Tables("tblItem").Rows.Cast(Of DataRow).Single()
+            Assert.Equal({"BOLT", "Bolt", "0"}, {line("itemCode"), line("Description"), line("Disc")}.Select(Function(v) CStr(v)))
             Assert.Empty(CType(screen.GetType().GetField("dsSOItem", flags).GetValue(screen), DataSet).Tables(0).Rows)
-            Assert.Contains("itemMaster", s.Unsupported())
-            s.Exec("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, strItemGroup, StrItemType, intCompanyID, bVoid) VALUES ('BOLT', 'Bolt', 'HW', 'MERCHANDISE', " & s.Co & ", 0), ('NUT', 'Nut', 'HW', 'MERCHANDISE', " & s.Co & ", 0)")
             s.OnDialog = Function(frm)
                              If Not TypeOf frm Is XtraFrmSearchItem Then Return False
                              MasterDataJobsTests.Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdSearch").PerformClick()
@@ -943,13 +948,12 @@ Public Class SalesTests
                              MasterDataJobsTests.Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdAccept").PerformClick()
                              Return True
                          End Function
-            Click(screen.Controls.Find("cmdMultipleItem", True).Single())
-            Assert.Contains("'BOLT','NUT'", s.Unsupported().Replace(" ", ""))
-            s.Exec("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, StrItemType, intCompanyID, bVoid) VALUES ('FIT', 'Fitting', 'SERVICE', " & s.Co & ", 0)")
-            Click(screen.Controls.Find("cmdMultipleServices", True).Single())
-            CType(screen.Controls.Find("glkServices", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "FIX"
-            Assert.Contains("in('FIT')", s.Unsupported().Replace(" ", ""))
-            Assert.Contains("in('FIX')", s.Unsupported().Replace(" ", ""))
+            For Each pick In {"cmdMultipleItem", "cmdMultipleServices"}
+                Dim ex = Record.Exception(Sub() Click(screen.Controls.Find(pick, True).Single()))
+                Assert.Contains("3208602", ex.InnerException.Message)
+            Next
+            Assert.Contains("3208602", Assert.ThrowsAny(Of ArgumentException)(Sub() CType(screen.Controls.Find("glkServices", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "FIT").Message)
+            Assert.DoesNotContain("itemMaster", s.Unsupported())
         End Using
     End Sub
 

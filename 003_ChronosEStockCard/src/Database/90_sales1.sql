@@ -440,8 +440,19 @@ GO
 
 CREATE TABLE ItemPurchasePrice (
     itemCode nvarchar(255) NULL,
+    itemPrice float NULL,
     version nvarchar(255) NULL
 );
+GO
+
+-- The items as the quotation's line query reads them after an item pick
+-- (clsSalesQuotation.GetSOQuoteItemInfobyItemCode): the ones clsItemMaster writes, in their unit;
+-- no item screen keeps a purchase price, currency, vendor or sales tax scheme.
+CREATE VIEW itemMaster AS
+SELECT strItemCode AS itemCode, strItemDesc AS Description, strItemUOM AS PurchaseUOM,
+    CAST(NULL AS float) AS defPurchasePrice, CAST(NULL AS nvarchar(255)) AS PurchaseCurrencyCode,
+    CAST(NULL AS nvarchar(255)) AS vendorCode, CAST(NULL AS int) AS salesTaxscheme
+FROM ITEM_MASTER_INFO;
 GO
 
 CREATE TABLE la01 (
@@ -1410,7 +1421,15 @@ CREATE TABLE VendorItemOthersCharges (
 GO
 
 CREATE TABLE VendorItemPriceDiscount (
-    intCompanyID int NULL
+    intCompanyID int NULL,
+    itemcode nvarchar(255) NULL,
+    vendorcode nvarchar(255) NULL,
+    disc float NULL,
+    campaign float NULL,
+    trade float NULL,
+    promotion float NULL,
+    rebate float NULL,
+    deal float NULL
 );
 GO
 
