@@ -767,7 +767,7 @@ Partial Class XtraFrmNewPickingList
         Me.txtTxnNo.Properties.ReadOnly = True
         Me.txtStatus.Properties.ReadOnly = True
         Me.txtSoNo.Properties.ReadOnly = True
-        Me.cmbSearchBy.Properties.Items.AddRange(New Object() {"Picking No", "Sales Order No"})
+        Me.cmbSearchBy.Properties.Items.AddRange(New Object() {"By Sales Pickings", "By Sales Orders"})
         '
         'gc
         '

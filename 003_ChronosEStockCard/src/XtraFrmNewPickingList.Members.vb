@@ -288,8 +288,8 @@ Partial Public Class XtraFrmNewPickingList
 #End Region
 
 #Region "Codes, statuses and messages"
-    Private Const SEARCH_BY_PICKING As String = "Picking No"
-    Private Const SEARCH_BY_SO As String = "Sales Order No"
+    Private Const SEARCH_BY_PICKING As String = "By Sales Pickings"
+    Private Const SEARCH_BY_SO As String = "By Sales Orders"
     Private Const CONST_DRAFT As String = ""
     Private Const CONST_NEW As String = "New"
     Private Const gcstrNew As String = "New"

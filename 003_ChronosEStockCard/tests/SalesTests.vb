@@ -897,6 +897,12 @@ Public Class SalesTests
                 picks.GetType().GetField("mlRevTxnNo", flags).SetValue(picks, 9)
                 Click(picks.Controls.Find("cmdPrint", True).Single())
                 Assert.Equal({"9", "PL"}, {printing.RevNo, printing.Type})
+                ' Its list's Search runs the search chosen (the list's search types carried other names than
+                ' the search and the list row compare): the picking search reads PICKING and CUSTOMER_ADDR,
+                ' another design than the picking tables (clsNewSalesPicking.5.vb:181-250), and stops.
+                CType(picks.Controls.Find("cmbSearchBy", True).Single(), DevExpress.XtraEditors.ComboBoxEdit).SelectedIndex = 0
+                Assert.IsType(Of NullReferenceException)(Record.Exception(Sub() Click(picks.Controls.Find("cmdSearch", True).Single())).InnerException)
+                Assert.Contains("FROM PICKING A , CUSTOMER_ADDR B", s.Unsupported())
                 Dim picking As New clsNewSalesPicking(s.Db)
                 picking.MasterRow = New clsNewSalesPicking.SalesPickingMasterTable With {.strTxnNo = "", .intCompanyID = s.Co, .intRevTxnNo = -1}
                 Assert.Throws(Of SqlClient.SqlException)(Function() picking.Save())
