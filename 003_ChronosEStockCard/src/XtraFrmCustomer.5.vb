@@ -72,14 +72,13 @@ Partial Public Class XtraFrmCustomer
             If XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_ADD_LIST_START & e.DisplayValue.ToString & _
             My.Resources.Msg_COM_ADD_LIST_END, My.Resources.Msg_Title_QUES, _
             MessageBoxButtons.YesNo, MessageBoxIcon.Question, Windows.Forms.MessageBoxDefaultButton.Button3) = Windows.Forms.DialogResult.Yes Then
-                ' Needs m_cusDsOPInfo loaded with a "UserDefine_Temp" table that has a NAME
-                ' column.
-                Dim row As DataRow = m_cusDsOPInfo.Tables("UserDefine_Temp").NewRow()
-                row("NAME") = e.DisplayValue
-                m_cusDsOPInfo.Tables("UserDefine_Temp").Rows.Add(row)
+                ' The group list the editor's Load fills (dsCustGroup) takes the typed description.
+                Dim row As DataRow = dsCustGroup.Tables(0).NewRow()
+                row("Description") = e.DisplayValue
+                dsCustGroup.Tables(0).Rows.Add(row)
                 ' The new row is marked Unchanged, so code reading RowState will not see it as a
                 ' pending insert.
-                m_cusDsOPInfo.Tables("UserDefine_Temp").AcceptChanges()
+                dsCustGroup.Tables(0).AcceptChanges()
                 e.Handled = True
             Else
                 ' On decline, the typed text is not accepted, the lookup is cleared and focus

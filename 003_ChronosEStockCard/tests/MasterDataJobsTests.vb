@@ -72,16 +72,22 @@ Public Class MasterDataJobsTests
             Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, "ucCOG")
             Dim grid = Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData")
             Dim messages As New List(Of String)
+            Dim groups As String() = Nothing
             WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdNew").PerformClick(),
                        Sub(frm)
                            Dim editor = TryCast(frm, XtraFrmCustomer)
                            If editor Is Nothing Then Exit Sub
+                           ' A group typed into the group box, answered Yes, joins the groups the box lists.
+                           Dim box = Member(Of DevExpress.XtraEditors.LookUpEdit)(editor, "LookUpCustGroup")
+                           box.Text = "Local"
+                           groups = CType(box.Properties.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) Convert.ToString(r("Description"))).ToArray()
                            Member(Of Control)(editor, "txtcustCode").Text = "C001"
                            Member(Of Control)(editor, "txtCustName").Text = "First Customer"
                            Member(Of DevExpress.XtraEditors.BaseEdit)(editor, "LookUpCurrency").EditValue = "MYR"
                            Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdSave").PerformClick()
                            If editor.Visible Then Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdClose").PerformClick()
-                       End Sub, messages)
+                       End Sub, messages, DialogResult.Yes)
+            Assert.True({"", "Local"}.SequenceEqual(If(groups, {})), String.Join(" | ", messages))
             ' The save mirrors the new customer into the list the grid shows.
             Dim list = CType(grid.DataSource, DataView)
             Assert.True(messages.Contains("Msg_COM_SAVE_OK"), String.Join(" | ", messages))
