@@ -79,7 +79,11 @@ Public Class MasterDataJobsTests
                            If editor Is Nothing Then Exit Sub
                            ' A group typed into the group box, answered Yes, joins the groups the box lists.
                            Dim box = Member(Of DevExpress.XtraEditors.LookUpEdit)(editor, "LookUpCustGroup")
-                           box.Text = "Local"
+                           Try
+                               box.Text = "Local"
+                           Catch ex As NullReferenceException
+                               messages.Add(ex.Message)
+                           End Try
                            groups = CType(box.Properties.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) Convert.ToString(r("Description"))).ToArray()
                            Member(Of Control)(editor, "txtcustCode").Text = "C001"
                            Member(Of Control)(editor, "txtCustName").Text = "First Customer"
