@@ -465,8 +465,8 @@ Partial Public Class XtraFrmStorageAddInfo
             cpSrTxnType.Tables(0).Columns.Remove("Balance")
         Else
             cpSrTxnType.Tables.Add("Specific Table")
-            cpSrTxnType.Tables(0).Columns.Add(TBFLD_SRTXNTYPE_CODE)
-            cpSrTxnType.Tables(0).Columns.Add(TBFLD_SRTXNTYPE_DESC)
+            cpSrTxnType.Tables("Specific Table").Columns.Add(TBFLD_SRTXNTYPE_CODE)
+            cpSrTxnType.Tables("Specific Table").Columns.Add(TBFLD_SRTXNTYPE_DESC)
         End If
     End Sub
 

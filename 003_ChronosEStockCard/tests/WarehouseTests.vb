@@ -166,7 +166,11 @@ Public Class WarehouseTests
     ' J19: the IN screen opened from the operation menu lists the company's items; the item picked
     ' looks its units up (view item_package) and stops at the hidden names of their columns
     ' (XtraFrmStorage.7.vb:206); an IN without a quantity is refused before the location search
-    ' (the search itself is hidden SQL, clsINlookup).
+    ' (the search itself is hidden SQL, clsINlookup). Add Info's dialog, as the button builds it for
+    ' the item, loads with no stock types defined (its own empty type list), reads the item's details
+    ' (view vewItemSST) and condition (ItemCondition; none: 100 days) and stops where it reads the
+    ' screen's field rows (DtFieldName, XtraFrmStorageAddInfo.vb:321): the IN screen hands its
+    ' AdditionalDataSet, which nothing fills.
     <Fact>
     Public Sub StockInListsItemsAndRefusesSearchWithoutQuantity()
         Using s = ProgramSession.Start()
@@ -182,6 +186,10 @@ Public Class WarehouseTests
             Part(Of Object)(frm, "itemUOMLookup").EditValue = "PCS"
             Press(frm, "cmdsearch")
             Assert.Equal({"Msg_Title_ERR"}, Said.ToArray)
+            Dim info As New XtraFrmStorageAddInfo With {.ItemCode = "BOLT", .ItemUOM = "PCS", .TableMode = "ADD", .AdditionalDataset = Part(Of DataSet)(frm, "AdditionalDataSet")}
+            Dim load = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() info.GetType.GetMethod("XtraFrmStorageAddInfo_Load", Any).Invoke(info, {info, EventArgs.Empty}))
+            Assert.Equal("Cannot find table 0.", load.InnerException.Message)
+            Assert.Contains("AssignValueToControls", load.InnerException.StackTrace)
         End Using
     End Sub
 

@@ -639,6 +639,24 @@ SELECT intCompanyID AS PRO_CP_FK, strItemCode AS PRO_Code, CASE WHEN bVoid = 1 T
 FROM ITEM_MASTER_INFO;
 GO
 
+-- An item's details under the name the IN screen's Add Info reads them (Common.LookupItemDetailByItemCode:
+-- companyid, ItemCode, in ItemSortOrder; it copies each column whose name a text field carries): the
+-- item master's row.
+CREATE VIEW vewItemSST AS
+SELECT intCompanyID AS companyid, strItemCode AS ItemCode, ITEM_MASTER_INFO.*
+FROM ITEM_MASTER_INFO;
+GO
+
+-- The days an item may stay without a transaction, per transaction type, which Add Info dates its
+-- condition field by (XtraFrmStorageAddInfo.CreateTempLoginLocker; no row: 100 days).
+CREATE TABLE ItemCondition (
+    ItemCode nvarchar(255) NULL,
+    CompanyID int NULL,
+    TxnType nvarchar(255) NULL,
+    DateNotInTxnDays int NULL
+);
+GO
+
 -- The units an item is kept in, under the name the item unit look-up reads them (Common.LookupItemUOM:
 -- item_code, company_id, uom_id, in order of primary_package_qty; its readers take UOM, Description,
 -- IC on the OUT screen, ItemCode on the sales screens, uomcode/uomdesc on the purchase order): the item's
