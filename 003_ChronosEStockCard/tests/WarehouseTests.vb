@@ -389,7 +389,8 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J22: the release screen opened from the operation menu finds no reserved stock when none is reserved.
+    ' J22: the release screen opened from the operation menu finds no reserved stock when none is
+    ' reserved; Pick and Release with nothing found is refused before a number is drawn.
     <Fact>
     Public Sub ReleaseFindsNothingWhenNothingIsReserved()
         Using s = ProgramSession.Start()
@@ -397,6 +398,8 @@ Public Class WarehouseTests
             Press(Globals.g_MainForm.frmStockRelease, "cmdRFind")
             Assert.Equal({"Msg_Title_INFO"}, Said.ToArray)
             Assert.Null(Part(Of DevExpress.XtraGrid.GridControl)(Globals.g_MainForm.frmStockRelease, "gc").DataSource)
+            Press(Globals.g_MainForm.frmStockRelease, "cmdPickRls")
+            Assert.Equal({"Msg_Title_WAR", "msg_0012"}, {Said.Last, Told.Last})
         End Using
     End Sub
 
@@ -515,7 +518,10 @@ Public Class WarehouseTests
     ' it shows that error and finds nothing. Save reads the edited rows from dsStockEdit, which
     ' nothing fills (XtraFrmStockEdit.7.vb:138, columns serial_No, batch_no, ... where the search
     ' returns SerialNo, BatchNo, ...), and fails before writing. With nothing found (the search's
-    ' tables empty), Print List says there is nothing to print and Clear lists the items again.
+    ' tables empty), Print List says there is nothing to print and Clear lists the items again. Find of
+    ' an earlier edit's number reads its audit SCG_Stock_Edit_Audit (clsStockEdit.3.vb:252), a per-stock
+    ' audit of another design (joined to Stock.stock_id, c_product_id, PurcStockTxn, .3.vb:312-349), in no
+    ' schema; Void alone writes it (.3.vb:195) and the save's header is cpEditAudit (clsStockEdit.2.vb:23).
     <Fact>
     Public Sub StockEditFindAndSaveStopAtTablesNothingWrites()
         Using s = ProgramSession.Start()
@@ -541,6 +547,9 @@ Public Class WarehouseTests
             items.Properties.DataSource = Nothing
             Press(frm, "cmdClear")
             Assert.Contains("BOLT", CType(items.Properties.DataSource, DataTable).Rows(0).ItemArray.Select(Function(v) v.ToString))
+            Part(Of Object)(frm, "cboRTxnNO").EditValue = "1"
+            Press(frm, "cmdFind")
+            Assert.Contains("SCG_Stock_Edit_Audit", Told(Told.Count - 2))
         End Using
     End Sub
 
