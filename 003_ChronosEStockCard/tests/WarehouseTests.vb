@@ -440,7 +440,9 @@ Public Class WarehouseTests
     ' J20: the plain search of an item builds its stock-field filter from the search-information
     ' fields the screen loaded (none defined: no filter) and finds the stock at A1; the grid shows
     ' the search's one table (StockTable, keyed by SerialNo). It stops there: the grid's formatting
-    ' names columns no search returns (StockQty, XtraFrmRetrieve.4.vb:34), and Confirm selects
+    ' names columns no search returns (StockQty, XtraFrmRetrieve.4.vb:34; with QuantityIssued,
+    ' StockQtyUom, RemainStockQty, ReceiptDate, WarrantyTags, ReceiptQty, named nowhere else: only
+    ' StockQty has a counterpart, the balance ItemBalQty, so not one name for another), and Confirm selects
     ' TOTAL_QTY/AVAILABLE_QTY (.7.vb:28), which no search returns either, and nothing is written.
     ' Without an item or field the search is refused.
     <Fact>
