@@ -100,9 +100,9 @@ Partial Public Class XtraFrmLabelReprint
       daOUTResultsList.SelectCommand = sadaOUTResultList
 
       If strLocationFilter.Trim <> String.Empty Then
-        ' The parameter value comes from strLocationFilter. When that is empty, the query matches
-        ' only rows whose ItemCode is NULL.
-        sadaOUTResultList.CommandText &= " WHERE (ItemCode = @ItemCode)"
+        ' The parameter value comes from strLocationFilter, the one box this mode leaves open: the
+        ' stock at that location. When that is empty, the query matches only rows whose ItemCode is NULL.
+        sadaOUTResultList.CommandText &= " WHERE (Location = @ItemCode)"
         sadaOUTResultList.Parameters.AddWithValue("@ItemCode", strLocationFilter)
       Else
         sadaOUTResultList.CommandText &= " WHERE (ItemCode is NULL)"

@@ -313,8 +313,8 @@ Public Class AlertsLabelsTests
         Exec(server, "INSERT INTO CPLABELLIBRARY (strLabelName, intCompanyID, intStatus, strOperation) VALUES ('STOCKLBL', 1, 1, '" & operation & "')")
     End Sub
 
-    ' J54: the label reprint (the utilities tree's reprint node), by item, lists the item's stock on
-    ' hand ticked, and Print lays out the label assigned to the reprint for each ticked row; its
+    ' J54: the label reprint (the utilities tree's reprint node), by item, lists the stock on hand at
+    ' the location picked, ticked, and Print lays out the label assigned to the reprint for each ticked row; its
     ' serial search lists the serials on hand.
     <Fact>
     Public Sub StockLabelsAreListedAndReprinted()
@@ -330,10 +330,11 @@ Public Class AlertsLabelsTests
             Assert.Equal({"", "R1"}, places.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Code"))).ToArray())
             Dim serials = CType(Ctl(Of DevExpress.XtraEditors.GridLookUpEdit)(frm, "glkSerial").Properties.DataSource, DataTable)
             Assert.Equal({"", "SN1"}, serials.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("SN"))).ToArray())
-            ' By item: the stock of the item in the one lookup this mode leaves open.
+            ' By item: the items' stock at the location picked in the one lookup this mode leaves open.
             Ctl(Of DevExpress.XtraEditors.RadioGroup)(frm, "rdPrint").EditValue = "Item"
+            Assert.False(Ctl(Of Control)(frm, "glkItem").Enabled)
             Dim pick = Ctl(Of Control)(frm, "glkLocation")
-            CType(pick, DevExpress.XtraEditors.BaseEdit).EditValue = "A100"
+            CType(pick, DevExpress.XtraEditors.BaseEdit).EditValue = "R1"
             GetType(Control).GetMethod("OnValidated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pick, {EventArgs.Empty})
             Ctl(Of Button)(frm, "cmdSearch").PerformClick()
             Dim stock = CType(Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcStockInfo").MainView, DevExpress.XtraGrid.Views.Grid.GridView)
