@@ -336,7 +336,7 @@ Partial Public Class XtraFrmUserManager
         UpdateUserInfo()
     End Sub
 
-    Private Sub XtraTabPageGroup_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles XtraTabPageGroup.Leave
+    Private Sub XtraTabPageGroup_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles XtraTabPageGroup.Leave, XtraTabPageGroupMain.Leave
         UpdateGroupInfo()
     End Sub
 

@@ -287,9 +287,10 @@ Public Class AdminTests
     End Sub
 
     ' J55: the group's Members page puts a user into the group, and Save gives the user the group's
-    ' privileges; the administrator can't be taken out of the Administrator group (the user
-    ' manager's own check against the default user; the test host's Mono user.config keeps that
-    ' setting blank, so it is read at its shipped default).
+    ' privileges and keeps the description typed on the group's page (left for the Members page);
+    ' the administrator can't be taken out of the Administrator group (the user manager's own check
+    ' against the default user; the test host's Mono user.config keeps that setting blank, so it is
+    ' read at its shipped default).
     <Fact>
     Public Sub GroupsMembersPageAddsAUserAndTheAdministratorStaysInItsGroup()
         Using session = ProgramSession.Start()
@@ -310,9 +311,10 @@ Public Class AdminTests
                 Assert.Equal("Administrator", CStr(Assert.Single(CType(userGroups.Items, IEnumerable).Cast(Of Object)())))
 
                 M(frm, "XtraTabControl").SelectedTabPage = M(frm, "XtraTabPageMainGroup")
-                M(frm, "XtraTabControlGroup").SelectedTabPage = M(frm, "XtraTabPageGroupMember")
                 Dim groups = CType(M(frm, "GridViewGroup"), GridView)
                 groups.FocusedRowHandle = Enumerable.Range(0, groups.RowCount).Single(Function(i) CStr(groups.GetRowCellValue(i, "GroupName")) = "Counters")
+                M(frm, "txtGroupDesc").Text = "Counting staff"
+                M(frm, "XtraTabControlGroup").SelectedTabPage = M(frm, "XtraTabPageGroupMember")
                 Dim allUsers = M(frm, "LsAlluser")
                 allUsers.SelectedItem = "bob"
                 M(frm, "cmdGrpMoveRight").PerformClick()
@@ -321,6 +323,7 @@ Public Class AdminTests
                 frm.Close()
             End Using
             Assert.Equal("STOCK_TAKE_NEW", session.Scalar("SELECT Code FROM VerifyGroupForUser WHERE UserID = 'bob' AND GroupName = 'Counters'"))
+            Assert.Equal("Counting staff", session.Scalar("SELECT GroupDesc FROM UserGroup WHERE GroupName = 'Counters'"))
             Assert.NotEqual(0, session.Scalar("SELECT COUNT(*) FROM VerifyGroupForUser WHERE UserID = @p0 AND GroupName = 'Administrator'", ProgramSession.UserID))
         End Using
     End Sub
