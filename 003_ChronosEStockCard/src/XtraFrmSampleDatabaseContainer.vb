@@ -12,7 +12,7 @@ Partial Public Class XtraFrmSampleDatabaseContainer
         ' Only user closes are blocked; Windows shutdown or application exit can still close the
         ' form mid-install.
         If e.CloseReason = CloseReason.UserClosing Then
-            If ctrlInstallSample.ProcessState = "1" Then
+            If ctrlInstallSample.ProcessState = "Restore Sample Data" Then
                 XtraMessageBox.Show(LookAndFeel, "Sample database installation is still in progress. Please let it finish.", My.Resources.Msg_Title_Alert, MessageBoxButtons.OK)
                 e.Cancel = True
             End If

@@ -561,8 +561,9 @@ Public Class AdminTests
 
     ' J60: the sample database window (navigation Install Sample Database) lists the samples of the
     ' list at the download address (a file:// folder on this machine standing for the web site),
-    ' downloads the one ticked, backs the current database up and restores the sample over it. The
-    ' sample is a backup the product made; the company added after it is gone once it is installed.
+    ' downloads the one ticked, backs the current database up and restores the sample over it (the
+    ' window refuses to close meanwhile). The sample is a backup the product made; the company added
+    ' after it is gone once it is installed.
     <Fact>
     Public Sub SampleDatabaseIsDownloadedAndRestoredOverTheCurrentOne()
         Using session = ProgramSession.Start()
@@ -596,11 +597,19 @@ Public Class AdminTests
                 grid.SetRowCellValue(0, "IsSelect", True)
                 M(ctrl, "cmdInstalSample").PerformClick()
                 Dim until = Date.Now.AddSeconds(30)
+                Dim closeRefused As Boolean
                 Do Until CStr(ctrl.ProcessState) = "You done so far..." OrElse Date.Now > until
                     Application.DoEvents()
+                    ' Closed while it restores, the window says so and stays open.
+                    If Not closeRefused AndAlso CStr(ctrl.ProcessState) = "Restore Sample Data" Then
+                        frm.Close()
+                        closeRefused = Not frm.IsDisposed
+                        Assert.True(closeRefused)
+                    End If
                     Threading.Thread.Sleep(10)
                 Loop
-                Assert.Equal({Resource("Msg_Title_INFO") & "|OK"}, answers.Shown.Distinct())
+                Assert.True(closeRefused)
+                Assert.Equal({Resource("Msg_Title_Alert") & "|OK", Resource("Msg_Title_INFO") & "|OK"}, answers.Shown.Distinct())
                 frm.Close()
             End Using
             ' The database it replaced was backed up first, into the sample folder.
