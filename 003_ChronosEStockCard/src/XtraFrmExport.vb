@@ -383,7 +383,7 @@ Partial Public Class XtraFrmExport
             Return String.Empty
         End If
 
-        Dim filePathArray() As String = filePath.Split("\"c)
+        Dim filePathArray() As String = filePath.Split("\/".ToCharArray)
         Dim filePriviousName = String.Empty
         Dim newFilePath = String.Empty
 
@@ -413,8 +413,8 @@ Partial Public Class XtraFrmExport
                         newFilePath = newFilePath & filePriviousName & ".xls"
                 End Select
             Else
-                ' The path is split on "\" only, and each folder segment is rejoined with a
-                ' trailing "\". A name with no "\" comes back with just the new extension.
+                ' The path is split on "\" and "/", and each folder segment is rejoined with a
+                ' trailing "\". A name with neither comes back with just the new extension.
                 newFilePath = newFilePath & filePathArray(i) & "\"
             End If
         Next

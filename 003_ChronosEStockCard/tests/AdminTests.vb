@@ -672,7 +672,9 @@ Public Class AdminTests
             session.Execute("INSERT INTO cat VALUES ('B', 'Bolts, steel', 2); INSERT INTO cat VALUES ('A', 'Anchors', 1)")
             session.Execute("INSERT INTO tblGLTable (tbl_code, desc_en, cat_code, sort_order, is_active) VALUES ('cat', 'Categories', 'M', 1, '1')")
             session.Execute("INSERT INTO tblGLColumn (col_tablecode, col_dbname, desc_en, col_recnum, col_expose, is_active) VALUES ('cat', 'cat_code', 'Code', 1, 1, '1'), ('cat', 'cat_desc', 'Description', 2, 1, '1')")
-            Dim file = IO.Path.Combine(session.Server.DataFolder, "categories.txt")
+            ' A folder whose name has a dot: only the file name's extension is set by the type.
+            Dim file = IO.Path.Combine(session.Server.DataFolder, "exports.2026", "categories.txt")
+            IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(file))
             Using answers As New DialogAnswer(DialogResult.OK)
                 Dim frm As New XtraFrmExport
                 frm.Show()
