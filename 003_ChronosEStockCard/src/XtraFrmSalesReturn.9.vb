@@ -15,12 +15,12 @@ Partial Public Class XtraFrmSalesReturn
     ' Datasource of first tab
 
     Private m_dsSalesReturnDetailCloneLabel As DataSet
-    Private m_alMustFillColumn As ArrayList
+    Private m_alMustFillColumn As New ArrayList
     ''' <summary>
     ''' Holds invoice codes of rows whose finish flag is true, filled on each call to
     ''' AddFormatToGridColumn.
     ''' </summary>
-    Private m_alReadOlyIf1stCol As ArrayList
+    Private m_alReadOlyIf1stCol As New ArrayList
 
 #End Region
 

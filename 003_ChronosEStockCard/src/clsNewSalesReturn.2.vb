@@ -83,6 +83,8 @@ Partial Public Class clsNewSalesReturn
         ' This two-argument form sets the type in the same call, with the same effect as Add
         ' followed by setting DataType.
         ds.Tables("tbInvoice").Columns.Add("TotalFees", GetType(Double))
+        ds.Tables("tbInvoice").Columns.Add("TxnID")
+        ds.Tables("tbInvoice").Columns.Add("AdjustedPrice", GetType(Boolean))
 
     End Sub
     ''' <summary>

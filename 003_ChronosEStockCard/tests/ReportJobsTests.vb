@@ -517,8 +517,8 @@ Public Class ReportJobsTests
     ' the first commit leaves empty (Common.11.vb:181), before InitScreenMode loads the payment and
     ' turns Save, Confirm and Void off; the program's start hands that to its handler (modStartup.vb:87).
     ' A sales return's row opens the return form the same way (GetSalesViewScreen); its load stops
-    ' sooner, at the blank header row's TxnID, a column the return's header set lacks
-    ' (XtraFrmSalesReturn.5.vb:34, clsNewSalesReturn.2.vb:13).
+    ' sooner, formatting its line grid at a return code column of another design that its grid lacks
+    ' (XtraFrmSalesReturn.9.vb:216).
     <Fact>
     Public Sub ReportRowOpensItsDocumentReadOnly()
         Using s As New Session()
@@ -550,7 +550,7 @@ Public Class ReportJobsTests
             Call New GetSalesViewScreen(XtraFrmMain.SalesModule.ViewSalesReturn, New InitScreenInfo With {.TxnNo = "SR 5", .RevTxnNo = 5}).ShowViewEditScreen()
             RemoveHandler Application.ThreadException, keep
             Assert.Equal({"XtraFrmPurchasePayment", "XtraFrmSalesReturn"}, shown.ToArray())
-            Assert.Contains("'TxnID'", faults.Single().Message)
+            Assert.Contains("XtraFrmSalesReturn.AddFormatToGridColumn", faults.Single().StackTrace)
             Assert.True(buttons("Save"))
         End Using
     End Sub

@@ -129,14 +129,18 @@ Public Class SalesTests
             s.Main.CallSalesModuleScreen("ใบเสนอราคา")
             Assert.Same(s.Main.CtrlFrmSalesQuote.Parent, CType(s.Main.Controls.Find("XtraTabControlMain", True).Single(), DevExpress.XtraTab.XtraTabControl).SelectedTabPage)
             ' Picking, sales return, cash sale, invoice and delivery order loads build their list panels (the
-            ' columns they caption). Picking, return and cash sale stop clearing the document: the blank
-            ' header row takes a column its scheme lacks (DocNo, TxnID, the quotation scheme's strItemCode); the invoice builds
+            ' columns they caption). Picking and cash sale stop clearing the document: the blank
+            ' header row takes a column its scheme lacks (DocNo, the quotation scheme's strItemCode). The
+            ' return's blank header row takes its TxnID and AdjustedPrice (its scheme lacked them) and its
+            ' grid's column lists are created; formatting its line grid then stops at a return code
+            ' column ("ReturnCodeColumn", with POS and outlet columns of another design) that neither its
+            ' line scheme nor its grid has (XtraFrmSalesReturn.9.vb:216). The invoice builds
             ' its unit lookup, clears its document, formats its line grid and stops at the customer lookup,
             ' whose SQL and table name are blank (Common.11.vb:291). The delivery order builds its unit
             ' lookup and list panel, clears its document and stops at the currency lookup, which reads a
             ' rate column "Value" the currency query (Common.LookupCurrency) does not select.
             For Each t In {Tuple.Create(CType(s.Main.CtrlFrmSalesPicking, Form), "'DocNo'", "Sales Picking List No"),
-                           Tuple.Create(CType(s.Main.CtrlFrmSalesReturn, Form), "'TxnID'", "SO. Return No."),
+                           Tuple.Create(CType(s.Main.CtrlFrmSalesReturn, Form), "XtraFrmSalesReturn.AddFormatToGridColumn", "SO. Return No."),
                            Tuple.Create(CType(s.Main.CtrlFrmCashSales, Form), "'strItemCode'", "WOR No."),
                            Tuple.Create(CType(s.Main.CtrlFrmSalesInvoice, Form), "Common.LookupCustomerBasic", "Revision"),
                            Tuple.Create(CType(s.Main.CtrlFrmSalesDeliveryOrder, Form), "ResourceCommon.PopulateCurrencyLookup", "Sales Delivery Order No")}
