@@ -165,9 +165,9 @@ Partial Public Class Common
         da.SelectCommand = New SqlCommand
         da.SelectCommand.Connection = dbconn.DBConnection
         da.SelectCommand.CommandType = CommandType.Text
-        da.SelectCommand.CommandText = "SELECT CREDIT_CARD_NAME as Column1 FROM  Bank_Credit_Card WHERE Company_Code = " & CompanyID _
+        da.SelectCommand.CommandText = "SELECT CREDIT_CARD_NAME as Bank_Code FROM  Bank_Credit_Card WHERE Company_Code = " & CompanyID _
                                             & "ORDER BY CREDIT_CARD_NAME "
-        da.Fill(dsSource, "BkName")
+        da.Fill(dsSource, "Bank")
         da.Dispose()
         dbconn.CloseDB()
         Return dsSource

@@ -1780,6 +1780,13 @@ CREATE TABLE txns_si_rev_rel (
 );
 GO
 
+-- The receive payment's bank names (Common.LookupBkName).
+CREATE TABLE Bank_Credit_Card (
+    Company_Code int NULL,
+    CREDIT_CARD_NAME nvarchar(255) NULL
+);
+GO
+
 CREATE TABLE txns_srp_master (
     txns_srp_company_id int NULL,
     txns_srp_id int IDENTITY(1,1) PRIMARY KEY,
