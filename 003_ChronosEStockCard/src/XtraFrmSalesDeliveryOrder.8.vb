@@ -384,9 +384,9 @@ Partial Public Class XtraFrmSalesDeliveryOrder
         End If
 
 
-        ' "<New>" starts inline customer creation. EditValue is read again afterwards, so the
-        ' details load for whatever AddNewCustomerOnFly leaves selected.
-        If glkCustomer.EditValue.ToString().Equals("<New>") Then
+        ' The lookup's "-Create New-" row starts inline customer creation. EditValue is read again
+        ' afterwards, so the details load for whatever AddNewCustomerOnFly leaves selected.
+        If glkCustomer.EditValue.ToString().Equals(Common.gEntity) Then
             Call AddNewCustomerOnFly()
         End If
 

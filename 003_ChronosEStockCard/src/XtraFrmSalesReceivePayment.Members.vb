@@ -304,7 +304,7 @@ Partial Public Class XtraFrmSalesReceivePayment
         Public Const str_CustomerCode As String = "str_CustomerCode"
         Public Const str_GrossTotal As String = "str_GrossTotal"
         Public Const str_LineNo As String = "str_LineNo"
-        Public Const str_MtnLine_AddNewCustomerOption As String = "str_MtnLine_AddNewCustomerOption"
+        Public Const str_MtnLine_AddNewCustomerOption As String = Common.gEntity
         Public Const str_NumIssued As String = "str_NumIssued"
         Public Const str_PaidAmt As String = "str_PaidAmt"
         Public Const str_PayOption As String = "str_PayOption"

@@ -157,7 +157,9 @@ Public Class SalesTests
     ' customer's phone, fax and contact under the names Common.LookupCustomer selects them
     ' (phone_no_1_contact, fax_no_1_contact, contact_person) and stop at the address lines, which it
     ' does not select (only address_id); the invoice reads what its load, stopped at the blank
-    ' LookupCustomerBasic (Common.11.vb:291), never filled.
+    ' LookupCustomerBasic (Common.11.vb:291), never filled. The box's "-Create New-" row opens the new
+    ' customer's form on the delivery order too (it compared "<New>") and the invoice, each stopping
+    ' at the customer schema's blank SQL (Common.LookupCustomerSchema).
     <Fact>
     Public Sub CustomerPickOfEachTabHandsTheChosenCustomerToItsCustomerBox()
         Using s As New Session()
@@ -188,6 +190,10 @@ Public Class SalesTests
             Next
             Assert.Equal(5 * 2, listed.Count)
             Assert.Equal({"---", "C1 | Customer One"}, listed.Take(2))
+            For Each screen As Form In {s.Main.CtrlFrmSalesDeliveryOrder, s.Main.CtrlFrmSalesInvoice}
+                Dim fly = Record.Exception(Sub() CType(screen.Controls.Find("glkCustomer", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = Common.gEntity)
+                Assert.Contains("LookupCustomerSchema", fly.StackTrace)
+            Next
         End Using
     End Sub
 
@@ -196,7 +202,9 @@ Public Class SalesTests
     ' the chosen customer to the tab's customer box. The picking list and the receive payment then
     ' show the customer's phone, fax and contact under the names Common.LookupCustomer selects and stop
     ' at the address lines it does not select; the quotation stops at its hidden column names
-    ' (ScreenID.GetText), the cash sale at "Customer Telephone 2".
+    ' (ScreenID.GetText), the cash sale at "Customer Telephone 2". The box's "-Create New-" row opens
+    ' the new customer's form on the receive payment too (it compared a resource name) and the cash
+    ' sale, each stopping at the customer schema's blank SQL (Common.LookupCustomerSchema).
     <Fact>
     Public Sub CustomerPickOfTheOtherTabsListsTheCustomers()
         Using s As New Session()
@@ -222,6 +230,10 @@ Public Class SalesTests
                 Assert.Equal("C1", CStr(CType(screen.Controls.Find("glkCustomer", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue))
             Next
             Assert.Equal(Enumerable.Repeat("C1 | Customer One", 4), listed)
+            For Each screen As Form In {s.Main.CtrlFrmSalesReceivePay, s.Main.CtrlFrmCashSales}
+                Dim fly = Record.Exception(Sub() CType(screen.Controls.Find("glkCustomer", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = Common.gEntity)
+                Assert.Contains("LookupCustomerSchema", fly.StackTrace)
+            Next
             For Each screen As Form In {s.Main.CtrlFrmSalesPicking, s.Main.CtrlFrmSalesReceivePay}
                 Assert.Equal({"555-1", "555-2", "Ann"}, {"txtCustTelNo", "txtFaxNo", "cboAttentionTo"}.Select(Function(n) CStr(CType(screen.Controls.Find(n, True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue)))
             Next
