@@ -15,7 +15,6 @@ Partial Public Class XtraFrmInvoiceNo
     Private intRevNo As Integer
     Private strTxnNo As String
     Private strRevNo As String
-    Private dtAttachment As DataTable
 
     Private objSIConvertInfo As SalesModuleConvertToInfo
 

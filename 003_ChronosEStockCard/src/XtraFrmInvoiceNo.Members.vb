@@ -259,6 +259,15 @@ Partial Public Class XtraFrmInvoiceNo
             Return m_dtAttachment
         End Get
     End Property
+    ''' <summary>The invoice's attachments as the link and the save read them.</summary>
+    Private Property dtAttachment As DataTable
+        Get
+            Return m_dtAttachment
+        End Get
+        Set(ByVal value As DataTable)
+            m_dtAttachment = value
+        End Set
+    End Property
     ''' <summary>The invoice list, the open invoice's header and the customer's delivery address.</summary>
     Private m_dsTxnList As New DataSet
     Private ReadOnly Property dstTxnList As DataSet

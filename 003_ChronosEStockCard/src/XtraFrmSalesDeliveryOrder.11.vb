@@ -12,7 +12,6 @@ Partial Public Class XtraFrmSalesDeliveryOrder
     Private dsTransaction As DataSet
     Private dsTxnList As DataSet
     Private revisionNo As String
-    Private dtAttachment As DataTable
     Private bnlConvertToInfo As SalesModuleConvertToInfo
     Private objAdvancedSearch As clsResultAdvancedSearchSales
     ''' <summary>

@@ -7,7 +7,6 @@ Partial Public Class XtraFrmSalesDeliveryOrder
     Inherits DevExpress.XtraEditors.XtraForm
 
     Private m_strUserCode As String
-    Private mdtAttachment As DataTable
 
     Private m_ConvertToInfo As SalesModuleConvertToInfo
     Public Property FromConvertToInfo() As SalesModuleConvertToInfo

@@ -14,7 +14,7 @@ Partial Public Class XtraFrmSalesDeliveryOrder
 
     Dim strTxnNo As String
     Dim strRevisionNo As String
-    Dim m_dtAttachment As DataTable
+    Dim m_dtAttachment As New DataTable
     Dim m_FromConvertToInfo As SalesModuleConvertToInfo
 
 #End Region

@@ -11,7 +11,6 @@ Partial Public Class XtraFrmSalesDeliveryOrder
     Private m_RevTxnNo As Integer
     Private m_SONO As String
     Private m_Revision As String
-    Private m_AttachmentTable As DataTable
     Private m_SalesDeliveryOrder As Integer
 
 #End Region

@@ -217,6 +217,28 @@ Partial Public Class XtraFrmSalesDeliveryOrder
             Return m_nCurrentRevTxnNo
         End Get
     End Property
+    ''' <summary>The attachments the save sends (m_dtAttachment), as the link (dtAttachment), the list row's load (m_AttachmentTable) and the closing (mdtAttachment) read them.</summary>
+    Private Property dtAttachment As DataTable
+        Get
+            Return m_dtAttachment
+        End Get
+        Set(ByVal value As DataTable)
+            m_dtAttachment = value
+        End Set
+    End Property
+    Private Property m_AttachmentTable As DataTable
+        Get
+            Return m_dtAttachment
+        End Get
+        Set(ByVal value As DataTable)
+            m_dtAttachment = value
+        End Set
+    End Property
+    Private ReadOnly Property mdtAttachment As DataTable
+        Get
+            Return m_dtAttachment
+        End Get
+    End Property
     ''' <summary>The advanced search's criteria.</summary>
     Private Property __AdvancedSearchOption As clsResultAdvancedSearchSales
         Get

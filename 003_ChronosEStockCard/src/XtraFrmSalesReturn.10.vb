@@ -16,7 +16,6 @@ Partial Public Class XtraFrmSalesReturn
     Private brq As Integer 'Current revision Txn No
     Private ZXb9dGpV0u As String 'Current sales return no
     Private brr As String 'Current revision no
-    Dim ZFi9HVAmCd As DataTable 'To store the pathname & attachment for multiple attachment purpose..
     Private jgh9RveVrE As Integer
 
 #End Region

@@ -12,7 +12,6 @@ Partial Public Class XtraFrmSalesReturn
 
 #Region "Private Var"
 
-    Private m_dtAttach As DataTable
     Private m_intMasterID As Integer
 
 

@@ -17,7 +17,7 @@ Partial Public Class XtraFrmSalesReturn
     Private m_intRevTxnNo As Integer
     Private m_strTxnNo As String
     Private m_strRevisionNo As String
-    Private m_dtAttachment As DataTable
+    Private m_dtAttachment As New DataTable
     Private m_FromConvertToInfo As SalesModuleConvertToInfo
 
 #End Region

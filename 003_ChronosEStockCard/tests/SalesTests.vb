@@ -150,6 +150,40 @@ Public Class SalesTests
         End Using
     End Sub
 
+    ' J32-J34: the invoice, delivery order and return tabs' attachment link hands the files chosen in the
+    ' attachment dialog to the table each save sends (m_dtAttachment; the link, the list row's load and
+    ' the closing read copies of their own that nothing created). The dialog's own load stops formatting
+    ' its grid (XtraFrmAddAttachment.CreateTableStyleForAttachment) and the program's handler takes it.
+    <Fact>
+    Public Sub AttachmentLinksHandTheirFilesToTheSave()
+        Dim faults As New List(Of Exception)
+        Dim keep As Threading.ThreadExceptionEventHandler = Sub(o, ev) faults.Add(ev.Exception)
+        AddHandler Application.ThreadException, keep
+        Try
+            Using s As New Session()
+                s.OnDialog = Function(f)
+                                 If Not TypeOf f Is XtraFrmAddAttachment Then Return False
+                                 Dim files = CType(f, XtraFrmAddAttachment).AttachmentInfo.dtAttachment
+                                 If Not files.Columns.Contains("FileName") Then files.Columns.Add("FileName")
+                                 Dim row = files.NewRow() : row("FileName") = "offer.pdf" : files.Rows.Add(row)
+                                 f.DialogResult = DialogResult.OK
+                                 Return True
+                             End Function
+                For Each entry In {"บันทึกขายพร้อมใบกำกับภาษี", "ใบสั่งจำหน่าย", "รับคืนสินค้าจากการขาย"}
+                    s.Main.CallSalesModuleScreen(entry)
+                Next
+                For Each screen As Form In {s.Main.CtrlFrmSalesInvoice, s.Main.CtrlFrmSalesDeliveryOrder, s.Main.CtrlFrmSalesReturn}
+                    Click(screen.Controls.Find("HyperLinkEditAttachment", True).Single())
+                    Dim saved = CType(screen.GetType().GetField("m_dtAttachment", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataTable)
+                    Assert.Equal("offer.pdf", CStr(saved.Rows.Cast(Of DataRow).Single()("FileName")))
+                Next
+                Assert.All(faults, Sub(f) Assert.Contains("CreateTableStyleForAttachment", f.StackTrace))
+            End Using
+        Finally
+            RemoveHandler Application.ThreadException, keep
+        End Try
+    End Sub
+
     ' J28, J30-J33: the customer pick of the order, packing, shipping, delivery order and invoice tabs
     ' lists the customers the customer editor wrote (T_Customer, a view over them) for the search type
     ' the dialog lists customers for (they passed "Customer", which lists nothing), and hands the chosen
