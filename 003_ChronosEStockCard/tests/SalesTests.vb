@@ -129,14 +129,18 @@ Public Class SalesTests
             s.Main.CallSalesModuleScreen("ใบเสนอราคา")
             Assert.Same(s.Main.CtrlFrmSalesQuote.Parent, CType(s.Main.Controls.Find("XtraTabControlMain", True).Single(), DevExpress.XtraTab.XtraTabControl).SelectedTabPage)
             ' Picking, sales return, cash sale, invoice and delivery order loads build their list panels (the
-            ' columns they caption). Picking, return and cash sale stop clearing the document: the blank
-            ' header row takes a column its scheme lacks (DocNo, TxnID, the quotation scheme's strItemCode); the invoice builds
+            ' columns they caption). Picking and cash sale stop clearing the document: the blank
+            ' header row takes a column its scheme lacks (DocNo, the quotation scheme's strItemCode). The
+            ' return's blank header row takes its TxnID and AdjustedPrice (its scheme lacked them) and its
+            ' grid's column lists are created; formatting its line grid then stops at a return code
+            ' column ("ReturnCodeColumn", with POS and outlet columns of another design) that neither its
+            ' line scheme nor its grid has (XtraFrmSalesReturn.9.vb:216). The invoice builds
             ' its unit lookup, clears its document, formats its line grid and stops at the customer lookup,
             ' whose SQL and table name are blank (Common.11.vb:291). The delivery order builds its unit
             ' lookup and list panel, clears its document and stops at the currency lookup, which reads a
             ' rate column "Value" the currency query (Common.LookupCurrency) does not select.
             For Each t In {Tuple.Create(CType(s.Main.CtrlFrmSalesPicking, Form), "'DocNo'", "Sales Picking List No"),
-                           Tuple.Create(CType(s.Main.CtrlFrmSalesReturn, Form), "'TxnID'", "SO. Return No."),
+                           Tuple.Create(CType(s.Main.CtrlFrmSalesReturn, Form), "XtraFrmSalesReturn.AddFormatToGridColumn", "SO. Return No."),
                            Tuple.Create(CType(s.Main.CtrlFrmCashSales, Form), "'strItemCode'", "WOR No."),
                            Tuple.Create(CType(s.Main.CtrlFrmSalesInvoice, Form), "Common.LookupCustomerBasic", "Revision"),
                            Tuple.Create(CType(s.Main.CtrlFrmSalesDeliveryOrder, Form), "ResourceCommon.PopulateCurrencyLookup", "Sales Delivery Order No")}
@@ -146,6 +150,40 @@ Public Class SalesTests
         End Using
     End Sub
 
+    ' J32-J34: the invoice, delivery order and return tabs' attachment link hands the files chosen in the
+    ' attachment dialog to the table each save sends (m_dtAttachment; the link, the list row's load and
+    ' the closing read copies of their own that nothing created). The dialog's own load stops formatting
+    ' its grid (XtraFrmAddAttachment.CreateTableStyleForAttachment) and the program's handler takes it.
+    <Fact>
+    Public Sub AttachmentLinksHandTheirFilesToTheSave()
+        Dim faults As New List(Of Exception)
+        Dim keep As Threading.ThreadExceptionEventHandler = Sub(o, ev) faults.Add(ev.Exception)
+        AddHandler Application.ThreadException, keep
+        Try
+            Using s As New Session()
+                s.OnDialog = Function(f)
+                                 If Not TypeOf f Is XtraFrmAddAttachment Then Return False
+                                 Dim files = CType(f, XtraFrmAddAttachment).AttachmentInfo.dtAttachment
+                                 If Not files.Columns.Contains("FileName") Then files.Columns.Add("FileName")
+                                 Dim row = files.NewRow() : row("FileName") = "offer.pdf" : files.Rows.Add(row)
+                                 f.DialogResult = DialogResult.OK
+                                 Return True
+                             End Function
+                For Each entry In {"บันทึกขายพร้อมใบกำกับภาษี", "ใบสั่งจำหน่าย", "รับคืนสินค้าจากการขาย"}
+                    s.Main.CallSalesModuleScreen(entry)
+                Next
+                For Each screen As Form In {s.Main.CtrlFrmSalesInvoice, s.Main.CtrlFrmSalesDeliveryOrder, s.Main.CtrlFrmSalesReturn}
+                    Click(screen.Controls.Find("HyperLinkEditAttachment", True).Single())
+                    Dim saved = CType(screen.GetType().GetField("m_dtAttachment", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataTable)
+                    Assert.Equal("offer.pdf", CStr(saved.Rows.Cast(Of DataRow).Single()("FileName")))
+                Next
+                Assert.All(faults, Sub(f) Assert.Contains("CreateTableStyleForAttachment", f.StackTrace))
+            End Using
+        Finally
+            RemoveHandler Application.ThreadException, keep
+        End Try
+    End Sub
+
     ' J28, J30-J33: the customer pick of the order, packing, shipping, delivery order and invoice tabs
     ' lists the customers the customer editor wrote (T_Customer, a view over them) for the search type
     ' the dialog lists customers for (they passed "Customer", which lists nothing), and hands the chosen
@@ -153,7 +191,9 @@ Public Class SalesTests
     ' customer's phone, fax and contact under the names Common.LookupCustomer selects them
     ' (phone_no_1_contact, fax_no_1_contact, contact_person) and stop at the address lines, which it
     ' does not select (only address_id); the invoice reads what its load, stopped at the blank
-    ' LookupCustomerBasic (Common.11.vb:291), never filled.
+    ' LookupCustomerBasic (Common.11.vb:291), never filled. The box's "-Create New-" row opens the new
+    ' customer's form on the delivery order too (it compared "<New>") and the invoice, each stopping
+    ' at the customer schema's blank SQL (Common.LookupCustomerSchema).
     <Fact>
     Public Sub CustomerPickOfEachTabHandsTheChosenCustomerToItsCustomerBox()
         Using s As New Session()
@@ -184,6 +224,10 @@ Public Class SalesTests
             Next
             Assert.Equal(5 * 2, listed.Count)
             Assert.Equal({"---", "C1 | Customer One"}, listed.Take(2))
+            For Each screen As Form In {s.Main.CtrlFrmSalesDeliveryOrder, s.Main.CtrlFrmSalesInvoice}
+                Dim fly = Record.Exception(Sub() CType(screen.Controls.Find("glkCustomer", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = Common.gEntity)
+                Assert.Contains("LookupCustomerSchema", fly.StackTrace)
+            Next
         End Using
     End Sub
 
@@ -192,7 +236,9 @@ Public Class SalesTests
     ' the chosen customer to the tab's customer box. The picking list and the receive payment then
     ' show the customer's phone, fax and contact under the names Common.LookupCustomer selects and stop
     ' at the address lines it does not select; the quotation stops at its hidden column names
-    ' (ScreenID.GetText), the cash sale at "Customer Telephone 2".
+    ' (ScreenID.GetText), the cash sale at "Customer Telephone 2". The box's "-Create New-" row opens
+    ' the new customer's form on the receive payment too (it compared a resource name) and the cash
+    ' sale, each stopping at the customer schema's blank SQL (Common.LookupCustomerSchema).
     <Fact>
     Public Sub CustomerPickOfTheOtherTabsListsTheCustomers()
         Using s As New Session()
@@ -218,6 +264,10 @@ Public Class SalesTests
                 Assert.Equal("C1", CStr(CType(screen.Controls.Find("glkCustomer", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue))
             Next
             Assert.Equal(Enumerable.Repeat("C1 | Customer One", 4), listed)
+            For Each screen As Form In {s.Main.CtrlFrmSalesReceivePay, s.Main.CtrlFrmCashSales}
+                Dim fly = Record.Exception(Sub() CType(screen.Controls.Find("glkCustomer", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = Common.gEntity)
+                Assert.Contains("LookupCustomerSchema", fly.StackTrace)
+            Next
             For Each screen As Form In {s.Main.CtrlFrmSalesPicking, s.Main.CtrlFrmSalesReceivePay}
                 Assert.Equal({"555-1", "555-2", "Ann"}, {"txtCustTelNo", "txtFaxNo", "cboAttentionTo"}.Select(Function(n) CStr(CType(screen.Controls.Find(n, True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue)))
             Next
@@ -365,8 +415,11 @@ Public Class SalesTests
     End Sub
 
     ' J35: the tab's Load (raised as the program shows it) builds its list panel (the columns it
-    ' captions) and stops at the bank name lookup, a table nothing writes (Bank_Credit_Card,
-    ' Common.16.vb:168). A customer payment against an invoice is numbered and saved with its lines. Its confirm
+    ' captions) and lists the bank names in its bank box (Bank_Credit_Card, under the table and column
+    ' names the box reads, Bank/Bank_Code; the query filled BkName/Column1), then stops at the payment
+    ' type lookup, tables nothing writes (tblPaymentType, tblPaymentTypeStatus, Common.6.vb:310), whose
+    ' box reads a PayType the query does not return (ResourceCommon.vb:1511). A customer payment
+    ' against an invoice is numbered and saved with its lines. Its confirm
     ' takes the screen's type "SARP"; given lines with the columns it reads (the screen's grid set
     ' plus the invoice number as txns_si_rev_rel_dtl_Reserved_Col2: the screen passes intRowHandle,
     ' AmtAllocated, AmtOutstanding instead, read from cells RowHandle, Amt Outstanding, Invoice No
@@ -379,8 +432,11 @@ Public Class SalesTests
             Try
                 s.Main.CallSalesModuleScreen("ใบรับชำระค่าสินค้า")
                 Dim screen = s.Main.CtrlFrmSalesReceivePay
+                s.Exec("INSERT INTO Bank_Credit_Card (Company_Code, CREDIT_CARD_NAME) VALUES (" & s.Co & ", 'City Bank')")
                 Dim load = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("OnLoad", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {EventArgs.Empty}))
-                Assert.Contains("Bank_Credit_Card", load.InnerException.Message)
+                Assert.Contains("tblPaymentTypeStatus", load.InnerException.Message)
+                Dim banks = CType(CType(screen.Controls.Find("glkBankName", True).Single(), DevExpress.XtraEditors.GridLookUpEdit).Properties.DataSource, DataTable)
+                Assert.Equal("City Bank", CStr(banks.Rows(1)("Bank_Code")))
                 Dim listPanel = CType(screen.Controls.Find("gcSearch", True).Single(), DevExpress.XtraGrid.GridControl).MainView
                 Assert.Equal({"Rec No", "Txn No", "Rev Txn No", "Assign To", "Current Action"},
                              {"Recno", "TxnNo", "RevTxnNo", "AssignTo", "CurrentAct"}.Select(Function(c) CType(listPanel, DevExpress.XtraGrid.Views.Grid.GridView).Columns(c).Caption).ToArray())
