@@ -16,15 +16,6 @@ Imports DevExpress.Xpo
 Partial Public Class XtraFrmGoodsReturn
     Inherits DevExpress.XtraEditors.XtraForm
 
-    ''' <summary>
-    ''' -1 means no revision is loaded; confirm and print return early on that value.
-    ''' </summary>
-    Dim intCurRevTxnNo As Integer
-    ''' <summary>
-    ''' The transaction number passed to the revision, attachment and confirm calls alongside the
-    ''' revision id.
-    ''' </summary>
-    Dim strOriTxnNo As String
 
 
 #Region "Common Function"

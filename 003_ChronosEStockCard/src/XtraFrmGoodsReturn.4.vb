@@ -16,8 +16,7 @@ Partial Public Class XtraFrmGoodsReturn
 
     Private dsSearch As DataSet
     Private dsTransaction As DataSet
-    Private intRevTxnCode As Integer
-    Private strTxnCode, strRevTxnNo As String
+    Private strRevTxnNo As String
 
     Private _ConvertFrObj As PurchaseModuleConvertToInfo
     Private intRowNo As Integer

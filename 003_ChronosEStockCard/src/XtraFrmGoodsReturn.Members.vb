@@ -212,6 +212,20 @@ Partial Public Class XtraFrmGoodsReturn
             strTxnNo = value
         End Set
     End Property
+    Private Property strTxnCode As String
+        Get
+            Return strTxnNo
+        End Get
+        Set(ByVal value As String)
+            strTxnNo = value
+        End Set
+    End Property
+    ''' <summary>The number the revision, attachment and confirm calls pass alongside the revision id.</summary>
+    Private ReadOnly Property strOriTxnNo As String
+        Get
+            Return strTxnNo
+        End Get
+    End Property
     ''' <summary>Revision id of the open return; -1 when none is loaded.</summary>
     Private Property intRevision As Integer
         Get
@@ -236,6 +250,20 @@ Partial Public Class XtraFrmGoodsReturn
         Set(ByVal value As Integer)
             mintRevTxnNo = value
         End Set
+    End Property
+    Private Property intRevTxnCode As Integer
+        Get
+            Return mintRevTxnNo
+        End Get
+        Set(ByVal value As Integer)
+            mintRevTxnNo = value
+        End Set
+    End Property
+    ''' <summary>-1 means no revision is loaded; confirm and print return early on that value.</summary>
+    Private ReadOnly Property intCurRevTxnNo As Integer
+        Get
+            Return mintRevTxnNo
+        End Get
     End Property
     ''' <summary>Revision number (text) of the open return.</summary>
     Private Property revision_no As String

@@ -8,7 +8,6 @@ Partial Public Class XtraFrmPurchaseBill
 #Region "Declaration"
     Dim m_dsPurchaseBill As DataSet
     Dim m_dsOrigPurchaseBillDetail As DataSet
-    Dim m_iRevTxnNo As Integer
     Dim m_strTxnNo As String
     Dim m_strDefaultRevNo As String
     Dim m_PurchaseModuleConvertToInfo As PurchaseModuleConvertToInfo

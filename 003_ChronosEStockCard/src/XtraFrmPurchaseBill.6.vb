@@ -13,7 +13,6 @@ Partial Public Class XtraFrmPurchaseBill
     Dim m_dsSupplier As DataSet
     Dim m_dsPurBillAddress As DataSet
 
-    Dim m_intTxnNo As Integer
 
 #Region " Construct Value Methods "
 

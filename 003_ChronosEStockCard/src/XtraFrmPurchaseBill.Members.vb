@@ -186,6 +186,20 @@ Partial Public Class XtraFrmPurchaseBill
             m_intRevNo = value
         End Set
     End Property
+    Private Property m_iRevTxnNo As Integer
+        Get
+            Return m_intRevNo
+        End Get
+        Set(ByVal value As Integer)
+            m_intRevNo = value
+        End Set
+    End Property
+    ''' <summary>-1 for a new bill, which the save gives the active status.</summary>
+    Private ReadOnly Property m_intTxnNo As Integer
+        Get
+            Return m_intRevNo
+        End Get
+    End Property
     ''' <summary>Revision number (text) of the open bill.</summary>
     Private Property m_RevisionNo As String
         Get

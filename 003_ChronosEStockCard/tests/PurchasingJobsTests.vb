@@ -292,8 +292,13 @@ Public Class PurchasingJobsTests
             Assert.StartsWith("Msg_COM_VOID_OKAY|", boxes.Texts.Last())
             Assert.Equal(-2, CInt(session.Scalar("SELECT NextRevTxnNo FROM PurchaseBillRev WHERE RevTxnNo = @p0", rev)))
             ' Clear leaves a new bill (its blank header row wrote IsEdit, a column the header lacked)
+            ' whose revision is the one Confirm, Print and the save read (the clearing set a copy of
+            ' its own): Confirm on it does nothing (it found the voided bill no longer available)
             Click(screen, "cmdClear_Click")
             Assert.Equal({"", "", "01"}, {"txtTxnNo", "txtBillAmount", "txtRevision"}.Select(Function(n) CType(GetType(XtraFrmPurchaseBill).GetProperty(n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), Control).Text))
+            boxes.Texts.Clear()
+            Click(screen, "cmdConfirm_Click")
+            Assert.Empty(boxes.Texts)
             screen.FindForm().Dispose()
         End Using
         RemoveHandler Application.ThreadException, recordFailure
@@ -420,6 +425,14 @@ Public Class PurchasingJobsTests
             Record.Exception(Sub() Click(screen, "cmdVoid_Click"))
             Assert.StartsWith("Msg_COM_VOID_OKAY|", boxes.Texts.Last())
             Assert.Equal("VOID", CStr(session.Scalar("SELECT Status FROM eStockCard_PurchaseReturn_rev WHERE RevTxnNo = @p0", rev)))
+            ' Clear leaves a new return, numbered by the save, in the fields the save, Void, Confirm
+            ' and Print read (the clearing and two pieces kept copies of their own): Confirm on it
+            ' does nothing
+            Click(screen, "cmdClear_Click")
+            Assert.Equal({clsNewGoodsReturn.AutoNo, "-1"}, {"strTxnNo", "intRevision"}.Select(Function(n) CStr(GetType(XtraFrmGoodsReturn).GetProperty(n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen))))
+            boxes.Texts.Clear()
+            Click(screen, "cmdConfirm_Click")
+            Assert.Empty(boxes.Texts)
             screen.FindForm().Dispose()
 
         End Using
