@@ -177,6 +177,23 @@ Public Class PurchasingJobsTests
             SetMember(screen, "mintRevTxnNo", rev)
             Click(screen, "GetTxnInfoFromLastHighlightedRowInLHS")
             Assert.Equal(-1, CInt(GetType(XtraFrmPurchaseOrder).GetProperty("mintRevTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen)))
+
+            ' Load from Excel: asked to replace the lines (Yes), the workbook picked in the open-file
+            ' dialog goes to the reader, which opens it through OleDb, which Mono lacks
+            ' (XtraFrmPurchaseOrder.12.vb:240): the host's error shows, then the load's own
+            Dim book = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".xls")
+            IO.File.WriteAllText(book, "")
+            boxes.OnDialog = Sub(dialog) ' the file typed into the dialog and Open pressed
+                                 If dialog.GetType().Name <> "DialogForm" Then Exit Sub
+                                 Dim picker = CType(dialog.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).First(Function(f) f.FieldType Is GetType(CommonDialog)).GetValue(dialog), FileDialog)
+                                 CType(GetType(FileDialog).GetField("fileNameComboBox", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(picker), Control).Text = book
+                                 GetType(FileDialog).GetMethod("OnClickOpenSaveButton", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(picker, {Nothing, EventArgs.Empty})
+                             End Sub
+            boxes.Texts.Clear()
+            Dim excel = Record.Exception(Sub() MasterDataJobsTests.Member(Of DevExpress.XtraEditors.SimpleButton)(screen, "cmdLoadPOExcel").PerformClick())
+            IO.File.Delete(book)
+            Assert.Null(excel)
+            Assert.Equal({"Msg_PO_DELETE_LINE_ITEMS", "DialogForm", "OleDb is not implemented.", "Msg_ReadExcel_ERR"}, boxes.Texts.Select(Function(t) t.Split("|"c)(0)))
         End Using
         RemoveHandler Application.ThreadException, recordFailure
     End Sub
