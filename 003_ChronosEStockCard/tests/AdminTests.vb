@@ -287,9 +287,10 @@ Public Class AdminTests
     End Sub
 
     ' J55: the group's Members page puts a user into the group, and Save gives the user the group's
-    ' privileges; the administrator can't be taken out of the Administrator group (the user
-    ' manager's own check against the default user; the test host's Mono user.config keeps that
-    ' setting blank, so it is read at its shipped default).
+    ' privileges and keeps the description typed on the group's page (left for the Members page);
+    ' the administrator can't be taken out of the Administrator group (the user manager's own check
+    ' against the default user; the test host's Mono user.config keeps that setting blank, so it is
+    ' read at its shipped default).
     <Fact>
     Public Sub GroupsMembersPageAddsAUserAndTheAdministratorStaysInItsGroup()
         Using session = ProgramSession.Start()
@@ -310,9 +311,10 @@ Public Class AdminTests
                 Assert.Equal("Administrator", CStr(Assert.Single(CType(userGroups.Items, IEnumerable).Cast(Of Object)())))
 
                 M(frm, "XtraTabControl").SelectedTabPage = M(frm, "XtraTabPageMainGroup")
-                M(frm, "XtraTabControlGroup").SelectedTabPage = M(frm, "XtraTabPageGroupMember")
                 Dim groups = CType(M(frm, "GridViewGroup"), GridView)
                 groups.FocusedRowHandle = Enumerable.Range(0, groups.RowCount).Single(Function(i) CStr(groups.GetRowCellValue(i, "GroupName")) = "Counters")
+                M(frm, "txtGroupDesc").Text = "Counting staff"
+                M(frm, "XtraTabControlGroup").SelectedTabPage = M(frm, "XtraTabPageGroupMember")
                 Dim allUsers = M(frm, "LsAlluser")
                 allUsers.SelectedItem = "bob"
                 M(frm, "cmdGrpMoveRight").PerformClick()
@@ -321,6 +323,7 @@ Public Class AdminTests
                 frm.Close()
             End Using
             Assert.Equal("STOCK_TAKE_NEW", session.Scalar("SELECT Code FROM VerifyGroupForUser WHERE UserID = 'bob' AND GroupName = 'Counters'"))
+            Assert.Equal("Counting staff", session.Scalar("SELECT GroupDesc FROM UserGroup WHERE GroupName = 'Counters'"))
             Assert.NotEqual(0, session.Scalar("SELECT COUNT(*) FROM VerifyGroupForUser WHERE UserID = @p0 AND GroupName = 'Administrator'", ProgramSession.UserID))
         End Using
     End Sub
@@ -558,8 +561,9 @@ Public Class AdminTests
 
     ' J60: the sample database window (navigation Install Sample Database) lists the samples of the
     ' list at the download address (a file:// folder on this machine standing for the web site),
-    ' downloads the one ticked, backs the current database up and restores the sample over it. The
-    ' sample is a backup the product made; the company added after it is gone once it is installed.
+    ' downloads the one ticked, backs the current database up and restores the sample over it (the
+    ' window refuses to close meanwhile). The sample is a backup the product made; the company added
+    ' after it is gone once it is installed.
     <Fact>
     Public Sub SampleDatabaseIsDownloadedAndRestoredOverTheCurrentOne()
         Using session = ProgramSession.Start()
@@ -593,11 +597,19 @@ Public Class AdminTests
                 grid.SetRowCellValue(0, "IsSelect", True)
                 M(ctrl, "cmdInstalSample").PerformClick()
                 Dim until = Date.Now.AddSeconds(30)
+                Dim closeRefused As Boolean
                 Do Until CStr(ctrl.ProcessState) = "You done so far..." OrElse Date.Now > until
                     Application.DoEvents()
+                    ' Closed while it restores, the window says so and stays open.
+                    If Not closeRefused AndAlso CStr(ctrl.ProcessState) = "Restore Sample Data" Then
+                        frm.Close()
+                        closeRefused = Not frm.IsDisposed
+                        Assert.True(closeRefused)
+                    End If
                     Threading.Thread.Sleep(10)
                 Loop
-                Assert.Equal({Resource("Msg_Title_INFO") & "|OK"}, answers.Shown.Distinct())
+                Assert.True(closeRefused)
+                Assert.Equal({Resource("Msg_Title_Alert") & "|OK", Resource("Msg_Title_INFO") & "|OK"}, answers.Shown.Distinct())
                 frm.Close()
             End Using
             ' The database it replaced was backed up first, into the sample folder.
@@ -660,7 +672,9 @@ Public Class AdminTests
             session.Execute("INSERT INTO cat VALUES ('B', 'Bolts, steel', 2); INSERT INTO cat VALUES ('A', 'Anchors', 1)")
             session.Execute("INSERT INTO tblGLTable (tbl_code, desc_en, cat_code, sort_order, is_active) VALUES ('cat', 'Categories', 'M', 1, '1')")
             session.Execute("INSERT INTO tblGLColumn (col_tablecode, col_dbname, desc_en, col_recnum, col_expose, is_active) VALUES ('cat', 'cat_code', 'Code', 1, 1, '1'), ('cat', 'cat_desc', 'Description', 2, 1, '1')")
-            Dim file = IO.Path.Combine(session.Server.DataFolder, "categories.txt")
+            ' A folder whose name has a dot: only the file name's extension is set by the type.
+            Dim file = IO.Path.Combine(session.Server.DataFolder, "exports.2026", "categories.txt")
+            IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(file))
             Using answers As New DialogAnswer(DialogResult.OK)
                 Dim frm As New XtraFrmExport
                 frm.Show()

@@ -177,6 +177,23 @@ Public Class PurchasingJobsTests
             SetMember(screen, "mintRevTxnNo", rev)
             Click(screen, "GetTxnInfoFromLastHighlightedRowInLHS")
             Assert.Equal(-1, CInt(GetType(XtraFrmPurchaseOrder).GetProperty("mintRevTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen)))
+
+            ' Load from Excel: asked to replace the lines (Yes), the workbook picked in the open-file
+            ' dialog goes to the reader, which opens it through OleDb, which Mono lacks
+            ' (XtraFrmPurchaseOrder.12.vb:240): the host's error shows, then the load's own
+            Dim book = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".xls")
+            IO.File.WriteAllText(book, "")
+            boxes.OnDialog = Sub(dialog) ' the file typed into the dialog and Open pressed
+                                 If dialog.GetType().Name <> "DialogForm" Then Exit Sub
+                                 Dim picker = CType(dialog.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).First(Function(f) f.FieldType Is GetType(CommonDialog)).GetValue(dialog), FileDialog)
+                                 CType(GetType(FileDialog).GetField("fileNameComboBox", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(picker), Control).Text = book
+                                 GetType(FileDialog).GetMethod("OnClickOpenSaveButton", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(picker, {Nothing, EventArgs.Empty})
+                             End Sub
+            boxes.Texts.Clear()
+            Dim excel = Record.Exception(Sub() MasterDataJobsTests.Member(Of DevExpress.XtraEditors.SimpleButton)(screen, "cmdLoadPOExcel").PerformClick())
+            IO.File.Delete(book)
+            Assert.Null(excel)
+            Assert.Equal({"Msg_PO_DELETE_LINE_ITEMS", "DialogForm", "OleDb is not implemented.", "Msg_ReadExcel_ERR"}, boxes.Texts.Select(Function(t) t.Split("|"c)(0)))
         End Using
         RemoveHandler Application.ThreadException, recordFailure
     End Sub
@@ -292,8 +309,13 @@ Public Class PurchasingJobsTests
             Assert.StartsWith("Msg_COM_VOID_OKAY|", boxes.Texts.Last())
             Assert.Equal(-2, CInt(session.Scalar("SELECT NextRevTxnNo FROM PurchaseBillRev WHERE RevTxnNo = @p0", rev)))
             ' Clear leaves a new bill (its blank header row wrote IsEdit, a column the header lacked)
+            ' whose revision is the one Confirm, Print and the save read (the clearing set a copy of
+            ' its own): Confirm on it does nothing (it found the voided bill no longer available)
             Click(screen, "cmdClear_Click")
             Assert.Equal({"", "", "01"}, {"txtTxnNo", "txtBillAmount", "txtRevision"}.Select(Function(n) CType(GetType(XtraFrmPurchaseBill).GetProperty(n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), Control).Text))
+            boxes.Texts.Clear()
+            Click(screen, "cmdConfirm_Click")
+            Assert.Empty(boxes.Texts)
             screen.FindForm().Dispose()
         End Using
         RemoveHandler Application.ThreadException, recordFailure
@@ -420,6 +442,14 @@ Public Class PurchasingJobsTests
             Record.Exception(Sub() Click(screen, "cmdVoid_Click"))
             Assert.StartsWith("Msg_COM_VOID_OKAY|", boxes.Texts.Last())
             Assert.Equal("VOID", CStr(session.Scalar("SELECT Status FROM eStockCard_PurchaseReturn_rev WHERE RevTxnNo = @p0", rev)))
+            ' Clear leaves a new return, numbered by the save, in the fields the save, Void, Confirm
+            ' and Print read (the clearing and two pieces kept copies of their own): Confirm on it
+            ' does nothing
+            Click(screen, "cmdClear_Click")
+            Assert.Equal({clsNewGoodsReturn.AutoNo, "-1"}, {"strTxnNo", "intRevision"}.Select(Function(n) CStr(GetType(XtraFrmGoodsReturn).GetProperty(n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen))))
+            boxes.Texts.Clear()
+            Click(screen, "cmdConfirm_Click")
+            Assert.Empty(boxes.Texts)
             screen.FindForm().Dispose()
 
         End Using

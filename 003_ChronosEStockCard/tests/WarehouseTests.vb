@@ -166,7 +166,11 @@ Public Class WarehouseTests
     ' J19: the IN screen opened from the operation menu lists the company's items; the item picked
     ' looks its units up (view item_package) and stops at the hidden names of their columns
     ' (XtraFrmStorage.7.vb:206); an IN without a quantity is refused before the location search
-    ' (the search itself is hidden SQL, clsINlookup).
+    ' (the search itself is hidden SQL, clsINlookup). Add Info's dialog, as the button builds it for
+    ' the item, loads with no stock types defined (its own empty type list), reads the item's details
+    ' (view vewItemSST) and condition (ItemCondition; none: 100 days) and stops where it reads the
+    ' screen's field rows (DtFieldName, XtraFrmStorageAddInfo.vb:321): the IN screen hands its
+    ' AdditionalDataSet, which nothing fills.
     <Fact>
     Public Sub StockInListsItemsAndRefusesSearchWithoutQuantity()
         Using s = ProgramSession.Start()
@@ -182,6 +186,10 @@ Public Class WarehouseTests
             Part(Of Object)(frm, "itemUOMLookup").EditValue = "PCS"
             Press(frm, "cmdsearch")
             Assert.Equal({"Msg_Title_ERR"}, Said.ToArray)
+            Dim info As New XtraFrmStorageAddInfo With {.ItemCode = "BOLT", .ItemUOM = "PCS", .TableMode = "ADD", .AdditionalDataset = Part(Of DataSet)(frm, "AdditionalDataSet")}
+            Dim load = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() info.GetType.GetMethod("XtraFrmStorageAddInfo_Load", Any).Invoke(info, {info, EventArgs.Empty}))
+            Assert.Equal("Cannot find table 0.", load.InnerException.Message)
+            Assert.Contains("AssignValueToControls", load.InnerException.StackTrace)
         End Using
     End Sub
 
@@ -381,7 +389,8 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J22: the release screen opened from the operation menu finds no reserved stock when none is reserved.
+    ' J22: the release screen opened from the operation menu finds no reserved stock when none is
+    ' reserved; Pick and Release with nothing found is refused before a number is drawn.
     <Fact>
     Public Sub ReleaseFindsNothingWhenNothingIsReserved()
         Using s = ProgramSession.Start()
@@ -389,6 +398,8 @@ Public Class WarehouseTests
             Press(Globals.g_MainForm.frmStockRelease, "cmdRFind")
             Assert.Equal({"Msg_Title_INFO"}, Said.ToArray)
             Assert.Null(Part(Of DevExpress.XtraGrid.GridControl)(Globals.g_MainForm.frmStockRelease, "gc").DataSource)
+            Press(Globals.g_MainForm.frmStockRelease, "cmdPickRls")
+            Assert.Equal({"Msg_Title_WAR", "msg_0012"}, {Said.Last, Told.Last})
         End Using
     End Sub
 
@@ -429,7 +440,9 @@ Public Class WarehouseTests
     ' J20: the plain search of an item builds its stock-field filter from the search-information
     ' fields the screen loaded (none defined: no filter) and finds the stock at A1; the grid shows
     ' the search's one table (StockTable, keyed by SerialNo). It stops there: the grid's formatting
-    ' names columns no search returns (StockQty, XtraFrmRetrieve.4.vb:34), and Confirm selects
+    ' names columns no search returns (StockQty, XtraFrmRetrieve.4.vb:34; with QuantityIssued,
+    ' StockQtyUom, RemainStockQty, ReceiptDate, WarrantyTags, ReceiptQty, named nowhere else: only
+    ' StockQty has a counterpart, the balance ItemBalQty, so not one name for another), and Confirm selects
     ' TOTAL_QTY/AVAILABLE_QTY (.7.vb:28), which no search returns either, and nothing is written.
     ' Without an item or field the search is refused.
     <Fact>
@@ -507,7 +520,10 @@ Public Class WarehouseTests
     ' it shows that error and finds nothing. Save reads the edited rows from dsStockEdit, which
     ' nothing fills (XtraFrmStockEdit.7.vb:138, columns serial_No, batch_no, ... where the search
     ' returns SerialNo, BatchNo, ...), and fails before writing. With nothing found (the search's
-    ' tables empty), Print List says there is nothing to print and Clear lists the items again.
+    ' tables empty), Print List says there is nothing to print and Clear lists the items again. Find of
+    ' an earlier edit's number reads its audit SCG_Stock_Edit_Audit (clsStockEdit.3.vb:252), a per-stock
+    ' audit of another design (joined to Stock.stock_id, c_product_id, PurcStockTxn, .3.vb:312-349), in no
+    ' schema; Void alone writes it (.3.vb:195) and the save's header is cpEditAudit (clsStockEdit.2.vb:23).
     <Fact>
     Public Sub StockEditFindAndSaveStopAtTablesNothingWrites()
         Using s = ProgramSession.Start()
@@ -533,6 +549,9 @@ Public Class WarehouseTests
             items.Properties.DataSource = Nothing
             Press(frm, "cmdClear")
             Assert.Contains("BOLT", CType(items.Properties.DataSource, DataTable).Rows(0).ItemArray.Select(Function(v) v.ToString))
+            Part(Of Object)(frm, "cboRTxnNO").EditValue = "1"
+            Press(frm, "cmdFind")
+            Assert.Contains("SCG_Stock_Edit_Audit", Told(Told.Count - 2))
         End Using
     End Sub
 
