@@ -214,6 +214,10 @@ Partial Public Class XtraFrmAddAttachment
 
         Dim dvAttachment As DataView = New DataView(objAttachmentInfo.dtAttachment)
         Me.GridControlAttachment.DataSource = dvAttachment
+        ' The open, remove and view button columns are the grid's own, not the table's.
+        For Each buttonColumn As String In {TreeListButtonForFocus.FieldName, "RepcmdDelete", "viewatt"}
+            GridViewAttachment.Columns.Add(New DevExpress.XtraGrid.Columns.GridColumn With {.FieldName = buttonColumn, .Visible = True})
+        Next
 
         Dim i As Integer
         ' Every bound column is read-only, so changes happen only through the button columns and
@@ -231,8 +235,6 @@ Partial Public Class XtraFrmAddAttachment
         GridViewAttachment.Columns(FileExtension.FieldName).Caption = GetResourceManager.GetString("Cap_FileType", objUserInfo.LanguageCode)
         GridViewAttachment.Columns(Filename.FieldName).Caption = GetResourceManager.GetString("Cap_Name", objUserInfo.LanguageCode)
 
-        ' The TreeListButtonForFocus, "RepcmdDelete" and "viewatt" columns are not created above.
-        ' The bound table must already contain them, or these column lookups fail.
         GridViewAttachment.Columns(TreeListButtonForFocus.FieldName).Caption = ""
         GridViewAttachment.Columns(TreeListButtonForFocus.FieldName).VisibleIndex = 0
 

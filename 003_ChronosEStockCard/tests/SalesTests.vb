@@ -152,20 +152,23 @@ Public Class SalesTests
 
     ' J32-J34: the invoice, delivery order and return tabs' attachment link hands the files chosen in the
     ' attachment dialog to the table each save sends (m_dtAttachment; the link, the list row's load and
-    ' the closing read copies of their own that nothing created). The dialog's own load stops formatting
-    ' its grid (XtraFrmAddAttachment.CreateTableStyleForAttachment) and the program's handler takes it.
+    ' the closing read copies of their own that nothing created). The dialog's load builds its grid with
+    ' its open, remove and view button columns (nothing created them), and its Add stores the browsed
+    ' file (tblImage) and lists it.
     <Fact>
     Public Sub AttachmentLinksHandTheirFilesToTheSave()
         Dim faults As New List(Of Exception)
         Dim keep As Threading.ThreadExceptionEventHandler = Sub(o, ev) faults.Add(ev.Exception)
         AddHandler Application.ThreadException, keep
+        Dim file = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"), "offer.pdf")
+        Directory.CreateDirectory(Path.GetDirectoryName(file))
+        IO.File.WriteAllText(file, "%PDF")
         Try
             Using s As New Session()
                 s.OnDialog = Function(f)
                                  If Not TypeOf f Is XtraFrmAddAttachment Then Return False
-                                 Dim files = CType(f, XtraFrmAddAttachment).AttachmentInfo.dtAttachment
-                                 If Not files.Columns.Contains("FileName") Then files.Columns.Add("FileName")
-                                 Dim row = files.NewRow() : row("FileName") = "offer.pdf" : files.Rows.Add(row)
+                                 Descendants(f).Single(Function(c) c.Name = "txtBrowse").Text = file
+                                 Click(Descendants(f).Single(Function(c) c.Name = "cmdAddAttachment"))
                                  f.DialogResult = DialogResult.OK
                                  Return True
                              End Function
@@ -177,10 +180,12 @@ Public Class SalesTests
                     Dim saved = CType(screen.GetType().GetField("m_dtAttachment", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataTable)
                     Assert.Equal("offer.pdf", CStr(saved.Rows.Cast(Of DataRow).Single()("FileName")))
                 Next
-                Assert.All(faults, Sub(f) Assert.Contains("CreateTableStyleForAttachment", f.StackTrace))
+                Assert.Empty(faults)
+                Assert.Equal(3, s.Rows("SELECT ImgData FROM tblImage").Rows.Count)
             End Using
         Finally
             RemoveHandler Application.ThreadException, keep
+            Directory.Delete(Path.GetDirectoryName(file), True)
         End Try
     End Sub
 
