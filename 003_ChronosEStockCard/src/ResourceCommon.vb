@@ -1502,15 +1502,15 @@ Partial Public Class ResourceCommon
 
         If ds Is Nothing OrElse ds.Tables.Count = 0 Then
             ds.Tables.Add("Type")
-            ds.Tables("Type").Columns.Add("PayType")
+            ds.Tables("Type").Columns.Add("Code")
         End If
 
         LookupList.Properties.DataSource = ds.Tables(0)
 
-        LookupList.Properties.DisplayMember = "PayType"
-        LookupList.Properties.ValueMember = "PayType"
+        LookupList.Properties.DisplayMember = "Code"
+        LookupList.Properties.ValueMember = "Code"
         LookupList.Properties.View.BestFitColumns()
-        LookupList.Properties.View.Columns("PayType").Caption = "Pay Type"
+        LookupList.Properties.View.Columns("Code").Caption = "Pay Type"
     End Sub
 
     ''' <summary>

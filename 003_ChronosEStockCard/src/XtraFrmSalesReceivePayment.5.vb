@@ -145,7 +145,7 @@ Partial Public Class XtraFrmSalesReceivePayment
         If e.DisplayValue.ToString = String.Empty Then
             Exit Sub
         End If
-        dr("Pay_Type") = e.DisplayValue.ToString
+        dr("Code") = e.DisplayValue.ToString
         TryCast(glkPayType.Properties.DataSource, DataTable).Rows.Add(dr)
         glkPayType.Properties.View.RefreshData()
         e.Handled = True

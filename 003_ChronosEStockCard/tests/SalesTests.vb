@@ -421,9 +421,9 @@ Public Class SalesTests
 
     ' J35: the tab's Load (raised as the program shows it) builds its list panel (the columns it
     ' captions) and lists the bank names in its bank box (Bank_Credit_Card, under the table and column
-    ' names the box reads, Bank/Bank_Code; the query filled BkName/Column1), then stops at the payment
-    ' type lookup, tables nothing writes (tblPaymentType, tblPaymentTypeStatus, Common.6.vb:310), whose
-    ' box reads a PayType the query does not return (ResourceCommon.vb:1511). A customer payment
+    ' names the box reads, Bank/Bank_Code; the query filled BkName/Column1) and the payment types in
+    ' its type box (tblPaymentType, under the Code the query selects; the box read PayType), then stops
+    ' at the customer lookup's blank SQL (Common.LookupCustomerBasic). A customer payment
     ' against an invoice is numbered and saved with its lines. Its confirm
     ' takes the screen's type "SARP"; given lines with the columns it reads (the screen's grid set
     ' plus the invoice number as txns_si_rev_rel_dtl_Reserved_Col2: the screen passes intRowHandle,
@@ -438,10 +438,13 @@ Public Class SalesTests
                 s.Main.CallSalesModuleScreen("ใบรับชำระค่าสินค้า")
                 Dim screen = s.Main.CtrlFrmSalesReceivePay
                 s.Exec("INSERT INTO Bank_Credit_Card (Company_Code, CREDIT_CARD_NAME) VALUES (" & s.Co & ", 'City Bank')")
+                s.Exec("INSERT INTO tblPaymentType (PaymentTypeID, Code, Desc_1) VALUES (1, 'CASH', 'Cash')")
                 Dim load = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("OnLoad", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {EventArgs.Empty}))
-                Assert.Contains("tblPaymentTypeStatus", load.InnerException.Message)
+                Assert.Contains("LookupCustomerBasic", load.InnerException.StackTrace)
                 Dim banks = CType(CType(screen.Controls.Find("glkBankName", True).Single(), DevExpress.XtraEditors.GridLookUpEdit).Properties.DataSource, DataTable)
                 Assert.Equal("City Bank", CStr(banks.Rows(1)("Bank_Code")))
+                Dim payTypes = CType(screen.Controls.Find("glkPayType", True).Single(), DevExpress.XtraEditors.GridLookUpEdit).Properties
+                Assert.Equal("CASH", CStr(CType(payTypes.DataSource, DataTable).Rows(1)(payTypes.ValueMember)))
                 Dim listPanel = CType(screen.Controls.Find("gcSearch", True).Single(), DevExpress.XtraGrid.GridControl).MainView
                 Assert.Equal({"Rec No", "Txn No", "Rev Txn No", "Assign To", "Current Action"},
                              {"Recno", "TxnNo", "RevTxnNo", "AssignTo", "CurrentAct"}.Select(Function(c) CType(listPanel, DevExpress.XtraGrid.Views.Grid.GridView).Columns(c).Caption).ToArray())

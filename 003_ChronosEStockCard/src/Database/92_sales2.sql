@@ -1787,6 +1787,26 @@ CREATE TABLE Bank_Credit_Card (
 );
 GO
 
+-- The payment types the receive payment's and the payment's type boxes list (Common.LookupPaymentType):
+-- nothing writes them; a type typed into a box is kept on the payment. Keyed by text (the lookup puts an empty key first).
+CREATE TABLE tblPaymentType (
+    PaymentTypeID nvarchar(20) NULL,
+    Code nvarchar(255) NULL,
+    Desc_1 nvarchar(255) NULL,
+    Desc_2 nvarchar(255) NULL,
+    DESC_3 nvarchar(255) NULL
+);
+GO
+
+CREATE TABLE tblPaymentTypeStatus (
+    PaymentTypeStatus nvarchar(20) NULL,
+    Code nvarchar(255) NULL,
+    Desc_1 nvarchar(255) NULL,
+    Desc_2 nvarchar(255) NULL,
+    DESC_3 nvarchar(255) NULL
+);
+GO
+
 CREATE TABLE txns_srp_master (
     txns_srp_company_id int NULL,
     txns_srp_id int IDENTITY(1,1) PRIMARY KEY,
