@@ -9,7 +9,6 @@ Partial Public Class XtraFrmNewSalesOrder
     Private dsSO As DataSet
     Private ds As DataSet
 
-    Private dtAttachment As DataTable
     Private ConvertToInfo As SalesModuleConvertToInfo
 #End Region
 

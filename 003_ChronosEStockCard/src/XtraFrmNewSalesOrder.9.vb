@@ -13,7 +13,6 @@ Partial Public Class XtraFrmNewSalesOrder
     Private m_intCurSerial As Integer
     Private m_strCurSO As String
     Private m_strCurRevision As String
-    Private dtCurAttachmentTable As DataTable
     Private m_intSerialCount As Integer
 
 #Region "Private Sub cmdClose_Click"
@@ -204,7 +203,6 @@ Partial Public Class XtraFrmNewSalesOrder
             dtCurAttachmentTable = dsAttachment.Tables(0).Copy()
         Else
             ' Clears the previous order's attachments so they do not carry over.
-            ' dtCurAttachmentTable must already exist.
             dtCurAttachmentTable.Rows.Clear()
         End If
         ' A copy is passed so the link edit cannot alter the stored table.

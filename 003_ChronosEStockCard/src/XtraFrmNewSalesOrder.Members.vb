@@ -239,6 +239,23 @@ Partial Public Class XtraFrmNewSalesOrder
             Return m_tblAttachmentTable
         End Get
     End Property
+    ''' <summary>The order's attachments as the link (dtAttachment) and the list row's load (dtCurAttachmentTable) read them.</summary>
+    Private Property dtAttachment As DataTable
+        Get
+            Return m_tblAttachmentTable
+        End Get
+        Set(ByVal value As DataTable)
+            m_tblAttachmentTable = value
+        End Set
+    End Property
+    Private Property dtCurAttachmentTable As DataTable
+        Get
+            Return m_tblAttachmentTable
+        End Get
+        Set(ByVal value As DataTable)
+            m_tblAttachmentTable = value
+        End Set
+    End Property
     Private Property m_FromConvertToInto As SalesModuleConvertToInfo
         Get
             Return m_objConvertToInfo

@@ -11,7 +11,7 @@ Partial Public Class XtraFrmPackList
     Dim m_objDataSet As DataSet
     Dim m_intCurrentRevisionTxnNo As Integer
     Dim m_strCurrentRevisionNo As String
-    Dim m_dtAttachment As DataTable
+    Dim m_dtAttachment As New DataTable
 
     Dim m_ConvertToInfo As SalesModuleConvertToInfo
 

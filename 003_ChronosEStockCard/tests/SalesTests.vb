@@ -150,9 +150,10 @@ Public Class SalesTests
         End Using
     End Sub
 
-    ' J32-J34: the invoice, delivery order and return tabs' attachment link hands the files chosen in the
-    ' attachment dialog to the table each save sends (m_dtAttachment; the link, the list row's load and
-    ' the closing read copies of their own that nothing created). The dialog's load builds its grid with
+    ' J28, J30-J34, J36: the invoice, delivery order, return, order, packing, shipping and cash sale tabs'
+    ' attachment link hands the files chosen in the attachment dialog to the table each save sends (the
+    ' link, the list row's load and the closing of the first four read copies of their own that nothing
+    ' created; the packing's link read its table before anything created it). The dialog's load builds its grid with
     ' its open, remove and view button columns (nothing created them), and its Add stores the browsed
     ' file (tblImage) and lists it.
     <Fact>
@@ -172,16 +173,20 @@ Public Class SalesTests
                                  f.DialogResult = DialogResult.OK
                                  Return True
                              End Function
-                For Each entry In {"บันทึกขายพร้อมใบกำกับภาษี", "ใบสั่งจำหน่าย", "รับคืนสินค้าจากการขาย"}
+                For Each entry In {"บันทึกขายพร้อมใบกำกับภาษี", "ใบสั่งจำหน่าย", "รับคืนสินค้าจากการขาย", "ใบสั่งขายและเบิกสินค้า", "ใบจัดสินค้า", "ใบส่งสินค้า", "ขายสด/ชำระเงินสด"}
                     s.Main.CallSalesModuleScreen(entry)
                 Next
-                For Each screen As Form In {s.Main.CtrlFrmSalesInvoice, s.Main.CtrlFrmSalesDeliveryOrder, s.Main.CtrlFrmSalesReturn}
+                For Each t In {Tuple.Create(CType(s.Main.CtrlFrmSalesInvoice, Form), "m_dtAttachment"), Tuple.Create(CType(s.Main.CtrlFrmSalesDeliveryOrder, Form), "m_dtAttachment"),
+                               Tuple.Create(CType(s.Main.CtrlFrmSalesReturn, Form), "m_dtAttachment"), Tuple.Create(CType(s.Main.CtrlFrmSalesOrder, Form), "m_tblAttachmentTable"),
+                               Tuple.Create(CType(s.Main.CtrlFrmSalesPackList, Form), "m_dtAttachment"), Tuple.Create(CType(s.Main.CtrlFrmSalesShipping, Form), "tblPortNameAttachment"),
+                               Tuple.Create(CType(s.Main.CtrlFrmCashSales, Form), "m_dtAttachment")}
+                    Dim screen = t.Item1
                     Click(screen.Controls.Find("HyperLinkEditAttachment", True).Single())
-                    Dim saved = CType(screen.GetType().GetField("m_dtAttachment", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataTable)
+                    Dim saved = CType(screen.GetType().GetField(t.Item2, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataTable)
                     Assert.Equal("offer.pdf", CStr(saved.Rows.Cast(Of DataRow).Single()("FileName")))
                 Next
                 Assert.Empty(faults)
-                Assert.Equal(3, s.Rows("SELECT ImgData FROM tblImage").Rows.Count)
+                Assert.Equal(7, s.Rows("SELECT ImgData FROM tblImage").Rows.Count)
             End Using
         Finally
             RemoveHandler Application.ThreadException, keep
