@@ -124,9 +124,9 @@ Partial Public Class XtraFrmCashSalesOrder
     Private Sub cmdSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSearch.Click
         Dim strSearchBy As String = cmbSearchBy.EditValue.ToString()
 
-        ' Only the invoice number search is handled; any other choice in cmbSearchBy does
-        ' nothing.
-        If strSearchBy = "Invoice No." Then
+        ' Only the cash sale search, the one type the box lists (CASHSALES, as the status fill and
+        ' the list row read it), is handled; any other choice in cmbSearchBy does nothing.
+        If strSearchBy = CASHSALES Then
             GetCashSalesDetails(sender)
         End If
     End Sub

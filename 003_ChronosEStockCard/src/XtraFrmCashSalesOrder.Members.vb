@@ -479,8 +479,8 @@ Partial Public Class XtraFrmCashSalesOrder
     End Class
     Private Const TABLE_MASTER_SEARCH_NAME As String = "CashSales_order"
     Private Const MASTER_SEARCH_COL_TXNDATE As String = "dtTxnDate"
-    Private Const MASTER_SEARCH_COL_TXNNO As String = "strTxnNo"
-    Private Const MASTER_SEARCH_COL_REVTXNNO As String = "intRevTxnNo"
+    Private Const MASTER_SEARCH_COL_TXNNO As String = "fld_CashNo"
+    Private Const MASTER_SEARCH_COL_REVTXNNO As String = "fld_TxnRevNo"
     Private Const view_VwCustomerInfoForDropDown As String = XtraFrmCommonSearch.strCustomerSearchType
     Private Const TABLE_BDL_CUSTOMERINFO As String = "Customer"
     Private Const TABLE_BDL_CUSTOMERINFO_COL_CREDITTERMVALUE As String = "Term"

@@ -521,9 +521,9 @@ Partial Public Class clsNewCashSalesOrder
         End If
       End If
 
-      objSQLCmd.Append("SELECT DISTINCT Master.strTxnNo," & vbCrLf)
+      objSQLCmd.Append("SELECT DISTINCT Master.strTxnNo AS fld_CashNo," & vbCrLf)
       objSQLCmd.Append("Masterrev.strStatus," & vbCrLf)
-      objSQLCmd.Append("Masterrev.intRevTxnNo," & vbCrLf)
+      objSQLCmd.Append("Masterrev.intRevTxnNo AS fld_TxnRevNo," & vbCrLf)
       objSQLCmd.Append("Masterrev.dtTxnDate," & vbCrLf)
       objSQLCmd.Append("Master.strCusCode," & vbCrLf)
       objSQLCmd.Append("Master.strCusName" & vbCrLf)

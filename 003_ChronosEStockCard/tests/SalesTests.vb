@@ -842,7 +842,12 @@ Public Class SalesTests
     ' (clsNewSalesOrder.9.vb:154, Decode(2601208), via clsNewCashSalesOrder.vb:1746): the whole save
     ' rolls back. The tab's Save & Confirm of an open sale posts its customer statement first (each
     ' posting now commits the transaction it begins), then its save asks for the currency; given one,
-    ' it stops at the header's hidden date separator.
+    ' it stops at the header's hidden date separator. The list panel's Search runs for the one search
+    ' type its box lists (it compared "Invoice No.", which the box never holds, where the status fill
+    ' and the list row compare CASHSALES), run when that type is chosen, and lists the saved sales in the list set (created by nothing)
+    ' under the names the list row, Duplicate and the panel read (fld_CashNo/fld_TxnRevNo; the query
+    ' selected strTxnNo/intRevTxnNo); it stops hiding the revision column, which the panel's designer
+    ' columns lack (XtraFrmCashSalesOrder.10.vb:85).
     <Fact>
     Public Sub CashSaleStopsAtTheHiddenLastPriceQuery()
         Using s As New Session()
@@ -893,6 +898,14 @@ Public Class SalesTests
                 Assert.IsType(Of FormatException)(halt.InnerException)
                 Assert.Contains("ConstructValueForMasterRev", halt.InnerException.StackTrace)
                 Assert.Empty(s.Messages)
+                s.Exec("INSERT INTO IN_TXN_MASTER_CASHSALES (intCompanyID, intRevTxnNo, strTxnNo, strCusCode, strCusName) VALUES (" & s.Co & ", 5, 'CS-9', 'C1', 'Customer One')")
+                s.Exec("INSERT INTO IN_TXN_MASTERREV_CASHSALES (intCompanyID, intRevTxnNo, strTxnNo, strStatus, dtTxnDate) VALUES (" & s.Co & ", 5, 'CS-9', 'Draft', '2026-01-02')")
+                Dim searchBy = CType(screen.Controls.Find("cmbSearchBy", True).Single(), DevExpress.XtraEditors.ComboBoxEdit)
+                ' (choosing the search type runs the search)
+                Dim search = Assert.Throws(Of NullReferenceException)(Sub() searchBy.EditValue = searchBy.Properties.Items(0))
+                Assert.Contains("GetCashSalesDetails", search.StackTrace)
+                Dim listed = CType(screen.GetType().GetField("m_dsCashSalesOrderMasterDetail", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataSet).Tables(0).Rows(0)
+                Assert.Equal({"CS-9", "5"}, {CStr(listed("fld_CashNo")), CStr(listed("fld_TxnRevNo"))})
             Finally
                 Dump(s)
             End Try
