@@ -224,9 +224,9 @@ Partial Public Class XtraFrmStockEdit
     End Sub
 
     Private Sub SearchSerialNO(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdSerialNO.Click
-        ' Serial numbers are searched against the IMEI field, and the where clause returned
-        ' replaces strSERIAL directly.
-        Dim _ret As SearchRecordResult = XtraFrmCommonSearch.SearchRecordResults("IMEI", "Serial No", True)
+        ' Serial numbers are searched as the common search's serial list (SERIAL), and the where
+        ' clause returned replaces strSERIAL directly.
+        Dim _ret As SearchRecordResult = XtraFrmCommonSearch.SearchRecordResults("SERIAL", "Serial No", True)
         If _ret.bStatus = True Then
             cboSerialNO.EditValue = Nothing
             strSERIAL = _ret.strWhereClause.Trim

@@ -552,6 +552,16 @@ Public Class WarehouseTests
             Part(Of Object)(frm, "cboRTxnNO").EditValue = "1"
             Press(frm, "cmdFind")
             Assert.Contains("SCG_Stock_Edit_Audit", Told(Told.Count - 2))
+            ' The serial button's search lists the stock's serials (the common search's SERIAL list; it
+            ' asked for IMEI, a list the search has not) and the box shows the one accepted.
+            s.Execute("INSERT INTO StockTable (CompanyID, ItemCode, ItemUOM, LocationCode, Quantity, SerialNo, Status) VALUES (@p0, 'BOLT', 'PCS', 'A1', 5, 'S1', 0)", Globals.g_CompanyID)
+            Accept = "cmdAccept"
+            Fill = Sub(f)
+                       Part(Of Control)(f, "txtKeyword").Text = "S1"
+                       f.GetType.GetMethod("doSearch", Any).Invoke(f, Nothing)
+                   End Sub
+            Press(frm, "cmdSerialNO")
+            Assert.Equal("S1", Part(Of DevExpress.XtraEditors.GridLookUpEdit)(frm, "cboSerialNO").Properties.NullText)
         End Using
     End Sub
 
