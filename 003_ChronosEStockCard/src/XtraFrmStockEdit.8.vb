@@ -16,7 +16,12 @@ Imports Chronos.LIBCPM.Models
 Partial Public Class XtraFrmStockEdit
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Private m_objClsStockEdit As clsStockEdit
+    ' The class object the boxes' lists read is the one created with the form (_clsStockEdit).
+    Private ReadOnly Property m_objClsStockEdit As clsStockEdit
+        Get
+            Return _clsStockEdit
+        End Get
+    End Property
 
 #Region "Member"
     Dim m_ds_SESerialsMovement As DataSet

@@ -552,6 +552,14 @@ Public Class WarehouseTests
             Part(Of Object)(frm, "cboRTxnNO").EditValue = "1"
             Press(frm, "cmdFind")
             Assert.Contains("SCG_Stock_Edit_Audit", Told(Told.Count - 2))
+            ' The earlier-edit and serial boxes fill their lists through the class object created with the
+            ' form (they read a copy nothing created) and stop at another design's tables: the edits'
+            ' c_stock_edit_head, the serials' blank row STM_THR_CODE in TSRSerialNo's SN list (clsStockEdit.vb:59).
+            Dim enter = Sub(h As String) frm.GetType.GetMethod(h, Any).Invoke(frm, {frm, EventArgs.Empty})
+            Told.Clear()
+            enter("cboRTxnNO_Enter")
+            Assert.Contains("c_stock_edit_head", Told.Single)
+            Assert.Contains("STM_THR_CODE", Assert.Throws(Of Reflection.TargetInvocationException)(Sub() enter("cboSerialNO_Enter")).InnerException.Message)
             ' The serial button's search lists the stock's serials (the common search's SERIAL list; it
             ' asked for IMEI, a list the search has not) and the box shows the one accepted.
             s.Execute("INSERT INTO StockTable (CompanyID, ItemCode, ItemUOM, LocationCode, Quantity, SerialNo, Status) VALUES (@p0, 'BOLT', 'PCS', 'A1', 5, 'S1', 0)", Globals.g_CompanyID)
