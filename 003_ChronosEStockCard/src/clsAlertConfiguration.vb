@@ -260,9 +260,10 @@ Public Class clsAlertConfiguration
         End Try
     End Function
     ''' <summary>
-    ''' Format of the scan time in the SQL text: one SQL Server reads whatever the language setting.
+    ''' Format of the scan time in the SQL text: its time of day only (the screen's time box holds a
+    ''' time with no date, year 1, which no datetime column takes); SQL Server reads it on its base date.
     ''' </summary>
-    Private Const DateTimeFormat As String = "yyyy-MM-dd HH:mm:ss"
+    Private Const DateTimeFormat As String = "HH:mm:ss"
 
     ''' <summary>
     ''' The mail password as it is stored: the program's own text encoding (clsEncode_Decode), which

@@ -94,6 +94,10 @@ Public Class AlertsLabelsTests
             again.Show()
             Assert.Equal("SECRET42", Ctl(Of DevExpress.XtraEditors.TextEdit)(again, "txtPwd").Text)
             Assert.Equal("Stock alerts", Ctl(Of DevExpress.XtraEditors.TextEdit)(again, "txtEmailSubject").Text)
+            ' Saved again as shown, the scan time the time box took back keeps its time of day (the
+            ' box holds a time with no date), which the alert service (004) reads.
+            Assert.Single(Answering(Sub() Ctl(Of Button)(again, "cmdSave").PerformClick()))
+            Assert.Equal(New TimeSpan(8, 30, 0), CDate(Rows(server, "SELECT dtmScanTime FROM tbleStockAlertOption").Rows(0)(0)).TimeOfDay)
             Answering(Sub() Ctl(Of Button)(again, "cmdSendTestMail").PerformClick(), "buyer@example.test")
             Dim mail = Assert.Single(smtp.Messages())
             Assert.Contains("buyer@example.test", mail)
