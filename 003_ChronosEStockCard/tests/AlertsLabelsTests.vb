@@ -344,8 +344,9 @@ Public Class AlertsLabelsTests
             Dim stock = CType(Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcStockInfo").MainView, DevExpress.XtraGrid.Views.Grid.GridView)
             Assert.Equal(1, stock.RowCount)
             Assert.Equal("SN1", stock.GetRowCellValue(0, "LabelCode"))
-            Answering(Sub() Ctl(Of Button)(frm, "cmdPrint").PerformClick())
+            Dim printed = Assert.Single(Answering(Sub() Ctl(Of Button)(frm, "cmdPrint").PerformClick()))
             Assert.True(CBool(stock.GetRowCellValue(0, "Select")))
+            Assert.EndsWith(": " & CStr(GetType(XtraFrmMain).Assembly.GetType("Chronos.EStockCard.My.Resources.Resources").GetProperty("Msg_TOOLS_PRINTER_NOT_FOUND", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing)), printed)
             ' What Print sends for the ticked row: the label assigned to the operation is found and
             ' laid out; the host has no printer installed.
             Dim info As New clsPrintLabelInfo With {.intCompanyID = 1, .strOperation = "ITEMREPRINT"}
