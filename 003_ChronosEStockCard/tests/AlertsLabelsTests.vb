@@ -94,6 +94,10 @@ Public Class AlertsLabelsTests
             again.Show()
             Assert.Equal("SECRET42", Ctl(Of DevExpress.XtraEditors.TextEdit)(again, "txtPwd").Text)
             Assert.Equal("Stock alerts", Ctl(Of DevExpress.XtraEditors.TextEdit)(again, "txtEmailSubject").Text)
+            ' Saved again as shown, the scan time the time box took back keeps its time of day (the
+            ' box holds a time with no date), which the alert service (004) reads.
+            Assert.Single(Answering(Sub() Ctl(Of Button)(again, "cmdSave").PerformClick()))
+            Assert.Equal(New TimeSpan(8, 30, 0), CDate(Rows(server, "SELECT dtmScanTime FROM tbleStockAlertOption").Rows(0)(0)).TimeOfDay)
             Answering(Sub() Ctl(Of Button)(again, "cmdSendTestMail").PerformClick(), "buyer@example.test")
             Dim mail = Assert.Single(smtp.Messages())
             Assert.Contains("buyer@example.test", mail)
@@ -340,8 +344,9 @@ Public Class AlertsLabelsTests
             Dim stock = CType(Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcStockInfo").MainView, DevExpress.XtraGrid.Views.Grid.GridView)
             Assert.Equal(1, stock.RowCount)
             Assert.Equal("SN1", stock.GetRowCellValue(0, "LabelCode"))
-            Answering(Sub() Ctl(Of Button)(frm, "cmdPrint").PerformClick())
+            Dim printed = Assert.Single(Answering(Sub() Ctl(Of Button)(frm, "cmdPrint").PerformClick()))
             Assert.True(CBool(stock.GetRowCellValue(0, "Select")))
+            Assert.EndsWith(": " & CStr(GetType(XtraFrmMain).Assembly.GetType("Chronos.EStockCard.My.Resources.Resources").GetProperty("Msg_TOOLS_PRINTER_NOT_FOUND", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing)), printed)
             ' What Print sends for the ticked row: the label assigned to the operation is found and
             ' laid out; the host has no printer installed.
             Dim info As New clsPrintLabelInfo With {.intCompanyID = 1, .strOperation = "ITEMREPRINT"}
