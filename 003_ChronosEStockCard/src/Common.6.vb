@@ -181,10 +181,10 @@ Partial Public Class Common
         ' set they ask for. RecordStatus is 0 for tblPaymentTerm rows and 2 for
         ' tblPaymentTermStatus rows.
         If OnlyVoidRecord = False Then
-            dataAdapter.SelectCommand.CommandText = "Select a.* FROM (Select PaymentTermID as ID, Code, DESC_1, DESC_2, 0 As RecordStatus FROM tblPaymentTerm) a ORDER BY a.RecordStatus, a.Code"
+            dataAdapter.SelectCommand.CommandText = "Select a.* FROM (Select PaymentTermID as ID, Code, DESC_1 AS [Desc], DESC_2, 0 As RecordStatus FROM tblPaymentTerm) a ORDER BY a.RecordStatus, a.Code"
             dataAdapter.Fill(result, "PaymentTerm")
         Else
-            dataAdapter.SelectCommand.CommandText = "Select a.* FROM (Select PaymentTermID as ID, Code, DESC_1, DESC_2, 2 AS RecordStatus FROM tblPaymentTermStatus) a ORDER BY a.RecordStatus, a.Code "
+            dataAdapter.SelectCommand.CommandText = "Select a.* FROM (Select PaymentTermID as ID, Code, DESC_1 AS [Desc], DESC_2, 2 AS RecordStatus FROM tblPaymentTermStatus) a ORDER BY a.RecordStatus, a.Code "
             dataAdapter.Fill(result, "PaymentTerm")
         End If
         dataAdapter.Dispose()

@@ -161,10 +161,8 @@ Partial Public Class XtraFrmGeneralEditor
                 ElseIf strMode = "Edit" Or strMode = "View" Then
 
                     If Not drCurrent Is Nothing Then
-                        ' The key must match the column name in drCurrent exactly. Each record
-                        ' type uses its own spelling, such as "PaymentTerm Id" here and "Pack ID"
-                        ' for packing.
-                        objPaymentTermTbl.intPaymentTermID = CInt(drCurrent("PaymentTerm Id"))
+                        ' The key is the list's ID column (LookupPaymentTermByStatus names it so).
+                        objPaymentTermTbl.intPaymentTermID = CInt(drCurrent("ID"))
                     End If
 
                     objPaymentTerm.AddModifiedRow(objPaymentTermTbl)

@@ -294,8 +294,9 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
-    ' J11: Modify in the unit and item-group lists opens the general editor on the focused entry (its code
-    ' locked); a new description is saved; Copy in the unit list saves the entry under a new code. The unit's save is told as saved; the item group's writes the
+    ' J11: Modify in the unit, payment-term and item-group lists opens the general editor on the focused entry (its code
+    ' locked); a new description is saved (the payment terms' list names the description Desc and the key ID, as
+    ' the editor reads them: it read DESC_1 and "PaymentTerm Id"); Copy in the unit list saves the entry under a new code. The unit's save is told as saved; the item group's writes the
     ' row and then stops: it drops a procedure SP_UP_item_group that nothing makes or calls (clsItemGroup.vb:277;
     ' no shape follows from it, and a copy in the schema would be gone after the first save).
     <Fact>
@@ -304,7 +305,9 @@ Public Class MasterDataJobsTests
             Dim main = LogIn(session)
             session.Execute("INSERT INTO tbUOM (strUOMCode, strDescription, intCompanyID) VALUES ('UNIT', 'Unit', @p0), ('PCS', 'Pieces', @p0)", Globals.g_CompanyID)
             session.Execute("INSERT INTO tblItemGroup (strCode, strDesc, intStatusID, intCompanyID) VALUES ('TOOLS', 'Tools', 1, @p0)", Globals.g_CompanyID)
+            session.Execute("INSERT INTO tbPaymentTerm (strCode, strDesc, intStatusID, intCompanyID) VALUES ('N30', 'Net 30', 1, @p0)", Globals.g_CompanyID)
             For Each screen In {New With {.Node = "String_FrmMain_tvRC_ndItem_nd14_Text", .Viewer = "frmUOMMaint", .Shown = "PCS|Pieces|False", .Sql = "SELECT strDescription FROM tbUOM WHERE strUOMCode = 'PCS'"},
+                                New With {.Node = "String_COM_Payment_Term_Text", .Viewer = "frmCtrlTerm", .Shown = "N30|Net 30|False", .Sql = "SELECT strDesc FROM tbPaymentTerm WHERE strCode = 'N30'"},
                                 New With {.Node = "String_FrmMain_tvRC_ndItem_nd09_Text", .Viewer = "frmItemGroupMint", .Shown = "TOOLS|Tools|False", .Sql = "SELECT strDesc FROM tblItemGroup WHERE strCode = 'TOOLS'"}}
                 main.CallSettingsScreen(screen.Node)
                 Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, screen.Viewer)
@@ -326,7 +329,7 @@ Public Class MasterDataJobsTests
                            End Sub, messages)
                 Assert.Equal(screen.Shown, shown)
                 Assert.True("Changed" = CStr(session.Scalar(screen.Sql)), String.Join(" | ", messages))
-                Assert.Contains(If(screen.Viewer = "frmUOMMaint", "Msg_COM_SAVE_OK", "SP_UP_item_group"), String.Join(" | ", messages))
+                Assert.Contains(If(screen.Viewer = "frmItemGroupMint", "SP_UP_item_group", "Msg_COM_SAVE_OK"), String.Join(" | ", messages))
             Next
             ' Copy in the unit list opens the editor on the focused unit (its code open to change); saved
             ' under a new code, it is a new unit with the description the list row holds (the list, in no
@@ -438,7 +441,7 @@ Public Class MasterDataJobsTests
     End Sub
 
     ' J11: Reuse on the void tab opens the general editor on the voided entry; its save (as an edit) brings
-    ' a voided packing back (status 1) and the list takes it off the void tab, matching the entry by its
+    ' a voided packing or payment term back (status 1) and the list takes it off the void tab, matching the entry by its
     ' code (Code). A reused unit is saved but stays void: clsUOM.Update writes no record status (Void adds
     ' 128 to it), and its custom fields go to table UOM, the migration's unit table (XtraFrmGeneralEditor.3.vb:327).
     <Fact>
@@ -447,11 +450,13 @@ Public Class MasterDataJobsTests
             Dim main = LogIn(session)
             session.Execute("INSERT INTO tbUOM (strUOMCode, strDescription, intCompanyID) VALUES ('UNIT', 'Unit', @p0), ('PCS', 'Pieces', @p0)", Globals.g_CompanyID)
             session.Execute("INSERT INTO Packing (PackCode, PackName, StatusID, CompanyID) VALUES ('BX', 'Box', 1, @p0)", Globals.g_CompanyID)
+            session.Execute("INSERT INTO tbPaymentTerm (strCode, strDesc, intStatusID, intCompanyID) VALUES ('N30', 'Net 30', 1, @p0)", Globals.g_CompanyID)
             session.Execute("INSERT INTO Privileges (Code, Name) VALUES ('UOM', 'UOM')")
             session.Execute("INSERT INTO VerifyGroupForUser (UserID, CompanyID, GroupName, Code) VALUES (@p0, @p1, 'Administrator', 'UOM')", Globals.g_CurrentUser.UserID, Globals.g_CompanyID)
             Globals.g_CurrentUser.ReadPrivileges(Globals.g_CompanyID)
             For Each list In {New With {.Open = CType(Sub() Click(main, "nvPacking"), Action), .Viewer = "ucDoor", .Code = "BX", .Sql = "SELECT StatusID FROM Packing", .Left = 0},
-                              New With {.Open = CType(Sub() main.CallSettingsScreen("String_FrmMain_tvRC_ndItem_nd14_Text"), Action), .Viewer = "frmUOMMaint", .Code = "PCS", .Sql = "SELECT CAST(Void AS int) FROM tbUOM WHERE strUOMCode = 'PCS'", .Left = 1}}
+                              New With {.Open = CType(Sub() main.CallSettingsScreen("String_FrmMain_tvRC_ndItem_nd14_Text"), Action), .Viewer = "frmUOMMaint", .Code = "PCS", .Sql = "SELECT CAST(Void AS int) FROM tbUOM WHERE strUOMCode = 'PCS'", .Left = 1},
+                              New With {.Open = CType(Sub() main.CallSettingsScreen("String_COM_Payment_Term_Text"), Action), .Viewer = "frmCtrlTerm", .Code = "N30", .Sql = "SELECT intStatusID FROM tbPaymentTerm", .Left = 0}}
                 list.Open.Invoke()
                 Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, list.Viewer)
                 Dim messages As New List(Of String)
@@ -472,6 +477,9 @@ Public Class MasterDataJobsTests
                            End Sub, messages)
                 Assert.Contains("Msg_COM_SAVE_OK", messages)
                 Assert.Equal({list.Code, "1"}, {shown, CStr(session.Scalar(list.Sql))})
+                ' The payment term leaves the void tab when its list is read again (the editor's save reloads the
+                ' list of a shown main window; none is shown here).
+                If list.Viewer = "frmCtrlTerm" Then list.Open.Invoke()
                 Assert.Equal(list.Left, CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlVoidItem").DataSource, DataView).Count)
             Next
         End Using
