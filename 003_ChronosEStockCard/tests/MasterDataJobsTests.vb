@@ -175,12 +175,15 @@ Public Class MasterDataJobsTests
     End Sub
 
     ' Copy opens the editor filled from the focused customer; under the same code it is refused, under
-    ' a new code it is saved as a new customer and listed beside the first.
+    ' a new code it is saved as a new customer and listed beside the first, with the first's item sell
+    ' price (its customer is read from CustomerInfo, where the save writes the new customer; it read the
+    ' migration's table Customer and the price was kept with no customer).
     <Fact>
     Public Sub CopiedCustomerIsSavedUnderItsNewCode()
         Using session = ProgramSession.Start()
             Dim main = LogIn(session)
             session.Execute("INSERT INTO CustomerInfo (strCustCode, strCustName, strCustCurr, intCompanyID, intStatusID) VALUES ('C001', 'First', 'MYR', @p0, 1)", Globals.g_CompanyID)
+            session.Execute("INSERT INTO CustomerItemInfo (intItemID, LocalItemPrice, intCompanyID, intCustID, ItemUOM) VALUES (7, 12.5, @p0, 1, '1')", Globals.g_CompanyID)
             Click(main, "nvCustomer")
             Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, "ucCOG")
             Dim messages As New List(Of String)
@@ -199,6 +202,7 @@ Public Class MasterDataJobsTests
             Assert.True(stayedOpen)
             Assert.True(messages.Contains("Msg_COM_SAVE_OK"), String.Join(" | ", messages))
             Assert.Equal("First", CStr(session.Scalar("SELECT strCustName FROM CustomerInfo WHERE strCustCode = 'C002'")))
+            Assert.Equal("7|12.5|1", CStr(session.Scalar("SELECT CAST(intItemID AS nvarchar(9)) + '|' + CAST(LocalItemPrice AS nvarchar(9)) + '|' + ItemUOM FROM CustomerItemInfo WHERE intCustID = (SELECT intCustID FROM CustomerInfo WHERE strCustCode = 'C002')")))
             Dim list = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView)
             Assert.Equal({"C001", "C002"}, list.Cast(Of DataRowView).Select(Function(r) CStr(r("customer_code"))).ToArray())
         End Using
