@@ -62,7 +62,8 @@ Public Class MasterDataEditorsTests
     End Sub
 
     ' J09: the suppliers' link of the navigation bar opens the supplier list; New opens the supplier
-    ' editor, which saves the supplier (clsSupplier) into Chronos_Supplier.
+    ' editor, which refuses a code the company has (any case) and saves the supplier (clsSupplier) into
+    ' Chronos_Supplier with its payment term, contact, phone and custom fields.
     <Fact>
     Public Sub SupplierIsAddedInTheEditor()
         Using session = ProgramSession.Start()
@@ -71,17 +72,29 @@ Public Class MasterDataEditorsTests
             session.Execute("INSERT INTO Privileges (Code, Name) VALUES ('Supplier', 'Supplier')")
             session.Execute("INSERT INTO VerifyGroupForUser (UserID, CompanyID, GroupName, Code) VALUES (@p0, @p1, 'Administrator', 'Supplier')", Globals.g_CurrentUser.UserID, Globals.g_CompanyID)
             Globals.g_CurrentUser.ReadPrivileges(Globals.g_CompanyID)
+            session.Execute("INSERT INTO tbPaymentTerm (strCode, strDesc, intStatusID, intCompanyID) VALUES ('N30', 'Net 30', 1, @p0)", Globals.g_CompanyID)
+            session.Execute("INSERT INTO Chronos_Supplier (strSuppCode, strSuppName, intCompanyID, intStatusID) VALUES ('S000', 'Old', @p0, 1)", Globals.g_CompanyID)
+            Dim refused As Boolean
             Dim messages As New List(Of String)
             Dim navItem = Member(Of DevExpress.XtraNavBar.NavBarItem)(main, "nvSupplier")
             Dim link = If(navItem.Links.FirstOrDefault(), New DevExpress.XtraNavBar.NavBarItemLink(navItem))
             LoadList(AddressOf link.PerformClick, messages)
             Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, "ucTransactionSummary")
             AddInEditor(Of XtraFrmSupplier)(viewer, Sub(editor)
-                                                        Member(Of Control)(editor, "txtSuppCode").Text = "S001"
+                                                        Member(Of Control)(editor, "txtSuppCode").Text = "s000"
                                                         Member(Of Control)(editor, "txtSuppName").Text = "First Supplier"
                                                         Member(Of DevExpress.XtraEditors.BaseEdit)(editor, "LookUpCurrency").EditValue = "MYR"
+                                                        Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdSave").PerformClick()
+                                                        refused = editor.Visible AndAlso 1 = CInt(session.Scalar("SELECT COUNT(*) FROM Chronos_Supplier"))
+                                                        Member(Of Control)(editor, "txtSuppCode").Text = "S001"
+                                                        Member(Of DevExpress.XtraEditors.BaseEdit)(editor, "LookUpPaymentTerm").EditValue = "N30"
+                                                        Member(Of Control)(editor, "txtContactPerson").Text = "Ali"
+                                                        Member(Of Control)(editor, "txtPhoneStart").Text = "04"
+                                                        Member(Of Control)(editor, "txtPhoneNo").Text = "1234567"
+                                                        Member(Of Control)(editor, "reserve_col1").Text = "Gold"
                                                     End Sub, messages)
-            Assert.True("First Supplier|MYR" = CStr(session.Scalar("SELECT strSuppName + '|' + strSuppCurr FROM Chronos_Supplier WHERE strSuppCode = 'S001'")), String.Join(" | ", messages))
+            Assert.True(refused, String.Join(" | ", messages))
+            Assert.True("First Supplier|MYR|N30|Ali|04-1234567|Gold" = CStr(session.Scalar("SELECT strSuppName + '|' + strSuppCurr + '|' + strPaymentTerm + '|' + strContactPerson + '|' + strPhoneNo + '|' + StrReserveCol1 FROM Chronos_Supplier WHERE strSuppCode = 'S001'")), String.Join(" | ", messages))
         End Using
     End Sub
 
