@@ -99,7 +99,7 @@ Partial Public Class XtraFrmGeneralEditor
         Next
     End Sub
 
-    ''' <summary>-1 when the code is already in the list (on another entry), else 0.</summary>
+    ''' <summary>-1 when the code is already in the list (on another entry than the one edited), else 0.</summary>
     Private Function CheckIfDuplicateCode() As Integer
         If OriginalDs Is Nothing OrElse OriginalDs.Tables.Count = 0 Then Return 0
         Dim table As DataTable = OriginalDs.Tables(0)
@@ -109,7 +109,7 @@ Partial Public Class XtraFrmGeneralEditor
         Next
         If codeColumn Is Nothing Then Return 0
         For Each row As DataRow In table.Rows
-            If row.RowState = DataRowState.Deleted OrElse row Is WDrpjk5fo3 Then Continue For
+            If row.RowState = DataRowState.Deleted OrElse (row Is WDrpjk5fo3 AndAlso strMode = "Edit") Then Continue For
             If String.Equals(Convert.ToString(row(codeColumn)).Trim, txtCode.Text.Trim, StringComparison.OrdinalIgnoreCase) Then Return -1
         Next
         Return 0

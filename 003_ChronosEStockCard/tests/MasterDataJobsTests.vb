@@ -300,7 +300,8 @@ Public Class MasterDataJobsTests
 
     ' J11: Modify in the unit, payment-term and item-group lists opens the general editor on the focused entry (its code
     ' locked); a new description is saved (the payment terms' list names the description Desc and the key ID, as
-    ' the editor reads them: it read DESC_1 and "PaymentTerm Id"); Copy in the unit list saves the entry under a new code. The unit's save is told as saved; the item group's writes the
+    ' the editor reads them: it read DESC_1 and "PaymentTerm Id"); Copy in the unit list refuses the copied entry's own
+    ' code (the code check skipped the copied row as if it were the entry edited) and saves the entry under a new code. The unit's save is told as saved; the item group's writes the
     ' row and then stops: it drops a procedure SP_UP_item_group that nothing makes or calls (clsItemGroup.vb:277;
     ' no shape follows from it, and a copy in the schema would be gone after the first save).
     <Fact>
@@ -346,11 +347,13 @@ Public Class MasterDataJobsTests
                            If Not TypeOf frm Is XtraFrmGeneralEditor Then Exit Sub
                            Dim code = Member(Of Control)(frm, "txtCode")
                            copied.Add(code.Text & "|" & code.Enabled.ToString())
+                           Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdSave").PerformClick()
+                           copied.Add("open " & frm.Visible.ToString())
                            code.Text = "BOX"
                            Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdSave").PerformClick()
                            If frm.Visible Then frm.Close()
                        End Sub, copied)
-            Assert.Equal({"XtraFrmGeneralEditor", "PCS|True", "Msg_COM_SAVE_OK"}, copied.Take(3).ToArray())
+            Assert.Equal({"XtraFrmGeneralEditor", "PCS|True", "open True", "Msg_COM_SAVE_OK"}, copied.Take(4).ToArray())
             Assert.Equal("Pieces|3", CStr(session.Scalar("SELECT strDescription + '|' + CAST((SELECT COUNT(*) FROM tbUOM) AS nvarchar(9)) FROM tbUOM WHERE strUOMCode = 'BOX'")))
         End Using
     End Sub
