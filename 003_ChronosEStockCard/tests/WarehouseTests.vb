@@ -317,6 +317,9 @@ Public Class WarehouseTests
             Assert.Equal({"Msg_Title_WAR"}, Said.ToArray)
             Assert.Equal(0, CInt(s.Scalar("SELECT COUNT(*) FROM StockReserveHeader")))
             gv.SetRowCellValue(0, "ReservedQtyB", 2)
+            Said.Clear()
+            Press(frm, "cmdPrintLbl") ' its label reads RESERVE, cHECKitemcode, ItemSegmentColumn1-11..., which no grid column is (XtraFrmStkReserve.6.vb:217-233): no label, no printer check
+            Assert.Empty(Said)
             PickCustomerC1(s, frm) ' the customer filter's pick, shown in the box, is the reservation's customer
             Said.Clear()
             Press(frm, "cmdReserve")
@@ -434,6 +437,12 @@ Public Class WarehouseTests
             frm.GetType.GetField("m_AdvanceSearchCriteria", Any).SetValue(frm, criteria)
             Part(Of Object)(frm, "ItemLookupEdit").EditValue = "BOLT"
             Assert.Equal("BOLT", criteria.m_strDisplayItemCodeFilter.ToString)
+            ' Add Info stops at once: the screen's extra-field set is created by nothing
+            ' (XtraFrmRetrieve.2.vb:33) and is read as filter rows (TYPE_ID/FILTER_CODE) where the
+            ' dialog reads field rows (table AIN); after the dialog it is filtered on "FILTER_CODE = "
+            ' with its value stripped (:61).
+            Dim addInfo = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Press(frm, "cmdAddInfo"))
+            Assert.IsType(Of NullReferenceException)(addInfo.InnerException)
         End Using
     End Sub
 
@@ -617,8 +626,8 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' The rows the opening-inventory workbook hands on (clsIN.GetInventoryDsFromExcel reads the
-    ' sheet through OleDb, which Mono lacks): a table named IN with the sheet's columns.
+    ' The rows the import takes: a table named IN with the sheet's columns (the workbook read,
+    ' clsIN.GetInventoryDsFromExcel, goes through OleDb, which Mono lacks).
     Private Shared Function Sheet(ParamArray columns() As String) As DataSet
         Dim ds As New DataSet
         ds.Tables.Add("IN")
@@ -668,11 +677,18 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' A sheet without the four columns is refused before anything is read.
+    ' A sheet without the four columns is refused before anything is read, and so is what the
+    ' workbook read hands on from the Import Inventory node: table Data with Code, Name, OpenStock
+    ' and Note (clsIN.vb:104-109, another template: no location, no unit) where the import takes
+    ' table IN (clsIN.2.vb:27), so the node only shows its import error.
     <Fact>
     Public Sub ImportRefusesSheetWithoutQuantityColumn()
         Dim msg As String = String.Empty
         Assert.Equal(-5, New clsIN().ImportInventoryUsingExcelFile(Nothing, Sheet("LocationCode", "ItemCode", "ItemUOM"), msg))
+        Dim read As New DataSet
+        read.Tables.Add("Data").Columns.AddRange({New DataColumn("Code"), New DataColumn("Name"), New DataColumn("OpenStock", GetType(Double)), New DataColumn("Note")})
+        read.Tables("Data").Rows.Add("BOLT", "Bolt", 5, "")
+        Assert.Equal(-3, New clsIN().ImportInventoryUsingExcelFile(Nothing, read, msg))
     End Sub
 
 End Class
