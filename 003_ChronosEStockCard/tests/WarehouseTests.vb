@@ -108,8 +108,10 @@ Public Class WarehouseTests
     End Sub
 
     ' J24's OUT half (clsOUT.InsertOUTTransaction, shared with J20/J22 and goods return): the saved
-    ' transfer's before row is posted out of A1: the serial's stock and the item's balance go down
-    ' and the OUT ledger row (SrMovementHistory) is written.
+    ' transfer's before row is posted out of A1: the serial's stock and the item's balance go down,
+    ' the OUT ledger row (SrMovementHistory) is written and the OUT screen lists what is left. (The
+    ' reserve lists table Stock, clsStockReserve.vb:60, which no posting writes: not a view of
+    ' StockTable, as it keeps its own reserved quantity and columns.)
     <Fact>
     Public Sub TransferOutHalfPostsTheStockOut()
         Using s = ProgramSession.Start()
@@ -127,6 +129,13 @@ Public Class WarehouseTests
             Assert.Equal(3, CInt(s.Scalar("SELECT BalanceQty FROM LocationBalQtyLimit WHERE LocationCode = 'A1'")))
             Assert.Equal("10 0", CStr(s.Scalar("SELECT CAST(Capacity AS nvarchar) + ' ' + CAST(Status AS nvarchar) FROM WarehouseStockLimit")))
             Assert.Equal("STO 2 A1", CStr(s.Scalar("SELECT LastTxnStockType + ' ' + CAST(Qty AS nvarchar) + ' ' + LocationCode FROM SrMovementHistory WHERE SerialNo = 'S1'")))
+            transfer.DBSetting.CloseDB()
+            SeedItem(s)
+            Press(OperationMenu(), "cmdOUT")
+            Part(Of Object)(Globals.g_MainForm.frmOUTScreen, "ItemLookupEdit").EditValue = "BOLT"
+            Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Press(Globals.g_MainForm.frmOUTScreen, "cmdSearch")) ' the grid's StockQty, as in the plain search
+            Dim grid = Part(Of DevExpress.XtraGrid.Views.Grid.GridView)(Globals.g_MainForm.frmOUTScreen, "GridViewStockResult")
+            Assert.Equal("S1 A1 3", grid.GetRowCellValue(0, "SerialNo").ToString & " " & grid.GetRowCellValue(0, "LocationCode").ToString & " " & grid.GetRowCellValue(0, "ItemBalQty").ToString)
         End Using
     End Sub
 
