@@ -327,7 +327,7 @@ Public Class WarehouseTests
             Assert.Equal(0, CInt(s.Scalar("SELECT COUNT(*) FROM StockReserveHeader")))
             gv.SetRowCellValue(0, "ReservedQtyB", 2)
             Said.Clear()
-            Press(frm, "cmdPrintLbl") ' its label reads RESERVE, cHECKitemcode, ItemSegmentColumn1-11..., which no grid column is (XtraFrmStkReserve.6.vb:217-233): no label, no printer check
+            Press(frm, "cmdPrintLbl") ' its label reads RESERVE, cHECKitemcode, ItemSegmentColumn1-11..., which no grid column is (XtraFrmStkReserve.6.vb:217-234): no label, no printer check
             Assert.Empty(Said)
             PickCustomerC1(s, frm) ' the customer filter's pick, shown in the box, is the reservation's customer
             Said.Clear()
@@ -449,7 +449,7 @@ Public Class WarehouseTests
             ' Add Info stops at once: the screen's extra-field set is created by nothing
             ' (XtraFrmRetrieve.2.vb:33) and is read as filter rows (TYPE_ID/FILTER_CODE) where the
             ' dialog reads field rows (table AIN); after the dialog it is filtered on "FILTER_CODE = "
-            ' with its value stripped (:61).
+            ' with its value stripped (:64).
             Dim addInfo = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Press(frm, "cmdAddInfo"))
             Assert.IsType(Of NullReferenceException)(addInfo.InnerException)
         End Using
