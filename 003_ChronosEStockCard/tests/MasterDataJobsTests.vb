@@ -253,6 +253,13 @@ Public Class MasterDataJobsTests
                 Dim list = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView)
                 Assert.Equal(screen.Code, CStr(list(0)(1)))
             Next
+            ' Void in the category list hands the focused category's key (item_category_id, clsItemCategory's name
+            ' for it) to clsItemCategory.Void, whose statement is blank around the id in the first commit (clsItemCategory.vb:279):
+            ' the server is sent the bare id.
+            Dim categories = Member(Of XtraUserCtrlGeneralViewer)(main, "frmCtrgMaintenance")
+            Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(categories, "GridViewData").FocusedRowHandle = 0
+            Dim blank = Assert.Throws(Of SqlClient.SqlException)(Sub() WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(categories, "cmdVoid").PerformClick(), Sub(f) f.Close(), New List(Of String)))
+            Assert.StartsWith("Incorrect syntax near '1'", blank.Message)
             Assert.Equal("PCS", CStr(Common.LookupUOM(session.Db, Globals.g_CompanyID, "pcs", True)("UOM_code")))
             ' The group boxes list the active groups only.
             Assert.Equal({"TOOLS"}, Common.LookupItemGroup(session.Db, Globals.g_CompanyID, False).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("item_group_code"))).ToArray())

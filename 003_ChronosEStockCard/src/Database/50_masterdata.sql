@@ -389,10 +389,10 @@ GO
 
 -- Item categories: the v3 table of 40_migration.sql under the names the category list and look-ups
 -- (Common.LookupItemCategory, GlobalVariable.tbItemCategory), the item screen's category box and the
--- item search read.
+-- item search read; the list's Void reads the key under clsItemCategory's name (item_category_id).
 CREATE VIEW tblItemCategory AS
 SELECT id, code, company_id, code AS item_category_code, id AS xCatID, code AS xCode, code AS xCatName,
-    code AS Name
+    code AS Name, id AS item_category_id
 FROM item_category;
 GO
 
