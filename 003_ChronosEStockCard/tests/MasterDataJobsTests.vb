@@ -366,7 +366,8 @@ Public Class MasterDataJobsTests
     End Sub
 
     ' J11: the packings' navigation link lists the packings clsPacking writes (Packing, read as tblPacking);
-    ' New in the list adds one in the general editor, Modify changes its name.
+    ' New in the list adds one in the general editor with a custom field, Modify changes its name and keeps
+    ' the field (the list carries the custom fields the editor loads and its save writes back).
     <Fact>
     Public Sub PackingIsAddedAndModifiedInTheGeneralEditor()
         Using session = ProgramSession.Start()
@@ -379,7 +380,7 @@ Public Class MasterDataJobsTests
                 WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, press.Button).PerformClick(),
                            Sub(frm)
                                If Not TypeOf frm Is XtraFrmGeneralEditor Then Exit Sub
-                               If press.Button = "cmdNew" Then Member(Of Control)(frm, "txtCode").Text = "BX10"
+                               If press.Button = "cmdNew" Then Member(Of Control)(frm, "txtCode").Text = "BX10" : Member(Of Control)(frm, "reserve_col1").Text = "Gold"
                                Member(Of Control)(frm, "txtDesc").Text = press.Name
                                Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdSave").PerformClick()
                                If frm.Visible Then frm.Close()
@@ -389,6 +390,7 @@ Public Class MasterDataJobsTests
                 Assert.True({"BX10 " & press.Name}.SequenceEqual(list.Cast(Of DataRowView).Select(Function(r) r("PackCode").ToString() & " " & r("PackName").ToString())), String.Join(" | ", messages))
             Next
             Assert.Equal(2, messages.Where(Function(m) m = "Msg_COM_SAVE_OK").Count())
+            Assert.Equal("Gold", CStr(session.Scalar("SELECT ReserveCol1 FROM Packing")))
         End Using
     End Sub
 

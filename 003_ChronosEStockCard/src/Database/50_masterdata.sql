@@ -397,10 +397,12 @@ FROM item_category;
 GO
 
 -- The packings as the packing list and the packing boxes read them (Common.LookupPacking,
--- LookupPackingByStatus; the general editor's Code, Desc and Pack ID): the rows clsPacking writes.
+-- LookupPackingByStatus; the general editor's Code, Desc, Pack ID and custom fields): the rows clsPacking writes.
 CREATE VIEW tblPacking AS
 SELECT PackID, PackCode, PackName, StatusID, CompanyID AS COMPANYID, PackCode AS PACKINGCODE, PackName AS PackingDesc,
-    PackCode AS Code, PackName AS [Desc], PackID AS [Pack ID]
+    PackCode AS Code, PackName AS [Desc], PackID AS [Pack ID],
+    ReserveCol1, ReserveCol2, ReserveCol3, ReserveCol4, ReserveCol5, ReserveCol6, ReserveCol7, ReserveCol8,
+    ReserveCol9, ReserveCol10, ReserveCol11, ReserveCol12, ReserveCol13, ReserveCol14, ReserveCol15
 FROM Packing;
 GO
 
