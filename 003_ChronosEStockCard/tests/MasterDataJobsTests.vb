@@ -253,6 +253,13 @@ Public Class MasterDataJobsTests
                 Dim list = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView)
                 Assert.Equal(screen.Code, CStr(list(0)(1)))
             Next
+            ' Void in the category list hands the focused category's key (item_category_id, clsItemCategory's name
+            ' for it) to clsItemCategory.Void, whose statement is blank around the id in the first commit (clsItemCategory.vb:279):
+            ' the server is sent the bare id.
+            Dim categories = Member(Of XtraUserCtrlGeneralViewer)(main, "frmCtrgMaintenance")
+            Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(categories, "GridViewData").FocusedRowHandle = 0
+            Dim blank = Assert.Throws(Of SqlClient.SqlException)(Sub() WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(categories, "cmdVoid").PerformClick(), Sub(f) f.Close(), New List(Of String)))
+            Assert.StartsWith("Incorrect syntax near '1'", blank.Message)
             Assert.Equal("PCS", CStr(Common.LookupUOM(session.Db, Globals.g_CompanyID, "pcs", True)("UOM_code")))
             ' The group boxes list the active groups only.
             Assert.Equal({"TOOLS"}, Common.LookupItemGroup(session.Db, Globals.g_CompanyID, False).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("item_group_code"))).ToArray())
@@ -359,7 +366,8 @@ Public Class MasterDataJobsTests
     End Sub
 
     ' J11: the packings' navigation link lists the packings clsPacking writes (Packing, read as tblPacking);
-    ' New in the list adds one in the general editor, Modify changes its name.
+    ' New in the list adds one in the general editor with a custom field, Modify changes its name and keeps
+    ' the field (the list carries the custom fields the editor loads and its save writes back).
     <Fact>
     Public Sub PackingIsAddedAndModifiedInTheGeneralEditor()
         Using session = ProgramSession.Start()
@@ -372,7 +380,7 @@ Public Class MasterDataJobsTests
                 WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, press.Button).PerformClick(),
                            Sub(frm)
                                If Not TypeOf frm Is XtraFrmGeneralEditor Then Exit Sub
-                               If press.Button = "cmdNew" Then Member(Of Control)(frm, "txtCode").Text = "BX10"
+                               If press.Button = "cmdNew" Then Member(Of Control)(frm, "txtCode").Text = "BX10" : Member(Of Control)(frm, "reserve_col1").Text = "Gold"
                                Member(Of Control)(frm, "txtDesc").Text = press.Name
                                Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdSave").PerformClick()
                                If frm.Visible Then frm.Close()
@@ -382,6 +390,7 @@ Public Class MasterDataJobsTests
                 Assert.True({"BX10 " & press.Name}.SequenceEqual(list.Cast(Of DataRowView).Select(Function(r) r("PackCode").ToString() & " " & r("PackName").ToString())), String.Join(" | ", messages))
             Next
             Assert.Equal(2, messages.Where(Function(m) m = "Msg_COM_SAVE_OK").Count())
+            Assert.Equal("Gold", CStr(session.Scalar("SELECT ReserveCol1 FROM Packing")))
         End Using
     End Sub
 
