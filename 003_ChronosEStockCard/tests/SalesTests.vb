@@ -846,8 +846,10 @@ Public Class SalesTests
     ' type its box lists (it compared "Invoice No.", which the box never holds, where the status fill
     ' and the list row compare CASHSALES), run when that type is chosen, and lists the saved sales in the list set (created by nothing)
     ' under the names the list row, Duplicate and the panel read (fld_CashNo/fld_TxnRevNo; the query
-    ' selected strTxnNo/intRevTxnNo); it stops hiding the revision column, which the panel's designer
-    ' columns lack (XtraFrmCashSalesOrder.10.vb:85).
+    ' selected strTxnNo/intRevTxnNo; the panel's revision column now carries fld_TxnRevNo, it carried
+    ' strRevisionNo, which the list has not). The listed row's load (the panel's row click, and
+    ' Duplicate's) then reads 32 fld_* header columns where the header query selects the revision
+    ' table's own str* columns (XtraFrmCashSalesOrder.9.vb:260, clsNewCashSalesOrder.vb:861).
     <Fact>
     Public Sub CashSaleStopsAtTheHiddenLastPriceQuery()
         Using s As New Session()
@@ -902,10 +904,13 @@ Public Class SalesTests
                 s.Exec("INSERT INTO IN_TXN_MASTERREV_CASHSALES (intCompanyID, intRevTxnNo, strTxnNo, strStatus, dtTxnDate) VALUES (" & s.Co & ", 5, 'CS-9', 'Draft', '2026-01-02')")
                 Dim searchBy = CType(screen.Controls.Find("cmbSearchBy", True).Single(), DevExpress.XtraEditors.ComboBoxEdit)
                 ' (choosing the search type runs the search)
-                Dim search = Assert.Throws(Of NullReferenceException)(Sub() searchBy.EditValue = searchBy.Properties.Items(0))
-                Assert.Contains("GetCashSalesDetails", search.StackTrace)
+                searchBy.EditValue = searchBy.Properties.Items(0)
                 Dim listed = CType(screen.GetType().GetField("m_dsCashSalesOrderMasterDetail", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataSet).Tables(0).Rows(0)
                 Assert.Equal({"CS-9", "5"}, {CStr(listed("fld_CashNo")), CStr(listed("fld_TxnRevNo"))})
+                Dim load = screen.GetType().GetMethod("GetTxnMasterRow", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Dim header = Assert.Throws(Of Reflection.TargetInvocationException)(Function() load.Invoke(screen, {listed, False})).InnerException
+                Assert.Contains("fld_CashNo", header.Message)
+                Assert.Contains("PopulateTxnMasterData", header.StackTrace)
             Finally
                 Dump(s)
             End Try
