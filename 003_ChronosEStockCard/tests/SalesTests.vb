@@ -849,7 +849,8 @@ Public Class SalesTests
     ' selected strTxnNo/intRevTxnNo; the panel's revision column now carries fld_TxnRevNo, it carried
     ' strRevisionNo, which the list has not). The listed row's load (the panel's row click, and
     ' Duplicate's) then reads 32 fld_* header columns where the header query selects the revision
-    ' table's own str* columns (XtraFrmCashSalesOrder.9.vb:260, clsNewCashSalesOrder.vb:861).
+    ' table's own str* columns (XtraFrmCashSalesOrder.9.vb:260, clsNewCashSalesOrder.vb:861). The
+    ' open sale's Void voids its revision.
     <Fact>
     Public Sub CashSaleStopsAtTheHiddenLastPriceQuery()
         Using s As New Session()
@@ -911,6 +912,13 @@ Public Class SalesTests
                 Dim header = Assert.Throws(Of Reflection.TargetInvocationException)(Function() load.Invoke(screen, {listed, False})).InnerException
                 Assert.Contains("fld_CashNo", header.Message)
                 Assert.Contains("PopulateTxnMasterData", header.StackTrace)
+                screen.GetType().GetField("m_strTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, "CS-9")
+                screen.GetType().GetField("m_iRevTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, 5)
+                Assert.Contains("fld_CashNo", Record.Exception(Sub() Click(screen.Controls.Find("cmdDup", True).Single())).InnerException.Message)
+                s.Messages.Clear()
+                Click(screen.Controls.Find("cmdVoid", True).Single())
+                Assert.Equal("Msg_COM_VOID_OKAY", s.Messages.Last()) ' (after its question)
+                Assert.Equal("Void", CStr(s.Rows("SELECT strStatus FROM IN_TXN_MASTERREV_CASHSALES WHERE strTxnNo = 'CS-9'").Rows(0)(0)))
             Finally
                 Dump(s)
             End Try
