@@ -850,7 +850,8 @@ Public Class SalesTests
     ' strRevisionNo, which the list has not). The listed row's load (the panel's row click, and
     ' Duplicate's) then reads 32 fld_* header columns where the header query selects the revision
     ' table's own str* columns (XtraFrmCashSalesOrder.9.vb:260, clsNewCashSalesOrder.vb:861). The
-    ' open sale's Void voids its revision.
+    ' open sale's Void voids its revision; an open one's Confirm confirms it, then adds it to the
+    ' list under hidden column names in a list set the Search never fills (XtraFrmCashSalesOrder.6.vb:37-44).
     <Fact>
     Public Sub CashSaleStopsAtTheHiddenLastPriceQuery()
         Using s As New Session()
@@ -919,6 +920,14 @@ Public Class SalesTests
                 Click(screen.Controls.Find("cmdVoid", True).Single())
                 Assert.Equal("Msg_COM_VOID_OKAY", s.Messages.Last()) ' (after its question)
                 Assert.Equal("Void", CStr(s.Rows("SELECT strStatus FROM IN_TXN_MASTERREV_CASHSALES WHERE strTxnNo = 'CS-9'").Rows(0)(0)))
+                s.Exec("INSERT INTO IN_TXN_MASTERREV_CASHSALES (intCompanyID, intRevTxnNo, strTxnNo, strStatus, dtTxnDate) VALUES (" & s.Co & ", 6, 'CS-10', 'O', '2026-01-02')")
+                screen.GetType().GetField("m_strTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, "CS-10")
+                screen.GetType().GetField("m_iRevTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, 6)
+                s.Messages.Clear()
+                Dim relist = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Click(screen.Controls.Find("cmdConfirm", True).Single())).InnerException
+                Assert.Equal({"Msg_COM_CONFIRM_OKAY"}, s.Messages)
+                Assert.Equal(InTxnStatus.Confirm, CStr(s.Rows("SELECT strStatus FROM IN_TXN_MASTERREV_CASHSALES WHERE strTxnNo = 'CS-10'").Rows(0)(0)))
+                Assert.Contains("UpdateBackTOLHSList", relist.StackTrace)
             Finally
                 Dump(s)
             End Try
