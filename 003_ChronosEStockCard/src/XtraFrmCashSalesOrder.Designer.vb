@@ -1284,7 +1284,7 @@ Partial Class XtraFrmCashSalesOrder
         Me.gcTxnDateTime.Visible = True
         Me.gcTxnDateTime.VisibleIndex = 2
         Me.gcRevTxnNo.Caption = "Rev"
-        Me.gcRevTxnNo.FieldName = "fld_TxnRevNo"
+        Me.gcRevTxnNo.FieldName = "strRevisionNo"
         Me.gcRevTxnNo.Name = "gcRevTxnNo"
         Me.gcRevTxnNo.Visible = True
         Me.gcRevTxnNo.VisibleIndex = 3

@@ -846,10 +846,11 @@ Public Class SalesTests
     ' type its box lists (it compared "Invoice No.", which the box never holds, where the status fill
     ' and the list row compare CASHSALES), run when that type is chosen, and lists the saved sales in the list set (created by nothing)
     ' under the names the list row, Duplicate and the panel read (fld_CashNo/fld_TxnRevNo; the query
-    ' selected strTxnNo/intRevTxnNo; the panel's revision column now carries fld_TxnRevNo, it carried
-    ' strRevisionNo, which the list has not). The listed row's load (the panel's row click, and
-    ' Duplicate's) then reads 32 fld_* header columns where the header query selects the revision
-    ' table's own str* columns (XtraFrmCashSalesOrder.9.vb:260, clsNewCashSalesOrder.vb:861). The
+    ' selected strTxnNo/intRevTxnNo); it stops hiding the revision column, which the panel's designer
+    ' columns lack (XtraFrmCashSalesOrder.10.vb:85: its one revision column is the load's "Rev",
+    ' strRevisionNo). The listed row's load (the panel's row click, and Duplicate's) reads 32 fld_*
+    ' header columns where the header query selects the revision table's own str* columns
+    ' (XtraFrmCashSalesOrder.9.vb:260, clsNewCashSalesOrder.vb:861). The
     ' open sale's Void voids its revision; an open one's Confirm confirms it, then adds it to the
     ' list under hidden column names in a list set the Search never fills (XtraFrmCashSalesOrder.6.vb:37-44).
     <Fact>
@@ -906,7 +907,8 @@ Public Class SalesTests
                 s.Exec("INSERT INTO IN_TXN_MASTERREV_CASHSALES (intCompanyID, intRevTxnNo, strTxnNo, strStatus, dtTxnDate) VALUES (" & s.Co & ", 5, 'CS-9', 'Draft', '2026-01-02')")
                 Dim searchBy = CType(screen.Controls.Find("cmbSearchBy", True).Single(), DevExpress.XtraEditors.ComboBoxEdit)
                 ' (choosing the search type runs the search)
-                searchBy.EditValue = searchBy.Properties.Items(0)
+                Dim search = Assert.Throws(Of NullReferenceException)(Sub() searchBy.EditValue = searchBy.Properties.Items(0))
+                Assert.Contains("GetCashSalesDetails", search.StackTrace)
                 Dim listed = CType(screen.GetType().GetField("m_dsCashSalesOrderMasterDetail", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataSet).Tables(0).Rows(0)
                 Assert.Equal({"CS-9", "5"}, {CStr(listed("fld_CashNo")), CStr(listed("fld_TxnRevNo"))})
                 Dim load = screen.GetType().GetMethod("GetTxnMasterRow", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
