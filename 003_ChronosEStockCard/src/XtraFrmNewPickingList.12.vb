@@ -14,7 +14,7 @@ Partial Public Class XtraFrmNewPickingList
 #Region "Declarations"
     Private dsCust As DataSet
     Private ds As DataSet
-    Private mConvertToInfo As SalesModuleConvertToInfo
+    Private mConvertToInfo As New SalesModuleConvertToInfo
     Private mListOfUDF As ArrayList
 
 #End Region

@@ -12,7 +12,12 @@ Partial Public Class XtraFrmNewPickingList
 
 #Region "Global Variable"
     Dim m_tmpAttachment As DataTable
-    Dim m_tmpConvertToInfo As SalesModuleConvertToInfo
+    ''' <summary>The conversion PopulateConvertToInfo fills (mConvertToInfo), as the Convert To menu hands it on.</summary>
+    Private ReadOnly Property m_tmpConvertToInfo As SalesModuleConvertToInfo
+        Get
+            Return mConvertToInfo
+        End Get
+    End Property
 #End Region
 
 #Region "Protected Function"

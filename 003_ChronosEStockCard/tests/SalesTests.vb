@@ -1003,6 +1003,13 @@ Public Class SalesTests
                 picks.GetType().GetField("mlRevTxnNo", flags).SetValue(picks, 9)
                 Click(picks.Controls.Find("cmdPrint", True).Single())
                 Assert.Equal({"9", "PL"}, {printing.RevNo, printing.Type})
+                ' Its Convert To hands the conversion the confirm (and the load) fill (PopulateConvertToInfo's
+                ' mConvertToInfo; the menu read a copy, m_tmpConvertToInfo, and both were created by nothing).
+                CType(picks.Controls.Find("txtTxnNo", True).Single(), Control).Text = "PL-9"
+                picks.GetType().GetMethod("PopulateConvertToInfo", flags).Invoke(picks, Nothing)
+                picks.GetType().GetMethod("mnuPickingConvertTo_Click", flags).Invoke(picks, {New ToolStripMenuItem With {.Tag = "SHIPPING"}, EventArgs.Empty})
+                Dim handed = s.Main.CtrlFrmSalesShipping.FromConvertToInfo
+                Assert.Equal({"PL-9", "9", "SHIPPING"}, {handed.FromTxnNo, CStr(handed.FromRevNo), handed.ToType})
                 ' Its list's Search runs the search chosen (the list's search types carried other names than
                 ' the search and the list row compare): the picking search reads PICKING and CUSTOMER_ADDR,
                 ' another design than the picking tables (clsNewSalesPicking.5.vb:181-250), and stops.
