@@ -847,7 +847,12 @@ Public Class SalesTests
     ' and the list row compare CASHSALES), run when that type is chosen, and lists the saved sales in the list set (created by nothing)
     ' under the names the list row, Duplicate and the panel read (fld_CashNo/fld_TxnRevNo; the query
     ' selected strTxnNo/intRevTxnNo); it stops hiding the revision column, which the panel's designer
-    ' columns lack (XtraFrmCashSalesOrder.10.vb:85).
+    ' columns lack (XtraFrmCashSalesOrder.10.vb:85: its one revision column is the load's "Rev",
+    ' strRevisionNo). The listed row's load (the panel's row click, and Duplicate's) reads 32 fld_*
+    ' header columns where the header query selects the revision table's own str* columns
+    ' (XtraFrmCashSalesOrder.9.vb:260, clsNewCashSalesOrder.vb:861). The
+    ' open sale's Void voids its revision; an open one's Confirm confirms it, then adds it to the
+    ' list under hidden column names in a list set the Search never fills (XtraFrmCashSalesOrder.6.vb:37-44).
     <Fact>
     Public Sub CashSaleStopsAtTheHiddenLastPriceQuery()
         Using s As New Session()
@@ -906,6 +911,25 @@ Public Class SalesTests
                 Assert.Contains("GetCashSalesDetails", search.StackTrace)
                 Dim listed = CType(screen.GetType().GetField("m_dsCashSalesOrderMasterDetail", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataSet).Tables(0).Rows(0)
                 Assert.Equal({"CS-9", "5"}, {CStr(listed("fld_CashNo")), CStr(listed("fld_TxnRevNo"))})
+                Dim load = screen.GetType().GetMethod("GetTxnMasterRow", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Dim header = Assert.Throws(Of Reflection.TargetInvocationException)(Function() load.Invoke(screen, {listed, False})).InnerException
+                Assert.Contains("fld_CashNo", header.Message)
+                Assert.Contains("PopulateTxnMasterData", header.StackTrace)
+                screen.GetType().GetField("m_strTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, "CS-9")
+                screen.GetType().GetField("m_iRevTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, 5)
+                Assert.Contains("fld_CashNo", Record.Exception(Sub() Click(screen.Controls.Find("cmdDup", True).Single())).InnerException.Message)
+                s.Messages.Clear()
+                Click(screen.Controls.Find("cmdVoid", True).Single())
+                Assert.Equal("Msg_COM_VOID_OKAY", s.Messages.Last()) ' (after its question)
+                Assert.Equal("Void", CStr(s.Rows("SELECT strStatus FROM IN_TXN_MASTERREV_CASHSALES WHERE strTxnNo = 'CS-9'").Rows(0)(0)))
+                s.Exec("INSERT INTO IN_TXN_MASTERREV_CASHSALES (intCompanyID, intRevTxnNo, strTxnNo, strStatus, dtTxnDate) VALUES (" & s.Co & ", 6, 'CS-10', 'O', '2026-01-02')")
+                screen.GetType().GetField("m_strTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, "CS-10")
+                screen.GetType().GetField("m_iRevTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, 6)
+                s.Messages.Clear()
+                Dim relist = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Click(screen.Controls.Find("cmdConfirm", True).Single())).InnerException
+                Assert.Equal({"Msg_COM_CONFIRM_OKAY"}, s.Messages)
+                Assert.Equal(InTxnStatus.Confirm, CStr(s.Rows("SELECT strStatus FROM IN_TXN_MASTERREV_CASHSALES WHERE strTxnNo = 'CS-10'").Rows(0)(0)))
+                Assert.Contains("UpdateBackTOLHSList", relist.StackTrace)
             Finally
                 Dump(s)
             End Try
@@ -979,6 +1003,13 @@ Public Class SalesTests
                 picks.GetType().GetField("mlRevTxnNo", flags).SetValue(picks, 9)
                 Click(picks.Controls.Find("cmdPrint", True).Single())
                 Assert.Equal({"9", "PL"}, {printing.RevNo, printing.Type})
+                ' Its Convert To hands the conversion the confirm (and the load) fill (PopulateConvertToInfo's
+                ' mConvertToInfo; the menu read a copy, m_tmpConvertToInfo, and both were created by nothing).
+                CType(picks.Controls.Find("txtTxnNo", True).Single(), Control).Text = "PL-9"
+                picks.GetType().GetMethod("PopulateConvertToInfo", flags).Invoke(picks, Nothing)
+                picks.GetType().GetMethod("mnuPickingConvertTo_Click", flags).Invoke(picks, {New ToolStripMenuItem With {.Tag = "SHIPPING"}, EventArgs.Empty})
+                Dim handed = s.Main.CtrlFrmSalesShipping.FromConvertToInfo
+                Assert.Equal({"PL-9", "9", "SHIPPING"}, {handed.FromTxnNo, CStr(handed.FromRevNo), handed.ToType})
                 ' Its list's Search runs the search chosen (the list's search types carried other names than
                 ' the search and the list row compare): the picking search reads PICKING and CUSTOMER_ADDR,
                 ' another design than the picking tables (clsNewSalesPicking.5.vb:181-250), and stops.
