@@ -137,16 +137,13 @@ Partial Public Class XtraFrmGoodsReceiving
     End Sub
 
     ''' <summary>
-    ''' A value of -1 means there is no revision to print, and printing is skipped.
+    ''' Prints the open note's revision (CurrentRevNo, as Void and Confirm read it); -1 means there is no revision to print.
     ''' </summary>
-    Dim _RevNoForPrint As Integer
-
-
     Private Sub cmdPrint_Click(c As Object, e As EventArgs) Handles cmdPrint.Click
-        If _RevNoForPrint = -1 Then Exit Sub
+        If CurrentRevNo = -1 Then Exit Sub
         Dim objReturnPrintOptions As New ClsPrintingOptionsInfo
         ' The print options take the revision number as a string.
-        objReturnPrintOptions.RevNo = _RevNoForPrint.ToString
+        objReturnPrintOptions.RevNo = CurrentRevNo.ToString
         objReturnPrintOptions.Type = reportType.GOODS_RECEIVING_NOTE.ToString
         objReturnPrintOptions.CompanyID = modGlobal.CompanyID
         objReturnPrintOptions = XtraFrmSPPrintOptions.CalledPrinting(objReturnPrintOptions)

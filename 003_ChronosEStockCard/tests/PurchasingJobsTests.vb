@@ -260,6 +260,15 @@ Public Class PurchasingJobsTests
             boxes.Answer = DialogResult.Yes
             Click(screen, "cmdVoid_Click") ' a note never saved: asked, nothing voided
             Assert.StartsWith("Msg_COM_VOIDREQ|", boxes.Texts.Single())
+            ' Print hands the print choice the open note's revision, as Void and Confirm read it (it read
+            ' a copy nothing set): none while new, then the saved one
+            Dim printing As ClsPrintingOptionsInfo = Nothing
+            boxes.OnDialog = Sub(f) printing = CType(f.GetType().GetField("m_PrintingOptionsInfo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), ClsPrintingOptionsInfo)
+            Click(screen, "cmdPrint_Click")
+            Assert.Null(printing)
+            SetMember(screen, "CurrentRevNo", rev)
+            Click(screen, "cmdPrint_Click")
+            Assert.Equal({CStr(rev), "GOODS_RECEIVING_NOTE"}, {printing.RevNo, printing.Type})
             screen.FindForm().Dispose() ' no half-loaded screen is left to paint after the handler goes
         End Using
         RemoveHandler Application.ThreadException, recordFailure
