@@ -1331,7 +1331,7 @@ Namespace Global
         Public Const SHP As String = "SHIPLIST"
         Public Const [DO] As String = "DO"
         Public Const IV As String = "IV"
-        Public Const CS As String = "CS"
+        Public Const CS As String = SalesTxnType.CashSales
         Public Const SLR As String = "Normal"
         Public Const RP As String = "SRPCombine"
         Public Const PO As String = "ByDO"

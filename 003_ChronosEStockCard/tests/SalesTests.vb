@@ -918,6 +918,13 @@ Public Class SalesTests
                 screen.GetType().GetField("m_strTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, "CS-9")
                 screen.GetType().GetField("m_iRevTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, 5)
                 Assert.Contains("fld_CashNo", Record.Exception(Sub() Click(screen.Controls.Find("cmdDup", True).Single())).InnerException.Message)
+                ' Print's preview asks the class for its lines by the revision under the case they read ("CS"
+                ' matched none); the header's case also takes the number, which the preview hands empty
+                ' (clsPreviewSetting.vb:1825, clsNewCashSalesOrder.vb:861).
+                s.Exec("INSERT INTO IN_TXN_DETAILREV_CASHSALES (intCompanyID, intRevTxnNo, strItemCode, dbQty) VALUES (" & s.Co & ", 5, 'BOLT', 4)")
+                Dim preview = New clsPreviewSetting().GetTableForReportPreview(s.Db, clsPreviewSetting.ReportTypeEnum.CashSales, 5)
+                Assert.Equal({0, 1}, preview.Tables.Cast(Of DataTable).Select(Function(t) t.Rows.Count))
+                Assert.Equal("BOLT", CStr(preview.Tables(1).Rows(0)("strItemCode")))
                 s.Messages.Clear()
                 Click(screen.Controls.Find("cmdVoid", True).Single())
                 Assert.Equal("Msg_COM_VOID_OKAY", s.Messages.Last()) ' (after its question)
