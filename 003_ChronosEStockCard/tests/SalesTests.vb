@@ -920,11 +920,15 @@ Public Class SalesTests
                 Assert.Contains("fld_CashNo", Record.Exception(Sub() Click(screen.Controls.Find("cmdDup", True).Single())).InnerException.Message)
                 ' Print's preview asks the class for its lines by the revision under the case they read ("CS"
                 ' matched none); the header's case also takes the number, which the preview hands empty
-                ' (clsPreviewSetting.vb:1825, clsNewCashSalesOrder.vb:861).
+                ' (clsPreviewSetting.vb:1825, clsNewCashSalesOrder.vb:861): the template choice, then a preview
+                ' with the company heading.
                 s.Exec("INSERT INTO IN_TXN_DETAILREV_CASHSALES (intCompanyID, intRevTxnNo, strItemCode, dbQty) VALUES (" & s.Co & ", 5, 'BOLT', 4)")
                 Dim preview = New clsPreviewSetting().GetTableForReportPreview(s.Db, clsPreviewSetting.ReportTypeEnum.CashSales, 5)
                 Assert.Equal({0, 1}, preview.Tables.Cast(Of DataTable).Select(Function(t) t.Rows.Count))
                 Assert.Equal("BOLT", CStr(preview.Tables(1).Rows(0)("strItemCode")))
+                Dim shown = PrintWith(s, screen, "Cash", "CashSales", CType(Activator.CreateInstance(GetType(clsPreviewSetting).Assembly.GetType("Chronos.EStockCard.XtraRptCashSalesOrder"), True), DevExpress.XtraReports.UI.XtraReport))
+                Assert.Equal({"XtraFrmDocSelector", "ReportPreviewForm"}, shown.Select(Function(t) t.Split(":"c)(0)))
+                Assert.Contains(ProgramSession.CompanyName, shown(1))
                 s.Messages.Clear()
                 Click(screen.Controls.Find("cmdVoid", True).Single())
                 Assert.Equal("Msg_COM_VOID_OKAY", s.Messages.Last()) ' (after its question)
