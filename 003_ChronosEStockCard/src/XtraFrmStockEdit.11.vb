@@ -9,7 +9,6 @@ Imports DevExpress.XtraEditors
 Partial Public Class XtraFrmStockEdit
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Private mcStockEdit As clsStockEdit
     Private mdsStockEdit As DataSet
     Private mdsStockEditTxn As DataSet
     Private rpiProduct As RepositoryItemComboBox

@@ -16,8 +16,13 @@ Imports Chronos.LIBCPM.Models
 Partial Public Class XtraFrmStockEdit
     Inherits DevExpress.XtraEditors.XtraForm
 
-    ' The class object the boxes' lists read is the one created with the form (_clsStockEdit).
+    ' The class object the boxes' lists and Confirm/Void read is the one created with the form (_clsStockEdit).
     Private ReadOnly Property m_objClsStockEdit As clsStockEdit
+        Get
+            Return _clsStockEdit
+        End Get
+    End Property
+    Private ReadOnly Property mcStockEdit As clsStockEdit
         Get
             Return _clsStockEdit
         End Get

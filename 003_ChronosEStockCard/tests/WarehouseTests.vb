@@ -620,6 +620,30 @@ Public Class WarehouseTests
         End Using
     End Sub
 
+    ' J25: Confirm of a loaded edit hands it to the class object created with the form (it read a copy
+    ' nothing created, and stopped at a null object); with no audit row taken, the update says it failed.
+    <Fact>
+    Public Sub StockEditConfirmReachesTheFormsClassObject()
+        Using s = ProgramSession.Start()
+            s.Execute("INSERT INTO Privileges (Code, Name) VALUES ('STOCK_EDIT_UPD', 'Confirm stock edit')")
+            s.Execute("INSERT INTO VerifyGroupForUser (UserID, CompanyID, GroupName, Code) VALUES (@p0, @p1, 'Administrator', 'STOCK_EDIT_UPD')", ProgramSession.UserID, Globals.g_CompanyID)
+            Globals.g_CurrentUser.ReadPrivileges(Globals.g_CompanyID)
+            OperationMenu()
+            GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", Any).Invoke(Globals.g_MainForm, {New TreeNode("Stock Edit")})
+            Dim frm = Globals.g_MainForm.frmStockEdit
+            Part(Of Control)(frm, "txtTxnNO").Text = "SE1"
+            Dim rows As New DataTable
+            rows.Columns.Add("STE_QTY")
+            rows.Rows.Add("1")
+            Part(Of DevExpress.XtraGrid.GridControl)(frm, "gdStockEdit").DataSource = rows
+            Said.Clear()
+            Told.Clear()
+            Press(frm, "cmdConfirm")
+            Assert.Equal({"Msg_Title_Alert"}, Said.ToArray)
+            Assert.Equal("Msg_COM_CONFIRM_FAILED", Told.Last)
+        End Using
+    End Sub
+
     ' J20 and J25: the OUT screen (operation menu) and the stock edit screen (utilities tree) open in their
     ' tabs; the OUT screen also after the IN screen, whose administrator check closes its connection.
     <Fact>
