@@ -12,7 +12,7 @@ Partial Public Class XtraFrmSalesDeliveryOrder
     Private dsTransaction As DataSet
     Private dsTxnList As DataSet
     Private revisionNo As String
-    Private bnlConvertToInfo As SalesModuleConvertToInfo
+    Private bnlConvertToInfo As New SalesModuleConvertToInfo
     Private objAdvancedSearch As clsResultAdvancedSearchSales
     ''' <summary>
     ''' When non-empty, searches are limited to confirmed orders.

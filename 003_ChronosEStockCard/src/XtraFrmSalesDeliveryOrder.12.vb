@@ -4,8 +4,6 @@ Imports Chronos.EStockCard.clsConvertTo
 Partial Public Class XtraFrmSalesDeliveryOrder
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Dim bln As SalesModuleConvertToInfo
-
     Private Sub ConvertToMenuStripItem_Click(ByVal sender As Object, ByVal e As EventArgs)
         If TypeOf sender Is ToolStripMenuItem Then
             ' Tag holds the TransactionTypeEnum value given to the item when the menu was built.

@@ -217,6 +217,12 @@ Partial Public Class XtraFrmSalesDeliveryOrder
             Return m_nCurrentRevTxnNo
         End Get
     End Property
+    ''' <summary>The conversion the load and confirm fill (bnlConvertToInfo), as the Convert To menu hands it on.</summary>
+    Private ReadOnly Property bln As SalesModuleConvertToInfo
+        Get
+            Return bnlConvertToInfo
+        End Get
+    End Property
     ''' <summary>The attachments the save sends (m_dtAttachment), as the link (dtAttachment), the list row's load (m_AttachmentTable) and the closing (mdtAttachment) read them.</summary>
     Private Property dtAttachment As DataTable
         Get

@@ -653,6 +653,13 @@ Public Class SalesTests
                 Next
                 Assert.StartsWith("Incorrect syntax", s.Messages(0)) ' the confirm's given INSERT PUR_SDR
                 Assert.Equal({"Msg_COM_CONFIRM_FAILED", "XtraFrmDocSelector"}, s.Messages.Skip(1))
+                ' Its Convert To takes the conversion the load and confirm fill (bnlConvertToInfo; the menu
+                ' read a copy, bln, and neither was created) and reaches its invoice checks: the fully-invoiced
+                ' one reads tables of another design (GS_NEW_SA_DO, clsNewSalesDeliveryOrder.2.vb:220) and stops.
+                screen.GetType().GetMethod("PopulateConvertToInfo", flags).Invoke(screen, Nothing)
+                s.Messages.Clear()
+                screen.GetType().GetMethod("ConvertToMenuStripItem_Click", flags).Invoke(screen, {New ToolStripMenuItem With {.Tag = "SalesInvoice"}, EventArgs.Empty})
+                Assert.StartsWith("This delivery order already fully invoice", Assert.Single(s.Messages))
             Finally
                 Dump(s)
             End Try
