@@ -16,7 +16,6 @@ Partial Public Class XtraFrmInvoiceNo
 
 #Region "Transcation From Other Module"
     Dim dsTransaction As DataSet
-    Dim ConvertInfo As SalesModuleConvertToInfo
     Dim intTxnNoColIndex As Integer
 
     Dim intTxnRevision As Integer

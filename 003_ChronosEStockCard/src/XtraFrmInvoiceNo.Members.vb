@@ -223,6 +223,12 @@ Partial Public Class XtraFrmInvoiceNo
             objSIConvertInfo = value
         End Set
     End Property
+    ''' <summary>The same conversion, as InitConvertFromData and the list's picking and delivery order conversions read it.</summary>
+    Private ReadOnly Property ConvertInfo As SalesModuleConvertToInfo
+        Get
+            Return m_ConvertInfo
+        End Get
+    End Property
     Private Property m_InvoiceNo As String
         Get
             Return If(strTxnNo, String.Empty)

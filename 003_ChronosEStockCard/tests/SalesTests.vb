@@ -785,6 +785,14 @@ Public Class SalesTests
                 Click(screen.Controls.Find("cmdVoid", True).Single())
                 Assert.Equal({"Msg_COM_SO_VOID", "Msg_COM_VOID_OKAY"}, s.Messages)
                 Assert.Equal("D", CStr(s.Rows("SELECT RecordStatus FROM tblInvoiceTxn WHERE Rev_TXN_NO = 5").Rows(0)(0)))
+                ' A conversion the main window hands the open tab (as a delivery order's Convert To does) is
+                ' the one its InitConvertFromData reads (ConvertInfo, a copy nothing set): one already
+                ' converted loads nothing again. A new one stops at the transaction table nothing fills
+                ' (dsTransaction, XtraFrmInvoiceNo.4.vb:208).
+                s.Messages.Clear()
+                s.Main.CallSalesInvoiceToTabPage(XtraFrmMain.SalesModule.ViewSalesInvoice, s.Main.CtrlFrmSalesInvoice, s.Main.TpSalesInvoice, New SalesModuleConvertToInfo With {.AlreadyConvert = True, .FromTxnNo = "DO 1"})
+                Assert.Equal("DO 1", screen.FromConvertToInfo.FromTxnNo)
+                Assert.Empty(s.Messages)
             Finally
                 Dump(s)
             End Try
