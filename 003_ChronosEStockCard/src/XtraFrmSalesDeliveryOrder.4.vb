@@ -16,7 +16,6 @@ Partial Public Class XtraFrmSalesDeliveryOrder
 #Region " Enum Constant & Variables Declaration"
     Private dtb_ConvertNew As DataSet
     Private strUserID As String
-    Private ConvertFromInfo As SalesModuleConvertToInfo
     Private currentrow As Integer
 #End Region
 

@@ -223,6 +223,12 @@ Partial Public Class XtraFrmSalesDeliveryOrder
             Return bnlConvertToInfo
         End Get
     End Property
+    ''' <summary>The conversion the main window hands the tab (FromConvertToInfo), as InitConvertFromData and the list's conversions read it.</summary>
+    Private ReadOnly Property ConvertFromInfo As SalesModuleConvertToInfo
+        Get
+            Return m_ConvertToInfo
+        End Get
+    End Property
     ''' <summary>The attachments the save sends (m_dtAttachment), as the link (dtAttachment), the list row's load (m_AttachmentTable) and the closing (mdtAttachment) read them.</summary>
     Private Property dtAttachment As DataTable
         Get

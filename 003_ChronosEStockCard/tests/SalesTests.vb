@@ -660,6 +660,12 @@ Public Class SalesTests
                 s.Messages.Clear()
                 screen.GetType().GetMethod("ConvertToMenuStripItem_Click", flags).Invoke(screen, {New ToolStripMenuItem With {.Tag = "SalesInvoice"}, EventArgs.Empty})
                 Assert.StartsWith("This delivery order already fully invoice", Assert.Single(s.Messages))
+                ' A conversion the main window hands the open tab is the one its InitConvertFromData reads
+                ' (ConvertFromInfo, a copy nothing set): one already converted loads nothing again.
+                s.Messages.Clear()
+                s.Main.CallSalesDeliveryOrderToTabPage(XtraFrmMain.SalesModule.ViewSalesDeliveryOrder, s.Main.CtrlFrmSalesDeliveryOrder, s.Main.TpSalesDeliveryOrder, New SalesModuleConvertToInfo With {.AlreadyConvert = True, .FromTxnNo = "SO 1"})
+                Assert.Equal("SO 1", screen.FromConvertToInfo.FromTxnNo)
+                Assert.Empty(s.Messages)
             Finally
                 Dump(s)
             End Try
