@@ -653,6 +653,19 @@ Public Class SalesTests
                 Next
                 Assert.StartsWith("Incorrect syntax", s.Messages(0)) ' the confirm's given INSERT PUR_SDR
                 Assert.Equal({"Msg_COM_CONFIRM_FAILED", "XtraFrmDocSelector"}, s.Messages.Skip(1))
+                ' Its Convert To takes the conversion the load and confirm fill (bnlConvertToInfo; the menu
+                ' read a copy, bln, and neither was created) and reaches its invoice checks: the fully-invoiced
+                ' one reads tables of another design (GS_NEW_SA_DO, clsNewSalesDeliveryOrder.2.vb:220) and stops.
+                screen.GetType().GetMethod("PopulateConvertToInfo", flags).Invoke(screen, Nothing)
+                s.Messages.Clear()
+                screen.GetType().GetMethod("ConvertToMenuStripItem_Click", flags).Invoke(screen, {New ToolStripMenuItem With {.Tag = "SalesInvoice"}, EventArgs.Empty})
+                Assert.StartsWith("This delivery order already fully invoice", Assert.Single(s.Messages))
+                ' A conversion the main window hands the open tab is the one its InitConvertFromData reads
+                ' (ConvertFromInfo, a copy nothing set): one already converted loads nothing again.
+                s.Messages.Clear()
+                s.Main.CallSalesDeliveryOrderToTabPage(XtraFrmMain.SalesModule.ViewSalesDeliveryOrder, s.Main.CtrlFrmSalesDeliveryOrder, s.Main.TpSalesDeliveryOrder, New SalesModuleConvertToInfo With {.AlreadyConvert = True, .FromTxnNo = "SO 1"})
+                Assert.Equal("SO 1", screen.FromConvertToInfo.FromTxnNo)
+                Assert.Empty(s.Messages)
             Finally
                 Dump(s)
             End Try
@@ -778,6 +791,14 @@ Public Class SalesTests
                 Click(screen.Controls.Find("cmdVoid", True).Single())
                 Assert.Equal({"Msg_COM_SO_VOID", "Msg_COM_VOID_OKAY"}, s.Messages)
                 Assert.Equal("D", CStr(s.Rows("SELECT RecordStatus FROM tblInvoiceTxn WHERE Rev_TXN_NO = 5").Rows(0)(0)))
+                ' A conversion the main window hands the open tab (as a delivery order's Convert To does) is
+                ' the one its InitConvertFromData reads (ConvertInfo, a copy nothing set): one already
+                ' converted loads nothing again. A new one stops at the transaction table nothing fills
+                ' (dsTransaction, XtraFrmInvoiceNo.4.vb:208).
+                s.Messages.Clear()
+                s.Main.CallSalesInvoiceToTabPage(XtraFrmMain.SalesModule.ViewSalesInvoice, s.Main.CtrlFrmSalesInvoice, s.Main.TpSalesInvoice, New SalesModuleConvertToInfo With {.AlreadyConvert = True, .FromTxnNo = "DO 1"})
+                Assert.Equal("DO 1", screen.FromConvertToInfo.FromTxnNo)
+                Assert.Empty(s.Messages)
             Finally
                 Dump(s)
             End Try
