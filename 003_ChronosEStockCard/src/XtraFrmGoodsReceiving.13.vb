@@ -13,7 +13,7 @@ Partial Public Class XtraFrmGoodsReceiving
     ''' <summary>
     ''' Extra detail columns that must be filled on inventory rows with no item code.
     ''' </summary>
-    Dim alCurrentSelectedColumn As ArrayList
+    Dim alCurrentSelectedColumn As New ArrayList
 
 #End Region
 
@@ -160,8 +160,7 @@ Partial Public Class XtraFrmGoodsReceiving
                     gv.SetColumnError(gv.Columns(COL_UOM), vbNullString)
                 End If
 
-                ' alCurrentSelectedColumn must not be Nothing here. Names with no matching grid
-                ' column are skipped.
+                ' Names with no matching grid column are skipped.
                 For Each colname As String In alCurrentSelectedColumn
                     If Not gv.Columns(colname) Is Nothing Then
                         If Common.GetString(gv.GetRowCellValue(intRowIndex, colname)).Trim() = String.Empty Then

@@ -269,6 +269,17 @@ Public Class PurchasingJobsTests
             SetMember(screen, "CurrentRevNo", rev)
             Click(screen, "cmdPrint_Click")
             Assert.Equal({CStr(rev), "GOODS_RECEIVING_NOTE"}, {printing.RevNo, printing.Type})
+            ' Save checks a free-text line (no item code) against the extra required columns, a list
+            ' nothing created (the check threw on every such line): the line passes on to the save, which
+            ' stops further on in IsSavedGoodsReceivingOK (the new note's revision text against one nothing set)
+            Record.Exception(Sub() MasterDataJobsTests.Member(Of DevExpress.XtraEditors.BaseEdit)(screen, "glkSupplier").EditValue = "S1") ' its details' read stops at Common.LookupSupplier
+            MasterDataJobsTests.Member(Of Control)(screen, "txtSuppDoNO").Text = "DO-10"
+            Dim freeText As New DataTable : freeText.Columns.Add("ItemCode") : freeText.Columns.Add("ItemDesc") : freeText.Columns.Add("Qty") : freeText.Columns.Add("UOM")
+            freeText.Rows.Add("", "Freight", "1", "PCS")
+            MasterDataJobsTests.Member(Of DevExpress.XtraGrid.GridControl)(screen, "gc").DataSource = freeText
+            Dim saveStop = Record.Exception(Sub() Click(screen, "cmdSave_Click")).InnerException.StackTrace
+            Assert.DoesNotContain("VerifyInput", saveStop)
+            Assert.Contains("IsSavedGoodsReceivingOK", saveStop)
             screen.FindForm().Dispose() ' no half-loaded screen is left to paint after the handler goes
         End Using
         RemoveHandler Application.ThreadException, recordFailure
