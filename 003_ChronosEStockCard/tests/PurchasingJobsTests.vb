@@ -271,7 +271,7 @@ Public Class PurchasingJobsTests
             Assert.Equal({CStr(rev), "GOODS_RECEIVING_NOTE"}, {printing.RevNo, printing.Type})
             ' Save checks a free-text line (no item code) against the extra required columns, a list
             ' nothing created (the check threw on every such line): the line passes on to the save, which
-            ' stops further on in IsSavedGoodsReceivingOK (the new note's revision text against one nothing set)
+            ' stops further on in IsSavedGoodsReceivingOK (the revision typed above, against a saved one not set yet)
             Record.Exception(Sub() MasterDataJobsTests.Member(Of DevExpress.XtraEditors.BaseEdit)(screen, "glkSupplier").EditValue = "S1") ' its details' read stops at Common.LookupSupplier
             MasterDataJobsTests.Member(Of Control)(screen, "txtSuppDoNO").Text = "DO-10"
             Dim freeText As New DataTable : freeText.Columns.Add("ItemCode") : freeText.Columns.Add("ItemDesc") : freeText.Columns.Add("Qty") : freeText.Columns.Add("UOM")
