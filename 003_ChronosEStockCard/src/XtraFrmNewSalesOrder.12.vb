@@ -9,7 +9,7 @@ Partial Public Class XtraFrmNewSalesOrder
     Private dsSO As DataSet
     Private ds As DataSet
 
-    Private ConvertToInfo As SalesModuleConvertToInfo
+    Private ConvertToInfo As New SalesModuleConvertToInfo
 #End Region
 
     ''' <summary>
@@ -120,7 +120,7 @@ Partial Public Class XtraFrmNewSalesOrder
     End Sub
 
     ''' <summary>
-    ''' Fills an existing ConvertToInfo but never creates it. The source type is always SO, and
+    ''' Fills ConvertToInfo (created with the form). The source type is always SO, and
     ''' ToType stays blank until a Convert To item sets it.
     ''' </summary>
     Protected Sub PopulateConvertToInfo()

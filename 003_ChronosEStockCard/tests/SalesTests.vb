@@ -1022,6 +1022,14 @@ Public Class SalesTests
                 screen.GetType().GetProperty("m_iRevTxnNo", flags).SetValue(screen, 7)
                 Click(screen.Controls.Find("cmdConfirm", True).Single())
                 Assert.Equal({"Fail to confirm! The Sales Order already fully process by Delivery Order and Credit Note/Invoice"}, s.Messages) ' no open order 7
+                ' Its Convert To items read the conversion the load and confirm fill (ConvertToInfo, created by
+                ' nothing: every item threw); the menu builds its items with stripped tags, which pick no target
+                ' (XtraFrmNewSalesOrder.12.vb:381-395).
+                screen.Controls.Find("txtTxnNo", True).Single().Text = "SO-7"
+                screen.GetType().GetMethod("PopulateConvertToInfo", flags).Invoke(screen, Nothing)
+                screen.GetType().GetMethod("ToType_Clicked", flags).Invoke(screen, {New ToolStripMenuItem With {.Tag = ""}, EventArgs.Empty})
+                Dim converting = CType(screen.GetType().GetField("ConvertToInfo", flags).GetValue(screen), SalesModuleConvertToInfo)
+                Assert.Equal({"SO-7", "7", "SO"}, {converting.FromTxnNo, CStr(converting.FromRevNo), converting.FromType})
                 ' The picking tab's print choice (and its void, confirm, convert) take the revision the save
                 ' keeps (mlRevTxnNo; four pieces read copies).
                 Dim picks = s.Main.CtrlFrmSalesPicking
