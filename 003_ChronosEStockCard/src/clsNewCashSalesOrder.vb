@@ -858,7 +858,16 @@ Partial Public Class clsNewCashSalesOrder
 
           ' The cash sales case requires both the transaction number and the revision number to
           ' match.
-          objSQLCmd.Append("Select * from IN_TXN_MASTERREV_CASHSALES Masterrev WHERE Masterrev.strTxnNo = @strCashNo" & vbCrLf)
+          ' The revision's columns also under the names the screen's header load reads (fld_*).
+          objSQLCmd.Append("Select *, strTxnNo AS fld_CashNo, strCusCode AS fld_CustCode, strCusContact AS fld_AttentionTo, strCusFaxNo AS fld_FaxNo, strCusTelNo AS fld_CustTelNo," & vbCrLf)
+          objSQLCmd.Append("strCusBillTo AS fld_MemoBillTo, strCustPONo AS fld_CustPONo, strPayTerm AS fld_TermDays, strSalesRep AS fld_AgentCode, strCurrency AS fld_Currency," & vbCrLf)
+          objSQLCmd.Append("dtTxnDate AS fld_TxnDate, dtRequestDeliveryDate AS fld_DeliveryReqDate, dblDeliveryCharges AS fld_DeliveryCharges, dblLessDeposit AS fld_Deposit," & vbCrLf)
+          objSQLCmd.Append("dblNetAmount AS fld_NetCash, intPriceScheme AS fld_PriceSchemeID, strRemark AS fld_Remark, strRevisionNo AS fld_Revision, bShipToSame AS fld_ShipSameBill," & vbCrLf)
+          objSQLCmd.Append("strStatus AS fld_Status, dblTaxTxnAmount AS fld_Tax, strTaxTxnScheme AS fld_TaxSchemeCode, strReserveCol1 AS fld_ReserveCol1, strReserveCol2 AS fld_ReserveCol2," & vbCrLf)
+          objSQLCmd.Append("strReserveCol3 AS fld_ReserveCol3, strReserveCol4 AS fld_ReserveCol4, strReserveCol5 AS fld_ReserveCol5, strReserveCol6 AS fld_ReserveCol6, strReserveCol7 AS fld_ReserveCol7," & vbCrLf)
+          objSQLCmd.Append("strReserveCol8 AS fld_ReserveCol8, dtReserveCol9 AS fld_ReserveCol9, dtReserveCol10 AS fld_ReserveCol10, dblReserveCol11 AS fld_ReserveCol11, dblReserveCol12 AS fld_ReserveCol12," & vbCrLf)
+          objSQLCmd.Append("dblReserveCol13 AS fld_ReserveCol13, dblReserveCol14 AS fld_ReserveCol14, strReserveCol15 AS fld_ReserveCol15" & vbCrLf)
+          objSQLCmd.Append("from IN_TXN_MASTERREV_CASHSALES Masterrev WHERE Masterrev.strTxnNo = @strCashNo" & vbCrLf)
           objSQLCmd.Append("AND Masterrev.intRevTxnNo = " & TxnCriteria.intRevTxnNo & vbCrLf)
 
         ' The RevRelation case selects by revision number only and puts the columns from

@@ -869,9 +869,10 @@ Public Class SalesTests
     ' under the names the list row, Duplicate and the panel read (fld_CashNo/fld_TxnRevNo; the query
     ' selected strTxnNo/intRevTxnNo); it stops hiding the revision column, which the panel's designer
     ' columns lack (XtraFrmCashSalesOrder.10.vb:85: its one revision column is the load's "Rev",
-    ' strRevisionNo). The listed row's load (the panel's row click, and Duplicate's) reads 32 fld_*
-    ' header columns where the header query selects the revision table's own str* columns
-    ' (XtraFrmCashSalesOrder.9.vb:260, clsNewCashSalesOrder.vb:861). The
+    ' strRevisionNo). The listed row's load (the panel's row click, and Duplicate's) fills the header from
+    ' the 32 fld_* columns it reads (the header query selected only the revision table's own str* names:
+    ' it names them both now), then stops at the net amount's "dblTotalAmount" column, another design's
+    ' line column name with a summary the grid lacks (XtraFrmCashSalesOrder.8.vb:193). The
     ' open sale's Void voids its revision; an open one's Confirm confirms it, then adds it to the
     ' list under hidden column names in a list set the Search never fills (XtraFrmCashSalesOrder.6.vb:37-44).
     <Fact>
@@ -925,7 +926,7 @@ Public Class SalesTests
                 Assert.Contains("ConstructValueForMasterRev", halt.InnerException.StackTrace)
                 Assert.Empty(s.Messages)
                 s.Exec("INSERT INTO IN_TXN_MASTER_CASHSALES (intCompanyID, intRevTxnNo, strTxnNo, strCusCode, strCusName) VALUES (" & s.Co & ", 5, 'CS-9', 'C1', 'Customer One')")
-                s.Exec("INSERT INTO IN_TXN_MASTERREV_CASHSALES (intCompanyID, intRevTxnNo, strTxnNo, strStatus, dtTxnDate) VALUES (" & s.Co & ", 5, 'CS-9', 'Draft', '2026-01-02')")
+                s.Exec("INSERT INTO IN_TXN_MASTERREV_CASHSALES (intCompanyID, intRevTxnNo, strTxnNo, strStatus, dtTxnDate, strCusCode, strCurrency, bShipToSame) VALUES (" & s.Co & ", 5, 'CS-9', 'Draft', '2026-01-02', 'C1', 'THB', 0)")
                 Dim searchBy = CType(screen.Controls.Find("cmbSearchBy", True).Single(), DevExpress.XtraEditors.ComboBoxEdit)
                 ' (choosing the search type runs the search)
                 Dim search = Assert.Throws(Of NullReferenceException)(Sub() searchBy.EditValue = searchBy.Properties.Items(0))
@@ -934,11 +935,12 @@ Public Class SalesTests
                 Assert.Equal({"CS-9", "5"}, {CStr(listed("fld_CashNo")), CStr(listed("fld_TxnRevNo"))})
                 Dim load = screen.GetType().GetMethod("GetTxnMasterRow", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                 Dim header = Assert.Throws(Of Reflection.TargetInvocationException)(Function() load.Invoke(screen, {listed, False})).InnerException
-                Assert.Contains("fld_CashNo", header.Message)
-                Assert.Contains("PopulateTxnMasterData", header.StackTrace)
+                Assert.Contains("CalculateNetAmount", header.StackTrace)
+                Assert.Equal({"CS-9", "Draft", "THB", "2026-01-02"}, {screen.Controls.Find("txtTxnNo", True).Single().Text, screen.Controls.Find("txtStatus", True).Single().Text,
+                    CStr(CType(screen.Controls.Find("glkCurrency", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue), CDate(CType(screen.Controls.Find("dtTxnDate", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue).ToString("yyyy-MM-dd")})
                 screen.GetType().GetField("m_strTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, "CS-9")
                 screen.GetType().GetField("m_iRevTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, 5)
-                Assert.Contains("fld_CashNo", Record.Exception(Sub() Click(screen.Controls.Find("cmdDup", True).Single())).InnerException.Message)
+                Assert.Contains("CalculateNetAmount", Record.Exception(Sub() Click(screen.Controls.Find("cmdDup", True).Single())).InnerException.StackTrace)
                 ' Print's preview asks the class for its lines by the revision under the case they read ("CS"
                 ' matched none); the header's case also takes the number, which the preview hands empty
                 ' (clsPreviewSetting.vb:1825, clsNewCashSalesOrder.vb:861): the template choice, then a preview
