@@ -17,7 +17,7 @@ Partial Public Class XtraFrmSalesQuotation
 
     Private mstrTaxSchemeSet As String
 
-    Private mrsAdvSearchResult As clsResultAdvancedSearchSales
+    Private mrsAdvSearchResult As New clsResultAdvancedSearchSales
 
 
     ''' <summary>

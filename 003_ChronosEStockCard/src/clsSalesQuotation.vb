@@ -371,7 +371,7 @@ Partial Public Class clsSalesQuotation
 
             '-------------------- databind grid
 
-            strSQL.Append("SELECT DISTINCT ST.strTxnNo AS strQuoteNo, STR.strStatus AS RefNo, SO.strSoNum AS SONo, STR.strCustCode AS strCustCode, CM.strName AS strCustName, UR.strUserName AS strCreator, URR.strUserName AS strModUser, ")
+            strSQL.Append("SELECT DISTINCT ST.strTxnNo AS strQuoteNo, STR.strStatus AS RefNo, SO.strSoNum AS SONo, STR.strCustCode AS strCustCode, CM.strName AS strCustName, STR.strCreator AS strCreator, STR.strModUser AS strModUser, ")
             strSQL.Append("STR.strStatus AS strStatus, STR.dtTxnDate AS dtTxnDate, STR.strPriceTaxType, ST.intRevTxnNo, convert(numeric(10,2),STR.dblNetAmount) as NetAmount, STR.strCurrency ")
             strSQL.Append(" FROM SQuote_Tran_aue AS ST LEFT OUTER JOIN SQuote_Tran_Rev_aue AS STR ON ST.intRevTxnNo = STR.intRevTxnNo LEFT OUTER JOIN SOrder_Tran_aue AS SOT ON SOT.strTxnNo = ST.strSOTxnNo ")
             strSQL.Append("LEFT OUTER JOIN SOrder_Tran_Rev_aue AS SOTR ON SOTR.intRevTxnNo = SOT.intRevTxnNo LEFT OUTER JOIN CustMast AS CM ON STR.strCustCode = CM.strCode ")

@@ -362,6 +362,18 @@ Public Class SalesTests
                 Dim line = s.Rows("SELECT strItemCode, dblItemPrice, dblLineTotal FROM SQuote_Tran_Rev_Rel_MItemDetail_aue").Rows(0)
                 Assert.Equal({"BOLT", "5", "20"}, line.ItemArray.Select(Function(v) CStr(v)).ToArray())
                 Assert.Equal("C1", CStr(s.Rows("SELECT strCustCode FROM SQuote_Tran_Rev_aue").Rows(0)(0)))
+                ' Search lists the saved quotation (the list query read creator and modifier from UR/URR, which
+                ' it joins nowhere: the revision's own columns; the criteria read the advanced search's result,
+                ' which nothing created, as Advanced Search's seeding did), then stops at the list panel's
+                ' columns, whose designer names (TXNNO, Rev, STATUS, DATE, INTREVNO) are the save's relist's,
+                ' not the search's and the row load's (XtraFrmSalesQuotation.10.vb:334).
+                CType(screen.Controls.Find("cmbSearchBy", True).Single(), DevExpress.XtraEditors.ComboBoxEdit).SelectedIndex = 0
+                Dim search = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Click(screen.Controls.Find("cmdSearch", True).Single())).InnerException
+                Assert.IsType(Of NullReferenceException)(search)
+                Assert.Contains("GetQuoteDetails", search.StackTrace)
+                Dim listed = CType(CType(screen.Controls.Find("gcTxnList", True).Single(), DevExpress.XtraGrid.GridControl).DataSource, DataView).Cast(Of DataRowView).Single()
+                Assert.Equal({"C1", "admin", "20.00"}, {CStr(listed("strCustCode")), CStr(listed("strCreator")), CStr(listed("NetAmount"))})
+                Assert.Equal(CStr(s.Rows("SELECT strTxnNo FROM SQuote_Tran_aue").Rows(0)(0)), CStr(listed("strQuoteNo")))
 
                 ' Reopened (its header as the list row's load hands it to PopulateTxnMasterData; the
                 ' header query itself puts its filter before its SELECT, clsSalesQuotation.vb:597),
