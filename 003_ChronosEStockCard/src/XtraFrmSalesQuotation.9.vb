@@ -16,7 +16,6 @@ Partial Public Class XtraFrmSalesQuotation
     Dim intTxnNo As Integer = -1 'the selected item txn no
     Dim strQuoteNo As String = "NEW" '-- the selected item quote no
     Dim strRevision As String '-- the selected item revision 
-    Dim dtAttachment As DataTable '-- the selected item attachment
     Dim intMaxSeqNo As Integer
 
     ''' <summary>

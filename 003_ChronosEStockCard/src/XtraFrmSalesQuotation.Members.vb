@@ -268,6 +268,15 @@ Partial Public Class XtraFrmSalesQuotation
             bnr = value
         End Set
     End Property
+    ''' <summary>The selected quotation's attachments, as the link and the save read them.</summary>
+    Private Property dtAttachment As DataTable
+        Get
+            Return bnr
+        End Get
+        Set(ByVal value As DataTable)
+            bnr = value
+        End Set
+    End Property
     Private ReadOnly Property p_dsAttachment As DataTable
         Get
             Return bnr

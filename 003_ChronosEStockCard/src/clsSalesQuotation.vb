@@ -593,15 +593,16 @@ Partial Public Class clsSalesQuotation
 
             Select Case TxnCriteria.strType
                 Case clsSystemConstant.TxnIntegerType.typeMaster
+                    ' The filter goes after the revision's WHERE (strMainSQL, appended below).
                     If TxnCriteria.strSoNO.Trim() = String.Empty Then
-                        strSQL.Append("AND ST.strTxnNo = '" & ReplaceQuote(TxnCriteria.strQuoteNo) & "' ")
+                        strMainSQL = "AND ST.strTxnNo = '" & ReplaceQuote(TxnCriteria.strQuoteNo) & "' "
                     Else
-                        strSQL.Append("Where ST.strSoNum = '" & ReplaceQuote(TxnCriteria.strSoNO) & "' AND ST.strTxnNo = '" & ReplaceQuote(TxnCriteria.strQuoteNo) & "' ")
+                        strMainSQL = "AND ST.strSoNum = '" & ReplaceQuote(TxnCriteria.strSoNO) & "' AND ST.strTxnNo = '" & ReplaceQuote(TxnCriteria.strQuoteNo) & "' "
                     End If
 
 
-                    strSQL.Append("SELECT DISTINCT ST.strTxnNo,ST.intCompanyID, STR.intRevTxnNo, STR.strRevisionNo, STR.strStatus, STR.dtTxnDate, ")
-                    strSQL.Append("UR.strUserName as strCreator, URR.strUserName as strModUser, STR.datModDate, STR.strCustCode, CM.strName as strCustName, ")
+                    strSQL.Append("SELECT DISTINCT ST.strTxnNo,ST.strSoNum,ST.intCompanyID, STR.intRevTxnNo, STR.strRevisionNo, STR.strStatus, STR.dtTxnDate, ")
+                    strSQL.Append("STR.strCreator as strCreator, STR.strModUser as strModUser, STR.datModDate, STR.strCustCode, CM.strName as strCustName, ")
                     strSQL.Append("STR.strBillTo, STR.strContact, STR.strTelNo, STR.strFaxNo, STR.strPayTerm, STR.strSalesRep,  STR.strCurrency, STR.strShipTo, STR.bShipToSame, ")
                     strSQL.Append("STR.dtRequestDeliveryDate, STR.intPriceScheme, STR.intTaxScheme, STR.strRemark, STR.dblDeliveryCharges, STR.dblLessDeposit, STR.dblNetAmount, STR.TxnTaxAmount, STR.intCompanyID, STR.cRatio, ")
                     strSQL.Append("STR.strReserveCol1, STR.strReserveCol2, STR.strReserveCol3, STR.strReserveCol4, STR.strReserveCol5, STR.strReserveCol6, STR.strReserveCol7, STR.strReserveCol8, ")
@@ -609,6 +610,7 @@ Partial Public Class clsSalesQuotation
                     strSQL.Append("FROM SQuote_Tran_aue AS ST INNER JOIN SQuote_Tran_Rev_aue AS STR ON ST.intRevTxnNo = STR.intRevTxnNo ")
                     strSQL.Append("LEFT OUTER JOIN CustMast AS CM ON STR.strCustCode = CM.strCode LEFT OUTER JOIN SORder AS SO ON SO.strTxnno = ST.strSOTxnNo ")
                     strSQL.Append("Where ST.intRevTxnNo = " & TxnCriteria.intRevTxnNo & " ")
+                    strSQL.Append(strMainSQL)
 
                 Case clsSystemConstant.TxnIntegerType.typeMasterInfo
 

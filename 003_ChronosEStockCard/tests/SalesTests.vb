@@ -375,18 +375,18 @@ Public Class SalesTests
                 Assert.Equal({"C1", "admin", "20.00"}, {CStr(listed("strCustCode")), CStr(listed("strCreator")), CStr(listed("NetAmount"))})
                 Assert.Equal(CStr(s.Rows("SELECT strTxnNo FROM SQuote_Tran_aue").Rows(0)(0)), CStr(listed("strQuoteNo")))
 
-                ' Reopened (its header as the list row's load hands it to PopulateTxnMasterData; the
-                ' header query itself puts its filter before its SELECT, clsSalesQuotation.vb:597),
-                ' saved again it keeps the ship-to the header carries (strShipTo, bShipToSame). With
-                ' lines in the grid the load stops at the net amount's "NetAmount" summary, so the
-                ' line goes back in after the header.
+                ' Reopened from its listed row (the header query put its filter before its SELECT, read UR/URR,
+                ' joined nowhere, and lacked the SO number the load reads; the load cleared an attachment table
+                ' of its own that nothing created: the one the link and save read), the load fills the header;
+                ' saved again it keeps the ship-to the header carries (strShipTo, bShipToSame).
                 Dim lines = CType(screen.GetType().GetField("dsSOItem", flags).GetValue(screen), DataSet).Tables(0)
                 Dim kept = lines.Rows(0).ItemArray
                 lines.Rows.Clear()
                 s.Exec("UPDATE SQuote_Tran_Rev_aue SET strShipTo = 'Dock 2', bShipToSame = 0")
-                Dim header = Common.SelectCommand(s.Db, "SELECT ST.strSoNum, ST.strTxnNo, STR.* FROM SQuote_Tran_aue ST INNER JOIN SQuote_Tran_Rev_aue STR ON ST.intRevTxnNo = STR.intRevTxnNo")
-                s.Db.CloseDB()
-                screen.GetType().GetMethod("PopulateTxnMasterData", flags).Invoke(screen, {header})
+                screen.Controls.Find("txtTxnNo", True).Single().Text = ""
+                screen.GetType().GetMethod("GetTxnMasterRow", flags).Invoke(screen, {listed.Row})
+                Assert.Equal(CStr(listed("strQuoteNo")), screen.Controls.Find("txtTxnNo", True).Single().Text)
+                Assert.Empty(lines.Rows) ' (its lines are read through the quotation's order: none, clsSalesQuotation.vb:684)
                 lines.Rows.Add(kept)
                 s.Messages.Clear()
                 save.PerformClick()
@@ -1134,8 +1134,9 @@ Public Class SalesTests
     ' tab (whose load stops at the customer lookup's blank SQL, Common.11.vb:291): the order read its
     ' conversion from a field of its own that nothing set, compared the source with a name no screen
     ' sends, and built its key row in a set nothing created. It now asks the quotation's class for the
-    ' quotation and stops at the header query, whose filter lands before its SELECT and which joins no
-    ' UR/URR (clsSalesQuotation.vb:597-611); its lines are read through the quotation's order (none yet).
+    ' quotation's header and hands it to the order's header load, which reads the order's own column
+    ' names (BillTo, CurrencyID, ...; the quotation's are strBillTo, strCurrency, ...) and stops there
+    ' (XtraFrmNewSalesOrder.10.vb:21-200, about 35 names).
     <Fact>
     Public Sub QuotationConvertToHandsTheConfirmedQuotationToTheOrderTab()
         Using s As New Session()
@@ -1148,12 +1149,12 @@ Public Class SalesTests
                 FillQuotation(screen)
                 CType(screen.Controls.Find("cmdSave", True).Single(), DevExpress.XtraEditors.SimpleButton).PerformClick()
                 Click(screen.Controls.Find("cmdConfirm", True).Single())
-                screen.GetType().GetMethod("ConvertTo_Click", flags).Invoke(screen, {New ToolStripMenuItem("Sales Order") With {.Tag = "SALES_ORDER"}, EventArgs.Empty})
+                Dim header = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("ConvertTo_Click", flags).Invoke(screen, {New ToolStripMenuItem("Sales Order") With {.Tag = "SALES_ORDER"}, EventArgs.Empty})).InnerException
                 Dim info = s.Main.CtrlFrmSalesOrder.FromConvertToInfo
                 Dim quote = s.Rows("SELECT strTxnNo, intRevTxnNo FROM SQuote_Tran_aue").Rows(0)
                 Assert.Equal({CStr(quote(0)), CStr(quote(1)), clsConstant.SalesOrder}, {info.FromTxnNo, CStr(info.FromRevNo), info.ToType})
-                Assert.Contains("ST . strTxnNo = '" & CStr(quote(0)) & "'", s.Unsupported())
-                Assert.Contains("Unable to summarize the order quantities.", s.Messages)
+                Assert.Contains("'BillTo'", header.Message)
+                Assert.Contains("XtraFrmNewSalesOrder.PopulateTxnMasterData", header.StackTrace)
             Finally
                 Dump(s)
             End Try
