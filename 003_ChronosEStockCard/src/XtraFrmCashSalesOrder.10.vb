@@ -14,7 +14,6 @@ Partial Public Class XtraFrmCashSalesOrder
     Dim m_dsCashSalesOrderMasterDetail As New DataSet
     Dim m_iRevTxnNo As Integer = -1
     Dim m_strTxnNo As String = String.Empty
-    Dim m_searchAdvance As clsResultAdvancedSearchSales
     Dim m_iLastLinkNo As Integer
 
     Protected Sub GetCashSalesDetails(ByVal sender As Object)

@@ -357,6 +357,12 @@ Partial Public Class XtraFrmCashSalesOrder
             SearchSalesInfo = value
         End Set
     End Property
+    ''' <summary>The advanced search's result, as the Search reads it.</summary>
+    Private ReadOnly Property m_searchAdvance As clsResultAdvancedSearchSales
+        Get
+            Return SearchSalesInfo
+        End Get
+    End Property
     Private Property clsResult As clsResultAdvancedSearchSales
         Get
             Return SearchSalesInfo

@@ -945,6 +945,16 @@ Public Class SalesTests
                 Assert.Contains("GetCashSalesDetails", search.StackTrace)
                 Dim listed = CType(screen.GetType().GetField("m_dsCashSalesOrderMasterDetail", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataSet).Tables(0).Rows(0)
                 Assert.Equal({"CS-9", "5"}, {CStr(listed("fld_CashNo")), CStr(listed("fld_TxnRevNo"))})
+                ' The Search takes the advanced search's filters (it read a result of its own, set by nothing).
+                CType(screen.GetType().GetField("SearchSalesInfo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), clsResultAdvancedSearchSales).CustomerName = "Nobody"
+                Dim filtered = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Click(screen.Controls.Find("cmdSearch", True).Single())).InnerException
+                Assert.Contains("GetCashSalesDetails", filtered.StackTrace) ' (the revision column, as above)
+                Dim found = CType(screen.GetType().GetField("m_dsCashSalesOrderMasterDetail", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataSet).Tables(0)
+                Assert.Empty(found.Rows)
+                CType(screen.GetType().GetField("SearchSalesInfo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), clsResultAdvancedSearchSales).CustomerName = "Customer"
+                Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Click(screen.Controls.Find("cmdSearch", True).Single()))
+                Assert.Equal(listed.ItemArray, CType(screen.GetType().GetField("m_dsCashSalesOrderMasterDetail", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataSet).Tables(0).Rows(0).ItemArray)
+                listed = CType(screen.GetType().GetField("m_dsCashSalesOrderMasterDetail", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataSet).Tables(0).Rows(0)
                 Dim load = screen.GetType().GetMethod("GetTxnMasterRow", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                 Dim header = Assert.Throws(Of Reflection.TargetInvocationException)(Function() load.Invoke(screen, {listed, False})).InnerException
                 Assert.Contains("CalculateNetAmount", header.StackTrace)
