@@ -19,7 +19,7 @@ Partial Public Class XtraFrmNewSalesOrder
     Private m_dsAddMoreInfo As DataSet
 
 
-    Private m_dsTxnList As DataSet
+    Private m_dsTxnList As New DataSet
 
     ''' <summary>
     ''' -1 means no saved transaction is loaded. Void and duplicate both check for this value.
@@ -27,7 +27,6 @@ Partial Public Class XtraFrmNewSalesOrder
     Private m_intRevTxnNo As Integer
     Private m_strTxnNo As String
 
-    Private m_objAdvSearchResult As clsResultAdvancedSearchSales
 
     Private m_intMasterRowNo As Integer
 

@@ -264,6 +264,12 @@ Partial Public Class XtraFrmNewSalesOrder
             m_objConvertToInfo = value
         End Set
     End Property
+    ''' <summary>The criteria of the last advanced search, as the quotation search reads them.</summary>
+    Private ReadOnly Property m_objAdvSearchResult As clsResultAdvancedSearchSales
+        Get
+            Return m_clsResultAdvancedSearchSales
+        End Get
+    End Property
     ''' <summary>The criteria of the last advanced search.</summary>
     Private ReadOnly Property mSearchDialogCriteria As clsResultAdvancedSearchSales
         Get

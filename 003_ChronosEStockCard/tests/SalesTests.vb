@@ -1048,12 +1048,21 @@ Public Class SalesTests
                 Assert.Equal({"Fail to confirm! The Sales Order already fully process by Delivery Order and Credit Note/Invoice"}, s.Messages) ' no open order 7
                 ' Its Convert To items read the conversion the load and confirm fill (ConvertToInfo, created by
                 ' nothing: every item threw); the menu builds its items with stripped tags, which pick no target
-                ' (XtraFrmNewSalesOrder.12.vb:381-395).
+                ' (XtraFrmNewSalesOrder.12.vb:381-395). Its "Quotation No" search lists the quotations into its
+                ' list set (created by nothing; its criteria read an advanced search result of their own, set by
+                ' nothing: the one the order search reads), then stops at the panel's designer columns, which
+                ' lack dtTxnDate (XtraFrmNewSalesOrder.11.vb:126).
                 screen.Controls.Find("txtTxnNo", True).Single().Text = "SO-7"
                 screen.GetType().GetMethod("PopulateConvertToInfo", flags).Invoke(screen, Nothing)
                 screen.GetType().GetMethod("ToType_Clicked", flags).Invoke(screen, {New ToolStripMenuItem With {.Tag = ""}, EventArgs.Empty})
                 Dim converting = CType(screen.GetType().GetField("ConvertToInfo", flags).GetValue(screen), SalesModuleConvertToInfo)
                 Assert.Equal({"SO-7", "7", "SO"}, {converting.FromTxnNo, CStr(converting.FromRevNo), converting.FromType})
+                s.Exec("INSERT INTO SQuote_Tran_aue (intCompanyID, intRevTxnNo, strTxnNo) VALUES (" & s.Co & ", 3, 'SQ-3')")
+                s.Exec("INSERT INTO SQuote_Tran_Rev_aue (intCompanyID, intRevTxnNo, strCustCode, strStatus) VALUES (" & s.Co & ", 3, 'C1', '2')")
+                CType(screen.Controls.Find("cmbSearchBy", True).Single(), DevExpress.XtraEditors.ComboBoxEdit).SelectedIndex = 1
+                Dim qx = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Click(screen.Controls.Find("cmdSearch", True).Single())).InnerException
+                Assert.Contains("GetQuoteDetails", qx.StackTrace)
+                Assert.Equal("SQ-3", CStr(CType(screen.GetType().GetField("m_dsTxnList", flags).GetValue(screen), DataSet).Tables("tblTxnList").Rows.Cast(Of DataRow).Single()("strQuoteNo")))
                 ' The picking tab's print choice (and its void, confirm, convert) take the revision the save
                 ' keeps (mlRevTxnNo; four pieces read copies).
                 Dim picks = s.Main.CtrlFrmSalesPicking
