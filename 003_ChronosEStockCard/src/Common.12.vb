@@ -155,12 +155,12 @@ Partial Public Class Common
         da.SelectCommand.Connection = DBSet.DBConnection
         da.SelectCommand.CommandType = CommandType.Text
         If OnlyVoidRecord = False Then
-            SQLstr = "SELECT shipping_method_id, shipping_method_code, shipping_method_desc, active, created_date, created_by, updated_date, updated_by, company_id FROM " & tbShippingMethod & _
+            SQLstr = "SELECT shipping_method_id, shipping_method_code, shipping_method_desc, active, created_date, created_by, updated_date, updated_by, company_id, shipping_method_code AS Code, shipping_method_desc AS [Desc] FROM " & tbShippingMethod & _
                         " WHERE active = 1 AND company_id = " & CompanyID & " ORDER BY shipping_method_code ASC"
             da.SelectCommand.CommandText = SQLstr
             da.Fill(ds, strShippingMethod)
         Else
-            SQLstr = "SELECT shipping_method_id, shipping_method_code, shipping_method_desc, active, created_date, created_by, updated_date, updated_by, company_id FROM " & tbShippingMethod & _
+            SQLstr = "SELECT shipping_method_id, shipping_method_code, shipping_method_desc, active, created_date, created_by, updated_date, updated_by, company_id, shipping_method_code AS Code, shipping_method_desc AS [Desc] FROM " & tbShippingMethod & _
                 " WHERE company_id = " & CompanyID & " ORDER BY shipping_method_code ASC"
             da.SelectCommand.CommandText = SQLstr
             da.Fill(ds, strShippingMethod)

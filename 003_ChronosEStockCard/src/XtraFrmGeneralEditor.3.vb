@@ -526,7 +526,7 @@ Partial Public Class XtraFrmGeneralEditor
 
                     ' When drCurrent is Nothing, the shipping method ID is left unassigned before
                     ' Update().
-                    If Not drCurrent Is Nothing Then objShippingMethodTbl.intShippingMethodID = CInt(drCurrent("Shipping Method Id"))
+                    If Not drCurrent Is Nothing Then objShippingMethodTbl.intShippingMethodID = CInt(drCurrent("shipping_method_id"))
 
                     objShippingMethod.AddModifiedRow(objShippingMethodTbl)
                     Dim UpdateRet As String

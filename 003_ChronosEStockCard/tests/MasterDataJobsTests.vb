@@ -305,9 +305,11 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
-    ' J11: Modify in the unit, payment-term and item-group lists opens the general editor on the focused entry (its code
+    ' J11: Modify in the unit, payment-term, shipping-method and item-group lists opens the general editor on the focused entry (its code
     ' locked); a new description is saved (the payment terms' list names the description Desc and the key ID, as
-    ' the editor reads them: it read DESC_1 and "PaymentTerm Id"); Copy in the unit list refuses the copied entry's own
+    ' the editor reads them: it read DESC_1 and "PaymentTerm Id"; the shipping methods' list also names its code and
+    ' description Code/Desc and the editor reads the key as the list names it, shipping_method_id, where it read
+    ' "Shipping Method Id"; the method's save then stops at its COMMIT with no BEGIN, clsShippingMethod.vb:287); Copy in the unit list refuses the copied entry's own
     ' code (the code check skipped the copied row as if it were the entry edited) and saves the entry under a new code. The unit's save is told as saved; the item group's writes the
     ' row and then stops: it drops a procedure SP_UP_item_group that nothing makes or calls (clsItemGroup.vb:277;
     ' no shape follows from it, and a copy in the schema would be gone after the first save).
@@ -318,7 +320,9 @@ Public Class MasterDataJobsTests
             session.Execute("INSERT INTO tbUOM (strUOMCode, strDescription, intCompanyID) VALUES ('UNIT', 'Unit', @p0), ('PCS', 'Pieces', @p0)", Globals.g_CompanyID)
             session.Execute("INSERT INTO tblItemGroup (strCode, strDesc, intStatusID, intCompanyID) VALUES ('TOOLS', 'Tools', 1, @p0)", Globals.g_CompanyID)
             session.Execute("INSERT INTO tbPaymentTerm (strCode, strDesc, intStatusID, intCompanyID) VALUES ('N30', 'Net 30', 1, @p0)", Globals.g_CompanyID)
+            session.Execute("INSERT INTO ShippingMethod (strCode, strDesc, intStatusID, IntCompany) VALUES ('AIR', 'Air', 1, @p0)", Globals.g_CompanyID)
             For Each screen In {New With {.Node = "String_FrmMain_tvRC_ndItem_nd14_Text", .Viewer = "frmUOMMaint", .Shown = "PCS|Pieces|False", .Sql = "SELECT strDescription FROM tbUOM WHERE strUOMCode = 'PCS'"},
+                                New With {.Node = "String_FrmMain_tvRC_ndItem_nd21_Text", .Viewer = "frmCstmrMaint", .Shown = "AIR|Air|False", .Sql = "SELECT strDesc FROM ShippingMethod WHERE strCode = 'AIR'"},
                                 New With {.Node = "String_COM_Payment_Term_Text", .Viewer = "frmCtrlTerm", .Shown = "N30|Net 30|False", .Sql = "SELECT strDesc FROM tbPaymentTerm WHERE strCode = 'N30'"},
                                 New With {.Node = "String_FrmMain_tvRC_ndItem_nd09_Text", .Viewer = "frmItemGroupMint", .Shown = "TOOLS|Tools|False", .Sql = "SELECT strDesc FROM tblItemGroup WHERE strCode = 'TOOLS'"}}
                 main.CallSettingsScreen(screen.Node)
@@ -341,7 +345,7 @@ Public Class MasterDataJobsTests
                            End Sub, messages)
                 Assert.Equal(screen.Shown, shown)
                 Assert.True("Changed" = CStr(session.Scalar(screen.Sql)), String.Join(" | ", messages))
-                Assert.Contains(If(screen.Viewer = "frmItemGroupMint", "SP_UP_item_group", "Msg_COM_SAVE_OK"), String.Join(" | ", messages))
+                Assert.Contains(If(screen.Viewer = "frmItemGroupMint", "SP_UP_item_group", If(screen.Viewer = "frmCstmrMaint", "COMMIT", "Msg_COM_SAVE_OK")), String.Join(" | ", messages))
             Next
             ' Copy in the unit list opens the editor on the focused unit (its code open to change); saved
             ' under a new code, it is a new unit with the description the list row holds (the list, in no
