@@ -96,7 +96,7 @@ Partial Public Class Common
         Dim da As New SqlDataAdapter
         Dim strSql As String
 
-        strSql = "Select RowNum,Description,TableName,OuterJoinTable,IsVoidStock,IsLimited,AltDescp " & _
+        strSql = "Select RowNum,Description,TableName,OuterJoinTable,IsVoidStock,IsLimited,AltDescp,AltDescp AS Code,Description AS [Desc] " & _
                 "FROM TSRSRTxnType Where CompanyID = " & CompanyID
 
         If strwhereclause.Trim <> String.Empty Then

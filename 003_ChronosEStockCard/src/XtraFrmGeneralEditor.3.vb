@@ -233,8 +233,8 @@ Partial Public Class XtraFrmGeneralEditor
                 ElseIf strMode = "Edit" Or strMode = "View" Then
 
                     If Not drCurrent Is Nothing Then
-                        ' The "Sr Txn Type ID" key must match the drCurrent column name exactly.
-                        objSrTxnTypeTbl.intSrTxnTypeID = CInt(drCurrent("Sr Txn Type ID"))
+                        ' The key is the list's RowNum column (LookupSRTxnType names it so).
+                        objSrTxnTypeTbl.intSrTxnTypeID = CInt(drCurrent("RowNum"))
                     End If
 
                     ' The update is queued with AddUpdateRow here, while payment term, item and

@@ -305,11 +305,12 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
-    ' J11: Modify in the unit, payment-term, shipping-method and item-group lists opens the general editor on the focused entry (its code
+    ' J11: Modify in the unit, payment-term, shipping-method, transaction-type and item-group lists opens the general editor on the focused entry (its code
     ' locked); a new description is saved (the payment terms' list names the description Desc and the key ID, as
     ' the editor reads them: it read DESC_1 and "PaymentTerm Id"; the shipping methods' list also names its code and
     ' description Code/Desc and the editor reads the key as the list names it, shipping_method_id, where it read
-    ' "Shipping Method Id"; the method's save then stops at its COMMIT with no BEGIN, clsShippingMethod.vb:287); Copy in the unit list refuses the copied entry's own
+    ' "Shipping Method Id"; the transaction types' list names them Code/Desc too and the key is its RowNum, where
+    ' the editor read "Sr Txn Type ID"; the method's save then stops at its COMMIT with no BEGIN, clsShippingMethod.vb:287); Copy in the unit list refuses the copied entry's own
     ' code (the code check skipped the copied row as if it were the entry edited) and saves the entry under a new code. The unit's save is told as saved; the item group's writes the
     ' row and then stops: it drops a procedure SP_UP_item_group that nothing makes or calls (clsItemGroup.vb:277;
     ' no shape follows from it, and a copy in the schema would be gone after the first save).
@@ -321,8 +322,10 @@ Public Class MasterDataJobsTests
             session.Execute("INSERT INTO tblItemGroup (strCode, strDesc, intStatusID, intCompanyID) VALUES ('TOOLS', 'Tools', 1, @p0)", Globals.g_CompanyID)
             session.Execute("INSERT INTO tbPaymentTerm (strCode, strDesc, intStatusID, intCompanyID) VALUES ('N30', 'Net 30', 1, @p0)", Globals.g_CompanyID)
             session.Execute("INSERT INTO ShippingMethod (strCode, strDesc, intStatusID, IntCompany) VALUES ('AIR', 'Air', 1, @p0)", Globals.g_CompanyID)
+            session.Execute("INSERT INTO tblSrTxnType (strCode, strDesc, intStatusID, intCompanyID) VALUES ('ISS', 'Issue', 1, @p0)", Globals.g_CompanyID)
             For Each screen In {New With {.Node = "String_FrmMain_tvRC_ndItem_nd14_Text", .Viewer = "frmUOMMaint", .Shown = "PCS|Pieces|False", .Sql = "SELECT strDescription FROM tbUOM WHERE strUOMCode = 'PCS'"},
                                 New With {.Node = "String_FrmMain_tvRC_ndItem_nd21_Text", .Viewer = "frmCstmrMaint", .Shown = "AIR|Air|False", .Sql = "SELECT strDesc FROM ShippingMethod WHERE strCode = 'AIR'"},
+                                New With {.Node = "String_FrmMain_tvRC_nd15_Text", .Viewer = "frmOperationTaskMaint", .Shown = "ISS|Issue|False", .Sql = "SELECT strDesc FROM tblSrTxnType WHERE strCode = 'ISS'"},
                                 New With {.Node = "String_COM_Payment_Term_Text", .Viewer = "frmCtrlTerm", .Shown = "N30|Net 30|False", .Sql = "SELECT strDesc FROM tbPaymentTerm WHERE strCode = 'N30'"},
                                 New With {.Node = "String_FrmMain_tvRC_ndItem_nd09_Text", .Viewer = "frmItemGroupMint", .Shown = "TOOLS|Tools|False", .Sql = "SELECT strDesc FROM tblItemGroup WHERE strCode = 'TOOLS'"}}
                 main.CallSettingsScreen(screen.Node)
