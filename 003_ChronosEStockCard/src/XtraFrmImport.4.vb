@@ -7,8 +7,8 @@ Partial Public Class XtraFrmImport
 
 #Region "Import Variable"
     Private iColumnCount As Integer
-    Private aryTableID As ArrayList
-    Private arySheetList As ArrayList
+    Private aryTableID As New ArrayList
+    Private arySheetList As New ArrayList
     Private sInsert As String
     Private sDefault As String
     Private sDefaultValue As String

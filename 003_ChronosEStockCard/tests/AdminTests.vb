@@ -621,6 +621,9 @@ Public Class AdminTests
     ' J58: the import wizard (navigation Import) reads a comma separated file, offers the tables it
     ' imports into, maps the file's columns to the product table's and Finish writes the rows.
     ' Without a path it stays on the settings step; Finish with nothing mapped writes nothing.
+    ' An Excel file's sheets are read through OleDb (host): the wizard falls back to the
+    ' database's tables (its two lists were created by nothing, XtraFrmImport.4.vb:10-11), whose
+    ' Next reads the import kinds GetTable lists (DataNames, XtraFrmImport.3.vb:130).
     <Fact>
     Public Sub ImportWritesTheMappedColumnsOfTheFileIntoTheProducts()
         Using session = ProgramSession.Start()
@@ -633,14 +636,26 @@ Public Class AdminTests
                 link.PerformClick()
                 Dim frm As XtraFrmImport = M(Globals.g_MainForm, "frmImport")
                 Dim fileTypes = CType(M(frm, "lstboxFileType"), DevExpress.XtraEditors.ListBoxControl)
+                Dim tables = CType(M(frm, "lstboxTable"), DevExpress.XtraEditors.ListBoxControl)
+                ' An Excel file whose sheets can't be read (OleDb, the host's) falls back to the
+                ' database's table list.
+                fileTypes.SelectedIndex = fileTypes.Items.IndexOf("Excel File (*.xls)")
+                M(frm, "cmdNext").PerformClick()
+                M(frm, "txtImportPath").Text = IO.Path.ChangeExtension(file, "xls")
+                M(frm, "cmdNext").PerformClick()
+                Assert.Empty(answers.Shown)
+                Assert.True(M(frm, "pnlTable").Visible)
+                Assert.Contains("item_master", tables.Items.Cast(Of Object)().Select(Function(t) CStr(t)))
+                M(frm, "cmdBack").PerformClick()
+                M(frm, "cmdBack").PerformClick()
                 fileTypes.SelectedIndex = fileTypes.Items.IndexOf("Comma Separated Value (Windows)")
                 M(frm, "cmdNext").PerformClick()
+                M(frm, "txtImportPath").Text = ""
                 answers.Shown.Clear()
                 M(frm, "cmdNext").PerformClick()
                 Assert.Equal({Resource("Msg_Title_Alert") & "|OK"}, answers.Shown)
                 M(frm, "txtImportPath").Text = file
                 M(frm, "cmdNext").PerformClick()
-                Dim tables = CType(M(frm, "lstboxTable"), DevExpress.XtraEditors.ListBoxControl)
                 tables.SelectedIndex = tables.Items.IndexOf("Product")
                 M(frm, "cmdNext").PerformClick()
                 Dim columns As ListView = M(frm, "lvColumn")
