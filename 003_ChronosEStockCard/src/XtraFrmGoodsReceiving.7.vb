@@ -15,7 +15,7 @@ Partial Public Class XtraFrmGoodsReceiving
 
     Private m_stockCardDs As DataSet
     Private m_GRNState As Integer
-    Private arrReserveColHide As ArrayList
+    Private arrReserveColHide As New ArrayList
 
 #Region "Property Value"
 

@@ -277,6 +277,13 @@ Public Class PurchasingJobsTests
             Dim freeText As New DataTable : freeText.Columns.Add("ItemCode") : freeText.Columns.Add("ItemDesc") : freeText.Columns.Add("Qty") : freeText.Columns.Add("UOM")
             freeText.Rows.Add("", "Freight", "1", "PCS")
             MasterDataJobsTests.Member(Of DevExpress.XtraGrid.GridControl)(screen, "gc").DataSource = freeText
+            ' the line's quantity cell opens its editor: the grid's editor check reads a hidden-column
+            ' list nothing created (it threw for every column but the unit, lot, shift and donated ones)
+            Dim gv = MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(screen, "gv")
+            gv.FocusedRowHandle = 0 : gv.FocusedColumn = gv.Columns("ReceiveQty")
+            Dim editing As New System.ComponentModel.CancelEventArgs
+            GetType(XtraFrmGoodsReceiving).GetMethod("gv_ShowingEditor", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {gv, editing})
+            Assert.False(editing.Cancel)
             Dim saveStop = Record.Exception(Sub() Click(screen, "cmdSave_Click")).InnerException.StackTrace
             Assert.DoesNotContain("VerifyInput", saveStop)
             Assert.Contains("IsSavedGoodsReceivingOK", saveStop)
