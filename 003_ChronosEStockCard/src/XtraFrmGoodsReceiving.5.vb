@@ -13,14 +13,6 @@ Partial Public Class XtraFrmGoodsReceiving
     Private m_dsUOM As DataSet
     Private m_dsLHSList As DataSet
 
-    ''' <summary>
-    ''' -1 means no saved revision. m_CurTxnNoNoString holds the transaction number text, or
-    ''' TxnCreatedTxnNo for a new receipt.
-    ''' </summary>
-    Private m_CurTxnNo As Integer
-    Private m_CurTxnNoNoString As String
-    Private m_RevisionNo As String
-
     Private m_dtAttachment As New DataTable("Attachment")
 
 

@@ -281,6 +281,34 @@ Partial Public Class XtraFrmGoodsReceiving
             m_lastRevisionNo = value
         End Set
     End Property
+    ''' <summary>
+    ''' The open note's revision id (-1 means no saved revision), number (TxnCreatedTxnNo for a new
+    ''' receipt) and revision text under the names the save piece reads.
+    ''' </summary>
+    Private Property m_CurTxnNo As Integer
+        Get
+            Return m_lngGoodsReceivingTxnNo
+        End Get
+        Set(ByVal value As Integer)
+            m_lngGoodsReceivingTxnNo = value
+        End Set
+    End Property
+    Private Property m_CurTxnNoNoString As String
+        Get
+            Return m_strTxnNo
+        End Get
+        Set(ByVal value As String)
+            m_strTxnNo = value
+        End Set
+    End Property
+    Private Property m_RevisionNo As String
+        Get
+            Return m_lastRevisionNo
+        End Get
+        Set(ByVal value As String)
+            m_lastRevisionNo = value
+        End Set
+    End Property
     ''' <summary>The open note's number, revision id and revision text under the names the void, revision and convert piece reads.</summary>
     Private ReadOnly Property mstrTxnNo As String
         Get

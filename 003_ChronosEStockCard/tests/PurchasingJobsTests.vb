@@ -271,7 +271,9 @@ Public Class PurchasingJobsTests
             Assert.Equal({CStr(rev), "GOODS_RECEIVING_NOTE"}, {printing.RevNo, printing.Type})
             ' Save checks a free-text line (no item code) against the extra required columns, a list
             ' nothing created (the check threw on every such line): the line passes on to the save, which
-            ' stops further on in IsSavedGoodsReceivingOK (the revision typed above, against a saved one not set yet)
+            ' reads the open note as Clear and the load set it (its piece kept copies of number, revision
+            ' and revision text that nothing set: the typed revision's compare threw) and stops at the
+            ' line's columns, which no table carries (SupplyServiceItem, XtraFrmGoodsReceiving.6.vb:123)
             Record.Exception(Sub() MasterDataJobsTests.Member(Of DevExpress.XtraEditors.BaseEdit)(screen, "glkSupplier").EditValue = "S1") ' its details' read stops at Common.LookupSupplier
             MasterDataJobsTests.Member(Of Control)(screen, "txtSuppDoNO").Text = "DO-10"
             Dim freeText As New DataTable : freeText.Columns.Add("ItemCode") : freeText.Columns.Add("ItemDesc") : freeText.Columns.Add("Qty") : freeText.Columns.Add("UOM")
@@ -286,7 +288,7 @@ Public Class PurchasingJobsTests
             Assert.False(editing.Cancel)
             Dim saveStop = Record.Exception(Sub() Click(screen, "cmdSave_Click")).InnerException.StackTrace
             Assert.DoesNotContain("VerifyInput", saveStop)
-            Assert.Contains("IsSavedGoodsReceivingOK", saveStop)
+            Assert.Contains("ContructValueForRevDetail", saveStop)
             screen.FindForm().Dispose() ' no half-loaded screen is left to paint after the handler goes
         End Using
         RemoveHandler Application.ThreadException, recordFailure
