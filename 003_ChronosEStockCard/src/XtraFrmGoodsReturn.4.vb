@@ -15,10 +15,9 @@ Partial Public Class XtraFrmGoodsReturn
 #Region "Private Declaration"
 
     Private dsSearch As DataSet
-    Private dsTransaction As DataSet
+    Private dsTransaction As DataSet = NewTxnKeyList()
     Private strRevTxnNo As String
 
-    Private _ConvertFrObj As PurchaseModuleConvertToInfo
     Private intRowNo As Integer
 #End Region
 

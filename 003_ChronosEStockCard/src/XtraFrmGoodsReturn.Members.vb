@@ -305,6 +305,15 @@ Partial Public Class XtraFrmGoodsReturn
             TempAttachment = value
         End Set
     End Property
+    ''' <summary>The receipt to convert as the main window hands it (FromConvertToInfo).</summary>
+    Private Property _ConvertFrObj As PurchaseModuleConvertToInfo
+        Get
+            Return FromConvertToInfo
+        End Get
+        Set(ByVal value As PurchaseModuleConvertToInfo)
+            FromConvertToInfo = value
+        End Set
+    End Property
     ''' <summary>The receipt a conversion starts from.</summary>
     Private Property m_strFromConvertTo As PurchaseModuleConvertToInfo
         Get
@@ -529,6 +538,12 @@ Partial Public Class XtraFrmGoodsReturn
     ''' <summary>A code with each ' doubled, to go between quotes in a filter.</summary>
     Private Shared Function g_StrEncrypt(ByVal value As String) As String
         Return FixQuote(value)
+    End Function
+    ''' <summary>The key list a receipt to convert is handed on in (the columns its row carries).</summary>
+    Private Shared Function NewTxnKeyList() As DataSet
+        Dim ds As New DataSet
+        ds.Tables.Add("ListTable").Columns.AddRange({New DataColumn(clsGoodsReceiving.LookupColName.PONo.ToString), New DataColumn(clsGoodsReceiving.LookupColName.GRNNo.ToString), New DataColumn(clsGoodsReceiving.LookupColName.GRNRevNo.ToString)})
+        Return ds
     End Function
     ''' <summary>The type of the document a receipt's purchase order is looked up by.</summary>
     Private Shared Function GetXMLPath() As String

@@ -242,6 +242,17 @@ Public Class PurchasingJobsTests
             Dim convert = main.CtrlFrmGoodsReturn.FromConvertToInfo
             Assert.Same(GetType(XtraFrmGoodsReceiving).GetField("srConvert", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), convert)
             Assert.Equal(Common.DocType.GoodsReturn, convert.ToType)
+            ' converted again with the return tab open (its first load stops at the supplier lookup's
+            ' blank SQL), the return takes the receipt the main window hands it (it read a copy of its
+            ' own, created empty) under the receipt's type name (the receiving sent a resource holding
+            ' its own name) and hands it on in a key list (nothing had created it) to the receipt's
+            ' header and lines, whose reads answer other types ("Type", "GRT") from tables of another
+            ' design (clsNewGoodsReceiving.4.vb:382, .5.vb:259): nothing is loaded
+            SetMember(screen, "CurrentRevNo", rev)
+            MasterDataJobsTests.Member(Of Control)(screen, "txtPoNo").Text = po.MasterRow.strTxnNo
+            GetType(XtraFrmGoodsReceiving).GetMethod("PopulateConvertToInfo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, Nothing)
+            GetType(XtraFrmGoodsReceiving).GetMethod("ConvertToMenuItem_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {New ToolStripMenuItem With {.Tag = Common.DocType.GoodsReturn}, EventArgs.Empty})
+            Assert.Equal({po.MasterRow.strTxnNo, CStr(rev), "GoodsReceivingMaster_Supplier", "GoodsReturnMaster_Supplier"}, {convert.StrPONO, CStr(convert.FromRevNo), convert.FromType, convert.ToType})
 
             ' an item picked on the tab caches its units in the unit list the load built (the cache was
             ' built as UOM and read as ItemUOM); its line's look-up reads plt_grn_* tables of another
