@@ -242,6 +242,17 @@ Public Class PurchasingJobsTests
             Dim convert = main.CtrlFrmGoodsReturn.FromConvertToInfo
             Assert.Same(GetType(XtraFrmGoodsReceiving).GetField("srConvert", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), convert)
             Assert.Equal(Common.DocType.GoodsReturn, convert.ToType)
+            ' converted again with the return tab open (its first load stops at the supplier lookup's
+            ' blank SQL), the return takes the receipt the main window hands it (it read a copy of its
+            ' own, created empty) under the receipt's type name (the receiving sent a resource holding
+            ' its own name) and hands it on in a key list (nothing had created it) to the receipt's
+            ' header and lines, whose reads answer other types ("Type", "GRT") from tables of another
+            ' design (clsNewGoodsReceiving.4.vb:382, .5.vb:259): nothing is loaded
+            SetMember(screen, "CurrentRevNo", rev)
+            MasterDataJobsTests.Member(Of Control)(screen, "txtPoNo").Text = po.MasterRow.strTxnNo
+            GetType(XtraFrmGoodsReceiving).GetMethod("PopulateConvertToInfo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, Nothing)
+            GetType(XtraFrmGoodsReceiving).GetMethod("ConvertToMenuItem_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {New ToolStripMenuItem With {.Tag = Common.DocType.GoodsReturn}, EventArgs.Empty})
+            Assert.Equal({po.MasterRow.strTxnNo, CStr(rev), "GoodsReceivingMaster_Supplier", "GoodsReturnMaster_Supplier"}, {convert.StrPONO, CStr(convert.FromRevNo), convert.FromType, convert.ToType})
 
             ' an item picked on the tab caches its units in the unit list the load built (the cache was
             ' built as UOM and read as ItemUOM); its line's look-up reads plt_grn_* tables of another
@@ -271,15 +282,24 @@ Public Class PurchasingJobsTests
             Assert.Equal({CStr(rev), "GOODS_RECEIVING_NOTE"}, {printing.RevNo, printing.Type})
             ' Save checks a free-text line (no item code) against the extra required columns, a list
             ' nothing created (the check threw on every such line): the line passes on to the save, which
-            ' stops further on in IsSavedGoodsReceivingOK (the revision typed above, against a saved one not set yet)
+            ' reads the open note as Clear and the load set it (its piece kept copies of number, revision
+            ' and revision text that nothing set: the typed revision's compare threw) and stops at the
+            ' line's columns, which no table carries (SupplyServiceItem, XtraFrmGoodsReceiving.6.vb:123)
             Record.Exception(Sub() MasterDataJobsTests.Member(Of DevExpress.XtraEditors.BaseEdit)(screen, "glkSupplier").EditValue = "S1") ' its details' read stops at Common.LookupSupplier
             MasterDataJobsTests.Member(Of Control)(screen, "txtSuppDoNO").Text = "DO-10"
             Dim freeText As New DataTable : freeText.Columns.Add("ItemCode") : freeText.Columns.Add("ItemDesc") : freeText.Columns.Add("Qty") : freeText.Columns.Add("UOM")
             freeText.Rows.Add("", "Freight", "1", "PCS")
             MasterDataJobsTests.Member(Of DevExpress.XtraGrid.GridControl)(screen, "gc").DataSource = freeText
+            ' the line's quantity cell opens its editor: the grid's editor check reads a hidden-column
+            ' list nothing created (it threw for every column but the unit, lot, shift and donated ones)
+            Dim gv = MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(screen, "gv")
+            gv.FocusedRowHandle = 0 : gv.FocusedColumn = gv.Columns("ReceiveQty")
+            Dim editing As New System.ComponentModel.CancelEventArgs
+            GetType(XtraFrmGoodsReceiving).GetMethod("gv_ShowingEditor", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {gv, editing})
+            Assert.False(editing.Cancel)
             Dim saveStop = Record.Exception(Sub() Click(screen, "cmdSave_Click")).InnerException.StackTrace
             Assert.DoesNotContain("VerifyInput", saveStop)
-            Assert.Contains("IsSavedGoodsReceivingOK", saveStop)
+            Assert.Contains("ContructValueForRevDetail", saveStop)
             screen.FindForm().Dispose() ' no half-loaded screen is left to paint after the handler goes
         End Using
         RemoveHandler Application.ThreadException, recordFailure
