@@ -25,8 +25,6 @@ Partial Public Class XtraFrmCompanyProfile
             Return OriginalDs
         End Get
     End Property
-    Dim Ig1puJvUCo As String
-    Dim yR3plttIM6 As Boolean
 
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
         ' validateAddNewCompany returns -1 on failure and 0 on success, so a nonzero result

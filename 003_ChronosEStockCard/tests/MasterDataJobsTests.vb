@@ -725,14 +725,16 @@ Public Class MasterDataJobsTests
     End Sub
 
     ' J17: the resource centre's company-profile node opens the current company's profile; an emptied
-    ' name is refused, the changed fields and a logo are saved to tblCompany and the profile opened again
-    ' shows them (the load shows the logo when Note, the logo's id, is set).
+    ' name is refused, the changed fields and a new logo are saved to tblCompany (the old logo's tblImage
+    ' row removed) and the profile opened again shows them (the load shows the logo when Note, its id, is set).
     <Fact>
     Public Sub CompanyProfileIsEditedSavedAndReadBack()
         Using session = ProgramSession.Start()
             Dim main = LogIn(session)
             Dim messages As New List(Of String)
             Dim seen As New List(Of String)
+            Dim oldLogo = session.Scalar("INSERT INTO tblImage (ImgData) VALUES (@p0); SELECT CAST(SCOPE_IDENTITY() AS bigint)", clsPublic.ConvertImageToByteArray(New Drawing.Bitmap(2, 2)))
+            session.Execute("UPDATE tblCompany SET btImag = @p0 WHERE intCompanyID = @p1", oldLogo, Globals.g_CompanyID)
             For Each change In {True, False}
                 WhileModal(Sub() main.CallSettingsScreen("String_FrmMain_tvRC_ndSYS_nd19_Text"),
                            Sub(frm)
@@ -749,7 +751,8 @@ Public Class MasterDataJobsTests
                                Member(Of DevExpress.XtraEditors.SimpleButton)(frm, If(change, "cmdSave", "cmdClose")).PerformClick()
                            End Sub, messages)
             Next
-            Assert.Equal({"TC|Test Company||||False", "TC|Test Company Sdn Bhd|Ipoh|05|2541234|True"}, seen) ' the logo is shown again
+            Assert.Equal({"TC|Test Company||||True", "TC|Test Company Sdn Bhd|Ipoh|05|2541234|True"}, seen) ' the logo is shown again
+            Assert.Equal({0, 1}, {CInt(session.Scalar("SELECT COUNT(*) FROM tblImage WHERE ImgID = @p0", oldLogo)), CInt(session.Scalar("SELECT COUNT(*) FROM tblImage"))})
             ' The wait window (XtrafrmProgress) is seen or not, by timing.
             Assert.Equal({"XtraFrmCompanyProfile", "Msg_COMPANY_NAME_CANNOT_EMPTY", "Msg_COMPANY_ADD_COMPANY_OK_UPDATE", "XtraFrmCompanyProfile"}, messages.Where(Function(m) m <> "XtrafrmProgress").ToArray())
         End Using
