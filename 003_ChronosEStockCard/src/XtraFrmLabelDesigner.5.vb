@@ -162,7 +162,7 @@ Partial Public Class XtraFrmLabelDesigner
             AndAlso Me.OperationLookupEdit.EditValue.ToString <> String.Empty _
             Then
             If Me.RecordRow IsNot Nothing Then
-                If RecordRow("LABEL_NAME").ToString <> OperationLookupEdit.EditValue.ToString Then
+                If RecordRow("DISPLAY_NAME").ToString <> OperationLookupEdit.EditValue.ToString Then
                     bDirtyRecord = True
                 End If
             End If

@@ -450,18 +450,23 @@ Public Class AlertsLabelsTests
             operations = CType(Ctl(Of DevExpress.XtraGrid.GridControl)(again, "gridctrloperationLabel").MainView, DevExpress.XtraGrid.Views.Grid.GridView)
             Assert.Equal("ITEMREPRINT", operations.GetRowCellValue(0, "OPERATION"))
             Assert.Equal("STOCKLBL", operations.GetRowCellValue(0, "LABEL_NAME"))
-            ' Modify opens the designer on the label selected in the list: a name changed there is a
-            ' change the designer's close asks about.
+            ' Modify opens the designer on the label selected in the list: its own operation picked
+            ' again is no change, a name changed there is a change the designer's close asks about.
             library.SelectRow(0)
-            Dim renamed As Boolean
+            Dim renamed, sameOperation As Boolean
             Dim asked = Answering(Sub() Ctl(Of Button)(again, "cmdEditLabel").PerformClick(), reply:=DialogResult.No,
                                   onScreen:=Sub(designer)
+                                                Dim operation = Ctl(Of DevExpress.XtraEditors.LookUpEdit)(designer, "OperationLookupEdit")
+                                                operation.EditValue = "ITEMREPRINT"
+                                                GetType(Control).GetMethod("OnValidated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(operation, {EventArgs.Empty})
+                                                sameOperation = MasterDataJobsTests.Member(Of Boolean)(designer, "bDirtyRecord")
                                                 Dim name = Ctl(Of Control)(designer, "txtLabelName")
                                                 name.Text = "OTHERLBL"
                                                 GetType(Control).GetMethod("OnValidated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(name, {EventArgs.Empty})
                                                 renamed = MasterDataJobsTests.Member(Of Boolean)(designer, "bDirtyRecord")
                                                 designer.Close()
                                             End Sub)
+            Assert.False(sameOperation)
             Assert.True(renamed)
             Assert.Single(asked)
             ' Preview finds the selected label's layout for its operation; the host has no printer.
