@@ -701,7 +701,7 @@ Partial Class XtraFrmAlertModule
         'user_id
         '
         Me.user_id.Caption = "User Id"
-        Me.user_id.FieldName = "user_id"
+        Me.user_id.FieldName = "userid"
         Me.user_id.Name = "user_id"
         Me.user_id.Visible = True
         Me.user_id.VisibleIndex = 0

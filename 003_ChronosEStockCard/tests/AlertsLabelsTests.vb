@@ -249,6 +249,9 @@ Public Class AlertsLabelsTests
             events.FocusedRowHandle = DevExpress.XtraGrid.GridControl.InvalidRowHandle
             events.FocusedRowHandle = 0
             Assert.Equal("A100", CType(Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcItemDetails").DataSource, DataView)(0)("ITEM_CODE"))
+            ' and its recipient under the user and address columns.
+            Dim recipients = CType(Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcAlertEmail").MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+            Assert.Equal({"buyer", "buyer@example.test"}, recipients.Columns.Cast(Of DevExpress.XtraGrid.Columns.GridColumn).Select(Function(c) recipients.GetRowCellDisplayText(0, c)).ToArray())
             ' Each layout's customization window opens centred on the screen.
             Ctl(Of Button)(frm, "cmdShowCustForm").PerformClick()
             Ctl(Of Button)(frm, "cmdShowCustFormDP").PerformClick()
