@@ -887,7 +887,7 @@ Partial Class XtraFrmAlertModule
         'item_desc
         '
         Me.item_desc.Caption = "Item Description"
-        Me.item_desc.FieldName = "item_desc"
+        Me.item_desc.FieldName = "ENAME"
         Me.item_desc.Name = "item_desc"
         Me.item_desc.OptionsColumn.ReadOnly = True
         Me.item_desc.Visible = True

@@ -248,7 +248,8 @@ Public Class AlertsLabelsTests
             ' Focused again, the event shows the item read back from the database.
             events.FocusedRowHandle = DevExpress.XtraGrid.GridControl.InvalidRowHandle
             events.FocusedRowHandle = 0
-            Assert.Equal("A100", CType(Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcItemDetails").DataSource, DataView)(0)("ITEM_CODE"))
+            Dim items = CType(Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcItemDetails").MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+            Assert.Equal({"A100", "Bolt"}, {items.GetRowCellDisplayText(0, "item_code"), items.GetRowCellDisplayText(0, items.Columns.Cast(Of DevExpress.XtraGrid.Columns.GridColumn).Single(Function(c) c.Name = "item_desc"))})
             ' and its recipient under the user and address columns.
             Dim recipients = CType(Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcAlertEmail").MainView, DevExpress.XtraGrid.Views.Grid.GridView)
             Assert.Equal({"buyer", "buyer@example.test"}, recipients.Columns.Cast(Of DevExpress.XtraGrid.Columns.GridColumn).Select(Function(c) recipients.GetRowCellDisplayText(0, c)).ToArray())
