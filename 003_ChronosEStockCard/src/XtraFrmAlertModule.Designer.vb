@@ -701,7 +701,7 @@ Partial Class XtraFrmAlertModule
         'user_id
         '
         Me.user_id.Caption = "User Id"
-        Me.user_id.FieldName = "user_id"
+        Me.user_id.FieldName = "userid"
         Me.user_id.Name = "user_id"
         Me.user_id.Visible = True
         Me.user_id.VisibleIndex = 0
@@ -887,7 +887,7 @@ Partial Class XtraFrmAlertModule
         'item_desc
         '
         Me.item_desc.Caption = "Item Description"
-        Me.item_desc.FieldName = "item_desc"
+        Me.item_desc.FieldName = "ENAME"
         Me.item_desc.Name = "item_desc"
         Me.item_desc.OptionsColumn.ReadOnly = True
         Me.item_desc.Visible = True

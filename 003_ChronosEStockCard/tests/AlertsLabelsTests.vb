@@ -248,7 +248,11 @@ Public Class AlertsLabelsTests
             ' Focused again, the event shows the item read back from the database.
             events.FocusedRowHandle = DevExpress.XtraGrid.GridControl.InvalidRowHandle
             events.FocusedRowHandle = 0
-            Assert.Equal("A100", CType(Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcItemDetails").DataSource, DataView)(0)("ITEM_CODE"))
+            Dim items = CType(Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcItemDetails").MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+            Assert.Equal({"A100", "Bolt"}, {items.GetRowCellDisplayText(0, "item_code"), items.GetRowCellDisplayText(0, items.Columns.Cast(Of DevExpress.XtraGrid.Columns.GridColumn).Single(Function(c) c.Name = "item_desc"))})
+            ' and its recipient under the user and address columns.
+            Dim recipients = CType(Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcAlertEmail").MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+            Assert.Equal({"buyer", "buyer@example.test"}, recipients.Columns.Cast(Of DevExpress.XtraGrid.Columns.GridColumn).Select(Function(c) recipients.GetRowCellDisplayText(0, c)).ToArray())
             ' Each layout's customization window opens centred on the screen.
             Ctl(Of Button)(frm, "cmdShowCustForm").PerformClick()
             Ctl(Of Button)(frm, "cmdShowCustFormDP").PerformClick()
@@ -450,18 +454,23 @@ Public Class AlertsLabelsTests
             operations = CType(Ctl(Of DevExpress.XtraGrid.GridControl)(again, "gridctrloperationLabel").MainView, DevExpress.XtraGrid.Views.Grid.GridView)
             Assert.Equal("ITEMREPRINT", operations.GetRowCellValue(0, "OPERATION"))
             Assert.Equal("STOCKLBL", operations.GetRowCellValue(0, "LABEL_NAME"))
-            ' Modify opens the designer on the label selected in the list: a name changed there is a
-            ' change the designer's close asks about.
+            ' Modify opens the designer on the label selected in the list: its own operation picked
+            ' again is no change, a name changed there is a change the designer's close asks about.
             library.SelectRow(0)
-            Dim renamed As Boolean
+            Dim renamed, sameOperation As Boolean
             Dim asked = Answering(Sub() Ctl(Of Button)(again, "cmdEditLabel").PerformClick(), reply:=DialogResult.No,
                                   onScreen:=Sub(designer)
+                                                Dim operation = Ctl(Of DevExpress.XtraEditors.LookUpEdit)(designer, "OperationLookupEdit")
+                                                operation.EditValue = "ITEMREPRINT"
+                                                GetType(Control).GetMethod("OnValidated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(operation, {EventArgs.Empty})
+                                                sameOperation = MasterDataJobsTests.Member(Of Boolean)(designer, "bDirtyRecord")
                                                 Dim name = Ctl(Of Control)(designer, "txtLabelName")
                                                 name.Text = "OTHERLBL"
                                                 GetType(Control).GetMethod("OnValidated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(name, {EventArgs.Empty})
                                                 renamed = MasterDataJobsTests.Member(Of Boolean)(designer, "bDirtyRecord")
                                                 designer.Close()
                                             End Sub)
+            Assert.False(sameOperation)
             Assert.True(renamed)
             Assert.Single(asked)
             ' Preview finds the selected label's layout for its operation; the host has no printer.
