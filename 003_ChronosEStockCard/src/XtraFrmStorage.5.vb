@@ -5,7 +5,6 @@ Partial Public Class XtraFrmStorage
     Inherits DevExpress.XtraEditors.XtraForm
 
     Dim IN_ds As DataSet
-    Dim PrintArrList As ArrayList
     Private _progress As XtrafrmProgress
 
 #Region "UOM Lookup ItemlookupedirPROCESSNEWVALUE"

@@ -18,6 +18,12 @@ Partial Public Class XtraFrmStorage
     ''' </summary>
     Private tmpSearchResult As SearchResult
     Private arrPrintValue As New ArrayList
+    ' The labels Reprint sends again are the ones the location choice collects (arrPrintValue).
+    Private ReadOnly Property PrintArrList As ArrayList
+        Get
+            Return arrPrintValue
+        End Get
+    End Property
 #End Region
 
 #Region "Validation Method"

@@ -245,6 +245,21 @@ Public Class WarehouseTests
         End Using
     End Sub
 
+    ' J19 tag print: Reprint sends again the labels the location choice collected (arrPrintValue, as
+    ' InitialGridStorageInGridview builds them; it read a list of its own nothing filled, and did
+    ' nothing): the printing engine looks up the STORAGEIN label, here none set, and says so.
+    <Fact>
+    Public Sub StockInReprintSendsTheCollectedLabels()
+        Using s = ProgramSession.Start()
+            Press(OperationMenu(), "cmdIN")
+            Dim frm = Globals.g_MainForm.frmStorage
+            Dim label As New clsPrintLabelInfo With {.intCompanyID = Globals.g_CompanyID, .strOperation = "STORAGEIN"}
+            Part(Of ArrayList)(frm, "arrPrintValue").Add(label)
+            Press(frm, "cmdReprint")
+            Assert.Equal({"Msg_TOOLS_NO_LABEL_FOR_OPERATION"}, Told.ToArray)
+        End Using
+    End Sub
+
     ' J19: a code typed into the IN screen's item box that the item master holds (here voided) is
     ' refused as already there; a new one is offered to the item master (view Product, Common.9.vb:386)
     ' and, answered Yes, stops in the item save, an UPDATE of columns ITEM_MASTER_INFO lacks
