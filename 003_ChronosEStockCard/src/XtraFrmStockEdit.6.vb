@@ -14,7 +14,7 @@ Partial Public Class XtraFrmStockEdit
     Inherits DevExpress.XtraEditors.XtraForm
 
     Private m_StockEditTools As clsStockEdit
-    Private m_StockItemList As ArrayList
+    Private m_StockItemList As New ArrayList
     ''' <summary>
     ''' These filters are kept between searches until ResetStockEdit empties them.
     ''' </summary>
@@ -278,7 +278,6 @@ Partial Public Class XtraFrmStockEdit
     ''' -----------------------------------------------
     Private Sub ResetControls()
 
-        ' m_StockItemList must already exist, or this line throws.
         m_StockItemList.Clear()
         txtTxnNO.Text = ""
         txtStatus.Text = ""

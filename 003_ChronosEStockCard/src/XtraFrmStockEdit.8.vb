@@ -29,7 +29,7 @@ Partial Public Class XtraFrmStockEdit
     End Property
 
 #Region "Member"
-    Dim m_ds_SESerialsMovement As DataSet
+    Dim m_ds_SESerialsMovement As New DataSet
     Dim m_set_BCSEMovement As DataSet
     Dim m_set_SEMovement As DataSet
 #End Region

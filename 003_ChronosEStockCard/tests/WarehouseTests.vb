@@ -659,6 +659,27 @@ Public Class WarehouseTests
         End Using
     End Sub
 
+    ' J25: Clear after a Find that loaded an edit empties the screen for the next one (the discard check
+    ' read a serials set and the reset an item list that nothing created, and stopped at them).
+    <Fact>
+    Public Sub StockEditClearEmptiesALoadedEdit()
+        Using s = ProgramSession.Start()
+            OperationMenu()
+            GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", Any).Invoke(Globals.g_MainForm, {New TreeNode("Stock Edit")})
+            Dim frm = Globals.g_MainForm.frmStockEdit
+            Dim found = Part(Of DataSet)(frm, "_dsStockEdit") ' what a Find that found leaves
+            found.Tables.Add().Columns.Add("STE_QTY")
+            found.Tables(0).Rows.Add("1")
+            Part(Of DevExpress.XtraGrid.GridControl)(frm, "gdStockEdit").DataSource = found.Tables(0)
+            Part(Of Control)(frm, "txtTxnNO").Text = "SE1"
+            Said.Clear()
+            Press(frm, "cmdClear")
+            Assert.Empty(Said)
+            Assert.Equal("", Part(Of Control)(frm, "txtTxnNO").Text)
+            Assert.Null(Part(Of DevExpress.XtraGrid.GridControl)(frm, "gdStockEdit").DataSource)
+        End Using
+    End Sub
+
     ' J20 and J25: the OUT screen (operation menu) and the stock edit screen (utilities tree) open in their
     ' tabs; the OUT screen also after the IN screen, whose administrator check closes its connection.
     <Fact>
