@@ -16,7 +16,8 @@ Imports Chronos.LIBCPM.Models
 Partial Public Class XtraFrmStockEdit
     Inherits DevExpress.XtraEditors.XtraForm
 
-    ' The class object the boxes' lists and Confirm/Void read is the one created with the form (_clsStockEdit).
+    ' The class object the boxes' lists read is the one created with the form (_clsStockEdit); Confirm and
+    ' Void read the one the save stages the edit in (oStockEdit).
     Private ReadOnly Property m_objClsStockEdit As clsStockEdit
         Get
             Return _clsStockEdit
@@ -24,7 +25,7 @@ Partial Public Class XtraFrmStockEdit
     End Property
     Private ReadOnly Property mcStockEdit As clsStockEdit
         Get
-            Return _clsStockEdit
+            Return oStockEdit
         End Get
     End Property
 

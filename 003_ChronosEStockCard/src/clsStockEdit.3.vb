@@ -14,8 +14,6 @@ Partial Public Class clsStockEdit
     'Use a StringBuilder instance to construct sql statements
     Dim sqlStmt As StringBuilder
 
-    'User to Loop TxnNo
-    Dim al_Sale As ArrayList
 #End Region
 
     '================================================================================

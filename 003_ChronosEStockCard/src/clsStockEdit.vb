@@ -156,6 +156,12 @@ Partial Public Class clsStockEdit
             Return arledit_audit
         End Get
     End Property
+    ''' <summary>The audit rows Void writes: the ones added with AddEidtAuditRow.</summary>
+    Private ReadOnly Property al_Sale As ArrayList
+        Get
+            Return arledit_audit
+        End Get
+    End Property
     Private ReadOnly Property lsEditStockTable As ArrayList
         Get
             Return arledit_stock

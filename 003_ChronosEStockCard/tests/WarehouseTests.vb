@@ -635,10 +635,14 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J25: Confirm of a loaded edit hands it to the class object created with the form (it read a copy
-    ' nothing created, and stopped at a null object); with no audit row taken, the update says it failed.
+    ' J25: Confirm and Void of a loaded edit hand on the edit the save stages (oStockEdit; they read a copy
+    ' nothing created, then one nothing staged into, and Void read its audit rows from a list nothing
+    ' filled, al_Sale): with nothing staged, the update says it failed. Save stages the header before it
+    ' stops (dsStockEdit, filled by nothing); Confirm's update then stops at Format(DBNull.Value, "NULL"),
+    ' which takes no DBNull (clsStockEdit.2.vb:136), and Void's at a Date compared with "" (.3.vb:145),
+    ' both in the first commit.
     <Fact>
-    Public Sub StockEditConfirmReachesTheFormsClassObject()
+    Public Sub StockEditConfirmAndVoidTakeTheSavedEdit()
         Using s = ProgramSession.Start()
             s.Execute("INSERT INTO Privileges (Code, Name) VALUES ('STOCK_EDIT_UPD', 'Confirm stock edit')")
             s.Execute("INSERT INTO VerifyGroupForUser (UserID, CompanyID, GroupName, Code) VALUES (@p0, @p1, 'Administrator', 'STOCK_EDIT_UPD')", ProgramSession.UserID, Globals.g_CompanyID)
@@ -656,6 +660,18 @@ Public Class WarehouseTests
             Press(frm, "cmdConfirm")
             Assert.Equal({"Msg_Title_Alert"}, Said.ToArray)
             Assert.Equal("Msg_COM_CONFIRM_FAILED", Told.Last)
+            Press(frm, "cmdSave")
+            Assert.Equal("Cannot find table 0.", Told.Last)
+            Told.Clear()
+            Press(frm, "cmdConfirm")
+            Assert.Contains("'Expression'", Told(0))
+            Assert.Equal("Msg_COM_CONFIRM_FAILED", Told.Last)
+            Told.Clear()
+            Reply = DialogResult.Yes
+            Press(frm, "cmdVoid")
+            Assert.Equal("Msg_0064", Told(0))
+            Assert.Contains("'Date'", Told(1))
+            Assert.Equal("Msg_0066", Told.Last)
         End Using
     End Sub
 
