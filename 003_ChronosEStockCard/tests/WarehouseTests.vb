@@ -417,7 +417,9 @@ Public Class WarehouseTests
     End Sub
 
     ' J22: the release screen opened from the operation menu finds no reserved stock when none is
-    ' reserved; Pick and Release with nothing found is refused before a number is drawn.
+    ' reserved; Pick and Release with nothing found is refused before a number is drawn. Clear lists the
+    ' reserved items again from RESERVEINVENTORY/eSC_MS00_* (clsStockRelease.vb:99, another design) and
+    ' stops at the empty result (XtraFrmStockRelease.2.vb:37).
     <Fact>
     Public Sub ReleaseFindsNothingWhenNothingIsReserved()
         Using s = ProgramSession.Start()
@@ -427,6 +429,8 @@ Public Class WarehouseTests
             Assert.Null(Part(Of DevExpress.XtraGrid.GridControl)(Globals.g_MainForm.frmStockRelease, "gc").DataSource)
             Press(Globals.g_MainForm.frmStockRelease, "cmdPickRls")
             Assert.Equal({"Msg_Title_WAR", "msg_0012"}, {Said.Last, Told.Last})
+            Dim clear = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Press(Globals.g_MainForm.frmStockRelease, "cmdClear"))
+            Assert.Contains("pnLoadComboReleaseItem", clear.InnerException.StackTrace)
         End Using
     End Sub
 
