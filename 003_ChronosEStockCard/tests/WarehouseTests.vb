@@ -245,6 +245,21 @@ Public Class WarehouseTests
         End Using
     End Sub
 
+    ' J19 tag print: Reprint sends again the labels the location choice collected (arrPrintValue, as
+    ' InitialGridStorageInGridview builds them; it read a list of its own nothing filled, and did
+    ' nothing): the printing engine looks up the STORAGEIN label, here none set, and says so.
+    <Fact>
+    Public Sub StockInReprintSendsTheCollectedLabels()
+        Using s = ProgramSession.Start()
+            Press(OperationMenu(), "cmdIN")
+            Dim frm = Globals.g_MainForm.frmStorage
+            Dim label As New clsPrintLabelInfo With {.intCompanyID = Globals.g_CompanyID, .strOperation = "STORAGEIN"}
+            Part(Of ArrayList)(frm, "arrPrintValue").Add(label)
+            Press(frm, "cmdReprint")
+            Assert.Equal({"Msg_TOOLS_NO_LABEL_FOR_OPERATION"}, Told.ToArray)
+        End Using
+    End Sub
+
     ' J19: a code typed into the IN screen's item box that the item master holds (here voided) is
     ' refused as already there; a new one is offered to the item master (view Product, Common.9.vb:386)
     ' and, answered Yes, stops in the item save, an UPDATE of columns ITEM_MASTER_INFO lacks
@@ -402,7 +417,9 @@ Public Class WarehouseTests
     End Sub
 
     ' J22: the release screen opened from the operation menu finds no reserved stock when none is
-    ' reserved; Pick and Release with nothing found is refused before a number is drawn.
+    ' reserved; Pick and Release with nothing found is refused before a number is drawn. Clear lists the
+    ' reserved items again from RESERVEINVENTORY/eSC_MS00_* (clsStockRelease.vb:99, another design) and
+    ' stops at the empty result (XtraFrmStockRelease.2.vb:37).
     <Fact>
     Public Sub ReleaseFindsNothingWhenNothingIsReserved()
         Using s = ProgramSession.Start()
@@ -412,6 +429,8 @@ Public Class WarehouseTests
             Assert.Null(Part(Of DevExpress.XtraGrid.GridControl)(Globals.g_MainForm.frmStockRelease, "gc").DataSource)
             Press(Globals.g_MainForm.frmStockRelease, "cmdPickRls")
             Assert.Equal({"Msg_Title_WAR", "msg_0012"}, {Said.Last, Told.Last})
+            Dim clear = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Press(Globals.g_MainForm.frmStockRelease, "cmdClear"))
+            Assert.Contains("pnLoadComboReleaseItem", clear.InnerException.StackTrace)
         End Using
     End Sub
 
@@ -620,10 +639,14 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J25: Confirm of a loaded edit hands it to the class object created with the form (it read a copy
-    ' nothing created, and stopped at a null object); with no audit row taken, the update says it failed.
+    ' J25: Confirm and Void of a loaded edit hand on the edit the save stages (oStockEdit; they read a copy
+    ' nothing created, then one nothing staged into, and Void read its audit rows from a list nothing
+    ' filled, al_Sale): with nothing staged, the update says it failed. Save stages the header before it
+    ' stops (dsStockEdit, filled by nothing); Confirm's update then stops at Format(DBNull.Value, "NULL"),
+    ' which takes no DBNull (clsStockEdit.2.vb:136), and Void's at a Date compared with "" (.3.vb:145),
+    ' both in the first commit.
     <Fact>
-    Public Sub StockEditConfirmReachesTheFormsClassObject()
+    Public Sub StockEditConfirmAndVoidTakeTheSavedEdit()
         Using s = ProgramSession.Start()
             s.Execute("INSERT INTO Privileges (Code, Name) VALUES ('STOCK_EDIT_UPD', 'Confirm stock edit')")
             s.Execute("INSERT INTO VerifyGroupForUser (UserID, CompanyID, GroupName, Code) VALUES (@p0, @p1, 'Administrator', 'STOCK_EDIT_UPD')", ProgramSession.UserID, Globals.g_CompanyID)
@@ -641,6 +664,39 @@ Public Class WarehouseTests
             Press(frm, "cmdConfirm")
             Assert.Equal({"Msg_Title_Alert"}, Said.ToArray)
             Assert.Equal("Msg_COM_CONFIRM_FAILED", Told.Last)
+            Press(frm, "cmdSave")
+            Assert.Equal("Cannot find table 0.", Told.Last)
+            Told.Clear()
+            Press(frm, "cmdConfirm")
+            Assert.Contains("'Expression'", Told(0))
+            Assert.Equal("Msg_COM_CONFIRM_FAILED", Told.Last)
+            Told.Clear()
+            Reply = DialogResult.Yes
+            Press(frm, "cmdVoid")
+            Assert.Equal("Msg_0064", Told(0))
+            Assert.Contains("'Date'", Told(1))
+            Assert.Equal("Msg_0066", Told.Last)
+        End Using
+    End Sub
+
+    ' J25: Clear after a Find that loaded an edit empties the screen for the next one (the discard check
+    ' read a serials set and the reset an item list that nothing created, and stopped at them).
+    <Fact>
+    Public Sub StockEditClearEmptiesALoadedEdit()
+        Using s = ProgramSession.Start()
+            OperationMenu()
+            GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", Any).Invoke(Globals.g_MainForm, {New TreeNode("Stock Edit")})
+            Dim frm = Globals.g_MainForm.frmStockEdit
+            Dim found = Part(Of DataSet)(frm, "_dsStockEdit") ' what a Find that found leaves
+            found.Tables.Add().Columns.Add("STE_QTY")
+            found.Tables(0).Rows.Add("1")
+            Part(Of DevExpress.XtraGrid.GridControl)(frm, "gdStockEdit").DataSource = found.Tables(0)
+            Part(Of Control)(frm, "txtTxnNO").Text = "SE1"
+            Said.Clear()
+            Press(frm, "cmdClear")
+            Assert.Empty(Said)
+            Assert.Equal("", Part(Of Control)(frm, "txtTxnNO").Text)
+            Assert.Null(Part(Of DevExpress.XtraGrid.GridControl)(frm, "gdStockEdit").DataSource)
         End Using
     End Sub
 
