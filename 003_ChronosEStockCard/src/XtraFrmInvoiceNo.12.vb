@@ -14,7 +14,7 @@ Partial Public Class XtraFrmInvoiceNo
     Inherits DevExpress.XtraEditors.XtraForm
 
 #Region " Declaration "
-    Dim dsSetBindSourceCustAddInfo As DataSet
+    Dim dsSetBindSourceCustAddInfo As New DataSet
     Dim oSalesInvoiceInfo As DataSet
     Private oSearchResult As clsResultAdvancedSearchSales
     Private oThread As clsDataLookupThread

@@ -15,7 +15,7 @@ Partial Public Class XtraFrmPackList
     ''' dsTxnItem must exist before the first search, because searches clear and refill it rather
     ''' than replace it.
     ''' </summary>
-    Private dsCustomerInfo As DataSet
+    Private dsCustomerInfo As New DataSet
     Private dsTxnItem As DataSet
     Private m_strTxnNo As String
     Private m_searchCriteria As clsResultAdvancedSearchSales

@@ -9,7 +9,7 @@ Imports DevExpress.XtraGrid.Views.Grid
 Partial Public Class XtraFrmSalesDeliveryOrder
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Private dsTransaction As DataSet
+    Private dsTransaction As New DataSet
     Private dsTxnList As DataSet
     Private revisionNo As String
     Private bnlConvertToInfo As New SalesModuleConvertToInfo

@@ -14,7 +14,7 @@ Imports DevExpress.XtraPrinting
 Partial Public Class XtraFrmSalesReturn
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Dim dsCustomerInfo As DataSet
+    Dim dsCustomerInfo As New DataSet
     ''' <summary>
     ''' Every search calls Tables.Clear on this set, so it must be created before any search runs.
     ''' </summary>

@@ -11,7 +11,7 @@ Partial Public Class XtraFrmShipList
     Inherits DevExpress.XtraEditors.XtraForm
 
 #Region "Members"
-    Private dsAddMore As DataSet
+    Private dsAddMore As New DataSet
     ''' <summary>
     ''' Holds only the one detail table now bound to the transaction list; each search clears it and
     ''' adds a fresh copy.

@@ -858,6 +858,23 @@ Public Class SalesTests
         End Using
     End Sub
 
+    ' J30-J34: a new packing, shipping, delivery order, invoice or return tab's "add more info" link
+    ' hands the customer's extra info to the more-info dialog (the set it hands was created by
+    ' nothing: each link threw before the dialog opened).
+    <Fact>
+    Public Sub MoreInfoLinkOfEachNewTabOpensTheMoreInfoDialog()
+        Using s As New Session()
+            For Each entry In {"ใบจัดสินค้า", "ใบส่งสินค้า", "ใบสั่งจำหน่าย", "บันทึกขายพร้อมใบกำกับภาษี", "รับคืนสินค้าจากการขาย"}
+                s.Main.CallSalesModuleScreen(entry)
+            Next
+            For Each screen As Form In {s.Main.CtrlFrmSalesPackList, s.Main.CtrlFrmSalesShipping, s.Main.CtrlFrmSalesDeliveryOrder, s.Main.CtrlFrmSalesInvoice, s.Main.CtrlFrmSalesReturn}
+                s.Messages.Clear()
+                Click(screen.Controls.Find("HyperLinkAddMoreInfo", True).Single())
+                Assert.Equal({"XtraFrmCustAddMoreInfo"}, s.Messages)
+            Next
+        End Using
+    End Sub
+
     ' J36: the cash sale tab opens from the sales tree; its save writes the header, revision and line,
     ' then stops where each line's last price for the customer is looked up with hidden SQL
     ' (clsNewSalesOrder.9.vb:154, Decode(2601208), via clsNewCashSalesOrder.vb:1746): the whole save
