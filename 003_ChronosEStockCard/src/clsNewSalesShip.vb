@@ -857,8 +857,8 @@ Public Class clsNewSalesShip
             Select Case TxnCriteria.strType
                 Case "SHIPLIST"
 
-                    strSQLStr.Append("Select * from T0350_Shiplist_Detail_Rel ")
-                    strSQLStr.Append("Where intRevTxnNo = " & TxnCriteria.intRevTxnNo & "  ")
+                    strSQLStr.Append("Select * from T0030_Shiplist_Detail_Rel ")
+                    strSQLStr.Append("Where intSORevTxnNo = " & TxnCriteria.intRevTxnNo & "  ")
 
                 Case "DELIVERYORDER"
 

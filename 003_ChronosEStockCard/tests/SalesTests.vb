@@ -841,6 +841,9 @@ Public Class SalesTests
                 Assert.Equal("C1", CStr(s.Rows("SELECT strCustomerCode FROM T0300_Job_MASTER_REL WHERE intRevTxnNo = " & rev).Rows(0)(0)))
                 Dim line = s.Rows("SELECT strUserCol3, strUserCol6, strUserCol8 FROM T0030_SHIPLIST_DETAIL_REL WHERE intSORevTxnNo = " & rev).Rows(0)
                 Assert.Equal({"TRUCK", "Somchai", "T1"}, line.ItemArray.Select(Function(v) CStr(v)).ToArray())
+                ' The Print's preview (clsPreviewSetting.vb:1764) reads those lines (it read T0350/intRevTxnNo, written by nothing).
+                Dim printed = sh.GetTransactionDetail(New clsNewSalesShip.GetTxnCriteria With {.strType = EnumDocType.SHP, .intRevTxnNo = rev}).Tables(0)
+                Assert.Equal("Somchai", CStr(printed.Rows.Cast(Of DataRow).Single()("strUserCol6")))
                 Assert.Empty(s.Messages)
 
                 Dim screen = s.Main.CtrlFrmSalesShipping
