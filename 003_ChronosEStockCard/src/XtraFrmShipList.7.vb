@@ -327,7 +327,7 @@ Protected Sub GetTxnMasterRow(ByVal SelectedRow As DataRow)
     clsTxnCriteria.strShipNo = strShipNO
     clsTxnCriteria.strSONO = strSONO
 
-    clsTxnCriteria.strType = "NewSalesShipBalance"
+    clsTxnCriteria.strType = "SHIPLIST"
 
     clsData = New clsNewSalesShip(oDBSetting)
     dsTransactionMaster = clsData.GetTransactionMaster(clsTxnCriteria)

@@ -9,7 +9,7 @@ Partial Public Class XtraFrmShipList
     ''' Holds a private copy of the first table passed to PopulateTxnMasterData, replaced on each
     ''' call.
     ''' </summary>
-    Dim ds As DataSet
+    Dim ds As New DataSet
     ''' <summary>
     ''' Holds a copy of the SO_LIST_DT table from the last successful search. The grid is bound to a
     ''' view over it.

@@ -810,7 +810,11 @@ Public Class SalesTests
     ' hidden strings (XtraFrmShipList.6.vb:132 status Decode(3296928), :139 the date's separator), so
     ' the test gives the status and date itself. The tab's Load (raised as the program shows it)
     ' builds the list panel, then stops clearing the document: the master scheme it fills has no
-    ' SONo, ShipSameBillTo (XtraFrmShipList.4.vb:327). The screen's Void voids the open list.
+    ' SONo, ShipSameBillTo (XtraFrmShipList.4.vb:327). A list row opens the saved list (it asked the
+    ' class for "NewSalesShipBalance", a type none of its reads has, and copied the header into a set
+    ' nothing created): its number is shown, then the header query's master table lacks the
+    ' revision's columns, which the save writes to T0300_Job_MASTER_REL (strContact, clsNewSalesShip.vb:643).
+    ' The screen's Void voids the open list.
     <Fact>
     Public Sub ShippingListIsNumberedAndSavedWithItsDriverAndTruck()
         Using s As New Session()
@@ -852,6 +856,11 @@ Public Class SalesTests
                 screen.GetType().GetProperty("m_strTxnNo", flags).SetValue(screen, "SL-1")
                 Dim load = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("frmShipping_Load", flags).Invoke(screen, {screen, EventArgs.Empty}))
                 Assert.Contains("'SONo'", load.InnerException.Message)
+                Dim listRow As New DataTable
+                listRow.Columns.Add("ShipNo") : listRow.Columns.Add("Rev") : listRow.Columns.Add("SONo")
+                Dim open = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("GetTxnMasterRow", flags).Invoke(screen, {listRow.Rows.Add("SL-1", rev, "")}))
+                Assert.Equal("SL-1", screen.Controls.Find("txtTxnNo", True).Single().Text)
+                Assert.Contains("'strContact'", open.InnerException.Message)
                 CType(screen.Controls.Find("cmdVoid", True).Single(), DevExpress.XtraEditors.SimpleButton).PerformClick()
                 Assert.Equal("VOID", CStr(s.Rows("SELECT strStatusCode FROM T0030_SHIPLIST_MASTER_REL WHERE intRevTxnNo = " & rev).Rows(0)(0)))
                 Assert.Contains("Msg_COM_VOID_OKAY", s.Messages)
