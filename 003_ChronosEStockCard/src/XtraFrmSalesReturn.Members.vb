@@ -363,7 +363,7 @@ Partial Public Class XtraFrmSalesReturn
 #Region "Names of the data and the screen's texts"
     Private Const UNCONFIRM_REVISION_NUMER As Integer = -1
     Private Const STRING_NEW As String = "NEW"
-    Private Const TAG_TXNMASTER As String = "SalesReturn"
+    Private Const TAG_TXNMASTER As String = "Normal"
     Private Const TAG_ADDNEWCUSTOMER As String = "-Create New-"
     Private Const TABLE_CUSTOMER As String = "Add"
     Private Const ATTACH_TYPE_SALESRETURN As String = "SalesReturn"

@@ -749,6 +749,14 @@ Public Class SalesTests
                 ' another design (active_flag, Revision, PrevTxnNo: clsNewSalesReturn.vb:197) and finds
                 ' the return closed.
                 Assert.Equal({"XtraFrmDocSelector", "Msg_SalesTxnndThereafterClosed"}, s.Messages.Where(Function(m) Not m.StartsWith("Fail to load customize label")))
+                Dim listRow As New DataTable
+                listRow.Columns.Add("SOReturnNo") : listRow.Columns.Add("RevTxnNo") : listRow.Columns.Add("SONO")
+                ' A list row (its load raised as the tab shows it) asks the class for the return's header as
+                ' "Normal", the case it has (it asked "SalesReturn"): the header is found and read under the
+                ' BCT_* names, which SaleRetMaster does not carry (XtraFrmSalesReturn.11.vb:96).
+                LoadStop(screen)
+                Dim open = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("GetTxnMasterRow", flags).Invoke(screen, {listRow.Rows.Add("SR 1", rev, "")}))
+                Assert.Contains("'BCT_SO_NO'", open.InnerException.Message)
             Finally
                 Dump(s)
             End Try
