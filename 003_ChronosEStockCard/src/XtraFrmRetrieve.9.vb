@@ -17,7 +17,12 @@ Partial Public Class XtraFrmRetrieve
 
 #Region "Form Variables Declaration"
     Dim iLqptPGCJZ As System.Data.DataSet
-    Dim v40pRX3phk As AdvancedSearchResult
+    ' The search-information boxes change the criteria the search reads (m_AdvanceSearchCriteria).
+    Private ReadOnly Property v40pRX3phk As AdvancedSearchResult
+        Get
+            Return m_AdvanceSearchCriteria
+        End Get
+    End Property
 
 
 #End Region

@@ -528,6 +528,26 @@ Public Class WarehouseTests
         End Using
     End Sub
 
+    ' J20: a search-information box emptied (the PO number's, which the screen always builds) drops the
+    ' location filter the criteria held and, with no filter left, the search status: the next Search
+    ' without an item is refused (the boxes' check read a criteria copy of its own, nothing created).
+    <Fact>
+    Public Sub StockOutEmptiedSearchInfoBoxDropsItsFilter()
+        Using s = ProgramSession.Start()
+            Press(OperationMenu(), "cmdOUT")
+            Dim frm = Globals.g_MainForm.frmOUTScreen
+            Dim criteria As New AdvancedSearchResult With {.m_SearchOK = True}
+            criteria.m_strLocationCodeFilter.Append(" AND t0.LocationCode = 'A1'")
+            frm.GetType.GetField("m_AdvanceSearchCriteria", Any).SetValue(frm, criteria)
+            Dim box = Part(Of DevExpress.XtraLayout.LayoutControl)(frm, "LayoutControlOUTSearchInfo").GetControlByName("tcOUTPOID")
+            box.GetType.GetMethod("OnValidated", Any).Invoke(box, {EventArgs.Empty})
+            Assert.Equal("", criteria.m_strLocationCodeFilter.ToString)
+            Assert.False(criteria.m_SearchOK)
+            Press(frm, "cmdSearch")
+            Assert.Equal({"Msg_Title_ERR"}, Said.ToArray)
+        End Using
+    End Sub
+
     ' J20 multi-scan: Enter in the OUT screen's scan box without a serial is refused; with serial S1 the
     ' scan looks it up (only on the OUT screen, known by its class: the designer blanks the form's
     ' Name) and stops in the stock search at the documents that issued a serial: the scan's condition
