@@ -35,7 +35,7 @@ Partial Class XtraUserCtrlDataTaskStep1
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.RGtaskSelect.Location = New System.Drawing.Point(5, 92)
         Me.RGtaskSelect.Name = "RGtaskSelect"
-        Me.RGtaskSelect.Properties.Items.AddRange(New DevExpress.XtraEditors.Controls.RadioGroupItem() {New DevExpress.XtraEditors.Controls.RadioGroupItem("DBArchiving", "Database &Archiving"), New DevExpress.XtraEditors.Controls.RadioGroupItem("DBArchivingBackup", "Database &Archiving with Backup"), New DevExpress.XtraEditors.Controls.RadioGroupItem("DBPurging", "Database P&urging"), New DevExpress.XtraEditors.Controls.RadioGroupItem("DBPurgingBackup", "Database Pu&rging with Backup")})
+        Me.RGtaskSelect.Properties.Items.AddRange(New DevExpress.XtraEditors.Controls.RadioGroupItem() {New DevExpress.XtraEditors.Controls.RadioGroupItem("BackupNow", "Database &Archiving"), New DevExpress.XtraEditors.Controls.RadioGroupItem("BackupPlan", "Database &Archiving with Backup"), New DevExpress.XtraEditors.Controls.RadioGroupItem("RestoreDatabase", "Database P&urging"), New DevExpress.XtraEditors.Controls.RadioGroupItem("ArchiveSet", "Database Pu&rging with Backup")})
         Me.RGtaskSelect.Size = New System.Drawing.Size(528, 231)
         Me.RGtaskSelect.TabIndex = 0
         '

@@ -461,8 +461,8 @@ Public Class AdminTests
         End Using
     End Sub
 
-    ' J57: the data task wizard backs the database up now into a folder (a backup file lands
-    ' there), saves the automatic backup plan as the row the scheduler service (005) reads, and
+    ' J57: the data task wizard, its task picked on the first step as a user clicks it, backs
+    ' the database up now into a folder (a backup file lands there), saves the automatic backup plan as the row the scheduler service (005) reads, and
     ' restores the backup (the SQL Server service's stop and start are the host's and do nothing).
     <Fact>
     Public Sub BackupNowWritesAFileAndThePlanIsSavedForTheScheduler()
@@ -476,14 +476,14 @@ Public Class AdminTests
                 Dim frm As New XtraFrmDataTask
                 frm.Show()
                 Dim nextButton = M(frm, "cmdNext")
-                M(M(frm, "taskStep1"), "RGtaskSelect").EditValue = "BackupNow"
+                M(M(frm, "taskStep1"), "RGtaskSelect").SelectedIndex = 0
                 nextButton.PerformClick()
                 M(M(frm, "backupNowCtrl"), "txtDestDirectory").Text = folder
                 answers.Shown.Clear()
                 nextButton.PerformClick()
                 Assert.Equal({Resource("Msg_Title_INFO") & "|OK"}, answers.Shown)
                 M(frm, "cmdBack").PerformClick()
-                M(M(frm, "taskStep1"), "RGtaskSelect").EditValue = "BackupPlan"
+                M(M(frm, "taskStep1"), "RGtaskSelect").SelectedIndex = 1
                 nextButton.PerformClick()
                 Dim plan = M(frm, "backupSet")
                 M(plan, "txtBackupDirectory").Text = folder
@@ -501,7 +501,7 @@ Public Class AdminTests
                 GetType(glb).GetField("m_StartTimeRead", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, False)
                 Using again As New XtraFrmDataTask
                     again.Show()
-                    M(M(again, "taskStep1"), "RGtaskSelect").EditValue = "BackupPlan"
+                    M(M(again, "taskStep1"), "RGtaskSelect").SelectedIndex = 1
                     M(again, "cmdNext").PerformClick()
                     Dim shown = M(again, "backupSet")
                     Assert.Equal({"1", folder}, {CStr(M(shown, "RDBackupPlan").EditValue), M(shown, "txtBackupDirectory").Text})
@@ -511,7 +511,7 @@ Public Class AdminTests
                 ' Restore: the folder's backup, listed by file name, brings the database back to
                 ' the time of the backup (before the plan was saved).
                 M(frm, "cmdBack").PerformClick()
-                M(M(frm, "taskStep1"), "RGtaskSelect").EditValue = "RestoreDatabase"
+                M(M(frm, "taskStep1"), "RGtaskSelect").SelectedIndex = 2
                 nextButton.PerformClick()
                 ' The folder chosen with the box's browse button, and its backups listed.
                 Dim restore As XtraUserCtrlRestoreDatabase = M(frm, "restoreCtrl")
@@ -544,7 +544,7 @@ Public Class AdminTests
                         If wizard Is Nothing OrElse shown.Count Mod 2 = 1 Then Return
                         shown.Add(CType(M(wizard, "pnlControl"), Control).Controls(0).GetType().Name)
                         wizard.BeginInvoke(Sub()
-                                               M(M(wizard, "taskStep1"), "RGtaskSelect").EditValue = "BackupPlan"
+                                               M(M(wizard, "taskStep1"), "RGtaskSelect").SelectedIndex = 1
                                                M(wizard, "cmdNext").PerformClick()
                                                shown.Add(CStr(M(M(wizard, "backupSet"), "RDBackupPlan").EditValue) & " " & M(M(wizard, "backupSet"), "txtBackupDirectory").Text)
                                                M(wizard, "cmdCancel").PerformClick()
