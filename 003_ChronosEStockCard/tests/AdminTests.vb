@@ -462,8 +462,9 @@ Public Class AdminTests
     End Sub
 
     ' J57: the data task wizard, its task picked on the first step as a user clicks it, backs
-    ' the database up now into a folder (a backup file lands there), saves the automatic backup plan as the row the scheduler service (005) reads, and
-    ' restores the backup (the SQL Server service's stop and start are the host's and do nothing).
+    ' the database up now into a folder (a backup file lands there), shows the archive size step,
+    ' saves the automatic backup plan as the row the scheduler service (005) reads, and restores
+    ' the backup (the SQL Server service's stop and start are the host's and do nothing).
     <Fact>
     Public Sub BackupNowWritesAFileAndThePlanIsSavedForTheScheduler()
         Using session = ProgramSession.Start()
@@ -483,6 +484,11 @@ Public Class AdminTests
                 nextButton.PerformClick()
                 Assert.Equal({Resource("Msg_Title_INFO") & "|OK"}, answers.Shown)
                 M(frm, "cmdBack").PerformClick()
+                ' The archive size step (the SQL Server service's state is the host's: no size).
+                M(M(frm, "taskStep1"), "RGtaskSelect").SelectedIndex = 3
+                nextButton.PerformClick()
+                Assert.IsType(Of XtraUserCtrlDataArchiveSet)(CType(M(frm, "pnlControl"), Control).Controls(0))
+                M(frm, "cmdCancel").PerformClick()
                 M(M(frm, "taskStep1"), "RGtaskSelect").SelectedIndex = 1
                 nextButton.PerformClick()
                 Dim plan = M(frm, "backupSet")
