@@ -305,9 +305,12 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
-    ' J11: Modify in the unit, payment-term and item-group lists opens the general editor on the focused entry (its code
+    ' J11: Modify in the unit, payment-term, shipping-method, transaction-type and item-group lists opens the general editor on the focused entry (its code
     ' locked); a new description is saved (the payment terms' list names the description Desc and the key ID, as
-    ' the editor reads them: it read DESC_1 and "PaymentTerm Id"); Copy in the unit list refuses the copied entry's own
+    ' the editor reads them: it read DESC_1 and "PaymentTerm Id"; the shipping methods' list also names its code and
+    ' description Code/Desc and the editor reads the key as the list names it, shipping_method_id, where it read
+    ' "Shipping Method Id"; the transaction types' list names them Code/Desc too and the key is its RowNum, where
+    ' the editor read "Sr Txn Type ID"; the method's save then stops at its COMMIT with no BEGIN, clsShippingMethod.vb:287); Copy in the unit list refuses the copied entry's own
     ' code (the code check skipped the copied row as if it were the entry edited) and saves the entry under a new code. The unit's save is told as saved; the item group's writes the
     ' row and then stops: it drops a procedure SP_UP_item_group that nothing makes or calls (clsItemGroup.vb:277;
     ' no shape follows from it, and a copy in the schema would be gone after the first save).
@@ -318,7 +321,11 @@ Public Class MasterDataJobsTests
             session.Execute("INSERT INTO tbUOM (strUOMCode, strDescription, intCompanyID) VALUES ('UNIT', 'Unit', @p0), ('PCS', 'Pieces', @p0)", Globals.g_CompanyID)
             session.Execute("INSERT INTO tblItemGroup (strCode, strDesc, intStatusID, intCompanyID) VALUES ('TOOLS', 'Tools', 1, @p0)", Globals.g_CompanyID)
             session.Execute("INSERT INTO tbPaymentTerm (strCode, strDesc, intStatusID, intCompanyID) VALUES ('N30', 'Net 30', 1, @p0)", Globals.g_CompanyID)
+            session.Execute("INSERT INTO ShippingMethod (strCode, strDesc, intStatusID, IntCompany) VALUES ('AIR', 'Air', 1, @p0)", Globals.g_CompanyID)
+            session.Execute("INSERT INTO tblSrTxnType (strCode, strDesc, intStatusID, intCompanyID) VALUES ('ISS', 'Issue', 1, @p0)", Globals.g_CompanyID)
             For Each screen In {New With {.Node = "String_FrmMain_tvRC_ndItem_nd14_Text", .Viewer = "frmUOMMaint", .Shown = "PCS|Pieces|False", .Sql = "SELECT strDescription FROM tbUOM WHERE strUOMCode = 'PCS'"},
+                                New With {.Node = "String_FrmMain_tvRC_ndItem_nd21_Text", .Viewer = "frmCstmrMaint", .Shown = "AIR|Air|False", .Sql = "SELECT strDesc FROM ShippingMethod WHERE strCode = 'AIR'"},
+                                New With {.Node = "String_FrmMain_tvRC_nd15_Text", .Viewer = "frmOperationTaskMaint", .Shown = "ISS|Issue|False", .Sql = "SELECT strDesc FROM tblSrTxnType WHERE strCode = 'ISS'"},
                                 New With {.Node = "String_COM_Payment_Term_Text", .Viewer = "frmCtrlTerm", .Shown = "N30|Net 30|False", .Sql = "SELECT strDesc FROM tbPaymentTerm WHERE strCode = 'N30'"},
                                 New With {.Node = "String_FrmMain_tvRC_ndItem_nd09_Text", .Viewer = "frmItemGroupMint", .Shown = "TOOLS|Tools|False", .Sql = "SELECT strDesc FROM tblItemGroup WHERE strCode = 'TOOLS'"}}
                 main.CallSettingsScreen(screen.Node)
@@ -341,7 +348,7 @@ Public Class MasterDataJobsTests
                            End Sub, messages)
                 Assert.Equal(screen.Shown, shown)
                 Assert.True("Changed" = CStr(session.Scalar(screen.Sql)), String.Join(" | ", messages))
-                Assert.Contains(If(screen.Viewer = "frmItemGroupMint", "SP_UP_item_group", "Msg_COM_SAVE_OK"), String.Join(" | ", messages))
+                Assert.Contains(If(screen.Viewer = "frmItemGroupMint", "SP_UP_item_group", If(screen.Viewer = "frmCstmrMaint", "COMMIT", "Msg_COM_SAVE_OK")), String.Join(" | ", messages))
             Next
             ' Copy in the unit list opens the editor on the focused unit (its code open to change); saved
             ' under a new code, it is a new unit with the description the list row holds (the list, in no
@@ -718,14 +725,16 @@ Public Class MasterDataJobsTests
     End Sub
 
     ' J17: the resource centre's company-profile node opens the current company's profile; an emptied
-    ' name is refused, the changed fields and a logo are saved to tblCompany and the profile opened again
-    ' shows them (the load shows the logo when Note, the logo's id, is set).
+    ' name is refused, the changed fields and a new logo are saved to tblCompany (the old logo's tblImage
+    ' row removed) and the profile opened again shows them (the load shows the logo when Note, its id, is set).
     <Fact>
     Public Sub CompanyProfileIsEditedSavedAndReadBack()
         Using session = ProgramSession.Start()
             Dim main = LogIn(session)
             Dim messages As New List(Of String)
             Dim seen As New List(Of String)
+            Dim oldLogo = session.Scalar("INSERT INTO tblImage (ImgData) VALUES (@p0); SELECT CAST(SCOPE_IDENTITY() AS bigint)", clsPublic.ConvertImageToByteArray(New Drawing.Bitmap(2, 2)))
+            session.Execute("UPDATE tblCompany SET btImag = @p0 WHERE intCompanyID = @p1", oldLogo, Globals.g_CompanyID)
             For Each change In {True, False}
                 WhileModal(Sub() main.CallSettingsScreen("String_FrmMain_tvRC_ndSYS_nd19_Text"),
                            Sub(frm)
@@ -742,7 +751,8 @@ Public Class MasterDataJobsTests
                                Member(Of DevExpress.XtraEditors.SimpleButton)(frm, If(change, "cmdSave", "cmdClose")).PerformClick()
                            End Sub, messages)
             Next
-            Assert.Equal({"TC|Test Company||||False", "TC|Test Company Sdn Bhd|Ipoh|05|2541234|True"}, seen) ' the logo is shown again
+            Assert.Equal({"TC|Test Company||||True", "TC|Test Company Sdn Bhd|Ipoh|05|2541234|True"}, seen) ' the logo is shown again
+            Assert.Equal({0, 1}, {CInt(session.Scalar("SELECT COUNT(*) FROM tblImage WHERE ImgID = @p0", oldLogo)), CInt(session.Scalar("SELECT COUNT(*) FROM tblImage"))})
             ' The wait window (XtrafrmProgress) is seen or not, by timing.
             Assert.Equal({"XtraFrmCompanyProfile", "Msg_COMPANY_NAME_CANNOT_EMPTY", "Msg_COMPANY_ADD_COMPANY_OK_UPDATE", "XtraFrmCompanyProfile"}, messages.Where(Function(m) m <> "XtrafrmProgress").ToArray())
         End Using

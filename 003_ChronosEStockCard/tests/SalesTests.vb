@@ -761,6 +761,14 @@ Public Class SalesTests
                 ' another design (active_flag, Revision, PrevTxnNo: clsNewSalesReturn.vb:197) and finds
                 ' the return closed.
                 Assert.Equal({"XtraFrmDocSelector", "Msg_SalesTxnndThereafterClosed"}, s.Messages.Where(Function(m) Not m.StartsWith("Fail to load customize label")))
+                Dim listRow As New DataTable
+                listRow.Columns.Add("SOReturnNo") : listRow.Columns.Add("RevTxnNo") : listRow.Columns.Add("SONO")
+                ' A list row (its load raised as the tab shows it) asks the class for the return's header as
+                ' "Normal", the case it has (it asked "SalesReturn"): the header is found and read under the
+                ' BCT_* names, which SaleRetMaster does not carry (XtraFrmSalesReturn.11.vb:96).
+                LoadStop(screen)
+                Dim open = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("GetTxnMasterRow", flags).Invoke(screen, {listRow.Rows.Add("SR 1", rev, "")}))
+                Assert.Contains("'BCT_SO_NO'", open.InnerException.Message)
             Finally
                 Dump(s)
             End Try
@@ -822,7 +830,11 @@ Public Class SalesTests
     ' hidden strings (XtraFrmShipList.6.vb:132 status Decode(3296928), :139 the date's separator), so
     ' the test gives the status and date itself. The tab's Load (raised as the program shows it)
     ' builds the list panel, then stops clearing the document: the master scheme it fills has no
-    ' SONo, ShipSameBillTo (XtraFrmShipList.4.vb:327). The screen's Void voids the open list.
+    ' SONo, ShipSameBillTo (XtraFrmShipList.4.vb:327). A list row opens the saved list (it asked the
+    ' class for "NewSalesShipBalance", a type none of its reads has, and copied the header into a set
+    ' nothing created): its number is shown, then the header query's master table lacks the
+    ' revision's columns, which the save writes to T0300_Job_MASTER_REL (strContact, clsNewSalesShip.vb:643).
+    ' The screen's Void voids the open list.
     <Fact>
     Public Sub ShippingListIsNumberedAndSavedWithItsDriverAndTruck()
         Using s As New Session()
@@ -853,6 +865,9 @@ Public Class SalesTests
                 Assert.Equal("C1", CStr(s.Rows("SELECT strCustomerCode FROM T0300_Job_MASTER_REL WHERE intRevTxnNo = " & rev).Rows(0)(0)))
                 Dim line = s.Rows("SELECT strUserCol3, strUserCol6, strUserCol8 FROM T0030_SHIPLIST_DETAIL_REL WHERE intSORevTxnNo = " & rev).Rows(0)
                 Assert.Equal({"TRUCK", "Somchai", "T1"}, line.ItemArray.Select(Function(v) CStr(v)).ToArray())
+                ' The Print's preview (clsPreviewSetting.vb:1764) reads those lines (it read T0350/intRevTxnNo, written by nothing).
+                Dim printed = sh.GetTransactionDetail(New clsNewSalesShip.GetTxnCriteria With {.strType = EnumDocType.SHP, .intRevTxnNo = rev}).Tables(0)
+                Assert.Equal("Somchai", CStr(printed.Rows.Cast(Of DataRow).Single()("strUserCol6")))
                 Assert.Empty(s.Messages)
 
                 Dim screen = s.Main.CtrlFrmSalesShipping
@@ -861,12 +876,34 @@ Public Class SalesTests
                 screen.GetType().GetProperty("m_strTxnNo", flags).SetValue(screen, "SL-1")
                 Dim load = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("frmShipping_Load", flags).Invoke(screen, {screen, EventArgs.Empty}))
                 Assert.Contains("'SONo'", load.InnerException.Message)
+                Dim listRow As New DataTable
+                listRow.Columns.Add("ShipNo") : listRow.Columns.Add("Rev") : listRow.Columns.Add("SONo")
+                Dim open = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("GetTxnMasterRow", flags).Invoke(screen, {listRow.Rows.Add("SL-1", rev, "")}))
+                Assert.Equal("SL-1", screen.Controls.Find("txtTxnNo", True).Single().Text)
+                Assert.Contains("'strContact'", open.InnerException.Message)
                 CType(screen.Controls.Find("cmdVoid", True).Single(), DevExpress.XtraEditors.SimpleButton).PerformClick()
                 Assert.Equal("VOID", CStr(s.Rows("SELECT strStatusCode FROM T0030_SHIPLIST_MASTER_REL WHERE intRevTxnNo = " & rev).Rows(0)(0)))
                 Assert.Contains("Msg_COM_VOID_OKAY", s.Messages)
             Finally
                 Dump(s)
             End Try
+        End Using
+    End Sub
+
+    ' J30-J34: a new packing, shipping, delivery order, invoice or return tab's "add more info" link
+    ' hands the customer's extra info to the more-info dialog (the set it hands was created by
+    ' nothing: each link threw before the dialog opened).
+    <Fact>
+    Public Sub MoreInfoLinkOfEachNewTabOpensTheMoreInfoDialog()
+        Using s As New Session()
+            For Each entry In {"ใบจัดสินค้า", "ใบส่งสินค้า", "ใบสั่งจำหน่าย", "บันทึกขายพร้อมใบกำกับภาษี", "รับคืนสินค้าจากการขาย"}
+                s.Main.CallSalesModuleScreen(entry)
+            Next
+            For Each screen As Form In {s.Main.CtrlFrmSalesPackList, s.Main.CtrlFrmSalesShipping, s.Main.CtrlFrmSalesDeliveryOrder, s.Main.CtrlFrmSalesInvoice, s.Main.CtrlFrmSalesReturn}
+                s.Messages.Clear()
+                Click(screen.Controls.Find("HyperLinkAddMoreInfo", True).Single())
+                Assert.Equal({"XtraFrmCustAddMoreInfo"}, s.Messages)
+            Next
         End Using
     End Sub
 
