@@ -365,7 +365,7 @@ Partial Public Class XtraFrmPackList
     Private Const TXNTYPE_ESTOCK_PACKING As String = "PA"
     Private Const TXNTYPE_ESTOCK_CONVERT_SALES_PICKING_TO_PACKLIST As String = "PK"
     Private Const TXNTYPE_ESTOCK_CONVERT_SALES_ORDER_TO_PACKLIST As String = "SO"
-    Private Const TXNSTS_VOID As String = clsNewSalesPack.SOStatusVoid
+    Private Const TXNSTS_VOID As String = "VOIDED"
     Private Const MODE_DOC_EDIT As String = "Edit"
 
     ''' <summary>The list panel's search kinds (cmbSearchBy).</summary>

@@ -578,6 +578,9 @@ Public Class SalesTests
                 s.Messages.Clear()
                 void.PerformClick()
                 Assert.Equal({"Void this packing list?", "Msg_COM_VOID_OKAY"}, s.Messages)
+                ' The voided list's buttons are those of its VOIDED case (the status it set, "Void", took the editable else).
+                Assert.Equal("VOIDED", screen.Controls.Find("txtStatus", True).Single().Text)
+                Assert.False(screen.Controls.Find("cmdSave", True).Single().Enabled Or screen.Controls.Find("cmdAutoPack", True).Single().Enabled)
                 Dim list = CType(CType(screen.Controls.Find("gcTxnList", True).Single(), DevExpress.XtraGrid.GridControl).MainView, DevExpress.XtraGrid.Views.Grid.GridView)
                 Assert.Equal("Packing List No.", list.Columns("TXN_NO").Caption)
                 Assert.Equal("Void", CStr(s.Rows("SELECT Status FROM DOR WHERE Rev_No = " & rev).Rows(0)(0)))
