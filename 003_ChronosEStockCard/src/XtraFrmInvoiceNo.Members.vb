@@ -329,7 +329,7 @@ Partial Public Class XtraFrmInvoiceNo
 
     ''' <summary>Statuses of an invoice.</summary>
     Private Const CONFIRMED As String = "Confirmed"
-    Private Const DELETED As String = "Deleted"
+    Private Const DELETED As String = Constants.STATUS_VOID
     Private Const VOID As String = "Void"
     Private Const PARTIAL_PAID As String = "Partially Paid"
     Private Const FULL_PAID As String = "Fully Paid"
@@ -433,7 +433,7 @@ Partial Public Class XtraFrmInvoiceNo
         End Function
         Public Const Msg_MENU_DELIVERY_ORDER As String = "Delivery Order"
         Public NotInheritable Class NewTransaction
-            Public Const NEWTRANSACTION_SUBMIT_STATUS_UNALLOCATED As String = "Unallocated"
+            Public Const NEWTRANSACTION_SUBMIT_STATUS_UNALLOCATED As String = CONFIRMED
         End Class
     End Class
     Private NotInheritable Class CommonAll

@@ -787,6 +787,9 @@ Public Class SalesTests
                 Assert.Equal({"Msg_COM_CONFIRM_OKAY"}, s.Messages)
                 Assert.False(IsDBNull(s.Rows("SELECT Confirmed_On FROM tblInvoiceTxn WHERE Rev_TXN_NO = 5").Rows(0)(0)))
                 Assert.Equal(1, CInt(s.Rows("SELECT COUNT(*) FROM tblCusterStatement").Rows(0)(0)))
+                ' The confirmed invoice's buttons are its CONFIRMED case's: Print and Convert To (its status read "Unallocated", no case).
+                Assert.Equal("Confirmed", screen.Controls.Find("txtStatus", True).Single().Text)
+                Assert.True(screen.Controls.Find("cmdPrint", True).Single().Enabled And screen.Controls.Find("cmdConvertTo", True).Single().Enabled)
                 s.Messages.Clear()
                 ' Print previews the confirmed invoice with the chosen template and the company heading.
                 Dim shown = PrintWith(s, screen, "Inv", "Invoice", New XtraRptInvoiceNo())
@@ -802,6 +805,8 @@ Public Class SalesTests
                 Click(screen.Controls.Find("cmdVoid", True).Single())
                 Assert.Equal({"Msg_COM_SO_VOID", "Msg_COM_VOID_OKAY"}, s.Messages)
                 Assert.Equal("D", CStr(s.Rows("SELECT RecordStatus FROM tblInvoiceTxn WHERE Rev_TXN_NO = 5").Rows(0)(0)))
+                ' The voided invoice's buttons are its DELETED case's (its status "Void" took the editable else).
+                Assert.False(screen.Controls.Find("cmdSave", True).Single().Enabled)
                 ' A conversion the main window hands the open tab (as a delivery order's Convert To does) is
                 ' the one its InitConvertFromData reads (ConvertInfo, a copy nothing set): one already
                 ' converted loads nothing again. A new one stops at the transaction table nothing fills
