@@ -423,7 +423,7 @@ Partial Public Class XtraFrmPurchaseOrder
                 DevExpress.XtraEditors.XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_VOID_OKAY, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 ' The status changes only after the void succeeds, so EnableControl locks the form
                 ' to match. On failure the form is left as it was.
-                Me.txtStatus.Text = "X"
+                Me.txtStatus.Text = STATUS_CANCEL
                 Call EnableControl(txtStatus.Text)
                 ' The list is refreshed only after a successful void.
                 Call UpdateBackTOLHSList()

@@ -170,6 +170,10 @@ Public Class PurchasingJobsTests
             Record.Exception(Sub() Click(screen, "cmdVoid_Click"))
             Assert.Equal(9, CInt(session.Scalar("SELECT Status FROM purchasemasterrev WHERE RevTxnNo = @p0", rev)))
             Assert.Contains("Msg_COM_VOID_OKAY", boxes.Texts.Last())
+            ' the voided order shows Void and is locked as its status case locks it (it showed "X",
+            ' which no case names, and left Save open on the voided order)
+            Assert.Equal("Void", box("txtStatus").Text)
+            Assert.False(MasterDataJobsTests.Member(Of DevExpress.XtraEditors.SimpleButton)(screen, "cmdSave").Enabled)
 
             ' Duplicate on the open order hands its number and revision to the load through the key
             ' list (nothing had created it) and leaves a new order (its reads stop as the list row's do)
