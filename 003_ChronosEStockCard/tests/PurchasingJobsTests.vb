@@ -425,6 +425,10 @@ Public Class PurchasingJobsTests
             Record.Exception(Sub() Click(screen, "cmdVoid_Click"))
             Assert.StartsWith("Msg_COM_VOID_OKAY|", boxes.Texts.Single())
             Assert.Equal("VOID", CStr(session.Scalar("SELECT RecordStatus FROM tblPurchasePayTxn_Revision_Master WHERE PurchasePaytRevisionNo = @p0", rev)))
+            ' and the tab locks the voided payment under its void case (SALES_STATUS_VOID, which held
+            ' only its own name where the void shows VOID: Save and Auto Fill stayed open)
+            Dim button = Function(name As String) MasterDataJobsTests.Member(Of DevExpress.XtraEditors.SimpleButton)(screen, name)
+            Assert.False(button("cmdSave").Enabled Or button("cmdAutoFill").Enabled)
         End Using
         RemoveHandler Application.ThreadException, recordFailure
     End Sub
