@@ -97,7 +97,7 @@ Partial Public Class XtraFrmGoodsReturn
 
         ' The first row of a loaded PO sets ship-to, and the checkbox is not consulted.
         If Not DsPO Is Nothing AndAlso DsPO.Tables.Count > 0 AndAlso DsPO.Tables(0).Rows.Count > 0 Then
-            _MasterRevInFo.strShipTo = DsPO.Tables(0).Rows(0)("strShipTo").ToString
+            _MasterRevInFo.strShipTo = DsPO.Tables(0).Rows(0)(Col_ShipAddress).ToString
         Else
             ' Without a PO, ship-to copies the untrimmed bill-to address only when the checkbox is
             ' checked.
@@ -119,10 +119,10 @@ Partial Public Class XtraFrmGoodsReturn
 
         ' The PO value wins unless it is DBNull; then the checkbox decides.
         If Not DsPO Is Nothing AndAlso DsPO.Tables.Count > 0 AndAlso DsPO.Tables(0).Rows.Count > 0 Then
-            If Convert.IsDBNull(DsPO.Tables(0).Rows(0)("bShipToSame")) Then
+            If Convert.IsDBNull(DsPO.Tables(0).Rows(0)(ShipSameBillAddr)) Then
                 _MasterRevInFo.bShipToSame = ChkShipSameBill.Checked
             Else
-                _MasterRevInFo.bShipToSame = CBool(DsPO.Tables(0).Rows(0)("bShipToSame"))
+                _MasterRevInFo.bShipToSame = CBool(DsPO.Tables(0).Rows(0)(ShipSameBillAddr))
             End If
         Else
             _MasterRevInFo.bShipToSame = ChkShipSameBill.Checked

@@ -438,6 +438,17 @@ Public Class PurchasingJobsTests
     <Fact>
     Public Sub GoodsReturnToTheSupplierIsSavedWithItsLine()
         Using session = ProgramSession.Start(), boxes As New MessageBoxes
+            Dim main = MainWindow()
+            main.CallPurchaseModuleScreen(New XtraUserCtrlPurchaseMenu().Controls.Find("cmdGoodsReturn", True)(0).Text)
+            Application.DoEvents()
+            Dim screen = main.CtrlFrmGoodsReturn
+            ' the tab's save builds the header with the ship-to its ship-to box writes into the header
+            ' (ShipTo, ShipToSame; it read strShipTo and bShipToSame, which the header has not, and threw)
+            MasterDataJobsTests.Member(Of DevExpress.XtraEditors.BaseEdit)(screen, "MemoAddress").Text = "1 Dock Road"
+            MasterDataJobsTests.Member(Of DevExpress.XtraEditors.CheckEdit)(screen, "ChkShipSameBill").Checked = True
+            Dim built As New clsNewGoodsReturn.GoodsReturnRevRelTable
+            GetType(XtraFrmGoodsReturn).GetMethod("ConstructValueForMasterRev", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {built, 1.0})
+            Assert.Equal({"1 Dock Road", "True"}, {built.strShipTo, CStr(built.bShipToSame)})
             Dim ret As New clsNewGoodsReturn(session.Db)
             ret.MasterRow = New clsNewGoodsReturn.GoodsReturnMasterTable With {.intCompanyID = Globals.g_CompanyID}
             ret.AddMasterRev(New clsNewGoodsReturn.GoodsReturnRevRelTable With {
@@ -455,10 +466,6 @@ Public Class PurchasingJobsTests
             Assert.Equal(2.0, CDbl(session.Scalar("SELECT ReturnQty FROM eStockCard_PurchaseReturn_rev_release_Det WHERE RevTxnNo = @p0 AND ItemCode = 'BOLT'", rev)))
             ' picked in the return tab's list: its lines stop at the line number no detail query returns
             ' (XtraFrmGoodsReturn.4.vb:120); with none, its (empty) attachments load
-            Dim main = MainWindow()
-            main.CallPurchaseModuleScreen(New XtraUserCtrlPurchaseMenu().Controls.Find("cmdGoodsReturn", True)(0).Text)
-            Application.DoEvents()
-            Dim screen = main.CtrlFrmGoodsReturn
             ' the serial scan's search lists the serials in stock (it passed "SerialNo", which lists
             ' nothing, where the dialog's type is "SERIAL"); the picked serial then goes to the receipt
             ' lines' query as the quoted list "'SN1'" where it takes one serial, from tables of another
