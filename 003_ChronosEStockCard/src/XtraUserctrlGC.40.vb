@@ -190,7 +190,7 @@ Partial Public Class XtraUserctrlGC
             Exit Sub
         End If
 
-        If m_dataset.Tables("StockTransferCriteria") Is Nothing Then
+        If m_dataset.Tables("StockTransferDetail") Is Nothing Then
             Exit Sub
         End If
 

@@ -147,8 +147,7 @@ Public Class ReportJobsTests
             tab.RunReportSTRANS001(String.Empty)
             Assert.Contains(s.Messages, Function(m) m.Contains("'Stock_Movement_30000'"))
 
-            ' The stock transfer details node reads the company's transfer lines; the tab then shows
-            ' them only with a criteria table that no query fills (XtraUserctrlGC.40.vb:193).
+            ' The stock transfer details node lists the company's transfer lines in the tab's grid.
             s.Exec("SET IDENTITY_INSERT company ON; INSERT INTO company (company_id, company_name) VALUES (@p0, 'A'); SET IDENTITY_INSERT company OFF")
             s.Exec("INSERT INTO document_label (company_id, label) VALUES (@p0, 'L')")
             s.Exec("INSERT INTO document_codes (document_label_id, code) VALUES (1, 'TR')")
@@ -160,7 +159,8 @@ Public Class ReportJobsTests
             CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC).MenuReportClick(XtraFrmReportList.ReportNameList.StockTransferDetail.ToString)
             Dim transfers = CType(GetType(XtraUserctrlGC).GetField("m_dataSet", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(s.Tabs().SelectedTabPage.Tag), DataSet).Tables("StockTransferDetail")
             Assert.Equal("TR-1", CStr(transfers.Rows.Cast(Of DataRow).Single()("document_no")))
-            Assert.Equal({"Msg_Title_INFO: msg_0012"}, s.Messages.ToArray())
+            Assert.Same(transfers, Grid(CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC), "gc"))
+            Assert.Empty(s.Messages)
         End Using
     End Sub
 
