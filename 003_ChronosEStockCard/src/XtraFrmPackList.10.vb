@@ -13,7 +13,7 @@ Partial Public Class XtraFrmPackList
     Dim m_strCurrentRevisionNo As String
     Dim m_dtAttachment As New DataTable
 
-    Dim m_ConvertToInfo As SalesModuleConvertToInfo
+    Dim m_ConvertToInfo As New SalesModuleConvertToInfo
 
 #End Region
 

@@ -536,11 +536,12 @@ Public Class SalesTests
     ' J30: the packing tab opens from the sales tree; a packing list is saved the way the screen's
     ' Save (IsSavedSalesPacking) builds it. A new one ("NEW", as the screen marks it) is numbered and
     ' written with its revision, status and line; saved again it is updated in place, its sales rep
-    ' listed once; confirmed with the screen's type, its revision is confirmed. Opened the way a list row
+    ' listed once. Opened the way a list row
     ' opens it (GetTxnMasterRow), its header is found by the revision the save keeps, and filling
     ' the screen stops: the header query's columns (So_no, PackNo, CurrencyCode, ...) meet none of
-    ' the names it reads (lngCustomerID, ...), XtraFrmPackList.8.vb:51. The screen's Void
-    ' voids the revision its save left open, says so and rebuilds its list panel (its columns carry
+    ' the names it reads (lngCustomerID, ...), XtraFrmPackList.8.vb:51. The screen's Confirm confirms
+    ' the open revision and its Convert To hands it to the delivery order tab; its Void voids an open
+    ' revision, says so and rebuilds its list panel (its columns carry
     ' the names the list table and its captions use). The screen's Save without a customer asks
     ' for one and writes nothing.
     <Fact>
@@ -568,8 +569,6 @@ Public Class SalesTests
                 Assert.Equal("REP1", CStr(s.Rows("SELECT Val FROM SalesRep WHERE Company_ID = " & s.Co).Rows(0)(0)))
 
                 Assert.True(clsNewSalesPack.IsSalesPackingStillOpen(s.Db, rev))
-                Assert.True(p.ConfirmTxn(New ConfirmInfo With {.strType = clsNewSalesPack.SalesPackingTXN, .strTxnNo = no, .intRevTxnNo = rev, .intCompanyID = s.Co, .sono = ""}))
-                Assert.Equal("Confirmed", CStr(s.Rows("SELECT Status FROM DOR WHERE Rev_No = " & rev).Rows(0)(0)))
                 Assert.Empty(s.Messages)
 
                 Dim screen = s.Main.CtrlFrmSalesPackList
@@ -586,7 +585,22 @@ Public Class SalesTests
                 screen.GetType().GetField("m_strTxnNo", flags).SetValue(screen, no)
                 Click(screen.Controls.Find("cmdPrint", True).Single())
                 Assert.Equal({"XtraFrmDocSelector"}, s.Messages)
+                ' Confirm confirms the open revision and fills the conversion its Convert To hands on
+                ' (m_ConvertToInfo, created by nothing: the confirm threw after its message).
+                s.Messages.Clear()
+                Click(screen.Controls.Find("cmdConfirm", True).Single())
+                Assert.Equal({"Msg_COM_CONFIRM_OKAY"}, s.Messages)
+                Assert.Equal("Confirmed", CStr(s.Rows("SELECT Status FROM DOR WHERE Rev_No = " & rev).Rows(0)(0)))
+                Assert.Equal("CONFIRMED", screen.Controls.Find("txtStatus", True).Single().Text)
+                screen.GetType().GetMethod("ConvertTo_ContextMenu_Handler", flags).Invoke(screen, {New ToolStripMenuItem With {.Tag = "DELIVERY ORDER"}, EventArgs.Empty})
+                Assert.Equal(rev, s.Main.CtrlFrmSalesDeliveryOrder.FromConvertToInfo.FromRevNo)
+                ' A confirmed list can't be voided: another, open one is.
                 Dim void = CType(screen.Controls.Find("cmdVoid", True).Single(), DevExpress.XtraEditors.SimpleButton)
+                Assert.False(void.Enabled)
+                p = NewPacking(s, "NEW", -1) : Assert.True(p.Save()) : no = p.MasterRow.strTxnNo : rev = p.MasterRow.intRevTxnNo
+                screen.GetType().GetField("m_intCurrentRevisionTxnNo", flags).SetValue(screen, rev)
+                screen.GetType().GetField("m_strTxnNo", flags).SetValue(screen, no)
+                screen.GetType().GetMethod("EnableControl", flags).Invoke(screen, {"NEW"})
                 s.Messages.Clear()
                 void.PerformClick()
                 Assert.Equal({"Void this packing list?", "Msg_COM_VOID_OKAY"}, s.Messages)
