@@ -166,14 +166,16 @@ Public Class PurchasingJobsTests
             SetMember(screen, "mstrTxnNo", po.MasterRow.strTxnNo)
             SetMember(screen, "mintRevTxnNo", rev)
             boxes.Answer = DialogResult.Yes
-            ' the list refresh after the void stops at XtraFrmPurchaseOrder.6.vb:53 (DocNo is no column of the list)
-            Record.Exception(Sub() Click(screen, "cmdVoid_Click"))
+            Click(screen, "cmdVoid_Click")
             Assert.Equal(9, CInt(session.Scalar("SELECT Status FROM purchasemasterrev WHERE RevTxnNo = @p0", rev)))
             Assert.Contains("Msg_COM_VOID_OKAY", boxes.Texts.Last())
             ' the voided order shows Void and is locked as its status case locks it (it showed "X",
             ' which no case names, and left Save open on the voided order)
             Assert.Equal("Void", box("txtStatus").Text)
             Assert.False(MasterDataJobsTests.Member(Of DevExpress.XtraEditors.SimpleButton)(screen, "cmdSave").Enabled)
+            ' and the list on the left shows the voided order (its refresh fills the list's own columns)
+            Dim listed = CType(GetType(XtraFrmPurchaseOrder).GetField("dsLHSList", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataSet).Tables(0)
+            Assert.Equal({po.MasterRow.strTxnNo & "|Void"}, listed.Rows.Cast(Of DataRow).Select(Function(r) r("TransactionNo") & "|" & r("Status")))
 
             ' Duplicate on the open order hands its number and revision to the load through the key
             ' list (nothing had created it) and leaves a new order (its reads stop as the list row's do)
