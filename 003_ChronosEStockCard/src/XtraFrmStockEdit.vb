@@ -83,7 +83,12 @@ Partial Public Class XtraFrmStockEdit
     ''' so rows must be reached through a table in the set.
     ''' </summary>
     Private dtSETxnDetails As New DataSet
-    Private dsStockEdit As New DataSet
+    ' The save reads the edit the Find loads into the grid (_dsStockEdit).
+    Private ReadOnly Property dsStockEdit As DataSet
+        Get
+            Return _dsStockEdit
+        End Get
+    End Property
     Private dtStockInquiryEX As New DataSet
     Private dsSETxn As New DataSet
     ''' <summary>
@@ -337,8 +342,12 @@ Partial Public Class XtraFrmStockEdit
             Return dsStockEdit
         End Get
     End Property
-    ''' <summary>The stock rows as loaded, before the user's edits (a copy taken by the search).</summary>
-    Private dsStockEditOriginal As New DataSet
+    ''' <summary>The stock rows as loaded, before the user's edits (what the Find read, which the grid copies).</summary>
+    Private ReadOnly Property dsStockEditOriginal As DataSet
+        Get
+            Return _dsStockEditData
+        End Get
+    End Property
 
     ''' <summary>Grid fields and captions of the loaded edit and of the transaction list.</summary>
     Private Const colCode As String = "ItemCode"

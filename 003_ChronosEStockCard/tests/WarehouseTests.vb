@@ -574,9 +574,7 @@ Public Class WarehouseTests
     ' first commit (Common.11.vb:198), and shows that error; the screen stays open. Find without a
     ' filter runs the stock search, which reads StockBatchCode joined to items, ItemGroups and
     ' itemCategory (clsStockEdit.4.vb:185-206), tables of another shape that nothing in 003 writes:
-    ' it shows that error and finds nothing. Save reads the edited rows from dsStockEdit, which
-    ' nothing fills (XtraFrmStockEdit.7.vb:138, columns serial_No, batch_no, ... where the search
-    ' returns SerialNo, BatchNo, ...), and fails before writing. With nothing found (the search's
+    ' it shows that error and finds nothing, and Save finds no rows and fails before writing. With nothing found (the search's
     ' tables empty), Print List says there is nothing to print and Clear lists the items again. Find of
     ' an earlier edit's number reads its audit SCG_Stock_Edit_Audit (clsStockEdit.3.vb:252), a per-stock
     ' audit of another design (joined to Stock.stock_id, c_product_id, PurcStockTxn, .3.vb:312-349), in no
@@ -632,7 +630,7 @@ Public Class WarehouseTests
 
     ' J25: the stock edit screen's Close button closes it through the main window, which leaves the
     ' asking to the screen's own closing: with nothing loaded it closes at once; with edits pending
-    ' (the set dsStockEdit, which no search fills yet, .7.vb:138) it asks first.
+    ' (the set the Find loads and the save reads, dsStockEdit) it asks first.
     <Fact>
     Public Sub StockEditAsksBeforeClosingWithPendingEdits()
         Using s = ProgramSession.Start()
@@ -661,10 +659,12 @@ Public Class WarehouseTests
 
     ' J25: Confirm and Void of a loaded edit hand on the edit the save stages (oStockEdit; they read a copy
     ' nothing created, then one nothing staged into, and Void read its audit rows from a list nothing
-    ' filled, al_Sale): with nothing staged, the update says it failed. Save stages the header before it
-    ' stops (dsStockEdit, filled by nothing); Confirm's update then stops at Format(DBNull.Value, "NULL"),
-    ' which takes no DBNull (clsStockEdit.2.vb:136), and Void's at a Date compared with "" (.3.vb:145),
-    ' both in the first commit.
+    ' filled, al_Sale): with nothing staged, the update says it failed. Save reads the rows the Find
+    ' loaded (dsStockEdit and, as found, dsStockEditOriginal; it read sets nothing filled) and, having
+    ' staged the header, stops at their columns: it reads serial_No, batch_no, ... (.7.vb:155-420)
+    ' where the search returns SerialNo, BatchNo, ... (clsStockEdit.4.vb:185), a given SQL. Confirm's
+    ' update then stops at Format(DBNull.Value, "NULL"), which takes no DBNull (clsStockEdit.2.vb:136),
+    ' and Void's at a Date compared with "" (.3.vb:145), both in the first commit.
     <Fact>
     Public Sub StockEditConfirmAndVoidTakeTheSavedEdit()
         Using s = ProgramSession.Start()
@@ -675,17 +675,19 @@ Public Class WarehouseTests
             GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", Any).Invoke(Globals.g_MainForm, {New TreeNode("Stock Edit")})
             Dim frm = Globals.g_MainForm.frmStockEdit
             Part(Of Control)(frm, "txtTxnNO").Text = "SE1"
-            Dim rows As New DataTable
-            rows.Columns.Add("STE_QTY")
-            rows.Rows.Add("1")
-            Part(Of DevExpress.XtraGrid.GridControl)(frm, "gdStockEdit").DataSource = rows
+            Dim found As New DataSet ' what a Find that found leaves: the search's rows and the grid's copy
+            found.Tables.Add().Columns.Add("SerialNo")
+            found.Tables(0).Rows.Add("S1")
+            frm.GetType.GetField("_dsStockEditData", Any).SetValue(frm, found)
+            Part(Of DataSet)(frm, "_dsStockEdit").Tables.Add(found.Tables(0).Copy)
+            Part(Of DevExpress.XtraGrid.GridControl)(frm, "gdStockEdit").DataSource = Part(Of DataSet)(frm, "_dsStockEdit").Tables(0)
             Said.Clear()
             Told.Clear()
             Press(frm, "cmdConfirm")
             Assert.Equal({"Msg_Title_Alert"}, Said.ToArray)
             Assert.Equal("Msg_COM_CONFIRM_FAILED", Told.Last)
             Press(frm, "cmdSave")
-            Assert.Equal("Cannot find table 0.", Told.Last)
+            Assert.Contains("'serial_No'", Told.Last)
             Told.Clear()
             Press(frm, "cmdConfirm")
             Assert.Contains("'Expression'", Told(0))
