@@ -133,7 +133,7 @@ Partial Public Class clsStockEdit
                 End If
 
                 strEditAudit.Append(", ReserveCol13 = ")
-                If CustObj.ReserveCol13 = Format(DBNull.Value, "NULL") OrElse CustObj.ReserveCol13.ToString = String.Empty Then
+                If CustObj.ReserveCol13 = Nothing OrElse CustObj.ReserveCol13.ToString = String.Empty Then
                     strEditAudit.Append("Null")
                 Else
                     strEditAudit.Append("'")
@@ -142,7 +142,7 @@ Partial Public Class clsStockEdit
                 End If
 
                 strEditAudit.Append(", ReserveCol14 = ")
-                If CustObj.ReserveCol14 = Format(DBNull.Value, "NULL") OrElse CustObj.ReserveCol14.ToString = String.Empty Then
+                If CustObj.ReserveCol14 = Nothing OrElse CustObj.ReserveCol14.ToString = String.Empty Then
                     strEditAudit.Append("Null")
                 Else
                     strEditAudit.Append("'")

@@ -9,7 +9,7 @@ Partial Public Class clsStockEdit
     'e.g Private sampleValue As String
     'You can access these variables from any method within this class
     Private DS_Edit_Audit As DataSet
-    Private DA_Edit_Info As SqlDataAdapter
+    Private DA_Edit_Info As New SqlDataAdapter
 
     'Use a StringBuilder instance to construct sql statements
     Dim sqlStmt As StringBuilder
@@ -143,7 +143,7 @@ Partial Public Class clsStockEdit
                     sqlStmt.Append(", ")
                     sqlStmt.Append("@ReserveCol12")
                     sqlStmt.Append(", ")
-                    If .ReserveCol13 = String.Empty OrElse .ReserveCol13.ToString() = String.Empty Then
+                    If .ReserveCol13 = Nothing OrElse .ReserveCol13.ToString() = String.Empty Then
                         sqlStmt.Append("NULL")
                     Else
                         sqlStmt.Append("'")
@@ -151,7 +151,7 @@ Partial Public Class clsStockEdit
                         sqlStmt.Append("'")
                     End If
                     sqlStmt.Append(", ")
-                    If .ReserveCol14 = String.Empty OrElse .ReserveCol14.ToString() = String.Empty Then
+                    If .ReserveCol14 = Nothing OrElse .ReserveCol14.ToString() = String.Empty Then
                         sqlStmt.Append("NULL")
                     Else
                         sqlStmt.Append("'")

@@ -662,9 +662,12 @@ Public Class WarehouseTests
     ' filled, al_Sale): with nothing staged, the update says it failed. Save reads the rows the Find
     ' loaded (dsStockEdit and, as found, dsStockEditOriginal; it read sets nothing filled) and, having
     ' staged the header, stops at their columns: it reads serial_No, batch_no, ... (.7.vb:155-420)
-    ' where the search returns SerialNo, BatchNo, ... (clsStockEdit.4.vb:185), a given SQL. Confirm's
-    ' update then stops at Format(DBNull.Value, "NULL"), which takes no DBNull (clsStockEdit.2.vb:136),
-    ' and Void's at a Date compared with "" (.3.vb:145), both in the first commit.
+    ' where the search returns SerialNo, BatchNo, ... (clsStockEdit.4.vb:185), a given SQL. Confirm and
+    ' Void take a blank date as the save stages it (Nothing; they compared the Date with "" and with
+    ' Format(DBNull.Value), and threw) and Void's adapter is created with the class (it was only by the
+    ' audit search): Confirm's UPDATE cpEditAudit stops at WHERE TxnNo = ''1'' (SqlString quotes,
+    ' Globals.vb:713, and its callers quote too, clsStockEdit.2.vb:161), Void's INSERT at
+    ' SCG_Stock_Edit_Audit, in no schema (as cpEditAudit).
     <Fact>
     Public Sub StockEditConfirmAndVoidTakeTheSavedEdit()
         Using s = ProgramSession.Start()
@@ -690,13 +693,13 @@ Public Class WarehouseTests
             Assert.Contains("'serial_No'", Told.Last)
             Told.Clear()
             Press(frm, "cmdConfirm")
-            Assert.Contains("'Expression'", Told(0))
+            Assert.StartsWith("Incorrect syntax near '1'.", Told(0))
             Assert.Equal("Msg_COM_CONFIRM_FAILED", Told.Last)
             Told.Clear()
             Reply = DialogResult.Yes
             Press(frm, "cmdVoid")
             Assert.Equal("Msg_0064", Told(0))
-            Assert.Contains("'Date'", Told(1))
+            Assert.Contains("'SCG_Stock_Edit_Audit'", Told(1))
             Assert.Equal("Msg_0066", Told.Last)
         End Using
     End Sub
