@@ -20,9 +20,9 @@ Partial Public Class clsStockEdit
                 strEditAudit = New StringBuilder
                 Dim CustObj As EditAuditTable
                 CustObj = lsEditAuditTable(0)
-                strEditAudit.Append("UPDATE cpEditAudit SET LastModifiedUserID = ")
+                strEditAudit.Append("UPDATE cpEditAudit SET LastModifiedUserID = '")
                 strEditAudit.Append(SqlString(CurrentUser.UserID))
-                strEditAudit.Append(", LastModifiedDate = GetDate()")
+                strEditAudit.Append("', LastModifiedDate = GetDate()")
 
                 If CustObj.Remark Is Nothing OrElse CustObj.Remark.ToString.Trim = String.Empty Then
                     strEditAudit.Append(", Remark = Null")
@@ -170,9 +170,9 @@ Partial Public Class clsStockEdit
                 If Cust.TxnType.Trim = "SM" Then
                     If Cust.RowState = "MODIFIED" Then
                         If Cust.SerialNo IsNot Nothing AndAlso Cust.SerialNo.ToString <> String.Empty Then
-                            strEditAudit.Append("UPDATE cpStock SET LastModifiedUserID = ")
+                            strEditAudit.Append("UPDATE cpStock SET LastModifiedUserID = '")
                             strEditAudit.Append(SqlString(CurrentUser.UserID))
-                            strEditAudit.Append(", LastModifiedDate = GetDate()")
+                            strEditAudit.Append("', LastModifiedDate = GetDate()")
                             If Cust.BatchNo Is Nothing OrElse Cust.BatchNo.ToString = String.Empty Then
                                 strEditAudit.Append(", BatchNo = Null")
                             Else

@@ -665,9 +665,10 @@ Public Class WarehouseTests
     ' where the search returns SerialNo, BatchNo, ... (clsStockEdit.4.vb:185), a given SQL. Confirm and
     ' Void take a blank date as the save stages it (Nothing; they compared the Date with "" and with
     ' Format(DBNull.Value), and threw) and Void's adapter is created with the class (it was only by the
-    ' audit search): Confirm's UPDATE cpEditAudit stops at WHERE TxnNo = ''1'' (SqlString quotes,
-    ' Globals.vb:713, and its callers quote too, clsStockEdit.2.vb:161), Void's INSERT at
-    ' SCG_Stock_Edit_Audit, in no schema (as cpEditAudit).
+    ' audit search). Confirm updates the header SaveTxn adds (cpEditAudit; the class's SqlString only
+    ' doubles quotes, its callers quote, as the user's two now do too; Globals' SQLString quoted as
+    ' well), then reloads the edits' list from AuditTrail, in no schema (clsStockEdit.4.vb:321); Void's
+    ' INSERT stops at SCG_Stock_Edit_Audit, also in no schema (clsStockEdit.3.vb:191).
     <Fact>
     Public Sub StockEditConfirmAndVoidTakeTheSavedEdit()
         Using s = ProgramSession.Start()
@@ -691,10 +692,11 @@ Public Class WarehouseTests
             Assert.Equal("Msg_COM_CONFIRM_FAILED", Told.Last)
             Press(frm, "cmdSave")
             Assert.Contains("'serial_No'", Told.Last)
+            s.Execute("INSERT INTO cpEditAudit (TxnNo, CreatorUserID, StatusID, CompanyID) VALUES (1, 'admin', 1, @p0)", Globals.g_CompanyID) ' as SaveTxn adds it
             Told.Clear()
             Press(frm, "cmdConfirm")
-            Assert.StartsWith("Incorrect syntax near '1'.", Told(0))
-            Assert.Equal("Msg_COM_CONFIRM_FAILED", Told.Last)
+            Assert.Equal({"Msg_COM_CONFIRM_OK"}, Told.ToArray)
+            Assert.Equal("admin", s.Scalar("SELECT LastModifiedUserID FROM cpEditAudit WHERE TxnNo = 1"))
             Told.Clear()
             Reply = DialogResult.Yes
             Press(frm, "cmdVoid")

@@ -674,3 +674,32 @@ ALTER TABLE UOM ADD UOMCode AS code;
 GO
 ALTER TABLE UOM ADD CompanyID AS company_id;
 GO
+
+-- J25: a stock edit's header (clsStockEdit.SaveTxn adds it; Confirm's UpdateMaster sets the user, date,
+-- remark and reserve columns the screen's boxes give).
+CREATE TABLE cpEditAudit (
+    TxnNo int NOT NULL,
+    TxnDatetime datetime NULL,
+    CreatorUserID nvarchar(255) NULL,
+    StatusID int NULL,
+    CompanyID int NULL,
+    LastModifiedUserID nvarchar(255) NULL,
+    LastModifiedDate datetime NULL,
+    Remark nvarchar(max) NULL,
+    ReserveCol1 nvarchar(255) NULL,
+    ReserveCol2 nvarchar(255) NULL,
+    ReserveCol3 nvarchar(255) NULL,
+    ReserveCol4 nvarchar(255) NULL,
+    ReserveCol5 nvarchar(255) NULL,
+    ReserveCol6 nvarchar(255) NULL,
+    ReserveCol7 nvarchar(255) NULL,
+    ReserveCol8 nvarchar(255) NULL,
+    ReserveCol9 float NULL,
+    ReserveCol10 float NULL,
+    ReserveCol11 float NULL,
+    ReserveCol12 float NULL,
+    ReserveCol13 datetime NULL,
+    ReserveCol14 datetime NULL,
+    ReserveCol15 nvarchar(max) NULL
+);
+GO
