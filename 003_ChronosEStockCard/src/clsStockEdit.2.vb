@@ -20,9 +20,9 @@ Partial Public Class clsStockEdit
                 strEditAudit = New StringBuilder
                 Dim CustObj As EditAuditTable
                 CustObj = lsEditAuditTable(0)
-                strEditAudit.Append("UPDATE cpEditAudit SET LastModifiedUserID = ")
+                strEditAudit.Append("UPDATE cpEditAudit SET LastModifiedUserID = '")
                 strEditAudit.Append(SqlString(CurrentUser.UserID))
-                strEditAudit.Append(", LastModifiedDate = GetDate()")
+                strEditAudit.Append("', LastModifiedDate = GetDate()")
 
                 If CustObj.Remark Is Nothing OrElse CustObj.Remark.ToString.Trim = String.Empty Then
                     strEditAudit.Append(", Remark = Null")
@@ -133,7 +133,7 @@ Partial Public Class clsStockEdit
                 End If
 
                 strEditAudit.Append(", ReserveCol13 = ")
-                If CustObj.ReserveCol13 = Format(DBNull.Value, "NULL") OrElse CustObj.ReserveCol13.ToString = String.Empty Then
+                If CustObj.ReserveCol13 = Nothing OrElse CustObj.ReserveCol13.ToString = String.Empty Then
                     strEditAudit.Append("Null")
                 Else
                     strEditAudit.Append("'")
@@ -142,7 +142,7 @@ Partial Public Class clsStockEdit
                 End If
 
                 strEditAudit.Append(", ReserveCol14 = ")
-                If CustObj.ReserveCol14 = Format(DBNull.Value, "NULL") OrElse CustObj.ReserveCol14.ToString = String.Empty Then
+                If CustObj.ReserveCol14 = Nothing OrElse CustObj.ReserveCol14.ToString = String.Empty Then
                     strEditAudit.Append("Null")
                 Else
                     strEditAudit.Append("'")
@@ -170,9 +170,9 @@ Partial Public Class clsStockEdit
                 If Cust.TxnType.Trim = "SM" Then
                     If Cust.RowState = "MODIFIED" Then
                         If Cust.SerialNo IsNot Nothing AndAlso Cust.SerialNo.ToString <> String.Empty Then
-                            strEditAudit.Append("UPDATE cpStock SET LastModifiedUserID = ")
+                            strEditAudit.Append("UPDATE cpStock SET LastModifiedUserID = '")
                             strEditAudit.Append(SqlString(CurrentUser.UserID))
-                            strEditAudit.Append(", LastModifiedDate = GetDate()")
+                            strEditAudit.Append("', LastModifiedDate = GetDate()")
                             If Cust.BatchNo Is Nothing OrElse Cust.BatchNo.ToString = String.Empty Then
                                 strEditAudit.Append(", BatchNo = Null")
                             Else
