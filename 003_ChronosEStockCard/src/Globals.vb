@@ -710,8 +710,9 @@ Namespace Global
             Return FixQuote(value)
         End Function
 
+        ''' <summary>The text with each quote doubled; its callers put it inside their own quotes.</summary>
         Public Function SQLString(ByVal value As Object) As String
-            Return QuotedStr(value)
+            Return FixQuote(value)
         End Function
 
         Public Function AddSingleWord(ByVal value As Object) As String

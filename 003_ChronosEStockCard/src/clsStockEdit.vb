@@ -190,11 +190,6 @@ Partial Public Class clsStockEdit
     ''' <summary>Formats of the dates written into the SQL text.</summary>
     Private Const _DATETIME_FORMAT As String = "yyyy-MM-dd HH:mm:ss"
     Private Const gc_DateFormat As String = "yyyy-MM-dd"
-
-    ''' <summary>The text with each quote doubled; the update builders put it inside their own quotes.</summary>
-    Private Shared Function SqlString(ByVal value As Object) As String
-        Return FixQuote(value)
-    End Function
 #End Region
 
 End Class
