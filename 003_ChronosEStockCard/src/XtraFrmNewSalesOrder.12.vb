@@ -151,7 +151,7 @@ Partial Public Class XtraFrmNewSalesOrder
             Dim ConfirmInfo As New ConfirmInfo
             ConfirmInfo.strTxnNo = TxnNo
             ConfirmInfo.intRevTxnNo = RevTxnNo
-            ConfirmInfo.strType = "SO"
+            ConfirmInfo.strType = "SaleOrder"
 
             Dim clsNewSO As New clsNewSalesOrder(GlobalVariable.g_CompDBsetting)
 

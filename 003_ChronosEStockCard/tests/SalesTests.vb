@@ -1083,6 +1083,15 @@ Public Class SalesTests
                 screen.GetType().GetProperty("m_iRevTxnNo", flags).SetValue(screen, 7)
                 Click(screen.Controls.Find("cmdConfirm", True).Single())
                 Assert.Equal({"Fail to confirm! The Sales Order already fully process by Delivery Order and Credit Note/Invoice"}, s.Messages) ' no open order 7
+                ' An open order 7 is confirmed under the type its class takes ("SaleOrder"; the tab sent "SO",
+                ' which builds no statement); the revision link's update then stops at its stripped value
+                ' (clsNewSalesOrder.10.vb:57 "WHERE RevisionNo=").
+                s.Exec("INSERT INTO chronos_sales_transaction (ref_txn_no, open_flag, status) VALUES ('7', 'F', '')")
+                s.Exec("INSERT INTO SaleOrderMasterTable (RevTxnNo, Status) VALUES (7, 'Open')")
+                s.Messages.Clear()
+                Click(screen.Controls.Find("cmdConfirm", True).Single())
+                Assert.Equal("Confirmed", CStr(s.Rows("SELECT Status FROM SaleOrderMasterTable WHERE RevTxnNo = 7").Rows(0)(0)))
+                Assert.Equal({"Msg_COM_CONFIRM_FAILED"}, s.Messages)
                 ' Its Convert To items read the conversion the load and confirm fill (ConvertToInfo, created by
                 ' nothing: every item threw); the menu builds its items with stripped tags, which pick no target
                 ' (XtraFrmNewSalesOrder.12.vb:381-395). Its "Quotation No" search lists the quotations into its
