@@ -208,7 +208,7 @@ Partial Public Class XtraFrmCashSalesOrder
             objRevisionInfo.intRevTxnNo = -1
             objRevisionInfo.strTxnNo = strTxnNo
             objRevisionInfo.strRevisionNo = txtRevision.Text.Trim
-            objRevisionInfo.strType = KEY_CA_SO
+            objRevisionInfo.strType = KEY_SO
             Call Me.GetRevision(objRevisionInfo)
         End If
     End Sub

@@ -62,7 +62,7 @@ Partial Public Class XtraFrmNewSalesOrder
         clsCheckRevision.intRevTxnNo = -1
         clsCheckRevision.strTxnNo = TxnNo
         clsCheckRevision.strRevisionNo = txtRevision.Text.Trim()
-        clsCheckRevision.strType = "RevisionType"
+        clsCheckRevision.strType = DocType.SalesOrder
 
         clsCheckRevision = XtraFrmViewRevision.ViewRevision(clsCheckRevision)
         GetRevision(clsCheckRevision)
@@ -184,7 +184,7 @@ Partial Public Class XtraFrmNewSalesOrder
             clsCheckRevision.intRevTxnNo = -1
             clsCheckRevision.strTxnNo = TxnNo
             clsCheckRevision.strRevisionNo = txtRevision.Text.Trim()
-            clsCheckRevision.strType = "RevisionType"
+            clsCheckRevision.strType = DocType.SalesOrder
 
             GetRevision(clsCheckRevision)
         End If

@@ -1023,6 +1023,12 @@ Public Class SalesTests
                 Assert.Equal({"Msg_COM_CONFIRM_OKAY"}, s.Messages)
                 Assert.Equal(InTxnStatus.Confirm, CStr(s.Rows("SELECT strStatus FROM IN_TXN_MASTERREV_CASHSALES WHERE strTxnNo = 'CS-10'").Rows(0)(0)))
                 Assert.Contains("UpdateBackTOLHSList", relist.StackTrace)
+                ' A typed revision is checked under the sale's type, the case the check takes (as its revision
+                ' button's: DocType.CashSales; it sent "CashSalesOrder", which no case takes), and stops at
+                ' tblNewCashSales, which nothing writes (Chronos.BaseClass.vb:743).
+                screen.Controls.Find("txtRevision", True).Single().Text = "2"
+                screen.GetType().GetMethod("txtRevision_Validated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {Nothing, EventArgs.Empty})
+                Assert.Contains("From tblNewCashSales", s.Unsupported())
             Finally
                 Dump(s)
             End Try
@@ -1092,6 +1098,11 @@ Public Class SalesTests
                 Click(screen.Controls.Find("cmdConfirm", True).Single())
                 Assert.Equal("Confirmed", CStr(s.Rows("SELECT Status FROM SaleOrderMasterTable WHERE RevTxnNo = 7").Rows(0)(0)))
                 Assert.Equal({"Msg_COM_CONFIRM_FAILED"}, s.Messages)
+                ' A typed revision is checked under the order's type, the case the check takes (DocType.SalesOrder;
+                ' it sent "RevisionType", which no case takes), and stops at tblNewSalesOrder, which nothing writes.
+                screen.Controls.Find("txtRevision", True).Single().Text = "2"
+                screen.GetType().GetMethod("txtRevision_Validated", flags).Invoke(screen, {Nothing, EventArgs.Empty})
+                Assert.Contains("From tblNewSalesOrder", s.Unsupported())
                 ' Its Convert To items read the conversion the load and confirm fill (ConvertToInfo, created by
                 ' nothing: every item threw); the menu builds its items with stripped tags, which pick no target
                 ' (XtraFrmNewSalesOrder.12.vb:381-395). Its "Quotation No" search lists the quotations into its
