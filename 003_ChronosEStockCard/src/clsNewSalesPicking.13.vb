@@ -180,14 +180,14 @@ Partial Public Class clsNewSalesPicking
     Function ConfirmTxn(ByVal _ConfirmInfo As ConfirmInfo) As Boolean
         Dim sqlcommand As SqlClient.SqlCommand = Nothing
         Dim output As Boolean = False
-        ' Only type "S" is handled; any other type falls through and returns False without running
-        ' a step.
+        ' Only the picking type (DocType.Picking, as the picking tab sends it) is handled; any other type
+        ' falls through and returns False without running a step.
         Using sqlconn As New SqlClient.SqlConnection(CYip7XVFK.DBConnectionString)
             Try
                 sqlconn.Open()
                 sqlcommand = New SqlClient.SqlCommand
                 Select Case _ConfirmInfo.strType
-                    Case "S"
+                    Case DocType.Picking
                         sqlcommand.Connection = sqlconn
 
                         '/// UPLOAD RECORD

@@ -1149,6 +1149,11 @@ Public Class SalesTests
                 Dim picking As New clsNewSalesPicking(s.Db)
                 picking.MasterRow = New clsNewSalesPicking.SalesPickingMasterTable With {.strTxnNo = "", .intCompanyID = s.Co, .intRevTxnNo = -1}
                 Assert.Throws(Of SqlClient.SqlException)(Function() picking.Save())
+                ' The picking confirm takes the type the picking tab sends (DocType.Picking; its case compared "S",
+                ' which no caller sends): it runs its upload procedure, which the schema lacks, and its Catch's
+                ' ROLLBACK has no BEGIN (clsNewSalesPicking.13.vb:194, 222).
+                Assert.Throws(Of SqlClient.SqlException)(Function() picking.ConfirmTxn(New ConfirmInfo With {.strType = DocType.Picking, .strTxnNo = "PL-9", .intRevTxnNo = 9, .intCompanyID = s.Co}))
+                Assert.Contains("EXEC Proc_SalesPickingUpload", s.Unsupported())
                 Dim invoice As New clsNewSalesInvoice(s.Db)
                 invoice.MasterRow = New clsNewSalesInvoice.SalesInvoiceMasterTable With {.strTxnNo = "", .intCompanyID = s.Co, .intRevTxnNo = -1}
                 Assert.Throws(Of SqlClient.SqlException)(Function() invoice.Save())
