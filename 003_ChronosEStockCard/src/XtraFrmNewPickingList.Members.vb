@@ -325,7 +325,7 @@ Partial Public Class XtraFrmNewPickingList
     Private Const CONS_RETRIEVE_QTY_CAN_OVER_SO_QTY As Boolean = False
     Private Const PickingListDetailRecordNormalItem As String = "N"
     Private Const ITEM_NOT_FOUND As String = "ITEM NOT FOUND"
-    Private Const CreateNewCustomer As String = "<New>"
+    Private Const CreateNewCustomer As String = Common.gEntity
     Private Const UDT_RECORD_NOT_FOUND_IN_DB_CHK_INTERNET_CONNECTION_OR_SERVER_STATUS As String = "The record was not found. Check the connection to the server."
     Private Const UDT_CONFIRM_QTY_OVER_RETRIEVE_WITH_SO As String = "Some picked quantities are more than the order's. Confirm anyway?"
     Private Const Msg_INVALID_RECORD As String = "The record is not valid."

@@ -29,9 +29,9 @@ Partial Public Class XtraFrmNewSalesOrder
 
         If glkCustomer.EditValue Is Nothing Then Exit Sub
         If glkCustomer.EditValue.ToString.Trim = String.Empty Then Exit Sub
-        ' The "+++++" entry opens the new-customer form. GetSelectedCustomerInfo still runs
+        ' The lookup's "-Create New-" entry (Common.gEntity) opens the new-customer form. GetSelectedCustomerInfo still runs
         ' afterwards with the current edit value.
-        If glkCustomer.EditValue.ToString.Equals("+++++") Then AddNewCustomerOnFly()
+        If glkCustomer.EditValue.ToString.Equals(Common.gEntity) Then AddNewCustomerOnFly()
 
         GetSelectedCustomerInfo(glkCustomer.EditValue.ToString)
 

@@ -360,7 +360,7 @@ Partial Public Class XtraFrmSalesQuotation
     ''' <summary>Placeholder images of the attachment and more-info links.</summary>
     Private Const ImgPath As String = "Attachment"
     Private Const NotepadPath As String = "More Info"
-    Private Const STR_NewCustomer As String = "<New>"
+    Private Const STR_NewCustomer As String = Common.gEntity
     Private Const Msg_NOT_ALLOW_LOWER_UNITPRICE As String = "The unit price is lower than the price scheme's price."
     Private Const Msg_TAXRATE_NOT_AVAILABLE As String = "The tax rate of this tax scheme is not available."
     Private Const Msg_PRIVILEGELEVEL_NOT_ALLOW_FOR_CURRENCY As String = "Your privilege level does not allow this for the currency."

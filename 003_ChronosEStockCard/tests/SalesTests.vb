@@ -1160,6 +1160,15 @@ Public Class SalesTests
                 Dim log = s.Unsupported()
                 Assert.All({"2606558", "2697958", "NP"}, Sub(statement) Assert.Contains(statement, log))
                 Assert.Equal(0, CInt(s.Rows("SELECT COUNT(*) FROM SalesOrder").Rows(0)(0)))
+                ' The quotation's, order's and picking list's customer box's "-Create New-" row, the one the
+                ' customer lookup adds (ResourceCommon.vb:268), opens the new customer's form (they compared
+                ' "<New>", "+++++" and "<New>"), each stopping at the customer schema's blank SQL
+                ' (Common.LookupCustomerSchema).
+                s.Main.CallSalesModuleScreen("ใบเสนอราคา")
+                For Each tab As Form In {s.Main.CtrlFrmSalesQuote, s.Main.CtrlFrmSalesOrder, s.Main.CtrlFrmSalesPicking}
+                    Dim fly = Record.Exception(Sub() CType(tab.Controls.Find("glkCustomer", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = Common.gEntity)
+                    Assert.Contains("LookupCustomerSchema", fly.StackTrace)
+                Next
             Finally
                 Dump(s)
             End Try
