@@ -507,9 +507,9 @@ Partial Public Class XtraFrmSalesQuotation
     ''' <summary>Statuses a quotation is searched and shown by.</summary>
     Private Enum EnumSOStatus
         Active
-        Void
+        VOID
         Completed
-        Confirmed
+        CONFIRMED
         OrderConverted
         CancelledOrderConverted
     End Enum

@@ -403,10 +403,14 @@ Public Class SalesTests
                 Assert.StartsWith("XtraFrmDocSelector", shown(0))
                 Assert.Contains("Sales Quotation", shown(1))
                 Assert.Contains(ProgramSession.CompanyName, shown(1))
-                ' Confirm and Void take the saved revision too.
+                ' Confirm and Void take the saved revision too, and show the statuses the buttons' cases take
+                ' (the project-added EnumSOStatus named them Confirmed and Void, which neither shows: a confirmed
+                ' quotation lost Void and Print, a voided one kept Save).
                 Click(screen.Controls.Find("cmdConfirm", True).Single())
+                Assert.True(screen.Controls.Find("cmdVoid", True).Single().Enabled)
                 Click(screen.Controls.Find("cmdVoid", True).Single())
                 Assert.Equal({"Msg_COM_CONFIRM_OKAY", "Msg_COM_VOID_OKAY"}, s.Messages.Where(Function(m) m.EndsWith("_OKAY")))
+                Assert.False(screen.Controls.Find("cmdSave", True).Single().Enabled)
                 ' Clear starts a new quotation (its -1 was set under another name): nothing to print.
                 Click(screen.Controls.Find("cmdClear", True).Single())
                 Click(screen.Controls.Find("cmdPrint", True).Single())
