@@ -405,7 +405,7 @@ Partial Public Class XtraFrmCashSalesOrder
     Private Const KEY_ON_HAND As String = "OnHand"
     Private Const CASHSALES_STATUS_INPROGRESS As String = "In Progress"
     Private Const CASHSALES_STATUS_COMPLETED As String = "Completed"
-    Private Const CASHSALES_STATUS_CANCELLED As String = "Cancelled"
+    Private Const CASHSALES_STATUS_CANCELLED As String = InTxnStatus.Void
     Private Const TXN_STS_HOLD As String = "Hold"
     Private Const TXN_STS_OPEN As String = "Open"
     Private Const TXN_STS_CONFIRMED As String = InTxnStatus.Confirm

@@ -1019,6 +1019,9 @@ Public Class SalesTests
                 Click(screen.Controls.Find("cmdVoid", True).Single())
                 Assert.Equal("Msg_COM_VOID_OKAY", s.Messages.Last()) ' (after its question)
                 Assert.Equal("Void", CStr(s.Rows("SELECT strStatus FROM IN_TXN_MASTERREV_CASHSALES WHERE strTxnNo = 'CS-9'").Rows(0)(0)))
+                ' It shows the status its void case locks the sale under (it showed "Cancelled", a project-added
+                ' name no case takes, and kept Save open).
+                Assert.Equal({"Void", "False"}, {screen.Controls.Find("txtStatus", True).Single().Text, CStr(screen.Controls.Find("cmdSave", True).Single().Enabled)})
                 s.Exec("INSERT INTO IN_TXN_MASTERREV_CASHSALES (intCompanyID, intRevTxnNo, strTxnNo, strStatus, dtTxnDate) VALUES (" & s.Co & ", 6, 'CS-10', 'O', '2026-01-02')")
                 screen.GetType().GetField("m_strTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, "CS-10")
                 screen.GetType().GetField("m_iRevTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, 6)
