@@ -62,7 +62,7 @@ Partial Public Class XtraFrmNewSalesOrder
         clsCheckRevision.intRevTxnNo = -1
         clsCheckRevision.strTxnNo = TxnNo
         clsCheckRevision.strRevisionNo = txtRevision.Text.Trim()
-        clsCheckRevision.strType = "RevisionType"
+        clsCheckRevision.strType = DocType.SalesOrder
 
         clsCheckRevision = XtraFrmViewRevision.ViewRevision(clsCheckRevision)
         GetRevision(clsCheckRevision)
@@ -151,7 +151,7 @@ Partial Public Class XtraFrmNewSalesOrder
             Dim ConfirmInfo As New ConfirmInfo
             ConfirmInfo.strTxnNo = TxnNo
             ConfirmInfo.intRevTxnNo = RevTxnNo
-            ConfirmInfo.strType = "SO"
+            ConfirmInfo.strType = "SaleOrder"
 
             Dim clsNewSO As New clsNewSalesOrder(GlobalVariable.g_CompDBsetting)
 
@@ -184,7 +184,7 @@ Partial Public Class XtraFrmNewSalesOrder
             clsCheckRevision.intRevTxnNo = -1
             clsCheckRevision.strTxnNo = TxnNo
             clsCheckRevision.strRevisionNo = txtRevision.Text.Trim()
-            clsCheckRevision.strType = "RevisionType"
+            clsCheckRevision.strType = DocType.SalesOrder
 
             GetRevision(clsCheckRevision)
         End If

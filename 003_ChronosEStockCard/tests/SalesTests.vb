@@ -403,10 +403,14 @@ Public Class SalesTests
                 Assert.StartsWith("XtraFrmDocSelector", shown(0))
                 Assert.Contains("Sales Quotation", shown(1))
                 Assert.Contains(ProgramSession.CompanyName, shown(1))
-                ' Confirm and Void take the saved revision too.
+                ' Confirm and Void take the saved revision too, and show the statuses the buttons' cases take
+                ' (the project-added EnumSOStatus named them Confirmed and Void, which neither shows: a confirmed
+                ' quotation lost Void and Print, a voided one kept Save).
                 Click(screen.Controls.Find("cmdConfirm", True).Single())
+                Assert.True(screen.Controls.Find("cmdVoid", True).Single().Enabled)
                 Click(screen.Controls.Find("cmdVoid", True).Single())
                 Assert.Equal({"Msg_COM_CONFIRM_OKAY", "Msg_COM_VOID_OKAY"}, s.Messages.Where(Function(m) m.EndsWith("_OKAY")))
+                Assert.False(screen.Controls.Find("cmdSave", True).Single().Enabled)
                 ' Clear starts a new quotation (its -1 was set under another name): nothing to print.
                 Click(screen.Controls.Find("cmdClear", True).Single())
                 Click(screen.Controls.Find("cmdPrint", True).Single())
@@ -1037,6 +1041,9 @@ Public Class SalesTests
                 Click(screen.Controls.Find("cmdVoid", True).Single())
                 Assert.Equal("Msg_COM_VOID_OKAY", s.Messages.Last()) ' (after its question)
                 Assert.Equal("Void", CStr(s.Rows("SELECT strStatus FROM IN_TXN_MASTERREV_CASHSALES WHERE strTxnNo = 'CS-9'").Rows(0)(0)))
+                ' It shows the status its void case locks the sale under (it showed "Cancelled", a project-added
+                ' name no case takes, and kept Save open).
+                Assert.Equal({"Void", "False"}, {screen.Controls.Find("txtStatus", True).Single().Text, CStr(screen.Controls.Find("cmdSave", True).Single().Enabled)})
                 s.Exec("INSERT INTO IN_TXN_MASTERREV_CASHSALES (intCompanyID, intRevTxnNo, strTxnNo, strStatus, dtTxnDate) VALUES (" & s.Co & ", 6, 'CS-10', 'O', '2026-01-02')")
                 screen.GetType().GetField("m_strTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, "CS-10")
                 screen.GetType().GetField("m_iRevTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, 6)
@@ -1045,6 +1052,12 @@ Public Class SalesTests
                 Assert.Equal({"Msg_COM_CONFIRM_OKAY"}, s.Messages)
                 Assert.Equal(InTxnStatus.Confirm, CStr(s.Rows("SELECT strStatus FROM IN_TXN_MASTERREV_CASHSALES WHERE strTxnNo = 'CS-10'").Rows(0)(0)))
                 Assert.Contains("UpdateBackTOLHSList", relist.StackTrace)
+                ' A typed revision is checked under the sale's type, the case the check takes (as its revision
+                ' button's: DocType.CashSales; it sent "CashSalesOrder", which no case takes), and stops at
+                ' tblNewCashSales, which nothing writes (Chronos.BaseClass.vb:743).
+                screen.Controls.Find("txtRevision", True).Single().Text = "2"
+                screen.GetType().GetMethod("txtRevision_Validated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {Nothing, EventArgs.Empty})
+                Assert.Contains("From tblNewCashSales", s.Unsupported())
             Finally
                 Dump(s)
             End Try
@@ -1105,6 +1118,20 @@ Public Class SalesTests
                 screen.GetType().GetProperty("m_iRevTxnNo", flags).SetValue(screen, 7)
                 Click(screen.Controls.Find("cmdConfirm", True).Single())
                 Assert.Equal({"Fail to confirm! The Sales Order already fully process by Delivery Order and Credit Note/Invoice"}, s.Messages) ' no open order 7
+                ' An open order 7 is confirmed under the type its class takes ("SaleOrder"; the tab sent "SO",
+                ' which builds no statement); the revision link's update then stops at its stripped value
+                ' (clsNewSalesOrder.10.vb:57 "WHERE RevisionNo=").
+                s.Exec("INSERT INTO chronos_sales_transaction (ref_txn_no, open_flag, status) VALUES ('7', 'F', '')")
+                s.Exec("INSERT INTO SaleOrderMasterTable (RevTxnNo, Status) VALUES (7, 'Open')")
+                s.Messages.Clear()
+                Click(screen.Controls.Find("cmdConfirm", True).Single())
+                Assert.Equal("Confirmed", CStr(s.Rows("SELECT Status FROM SaleOrderMasterTable WHERE RevTxnNo = 7").Rows(0)(0)))
+                Assert.Equal({"Msg_COM_CONFIRM_FAILED"}, s.Messages)
+                ' A typed revision is checked under the order's type, the case the check takes (DocType.SalesOrder;
+                ' it sent "RevisionType", which no case takes), and stops at tblNewSalesOrder, which nothing writes.
+                screen.Controls.Find("txtRevision", True).Single().Text = "2"
+                screen.GetType().GetMethod("txtRevision_Validated", flags).Invoke(screen, {Nothing, EventArgs.Empty})
+                Assert.Contains("From tblNewSalesOrder", s.Unsupported())
                 ' Its Convert To items read the conversion the load and confirm fill (ConvertToInfo, created by
                 ' nothing: every item threw); the menu builds its items with stripped tags, which pick no target
                 ' (XtraFrmNewSalesOrder.12.vb:381-395). Its "Quotation No" search lists the quotations into its
@@ -1151,12 +1178,26 @@ Public Class SalesTests
                 Dim picking As New clsNewSalesPicking(s.Db)
                 picking.MasterRow = New clsNewSalesPicking.SalesPickingMasterTable With {.strTxnNo = "", .intCompanyID = s.Co, .intRevTxnNo = -1}
                 Assert.Throws(Of SqlClient.SqlException)(Function() picking.Save())
+                ' The picking confirm takes the type the picking tab sends (DocType.Picking; its case compared "S",
+                ' which no caller sends): it runs its upload procedure, which the schema lacks, and its Catch's
+                ' ROLLBACK has no BEGIN (clsNewSalesPicking.13.vb:194, 222).
+                Assert.Throws(Of SqlClient.SqlException)(Function() picking.ConfirmTxn(New ConfirmInfo With {.strType = DocType.Picking, .strTxnNo = "PL-9", .intRevTxnNo = 9, .intCompanyID = s.Co}))
+                Assert.Contains("EXEC Proc_SalesPickingUpload", s.Unsupported())
                 Dim invoice As New clsNewSalesInvoice(s.Db)
                 invoice.MasterRow = New clsNewSalesInvoice.SalesInvoiceMasterTable With {.strTxnNo = "", .intCompanyID = s.Co, .intRevTxnNo = -1}
                 Assert.Throws(Of SqlClient.SqlException)(Function() invoice.Save())
                 Dim log = s.Unsupported()
                 Assert.All({"2606558", "2697958", "NP"}, Sub(statement) Assert.Contains(statement, log))
                 Assert.Equal(0, CInt(s.Rows("SELECT COUNT(*) FROM SalesOrder").Rows(0)(0)))
+                ' The quotation's, order's and picking list's customer box's "-Create New-" row, the one the
+                ' customer lookup adds (ResourceCommon.vb:268), opens the new customer's form (they compared
+                ' "<New>", "+++++" and "<New>"), each stopping at the customer schema's blank SQL
+                ' (Common.LookupCustomerSchema).
+                s.Main.CallSalesModuleScreen("ใบเสนอราคา")
+                For Each tab As Form In {s.Main.CtrlFrmSalesQuote, s.Main.CtrlFrmSalesOrder, s.Main.CtrlFrmSalesPicking}
+                    Dim fly = Record.Exception(Sub() CType(tab.Controls.Find("glkCustomer", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = Common.gEntity)
+                    Assert.Contains("LookupCustomerSchema", fly.StackTrace)
+                Next
             Finally
                 Dump(s)
             End Try
