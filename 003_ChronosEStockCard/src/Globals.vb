@@ -1314,7 +1314,7 @@ Namespace Global
         Public Const Supplier As String = "Supplier"
         Public Const Product As String = "Product"
         Public Const UOM As String = "UOM"
-        Public Const TransactionType As String = "TransactionType"
+        Public Const TransactionType As String = "Table5" ' the general viewer's list of them (MAINT_OPERATION_TASK), as the tree's node sets it
         Public Const CompanyProfile As String = "SYSTEM"
     End Class
 

@@ -266,8 +266,8 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
-    ' J11: a unit (resource centre's unit node) and a shipping method (its shipper node) are added in the
-    ' general editor and listed. The unit's save is told as saved; the shipping method's save writes the
+    ' J11: a unit (resource centre's unit node), a transaction type (its operation-task node) and a shipping method (its shipper node) are added in the
+    ' general editor and listed. The unit's and the type's saves are told as saved; the shipping method's save writes the
     ' row and then stops: its SQL commits a transaction it never began (clsShippingMethod.vb:182). Left so:
     ' past it the editor's custom fields go to table "ShippingMethod" (XtraFrmGeneralEditor.3.vb:548), the
     ' list's own table, whose DELETE (clsCustomInfoOp.vb:65) would empty the list after every save.
@@ -277,6 +277,7 @@ Public Class MasterDataJobsTests
             Dim main = LogIn(session)
             session.Execute("INSERT INTO tbUOM (strUOMCode, strDescription, intCompanyID) VALUES ('UNIT', 'Unit', @p0)", Globals.g_CompanyID)
             For Each screen In {New With {.Node = "String_FrmMain_tvRC_ndItem_nd14_Text", .Viewer = "frmUOMMaint", .Code = "PCS", .Table = "tbUOM"},
+                                New With {.Node = "String_FrmMain_tvRC_nd15_Text", .Viewer = "frmOperationTaskMaint", .Code = "RCV", .Table = "tblSrTxnType"},
                                 New With {.Node = "String_FrmMain_tvRC_ndItem_nd21_Text", .Viewer = "frmCstmrMaint", .Code = "AIR", .Table = "ShippingMethod"}}
                 main.CallSettingsScreen(screen.Node)
                 Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, screen.Viewer)
@@ -294,18 +295,19 @@ Public Class MasterDataJobsTests
                                End Try
                                If editor.Visible Then Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdClose").PerformClick()
                            End Sub, messages)
-                If screen.Code = "PCS" Then Assert.True(messages.Contains("Msg_COM_SAVE_OK"), String.Join(" | ", messages))
+                If screen.Code <> "AIR" Then Assert.True(messages.Contains("Msg_COM_SAVE_OK"), String.Join(" | ", messages))
                 Assert.True(1 = CInt(session.Scalar("SELECT COUNT(*) FROM " & screen.Table & " WHERE " & If(screen.Table = "tbUOM", "strUOMCode", "strCode") & " = @p0", screen.Code)), screen.Code & ": " & String.Join(" | ", messages))
                 main.CallSettingsScreen(screen.Node)
                 Dim list = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView)
-                Assert.True(list.Cast(Of DataRowView).Any(Function(r) CStr(r(1)) = screen.Code), String.Join(" | ", messages))
+                Assert.True(list.Cast(Of DataRowView).Any(Function(r) r.Row.ItemArray.Contains(screen.Code)), String.Join(" | ", messages))
             Next
             ' The shipping-method boxes find it by code.
             Assert.NotNull(Common.LookupShippingMethod(session.Db, Globals.g_CompanyID, "air", True))
         End Using
     End Sub
 
-    ' J11: Modify in the unit, payment-term, shipping-method, transaction-type and item-group lists opens the general editor on the focused entry (its code
+    ' J11: the transaction types' navigation link lists them (the viewer's type Table5, as the tree's node sets it: the
+    ' link set "TransactionType", which no list takes). Modify in the unit, payment-term, shipping-method, transaction-type and item-group lists opens the general editor on the focused entry (its code
     ' locked); a new description is saved (the payment terms' list names the description Desc and the key ID, as
     ' the editor reads them: it read DESC_1 and "PaymentTerm Id"; the shipping methods' list also names its code and
     ' description Code/Desc and the editor reads the key as the list names it, shipping_method_id, where it read
@@ -323,6 +325,8 @@ Public Class MasterDataJobsTests
             session.Execute("INSERT INTO tbPaymentTerm (strCode, strDesc, intStatusID, intCompanyID) VALUES ('N30', 'Net 30', 1, @p0)", Globals.g_CompanyID)
             session.Execute("INSERT INTO ShippingMethod (strCode, strDesc, intStatusID, IntCompany) VALUES ('AIR', 'Air', 1, @p0)", Globals.g_CompanyID)
             session.Execute("INSERT INTO tblSrTxnType (strCode, strDesc, intStatusID, intCompanyID) VALUES ('ISS', 'Issue', 1, @p0)", Globals.g_CompanyID)
+            Click(main, "nvSrTxnType") ' the navigation's transaction-type link lists them as the tree's node does
+            Assert.Equal({"ISS"}, CType(Member(Of DevExpress.XtraGrid.GridControl)(Member(Of XtraUserCtrlGeneralViewer)(main, "ucProduct"), "GridCtrlData").DataSource, DataView).Cast(Of DataRowView).Select(Function(r) CStr(r("Code"))).ToArray())
             For Each screen In {New With {.Node = "String_FrmMain_tvRC_ndItem_nd14_Text", .Viewer = "frmUOMMaint", .Shown = "PCS|Pieces|False", .Sql = "SELECT strDescription FROM tbUOM WHERE strUOMCode = 'PCS'"},
                                 New With {.Node = "String_FrmMain_tvRC_ndItem_nd21_Text", .Viewer = "frmCstmrMaint", .Shown = "AIR|Air|False", .Sql = "SELECT strDesc FROM ShippingMethod WHERE strCode = 'AIR'"},
                                 New With {.Node = "String_FrmMain_tvRC_nd15_Text", .Viewer = "frmOperationTaskMaint", .Shown = "ISS|Issue|False", .Sql = "SELECT strDesc FROM tblSrTxnType WHERE strCode = 'ISS'"},
