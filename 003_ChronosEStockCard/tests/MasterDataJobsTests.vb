@@ -444,7 +444,7 @@ Public Class MasterDataJobsTests
             ' so (clsShippingMethod answers "" and clsSrTxnType "OK" when their update ran); moving them to the
             ' void tab then stops: the void lists' given SQL reads the active rows too (Common.10.vb:165-170,
             ' Common.12.vb:298-301, 64-65, 163-164), so the entry is there already; the transaction types' selects
-            ' four of the active list's seven columns (Common.14.vb:79 and 99), so the row does not fit.
+            ' four of the active list's nine columns (Common.14.vb:79 and 99), so the row does not fit.
             Dim terms As New XtraUserCtrlGeneralViewer With {.TableName = "SHIPPINGTERM"} ' no navigation entry gives it
             For Each list In {New With {.Open = CType(Function()
                                                           Click(main, "nvPacking")
