@@ -505,14 +505,15 @@ Partial Public Class XtraFrmSalesQuotation
     End Class
 
     ''' <summary>Statuses a quotation is searched and shown by.</summary>
-    Private Enum EnumSOStatus
-        Active
-        VOID
-        Completed
-        CONFIRMED
-        OrderConverted
-        CancelledOrderConverted
-    End Enum
+    Private NotInheritable Class EnumSOStatus
+        ''' <summary>The status the save writes for a new quotation (XtraFrmSalesQuotation.6.vb:350).</summary>
+        Public Const Active As String = "NEW REVISION"
+        Public Const VOID As String = "VOID"
+        Public Const Completed As String = "Completed"
+        Public Const CONFIRMED As String = "CONFIRMED"
+        Public Const OrderConverted As String = "OrderConverted"
+        Public Const CancelledOrderConverted As String = "CancelledOrderConverted"
+    End Class
 
     Private NotInheritable Class clsSalesInCharge
         Public Const C_strSalesInChargeNAME As String = "Name"

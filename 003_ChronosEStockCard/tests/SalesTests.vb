@@ -359,6 +359,9 @@ Public Class SalesTests
                 Dim save = CType(screen.Controls.Find("cmdSave", True).Single(), DevExpress.XtraEditors.SimpleButton)
                 save.PerformClick()
                 Assert.Contains("Msg_COM_SAVE_OK", s.Messages)
+                ' It shows the status its save writes, under the case that opens Confirm, Void and Print (the
+                ' project-added EnumSOStatus named that case Active, which no save writes).
+                Assert.Equal({"NEW REVISION", "True", "True"}, {screen.Controls.Find("txtStatus", True).Single().Text, CStr(screen.Controls.Find("cmdConfirm", True).Single().Enabled), CStr(screen.Controls.Find("cmdPrint", True).Single().Enabled)})
                 Dim line = s.Rows("SELECT strItemCode, dblItemPrice, dblLineTotal FROM SQuote_Tran_Rev_Rel_MItemDetail_aue").Rows(0)
                 Assert.Equal({"BOLT", "5", "20"}, line.ItemArray.Select(Function(v) CStr(v)).ToArray())
                 Assert.Equal("C1", CStr(s.Rows("SELECT strCustCode FROM SQuote_Tran_Rev_aue").Rows(0)(0)))
