@@ -405,7 +405,7 @@ Partial Public Class XtraFrmNewSalesOrder
     End Class
     Private Const TABLE_CustomerAddMoreInfo As String = "CustomerAddMoreInfo"
     Private Const ENTITY As String = "tblTxnList"
-    Private Const DISPLAY_TXN_DATE As String = "dtTxnDate"
+    Private Const DISPLAY_TXN_DATE As String = "TxnDate"
     Private Const TXN_NO As String = "strQuoteNo"
     Private Const REVISION_NO As String = "intRevTxnNo"
     Private Const strFTN_TXN_DET As String = "tblSalesOrderDetail"

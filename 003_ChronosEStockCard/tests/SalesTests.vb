@@ -1139,8 +1139,10 @@ Public Class SalesTests
                 ' nothing: every item threw); the menu builds its items with stripped tags, which pick no target
                 ' (XtraFrmNewSalesOrder.12.vb:381-395). Its "Quotation No" search lists the quotations into its
                 ' list set (created by nothing; its criteria read an advanced search result of their own, set by
-                ' nothing: the one the order search reads), then stops at the panel's designer columns, which
-                ' lack dtTxnDate (XtraFrmNewSalesOrder.11.vb:126).
+                ' nothing: the one the order search reads), and sorts them by the list's date column under the name
+                ' every other reader gives it (TxnDate; the project-added DISPLAY_TXN_DATE named dtTxnDate, which the
+                ' panel lacks), then stops at hiding the list's number column under the quotation's name, strQuoteNo,
+                ' which the panel's designer columns lack (XtraFrmNewSalesOrder.11.vb:143).
                 screen.Controls.Find("txtTxnNo", True).Single().Text = "SO-7"
                 screen.GetType().GetMethod("PopulateConvertToInfo", flags).Invoke(screen, Nothing)
                 screen.GetType().GetMethod("ToType_Clicked", flags).Invoke(screen, {New ToolStripMenuItem With {.Tag = ""}, EventArgs.Empty})
@@ -1151,6 +1153,8 @@ Public Class SalesTests
                 CType(screen.Controls.Find("cmbSearchBy", True).Single(), DevExpress.XtraEditors.ComboBoxEdit).SelectedIndex = 1
                 Dim qx = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Click(screen.Controls.Find("cmdSearch", True).Single())).InnerException
                 Assert.Contains("GetQuoteDetails", qx.StackTrace)
+                Dim quotes = CType(CType(screen.Controls.Find("gcTxnList", True).Single(), DevExpress.XtraGrid.GridControl).MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+                Assert.Equal({"1", "Ascending"}, {CStr(quotes.RowCount), quotes.Columns("TxnDate").SortOrder.ToString()})
                 Assert.Equal("SQ-3", CStr(CType(screen.GetType().GetField("m_dsTxnList", flags).GetValue(screen), DataSet).Tables("tblTxnList").Rows.Cast(Of DataRow).Single()("strQuoteNo")))
                 ' The picking tab's print choice (and its void, confirm, convert) take the revision the save
                 ' keeps (mlRevTxnNo; four pieces read copies).
