@@ -402,6 +402,21 @@ Public Class PurchasingJobsTests
             Dim screen = main.CtrlFrmPurchasePayment
             GetType(XtraFrmPurchasePayment).GetField("m_lngTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, rev)
             GetType(XtraFrmPurchasePayment).GetField("m_strTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, pay.MasterRow.strTxnNo)
+            ' the status a payment's load reads (the load stops before it, at the supplier lookup) locks the
+            ' tab under its case: saved ("Active", as the save writes it) it can be confirmed and voided,
+            ' confirmed ("CONFIRMED", as the Confirm writes it) no longer saved (SALES_STATUS_SAVED and
+            ' SALES_STATUS_CONFIRM held only their own names: both fell to the new payment's case)
+            Dim button = Function(name As String) MasterDataJobsTests.Member(Of DevExpress.XtraEditors.SimpleButton)(screen, name)
+            Dim lockAsLoaded = Sub()
+                                   Dim loaded = New clsNewPurchasePayment(session.Db).GetTransactionMaster(New clsNewPurchasePayment.GetTxnCriteria With {.strPurchasePayNo = pay.MasterRow.strTxnNo, .intRevTxnNo = rev, .strPoNo = "", .strType = "Purchase Payment"})
+                                   GetType(XtraFrmPurchasePayment).GetMethod("EnableControl", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {CStr(loaded.Tables(0).Rows(0)("RecordStatus"))})
+                               End Sub
+            lockAsLoaded()
+            Assert.True(button("cmdConfirm").Enabled And button("cmdVoid").Enabled)
+            session.Execute("UPDATE tblPurchasePayTxn_Revision_Master SET RecordStatus = 'CONFIRMED' WHERE PurchasePaytRevisionNo = @p0", rev)
+            lockAsLoaded()
+            Assert.False(button("cmdSave").Enabled Or button("cmdAutoFill").Enabled)
+            session.Execute("UPDATE tblPurchasePayTxn_Revision_Master SET RecordStatus = 'Active' WHERE PurchasePaytRevisionNo = @p0", rev)
             boxes.Texts.Clear()
             Click(screen, "cmdConfirm_Click")
             Assert.StartsWith("|", boxes.Texts.Single())
@@ -429,7 +444,6 @@ Public Class PurchasingJobsTests
             Assert.Equal("VOID", CStr(session.Scalar("SELECT RecordStatus FROM tblPurchasePayTxn_Revision_Master WHERE PurchasePaytRevisionNo = @p0", rev)))
             ' and the tab locks the voided payment under its void case (SALES_STATUS_VOID, which held
             ' only its own name where the void shows VOID: Save and Auto Fill stayed open)
-            Dim button = Function(name As String) MasterDataJobsTests.Member(Of DevExpress.XtraEditors.SimpleButton)(screen, name)
             Assert.False(button("cmdSave").Enabled Or button("cmdAutoFill").Enabled)
         End Using
         RemoveHandler Application.ThreadException, recordFailure
