@@ -250,8 +250,7 @@ Partial Public Class XtraFrmStockEdit
         End If
         Dim dvStockEditTxn As DataView
         Dim dvmStockEdit As DataViewManager = New DataViewManager(mdsStockEditTxn)
-        ' The transaction list binds to the second table of the result.
-        dvStockEditTxn = dvmStockEdit.CreateDataView(mdsStockEditTxn.Tables(1))
+        dvStockEditTxn = dvmStockEdit.CreateDataView(mdsStockEditTxn.Tables(0))
         gcSETxn.DataSource = Nothing
 
         gvSETxn.OptionsBehavior.Editable = False

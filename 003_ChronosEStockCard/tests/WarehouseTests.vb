@@ -667,7 +667,8 @@ Public Class WarehouseTests
     ' Format(DBNull.Value), and threw) and Void's adapter is created with the class (it was only by the
     ' audit search). Confirm updates the header SaveTxn adds (cpEditAudit; the class's SqlString only
     ' doubles quotes, its callers quote, as the user's two now do too; Globals' SQLString quoted as
-    ' well), then reloads the edits' list from AuditTrail, in no schema (clsStockEdit.4.vb:321); Void's
+    ' well), then reloads the edits' list from AuditTrail (a view of cpEditAudit; the list read a second
+    ' table the one-table result lacks and columns under other names than the search's); Void's
     ' INSERT stops at SCG_Stock_Edit_Audit, also in no schema (clsStockEdit.3.vb:191).
     <Fact>
     Public Sub StockEditConfirmAndVoidTakeTheSavedEdit()
@@ -697,6 +698,8 @@ Public Class WarehouseTests
             Press(frm, "cmdConfirm")
             Assert.Equal({"Msg_COM_CONFIRM_OK"}, Told.ToArray)
             Assert.Equal("admin", s.Scalar("SELECT LastModifiedUserID FROM cpEditAudit WHERE TxnNo = 1"))
+            Dim edits = CType(Part(Of DevExpress.XtraGrid.GridControl)(frm, "gcSETxn").DataSource, DataView) ' the edits' list, reloaded
+            Assert.Equal("1", edits(0)("TxnNo").ToString)
             Told.Clear()
             Reply = DialogResult.Yes
             Press(frm, "cmdVoid")

@@ -703,3 +703,11 @@ CREATE TABLE cpEditAudit (
     ReserveCol15 nvarchar(max) NULL
 );
 GO
+-- The stock edit screen's list of edits (clsStockEdit.GetStockEditTxn) reads the same headers as AuditTrail.
+CREATE VIEW AuditTrail AS
+SELECT TxnNo, TxnDatetime, CreatorUserID, LastModifiedDate AS UpdateDatetime, LastModifiedUserID AS UpdateUserID,
+       StatusID, Remark, CompanyID, ReserveCol1, ReserveCol2, ReserveCol3, ReserveCol4, ReserveCol5, ReserveCol6,
+       ReserveCol7, ReserveCol8, ReserveCol9, ReserveCol10, ReserveCol11, ReserveCol12, ReserveCol13, ReserveCol14,
+       ReserveCol15
+FROM cpEditAudit;
+GO
