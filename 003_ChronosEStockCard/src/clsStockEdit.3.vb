@@ -51,7 +51,7 @@ Partial Public Class clsStockEdit
                     sqlStmt.Append("  ReserveCol15,  ")
                     sqlStmt.Append("  TXN_No ")
                     sqlStmt.Append(") VALUES ( ")
-                    sqlStmt.Append(SafeSQL(gc_User.UserID))
+                    sqlStmt.Append(.CompanyID)
                     sqlStmt.Append(", ")
 
                     If .Remark Is Nothing OrElse .Remark.ToString.Trim = String.Empty Then

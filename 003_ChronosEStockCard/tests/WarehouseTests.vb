@@ -606,7 +606,7 @@ Public Class WarehouseTests
             Assert.Contains("BOLT", CType(items.Properties.DataSource, DataTable).Rows(0).ItemArray.Select(Function(v) v.ToString))
             Part(Of Object)(frm, "cboRTxnNO").EditValue = "1"
             Press(frm, "cmdFind")
-            Assert.Contains("SCG_Stock_Edit_Audit", Told(Told.Count - 2))
+            Assert.Equal({"msg_0012", "msg_0012"}, Told.Skip(Told.Count - 2).ToArray) ' no audit line of edit 1 (SCG_Stock_Edit_Audit) yet
             ' The earlier-edit and serial boxes fill their lists through the class object created with the
             ' form (they read a copy nothing created) and stop at another design's tables: the edits'
             ' c_stock_edit_head, the serials' blank row STM_THR_CODE in TSRSerialNo's SN list (clsStockEdit.vb:59).
@@ -668,8 +668,8 @@ Public Class WarehouseTests
     ' audit search). Confirm updates the header SaveTxn adds (cpEditAudit; the class's SqlString only
     ' doubles quotes, its callers quote, as the user's two now do too; Globals' SQLString quoted as
     ' well), then reloads the edits' list from AuditTrail (a view of cpEditAudit; the list read a second
-    ' table the one-table result lacks and columns under other names than the search's); Void's
-    ' INSERT stops at SCG_Stock_Edit_Audit, also in no schema (clsStockEdit.3.vb:191).
+    ' table the one-table result lacks and columns under other names than the search's); Void adds
+    ' the edit's audit line (SCG_Stock_Edit_Audit, its CompanyID the edit's: it was given the user).
     <Fact>
     Public Sub StockEditConfirmAndVoidTakeTheSavedEdit()
         Using s = ProgramSession.Start()
@@ -704,8 +704,8 @@ Public Class WarehouseTests
             Reply = DialogResult.Yes
             Press(frm, "cmdVoid")
             Assert.Equal("Msg_0064", Told(0))
-            Assert.Contains("'SCG_Stock_Edit_Audit'", Told(1))
-            Assert.Equal("Msg_0066", Told.Last)
+            Assert.Equal({"Msg_0064", "Msg_0065"}, Told.ToArray) ' voided
+            Assert.Equal(CObj(Globals.g_CompanyID), s.Scalar("SELECT CompanyID FROM SCG_Stock_Edit_Audit WHERE TXN_No = '1'"))
         End Using
     End Sub
 

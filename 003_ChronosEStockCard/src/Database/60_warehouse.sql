@@ -711,3 +711,25 @@ SELECT TxnNo, TxnDatetime, CreatorUserID, LastModifiedDate AS UpdateDatetime, La
        ReserveCol15
 FROM cpEditAudit;
 GO
+-- J25: a voided stock edit's audit line (clsStockEdit.Void adds it; GetEditAudit_Info reads it by TXN_No).
+CREATE TABLE SCG_Stock_Edit_Audit (
+    CompanyID int NULL,
+    Remark nvarchar(max) NULL,
+    ReserveCol1 nvarchar(255) NULL,
+    ReserveCol2 nvarchar(255) NULL,
+    ReserveCol3 nvarchar(255) NULL,
+    ReserveCol4 nvarchar(255) NULL,
+    ReserveCol5 nvarchar(255) NULL,
+    ReserveCol6 nvarchar(255) NULL,
+    ReserveCol7 nvarchar(255) NULL,
+    ReserveCol8 nvarchar(255) NULL,
+    ReserveCol9 float NULL,
+    ReserveCol10 float NULL,
+    ReserveCol11 float NULL,
+    ReserveCol12 float NULL,
+    ReserveCol13 datetime NULL,
+    ReserveCol14 datetime NULL,
+    ReserveCol15 nvarchar(max) NULL,
+    TXN_No nvarchar(50) NULL
+);
+GO
