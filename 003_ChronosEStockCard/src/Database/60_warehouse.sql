@@ -703,3 +703,33 @@ CREATE TABLE cpEditAudit (
     ReserveCol15 nvarchar(max) NULL
 );
 GO
+-- The stock edit screen's list of edits (clsStockEdit.GetStockEditTxn) reads the same headers as AuditTrail.
+CREATE VIEW AuditTrail AS
+SELECT TxnNo, TxnDatetime, CreatorUserID, LastModifiedDate AS UpdateDatetime, LastModifiedUserID AS UpdateUserID,
+       StatusID, Remark, CompanyID, ReserveCol1, ReserveCol2, ReserveCol3, ReserveCol4, ReserveCol5, ReserveCol6,
+       ReserveCol7, ReserveCol8, ReserveCol9, ReserveCol10, ReserveCol11, ReserveCol12, ReserveCol13, ReserveCol14,
+       ReserveCol15
+FROM cpEditAudit;
+GO
+-- J25: a voided stock edit's audit line (clsStockEdit.Void adds it; GetEditAudit_Info reads it by TXN_No).
+CREATE TABLE SCG_Stock_Edit_Audit (
+    CompanyID int NULL,
+    Remark nvarchar(max) NULL,
+    ReserveCol1 nvarchar(255) NULL,
+    ReserveCol2 nvarchar(255) NULL,
+    ReserveCol3 nvarchar(255) NULL,
+    ReserveCol4 nvarchar(255) NULL,
+    ReserveCol5 nvarchar(255) NULL,
+    ReserveCol6 nvarchar(255) NULL,
+    ReserveCol7 nvarchar(255) NULL,
+    ReserveCol8 nvarchar(255) NULL,
+    ReserveCol9 float NULL,
+    ReserveCol10 float NULL,
+    ReserveCol11 float NULL,
+    ReserveCol12 float NULL,
+    ReserveCol13 datetime NULL,
+    ReserveCol14 datetime NULL,
+    ReserveCol15 nvarchar(max) NULL,
+    TXN_No nvarchar(50) NULL
+);
+GO
