@@ -417,6 +417,12 @@ Public Class PurchasingJobsTests
             lockAsLoaded()
             Assert.False(button("cmdSave").Enabled Or button("cmdAutoFill").Enabled)
             session.Execute("UPDATE tblPurchasePayTxn_Revision_Master SET RecordStatus = 'Active' WHERE PurchasePaytRevisionNo = @p0", rev)
+            ' the list's pick reads the row's order number (the list's view had none: the pick threw on it)
+            ' and goes on to the header's load, which stops at the supplier's blank lookup SQL (Common.11.vb:262)
+            Dim listed = New clsNewPurchasePayment(session.Db).GetPurchasePaymentDetail(Globals.g_CompanyID, New clsNewPurchasePayment.SearchPurchasePaymentCriteria With {
+                .strPurchasePayNo = pay.MasterRow.strTxnNo, .strSupplier = "", .strStatus = "", .SupplierName = "", .CreatorUser = "", .ModUser = ""}).Tables("Master").Rows(0)
+            Dim pick = Record.Exception(Sub() GetType(XtraFrmPurchasePayment).GetMethod("GetTxnMasterRow", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {listed}))
+            Assert.Contains("LookupSupplier", pick.InnerException.StackTrace)
             boxes.Texts.Clear()
             Click(screen, "cmdConfirm_Click")
             Assert.StartsWith("|", boxes.Texts.Single())

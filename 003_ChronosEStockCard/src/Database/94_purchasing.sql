@@ -661,9 +661,12 @@ CREATE TABLE tblpurchase_Relation (
 );
 GO
 
--- Each payment revision with its supplier's company name, as the payment screen loads it.
+-- Each payment revision with its supplier's company name and the order number its conversion
+-- recorded (tblpurchase_Relation), as the payment screen lists and loads it.
 CREATE VIEW vw_tblpurchasepaytxn_revision_master AS
-    SELECT r.*, r.SuppName AS Companyname FROM tblPurchasePayTxn_Revision_Master r;
+    SELECT r.*, r.SuppName AS Companyname,
+        (SELECT MAX(rel.PONo) FROM tblpurchase_Relation rel WHERE rel.to_txn_no = r.PurchasePayNo AND rel.to_rev_no = r.PurchasePaytRevisionNo) AS PONo
+    FROM tblPurchasePayTxn_Revision_Master r;
 GO
 
 -- The goods receiving revisions as the goods return reads them (its line's latest approved receipt).
