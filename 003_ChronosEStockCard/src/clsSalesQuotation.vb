@@ -339,7 +339,7 @@ Partial Public Class clsSalesQuotation
                 strMainSQL += " AND SO.strSoNum = '" & ReplaceQuote(SearchQuoteCriteria.strSoNo) & "' "
             End If
             If SearchQuoteCriteria.strCustomer.Trim <> String.Empty Then
-                strMainSQL += " AND ST.strCustCode = '" & ReplaceQuote(SearchQuoteCriteria.strCustomer) & "' "
+                strMainSQL += " AND STR.strCustCode = '" & ReplaceQuote(SearchQuoteCriteria.strCustomer) & "' "
             End If
 
             If SearchQuoteCriteria.strQuoteNo.Trim <> String.Empty Then
