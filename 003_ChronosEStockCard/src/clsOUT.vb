@@ -71,7 +71,7 @@ Public Class clsOUT
                 " ORDER BY ItemCode DESC, LocationCode DESC "
 
         ElseIf (Params.GetAllStockInfo = ReturnStockResultList.FullStockTable) Then
-            DA.SelectCommand.CommandText += "AND CompanyID = " & Params.m_SerialNoFilter.ToString() & _
+            DA.SelectCommand.CommandText += "AND SerialNo = " & Params.m_SerialNoFilter.ToString() & " AND CompanyID = " & Params.m_CompanyID & _
                 " ORDER BY ItemCode DESC, LocationCode DESC "
 
         ElseIf (Params.GetAllStockInfo = ReturnStockResultList.ForPickingList) Then

@@ -528,6 +528,27 @@ Public Class WarehouseTests
         End Using
     End Sub
 
+    ' J20: an advanced search of a serial alone (quoted, as the dialog's serial box hands it) runs the
+    ' serial search, which finds that serial (it compared the company with the serial, clsOUT.vb:73)
+    ' and stops at the grid's formatting, as the plain search does.
+    <Fact>
+    Public Sub StockOutAdvancedSearchBySerialFindsTheSerial()
+        Using s = ProgramSession.Start()
+            s.Execute("INSERT INTO StockTable (CompanyID, ItemCode, ItemUOM, LocationCode, Quantity, SerialNo, Status) VALUES (@p0, 'BOLT', 'PCS', 'A1', 5, 'S1', 0)", Globals.g_CompanyID)
+            s.Execute("INSERT INTO StockTable (CompanyID, ItemCode, ItemUOM, LocationCode, Quantity, SerialNo, Status) VALUES (@p0, 'BOLT', 'PCS', 'A1', 5, 'S2', 0)", Globals.g_CompanyID)
+            Press(OperationMenu(), "cmdOUT")
+            Dim frm = Globals.g_MainForm.frmOUTScreen
+            Dim criteria As New AdvancedSearchResult With {.m_SearchOK = True}
+            criteria.m_strSerialNoFilter.Append("'S2'")
+            frm.GetType.GetField("m_AdvanceSearchCriteria", Any).SetValue(frm, criteria)
+            Dim stopped = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Press(frm, "cmdSearch"))
+            Assert.Contains("BindDataSetIntoGridView", stopped.InnerException.StackTrace) ' the grid's StockQty
+            Assert.Empty(Said)
+            Dim grid = Part(Of DevExpress.XtraGrid.Views.Grid.GridView)(frm, "GridViewStockResult")
+            Assert.Equal({"S2"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) CStr(grid.GetRowCellValue(i, "SerialNo"))).ToArray)
+        End Using
+    End Sub
+
     ' J20: a search-information box emptied (the PO number's, which the screen always builds) drops the
     ' location filter the criteria held and, with no filter left, the search status: the next Search
     ' without an item is refused (the boxes' check read a criteria copy of its own, nothing created).
