@@ -14,7 +14,15 @@ Partial Public Class XtraFrmRetrieve
     '*********************************************************************
 
     '**************************OUT Item************************************
-    Private moItemOUTResult As AdvancedSearchResult 'Result of advanced search for output
+    ' Result of advanced search for output: the criteria the search reads (m_AdvanceSearchCriteria).
+    Private Property moItemOUTResult As AdvancedSearchResult
+        Get
+            Return m_AdvanceSearchCriteria
+        End Get
+        Set(ByVal value As AdvancedSearchResult)
+            m_AdvanceSearchCriteria = value
+        End Set
+    End Property
     Private mvBinSearchOUTResult As SearchOUTResult ' result of Bin advanced search for output
     Private mvItemStockList As New ArrayList ' Show stock result of Stock Card search for item detail so shows for output pages
     Private GridViewItemStock As DevExpress.XtraGrid.GridControl

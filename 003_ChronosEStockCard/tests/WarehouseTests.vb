@@ -549,6 +549,22 @@ Public Class WarehouseTests
         End Using
     End Sub
 
+    ' J20: Again clears the advanced search's criteria (it renewed a criteria field of its own, which
+    ' no search reads, XtraFrmRetrieve.5.vb:17/129): the next Search without an item is refused.
+    <Fact>
+    Public Sub StockOutAgainDropsTheAdvancedCriteria()
+        Using s = ProgramSession.Start()
+            Press(OperationMenu(), "cmdOUT")
+            Dim frm = Globals.g_MainForm.frmOUTScreen
+            Dim criteria As New AdvancedSearchResult With {.m_SearchOK = True}
+            criteria.m_strStockTableFilter.Append(" CustomField1 LIKE 'RED%'")
+            frm.GetType.GetField("m_AdvanceSearchCriteria", Any).SetValue(frm, criteria)
+            Press(frm, "cmdAgain")
+            Press(frm, "cmdSearch")
+            Assert.Equal({"Msg_Title_ERR"}, Said.ToArray)
+        End Using
+    End Sub
+
     ' J20: a search-information box emptied (the PO number's, which the screen always builds) drops the
     ' location filter the criteria held and, with no filter left, the search status: the next Search
     ' without an item is refused (the boxes' check read a criteria copy of its own, nothing created).
