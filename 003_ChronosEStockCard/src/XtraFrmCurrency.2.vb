@@ -80,7 +80,9 @@ Partial Public Class XtraFrmCurrency
 
         'Validate Currency Rate Again
         LCurrency = New clsCurrency(AppSetting.DBConnect)
-        If LCurrency.IsCurrencyDefined(FromCurrency, AppSetting.CompCode, AppSetting.BranchCode, Now.Date, Now.Date.AddDays(1)) = False Then
+        ' The rate into the base currency, in the company's rates (IsCurrencyDefined takes the
+        ' target currency before the company).
+        If LCurrency.IsCurrencyDefined(FromCurrency, g_BaseCurrency, AppSetting.CompCode, Now.Date, Now.Date.AddDays(1)) = False Then
             'Currency Not Defined
             XtraMessageBox.Show(l_fmCurrency.LookAndFeel, MessageBoxPrefix & "Currency '" & FromCurrency & "' not defined in Company " & AppSetting.CompCode & ". Transaction is fail.", _
                                 My.Resources.Msg_Title_INFO, _

@@ -105,12 +105,25 @@ Public Class PricesAndCurrenciesTests
         End Using
     End Sub
 
+    ' J13: once the rate dialog closes, the currency is checked again for a rate into the base
+    ' currency in the company's rates (XtraFrmCurrency.AddCurrencyOnFly; it passed the company id as
+    ' the target currency, so no rate was ever found). The dialog's own save stores nothing
+    ' (clsCurrency.Save is empty), so the rate comes in while it is open: no notice follows.
+    <Fact>
+    Public Sub RateInPlaceWhenTheRateDialogClosesNeedsNoNotice()
+        Using session = ProgramSession.Start()
+            Dim faults As New List(Of Exception)
+            Dim shown = SaveCustomerInDollars(session, faults, True)
+            Assert.Equal({"Msg_Title_INFO|Msg_COMPANY_CURRENCY_CODE_NOT_ACTIVE", "rates of USD", "new rate stops in cmdAddNew_Click", "Msg_Title_INFO|Msg_COM_SAVE_OK"}, shown.ToArray())
+        End Using
+    End Sub
+
     ''' <summary>
     ''' New in the customer list, a customer in US dollars (base currency MYR) saved; the rate
     ''' dialog, if it opens, is closed at once. Returns the message boxes and "rates of" the
     ''' dialog's currency; faults the dialog's Load raises are kept in faults.
     ''' </summary>
-    Private Shared Function SaveCustomerInDollars(session As ProgramSession, faults As List(Of Exception)) As List(Of String)
+    Private Shared Function SaveCustomerInDollars(session As ProgramSession, faults As List(Of Exception), Optional rateWhileOpen As Boolean = False) As List(Of String)
         Globals.g_BaseCurrency = "MYR"
         session.Execute("INSERT INTO tblCurrency (Code, DESC_1, DESC_2, CompanyID) VALUES ('MYR', 'MYR', 'Ringgit', @p0), ('USD', 'USD', 'US dollar', @p0)", Globals.g_CompanyID)
         Globals.g_ProductArray = New ProductEditionLimitControl("")
@@ -125,6 +138,8 @@ Public Class PricesAndCurrenciesTests
                       Sub(f)
                           If TypeOf f Is XtraFrmCurrency Then
                               shown.Add("rates of " & CStr(CType(f, XtraFrmCurrency).FocusedRow("Code")))
+                              If rateWhileOpen Then session.Execute("INSERT INTO tbCurrencyConvert (strFromCurrency, strToCurrency, dblConvertRatio, dtFromDate, dtToDate, intCompanyID) VALUES ('USD', 'MYR', 4.2, @p0, @p1, @p2)",
+                                                                    Today.AddDays(-1), Today.AddDays(60), Globals.g_CompanyID)
                               Try
                                   CType(M(f, "cmdAddNew"), DevExpress.XtraEditors.SimpleButton).PerformClick()
                               Catch ex As NullReferenceException
