@@ -1760,12 +1760,12 @@ Partial Public Class clsNewPurchaseOrder
                 SQLCmd.Parameters.Item("@ItemPrice").Value = DRevTable.dblItemPrice
 
                 SQLCmd.Parameters.Item("@Linetotal").Value = DRevTable.dblLineTotal
-                SQLCmd.Parameters.Item("@LocalLinetotal").Value = DRevTable.dblLineTotal
+                SQLCmd.Parameters.Item("@LocalLinetotal").Value = DRevTable.dblLocalLineTotal
                 SQLCmd.Parameters.Item("@PendingLinetotal").Value = DRevTable.dblLineTotal
-                SQLCmd.Parameters.Item("@qtyPending").Value = DRevTable.dblCurrRatio
+                SQLCmd.Parameters.Item("@qtyPending").Value = DRevTable.dlbQty
                 SQLCmd.Parameters.Item("@FromCurr").Value = DRevTable.strFromCurr
                 SQLCmd.Parameters.Item("@ToCurr").Value = DRevTable.strToCurr
-                SQLCmd.Parameters.Item("@CurrencyRate").Value = DRevTable.dblLocalLineTotal
+                SQLCmd.Parameters.Item("@CurrencyRate").Value = DRevTable.dblCurrRatio
                 SQLCmd.Parameters.Item("@TaxScheme").Value = DRevTable.strTaxScheme
                 SQLCmd.Parameters.Item("@TaxAmount").Value = DRevTable.dblTaxAmount
                 SQLCmd.Parameters.Item("@ReserveCol1").Value = DRevTable.dblReserveCol1

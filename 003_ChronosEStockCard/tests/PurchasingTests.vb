@@ -33,7 +33,7 @@ Public Class PurchasingTests
                 .intCompanyID = 1, .dtRequestDeliveryDate = Today})
             po.AddRevDetail(New clsNewPurchaseOrder.PurchaseOrderRevRelDetailTable With {
                 .strItemCode = "BOLT", .strItemDesc = "Bolt", .strSuppItemCode = "", .dlbQty = 5, .strUOM = "PCS", .dblItemPrice = 2,
-                .dblLineTotal = 10, .strFromCurr = "THB", .strToCurr = "THB", .dblCurrRatio = 1, .strTaxScheme = "", .IntCompanyID = 1})
+                .dblLineTotal = 10, .dblLocalLineTotal = 20, .strFromCurr = "USD", .strToCurr = "THB", .dblCurrRatio = 2, .strTaxScheme = "", .IntCompanyID = 1})
             po.FromConvertToInfo = New PurchaseModuleConvertToInfo
 
             Assert.True(po.Save())
@@ -42,6 +42,11 @@ Public Class PurchasingTests
             Assert.Equal(rev, CInt(Scalar(db, "SELECT revtxnno FROM purchasemaster WHERE txnno = 'PO-1'")))
             Assert.Equal("S1", CStr(Scalar(db, "SELECT SuppCode FROM purchasemasterrev WHERE RevTxnNo = " & rev)))
             Assert.Equal(10.0, CDbl(Scalar(db, "SELECT Linetotal FROM purchasemasterdetail WHERE RevTxnNo = " & rev & " AND ItemCode = 'BOLT'")))
+            ' the line keeps its local total, its pending quantity and its currency rate (they took the line
+            ' total, the rate and the local total)
+            Dim line = Common.SelectCommand(db, "SELECT LocalLinetotal, qtyPending, CurrencyRate FROM purchasemasterdetail WHERE RevTxnNo = " & rev).Tables(0).Rows(0)
+            db.CloseDB()
+            Assert.Equal({20.0, 5.0, 2.0}, {CDbl(line(0)), CDbl(line(1)), CDbl(line(2))})
         End Using
     End Sub
 
