@@ -346,7 +346,7 @@ Partial Public Class clsSalesQuotation
                 strMainSQL += " AND ST.strTxnNo = '" & ReplaceQuote(SearchQuoteCriteria.strQuoteNo) & "' "
             End If
             If SearchQuoteCriteria.strStatus.Trim <> String.Empty Then
-                strMainSQL += " AND ST.strStatus = '" & ReplaceQuote(SearchQuoteCriteria.strStatus) & "' "
+                strMainSQL += " AND STR.strStatus = '" & ReplaceQuote(SearchQuoteCriteria.strStatus) & "' "
             End If
 
             If SearchQuoteCriteria.CustomerName.Trim <> String.Empty Then

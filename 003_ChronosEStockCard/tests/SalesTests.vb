@@ -369,10 +369,13 @@ Public Class SalesTests
                 ' it joins nowhere: the revision's own columns; the criteria read the advanced search's result,
                 ' which nothing created, as Advanced Search's seeding did), then stops at the list panel's
                 ' columns, whose designer names (TXNNO, Rev, STATUS, DATE, INTREVNO) are the save's relist's,
-                ' not the search's and the row load's (XtraFrmSalesQuotation.10.vb:334). Its customer filter names
-                ' the revision's customer (it named the header's, ST, which has none: nothing was listed).
+                ' not the search's and the row load's (XtraFrmSalesQuotation.10.vb:334). Its customer and status
+                ' filters name the revision's customer and status (they named the header's, ST, which has neither:
+                ' nothing was listed). The status box lists no entries (its fill takes a search choice
+                ' "DefaultSearch" the list lacks): typed, it takes the stored status code.
                 CType(screen.Controls.Find("cmbSearchBy", True).Single(), DevExpress.XtraEditors.ComboBoxEdit).SelectedIndex = 0
                 CType(screen.Controls.Find("glkSearchCustomer", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "C1"
+                CType(screen.Controls.Find("cboStatus", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = CStr(s.Rows("SELECT strStatus FROM SQuote_Tran_Rev_aue").Rows(0)(0))
                 Dim search = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Click(screen.Controls.Find("cmdSearch", True).Single())).InnerException
                 Assert.IsType(Of NullReferenceException)(search)
                 Assert.Contains("GetQuoteDetails", search.StackTrace)
