@@ -483,11 +483,11 @@ Partial Public Class clsNewCashSalesOrder
       ' Please note that the master is refer to CashSales_txn_master
       ' The latest Rev No is chosen into consideration (Based on Count)
       If SearchCashSalesOrderCriteria.strCustomer.Trim <> String.Empty Then
-        strExtraCriteria = strExtraCriteria & "AND (Master.strCusCode LIKE N'%' + @strCustomer + N'%') "
+        strExtraCriteria = strExtraCriteria & "AND (Masterrev.strCusCode LIKE N'%' + @strCustomer + N'%') "
       End If
 
       If SearchCashSalesOrderCriteria.strCashNo.Trim <> String.Empty Then
-        strExtraCriteria = strExtraCriteria & "AND (Master.strTXNo LIKE N'%' + @strCashNo + N'%') "
+        strExtraCriteria = strExtraCriteria & "AND (Master.strTxnNo LIKE N'%' + @strCashNo + N'%') "
       End If
 
       If SearchCashSalesOrderCriteria.strStatus.Trim <> String.Empty Then
@@ -495,11 +495,11 @@ Partial Public Class clsNewCashSalesOrder
       End If
 
       If SearchCashSalesOrderCriteria.CustomerName.Trim <> String.Empty Then
-        strExtraCriteria = strExtraCriteria & "AND (Master.strCusName LIKE N'%' + @CustomerName + N'%') "
+        strExtraCriteria = strExtraCriteria & "AND (Masterrev.strCusName LIKE N'%' + @CustomerName + N'%') "
       End If
 
       If SearchCashSalesOrderCriteria.CreatorUser.Trim <> String.Empty Then
-        strExtraCriteria = strExtraCriteria & "AND (Master.strCreator LIKE N'%' + @CreatorUser + N'%') "
+        strExtraCriteria = strExtraCriteria & "AND (Masterrev.strCreator LIKE N'%' + @CreatorUser + N'%') "
       End If
 
       If SearchCashSalesOrderCriteria.ModUser.Trim <> String.Empty Then
@@ -507,7 +507,7 @@ Partial Public Class clsNewCashSalesOrder
       End If
 
       If SearchCashSalesOrderCriteria.SalesPerson.Trim <> String.Empty Then
-        strExtraCriteria = strExtraCriteria & "AND (Master.strSalesRep LIKE N'%' + @SalesPerson + N'%') "
+        strExtraCriteria = strExtraCriteria & "AND (Masterrev.strSalesRep LIKE N'%' + @SalesPerson + N'%') "
       End If
 
       ' IsDate on a Date is always True. The filter applies only when both dates are set; either
@@ -525,11 +525,11 @@ Partial Public Class clsNewCashSalesOrder
       objSQLCmd.Append("Masterrev.strStatus," & vbCrLf)
       objSQLCmd.Append("Masterrev.intRevTxnNo AS fld_TxnRevNo," & vbCrLf)
       objSQLCmd.Append("Masterrev.dtTxnDate," & vbCrLf)
-      objSQLCmd.Append("Master.strCusCode," & vbCrLf)
-      objSQLCmd.Append("Master.strCusName" & vbCrLf)
+      objSQLCmd.Append("Masterrev.strCusCode," & vbCrLf)
+      objSQLCmd.Append("Masterrev.strCusName" & vbCrLf)
       objSQLCmd.Append("FROM IN_TXN_MASTER_CASHSALES AS Master" & vbCrLf)
       ' LEFT JOIN keeps orders that have no revision row, with empty revision columns, unless a
-      ' status, modifier or date filter is applied.
+      ' filter other than the number is applied.
       objSQLCmd.Append("LEFT JOIN IN_TXN_MASTERREV_CASHSALES AS MasterRev" & vbCrLf)
       objSQLCmd.Append("ON Master.strTxnNo = MasterRev.strTxnNo" & vbCrLf)
       objSQLCmd.Append("AND Master.intCompanyID = MasterRev.intCompanyID" & vbCrLf)

@@ -1008,21 +1008,27 @@ Public Class SalesTests
                 Assert.IsType(Of FormatException)(halt.InnerException)
                 Assert.Contains("ConstructValueForMasterRev", halt.InnerException.StackTrace)
                 Assert.Empty(s.Messages)
-                s.Exec("INSERT INTO IN_TXN_MASTER_CASHSALES (intCompanyID, intRevTxnNo, strTxnNo, strCusCode, strCusName) VALUES (" & s.Co & ", 5, 'CS-9', 'C1', 'Customer One')")
-                s.Exec("INSERT INTO IN_TXN_MASTERREV_CASHSALES (intCompanyID, intRevTxnNo, strTxnNo, strStatus, dtTxnDate, strCusCode, strCurrency, bShipToSame) VALUES (" & s.Co & ", 5, 'CS-9', 'Draft', '2026-01-02', 'C1', 'THB', 0)")
+                s.Exec("INSERT INTO IN_TXN_MASTER_CASHSALES (intCompanyID, intRevTxnNo, strTxnNo) VALUES (" & s.Co & ", 5, 'CS-9')")
+                s.Exec("INSERT INTO IN_TXN_MASTERREV_CASHSALES (intCompanyID, intRevTxnNo, strTxnNo, strStatus, dtTxnDate, strCusCode, strCusName, strCurrency, bShipToSame) VALUES (" & s.Co & ", 5, 'CS-9', 'Draft', '2026-01-02', 'C1', 'Customer One', 'THB', 0)")
                 Dim searchBy = CType(screen.Controls.Find("cmbSearchBy", True).Single(), DevExpress.XtraEditors.ComboBoxEdit)
                 ' (choosing the search type runs the search)
                 Dim search = Assert.Throws(Of NullReferenceException)(Sub() searchBy.EditValue = searchBy.Properties.Items(0))
                 Assert.Contains("GetCashSalesDetails", search.StackTrace)
                 Dim listed = CType(screen.GetType().GetField("m_dsCashSalesOrderMasterDetail", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataSet).Tables(0).Rows(0)
-                Assert.Equal({"CS-9", "5"}, {CStr(listed("fld_CashNo")), CStr(listed("fld_TxnRevNo"))})
-                ' The Search takes the advanced search's filters (it read a result of its own, set by nothing).
+                Assert.Equal({"CS-9", "5", "C1"}, {CStr(listed("fld_CashNo")), CStr(listed("fld_TxnRevNo")), CStr(listed("strCusCode"))})
+                ' The Search takes the advanced search's filters (it read a result of its own, set by nothing),
+                ' and its customer, name, creator and sales rep filters and columns name the revision's (they
+                ' named the master's, whose save writes only number, company and revision: nothing was
+                ' listed), its number filter the master's strTxnNo (it named strTXNo, which nothing writes).
                 CType(screen.GetType().GetField("SearchSalesInfo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), clsResultAdvancedSearchSales).CustomerName = "Nobody"
                 Dim filtered = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Click(screen.Controls.Find("cmdSearch", True).Single())).InnerException
                 Assert.Contains("GetCashSalesDetails", filtered.StackTrace) ' (the revision column, as above)
                 Dim found = CType(screen.GetType().GetField("m_dsCashSalesOrderMasterDetail", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataSet).Tables(0)
                 Assert.Empty(found.Rows)
                 CType(screen.GetType().GetField("SearchSalesInfo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), clsResultAdvancedSearchSales).CustomerName = "Customer"
+                For Each fld In {"glkCashNo:CS-9", "glkSearchCustomer:C1"}
+                    CType(screen.Controls.Find(fld.Split(":"c)(0), True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = fld.Split(":"c)(1)
+                Next
                 Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Click(screen.Controls.Find("cmdSearch", True).Single()))
                 Assert.Equal(listed.ItemArray, CType(screen.GetType().GetField("m_dsCashSalesOrderMasterDetail", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataSet).Tables(0).Rows(0).ItemArray)
                 listed = CType(screen.GetType().GetField("m_dsCashSalesOrderMasterDetail", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataSet).Tables(0).Rows(0)

@@ -323,8 +323,7 @@ CREATE TABLE IN_TXN_MASTER_CASHSALES (
     strCusCode nvarchar(255) NULL,
     strCusName nvarchar(255) NULL,
     strSalesRep nvarchar(255) NULL,
-    strTxnNo nvarchar(255) NULL,
-    strTXNo nvarchar(255) NULL
+    strTxnNo nvarchar(255) NULL
 );
 GO
 
