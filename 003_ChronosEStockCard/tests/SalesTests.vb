@@ -369,10 +369,13 @@ Public Class SalesTests
                 ' it joins nowhere: the revision's own columns; the criteria read the advanced search's result,
                 ' which nothing created, as Advanced Search's seeding did), then stops at the list panel's
                 ' columns, whose designer names (TXNNO, Rev, STATUS, DATE, INTREVNO) are the save's relist's,
-                ' not the search's and the row load's (XtraFrmSalesQuotation.10.vb:334). Its customer filter names
-                ' the revision's customer (it named the header's, ST, which has none: nothing was listed).
+                ' not the search's and the row load's (XtraFrmSalesQuotation.10.vb:334). Its customer and status
+                ' filters name the revision's customer and status (they named the header's, ST, which has neither:
+                ' nothing was listed). The status box lists no entries (its fill takes a search choice
+                ' "DefaultSearch" the list lacks): typed, it takes the stored status code.
                 CType(screen.Controls.Find("cmbSearchBy", True).Single(), DevExpress.XtraEditors.ComboBoxEdit).SelectedIndex = 0
                 CType(screen.Controls.Find("glkSearchCustomer", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "C1"
+                CType(screen.Controls.Find("cboStatus", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = CStr(s.Rows("SELECT strStatus FROM SQuote_Tran_Rev_aue").Rows(0)(0))
                 Dim search = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Click(screen.Controls.Find("cmdSearch", True).Single())).InnerException
                 Assert.IsType(Of NullReferenceException)(search)
                 Assert.Contains("GetQuoteDetails", search.StackTrace)
@@ -1005,21 +1008,27 @@ Public Class SalesTests
                 Assert.IsType(Of FormatException)(halt.InnerException)
                 Assert.Contains("ConstructValueForMasterRev", halt.InnerException.StackTrace)
                 Assert.Empty(s.Messages)
-                s.Exec("INSERT INTO IN_TXN_MASTER_CASHSALES (intCompanyID, intRevTxnNo, strTxnNo, strCusCode, strCusName) VALUES (" & s.Co & ", 5, 'CS-9', 'C1', 'Customer One')")
-                s.Exec("INSERT INTO IN_TXN_MASTERREV_CASHSALES (intCompanyID, intRevTxnNo, strTxnNo, strStatus, dtTxnDate, strCusCode, strCurrency, bShipToSame) VALUES (" & s.Co & ", 5, 'CS-9', 'Draft', '2026-01-02', 'C1', 'THB', 0)")
+                s.Exec("INSERT INTO IN_TXN_MASTER_CASHSALES (intCompanyID, intRevTxnNo, strTxnNo) VALUES (" & s.Co & ", 5, 'CS-9')")
+                s.Exec("INSERT INTO IN_TXN_MASTERREV_CASHSALES (intCompanyID, intRevTxnNo, strTxnNo, strStatus, dtTxnDate, strCusCode, strCusName, strCurrency, bShipToSame) VALUES (" & s.Co & ", 5, 'CS-9', 'Draft', '2026-01-02', 'C1', 'Customer One', 'THB', 0)")
                 Dim searchBy = CType(screen.Controls.Find("cmbSearchBy", True).Single(), DevExpress.XtraEditors.ComboBoxEdit)
                 ' (choosing the search type runs the search)
                 Dim search = Assert.Throws(Of NullReferenceException)(Sub() searchBy.EditValue = searchBy.Properties.Items(0))
                 Assert.Contains("GetCashSalesDetails", search.StackTrace)
                 Dim listed = CType(screen.GetType().GetField("m_dsCashSalesOrderMasterDetail", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataSet).Tables(0).Rows(0)
-                Assert.Equal({"CS-9", "5"}, {CStr(listed("fld_CashNo")), CStr(listed("fld_TxnRevNo"))})
-                ' The Search takes the advanced search's filters (it read a result of its own, set by nothing).
+                Assert.Equal({"CS-9", "5", "C1"}, {CStr(listed("fld_CashNo")), CStr(listed("fld_TxnRevNo")), CStr(listed("strCusCode"))})
+                ' The Search takes the advanced search's filters (it read a result of its own, set by nothing),
+                ' and its customer, name, creator and sales rep filters and columns name the revision's (they
+                ' named the master's, whose save writes only number, company and revision: nothing was
+                ' listed), its number filter the master's strTxnNo (it named strTXNo, which nothing writes).
                 CType(screen.GetType().GetField("SearchSalesInfo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), clsResultAdvancedSearchSales).CustomerName = "Nobody"
                 Dim filtered = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Click(screen.Controls.Find("cmdSearch", True).Single())).InnerException
                 Assert.Contains("GetCashSalesDetails", filtered.StackTrace) ' (the revision column, as above)
                 Dim found = CType(screen.GetType().GetField("m_dsCashSalesOrderMasterDetail", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataSet).Tables(0)
                 Assert.Empty(found.Rows)
                 CType(screen.GetType().GetField("SearchSalesInfo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), clsResultAdvancedSearchSales).CustomerName = "Customer"
+                For Each fld In {"glkCashNo:CS-9", "glkSearchCustomer:C1"}
+                    CType(screen.Controls.Find(fld.Split(":"c)(0), True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = fld.Split(":"c)(1)
+                Next
                 Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Click(screen.Controls.Find("cmdSearch", True).Single()))
                 Assert.Equal(listed.ItemArray, CType(screen.GetType().GetField("m_dsCashSalesOrderMasterDetail", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataSet).Tables(0).Rows(0).ItemArray)
                 listed = CType(screen.GetType().GetField("m_dsCashSalesOrderMasterDetail", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataSet).Tables(0).Rows(0)
