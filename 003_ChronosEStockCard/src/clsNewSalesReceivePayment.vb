@@ -1771,7 +1771,7 @@ Public Class clsNewSalesReceivePayment
 
                 Dim sb As New StringBuilder
                 sb.Append("SELECT COALESCE(txns_si_rev_rel_rcv_amt,0) FROM txns_si_rev_rel ")
-                sb.Append("WHERE txns_si_rev_rel_rev_txn_no=@InvNo")
+                sb.Append("WHERE txns_si_rev_rel_fr_txn_no=@InvNo")
 
                 mySqlCmd.Parameters.Clear()
                 ' The invoice number is read from column txns_si_rev_rel_dtl_Reserved_Col2 of ds.

@@ -493,7 +493,7 @@ Public Class SalesTests
                 Assert.Equal(1, CInt(s.Rows("SELECT COUNT(*) FROM AuditTrailMain WHERE TxnNo = '" & r.MasterRow.strTxnNo & "'").Rows(0)(0)))
                 Assert.Empty(s.Messages)
 
-                s.Exec("INSERT INTO txns_si_rev_rel (txns_si_rev_rel_id, txns_si_rev_rel_fr_txn_no, txns_si_rev_rel_company_id, txns_si_rev_rel_due_amt, txns_si_rev_rel_receiving_ratio) VALUES (1, 'SI-1', " & s.Co & ", 20, 0)")
+                s.Exec("INSERT INTO txns_si_rev_rel (txns_si_rev_rel_id, txns_si_rev_rel_fr_txn_no, txns_si_rev_rel_company_id, txns_si_rev_rel_due_amt, txns_si_rev_rel_rcv_amt, txns_si_rev_rel_receiving_ratio) VALUES (1, 'SI-1', " & s.Co & ", 20, 5, 0)")
                 Dim lines As New DataSet
                 clsNewSalesReceivePayment.FillSalesReceivePaymentDetailScheme(lines)
                 lines.Tables(0).Columns.Add("txns_si_rev_rel_dtl_Reserved_Col2")
@@ -506,7 +506,8 @@ Public Class SalesTests
                 Assert.True(r.ConfirmTxn(confirm, lines))
                 Assert.Equal("Confirm", CStr(s.Rows("SELECT txns_srp_rev_status FROM txns_srp_rev WHERE txns_srp_rev_rev_txn_no = " & rev).Rows(0)(0)))
                 Dim invoice = s.Rows("SELECT txns_si_rev_rel_status, txns_si_rev_rel_rcv_amt, txns_si_rev_rel_due_amt FROM txns_si_rev_rel").Rows(0)
-                Assert.Equal({"close", "20", "0"}, invoice.ItemArray.Select(Function(v) CStr(v)).ToArray())
+                ' the amount received adds to what the invoice had (5; it was read by the invoice's revision number)
+                Assert.Equal({"close", "25", "0"}, invoice.ItemArray.Select(Function(v) CStr(v)).ToArray())
 
                 Assert.True(r.VoidTxn(New VoidInfo With {.strType = "SARP", .strTxnNo = r.MasterRow.strTxnNo, .intRevTxnNo = rev}))
                 Assert.Equal("void", CStr(s.Rows("SELECT txns_srp_rev_status FROM txns_srp_rev WHERE txns_srp_rev_rev_txn_no = " & rev).Rows(0)(0)))
