@@ -333,11 +333,11 @@ Partial Public Class clsPurchaseBill
             End If
 
             If SearchPurchaseBillCriteria.CreatorUser.Trim <> String.Empty Then
-                strCriteria &= " AND createuser = " & SetSQLChar(SearchPurchaseBillCriteria.CreatorUser)
+                strCriteria &= " AND CreatorUserID = " & SetSQLChar(SearchPurchaseBillCriteria.CreatorUser)
             End If
 
             If SearchPurchaseBillCriteria.ModUser.Trim <> String.Empty Then
-                strCriteria &= " AND Moduser= " & SetSQLChar(SearchPurchaseBillCriteria.ModUser)
+                strCriteria &= " AND ModifyUserID= " & SetSQLChar(SearchPurchaseBillCriteria.ModUser)
             End If
 
             ' IsDate is always True for a Date field. The real guard is the comparison with the

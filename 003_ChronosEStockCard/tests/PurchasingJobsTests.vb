@@ -362,6 +362,22 @@ Public Class PurchasingJobsTests
             boxes.Texts.Clear()
             Click(screen, "cmdConfirm_Click")
             Assert.Empty(boxes.Texts)
+            ' the list searched by order lists the bill; the advanced search's creator and modifying
+            ' user filter it (they named createuser and Moduser, columns the list's view has not: the
+            ' search failed and the list kept its rows); each search then stops at the sort column,
+            ' TxnDate, which the list's columns name TxnDateTime (XtraFrmPurchaseBill.8.vb:330)
+            Dim list = MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(screen, "GridViewTxnList")
+            Record.Exception(Sub() MasterDataJobsTests.Member(Of DevExpress.XtraEditors.ComboBoxEdit)(screen, "cmbSearchBy").EditValue = "PO")
+            Assert.Equal(bill.MasterRow.strTxnNo, CStr(list.GetRowCellValue(0, "TxnNo")))
+            For Each users In {({"clerk", "admin", 0}), ({"admin", "admin", 1})}
+                boxes.OnDialog = Sub(dialog)
+                                     MasterDataJobsTests.Member(Of Control)(dialog, "txtCreatorUser").Text = CStr(users(0))
+                                     MasterDataJobsTests.Member(Of Control)(dialog, "txtModUser").Text = CStr(users(1))
+                                     Click(CType(dialog, Form), "cmdOkay_Click")
+                                 End Sub
+                Record.Exception(Sub() Click(screen, "cmdASearch_Click"))
+                Assert.Equal(CInt(users(2)), list.RowCount)
+            Next
             screen.FindForm().Dispose()
         End Using
         RemoveHandler Application.ThreadException, recordFailure
