@@ -268,7 +268,7 @@ Partial Class XtraFrmPurchaseBill
         Me.gcStatus.Caption = "Status"
         Me.gcStatus.Visible = True
         Me.gcStatus.VisibleIndex = 2
-        Me.gcTxnDateTime.FieldName = "TxnDateTime"
+        Me.gcTxnDateTime.FieldName = "TxnDate"
         Me.gcTxnDateTime.Caption = "Txn Date Time"
         Me.gcTxnDateTime.Visible = True
         Me.gcTxnDateTime.VisibleIndex = 3

@@ -362,12 +362,12 @@ Public Class PurchasingJobsTests
             boxes.Texts.Clear()
             Click(screen, "cmdConfirm_Click")
             Assert.Empty(boxes.Texts)
-            ' the list searched by order lists the bill; the advanced search's creator and modifying
-            ' user filter it (they named createuser and Moduser, columns the list's view has not: the
-            ' search failed and the list kept its rows); each search then stops at the sort column,
-            ' TxnDate, which the list's columns name TxnDateTime (XtraFrmPurchaseBill.8.vb:330)
+            ' the list searched by order lists the bill, sorted by its date (the list's date column was
+            ' named TxnDateTime: the sort found no column and threw); the advanced search's creator and
+            ' modifying user filter it (they named createuser and Moduser, columns the list's view has
+            ' not: the search failed and the list kept its rows)
             Dim list = MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(screen, "GridViewTxnList")
-            Record.Exception(Sub() MasterDataJobsTests.Member(Of DevExpress.XtraEditors.ComboBoxEdit)(screen, "cmbSearchBy").EditValue = "PO")
+            MasterDataJobsTests.Member(Of DevExpress.XtraEditors.ComboBoxEdit)(screen, "cmbSearchBy").EditValue = "PO"
             Assert.Equal(bill.MasterRow.strTxnNo, CStr(list.GetRowCellValue(0, "TxnNo")))
             For Each users In {({"clerk", "admin", 0}), ({"admin", "admin", 1})}
                 boxes.OnDialog = Sub(dialog)
@@ -375,7 +375,7 @@ Public Class PurchasingJobsTests
                                      MasterDataJobsTests.Member(Of Control)(dialog, "txtModUser").Text = CStr(users(1))
                                      Click(CType(dialog, Form), "cmdOkay_Click")
                                  End Sub
-                Record.Exception(Sub() Click(screen, "cmdASearch_Click"))
+                Click(screen, "cmdASearch_Click")
                 Assert.Equal(CInt(users(2)), list.RowCount)
             Next
             screen.FindForm().Dispose()
