@@ -362,9 +362,9 @@ Partial Public Class XtraFrmPackList
     Private Const cNEW As String = "-Create New-"
     Private Const cSALES_PACKING As String = clsNewSalesPack.SalesPackingTXN
     Private Const TXNTYPE_ESTOCK_SALES_PACKING As String = clsNewSalesPack.SalesPackingTXN
-    Private Const TXNTYPE_ESTOCK_PACKING As String = "PA"
-    Private Const TXNTYPE_ESTOCK_CONVERT_SALES_PICKING_TO_PACKLIST As String = "PK"
-    Private Const TXNTYPE_ESTOCK_CONVERT_SALES_ORDER_TO_PACKLIST As String = "SO"
+    Private Const TXNTYPE_ESTOCK_PACKING As String = cPACK_NO
+    Private Const TXNTYPE_ESTOCK_CONVERT_SALES_PICKING_TO_PACKLIST As String = cPICK_NO
+    Private Const TXNTYPE_ESTOCK_CONVERT_SALES_ORDER_TO_PACKLIST As String = cSO_NO
     Private Const TXNSTS_VOID As String = "VOIDED"
     Private Const MODE_DOC_EDIT As String = "Edit"
 

@@ -106,6 +106,20 @@ Public Class SalesTests
         Return shown
     End Function
 
+    ''' <summary>Presses the mouse on the first row of a screen's list panel, given these rows (the grid raises its MouseDown).</summary>
+    Private Shared Sub PressFirstRow(screen As Control, rows As DataTable)
+        Dim grid = CType(screen.Controls.Find("gcTxnList", True).Single(), DevExpress.XtraGrid.GridControl)
+        Dim shown = grid.DataSource
+        grid.DataSource = rows
+        Try
+            Dim inner = Descendants(grid).OfType(Of DataGridView).Single()
+            Dim cell = inner.GetCellDisplayRectangle(0, 0, False)
+            GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(grid, {New MouseEventArgs(MouseButtons.Left, 1, inner.Left + cell.X + 2, inner.Top + cell.Y + 2, 0)})
+        Finally
+            grid.DataSource = shown
+        End Try
+    End Sub
+
     Private Shared Sub Dump(s As Session)
         Console.WriteLine(String.Join(vbLf, s.Messages))
         Console.WriteLine(s.Unsupported())
@@ -549,10 +563,11 @@ Public Class SalesTests
     ' J30: the packing tab opens from the sales tree; a packing list is saved the way the screen's
     ' Save (IsSavedSalesPacking) builds it. A new one ("NEW", as the screen marks it) is numbered and
     ' written with its revision, status and line; saved again it is updated in place, its sales rep
-    ' listed once. Opened the way a list row
-    ' opens it (GetTxnMasterRow), its header is found by the revision the save keeps, and filling
-    ' the screen stops: the header query's columns (So_no, PackNo, CurrencyCode, ...) meet none of
-    ' the names it reads (lngCustomerID, ...), XtraFrmPackList.8.vb:51. The screen's Confirm confirms
+    ' listed once. Its list row pressed (the list searched by packing list number; the press's cases
+    ' compared "PA"/"PK"/"SO", no item of the search box) opens it (GetTxnMasterRow), its header is
+    ' found by the revision the save keeps, and filling the screen stops: the header query's
+    ' columns (So_no, PackNo, CurrencyCode, ...) meet none of the names it reads (lngCustomerID,
+    ' ...), XtraFrmPackList.8.vb:51. The screen's Confirm confirms
     ' the open revision and its Convert To hands it to the delivery order tab; its Void voids an open
     ' revision, says so and rebuilds its list panel (its columns carry
     ' the names the list table and its captions use). The screen's Save without a customer asks
@@ -588,7 +603,10 @@ Public Class SalesTests
                 Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
                 Dim listRow As New DataTable
                 listRow.Columns.Add("pack_no") : listRow.Columns.Add("rev_txn_no") : listRow.Columns.Add("sono")
-                Dim open = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("GetTxnMasterRow", flags).Invoke(screen, {listRow.Rows.Add(no, rev, "")}))
+                ' The row is pressed with the list searched by packing list number (the choice compared "PA", no item's text).
+                CType(screen.Controls.Find("cmbSearchBy", True).Single(), DevExpress.XtraEditors.ComboBoxEdit).EditValue = "Packing List No"
+                listRow.Rows.Add(no, rev, "")
+                Dim open = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() PressFirstRow(screen, listRow))
                 Assert.Contains("lngCustomerID", open.InnerException.Message)
                 ' Print previews the open revision (it read an ID nothing set): none while new.
                 screen.GetType().GetMethod("InitNewTransactionValue", flags).Invoke(screen, Nothing)
