@@ -872,6 +872,18 @@ Public Class SalesTests
                 s.Main.CallSalesInvoiceToTabPage(XtraFrmMain.SalesModule.ViewSalesInvoice, s.Main.CtrlFrmSalesInvoice, s.Main.TpSalesInvoice, New SalesModuleConvertToInfo With {.AlreadyConvert = True, .FromTxnNo = "DO 1"})
                 Assert.Equal("DO 1", screen.FromConvertToInfo.FromTxnNo)
                 Assert.Empty(s.Messages)
+                ' A list row pressed with the list searched by invoice number asks the class for that
+                ' invoice's header (the press's cases compared project-added resources holding their own
+                ' names, COL_TXN_NO, ..., no item of the search box): the header query reads tables of
+                ' another design, nothing writes them (tblARInvoice, tblUDC, clsNewSalesInvoice.4.vb:37).
+                CType(screen.Controls.Find("cmbSearchBy", True).Single(), DevExpress.XtraEditors.ComboBoxEdit).EditValue = "Invoice No"
+                Dim listRow As New DataTable
+                listRow.Columns.Add("INVOICENO") : listRow.Columns.Add("REVISIONTXNNO") : listRow.Columns.Add("SONO")
+                listRow.Rows.Add("INV 5", 5, "")
+                Assert.DoesNotContain("tblUDC", s.Unsupported())
+                PressFirstRow(screen, listRow)
+                Assert.Contains("tblUDC", s.Unsupported())
+                Assert.Empty(s.Messages)
             Finally
                 Dump(s)
             End Try
