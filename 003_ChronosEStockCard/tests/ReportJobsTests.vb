@@ -147,7 +147,8 @@ Public Class ReportJobsTests
             tab.RunReportSTRANS001(String.Empty)
             Assert.Contains(s.Messages, Function(m) m.Contains("'Stock_Movement_30000'"))
 
-            ' The stock transfer details node lists the company's transfer lines in the tab's grid.
+            ' The stock transfer details node, clicked in the same report tab, opens in a tab of its own
+            ' and lists the company's transfer lines in its grid.
             s.Exec("SET IDENTITY_INSERT company ON; INSERT INTO company (company_id, company_name) VALUES (@p0, 'A'); SET IDENTITY_INSERT company OFF")
             s.Exec("INSERT INTO document_label (company_id, label) VALUES (@p0, 'L')")
             s.Exec("INSERT INTO document_codes (document_label_id, code) VALUES (1, 'TR')")
@@ -155,8 +156,8 @@ Public Class ReportJobsTests
             s.Exec("INSERT INTO document_data (document_codes_id, company_id, document_no, document_date) VALUES (1, @p0, 'TR-1', '2024-01-03')")
             s.Exec("INSERT INTO document_data_child (document_data_id, item_code, quantity) VALUES (1, 'I2', 3)")
             s.Messages.Clear()
-            s.Main.CallMenuReportToTab("รายงานคลัง", "", "รายงานคลัง", True, False, String.Empty, False)
-            CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC).MenuReportClick(XtraFrmReportList.ReportNameList.StockTransferDetail.ToString)
+            tab.MenuReportClick(XtraFrmReportList.ReportNameList.StockTransferDetail.ToString)
+            Assert.NotSame(tab, s.Tabs().SelectedTabPage.Tag)
             Dim transfers = CType(GetType(XtraUserctrlGC).GetField("m_dataSet", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(s.Tabs().SelectedTabPage.Tag), DataSet).Tables("StockTransferDetail")
             Assert.Equal("TR-1", CStr(transfers.Rows.Cast(Of DataRow).Single()("document_no")))
             Assert.Same(transfers, Grid(CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC), "gc"))
