@@ -834,7 +834,7 @@ Partial Class XtraFrmSalesQuotation
         Me.txtSoNo.Properties.ReadOnly = True
         Me.txtNetAmount.Properties.ReadOnly = True
         Me.txtTxnTaxAmount.Properties.ReadOnly = True
-        Me.cmbSearchBy.Properties.Items.AddRange(New Object() {"Quotation No"})
+        Me.cmbSearchBy.Properties.Items.AddRange(New Object() {"DefaultSearch"})
         Me.cmbValidFor.Properties.Items.AddRange(New Object() {7, 14, 30, 60, 90})
         '
         'gc

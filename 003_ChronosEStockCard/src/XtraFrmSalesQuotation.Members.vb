@@ -499,9 +499,9 @@ Partial Public Class XtraFrmSalesQuotation
     Private Const CUSTOMER_NAME As String = "strCustName"
     Private Const TXN_DATE As String = "dtTxnDate"
 
-    ''' <summary>Search choices of the list panel.</summary>
+    ''' <summary>Search choices of the list panel (the one the status fill takes, XtraFrmSalesQuotation.5.vb:180).</summary>
     Private NotInheritable Class XtraFrmSales
-        Public Const col_QuoteNo As String = "Quotation No"
+        Public Const col_QuoteNo As String = "DefaultSearch"
     End Class
 
     ''' <summary>Statuses a quotation is searched and shown by.</summary>

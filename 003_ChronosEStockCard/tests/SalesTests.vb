@@ -371,11 +371,14 @@ Public Class SalesTests
                 ' columns, whose designer names (TXNNO, Rev, STATUS, DATE, INTREVNO) are the save's relist's,
                 ' not the search's and the row load's (XtraFrmSalesQuotation.10.vb:334). Its customer and status
                 ' filters name the revision's customer and status (they named the header's, ST, which has neither:
-                ' nothing was listed). The status box lists no entries (its fill takes a search choice
-                ' "DefaultSearch" the list lacks): typed, it takes the stored status code.
+                ' nothing was listed). The status box lists the statuses (its fill takes the search choice
+                ' "DefaultSearch", which the list's one choice, project-added "Quotation No", did not meet: it
+                ' listed none); typed, it takes the stored status code (the save stores a number, '0').
                 CType(screen.Controls.Find("cmbSearchBy", True).Single(), DevExpress.XtraEditors.ComboBoxEdit).SelectedIndex = 0
                 CType(screen.Controls.Find("glkSearchCustomer", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "C1"
-                CType(screen.Controls.Find("cboStatus", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = CStr(s.Rows("SELECT strStatus FROM SQuote_Tran_Rev_aue").Rows(0)(0))
+                Dim statuses = CType(screen.Controls.Find("cboStatus", True).Single(), DevExpress.XtraEditors.ComboBoxEdit)
+                Assert.Equal({"", "NEW REVISION", "VOID", "Completed"}, statuses.Properties.Items.Cast(Of Object).Select(Function(i) CStr(i)))
+                statuses.EditValue = CStr(s.Rows("SELECT strStatus FROM SQuote_Tran_Rev_aue").Rows(0)(0))
                 Dim search = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Click(screen.Controls.Find("cmdSearch", True).Single())).InnerException
                 Assert.IsType(Of NullReferenceException)(search)
                 Assert.Contains("GetQuoteDetails", search.StackTrace)
