@@ -302,8 +302,8 @@ Partial Public Class XtraFrmNewSalesOrder
     ''' <summary>strType of the order's void, confirm and reads.</summary>
     Private Const SOD_NEW_SALES_ORDER As String = "SO"
     Private Const constSO As String = clsSystemConstant.TxnIntegerType.typeMaster
-    Private Const PROMOTION_SO As String = "SalesOrder"
-    Private Const SQUOT_SO As String = "SalesQuotation"
+    Private Const PROMOTION_SO As String = "Sales Order No"
+    Private Const SQUOT_SO As String = "Quotation No"
     Private Const ReviseValue As String = "Revise"
     Private Const IsClosed As String = "Closed"
     Private Const VIEW_AllTax As String = "<New>"

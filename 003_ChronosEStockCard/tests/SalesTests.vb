@@ -1164,12 +1164,21 @@ Public Class SalesTests
                 Assert.Equal({"SO-7", "7", "SO"}, {converting.FromTxnNo, CStr(converting.FromRevNo), converting.FromType})
                 s.Exec("INSERT INTO SQuote_Tran_aue (intCompanyID, intRevTxnNo, strTxnNo) VALUES (" & s.Co & ", 3, 'SQ-3')")
                 s.Exec("INSERT INTO SQuote_Tran_Rev_aue (intCompanyID, intRevTxnNo, strCustCode, strStatus) VALUES (" & s.Co & ", 3, 'C1', '2')")
+                screen.GetType().GetMethod("InitDefaultValue", flags).Invoke(screen, Nothing) ' (the load's, which stops before it)
                 CType(screen.Controls.Find("cmbSearchBy", True).Single(), DevExpress.XtraEditors.ComboBoxEdit).SelectedIndex = 1
                 Dim qx = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Click(screen.Controls.Find("cmdSearch", True).Single())).InnerException
                 Assert.Contains("GetQuoteDetails", qx.StackTrace)
                 Dim quotes = CType(CType(screen.Controls.Find("gcTxnList", True).Single(), DevExpress.XtraGrid.GridControl).MainView, DevExpress.XtraGrid.Views.Grid.GridView)
                 Assert.Equal({"1", "Ascending"}, {CStr(quotes.RowCount), quotes.Columns("TxnDate").SortOrder.ToString()})
                 Assert.Equal("SQ-3", CStr(CType(screen.GetType().GetField("m_dsTxnList", flags).GetValue(screen), DataSet).Tables("tblTxnList").Rows.Cast(Of DataRow).Single()("strQuoteNo")))
+                ' A listed quotation, pressed, is converted into a new order (the press compared the search choice with
+                ' project-added "SalesQuotation"/"SalesOrder", which the box does not list: nothing happened); it
+                ' stops where Convert To stops, at the order's header names (XtraFrmNewSalesOrder.10.vb:21-200).
+                Dim listGrid = CType(screen.Controls.Find("gcTxnList", True).Single(), DevExpress.XtraGrid.GridControl)
+                Dim row0 = listGrid.Controls.OfType(Of DataGridView).Single().GetRowDisplayRectangle(0, False)
+                Dim press = Record.Exception(Sub() GetType(Control).GetMethod("OnMouseDown", flags).Invoke(listGrid, {New MouseEventArgs(MouseButtons.Left, 1, row0.X + row0.Width \ 2, row0.Y + row0.Height \ 2, 0)}))
+                Assert.Contains("'BillTo'", press.InnerException.Message)
+                Assert.Equal({"SQ-3", "3"}, {screen.FromConvertToInfo.FromTxnNo, CStr(screen.FromConvertToInfo.FromRevNo)})
                 ' The picking tab's print choice (and its void, confirm, convert) take the revision the save
                 ' keeps (mlRevTxnNo; four pieces read copies).
                 Dim picks = s.Main.CtrlFrmSalesPicking
