@@ -835,7 +835,7 @@ Partial Class XtraFrmSalesQuotation
         Me.txtNetAmount.Properties.ReadOnly = True
         Me.txtTxnTaxAmount.Properties.ReadOnly = True
         Me.cmbSearchBy.Properties.Items.AddRange(New Object() {"DefaultSearch"})
-        Me.cmbValidFor.Properties.Items.AddRange(New Object() {7, 14, 30, 60, 90})
+        Me.cmbValidFor.Properties.Items.AddRange(New Object() {"7", "14", "30", "60", "90"})
         '
         'gc
         '

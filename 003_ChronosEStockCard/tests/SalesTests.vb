@@ -393,10 +393,15 @@ Public Class SalesTests
                 Dim lines = CType(screen.GetType().GetField("dsSOItem", flags).GetValue(screen), DataSet).Tables(0)
                 Dim kept = lines.Rows(0).ItemArray
                 lines.Rows.Clear()
-                s.Exec("UPDATE SQuote_Tran_Rev_aue SET strShipTo = 'Dock 2', bShipToSame = 0")
+                s.Exec("UPDATE SQuote_Tran_Rev_aue SET strShipTo = 'Dock 2', bShipToSame = 0, dtTxnDate = '" & Today.ToString("yyyy-MM-dd") & "', dt_expirydate = '" & Today.AddDays(14).ToString("yyyy-MM-dd") & "'")
                 screen.Controls.Find("txtTxnNo", True).Single().Text = ""
                 screen.GetType().GetMethod("GetTxnMasterRow", flags).Invoke(screen, {listed.Row})
                 Assert.Equal(CStr(listed("strQuoteNo")), screen.Controls.Find("txtTxnNo", True).Single().Text)
+                ' Dated 14 whole days before its expiry, its Valid For box shows 14 (the load finds the days among
+                ' the box's entries as text; the designer's entries were numbers, so the box kept the 30 days it
+                ' had). The screen's save stamps the date with the time of day, so one it saved counts a day short
+                ' and keeps the box as it was (XtraFrmSalesQuotation.10.vb:188, 6.vb:357).
+                Assert.Equal("14", CStr(CType(screen.Controls.Find("cmbValidFor", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue))
                 Assert.Empty(lines.Rows) ' (its lines are read through the quotation's order: none, clsSalesQuotation.vb:684)
                 lines.Rows.Add(kept)
                 s.Messages.Clear()
