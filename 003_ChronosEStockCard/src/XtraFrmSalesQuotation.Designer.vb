@@ -834,8 +834,8 @@ Partial Class XtraFrmSalesQuotation
         Me.txtSoNo.Properties.ReadOnly = True
         Me.txtNetAmount.Properties.ReadOnly = True
         Me.txtTxnTaxAmount.Properties.ReadOnly = True
-        Me.cmbSearchBy.Properties.Items.AddRange(New Object() {"Quotation No"})
-        Me.cmbValidFor.Properties.Items.AddRange(New Object() {7, 14, 30, 60, 90})
+        Me.cmbSearchBy.Properties.Items.AddRange(New Object() {"DefaultSearch"})
+        Me.cmbValidFor.Properties.Items.AddRange(New Object() {"7", "14", "30", "60", "90"})
         '
         'gc
         '

@@ -385,11 +385,14 @@ Public Class SalesTests
                 ' columns, whose designer names (TXNNO, Rev, STATUS, DATE, INTREVNO) are the save's relist's,
                 ' not the search's and the row load's (XtraFrmSalesQuotation.10.vb:334). Its customer and status
                 ' filters name the revision's customer and status (they named the header's, ST, which has neither:
-                ' nothing was listed). The status box lists no entries (its fill takes a search choice
-                ' "DefaultSearch" the list lacks): typed, it takes the stored status code.
+                ' nothing was listed). The status box lists the statuses (its fill takes the search choice
+                ' "DefaultSearch", which the list's one choice, project-added "Quotation No", did not meet: it
+                ' listed none); typed, it takes the stored status code (the save stores a number, '0').
                 CType(screen.Controls.Find("cmbSearchBy", True).Single(), DevExpress.XtraEditors.ComboBoxEdit).SelectedIndex = 0
                 CType(screen.Controls.Find("glkSearchCustomer", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "C1"
-                CType(screen.Controls.Find("cboStatus", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = CStr(s.Rows("SELECT strStatus FROM SQuote_Tran_Rev_aue").Rows(0)(0))
+                Dim statuses = CType(screen.Controls.Find("cboStatus", True).Single(), DevExpress.XtraEditors.ComboBoxEdit)
+                Assert.Equal({"", "NEW REVISION", "VOID", "Completed"}, statuses.Properties.Items.Cast(Of Object).Select(Function(i) CStr(i)))
+                statuses.EditValue = CStr(s.Rows("SELECT strStatus FROM SQuote_Tran_Rev_aue").Rows(0)(0))
                 Dim search = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Click(screen.Controls.Find("cmdSearch", True).Single())).InnerException
                 Assert.IsType(Of NullReferenceException)(search)
                 Assert.Contains("GetQuoteDetails", search.StackTrace)
@@ -404,10 +407,15 @@ Public Class SalesTests
                 Dim lines = CType(screen.GetType().GetField("dsSOItem", flags).GetValue(screen), DataSet).Tables(0)
                 Dim kept = lines.Rows(0).ItemArray
                 lines.Rows.Clear()
-                s.Exec("UPDATE SQuote_Tran_Rev_aue SET strShipTo = 'Dock 2', bShipToSame = 0")
+                s.Exec("UPDATE SQuote_Tran_Rev_aue SET strShipTo = 'Dock 2', bShipToSame = 0, dtTxnDate = '" & Today.ToString("yyyy-MM-dd") & "', dt_expirydate = '" & Today.AddDays(14).ToString("yyyy-MM-dd") & "'")
                 screen.Controls.Find("txtTxnNo", True).Single().Text = ""
                 screen.GetType().GetMethod("GetTxnMasterRow", flags).Invoke(screen, {listed.Row})
                 Assert.Equal(CStr(listed("strQuoteNo")), screen.Controls.Find("txtTxnNo", True).Single().Text)
+                ' Dated 14 whole days before its expiry, its Valid For box shows 14 (the load finds the days among
+                ' the box's entries as text; the designer's entries were numbers, so the box kept the 30 days it
+                ' had). The screen's save stamps the date with the time of day, so one it saved counts a day short
+                ' and keeps the box as it was (XtraFrmSalesQuotation.10.vb:188, 6.vb:357).
+                Assert.Equal("14", CStr(CType(screen.Controls.Find("cmbValidFor", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue))
                 Assert.Empty(lines.Rows) ' (its lines are read through the quotation's order: none, clsSalesQuotation.vb:684)
                 lines.Rows.Add(kept)
                 s.Messages.Clear()
@@ -1192,12 +1200,21 @@ Public Class SalesTests
                 Assert.Equal({"SO-7", "7", "SO"}, {converting.FromTxnNo, CStr(converting.FromRevNo), converting.FromType})
                 s.Exec("INSERT INTO SQuote_Tran_aue (intCompanyID, intRevTxnNo, strTxnNo) VALUES (" & s.Co & ", 3, 'SQ-3')")
                 s.Exec("INSERT INTO SQuote_Tran_Rev_aue (intCompanyID, intRevTxnNo, strCustCode, strStatus) VALUES (" & s.Co & ", 3, 'C1', '2')")
+                screen.GetType().GetMethod("InitDefaultValue", flags).Invoke(screen, Nothing) ' (the load's, which stops before it)
                 CType(screen.Controls.Find("cmbSearchBy", True).Single(), DevExpress.XtraEditors.ComboBoxEdit).SelectedIndex = 1
                 Dim qx = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Click(screen.Controls.Find("cmdSearch", True).Single())).InnerException
                 Assert.Contains("GetQuoteDetails", qx.StackTrace)
                 Dim quotes = CType(CType(screen.Controls.Find("gcTxnList", True).Single(), DevExpress.XtraGrid.GridControl).MainView, DevExpress.XtraGrid.Views.Grid.GridView)
                 Assert.Equal({"1", "Ascending"}, {CStr(quotes.RowCount), quotes.Columns("TxnDate").SortOrder.ToString()})
                 Assert.Equal("SQ-3", CStr(CType(screen.GetType().GetField("m_dsTxnList", flags).GetValue(screen), DataSet).Tables("tblTxnList").Rows.Cast(Of DataRow).Single()("strQuoteNo")))
+                ' A listed quotation, pressed, is converted into a new order (the press compared the search choice with
+                ' project-added "SalesQuotation"/"SalesOrder", which the box does not list: nothing happened); it
+                ' stops where Convert To stops, at the order's header names (XtraFrmNewSalesOrder.10.vb:21-200).
+                Dim listGrid = CType(screen.Controls.Find("gcTxnList", True).Single(), DevExpress.XtraGrid.GridControl)
+                Dim row0 = listGrid.Controls.OfType(Of DataGridView).Single().GetRowDisplayRectangle(0, False)
+                Dim press = Record.Exception(Sub() GetType(Control).GetMethod("OnMouseDown", flags).Invoke(listGrid, {New MouseEventArgs(MouseButtons.Left, 1, row0.X + row0.Width \ 2, row0.Y + row0.Height \ 2, 0)}))
+                Assert.Contains("'BillTo'", press.InnerException.Message)
+                Assert.Equal({"SQ-3", "3"}, {screen.FromConvertToInfo.FromTxnNo, CStr(screen.FromConvertToInfo.FromRevNo)})
                 ' The picking tab's print choice (and its void, confirm, convert) take the revision the save
                 ' keeps (mlRevTxnNo; four pieces read copies).
                 Dim picks = s.Main.CtrlFrmSalesPicking
