@@ -29,9 +29,9 @@ Partial Public Class XtraFrmDocSelector
 
         Common.ApplyDefaultSkin(Me)
 
-        ' Only documents of this type whose name sorts at or after the exclude value are listed,
-        ' in name order.
-        Dim retrieve_report_doc_list_query As String = "SELECT rpt.report_id, rpt.document FROM report AS rpt WHERE (rpt.type = @report_type) AND (rpt.document >= @exclude) ORDER BY rpt.document"
+        ' The documents of this type other than the exclude value (the default, listed above them)
+        ' are listed, in name order.
+        Dim retrieve_report_doc_list_query As String = "SELECT rpt.report_id, rpt.document FROM report AS rpt WHERE (rpt.type = @report_type) AND (rpt.document <> @exclude) ORDER BY rpt.document"
         Dim reports As SqlDataReader
         Dim r_name As String
         Dim r_id As Integer

@@ -425,8 +425,8 @@ Public Class ReportJobsTests
     End Sub
 
     ' J42: a document type with a default layout (report_setting) offers its own default first as
-    ' "(Default)" (not another type's); choosing it hands the previews 1, the id they read as the
-    ' default document.
+    ' "(Default)" (not another type's), then its other layouts (not the default again); choosing the
+    ' default hands the previews 1, the id they read as the default document.
     <Fact>
     Public Sub DefaultLayoutIsOfferedFirstAsTheDefaultDocument()
         Using s As New Session()
@@ -435,7 +435,7 @@ Public Class ReportJobsTests
             Dim selector As New XtraFrmDocSelector
             selector.initDocumentSelector("PurchasePayment", False)
             Dim choices = All(selector).OfType(Of RadioButton).ToList()
-            Assert.Equal({"Voucher (Default)", "Voucher"}, choices.Select(Function(r) r.Text).ToArray())
+            Assert.Equal({"Voucher (Default)", "Plain"}, choices.Select(Function(r) r.Text).ToArray())
             Assert.True(choices(0).Checked)
             Invoke(selector, "InitializeDocSelector", selector, EventArgs.Empty)
             Press(selector, "Ok")
