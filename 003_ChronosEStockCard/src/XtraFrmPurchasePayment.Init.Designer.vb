@@ -210,11 +210,11 @@ Partial Class XtraFrmPurchasePayment
         Me.gcTSONO.Caption = "TSONO"
         Me.gcTSONO.Visible = True
         Me.gcTSONO.VisibleIndex = 5
-        Me.gcStatus.FieldName = "Status"
+        Me.gcStatus.FieldName = "txnStatus"
         Me.gcStatus.Caption = "Status"
         Me.gcStatus.Visible = True
         Me.gcStatus.VisibleIndex = 6
-        Me.gcTxnDateTime.FieldName = "TxnDateTime"
+        Me.gcTxnDateTime.FieldName = "Date"
         Me.gcTxnDateTime.Caption = "Txn Date Time"
         Me.gcTxnDateTime.Visible = True
         Me.gcTxnDateTime.VisibleIndex = 7

@@ -459,10 +459,14 @@ Public Class PurchasingJobsTests
             ' the save then asks for the bills to pay, which the supplier's pick lists (it stopped above)
             Assert.StartsWith("Msg_Purchase_NoBill|", boxes.Texts.Single())
 
-            ' Void sets the payment's revision VOID
+            ' Void sets the payment's revision VOID and adds the payment to the list on the left under
+            ' the columns its update writes (the list's table and columns named RevTxnNo, TxnDateTime
+            ' and lastRevisionNo where the update writes txnStatus, Date and LastRevisionNo: it threw)
             boxes.Texts.Clear()
-            Record.Exception(Sub() Click(screen, "cmdVoid_Click"))
+            Assert.Null(Record.Exception(Sub() Click(screen, "cmdVoid_Click")))
             Assert.StartsWith("Msg_COM_VOID_OKAY|", boxes.Texts.Single())
+            Dim left = MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(screen, "GridViewTxnList")
+            Assert.Equal({pay.MasterRow.strTxnNo & "|VOID|" & rev & "|" & Today.ToString()}, Enumerable.Range(0, left.RowCount).Select(Function(i) left.GetRowCellValue(i, "TxnNo") & "|" & left.GetRowCellValue(i, "txnStatus") & "|" & left.GetRowCellValue(i, "lastRevisionNo") & "|" & left.GetRowCellValue(i, "Date")))
             Assert.Equal("VOID", CStr(session.Scalar("SELECT RecordStatus FROM tblPurchasePayTxn_Revision_Master WHERE PurchasePaytRevisionNo = @p0", rev)))
             ' and the tab locks the voided payment under its void case (SALES_STATUS_VOID, which held
             ' only its own name where the void shows VOID: Save and Auto Fill stayed open)
