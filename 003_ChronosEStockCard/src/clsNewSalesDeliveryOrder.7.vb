@@ -311,6 +311,8 @@ Partial Public Class clsNewSalesDeliveryOrder
             ' leaves the batch empty.
             Select Case _voidInfo.strType
                 Case "SalesDeliveryOrder"
+                    ' the transaction the COMMIT below ends
+                    strBuilder.Append("BEGIN TRAN ")
                     strBuilder.Append("UPDATE PUR_SDR_REVISIONHISTORY SET Flag='D' from   PUR_SDR_REVISIONHISTORY WHERE sdra_no='' AND sdra_revision_no in(SELECT sdra_revision_no FROM PUR_SDR_REV WHERE sdra_no='');")
                     strBuilder.Append("UPDATE PUR_SDR_REV SET Flag='D' WHERE sdra_no='';")
                     strBuilder.Append("UPDATE PUR_SDR_B SET Flag='D' WHERE sdra_no='';")

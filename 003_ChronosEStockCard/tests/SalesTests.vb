@@ -726,6 +726,13 @@ Public Class SalesTests
                 s.Main.CallSalesDeliveryOrderToTabPage(XtraFrmMain.SalesModule.ViewSalesDeliveryOrder, s.Main.CtrlFrmSalesDeliveryOrder, s.Main.TpSalesDeliveryOrder, New SalesModuleConvertToInfo With {.AlreadyConvert = True, .FromTxnNo = "SO 1"})
                 Assert.Equal("SO 1", screen.FromConvertToInfo.FromTxnNo)
                 Assert.Empty(s.Messages)
+                ' Its Void runs its batch in the transaction it now begins (it committed one never begun,
+                ' and its rollback threw out of the click): the batch stops at PUR_SDR_REVISIONHISTORY,
+                ' another design's table, keyed by blank numbers (clsNewSalesDeliveryOrder.7.vb:314-317),
+                ' and the tab says the void failed.
+                Click(screen.Controls.Find("cmdVoid", True).Single())
+                Assert.Equal({"Do you want to void this transaction?", "Msg_COM_VOID_FAILED"}, s.Messages)
+                Assert.Contains("PUR_SDR_REVISIONHISTORY", s.Unsupported())
             Finally
                 Dump(s)
             End Try
