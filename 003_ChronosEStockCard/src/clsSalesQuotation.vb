@@ -774,7 +774,7 @@ Partial Public Class clsSalesQuotation
                 insertCmd.Append("'," & _tblMaster.intRevTxnNo & ")")
 
             Else
-                insertCmd.Append("UPDATE SQTran SET intRevTxnNo = " & _tblMaster.intRevTxnNo & " " & vbCrLf)
+                insertCmd.Append("UPDATE SQuote_Tran_aue SET intRevTxnNo = " & _tblMaster.intRevTxnNo & " " & vbCrLf)
                 insertCmd.Append("where strTxnNo = '" & ReplaceQuote(_tblMaster.strTxnNo) & "' " & _
                             " AND intCompanyID ='" & _tblMaster.intCompanyID & "' " & vbCrLf)
             End If

@@ -403,7 +403,7 @@ Public Class SalesTests
                 ' Reopened from its listed row (the header query put its filter before its SELECT, read UR/URR,
                 ' joined nowhere, and lacked the SO number the load reads; the load cleared an attachment table
                 ' of its own that nothing created: the one the link and save read), the load fills the header;
-                ' saved again it keeps the ship-to the header carries (strShipTo, bShipToSame).
+                ' saved again it keeps the ship-to the header carries (strShipTo, bShipToSame) under a new revision.
                 Dim lines = CType(screen.GetType().GetField("dsSOItem", flags).GetValue(screen), DataSet).Tables(0)
                 Dim kept = lines.Rows(0).ItemArray
                 lines.Rows.Clear()
@@ -418,10 +418,15 @@ Public Class SalesTests
                 Assert.Equal("14", CStr(CType(screen.Controls.Find("cmbValidFor", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue))
                 Assert.Empty(lines.Rows) ' (its lines are read through the quotation's order: none, clsSalesQuotation.vb:684)
                 lines.Rows.Add(kept)
+                screen.Controls.Find("txtRevision", True).Single().Text = "2" ' a new revision, typed
                 s.Messages.Clear()
                 save.PerformClick()
                 Assert.Contains("Msg_COM_SAVE_OK", s.Messages)
                 Assert.Equal("Dock 2", CStr(s.Rows("SELECT strShipTo FROM SQuote_Tran_Rev_aue ORDER BY intRevTxnNo DESC").Rows(0)(0)))
+                ' Its header row takes the new revision, which the list and the header read (the update named
+                ' SQTran, a table nothing else has: the header stayed at the first revision).
+                Dim revs = s.Rows("SELECT intRevTxnNo FROM SQuote_Tran_Rev_aue ORDER BY intRevTxnNo").Rows
+                Assert.Equal({2, CInt(revs(1)(0))}, {revs.Count, CInt(s.Rows("SELECT intRevTxnNo FROM SQuote_Tran_aue").Rows(0)(0))})
 
                 ' Print previews the saved revision (it read a quotation ID that nothing set, so an unsaved
                 ' quotation printed too): the template choice opens, the chosen template previews with the

@@ -922,13 +922,6 @@ CREATE TABLE SOrder_Tran_Rev_aue (
 );
 GO
 
-CREATE TABLE SQTran (
-    intCompanyID int NULL,
-    intRevTxnNo int NULL,
-    strTxnNo nvarchar(255) NULL
-);
-GO
-
 CREATE TABLE SQuote_Tran_aue (
     intCompanyID int NULL,
     intRevTxnNo int NULL,
