@@ -12,19 +12,23 @@ Public Class MigrationTests
 
     ' Job M1: a v2.16 database (every table of the form's own list, shaped like the v3 tables,
     ' with customers, items and an admin group in it) is migrated into a v3 database by the
-    ' "Migrate Data Now." button; the form reports success.
-    <Fact>
-    Public Sub MigrateButtonCopiesTheV2RowsAndReportsDone()
+    ' "Migrate Data Now." button; the form reports success. The free edition's list reports the
+    ' rows it copied (its cap of 20 customers shows only when more were copied).
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub MigrateButtonCopiesTheV2RowsAndReportsDone(isFree As Boolean)
         Using v3 As New SqlServerStandIn(), v2 As New SqlServerStandIn(withSchema:=False)
             Dim frm As XtraFrmMigration = Nothing
             Dim boxes = RunForm(
                 Function()
-                    frm = New XtraFrmMigration(Login(v2, "DATASTOCKCARD"), Login(v3, "eStock"), False, "Money Twins")
+                    frm = New XtraFrmMigration(Login(v2, "DATASTOCKCARD"), Login(v3, "eStock"), isFree, "Money Twins")
                     AddHandler frm.Shown,
                         Sub()
                             Dim list = CType(frm.gcMigrateList.DataSource, DataView).ToTable()
-                            For Each r As DataRow In list.Select("tbl_type='straight'")
-                                CopyShape(v3, v2, r("tbl_name_real").ToString())
+                            ' The tables a v2.16 database holds in either edition (the upgrade step alters them).
+                            For Each name In list.Select("tbl_type='straight'").Select(Function(r) r("tbl_name_real").ToString()).Union({"stock", "sr_movement", "storage", "stock_reserve_detail", "stock_take_detail", "stock_transfer_before"})
+                                CopyShape(v3, v2, name)
                             Next
                             Exec(v2, "INSERT INTO customer (cust_code, cust_name, company_id) VALUES ('C1', 'First', 1), ('C2', 'Second', 1)")
                             Exec(v2, "INSERT INTO item_master (item_code, item_desc, company_id) VALUES ('I1', 'Bolt', 1), ('I2', 'Nut', 1)")
@@ -40,6 +44,7 @@ Public Class MigrationTests
             Dim failed = CType(frm.gcMigrateList.DataSource, DataView).ToTable().Select("process_status='not ok'").Select(Function(r) r("tbl_name_real").ToString() & ": " & r("failed_message").ToString())
             Assert.True(boxes.Count = 1 AndAlso boxes(0).StartsWith("Info: Migrated data successfull"), String.Join(" | ", boxes.Concat(failed)))
             Assert.Equal({"C1", "C2"}, Column(v3, "SELECT cust_code FROM customer ORDER BY cust_code"))
+            Assert.Equal(" Row imports 2", CType(frm.gcMigrateList.DataSource, DataView).ToTable().Select("tbl_name_real='customer'")(0)("failed_message"))
             Assert.Equal({"Bolt", "Nut"}, Column(v3, "SELECT item_desc FROM item_master ORDER BY item_code"))
             ' Every admin group holds every privilege.
             Assert.Equal({"3"}, Column(v3, "SELECT COUNT(*) FROM um_group_privileges"))

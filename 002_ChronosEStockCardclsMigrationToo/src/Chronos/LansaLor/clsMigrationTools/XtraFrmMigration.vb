@@ -209,10 +209,10 @@ Partial Public Class XtraFrmMigration
 
                     End Try
 
-                    ' When Limit is positive and larger than the rows copied, the message shows
-                    ' Limit instead. For example, Limit 100 with 40 rows copied reports "Row
-                    ' imports 100".
-                    If MigrateInfo.Limit > 0 AndAlso MigrateInfo.Limit > dsTempTable.Tables(TableName).Rows.Count Then
+                    ' When Limit is positive and smaller than the rows copied (the free edition's
+                    ' cap, which its trim keeps), the message shows Limit instead. For example,
+                    ' Limit 20 with 40 rows copied reports "Row imports 20".
+                    If MigrateInfo.Limit > 0 AndAlso MigrateInfo.Limit < dsTempTable.Tables(TableName).Rows.Count Then
                         Msg = " Row imports " & MigrateInfo.Limit
 
                     Else
