@@ -59,7 +59,8 @@ Partial Public Class XtraFrmGeneralEditor
 
     ''' <summary>
     ''' Sets the form's state from what the caller handed over: the entry mode, the row, the list
-    ''' kind (iEditor) and the key the layout is kept under.
+    ''' kind (iEditor) and its name as setFormControls compares it ("Unit", "Packing", ...), which is
+    ''' also the key the layout is kept under.
     ''' </summary>
     Private Sub InitControls()
         Select Case TableMode
@@ -70,16 +71,16 @@ Partial Public Class XtraFrmGeneralEditor
         End Select
         WDrpjk5fo3 = FocusedRow
         Select Case gstrIntegClassName
-            Case "clsItemCategory" : iEditor = "ITEM_CATEGORY"
-            Case "clsItemGroup" : iEditor = "ITEM_GROUP"
+            Case "clsItemCategory" : iEditor = "ITEM_CATEGORY" : SFrpu1u3fh = "ItemCategory"
+            Case "clsItemGroup" : iEditor = "ITEM_GROUP" : SFrpu1u3fh = "ItemGroup"
             Case "clsPaymentTerm" : iEditor = "PAYMENT_TERM"
             Case "clsShippingMethod" : iEditor = "SHIPPING_METHOD"
             Case "clsShippingTerm" : iEditor = "SHIPPING_TERM"
-            Case "clsUOM" : iEditor = "UOM"
-            Case "clsPacking" : iEditor = "PACKING"
-            Case "clsSrTxnType" : iEditor = "SR_TYPE"
+            Case "clsUOM" : iEditor = "UOM" : SFrpu1u3fh = "Unit"
+            Case "clsPacking" : iEditor = "PACKING" : SFrpu1u3fh = "Packing"
+            Case "clsSrTxnType" : iEditor = "SR_TYPE" : SFrpu1u3fh = "TxnTask"
         End Select
-        SFrpu1u3fh = iEditor
+        If SFrpu1u3fh = String.Empty Then SFrpu1u3fh = iEditor
         Me.Tag = iEditor
     End Sub
 

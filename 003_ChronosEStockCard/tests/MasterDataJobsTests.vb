@@ -267,18 +267,22 @@ Public Class MasterDataJobsTests
     End Sub
 
     ' J11: a unit (resource centre's unit node), a transaction type (its operation-task node) and a shipping method (its shipper node) are added in the
-    ' general editor and listed. The unit's and the type's saves are told as saved; the shipping method's save writes the
+    ' general editor and listed, their editors' boxes captioned for their kind (named as setFormControls compares it,
+    ' "Unit"/"TxnTask", not iEditor's "UOM"/"SR_TYPE"). The unit's and the type's saves are told as saved; the shipping method's save writes the
     ' row and then stops: its SQL commits a transaction it never began (clsShippingMethod.vb:182). Left so:
     ' past it the editor's custom fields go to table "ShippingMethod" (XtraFrmGeneralEditor.3.vb:548), the
     ' list's own table, whose DELETE (clsCustomInfoOp.vb:65) would empty the list after every save.
     <Fact>
     Public Sub UnitAndShippingMethodAreAddedInTheGeneralEditorAndListed()
-        Using session = ProgramSession.Start()
+        Dim settings = GetType(XtraFrmLogin).Assembly.GetType("Chronos.EStockCard.My.MySettings", True).GetProperty("Default").GetValue(Nothing)
+        Dim language = settings("language")
+        settings("language") = "English" ' the language in which the editor keeps the box caption its kind gives
+        Using session = ProgramSession.Start(), putBack As New AdminTests.DisposeAction(Sub() settings("language") = language)
             Dim main = LogIn(session)
             session.Execute("INSERT INTO tbUOM (strUOMCode, strDescription, intCompanyID) VALUES ('UNIT', 'Unit', @p0)", Globals.g_CompanyID)
-            For Each screen In {New With {.Node = "String_FrmMain_tvRC_ndItem_nd14_Text", .Viewer = "frmUOMMaint", .Code = "PCS", .Table = "tbUOM"},
-                                New With {.Node = "String_FrmMain_tvRC_nd15_Text", .Viewer = "frmOperationTaskMaint", .Code = "RCV", .Table = "tblSrTxnType"},
-                                New With {.Node = "String_FrmMain_tvRC_ndItem_nd21_Text", .Viewer = "frmCstmrMaint", .Code = "AIR", .Table = "ShippingMethod"}}
+            For Each screen In {New With {.Node = "String_FrmMain_tvRC_ndItem_nd14_Text", .Viewer = "frmUOMMaint", .Code = "PCS", .Table = "tbUOM", .Box = "String_FrmGeneralEditor_UOM_Code_Desc_Text"},
+                                New With {.Node = "String_FrmMain_tvRC_nd15_Text", .Viewer = "frmOperationTaskMaint", .Code = "RCV", .Table = "tblSrTxnType", .Box = "String_FrmGeneralEditor_Txn_Task_Desc_Text"},
+                                New With {.Node = "String_FrmMain_tvRC_ndItem_nd21_Text", .Viewer = "frmCstmrMaint", .Code = "AIR", .Table = "ShippingMethod", .Box = ""}}
                 main.CallSettingsScreen(screen.Node)
                 Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, screen.Viewer)
                 Dim messages As New List(Of String)
@@ -286,6 +290,7 @@ Public Class MasterDataJobsTests
                            Sub(frm)
                                Dim editor = TryCast(frm, XtraFrmGeneralEditor)
                                If editor Is Nothing Then Exit Sub
+                               messages.Add(Member(Of DevExpress.XtraLayout.LayoutControlGroup)(editor, "grpBox").Text)
                                Member(Of Control)(editor, "txtCode").Text = screen.Code
                                Member(Of Control)(editor, "txtDesc").Text = "Desc " & screen.Code
                                Try
@@ -295,7 +300,7 @@ Public Class MasterDataJobsTests
                                End Try
                                If editor.Visible Then Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdClose").PerformClick()
                            End Sub, messages)
-                If screen.Code <> "AIR" Then Assert.True(messages.Contains("Msg_COM_SAVE_OK"), String.Join(" | ", messages))
+                If screen.Code <> "AIR" Then Assert.True(messages.Contains("Msg_COM_SAVE_OK") AndAlso messages.Contains(screen.Box), String.Join(" | ", messages))
                 Assert.True(1 = CInt(session.Scalar("SELECT COUNT(*) FROM " & screen.Table & " WHERE " & If(screen.Table = "tbUOM", "strUOMCode", "strCode") & " = @p0", screen.Code)), screen.Code & ": " & String.Join(" | ", messages))
                 main.CallSettingsScreen(screen.Node)
                 Dim list = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView)
