@@ -182,7 +182,7 @@ Partial Public Class XtraFrmRetrieve
       End If
       If objResult.m_strSerialNoFilter.ToString.Trim <> String.Empty Then
         If LayoutControlOUTSearchInfo.GetControlByName("txtSerialNo") IsNot Nothing Then
-          CType(LayoutControlOUTSearchInfo.GetControlByName("txtSerialNo"), DevExpress.XtraEditors.TextEdit).EditValue = objResult.m_strDisplayLocationCodeFilter.ToString.Replace("'", "")
+          CType(LayoutControlOUTSearchInfo.GetControlByName("txtSerialNo"), DevExpress.XtraEditors.TextEdit).EditValue = objResult.m_strDisplaySerialNoFilter.ToString.Replace("'", "")
         End If
       End If
       If objResult.m_strStockTableFilter.ToString.Trim <> String.Empty Then

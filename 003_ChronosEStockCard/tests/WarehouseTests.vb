@@ -528,9 +528,10 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J20: an advanced search of a serial alone (quoted, as the dialog's serial box hands it) runs the
-    ' serial search, which finds that serial (it compared the company with the serial, clsOUT.vb:73)
-    ' and stops at the grid's formatting, as the plain search does.
+    ' J20: an advanced search of a serial alone (typed into the dialog's serial box, which hands it
+    ' quoted) shows the serial in the screen's serial box (it showed the location filter there,
+    ' XtraFrmRetrieve.2.vb:185) and runs the serial search, which finds that serial (it compared the
+    ' company with the serial, clsOUT.vb:73) and stops at the grid's formatting, as the plain search does.
     <Fact>
     Public Sub StockOutAdvancedSearchBySerialFindsTheSerial()
         Using s = ProgramSession.Start()
@@ -538,12 +539,17 @@ Public Class WarehouseTests
             s.Execute("INSERT INTO StockTable (CompanyID, ItemCode, ItemUOM, LocationCode, Quantity, SerialNo, Status) VALUES (@p0, 'BOLT', 'PCS', 'A1', 5, 'S2', 0)", Globals.g_CompanyID)
             Press(OperationMenu(), "cmdOUT")
             Dim frm = Globals.g_MainForm.frmOUTScreen
-            Dim criteria As New AdvancedSearchResult With {.m_SearchOK = True}
-            criteria.m_strSerialNoFilter.Append("'S2'")
-            frm.GetType.GetField("m_AdvanceSearchCriteria", Any).SetValue(frm, criteria)
-            Dim stopped = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Press(frm, "cmdSearch"))
+            Accept = "cmdAccept"
+            Fill = Sub(f)
+                       Dim typed = Part(Of Control)(f, "txtSerialNo")
+                       typed.Text = "S2"
+                       f.GetType.GetMethod("txtSerialNo_Validated", Any).Invoke(f, {typed, EventArgs.Empty})
+                   End Sub
+            Dim stopped = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Press(frm, "cmdASearch"))
             Assert.Contains("BindDataSetIntoGridView", stopped.InnerException.StackTrace) ' the grid's StockQty
             Assert.Empty(Said)
+            Dim box = Part(Of DevExpress.XtraLayout.LayoutControl)(frm, "LayoutControlOUTSearchInfo").GetControlByName("txtSerialNo")
+            Assert.Equal("S2", box.Text)
             Dim grid = Part(Of DevExpress.XtraGrid.Views.Grid.GridView)(frm, "GridViewStockResult")
             Assert.Equal({"S2"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) CStr(grid.GetRowCellValue(i, "SerialNo"))).ToArray)
         End Using
