@@ -18,7 +18,7 @@ Partial Public Class XtraFrmGoodsReceiving
         txtReserveCol5.Text = "" : txtReserveCol6.Text = "" : txtReserveCol7.Text = "" : txtReserveCol8.Text = ""
         dtpReserveCol10.Text = String.Empty
         dtpReserveCol10.Text = Format(Today, PublicModule.GDateFormat)
-        spnReserveCol11.Text = "" : spnReserveCol12.Text = "" : spnReserveCol11.Text = "" : spnReserveCol12.Text = ""
+        spnReserveCol11.Text = "" : spnReserveCol12.Text = "" : spnReserveCol13.Text = "" : spnReserveCol14.Text = ""
         MemoReserveCol15.Text = ""
     End Sub
 

@@ -65,8 +65,8 @@ Partial Public Class XtraFrmGoodsReturn
          .dtpReserveCol9.Text = Format(Today, GS_SYSTEM_FORMAT_DATEFORMAT)
          .spnReserveCol11.Text = ""
          .spnReserveCol12.Text = ""
-         .spnReserveCol11.Text = ""
-         .spnReserveCol12.Text = ""
+         .spnReserveCol13.Text = ""
+         .spnReserveCol14.Text = ""
          .MemoReserveCol15.Text = ""
 
       End With

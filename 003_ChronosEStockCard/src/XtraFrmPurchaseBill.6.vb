@@ -198,8 +198,8 @@ Partial Public Class XtraFrmPurchaseBill
 
         _MasterRevInFo.dblReservecol11 = GetDouble(spnReserveCol11.Value.ToString)
         _MasterRevInFo.dblReservecol12 = GetDouble(spnReserveCol12.Value.ToString)
-        _MasterRevInFo.dblReservecol13 = GetDouble(spnReserveCol11.Value.ToString)
-        _MasterRevInFo.dblReservecol14 = GetDouble(spnReserveCol12.Value.ToString)
+        _MasterRevInFo.dblReservecol13 = GetDouble(spnReserveCol13.Value.ToString)
+        _MasterRevInFo.dblReservecol14 = GetDouble(spnReserveCol14.Value.ToString)
         _MasterRevInFo.strReserveCol15 = MemoReserveCol15.Text
         _MasterRevInFo.intCompanyID = goAppInfo.intCompanyID
         _MasterRevInFo.Repost = False
@@ -369,8 +369,8 @@ Partial Public Class XtraFrmPurchaseBill
 
         spnReserveCol11.Text = ""
         spnReserveCol12.Text = ""
-        spnReserveCol11.Text = ""
-        spnReserveCol12.Text = ""
+        spnReserveCol13.Text = ""
+        spnReserveCol14.Text = ""
         MemoReserveCol15.Text = ""
     End Sub
 

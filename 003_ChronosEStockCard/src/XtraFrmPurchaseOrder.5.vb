@@ -135,8 +135,8 @@ Partial Public Class XtraFrmPurchaseOrder
         dtpReserveCol10.Enabled = Lock
         spnReserveCol11.Enabled = Lock
         spnReserveCol12.Enabled = Lock
-        spnReserveCol11.Enabled = Lock
-        spnReserveCol12.Enabled = Lock
+        spnReserveCol13.Enabled = Lock
+        spnReserveCol14.Enabled = Lock
         MemoReserveCol15.Enabled = Lock
 
         gv.OptionsBehavior.Editable = Lock

@@ -228,8 +228,8 @@ Partial Public Class XtraFrmPurchaseOrder
 
         _MasterRevInFo.dblReservecol11 = Common.GetDouble(spnReserveCol11.Value.ToString)
         _MasterRevInFo.dblReservecol12 = Common.GetDouble(spnReserveCol12.Value.ToString)
-        _MasterRevInFo.dblReservecol13 = Common.GetDouble(spnReserveCol11.Value.ToString)
-        _MasterRevInFo.dblReservecol14 = Common.GetDouble(spnReserveCol12.Value.ToString)
+        _MasterRevInFo.dblReservecol13 = Common.GetDouble(spnReserveCol13.Value.ToString)
+        _MasterRevInFo.dblReservecol14 = Common.GetDouble(spnReserveCol14.Value.ToString)
         _MasterRevInFo.strReserveCol15 = MemoReserveCol15.Text
 
         _MasterRevInFo.intCompanyID = gCompanyID
@@ -255,8 +255,8 @@ Partial Public Class XtraFrmPurchaseOrder
 
         spnReserveCol11.Text = ""
         spnReserveCol12.Text = ""
-        spnReserveCol11.Text = ""
-        spnReserveCol12.Text = ""
+        spnReserveCol13.Text = ""
+        spnReserveCol14.Text = ""
 
         MemoReserveCol15.Text = ""
 

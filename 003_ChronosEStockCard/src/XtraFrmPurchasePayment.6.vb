@@ -191,8 +191,8 @@ Partial Public Class XtraFrmPurchasePayment
         dtpReserveCol9.Text = Format(Today, _FormatStringDateViewing)
         spnReserveCol11.Text = ""
         spnReserveCol12.Text = ""
-        spnReserveCol11.Text = ""
-        spnReserveCol12.Text = ""
+        spnReserveCol13.Text = ""
+        spnReserveCol14.Text = ""
         MemoReserveCol15.Text = ""
 
     End Sub

@@ -787,4 +787,37 @@ Public Class PurchasingJobsTests
         RemoveHandler Application.ThreadException, recordFailure
     End Sub
 
+    ' J37-J41: each tab's extra number and date fields are saved, locked and cleared from their own
+    ' boxes (the five tabs' copied lines named boxes 11 and 12 and one date box twice: boxes 13 and 14
+    ' stayed open on a voided document and kept their text on Clear, and the save wrote boxes 11 and
+    ' 12 into columns 13 and 14).
+    <Fact>
+    Public Sub EachTabSavesLocksAndClearsItsExtraFieldsFromTheirOwnBoxes()
+        Const flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim failures As New List(Of Exception)
+        Dim recordFailure As Threading.ThreadExceptionEventHandler = Sub(o, ev) failures.Add(ev.Exception)
+        AddHandler Application.ThreadException, recordFailure
+        Using session = ProgramSession.Start(), boxes As New MessageBoxes
+            boxes.Answer = DialogResult.Yes
+            For Each button In {"cmdPO", "cmdGoodsReceive", "cmdGoodsReturn", "cmdPurchaseBill", "cmdPurchasePayment"}
+                Dim main = MainWindow()
+                main.CallPurchaseModuleScreen(New XtraUserCtrlPurchaseMenu().Controls.Find(button, True)(0).Text)
+                Application.DoEvents()
+                Dim screen As Form = If(CType(main.CtrlFrmPurchaseOrder, Form), If(CType(main.CtrlFrmGoodsReceiving, Form), If(CType(main.CtrlFrmGoodsReturn, Form), If(CType(main.CtrlFrmPurchaseBill, Form), main.CtrlFrmPurchasePayment))))
+                Dim box = Function(name As String) MasterDataJobsTests.Member(Of DevExpress.XtraEditors.BaseEdit)(screen, name)
+                box("spnReserveCol13").EditValue = 13 : box("spnReserveCol14").EditValue = 14
+                Dim build = screen.GetType().GetMethod("ConstructValueForMasterRev", flags)
+                Dim args = build.GetParameters().Select(Function(p) If(p.ParameterType.GetElementType() Is Nothing OrElse p.ParameterType.GetElementType() Is GetType(Double), CObj(1.0), Activator.CreateInstance(p.ParameterType.GetElementType()))).ToArray()
+                build.Invoke(screen, args)
+                Assert.Equal({13.0, 14.0}, {"dblReservecol13", "dblReservecol14"}.Select(Function(n) CDbl(args(0).GetType().GetField(n).GetValue(args(0)))))
+                screen.GetType().GetMethod("EnableEntry", flags).Invoke(screen, {False, ""}) ' as a void or confirm locks the tab
+                Assert.Equal(button & ":", button & ":" & String.Join(",", {"dtpReserveCol9", "dtpReserveCol10", "spnReserveCol13", "spnReserveCol14"}.Where(Function(n) box(n).Enabled)))
+                Record.Exception(Sub() Click(screen, "cmdClear_Click")) ' the receiving's Clear goes on to stop at its line table's POTxnNo (ClearGridDetail)
+                Assert.Equal(button & "||", button & "|" & box("spnReserveCol13").Text & "|" & box("spnReserveCol14").Text)
+                screen.FindForm().Dispose()
+            Next
+        End Using
+        RemoveHandler Application.ThreadException, recordFailure
+    End Sub
+
 End Class
