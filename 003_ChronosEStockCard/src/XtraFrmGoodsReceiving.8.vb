@@ -10,13 +10,13 @@ Partial Public Class XtraFrmGoodsReceiving
 #Region "Functions and Subs"
 
     ''' <summary>
-    ''' Text fields and spin fields end empty, while the date field ends on today's date in
+    ''' Text fields, spin fields and date 9 end empty, while date 10 ends on today's date in
     ''' GDateFormat.
     ''' </summary>
     Protected Sub ClearReserveColValue()
         txtReserveCol1.Text = "" : txtReserveCol2.Text = "" : txtReserveCol3.Text = "" : txtReserveCol4.Text = ""
         txtReserveCol5.Text = "" : txtReserveCol6.Text = "" : txtReserveCol7.Text = "" : txtReserveCol8.Text = ""
-        dtpReserveCol10.Text = String.Empty
+        dtpReserveCol9.Text = String.Empty
         dtpReserveCol10.Text = Format(Today, PublicModule.GDateFormat)
         spnReserveCol11.Text = "" : spnReserveCol12.Text = "" : spnReserveCol13.Text = "" : spnReserveCol14.Text = ""
         MemoReserveCol15.Text = ""

@@ -62,7 +62,7 @@ Partial Public Class XtraFrmGoodsReturn
          .txtReserveCol7.Text = ""
          .txtReserveCol8.Text = ""
          .dtpReserveCol9.Text = String.Empty
-         .dtpReserveCol9.Text = Format(Today, GS_SYSTEM_FORMAT_DATEFORMAT)
+         .dtpReserveCol10.Text = Format(Today, GS_SYSTEM_FORMAT_DATEFORMAT)
          .spnReserveCol11.Text = ""
          .spnReserveCol12.Text = ""
          .spnReserveCol13.Text = ""

@@ -362,10 +362,8 @@ Partial Public Class XtraFrmPurchaseBill
         txtReserveCol7.Text = ""
         txtReserveCol8.Text = ""
 
-        ' Reserve date 9 is reset to today in the UsaIsoFullDateMask format rather than left
-        ' blank.
         dtpReserveCol9.Text = String.Empty
-        dtpReserveCol9.Text = Format(Today, UsaIsoFullDateMask)
+        dtpReserveCol10.Text = Format(Today, UsaIsoFullDateMask)
 
         spnReserveCol11.Text = ""
         spnReserveCol12.Text = ""

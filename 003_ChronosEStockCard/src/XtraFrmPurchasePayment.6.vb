@@ -186,9 +186,7 @@ Partial Public Class XtraFrmPurchasePayment
         txtReserveCol7.Text = ""
         txtReserveCol8.Text = ""
         dtpReserveCol9.Text = String.Empty
-        ' The field ends up holding today's date in _FormatStringDateViewing format, not left
-        ' empty.
-        dtpReserveCol9.Text = Format(Today, _FormatStringDateViewing)
+        dtpReserveCol10.Text = Format(Today, _FormatStringDateViewing)
         spnReserveCol11.Text = ""
         spnReserveCol12.Text = ""
         spnReserveCol13.Text = ""

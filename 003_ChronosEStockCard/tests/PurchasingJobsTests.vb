@@ -789,14 +789,16 @@ Public Class PurchasingJobsTests
 
     ' J37-J41: each tab's extra number and date fields are saved, locked and cleared from their own
     ' boxes (the five tabs' copied lines named boxes 11 and 12 and one date box twice: boxes 13 and 14
-    ' stayed open on a voided document and kept their text on Clear, and the save wrote boxes 11 and
-    ' 12 into columns 13 and 14).
+    ' stayed open on a voided document and kept their text on Clear, the save wrote boxes 11 and 12
+    ' into columns 13 and 14, and Clear left one of the two dates as it was).
     <Fact>
     Public Sub EachTabSavesLocksAndClearsItsExtraFieldsFromTheirOwnBoxes()
         Const flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
         Dim failures As New List(Of Exception)
         Dim recordFailure As Threading.ThreadExceptionEventHandler = Sub(o, ev) failures.Add(ev.Exception)
         AddHandler Application.ThreadException, recordFailure
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB") ' the culture of the program's date format (dd/MM/yyyy)
         Using session = ProgramSession.Start(), boxes As New MessageBoxes
             boxes.Answer = DialogResult.Yes
             For Each button In {"cmdPO", "cmdGoodsReceive", "cmdGoodsReturn", "cmdPurchaseBill", "cmdPurchasePayment"}
@@ -806,6 +808,7 @@ Public Class PurchasingJobsTests
                 Dim screen As Form = If(CType(main.CtrlFrmPurchaseOrder, Form), If(CType(main.CtrlFrmGoodsReceiving, Form), If(CType(main.CtrlFrmGoodsReturn, Form), If(CType(main.CtrlFrmPurchaseBill, Form), main.CtrlFrmPurchasePayment))))
                 Dim box = Function(name As String) MasterDataJobsTests.Member(Of DevExpress.XtraEditors.BaseEdit)(screen, name)
                 box("spnReserveCol13").EditValue = 13 : box("spnReserveCol14").EditValue = 14
+                box("dtpReserveCol9").EditValue = #2/3/2001# : box("dtpReserveCol10").EditValue = #2/3/2001#
                 Dim build = screen.GetType().GetMethod("ConstructValueForMasterRev", flags)
                 Dim args = build.GetParameters().Select(Function(p) If(p.ParameterType.GetElementType() Is Nothing OrElse p.ParameterType.GetElementType() Is GetType(Double), CObj(1.0), Activator.CreateInstance(p.ParameterType.GetElementType()))).ToArray()
                 build.Invoke(screen, args)
@@ -813,10 +816,11 @@ Public Class PurchasingJobsTests
                 screen.GetType().GetMethod("EnableEntry", flags).Invoke(screen, {False, ""}) ' as a void or confirm locks the tab
                 Assert.Equal(button & ":", button & ":" & String.Join(",", {"dtpReserveCol9", "dtpReserveCol10", "spnReserveCol13", "spnReserveCol14"}.Where(Function(n) box(n).Enabled)))
                 Record.Exception(Sub() Click(screen, "cmdClear_Click")) ' the receiving's Clear goes on to stop at its line table's POTxnNo (ClearGridDetail)
-                Assert.Equal(button & "||", button & "|" & box("spnReserveCol13").Text & "|" & box("spnReserveCol14").Text)
+                Assert.Equal(button & "||||" & Today, button & "|" & box("spnReserveCol13").Text & "|" & box("spnReserveCol14").Text & "|" & box("dtpReserveCol9").Text & "|" & CType(box("dtpReserveCol10"), DevExpress.XtraEditors.DateEdit).DateTime)
                 screen.FindForm().Dispose()
             Next
         End Using
+        Threading.Thread.CurrentThread.CurrentCulture = culture
         RemoveHandler Application.ThreadException, recordFailure
     End Sub
 
