@@ -198,8 +198,8 @@ Partial Public Class XtraFrmPurchaseBill
 
         _MasterRevInFo.dblReservecol11 = GetDouble(spnReserveCol11.Value.ToString)
         _MasterRevInFo.dblReservecol12 = GetDouble(spnReserveCol12.Value.ToString)
-        _MasterRevInFo.dblReservecol13 = GetDouble(spnReserveCol11.Value.ToString)
-        _MasterRevInFo.dblReservecol14 = GetDouble(spnReserveCol12.Value.ToString)
+        _MasterRevInFo.dblReservecol13 = GetDouble(spnReserveCol13.Value.ToString)
+        _MasterRevInFo.dblReservecol14 = GetDouble(spnReserveCol14.Value.ToString)
         _MasterRevInFo.strReserveCol15 = MemoReserveCol15.Text
         _MasterRevInFo.intCompanyID = goAppInfo.intCompanyID
         _MasterRevInFo.Repost = False
@@ -362,15 +362,13 @@ Partial Public Class XtraFrmPurchaseBill
         txtReserveCol7.Text = ""
         txtReserveCol8.Text = ""
 
-        ' Reserve date 9 is reset to today in the UsaIsoFullDateMask format rather than left
-        ' blank.
         dtpReserveCol9.Text = String.Empty
-        dtpReserveCol9.Text = Format(Today, UsaIsoFullDateMask)
+        dtpReserveCol10.Text = Format(Today, UsaIsoFullDateMask)
 
         spnReserveCol11.Text = ""
         spnReserveCol12.Text = ""
-        spnReserveCol11.Text = ""
-        spnReserveCol12.Text = ""
+        spnReserveCol13.Text = ""
+        spnReserveCol14.Text = ""
         MemoReserveCol15.Text = ""
     End Sub
 
