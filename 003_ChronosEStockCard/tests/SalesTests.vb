@@ -393,11 +393,13 @@ Public Class SalesTests
                 Dim statuses = CType(screen.Controls.Find("cboStatus", True).Single(), DevExpress.XtraEditors.ComboBoxEdit)
                 Assert.Equal({"", "NEW REVISION", "VOID", "Completed"}, statuses.Properties.Items.Cast(Of Object).Select(Function(i) CStr(i)))
                 statuses.EditValue = CStr(s.Rows("SELECT strStatus FROM SQuote_Tran_Rev_aue").Rows(0)(0))
+                ' Its row names the customer the customer editor wrote (CustMast, which nothing wrote: now a view over them).
+                s.Exec("INSERT INTO CustomerInfo (strCustCode, strCustName, intCompanyID) VALUES ('C1', 'Customer One', " & s.Co & ")")
                 Dim search = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Click(screen.Controls.Find("cmdSearch", True).Single())).InnerException
                 Assert.IsType(Of NullReferenceException)(search)
                 Assert.Contains("GetQuoteDetails", search.StackTrace)
                 Dim listed = CType(CType(screen.Controls.Find("gcTxnList", True).Single(), DevExpress.XtraGrid.GridControl).DataSource, DataView).Cast(Of DataRowView).Single()
-                Assert.Equal({"C1", "admin", "20.00"}, {CStr(listed("strCustCode")), CStr(listed("strCreator")), CStr(listed("NetAmount"))})
+                Assert.Equal({"C1", "Customer One", "admin", "20.00"}, {CStr(listed("strCustCode")), CStr(listed("strCustName")), CStr(listed("strCreator")), CStr(listed("NetAmount"))})
                 Assert.Equal(CStr(s.Rows("SELECT strTxnNo FROM SQuote_Tran_aue").Rows(0)(0)), CStr(listed("strQuoteNo")))
 
                 ' Reopened from its listed row (the header query put its filter before its SELECT, read UR/URR,

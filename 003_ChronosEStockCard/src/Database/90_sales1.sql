@@ -154,11 +154,10 @@ CREATE TABLE cusrealbcp (
 );
 GO
 
-CREATE TABLE CustMast (
-    intCurrencyID int NULL,
-    strCode nvarchar(255) NULL,
-    strName nvarchar(255) NULL
-);
+-- The customers as the quotation's list and header queries join them for the customer's name
+-- (clsSalesQuotation.vb:377/611/626, CM): the ones the customer editor writes, with their currency.
+CREATE VIEW CustMast AS
+SELECT strCustCode AS strCode, strCustName AS strName, strCustCurr AS intCurrencyID FROM CustomerInfo;
 GO
 
 CREATE TABLE CUSTOMER_ADDR (
