@@ -1097,10 +1097,12 @@ Public Class SalesTests
                 ' matched none); the header's case also takes the number, which the preview hands empty
                 ' (clsPreviewSetting.vb:1825, clsNewCashSalesOrder.vb:861): the template choice, then a preview
                 ' with the company heading.
-                s.Exec("INSERT INTO IN_TXN_DETAILREV_CASHSALES (intCompanyID, intRevTxnNo, strItemCode, dbQty) VALUES (" & s.Co & ", 5, 'BOLT', 4)")
+                s.Exec("INSERT INTO IN_TXN_DETAILREV_CASHSALES (intCompanyID, intRevTxnNo, strItemCode, dbQty, TaxScheme) VALUES (" & s.Co & ", 5, 'BOLT', 4, 'VAT7')")
+                s.Exec("INSERT INTO TaxScheme (strTaxCode, intCompanyID) VALUES ('VAT7', " & s.Co & ")")
                 Dim preview = New clsPreviewSetting().GetTableForReportPreview(s.Db, clsPreviewSetting.ReportTypeEnum.CashSales, 5)
                 Assert.Equal({0, 1}, preview.Tables.Cast(Of DataTable).Select(Function(t) t.Rows.Count))
-                Assert.Equal("BOLT", CStr(preview.Tables(1).Rows(0)("strItemCode")))
+                ' (with its tax scheme, read from the tax codes under S_TAX, which nothing wrote: now a view over the tax schemes)
+                Assert.Equal({"BOLT", "VAT7"}, {CStr(preview.Tables(1).Rows(0)("strItemCode")), CStr(preview.Tables(1).Rows(0)("TaxScheme"))})
                 Dim shown = PrintWith(s, screen, "Cash", "CashSales", CType(Activator.CreateInstance(GetType(clsPreviewSetting).Assembly.GetType("Chronos.EStockCard.XtraRptCashSalesOrder"), True), DevExpress.XtraReports.UI.XtraReport))
                 Assert.Equal({"XtraFrmDocSelector", "ReportPreviewForm"}, shown.Select(Function(t) t.Split(":"c)(0)))
                 Assert.Contains(ProgramSession.CompanyName, shown(1))

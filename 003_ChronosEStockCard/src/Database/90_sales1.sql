@@ -673,9 +673,10 @@ CREATE TABLE Revision (
 );
 GO
 
-CREATE TABLE S_TAX (
-    strTaxCode nvarchar(255) NULL
-);
+-- The tax codes as the cash sale's line reads name a line's tax scheme (clsNewCashSalesOrder.vb:959/983):
+-- the tax schemes the tax scheme screen writes.
+CREATE VIEW S_TAX AS
+SELECT DISTINCT strTaxCode FROM TaxScheme;
 GO
 
 CREATE TABLE S_TXN_STATUS (
