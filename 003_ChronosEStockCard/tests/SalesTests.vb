@@ -393,11 +393,13 @@ Public Class SalesTests
                 Dim statuses = CType(screen.Controls.Find("cboStatus", True).Single(), DevExpress.XtraEditors.ComboBoxEdit)
                 Assert.Equal({"", "NEW REVISION", "VOID", "Completed"}, statuses.Properties.Items.Cast(Of Object).Select(Function(i) CStr(i)))
                 statuses.EditValue = CStr(s.Rows("SELECT strStatus FROM SQuote_Tran_Rev_aue").Rows(0)(0))
+                ' Its row names the customer the customer editor wrote (CustMast, which nothing wrote: now a view over them).
+                s.Exec("INSERT INTO CustomerInfo (strCustCode, strCustName, intCompanyID) VALUES ('C1', 'Customer One', " & s.Co & ")")
                 Dim search = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Click(screen.Controls.Find("cmdSearch", True).Single())).InnerException
                 Assert.IsType(Of NullReferenceException)(search)
                 Assert.Contains("GetQuoteDetails", search.StackTrace)
                 Dim listed = CType(CType(screen.Controls.Find("gcTxnList", True).Single(), DevExpress.XtraGrid.GridControl).DataSource, DataView).Cast(Of DataRowView).Single()
-                Assert.Equal({"C1", "admin", "20.00"}, {CStr(listed("strCustCode")), CStr(listed("strCreator")), CStr(listed("NetAmount"))})
+                Assert.Equal({"C1", "Customer One", "admin", "20.00"}, {CStr(listed("strCustCode")), CStr(listed("strCustName")), CStr(listed("strCreator")), CStr(listed("NetAmount"))})
                 Assert.Equal(CStr(s.Rows("SELECT strTxnNo FROM SQuote_Tran_aue").Rows(0)(0)), CStr(listed("strQuoteNo")))
 
                 ' Reopened from its listed row (the header query put its filter before its SELECT, read UR/URR,
@@ -1095,10 +1097,12 @@ Public Class SalesTests
                 ' matched none); the header's case also takes the number, which the preview hands empty
                 ' (clsPreviewSetting.vb:1825, clsNewCashSalesOrder.vb:861): the template choice, then a preview
                 ' with the company heading.
-                s.Exec("INSERT INTO IN_TXN_DETAILREV_CASHSALES (intCompanyID, intRevTxnNo, strItemCode, dbQty) VALUES (" & s.Co & ", 5, 'BOLT', 4)")
+                s.Exec("INSERT INTO IN_TXN_DETAILREV_CASHSALES (intCompanyID, intRevTxnNo, strItemCode, dbQty, TaxScheme) VALUES (" & s.Co & ", 5, 'BOLT', 4, 'VAT7')")
+                s.Exec("INSERT INTO TaxScheme (strTaxCode, intCompanyID) VALUES ('VAT7', " & s.Co & ")")
                 Dim preview = New clsPreviewSetting().GetTableForReportPreview(s.Db, clsPreviewSetting.ReportTypeEnum.CashSales, 5)
                 Assert.Equal({0, 1}, preview.Tables.Cast(Of DataTable).Select(Function(t) t.Rows.Count))
-                Assert.Equal("BOLT", CStr(preview.Tables(1).Rows(0)("strItemCode")))
+                ' (with its tax scheme, read from the tax codes under S_TAX, which nothing wrote: now a view over the tax schemes)
+                Assert.Equal({"BOLT", "VAT7"}, {CStr(preview.Tables(1).Rows(0)("strItemCode")), CStr(preview.Tables(1).Rows(0)("TaxScheme"))})
                 Dim shown = PrintWith(s, screen, "Cash", "CashSales", CType(Activator.CreateInstance(GetType(clsPreviewSetting).Assembly.GetType("Chronos.EStockCard.XtraRptCashSalesOrder"), True), DevExpress.XtraReports.UI.XtraReport))
                 Assert.Equal({"XtraFrmDocSelector", "ReportPreviewForm"}, shown.Select(Function(t) t.Split(":"c)(0)))
                 Assert.Contains(ProgramSession.CompanyName, shown(1))

@@ -154,11 +154,10 @@ CREATE TABLE cusrealbcp (
 );
 GO
 
-CREATE TABLE CustMast (
-    intCurrencyID int NULL,
-    strCode nvarchar(255) NULL,
-    strName nvarchar(255) NULL
-);
+-- The customers as the quotation's list and header queries join them for the customer's name
+-- (clsSalesQuotation.vb:377/611/626, CM): the ones the customer editor writes, with their currency.
+CREATE VIEW CustMast AS
+SELECT strCustCode AS strCode, strCustName AS strName, strCustCurr AS intCurrencyID FROM CustomerInfo;
 GO
 
 CREATE TABLE CUSTOMER_ADDR (
@@ -674,9 +673,10 @@ CREATE TABLE Revision (
 );
 GO
 
-CREATE TABLE S_TAX (
-    strTaxCode nvarchar(255) NULL
-);
+-- The tax codes as the cash sale's line reads name a line's tax scheme (clsNewCashSalesOrder.vb:959/983):
+-- the tax schemes the tax scheme screen writes.
+CREATE VIEW S_TAX AS
+SELECT DISTINCT strTaxCode FROM TaxScheme;
 GO
 
 CREATE TABLE S_TXN_STATUS (
