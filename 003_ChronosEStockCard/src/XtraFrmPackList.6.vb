@@ -139,8 +139,8 @@ Partial Public Class XtraFrmPackList
         _MasterRevInFo.dblReservecol11 = Common.GetDouble(spnReserveCol11.Value.ToString)
         _MasterRevInFo.dblReservecol12 = Common.GetDouble(spnReserveCol12.Value.ToString)
 
-        _MasterRevInFo.dblReservecol13 = Common.GetDouble(spnReserveCol11.Value.ToString)
-        _MasterRevInFo.dblReservecol14 = Common.GetDouble(spnReserveCol12.Value.ToString)
+        _MasterRevInFo.dblReservecol13 = Common.GetDouble(spnReserveCol13.Value.ToString)
+        _MasterRevInFo.dblReservecol14 = Common.GetDouble(spnReserveCol14.Value.ToString)
 
         _MasterRevInFo.strReserveCol15 = memoreserveCol15.Text
 

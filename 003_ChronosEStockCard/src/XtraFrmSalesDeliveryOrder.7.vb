@@ -170,8 +170,8 @@ Partial Public Class XtraFrmSalesDeliveryOrder
         _MasterRevInFo.dblReservecol11 = Double.Parse(spnReserveCol11.Value.ToString)
         _MasterRevInFo.dblReservecol12 = Double.Parse(spnReserveCol12.Value.ToString)
 
-        _MasterRevInFo.dblReservecol13 = Double.Parse(spnReserveCol11.Value.ToString)
-        _MasterRevInFo.dblReservecol14 = Double.Parse(spnReserveCol12.Value.ToString)
+        _MasterRevInFo.dblReservecol13 = Double.Parse(spnReserveCol13.Value.ToString)
+        _MasterRevInFo.dblReservecol14 = Double.Parse(spnReserveCol14.Value.ToString)
 
         _MasterRevInFo.strReserveCol15 = memoreserveCol15.Text
 

@@ -120,6 +120,18 @@ Public Class SalesTests
         End Try
     End Sub
 
+    ''' <summary>Sets a tab's reserve number boxes 11-14 to their numbers and builds the revision its Save builds
+    ''' (ConstructValueForMasterRev); returns the built reserve numbers 13 and 14.</summary>
+    Private Shared Function ReserveNumbersBuilt(screen As Control) As Double()
+        For Each n In {11, 12, 13, 14}
+            CType(screen.Controls.Find("spnReserveCol" & n, True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = n
+        Next
+        Dim build = screen.GetType().GetMethod("ConstructValueForMasterRev", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim args = build.GetParameters().Select(Function(p) If(p.ParameterType.IsByRef, Activator.CreateInstance(p.ParameterType.GetElementType()), CObj(1.0))).ToArray()
+        build.Invoke(screen, args)
+        Return {"dblReservecol13", "dblReservecol14"}.Select(Function(f) CDbl(args(0).GetType().GetField(f).GetValue(args(0)))).ToArray()
+    End Function
+
     Private Shared Sub Dump(s As Session)
         Console.WriteLine(String.Join(vbLf, s.Messages))
         Console.WriteLine(s.Unsupported())
@@ -492,6 +504,8 @@ Public Class SalesTests
                 s.Exec("INSERT INTO tblPaymentType (PaymentTypeID, Code, Desc_1) VALUES (1, 'CASH', 'Cash')")
                 Dim load = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("OnLoad", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {EventArgs.Empty}))
                 Assert.Contains("LookupCustomerBasic", load.InnerException.StackTrace)
+                CType(screen.Controls.Find("dtTxnDate", True).Single(), DevExpress.XtraEditors.DateEdit).EditValue = Today ' the load stops before it fills the date
+                Assert.Equal({13.0, 14.0}, ReserveNumbersBuilt(screen)) ' the save wrote boxes 11 and 12 again as 13 and 14
                 Dim banks = CType(CType(screen.Controls.Find("glkBankName", True).Single(), DevExpress.XtraEditors.GridLookUpEdit).Properties.DataSource, DataTable)
                 Assert.Equal("City Bank", CStr(banks.Rows(1)("Bank_Code")))
                 Dim payTypes = CType(screen.Controls.Find("glkPayType", True).Single(), DevExpress.XtraEditors.GridLookUpEdit).Properties
@@ -608,6 +622,7 @@ Public Class SalesTests
                 Assert.Empty(s.Messages)
 
                 Dim screen = s.Main.CtrlFrmSalesPackList
+                Assert.Equal({13.0, 14.0}, ReserveNumbersBuilt(screen)) ' the save wrote boxes 11 and 12 again as 13 and 14
                 Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
                 Dim listRow As New DataTable
                 listRow.Columns.Add("pack_no") : listRow.Columns.Add("rev_txn_no") : listRow.Columns.Add("sono")
@@ -705,6 +720,7 @@ Public Class SalesTests
                 Assert.Equal("Draft", CStr(s.Rows("SELECT Status FROM SALESDELIVERYORDER WHERE TxnID = " & rev).Rows(0)(0)))
 
                 Dim screen = s.Main.CtrlFrmSalesDeliveryOrder
+                Assert.Equal({13.0, 14.0}, ReserveNumbersBuilt(screen)) ' the save wrote boxes 11 and 12 again as 13 and 14
                 Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
                 ' The tab's confirm and print take the revision its save keeps (iRevTxnNo; void, confirm,
                 ' convert and print read it under other names): none while new, then the saved one.
@@ -809,6 +825,7 @@ Public Class SalesTests
                 ' The tab's print, confirm and void take the open return the save fills (RevTxnNo,
                 ' TxnNo; three pieces read copies nothing set): nothing while new.
                 Dim screen = s.Main.CtrlFrmSalesReturn
+                Assert.Equal({13.0, 14.0}, ReserveNumbersBuilt(screen)) ' the save wrote boxes 11 and 12 again as 13 and 14
                 Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
                 screen.GetType().GetMethod("InitNewTransactionValue", flags).Invoke(screen, Nothing)
                 For Each button In {"cmdPrint", "cmdConfirm"}
@@ -850,6 +867,7 @@ Public Class SalesTests
                 s.Main.CallSalesModuleScreen("บันทึกขายพร้อมใบกำกับภาษี")
                 s.Exec("INSERT INTO tblInvoiceTxn (Rev_TXN_NO, RecordStatus) VALUES (5, 'A')")
                 Dim screen = s.Main.CtrlFrmSalesInvoice
+                Assert.Equal({13.0, 14.0}, ReserveNumbersBuilt(screen)) ' the save wrote boxes 11 and 12 again as 13 and 14
                 For Each field In {"intRevNo:5", "strTxnNo:INV 5"}
                     Dim f = screen.GetType().GetField(field.Split(":"c)(0), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                     f.SetValue(screen, Convert.ChangeType(field.Split(":"c)(1), f.FieldType))
