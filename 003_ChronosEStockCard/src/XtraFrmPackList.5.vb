@@ -60,8 +60,8 @@ Partial Public Class XtraFrmPackList
         spnReserveCol11.Enabled = Lock
         spnReserveCol12.Enabled = Lock
 
-        spnReserveCol11.Enabled = Lock
-        spnReserveCol12.Enabled = Lock
+        spnReserveCol13.Enabled = Lock
+        spnReserveCol14.Enabled = Lock
 
         memoreserveCol15.Enabled = Lock
 

@@ -89,12 +89,12 @@ Partial Public Class XtraFrmShipList
         txtReserveCol7.Enabled = Lock
         txtReserveCol8.Enabled = Lock
 
-        dtTxnDate.Enabled = Lock
+        dtpReserveCol9.Enabled = Lock
         dtpReserveCol10.Enabled = Lock
         spnReserveCol11.Enabled = Lock
         spnReserveCol12.Enabled = Lock
-        spnReserveCol11.Enabled = Lock
-        spnReserveCol12.Enabled = Lock
+        spnReserveCol13.Enabled = Lock
+        spnReserveCol14.Enabled = Lock
 
         memoreserveCol15.Enabled = Lock
         gv.OptionsBehavior.Editable = Lock

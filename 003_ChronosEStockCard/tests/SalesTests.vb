@@ -646,6 +646,7 @@ Public Class SalesTests
                 Assert.Equal({"Msg_COM_CONFIRM_OKAY"}, s.Messages)
                 Assert.Equal("Confirmed", CStr(s.Rows("SELECT Status FROM DOR WHERE Rev_No = " & rev).Rows(0)(0)))
                 Assert.Equal("CONFIRMED", screen.Controls.Find("txtStatus", True).Single().Text)
+                Assert.DoesNotContain(True, {"spnReserveCol13", "spnReserveCol14"}.Select(Function(n) screen.Controls.Find(n, True).Single().Enabled)) ' locked as 11 and 12 are (it locked 11 and 12 twice)
                 screen.GetType().GetMethod("ConvertTo_ContextMenu_Handler", flags).Invoke(screen, {New ToolStripMenuItem With {.Tag = "DELIVERY ORDER"}, EventArgs.Empty})
                 Assert.Equal(rev, s.Main.CtrlFrmSalesDeliveryOrder.FromConvertToInfo.FromRevNo)
                 ' A confirmed list can't be voided: another, open one is.
@@ -879,6 +880,7 @@ Public Class SalesTests
                 Assert.Equal(1, CInt(s.Rows("SELECT COUNT(*) FROM tblCusterStatement").Rows(0)(0)))
                 ' The confirmed invoice's buttons are its CONFIRMED case's: Print and Convert To (its status read "Unallocated", no case).
                 Assert.Equal("Confirmed", screen.Controls.Find("txtStatus", True).Single().Text)
+                Assert.DoesNotContain(True, {"dtpReserveCol9", "spnReserveCol13", "spnReserveCol14"}.Select(Function(n) screen.Controls.Find(n, True).Single().Enabled)) ' locked with the others (it locked the date and 11 and 12 twice)
                 Assert.True(screen.Controls.Find("cmdPrint", True).Single().Enabled And screen.Controls.Find("cmdConvertTo", True).Single().Enabled)
                 s.Messages.Clear()
                 ' Print previews the confirmed invoice with the chosen template and the company heading.
@@ -982,6 +984,8 @@ Public Class SalesTests
                 CType(screen.Controls.Find("cmdVoid", True).Single(), DevExpress.XtraEditors.SimpleButton).PerformClick()
                 Assert.Equal("VOID", CStr(s.Rows("SELECT strStatusCode FROM T0030_SHIPLIST_MASTER_REL WHERE intRevTxnNo = " & rev).Rows(0)(0)))
                 Assert.Contains("Msg_COM_VOID_OKAY", s.Messages)
+                ' The void locks the reserve boxes 9, 13 and 14 with the others (it locked the date and 11 and 12 twice).
+                Assert.DoesNotContain(True, {"dtpReserveCol9", "spnReserveCol13", "spnReserveCol14"}.Select(Function(n) screen.Controls.Find(n, True).Single().Enabled))
             Finally
                 Dump(s)
             End Try
