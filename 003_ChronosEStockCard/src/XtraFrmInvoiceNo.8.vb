@@ -263,13 +263,13 @@ Partial Public Class XtraFrmInvoiceNo
         txtReserveCol6.Text = ""
         txtReserveCol7.Text = ""
         txtReserveCol8.Text = ""
-        dtTxnDate.Text = String.Empty
+        dtpReserveCol9.Text = String.Empty
         ' ReserveCol10 is reset to today in the server date format, not blanked.
         dtpReserveCol10.Text = Format(Today, _param.g_ServerDateFormat)
         spnReserveCol11.Text = ""
         spnReserveCol12.Text = ""
-        spnReserveCol11.Text = ""
-        spnReserveCol12.Text = ""
+        spnReserveCol13.Text = ""
+        spnReserveCol14.Text = ""
         MemoReserveCol15.Text = ""
     End Sub
 

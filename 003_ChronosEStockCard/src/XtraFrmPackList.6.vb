@@ -293,8 +293,8 @@ Partial Public Class XtraFrmPackList
         dtpReserveCol10.Text = Format(Today, GB.df)
         spnReserveCol11.Text = ""
         spnReserveCol12.Text = ""
-        spnReserveCol11.Text = ""
-        spnReserveCol12.Text = ""
+        spnReserveCol13.Text = ""
+        spnReserveCol14.Text = ""
         memoreserveCol15.Text = ""
 
 

@@ -333,14 +333,14 @@ Partial Public Class XtraFrmSalesDeliveryOrder
         txtReserveCol8.Text = ""
 
 
-        dtTxnDate.Text = String.Empty
+        dtpReserveCol9.Text = String.Empty
         dtpReserveCol10.Text = Format(Today, UserSession.ShortDateFormat)
 
         spnReserveCol11.Text = ""
         spnReserveCol12.Text = ""
 
-        spnReserveCol11.Text = ""
-        spnReserveCol12.Text = ""
+        spnReserveCol13.Text = ""
+        spnReserveCol14.Text = ""
 
         memoreserveCol15.Text = ""
     End Sub

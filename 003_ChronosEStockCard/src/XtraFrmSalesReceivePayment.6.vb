@@ -121,14 +121,14 @@ Partial Public Class XtraFrmSalesReceivePayment
         txtReserveCol6.Text = ""
         txtReserveCol7.Text = ""
         txtReserveCol8.Text = ""
-        dtTxnDate.Text = String.Empty
-        ' This date is reset to today in the short date format, while the transaction date above
+        dtpReserveCol9.Text = String.Empty
+        ' This date is reset to today in the short date format, while reserve date 9 above
         ' is left blank.
         dtpReserveCol10.Text = Format(Today(), PI_SHORT_DATE_FORMAT)
         spnReserveCol11.Text = ""
         spnReserveCol12.Text = ""
-        spnReserveCol11.Text = ""
-        spnReserveCol12.Text = ""
+        spnReserveCol13.Text = ""
+        spnReserveCol14.Text = ""
         MemoReserveCol15.Text = ""
     End Sub
 

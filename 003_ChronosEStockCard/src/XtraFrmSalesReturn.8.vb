@@ -74,14 +74,14 @@ Partial Public Class XtraFrmSalesReturn
         txtReserveCol6.Text = ""
         txtReserveCol7.Text = ""
         txtReserveCol8.Text = ""
-        dtTxnDate.Text = String.Empty
+        dtpReserveCol9.Text = String.Empty
         ' Unlike the other custom fields, this date is reset to today in the app date format
         ' rather than blanked.
         dtpReserveCol10.Text = Format(Today, gc_strAppDateFormat)
         spnReserveCol11.Text = ""
         spnReserveCol12.Text = ""
-        spnReserveCol11.Text = ""
-        spnReserveCol12.Text = ""
+        spnReserveCol13.Text = ""
+        spnReserveCol14.Text = ""
         MemoReserveCol15.Text = ""
     End Sub
 

@@ -271,12 +271,12 @@ Partial Public Class XtraFrmShipList
         txtReserveCol6.Text = ""
         txtReserveCol7.Text = ""
         txtReserveCol8.Text = ""
-        dtTxnDate.Text = String.Empty
+        dtpReserveCol9.Text = String.Empty
         dtpReserveCol10.Text = Format(Today, strDateFormat)
         spnReserveCol11.Text = ""
         spnReserveCol12.Text = ""
-        spnReserveCol11.Text = ""
-        spnReserveCol12.Text = ""
+        spnReserveCol13.Text = ""
+        spnReserveCol14.Text = ""
         memoreserveCol15.Text = ""
     End Sub
 #End Region

@@ -132,6 +132,15 @@ Public Class SalesTests
         Return {"dblReservecol13", "dblReservecol14"}.Select(Function(f) CDbl(args(0).GetType().GetField(f).GetValue(args(0)))).ToArray()
     End Function
 
+    ''' <summary>Sets a tab's reserve date 9 and numbers 13 and 14 and clears them as its Clear does
+    ''' (ClearReserveColValue); returns what the three boxes then show.</summary>
+    Private Shared Function ReserveBoxesCleared(screen As Control) As String()
+        Dim boxes = {"dtpReserveCol9", "spnReserveCol13", "spnReserveCol14"}.Select(Function(n) CType(screen.Controls.Find(n, True).Single(), DevExpress.XtraEditors.BaseEdit)).ToArray()
+        boxes(0).EditValue = Today : boxes(1).EditValue = 13 : boxes(2).EditValue = 14
+        screen.GetType().GetMethod("ClearReserveColValue", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, Nothing)
+        Return boxes.Select(Function(x) x.Text).ToArray()
+    End Function
+
     Private Shared Sub Dump(s As Session)
         Console.WriteLine(String.Join(vbLf, s.Messages))
         Console.WriteLine(s.Unsupported())
@@ -506,6 +515,7 @@ Public Class SalesTests
                 Assert.Contains("LookupCustomerBasic", load.InnerException.StackTrace)
                 CType(screen.Controls.Find("dtTxnDate", True).Single(), DevExpress.XtraEditors.DateEdit).EditValue = Today ' the load stops before it fills the date
                 Assert.Equal({13.0, 14.0}, ReserveNumbersBuilt(screen)) ' the save wrote boxes 11 and 12 again as 13 and 14
+                Assert.Equal({"", "", ""}, ReserveBoxesCleared(screen)) ' Clear cleared the date and 11 and 12 twice
                 Dim banks = CType(CType(screen.Controls.Find("glkBankName", True).Single(), DevExpress.XtraEditors.GridLookUpEdit).Properties.DataSource, DataTable)
                 Assert.Equal("City Bank", CStr(banks.Rows(1)("Bank_Code")))
                 Dim payTypes = CType(screen.Controls.Find("glkPayType", True).Single(), DevExpress.XtraEditors.GridLookUpEdit).Properties
@@ -623,6 +633,7 @@ Public Class SalesTests
 
                 Dim screen = s.Main.CtrlFrmSalesPackList
                 Assert.Equal({13.0, 14.0}, ReserveNumbersBuilt(screen)) ' the save wrote boxes 11 and 12 again as 13 and 14
+                Assert.Equal({"", "", ""}, ReserveBoxesCleared(screen)) ' Clear cleared 11 and 12 twice
                 Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
                 Dim listRow As New DataTable
                 listRow.Columns.Add("pack_no") : listRow.Columns.Add("rev_txn_no") : listRow.Columns.Add("sono")
@@ -722,6 +733,7 @@ Public Class SalesTests
 
                 Dim screen = s.Main.CtrlFrmSalesDeliveryOrder
                 Assert.Equal({13.0, 14.0}, ReserveNumbersBuilt(screen)) ' the save wrote boxes 11 and 12 again as 13 and 14
+                Assert.Equal({"", "", ""}, ReserveBoxesCleared(screen)) ' Clear cleared the date and 11 and 12 twice
                 Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
                 ' The tab's confirm and print take the revision its save keeps (iRevTxnNo; void, confirm,
                 ' convert and print read it under other names): none while new, then the saved one.
@@ -827,6 +839,7 @@ Public Class SalesTests
                 ' TxnNo; three pieces read copies nothing set): nothing while new.
                 Dim screen = s.Main.CtrlFrmSalesReturn
                 Assert.Equal({13.0, 14.0}, ReserveNumbersBuilt(screen)) ' the save wrote boxes 11 and 12 again as 13 and 14
+                Assert.Equal({"", "", ""}, ReserveBoxesCleared(screen)) ' Clear cleared the date and 11 and 12 twice
                 Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
                 screen.GetType().GetMethod("InitNewTransactionValue", flags).Invoke(screen, Nothing)
                 For Each button In {"cmdPrint", "cmdConfirm"}
@@ -869,6 +882,7 @@ Public Class SalesTests
                 s.Exec("INSERT INTO tblInvoiceTxn (Rev_TXN_NO, RecordStatus) VALUES (5, 'A')")
                 Dim screen = s.Main.CtrlFrmSalesInvoice
                 Assert.Equal({13.0, 14.0}, ReserveNumbersBuilt(screen)) ' the save wrote boxes 11 and 12 again as 13 and 14
+                Assert.Equal({"", "", ""}, ReserveBoxesCleared(screen)) ' Clear cleared the date and 11 and 12 twice
                 For Each field In {"intRevNo:5", "strTxnNo:INV 5"}
                     Dim f = screen.GetType().GetField(field.Split(":"c)(0), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                     f.SetValue(screen, Convert.ChangeType(field.Split(":"c)(1), f.FieldType))
@@ -974,6 +988,7 @@ Public Class SalesTests
                 Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
                 screen.GetType().GetProperty("m_intRevTxnNo", flags).SetValue(screen, rev)
                 screen.GetType().GetProperty("m_strTxnNo", flags).SetValue(screen, "SL-1")
+                Assert.Equal({"", "", ""}, ReserveBoxesCleared(screen)) ' Clear cleared the date and 11 and 12 twice
                 Dim load = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("frmShipping_Load", flags).Invoke(screen, {screen, EventArgs.Empty}))
                 Assert.Contains("'SONo'", load.InnerException.Message)
                 Dim listRow As New DataTable
