@@ -139,8 +139,8 @@ Partial Public Class XtraFrmPackList
         _MasterRevInFo.dblReservecol11 = Common.GetDouble(spnReserveCol11.Value.ToString)
         _MasterRevInFo.dblReservecol12 = Common.GetDouble(spnReserveCol12.Value.ToString)
 
-        _MasterRevInFo.dblReservecol13 = Common.GetDouble(spnReserveCol11.Value.ToString)
-        _MasterRevInFo.dblReservecol14 = Common.GetDouble(spnReserveCol12.Value.ToString)
+        _MasterRevInFo.dblReservecol13 = Common.GetDouble(spnReserveCol13.Value.ToString)
+        _MasterRevInFo.dblReservecol14 = Common.GetDouble(spnReserveCol14.Value.ToString)
 
         _MasterRevInFo.strReserveCol15 = memoreserveCol15.Text
 
@@ -293,8 +293,8 @@ Partial Public Class XtraFrmPackList
         dtpReserveCol10.Text = Format(Today, GB.df)
         spnReserveCol11.Text = ""
         spnReserveCol12.Text = ""
-        spnReserveCol11.Text = ""
-        spnReserveCol12.Text = ""
+        spnReserveCol13.Text = ""
+        spnReserveCol14.Text = ""
         memoreserveCol15.Text = ""
 
 

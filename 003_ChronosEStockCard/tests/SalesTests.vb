@@ -120,6 +120,27 @@ Public Class SalesTests
         End Try
     End Sub
 
+    ''' <summary>Sets a tab's reserve number boxes 11-14 to their numbers and builds the revision its Save builds
+    ''' (ConstructValueForMasterRev); returns the built reserve numbers 13 and 14.</summary>
+    Private Shared Function ReserveNumbersBuilt(screen As Control) As Double()
+        For Each n In {11, 12, 13, 14}
+            CType(screen.Controls.Find("spnReserveCol" & n, True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = n
+        Next
+        Dim build = screen.GetType().GetMethod("ConstructValueForMasterRev", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim args = build.GetParameters().Select(Function(p) If(p.ParameterType.IsByRef, Activator.CreateInstance(p.ParameterType.GetElementType()), CObj(1.0))).ToArray()
+        build.Invoke(screen, args)
+        Return {"dblReservecol13", "dblReservecol14"}.Select(Function(f) CDbl(args(0).GetType().GetField(f).GetValue(args(0)))).ToArray()
+    End Function
+
+    ''' <summary>Sets a tab's reserve date 9 and numbers 13 and 14 and clears them as its Clear does
+    ''' (ClearReserveColValue); returns what the three boxes then show.</summary>
+    Private Shared Function ReserveBoxesCleared(screen As Control) As String()
+        Dim boxes = {"dtpReserveCol9", "spnReserveCol13", "spnReserveCol14"}.Select(Function(n) CType(screen.Controls.Find(n, True).Single(), DevExpress.XtraEditors.BaseEdit)).ToArray()
+        boxes(0).EditValue = Today : boxes(1).EditValue = 13 : boxes(2).EditValue = 14
+        screen.GetType().GetMethod("ClearReserveColValue", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, Nothing)
+        Return boxes.Select(Function(x) x.Text).ToArray()
+    End Function
+
     Private Shared Sub Dump(s As Session)
         Console.WriteLine(String.Join(vbLf, s.Messages))
         Console.WriteLine(s.Unsupported())
@@ -499,6 +520,9 @@ Public Class SalesTests
                 s.Exec("INSERT INTO tblPaymentType (PaymentTypeID, Code, Desc_1) VALUES (1, 'CASH', 'Cash')")
                 Dim load = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("OnLoad", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {EventArgs.Empty}))
                 Assert.Contains("LookupCustomerBasic", load.InnerException.StackTrace)
+                CType(screen.Controls.Find("dtTxnDate", True).Single(), DevExpress.XtraEditors.DateEdit).EditValue = Today ' the load stops before it fills the date
+                Assert.Equal({13.0, 14.0}, ReserveNumbersBuilt(screen)) ' the save wrote boxes 11 and 12 again as 13 and 14
+                Assert.Equal({"", "", ""}, ReserveBoxesCleared(screen)) ' Clear cleared the date and 11 and 12 twice
                 Dim banks = CType(CType(screen.Controls.Find("glkBankName", True).Single(), DevExpress.XtraEditors.GridLookUpEdit).Properties.DataSource, DataTable)
                 Assert.Equal("City Bank", CStr(banks.Rows(1)("Bank_Code")))
                 Dim payTypes = CType(screen.Controls.Find("glkPayType", True).Single(), DevExpress.XtraEditors.GridLookUpEdit).Properties
@@ -615,6 +639,8 @@ Public Class SalesTests
                 Assert.Empty(s.Messages)
 
                 Dim screen = s.Main.CtrlFrmSalesPackList
+                Assert.Equal({13.0, 14.0}, ReserveNumbersBuilt(screen)) ' the save wrote boxes 11 and 12 again as 13 and 14
+                Assert.Equal({"", "", ""}, ReserveBoxesCleared(screen)) ' Clear cleared 11 and 12 twice
                 Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
                 Dim listRow As New DataTable
                 listRow.Columns.Add("pack_no") : listRow.Columns.Add("rev_txn_no") : listRow.Columns.Add("sono")
@@ -638,6 +664,7 @@ Public Class SalesTests
                 Assert.Equal({"Msg_COM_CONFIRM_OKAY"}, s.Messages)
                 Assert.Equal("Confirmed", CStr(s.Rows("SELECT Status FROM DOR WHERE Rev_No = " & rev).Rows(0)(0)))
                 Assert.Equal("CONFIRMED", screen.Controls.Find("txtStatus", True).Single().Text)
+                Assert.DoesNotContain(True, {"spnReserveCol13", "spnReserveCol14"}.Select(Function(n) screen.Controls.Find(n, True).Single().Enabled)) ' locked as 11 and 12 are (it locked 11 and 12 twice)
                 screen.GetType().GetMethod("ConvertTo_ContextMenu_Handler", flags).Invoke(screen, {New ToolStripMenuItem With {.Tag = "DELIVERY ORDER"}, EventArgs.Empty})
                 Assert.Equal(rev, s.Main.CtrlFrmSalesDeliveryOrder.FromConvertToInfo.FromRevNo)
                 ' A confirmed list can't be voided: another, open one is.
@@ -712,6 +739,8 @@ Public Class SalesTests
                 Assert.Equal("Draft", CStr(s.Rows("SELECT Status FROM SALESDELIVERYORDER WHERE TxnID = " & rev).Rows(0)(0)))
 
                 Dim screen = s.Main.CtrlFrmSalesDeliveryOrder
+                Assert.Equal({13.0, 14.0}, ReserveNumbersBuilt(screen)) ' the save wrote boxes 11 and 12 again as 13 and 14
+                Assert.Equal({"", "", ""}, ReserveBoxesCleared(screen)) ' Clear cleared the date and 11 and 12 twice
                 Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
                 ' The tab's confirm and print take the revision its save keeps (iRevTxnNo; void, confirm,
                 ' convert and print read it under other names): none while new, then the saved one.
@@ -816,6 +845,8 @@ Public Class SalesTests
                 ' The tab's print, confirm and void take the open return the save fills (RevTxnNo,
                 ' TxnNo; three pieces read copies nothing set): nothing while new.
                 Dim screen = s.Main.CtrlFrmSalesReturn
+                Assert.Equal({13.0, 14.0}, ReserveNumbersBuilt(screen)) ' the save wrote boxes 11 and 12 again as 13 and 14
+                Assert.Equal({"", "", ""}, ReserveBoxesCleared(screen)) ' Clear cleared the date and 11 and 12 twice
                 Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
                 screen.GetType().GetMethod("InitNewTransactionValue", flags).Invoke(screen, Nothing)
                 For Each button In {"cmdPrint", "cmdConfirm"}
@@ -857,6 +888,8 @@ Public Class SalesTests
                 s.Main.CallSalesModuleScreen("บันทึกขายพร้อมใบกำกับภาษี")
                 s.Exec("INSERT INTO tblInvoiceTxn (Rev_TXN_NO, RecordStatus) VALUES (5, 'A')")
                 Dim screen = s.Main.CtrlFrmSalesInvoice
+                Assert.Equal({13.0, 14.0}, ReserveNumbersBuilt(screen)) ' the save wrote boxes 11 and 12 again as 13 and 14
+                Assert.Equal({"", "", ""}, ReserveBoxesCleared(screen)) ' Clear cleared the date and 11 and 12 twice
                 For Each field In {"intRevNo:5", "strTxnNo:INV 5"}
                     Dim f = screen.GetType().GetField(field.Split(":"c)(0), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                     f.SetValue(screen, Convert.ChangeType(field.Split(":"c)(1), f.FieldType))
@@ -868,6 +901,7 @@ Public Class SalesTests
                 Assert.Equal(1, CInt(s.Rows("SELECT COUNT(*) FROM tblCusterStatement").Rows(0)(0)))
                 ' The confirmed invoice's buttons are its CONFIRMED case's: Print and Convert To (its status read "Unallocated", no case).
                 Assert.Equal("Confirmed", screen.Controls.Find("txtStatus", True).Single().Text)
+                Assert.DoesNotContain(True, {"dtpReserveCol9", "spnReserveCol13", "spnReserveCol14"}.Select(Function(n) screen.Controls.Find(n, True).Single().Enabled)) ' locked with the others (it locked the date and 11 and 12 twice)
                 Assert.True(screen.Controls.Find("cmdPrint", True).Single().Enabled And screen.Controls.Find("cmdConvertTo", True).Single().Enabled)
                 s.Messages.Clear()
                 ' Print previews the confirmed invoice with the chosen template and the company heading.
@@ -961,6 +995,7 @@ Public Class SalesTests
                 Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
                 screen.GetType().GetProperty("m_intRevTxnNo", flags).SetValue(screen, rev)
                 screen.GetType().GetProperty("m_strTxnNo", flags).SetValue(screen, "SL-1")
+                Assert.Equal({"", "", ""}, ReserveBoxesCleared(screen)) ' Clear cleared the date and 11 and 12 twice
                 Dim load = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("frmShipping_Load", flags).Invoke(screen, {screen, EventArgs.Empty}))
                 Assert.Contains("'SONo'", load.InnerException.Message)
                 Dim listRow As New DataTable
@@ -971,6 +1006,8 @@ Public Class SalesTests
                 CType(screen.Controls.Find("cmdVoid", True).Single(), DevExpress.XtraEditors.SimpleButton).PerformClick()
                 Assert.Equal("VOID", CStr(s.Rows("SELECT strStatusCode FROM T0030_SHIPLIST_MASTER_REL WHERE intRevTxnNo = " & rev).Rows(0)(0)))
                 Assert.Contains("Msg_COM_VOID_OKAY", s.Messages)
+                ' The void locks the reserve boxes 9, 13 and 14 with the others (it locked the date and 11 and 12 twice).
+                Assert.DoesNotContain(True, {"dtpReserveCol9", "spnReserveCol13", "spnReserveCol14"}.Select(Function(n) screen.Controls.Find(n, True).Single().Enabled))
             Finally
                 Dump(s)
             End Try
