@@ -763,8 +763,9 @@ Namespace Global
             Return QuotedStr(value)
         End Function
 
+        ''' <summary>The text with each quote doubled; its callers put it inside their own quotes.</summary>
         Public Function SafeSQL(ByVal value As Object) As String
-            Return QuotedStr(value)
+            Return FixQuote(value)
         End Function
 
         Public Function FormatSQLString(ByVal value As Object) As String

@@ -712,7 +712,8 @@ Public Class WarehouseTests
     ' doubles quotes, its callers quote, as the user's two now do too; Globals' SQLString quoted as
     ' well), then reloads the edits' list from AuditTrail (a view of cpEditAudit; the list read a second
     ' table the one-table result lacks and columns under other names than the search's); Void adds
-    ' the edit's audit line (SCG_Stock_Edit_Audit, its CompanyID the edit's: it was given the user).
+    ' the edit's audit line (SCG_Stock_Edit_Audit, its CompanyID the edit's: it was given the user) with
+    ' the edit's remark (Globals.SafeSQL quoted what its callers quote, and the INSERT failed).
     <Fact>
     Public Sub StockEditConfirmAndVoidTakeTheSavedEdit()
         Using s = ProgramSession.Start()
@@ -734,6 +735,7 @@ Public Class WarehouseTests
             Press(frm, "cmdConfirm")
             Assert.Equal({"Msg_Title_Alert"}, Said.ToArray)
             Assert.Equal("Msg_COM_CONFIRM_FAILED", Told.Last)
+            Part(Of Control)(frm, "txtRemark").Text = "Recount's"
             Press(frm, "cmdSave")
             Assert.Contains("'serial_No'", Told.Last)
             s.Execute("INSERT INTO cpEditAudit (TxnNo, CreatorUserID, StatusID, CompanyID) VALUES (1, 'admin', 1, @p0)", Globals.g_CompanyID) ' as SaveTxn adds it
@@ -749,6 +751,7 @@ Public Class WarehouseTests
             Assert.Equal("Msg_0064", Told(0))
             Assert.Equal({"Msg_0064", "Msg_0065"}, Told.ToArray) ' voided
             Assert.Equal(CObj(Globals.g_CompanyID), s.Scalar("SELECT CompanyID FROM SCG_Stock_Edit_Audit WHERE TXN_No = '1'"))
+            Assert.Equal("Recount's", s.Scalar("SELECT Remark FROM SCG_Stock_Edit_Audit WHERE TXN_No = '1'"))
         End Using
     End Sub
 
