@@ -204,9 +204,10 @@ Partial Public Class XtraFrmStockEdit
                 Return "yyyy-MM-dd"
             End Get
         End Property
+        ''' <summary>The program culture's date pattern, the one CDate reads the formatted date back with.</summary>
         Public ReadOnly Property sEnUsDateFormat As String
             Get
-                Return "MM/dd/yyyy"
+                Return g_DateFormat
             End Get
         End Property
         Public ReadOnly Property sDateTimeFormat As String

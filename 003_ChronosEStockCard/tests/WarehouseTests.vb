@@ -713,7 +713,9 @@ Public Class WarehouseTests
     ' well), then reloads the edits' list from AuditTrail (a view of cpEditAudit; the list read a second
     ' table the one-table result lacks and columns under other names than the search's); Void adds
     ' the edit's audit line (SCG_Stock_Edit_Audit, its CompanyID the edit's: it was given the user) with
-    ' the edit's remark (Globals.SafeSQL quoted what its callers quote, and the INSERT failed).
+    ' the edit's remark (Globals.SafeSQL quoted what its callers quote, and the INSERT failed). The
+    ' header's date is staged as typed: the save writes it in sEnUsDateFormat and reads it back with
+    ' CDate under the program's culture (it was MM/dd/yyyy against dd/MM/yyyy: 5 Dec became 12 May).
     <Fact>
     Public Sub StockEditConfirmAndVoidTakeTheSavedEdit()
         Using s = ProgramSession.Start()
@@ -736,13 +738,19 @@ Public Class WarehouseTests
             Assert.Equal({"Msg_Title_Alert"}, Said.ToArray)
             Assert.Equal("Msg_COM_CONFIRM_FAILED", Told.Last)
             Part(Of Control)(frm, "txtRemark").Text = "Recount's"
+            Dim culture = Threading.Thread.CurrentThread.CurrentCulture ' the program's (modStartup.Main): dates in its date format
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en")
+            Threading.Thread.CurrentThread.CurrentCulture.DateTimeFormat.ShortDatePattern = Globals.g_DateFormat
+            Part(Of DevExpress.XtraEditors.DateEdit)(frm, "DateEdit1").EditValue = New Date(2026, 12, 5)
             Press(frm, "cmdSave")
+            Threading.Thread.CurrentThread.CurrentCulture = culture
             Assert.Contains("'serial_No'", Told.Last)
             s.Execute("INSERT INTO cpEditAudit (TxnNo, CreatorUserID, StatusID, CompanyID) VALUES (1, 'admin', 1, @p0)", Globals.g_CompanyID) ' as SaveTxn adds it
             Told.Clear()
             Press(frm, "cmdConfirm")
             Assert.Equal({"Msg_COM_CONFIRM_OK"}, Told.ToArray)
             Assert.Equal("admin", s.Scalar("SELECT LastModifiedUserID FROM cpEditAudit WHERE TxnNo = 1"))
+            Assert.Equal(New Date(2026, 12, 5), CDate(s.Scalar("SELECT ReserveCol13 FROM cpEditAudit WHERE TxnNo = 1"))) ' the header's date as typed
             Dim edits = CType(Part(Of DevExpress.XtraGrid.GridControl)(frm, "gcSETxn").DataSource, DataView) ' the edits' list, reloaded
             Assert.Equal("1", edits(0)("TxnNo").ToString)
             Told.Clear()
