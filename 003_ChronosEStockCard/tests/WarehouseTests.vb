@@ -712,7 +712,10 @@ Public Class WarehouseTests
     ' doubles quotes, its callers quote, as the user's two now do too; Globals' SQLString quoted as
     ' well), then reloads the edits' list from AuditTrail (a view of cpEditAudit; the list read a second
     ' table the one-table result lacks and columns under other names than the search's); Void adds
-    ' the edit's audit line (SCG_Stock_Edit_Audit, its CompanyID the edit's: it was given the user).
+    ' the edit's audit line (SCG_Stock_Edit_Audit, its CompanyID the edit's: it was given the user) with
+    ' the edit's remark (Globals.SafeSQL quoted what its callers quote, and the INSERT failed). The
+    ' header's date is staged as typed: the save writes it in sEnUsDateFormat and reads it back with
+    ' CDate under the program's culture (it was MM/dd/yyyy against dd/MM/yyyy: 5 Dec became 12 May).
     <Fact>
     Public Sub StockEditConfirmAndVoidTakeTheSavedEdit()
         Using s = ProgramSession.Start()
@@ -734,13 +737,20 @@ Public Class WarehouseTests
             Press(frm, "cmdConfirm")
             Assert.Equal({"Msg_Title_Alert"}, Said.ToArray)
             Assert.Equal("Msg_COM_CONFIRM_FAILED", Told.Last)
+            Part(Of Control)(frm, "txtRemark").Text = "Recount's"
+            Dim culture = Threading.Thread.CurrentThread.CurrentCulture ' the program's (modStartup.Main): dates in its date format
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en")
+            Threading.Thread.CurrentThread.CurrentCulture.DateTimeFormat.ShortDatePattern = Globals.g_DateFormat
+            Part(Of DevExpress.XtraEditors.DateEdit)(frm, "DateEdit1").EditValue = New Date(2026, 12, 5)
             Press(frm, "cmdSave")
+            Threading.Thread.CurrentThread.CurrentCulture = culture
             Assert.Contains("'serial_No'", Told.Last)
             s.Execute("INSERT INTO cpEditAudit (TxnNo, CreatorUserID, StatusID, CompanyID) VALUES (1, 'admin', 1, @p0)", Globals.g_CompanyID) ' as SaveTxn adds it
             Told.Clear()
             Press(frm, "cmdConfirm")
             Assert.Equal({"Msg_COM_CONFIRM_OK"}, Told.ToArray)
             Assert.Equal("admin", s.Scalar("SELECT LastModifiedUserID FROM cpEditAudit WHERE TxnNo = 1"))
+            Assert.Equal(New Date(2026, 12, 5), CDate(s.Scalar("SELECT ReserveCol13 FROM cpEditAudit WHERE TxnNo = 1"))) ' the header's date as typed
             Dim edits = CType(Part(Of DevExpress.XtraGrid.GridControl)(frm, "gcSETxn").DataSource, DataView) ' the edits' list, reloaded
             Assert.Equal("1", edits(0)("TxnNo").ToString)
             Told.Clear()
@@ -749,6 +759,7 @@ Public Class WarehouseTests
             Assert.Equal("Msg_0064", Told(0))
             Assert.Equal({"Msg_0064", "Msg_0065"}, Told.ToArray) ' voided
             Assert.Equal(CObj(Globals.g_CompanyID), s.Scalar("SELECT CompanyID FROM SCG_Stock_Edit_Audit WHERE TXN_No = '1'"))
+            Assert.Equal("Recount's", s.Scalar("SELECT Remark FROM SCG_Stock_Edit_Audit WHERE TXN_No = '1'"))
         End Using
     End Sub
 
