@@ -114,6 +114,9 @@ Public Class MasterDataJobsTests
             Assert.True(messages.Contains("Msg_COM_SAVE_OK"), String.Join(" | ", messages))
             Assert.Equal("Renamed Customer", CStr(session.Scalar("SELECT strCustName FROM CustomerInfo WHERE strCustCode = 'C001'")))
             Assert.Equal({"Renamed Customer"}, list.Cast(Of DataRowView).Select(Function(r) r("customer_name").ToString()).ToArray())
+            ' The edit saves the item sell-price rows again under the customer, read from CustomerInfo as the
+            ' new customer's are (clsCustomer.Update read the migration's table Customer: no customer).
+            Assert.Equal(0, CInt(session.Scalar("SELECT COUNT(*) FROM CustomerItemInfo WHERE intCustID IS NULL")))
             ' Void (for a user with the customer file's privilege) voids the focused customer: the row
             ' leaves the active list and stays out of it when the list is read again.
             session.Execute("INSERT INTO Privileges (Code, Name) VALUES ('Customer', 'Customer')")

@@ -928,9 +928,9 @@ SELECT strFromCurrency AS from_currency, strToCurrency AS to_currency, dblConver
 FROM tbCurrencyConvert;
 GO
 
--- The columns the customer save checks and reads under dbo.Customer (clsCustomer.Save: the code
--- check and the customer of an item sell price).
-ALTER TABLE customer ADD strCustCode nvarchar(255) NULL, intCustID int NULL, intCompanyID int NULL;
+-- The columns the customer save checks under dbo.Customer (clsCustomer.Save: the code check after
+-- its insert; the item sell prices read their customer from CustomerInfo).
+ALTER TABLE customer ADD strCustCode nvarchar(255) NULL, intCompanyID int NULL;
 GO
 
 -- The items as the item list reads them (Common.LookupItem, columns by position: key, code, name,
