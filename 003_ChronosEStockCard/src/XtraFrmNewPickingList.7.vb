@@ -247,8 +247,8 @@ Partial Public Class XtraFrmNewPickingList
 
         _MasterRevInFo.dblReservecol11 = GetDouble(spnReserveCol11.Value.ToString)
         _MasterRevInFo.dblReservecol12 = GetDouble(spnReserveCol12.Value.ToString)
-        _MasterRevInFo.dblReservecol13 = GetDouble(spnReserveCol11.Value.ToString)
-        _MasterRevInFo.dblReservecol14 = GetDouble(spnReserveCol12.Value.ToString)
+        _MasterRevInFo.dblReservecol13 = GetDouble(spnReserveCol13.Value.ToString)
+        _MasterRevInFo.dblReservecol14 = GetDouble(spnReserveCol14.Value.ToString)
 
 
         _MasterRevInFo.strReserveCol15 = MemoReserveCol15.Text

@@ -402,8 +402,8 @@ Partial Public Class XtraFrmNewSalesOrder
 
         _MasterRevInFo.dblReservecol11 = Common.GetDouble(Me.spnReserveCol11.Value.ToString)
         _MasterRevInFo.dblReservecol12 = Common.GetDouble(Me.spnReserveCol12.Value.ToString)
-        _MasterRevInFo.dblReservecol13 = Common.GetDouble(Me.spnReserveCol11.Value.ToString)
-        _MasterRevInFo.dblReservecol14 = Common.GetDouble(Me.spnReserveCol12.Value.ToString)
+        _MasterRevInFo.dblReservecol13 = Common.GetDouble(Me.spnReserveCol13.Value.ToString)
+        _MasterRevInFo.dblReservecol14 = Common.GetDouble(Me.spnReserveCol14.Value.ToString)
 
         _MasterRevInFo.strReserveCol15 = Me.MemoReserveCol15.Text
         _MasterRevInFo.intCompanyID = GlobalVar.CompanyID

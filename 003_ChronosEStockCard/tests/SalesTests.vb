@@ -1214,6 +1214,8 @@ Public Class SalesTests
                 ' three pieces read copies): none while new (print then stopped in the preview's order query,
                 ' clsNewSalesOrder.5.vb, documents), then the open one, which the confirm checks.
                 Dim screen = s.Main.CtrlFrmSalesOrder
+                CType(screen.Controls.Find("dtpReqDelivery", True).Single(), DevExpress.XtraEditors.DateEdit).EditValue = Today ' the load stops before it fills the date
+                Assert.Equal({13.0, 14.0}, ReserveNumbersBuilt(screen)) ' the save wrote boxes 11 and 12 again as 13 and 14
                 Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
                 screen.GetType().GetMethod("InitNewTransactionValue", flags).Invoke(screen, Nothing)
                 s.Messages.Clear()
@@ -1271,6 +1273,7 @@ Public Class SalesTests
                 ' The picking tab's print choice (and its void, confirm, convert) take the revision the save
                 ' keeps (mlRevTxnNo; four pieces read copies).
                 Dim picks = s.Main.CtrlFrmSalesPicking
+                Assert.Equal({13.0, 14.0}, ReserveNumbersBuilt(picks)) ' the save wrote boxes 11 and 12 again as 13 and 14
                 Dim printing As ClsPrintingOptionsInfo = Nothing
                 s.OnDialog = Function(f)
                                  If Not TypeOf f Is XtraFrmSPPrintOptions Then Return False
