@@ -241,8 +241,8 @@ Partial Public Class XtraFrmCashSalesOrder
         dtpReserveCol10.Enabled = Lock  'Reserve 10
         spnReserveCol11.Enabled = Lock  'Reserve 11
         spnReserveCol12.Enabled = Lock  'Reserve 12
-        spnReserveCol11.Enabled = Lock
-        spnReserveCol12.Enabled = Lock
+        spnReserveCol13.Enabled = Lock
+        spnReserveCol14.Enabled = Lock
 
         MemoReserveCol15.Enabled = Lock
         'disable, enable entry in the grid

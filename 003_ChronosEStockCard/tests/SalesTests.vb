@@ -1150,6 +1150,7 @@ Public Class SalesTests
                 ' It shows the status its void case locks the sale under (it showed "Cancelled", a project-added
                 ' name no case takes, and kept Save open).
                 Assert.Equal({"Void", "False"}, {screen.Controls.Find("txtStatus", True).Single().Text, CStr(screen.Controls.Find("cmdSave", True).Single().Enabled)})
+                Assert.DoesNotContain(True, {"spnReserveCol13", "spnReserveCol14"}.Select(Function(n) screen.Controls.Find(n, True).Single().Enabled)) ' locked as 11 and 12 are (it locked 11 and 12 twice)
                 s.Exec("INSERT INTO IN_TXN_MASTERREV_CASHSALES (intCompanyID, intRevTxnNo, strTxnNo, strStatus, dtTxnDate) VALUES (" & s.Co & ", 6, 'CS-10', 'O', '2026-01-02')")
                 screen.GetType().GetField("m_strTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, "CS-10")
                 screen.GetType().GetField("m_iRevTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, 6)
