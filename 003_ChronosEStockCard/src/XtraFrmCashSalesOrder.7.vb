@@ -229,8 +229,8 @@ Partial Public Class XtraFrmCashSalesOrder
         dtpReserveCol10.Text = Format(Today, CurrentCompany.DateFormat)
         spnReserveCol11.Text = ""
         spnReserveCol12.Text = ""
-        spnReserveCol11.Text = ""
-        spnReserveCol12.Text = ""
+        spnReserveCol13.Text = ""
+        spnReserveCol14.Text = ""
         MemoReserveCol15.Text = ""
     End Sub
 

@@ -179,8 +179,8 @@ Partial Public Class XtraFrmNewPickingList
         Me.spnReserveCol11.Text = ""
         Me.spnReserveCol12.Text = ""
         'Added 20130214 -- BUG: next time after blue button click, not blank this text box.
-        Me.spnReserveCol11.Text = ""
-        Me.spnReserveCol12.Text = ""
+        Me.spnReserveCol13.Text = ""
+        Me.spnReserveCol14.Text = ""
         Me.MemoReserveCol15.Text = ""
     End Sub
 

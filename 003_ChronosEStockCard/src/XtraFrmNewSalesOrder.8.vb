@@ -45,8 +45,8 @@ Partial Public Class XtraFrmNewSalesOrder
         dtpReserveCol10.Text = Format(Today, gs_DateFormat)
         spnReserveCol11.Text = ""
         spnReserveCol12.Text = ""
-        spnReserveCol11.Text = ""
-        spnReserveCol12.Text = ""
+        spnReserveCol13.Text = ""
+        spnReserveCol14.Text = ""
         MemoReserveCol15.Text = ""
     End Sub
     Protected Sub ClearCustomerInfo()

@@ -1073,6 +1073,7 @@ Public Class SalesTests
                 Assert.Equal(0, CInt(s.Rows("SELECT COUNT(*) FROM IN_TXN_MASTER_CASHSALES").Rows(0)(0)))
                 s.Exec("INSERT INTO CustomerInfo (strCustCode, strCustName, intCompanyID) VALUES ('C1', 'Customer One', " & s.Co & ")")
                 Dim screen = s.Main.CtrlFrmCashSales
+                Assert.Equal({"", "", ""}, ReserveBoxesCleared(screen)) ' Clear cleared 11 and 12 twice
                 ' (the customer pick, raised last, stops at "Customer Telephone 2", XtraFrmCashSalesOrder.4.vb:28)
                 For Each fld In {"txtStatus:Open", "txtNetAmount:20", "txtTxnNo:CS-1", "glkCustomer:C1"}
                     Try
@@ -1217,6 +1218,7 @@ Public Class SalesTests
                 Dim screen = s.Main.CtrlFrmSalesOrder
                 CType(screen.Controls.Find("dtpReqDelivery", True).Single(), DevExpress.XtraEditors.DateEdit).EditValue = Today ' the load stops before it fills the date
                 Assert.Equal({13.0, 14.0}, ReserveNumbersBuilt(screen)) ' the save wrote boxes 11 and 12 again as 13 and 14
+                Assert.Equal({"", "", ""}, ReserveBoxesCleared(screen)) ' Clear cleared 11 and 12 twice
                 Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
                 screen.GetType().GetMethod("InitNewTransactionValue", flags).Invoke(screen, Nothing)
                 s.Messages.Clear()
@@ -1275,6 +1277,7 @@ Public Class SalesTests
                 ' keeps (mlRevTxnNo; four pieces read copies).
                 Dim picks = s.Main.CtrlFrmSalesPicking
                 Assert.Equal({13.0, 14.0}, ReserveNumbersBuilt(picks)) ' the save wrote boxes 11 and 12 again as 13 and 14
+                Assert.Equal({"", "", ""}, ReserveBoxesCleared(picks)) ' Clear cleared 11 and 12 twice
                 Dim printing As ClsPrintingOptionsInfo = Nothing
                 s.OnDialog = Function(f)
                                  If Not TypeOf f Is XtraFrmSPPrintOptions Then Return False
