@@ -1073,6 +1073,7 @@ Public Class SalesTests
                 Assert.Equal(0, CInt(s.Rows("SELECT COUNT(*) FROM IN_TXN_MASTER_CASHSALES").Rows(0)(0)))
                 s.Exec("INSERT INTO CustomerInfo (strCustCode, strCustName, intCompanyID) VALUES ('C1', 'Customer One', " & s.Co & ")")
                 Dim screen = s.Main.CtrlFrmCashSales
+                Assert.Equal({"", "", ""}, ReserveBoxesCleared(screen)) ' Clear cleared 11 and 12 twice
                 ' (the customer pick, raised last, stops at "Customer Telephone 2", XtraFrmCashSalesOrder.4.vb:28)
                 For Each fld In {"txtStatus:Open", "txtNetAmount:20", "txtTxnNo:CS-1", "glkCustomer:C1"}
                     Try
@@ -1150,6 +1151,7 @@ Public Class SalesTests
                 ' It shows the status its void case locks the sale under (it showed "Cancelled", a project-added
                 ' name no case takes, and kept Save open).
                 Assert.Equal({"Void", "False"}, {screen.Controls.Find("txtStatus", True).Single().Text, CStr(screen.Controls.Find("cmdSave", True).Single().Enabled)})
+                Assert.DoesNotContain(True, {"spnReserveCol13", "spnReserveCol14"}.Select(Function(n) screen.Controls.Find(n, True).Single().Enabled)) ' locked as 11 and 12 are (it locked 11 and 12 twice)
                 s.Exec("INSERT INTO IN_TXN_MASTERREV_CASHSALES (intCompanyID, intRevTxnNo, strTxnNo, strStatus, dtTxnDate) VALUES (" & s.Co & ", 6, 'CS-10', 'O', '2026-01-02')")
                 screen.GetType().GetField("m_strTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, "CS-10")
                 screen.GetType().GetField("m_iRevTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, 6)
@@ -1214,6 +1216,9 @@ Public Class SalesTests
                 ' three pieces read copies): none while new (print then stopped in the preview's order query,
                 ' clsNewSalesOrder.5.vb, documents), then the open one, which the confirm checks.
                 Dim screen = s.Main.CtrlFrmSalesOrder
+                CType(screen.Controls.Find("dtpReqDelivery", True).Single(), DevExpress.XtraEditors.DateEdit).EditValue = Today ' the load stops before it fills the date
+                Assert.Equal({13.0, 14.0}, ReserveNumbersBuilt(screen)) ' the save wrote boxes 11 and 12 again as 13 and 14
+                Assert.Equal({"", "", ""}, ReserveBoxesCleared(screen)) ' Clear cleared 11 and 12 twice
                 Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
                 screen.GetType().GetMethod("InitNewTransactionValue", flags).Invoke(screen, Nothing)
                 s.Messages.Clear()
@@ -1271,6 +1276,8 @@ Public Class SalesTests
                 ' The picking tab's print choice (and its void, confirm, convert) take the revision the save
                 ' keeps (mlRevTxnNo; four pieces read copies).
                 Dim picks = s.Main.CtrlFrmSalesPicking
+                Assert.Equal({13.0, 14.0}, ReserveNumbersBuilt(picks)) ' the save wrote boxes 11 and 12 again as 13 and 14
+                Assert.Equal({"", "", ""}, ReserveBoxesCleared(picks)) ' Clear cleared 11 and 12 twice
                 Dim printing As ClsPrintingOptionsInfo = Nothing
                 s.OnDialog = Function(f)
                                  If Not TypeOf f Is XtraFrmSPPrintOptions Then Return False
