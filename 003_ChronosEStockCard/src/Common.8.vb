@@ -132,8 +132,8 @@ Partial Public Class Common
         With cmd
             .CommandType = CommandType.Text
             .Connection = DbSet.DBConnection
-            .CommandText = "SELECT * FROM UOM " & _
-                           "WHERE UOMCode = " & QuotedStr(Value) & " AND CompanyID = " & CompanyID & " "
+            .CommandText = "SELECT * FROM tbUOM " & _
+                           "WHERE UOM_Code = " & QuotedStr(Value) & " AND CompanyID = " & CompanyID & " "
 
             dr = cmd.ExecuteReader
             dr.Read()

@@ -811,14 +811,14 @@ Public Class WarehouseTests
     End Function
 
     ' J26: a sheet row's location, item and unit are checked against the locations the location
-    ' screen writes (view Location), the item master (view Item) and the units (UOM).
+    ' screen writes (view Location), the item master (view Item) and the units the unit list writes (tbUOM).
     <Fact>
     Public Sub ImportChecksRowsAgainstTheMasterData()
         Using s = ProgramSession.Start()
             SeedItem(s)
             s.Execute("INSERT INTO nDownLoad_Location (strLocationCode, intStatus) VALUES ('A1', 1)")
             s.Execute("INSERT INTO nDownLoad_Location (strLocationCode, intStatus) VALUES ('OLD', 0)")
-            s.Execute("INSERT INTO UOM (code, company_id) VALUES ('PCS', @p0)", Globals.g_CompanyID)
+            s.Execute("INSERT INTO tbUOM (strUOMCode, strDescription, intCompanyID) VALUES ('PCS', 'Pieces', @p0)", Globals.g_CompanyID)
             s.Db.OpenDB() ' the import opens the connection before its row checks
             Assert.True(Common.IsValidLocationCode(s.Db, "A1", False))
             Assert.False(Common.IsValidLocationCode(s.Db, "OLD", False))
@@ -839,7 +839,7 @@ Public Class WarehouseTests
         Using s = ProgramSession.Start()
             SeedItem(s)
             s.Execute("INSERT INTO nDownLoad_Location (strLocationCode, intStatus) VALUES ('A1', 1)")
-            s.Execute("INSERT INTO UOM (code, company_id) VALUES ('PCS', @p0)", Globals.g_CompanyID)
+            s.Execute("INSERT INTO tbUOM (strUOMCode, strDescription, intCompanyID) VALUES ('PCS', 'Pieces', @p0)", Globals.g_CompanyID)
             Dim ds = Sheet("LocationCode", "ItemCode", "ItemUOM", "Quantity")
             ds.Tables("IN").Rows.Add("Z9", "BOLT", "PCS", "5")
             Dim msg As String = String.Empty

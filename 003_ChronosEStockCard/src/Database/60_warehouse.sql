@@ -668,13 +668,6 @@ SELECT i.strItemCode AS item_code, i.intCompanyID AS company_id, u.intUOMID AS u
 FROM ITEM_UOM_INFO i LEFT JOIN tbUOM u ON u.strUOMCode = i.strItemUOM AND u.intCompanyID = i.intCompanyID;
 GO
 
--- The migration's units (UOM: code, company_id) under the names the import's unit check reads
--- them (Common.IsValidUOM: UOMCode, CompanyID).
-ALTER TABLE UOM ADD UOMCode AS code;
-GO
-ALTER TABLE UOM ADD CompanyID AS company_id;
-GO
-
 -- J25: a stock edit's header (clsStockEdit.SaveTxn adds it; Confirm's UpdateMaster sets the user, date,
 -- remark and reserve columns the screen's boxes give).
 CREATE TABLE cpEditAudit (
