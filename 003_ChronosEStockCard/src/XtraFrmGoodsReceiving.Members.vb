@@ -441,7 +441,7 @@ Partial Public Class XtraFrmGoodsReceiving
         Public Const SearchSupplierCode As String = "SuppCode"
     End Class
     Private NotInheritable Class POPFromList
-        Public Const lookupSupplierNOTFOUNDLIST As String = "<Not in list>"
+        Public Const lookupSupplierNOTFOUNDLIST As String = "-Create New-"
     End Class
     ''' <summary>The split dialog's choices (XtraFrmSplitQuestionBox).</summary>
     Private NotInheritable Class SplitType

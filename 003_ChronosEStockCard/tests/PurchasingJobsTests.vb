@@ -746,7 +746,14 @@ Public Class PurchasingJobsTests
                     If(CType(main.CtrlFrmGoodsReturn, Form), If(CType(main.CtrlFrmPurchaseBill, Form), main.CtrlFrmPurchasePayment))))
                 Dim halt = Record.Exception(Sub() Click(screen, "cmdSupplierFil_Click"))
                 Assert.Contains("LookupSupplier", halt.InnerException.StackTrace)
-                Assert.Equal("S1", CStr(CType(screen.GetType().GetProperty("glkSupplier", flags).GetValue(screen), DevExpress.XtraEditors.GridLookUpEdit).EditValue))
+                Dim supplierBox = CType(screen.GetType().GetProperty("glkSupplier", flags).GetValue(screen), DevExpress.XtraEditors.GridLookUpEdit)
+                Assert.Equal("S1", CStr(supplierBox.EditValue))
+                ' the box's add-new row ("-Create New-", ResourceCommon.PopulateSupplierLookup) opens the supplier
+                ' form where the tab compares that value (the receiving and the bill compared "<Not in list>" and
+                ' Msg_ADD_NEW_ENTRY; the order's "<ADD NEW>" and the payment's "ADDNEW" differ): it stops at the
+                ' form's blank schema SQL (Common.11.vb:222)
+                Dim addNew = Record.Exception(Sub() supplierBox.EditValue = "-Create New-")
+                Assert.Equal(entry & ":" & (entry <> "cmdPO" AndAlso entry <> "cmdPurchasePayment"), entry & ":" & (addNew IsNot Nothing AndAlso addNew.StackTrace.Contains("AddNewSupplierOnFly")))
                 screen.FindForm().Dispose()
             Next
             Assert.Equal(5, boxes.Texts.Where(Function(t) t = "XtraFrmCommonSearch").Count)
