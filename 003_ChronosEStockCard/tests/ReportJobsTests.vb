@@ -162,6 +162,15 @@ Public Class ReportJobsTests
             Assert.Equal("TR-1", CStr(transfers.Rows.Cast(Of DataRow).Single()("document_no")))
             Assert.Same(transfers, Grid(CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC), "gc"))
             Assert.Empty(s.Messages)
+
+            ' Enter on a group of the report tree (as the window's Load builds and names it) opens its
+            ' tab headed by the node's text, which is how IsTabAlreadyThere finds it.
+            Invoke(s.Main, "_SetupComponents")
+            Call New clsChronosLocalization(s.Main, False).Localize()
+            Dim tree = CType(GetType(XtraFrmMain).GetProperty("tvreport", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(s.Main), TreeView)
+            tree.SelectedNode = tree.Nodes(0)
+            Invoke(s.Main, "tvreport_KeyDown", tree, New KeyEventArgs(Keys.Enter))
+            Assert.True(s.Main.IsTabAlreadyThere(tree.Nodes(0).Text))
         End Using
     End Sub
 
