@@ -1295,7 +1295,7 @@ Namespace Global
     Public NotInheritable Class DocType
         Public Const BudgetUtilization As String = "BU"
         Public Const PurchaseRequisition As String = "PR"
-        Public Const Quotation As String = "QT"
+        Public Const Quotation As String = "SALES_QUOTATION"
         Public Const SalesOrder As String = "SO"
         Public Const DeliveryOrder As String = "DO"
         Public Const CashSales As String = "CS"

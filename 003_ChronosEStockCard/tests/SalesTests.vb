@@ -450,6 +450,11 @@ Public Class SalesTests
                 ' SQTran, a table nothing else has: the header stayed at the first revision).
                 Dim revs = s.Rows("SELECT intRevTxnNo FROM SQuote_Tran_Rev_aue ORDER BY intRevTxnNo").Rows
                 Assert.Equal({2, CInt(revs(1)(0))}, {revs.Count, CInt(s.Rows("SELECT intRevTxnNo FROM SQuote_Tran_aue").Rows(0)(0))})
+                ' A typed revision is checked under the type the screen sends ("SALES_QUOTATION"; the project-added
+                ' DocType.Quotation named "QT", which nothing sends) and stops at tblNewQuotation, which nothing writes.
+                screen.Controls.Find("txtRevision", True).Single().Text = "9"
+                screen.GetType().GetMethod("txtRevision_Validated", flags).Invoke(screen, {Nothing, EventArgs.Empty})
+                Assert.Contains("From tblNewQuotation", s.Unsupported())
 
                 ' Print previews the saved revision (it read a quotation ID that nothing set, so an unsaved
                 ' quotation printed too): the template choice opens, the chosen template previews with the
