@@ -481,7 +481,7 @@ Partial Public Class XtraFrmInvoiceNo
             Public Const DBColSONO As String = "SONO"
         End Class
         Public NotInheritable Class TxnModuleMain
-            Public Const ReportName As String = clsSysEnum.DocumentType_DO
+            Public Const ReportName As String = "SalesDeliveryOrder"
         End Class
     End Class
     Private NotInheritable Class clsII_MultiUOM

@@ -928,6 +928,11 @@ Public Class SalesTests
                 s.Main.CallSalesInvoiceToTabPage(XtraFrmMain.SalesModule.ViewSalesInvoice, s.Main.CtrlFrmSalesInvoice, s.Main.TpSalesInvoice, New SalesModuleConvertToInfo With {.AlreadyConvert = True, .FromTxnNo = "DO 1"})
                 Assert.Equal("DO 1", screen.FromConvertToInfo.FromTxnNo)
                 Assert.Empty(s.Messages)
+                ' A delivery order's conversion (its type as the delivery order's Convert To fills it) is taken by
+                ' the delivery order case (it compared "DO", no sender's type) and stops at dsTransaction.
+                Dim converted = Record.Exception(Sub() s.Main.CallSalesInvoiceToTabPage(XtraFrmMain.SalesModule.ViewSalesInvoice, s.Main.CtrlFrmSalesInvoice, s.Main.TpSalesInvoice, New SalesModuleConvertToInfo With {.FromType = "SalesDeliveryOrder", .FromTxnNo = "DO 1", .FromRevNo = 3}))
+                Assert.IsType(Of NullReferenceException)(converted)
+                Assert.Contains("InitConvertFromData", converted.StackTrace)
                 ' A list row pressed with the list searched by invoice number asks the class for that
                 ' invoice's header (the press's cases compared project-added resources holding their own
                 ' names, COL_TXN_NO, ..., no item of the search box): the header query reads tables of
