@@ -16,7 +16,7 @@ Partial Public Class XtraFrmShipList
     ''' Holds only the one detail table now bound to the transaction list; each search clears it and
     ''' adds a fresh copy.
     ''' </summary>
-    Private dsFrmShipList As DataSet
+    Private dsFrmShipList As New DataSet
 
     Private advancedSearch As clsResultAdvancedSearchSales
 

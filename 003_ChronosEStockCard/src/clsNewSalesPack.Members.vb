@@ -47,7 +47,7 @@ Partial Public Class clsNewSalesPack
     ''' <summary>The revision viewer's type.</summary>
     Public Const ViewPackRevisionTXN As String = "ViewPackRevision"
     Public Const ConvertIntoDeliveryOrder As String = "ConvertIntoDeliveryOrder"
-    Public Const ConvertIntoShippingTXN As String = "ConvertIntoShipping"
+    Public Const ConvertIntoShippingTXN As String = "DO"
     ''' <summary>A line packed from a picking list.</summary>
     Public Const SalesPickingTXN As String = "PK"
     ''' <summary>A line packed from a delivery order; also the PackRefType of every listed packing list.</summary>
