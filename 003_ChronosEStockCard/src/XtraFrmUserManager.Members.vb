@@ -75,9 +75,18 @@ Partial Public Class XtraFrmUserManager
     ''' <summary>Privileges checked in the tree for the focused group.</summary>
     Private oPrivilegesList As New ArrayList
 
-    ''' <summary>The privileges and their groups the privilege tree is built from.</summary>
-    Private mPrivilegesDS As New DataSet
-    Private privilegesPreferencesDS As New DataSet
+    ''' <summary>The privileges and their groups the privilege tree is built from, as the Load reads them.</summary>
+    Private ReadOnly Property mPrivilegesDS As DataSet
+        Get
+            Return dsModulePrivileges
+        End Get
+    End Property
+
+    Private ReadOnly Property privilegesPreferencesDS As DataSet
+        Get
+            Return dsModules
+        End Get
+    End Property
 
     ''' <summary>Groups and their privileges checked before a save (tables Groups and Privileges).</summary>
     Private dsUsers As New DataSet

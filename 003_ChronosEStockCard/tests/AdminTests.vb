@@ -328,6 +328,26 @@ Public Class AdminTests
         End Using
     End Sub
 
+    ' J55: the user manager's Load builds the privilege tree from the modules and their privileges
+    ' it reads (ADM_MODULE, ModuleDetail): the designer's nodes go and the root is added, then it
+    ' stops at the tree's column names, which it takes from resources no resx has
+    ' (LocRM.GetString("LocPrivilegeName"), XtraFrmUserManager.2.vb:48).
+    <Fact>
+    Public Sub PrivilegeTreeIsBuiltFromTheModulesUpToItsColumnNameResources()
+        Using session = ProgramSession.Start()
+            session.Execute("INSERT INTO ADM_MODULE (Name, Active) VALUES ('Stock', 1)")
+            session.Execute("INSERT INTO ModuleDetail (Code, Name, Priority) VALUES ('STOCK_TAKE_NEW', 'New stock take', 1)")
+            Dim faults As New List(Of Exception)
+            Using answers As New DialogAnswer(DialogResult.OK), tabs = MainWindowWithTabs(faults)
+                ClickUserManagerLink()
+                Dim frm = Globals.g_MainForm.frmUserManager
+                Assert.Contains("BuildPrivilegesTree", Assert.Single(faults).StackTrace)
+                Assert.Empty(CType(M(frm, "tvPrivileges"), TreeView).Nodes(0).Nodes)
+                frm.Close()
+            End Using
+        End Using
+    End Sub
+
     ''' <summary>
     ''' The main window (g_MainForm) with its tab control on a shown window, so the screens its
     ''' navigation puts in tabs load; faults their Load raises are kept in faults. Disposing puts it away.
