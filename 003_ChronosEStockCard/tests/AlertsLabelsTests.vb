@@ -109,7 +109,9 @@ Public Class AlertsLabelsTests
     ' J51: the alert viewer (the operations tree's alert entry) lists the week's messages while
     ' workstation alerts are on (the switch J49 saves); Delete on the inventory tab copies the
     ' ticked one to the archive. The live row stays: the given SQL that should clear it is an
-    ' UPDATE without SET (clsAlertMsg.vb:392). (The shelf-life and reserve tabs' captions are hidden.)
+    ' UPDATE without SET (clsAlertMsg.vb:392). The shelf-life tab's Delete finds its tab by the
+    ' caption the localizer gives it (String_TP_ShelfLife) and archives its ticked message likewise;
+    ' so does the reservation tab's.
     <Fact>
     Public Sub AlertMessagesAreListedAndArchived()
         Using session = ProgramSession.Start()
@@ -119,6 +121,10 @@ Public Class AlertsLabelsTests
             For Each code In {"A100", "B200"}
                 Exec(server, "INSERT INTO alert_message_Inventory (create_date, last_update, alert_type, alert_company_id, alert_description, alert_kind, ref1, ref2, ref3, ref4, ref5) " &
                              "VALUES ('" & yesterday & "', '" & yesterday & "', 'LOWSTOCK', 1, 'Low stock', 'Inventory', '1', '" & code & "', '4', '10', '2')")
+            Next
+            For Each kind In {"ShelfLife", "Reserve"}
+                Exec(server, "INSERT INTO alert_message_" & kind & " (create_date, last_update, alert_type, alert_company_id, alert_description, ref1, ref2) " &
+                             "VALUES ('" & yesterday & "', '" & yesterday & "', 'ALERT', 1, 'Alert', '2', '" & kind & "')")
             Next
             Dim frm As New XtraFrmAlertMessageViewer
             frm.InitScreen()
@@ -133,6 +139,12 @@ Public Class AlertsLabelsTests
             ' The copy went through, so the archive goes on to the live row's UPDATE, stripped.
             Assert.Contains("UPDATE alert_message_Inventory", IO.File.ReadAllText(IO.Path.Combine(server.DataFolder, "unsupported.log")))
             Assert.Equal(2, CType(grid.DataSource, DataView).Count)
+            For Each page In {({"XtraTabPage2", "gcShelfLife", "ShelfLife"}), ({"XtraTabPage3", "gcItemReserve", "Reserve"})}
+                Ctl(Of DevExpress.XtraTab.XtraTabControl)(frm, "tc").SelectedTabPage = Ctl(Of DevExpress.XtraTab.XtraTabPage)(frm, page(0))
+                CType(Ctl(Of DevExpress.XtraGrid.GridControl)(frm, page(1)).DataSource, DataView)(0)("fl_select") = True
+                Assert.Equal(1, Answering(Sub() Ctl(Of Button)(frm, "cmdDelete").PerformClick()).Count)
+                Assert.Equal(page(2), Rows(server, "SELECT ref2 FROM alert_message_archive_" & page(2)).Rows.Cast(Of DataRow).Single()(0))
+            Next
             frm.Close()
         End Using
     End Sub

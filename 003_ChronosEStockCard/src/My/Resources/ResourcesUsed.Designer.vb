@@ -4531,15 +4531,16 @@ Namespace My.Resources
             End Get
         End Property
 
+        ' The alert viewer's reservation and shelf-life tabs: the captions the localizer gives them.
         Friend ReadOnly Property String_TP_ItemReserve() As String
             Get
-                Return ResourceManager.GetString("String_TP_ItemReserve", resourceCulture)
+                Return String_COM_Item_Locked_Text
             End Get
         End Property
 
         Friend ReadOnly Property String_TP_ShelfLife() As String
             Get
-                Return ResourceManager.GetString("String_TP_ShelfLife", resourceCulture)
+                Return String_COM_Item_Shelf_Life_Text
             End Get
         End Property
 
