@@ -108,8 +108,8 @@ Public Class AlertsLabelsTests
 
     ' J51: the alert viewer (the operations tree's alert entry) lists the week's messages while
     ' workstation alerts are on (the switch J49 saves); Delete on the inventory tab copies the
-    ' ticked one to the archive. The live row stays: the given SQL that should clear it is an
-    ' UPDATE without SET (clsAlertMsg.vb:392). The shelf-life tab's Delete finds its tab by the
+    ' ticked one to the archive. The live row stays: the given SQL that should clear it is a
+    ' SELECT, then an UPDATE without SET (clsAlertMsg.vb:382-400). The shelf-life tab's Delete finds its tab by the
     ' caption the localizer gives it (String_TP_ShelfLife) and archives its ticked message likewise;
     ' so does the reservation tab's.
     <Fact>
