@@ -1019,18 +1019,19 @@ Public Class SalesTests
                 ' The void locks the reserve boxes 9, 13 and 14 with the others (it locked the date and 11 and 12 twice).
                 Assert.DoesNotContain(True, {"dtpReserveCol9", "spnReserveCol13", "spnReserveCol14"}.Select(Function(n) screen.Controls.Find(n, True).Single().Enabled))
                 ' The list searched by packing list number binds the packing lists found to the panel (through a list
-                ' set it now creates; none here: they are joined by DOP.Rev_No and DOR.ToRev_No, which the save does
-                ' not write), then stops at the amount column, which neither they nor the panel carry
-                ' (XtraFrmShipList.9.vb:59). One pressed has its lines read under the type the tab sends ("DO"; the
-                ' class compared "ConvertIntoShipping", which no caller sends), by To_Rev_No (unwritten too: given
-                ' here), and numbering them stops at INT, which that query lacks (XtraFrmShipList.3.vb:392).
+                ' set it now creates), joined by the list's revision and company as the packing save writes them
+                ' (it read DOP.Rev_No, DOR.ToRev_No and DOR.Company_ID, which nothing wrote), then stops at the amount
+                ' column, which neither they nor the panel carry (XtraFrmShipList.9.vb:185). One pressed has its lines
+                ' read under the type the tab sends ("DO"; the class compared "ConvertIntoShipping", which no caller
+                ' sends), by its revision (To_Rev_No), and numbering them stops at INT, which that query lacks
+                ' (XtraFrmShipList.3.vb:392).
                 Dim pack = NewPacking(s, "NEW", -1)
                 Assert.True(pack.Save())
-                s.Exec("UPDATE DOR SET To_Rev_No = Rev_No")
                 Dim search = Record.Exception(Sub() CType(screen.Controls.Find("cmbSearchBy", True).Single(), DevExpress.XtraEditors.ComboBoxEdit).EditValue = "Packing List No")
                 Assert.IsType(Of NullReferenceException)(search)
                 Dim listed = Assert.IsType(Of DataView)(CType(screen.Controls.Find("gcTxnList", True).Single(), DevExpress.XtraGrid.GridControl).DataSource)
-                Assert.Equal({"True", "0"}, {CStr(listed.Table.Columns.Contains("PackReferenceNo")), CStr(listed.Count)}) ' (it kept the voided shipping list)
+                Assert.Equal({"True", "1"}, {CStr(listed.Table.Columns.Contains("PackReferenceNo")), CStr(listed.Count)}) ' (it kept the voided shipping list)
+                Assert.Equal(pack.MasterRow.strTxnNo, CStr(listed(0)("PackReferenceNo")))
                 screen.FromConvertToInfo = New SalesModuleConvertToInfo ' (the load's InitDefaultValue, which it stops before)
                 Dim packRow As New DataTable
                 packRow.Columns.Add("strPackNo") : packRow.Columns.Add("intRevTxnNo") : packRow.Columns.Add("strSONO")

@@ -6,6 +6,8 @@
 -- The packing list's joins name its tables by alias (DOP the packing list, DOR its revisions, SO the
 -- sales order, Debtor the customer) and its saves name the same constants as tables, so the
 -- tables carry those names; Sales_SalesPacking, which one check reads, is a view of DOP.
+-- Its searches and the shipping list's conversion read a list's revision and company as DOP.Rev_No,
+-- DOR.ToRev_No/To_Rev_No and DOR.Company_ID: the ones its save writes (From_Rev_No, Rev_No, CompanyID).
 
 CREATE TABLE DOP (
     DO_No nvarchar(255) NULL,
@@ -14,7 +16,7 @@ CREATE TABLE DOP (
     DeletedBy nvarchar(255) NULL,
     DeletedTime datetime NULL,
     SO_No nvarchar(255) NULL,
-    Rev_No int NULL,
+    Rev_No AS (From_Rev_No),
     Cust_Code nvarchar(255) NULL,
     CurrencyCode nvarchar(255) NULL,
     ShipToCode nvarchar(255) NULL,
@@ -42,7 +44,7 @@ CREATE TABLE DOR (
     DO_No nvarchar(255) NULL,
     Revision_No nvarchar(255) NULL,
     CompanyID int NULL,
-    Company_ID int NULL,
+    Company_ID AS (CompanyID),
     [Status] AS (StatusFld),
     StatusFld nvarchar(255) NULL,
     Txn_Date datetime NULL,
@@ -80,8 +82,8 @@ CREATE TABLE DOR (
     Reservefld15 nvarchar(255) NULL,
     RemarkFld nvarchar(255) NULL,
     VoidDateFld datetime NULL,
-    ToRev_No int NULL,
-    To_Rev_No int NULL,
+    ToRev_No AS (Rev_No),
+    To_Rev_No AS (Rev_No),
     SO_NO nvarchar(255) NULL,
     Pack_No nvarchar(255) NULL,
     Item_Code nvarchar(255) NULL,
