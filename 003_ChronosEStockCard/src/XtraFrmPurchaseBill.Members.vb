@@ -296,7 +296,7 @@ Partial Public Class XtraFrmPurchaseBill
         Public Const PUBILL As String = clsPurchaseBill.PurchaseBillMaster.TABLE
         Public Const Confirm As String = clsPurchaseBill.PurchaseBillStatus.Completed
         Public Const Revision As String = "Revision"
-        Public Const Returns As String = "Bill"
+        Public Const Returns As String = ITEM_SEARCH_PO
         Public Const Account_Payable As String = "Account Payable"
         Public Const TxnNo As String = clsPurchaseBill.PurchaseBillMaster.TXN_NO
         Public Const RevTxnNo As String = clsPurchaseBill.PurchaseBillMaster.REV_TXN_NO

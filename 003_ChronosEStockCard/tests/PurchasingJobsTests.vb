@@ -378,6 +378,15 @@ Public Class PurchasingJobsTests
                 Click(screen, "cmdASearch_Click")
                 Assert.Equal(CInt(users(2)), list.RowCount)
             Next
+            ' a press on the listed bill loads it (the press compared the search with "Bill", the list's
+            ' search with "PO": no listed bill loaded); its header's supplier then stops at the blank
+            ' supplier lookup (Common.11.vb:262)
+            Dim grid = MasterDataJobsTests.Member(Of DevExpress.XtraGrid.GridControl)(screen, "gcTxnList")
+            Dim cells = grid.Controls.OfType(Of DataGridView)().Single()
+            Dim cell = cells.GetCellDisplayRectangle(0, 0, False)
+            Dim press = Record.Exception(Sub() GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {New MouseEventArgs(MouseButtons.Left, 1, cells.Left + cell.X + 2, cells.Top + cell.Y + 2, 0)}))
+            Assert.Contains("LookupSupplier", press.InnerException.StackTrace)
+            Assert.Equal(bill.MasterRow.strTxnNo, MasterDataJobsTests.Member(Of Control)(screen, "txtTxnNo").Text)
             screen.FindForm().Dispose()
         End Using
         RemoveHandler Application.ThreadException, recordFailure
