@@ -462,8 +462,9 @@ Partial Public Class XtraUserctrlGC
 
         End Select
         ' The report tab's tree names (ReportNameList) head their tab with their name as the cases
-        ' above do, so MenuReportClick finds each report's own tab by its text.
-        If [Enum].IsDefined(GetType(XtraFrmReportList.ReportNameList), ReportName) Then tmpText &= " > " & ReportName
+        ' above do, so MenuReportClick finds each report's own tab by its text. The tab's Load passes
+        ' no name (m_strCaption), which names none.
+        If Array.IndexOf([Enum].GetNames(GetType(XtraFrmReportList.ReportNameList)), ReportName) >= 0 Then tmpText &= " > " & ReportName
         ' This runs on every path except AlertDetails, including the no-match path, where the
         ' header is just the root text.
         ReportHeader = tmpText

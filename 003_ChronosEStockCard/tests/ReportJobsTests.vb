@@ -171,6 +171,13 @@ Public Class ReportJobsTests
             tree.SelectedNode = tree.Nodes(0)
             Invoke(s.Main, "tvreport_KeyDown", tree, New KeyEventArgs(Keys.Enter))
             Assert.True(s.Main.IsTabAlreadyThere(tree.Nodes(0).Text))
+
+            ' The group tab's Load, as the shown window raises it, runs the report of a caption nothing
+            ' sets (m_strCaption): it names no report, so the tab's search runs and finds no rows.
+            s.Messages.Clear()
+            Dim groupTab = CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC)
+            Invoke(groupTab, "XtraUserctrlGC_Load", groupTab, EventArgs.Empty)
+            Assert.Single(s.Messages)
         End Using
     End Sub
 
