@@ -9,7 +9,7 @@ Imports DevExpress.XtraGrid.Views.Base
 Partial Public Class XtraFrmSalesDeliveryOrder
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Private IpgDWjh0H8 As DataSet
+    Private IpgDWjh0H8 As New DataSet
     Private blo As clsResultAdvancedSearchSales
 
     ''' <summary>

@@ -782,6 +782,16 @@ Public Class SalesTests
                 Click(screen.Controls.Find("cmdVoid", True).Single())
                 Assert.Equal({"Do you want to void this transaction?", "Msg_COM_VOID_FAILED"}, s.Messages)
                 Assert.Contains("PUR_SDR_REVISIONHISTORY", s.Unsupported())
+                ' The list searched by packing list ("Sales Pack") binds the packing lists found to the panel
+                ' (through the list set it now creates: the search threw on it and the panel kept its list),
+                ' then stops at the number column txt_no, which neither they nor the panel carry
+                ' (XtraFrmSalesDeliveryOrder.10.vb:316).
+                Dim pack = NewPacking(s, "NEW", -1)
+                Assert.True(pack.Save())
+                Dim search = Record.Exception(Sub() CType(screen.Controls.Find("cmbSearchBy", True).Single(), DevExpress.XtraEditors.ComboBoxEdit).EditValue = "Sales Pack")
+                Assert.IsType(Of NullReferenceException)(search)
+                Dim listed = Assert.IsType(Of DataView)(CType(screen.Controls.Find("gcTxnList", True).Single(), DevExpress.XtraGrid.GridControl).DataSource)
+                Assert.Equal(pack.MasterRow.strTxnNo, CStr(listed.Cast(Of DataRowView).Single()("PackReferenceNo")))
             Finally
                 Dump(s)
             End Try
