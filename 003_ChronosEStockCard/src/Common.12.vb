@@ -56,12 +56,12 @@ Partial Public Class Common
         da.SelectCommand.Connection = DBSet.DBConnection
         da.SelectCommand.CommandType = CommandType.Text
         If OnlyVoidRecord = False Then
-            SQLstr = "SELECT shipping_term_id, shipping_term_code, shipping_term_desc, active, created_date, created_by, updated_date, updated_by, company_id FROM " & tbShippingTerm & _
+            SQLstr = "SELECT shipping_term_id, shipping_term_code, shipping_term_desc, active, created_date, created_by, updated_date, updated_by, company_id, shipping_term_code AS Code, shipping_term_desc AS [Desc] FROM " & tbShippingTerm & _
                         " WHERE active = 1 AND company_id = " & CompanyID & " ORDER BY shipping_term_code ASC"
             da.SelectCommand.CommandText = SQLstr
             da.Fill(ds, strShippingTerm)
         Else
-            SQLstr = "SELECT shipping_term_id, shipping_term_code, shipping_term_desc, active, created_date, created_by, updated_date, updated_by, company_id FROM " & tbShippingTerm & _
+            SQLstr = "SELECT shipping_term_id, shipping_term_code, shipping_term_desc, active, created_date, created_by, updated_date, updated_by, company_id, shipping_term_code AS Code, shipping_term_desc AS [Desc] FROM " & tbShippingTerm & _
                 " WHERE company_id = " & CompanyID & " ORDER BY shipping_term_code ASC"
             da.SelectCommand.CommandText = SQLstr
             da.Fill(ds, strShippingTerm)

@@ -595,7 +595,7 @@ Partial Public Class XtraFrmGeneralEditor
 
                     ' When drCurrent is Nothing, the shipping term ID is left unassigned before
                     ' Update().
-                    If Not drCurrent Is Nothing Then objShipmentTermTbl.intShippingTermID = CInt(drCurrent("Shipping Term Id"))
+                    If Not drCurrent Is Nothing Then objShipmentTermTbl.intShippingTermID = CInt(drCurrent("shipping_term_id"))
 
                     objShipmentTerm.AddModifiedRow(objShipmentTermTbl)
                     Dim UpdateRet As String

@@ -315,11 +315,11 @@ Public Class MasterDataJobsTests
     End Sub
 
     ' J11: the transaction types' navigation link lists them (the viewer's type Table5, as the tree's node sets it: the
-    ' link set "TransactionType", which no list takes). Modify in the unit, payment-term, shipping-method, transaction-type and item-group lists opens the general editor on the focused entry (its code
+    ' link set "TransactionType", which no list takes). Modify in the unit, payment-term, shipping-method, shipping-term, transaction-type and item-group lists opens the general editor on the focused entry (its code
     ' locked); a new description is saved (the payment terms' list names the description Desc and the key ID, as
     ' the editor reads them: it read DESC_1 and "PaymentTerm Id"; the shipping methods' list also names its code and
     ' description Code/Desc and the editor reads the key as the list names it, shipping_method_id, where it read
-    ' "Shipping Method Id"; the transaction types' list names them Code/Desc too and the key is its RowNum, where
+    ' "Shipping Method Id" (the shipping terms' likewise, shipping_term_id for "Shipping Term Id"); the transaction types' list names them Code/Desc too and the key is its RowNum, where
     ' the editor read "Sr Txn Type ID"; the method's save then stops at its COMMIT with no BEGIN, clsShippingMethod.vb:287); Copy in the unit list refuses the copied entry's own
     ' code (the code check skipped the copied row as if it were the entry edited) and saves the entry under a new code. The unit's save is told as saved; the item group's writes the
     ' row and then stops: it drops a procedure SP_UP_item_group that nothing makes or calls (clsItemGroup.vb:277;
@@ -333,15 +333,19 @@ Public Class MasterDataJobsTests
             session.Execute("INSERT INTO tbPaymentTerm (strCode, strDesc, intStatusID, intCompanyID) VALUES ('N30', 'Net 30', 1, @p0)", Globals.g_CompanyID)
             session.Execute("INSERT INTO ShippingMethod (strCode, strDesc, intStatusID, IntCompany) VALUES ('AIR', 'Air', 1, @p0)", Globals.g_CompanyID)
             session.Execute("INSERT INTO tblSrTxnType (strCode, strDesc, intStatusID, intCompanyID) VALUES ('ISS', 'Issue', 1, @p0)", Globals.g_CompanyID)
+            session.Execute("INSERT INTO tbShippingTerm (ShippingTermCode, ShippingTermDescription, ShippingTermVoid, IntCompany) VALUES ('FOB', 'Free on board', 0, @p0)", Globals.g_CompanyID)
+            Dim terms As New XtraUserCtrlGeneralViewer With {.TableName = "SHIPPINGTERM"} ' no navigation entry gives it
+            terms.InitScreen()
             Click(main, "nvSrTxnType") ' the navigation's transaction-type link lists them as the tree's node does
             Assert.Equal({"ISS"}, CType(Member(Of DevExpress.XtraGrid.GridControl)(Member(Of XtraUserCtrlGeneralViewer)(main, "ucProduct"), "GridCtrlData").DataSource, DataView).Cast(Of DataRowView).Select(Function(r) CStr(r("Code"))).ToArray())
             For Each screen In {New With {.Node = "String_FrmMain_tvRC_ndItem_nd14_Text", .Viewer = "frmUOMMaint", .Shown = "PCS|Pieces|False", .Sql = "SELECT strDescription FROM tbUOM WHERE strUOMCode = 'PCS'"},
                                 New With {.Node = "String_FrmMain_tvRC_ndItem_nd21_Text", .Viewer = "frmCstmrMaint", .Shown = "AIR|Air|False", .Sql = "SELECT strDesc FROM ShippingMethod WHERE strCode = 'AIR'"},
                                 New With {.Node = "String_FrmMain_tvRC_nd15_Text", .Viewer = "frmOperationTaskMaint", .Shown = "ISS|Issue|False", .Sql = "SELECT strDesc FROM tblSrTxnType WHERE strCode = 'ISS'"},
                                 New With {.Node = "String_COM_Payment_Term_Text", .Viewer = "frmCtrlTerm", .Shown = "N30|Net 30|False", .Sql = "SELECT strDesc FROM tbPaymentTerm WHERE strCode = 'N30'"},
-                                New With {.Node = "String_FrmMain_tvRC_ndItem_nd09_Text", .Viewer = "frmItemGroupMint", .Shown = "TOOLS|Tools|False", .Sql = "SELECT strDesc FROM tblItemGroup WHERE strCode = 'TOOLS'"}}
-                main.CallSettingsScreen(screen.Node)
-                Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, screen.Viewer)
+                                New With {.Node = "String_FrmMain_tvRC_ndItem_nd09_Text", .Viewer = "frmItemGroupMint", .Shown = "TOOLS|Tools|False", .Sql = "SELECT strDesc FROM tblItemGroup WHERE strCode = 'TOOLS'"},
+                                New With {.Node = "", .Viewer = "", .Shown = "FOB|Free on board|False", .Sql = "SELECT ShippingTermDescription FROM tbShippingTerm WHERE ShippingTermCode = 'FOB'"}}
+                If screen.Node <> "" Then main.CallSettingsScreen(screen.Node)
+                Dim viewer = If(screen.Node = "", terms, Member(Of XtraUserCtrlGeneralViewer)(main, screen.Viewer))
                 Dim shown As String = Nothing
                 Dim messages As New List(Of String)
                 Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(viewer, "GridViewData").FocusedRowHandle = 0
