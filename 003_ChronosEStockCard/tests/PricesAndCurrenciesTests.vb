@@ -107,8 +107,9 @@ Public Class PricesAndCurrenciesTests
 
     ' J13: once the rate dialog closes, the currency is checked again for a rate into the base
     ' currency in the company's rates (XtraFrmCurrency.AddCurrencyOnFly; it passed the company id as
-    ' the target currency, so no rate was ever found). The dialog's own save stores nothing
-    ' (clsCurrency.Save is empty), so the rate comes in while it is open: no notice follows.
+    ' the target currency, so no rate was ever found). The dialog's own save stores nothing (its
+    ' rates are read as table CurrencyCodeList, Common.6.vb:409, where the save looks for
+    ' tbCurrencyConvert, XtraFrmCurrency.3.vb:52), so the rate comes in while it is open: no notice follows.
     <Fact>
     Public Sub RateInPlaceWhenTheRateDialogClosesNeedsNoNotice()
         Using session = ProgramSession.Start()
