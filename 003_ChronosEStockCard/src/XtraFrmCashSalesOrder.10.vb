@@ -10,7 +10,7 @@ Imports DevExpress.XtraEditors.Repository
 Partial Public Class XtraFrmCashSalesOrder
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Dim m_dsCustomerInfo As DataSet
+    Dim m_dsCustomerInfo As New DataSet
     Dim m_dsCashSalesOrderMasterDetail As New DataSet
     Dim m_iRevTxnNo As Integer = -1
     Dim m_strTxnNo As String = String.Empty

@@ -4,7 +4,7 @@ Imports Chronos.EStockCard.Common
 Partial Public Class XtraFrmNewPickingList
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Dim dsCustomerDetail As DataSet
+    Dim dsCustomerDetail As New DataSet
     Dim dsTxnList As DataSet
     Private objSearchResultAdvanced As clsResultAdvancedSearchSales
 

@@ -16,7 +16,7 @@ Partial Public Class XtraFrmNewSalesOrder
 
 #Region "Variable Declare"
 
-    Private m_dsAddMoreInfo As DataSet
+    Private m_dsAddMoreInfo As New DataSet
 
 
     Private m_dsTxnList As New DataSet

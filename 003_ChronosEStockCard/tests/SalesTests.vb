@@ -1114,6 +1114,9 @@ Public Class SalesTests
                 s.Exec("INSERT INTO CustomerInfo (strCustCode, strCustName, intCompanyID) VALUES ('C1', 'Customer One', " & s.Co & ")")
                 Dim screen = s.Main.CtrlFrmCashSales
                 Assert.Equal({"", "", ""}, ReserveBoxesCleared(screen)) ' Clear cleared 11 and 12 twice
+                s.Messages.Clear()
+                Click(screen.Controls.Find("HyperLinkAddMoreInfo", True).Single()) ' (its set was created by nothing)
+                Assert.Equal({"XtraFrmCustAddMoreInfo"}, s.Messages)
                 ' (the customer pick, raised last, stops at "Customer Telephone 2", XtraFrmCashSalesOrder.4.vb:28)
                 For Each fld In {"txtStatus:Open", "txtNetAmount:20", "txtTxnNo:CS-1", "glkCustomer:C1"}
                     Try
@@ -1248,6 +1251,13 @@ Public Class SalesTests
             Try
                 For Each entry In {"ใบสั่งขายและเบิกสินค้า", "ใบเบิกสินค้า", "บันทึกขายพร้อมใบกำกับภาษี"}
                     s.Main.CallSalesModuleScreen(entry)
+                Next
+                ' The order's and picking list's More Info link opens the more-info dialog (the set each hands
+                ' it was created by nothing: the link threw before the dialog opened).
+                For Each tab As Form In {s.Main.CtrlFrmSalesOrder, s.Main.CtrlFrmSalesPicking}
+                    s.Messages.Clear()
+                    Click(tab.Controls.Find("HyperLinkAddMoreInfo", True).Single())
+                    Assert.Equal({"XtraFrmCustAddMoreInfo"}, s.Messages)
                 Next
                 Dim order As New clsNewSalesOrder(s.Db)
                 order.MasterRow = New clsNewSalesOrder.SalesOrderMasterTable With {.strTxnNo = "", .intCompanyID = s.Co, .intRevTxnNo = -1}
