@@ -61,6 +61,8 @@ Partial Public Class clsNewSalesOrder
 
     Public Sub New(ByRef dbSet As DBsetting)
         m_DBSetting = dbSet
+        ' The pieces name the same connection under their own fields.
+        CYip7XVFK = dbSet
         ' The history lists are created only here, so the Add and Clear methods rely on every
         ' instance being built through this constructor.
         alRevTableHistory = New ArrayList

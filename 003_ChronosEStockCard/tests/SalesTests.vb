@@ -792,6 +792,11 @@ Public Class SalesTests
                 Assert.IsType(Of NullReferenceException)(search)
                 Dim listed = Assert.IsType(Of DataView)(CType(screen.Controls.Find("gcTxnList", True).Single(), DevExpress.XtraGrid.GridControl).DataSource)
                 Assert.Equal(pack.MasterRow.strTxnNo, CStr(listed.Cast(Of DataRowView).Single()("PackReferenceNo")))
+                ' The list searched by sales order asks the order class, whose searches now have its connection
+                ' (CYip7XVFK, set by nothing: they threw in their Catch), and its query stops at chronos_sales_order,
+                ' another design's table (clsNewSalesOrder.3.vb:113); the panel keeps the packing lists.
+                Record.Exception(Sub() CType(screen.Controls.Find("cmbSearchBy", True).Single(), DevExpress.XtraEditors.ComboBoxEdit).EditValue = "Sales")
+                Assert.Contains("chronos_sales_order", s.Unsupported())
             Finally
                 Dump(s)
             End Try
