@@ -10,7 +10,6 @@ Partial Public Class XtraFrmSalesDeliveryOrder
     Inherits DevExpress.XtraEditors.XtraForm
 
     Private IpgDWjh0H8 As New DataSet
-    Private blo As clsResultAdvancedSearchSales
 
     ''' <summary>
     ''' Rebuilds the status choices for the given search type, preselects the first one, then runs a

@@ -13,7 +13,6 @@ Partial Public Class XtraFrmSalesDeliveryOrder
     Private dsTxnList As DataSet
     Private revisionNo As String
     Private bnlConvertToInfo As New SalesModuleConvertToInfo
-    Private objAdvancedSearch As clsResultAdvancedSearchSales
     ''' <summary>
     ''' When non-empty, searches are limited to confirmed orders.
     ''' </summary>

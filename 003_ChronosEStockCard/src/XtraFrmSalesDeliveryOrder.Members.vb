@@ -261,6 +261,17 @@ Partial Public Class XtraFrmSalesDeliveryOrder
             m_clsResultAdvancedSalesSearch = value
         End Set
     End Property
+    ''' <summary>The advanced search's criteria, as the searches read them.</summary>
+    Private ReadOnly Property blo As clsResultAdvancedSearchSales
+        Get
+            Return m_clsResultAdvancedSalesSearch
+        End Get
+    End Property
+    Private ReadOnly Property objAdvancedSearch As clsResultAdvancedSearchSales
+        Get
+            Return m_clsResultAdvancedSalesSearch
+        End Get
+    End Property
     ''' <summary>The customer's default delivery address.</summary>
     Private dtDefaultShipTo As DataSet
     ''' <summary>Display format of the line prices.</summary>

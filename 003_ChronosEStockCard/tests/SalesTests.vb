@@ -792,6 +792,12 @@ Public Class SalesTests
                 Assert.IsType(Of NullReferenceException)(search)
                 Dim listed = Assert.IsType(Of DataView)(CType(screen.Controls.Find("gcTxnList", True).Single(), DevExpress.XtraGrid.GridControl).DataSource)
                 Assert.Equal(pack.MasterRow.strTxnNo, CStr(listed.Cast(Of DataRowView).Single()("PackReferenceNo")))
+                ' The searches take the advanced search's criteria (they read blo/objAdvancedSearch, set by nothing,
+                ' where Advanced Search and Clear fill m_clsResultAdvancedSalesSearch): a date range the list lies outside finds none.
+                screen.GetType().GetField("m_clsResultAdvancedSalesSearch", flags).SetValue(screen, New clsResultAdvancedSearchSales With {.TxnFromDate = #1/1/2000#, .TxnToDate = #1/2/2000#})
+                Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("GetSalesPackDetail", flags).Invoke(screen, {screen})) ' (txt_no, as above)
+                Assert.Empty(CType(CType(screen.Controls.Find("gcTxnList", True).Single(), DevExpress.XtraGrid.GridControl).DataSource, DataView).Cast(Of DataRowView))
+                screen.GetType().GetField("m_clsResultAdvancedSalesSearch", flags).SetValue(screen, New clsResultAdvancedSearchSales)
                 ' The list searched by sales order asks the order class, whose searches now have its connection
                 ' (CYip7XVFK, set by nothing: they threw in their Catch), and its query stops at chronos_sales_order,
                 ' another design's table (clsNewSalesOrder.3.vb:113); the panel keeps the packing lists.
