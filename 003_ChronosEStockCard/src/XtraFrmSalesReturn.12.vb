@@ -19,7 +19,6 @@ Partial Public Class XtraFrmSalesReturn
     ''' Every search calls Tables.Clear on this set, so it must be created before any search runs.
     ''' </summary>
     Dim dsAllTxnInfo As DataSet
-    Dim clsResultAdvancedSearch As clsResultAdvancedSearchSales
 
     ''' <summary>
     ''' Fills the list with sales pickings matching the search controls and any advanced criteria. A

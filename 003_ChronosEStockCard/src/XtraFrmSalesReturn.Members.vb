@@ -303,6 +303,12 @@ Partial Public Class XtraFrmSalesReturn
             Return m_AdvancedSearchReturn
         End Get
     End Property
+    ''' <summary>The advanced search's criteria, as the list searches read them.</summary>
+    Private ReadOnly Property clsResultAdvancedSearch As clsResultAdvancedSearchSales
+        Get
+            Return m_AdvancedSearchReturn
+        End Get
+    End Property
     Private ReadOnly Property dsAttachment As DataTable
         Get
             Return m_dtAttachment

@@ -896,6 +896,12 @@ Public Class SalesTests
                 LoadStop(screen)
                 Dim open = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("GetTxnMasterRow", flags).Invoke(screen, {listRow.Rows.Add("SR 1", rev, "")}))
                 Assert.Contains("'BCT_SO_NO'", open.InnerException.Message)
+                ' The list search takes the advanced search's criteria (it read clsResultAdvancedSearch, set by nothing, where
+                ' Advanced Search fills m_AdvancedSearchReturn): the customer-name filter reaches its query, over another
+                ' design's tables (aad, view_transaction, clsNewSalesReturn.vb:283).
+                screen.GetType().GetField("m_AdvancedSearchReturn", flags).SetValue(screen, New clsResultAdvancedSearchSales With {.CustomerName = "NoSuchReturnCustomer"})
+                Record.Exception(Sub() screen.GetType().GetMethod("GetSalesReturnDetail", flags).Invoke(screen, {screen}))
+                Assert.Contains("NoSuchReturnCustomer", s.Unsupported())
             Finally
                 Dump(s)
             End Try
