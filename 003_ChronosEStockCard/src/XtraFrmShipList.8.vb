@@ -16,12 +16,6 @@ Partial Public Class XtraFrmShipList
     ''' </summary>
     Dim dsDetail As DataSet
 
-    ''' <summary>
-    ''' When this is Nothing, searches use only the simple filters on the form and skip the advanced
-    ''' criteria.
-    ''' </summary>
-    Dim theSearchSo As clsResultAdvancedSearchSales
-
     ''' <summary>Populate transaction master data</summary>
     ''' <param name="dsMaster">Dataset of transaction master data</param>
     Protected Sub PopulateTxnMasterData(ByVal dsMaster As DataSet)

@@ -170,6 +170,12 @@ Partial Public Class XtraFrmShipList
             advancedSearch = value
         End Set
     End Property
+    ''' <summary>The advanced search's criteria, as the sales order search reads them.</summary>
+    Private ReadOnly Property theSearchSo As clsResultAdvancedSearchSales
+        Get
+            Return advancedSearch
+        End Get
+    End Property
     ''' <summary>The revision list and the sales orders of the list panel.</summary>
     Private m_dsRevTable As DataSet
     Private m_dsSOListingTable As DataSet

@@ -1065,6 +1065,13 @@ Public Class SalesTests
                 packRow.Rows.Add(pack.MasterRow.strTxnNo, pack.MasterRow.intRevTxnNo, "")
                 Dim converted = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() PressFirstRow(screen, packRow))
                 Assert.Contains("'INT'", converted.InnerException.Message)
+                ' The sales order search takes the advanced search's criteria (it read theSearchSo, set by nothing, where
+                ' Advanced Search fills advancedSearch): the customer-name filter reaches its query, over another design's
+                ' tables (chronos_sales_order, clsNewSalesOrder.3.vb:260).
+                screen.GetType().GetField("advancedSearch", flags).SetValue(screen, New clsResultAdvancedSearchSales With {.CustomerName = "Nobody"})
+                Assert.DoesNotContain("@CustomerName", s.Unsupported())
+                Record.Exception(Sub() screen.GetType().GetMethod("GetSalesDetails", flags).Invoke(screen, {screen}))
+                Assert.Contains("@CustomerName", s.Unsupported())
             Finally
                 Dump(s)
             End Try
