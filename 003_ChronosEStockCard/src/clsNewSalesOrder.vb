@@ -63,6 +63,8 @@ Partial Public Class clsNewSalesOrder
         m_DBSetting = dbSet
         ' The pieces name the same connection under their own fields.
         CYip7XVFK = dbSet
+        _oDB = dbSet
+        m_cdb = dbSet
         ' The history lists are created only here, so the Add and Clear methods rely on every
         ' instance being built through this constructor.
         alRevTableHistory = New ArrayList

@@ -1328,6 +1328,14 @@ Public Class SalesTests
                 Dim press = Record.Exception(Sub() GetType(Control).GetMethod("OnMouseDown", flags).Invoke(listGrid, {New MouseEventArgs(MouseButtons.Left, 1, row0.X + row0.Width \ 2, row0.Y + row0.Height \ 2, 0)}))
                 Assert.Contains("'BillTo'", press.InnerException.Message)
                 Assert.Equal({"SQ-3", "3"}, {screen.FromConvertToInfo.FromTxnNo, CStr(screen.FromConvertToInfo.FromRevNo)})
+                ' Its Sales Order No search asks the order class, whose searches now have their connection (_oDB, set by
+                ' nothing beside m_DBSetting: the search threw in the class's Catch); its query reads SO and
+                ' SO_SalesArrivalDetails, another design's tables (clsNewSalesOrder.2.vb:103-120), and the screen stops at
+                ' the list's NetAmount column, which the panel lacks (XtraFrmNewSalesOrder.10.vb:400).
+                CType(screen.Controls.Find("cmbSearchBy", True).Single(), DevExpress.XtraEditors.ComboBoxEdit).SelectedIndex = 0
+                Dim sox = Record.Exception(Sub() Click(screen.Controls.Find("cmdSearch", True).Single())).InnerException
+                Assert.Equal("GetSalesDetails", sox.TargetSite.Name)
+                Assert.Contains("SO_SalesArrivalDetails", s.Unsupported())
                 ' The picking tab's print choice (and its void, confirm, convert) take the revision the save
                 ' keeps (mlRevTxnNo; four pieces read copies).
                 Dim picks = s.Main.CtrlFrmSalesPicking
@@ -1356,6 +1364,12 @@ Public Class SalesTests
                 CType(picks.Controls.Find("cmbSearchBy", True).Single(), DevExpress.XtraEditors.ComboBoxEdit).SelectedIndex = 0
                 Assert.IsType(Of NullReferenceException)(Record.Exception(Sub() Click(picks.Controls.Find("cmdSearch", True).Single())).InnerException)
                 Assert.Contains("FROM PICKING A , CUSTOMER_ADDR B", s.Unsupported())
+                ' Its search by sales orders asks the order class the same way (m_cdb, set by nothing: it threw in the
+                ' class's Catch); its query runs and fills "PickingDetail", where the screen reads "SALES_ORDER" (pinned),
+                ' and stops at the list's iTxnNo column, which the panel lacks (XtraFrmNewPickingList.11.vb:54/89).
+                CType(picks.Controls.Find("cmbSearchBy", True).Single(), DevExpress.XtraEditors.ComboBoxEdit).SelectedIndex = 1
+                Dim pox = Record.Exception(Sub() Click(picks.Controls.Find("cmdSearch", True).Single())).InnerException
+                Assert.Equal("GetSalesDetails", pox.TargetSite.Name)
                 Dim picking As New clsNewSalesPicking(s.Db)
                 picking.MasterRow = New clsNewSalesPicking.SalesPickingMasterTable With {.strTxnNo = "", .intCompanyID = s.Co, .intRevTxnNo = -1}
                 Assert.Throws(Of SqlClient.SqlException)(Function() picking.Save())
