@@ -228,6 +228,7 @@ Partial Class XtraFrmStockRelease
         'cmdRFilter
         Me.cmdRFilter.Name = "cmdRFilter"
         Me.cmdRFilter.Text = "..."
+        Me.cmdRFilter.SuperTip = New DevExpress.Utils.SuperToolTip
         'cmdRFind
         Me.cmdRFind.Name = "cmdRFind"
         Me.cmdRFind.Text = "Search"

@@ -419,11 +419,13 @@ Public Class WarehouseTests
     ' J22: the release screen opened from the operation menu finds no reserved stock when none is
     ' reserved; Pick and Release with nothing found is refused before a number is drawn. Clear lists the
     ' reserved items again from RESERVEINVENTORY/eSC_MS00_* (clsStockRelease.vb:99, another design) and
-    ' stops at the empty result (XtraFrmStockRelease.2.vb:37).
+    ' stops at the empty result (XtraFrmStockRelease.2.vb:37); the screen's Load, past its texts, stops there too.
     <Fact>
     Public Sub ReleaseFindsNothingWhenNothingIsReserved()
         Using s = ProgramSession.Start()
             Press(OperationMenu(), "cmdUnlock")
+            Dim load = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() GetType(Form).GetMethod("OnLoad", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Globals.g_MainForm.frmStockRelease, {EventArgs.Empty}))
+            Assert.Contains("pnLoadComboReleaseItem", load.InnerException.StackTrace)
             Press(Globals.g_MainForm.frmStockRelease, "cmdRFind")
             Assert.Equal({"Msg_Title_INFO"}, Said.ToArray)
             Assert.Null(Part(Of DevExpress.XtraGrid.GridControl)(Globals.g_MainForm.frmStockRelease, "gc").DataSource)
