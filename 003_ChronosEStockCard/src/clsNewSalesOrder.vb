@@ -65,6 +65,7 @@ Partial Public Class clsNewSalesOrder
         CYip7XVFK = dbSet
         _oDB = dbSet
         m_cdb = dbSet
+        DB = dbSet
         ' The history lists are created only here, so the Add and Clear methods rely on every
         ' instance being built through this constructor.
         alRevTableHistory = New ArrayList

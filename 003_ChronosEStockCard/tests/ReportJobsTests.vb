@@ -437,6 +437,18 @@ Public Class ReportJobsTests
             For Each heading In {ProgramSession.CompanyName, "111", "1 Road, Bangkok", "Payment voucher", "Acme Supplies", "PB-0003"}
                 Assert.Contains(heading, preview)
             Next
+
+            ' A sales order's print reads its lines through the order class's DB (GetTransactionDetail),
+            ' the connection it was given, and previews the chosen layout under the company heading.
+            ' Its header and lines stay empty: the preview's type "SO" is none of the reads' cases
+            ' (SO_INQ/DB_INQ, clsNewSalesOrder.5.vb:330; New/Detail, .7.vb:31).
+            Dim orderLayout As New IO.MemoryStream
+            Call New XtraRptSalesOrder().SaveLayout(orderLayout)
+            s.Program.Execute("INSERT INTO report (document, type, layout) VALUES ('Voucher', 'SalesOrder', @p0)", orderLayout.ToArray())
+            s.Messages.Clear()
+            Call New clsPreviewSetting().PrintPrevieweStockCardReport(clsPreviewSetting.ReportTypeEnum.SalesOrder, "7", s.Main.LookAndFeel)
+            Assert.Contains(ProgramSession.CompanyName, s.Messages.Single())
+            Assert.Contains("Sales Order", s.Messages.Single())
         End Using
     End Sub
 
