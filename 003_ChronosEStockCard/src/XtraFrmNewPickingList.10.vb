@@ -9,7 +9,15 @@ Partial Public Class XtraFrmNewPickingList
     Private m_iRevisionAllowed As Integer
     Dim m_strPickingNo As String
     Dim m_strRevision As String
-    Private dtAttachment As DataTable
+    ''' <summary>The picking list's attachments as the save keeps them (mdtAttachment), under the name the list row's load reads.</summary>
+    Private Property dtAttachment As DataTable
+        Get
+            Return mdtAttachment
+        End Get
+        Set(ByVal value As DataTable)
+            mdtAttachment = value
+        End Set
+    End Property
     Private m_intTtlRecord As Integer
 
     ''' <summary>

@@ -11,7 +11,15 @@ Partial Public Class XtraFrmNewPickingList
     Inherits DevExpress.XtraEditors.XtraForm
 
 #Region "Global Variable"
-    Dim m_tmpAttachment As DataTable
+    ''' <summary>The picking list's attachments as the save keeps them (mdtAttachment), under the name the link reads.</summary>
+    Private Property m_tmpAttachment As DataTable
+        Get
+            Return mdtAttachment
+        End Get
+        Set(ByVal value As DataTable)
+            mdtAttachment = value
+        End Set
+    End Property
     ''' <summary>The conversion PopulateConvertToInfo fills (mConvertToInfo), as the Convert To menu hands it on.</summary>
     Private ReadOnly Property m_tmpConvertToInfo As SalesModuleConvertToInfo
         Get

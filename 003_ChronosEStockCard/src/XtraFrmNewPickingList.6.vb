@@ -19,7 +19,7 @@ Partial Public Class XtraFrmNewPickingList
     Dim mlRevTxnNo As Integer
     Dim msTxnNo As String
     Dim msRevisionNo As String
-    Dim mdtAttachment As DataTable
+    Dim mdtAttachment As New DataTable
     Dim mFromConvertToInfo As SalesModuleConvertToInfo
 
 #End Region

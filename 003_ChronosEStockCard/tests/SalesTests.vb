@@ -1283,6 +1283,21 @@ Public Class SalesTests
                     Click(tab.Controls.Find("HyperLinkAddMoreInfo", True).Single())
                     Assert.Equal({"XtraFrmCustAddMoreInfo"}, s.Messages)
                 Next
+                ' The picking tab's attachment link hands the file it adds to the table the save sends (the
+                ' link, the list row's load and the save read three tables, none created: the link threw).
+                Dim file = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".pdf")
+                IO.File.WriteAllText(file, "%PDF")
+                s.OnDialog = Function(f)
+                                 Descendants(f).Single(Function(c) c.Name = "txtBrowse").Text = file
+                                 Click(Descendants(f).Single(Function(c) c.Name = "cmdAddAttachment"))
+                                 f.DialogResult = DialogResult.OK
+                                 Return True
+                             End Function
+                Click(s.Main.CtrlFrmSalesPicking.Controls.Find("HyperLinkEditAttachment", True).Single())
+                s.OnDialog = Nothing
+                IO.File.Delete(file)
+                Dim attached = CType(GetType(XtraFrmNewPickingList).GetField("mdtAttachment", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(s.Main.CtrlFrmSalesPicking), DataTable)
+                Assert.Equal(Path.GetFileName(file), CStr(attached.Rows.Cast(Of DataRow).Single()("FileName")))
                 Dim order As New clsNewSalesOrder(s.Db)
                 order.MasterRow = New clsNewSalesOrder.SalesOrderMasterTable With {.strTxnNo = "", .intCompanyID = s.Co, .intRevTxnNo = -1}
                 Assert.False(order.Save())
