@@ -1309,6 +1309,27 @@ Public Class SalesTests
                 Assert.Equal({13.0, 14.0}, ReserveNumbersBuilt(screen)) ' the save wrote boxes 11 and 12 again as 13 and 14
                 Assert.Equal({"", "", ""}, ReserveBoxesCleared(screen)) ' Clear cleared 11 and 12 twice
                 Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                ' Its Save checks and sums a new order's lines under the line set's columns (ItemCode, FromQty,
+                ' BaseUOM, BaseAveUnitPrice, LineTotIncTax; the project-added names, strItemCode, dblQty and the
+                ' like, named none of them: the check threw), then stops building the line where it reads
+                ' dblDiscount and the other columns the set lacks (XtraFrmNewSalesOrder.6.vb:235).
+                s.Exec("INSERT INTO CustomerInfo (strCustCode, strCustName, intCompanyID) VALUES ('C1', 'Customer One', " & s.Co & ")")
+                screen.GetType().GetMethod("InitNewTransactionValue", flags).Invoke(screen, Nothing)
+                Click(screen.Controls.Find("cmdClear", True).Single())
+                Dim orderLines = CType(screen.GetType().GetField("m_dsSalesOrderDetail", flags Or Reflection.BindingFlags.Public).GetValue(screen), DataSet).Tables(0)
+                Dim orderLine = orderLines.NewRow()
+                For Each v In {"ItemCode:BOLT", "FromQty:4", "BaseUOM:PCS", "BaseAveUnitPrice:5", "LineTotIncTax:20"}
+                    orderLine(v.Split(":"c)(0)) = v.Split(":"c)(1)
+                Next
+                orderLines.Rows.Add(orderLine)
+                Record.Exception(Sub() CType(screen.Controls.Find("glkCustomer", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "C1") ' (stops at the address lines, as pinned)
+                CType(screen.Controls.Find("glkCurrency", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "THB"
+                CType(screen.Controls.Find("glkPaymentTerm", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "30"
+                screen.Controls.Find("txtNetAmount", True).Single().Text = "20"
+                s.Messages.Clear()
+                Dim saving = Record.Exception(Sub() Click(screen.Controls.Find("cmdSave", True).Single()))
+                Assert.Equal("ContructValueForRevDetail", saving.InnerException.TargetSite.Name)
+                Assert.Empty(s.Messages)
                 screen.GetType().GetMethod("InitNewTransactionValue", flags).Invoke(screen, Nothing)
                 s.Messages.Clear()
                 For Each button In {"cmdPrint", "cmdConfirm"}
