@@ -15,7 +15,15 @@ Partial Public Class XtraFrmNewSalesOrder
 
     Dim m_dsGeneral As DataSet
 
-    Dim strTxnNo As String
+    ''' <summary>The open order's number (m_strTxnNo) as the new document's reset and the screen's opening set it.</summary>
+    Private Property strTxnNo As String
+        Get
+            Return m_strTxnNo
+        End Get
+        Set(ByVal value As String)
+            m_strTxnNo = value
+        End Set
+    End Property
 
     Dim strStatus As String
 

@@ -1303,7 +1303,9 @@ Public Class SalesTests
                 Assert.False(order.Save())
                 ' The order tab's print, confirm and convert take the revision the save keeps (m_iRevTxnNo;
                 ' three pieces read copies): none while new (print then stopped in the preview's order query,
-                ' clsNewSalesOrder.5.vb, documents), then the open one, which the confirm checks.
+                ' clsNewSalesOrder.5.vb, documents), then the open one, which the confirm checks. A new order's
+                ' Duplicate has nothing to copy (the new order's reset set its number as strTxnNo, a copy that
+                ' nothing else reads, and Duplicate threw reading m_strTxnNo).
                 Dim screen = s.Main.CtrlFrmSalesOrder
                 CType(screen.Controls.Find("dtpReqDelivery", True).Single(), DevExpress.XtraEditors.DateEdit).EditValue = Today ' the load stops before it fills the date
                 Assert.Equal({13.0, 14.0}, ReserveNumbersBuilt(screen)) ' the save wrote boxes 11 and 12 again as 13 and 14
@@ -1332,7 +1334,7 @@ Public Class SalesTests
                 Assert.Empty(s.Messages)
                 screen.GetType().GetMethod("InitNewTransactionValue", flags).Invoke(screen, Nothing)
                 s.Messages.Clear()
-                For Each button In {"cmdPrint", "cmdConfirm"}
+                For Each button In {"cmdPrint", "cmdConfirm", "cmdDup"}
                     Click(screen.Controls.Find(button, True).Single())
                 Next
                 Assert.Empty(s.Messages)
