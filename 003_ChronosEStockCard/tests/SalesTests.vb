@@ -1283,20 +1283,58 @@ Public Class SalesTests
                     Click(tab.Controls.Find("HyperLinkAddMoreInfo", True).Single())
                     Assert.Equal({"XtraFrmCustAddMoreInfo"}, s.Messages)
                 Next
+                ' The picking tab's attachment link hands the file it adds to the table the save sends (the
+                ' link, the list row's load and the save read three tables, none created: the link threw).
+                Dim file = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".pdf")
+                IO.File.WriteAllText(file, "%PDF")
+                s.OnDialog = Function(f)
+                                 Descendants(f).Single(Function(c) c.Name = "txtBrowse").Text = file
+                                 Click(Descendants(f).Single(Function(c) c.Name = "cmdAddAttachment"))
+                                 f.DialogResult = DialogResult.OK
+                                 Return True
+                             End Function
+                Click(s.Main.CtrlFrmSalesPicking.Controls.Find("HyperLinkEditAttachment", True).Single())
+                s.OnDialog = Nothing
+                IO.File.Delete(file)
+                Dim attached = CType(GetType(XtraFrmNewPickingList).GetField("mdtAttachment", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(s.Main.CtrlFrmSalesPicking), DataTable)
+                Assert.Equal(Path.GetFileName(file), CStr(attached.Rows.Cast(Of DataRow).Single()("FileName")))
                 Dim order As New clsNewSalesOrder(s.Db)
                 order.MasterRow = New clsNewSalesOrder.SalesOrderMasterTable With {.strTxnNo = "", .intCompanyID = s.Co, .intRevTxnNo = -1}
                 Assert.False(order.Save())
                 ' The order tab's print, confirm and convert take the revision the save keeps (m_iRevTxnNo;
                 ' three pieces read copies): none while new (print then stopped in the preview's order query,
-                ' clsNewSalesOrder.5.vb, documents), then the open one, which the confirm checks.
+                ' clsNewSalesOrder.5.vb, documents), then the open one, which the confirm checks. A new order's
+                ' Duplicate has nothing to copy (the new order's reset set its number as strTxnNo, a copy that
+                ' nothing else reads, and Duplicate threw reading m_strTxnNo).
                 Dim screen = s.Main.CtrlFrmSalesOrder
                 CType(screen.Controls.Find("dtpReqDelivery", True).Single(), DevExpress.XtraEditors.DateEdit).EditValue = Today ' the load stops before it fills the date
                 Assert.Equal({13.0, 14.0}, ReserveNumbersBuilt(screen)) ' the save wrote boxes 11 and 12 again as 13 and 14
                 Assert.Equal({"", "", ""}, ReserveBoxesCleared(screen)) ' Clear cleared 11 and 12 twice
                 Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                ' Its Save checks and sums a new order's lines under the line set's columns (ItemCode, FromQty,
+                ' BaseUOM, BaseAveUnitPrice, LineTotIncTax; the project-added names, strItemCode, dblQty and the
+                ' like, named none of them: the check threw), then stops building the line where it reads
+                ' dblDiscount and the other columns the set lacks (XtraFrmNewSalesOrder.6.vb:235).
+                s.Exec("INSERT INTO CustomerInfo (strCustCode, strCustName, intCompanyID) VALUES ('C1', 'Customer One', " & s.Co & ")")
+                screen.GetType().GetMethod("InitNewTransactionValue", flags).Invoke(screen, Nothing)
+                Click(screen.Controls.Find("cmdClear", True).Single())
+                Dim orderLines = CType(screen.GetType().GetField("m_dsSalesOrderDetail", flags Or Reflection.BindingFlags.Public).GetValue(screen), DataSet).Tables(0)
+                Dim orderLine = orderLines.NewRow()
+                For Each v In {"ItemCode:BOLT", "FromQty:4", "BaseUOM:PCS", "BaseAveUnitPrice:5", "LineTotIncTax:20"}
+                    orderLine(v.Split(":"c)(0)) = v.Split(":"c)(1)
+                Next
+                orderLines.Rows.Add(orderLine)
+                Record.Exception(Sub() CType(screen.Controls.Find("glkCustomer", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "C1") ' (stops at the address lines, as pinned)
+                CType(screen.Controls.Find("glkCurrency", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "THB"
+                CType(screen.Controls.Find("glkPaymentTerm", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "30"
+                screen.Controls.Find("txtNetAmount", True).Single().Text = "20"
+                s.Messages.Clear()
+                Dim saving = Record.Exception(Sub() Click(screen.Controls.Find("cmdSave", True).Single()))
+                Assert.Equal("ContructValueForRevDetail", saving.InnerException.TargetSite.Name)
+                Assert.Empty(s.Messages)
                 screen.GetType().GetMethod("InitNewTransactionValue", flags).Invoke(screen, Nothing)
                 s.Messages.Clear()
-                For Each button In {"cmdPrint", "cmdConfirm"}
+                For Each button In {"cmdPrint", "cmdConfirm", "cmdDup"}
                     Click(screen.Controls.Find(button, True).Single())
                 Next
                 Assert.Empty(s.Messages)
