@@ -548,15 +548,9 @@ Partial Public Class XtraFrmPurchaseOrder
         Return ds
     End Function
 
-    ''' <summary>An empty attachment list (what the attachment dialog and the save read).</summary>
+    ''' <summary>An empty attachment list, without columns: the attachment dialog adds its own, as on the other tabs.</summary>
     Private Shared Function NewAttachmentTable() As DataTable
         Dim dt As New DataTable("AttachmentTable")
-        dt.Columns.Add("AttachID")
-        dt.Columns.Add("FileName")
-        dt.Columns.Add("FileDescrp")
-        dt.Columns.Add("Mode")
-        dt.Columns.Add("AttachmentNo")
-        dt.Columns.Add("FileNewName")
         Return dt
     End Function
 

@@ -670,7 +670,9 @@ Public Class PurchasingJobsTests
     End Sub
 
     ' Each tab's attachment link (J37-J41) starts the dialog from the table the screen's save sends
-    ' and hands the files back to it (the links kept tables of their own that nothing created). The
+    ' and hands the files back to it (the links kept tables of their own that nothing created; the
+    ' order's started with columns of its own, so the dialog's Load, which adds its columns to a table
+    ' without any, stopped at CreateUserID). The
     ' return's and the bill's advanced search fill the criteria their list search reads (they were
     ' three objects each, the dialog's never created) and the return's ship-to box writes the
     ' header's columns; the receiving's More Info opens on the note's header (its own set was never set). The receiving tab's list on the left takes its designer's columns; its load
@@ -717,6 +719,7 @@ Public Class PurchasingJobsTests
             Next
             Assert.Equal({"XtraFrmAddAttachment", "XtraFrmAddAttachment", "XtraFrmCustAddMoreInfo", "XtraFrmAddAttachment", "XtraFrmAdvancedSearchP", "XtraFrmAddAttachment", "XtraFrmAdvancedSearchP", "XtraFrmAddAttachment"}, boxes.Texts.Where(Function(t) t.StartsWith("XtraFrm")))
             Assert.DoesNotContain(boxes.Texts, Function(t) t.Contains("PurchasePaymentDetail")) ' the payment's custom field captions are read
+            Assert.DoesNotContain(failures, Function(f) f.StackTrace.Contains("XtraFrmAddAttachment")) ' the dialog's Load builds its columns (the order's table came with others)
             Assert.Contains(failures, Function(f) f.Message.Contains("'POTxnNo' does not belong to table TB_GOODS_RECEIVING_MASTER") AndAlso f.StackTrace.Contains("ClearGridDetail"))
         End Using
         RemoveHandler Application.ThreadException, recordFailure
