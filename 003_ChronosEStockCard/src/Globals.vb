@@ -1297,7 +1297,7 @@ Namespace Global
         Public Const PurchaseRequisition As String = "PR"
         Public Const Quotation As String = "SALES_QUOTATION"
         Public Const SalesOrder As String = "SO"
-        Public Const DeliveryOrder As String = "DO"
+        Public Const DeliveryOrder As String = "SalesDeliveryOrder"
         Public Const CashSales As String = "CS"
         Public Const Invoice As String = "SI"
         Public Const CreditNote As String = "CN"

@@ -11,7 +11,6 @@ Partial Public Class XtraFrmSalesDeliveryOrder
 
     Private dsTransaction As New DataSet
     Private dsTxnList As DataSet
-    Private revisionNo As String
     Private bnlConvertToInfo As New SalesModuleConvertToInfo
     ''' <summary>
     ''' When non-empty, searches are limited to confirmed orders.

@@ -13,7 +13,6 @@ Partial Public Class XtraFrmSalesDeliveryOrder
     Dim m_dsListing As DataSet
 
     Dim strTxnNo As String
-    Dim strRevisionNo As String
     Dim m_dtAttachment As New DataTable
     Dim m_FromConvertToInfo As SalesModuleConvertToInfo
 

@@ -10,7 +10,6 @@ Partial Public Class XtraFrmSalesDeliveryOrder
     Private m_dsCustomerLookup As DataSet
     Private m_RevTxnNo As Integer
     Private m_SONO As String
-    Private m_Revision As String
     Private m_SalesDeliveryOrder As Integer
 
 #End Region

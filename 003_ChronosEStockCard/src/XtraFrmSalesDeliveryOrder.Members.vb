@@ -212,6 +212,32 @@ Partial Public Class XtraFrmSalesDeliveryOrder
             m_nCurrentRevTxnNo = value
         End Set
     End Property
+    ''' <summary>
+    ''' The open delivery order's revision text, as a new order (m_strCurrentTitleBarText), the
+    ''' load (m_Revision) and the save (strRevisionNo) set it; the save and the revision pick
+    ''' (revisionNo) compare the revision box with it.
+    ''' </summary>
+    Private Property strRevisionNo As String
+        Get
+            Return m_strCurrentTitleBarText
+        End Get
+        Set(ByVal value As String)
+            m_strCurrentTitleBarText = value
+        End Set
+    End Property
+    Private Property m_Revision As String
+        Get
+            Return m_strCurrentTitleBarText
+        End Get
+        Set(ByVal value As String)
+            m_strCurrentTitleBarText = value
+        End Set
+    End Property
+    Private ReadOnly Property revisionNo As String
+        Get
+            Return m_strCurrentTitleBarText
+        End Get
+    End Property
     Private ReadOnly Property molDRV38GY As Integer
         Get
             Return m_nCurrentRevTxnNo

@@ -755,6 +755,15 @@ Public Class SalesTests
                     Click(screen.Controls.Find(button, True).Single())
                 Next
                 Assert.Empty(s.Messages)
+                ' Its revision pick lists the order's revisions by the type the screen sends (DocType.DeliveryOrder
+                ' took "DO": the list's query was blank and its load threw), from tblNewDeliveryOrder, another
+                ' design's table, then compares the chosen revision with the open one's text, which a new order,
+                ' the load and the save keep (revisionNo, read there, was set by nothing: the pick threw).
+                Dim revisionBox = CType(screen.Controls.Find("txtRevision", True).Single(), DevExpress.XtraEditors.ButtonEdit)
+                revisionBox.PerformClick(revisionBox.Properties.Buttons(0))
+                Assert.Equal({"XtraFrmViewRevision"}, s.Messages)
+                Assert.Contains("tblNewDeliveryOrder", s.Unsupported())
+                s.Messages.Clear()
                 screen.GetType().GetProperty("iRevTxnNo", flags).SetValue(screen, rev)
                 screen.GetType().GetField("strTxnNo", flags).SetValue(screen, no)
                 For Each button In {"cmdConfirm", "cmdPrint"}
