@@ -13,7 +13,6 @@ Partial Public Class XtraFrmInvoiceNo
     Private m_dsCustomer As DataSet
     Private m_intInvoiceRevTxnNo As Integer
     Private m_strInvoiceNoRevision As String
-    Private m_strInvoiceRevision As String
     Private m_dtAttachment As New DataTable
     Private m_intDetailRowNo As Integer
 

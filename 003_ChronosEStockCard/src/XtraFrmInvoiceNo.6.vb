@@ -14,7 +14,6 @@ Partial Public Class XtraFrmInvoiceNo
 
     Private intRevNo As Integer
     Private strTxnNo As String
-    Private strRevNo As String
 
     Private objSIConvertInfo As SalesModuleConvertToInfo
 

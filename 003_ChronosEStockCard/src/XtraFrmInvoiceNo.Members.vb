@@ -237,6 +237,27 @@ Partial Public Class XtraFrmInvoiceNo
             strTxnNo = value
         End Set
     End Property
+    ''' <summary>
+    ''' The open invoice's revision text, as a new invoice (m_RevisionNo), the load
+    ''' (m_strInvoiceRevision) and the save (strRevNo) set it; the save and the revision pick compare
+    ''' the revision box with it.
+    ''' </summary>
+    Private Property strRevNo As String
+        Get
+            Return m_RevisionNo
+        End Get
+        Set(ByVal value As String)
+            m_RevisionNo = value
+        End Set
+    End Property
+    Private Property m_strInvoiceRevision As String
+        Get
+            Return m_RevisionNo
+        End Get
+        Set(ByVal value As String)
+            m_RevisionNo = value
+        End Set
+    End Property
     Private Property m_TxnID As Integer
         Get
             Return intRevNo

@@ -986,6 +986,14 @@ Public Class SalesTests
                 PressFirstRow(screen, listRow)
                 Assert.Contains("tblUDC", s.Unsupported())
                 Assert.Empty(s.Messages)
+                ' A new invoice's Save compares the revision box with the open revision's text, which a new
+                ' invoice, the load and the save keep (strRevNo, read there, was set by nothing but a save: it
+                ' threw), and hands the invoice to its class, which stops at the stripped "NP"/"RB" statements.
+                screen.GetType().GetMethod("InitNewTransactionValue", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, Nothing)
+                CType(screen.Controls.Find("glkCustomer", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "C1"
+                CType(screen.Controls.Find("glkPaymentTerm", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "30"
+                Dim save = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Click(screen.Controls.Find("cmdSave", True).Single()))
+                Assert.Contains("'RB'", save.InnerException.Message)
             Finally
                 Dump(s)
             End Try
