@@ -5,7 +5,7 @@ Imports DevExpress.Data
 
 Partial Public Class XtraFrmSalesReceivePayment
     Inherits DevExpress.XtraEditors.XtraForm
-    Private fr1Obj As clsNewSalesReceivePayment
+    Private fr1Obj As New clsNewSalesReceivePayment(g_CompanyName)
     Private iMaxRowIdx As Integer
 
     ''' <summary>

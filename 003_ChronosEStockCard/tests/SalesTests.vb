@@ -535,6 +535,13 @@ Public Class SalesTests
                 Dim listPanel = CType(screen.Controls.Find("gcSearch", True).Single(), DevExpress.XtraGrid.GridControl).MainView
                 Assert.Equal({"Rec No", "Txn No", "Rev Txn No", "Assign To", "Current Action"},
                              {"Recno", "TxnNo", "RevTxnNo", "AssignTo", "CurrentAct"}.Select(Function(c) CType(listPanel, DevExpress.XtraGrid.Views.Grid.GridView).Columns(c).Caption).ToArray())
+                ' A customer chosen in the box lists the customer's open invoices through the class the screen
+                ' reads them with (fr1Obj, created by nothing: the choice threw); the query reads txns_si_rev,
+                ' which nothing writes (clsNewSalesReceivePayment.vb:263), and the tab says there are none.
+                s.Messages.Clear()
+                CType(screen.Controls.Find("glkCustomer", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "C1"
+                Assert.Equal("Msg_NoSIandRIExists", s.Messages.Last()) ' (after the custom labels, a table nothing writes)
+                Assert.Contains("txns_si_rev p", s.Unsupported())
                 s.Messages.Clear()
                 Dim r As New clsNewSalesReceivePayment(s.Db)
                 r.MasterRow = New clsNewSalesReceivePayment.SalesReceivePaymentMasterTable With {.strTxnNo = "NEW", .intCompanyID = s.Co, .intRevTxnNo = -1}
