@@ -535,6 +535,13 @@ Public Class SalesTests
                 Dim listPanel = CType(screen.Controls.Find("gcSearch", True).Single(), DevExpress.XtraGrid.GridControl).MainView
                 Assert.Equal({"Rec No", "Txn No", "Rev Txn No", "Assign To", "Current Action"},
                              {"Recno", "TxnNo", "RevTxnNo", "AssignTo", "CurrentAct"}.Select(Function(c) CType(listPanel, DevExpress.XtraGrid.Views.Grid.GridView).Columns(c).Caption).ToArray())
+                ' A customer chosen in the box lists the customer's open invoices through the class the screen
+                ' reads them with (fr1Obj, created by nothing: the choice threw); the query reads txns_si_rev,
+                ' which nothing writes (clsNewSalesReceivePayment.vb:263), and the tab says there are none.
+                s.Messages.Clear()
+                CType(screen.Controls.Find("glkCustomer", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "C1"
+                Assert.Equal("Msg_NoSIandRIExists", s.Messages.Last()) ' (after the custom labels, a table nothing writes)
+                Assert.Contains("txns_si_rev p", s.Unsupported())
                 s.Messages.Clear()
                 Dim r As New clsNewSalesReceivePayment(s.Db)
                 r.MasterRow = New clsNewSalesReceivePayment.SalesReceivePaymentMasterTable With {.strTxnNo = "NEW", .intCompanyID = s.Co, .intRevTxnNo = -1}
@@ -755,6 +762,15 @@ Public Class SalesTests
                     Click(screen.Controls.Find(button, True).Single())
                 Next
                 Assert.Empty(s.Messages)
+                ' Its revision pick lists the order's revisions by the type the screen sends (DocType.DeliveryOrder
+                ' took "DO": the list's query was blank and its load threw), from tblNewDeliveryOrder, another
+                ' design's table, then compares the chosen revision with the open one's text, which a new order,
+                ' the load and the save keep (revisionNo, read there, was set by nothing: the pick threw).
+                Dim revisionBox = CType(screen.Controls.Find("txtRevision", True).Single(), DevExpress.XtraEditors.ButtonEdit)
+                revisionBox.PerformClick(revisionBox.Properties.Buttons(0))
+                Assert.Equal({"XtraFrmViewRevision"}, s.Messages)
+                Assert.Contains("tblNewDeliveryOrder", s.Unsupported())
+                s.Messages.Clear()
                 screen.GetType().GetProperty("iRevTxnNo", flags).SetValue(screen, rev)
                 screen.GetType().GetField("strTxnNo", flags).SetValue(screen, no)
                 For Each button In {"cmdConfirm", "cmdPrint"}
@@ -977,6 +993,14 @@ Public Class SalesTests
                 PressFirstRow(screen, listRow)
                 Assert.Contains("tblUDC", s.Unsupported())
                 Assert.Empty(s.Messages)
+                ' A new invoice's Save compares the revision box with the open revision's text, which a new
+                ' invoice, the load and the save keep (strRevNo, read there, was set by nothing but a save: it
+                ' threw), and hands the invoice to its class, which stops at the stripped "NP"/"RB" statements.
+                screen.GetType().GetMethod("InitNewTransactionValue", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, Nothing)
+                CType(screen.Controls.Find("glkCustomer", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "C1"
+                CType(screen.Controls.Find("glkPaymentTerm", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "30"
+                Dim save = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Click(screen.Controls.Find("cmdSave", True).Single()))
+                Assert.Contains("'RB'", save.InnerException.Message)
             Finally
                 Dump(s)
             End Try
