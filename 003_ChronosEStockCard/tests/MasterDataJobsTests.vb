@@ -263,6 +263,17 @@ Public Class MasterDataJobsTests
             Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(categories, "GridViewData").FocusedRowHandle = 0
             Dim blank = Assert.Throws(Of SqlClient.SqlException)(Sub() WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(categories, "cmdVoid").PerformClick(), Sub(f) f.Close(), New List(Of String)))
             Assert.StartsWith("Incorrect syntax near '1'", blank.Message)
+            ' Modify in the category list opens the general editor on the focused category, its code locked (the list
+            ' names the description Desc and the key "Item Category ID", as the editor reads them).
+            Dim locked As String = Nothing
+            WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(categories, "cmdModify").PerformClick(),
+                       Sub(frm)
+                           If Not TypeOf frm Is XtraFrmGeneralEditor Then Exit Sub
+                           Dim code = Member(Of Control)(frm, "txtCode")
+                           locked = code.Text & "|" & code.Enabled.ToString()
+                           frm.Close()
+                       End Sub, New List(Of String))
+            Assert.Equal("HW|False", locked)
             Assert.Equal("PCS", CStr(Common.LookupUOM(session.Db, Globals.g_CompanyID, "pcs", True)("UOM_code")))
             ' The group boxes list the active groups only.
             Assert.Equal({"TOOLS"}, Common.LookupItemGroup(session.Db, Globals.g_CompanyID, False).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("item_group_code"))).ToArray())

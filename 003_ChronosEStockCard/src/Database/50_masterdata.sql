@@ -389,10 +389,11 @@ GO
 
 -- Item categories: the v3 table of 40_migration.sql under the names the category list and look-ups
 -- (Common.LookupItemCategory, GlobalVariable.tbItemCategory), the item screen's category box and the
--- item search read; the list's Void reads the key under clsItemCategory's name (item_category_id).
+-- item search read; the list's Void reads the key under clsItemCategory's name (item_category_id); the general
+-- editor's Modify, Copy and Reuse read Desc (the table has no description) and the key (XtraFrmGeneralEditor.5.vb:46, .3.vb:392).
 CREATE VIEW tblItemCategory AS
 SELECT id, code, company_id, code AS item_category_code, id AS xCatID, code AS xCode, code AS xCatName,
-    code AS Name, id AS item_category_id
+    code AS Name, id AS item_category_id, CAST(NULL AS nvarchar(255)) AS [Desc], id AS [Item Category ID]
 FROM item_category;
 GO
 
