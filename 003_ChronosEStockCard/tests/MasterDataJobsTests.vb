@@ -467,7 +467,7 @@ Public Class MasterDataJobsTests
             ' so (clsShippingMethod answers "" and clsSrTxnType "OK" when their update ran); moving them to the
             ' void tab then stops: the void lists' given SQL reads the active rows too (Common.10.vb:165-170,
             ' Common.12.vb:298-301, 64-65, 163-164), so the entry is there already; the transaction types' selects
-            ' four of the active list's nine columns (Common.14.vb:79 and 99), so the row does not fit.
+            ' six of the active list's nine columns (Common.14.vb:79 and 99), so the row does not fit.
             Dim terms As New XtraUserCtrlGeneralViewer With {.TableName = "SHIPPINGTERM"} ' no navigation entry gives it
             For Each list In {New With {.Open = CType(Function()
                                                           Click(main, "nvPacking")
@@ -532,6 +532,24 @@ Public Class MasterDataJobsTests
                 If list.Viewer = "frmCtrlTerm" Then list.Open.Invoke()
                 Assert.Equal(list.Left, CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlVoidItem").DataSource, DataView).Count)
             Next
+            ' The transaction types' void tab (its given SQL lists every type, Common.14.vb:79) names the code and description
+            ' Code/Desc, as the active list does: Reuse opens the editor on the type and its save is told as saved.
+            session.Execute("INSERT INTO tblSrTxnType (strCode, strDesc, intStatusID, intCompanyID) VALUES ('ISS', 'Issue', 1, @p0)", Globals.g_CompanyID)
+            Click(main, "nvSrTxnType")
+            Dim types = Member(Of XtraUserCtrlGeneralViewer)(main, "ucProduct")
+            Member(Of DevExpress.XtraTab.XtraTabControl)(types, "XtraTabCtrlViewer").SelectedTabPage = Member(Of DevExpress.XtraTab.XtraTabPage)(types, "XtraTabPageVoidList")
+            Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(types, "GridViewVoidItemList").FocusedRowHandle = 0
+            Dim said As New List(Of String)
+            Dim reused As String = Nothing
+            WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(types, "cmdReuse").PerformClick(),
+                       Sub(frm)
+                           If Not TypeOf frm Is XtraFrmGeneralEditor Then Exit Sub
+                           reused = Member(Of Control)(frm, "txtCode").Text & "|" & Member(Of Control)(frm, "txtDesc").Text
+                           Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdSave").PerformClick()
+                           If frm.Visible Then frm.Close()
+                       End Sub, said)
+            Assert.Equal("ISS|Issue", reused)
+            Assert.Contains("Msg_COM_SAVE_OK", said)
         End Using
     End Sub
 
