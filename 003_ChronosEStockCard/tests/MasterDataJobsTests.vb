@@ -263,6 +263,17 @@ Public Class MasterDataJobsTests
             Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(categories, "GridViewData").FocusedRowHandle = 0
             Dim blank = Assert.Throws(Of SqlClient.SqlException)(Sub() WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(categories, "cmdVoid").PerformClick(), Sub(f) f.Close(), New List(Of String)))
             Assert.StartsWith("Incorrect syntax near '1'", blank.Message)
+            ' Modify in the category list opens the general editor on the focused category, its code locked (the list
+            ' names the description Desc and the key "Item Category ID", as the editor reads them).
+            Dim locked As String = Nothing
+            WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(categories, "cmdModify").PerformClick(),
+                       Sub(frm)
+                           If Not TypeOf frm Is XtraFrmGeneralEditor Then Exit Sub
+                           Dim code = Member(Of Control)(frm, "txtCode")
+                           locked = code.Text & "|" & code.Enabled.ToString()
+                           frm.Close()
+                       End Sub, New List(Of String))
+            Assert.Equal("HW|False", locked)
             Assert.Equal("PCS", CStr(Common.LookupUOM(session.Db, Globals.g_CompanyID, "pcs", True)("UOM_code")))
             ' The group boxes list the active groups only.
             Assert.Equal({"TOOLS"}, Common.LookupItemGroup(session.Db, Globals.g_CompanyID, False).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("item_group_code"))).ToArray())
@@ -456,7 +467,7 @@ Public Class MasterDataJobsTests
             ' so (clsShippingMethod answers "" and clsSrTxnType "OK" when their update ran); moving them to the
             ' void tab then stops: the void lists' given SQL reads the active rows too (Common.10.vb:165-170,
             ' Common.12.vb:298-301, 64-65, 163-164), so the entry is there already; the transaction types' selects
-            ' four of the active list's nine columns (Common.14.vb:79 and 99), so the row does not fit.
+            ' six of the active list's nine columns (Common.14.vb:79 and 99), so the row does not fit.
             Dim terms As New XtraUserCtrlGeneralViewer With {.TableName = "SHIPPINGTERM"} ' no navigation entry gives it
             For Each list In {New With {.Open = CType(Function()
                                                           Click(main, "nvPacking")
@@ -521,6 +532,24 @@ Public Class MasterDataJobsTests
                 If list.Viewer = "frmCtrlTerm" Then list.Open.Invoke()
                 Assert.Equal(list.Left, CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlVoidItem").DataSource, DataView).Count)
             Next
+            ' The transaction types' void tab (its given SQL lists every type, Common.14.vb:79) names the code and description
+            ' Code/Desc, as the active list does: Reuse opens the editor on the type and its save is told as saved.
+            session.Execute("INSERT INTO tblSrTxnType (strCode, strDesc, intStatusID, intCompanyID) VALUES ('ISS', 'Issue', 1, @p0)", Globals.g_CompanyID)
+            Click(main, "nvSrTxnType")
+            Dim types = Member(Of XtraUserCtrlGeneralViewer)(main, "ucProduct")
+            Member(Of DevExpress.XtraTab.XtraTabControl)(types, "XtraTabCtrlViewer").SelectedTabPage = Member(Of DevExpress.XtraTab.XtraTabPage)(types, "XtraTabPageVoidList")
+            Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(types, "GridViewVoidItemList").FocusedRowHandle = 0
+            Dim said As New List(Of String)
+            Dim reused As String = Nothing
+            WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(types, "cmdReuse").PerformClick(),
+                       Sub(frm)
+                           If Not TypeOf frm Is XtraFrmGeneralEditor Then Exit Sub
+                           reused = Member(Of Control)(frm, "txtCode").Text & "|" & Member(Of Control)(frm, "txtDesc").Text
+                           Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdSave").PerformClick()
+                           If frm.Visible Then frm.Close()
+                       End Sub, said)
+            Assert.Equal("ISS|Issue", reused)
+            Assert.Contains("Msg_COM_SAVE_OK", said)
         End Using
     End Sub
 
