@@ -9,7 +9,6 @@ Partial Public Class XtraFrmPurchaseBill
     Dim m_dsPurchaseBill As DataSet
     Dim m_dsOrigPurchaseBillDetail As DataSet
     Dim m_strTxnNo As String
-    Dim m_strDefaultRevNo As String
     Dim m_PurchaseModuleConvertToInfo As PurchaseModuleConvertToInfo
 
 #End Region

@@ -217,6 +217,15 @@ Partial Public Class XtraFrmPurchaseBill
             m_RevisionNo = value
         End Set
     End Property
+    ''' <summary>The revision text a new bill sets (InitNewTransactionValue), where the load sets m_RevisionNo, the save Revision and the revision pick reads m_strRevisionNo.</summary>
+    Private Property m_strDefaultRevNo As String
+        Get
+            Return m_RevisionNo
+        End Get
+        Set(ByVal value As String)
+            m_RevisionNo = value
+        End Set
+    End Property
     ''' <summary>The bill's attachments.</summary>
     Private Property mdtAttachment As DataTable
         Get

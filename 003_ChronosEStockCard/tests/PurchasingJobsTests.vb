@@ -359,6 +359,13 @@ Public Class PurchasingJobsTests
             ' its own): Confirm on it does nothing (it found the voided bill no longer available)
             Click(screen, "cmdClear_Click")
             Assert.Equal({"", "", "01"}, {"txtTxnNo", "txtBillAmount", "txtRevision"}.Select(Function(n) CType(GetType(XtraFrmPurchaseBill).GetProperty(n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), Control).Text))
+            ' its revision pick lists the new bill's revisions and compares the pick with the revision text
+            ' a new bill sets (it read m_strRevisionNo, which only the load and the save set: the pick threw)
+            Dim revisionBox = MasterDataJobsTests.Member(Of DevExpress.XtraEditors.ButtonEdit)(screen, "txtRevision")
+            boxes.OnDialog = Sub(dialog) Assert.IsType(Of XtraFrmViewRevision)(dialog)
+            boxes.Texts.Clear()
+            revisionBox.PerformClick(revisionBox.Properties.Buttons(0))
+            Assert.Equal({"XtraFrmViewRevision"}, boxes.Texts)
             boxes.Texts.Clear()
             Click(screen, "cmdConfirm_Click")
             Assert.Empty(boxes.Texts)
