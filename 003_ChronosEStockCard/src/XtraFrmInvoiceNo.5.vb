@@ -9,8 +9,6 @@ Partial Public Class XtraFrmInvoiceNo
 
 #Region "User Defined Variable"
     Private dsTxn As DataSet
-    Private m_EditRowID As Integer
-    Private m_TxnCode As String
     Private m_RevisionNo As String
     Private m_SearchResult As clsResultAdvancedSearchSales
     Private m_Convert As SalesModuleConvertToInfo

@@ -258,6 +258,27 @@ Partial Public Class XtraFrmInvoiceNo
             m_RevisionNo = value
         End Set
     End Property
+    ''' <summary>
+    ''' The open invoice's number and revision key, as a new invoice (m_TxnCode, m_EditRowID) and the
+    ''' save (strTxnNo, intRevNo) set them; the save, confirm, void and print read strTxnNo and
+    ''' intRevNo.
+    ''' </summary>
+    Private Property m_TxnCode As String
+        Get
+            Return strTxnNo
+        End Get
+        Set(ByVal value As String)
+            strTxnNo = value
+        End Set
+    End Property
+    Private Property m_EditRowID As Integer
+        Get
+            Return intRevNo
+        End Get
+        Set(ByVal value As Integer)
+            intRevNo = value
+        End Set
+    End Property
     Private Property m_TxnID As Integer
         Get
             Return intRevNo

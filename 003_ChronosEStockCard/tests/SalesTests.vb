@@ -997,6 +997,10 @@ Public Class SalesTests
                 ' invoice, the load and the save keep (strRevNo, read there, was set by nothing but a save: it
                 ' threw), and hands the invoice to its class, which stops at the stripped "NP"/"RB" statements.
                 screen.GetType().GetMethod("InitNewTransactionValue", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, Nothing)
+                ' A new invoice is none to confirm: its number and revision key are the ones Confirm reads (a new
+                ' invoice set m_TxnCode/m_EditRowID: Confirm confirmed the voided invoice 5 again).
+                Click(screen.Controls.Find("cmdConfirm", True).Single())
+                Assert.Empty(s.Messages)
                 CType(screen.Controls.Find("glkCustomer", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "C1"
                 CType(screen.Controls.Find("glkPaymentTerm", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "30"
                 Dim save = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Click(screen.Controls.Find("cmdSave", True).Single()))
