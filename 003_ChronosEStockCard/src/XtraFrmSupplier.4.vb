@@ -11,7 +11,12 @@ Imports Chronos.EStockCard.Common
 Partial Public Class XtraFrmSupplier
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Private formMode As String
+    ''' <summary>The editing mode (Mode, the list's TableMode) as the code box's duplicate check reads it.</summary>
+    Private ReadOnly Property formMode As String
+        Get
+            Return Mode
+        End Get
+    End Property
     Private drSupplierBind As DataRow
 
     Private Sub txtSuppCode_Validated(ByVal sender As Object, ByVal e As EventArgs) Handles txtSuppCode.Validated

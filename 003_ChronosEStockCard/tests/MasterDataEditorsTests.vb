@@ -75,6 +75,7 @@ Public Class MasterDataEditorsTests
             session.Execute("INSERT INTO tbPaymentTerm (strCode, strDesc, intStatusID, intCompanyID) VALUES ('N30', 'Net 30', 1, @p0)", Globals.g_CompanyID)
             session.Execute("INSERT INTO Chronos_Supplier (strSuppCode, strSuppName, intCompanyID, intStatusID) VALUES ('S000', 'Old', @p0, 1)", Globals.g_CompanyID)
             Dim refused As Boolean
+            Dim hinted As String = Nothing
             Dim messages As New List(Of String)
             Dim navItem = Member(Of DevExpress.XtraNavBar.NavBarItem)(main, "nvSupplier")
             Dim link = If(navItem.Links.FirstOrDefault(), New DevExpress.XtraNavBar.NavBarItemLink(navItem))
@@ -82,6 +83,9 @@ Public Class MasterDataEditorsTests
             Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, "ucTransactionSummary")
             AddInEditor(Of XtraFrmSupplier)(viewer, Sub(editor)
                                                         Member(Of Control)(editor, "txtSuppCode").Text = "s000"
+                                                        ' Leaving the code box hints at the taken code (the check read formMode, which no path set).
+                                                        GetType(Control).GetMethod("OnValidated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Member(Of Control)(editor, "txtSuppCode"), {EventArgs.Empty})
+                                                        hinted = Member(Of Control)(Member(Of ToolTip)(Member(Of Object)(editor, "ToolTipSupplier"), "_tip"), "tooltip_window").Text
                                                         Member(Of Control)(editor, "txtSuppName").Text = "First Supplier"
                                                         Member(Of DevExpress.XtraEditors.BaseEdit)(editor, "LookUpCurrency").EditValue = "MYR"
                                                         Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdSave").PerformClick()
@@ -93,6 +97,7 @@ Public Class MasterDataEditorsTests
                                                         Member(Of Control)(editor, "txtPhoneNo").Text = "1234567"
                                                         Member(Of Control)(editor, "reserve_col1").Text = "Gold"
                                                     End Sub, messages)
+            Assert.Contains(CStr(GetType(XtraFrmSupplier).Assembly.GetType("Chronos.EStockCard.My.Resources.Resources").GetProperty("Msg_SET_SUPPLIER_DUPLICATE_CODE", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)), hinted)
             Assert.True(refused, String.Join(" | ", messages))
             Assert.True("First Supplier|MYR|N30|Ali|04-1234567|Gold" = CStr(session.Scalar("SELECT strSuppName + '|' + strSuppCurr + '|' + strPaymentTerm + '|' + strContactPerson + '|' + strPhoneNo + '|' + StrReserveCol1 FROM Chronos_Supplier WHERE strSuppCode = 'S001'")), String.Join(" | ", messages))
         End Using
