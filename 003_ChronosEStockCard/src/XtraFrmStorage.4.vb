@@ -8,8 +8,20 @@ Partial Public Class XtraFrmStorage
 
 #Region "Global Variables"
     Private StoreItemDataset As DataSet
-    Private prdSerialRequired As Integer
-    Private prdLocationRequired As Integer
+    ''' <summary>
+    ''' The serials and locations this IN needs, as the screen starts them (1) and Add Info and the
+    ''' location search set them (g_iSerialNoRequired, g_sLocationRequired); the confirm reads them.
+    ''' </summary>
+    Private ReadOnly Property prdSerialRequired As Integer
+        Get
+            Return g_iSerialNoRequired
+        End Get
+    End Property
+    Private ReadOnly Property prdLocationRequired As Integer
+        Get
+            Return g_sLocationRequired
+        End Get
+    End Property
     'The datatable save the selected location
     Private LocationDataTable As DataTable
     ' CRQ20130219 [Bin Hub]

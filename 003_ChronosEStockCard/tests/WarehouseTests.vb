@@ -236,6 +236,15 @@ Public Class WarehouseTests
             Dim grid = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() frm.GetType.GetMethod("InitialGridStorageInGridview", Any, Nothing, {GetType(Integer)}, Nothing).Invoke(frm, {1}))
             Assert.Contains("From_User", grid.InnerException.Message)
             Assert.Equal("Bolt", Common.LookupItem(s.Db, Globals.g_CompanyID, "bolt", True)("ItemName"))
+            ' An edition with one IN left: this one (a serial at a location, as the screen starts them) uses it
+            ' up and is refused (the check read counts set by nothing, 0, and let it through).
+            Globals.g_ProductArray.IsTransactionLimit = True
+            Globals.g_ProductArray.TxnLimit = 1
+            Said.Clear()
+            Press(frm, "cmdConfirm")
+            Assert.Equal({"Msg_Title_Critical"}, Said.ToArray)
+            Globals.g_ProductArray.IsTransactionLimit = False
+            Part(Of SearchResult)(frm, "installedlocDt").ReturnDataSet.Tables.Clear() ' the refused IN's locations, as the search left it
             Said.Clear()
             Dim check = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Press(frm, "cmdConfirm"))
             Assert.IsType(Of SqlClient.SqlException)(check.InnerException)
