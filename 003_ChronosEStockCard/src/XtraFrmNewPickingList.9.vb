@@ -8,8 +8,8 @@ Partial Public Class XtraFrmNewPickingList
     Private m_dsSalesDetailItemUOM As DataSet
     Private m_dsSODetail As DataSet
     Private m_dsNoneInclusiveDetail As DataSet
-    Private m_DuplicateNoneInclusiveItemList As ArrayList
-    Private m_NoneInclusiveNonSONOItemCodeList As ArrayList
+    Private m_DuplicateNoneInclusiveItemList As New ArrayList
+    Private m_NoneInclusiveNonSONOItemCodeList As New ArrayList
     Private m_CounterRunningNo As Int32
 
     Protected Sub AddFormatToGridColumn()
@@ -57,8 +57,7 @@ Partial Public Class XtraFrmNewPickingList
             Else
                 m_dsNoneInclusiveDetail = Common.ReplaceGridColumnNameWithLookupSettingLabel(eStkData.DBSetting, gv, eStkData.langId, m_dsNoneInclusiveDetail, True, Common.LabelSettingSet.OUTONly)
             End If
-            ' Both lists are rebuilt from scratch each call and must already exist, since Clear on
-            ' Nothing throws.
+            ' Both lists are rebuilt from scratch each call.
             m_DuplicateNoneInclusiveItemList.Clear()
             m_NoneInclusiveNonSONOItemCodeList.Clear()
             ' Deleted rows and rows with a blank item code are left out of both lists.

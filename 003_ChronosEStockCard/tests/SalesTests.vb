@@ -1426,6 +1426,13 @@ Public Class SalesTests
                 Dim picks = s.Main.CtrlFrmSalesPicking
                 Assert.Equal({13.0, 14.0}, ReserveNumbersBuilt(picks)) ' the save wrote boxes 11 and 12 again as 13 and 14
                 Assert.Equal({"", "", ""}, ReserveBoxesCleared(picks)) ' Clear cleared 11 and 12 twice
+                ' Its lines' grid, bound as Clear and Auto Pick bind it, leaves open only the item, unit, batch and
+                ' fifth reserve columns (AddFormatToGridColumn cleared two item lists that nothing created, and stopped).
+                picks.m_dsSalesPickingDetail = New DataSet
+                clsNewSalesPicking.FillSalesPickingDetailScheme(picks.m_dsSalesPickingDetail)
+                picks.GetType().GetMethod("AddFormatToGridColumn", flags).Invoke(picks, Nothing)
+                Dim pickLines = CType(CType(picks.Controls.Find("gc", True).Single(), DevExpress.XtraGrid.GridControl).MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+                Assert.Equal({"ItemCode", "UOMCode", "BatchNo", "ReservedCol5"}, pickLines.Columns.Cast(Of DevExpress.XtraGrid.Columns.GridColumn).Where(Function(c) c.OptionsColumn.AllowEdit).Select(Function(c) c.FieldName))
                 Dim printing As ClsPrintingOptionsInfo = Nothing
                 s.OnDialog = Function(f)
                                  If Not TypeOf f Is XtraFrmSPPrintOptions Then Return False
