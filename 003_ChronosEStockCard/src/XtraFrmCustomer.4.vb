@@ -50,7 +50,7 @@ Partial Public Class XtraFrmCustomer
         If Not GridViewItemSell.Columns.ColumnByFieldName("LocalItemPrice") Is Nothing Then
             GridViewItemSell.Columns("LocalItemPrice").Caption = "Customer Price"
             GridViewItemSell.Columns("LocalItemPrice").DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
-            GridViewItemSell.Columns("LocalItemPrice").DisplayFormat.FormatString = "f" & gEnv.roundDefault & "}"
+            GridViewItemSell.Columns("LocalItemPrice").DisplayFormat.FormatString = "f" & gEnv.roundDefault
         End If
 
 

@@ -191,11 +191,13 @@ Public Class MasterDataJobsTests
             Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, "ucCOG")
             Dim messages As New List(Of String)
             Dim stayedOpen As Boolean
+            Dim shownPrice As String = Nothing
             Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(viewer, "GridViewData").FocusedRowHandle = 0
             WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdCopy").PerformClick(),
                        Sub(frm)
                            Dim editor = TryCast(frm, XtraFrmCustomer)
                            If editor Is Nothing Then Exit Sub
+                           shownPrice = Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(editor, "GridViewItemSell").GetRowCellDisplayText(0, "LocalItemPrice")
                            Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdSave").PerformClick()
                            stayedOpen = editor.Visible
                            Member(Of Control)(editor, "txtcustCode").Text = "C002"
@@ -203,6 +205,8 @@ Public Class MasterDataJobsTests
                            If editor.Visible Then Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdClose").PerformClick()
                        End Sub, messages)
             Assert.True(stayedOpen)
+            ' The editor's price column shows the price to the currency places (its format read "f2}").
+            Assert.Equal(12.5.ToString("f" & Globals.g_CurrencyPlace), shownPrice)
             Assert.True(messages.Contains("Msg_COM_SAVE_OK"), String.Join(" | ", messages))
             Assert.Equal("First", CStr(session.Scalar("SELECT strCustName FROM CustomerInfo WHERE strCustCode = 'C002'")))
             Assert.Equal("7|12.5|1", CStr(session.Scalar("SELECT CAST(intItemID AS nvarchar(9)) + '|' + CAST(LocalItemPrice AS nvarchar(9)) + '|' + ItemUOM FROM CustomerItemInfo WHERE intCustID = (SELECT intCustID FROM CustomerInfo WHERE strCustCode = 'C002')")))
