@@ -369,6 +369,16 @@ Public Class PurchasingJobsTests
             boxes.Texts.Clear()
             Click(screen, "cmdConfirm_Click")
             Assert.Empty(boxes.Texts)
+            ' its lines, as the bill's detail read returns them, show in the invoice columns and an
+            ' invoice amount typed makes the bill amount (the grid's columns were named InvoiceAmount,
+            ' SuppInvoiceNo, SuppDoNo and InvoiceDate, which no line carries: the amount went nowhere)
+            Dim detail = Common.SelectCommand(session.Db, "SELECT PONO, SuppInvoice, DOCode, SuppInvoiceAmt, SuppInvoiceDate, LineTotal FROM PurchaseBillRevRel WHERE RevTxnNo = " & rev).Tables(0)
+            session.Db.CloseDB()
+            MasterDataJobsTests.Member(Of DevExpress.XtraGrid.GridControl)(screen, "gc").DataSource = detail
+            Dim lines = MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(screen, "gv")
+            Assert.Equal("INV-9", lines.GetRowCellDisplayText(0, MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Columns.GridColumn)(screen, "gcSuppInvoiceNo")))
+            lines.SetRowCellValue(0, MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Columns.GridColumn)(screen, "gcInvoiceAmount"), 7.0)
+            Assert.Equal({"7", "7"}, {"txtBillAmount", "TxtBalance"}.Select(Function(n) MasterDataJobsTests.Member(Of Control)(screen, n).Text))
             ' the list searched by order lists the bill, sorted by its date (the list's date column was
             ' named TxnDateTime: the sort found no column and threw); the advanced search's creator and
             ' modifying user filter it (they named createuser and Moduser, columns the list's view has
