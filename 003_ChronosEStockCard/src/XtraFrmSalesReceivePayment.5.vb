@@ -157,7 +157,7 @@ Partial Public Class XtraFrmSalesReceivePayment
     Private Sub Add_Bank_Name(ByVal c As Object, ByVal e As DevExpress.XtraEditors.Controls.ProcessNewValueEventArgs)
         Dim dr As DataRow
         dr = TryCast(glkBankName.Properties.DataSource, DataTable).NewRow
-        dr("Bank_Name") = e.DisplayValue.ToString
+        dr("Bank_Code") = e.DisplayValue.ToString
         TryCast(glkBankName.Properties.DataSource, DataTable).Rows.Add(dr)
         glkBankName.Properties.View.RefreshData()
         e.Handled = True

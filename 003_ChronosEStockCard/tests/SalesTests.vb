@@ -530,6 +530,10 @@ Public Class SalesTests
                 Assert.Equal({"", "", ""}, ReserveBoxesCleared(screen)) ' Clear cleared the date and 11 and 12 twice
                 Dim banks = CType(CType(screen.Controls.Find("glkBankName", True).Single(), DevExpress.XtraEditors.GridLookUpEdit).Properties.DataSource, DataTable)
                 Assert.Equal("City Bank", CStr(banks.Rows(1)("Bank_Code")))
+                ' A bank typed into the box is added to its list and kept (the add wrote "Bank_Name", a column the list lacks).
+                Dim bankBox = CType(screen.Controls.Find("glkBankName", True).Single(), DevExpress.XtraEditors.GridLookUpEdit)
+                bankBox.Text = "River Bank"
+                Assert.Equal({"River Bank", "River Bank"}, {CStr(bankBox.EditValue), CStr(banks.Rows(2)("Bank_Code"))})
                 Dim payTypes = CType(screen.Controls.Find("glkPayType", True).Single(), DevExpress.XtraEditors.GridLookUpEdit).Properties
                 Assert.Equal("CASH", CStr(CType(payTypes.DataSource, DataTable).Rows(1)(payTypes.ValueMember)))
                 Dim listPanel = CType(screen.Controls.Find("gcSearch", True).Single(), DevExpress.XtraGrid.GridControl).MainView
