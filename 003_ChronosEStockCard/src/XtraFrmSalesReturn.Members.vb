@@ -440,7 +440,7 @@ Partial Public Class XtraFrmSalesReturn
     Private Const SAP_ITR1_LOCCODE As String = "LocIN"
     Private Const SalesOrderHeader_SHIPTO As String = "ShipTo"
     Private Const SalesOrderHeader_SHIPTOSAME As String = "ShipToSame"
-    Private Const SalesTeam1_SALESREP As String = "SalesPerson"
+    Private Const SalesTeam1_SALESREP As String = "Description"
     Private Const SalesReturnReason_Reason As String = "Reason"
     Private Const strMoreDesc As String = "MoreDesc"
     Private Const _const_riMoreDesc As String = "RepMoreDesc"

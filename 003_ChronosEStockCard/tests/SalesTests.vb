@@ -916,6 +916,12 @@ Public Class SalesTests
                 LoadStop(screen)
                 Dim open = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("GetTxnMasterRow", flags).Invoke(screen, {listRow.Rows.Add("SR 1", rev, "")}))
                 Assert.Contains("'BCT_SO_NO'", open.InnerException.Message)
+                ' A sales person typed into the box (its list filled as the load fills it, which stops at the customer
+                ' lookup's blank SQL) is added to the list under the column it shows (the add wrote "SalesPerson").
+                Record.Exception(Sub() screen.GetType().GetMethod("BindLookupToGrid", flags).Invoke(screen, Nothing))
+                Dim repBox = CType(screen.Controls.Find("glkSalesInCharge", True).Single(), DevExpress.XtraEditors.GridLookUpEdit)
+                repBox.Text = "Nok"
+                Assert.Contains("Nok", CType(repBox.Properties.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(x) x("Description").ToString()))
                 ' The list search takes the advanced search's criteria (it read clsResultAdvancedSearch, set by nothing, where
                 ' Advanced Search fills m_AdvancedSearchReturn): the customer-name filter reaches its query, over another
                 ' design's tables (aad, view_transaction, clsNewSalesReturn.vb:283).
