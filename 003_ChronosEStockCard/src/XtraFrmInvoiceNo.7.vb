@@ -332,12 +332,12 @@ Partial Public Class XtraFrmInvoiceNo
 
     ''' <summary>
     ''' Adds typed text as a new sales rep. The lookup's data source must be a DataTable with a
-    ''' SalesRep column. Setting Handled makes the editor accept the new value.
+    ''' Description column. Setting Handled makes the editor accept the new value.
     ''' </summary>
     Private Sub LookupEdit1_ProcessNewValue(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.Controls.ProcessNewValueEventArgs)
 
         Dim _newRow As DataRow = TryCast(CType(Me.glkSalesInCharge.Properties, DevExpress.XtraEditors.Repository.RepositoryItemLookUpEditBase).DataSource, DataTable).NewRow()
-        _newRow("SalesRep") = e.DisplayValue.ToString()
+        _newRow("Description") = e.DisplayValue.ToString()
 
         TryCast(CType(Me.glkSalesInCharge.Properties, DevExpress.XtraEditors.Repository.RepositoryItemLookUpEditBase).DataSource, DataTable).Rows.Add(_newRow)
 

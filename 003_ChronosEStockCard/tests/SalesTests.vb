@@ -1015,6 +1015,12 @@ Public Class SalesTests
                 CType(screen.Controls.Find("glkPaymentTerm", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "30"
                 Dim save = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Click(screen.Controls.Find("cmdSave", True).Single()))
                 Assert.Contains("'RB'", save.InnerException.Message)
+                ' A sales person typed into the box (its list filled by the tab's load, which stops at the customer
+                ' lookup's blank SQL) is added to the list under the column it shows (the add wrote "SalesRep").
+                LoadStop(screen)
+                Dim repBox = CType(screen.Controls.Find("glkSalesInCharge", True).Single(), DevExpress.XtraEditors.GridLookUpEdit)
+                repBox.Text = "Nok"
+                Assert.Contains("Nok", CType(repBox.Properties.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(x) x("Description").ToString()))
             Finally
                 Dump(s)
             End Try
