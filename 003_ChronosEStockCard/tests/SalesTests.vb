@@ -530,6 +530,10 @@ Public Class SalesTests
                 Assert.Equal({"", "", ""}, ReserveBoxesCleared(screen)) ' Clear cleared the date and 11 and 12 twice
                 Dim banks = CType(CType(screen.Controls.Find("glkBankName", True).Single(), DevExpress.XtraEditors.GridLookUpEdit).Properties.DataSource, DataTable)
                 Assert.Equal("City Bank", CStr(banks.Rows(1)("Bank_Code")))
+                ' A bank typed into the box is added to its list and kept (the add wrote "Bank_Name", a column the list lacks).
+                Dim bankBox = CType(screen.Controls.Find("glkBankName", True).Single(), DevExpress.XtraEditors.GridLookUpEdit)
+                bankBox.Text = "River Bank"
+                Assert.Equal({"River Bank", "River Bank"}, {CStr(bankBox.EditValue), CStr(banks.Rows(2)("Bank_Code"))})
                 Dim payTypes = CType(screen.Controls.Find("glkPayType", True).Single(), DevExpress.XtraEditors.GridLookUpEdit).Properties
                 Assert.Equal("CASH", CStr(CType(payTypes.DataSource, DataTable).Rows(1)(payTypes.ValueMember)))
                 Dim listPanel = CType(screen.Controls.Find("gcSearch", True).Single(), DevExpress.XtraGrid.GridControl).MainView
@@ -912,6 +916,12 @@ Public Class SalesTests
                 LoadStop(screen)
                 Dim open = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("GetTxnMasterRow", flags).Invoke(screen, {listRow.Rows.Add("SR 1", rev, "")}))
                 Assert.Contains("'BCT_SO_NO'", open.InnerException.Message)
+                ' A sales person typed into the box (its list filled as the load fills it, which stops at the customer
+                ' lookup's blank SQL) is added to the list under the column it shows (the add wrote "SalesPerson").
+                Record.Exception(Sub() screen.GetType().GetMethod("BindLookupToGrid", flags).Invoke(screen, Nothing))
+                Dim repBox = CType(screen.Controls.Find("glkSalesInCharge", True).Single(), DevExpress.XtraEditors.GridLookUpEdit)
+                repBox.Text = "Nok"
+                Assert.Contains("Nok", CType(repBox.Properties.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(x) x("Description").ToString()))
                 ' The list search takes the advanced search's criteria (it read clsResultAdvancedSearch, set by nothing, where
                 ' Advanced Search fills m_AdvancedSearchReturn): the customer-name filter reaches its query, over another
                 ' design's tables (aad, view_transaction, clsNewSalesReturn.vb:283).
@@ -1005,6 +1015,12 @@ Public Class SalesTests
                 CType(screen.Controls.Find("glkPaymentTerm", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "30"
                 Dim save = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Click(screen.Controls.Find("cmdSave", True).Single()))
                 Assert.Contains("'RB'", save.InnerException.Message)
+                ' A sales person typed into the box (its list filled by the tab's load, which stops at the customer
+                ' lookup's blank SQL) is added to the list under the column it shows (the add wrote "SalesRep").
+                LoadStop(screen)
+                Dim repBox = CType(screen.Controls.Find("glkSalesInCharge", True).Single(), DevExpress.XtraEditors.GridLookUpEdit)
+                repBox.Text = "Nok"
+                Assert.Contains("Nok", CType(repBox.Properties.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(x) x("Description").ToString()))
             Finally
                 Dump(s)
             End Try
