@@ -245,23 +245,22 @@ Partial Public Class XtraUserctrlGC
         Dim dsResult As New DataSet
         Dim drReader As DataRow
 
-        ' The lookup is expected to return at least one table with a Serial_No column; Tables(0)
-        ' fails otherwise.
+        ' The lookup returns the serials (TSRSerialNo) under its column SN.
         dsResult = Common.LookupSerialNoBasic(gobjAppSettings.strConnectionString, gobjAppSettings.strDatabaseName, -1, False)
 
         drReader = dsResult.Tables(0).NewRow
-        drReader("Serial_No") = ""
+        drReader("SN") = ""
 
         ' A blank row is placed first so the list offers an empty choice. Setting EditValue to ""
-        ' selects it, because ValueMember is the same Serial_No column.
+        ' selects it, because ValueMember is the same SN column.
         dsResult.Tables(0).Rows.InsertAt(drReader, 0)
         Me.cboSerialNo.EditValue = ""
         ' Columns are cleared so the view does not keep columns from an earlier data source when
         ' the new table is bound.
         Me.cboSerialNo.Properties.View.Columns.Clear()
         Me.cboSerialNo.Properties.DataSource = dsResult.Tables(0)
-        Me.cboSerialNo.Properties.DisplayMember = "Serial_No"
-        Me.cboSerialNo.Properties.ValueMember = "Serial_No"
+        Me.cboSerialNo.Properties.DisplayMember = "SN"
+        Me.cboSerialNo.Properties.ValueMember = "SN"
 
     End Sub
 

@@ -226,6 +226,8 @@ Public Class ReportJobsTests
             Dim locations = Entered(tab, "cboLctCode").Rows.Cast(Of DataRow).ToList()
             Assert.Equal({"", "A-01", "B-01", "C-01", "D-01"}, locations.Select(Function(r) CStr(r("Location_Code"))).ToArray())
             Assert.Equal("Aisle 1", CStr(locations(1)("Description")))
+            ' The serial box lists the serials in stock (TSRSerialNo, column SN), last first, after a blank choice.
+            Assert.Equal({"", "S2", "S1"}, Entered(tab, "cboSerialNo").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("SN"))).ToArray())
 
             ' The location quantity report lists the locations that hold available stock.
             s.Main.CallMenuReportToTab("รายงานคลัง", "", "รายงานคลัง", True, False, String.Empty, False)
