@@ -12,7 +12,7 @@ Imports DevExpress.XtraGrid.Menu
 Partial Public Class XtraUserctrlAlertDetails
     Inherits DevExpress.XtraEditors.XtraUserControl
 
-    Private m_clsReports As clsReports
+    Private m_clsReports As New clsReports
 
 #Region " Handles Control on ribbon "
 

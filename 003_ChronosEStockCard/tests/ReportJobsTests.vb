@@ -343,7 +343,7 @@ Public Class ReportJobsTests
         End Using
     End Sub
 
-    ' J47: the alert details node opens the alert tab, its event box listing the alerts defined;
+    ' J47: the alert details node opens the alert tab, its range box setting its dates, its event box listing the alerts defined;
     ' Find (cmdFind.Click) runs the alert query,
     ' which the resources hold hidden (Rpt_AlertInventory_SQL1.., clsReports.18.vb:31).
     <Fact>
@@ -354,6 +354,11 @@ Public Class ReportJobsTests
             tab.MenuReportClick(XtraFrmReportList.ReportNameList.AlertDetails.ToString)
             Dim ctrl = CType(s.Tabs().SelectedTabPage.Controls(0), XtraUserctrlAlertDetails)
             Shown(ctrl)
+            ' The range box's This Month sets the dates to the month's first and last day.
+            Dim range = CType(ctrl.Controls.Find("cbRange", True).Single(), DevExpress.XtraEditors.ImageComboBoxEdit)
+            range.EditValue = range.Properties.Items.Cast(Of DevExpress.XtraEditors.Controls.ImageComboBoxItem).Single(Function(i) i.Description = "ThisMonth").Value
+            Dim first As New Date(Now.Year, Now.Month, 1)
+            Assert.Equal({first, first.AddMonths(1).AddDays(-1)}, {"updStartDate", "updEndDate"}.Select(Function(n) CDate(CType(ctrl.Controls.Find(n, True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue).Date).ToArray())
             ' The event box lists the alerts defined (tbl_Alert, view Tsralertmaster) after a blank choice.
             s.Exec("INSERT INTO tbl_Alert (EventName, Company_ID) VALUES ('Low stock', @p0)")
             Dim events = Entered(ctrl, "cboEventCode").Rows.Cast(Of DataRow).Select(Function(r) r("AlertDesc").ToString()).ToList()
