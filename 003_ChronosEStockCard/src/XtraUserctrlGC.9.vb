@@ -8,7 +8,7 @@ Imports DevExpress.XtraEditors.Repository
 Partial Public Class XtraUserctrlGC
     Inherits DevExpress.XtraEditors.XtraUserControl
 
-    Dim f6MDLoAHSH As clsReports
+    Dim f6MDLoAHSH As New clsReports
 
 #Region "Field Setup"
     ''' <summary>

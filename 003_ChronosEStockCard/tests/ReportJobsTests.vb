@@ -178,6 +178,11 @@ Public Class ReportJobsTests
             Dim groupTab = CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC)
             Invoke(groupTab, "XtraUserctrlGC_Load", groupTab, EventArgs.Empty)
             Assert.Single(s.Messages)
+            ' Its range box's This Month sets the tab's dates to the month's first and last day.
+            Dim range = CType(groupTab.Controls.Find("cbRange", True).Single(), DevExpress.XtraEditors.ImageComboBoxEdit)
+            range.EditValue = range.Properties.Items.Cast(Of DevExpress.XtraEditors.Controls.ImageComboBoxItem).Single(Function(i) i.Description = "ThisMonth").Value
+            Dim first As New Date(Now.Year, Now.Month, 1)
+            Assert.Equal({first, first.AddMonths(1).AddDays(-1)}, {"updStartDate", "updEndDate"}.Select(Function(n) CDate(CType(groupTab.Controls.Find(n, True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue).Date).ToArray())
         End Using
     End Sub
 
