@@ -251,6 +251,7 @@ Partial Public Class XtraUserctrlStkTake
     Private Sub LookupLocationCode()
         Dim ds As DataSet = Common.LookupLocationBasic(Globals.g_DbConnection, -1)
         Dim blank As DataRow = ds.Tables(0).NewRow
+        blank("Location_Code") = ""
         ds.Tables(0).Rows.InsertAt(blank, 0)
         cboLctCode.EditValue = ""
         cboLctCode.Properties.View.Columns.Clear()

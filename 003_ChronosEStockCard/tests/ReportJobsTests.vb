@@ -325,6 +325,8 @@ Public Class ReportJobsTests
             tab.MenuReportClick(XtraFrmReportList.ReportNameList.CycleCountSummary.ToString)
             Dim ctrl = CType(s.Tabs().SelectedTabPage.Controls(0), XtraUserctrlStkTake)
             Shown(ctrl)
+            ' The location box's blank choice (its first row) filters nothing.
+            Fill(ctrl, "cboLctCode", Entered(ctrl, "cboLctCode").Rows(0)("Location_Code"))
             s.Messages.Clear()
             Press(ctrl, "cmdFind")
 
