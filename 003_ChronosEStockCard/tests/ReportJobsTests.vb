@@ -178,6 +178,11 @@ Public Class ReportJobsTests
             Dim groupTab = CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC)
             Invoke(groupTab, "XtraUserctrlGC_Load", groupTab, EventArgs.Empty)
             Assert.Single(s.Messages)
+            ' Its range box's This Month sets the tab's dates to the month's first and last day.
+            Dim range = CType(groupTab.Controls.Find("cbRange", True).Single(), DevExpress.XtraEditors.ImageComboBoxEdit)
+            range.EditValue = range.Properties.Items.Cast(Of DevExpress.XtraEditors.Controls.ImageComboBoxItem).Single(Function(i) i.Description = "ThisMonth").Value
+            Dim first As New Date(Now.Year, Now.Month, 1)
+            Assert.Equal({first, first.AddMonths(1).AddDays(-1)}, {"updStartDate", "updEndDate"}.Select(Function(n) CDate(CType(groupTab.Controls.Find(n, True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue).Date).ToArray())
         End Using
     End Sub
 
@@ -226,6 +231,8 @@ Public Class ReportJobsTests
             Dim locations = Entered(tab, "cboLctCode").Rows.Cast(Of DataRow).ToList()
             Assert.Equal({"", "A-01", "B-01", "C-01", "D-01"}, locations.Select(Function(r) CStr(r("Location_Code"))).ToArray())
             Assert.Equal("Aisle 1", CStr(locations(1)("Description")))
+            ' The serial box lists the serials in stock (TSRSerialNo, column SN), last first, after a blank choice.
+            Assert.Equal({"", "S2", "S1"}, Entered(tab, "cboSerialNo").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("SN"))).ToArray())
 
             ' The location quantity report lists the locations that hold available stock.
             s.Main.CallMenuReportToTab("รายงานคลัง", "", "รายงานคลัง", True, False, String.Empty, False)
@@ -318,6 +325,8 @@ Public Class ReportJobsTests
             tab.MenuReportClick(XtraFrmReportList.ReportNameList.CycleCountSummary.ToString)
             Dim ctrl = CType(s.Tabs().SelectedTabPage.Controls(0), XtraUserctrlStkTake)
             Shown(ctrl)
+            ' The location box's blank choice (its first row) filters nothing.
+            Fill(ctrl, "cboLctCode", Entered(ctrl, "cboLctCode").Rows(0)("Location_Code"))
             s.Messages.Clear()
             Press(ctrl, "cmdFind")
 
@@ -341,7 +350,7 @@ Public Class ReportJobsTests
         End Using
     End Sub
 
-    ' J47: the alert details node opens the alert tab, its event box listing the alerts defined;
+    ' J47: the alert details node opens the alert tab, its range box setting its dates, its event box listing the alerts defined;
     ' Find (cmdFind.Click) runs the alert query,
     ' which the resources hold hidden (Rpt_AlertInventory_SQL1.., clsReports.18.vb:31).
     <Fact>
@@ -352,6 +361,11 @@ Public Class ReportJobsTests
             tab.MenuReportClick(XtraFrmReportList.ReportNameList.AlertDetails.ToString)
             Dim ctrl = CType(s.Tabs().SelectedTabPage.Controls(0), XtraUserctrlAlertDetails)
             Shown(ctrl)
+            ' The range box's This Month sets the dates to the month's first and last day.
+            Dim range = CType(ctrl.Controls.Find("cbRange", True).Single(), DevExpress.XtraEditors.ImageComboBoxEdit)
+            range.EditValue = range.Properties.Items.Cast(Of DevExpress.XtraEditors.Controls.ImageComboBoxItem).Single(Function(i) i.Description = "ThisMonth").Value
+            Dim first As New Date(Now.Year, Now.Month, 1)
+            Assert.Equal({first, first.AddMonths(1).AddDays(-1)}, {"updStartDate", "updEndDate"}.Select(Function(n) CDate(CType(ctrl.Controls.Find(n, True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue).Date).ToArray())
             ' The event box lists the alerts defined (tbl_Alert, view Tsralertmaster) after a blank choice.
             s.Exec("INSERT INTO tbl_Alert (EventName, Company_ID) VALUES ('Low stock', @p0)")
             Dim events = Entered(ctrl, "cboEventCode").Rows.Cast(Of DataRow).Select(Function(r) r("AlertDesc").ToString()).ToList()
