@@ -13,7 +13,7 @@ Imports Chronos.UserAccount
 Partial Public Class XtraFrmStockEdit
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Private m_StockEditTools As clsStockEdit
+    Private m_StockEditTools As New clsStockEdit
     Private m_StockItemList As New ArrayList
     ''' <summary>
     ''' These filters are kept between searches until ResetStockEdit empties them.

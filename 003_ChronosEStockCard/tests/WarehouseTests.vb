@@ -764,6 +764,13 @@ Public Class WarehouseTests
             Assert.Equal(New Date(2026, 12, 5), CDate(s.Scalar("SELECT ReserveCol13 FROM cpEditAudit WHERE TxnNo = 1"))) ' the header's date as typed
             Dim edits = CType(Part(Of DevExpress.XtraGrid.GridControl)(frm, "gcSETxn").DataSource, DataView) ' the edits' list, reloaded
             Assert.Equal("1", edits(0)("TxnNo").ToString)
+            ' Edit 1 typed into the earlier-edit box is looked up in the edits (AuditTrail) through the class object
+            ' created with the form (m_StockEditTools: only Clear created it); found, its list row is read from
+            ' another design's c_stock_edit_head (clsStockEdit.vb:21), where the typed number stops.
+            Part(Of DevExpress.XtraEditors.GridLookUpEdit)(frm, "cboRTxnNO").EditValue = "1" ' typed: its text
+            Told.Clear()
+            Assert.Throws(Of Reflection.TargetInvocationException)(Sub() frm.GetType.GetMethod("cboRTxnNO_ProcessNewValue", Any).Invoke(frm, {frm, New DevExpress.XtraEditors.Controls.ProcessNewValueEventArgs("1")}))
+            Assert.Contains("c_stock_edit_head", Told.Single)
             Told.Clear()
             Reply = DialogResult.Yes
             Press(frm, "cmdVoid")
