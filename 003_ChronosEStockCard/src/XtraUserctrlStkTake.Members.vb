@@ -140,8 +140,8 @@ Partial Public Class XtraUserctrlStkTake
     Private Const XI_STAFFSHOPPING As String = "XI_STAFFSHOPPING"
     ''' <summary>Shown after the first of several items picked in the item search.</summary>
     Private Const XI_MULTIVALUE As String = ", ..."
-    ''' <summary>Where the document search looks for stock-take numbers.</summary>
-    Private Const XI_STKTAKEADJHDRTABLE As String = "XI_STKTAKEADJHDRTABLE"
+    ''' <summary>Where the document search looks for stock-take numbers: the common search's cycle-count case.</summary>
+    Private Const XI_STKTAKEADJHDRTABLE As String = "TXN_NO_CYCLECNT"
     Private Const XI_STKTAKEADJHDRFLDCODE As String = "XI_STKTAKEADJHDRFLDCODE"
     ''' <summary>Money columns of the stock-take report (comma-separated).</summary>
     Private Const C_MONEY_DATA_FIELD As String = "UnitCost,Cost,Amount"

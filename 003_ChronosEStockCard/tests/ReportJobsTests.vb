@@ -310,7 +310,8 @@ Public Class ReportJobsTests
 
     ' J46: the cycle count summary node opens the stock-take statistics tab; Find runs the count
     ' summary query (clsReports.GetCycleCountSummary) with no filter and lists the company's counted
-    ' lines of its count transactions (type 58), in units and loose pieces; Max View shows them.
+    ' lines of its count transactions (type 58), in units and loose pieces; its document button
+    ' searches the count numbers; Max View shows them.
     <Fact>
     Public Sub StockTakeNodeOpensTheStockTakeTab()
         Using s As New Session()
@@ -336,6 +337,25 @@ Public Class ReportJobsTests
             Assert.Equal("Verified", CStr(row("Record Status")))
             Assert.Equal(2, CInt(row("Counted Unit Qty")))
             Assert.Equal(3, CInt(row("Counted Loose Qty")))
+            ' The document button opens the common search on the cycle-count numbers; its search reads
+            ' vw_CycleCountTxnComplete, which no schema has: nothing in 003 writes the counts.
+            Dim searched As String = Nothing
+            s.OnDialog = Function(f)
+                             If Not TypeOf f Is XtraFrmCommonSearch OrElse f.Tag IsNot Nothing Then Return TypeOf f Is XtraFrmCommonSearch
+                             f.Tag = "searched" ' once; the search's own messages are closed meanwhile
+                             f.BeginInvoke(New Action(Sub()
+                                                          Fill(f, "txtKeyword", "CC")
+                                                          Try
+                                                              Invoke(f, "doSearch")
+                                                          Catch ex As TargetInvocationException
+                                                              searched = ex.InnerException.Message
+                                                          End Try
+                                                          f.Close()
+                                                      End Sub))
+                             Return True
+                         End Function
+            Press(ctrl, "cmdTxnNoFilter")
+            Assert.Contains("vw_CycleCountTxnComplete", searched)
 
             ' Max View opens the tab's rows in a window of their own, titled as the tab.
             Press(s.Main, "Max View")
