@@ -185,10 +185,11 @@ Public Class SalesTests
         End Using
     End Sub
 
-    ' J28, J30-J34, J36: the invoice, delivery order, return, order, packing, shipping and cash sale tabs'
-    ' attachment link hands the files chosen in the attachment dialog to the table each save sends (the
-    ' link, the list row's load and the closing of the first four read copies of their own that nothing
-    ' created; the packing's link read its table before anything created it). The dialog's load builds its grid with
+    ' J28-J34, J36: the invoice, delivery order, return, order, packing, shipping, cash sale and picking
+    ' tabs' attachment link hands the files chosen in the attachment dialog to the table each save sends
+    ' (the link, the list row's load and the closing of the first four read copies of their own that
+    ' nothing created; the packing's link read its table before anything created it; the picking's link,
+    ' list row's load and save read three tables, none created). The dialog's load builds its grid with
     ' its open, remove and view button columns (nothing created them), and its Add stores the browsed
     ' file (tblImage) and lists it.
     <Fact>
@@ -208,20 +209,20 @@ Public Class SalesTests
                                  f.DialogResult = DialogResult.OK
                                  Return True
                              End Function
-                For Each entry In {"บันทึกขายพร้อมใบกำกับภาษี", "ใบสั่งจำหน่าย", "รับคืนสินค้าจากการขาย", "ใบสั่งขายและเบิกสินค้า", "ใบจัดสินค้า", "ใบส่งสินค้า", "ขายสด/ชำระเงินสด"}
+                For Each entry In {"บันทึกขายพร้อมใบกำกับภาษี", "ใบสั่งจำหน่าย", "รับคืนสินค้าจากการขาย", "ใบสั่งขายและเบิกสินค้า", "ใบจัดสินค้า", "ใบส่งสินค้า", "ขายสด/ชำระเงินสด", "ใบเบิกสินค้า"}
                     s.Main.CallSalesModuleScreen(entry)
                 Next
                 For Each t In {Tuple.Create(CType(s.Main.CtrlFrmSalesInvoice, Form), "m_dtAttachment"), Tuple.Create(CType(s.Main.CtrlFrmSalesDeliveryOrder, Form), "m_dtAttachment"),
                                Tuple.Create(CType(s.Main.CtrlFrmSalesReturn, Form), "m_dtAttachment"), Tuple.Create(CType(s.Main.CtrlFrmSalesOrder, Form), "m_tblAttachmentTable"),
                                Tuple.Create(CType(s.Main.CtrlFrmSalesPackList, Form), "m_dtAttachment"), Tuple.Create(CType(s.Main.CtrlFrmSalesShipping, Form), "tblPortNameAttachment"),
-                               Tuple.Create(CType(s.Main.CtrlFrmCashSales, Form), "m_dtAttachment")}
+                               Tuple.Create(CType(s.Main.CtrlFrmCashSales, Form), "m_dtAttachment"), Tuple.Create(CType(s.Main.CtrlFrmSalesPicking, Form), "mdtAttachment")}
                     Dim screen = t.Item1
                     Click(screen.Controls.Find("HyperLinkEditAttachment", True).Single())
                     Dim saved = CType(screen.GetType().GetField(t.Item2, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataTable)
                     Assert.Equal("offer.pdf", CStr(saved.Rows.Cast(Of DataRow).Single()("FileName")))
                 Next
                 Assert.Empty(faults)
-                Assert.Equal(7, s.Rows("SELECT ImgData FROM tblImage").Rows.Count)
+                Assert.Equal(8, s.Rows("SELECT ImgData FROM tblImage").Rows.Count)
             End Using
         Finally
             RemoveHandler Application.ThreadException, keep
@@ -1327,21 +1328,6 @@ Public Class SalesTests
                     Click(tab.Controls.Find("HyperLinkAddMoreInfo", True).Single())
                     Assert.Equal({"XtraFrmCustAddMoreInfo"}, s.Messages)
                 Next
-                ' The picking tab's attachment link hands the file it adds to the table the save sends (the
-                ' link, the list row's load and the save read three tables, none created: the link threw).
-                Dim file = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".pdf")
-                IO.File.WriteAllText(file, "%PDF")
-                s.OnDialog = Function(f)
-                                 Descendants(f).Single(Function(c) c.Name = "txtBrowse").Text = file
-                                 Click(Descendants(f).Single(Function(c) c.Name = "cmdAddAttachment"))
-                                 f.DialogResult = DialogResult.OK
-                                 Return True
-                             End Function
-                Click(s.Main.CtrlFrmSalesPicking.Controls.Find("HyperLinkEditAttachment", True).Single())
-                s.OnDialog = Nothing
-                IO.File.Delete(file)
-                Dim attached = CType(GetType(XtraFrmNewPickingList).GetField("mdtAttachment", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(s.Main.CtrlFrmSalesPicking), DataTable)
-                Assert.Equal(Path.GetFileName(file), CStr(attached.Rows.Cast(Of DataRow).Single()("FileName")))
                 Dim order As New clsNewSalesOrder(s.Db)
                 order.MasterRow = New clsNewSalesOrder.SalesOrderMasterTable With {.strTxnNo = "", .intCompanyID = s.Co, .intRevTxnNo = -1}
                 Assert.False(order.Save())
