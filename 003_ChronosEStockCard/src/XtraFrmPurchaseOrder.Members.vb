@@ -304,7 +304,7 @@ Partial Public Class XtraFrmPurchaseOrder
     ''' <summary>The order's attachments.</summary>
     Private Property dsAttachment As DataTable
         Get
-            If m_attachmentTable Is Nothing Then m_attachmentTable = NewAttachmentTable()
+            If m_attachmentTable Is Nothing Then m_attachmentTable = New DataTable("AttachmentTable") ' no columns: the attachment dialog adds its own
             Return m_attachmentTable
         End Get
         Set(ByVal value As DataTable)
@@ -546,12 +546,6 @@ Partial Public Class XtraFrmPurchaseOrder
         dt.Columns.AddRange({New DataColumn("uomcode"), New DataColumn("uomdesc"), New DataColumn("itemcode")})
         dt.PrimaryKey = {dt.Columns("uomcode"), dt.Columns("uomdesc")}
         Return ds
-    End Function
-
-    ''' <summary>An empty attachment list, without columns: the attachment dialog adds its own, as on the other tabs.</summary>
-    Private Shared Function NewAttachmentTable() As DataTable
-        Dim dt As New DataTable("AttachmentTable")
-        Return dt
     End Function
 
     ''' <summary>Shows the number of attached files on the attachment link.</summary>
