@@ -93,7 +93,8 @@ Partial Public Class XtraFrmGeneralEditor
         For i As Integer = 1 To 15
             For Each name As String In {"StrReserveCol" & i, "bReserveCol" & i, "dtReserveCol" & i, "ReserveCol" & i}
                 If columns.Contains(name) AndAlso Not IsDBNull(WDrpjk5fo3(name)) Then
-                    editors(i - 1).EditValue = WDrpjk5fo3(name)
+                    ' the date fields are kept as text in gdtmShortFormat: the date editor takes the date
+                    editors(i - 1).EditValue = If(TypeOf editors(i - 1) Is DateEdit, CDate(WDrpjk5fo3(name)), WDrpjk5fo3(name))
                     Exit For
                 End If
             Next

@@ -404,11 +404,14 @@ Public Class MasterDataJobsTests
     End Sub
 
     ' J11: the packings' navigation link lists the packings clsPacking writes (Packing, read as tblPacking);
-    ' New in the list adds one in the general editor with a custom field, Modify changes its name and keeps
-    ' the field (the list carries the custom fields the editor loads and its save writes back).
+    ' New in the list adds one in the general editor with a custom field and date, Modify changes its name and keeps
+    ' them (the list carries the custom fields the editor loads and its save writes back; the date, kept as text,
+    ' came back as no date and the save dropped it).
     <Fact>
     Public Sub PackingIsAddedAndModifiedInTheGeneralEditor()
-        Using session = ProgramSession.Start()
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB") ' the culture of the program's date format (dd/MM/yyyy), as its start sets it
+        Using session = ProgramSession.Start(), putBack As New AdminTests.DisposeAction(Sub() Threading.Thread.CurrentThread.CurrentCulture = culture)
             Dim main = LogIn(session)
             Dim messages As New List(Of String)
             For Each press In {New With {.Button = "cmdNew", .Name = "Box of 10"}, New With {.Button = "cmdModify", .Name = "Carton of 10"}}
@@ -418,7 +421,7 @@ Public Class MasterDataJobsTests
                 WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, press.Button).PerformClick(),
                            Sub(frm)
                                If Not TypeOf frm Is XtraFrmGeneralEditor Then Exit Sub
-                               If press.Button = "cmdNew" Then Member(Of Control)(frm, "txtCode").Text = "BX10" : Member(Of Control)(frm, "reserve_col1").Text = "Gold"
+                               If press.Button = "cmdNew" Then Member(Of Control)(frm, "txtCode").Text = "BX10" : Member(Of Control)(frm, "reserve_col1").Text = "Gold" : Member(Of DevExpress.XtraEditors.DateEdit)(frm, "reserve_col11").DateTime = New Date(2020, 3, 14)
                                Member(Of Control)(frm, "txtDesc").Text = press.Name
                                Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdSave").PerformClick()
                                If frm.Visible Then frm.Close()
@@ -428,7 +431,7 @@ Public Class MasterDataJobsTests
                 Assert.True({"BX10 " & press.Name}.SequenceEqual(list.Cast(Of DataRowView).Select(Function(r) r("PackCode").ToString() & " " & r("PackName").ToString())), String.Join(" | ", messages))
             Next
             Assert.Equal(2, messages.Where(Function(m) m = "Msg_COM_SAVE_OK").Count())
-            Assert.Equal("Gold", CStr(session.Scalar("SELECT ReserveCol1 FROM Packing")))
+            Assert.Equal("Gold|14/03/2020", CStr(session.Scalar("SELECT ReserveCol1 + '|' + COALESCE(ReserveCol11, '') FROM Packing")))
         End Using
     End Sub
 
