@@ -400,7 +400,9 @@ Public Class AlertsLabelsTests
     ' J52: the label designer (the navigation bar's entry) opens with the operations a label can be
     ' designed for; a text field dragged from the tool box takes the print item, text, font and
     ' orientation set in the editors. The save then asks for a printer picked from the installed
-    ' ones: this host has none (XtraFrmLabelDesigner.2.vb:142), so nothing is saved.
+    ' ones: this host has none (XtraFrmLabelDesigner.2.vb:142), so nothing is saved; with a printer
+    ' and paper named as if picked, the field is saved under its print item, which the printing
+    ' engine looks its value up by.
     <Fact>
     Public Sub LabelFieldIsDesignedAndTheSaveAsksForAPrinter()
         Using session = ProgramSession.Start()
@@ -432,7 +434,17 @@ Public Class AlertsLabelsTests
             Assert.Equal(0, Ctl(Of DevExpress.XtraEditors.ComboBoxEdit)(frm, "cmbPrinter").Properties.Items.Count)
             Assert.Equal(1, Answering(Sub() Ctl(Of Button)(frm, "cmdSave").PerformClick()).Count)
             Assert.Equal(0, Rows(server, "SELECT COUNT(*) FROM CPLABELLIBRARYFORMAT").Rows(0)(0))
-            Answering(AddressOf frm.Close, reply:=DialogResult.No)
+            Dim size = Ctl(Of Control)(frm, "txtFontSize")
+            size.Text = "10"
+            validated.Invoke(size, {EventArgs.Empty})
+            validated.Invoke(Ctl(Of Control)(frm, "NMCharLength"), {EventArgs.Empty})
+            Ctl(Of DevExpress.XtraEditors.ComboBoxEdit)(frm, "cmbPrinter").EditValue = "P1"
+            Ctl(Of DevExpress.XtraEditors.ComboBoxEdit)(frm, "cmbPrinterPaper").EditValue = "A4"
+            Ctl(Of DevExpress.XtraEditors.ComboBoxEdit)(frm, "cmbPaperOrientation").EditValue = "Landscape"
+            Assert.Single(Answering(Sub() Ctl(Of Button)(frm, "cmdSave").PerformClick()))
+            Assert.Equal("Free Text", Rows(server, "SELECT strPrintItemType FROM CPLABELLIBRARYFORMAT").Rows(0)(0))
+            ' Closed, the printer and paper boxes would read the named printer from the host.
+            frm.Dispose()
         End Using
     End Sub
 

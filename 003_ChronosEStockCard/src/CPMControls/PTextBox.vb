@@ -109,8 +109,9 @@ Namespace Global.Chronos.CPM.Controls
                     Case ptbTextProperties.OverFlowLable : Return "OverFlowLabel"
                 End Select
             ElseIf String.Equals(key.ToString, "ParamType", StringComparison.OrdinalIgnoreCase) Then
-                ' The save reads the field's kind as ParamType.
-                Return KEY_KIND
+                ' The save reads the field's print item as ParamType (its strPrintItemType, which the
+                ' printing engine looks the value up by; missing, it warns as the preview does).
+                Return KEY_ITEMNAME
             End If
             Return MyBase.KeyName(key)
         End Function
