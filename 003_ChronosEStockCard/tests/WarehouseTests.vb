@@ -474,7 +474,8 @@ Public Class WarehouseTests
             Assert.Equal({"ISSUE"}, types.Items.Cast(Of Object).Select(Function(o) o.ToString).ToArray)
             Dim criteria As New AdvancedSearchResult ' what the dialog hands back
             frm.GetType.GetField("m_AdvanceSearchCriteria", Any).SetValue(frm, criteria)
-            Part(Of Object)(frm, "ItemLookupEdit").EditValue = "BOLT"
+            Dim box = Part(Of DevExpress.XtraEditors.GridLookUpEdit)(frm, "ItemLookupEdit")
+            box.EditValue = CType(box.Properties.DataSource, DataTable).Rows(0)(box.Properties.ValueMember) ' picked in its list: the item's code (it was its key, productid)
             Assert.Equal("BOLT", criteria.m_strDisplayItemCodeFilter.ToString)
             ' Add Info stops at once: the screen's extra-field set is created by nothing
             ' (XtraFrmRetrieve.2.vb:33) and is read as filter rows (TYPE_ID/FILTER_CODE) where the
@@ -658,6 +659,8 @@ Public Class WarehouseTests
             items.Properties.DataSource = Nothing
             Press(frm, "cmdClear")
             Assert.Contains("BOLT", CType(items.Properties.DataSource, DataTable).Rows(0).ItemArray.Select(Function(v) v.ToString))
+            items.EditValue = CType(items.Properties.DataSource, DataTable).Rows(0)(items.Properties.ValueMember) ' picked: shown by its code (it showed its key)
+            Assert.Equal("BOLT", items.Text)
             Part(Of Object)(frm, "cboRTxnNO").EditValue = "1"
             Press(frm, "cmdFind")
             Assert.Equal({"msg_0012", "msg_0012"}, Told.Skip(Told.Count - 2).ToArray) ' no audit line of edit 1 (SCG_Stock_Edit_Audit) yet
