@@ -199,6 +199,7 @@ Public Class WarehouseTests
             Dim load = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() info.GetType.GetMethod("XtraFrmStorageAddInfo_Load", Any).Invoke(info, {info, EventArgs.Empty}))
             Assert.Equal("Cannot find table 0.", load.InnerException.Message)
             Assert.Contains("AssignValueToControls", load.InnerException.StackTrace)
+            Assert.Equal("Bolt", Part(Of DevExpress.XtraEditors.GridLookUpEdit)(info, "ItemLookupEdit").GetSelectedDataRow()("ITEMDESCRIPTION")) ' the item it was built for, picked in its list by code (it was keyed by productid)
         End Using
     End Sub
 
