@@ -249,14 +249,14 @@ Partial Public Class clsNewSalesReturn
             ' would make these Item lookups fail. The other leftover parameters are also sent with
             ' the next queries.
             If Not rev.strSalesRep.ToString.Trim = String.Empty Then
-                sqlInsertCmd.CommandText = "Select Count(*) From SalesPerson Where strSalesCode = @strSalesRep AND intCompanyID = @intCompanyid"
+                sqlInsertCmd.CommandText = "Select Count(*) From SalesPerson Where strSales = @strSalesRep AND intCompanyID = @intCompanyid"
                 sqlInsertCmd.Parameters.Item("@strSalesRep").Value = rev.strSalesRep
                 sqlInsertCmd.Parameters.Item("@intCompanyid").Value = rev.intCompanyID
                 introw1 = sqlInsertCmd.ExecuteScalar
                 ' An unknown sales code is added with only its code and company, so later saves
                 ' for this company find it.
                 If CInt(introw1) = 0 Then
-                    sqlInsertCmd.CommandText = "INSERT INTO SalesPerson ( strSalesCode ,intCompanyID) VALUES (@strSalesRep,@intCompanyid)"
+                    sqlInsertCmd.CommandText = "INSERT INTO SalesPerson ( strSales ,intCompanyID) VALUES (@strSalesRep,@intCompanyid)"
                     sqlInsertCmd.Parameters.Item("@strSalesRep").Value = rev.strSalesRep
                     sqlInsertCmd.Parameters.Item("@intCompanyid").Value = rev.intCompanyID
                     Dim intSalesPerson = sqlInsertCmd.ExecuteNonQuery

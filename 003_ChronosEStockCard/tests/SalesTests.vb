@@ -863,7 +863,7 @@ Public Class SalesTests
                 r.AddMasterRev(New clsNewSalesReturn.SalesReturnRevRelTable With {
                     .strRevisionNo = "1", .strStatus = "PREPARED", .dtTxnDate = Today, .strCreator = "admin", .strModUser = "admin", .dtModDate = Today,
                     .strCustCode = "C1", .strCustName = "Customer One", .strBillTo = "", .strContact = "", .strTelNo = "", .strFaxNo = "",
-                    .strCustPoNo = "", .strPayTerm = "30", .strSalesRep = "", .strCurrency = "THB", .strShipTo = "", .strRemark = "",
+                    .strCustPoNo = "", .strPayTerm = "30", .strSalesRep = "Nok", .strCurrency = "THB", .strShipTo = "", .strRemark = "",
                     .intCompanyID = s.Co, .strReserveCol1 = "", .strReserveCol2 = "", .strReserveCol3 = "", .strReserveCol4 = "",
                     .strReserveCol5 = "", .strReserveCol6 = "", .strReserveCol7 = "", .strReserveCol8 = "", .strReserveCol15 = "", .ReturnAmount = 10})
                 r.ClearRevDetail()
@@ -881,6 +881,8 @@ Public Class SalesTests
                 Assert.Equal("C1", CStr(s.Rows("SELECT strCustCode FROM SalesReturn WHERE intRevTxnNo = " & rev).Rows(0)(0)))
                 Dim line = s.Rows("SELECT strTxnNo, strItemCode, ReturnedQty, Action FROM SalesReturn_SLRRRD WHERE intRevTxnNo = " & rev).Rows(0)
                 Assert.Equal({"DO-1", "BOLT", "2", "IN"}, line.ItemArray.Select(Function(v) CStr(v)).ToArray())
+                ' Its sales person is added to the sales-person list under the column the customer save uses (it wrote strSalesCode: the save failed).
+                Assert.Equal("Nok", CStr(s.Rows("SELECT strSales FROM SalesPerson WHERE intCompanyID = " & s.Co).Rows(0)(0)))
 
                 ' A return without lines is refused and leaves nothing behind.
                 r.MasterRow = New clsNewSalesReturn.SalesReturnMasterTable With {.strTxnNo = "(NEW)", .intCompanyID = s.Co, .intRevTxnNo = -1}
