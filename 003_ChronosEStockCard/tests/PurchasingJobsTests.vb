@@ -428,7 +428,7 @@ Public Class PurchasingJobsTests
                 .strRevisionNo = "", .strStatus = "Active", .dtTxnDate = Today, .strCreator = "admin", .strModUser = "admin", .dtModDate = Today,
                 .strSuppCode = "S1", .strSuppName = "Supplier One", .strBillTo = "", .strContact = "", .strTelNo = "", .strFaxNo = "",
                 .strPayTerm = "30", .strBankName = "Bank", .strVoucherNo = "V1", .strChequeNo = "CH1", .strCurrency = "THB", .strRemark = "",
-                .dblPaidAmount = 10, .dblDueAmount = 10, .intCompanyID = Globals.g_CompanyID, .cRatio = 1})
+                .dblPaidAmount = 10, .dblDueAmount = 10, .dblbalance = 3, .intCompanyID = Globals.g_CompanyID, .cRatio = 1})
             pay.AddRevDetail(New clsNewPurchasePayment.PurchasePaymentRevRelDetailTable With {
                 .BillNo = bill.MasterRow.strTxnNo, .BillNoRevNo = bill.MasterRow.intRevTxnNo, .BillAmount = 10, .PayAmount = 10, .Balance = 0,
                 .strFromCurr = "THB", .strToCurr = "THB", .dblCurrRatio = 1, .IntCompanyID = Globals.g_CompanyID})
@@ -497,6 +497,15 @@ Public Class PurchasingJobsTests
             ' and the tab locks the voided payment under its void case (SALES_STATUS_VOID, which held
             ' only its own name where the void shows VOID: Save and Auto Fill stayed open)
             Assert.False(button("cmdSave").Enabled Or button("cmdAutoFill").Enabled)
+            ' past the supplier (a payment without one, dated as a later revision writes it) the load
+            ' fills the header from the columns the save writes (it read PurchasePaytTxnDate, which the
+            ' payment's view lacked, and threw there; then CurrencyCode, PaymentType, TotalBillAmount,
+            ' and DueAmount for the balance); the lines then load and their totals stop
+            session.Execute("UPDATE tblPurchasePayTxn_Revision_Master SET SuppCode = '', TxnDate = @p1 WHERE PurchasePaytRevisionNo = @p0", rev, New Date(2021, 3, 4))
+            pick = Record.Exception(Sub() GetType(XtraFrmPurchasePayment).GetMethod("GetTxnMasterRow", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {listed}))
+            Assert.Contains("CalculateNetAmount", pick.InnerException.StackTrace) ' the lines' totals read another design's grid columns (PayAmtChange)
+            Assert.Equal({"2021-03-04", "THB", "30", "10", "3"}, {CDate(MasterDataJobsTests.Member(Of DevExpress.XtraEditors.BaseEdit)(screen, "dtTxnDate").EditValue).ToString("yyyy-MM-dd")}.Concat(
+                {"glkCurrency", "glkPaymentType", "txtTotalBillAmount", "txtBalance"}.Select(Function(n) CStr(MasterDataJobsTests.Member(Of DevExpress.XtraEditors.BaseEdit)(screen, n).EditValue))))
         End Using
         RemoveHandler Application.ThreadException, recordFailure
     End Sub

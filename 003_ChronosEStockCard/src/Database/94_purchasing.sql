@@ -664,7 +664,7 @@ GO
 -- Each payment revision with its supplier's company name and the order number its conversion
 -- recorded (tblpurchase_Relation), as the payment screen lists and loads it.
 CREATE VIEW vw_tblpurchasepaytxn_revision_master AS
-    SELECT r.*, r.SuppName AS Companyname,
+    SELECT r.*, r.SuppName AS Companyname, r.TxnDate AS PurchasePaytTxnDate,
         (SELECT MAX(rel.PONo) FROM tblpurchase_Relation rel WHERE rel.to_txn_no = r.PurchasePayNo AND rel.to_rev_no = r.PurchasePaytRevisionNo) AS PONo
     FROM tblPurchasePayTxn_Revision_Master r;
 GO
