@@ -218,7 +218,7 @@ Partial Class XtraFrmPurchaseBill
         Me.gcToCurr.Caption = "To Curr"
         Me.gcToCurr.Visible = True
         Me.gcToCurr.VisibleIndex = 7
-        Me.gcRatio.FieldName = "Ratio"
+        Me.gcRatio.FieldName = "CurrRatio"
         Me.gcRatio.Caption = "Ratio"
         Me.gcRatio.Visible = True
         Me.gcRatio.VisibleIndex = 8

@@ -369,14 +369,13 @@ Public Class PurchasingJobsTests
             boxes.Texts.Clear()
             Click(screen, "cmdConfirm_Click")
             Assert.Empty(boxes.Texts)
-            ' its lines, as the bill's detail read returns them, show in the invoice columns and an
+            ' its lines, as the bill's detail read returns them, show in the invoice and ratio columns and an
             ' invoice amount typed makes the bill amount (the grid's columns were named InvoiceAmount,
-            ' SuppInvoiceNo, SuppDoNo and InvoiceDate, which no line carries: the amount went nowhere)
-            Dim detail = Common.SelectCommand(session.Db, "SELECT PONO, SuppInvoice, DOCode, SuppInvoiceAmt, SuppInvoiceDate, LineTotal FROM PurchaseBillRevRel WHERE RevTxnNo = " & rev).Tables(0)
-            session.Db.CloseDB()
+            ' SuppInvoiceNo, SuppDoNo, InvoiceDate and Ratio, which no line carries: the amount went nowhere)
+            Dim detail = New clsPurchaseBill(session.Db).GetTransactionDetail(New clsPurchaseBill.GetTxnCriteria With {.intRevTxnNo = rev, .strBillNo = bill.MasterRow.strTxnNo, .strType = Common.TXN_SCREEN_TYPE.BILL}).Tables(0)
             MasterDataJobsTests.Member(Of DevExpress.XtraGrid.GridControl)(screen, "gc").DataSource = detail
             Dim lines = MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(screen, "gv")
-            Assert.Equal("INV-9", lines.GetRowCellDisplayText(0, MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Columns.GridColumn)(screen, "gcSuppInvoiceNo")))
+            Assert.Equal({"INV-9", "1"}, {"gcSuppInvoiceNo", "gcRatio"}.Select(Function(n) lines.GetRowCellDisplayText(0, MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Columns.GridColumn)(screen, n))))
             lines.SetRowCellValue(0, MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Columns.GridColumn)(screen, "gcInvoiceAmount"), 7.0)
             Assert.Equal({"7", "7"}, {"txtBillAmount", "TxtBalance"}.Select(Function(n) MasterDataJobsTests.Member(Of Control)(screen, n).Text))
             ' the list searched by order lists the bill, sorted by its date (the list's date column was
