@@ -339,7 +339,7 @@ Partial Public Class XtraFrmPurchasePayment
     Private Const STR_SupplierTelNo As String = "TelNo"
     Private Const STR_SupplierFaxNo As String = "FaxNo"
     Private Const STR_Currency As String = "Currency"
-    Private Const STR_PAYMENT_TYPE As String = "PayTerm"
+    Private Const STR_PAYMENT_TYPE As String = "PaymentType"
     Private Const STR_Address1 As String = "Address1"
     Private Const STR_Address2 As String = "Address2"
     Private Const STR_Address3 As String = "Address3"
