@@ -1,7 +1,7 @@
-' What the tab close handler (XtraFrmMain.10) names: the signed-in user and product the saved
-' layouts are filed under, the layout keys of each screen, the save steps (UserLayoutFile), and
-' the pages and screens it checks. Pages and screens the window never opens here stay Nothing, so
-' their branches are not taken.
+' What the tab close handler (XtraFrmMain.10) names: the signed-in user and company the saved
+' layouts are filed under (the company ID, as the screens' restores read them), the layout keys of
+' each screen, the save steps (UserLayoutFile), and the pages and screens it checks. Pages and
+' screens the window never opens here stay Nothing, so their branches are not taken.
 Partial Public Class XtraFrmMain
 
     Private ReadOnly Property _siaUser As ClsUserManager
@@ -12,7 +12,7 @@ Partial Public Class XtraFrmMain
 
     Private ReadOnly Property cToolStdName As String
         Get
-            Return g_AppProductName
+            Return CStr(g_CompanyID)
         End Get
     End Property
 

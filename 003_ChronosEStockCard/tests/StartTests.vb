@@ -424,6 +424,30 @@ Public Class StartTests
         End Using
     End Sub
 
+    ' J07: closing a document's tab saves its search panel's size under the company ID, which the
+    ' screen's restore reads (XtraFrmPurchasePayment.9.vb:346, as nine other documents' docks do), so
+    ' the reopened tab has the width the user left. The tabs' grids are saved under keys their
+    ' restores do not read (cModulePurchase against PurchasePaymentDetail and the like).
+    <Fact>
+    Public Sub ReopenedTabKeepsTheSearchPanelWidthItWasClosedWith()
+        Using session = ProgramSession.Start()
+            Dim faults As New List(Of Exception)
+            Dim window = AdminTests.MainWindowWithTabs(faults)
+            Dim main = Globals.g_MainForm
+            Dim tabs = CType(AdminTests.M(main, "XtraTabControlMain"), DevExpress.XtraTab.XtraTabControl)
+            Dim open = Function()
+                           Answering(Sub() main.CallPurchaseModuleScreen(New XtraUserCtrlPurchaseMenu().Controls.Find("cmdPurchasePayment", True)(0).Text), Function(w) False)
+                           Return MasterDataJobsTests.Member(Of Control)(main.CtrlFrmPurchasePayment, "DockPanelSearch")
+                       End Function
+            Dim panel = open()
+            Dim width = panel.Width + New Random().Next(20, 80)
+            panel.Width = width
+            Answering(Sub() main.XtraTabControlMain_CloseButtonClick(tabs, EventArgs.Empty), Function(w) False)
+            Assert.Equal(width, open().Width)
+            window.Dispose()
+        End Using
+    End Sub
+
     ' J07: closing the main window asks first; No keeps it open, Yes saves the navigation layout
     ' (the file the next start reads back: the pane's width, how many group buttons it shows, the
     ' open group) and closes it.
