@@ -514,6 +514,8 @@ Partial Public Class XtraFrmSalesDeliveryOrder
     Private Sub PopulateServicesLookup(ByVal dbset As DBsetting, ByVal rowLimit As Integer, ByVal company As Integer, ByVal lookup As GridLookUpEdit, ByVal type As ItemType)
         Dim ds As DataSet = Common.LookupItem(dbset, company)
         If ds IsNot Nothing AndAlso ds.Tables.Count > 0 Then lookup.Properties.DataSource = ds.Tables(0)
+        lookup.Properties.DisplayMember = "ITEMCODE"
+        lookup.Properties.ValueMember = "ITEMCODE"
     End Sub
     ''' <summary>Restores the user's saved layout of a grid.</summary>
     Private Sub GetSystemAccessRight(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As String, ByVal userID As String, ByVal company As Integer)

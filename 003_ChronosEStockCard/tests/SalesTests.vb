@@ -659,6 +659,11 @@ Public Class SalesTests
                 Assert.Equal({13.0, 14.0}, ReserveNumbersBuilt(screen)) ' the save wrote boxes 11 and 12 again as 13 and 14
                 Assert.Equal({"", "", ""}, ReserveBoxesCleared(screen)) ' Clear cleared 11 and 12 twice
                 Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                ' An item typed into the item box is taken (its item list named no value column: the box took nothing)
+                ' and looked up as a line; its units go to a unit cache nothing creates.
+                s.Exec("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, strItemUOM, StrItemType, intCompanyID, bVoid) VALUES ('NUT', 'Nut', 'PCS', 'MERCHANDISE', " & s.Co & ", 0)")
+                Record.Exception(Sub() screen.GetType().GetMethod("BindLookupToGrid", flags).Invoke(screen, Nothing)) ' (to the customer lookup)
+                Assert.Contains("AddUOMIntoHashTbl", Record.Exception(Sub() CType(screen.Controls.Find("glkItem", True).Single(), DevExpress.XtraEditors.GridLookUpEdit).Text = "NUT")?.StackTrace)
                 Dim listRow As New DataTable
                 listRow.Columns.Add("pack_no") : listRow.Columns.Add("rev_txn_no") : listRow.Columns.Add("sono")
                 ' The row is pressed with the list searched by packing list number (the choice compared "PA", no item's text).
@@ -796,6 +801,14 @@ Public Class SalesTests
                 s.Main.CallSalesDeliveryOrderToTabPage(XtraFrmMain.SalesModule.ViewSalesDeliveryOrder, s.Main.CtrlFrmSalesDeliveryOrder, s.Main.TpSalesDeliveryOrder, New SalesModuleConvertToInfo With {.AlreadyConvert = True, .FromTxnNo = "SO 1"})
                 Assert.Equal("SO 1", screen.FromConvertToInfo.FromTxnNo)
                 Assert.Empty(s.Messages)
+                ' A service typed into the services box is taken (its item list named no value column: the box took
+                ' nothing) and added as a line: the line query reads another design's tables (tblsda), and the
+                ' item's units go to a unit cache nothing creates.
+                s.Exec("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, strItemUOM, StrItemType, intCompanyID, bVoid) VALUES ('FEE', 'Fee', 'JOB', 'SERVICE', " & s.Co & ", 0)")
+                Record.Exception(Sub() screen.GetType().GetMethod("BindLookupToGrid", flags).Invoke(screen, Nothing)) ' (to the currency lookup)
+                Dim added = Record.Exception(Sub() CType(screen.Controls.Find("glkServices", True).Single(), DevExpress.XtraEditors.GridLookUpEdit).Text = "FEE")
+                Assert.Contains("AddUOMIntoHashTbl", added?.StackTrace)
+                Assert.Contains("tblsda", s.Unsupported())
                 ' Its Void runs its batch in the transaction it now begins (it committed one never begun,
                 ' and its rollback threw out of the click): the batch stops at PUR_SDR_REVISIONHISTORY,
                 ' another design's table, keyed by blank numbers (clsNewSalesDeliveryOrder.7.vb:314-317),
