@@ -516,7 +516,7 @@ Partial Public Class XtraFrmSalesQuotation
     End Class
 
     Private NotInheritable Class clsSalesInCharge
-        Public Const C_strSalesInChargeNAME As String = "Name"
+        Public Const C_strSalesInChargeNAME As String = "Description"
     End Class
     Private NotInheritable Class AddSalesTax
         ''' <summary>The lookup's entry that adds a new tax scheme.</summary>

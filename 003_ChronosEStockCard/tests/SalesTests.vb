@@ -1550,6 +1550,13 @@ Public Class SalesTests
             Next
             Assert.Contains("3208602", Assert.ThrowsAny(Of ArgumentException)(Sub() CType(screen.Controls.Find("glkServices", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "FIT").Message)
             Assert.DoesNotContain("itemMaster", s.Unsupported())
+            ' A sales person typed into its box (the list filled as the screen's lookup fill fills it, which stops at
+            ' the customer lookup's blank SQL) is added to the list under the column the box shows (the add wrote
+            ' "Name", which the list lacks).
+            Record.Exception(Sub() screen.GetType().GetMethod("BindLookupToGrid", flags).Invoke(screen, Nothing))
+            Dim salesBox = CType(screen.Controls.Find("glkSalesInCharge", True).Single(), DevExpress.XtraEditors.GridLookUpEdit)
+            salesBox.Text = "Nok"
+            Assert.Contains("Nok", CType(salesBox.Properties.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(x) x("Description").ToString()))
         End Using
     End Sub
 
