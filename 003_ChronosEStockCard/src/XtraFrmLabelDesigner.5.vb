@@ -308,9 +308,14 @@ Partial Public Class XtraFrmLabelDesigner
     End Sub
 
     Private Sub cmdClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClear.Click
-        ' Clear switches to new mode but leaves the dirty flag and the loaded DataSet as they are.
+        ' Clear switches to new mode, the save's too (a save left it in edit mode, CloseInit), and
+        ' forgets the saved label's layout and picture ids, so the next save adds a new label and
+        ' deletes none of the last one's; the dirty flag and the loaded DataSet stay as they are.
         Me.PopulateProdListToLookupEdit()
         Me.FormMode = "NEW_LABEL"
+        Mode = XMode.NewMode
+        Oid = 0
+        PictOID = 0
     End Sub
 
     Private Sub NMCharLeft_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles NMCharLength.KeyPress

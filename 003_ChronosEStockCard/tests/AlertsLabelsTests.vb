@@ -402,7 +402,7 @@ Public Class AlertsLabelsTests
     ' orientation set in the editors. The save then asks for a printer picked from the installed
     ' ones: this host has none (XtraFrmLabelDesigner.2.vb:142), so nothing is saved; with a printer
     ' and paper named as if picked, the field is saved under its print item, which the printing
-    ' engine looks its value up by.
+    ' engine looks its value up by; Clear after the save starts a new label.
     <Fact>
     Public Sub LabelFieldIsDesignedAndTheSaveAsksForAPrinter()
         Using session = ProgramSession.Start()
@@ -443,6 +443,14 @@ Public Class AlertsLabelsTests
             Ctl(Of DevExpress.XtraEditors.ComboBoxEdit)(frm, "cmbPaperOrientation").EditValue = "Landscape"
             Assert.Single(Answering(Sub() Ctl(Of Button)(frm, "cmdSave").PerformClick()))
             Assert.Equal("Free Text", Rows(server, "SELECT strPrintItemType FROM CPLABELLIBRARYFORMAT").Rows(0)(0))
+            ' Cleared after the save, the next label is added under an id of its own and the last
+            ' one's saved layout stays.
+            Ctl(Of Button)(frm, "cmdClear").PerformClick()
+            Ctl(Of DevExpress.XtraEditors.TextEdit)(frm, "txtLabelName").Text = "SECOND"
+            Assert.Single(Answering(Sub() Ctl(Of Button)(frm, "cmdSave").PerformClick()))
+            Dim labels = Rows(server, "SELECT intLabelID, lngLabelOID FROM CPLABELLIBRARYFORMAT ORDER BY strName DESC").Rows
+            Assert.NotEqual(labels(0)(0), labels(1)(0))
+            Assert.Equal(1, Rows(server, "SELECT COUNT(*) FROM tblBlob WHERE BlobID = " & CStr(labels(0)(1))).Rows(0)(0))
             ' Closed, the printer and paper boxes would read the named printer from the host.
             frm.Dispose()
         End Using
