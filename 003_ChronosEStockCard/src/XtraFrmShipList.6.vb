@@ -319,6 +319,7 @@ Partial Public Class XtraFrmShipList
         txtCustPo.Text = String.Empty
         glkPaymentTerm.EditValue = Nothing : glkPaymentTerm.EditValue = String.Empty
         glkSalesInCharge.EditValue = Nothing : glkSalesInCharge.EditValue = String.Empty
+        glkPriority.EditValue = Nothing : glkPriority.EditValue = String.Empty
 
         ' The handler is removed before it is re-added so it stays subscribed exactly once,
         ' however often this runs. Standard style lets the user type new entries.
@@ -326,6 +327,7 @@ Partial Public Class XtraFrmShipList
         CType(glkSalesInCharge.Properties, DevExpress.XtraEditors.Repository.RepositoryItemLookUpEditBase).TextEditStyle = TextEditStyles.Standard
         AddHandler glkSalesInCharge.ProcessNewValue, AddressOf glkSalesInCharge_ProcessNewValue
 
+        glkShipBy.EditValue = Nothing : glkShipBy.EditValue = String.Empty
         RemoveHandler glkShipBy.ProcessNewValue, AddressOf glkShipBy_ProcessNewValue
         CType(glkShipBy.Properties, DevExpress.XtraEditors.Repository.RepositoryItemLookUpEditBase).TextEditStyle = TextEditStyles.Standard
         AddHandler glkShipBy.ProcessNewValue, AddressOf glkShipBy_ProcessNewValue

@@ -1093,6 +1093,12 @@ Public Class SalesTests
                 screen.GetType().GetProperty("m_intRevTxnNo", flags).SetValue(screen, rev)
                 screen.GetType().GetProperty("m_strTxnNo", flags).SetValue(screen, "SL-1")
                 Assert.Equal({"", "", ""}, ReserveBoxesCleared(screen)) ' Clear cleared the date and 11 and 12 twice
+                ' The Clear button (it stops at the master scheme's SONo) blanks the ship-by and priority boxes the save
+                ' writes (its customer reset named neither, as packing's and picking's do: the next list carried them).
+                Dim shipBy = CType(screen.Controls.Find("glkShipBy", True).Single(), DevExpress.XtraEditors.BaseEdit), priority = CType(screen.Controls.Find("glkPriority", True).Single(), DevExpress.XtraEditors.BaseEdit)
+                shipBy.EditValue = "Somchai" : priority.EditValue = "HIGH"
+                Record.Exception(Sub() Click(screen.Controls.Find("cmdClear", True).Single()))
+                Assert.Equal({"", ""}, {CStr(shipBy.EditValue), CStr(priority.EditValue)})
                 Dim load = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("frmShipping_Load", flags).Invoke(screen, {screen, EventArgs.Empty}))
                 Assert.Contains("'SONo'", load.InnerException.Message)
                 Dim listRow As New DataTable
