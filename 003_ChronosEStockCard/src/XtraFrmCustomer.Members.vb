@@ -97,13 +97,14 @@ Partial Public Class XtraFrmCustomer
 
     ''' <summary>
     ''' The item-sell prices stored for the customer being edited: item, code, description, unit and
-    ''' price, in the table strItemSellTable. A new customer has none.
+    ''' price, in the table strItemSellTable. A new customer has none (the list's New hands over the
+    ''' row its last Modify or Copy picked).
     ''' </summary>
     Private ReadOnly Property dsView As DataSet
         Get
             If m_dsView Is Nothing Then
                 m_dsView = New DataSet
-                If OriginalDr IsNot Nothing Then
+                If OriginalDr IsNot Nothing AndAlso EstrFromWhere <> "New" Then
                     Using cmd As New SqlCommand("SELECT c.intItemID, i.strItemCode AS StrItemCode, i.strItemDesc AS StrItemDesc, c.ItemUOM AS uom, u.strUOMCode AS StrUOM, c.LocalItemPrice " & _
                                                 "FROM CustomerItemInfo c LEFT JOIN ITEM_MASTER_INFO i ON i.intItemId = c.intItemID LEFT JOIN tbUOM u ON u.intUOMID = c.ItemUOM " & _
                                                 "WHERE c.intCustID = @CustID AND c.intCompanyID = @CompanyID")

@@ -212,6 +212,21 @@ Public Class MasterDataJobsTests
             Assert.Equal("7|12.5|1", CStr(session.Scalar("SELECT CAST(intItemID AS nvarchar(9)) + '|' + CAST(LocalItemPrice AS nvarchar(9)) + '|' + ItemUOM FROM CustomerItemInfo WHERE intCustID = (SELECT intCustID FROM CustomerInfo WHERE strCustCode = 'C002')")))
             Dim list = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView)
             Assert.Equal({"C001", "C002"}, list.Cast(Of DataRowView).Select(Function(r) CStr(r("customer_code"))).ToArray())
+            ' New after the copy opens a customer without the copied one's item sell prices (the list hands
+            ' New the row Copy picked), and saves none under the new customer.
+            Dim newPrices As Integer = -1
+            WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdNew").PerformClick(),
+                       Sub(frm)
+                           Dim editor = TryCast(frm, XtraFrmCustomer)
+                           If editor Is Nothing Then Exit Sub
+                           newPrices = Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(editor, "GridViewItemSell").RowCount
+                           Member(Of Control)(editor, "txtcustCode").Text = "C003"
+                           Member(Of DevExpress.XtraEditors.BaseEdit)(editor, "LookUpCurrency").EditValue = "MYR"
+                           Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdSave").PerformClick()
+                           If editor.Visible Then Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdClose").PerformClick()
+                       End Sub, messages)
+            Assert.Equal(0, newPrices)
+            Assert.Equal(0, CInt(session.Scalar("SELECT COUNT(*) FROM CustomerItemInfo WHERE intItemID = 7 AND intCustID = (SELECT intCustID FROM CustomerInfo WHERE strCustCode = 'C003')")))
         End Using
     End Sub
 
