@@ -225,6 +225,8 @@ Partial Public Class XtraFrmNewPickingList
         glkPaymentTerm.EditValue = String.Empty
         glkSalesInCharge.EditValue = Nothing
         glkSalesInCharge.EditValue = String.Empty
+        glkPickBy.EditValue = Nothing
+        glkPickBy.EditValue = String.Empty
 
         ' RemoveHandler is a no-op when the handler is not attached, so this pair leaves exactly
         ' one subscription while the text edit style is reset.

@@ -1479,6 +1479,12 @@ Public Class SalesTests
                 CType(picks.Controls.Find("cmbSearchBy", True).Single(), DevExpress.XtraEditors.ComboBoxEdit).SelectedIndex = 1
                 Dim pox = Record.Exception(Sub() Click(picks.Controls.Find("cmdSearch", True).Single())).InnerException
                 Assert.Equal("GetSalesDetails", pox.TargetSite.Name)
+                ' Its Clear blanks the pick-by box as the packing list's blanks its pack-by (it kept the last list's
+                ' picker for the next list), then stops at the header row's DocNo (pinned).
+                Dim pickBy = CType(picks.Controls.Find("glkPickBy", True).Single(), DevExpress.XtraEditors.BaseEdit)
+                pickBy.EditValue = "U1"
+                Assert.Contains("DocNo", Record.Exception(Sub() Click(picks.Controls.Find("cmdClear", True).Single())).InnerException.Message)
+                Assert.Equal("", CStr(pickBy.EditValue))
                 Dim picking As New clsNewSalesPicking(s.Db)
                 picking.MasterRow = New clsNewSalesPicking.SalesPickingMasterTable With {.strTxnNo = "", .intCompanyID = s.Co, .intRevTxnNo = -1}
                 Assert.Throws(Of SqlClient.SqlException)(Function() picking.Save())
