@@ -219,15 +219,15 @@ Partial Class XtraFrmPurchaseOrder
         Me.gcLocalLineTotal.Caption = "Local Line Total"
         Me.gcLocalLineTotal.Visible = True
         Me.gcLocalLineTotal.VisibleIndex = 1
-        Me.gcRatio.FieldName = "Ratio"
+        Me.gcRatio.FieldName = "CurrRatio"
         Me.gcRatio.Caption = "Ratio"
         Me.gcRatio.Visible = True
         Me.gcRatio.VisibleIndex = 2
-        Me.gcFromCurrency.FieldName = "FromCurrency"
+        Me.gcFromCurrency.FieldName = "FromCurr"
         Me.gcFromCurrency.Caption = "From Currency"
         Me.gcFromCurrency.Visible = True
         Me.gcFromCurrency.VisibleIndex = 3
-        Me.gcToCurrency.FieldName = "ToCurrency"
+        Me.gcToCurrency.FieldName = "ToCurr"
         Me.gcToCurrency.Caption = "To Currency"
         Me.gcToCurrency.Visible = True
         Me.gcToCurrency.VisibleIndex = 4
@@ -265,7 +265,7 @@ Partial Class XtraFrmPurchaseOrder
         Me.gcItem.Caption = "Item"
         Me.gcItem.Visible = True
         Me.gcItem.VisibleIndex = 12
-        Me.gcItemDesc.FieldName = "ItemDesc"
+        Me.gcItemDesc.FieldName = "Description"
         Me.gcItemDesc.Caption = "Item Desc"
         Me.gcItemDesc.Visible = True
         Me.gcItemDesc.VisibleIndex = 13
@@ -286,7 +286,7 @@ Partial Class XtraFrmPurchaseOrder
         Me.gcLineTotal.Visible = True
         Me.gcLineTotal.VisibleIndex = 17
         Me.gcLineTotal.ColumnEdit = Me.Repcheck
-        Me.gcSuppPartNo.FieldName = "SuppPartNo"
+        Me.gcSuppPartNo.FieldName = "SuppItemCode"
         Me.gcSuppPartNo.Caption = "Supp Part No"
         Me.gcSuppPartNo.Visible = True
         Me.gcSuppPartNo.VisibleIndex = 18

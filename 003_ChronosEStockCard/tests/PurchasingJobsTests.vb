@@ -200,6 +200,19 @@ Public Class PurchasingJobsTests
             IO.File.Delete(book)
             Assert.Null(excel)
             Assert.Equal({"Msg_PO_DELETE_LINE_ITEMS", "DialogForm", "OleDb is not implemented.", "Msg_ReadExcel_ERR"}, boxes.Texts.Select(Function(t) t.Split("|"c)(0)))
+
+            ' an order's lines as its load's scheme carries them (the order's detail columns) show
+            ' their description, supplier item code, currencies and ratio (the grid's columns were
+            ' named ItemDesc, SuppPartNo, FromCurrency, ToCurrency and Ratio, which no line carries:
+            ' they showed blank and the save read no description); the totals then stop as above
+            Dim loaded As DataSet = Nothing
+            clsNewPurchaseOrder.FillPurchaseOrderDetailScheme(loaded)
+            Dim line = loaded.Tables(0).NewRow()
+            line("ItemCode") = "BOLT" : line("Description") = "Bolt" : line("SuppItemCode") = "SB-1" : line("UOM") = "PCS"
+            line("FromCurr") = "THB" : line("ToCurr") = "THB" : line("CurrRatio") = 1
+            loaded.Tables(0).Rows.Add(line)
+            Record.Exception(Sub() GetType(XtraFrmPurchaseOrder).GetMethod("PopulateTxnDetailData", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {loaded}))
+            Assert.Equal({"Bolt", "SB-1", "THB", "THB", "1"}, {"gcItemDesc", "gcSuppPartNo", "gcFromCurrency", "gcToCurrency", "gcRatio"}.Select(Function(n) lines.GetRowCellDisplayText(0, MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Columns.GridColumn)(screen, n))))
         End Using
         RemoveHandler Application.ThreadException, recordFailure
     End Sub
