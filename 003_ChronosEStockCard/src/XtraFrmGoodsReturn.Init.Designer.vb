@@ -298,7 +298,7 @@ Partial Class XtraFrmGoodsReturn
         Me.gcGRNNo.Caption = "GRN No"
         Me.gcGRNNo.Visible = True
         Me.gcGRNNo.VisibleIndex = 1
-        Me.gcItem.FieldName = "Item"
+        Me.gcItem.FieldName = "ItemCode"
         Me.gcItem.Caption = "Item"
         Me.gcItem.Visible = True
         Me.gcItem.VisibleIndex = 2
@@ -306,11 +306,11 @@ Partial Class XtraFrmGoodsReturn
         Me.gcItemDesc.Caption = "Item Desc"
         Me.gcItemDesc.Visible = True
         Me.gcItemDesc.VisibleIndex = 3
-        Me.gcSuppPartNo.FieldName = "SuppPartNo"
+        Me.gcSuppPartNo.FieldName = "SuppItemCode"
         Me.gcSuppPartNo.Caption = "Supp Part No"
         Me.gcSuppPartNo.Visible = True
         Me.gcSuppPartNo.VisibleIndex = 4
-        Me.gcReceivedUOM.FieldName = "ReceivedUOM"
+        Me.gcReceivedUOM.FieldName = "ReceiveUOM"
         Me.gcReceivedUOM.Caption = "Received UOM"
         Me.gcReceivedUOM.Visible = True
         Me.gcReceivedUOM.VisibleIndex = 5
@@ -318,7 +318,7 @@ Partial Class XtraFrmGoodsReturn
         Me.gcReceiveQty.Caption = "Receive Qty"
         Me.gcReceiveQty.Visible = True
         Me.gcReceiveQty.VisibleIndex = 6
-        Me.gcLctCode.FieldName = "LctCode"
+        Me.gcLctCode.FieldName = "LocCode"
         Me.gcLctCode.Caption = "Lct Code"
         Me.gcLctCode.Visible = True
         Me.gcLctCode.VisibleIndex = 7
@@ -330,7 +330,7 @@ Partial Class XtraFrmGoodsReturn
         Me.gcReturnQty.Caption = "Return Qty"
         Me.gcReturnQty.Visible = True
         Me.gcReturnQty.VisibleIndex = 9
-        Me.gcReturnReason.FieldName = "ReturnReason"
+        Me.gcReturnReason.FieldName = "Reason"
         Me.gcReturnReason.Caption = "Return Reason"
         Me.gcReturnReason.Visible = True
         Me.gcReturnReason.VisibleIndex = 10

@@ -545,7 +545,7 @@ Public Class PurchasingJobsTests
                 .strSuppCode = "S1", .strSuppName = "Supplier One", .strBillTo = "", .strContact = "", .strTelNo = "", .strFaxNo = "",
                 .strShipTo = "", .strRemark = "", .intCompanyID = Globals.g_CompanyID, .returnamount = 4, .cratio = 1, .strcurrency = "THB"})
             ret.AddRevDetail(New clsNewGoodsReturn.GoodsReturnRevRelDetailTable With {
-                .GrnNo = "GR-1", .GRNRevTxnNo = 1, .strItemCode = "BOLT", .strItemDesc = "Bolt", .strSuppItemCode = "", .ReceiveQty = 5,
+                .GrnNo = "GR-1", .GRNRevTxnNo = 1, .strItemCode = "BOLT", .strItemDesc = "Bolt", .strSuppItemCode = "SB-1", .ReceiveQty = 5,
                 .ReceiveUOM = "PCS", .LocCode = "A1", .SerialNo = "", .ReturnQty = 2, .ReturnUOM = "PCS", .Reason = "Broken",
                 .IntCompanyID = Globals.g_CompanyID, .ItemType = "I"})
             ret.FromConvertToInfo = New PurchaseModuleConvertToInfo With {.StrPONO = "PO-1", .FromTxnNo = "GR-1", .FromRevNo = 1, .FromType = "GRN"}
@@ -575,6 +575,13 @@ Public Class PurchasingJobsTests
             picked.Rows.Add(ret.MasterRow.strTxnNo, rev, "PO-1")
             Dim halt = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() load.Invoke(screen, {picked.Rows(0)}))
             Assert.Contains("'No' does not belong", halt.InnerException.Message)
+            ' its lines, as the return's detail read returns them, show their item, supplier item code,
+            ' received unit and reason in the columns the save and the cell handlers read (the grid's
+            ' columns were named Item, SuppPartNo, ReceivedUOM, LctCode and ReturnReason: blank)
+            Dim detail = ret.GetTransactionDetail(New clsNewGoodsReturn.GetTxnCriteria With {.IntRevTxnNo = rev, .GReturnNo = ret.MasterRow.strTxnNo, .PoNo = "PO-1", .strType = clsNewGoodsReturn.TransactionMaster})
+            Record.Exception(Sub() GetType(XtraFrmGoodsReturn).GetMethod("PopulateTxnDetailData", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {detail}))
+            Dim lines = MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(screen, "gv")
+            Assert.Equal({"BOLT", "SB-1", "PCS", "Broken"}, {"gcItem", "gcSuppPartNo", "gcReceivedUOM", "gcReturnReason"}.Select(Function(n) lines.GetRowCellDisplayText(0, MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Columns.GridColumn)(screen, n))))
             session.Execute("DELETE FROM eStockCard_PurchaseReturn_rev_release_Det WHERE RevTxnNo = @p0", rev)
             load.Invoke(screen, {picked.Rows(0)})
             Assert.Equal(0, CType(GetType(XtraFrmGoodsReturn).GetProperty("TempAttachment", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataTable).Rows.Count)
