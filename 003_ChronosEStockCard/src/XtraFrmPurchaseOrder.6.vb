@@ -82,7 +82,7 @@ Partial Public Class XtraFrmPurchaseOrder
             .intRevTxnNo = Me.intLoadTxnNo
             .strItemCode = gv.GetRowCellValue(RowNumber, gcItem).ToString()
             .strItemDesc = gv.GetRowCellValue(RowNumber, gcItemDesc).ToString
-            .strSuppItemCode = gv.GetRowCellValue(RowNumber, "SuppItemNo").ToString()
+            .strSuppItemCode = gv.GetRowCellValue(RowNumber, "SuppItemCode").ToString()
             ' Received and ordered quantity both come from the same Qty cell.
             .dblReceivedQty = GetDouble(gv.GetRowCellValue(RowNumber, gcQty).ToString())
             .dlbQty = GetDouble(gv.GetRowCellValue(RowNumber, gcQty).ToString())

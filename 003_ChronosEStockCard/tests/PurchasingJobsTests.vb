@@ -213,6 +213,12 @@ Public Class PurchasingJobsTests
             loaded.Tables(0).Rows.Add(line)
             Record.Exception(Sub() GetType(XtraFrmPurchaseOrder).GetMethod("PopulateTxnDetailData", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {loaded}))
             Assert.Equal({"Bolt", "SB-1", "THB", "THB", "1"}, {"gcItemDesc", "gcSuppPartNo", "gcFromCurrency", "gcToCurrency", "gcRatio"}.Select(Function(n) lines.GetRowCellDisplayText(0, MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Columns.GridColumn)(screen, n))))
+            ' the save's line builds the item, description and supplier item code from them (it read the
+            ' supplier's code as SuppItemNo, which no line carries, and threw) and stops at the unit column
+            Dim built As New clsNewPurchaseOrder.PurchaseOrderRevRelDetailTable
+            Dim buildStop = Record.Exception(Sub() GetType(XtraFrmPurchaseOrder).GetMethod("ContructValueForRevDetail", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {built, 0, 1.0}))
+            Assert.Equal({"BOLT", "Bolt", "SB-1"}, {built.strItemCode, built.strItemDesc, built.strSuppItemCode})
+            Assert.Contains("ContructValueForRevDetail", buildStop.InnerException.StackTrace)
         End Using
         RemoveHandler Application.ThreadException, recordFailure
     End Sub
