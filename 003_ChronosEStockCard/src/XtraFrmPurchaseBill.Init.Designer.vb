@@ -261,7 +261,7 @@ Partial Class XtraFrmPurchaseBill
         Me.gcTxnNo.Caption = "Txn No"
         Me.gcTxnNo.Visible = True
         Me.gcTxnNo.VisibleIndex = 0
-        Me.gcTSONO.FieldName = "TSONO"
+        Me.gcTSONO.FieldName = "PONO"
         Me.gcTSONO.Caption = "TSONO"
         Me.gcTSONO.Visible = True
         Me.gcTSONO.VisibleIndex = 1

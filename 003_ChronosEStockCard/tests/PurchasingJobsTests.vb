@@ -404,6 +404,9 @@ Public Class PurchasingJobsTests
             Dim list = MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(screen, "GridViewTxnList")
             MasterDataJobsTests.Member(Of DevExpress.XtraEditors.ComboBoxEdit)(screen, "cmbSearchBy").EditValue = "PO"
             Assert.Equal(bill.MasterRow.strTxnNo, CStr(list.GetRowCellValue(0, "TxnNo")))
+            ' with its order's number in the reference column (named TSONO, which the list's read has
+            ' not: it showed blank)
+            Assert.Equal(po.MasterRow.strTxnNo, list.GetRowCellDisplayText(0, MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Columns.GridColumn)(screen, "gcTSONO")))
             For Each users In {({"clerk", "admin", 0}), ({"admin", "admin", 1})}
                 boxes.OnDialog = Sub(dialog)
                                      MasterDataJobsTests.Member(Of Control)(dialog, "txtCreatorUser").Text = CStr(users(0))
