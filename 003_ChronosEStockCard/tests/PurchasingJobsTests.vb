@@ -200,6 +200,25 @@ Public Class PurchasingJobsTests
             IO.File.Delete(book)
             Assert.Null(excel)
             Assert.Equal({"Msg_PO_DELETE_LINE_ITEMS", "DialogForm", "OleDb is not implemented.", "Msg_ReadExcel_ERR"}, boxes.Texts.Select(Function(t) t.Split("|"c)(0)))
+
+            ' an order's lines as its load's scheme carries them (the order's detail columns) show
+            ' their description, supplier item code, currencies and ratio (the grid's columns were
+            ' named ItemDesc, SuppPartNo, FromCurrency, ToCurrency and Ratio, which no line carries:
+            ' they showed blank and the save read no description); the totals then stop as above
+            Dim loaded As DataSet = Nothing
+            clsNewPurchaseOrder.FillPurchaseOrderDetailScheme(loaded)
+            Dim line = loaded.Tables(0).NewRow()
+            line("ItemCode") = "BOLT" : line("Description") = "Bolt" : line("SuppItemCode") = "SB-1" : line("UOM") = "PCS"
+            line("FromCurr") = "THB" : line("ToCurr") = "THB" : line("CurrRatio") = 1
+            loaded.Tables(0).Rows.Add(line)
+            Record.Exception(Sub() GetType(XtraFrmPurchaseOrder).GetMethod("PopulateTxnDetailData", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {loaded}))
+            Assert.Equal({"Bolt", "SB-1", "THB", "THB", "1"}, {"gcItemDesc", "gcSuppPartNo", "gcFromCurrency", "gcToCurrency", "gcRatio"}.Select(Function(n) lines.GetRowCellDisplayText(0, MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Columns.GridColumn)(screen, n))))
+            ' the save's line builds the item, description and supplier item code from them (it read the
+            ' supplier's code as SuppItemNo, which no line carries, and threw) and stops at the unit column
+            Dim built As New clsNewPurchaseOrder.PurchaseOrderRevRelDetailTable
+            Dim buildStop = Record.Exception(Sub() GetType(XtraFrmPurchaseOrder).GetMethod("ContructValueForRevDetail", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {built, 0, 1.0}))
+            Assert.Equal({"BOLT", "Bolt", "SB-1"}, {built.strItemCode, built.strItemDesc, built.strSuppItemCode})
+            Assert.Contains("ContructValueForRevDetail", buildStop.InnerException.StackTrace)
         End Using
         RemoveHandler Application.ThreadException, recordFailure
     End Sub
@@ -385,6 +404,9 @@ Public Class PurchasingJobsTests
             Dim list = MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(screen, "GridViewTxnList")
             MasterDataJobsTests.Member(Of DevExpress.XtraEditors.ComboBoxEdit)(screen, "cmbSearchBy").EditValue = "PO"
             Assert.Equal(bill.MasterRow.strTxnNo, CStr(list.GetRowCellValue(0, "TxnNo")))
+            ' with its order's number in the reference column (named TSONO, which the list's read has
+            ' not: it showed blank)
+            Assert.Equal(po.MasterRow.strTxnNo, list.GetRowCellDisplayText(0, MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Columns.GridColumn)(screen, "gcTSONO")))
             For Each users In {({"clerk", "admin", 0}), ({"admin", "admin", 1})}
                 boxes.OnDialog = Sub(dialog)
                                      MasterDataJobsTests.Member(Of Control)(dialog, "txtCreatorUser").Text = CStr(users(0))
@@ -532,7 +554,7 @@ Public Class PurchasingJobsTests
                 .strSuppCode = "S1", .strSuppName = "Supplier One", .strBillTo = "", .strContact = "", .strTelNo = "", .strFaxNo = "",
                 .strShipTo = "", .strRemark = "", .intCompanyID = Globals.g_CompanyID, .returnamount = 4, .cratio = 1, .strcurrency = "THB"})
             ret.AddRevDetail(New clsNewGoodsReturn.GoodsReturnRevRelDetailTable With {
-                .GrnNo = "GR-1", .GRNRevTxnNo = 1, .strItemCode = "BOLT", .strItemDesc = "Bolt", .strSuppItemCode = "", .ReceiveQty = 5,
+                .GrnNo = "GR-1", .GRNRevTxnNo = 1, .strItemCode = "BOLT", .strItemDesc = "Bolt", .strSuppItemCode = "SB-1", .ReceiveQty = 5,
                 .ReceiveUOM = "PCS", .LocCode = "A1", .SerialNo = "", .ReturnQty = 2, .ReturnUOM = "PCS", .Reason = "Broken",
                 .IntCompanyID = Globals.g_CompanyID, .ItemType = "I"})
             ret.FromConvertToInfo = New PurchaseModuleConvertToInfo With {.StrPONO = "PO-1", .FromTxnNo = "GR-1", .FromRevNo = 1, .FromType = "GRN"}
@@ -562,6 +584,13 @@ Public Class PurchasingJobsTests
             picked.Rows.Add(ret.MasterRow.strTxnNo, rev, "PO-1")
             Dim halt = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() load.Invoke(screen, {picked.Rows(0)}))
             Assert.Contains("'No' does not belong", halt.InnerException.Message)
+            ' its lines, as the return's detail read returns them, show their item, supplier item code,
+            ' received unit and reason in the columns the save and the cell handlers read (the grid's
+            ' columns were named Item, SuppPartNo, ReceivedUOM, LctCode and ReturnReason: blank)
+            Dim detail = ret.GetTransactionDetail(New clsNewGoodsReturn.GetTxnCriteria With {.IntRevTxnNo = rev, .GReturnNo = ret.MasterRow.strTxnNo, .PoNo = "PO-1", .strType = clsNewGoodsReturn.TransactionMaster})
+            Record.Exception(Sub() GetType(XtraFrmGoodsReturn).GetMethod("PopulateTxnDetailData", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {detail}))
+            Dim lines = MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(screen, "gv")
+            Assert.Equal({"BOLT", "SB-1", "PCS", "Broken"}, {"gcItem", "gcSuppPartNo", "gcReceivedUOM", "gcReturnReason"}.Select(Function(n) lines.GetRowCellDisplayText(0, MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Columns.GridColumn)(screen, n))))
             session.Execute("DELETE FROM eStockCard_PurchaseReturn_rev_release_Det WHERE RevTxnNo = @p0", rev)
             load.Invoke(screen, {picked.Rows(0)})
             Assert.Equal(0, CType(GetType(XtraFrmGoodsReturn).GetProperty("TempAttachment", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataTable).Rows.Count)
