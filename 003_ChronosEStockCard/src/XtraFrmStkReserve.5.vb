@@ -251,6 +251,7 @@ Partial Public Class XtraFrmStkReserve
         cboItemCode.EditValue = Nothing
         cboItemCode.EditValue = String.Empty
         cboCustomerID.Text = ""
+        cboCustomerID.Properties.NullText = ""
         txtVendorInvoiceNo.Text = ""
         txtVendorDONo.Text = ""
         txtSerialNo.Text = ""

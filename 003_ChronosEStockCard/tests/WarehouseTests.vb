@@ -326,6 +326,8 @@ Public Class WarehouseTests
     ' J21: Find lists the stock of the item picked (table stock, filtered as alias a), which Print
     ' List previews; Select All ticks its rows; a ticked row with more than its available quantity is refused, with a quantity it is saved as a
     ' reservation, its header and its line, and the listed serial's reserved quantity is raised (read as serial_no).
+    ' Clear then drops the picked customer (it blanked the box's text, where the pick keeps the code as the
+    ' box's null text, so the next reservation was saved for that customer again).
     <Fact>
     Public Sub ReserveFindsTheStockAndSavesTheReservation()
         Using s = ProgramSession.Start()
@@ -362,6 +364,8 @@ Public Class WarehouseTests
             Assert.Equal("C1", CStr(s.Scalar("SELECT strCustomerID FROM StockReserveHeader WHERE intTxnNo = @p0", txn)))
             Assert.Equal(2.0, CDbl(s.Scalar("SELECT dblReserveQty FROM StockReserveDetails WHERE intTxnNo = @p0 AND strSerialNo = 'S1'", txn)))
             Assert.Equal(2, CInt(s.Scalar("SELECT intReservedQty FROM stock WHERE strSerialNo = 'S1'")))
+            Press(frm, "cmdClear") ' the next reservation starts without the picked customer
+            Assert.Equal("", Part(Of Control)(frm, "cboCustomerID").Text)
         End Using
     End Sub
 
