@@ -384,6 +384,8 @@ Partial Public Class XtraFrmPurchaseBill
         txtFaxNo.Text = String.Empty
         txtSuppTelNo.Text = String.Empty
         MemoAddress.Text = String.Empty
+        glkPaymentTerm.EditValue = Nothing
+        glkPaymentTerm.EditValue = String.Empty
         ChkShipSameBill.Checked = False
 
         txtTxnNo.Text = String.Empty

@@ -376,8 +376,11 @@ Public Class PurchasingJobsTests
             ' Clear leaves a new bill (its blank header row wrote IsEdit, a column the header lacked)
             ' whose revision is the one Confirm, Print and the save read (the clearing set a copy of
             ' its own): Confirm on it does nothing (it found the voided bill no longer available)
+            ' and without the last bill's payment term, which the save writes (it kept it: the order's Clear blanks it)
+            MasterDataJobsTests.Member(Of DevExpress.XtraEditors.BaseEdit)(screen, "glkPaymentTerm").EditValue = "30"
             Click(screen, "cmdClear_Click")
             Assert.Equal({"", "", "01"}, {"txtTxnNo", "txtBillAmount", "txtRevision"}.Select(Function(n) CType(GetType(XtraFrmPurchaseBill).GetProperty(n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), Control).Text))
+            Assert.Equal("", CStr(MasterDataJobsTests.Member(Of DevExpress.XtraEditors.BaseEdit)(screen, "glkPaymentTerm").EditValue))
             ' its revision pick lists the new bill's revisions and compares the pick with the revision text
             ' a new bill sets (it read m_strRevisionNo, which only the load and the save set: the pick threw)
             Dim revisionBox = MasterDataJobsTests.Member(Of DevExpress.XtraEditors.ButtonEdit)(screen, "txtRevision")
