@@ -546,8 +546,8 @@ Partial Public Class XtraFrmStockEdit
         Dim ds As DataSet = Common.LookupItem(g_DbConnection, intCompanyID, False, -1)
         If ds Is Nothing OrElse ds.Tables.Count = 0 Then Exit Sub
         cbo.Properties.DataSource = ds.Tables(0)
-        cbo.Properties.DisplayMember = ds.Tables(0).Columns(1).ColumnName
-        cbo.Properties.ValueMember = ds.Tables(0).Columns(1).ColumnName
+        cbo.Properties.DisplayMember = "ITEMCODE"
+        cbo.Properties.ValueMember = "ITEMCODE"
     End Sub
     ''' <summary>Date boxes show and take the program's date format.</summary>
     Private Sub FormatWithDateMask(ByVal d As DevExpress.XtraEditors.DateEdit)

@@ -1458,8 +1458,8 @@ Partial Public Class XtraFrmStorageAddInfo
             Dim ds As DataSet = Common.LookupItem(db, intCompanyID, False, -1)
             If ds Is Nothing OrElse ds.Tables.Count = 0 Then Exit Sub
             cbo.Properties.DataSource = ds.Tables(0)
-            cbo.Properties.DisplayMember = ds.Tables(0).Columns(1).ColumnName
-            cbo.Properties.ValueMember = ds.Tables(0).Columns(1).ColumnName
+            cbo.Properties.DisplayMember = "ITEMCODE"
+            cbo.Properties.ValueMember = "ITEMCODE"
         End Sub
     End Class
 
