@@ -16,7 +16,7 @@ Partial Public Class Common
         Dim sqlComm As New SqlClient.SqlCommand
         sqlComm.Connection = dbSet.DBConnection
         sqlComm.CommandType = CommandType.Text
-        sqlComm.CommandText = "select exchange_rate from CurrencyRateMaster where real_exchange_date in(select max(real_exchange_date) from CurrencyRateMaster where from_currency=@fcurr and to_currency=@tcurr and company_id=@compID)"
+        sqlComm.CommandText = "select exchange_rate from CurrencyRateMaster where from_currency=@fcurr and to_currency=@tcurr and company_id=@compID and real_exchange_date in(select max(real_exchange_date) from CurrencyRateMaster where from_currency=@fcurr and to_currency=@tcurr and company_id=@compID)"
         sqlComm.Parameters.Add("@fcurr", SqlDbType.NVarChar).Value = FromCurrency
         sqlComm.Parameters.Add("@tcurr", SqlDbType.NVarChar).Value = ToSystemCurrency
         sqlComm.Parameters.Add("@compID", SqlDbType.Int).Value = CompanyID

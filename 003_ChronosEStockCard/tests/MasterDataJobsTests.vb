@@ -97,7 +97,13 @@ Public Class MasterDataJobsTests
             Assert.True(messages.Contains("Msg_COM_SAVE_OK"), String.Join(" | ", messages))
             Assert.Equal({"C001 First Customer"}, list.Cast(Of DataRowView).Select(Function(r) r("customer_code").ToString() & " " & r("customer_name").ToString()).ToArray())
             ' Modify opens the editor on the focused customer, filled from its row; a new name is saved
-            ' and shown in the list.
+            ' and shown in the list. Its item sell price, now in US dollars, is saved at the dollar's
+            ' rate of the day (Common.getTodayCurrencyRate), not another currency's of the same date.
+            session.Execute("INSERT INTO tblCurrency (Code, DESC_1, CompanyID) VALUES ('USD', 'US dollar', @p0)", Globals.g_CompanyID)
+            For Each pair In {"'SGD', 3.1", "'USD', 4.2"}
+                session.Execute("INSERT INTO tbCurrencyConvert (strFromCurrency, dblConvertRatio, strToCurrency, dtFromDate, dtToDate, intCompanyID) VALUES (" & pair & ", 'MYR', @p0, @p1, @p2)", Today.AddDays(-10), Today.AddDays(60), Globals.g_CompanyID)
+            Next
+            session.Execute("INSERT INTO CustomerItemInfo (intItemID, LocalItemPrice, intCompanyID, intCustID, ItemUOM) SELECT 1, 7.25, intCompanyID, intCustID, '3' FROM CustomerInfo WHERE strCustCode = 'C001'")
             Dim shown As String = Nothing
             messages.Clear()
             Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(viewer, "GridViewData").FocusedRowHandle = 0
@@ -107,6 +113,7 @@ Public Class MasterDataJobsTests
                            If editor Is Nothing Then Exit Sub
                            shown = Member(Of Control)(editor, "txtcustCode").Text & " " & Member(Of Control)(editor, "txtCustName").Text & " " & CStr(Member(Of DevExpress.XtraEditors.BaseEdit)(editor, "LookUpCurrency").EditValue)
                            Member(Of Control)(editor, "txtCustName").Text = "Renamed Customer"
+                           Member(Of DevExpress.XtraEditors.BaseEdit)(editor, "LookUpCurrency").EditValue = "USD"
                            Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdSave").PerformClick()
                            If editor.Visible Then Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdClose").PerformClick()
                        End Sub, messages)
@@ -117,6 +124,7 @@ Public Class MasterDataJobsTests
             ' The edit saves the item sell-price rows again under the customer, read from CustomerInfo as the
             ' new customer's are (clsCustomer.Update read the migration's table Customer: no customer).
             Assert.Equal(0, CInt(session.Scalar("SELECT COUNT(*) FROM CustomerItemInfo WHERE intCustID IS NULL")))
+            Assert.Equal(7.25 * 4.2, CDbl(session.Scalar("SELECT MAX(LocalItemPrice) FROM CustomerItemInfo")), 6)
             ' Void (for a user with the customer file's privilege) voids the focused customer: the row
             ' leaves the active list and stays out of it when the list is read again.
             session.Execute("INSERT INTO Privileges (Code, Name) VALUES ('Customer', 'Customer')")
