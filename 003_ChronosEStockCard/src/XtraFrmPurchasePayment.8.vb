@@ -421,7 +421,7 @@ Partial Public Class XtraFrmPurchasePayment
         ' on its result. Each click while the status is COMPLETE adds another entry.
         If txtStatus.Text = TxnStatus.COMPLETE Then
 
-            PurchaseComm.AddSupplierStatement(oDBEngine.DBConnection, GetString(glkSupplier.EditValue), GetDouble(txtPayAmount.EditValue), 0, 0, txtTxnNo.Text, TypeSupplierStatement.dcClose, True, True)
+            PurchaseComm.AddSupplierStatement(oDBEngine.DBConnection, GetString(glkSupplier.EditValue), 0, GetDouble(txtPayAmount.EditValue), 0, txtTxnNo.Text, TypeSupplierStatement.dcClose, True, True)
 
         End If
 

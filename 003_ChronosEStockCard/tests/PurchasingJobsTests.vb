@@ -495,7 +495,8 @@ Public Class PurchasingJobsTests
             Assert.Equal("Active", CStr(session.Scalar("SELECT RecordStatus FROM tblPurchasePayTxn_Revision_Master WHERE PurchasePaytRevisionNo = @p0", rev)))
 
             ' a confirmed payment saved again reposts its statement entry: the supplier's balance of 100,
-            ' its earlier debit of 4 under this payment taken off, then the payment's 10 credited
+            ' its earlier debit of 4 under this payment taken off, then the payment's 10 debited as its
+            ' Confirm posts it (the save credited it, as a bill is posted: 106)
             session.Execute("INSERT INTO Supplier_Statement (Supp_Code, CompanyID, Supp_Debit, Supp_Credit, Supp_Balance, Supp_Reference) VALUES ('S1', @p0, 4, 0, 100, @p1)", Globals.g_CompanyID, pay.MasterRow.strTxnNo)
             For Each field In {({"txtStatus", "CONFIRMED"}), ({"glkSupplier", "S1"}), ({"txtPayAmount", 10}), ({"txtPayAmt", 10}), ({"txtTxnNo", pay.MasterRow.strTxnNo})}
                 Dim box = CType(GetType(XtraFrmPurchasePayment).GetProperty(CStr(field(0)), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DevExpress.XtraEditors.BaseEdit)
@@ -504,8 +505,8 @@ Public Class PurchasingJobsTests
             session.Db.CloseDB() ' which leaves the program's connection open
             boxes.Texts.Clear()
             Click(screen, "cmdSave_Click")
-            Assert.Equal(106.0, CDbl(session.Scalar("SELECT Supp_Balance FROM Supplier_Statement WHERE Supp_Code = 'S1'")))
-            Assert.Equal(10.0, CDbl(session.Scalar("SELECT Supp_Credit FROM Supplier_Statement WHERE Supp_Code = 'S1'")))
+            Assert.Equal(86.0, CDbl(session.Scalar("SELECT Supp_Balance FROM Supplier_Statement WHERE Supp_Code = 'S1'")))
+            Assert.Equal(10.0, CDbl(session.Scalar("SELECT Supp_Debit FROM Supplier_Statement WHERE Supp_Code = 'S1'")))
             ' the save then asks for the bills to pay, which the supplier's pick lists (it stopped above)
             Assert.StartsWith("Msg_Purchase_NoBill|", boxes.Texts.Single())
 
