@@ -90,9 +90,9 @@ Public Class DateUtil
         Dim i_date_ret As Date
         Dim i_str_month As String
 
-        ' The quarter month comes from today's date. RefDate supplies only the year, minus one
-        ' when that month is 10.
-        i_int_month = GetQuarterMonth(Now.Date, "Starting")
+        ' The quarter month is the first of the quarter before today's. RefDate supplies only the
+        ' year, minus one when that month is 10.
+        i_int_month = GetQuarterMonth(Now.Date, "Ending")
         i_str_month = FormatMonthString(i_int_month)
 
         If i_int_month = 10 Then
@@ -110,9 +110,9 @@ Public Class DateUtil
         Dim i_date_ref As Date
         Dim i_str_month As String
 
-        ' The quarter month comes from today's date, not RefDate. The year rule matches
-        ' GetStartOfLastQuarter.
-        i_int_m = GetQuarterMonth(Now.Date, "Starting")
+        ' The quarter month is the first of the quarter before today's, not RefDate's. The year
+        ' rule matches GetStartOfLastQuarter.
+        i_int_m = GetQuarterMonth(Now.Date, "Ending")
         i_int_month = i_int_m + 2
         i_str_month = FormatMonthString(i_int_month)
 

@@ -183,6 +183,10 @@ Public Class ReportJobsTests
             range.EditValue = range.Properties.Items.Cast(Of DevExpress.XtraEditors.Controls.ImageComboBoxItem).Single(Function(i) i.Description = "ThisMonth").Value
             Dim first As New Date(Now.Year, Now.Month, 1)
             Assert.Equal({first, first.AddMonths(1).AddDays(-1)}, {"updStartDate", "updEndDate"}.Select(Function(n) CDate(CType(groupTab.Controls.Find(n, True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue).Date).ToArray())
+            ' Last Quarter sets them to the first and last day of the quarter before this one.
+            range.EditValue = range.Properties.Items.Cast(Of DevExpress.XtraEditors.Controls.ImageComboBoxItem).Single(Function(i) i.Description = "LastQuarter").Value
+            Dim quarter As New Date(Now.Year, ((Now.Month - 1) \ 3) * 3 + 1, 1)
+            Assert.Equal({quarter.AddMonths(-3), quarter.AddDays(-1)}, {"updStartDate", "updEndDate"}.Select(Function(n) CDate(CType(groupTab.Controls.Find(n, True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue).Date).ToArray())
         End Using
     End Sub
 
