@@ -16,6 +16,8 @@ Partial Public Class clsSalesQuotation
     Private Const gc_GeneralDateFullTextFormat As String = "FULL"
     ''' <summary>Prefix of a new quotation number.</summary>
     Private Const gc_TxnPrefix As String = "SQ"
+    ''' <summary>Sequence the revisions' keys (intRevTxnNo) are drawn from, one of their own as each document's revisions have.</summary>
+    Private Const gc_SalesQuoteRevSeq As String = "SalesQuotationRev"
 
     ''' <summary>Key of the quotation list's saved grid layout.</summary>
     Public Const FORMCAPTION As String = "XtraFrmSalesQuotation"

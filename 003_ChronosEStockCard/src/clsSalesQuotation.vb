@@ -755,7 +755,7 @@ Partial Public Class clsSalesQuotation
             End If
 
             If _tblMaster.intRevTxnNo = -1 Then
-                _tblMaster.intRevTxnNo = Integer.Parse(Common.GetSeqByName(dbset.DBConnection, clsSystemConstant.Prefix.SalesQuote, _tblMaster.intCompanyID, Nothing))
+                _tblMaster.intRevTxnNo = Integer.Parse(Common.GetSeqByName(dbset.DBConnection, gc_SalesQuoteRevSeq, _tblMaster.intCompanyID, Nothing))
             End If
 
 

@@ -360,6 +360,11 @@ Public Class SalesTests
                 q.ClearRevDetail()
                 Assert.False(q.Save())
                 Assert.Equal(1, CInt(s.Rows("SELECT COUNT(*) FROM SQuote_Tran_aue").Rows(0)(0)))
+                ' The next quotation takes the next number (the revisions' keys were drawn from the numbers'
+                ' sequence: SQ-1, SQ-3, ...).
+                q.AddRevDetail(New clsSalesQuotation.SalesQuoteRevRelDetailTable With {.strItemCode = "BOLT", .dlbQty = 3, .strUOM = "PCS", .dblItemPrice = 7.25, .IntCompanyID = s.Co})
+                Assert.True(q.Save())
+                Assert.Equal({"SQ-1", "SQ-2"}, s.Rows("SELECT strTxnNo FROM SQuote_Tran_aue ORDER BY strTxnNo").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
             Finally
                 Dump(s)
             End Try
