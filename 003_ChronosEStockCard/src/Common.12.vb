@@ -294,7 +294,7 @@ Partial Public Class Common
         da.SelectCommand.CommandType = CommandType.Text
 
 
-        If ActiveRecord Then
+        If Not ActiveRecord Then
             da.SelectCommand.CommandText = "Select * from " & tbItemGroup & " WHERE company_id = " & CompanyID & " ORDER BY item_group_code ASC"
             da.Fill(ds, strItemGroup)
         Else

@@ -276,7 +276,7 @@ Public Class MasterDataJobsTests
             session.Execute("INSERT INTO tblItemGroup (strCode, strDesc, intStatusID, intCompanyID) VALUES ('TOOLS', 'Tools', 1, @p0), ('OLD', 'Old', 0, @p0)", Globals.g_CompanyID)
             session.Execute("INSERT INTO item_category (code, company_id) VALUES ('HW', @p0)", Globals.g_CompanyID)
             For Each screen In {New With {.Node = "String_FrmMain_tvRC_ndItem_nd14_Text", .Viewer = "frmUOMMaint", .Code = "PCS"},
-                                New With {.Node = "String_FrmMain_tvRC_ndItem_nd09_Text", .Viewer = "frmItemGroupMint", .Code = "OLD"},
+                                New With {.Node = "String_FrmMain_tvRC_ndItem_nd09_Text", .Viewer = "frmItemGroupMint", .Code = "TOOLS"},
                                 New With {.Node = "String_FrmMain_tvRC_ndItem_nd10_Text", .Viewer = "frmCtrgMaintenance", .Code = "HW"}}
                 main.CallSettingsScreen(screen.Node)
                 Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, screen.Viewer)
@@ -302,8 +302,8 @@ Public Class MasterDataJobsTests
                        End Sub, New List(Of String))
             Assert.Equal("HW|False", locked)
             Assert.Equal("PCS", CStr(Common.LookupUOM(session.Db, Globals.g_CompanyID, "pcs", True)("UOM_code")))
-            ' The group boxes list the active groups only.
-            Assert.Equal({"TOOLS"}, Common.LookupItemGroup(session.Db, Globals.g_CompanyID, False).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("item_group_code"))).ToArray())
+            ' The group list and the group boxes (ActiveRecord True) list the active groups only: the voided OLD led the list (Common.12.vb:297).
+            Assert.Equal({"TOOLS"}, Common.LookupItemGroup(session.Db, Globals.g_CompanyID, True).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("item_group_code"))).ToArray())
         End Using
     End Sub
 
