@@ -138,10 +138,10 @@ Partial Public Class XtraFrmSalesReturn
                         Return g_CompanyID
                     End Get
                 End Property
-                ''' <summary>The default stock-in location of the returned goods.</summary>
+                ''' <summary>The currency the day's rate converts into (the home currency), as the Save reads it.</summary>
                 Public Shared ReadOnly Property LocationCode As String
                     Get
-                        Return My.Settings.Default_IN_OPE
+                        Return g_BaseCurrency
                     End Get
                 End Property
             End Class

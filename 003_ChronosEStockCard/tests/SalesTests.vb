@@ -944,6 +944,30 @@ Public Class SalesTests
                 screen.GetType().GetField("m_AdvancedSearchReturn", flags).SetValue(screen, New clsResultAdvancedSearchSales With {.CustomerName = "NoSuchReturnCustomer"})
                 Record.Exception(Sub() screen.GetType().GetMethod("GetSalesReturnDetail", flags).Invoke(screen, {screen}))
                 Assert.Contains("NoSuchReturnCustomer", s.Unsupported())
+                ' The tab's Save converts a return at the day's rate into the home currency (it looked the rate up
+                ' into the stock-in operation setting: none found, a return in dollars was saved at 1); its closing
+                ' steps then stop at the header set a list row's load fills.
+                s.Exec("INSERT INTO tbCurrencyConvert (strFromCurrency, strToCurrency, dblConvertRatio, dtFromDate, intCompanyID) VALUES ('USD', 'THB', 4.2, '2020-01-01', " & s.Co & ")")
+                For Each box In {"glkCurrency", "glkPaymentTerm"} ' (listed as the load lists them)
+                    Dim listed = CType(screen.Controls.Find(box, True).Single(), DevExpress.XtraEditors.LookUpEdit).Properties
+                    Dim item = CType(listed.DataSource, DataTable).Rows.Add()
+                    item(listed.ValueMember) = If(box = "glkCurrency", "USD", "30") : item(listed.DisplayMember) = item(listed.ValueMember)
+                Next
+                For Each box In {"glkCustomer", "glkCurrency", "glkOperationTask", "glkPaymentTerm"}
+                    CType(screen.Controls.Find(box, True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = If(box = "glkCurrency", "USD", If(box = "glkPaymentTerm", "30", "C1"))
+                Next
+                Dim returned As New DataTable
+                For Each c In {"LineID", "intIdx", "ItemCode", "strItemCode", "ReturnedQty", "UOM", "DeliveredDate"}
+                    returned.Columns.Add(c)
+                Next
+                returned.Rows.Add("", 1, "BOLT", "BOLT", 2, "PCS", Today)
+                CType(screen.Controls.Find("gc", True).Single(), DevExpress.XtraGrid.GridControl).DataSource = returned
+                screen.GetType().GetMethod("InitNewTransactionValue", flags).Invoke(screen, Nothing)
+                screen.GetType().GetProperty("TxnNo", flags).SetValue(screen, "(NEW)") ' (a new return's number is a hidden name)
+                screen.GetType().GetField("m_FromConvertToInfo", flags).SetValue(screen, New SalesModuleConvertToInfo) ' (the load's InitDefaultValue, which it stops before)
+                Dim saved = Record.Exception(Sub() screen.GetType().GetMethod("IsSavedSalesReturnOK", flags).Invoke(screen, Nothing))
+                Assert.IsType(Of NullReferenceException)(saved.InnerException)
+                Assert.Equal(4.2, CDbl(s.Rows("SELECT cRatio FROM SalesReturn WHERE strCurrency = 'USD'").Rows(0)(0)))
             Finally
                 Dump(s)
             End Try
