@@ -385,7 +385,7 @@ Partial Public Class XtraFrmSalesQuotation
         gcTxnList.DataSource = Nothing
         ' A fresh result object is created so that criteria from an earlier advanced search do not
         ' carry over.
-        AdvancedSearchResult = New clsResultAdvancedSearchSales
+        mrsAdvSearchResult = New clsResultAdvancedSearchSales
 
     End Sub
 

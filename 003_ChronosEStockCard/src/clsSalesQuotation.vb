@@ -354,10 +354,10 @@ Partial Public Class clsSalesQuotation
             End If
 
             If SearchQuoteCriteria.CreatorUser.Trim <> String.Empty Then
-                strMainSQL += " AND UR.strUserName = '" & ReplaceQuote(SearchQuoteCriteria.CreatorUser) & "' "
+                strMainSQL += " AND STR.strCreator = '" & ReplaceQuote(SearchQuoteCriteria.CreatorUser) & "' "
             End If
             If SearchQuoteCriteria.ModUser.Trim <> String.Empty Then
-                strMainSQL += " AND URR.strUserName = '" & ReplaceQuote(SearchQuoteCriteria.ModUser) & "' "
+                strMainSQL += " AND STR.strModUser = '" & ReplaceQuote(SearchQuoteCriteria.ModUser) & "' "
             End If
 
             If SearchQuoteCriteria.SalesPerson.Trim <> String.Empty Then
@@ -366,7 +366,7 @@ Partial Public Class clsSalesQuotation
 
             If IsDate(SearchQuoteCriteria.TxnDateFrom) AndAlso IsDate(SearchQuoteCriteria.TxnDateTo) AndAlso SearchQuoteCriteria.TxnDateFrom <> CDate("#12:00:00 AM#") AndAlso _
                SearchQuoteCriteria.TxnDateTo <> CDate("#12:00:00 AM#") Then
-                strMainSQL += " AND STR.dtTxnDate BETWEEN '" & Format(SearchQuoteCriteria.TxnDateFrom, gc_SQLDateFormat) & "' AND '" & Format(SearchQuoteCriteria.TxnDateTo, gc_SQLDateFormat) & "' "
+                strMainSQL += " AND STR.dtTxnDate BETWEEN '" & Format(SearchQuoteCriteria.TxnDateFrom, gc_SQLDateFormat) & "' AND '" & Format(SearchQuoteCriteria.TxnDateTo, gc_SQLDateFormat) & " 23:59:59' "
             End If
 
             '-------------------- databind grid

@@ -481,9 +481,19 @@ Public Class SalesTests
                 Assert.Equal({"Msg_COM_CONFIRM_OKAY", "Msg_COM_VOID_OKAY"}, s.Messages.Where(Function(m) m.EndsWith("_OKAY")))
                 Assert.False(screen.Controls.Find("cmdSave", True).Single().Enabled)
                 ' Clear starts a new quotation (its -1 was set under another name): nothing to print.
+                CType(screen.GetType().GetField("mrsAdvSearchResult", flags).GetValue(screen), clsResultAdvancedSearchSales).CustomerName = "Nobody"
                 Click(screen.Controls.Find("cmdClear", True).Single())
                 Click(screen.Controls.Find("cmdPrint", True).Single())
                 Assert.Equal(2, shown.Count)
+                ' Clear also drops the advanced search's criteria (it made a fresh set under a name the search does
+                ' not read: "Nobody" still filtered); the advanced creator, modifier and today's range (its To date
+                ' as the dialog gives it, at midnight) keep the quotation: those filters read UR/URR, joined
+                ' nowhere (nothing listed), and the To day ended at its midnight, before the save's time of day.
+                Dim advanced = CType(screen.GetType().GetField("mrsAdvSearchResult", flags).GetValue(screen), clsResultAdvancedSearchSales)
+                advanced.CreatorUser = "admin" : advanced.ModifiedUser = "admin" : advanced.TxnFromDate = Today : advanced.TxnToDate = Today
+                statuses.EditValue = ""
+                Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Click(screen.Controls.Find("cmdSearch", True).Single()))
+                Assert.Equal(CStr(s.Rows("SELECT strTxnNo FROM SQuote_Tran_aue").Rows(0)(0)), CStr(CType(CType(screen.Controls.Find("gcTxnList", True).Single(), DevExpress.XtraGrid.GridControl).DataSource, DataView).Cast(Of DataRowView).Single()("strQuoteNo")))
             Finally
                 Dump(s)
             End Try
