@@ -9,6 +9,7 @@ Public Module TsqlFunctions
 
     Public Sub Register(c As SqliteConnection, srv As ServerState)
         c.CreateFunction("tsql_getdate", Function() SqlType.FormatDate(DateTime.Now), False)
+        c.CreateCollation("TSQLDATE", AddressOf CompareDates)
         c.CreateFunction(Of Object, Object, Object)("tsql_add", AddressOf TsqlAdd, True)
         c.CreateFunction(Of Object, Object)("tsql_len", Function(s) If(IsNull(s), Nothing, CObj(CLng(SqlType.ToText(s).TrimEnd(" "c).Length))), True)
         c.CreateFunction(Of Object, Object)("tsql_datalength", Function(s) If(IsNull(s), Nothing, CObj(CLng(If(TypeOf s Is Byte(), CType(s, Byte()).Length, SqlType.ToText(s).Length * 2)))), True)
@@ -58,6 +59,14 @@ Public Module TsqlFunctions
 
     Public Function IsNull(v As Object) As Boolean
         Return v Is Nothing OrElse TypeOf v Is DBNull
+    End Function
+
+    ''' <summary>Collation of date columns: a stored date and a date typed as text compare by the dates they
+    ''' name, as SQL Server converts the text ('2026-12-16' is that day's midnight); other text as NOCASE.</summary>
+    Private Function CompareDates(a As String, b As String) As Integer
+        Dim x, y As DateTime
+        If SqlType.TryParseDate(a, x) AndAlso SqlType.TryParseDate(b, y) Then Return x.CompareTo(y)
+        Return String.Compare(a, b, StringComparison.OrdinalIgnoreCase)
     End Function
 
     Private Function IsNumber(v As Object) As Boolean

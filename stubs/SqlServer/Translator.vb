@@ -1030,6 +1030,7 @@ Public Class Translator
 
     ' ---- CREATE TABLE ----
     Private Shared ReadOnly TextTypes As String() = {"char", "varchar", "nchar", "nvarchar", "text", "ntext", "sysname", "xml"}
+    Private Shared ReadOnly DateTypes As String() = {"datetime", "smalldatetime", "date", "datetime2"}
 
     Public Function CreateTable(tk As List(Of Tok)) As String
         Dim name = tk(2).Text
@@ -1216,6 +1217,7 @@ Public Class Translator
         End While
         If cd.NotNull AndAlso Not (forAlter AndAlso Not cd.HasDefault) Then sb.Append(" NOT NULL")
         If isText Then sb.Append(" COLLATE NOCASE")
+        If DateTypes.Contains(baseType) Then sb.Append(" COLLATE TSQLDATE")
         cd.Sql = sb.ToString()
         Return cd
     End Function
