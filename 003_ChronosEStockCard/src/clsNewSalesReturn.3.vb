@@ -231,10 +231,9 @@ Partial Public Class clsNewSalesReturn
 
             '   Get the Revision Txn No if the revision Txn No is not available
             If _MasterRow.intRevTxnNo = -1 Then
-                ' -1 means no revision number yet. It is drawn from the same sequence as TxnNo, so
-                ' a new return uses two values. A non-numeric result throws here and is not caught
-                ' below.
-                _MasterRow.intRevTxnNo = Integer.Parse(Common.GetSeqByName(dbset.DBConnection, "SaleRetMaster", _MasterRow.intCompanyID, Nothing))
+                ' -1 means no revision number yet. It is drawn from the revisions' own sequence. A
+                ' non-numeric result throws here and is not caught below.
+                _MasterRow.intRevTxnNo = Integer.Parse(Common.GetSeqByName(dbset.DBConnection, gc_SalesReturnRevSeq, _MasterRow.intCompanyID, Nothing))
             End If
 
             '   Check Existing Record

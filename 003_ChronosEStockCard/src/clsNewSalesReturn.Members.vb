@@ -7,6 +7,8 @@ Partial Public Class clsNewSalesReturn
 
     ''' <summary>A date inside SQL text.</summary>
     Private Const SQLDateFormat As String = "yyyy-MM-dd"
+    ''' <summary>Sequence the revisions' keys (intRevTxnNo) are drawn from, one of their own as each document's revisions have.</summary>
+    Private Const gc_SalesReturnRevSeq As String = "SaleRetMasterRev"
 
     ''' <summary>Decimal places a returned quantity is rounded to before it is compared.</summary>
     Private ReadOnly Property gDecimalPlace As Integer

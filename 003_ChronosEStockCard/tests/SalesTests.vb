@@ -901,12 +901,16 @@ Public Class SalesTests
                 Assert.Equal({"DO-1", "BOLT", "2", "IN"}, line.ItemArray.Select(Function(v) CStr(v)).ToArray())
                 ' Its sales person is added to the sales-person list under the column the customer save uses (it wrote strSalesCode: the save failed).
                 Assert.Equal("Nok", CStr(s.Rows("SELECT strSales FROM SalesPerson WHERE intCompanyID = " & s.Co).Rows(0)(0)))
+                ' The next return takes the next number (the revisions' keys were drawn from the numbers' sequence: SR 1, SR 3, ...).
+                r.MasterRow = New clsNewSalesReturn.SalesReturnMasterTable With {.strTxnNo = "(NEW)", .intCompanyID = s.Co, .intRevTxnNo = -1}
+                Assert.True(r.Save())
+                Assert.Equal({"SR 1", "SR 2"}, s.Rows("SELECT TxnNo FROM SaleRetMaster ORDER BY TxnNo").Rows.Cast(Of DataRow).Select(Function(x) CStr(x(0))))
 
                 ' A return without lines is refused and leaves nothing behind.
                 r.MasterRow = New clsNewSalesReturn.SalesReturnMasterTable With {.strTxnNo = "(NEW)", .intCompanyID = s.Co, .intRevTxnNo = -1}
                 r.ClearRevDetail()
                 Assert.False(r.Save())
-                Assert.Equal(1, CInt(s.Rows("SELECT COUNT(*) FROM SaleRetMaster").Rows(0)(0)))
+                Assert.Equal(2, CInt(s.Rows("SELECT COUNT(*) FROM SaleRetMaster").Rows(0)(0)))
                 Assert.Empty(s.Messages)
 
                 ' The tab's print, confirm and void take the open return the save fills (RevTxnNo,
