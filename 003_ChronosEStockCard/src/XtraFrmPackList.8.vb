@@ -15,10 +15,6 @@ Partial Public Class XtraFrmPackList
     ''' </summary>
     Dim dsTxnMaster As New DataSet
     Dim dsTxnList As New DataSet
-    ''' <summary>
-    ''' Nothing means no advanced search is in effect.
-    ''' </summary>
-    Dim advSearchResult As clsResultAdvancedSearchSales
 
     ''' <summary>
     ''' Loads the header editors from the first row of the first table only. dsMaster must hold at
@@ -266,16 +262,16 @@ Partial Public Class XtraFrmPackList
         dsPackDetail = clPackDetail.GetSalesPackDetail(gnCurrentEntityID, SearchPackCriteria)
 
         If Not dsPackDetail Is Nothing Then
-            If dsPackDetail.Tables.Contains("SalesPacking") Then
+            If dsPackDetail.Tables.Contains("TABLE") Then
                 dsTxnList.Tables.Clear()
                 ' The result table is copied for the same reason: it already belongs to
                 ' dsPackDetail and cannot be added to dsTxnList directly.
-                dsTxnList.Tables.Add(dsPackDetail.Tables("SalesPacking").Copy())
+                dsTxnList.Tables.Add(dsPackDetail.Tables("TABLE").Copy())
 
                 Dim dvm As DataViewManager
                 dvm = New DataViewManager(dsTxnList)
                 Dim dv As DataView
-                dv = dvm.CreateDataView(dsTxnList.Tables("SalesPacking"))
+                dv = dvm.CreateDataView(dsTxnList.Tables("TABLE"))
 
                 gcTxnList.DataSource = Nothing
                 gcTxnList.DataSource = dv

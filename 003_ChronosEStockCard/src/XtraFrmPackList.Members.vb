@@ -291,6 +291,12 @@ Partial Public Class XtraFrmPackList
             m_objResultSearchSales = value
         End Set
     End Property
+    ''' <summary>The advanced search's criteria as the list search reads them; Nothing until a search or Clear sets them.</summary>
+    Private ReadOnly Property advSearchResult As clsResultAdvancedSearchSales
+        Get
+            Return m_searchCriteria
+        End Get
+    End Property
     ''' <summary>The packing list's header row (also m_dsSalesPackingHeader).</summary>
     Private m_dsSalesPackingMaster As DataSet
     Private ReadOnly Property m_dsSalesPackingHeader As DataSet

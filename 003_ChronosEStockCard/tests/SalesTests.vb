@@ -711,6 +711,15 @@ Public Class SalesTests
                 Assert.Equal("Packing List No.", list.Columns("TXN_NO").Caption)
                 Assert.Equal("Void", CStr(s.Rows("SELECT Status FROM DOR WHERE Rev_No = " & rev).Rows(0)(0)))
                 Assert.False(IsDBNull(s.Rows("SELECT DeletedBy FROM DOP WHERE DO_No = '" & no & "'").Rows(0)(0)))
+                ' Both lists are found by the list search, which takes the advanced search's criteria (it read advSearchResult, set by nothing, where Advanced
+                ' Search fills m_searchCriteria) and the list its class fills ("TABLE"; it read "SalesPacking"), filtered by the
+                ' customer name and creator the save writes (CustNameFld, TxnCreator; DOR's Cust_Name and CreatorUserID were
+                ' written by nothing); the panel then stops at a column the list lacks (strTxnLstNo, XtraFrmPackList.8.vb:282).
+                For Each name In {"Customer One", "Nobody"}
+                    screen.GetType().GetField("m_searchCriteria", flags).SetValue(screen, New clsResultAdvancedSearchSales With {.CustomerName = name, .CreatorUser = "admin"})
+                    Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("GetSalesPackDetail", flags).Invoke(screen, {screen}))
+                    Assert.Equal(If(name = "Nobody", 0, 2), CType(CType(screen.Controls.Find("gcTxnList", True).Single(), DevExpress.XtraGrid.GridControl).DataSource, DataView).Count)
+                Next
             Finally
                 Dump(s)
             End Try

@@ -8,6 +8,8 @@
 -- tables carry those names; Sales_SalesPacking, which one check reads, is a view of DOP.
 -- Its searches and the shipping list's conversion read a list's revision and company as DOP.Rev_No,
 -- DOR.ToRev_No/To_Rev_No and DOR.Company_ID: the ones its save writes (From_Rev_No, Rev_No, CompanyID).
+-- Its searches filter the customer name, creator, modifier and sales rep as DOR.Cust_Name, CreatorUserID,
+-- ModifyUserID and Sales_Rep: the ones its save writes (CustNameFld, TxnCreator, ModUserFld, SalesRepFld).
 
 CREATE TABLE DOP (
     DO_No nvarchar(255) NULL,
@@ -88,10 +90,10 @@ CREATE TABLE DOR (
     Pack_No nvarchar(255) NULL,
     Item_Code nvarchar(255) NULL,
     Qty float NULL,
-    Cust_Name nvarchar(255) NULL,
-    CreatorUserID nvarchar(255) NULL,
-    ModifyUserID nvarchar(255) NULL,
-    Sales_Rep nvarchar(255) NULL,
+    Cust_Name AS (CustNameFld),
+    CreatorUserID AS (TxnCreator),
+    ModifyUserID AS (ModUserFld),
+    Sales_Rep AS (SalesRepFld),
     Ref_No nvarchar(255) NULL,
     FromTxnNo nvarchar(255) NULL,
     FromRevNo int NULL
