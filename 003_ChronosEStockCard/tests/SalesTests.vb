@@ -721,6 +721,15 @@ Public Class SalesTests
                 Assert.Equal("Packing List No.", list.Columns("TXN_NO").Caption)
                 Assert.Equal("Void", CStr(s.Rows("SELECT Status FROM DOR WHERE Rev_No = " & rev).Rows(0)(0)))
                 Assert.False(IsDBNull(s.Rows("SELECT DeletedBy FROM DOP WHERE DO_No = '" & no & "'").Rows(0)(0)))
+                ' Both lists are found by the list search, which takes the advanced search's criteria (it read advSearchResult, set by nothing, where Advanced
+                ' Search fills m_searchCriteria) and the list its class fills ("TABLE"; it read "SalesPacking"), filtered by the
+                ' customer name and creator the save writes (CustNameFld, TxnCreator; DOR's Cust_Name and CreatorUserID were
+                ' written by nothing); the panel then stops at a column the list lacks (strTxnLstNo, XtraFrmPackList.8.vb:282).
+                For Each name In {"Customer One", "Nobody"}
+                    screen.GetType().GetField("m_searchCriteria", flags).SetValue(screen, New clsResultAdvancedSearchSales With {.CustomerName = name, .CreatorUser = "admin"})
+                    Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("GetSalesPackDetail", flags).Invoke(screen, {screen}))
+                    Assert.Equal(If(name = "Nobody", 0, 2), CType(CType(screen.Controls.Find("gcTxnList", True).Single(), DevExpress.XtraGrid.GridControl).DataSource, DataView).Count)
+                Next
             Finally
                 Dump(s)
             End Try
@@ -911,12 +920,16 @@ Public Class SalesTests
                 Assert.Equal({"DO-1", "BOLT", "2", "IN"}, line.ItemArray.Select(Function(v) CStr(v)).ToArray())
                 ' Its sales person is added to the sales-person list under the column the customer save uses (it wrote strSalesCode: the save failed).
                 Assert.Equal("Nok", CStr(s.Rows("SELECT strSales FROM SalesPerson WHERE intCompanyID = " & s.Co).Rows(0)(0)))
+                ' The next return takes the next number (the revisions' keys were drawn from the numbers' sequence: SR 1, SR 3, ...).
+                r.MasterRow = New clsNewSalesReturn.SalesReturnMasterTable With {.strTxnNo = "(NEW)", .intCompanyID = s.Co, .intRevTxnNo = -1}
+                Assert.True(r.Save())
+                Assert.Equal({"SR 1", "SR 2"}, s.Rows("SELECT TxnNo FROM SaleRetMaster ORDER BY TxnNo").Rows.Cast(Of DataRow).Select(Function(x) CStr(x(0))))
 
                 ' A return without lines is refused and leaves nothing behind.
                 r.MasterRow = New clsNewSalesReturn.SalesReturnMasterTable With {.strTxnNo = "(NEW)", .intCompanyID = s.Co, .intRevTxnNo = -1}
                 r.ClearRevDetail()
                 Assert.False(r.Save())
-                Assert.Equal(1, CInt(s.Rows("SELECT COUNT(*) FROM SaleRetMaster").Rows(0)(0)))
+                Assert.Equal(2, CInt(s.Rows("SELECT COUNT(*) FROM SaleRetMaster").Rows(0)(0)))
                 Assert.Empty(s.Messages)
 
                 ' The tab's print, confirm and void take the open return the save fills (RevTxnNo,
