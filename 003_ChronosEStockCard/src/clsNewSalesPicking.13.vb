@@ -156,9 +156,9 @@ Partial Public Class clsNewSalesPicking
             Dim cmd As New SqlClient.SqlCommand
             cmd.Connection = dbset.DBConnection
             cmd.Parameters.AddWithValue("@RevTxnNo", RevTxnNo)
-            ' A row comes back only when the reserved total is exactly zero, and that zero makes
-            ' the picking count as open. A picking with no lines sums to NULL and returns no row.
-            cmd.CommandText = "Select sum(dReserveQty) from SalesPickingRevRelDetail where iCompanyID=@RevTxnNo having sum(dReserveQty)=0"
+            ' A row comes back only when something is reserved; nothing reserved, or no lines (a
+            ' new picking), gives no row and the picking counts as open.
+            cmd.CommandText = "Select sum(dReserveQty) from SalesPickingRevRelDetail where iCompanyID=@RevTxnNo having sum(dReserveQty)<>0"
             If Common.GetInteger(cmd.ExecuteScalar()) = 0 Then
                 bTemp = True
                 Return bTemp

@@ -1505,6 +1505,17 @@ Public Class SalesTests
                 picks.GetType().GetField("mlRevTxnNo", flags).SetValue(picks, 9)
                 Click(picks.Controls.Find("cmdPrint", True).Single())
                 Assert.Equal({"9", "PL"}, {printing.RevNo, printing.Type})
+                ' Its Void refuses a list whose lines are all picked and goes on for one still short (the open
+                ' check's first query kept only a zero reserve, so every list counted as open).
+                s.Exec("INSERT INTO SalesPickingRevRelDetail (iCompanyID, iRevTxnNo, dReserveQty, dActualQty) VALUES (9, 9, 5, 5)")
+                s.Messages.Clear()
+                s.Answer = DialogResult.No
+                Click(picks.Controls.Find("cmdVoid", True).Single())
+                s.Exec("UPDATE SalesPickingRevRelDetail SET dActualQty = 3")
+                Click(picks.Controls.Find("cmdVoid", True).Single())
+                Assert.Equal({"PickingAlreadyInvoice", "msg_0002"}, s.Messages)
+                s.Answer = DialogResult.Yes
+                s.Exec("DELETE FROM SalesPickingRevRelDetail")
                 ' Its Convert To hands the conversion the confirm (and the load) fill (PopulateConvertToInfo's
                 ' mConvertToInfo; the menu read a copy, m_tmpConvertToInfo, and both were created by nothing).
                 CType(picks.Controls.Find("txtTxnNo", True).Single(), Control).Text = "PL-9"
