@@ -297,8 +297,8 @@ Partial Public Class XtraFrmPurchaseBill
 #Region "Kinds, statuses and names"
     Private Const NULL_RevisionNo As String = ""
     Private Const STATUS_ACTIVE As String = clsPurchaseBill.PurchaseBillStatus.Pending
-    ''' <summary>What the list on the left shows (cmbSearchBy).</summary>
-    Private Const ITEM_SEARCH_PO As String = "PO"
+    ''' <summary>What the list on the left shows (cmbSearchBy): the search type the status list is filled for.</summary>
+    Private Const ITEM_SEARCH_PO As String = clsPurchaseBill.PurchaseBillMaster.TABLE
 
     Private NotInheritable Class StockCardDB
         ''' <summary>Document type of a bill (load, void, confirm, revision and attachment checks).</summary>

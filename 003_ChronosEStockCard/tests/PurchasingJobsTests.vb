@@ -405,8 +405,20 @@ Public Class PurchasingJobsTests
             ' modifying user filter it (they named createuser and Moduser, columns the list's view has
             ' not: the search failed and the list kept its rows)
             Dim list = MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(screen, "GridViewTxnList")
-            MasterDataJobsTests.Member(Of DevExpress.XtraEditors.ComboBoxEdit)(screen, "cmbSearchBy").EditValue = "PO"
+            MasterDataJobsTests.Member(Of DevExpress.XtraEditors.ComboBoxEdit)(screen, "cmbSearchBy").EditValue = clsPurchaseBill.PurchaseBillMaster.TABLE
             Assert.Equal(bill.MasterRow.strTxnNo, CStr(list.GetRowCellValue(0, "TxnNo")))
+            ' the list's search type offers the bill statuses, each keeping its own bills (they were
+            ' offered for "PurchaseBillMaster" where the list searched "PO": the status box stayed empty)
+            Dim statuses = MasterDataJobsTests.Member(Of DevExpress.XtraEditors.ComboBoxEdit)(screen, "cboStatus")
+            Assert.Equal({"", "H", "O", "C"}, statuses.Properties.Items.Cast(Of Object).Select(Function(s) CStr(s)))
+            Dim billStatus = CStr(session.Scalar("SELECT Status FROM PurchaseBillRev WHERE RevTxnNo = @p0", rev))
+            For Each status In {billStatus, If(billStatus = "C", "O", "C")}
+                statuses.EditValue = status
+                Click(screen, "cmdSearch_Click")
+                Assert.Equal(status & ":" & If(status = billStatus, 1, 0), status & ":" & list.RowCount)
+            Next
+            statuses.SelectedIndex = 0
+            Click(screen, "cmdSearch_Click")
             ' with its order's number in the reference column (named TSONO, which the list's read has
             ' not: it showed blank)
             Assert.Equal(po.MasterRow.strTxnNo, list.GetRowCellDisplayText(0, MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Columns.GridColumn)(screen, "gcTSONO")))
