@@ -596,11 +596,7 @@ Partial Public Class XtraFrmGoodsReceiving
     ''' <summary>Fills an item box with the company's items of one kind.</summary>
     Private NotInheritable Class ItemLookupCommon
         Public Shared Sub PopulateItemLookup(ByVal dbset As DBsetting, ByVal mode As Integer, ByVal companyID As Integer, ByVal lookup As GridLookUpEdit, ByVal type As ItemType)
-            Dim ds As DataSet = Common.LookupItem(dbset, companyID, False, -1)
-            If ds Is Nothing OrElse ds.Tables.Count = 0 Then Exit Sub
-            lookup.Properties.DataSource = ds.Tables(0)
-            lookup.Properties.DisplayMember = COL_ITEM_CODE
-            lookup.Properties.ValueMember = COL_ITEM_CODE
+            ResourceCommon.PopulateItemLookup(dbset, mode, companyID, lookup, type)
         End Sub
     End Class
 

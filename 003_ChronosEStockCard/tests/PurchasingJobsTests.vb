@@ -256,10 +256,20 @@ Public Class PurchasingJobsTests
             ' the loaded note on to the goods return tab (the load filled one object, the menu read
             ' another, neither created). The row's header read (clsNewGoodsReceiving.4.vb:150)
             ' finds nothing yet, so the note's number stays blank.
+            session.Execute("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, StrItemType, intStatus, intCompanyID) VALUES ('BOLT', 'Bolt', 'MERCHANDISE', 1, @p0)", Globals.g_CompanyID)
+            session.Execute("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, StrItemType, intStatus, intCompanyID) VALUES ('FIX', 'Fitting', 'SERVICE', 1, @p0)", Globals.g_CompanyID)
             Dim main = MainWindow()
             main.CallPurchaseModuleScreen(New XtraUserCtrlPurchaseMenu().Controls.Find("cmdGoodsReceive", True)(0).Text)
             Application.DoEvents()
             Dim screen = main.CtrlFrmGoodsReceiving
+            ' the item box lists the stock items and the services box the services, as the load's lookups
+            ' fill them after the step it stops at (XtraFrmGoodsReceiving.4.vb:292; both listed every item:
+            ' the tab's item lookup dropped the kind it was asked for)
+            Record.Exception(Sub() GetType(XtraFrmGoodsReceiving).GetMethod("BindLookupToGrid", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, Nothing))
+            Assert.Equal({"BOLT", "FIX"}, {"glkItem", "glkServices"}.Select(Function(n)
+                Dim pick = MasterDataJobsTests.Member(Of DevExpress.XtraEditors.GridLookUpEdit)(screen, n)
+                Return String.Join(",", CType(pick.Properties.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CStr(r(pick.Properties.ValueMember))))
+            End Function))
             Dim list As New DataTable : list.Columns.Add("GRNNo") : list.Columns.Add("RevTxnNo") : list.Columns.Add("PONo")
             GetType(XtraFrmGoodsReceiving).GetMethod("GetTxnMasterRow", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {list.Rows.Add(grn.MasterRow.strTxnNo, rev, po.MasterRow.strTxnNo)})
             GetType(XtraFrmGoodsReceiving).GetMethod("ConvertToMenuItem_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {New ToolStripMenuItem With {.Tag = Common.DocType.GoodsReturn}, EventArgs.Empty})
