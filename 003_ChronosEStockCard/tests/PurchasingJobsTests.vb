@@ -256,10 +256,20 @@ Public Class PurchasingJobsTests
             ' the loaded note on to the goods return tab (the load filled one object, the menu read
             ' another, neither created). The row's header read (clsNewGoodsReceiving.4.vb:150)
             ' finds nothing yet, so the note's number stays blank.
+            session.Execute("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, StrItemType, intStatus, intCompanyID) VALUES ('BOLT', 'Bolt', 'MERCHANDISE', 1, @p0)", Globals.g_CompanyID)
+            session.Execute("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, StrItemType, intStatus, intCompanyID) VALUES ('FIX', 'Fitting', 'SERVICE', 1, @p0)", Globals.g_CompanyID)
             Dim main = MainWindow()
             main.CallPurchaseModuleScreen(New XtraUserCtrlPurchaseMenu().Controls.Find("cmdGoodsReceive", True)(0).Text)
             Application.DoEvents()
             Dim screen = main.CtrlFrmGoodsReceiving
+            ' the item box lists the stock items and the services box the services, as the load's lookups
+            ' fill them after the step it stops at (XtraFrmGoodsReceiving.4.vb:292; both listed every item:
+            ' the tab's item lookup dropped the kind it was asked for)
+            Record.Exception(Sub() GetType(XtraFrmGoodsReceiving).GetMethod("BindLookupToGrid", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, Nothing))
+            Assert.Equal({"BOLT", "FIX"}, {"glkItem", "glkServices"}.Select(Function(n)
+                Dim pick = MasterDataJobsTests.Member(Of DevExpress.XtraEditors.GridLookUpEdit)(screen, n)
+                Return String.Join(",", CType(pick.Properties.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CStr(r(pick.Properties.ValueMember))))
+            End Function))
             Dim list As New DataTable : list.Columns.Add("GRNNo") : list.Columns.Add("RevTxnNo") : list.Columns.Add("PONo")
             GetType(XtraFrmGoodsReceiving).GetMethod("GetTxnMasterRow", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {list.Rows.Add(grn.MasterRow.strTxnNo, rev, po.MasterRow.strTxnNo)})
             GetType(XtraFrmGoodsReceiving).GetMethod("ConvertToMenuItem_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {New ToolStripMenuItem With {.Tag = Common.DocType.GoodsReturn}, EventArgs.Empty})
@@ -405,8 +415,20 @@ Public Class PurchasingJobsTests
             ' modifying user filter it (they named createuser and Moduser, columns the list's view has
             ' not: the search failed and the list kept its rows)
             Dim list = MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(screen, "GridViewTxnList")
-            MasterDataJobsTests.Member(Of DevExpress.XtraEditors.ComboBoxEdit)(screen, "cmbSearchBy").EditValue = "PO"
+            MasterDataJobsTests.Member(Of DevExpress.XtraEditors.ComboBoxEdit)(screen, "cmbSearchBy").EditValue = clsPurchaseBill.PurchaseBillMaster.TABLE
             Assert.Equal(bill.MasterRow.strTxnNo, CStr(list.GetRowCellValue(0, "TxnNo")))
+            ' the list's search type offers the bill statuses, each keeping its own bills (they were
+            ' offered for "PurchaseBillMaster" where the list searched "PO": the status box stayed empty)
+            Dim statuses = MasterDataJobsTests.Member(Of DevExpress.XtraEditors.ComboBoxEdit)(screen, "cboStatus")
+            Assert.Equal({"", "H", "O", "C"}, statuses.Properties.Items.Cast(Of Object).Select(Function(s) CStr(s)))
+            Dim billStatus = CStr(session.Scalar("SELECT Status FROM PurchaseBillRev WHERE RevTxnNo = @p0", rev))
+            For Each status In {billStatus, If(billStatus = "C", "O", "C")}
+                statuses.EditValue = status
+                Click(screen, "cmdSearch_Click")
+                Assert.Equal(status & ":" & If(status = billStatus, 1, 0), status & ":" & list.RowCount)
+            Next
+            statuses.SelectedIndex = 0
+            Click(screen, "cmdSearch_Click")
             ' with its order's number in the reference column (named TSONO, which the list's read has
             ' not: it showed blank)
             Assert.Equal(po.MasterRow.strTxnNo, list.GetRowCellDisplayText(0, MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Columns.GridColumn)(screen, "gcTSONO")))
