@@ -120,11 +120,12 @@ Partial Public Class XtraFrmGeneralEditor
     ''' <summary>The checks before saving: a code and a description, and a code not used yet.</summary>
     Private Function validate_data() As Integer
         If txtCode.Text.Trim = String.Empty Then
-            ToolTipGeneral.ShowHint(My.Resources.Msg_GENERAL_EDITOR_DUPLICATE_CODE, My.Resources.Msg_Title_ERR, txtCode, DevExpress.Utils.ToolTipLocation.RightBottom)
+            ToolTipGeneral.ShowHint(My.Resources.Msg_GENERAL_EDITOR_CODE_CANNOT_EMPTY, My.Resources.Msg_Title_ERR, txtCode, DevExpress.Utils.ToolTipLocation.RightBottom)
             txtCode.Focus()
             Return -1
         End If
         If txtDesc.Text.Trim = String.Empty Then
+            ToolTipGeneral.ShowHint(My.Resources.Msg_GENERAL_EDITOR_DESC_CANNOT_EMPTY, My.Resources.Msg_Title_ERR, txtDesc, DevExpress.Utils.ToolTipLocation.RightBottom)
             txtDesc.Focus()
             Return -1
         End If
