@@ -263,7 +263,7 @@ Partial Public Class XtraFrmCompanyProfile
             t6PpBZAWFS = FORM_ACTION_DUPLICATE Then
 
             If txtcompanyCode.Text.Trim = String.Empty Then
-                XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_CUSTOMER_CODE_CANNOT_EMPTY, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COMPANY_CODE_CANNOT_EMPTY, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 txtcompanyCode.Focus() : Return -1
             Else
                 If CheckDuplicateCompany(txtcompanyCode.Text.Trim) <> 0 Then

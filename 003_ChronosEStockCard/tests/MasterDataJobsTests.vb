@@ -247,18 +247,23 @@ Public Class MasterDataJobsTests
             main.CallSettingsScreen("String_COM_Payment_Term_Text")
             Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, "frmCtrlTerm")
             Dim messages As New List(Of String)
+            Dim hinted As String = Nothing
             WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdNew").PerformClick(),
                        Sub(frm)
                            Dim editor = TryCast(frm, XtraFrmGeneralEditor)
                            If editor Is Nothing Then Exit Sub
-                           Member(Of Control)(editor, "txtCode").Text = "N30"
+                           ' A term without a code is refused with the empty-code hint (it gave the taken-code one).
                            Member(Of Control)(editor, "txtDesc").Text = "Net 30 days"
+                           Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdSave").PerformClick()
+                           hinted = Member(Of Control)(Member(Of ToolTip)(Member(Of Object)(editor, "ToolTipGeneral"), "_tip"), "tooltip_window").Text & "|" & CStr(session.Scalar("SELECT COUNT(*) FROM tbPaymentTerm"))
+                           Member(Of Control)(editor, "txtCode").Text = "N30"
                            Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdSave").PerformClick()
                            If editor.Visible Then Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdClose").PerformClick()
                        End Sub, messages)
             main.CallSettingsScreen("String_COM_Payment_Term_Text")
             Dim list = CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView)
             Assert.True(list.Count = 1, String.Join(" | ", messages))
+            Assert.EndsWith("Msg_GENERAL_EDITOR_CODE_CANNOT_EMPTY|0", hinted)
             Assert.Equal("N30", CStr(list(0)("Code")))
             ' The box's list starts with an empty choice.
             Assert.Equal({"", "N30"}, Common.LookupPaymentTerm(session.Db).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) r("Code").ToString()).ToArray())
@@ -787,6 +792,8 @@ Public Class MasterDataJobsTests
                            Dim fields = If(TypeOf frm Is XtraFrmCompanyProfile, {"txtcompanyCode", "NC", "txtcompanyName", "New Co"},
                                         If(TypeOf frm Is ClsAddNewUser, {"txtUserId", "boss", "txtRealName", "The Boss", "txtPassword", "secret1", "txtRetypePassword", "secret1"}, Nothing))
                            If fields Is Nothing Then Exit Sub
+                           ' A company without a code is refused with the company's empty-code message (it gave the customer's).
+                           If TypeOf frm Is XtraFrmCompanyProfile Then Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdSave").PerformClick()
                            For i = 0 To fields.Length - 1 Step 2
                                Member(Of Control)(frm, fields(i)).Text = fields(i + 1)
                            Next
@@ -795,6 +802,8 @@ Public Class MasterDataJobsTests
                        End Sub, messages)
             Dim id = Common.getCompanyID(session.Db, "New Co")
             Assert.True(1 = CInt(session.Scalar("SELECT COUNT(*) FROM [User] WHERE UserID = 'boss' AND CompanyID = @p0", id)), String.Join(" | ", messages))
+            Dim said = messages.Where(Function(m) m <> "XtrafrmProgress").ToList()
+            Assert.Equal("Msg_COMPANY_CODE_CANNOT_EMPTY", said(said.IndexOf("XtraFrmCompanyProfile") + 1))
             Assert.Contains(id, CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlData").DataSource, DataView).Cast(Of DataRowView).Select(Function(r) CInt(r("ID"))))
         End Using
     End Sub
