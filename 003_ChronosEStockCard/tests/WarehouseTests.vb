@@ -524,8 +524,10 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J20: the advanced search's stock-field condition (as its Accept builds it, " CustomField1 LIKE
-    ' 'RED%'") narrows the OUT search to the stock that carries it (the search took it in brackets,
+    ' J20: a stock-field condition (" CustomField1 LIKE 'RED%'", handed as the criteria; the dialog's
+    ' own Accept builds none: it reads ColumnName/FilterValue/DataType, which its field rows from
+    ' vewCustomField lack, and quotes with the code lists' quote, XtraFrmAdvancedSearch.vb:366/376)
+    ' narrows the OUT search to the stock that carries it (the search took it in brackets,
     ' it wrapped it in EXISTS ( ) as if it were a subquery, clsOUT.vb:360).
     <Fact>
     Public Sub StockOutAdvancedSearchByStockFieldFindsTheStock()
