@@ -69,7 +69,7 @@ Partial Public Class ClsUserManager
 			myCommand.Connection = clsSQL.MainDB.DBConnection
 			myCommand.CommandTimeout = clsSQL.timeOut
 			myCommand.CommandText = "select Count(*) " & _
-				"From VerifyGroupForUser Inner Join UserGroup On VerifyGroupForUser.GroupName = UserGroup.GroupName " & _
+				"From VerifyGroupForUser Inner Join UserGroup On VerifyGroupForUser.GroupName = UserGroup.GroupName and VerifyGroupForUser.CompanyID = UserGroup.CompanyID " & _
 				"Where (VerifyGroupForUser.UserID = " & clsSQL.ReplaceString(UserID) & ") and " & _
 				"(VerifyGroupForUser.Code = '" & mrkAdmin & "') and (UserGroup.CompanyID = " & clsSQL.CompanyID & ")"
 			ResultExecute = myCommand.ExecuteScalar

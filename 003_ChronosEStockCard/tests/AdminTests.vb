@@ -195,6 +195,10 @@ Public Class AdminTests
             Assert.Equal("ann", Globals.g_CurrentUser.UserID)
             Assert.True(Globals.g_CurrentUser.IsPrivilegesCodeAllowed("STOCK_TAKE_NEW"))
             Assert.False(Globals.g_CurrentUser.IsPrivilegesCodeAllowed("ADMIN"))
+            ' A membership of another company's Administrator group makes no administrator here.
+            session.Execute("INSERT INTO VerifyGroupForUser VALUES ('ann', @p0, 'Administrator', 'Admin', 'ADMIN')", Globals.g_CompanyID + 1)
+            Assert.False(Globals.g_CurrentUser.IsAdministratorGroup("ann"))
+            Assert.True(Globals.g_CurrentUser.IsAdministratorGroup(ProgramSession.UserID))
         End Using
     End Sub
 
