@@ -399,9 +399,9 @@ Partial Public Class XtraFrmPurchaseBill
 
     Private Sub glkPO_EditValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles glkPO.EditValueChanged
         If Not glkPO.EditValue Is Nothing AndAlso glkPO.EditValue.ToString.Trim <> String.Empty Then
-            ' Appends the chosen PO's lines to the grid using an extra filter clause. The PO value
-            ' is quoted through eStockInDB.SQLString.
-            AddRecordIntoGrid("AND npx.Pt_purchaseXrefNo = " & eStockInDB.SQLString(glkPO.EditValue.ToString) & " ")
+            ' Appends the chosen PO's lines to the grid; its checks and its line read take the PO
+            ' number.
+            AddRecordIntoGrid(glkPO.EditValue.ToString)
             ' Clearing the lookup lets the same PO be chosen again. The change re-enters this
             ' handler, but the empty-value check stops it there.
             glkPO.EditValue = Nothing

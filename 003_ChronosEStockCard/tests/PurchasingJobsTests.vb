@@ -362,6 +362,20 @@ Public Class PurchasingJobsTests
             main.CallPurchaseModuleScreen(New XtraUserCtrlPurchaseMenu().Controls.Find("cmdPurchaseBill", True)(0).Text)
             Application.DoEvents()
             Dim screen = main.CtrlFrmPurchaseBill
+            ' an order picked that a finished bill was already made from asks whether to bill it again;
+            ' No takes none of its lines (the pick handed its checks and line read a filter text, which
+            ' named no order: every order was refused as not received)
+            Dim billStatus0 = session.Scalar("SELECT Status FROM PurchaseBill WHERE TxnNo = @p0", bill.MasterRow.strTxnNo)
+            session.Execute("INSERT INTO blinkfromto (FromTxnNo, FromType, ToTxnNo, ToType, CompanyID) VALUES (@p0, 'PO', @p1, 'P', @p2)", po.MasterRow.strTxnNo, bill.MasterRow.strTxnNo, Globals.g_CompanyID)
+            session.Execute("UPDATE PurchaseBill SET Status = 'P' WHERE TxnNo = @p0", bill.MasterRow.strTxnNo)
+            boxes.Answer = DialogResult.No
+            MasterDataJobsTests.Member(Of DevExpress.XtraEditors.BaseEdit)(screen, "glkPO").EditValue = po.MasterRow.strTxnNo
+            Assert.Equal({"Msg_SAME_PO_NO_EXIST_CONTINUE_INSERT"}, boxes.Texts.Select(Function(t) t.Split("|"c)(0)))
+            Assert.Equal(0, MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(screen, "gv").RowCount)
+            session.Execute("UPDATE PurchaseBill SET Status = @p1 WHERE TxnNo = @p0", bill.MasterRow.strTxnNo, billStatus0)
+            session.Execute("DELETE FROM blinkfromto WHERE ToType = 'P'")
+            boxes.Texts.Clear()
+            boxes.Answer = DialogResult.OK
             session.Execute("INSERT INTO Supplier_Statement (Supp_Code, CompanyID, Supp_Debit, Supp_Credit, Supp_Balance, Supp_Reference) VALUES ('S1', @p0, 0, 0, 100, @p1)", Globals.g_CompanyID, bill.MasterRow.strTxnNo)
             SetMember(screen, "m_RevTxnNo", rev)
             For Each field In {({"txtStatus", clsPurchaseBill.PurchaseBillStatus.Completed}), ({"glkSupplier", "S1"}), ({"txtBillAmount", 10}), ({"txtTxnNo", bill.MasterRow.strTxnNo})}
