@@ -472,7 +472,7 @@ Partial Public Class XtraFrmGoodsReturn
     Private Const COL_ITEM_CODE As String = ITEM_CODE
     Private Const COL_DESC As String = ITEM_DESC
     Private Const COL_QTY As String = "ReturnQty"
-    Private Const COL_UOM As String = "UOM"
+    Private Const COL_UOM As String = "ReturnUOM"
     Private Const REMARK_QTY As String = COL_QTY
     Private Const Col_RemarkUOM As String = COL_UOM
     Private Const TABLE_ITEM_Col_ItemCode As String = ITEM_CODE
@@ -491,7 +491,7 @@ Partial Public Class XtraFrmGoodsReturn
     ''' <summary>Columns and captions of the receipt and return lines.</summary>
     Private NotInheritable Class ResourceGoodsReceive
         Public Const ColItemCode As String = ITEM_CODE
-        Public Const ColUOM As String = COL_UOM
+        Public Const ColUOM As String = "UOM"
         Public Const StrGoodsRecv As String = "Goods Receiving"
         Public Const StrPO As String = "Purchase Order"
     End Class
@@ -499,7 +499,7 @@ Partial Public Class XtraFrmGoodsReturn
         Public Const tbTempGReturnDetail As String = "TempGReturnDetail"
         Public Const ColGReturnNo As String = "GReturnNo"
         Public Const ColItemCode As String = ITEM_CODE
-        Public Const ColItemUOM As String = COL_UOM
+        Public Const ColItemUOM As String = "UOM"
         Public Const ColSerial As String = "SerialNo"
         Public Const ColReason As String = "Reason"
         Public Const ColExpDate As String = "ExpiryDate"

@@ -576,6 +576,7 @@ Public Class PurchasingJobsTests
     <Fact>
     Public Sub GoodsReturnToTheSupplierIsSavedWithItsLine()
         Using session = ProgramSession.Start(), boxes As New MessageBoxes
+            session.Execute("INSERT INTO tblCurrency (Code, DESC_1, CompanyID) VALUES ('THB', 'Baht', @p0)", Globals.g_CompanyID)
             Dim main = MainWindow()
             main.CallPurchaseModuleScreen(New XtraUserCtrlPurchaseMenu().Controls.Find("cmdGoodsReturn", True)(0).Text)
             Application.DoEvents()
@@ -631,6 +632,15 @@ Public Class PurchasingJobsTests
             Record.Exception(Sub() GetType(XtraFrmGoodsReturn).GetMethod("PopulateTxnDetailData", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {detail}))
             Dim lines = MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(screen, "gv")
             Assert.Equal({"BOLT", "SB-1", "PCS", "Broken"}, {"gcItem", "gcSuppPartNo", "gcReceivedUOM", "gcReturnReason"}.Select(Function(n) lines.GetRowCellDisplayText(0, MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Columns.GridColumn)(screen, n))))
+            ' the tab's Save of a line without its return unit is refused with the unit message and writes
+            ' nothing (the check read the line's unit as UOM, which no return line carries, and threw)
+            Record.Exception(Sub() MasterDataJobsTests.Member(Of DevExpress.XtraEditors.BaseEdit)(screen, "glkSupplier").EditValue = "S1")
+            MasterDataJobsTests.Member(Of DevExpress.XtraEditors.BaseEdit)(screen, "glkCurrency").EditValue = "THB"
+            lines.SetRowCellValue(0, "ReturnUOM", DBNull.Value)
+            boxes.Texts.Clear()
+            Click(screen, "cmdSave_Click")
+            Assert.StartsWith("Msg_UOM_NOT_FOUND|", boxes.Texts.Last())
+            Assert.Equal(1, CInt(session.Scalar("SELECT COUNT(*) FROM eStockCard_PurchaseReturn")))
             session.Execute("DELETE FROM eStockCard_PurchaseReturn_rev_release_Det WHERE RevTxnNo = @p0", rev)
             load.Invoke(screen, {picked.Rows(0)})
             Assert.Equal(0, CType(GetType(XtraFrmGoodsReturn).GetProperty("TempAttachment", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataTable).Rows.Count)
