@@ -143,15 +143,15 @@ Partial Public Class XtraFrmPurchaseBill
             End If
 
             ' Only an exact zero is rejected here, so a negative price passes.
-            If Common.GetDouble(gv.GetRowCellValue(I, "UnitPrice")) = 0 Then
+            If Common.GetDouble(gv.GetRowCellValue(I, "UnitCost")) = 0 Then
                 XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_SO_PRICE_IS_ZERO, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 gv.FocusedRowHandle = I
                 gv.SelectRow(I)
-                gv.SetColumnError(gv.Columns("UnitPrice"), StockCardDB.SO_PRICE_IS_ZERO, DevExpress.XtraEditors.DXErrorProvider.ErrorType.Critical)
+                gv.SetColumnError(gv.Columns("UnitCost"), StockCardDB.SO_PRICE_IS_ZERO, DevExpress.XtraEditors.DXErrorProvider.ErrorType.Critical)
                 gv.Focus()
                 Return -1
             Else
-                gv.SetColumnError(gv.Columns("UnitPrice"), Nothing)
+                gv.SetColumnError(gv.Columns("UnitCost"), Nothing)
             End If
 
 

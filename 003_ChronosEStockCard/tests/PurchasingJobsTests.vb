@@ -424,6 +424,19 @@ Public Class PurchasingJobsTests
             Assert.Equal({"INV-9", "1"}, {"gcSuppInvoiceNo", "gcRatio"}.Select(Function(n) lines.GetRowCellDisplayText(0, MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Columns.GridColumn)(screen, n))))
             lines.SetRowCellValue(0, MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Columns.GridColumn)(screen, "gcInvoiceAmount"), 7.0)
             Assert.Equal({"7", "7"}, {"txtBillAmount", "TxtBalance"}.Select(Function(n) MasterDataJobsTests.Member(Of Control)(screen, n).Text))
+            ' the tab's Save passes an item line with its cost (it read the price as UnitPrice, which no bill
+            ' line carries: every line was refused as priced 0) and refuses it without its unit, writing nothing
+            Record.Exception(Sub() MasterDataJobsTests.Member(Of DevExpress.XtraEditors.BaseEdit)(screen, "glkSupplier").EditValue = "S1")
+            MasterDataJobsTests.Member(Of DevExpress.XtraEditors.BaseEdit)(screen, "glkCurrency").EditValue = "THB"
+            MasterDataJobsTests.Member(Of DevExpress.XtraEditors.BaseEdit)(screen, "glkPaymentTerm").EditValue = "30"
+            For Each lineCell In {({"ItemCode", "BOLT"}), ({"Description", "Bolt"}), ({"UnitCost", 2.0}), ({"UOM", ""})}
+                detail.Rows(0)(CStr(lineCell(0))) = lineCell(1)
+            Next
+            boxes.Texts.Clear()
+            Click(screen, "cmdSave_Click")
+            Assert.Equal({"msg_ENTER_UNITMEASURE_DATA"}, boxes.Texts.Select(Function(t) t.Split("|"c)(0)))
+            Assert.Equal(1, CInt(session.Scalar("SELECT COUNT(*) FROM PurchaseBillRev")))
+            MasterDataJobsTests.Member(Of DevExpress.XtraEditors.BaseEdit)(screen, "glkSupplier").EditValue = Nothing
             ' the list searched by order lists the bill, sorted by its date (the list's date column was
             ' named TxnDateTime: the sort found no column and threw); the advanced search's creator and
             ' modifying user filter it (they named createuser and Moduser, columns the list's view has
