@@ -362,6 +362,20 @@ Public Class PurchasingJobsTests
             main.CallPurchaseModuleScreen(New XtraUserCtrlPurchaseMenu().Controls.Find("cmdPurchaseBill", True)(0).Text)
             Application.DoEvents()
             Dim screen = main.CtrlFrmPurchaseBill
+            ' an order picked that a finished bill was already made from asks whether to bill it again;
+            ' No takes none of its lines (the pick handed its checks and line read a filter text, which
+            ' named no order: every order was refused as not received)
+            Dim billStatus0 = session.Scalar("SELECT Status FROM PurchaseBill WHERE TxnNo = @p0", bill.MasterRow.strTxnNo)
+            session.Execute("INSERT INTO blinkfromto (FromTxnNo, FromType, ToTxnNo, ToType, CompanyID) VALUES (@p0, 'PO', @p1, 'P', @p2)", po.MasterRow.strTxnNo, bill.MasterRow.strTxnNo, Globals.g_CompanyID)
+            session.Execute("UPDATE PurchaseBill SET Status = 'P' WHERE TxnNo = @p0", bill.MasterRow.strTxnNo)
+            boxes.Answer = DialogResult.No
+            MasterDataJobsTests.Member(Of DevExpress.XtraEditors.BaseEdit)(screen, "glkPO").EditValue = po.MasterRow.strTxnNo
+            Assert.Equal({"Msg_SAME_PO_NO_EXIST_CONTINUE_INSERT"}, boxes.Texts.Select(Function(t) t.Split("|"c)(0)))
+            Assert.Equal(0, MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(screen, "gv").RowCount)
+            session.Execute("UPDATE PurchaseBill SET Status = @p1 WHERE TxnNo = @p0", bill.MasterRow.strTxnNo, billStatus0)
+            session.Execute("DELETE FROM blinkfromto WHERE ToType = 'P'")
+            boxes.Texts.Clear()
+            boxes.Answer = DialogResult.OK
             session.Execute("INSERT INTO Supplier_Statement (Supp_Code, CompanyID, Supp_Debit, Supp_Credit, Supp_Balance, Supp_Reference) VALUES ('S1', @p0, 0, 0, 100, @p1)", Globals.g_CompanyID, bill.MasterRow.strTxnNo)
             SetMember(screen, "m_RevTxnNo", rev)
             For Each field In {({"txtStatus", clsPurchaseBill.PurchaseBillStatus.Completed}), ({"glkSupplier", "S1"}), ({"txtBillAmount", 10}), ({"txtTxnNo", bill.MasterRow.strTxnNo})}
@@ -410,6 +424,19 @@ Public Class PurchasingJobsTests
             Assert.Equal({"INV-9", "1"}, {"gcSuppInvoiceNo", "gcRatio"}.Select(Function(n) lines.GetRowCellDisplayText(0, MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Columns.GridColumn)(screen, n))))
             lines.SetRowCellValue(0, MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Columns.GridColumn)(screen, "gcInvoiceAmount"), 7.0)
             Assert.Equal({"7", "7"}, {"txtBillAmount", "TxtBalance"}.Select(Function(n) MasterDataJobsTests.Member(Of Control)(screen, n).Text))
+            ' the tab's Save passes an item line with its cost (it read the price as UnitPrice, which no bill
+            ' line carries: every line was refused as priced 0) and refuses it without its unit, writing nothing
+            Record.Exception(Sub() MasterDataJobsTests.Member(Of DevExpress.XtraEditors.BaseEdit)(screen, "glkSupplier").EditValue = "S1")
+            MasterDataJobsTests.Member(Of DevExpress.XtraEditors.BaseEdit)(screen, "glkCurrency").EditValue = "THB"
+            MasterDataJobsTests.Member(Of DevExpress.XtraEditors.BaseEdit)(screen, "glkPaymentTerm").EditValue = "30"
+            For Each lineCell In {({"ItemCode", "BOLT"}), ({"Description", "Bolt"}), ({"UnitCost", 2.0}), ({"UOM", ""})}
+                detail.Rows(0)(CStr(lineCell(0))) = lineCell(1)
+            Next
+            boxes.Texts.Clear()
+            Click(screen, "cmdSave_Click")
+            Assert.Equal({"msg_ENTER_UNITMEASURE_DATA"}, boxes.Texts.Select(Function(t) t.Split("|"c)(0)))
+            Assert.Equal(1, CInt(session.Scalar("SELECT COUNT(*) FROM PurchaseBillRev")))
+            MasterDataJobsTests.Member(Of DevExpress.XtraEditors.BaseEdit)(screen, "glkSupplier").EditValue = Nothing
             ' the list searched by order lists the bill, sorted by its date (the list's date column was
             ' named TxnDateTime: the sort found no column and threw); the advanced search's creator and
             ' modifying user filter it (they named createuser and Moduser, columns the list's view has
@@ -562,6 +589,7 @@ Public Class PurchasingJobsTests
     <Fact>
     Public Sub GoodsReturnToTheSupplierIsSavedWithItsLine()
         Using session = ProgramSession.Start(), boxes As New MessageBoxes
+            session.Execute("INSERT INTO tblCurrency (Code, DESC_1, CompanyID) VALUES ('THB', 'Baht', @p0)", Globals.g_CompanyID)
             Dim main = MainWindow()
             main.CallPurchaseModuleScreen(New XtraUserCtrlPurchaseMenu().Controls.Find("cmdGoodsReturn", True)(0).Text)
             Application.DoEvents()
@@ -617,6 +645,15 @@ Public Class PurchasingJobsTests
             Record.Exception(Sub() GetType(XtraFrmGoodsReturn).GetMethod("PopulateTxnDetailData", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {detail}))
             Dim lines = MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(screen, "gv")
             Assert.Equal({"BOLT", "SB-1", "PCS", "Broken"}, {"gcItem", "gcSuppPartNo", "gcReceivedUOM", "gcReturnReason"}.Select(Function(n) lines.GetRowCellDisplayText(0, MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Columns.GridColumn)(screen, n))))
+            ' the tab's Save of a line without its return unit is refused with the unit message and writes
+            ' nothing (the check read the line's unit as UOM, which no return line carries, and threw)
+            Record.Exception(Sub() MasterDataJobsTests.Member(Of DevExpress.XtraEditors.BaseEdit)(screen, "glkSupplier").EditValue = "S1")
+            MasterDataJobsTests.Member(Of DevExpress.XtraEditors.BaseEdit)(screen, "glkCurrency").EditValue = "THB"
+            lines.SetRowCellValue(0, "ReturnUOM", DBNull.Value)
+            boxes.Texts.Clear()
+            Click(screen, "cmdSave_Click")
+            Assert.StartsWith("Msg_UOM_NOT_FOUND|", boxes.Texts.Last())
+            Assert.Equal(1, CInt(session.Scalar("SELECT COUNT(*) FROM eStockCard_PurchaseReturn")))
             session.Execute("DELETE FROM eStockCard_PurchaseReturn_rev_release_Det WHERE RevTxnNo = @p0", rev)
             load.Invoke(screen, {picked.Rows(0)})
             Assert.Equal(0, CType(GetType(XtraFrmGoodsReturn).GetProperty("TempAttachment", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataTable).Rows.Count)
