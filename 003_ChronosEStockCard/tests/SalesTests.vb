@@ -730,6 +730,10 @@ Public Class SalesTests
                     Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("GetSalesPackDetail", flags).Invoke(screen, {screen}))
                     Assert.Equal(If(name = "Nobody", 0, 2), CType(CType(screen.Controls.Find("gcTxnList", True).Single(), DevExpress.XtraGrid.GridControl).DataSource, DataView).Count)
                 Next
+                ' A From = To = the lists' date range (as the advanced search's date boxes set it) finds both.
+                screen.GetType().GetField("m_searchCriteria", flags).SetValue(screen, New clsResultAdvancedSearchSales With {.TxnFromDate = Today, .TxnToDate = Today})
+                Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("GetSalesPackDetail", flags).Invoke(screen, {screen}))
+                Assert.Equal(2, CType(CType(screen.Controls.Find("gcTxnList", True).Single(), DevExpress.XtraGrid.GridControl).DataSource, DataView).Count)
             Finally
                 Dump(s)
             End Try
