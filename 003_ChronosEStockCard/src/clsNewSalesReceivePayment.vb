@@ -293,8 +293,8 @@ Public Class clsNewSalesReceivePayment
         Return objDS
     End Function
     ''' <summary>
-    ''' Returns True when at least one detail row of the revision has Status 'close', and False when
-    ''' none do. Any exception also gives False, because the catch is empty.
+    ''' Returns False when at least one detail row of the revision has Status 'close', and True when
+    ''' none do. Any exception gives False, because the catch is empty.
     ''' </summary>
     Public Shared Function IsSalesPaymentStillOpen(ByRef dbset As DBsetting, ByVal RevTxnNo As Integer) As Boolean
         Dim blnRetVal As Boolean = False
@@ -310,11 +310,11 @@ Public Class clsNewSalesReceivePayment
                                    " AND Status = 'close'"
             isClosed = Common.GetInteger(mySqlCmd.ExecuteScalar)
             If isClosed = 0 Then
-                blnRetVal = False
+                blnRetVal = True
                 ' Exit Try jumps to Finally, so the connection is closed on both branches.
                 Exit Try
             Else
-                blnRetVal = True
+                blnRetVal = False
                 Exit Try
             End If
         Catch ex As Exception

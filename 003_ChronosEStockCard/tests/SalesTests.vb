@@ -582,6 +582,14 @@ Public Class SalesTests
                 Assert.Equal("SI-1", CStr(s.Rows("SELECT txns_srp_rev_rel_dtl_SINo FROM txns_srp_rev_rel_dtl WHERE txns_srp_rev_rel_dtl_rev_txn_no = " & rev).Rows(0)(0)))
                 Assert.Equal(1, CInt(s.Rows("SELECT COUNT(*) FROM AuditTrailMain WHERE TxnNo = '" & r.MasterRow.strTxnNo & "'").Rows(0)(0)))
                 Assert.Empty(s.Messages)
+                ' The tab's Confirm takes the draft as open (its open check said open only once a line was closed) and goes on to
+                ' the class's confirm, which finds no invoice in the rows the tab hands on (.9.vb:251-255): nothing is confirmed.
+                Dim prop = Function(n As String) screen.GetType().GetProperty(n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                prop("g_intRevTxnNo").SetValue(screen, rev) : prop("g_strTxnNo").SetValue(screen, r.MasterRow.strTxnNo)
+                Click(screen.Controls.Find("cmdConfirm", True).Single())
+                Assert.Equal({"Msg_COM_CONFIRM_FAILED"}, s.Messages)
+                Assert.NotEqual("Confirm", CStr(s.Rows("SELECT txns_srp_rev_status FROM txns_srp_rev WHERE txns_srp_rev_rev_txn_no = " & rev).Rows(0)(0)))
+                s.Messages.Clear()
 
                 s.Exec("INSERT INTO txns_si_rev_rel (txns_si_rev_rel_id, txns_si_rev_rel_fr_txn_no, txns_si_rev_rel_company_id, txns_si_rev_rel_due_amt, txns_si_rev_rel_rcv_amt, txns_si_rev_rel_receiving_ratio) VALUES (1, 'SI-1', " & s.Co & ", 20, 5, 0)")
                 Dim lines As New DataSet
