@@ -56,6 +56,7 @@ Partial Public Class XtraFrmStorage
 
         'Check the quantity according to the Value filled
         If CheckDefaultQty() < 0 Then
+            Me.Cursor = Cursors.Default
             Exit Sub
         End If
 

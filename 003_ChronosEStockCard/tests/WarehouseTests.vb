@@ -237,6 +237,12 @@ Public Class WarehouseTests
             Dim grid = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() frm.GetType.GetMethod("InitialGridStorageInGridview", Any, Nothing, {GetType(Integer)}, Nothing).Invoke(frm, {1}))
             Assert.Contains("From_User", grid.InnerException.Message)
             Assert.Equal("Bolt", Common.LookupItem(s.Db, Globals.g_CompanyID, "bolt", True)("ItemName"))
+            ' More decimals than the program keeps: rounded in the box and refused without a word, and the
+            ' screen is not left with its wait cursor (the refusal alone of Confirm's checks kept it).
+            Part(Of Control)(frm, "TxtQty").Text = "1.234"
+            Press(frm, "cmdConfirm")
+            Assert.Equal("1.23", Part(Of Control)(frm, "TxtQty").Text)
+            Assert.Equal(Cursors.Default, frm.Cursor)
             ' An edition with one IN left: this one (a serial at a location, as the screen starts them) uses it
             ' up and is refused (the check read counts set by nothing, 0, and let it through).
             Globals.g_ProductArray.IsTransactionLimit = True
