@@ -209,8 +209,8 @@ Partial Public Class XtraFrmStockRelease
 
     ''' <summary>The database server's clock as SQL date text.</summary>
     Private Function GetServerDateTime() As String
-        Dim cmd As New SqlClient.SqlCommand("SELECT GETDATE()", g_DbConnection.DBConnection)
         g_DbConnection.OpenDB()
+        Dim cmd As New SqlClient.SqlCommand("SELECT GETDATE()", g_DbConnection.DBConnection)
         Dim dt As Date = CDate(cmd.ExecuteScalar())
         g_DbConnection.CloseDB()
         Return Format(dt, "yyyy-MM-dd HH:mm:ss")

@@ -453,6 +453,20 @@ Public Class WarehouseTests
             Assert.Equal({"Msg_Title_WAR", "msg_0012"}, {Said.Last, Told.Last})
             Dim clear = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Press(Globals.g_MainForm.frmStockRelease, "cmdClear"))
             Assert.Contains("pnLoadComboReleaseItem", clear.InnerException.StackTrace)
+            ' Reserved rows as a Find that found lists them (the grid's fields): releasing more than is
+            ' reserved is refused; a release within it draws its number, reads the server's clock for its
+            ' header (the query was built on the connection that OpenDB then replaced, and failed) and
+            ' stops at its lines' cells col_ItemStatus, col_ReserveID, ... (XtraFrmStockRelease.4.vb:105),
+            ' which no grid column carries.
+            Dim reserved As New DataTable
+            reserved.Columns.Add("Select", GetType(Boolean)) : reserved.Columns.Add("Reserve_No") : reserved.Columns.Add("ReleaseQty", GetType(Double)) : reserved.Columns.Add("Reserve_Inv_Qty", GetType(Double))
+            reserved.Rows.Add(True, "1", 6, 5)
+            Part(Of DevExpress.XtraGrid.GridControl)(Globals.g_MainForm.frmStockRelease, "gc").DataSource = reserved
+            Press(Globals.g_MainForm.frmStockRelease, "cmdRelease")
+            Assert.Equal({"Msg_Title_WAR", "msg_0020"}, {Said.Last, Told.Last})
+            reserved.Rows(0)("ReleaseQty") = 2
+            Press(Globals.g_MainForm.frmStockRelease, "cmdRelease")
+            Assert.Equal("Object reference not set to an instance of an object", Told.Last)
         End Using
     End Sub
 
