@@ -237,6 +237,12 @@ Public Class WarehouseTests
             Dim grid = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() frm.GetType.GetMethod("InitialGridStorageInGridview", Any, Nothing, {GetType(Integer)}, Nothing).Invoke(frm, {1}))
             Assert.Contains("From_User", grid.InnerException.Message)
             Assert.Equal("Bolt", Common.LookupItem(s.Db, Globals.g_CompanyID, "bolt", True)("ItemName"))
+            ' More decimals than the program keeps: rounded in the box and refused without a word, and the
+            ' screen is not left with its wait cursor (the refusal alone of Confirm's checks kept it).
+            Part(Of Control)(frm, "TxtQty").Text = "1.234"
+            Press(frm, "cmdConfirm")
+            Assert.Equal("1.23", Part(Of Control)(frm, "TxtQty").Text)
+            Assert.Equal(Cursors.Default, frm.Cursor)
             ' An edition with one IN left: this one (a serial at a location, as the screen starts them) uses it
             ' up and is refused (the check read counts set by nothing, 0, and let it through).
             Globals.g_ProductArray.IsTransactionLimit = True
@@ -447,6 +453,20 @@ Public Class WarehouseTests
             Assert.Equal({"Msg_Title_WAR", "msg_0012"}, {Said.Last, Told.Last})
             Dim clear = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Press(Globals.g_MainForm.frmStockRelease, "cmdClear"))
             Assert.Contains("pnLoadComboReleaseItem", clear.InnerException.StackTrace)
+            ' Reserved rows as a Find that found lists them (the grid's fields): releasing more than is
+            ' reserved is refused; a release within it draws its number, reads the server's clock for its
+            ' header (the query was built on the connection that OpenDB then replaced, and failed) and
+            ' stops at its lines' cells col_ItemStatus, col_ReserveID, ... (XtraFrmStockRelease.4.vb:105),
+            ' which no grid column carries.
+            Dim reserved As New DataTable
+            reserved.Columns.Add("Select", GetType(Boolean)) : reserved.Columns.Add("Reserve_No") : reserved.Columns.Add("ReleaseQty", GetType(Double)) : reserved.Columns.Add("Reserve_Inv_Qty", GetType(Double))
+            reserved.Rows.Add(True, "1", 6, 5)
+            Part(Of DevExpress.XtraGrid.GridControl)(Globals.g_MainForm.frmStockRelease, "gc").DataSource = reserved
+            Press(Globals.g_MainForm.frmStockRelease, "cmdRelease")
+            Assert.Equal({"Msg_Title_WAR", "msg_0020"}, {Said.Last, Told.Last})
+            reserved.Rows(0)("ReleaseQty") = 2
+            Press(Globals.g_MainForm.frmStockRelease, "cmdRelease")
+            Assert.Equal("Object reference not set to an instance of an object", Told.Last)
         End Using
     End Sub
 
