@@ -411,7 +411,7 @@ Public Class AlertsLabelsTests
             frm.Show()
             Dim validated = GetType(Control).GetMethod("OnValidated", BindingFlags.NonPublic Or BindingFlags.Instance)
             Dim operation = Ctl(Of DevExpress.XtraEditors.LookUpEdit)(frm, "OperationLookupEdit")
-            Assert.Equal(6, CType(operation.Properties.DataSource, DataTable).Rows.Count)
+            Assert.Equal({"STORAGEIN", "OUT", "Location", "SO", "LOCATIONREPRINT", "ITEMREPRINT", "STOCKTAKE", "STOCKRESERVE"}, CType(operation.Properties.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Operation"))))
             operation.EditValue = "ITEMREPRINT"
             validated.Invoke(operation, {EventArgs.Empty})
             Ctl(Of DevExpress.XtraEditors.TextEdit)(frm, "txtLabelName").Text = "STOCKLBL"

@@ -143,6 +143,8 @@ INSERT INTO PDA_OPERATION (Operation, TextOperation, orderseq) VALUES ('Location
 INSERT INTO PDA_OPERATION (Operation, TextOperation, orderseq) VALUES ('SO', 'Sales order', 4);
 INSERT INTO PDA_OPERATION (Operation, TextOperation, orderseq) VALUES ('LOCATIONREPRINT', 'Label reprint by location', 5);
 INSERT INTO PDA_OPERATION (Operation, TextOperation, orderseq) VALUES ('ITEMREPRINT', 'Label reprint by item', 6);
+INSERT INTO PDA_OPERATION (Operation, TextOperation, orderseq) VALUES ('STOCKTAKE', 'Stock take', 7);
+INSERT INTO PDA_OPERATION (Operation, TextOperation, orderseq) VALUES ('STOCKRESERVE', 'Stock reserve', 8);
 GO
 
 CREATE TABLE PDA_PRINT (
