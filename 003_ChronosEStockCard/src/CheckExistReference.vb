@@ -191,17 +191,17 @@ Public Class PurchaseComm
                 End If
                 readSuppData.Close()
                 fB4Amount = 0
-                ' A prior debit is turned into a credit and taken off the balance: with a
+                ' A prior debit is turned into a credit and given back to the balance: with a
                 ' balance of 500 and a prior debit of 100, the row becomes credit 100 and the
-                ' balance becomes 400.
+                ' balance becomes 600 (a prior credit becomes a debit taken off).
                 If DebitAmt > 0 Then
                     CreditAmt = DebitAmt
                     DebitAmt = 0
-                    fB4Amount = balance - CreditAmt
+                    fB4Amount = balance + CreditAmt
                 Else
                     DebitAmt = CreditAmt
                     CreditAmt = 0
-                    fB4Amount = balance + CreditAmt
+                    fB4Amount = balance - DebitAmt
                 End If
                 sqlCmd.CommandText = "Update Supplier_Statement set Supp_Debit=@fB4DebitAmt, Supp_Credit=@fB4CreditAmt, supp_balance=@fB4Balance,Supp_User_Who=@suppwho,Supp_TS=getdate() Where Supp_Statement_Key >=@SuppStmID and supp_reference=@Suppreference"
                 sqlCmd.Parameters.Add("@SuppStmID", SqlDbType.Int).Value = suppstmid

@@ -376,7 +376,10 @@ Public Class PurchasingJobsTests
             session.Execute("DELETE FROM blinkfromto WHERE ToType = 'P'")
             boxes.Texts.Clear()
             boxes.Answer = DialogResult.OK
-            session.Execute("INSERT INTO Supplier_Statement (Supp_Code, CompanyID, Supp_Debit, Supp_Credit, Supp_Balance, Supp_Reference) VALUES ('S1', @p0, 0, 0, 100, @p1)", Globals.g_CompanyID, bill.MasterRow.strTxnNo)
+            ' the completed bill saved again reposts its statement entry: its earlier credit of 10 taken
+            ' off the 110 it left, then its 10 credited again (the earlier credit was read after it was
+            ' cleared, so nothing was taken off: 120)
+            session.Execute("INSERT INTO Supplier_Statement (Supp_Code, CompanyID, Supp_Debit, Supp_Credit, Supp_Balance, Supp_Reference) VALUES ('S1', @p0, 0, 10, 110, @p1)", Globals.g_CompanyID, bill.MasterRow.strTxnNo)
             SetMember(screen, "m_RevTxnNo", rev)
             For Each field In {({"txtStatus", clsPurchaseBill.PurchaseBillStatus.Completed}), ({"glkSupplier", "S1"}), ({"txtBillAmount", 10}), ({"txtTxnNo", bill.MasterRow.strTxnNo})}
                 Dim box = CType(GetType(XtraFrmPurchaseBill).GetProperty(CStr(field(0)), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DevExpress.XtraEditors.BaseEdit)
@@ -544,8 +547,9 @@ Public Class PurchasingJobsTests
             Assert.Equal("Active", CStr(session.Scalar("SELECT RecordStatus FROM tblPurchasePayTxn_Revision_Master WHERE PurchasePaytRevisionNo = @p0", rev)))
 
             ' a confirmed payment saved again reposts its statement entry: the supplier's balance of 100,
-            ' its earlier debit of 4 under this payment taken off, then the payment's 10 debited as its
-            ' Confirm posts it (the save credited it, as a bill is posted: 106)
+            ' its earlier debit of 4 under this payment given back, then the payment's 10 debited as its
+            ' Confirm posts it (the save credited it, as a bill is posted: 106; the earlier debit was
+            ' taken off again, as if paid twice: 86)
             session.Execute("INSERT INTO Supplier_Statement (Supp_Code, CompanyID, Supp_Debit, Supp_Credit, Supp_Balance, Supp_Reference) VALUES ('S1', @p0, 4, 0, 100, @p1)", Globals.g_CompanyID, pay.MasterRow.strTxnNo)
             For Each field In {({"txtStatus", "CONFIRMED"}), ({"glkSupplier", "S1"}), ({"txtPayAmount", 10}), ({"txtPayAmt", 10}), ({"txtTxnNo", pay.MasterRow.strTxnNo})}
                 Dim box = CType(GetType(XtraFrmPurchasePayment).GetProperty(CStr(field(0)), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DevExpress.XtraEditors.BaseEdit)
@@ -554,7 +558,7 @@ Public Class PurchasingJobsTests
             session.Db.CloseDB() ' which leaves the program's connection open
             boxes.Texts.Clear()
             Click(screen, "cmdSave_Click")
-            Assert.Equal(86.0, CDbl(session.Scalar("SELECT Supp_Balance FROM Supplier_Statement WHERE Supp_Code = 'S1'")))
+            Assert.Equal(94.0, CDbl(session.Scalar("SELECT Supp_Balance FROM Supplier_Statement WHERE Supp_Code = 'S1'")))
             Assert.Equal(10.0, CDbl(session.Scalar("SELECT Supp_Debit FROM Supplier_Statement WHERE Supp_Code = 'S1'")))
             ' the save then asks for the bills to pay, which the supplier's pick lists (it stopped above)
             Assert.StartsWith("Msg_Purchase_NoBill|", boxes.Texts.Single())
