@@ -451,7 +451,7 @@ Partial Public Class XtraFrmSalesDeliveryOrder
         Public Const EntryStatus As String = "EntryStatus"
         Public Const FullyDelivered As String = "FullyDelivered"
         Public Const PartiallyDelivered As String = "PartiallyDelivered"
-        Public Const Void As String = "Void"
+        Public Const Void As String = "void"
     End Class
     Private NotInheritable Class NodeName
         Public Const Detail As String = "Detail"

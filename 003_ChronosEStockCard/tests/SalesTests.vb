@@ -852,6 +852,9 @@ Public Class SalesTests
                 Click(screen.Controls.Find("cmdVoid", True).Single())
                 Assert.Equal({"Do you want to void this transaction?", "Msg_COM_VOID_FAILED"}, s.Messages)
                 Assert.Contains("PUR_SDR_REVISIONHISTORY", s.Unsupported())
+                ' The status a void that goes through sets ("void", .11.vb:162) is the one its locked case takes (it compared "Void": Save stayed enabled).
+                screen.GetType().GetMethod("EnableControl", flags).Invoke(screen, {"void"})
+                Assert.False(screen.Controls.Find("cmdSave", True).Single().Enabled Or screen.Controls.Find("cmdVoid", True).Single().Enabled)
                 ' The list searched by packing list ("Sales Pack") binds the packing lists found to the panel
                 ' (through the list set it now creates: the search threw on it and the panel kept its list),
                 ' then stops at the number column txt_no, which neither they nor the panel carry
