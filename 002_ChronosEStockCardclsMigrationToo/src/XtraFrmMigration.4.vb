@@ -146,7 +146,7 @@ Partial Public Class XtraFrmMigration
         & " case when picking_detail.serial_no IS NULL then '' else stock.out_reserve_col10 end, '','' from picking inner join picking_detail on (picking.txn_no = picking_detail.txn_no) " _
         & " inner join sales_picking_master on (sales_picking_master.picking_no = picking.picking_no) " _
         & "  left join sales_order on (sales_order.sales_order_no = picking.sales_order_no) left join sales_order_master on (sales_order_master.so_no = sales_order.new_sales_order_no) " _
-        & " left join stock on (stock.serial_no = picking_detail.serial_no) left join item_master on (picking_detail.item_code = item_master.item_code and picking.company_id = sales_order.company_id) " _
+        & " left join stock on (stock.serial_no = picking_detail.serial_no) left join item_master on (picking_detail.item_code = item_master.item_code and picking.company_id = item_master.company_id) " _
         & " where sales_picking_master.latest_rev_no not in (select rev_txn_no from sales_picking_rev_rel_detail); "
         ' Lines without serial_no carry the required quantity and UOM. Lines with serial_no carry
         ' the picked quantity and stock lot data instead, with zero required quantity. The inner

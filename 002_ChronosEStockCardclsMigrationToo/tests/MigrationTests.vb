@@ -33,6 +33,13 @@ Public Class MigrationTests
                             Exec(v2, "INSERT INTO customer (cust_code, cust_name, company_id) VALUES ('C1', 'First', 1), ('C2', 'Second', 1)")
                             Exec(v2, "INSERT INTO item_master (item_code, item_desc, company_id) VALUES ('I1', 'Bolt', 1), ('I2', 'Nut', 1)")
                             Exec(v2, "INSERT INTO um_group (group_name, company_id) VALUES ('admin', 1)")
+                            If Not isFree Then
+                                ' A picking line of company 1's item I1, a code company 2 uses too.
+                                Exec(v2, "INSERT INTO item_master (item_code, item_desc, company_id) VALUES ('I1', 'Other', 2)")
+                                Exec(v2, "INSERT INTO sales_order (sales_order_no, company_id, cust_name) VALUES ('SO1', 1, 'First')")
+                                Exec(v2, "INSERT INTO picking (txn_no, company_id) VALUES (7, 1)")
+                                Exec(v2, "INSERT INTO picking_detail (txn_no, item_code, default_uom, required_qty, sales_order_no) VALUES (7, 'I1', 'PC', 3, 'SO1')")
+                            End If
                             Exec(v3, "INSERT INTO um_privileges (privileges_name) VALUES ('a'), ('b'), ('c')")
                             frm.cmdMigrate.PerformClick()
                         End Sub
@@ -45,7 +52,9 @@ Public Class MigrationTests
             Assert.True(boxes.Count = 1 AndAlso boxes(0).StartsWith("Info: Migrated data successfull"), String.Join(" | ", boxes.Concat(failed)))
             Assert.Equal({"C1", "C2"}, Column(v3, "SELECT cust_code FROM customer ORDER BY cust_code"))
             Assert.Equal(" Row imports 2", CType(frm.gcMigrateList.DataSource, DataView).ToTable().Select("tbl_name_real='customer'")(0)("failed_message"))
-            Assert.Equal({"Bolt", "Nut"}, Column(v3, "SELECT item_desc FROM item_master ORDER BY item_code"))
+            Assert.Equal({"Bolt", "Nut"}, Column(v3, "SELECT item_desc FROM item_master WHERE company_id = 1 ORDER BY item_code"))
+            ' The full edition converts the picking into one v3 picking line, of company 1's item.
+            Assert.Equal(If(isFree, New String() {}, {"Bolt"}), Column(v3, "SELECT item_desc FROM sales_picking_rev_rel_detail"))
             ' Every admin group holds every privilege.
             Assert.Equal({"3"}, Column(v3, "SELECT COUNT(*) FROM um_group_privileges"))
         End Using
