@@ -26,13 +26,24 @@ Public Class MigrationTests
                     AddHandler frm.Shown,
                         Sub()
                             Dim list = CType(frm.gcMigrateList.DataSource, DataView).ToTable()
-                            ' The tables a v2.16 database holds in either edition (the upgrade step alters them).
+                            ' The tables a v2.16 database holds in either edition (the upgrade step alters them);
+                            ' four lack the columns the upgrade step adds (the copy goes by column position).
+                            Dim upgradeAdds As New Dictionary(Of String, String) From {
+                                {"item_master", "voided_date voided_user item_type item_warranty supp_item_code"},
+                                {"location_main", "sr_no_limit bal_of_srno"},
+                                {"sr_movement", "warranty_start warranty_end average_cost total_purchase_cost total_selling_cost total_balance_cost first_serial"},
+                                {"item_uom", String.Join(" ", Enumerable.Range(1, 10).Select(Function(i) "cost" & i & " cost" & i & "_currency"))}}
                             For Each name In list.Select("tbl_type='straight'").Select(Function(r) r("tbl_name_real").ToString()).Union({"stock", "sr_movement", "storage", "stock_reserve_detail", "stock_take_detail", "stock_transfer_before"})
-                                CopyShape(v3, v2, name)
+                                CopyShape(v3, v2, name, If(upgradeAdds.ContainsKey(name), upgradeAdds(name), ""))
                             Next
                             Exec(v2, "INSERT INTO customer (cust_code, cust_name, company_id) VALUES ('C1', 'First', 1), ('C2', 'Second', 1)")
                             Exec(v2, "INSERT INTO item_master (item_code, item_desc, company_id) VALUES ('I1', 'Bolt', 1), ('I2', 'Nut', 1)")
                             Exec(v2, "INSERT INTO um_group (group_name, company_id) VALUES ('admin', 1)")
+                            Exec(v2, "INSERT INTO location_main (lct_code, lct_mix_serial_no) VALUES ('L1', 0), ('L2', 1)")
+                            Exec(v2, "INSERT INTO storage (lct_code, serial_no) VALUES ('L1', 'S1')")
+                            Exec(v2, "INSERT INTO sr_movement (txn_no, serial_no, item_code, company_id) VALUES (1, 'S1', 'I1', 1)")
+                            Exec(v2, "INSERT INTO item_uom (item_id, uom_id) VALUES (1, 1)")
+                            Exec(v2, "INSERT INTO item_sub (item_id, cost1, cost1_currency, cost10, cost10_currency) VALUES (1, 1.5, 'USD', 10.5, 'SGD')")
                             If Not isFree Then
                                 ' A picking line of company 1's item I1, a code company 2 uses too.
                                 Exec(v2, "INSERT INTO item_master (item_code, item_desc, company_id) VALUES ('I1', 'Other', 2)")
@@ -55,6 +66,11 @@ Public Class MigrationTests
             Assert.Equal({"Bolt", "Nut"}, Column(v3, "SELECT item_desc FROM item_master WHERE company_id = 1 ORDER BY item_code"))
             ' The full edition converts the picking into one v3 picking line, of company 1's item.
             Assert.Equal(If(isFree, New String() {}, {"Bolt"}), Column(v3, "SELECT item_desc FROM sales_picking_rev_rel_detail"))
+            ' The columns the upgrade step gave the old tables land in their v3 columns.
+            Assert.Equal({"INVENTORY", "INVENTORY"}, Column(v3, "SELECT item_type FROM item_master WHERE company_id = 1"))
+            Assert.Equal({"L1 0 1 0", "L2 1 999999 999999"}, Column(v3, "SELECT lct_code + ' ' + CAST(lct_mix_serial_no AS nvarchar(10)) + ' ' + CAST(sr_no_limit AS nvarchar(10)) + ' ' + CAST(bal_of_srno AS nvarchar(10)) FROM location_main ORDER BY lct_code"))
+            Assert.Equal({"USD 10.5 SGD"}, Column(v3, "SELECT cost1_currency + ' ' + CAST(cost10 AS nvarchar(10)) + ' ' + cost10_currency FROM item_uom"))
+            Assert.Equal(If(isFree, New String() {}, {"F"}), Column(v3, "SELECT first_serial FROM sr_movement"))
             ' Every admin group holds every privilege.
             Assert.Equal({"3"}, Column(v3, "SELECT COUNT(*) FROM um_group_privileges"))
         End Using
@@ -122,13 +138,14 @@ Public Class MigrationTests
         Return values.ToArray()
     End Function
 
-    ' The v2.16 table gets the columns (names, types, identity) of the v3 table of that name.
-    Private Shared Sub CopyShape(fromServer As SqlServerStandIn, toServer As SqlServerStandIn, table As String)
+    ' The v2.16 table gets the columns (names, types, identity) of the v3 table of that name, but those named in leaveOut.
+    Private Shared Sub CopyShape(fromServer As SqlServerStandIn, toServer As SqlServerStandIn, table As String, leaveOut As String)
         Dim cols As New List(Of String)
         Using conn As New SqlConnection(fromServer.ConnectionString()), cmd As New SqlCommand("SELECT * FROM " & table & " WHERE 1=2", conn)
             conn.Open()
             Using r = cmd.ExecuteReader()
                 For Each c As DataRow In r.GetSchemaTable().Rows
+                    If leaveOut.Split(" "c).Contains(c("ColumnName").ToString()) Then Continue For
                     Dim type = c("DataTypeName").ToString()
                     Select Case type.ToLowerInvariant()
                         Case "nvarchar", "varchar", "nchar", "char", "varbinary"

@@ -4,7 +4,8 @@
 -- trimming, sales documents converted to revisions), and the customer statement procedure.
 -- One batch per table, so a table another file makes does not stop the rest.
 -- Columns: those the migration names, plus those the v2 upgrade step gives the old tables (v3
--- has them). The v2 sales tables (sales_order, picking, picking_invoice and details) get the
+-- has them, after the others and in the order the step adds them: the copy goes by position).
+-- The v2 sales tables (sales_order, picking, picking_invoice and details) get the
 -- conversion columns from the migration itself.
 
 -- The tables the migration copies (XtraFrmMigration.GetTableListWithKeyForV216To301); the
@@ -126,11 +127,11 @@ CREATE TABLE item_master (
     item_code nvarchar(100) NULL,
     company_id int NULL,
     item_desc nvarchar(200) NULL,
-    item_type nvarchar(50) NULL,
     status_id int NULL,
     uom nvarchar(100) NULL,
     voided_date datetime NULL,
     voided_user nvarchar(20) NULL,
+    item_type nvarchar(50) NULL,
     item_warranty int NULL,
     supp_item_code nvarchar(50) NULL
 );
@@ -249,8 +250,6 @@ CREATE TABLE item_uom (
     item_id int NULL,
     uom_id int NULL,
     cost1 float NULL,
-    cost10 float NULL,
-    cost10_currency nvarchar(50) NULL,
     cost1_currency nvarchar(50) NULL,
     cost2 float NULL,
     cost2_currency nvarchar(50) NULL,
@@ -267,7 +266,9 @@ CREATE TABLE item_uom (
     cost8 float NULL,
     cost8_currency nvarchar(50) NULL,
     cost9 float NULL,
-    cost9_currency nvarchar(50) NULL
+    cost9_currency nvarchar(50) NULL,
+    cost10 float NULL,
+    cost10_currency nvarchar(50) NULL
 );
 GO
 
@@ -315,9 +316,9 @@ GO
 CREATE TABLE location_main (
     id int IDENTITY(1,1),
     lct_code nvarchar(50) NULL,
-    bal_of_srno int NULL,
     lct_mix_serial_no int NULL,
-    sr_no_limit int NULL
+    sr_no_limit int NULL,
+    bal_of_srno int NULL
 );
 GO
 
@@ -408,13 +409,13 @@ CREATE TABLE sr_movement (
     serial_no nvarchar(50) NULL,
     item_code nvarchar(100) NULL,
     company_id int NULL,
-    first_serial char(1) NULL,
     warranty_start datetime NULL,
     warranty_end datetime NULL,
     average_cost decimal(18,5) NULL,
     total_purchase_cost decimal(18,5) NULL,
     total_selling_cost decimal(18,5) NULL,
-    total_balance_cost decimal(18,5) NULL
+    total_balance_cost decimal(18,5) NULL,
+    first_serial char(1) NULL
 );
 GO
 
