@@ -355,8 +355,12 @@ Partial Public Class XtraFrmSalesQuotation
             Return g_CurrencyPlace
         End Get
     End Property
-    ''' <summary>A currency rate applies from today.</summary>
-    Private Const APPLICABLE_DATE As Integer = 0
+    ''' <summary>The company the currency check, the price conversion and the dock layout take (their twins pass the current company).</summary>
+    Private ReadOnly Property APPLICABLE_DATE As Integer
+        Get
+            Return g_CompanyID
+        End Get
+    End Property
     ''' <summary>Placeholder images of the attachment and more-info links.</summary>
     Private Const ImgPath As String = "Attachment"
     Private Const NotepadPath As String = "More Info"

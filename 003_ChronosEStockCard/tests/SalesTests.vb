@@ -494,6 +494,12 @@ Public Class SalesTests
                 statuses.EditValue = ""
                 Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Click(screen.Controls.Find("cmdSearch", True).Single()))
                 Assert.Equal(CStr(s.Rows("SELECT strTxnNo FROM SQuote_Tran_aue").Rows(0)(0)), CStr(CType(CType(screen.Controls.Find("gcTxnList", True).Single(), DevExpress.XtraGrid.GridControl).DataSource, DataView).Cast(Of DataRowView).Single()("strQuoteNo")))
+                ' A selling currency the company has a rate for passes the screen's check (the check, the lines'
+                ' conversion and the dock restore took the project-added APPLICABLE_DATE, 0, as their company).
+                s.Program.Execute("INSERT INTO tbCurrencyConvert (strFromCurrency, dblConvertRatio, strToCurrency, dtFromDate, dtToDate, intCompanyID) VALUES ('USD', 30, 'THB', @p0, @p1, @p2)", Today.AddDays(-10), Today.AddDays(60), s.Co)
+                s.Messages.Clear()
+                CType(screen.Controls.Find("glkCurrency", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "USD"
+                Assert.Empty(s.Messages)
             Finally
                 Dump(s)
             End Try
