@@ -281,6 +281,13 @@ Partial Public Class XtraUserctrlGC
         End Get
     End Property
 
+    ''' <summary>The company the statement and pick-slip pieces (XtraUserctrlGC.49.vb) pass; the reports' timeout of the same name is Globals'.</summary>
+    Private ReadOnly Property g_CommandTimeout As Integer
+        Get
+            Return Globals.g_CompanyID
+        End Get
+    End Property
+
     Private ReadOnly Property gstrClientId As Integer
         Get
             Return Globals.g_CompanyID

@@ -146,6 +146,9 @@ Public Class ReportJobsTests
             ' table, which nothing writes.
             tab.RunReportSTRANS001(String.Empty)
             Assert.Contains(s.Messages, Function(m) m.Contains("'Stock_Movement_30000'"))
+            ' The supplier statement asks for the current company's lines (its view no schema has).
+            tab.MenuReportClick(XtraFrmReportList.ReportNameList.SupplierStatement.ToString)
+            Assert.Contains("c . company_ID = " & Globals.g_CompanyID & " ORDER", IO.File.ReadAllText(IO.Path.Combine(s.Program.Server.DataFolder, "unsupported.log")))
 
             ' The stock transfer details node, clicked in the same report tab, opens in a tab of its own
             ' and lists the company's transfer lines in its grid.
