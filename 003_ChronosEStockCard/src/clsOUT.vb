@@ -702,7 +702,7 @@ Public Class clsOUT
             Else
                 strSQL.Append("LocationCode = LocationCode")
             End If
-            strSQL.Append(" WHERE SerialNo = @strSN")
+            strSQL.Append(" WHERE SerialNo = @strSN AND CompanyID = @intCompanyID")
 
         Else
             dr.Close()

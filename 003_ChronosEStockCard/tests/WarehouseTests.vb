@@ -108,7 +108,8 @@ Public Class WarehouseTests
     End Sub
 
     ' J24's OUT half (clsOUT.InsertOUTTransaction, shared with J20/J22 and goods return): the saved
-    ' transfer's before row is posted out of A1: the serial's stock and the item's balance go down,
+    ' transfer's before row is posted out of A1: the serial's stock (the company's own: the UPDATE took
+    ' every company's serial of that number, clsOUT.vb:705) and the item's balance go down,
     ' the OUT ledger row (SrMovementHistory) is written and the OUT screen lists what is left. (The
     ' reserve lists table Stock, clsStockReserve.vb:60, which no posting writes: not a view of
     ' StockTable, as it keeps its own reserved quantity and columns.)
@@ -118,13 +119,15 @@ Public Class WarehouseTests
             Dim frm = TransferScreenWithStockFound(s)
             Part(Of DevExpress.XtraGrid.Views.Grid.GridView)(frm, "gv").SetRowCellValue(0, "TransferQty", 2)
             Press(frm, "cmdSave")
+            s.Execute("INSERT INTO StockTable (CompanyID, ItemCode, ItemUOM, LocationCode, Quantity, SerialNo, Status) VALUES (@p0, 'NUT', 'PCS', 'C1', 7, 'S1', 0)", Globals.g_CompanyID + 1) ' another company's serial S1
             s.Execute("INSERT INTO Warehouse (WarehouseCode, LocationLength, BinLocation, Companyid) VALUES ('A1', '10', 'N', @p0)", Globals.g_CompanyID)
             s.Execute("INSERT INTO WarehouseStockLimit (WarehouseCode, Capacity, Status) VALUES ('A1', 0, 1)")
             Dim transfer = Part(Of ClsStockTransfer)(frm, "objTransfer")
             Dim info As New ClsStockTransfer.ConfirmTransferInfo With {.TxnNo = Part(Of Control)(frm, "txtTxnNo").Text, .CompanyID = Globals.g_CompanyID}
             transfer.DBSetting.OpenDB()
             Assert.True(transfer.UpdateStockTransferOUTOnly(transfer.DBSetting, info))
-            Assert.Equal("BOLT 3 0", CStr(s.Scalar("SELECT ItemCode + ' ' + CAST(Quantity AS nvarchar) + ' ' + CAST(Status AS nvarchar) FROM StockTable WHERE SerialNo = 'S1'")))
+            Assert.Equal("BOLT 3 0", CStr(s.Scalar("SELECT ItemCode + ' ' + CAST(Quantity AS nvarchar) + ' ' + CAST(Status AS nvarchar) FROM StockTable WHERE SerialNo = 'S1' AND CompanyID = @p0", Globals.g_CompanyID)))
+            Assert.Equal("NUT 7 C1", CStr(s.Scalar("SELECT ItemCode + ' ' + CAST(Quantity AS nvarchar) + ' ' + LocationCode FROM StockTable WHERE CompanyID = @p0", Globals.g_CompanyID + 1))) ' left as it was (it took this serial's figures)
             Assert.Equal(3, CInt(s.Scalar("SELECT Quantity FROM InventoryMovement")))
             Assert.Equal(3, CInt(s.Scalar("SELECT BalanceQty FROM LocationBalQtyLimit WHERE LocationCode = 'A1'")))
             Assert.Equal("10 0", CStr(s.Scalar("SELECT CAST(Capacity AS nvarchar) + ' ' + CAST(Status AS nvarchar) FROM WarehouseStockLimit")))
