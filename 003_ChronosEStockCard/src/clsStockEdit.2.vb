@@ -162,7 +162,7 @@ Partial Public Class clsStockEdit
                 '--Criteria
                 strEditAudit.Append(" WHERE TxnNo = '")
                 strEditAudit.Append(SqlString(CustObj.TxnNo.ToString.Trim))
-                strEditAudit.Append("'")
+                strEditAudit.Append("' AND CompanyID = " & CustObj.CompanyID)
             End If
             For idx As Integer = 0 To lsEditStockTable.Count - 1
                 Dim Cust As EditStockTable

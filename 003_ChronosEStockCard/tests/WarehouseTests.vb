@@ -752,7 +752,8 @@ Public Class WarehouseTests
     ' where the search returns SerialNo, BatchNo, ... (clsStockEdit.4.vb:185), a given SQL. Confirm and
     ' Void take a blank date as the save stages it (Nothing; they compared the Date with "" and with
     ' Format(DBNull.Value), and threw) and Void's adapter is created with the class (it was only by the
-    ' audit search). Confirm updates the header SaveTxn adds (cpEditAudit; the class's SqlString only
+    ' audit search). Confirm updates the header SaveTxn adds (cpEditAudit, the company's own: it took
+    ' every company's edit of the number, clsStockEdit.2.vb:165; the class's SqlString only
     ' doubles quotes, its callers quote, as the user's two now do too; Globals' SQLString quoted as
     ' well), then reloads the edits' list from AuditTrail (a view of cpEditAudit; the list read a second
     ' table the one-table result lacks and columns under other names than the search's); Void adds
@@ -790,10 +791,12 @@ Public Class WarehouseTests
             Threading.Thread.CurrentThread.CurrentCulture = culture
             Assert.Contains("'serial_No'", Told.Last)
             s.Execute("INSERT INTO cpEditAudit (TxnNo, CreatorUserID, StatusID, CompanyID) VALUES (1, 'admin', 1, @p0)", Globals.g_CompanyID) ' as SaveTxn adds it
+            s.Execute("INSERT INTO cpEditAudit (TxnNo, CreatorUserID, StatusID, CompanyID) VALUES (1, 'clerk', 1, @p0)", Globals.g_CompanyID + 1) ' another company's edit 1
             Told.Clear()
             Press(frm, "cmdConfirm")
             Assert.Equal({"Msg_COM_CONFIRM_OK"}, Told.ToArray)
-            Assert.Equal("admin", s.Scalar("SELECT LastModifiedUserID FROM cpEditAudit WHERE TxnNo = 1"))
+            Assert.Equal("admin", s.Scalar("SELECT LastModifiedUserID FROM cpEditAudit WHERE TxnNo = 1 AND CompanyID = @p0", Globals.g_CompanyID))
+            Assert.Equal(DBNull.Value, s.Scalar("SELECT LastModifiedUserID FROM cpEditAudit WHERE CompanyID = @p0", Globals.g_CompanyID + 1)) ' the update took every company's edit 1
             Assert.Equal(New Date(2026, 12, 5), CDate(s.Scalar("SELECT ReserveCol13 FROM cpEditAudit WHERE TxnNo = 1"))) ' the header's date as typed
             Dim edits = CType(Part(Of DevExpress.XtraGrid.GridControl)(frm, "gcSETxn").DataSource, DataView) ' the edits' list, reloaded
             Assert.Equal("1", edits(0)("TxnNo").ToString)
