@@ -1550,6 +1550,9 @@ Public Class SalesTests
                 Assert.Equal({"PickingAlreadyInvoice", "msg_0002"}, s.Messages)
                 s.Answer = DialogResult.Yes
                 s.Exec("DELETE FROM SalesPickingRevRelDetail")
+                ' The status a void that goes through sets ("VOID", .11.vb:334) is the one its locked case takes (it compared "Voided": Save stayed on).
+                picks.GetType().GetMethod("EnableControl", flags).Invoke(picks, {"VOID"})
+                Assert.False(picks.Controls.Find("cmdSaveLock", True).Single().Enabled Or picks.Controls.Find("cmdVoid", True).Single().Enabled)
                 ' Its Convert To hands the conversion the confirm (and the load) fill (PopulateConvertToInfo's
                 ' mConvertToInfo; the menu read a copy, m_tmpConvertToInfo, and both were created by nothing).
                 CType(picks.Controls.Find("txtTxnNo", True).Single(), Control).Text = "PL-9"
