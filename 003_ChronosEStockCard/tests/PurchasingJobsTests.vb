@@ -352,6 +352,8 @@ Public Class PurchasingJobsTests
             Dim po = SavedOrder(session.Db)
             Dim bill = SavedBill(session.Db, po)
             Dim rev = bill.MasterRow.intRevTxnNo
+            ' The tab's new bill (number "") is numbered (the class numbered only "New": it was saved as "").
+            Assert.Equal("PB-1", bill.MasterRow.strTxnNo)
             Assert.Equal(rev, CInt(session.Scalar("SELECT RevTxnNo FROM PurchaseBill WHERE TxnNo = @p0", bill.MasterRow.strTxnNo)))
             Assert.Equal(10.0, CDbl(session.Scalar("SELECT NetAmount FROM PurchaseBillRev WHERE RevTxnNo = @p0", rev)))
             Assert.Equal("INV-9", CStr(session.Scalar("SELECT SuppInvoice FROM PurchaseBillRevRel WHERE RevTxnNo = @p0", rev)))
