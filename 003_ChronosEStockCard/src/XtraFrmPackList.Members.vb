@@ -518,10 +518,7 @@ Partial Public Class XtraFrmPackList
     End Sub
     ''' <summary>Fills an item lookup with the company's items of one type.</summary>
     Private Sub PopulateItemLookup(ByVal dbset As DBsetting, ByVal rowLimit As Integer, ByVal company As String, ByVal lookup As GridLookUpEdit, ByVal type As ItemType)
-        Dim ds As DataSet = Common.LookupItem(dbset, CInt(company))
-        If ds IsNot Nothing AndAlso ds.Tables.Count > 0 Then lookup.Properties.DataSource = ds.Tables(0)
-        lookup.Properties.DisplayMember = "ITEMCODE"
-        lookup.Properties.ValueMember = "ITEMCODE"
+        ResourceCommon.PopulateItemLookup(dbset, rowLimit, CInt(company), lookup, type)
     End Sub
     ''' <summary>The search button of the list panel.</summary>
     Private Sub cmdSearchSt_Click(ByVal sender As Object, ByVal e As EventArgs)

@@ -512,10 +512,7 @@ Partial Public Class XtraFrmSalesDeliveryOrder
     End Sub
     ''' <summary>Fills a lookup with the company's items of one type.</summary>
     Private Sub PopulateServicesLookup(ByVal dbset As DBsetting, ByVal rowLimit As Integer, ByVal company As Integer, ByVal lookup As GridLookUpEdit, ByVal type As ItemType)
-        Dim ds As DataSet = Common.LookupItem(dbset, company)
-        If ds IsNot Nothing AndAlso ds.Tables.Count > 0 Then lookup.Properties.DataSource = ds.Tables(0)
-        lookup.Properties.DisplayMember = "ITEMCODE"
-        lookup.Properties.ValueMember = "ITEMCODE"
+        ResourceCommon.PopulateServicesLookup(dbset, rowLimit, company, lookup, type)
     End Sub
     ''' <summary>Restores the user's saved layout of a grid.</summary>
     Private Sub GetSystemAccessRight(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As String, ByVal userID As String, ByVal company As Integer)

@@ -690,8 +690,9 @@ Public Class SalesTests
                 Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
                 ' An item typed into the item box is taken (its item list named no value column: the box took nothing)
                 ' and looked up as a line; its units go to a unit cache nothing creates.
-                s.Exec("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, strItemUOM, StrItemType, intCompanyID, bVoid) VALUES ('NUT', 'Nut', 'PCS', 'MERCHANDISE', " & s.Co & ", 0)")
+                s.Exec("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, strItemUOM, StrItemType, intCompanyID, bVoid, intStatus) VALUES ('NUT', 'Nut', 'PCS', 'MERCHANDISE', " & s.Co & ", 0, 1), ('TAG', 'Tag fee', 'JOB', 'SERVICE', " & s.Co & ", 0, 1)")
                 Record.Exception(Sub() screen.GetType().GetMethod("BindLookupToGrid", flags).Invoke(screen, Nothing)) ' (to the customer lookup)
+                Assert.Null(Record.Exception(Sub() CType(screen.Controls.Find("glkItem", True).Single(), DevExpress.XtraEditors.GridLookUpEdit).Text = "TAG")) ' a service is not in the item box
                 Assert.Contains("AddUOMIntoHashTbl", Record.Exception(Sub() CType(screen.Controls.Find("glkItem", True).Single(), DevExpress.XtraEditors.GridLookUpEdit).Text = "NUT")?.StackTrace)
                 Dim listRow As New DataTable
                 listRow.Columns.Add("pack_no") : listRow.Columns.Add("rev_txn_no") : listRow.Columns.Add("sono")
@@ -846,8 +847,9 @@ Public Class SalesTests
                 ' A service typed into the services box is taken (its item list named no value column: the box took
                 ' nothing) and added as a line: the line query reads another design's tables (tblsda), and the
                 ' item's units go to a unit cache nothing creates.
-                s.Exec("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, strItemUOM, StrItemType, intCompanyID, bVoid) VALUES ('FEE', 'Fee', 'JOB', 'SERVICE', " & s.Co & ", 0)")
+                s.Exec("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, strItemUOM, StrItemType, intCompanyID, bVoid, intStatus) VALUES ('FEE', 'Fee', 'JOB', 'SERVICE', " & s.Co & ", 0, 1), ('NUT', 'Nut', 'PCS', 'MERCHANDISE', " & s.Co & ", 0, 1)")
                 Record.Exception(Sub() screen.GetType().GetMethod("BindLookupToGrid", flags).Invoke(screen, Nothing)) ' (to the currency lookup)
+                Assert.Null(Record.Exception(Sub() CType(screen.Controls.Find("glkServices", True).Single(), DevExpress.XtraEditors.GridLookUpEdit).Text = "NUT")) ' a stocked item is not in the services box
                 Dim added = Record.Exception(Sub() CType(screen.Controls.Find("glkServices", True).Single(), DevExpress.XtraEditors.GridLookUpEdit).Text = "FEE")
                 Assert.Contains("AddUOMIntoHashTbl", added?.StackTrace)
                 Assert.Contains("tblsda", s.Unsupported())
