@@ -52,7 +52,9 @@ Partial Public Class XtraFrmPurchaseOrder
         sir = XtraFrmSearchItem.SearchItemResults(strSearch, True, ItemType.Services)
 
         If sir.bStatus Then
-            AddRecordIntoGrid(sir.strWhereClause)
+            For Each code As Object In sir.arrItemCode
+                AddRecordIntoGrid(code.ToString)
+            Next
 
             Me.glkServices.EditValue = Nothing
             ' EditValue has just been cleared, so NullText serves as the visible hint of what was

@@ -149,6 +149,16 @@ Public Class PurchasingJobsTests
                 End Sub, New List(Of String))
             Assert.Null(halt)
             Assert.Equal(1, lines.RowCount)
+            ' Multiple Services hands each ticked code as Multiple Item does (it passed the search's filter text)
+            session.Execute("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, strItemUOM, strItemGroup, StrItemType, intCompanyID, bVoid) VALUES ('FIT', 'Fitting', 'PCS', 'HW', 'SERVICE', @p0, 0)", Globals.g_CompanyID)
+            MasterDataJobsTests.WhileModal(Sub() halt = Record.Exception(Sub() MasterDataJobsTests.Member(Of DevExpress.XtraEditors.SimpleButton)(screen, "cmdMultipleServices").PerformClick()),
+                Sub(frm)
+                    If Not TypeOf frm Is XtraFrmSearchItem Then Exit Sub
+                    MasterDataJobsTests.Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdSearch").PerformClick()
+                    MasterDataJobsTests.Member(Of CheckedListBox)(frm, "chklistItemCode").SetItemChecked(1, True)
+                    MasterDataJobsTests.Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdAccept").PerformClick()
+                End Sub, New List(Of String))
+            Assert.Equal({"BOLT", "FIT"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) CStr(lines.GetRowCellValue(i, "ItemCode"))))
             Dim units = CType(GetType(XtraFrmPurchaseOrder).GetField("m_dsLookupItemUOM", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataSet).Tables("tbl_ItemUOM")
             Assert.Equal({"PCS|Pieces"}, units.Rows.Cast(Of DataRow).Select(Function(r) r("uomcode") & "|" & r("uomdesc")))
 
