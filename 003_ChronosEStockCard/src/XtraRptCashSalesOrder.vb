@@ -2,8 +2,8 @@ Imports DevExpress.XtraReports.UI
 
 ''' <summary>
 ''' The cash sale template (the pattern of the document templates, see ReportDocument): company heading,
-''' the sale's fields from sales_cash_master, its lines from sales_cash_detail (SalesReportScheme data set)
-''' in DetailReport, totals and the page number.
+''' the sale's fields from sales_cash_master (SalesReportScheme data set), its lines as clsNewCashSalesOrder.GetTransactionDetail
+''' reads them (IN_TXN_DETAILREV_CASHSALES) in DetailReport, totals and the page number.
 ''' </summary>
 Partial Class XtraRptCashSalesOrder
 
@@ -165,19 +165,19 @@ Partial Class XtraRptCashSalesOrder
         'DetailReport: the lines under their column captions
         '
         Me.XrTableCell4.Text = "Item Code"
-        Bind(Me.XrTableCell11, "item_code")
+        Bind(Me.XrTableCell11, "strItemCode")
         Me.XrTableCell5.Text = "Description"
-        Bind(Me.XrTableCell12, "item_desc")
+        Bind(Me.XrTableCell12, "strDesc")
         Me.XrTableCell6.Text = "Qty"
-        Bind(Me.XrTableCell20, "qty")
+        Bind(Me.XrTableCell20, "dbQty")
         Me.XrTableCell15.Text = "UOM"
-        Bind(Me.XrTableCell14, "uom")
+        Bind(Me.XrTableCell14, "strUOM")
         Me.XrTableCell29.Text = "Price"
-        Bind(Me.XrTableCell25, "item_price")
+        Bind(Me.XrTableCell25, "dblItemPrice")
         Me.XrTableCell19.Text = "Discount"
-        Bind(Me.XrTableCell26, "discount")
+        Bind(Me.XrTableCell26, "dblDiscount")
         Me.XrTableCell16.Text = "Amount"
-        Bind(Me.XrTableCell17, "line_total")
+        Bind(Me.XrTableCell17, "dblLineTotal")
         Me.XrTableRow2.Cells.AddRange(New XRTableCell() {Me.XrTableCell4, Me.XrTableCell5, Me.XrTableCell6, Me.XrTableCell15, Me.XrTableCell29, Me.XrTableCell19, Me.XrTableCell16})
         Me.XrTableRow3.Cells.AddRange(New XRTableCell() {Me.XrTableCell11, Me.XrTableCell12, Me.XrTableCell20, Me.XrTableCell14, Me.XrTableCell25, Me.XrTableCell26, Me.XrTableCell17})
         Me.XrTable2.Rows.Add(Me.XrTableRow2)

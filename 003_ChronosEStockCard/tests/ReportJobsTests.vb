@@ -490,6 +490,15 @@ Public Class ReportJobsTests
             Call New clsPreviewSetting().PrintPrevieweStockCardReport(clsPreviewSetting.ReportTypeEnum.SalesOrder, "7", s.Main.LookAndFeel)
             Assert.Contains(ProgramSession.CompanyName, s.Messages.Single())
             Assert.Contains("Sales Order", s.Messages.Single())
+
+            ' A cash sale's print shows the lines its save writes (IN_TXN_DETAILREV_CASHSALES, read by revision).
+            s.Program.Execute("INSERT INTO IN_TXN_DETAILREV_CASHSALES (intRevTxnNo, strItemCode, strDesc, dbQty, strUOM, dblItemPrice, dblDiscount, dblLineTotal) VALUES (9, 'BOLT', 'Bolt', 3, 'PCS', 2, 0, 6)")
+            Dim cashLayout As New IO.MemoryStream
+            CType(Activator.CreateInstance(GetType(XtraFrmMain).Assembly.GetType("Chronos.EStockCard.XtraRptCashSalesOrder")), XtraReport).SaveLayout(cashLayout)
+            s.Program.Execute("INSERT INTO report (document, type, layout) VALUES ('Voucher', 'CashSales', @p0)", cashLayout.ToArray())
+            s.Messages.Clear()
+            Call New clsPreviewSetting().PrintPrevieweStockCardReport(clsPreviewSetting.ReportTypeEnum.CashSales, "9", s.Main.LookAndFeel)
+            Assert.Contains(String.Join(vbTab, "BOLT", "Bolt", 3, "PCS", 2, 0, 6), s.Messages.Single())
         End Using
     End Sub
 
