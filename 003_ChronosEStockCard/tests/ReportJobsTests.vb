@@ -499,6 +499,15 @@ Public Class ReportJobsTests
             s.Messages.Clear()
             Call New clsPreviewSetting().PrintPrevieweStockCardReport(clsPreviewSetting.ReportTypeEnum.CashSales, "9", s.Main.LookAndFeel)
             Assert.Contains(String.Join(vbTab, "BOLT", "Bolt", 3, "PCS", 2, 0, 6), s.Messages.Single())
+
+            ' A bill's print shows the invoice lines its save writes (PurchaseBillRevRel, read by revision).
+            s.Program.Execute("INSERT INTO PurchaseBillRevRel (RevTxnNo, PONO, SuppInvoice, SuppInvoiceAmt, LineTotal) VALUES (9, 'PO-1', 'INV-9', 40, 40)")
+            Dim billLayout As New IO.MemoryStream
+            Call New XtraRptPurchaseBill().SaveLayout(billLayout)
+            s.Program.Execute("INSERT INTO report (document, type, layout) VALUES ('Voucher', 'PurchaseBill', @p0)", billLayout.ToArray())
+            s.Messages.Clear()
+            Call New clsPreviewSetting().PrintPrevieweStockCardReport(clsPreviewSetting.ReportTypeEnum.PurchaseBill, "9", s.Main.LookAndFeel)
+            Assert.Contains(String.Join(vbTab, "PO-1", "INV-9"), s.Messages.Single())
         End Using
     End Sub
 
