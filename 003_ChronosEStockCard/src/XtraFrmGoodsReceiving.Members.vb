@@ -593,13 +593,6 @@ Partial Public Class XtraFrmGoodsReceiving
         Return FixQuote(value)
     End Function
 
-    ''' <summary>Fills an item box with the company's items of one kind.</summary>
-    Private NotInheritable Class ItemLookupCommon
-        Public Shared Sub PopulateItemLookup(ByVal dbset As DBsetting, ByVal mode As Integer, ByVal companyID As Integer, ByVal lookup As GridLookUpEdit, ByVal type As ItemType)
-            ResourceCommon.PopulateItemLookup(dbset, mode, companyID, lookup, type)
-        End Sub
-    End Class
-
     ''' <summary>Removes an attachment stored for the note.</summary>
     Private NotInheritable Class clsAttachment
         Public Shared Sub RemoveAttachment(ByVal attachID As Long)
