@@ -218,7 +218,7 @@ Partial Public Class XtraFrmStkReserve
         lycDockPanel1.Focus()
     End Sub
 
-    Private Sub XtraFrmStkReserve_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub XtraFrmStkReserve_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         ' Escape is forwarded to the KeyDown handler.
         If e.KeyChar = ChrW(Keys.Escape) Then
             XtraFrmStkReserve_KeyDown(sender, e)

@@ -366,7 +366,7 @@ Partial Public Class XtraFrmStockRelease
         cboRTxnNo.Focus()
     End Sub
 
-    Private Sub XtraFrmStockRelease_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub XtraFrmStockRelease_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         ' Character 27 is Escape. It closes the form through the main tab control, the same way as
         ' the close button.
         If e.KeyChar = ChrW(27) Then

@@ -321,7 +321,7 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J21: the reserve screen opened from the operation menu lists the company's items by code.
+    ' J21: the reserve screen opened from the operation menu lists the company's items by code; Escape closes it.
     <Fact>
     Public Sub ReserveListsTheCompanysItems()
         Using s = ProgramSession.Start()
@@ -329,6 +329,11 @@ Public Class WarehouseTests
             Press(OperationMenu(), "cmdLock")
             Dim items = CType(Part(Of DevExpress.XtraEditors.GridLookUpEdit)(Globals.g_MainForm.frmStockReserve, "cboItemCode").Properties.DataSource, DataTable)
             Assert.Equal({"", "BOLT"}, items.Rows.Cast(Of DataRow).Select(Function(r) r("Item Code").ToString).ToArray)
+            ' Escape on the screen closes it with its tab (its KeyPress handler was joined to nothing).
+            Dim frm = Globals.g_MainForm.frmStockReserve
+            frm.GetType.GetMethod("OnKeyPress", Any).Invoke(frm, {New KeyPressEventArgs(ChrW(27))})
+            Assert.Null(Globals.g_MainForm.frmStockReserve)
+            Assert.True(frm.IsDisposed)
         End Using
     End Sub
 
@@ -442,7 +447,7 @@ Public Class WarehouseTests
     ' J22: the release screen opened from the operation menu finds no reserved stock when none is
     ' reserved; Pick and Release with nothing found is refused before a number is drawn. Clear lists the
     ' reserved items again from RESERVEINVENTORY/eSC_MS00_* (clsStockRelease.vb:99, another design) and
-    ' stops at the empty result (XtraFrmStockRelease.2.vb:37); the screen's Load, past its texts, stops there too.
+    ' stops at the empty result (XtraFrmStockRelease.2.vb:37); the screen's Load, past its texts, stops there too. Escape closes the screen.
     <Fact>
     Public Sub ReleaseFindsNothingWhenNothingIsReserved()
         Using s = ProgramSession.Start()
@@ -470,6 +475,11 @@ Public Class WarehouseTests
             reserved.Rows(0)("ReleaseQty") = 2
             Press(Globals.g_MainForm.frmStockRelease, "cmdRelease")
             Assert.Equal("Object reference not set to an instance of an object", Told.Last)
+            ' Escape closes the screen with its tab, as Close does (its KeyPress handler was joined to nothing).
+            Dim frm = Globals.g_MainForm.frmStockRelease
+            frm.GetType.GetMethod("OnKeyPress", Any).Invoke(frm, {New KeyPressEventArgs(ChrW(27))})
+            Assert.Null(Globals.g_MainForm.frmStockRelease)
+            Assert.True(frm.IsDisposed)
         End Using
     End Sub
 
