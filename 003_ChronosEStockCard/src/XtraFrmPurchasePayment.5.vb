@@ -289,7 +289,7 @@ Partial Public Class XtraFrmPurchasePayment
         Dim r As DataRow
         r = TryCast(CType(Me.glkBankName.Properties, RepositoryItemLookUpEditBase).DataSource, DataTable).NewRow()
 
-        r(1) = e.DisplayValue.ToString
+        r(0) = e.DisplayValue.ToString
 
         TryCast(CType(Me.glkBankName.Properties, RepositoryItemLookUpEditBase).DataSource, DataTable).Rows.Add(r)
         Me.glkBankName.Properties.View.RefreshData()

@@ -530,6 +530,13 @@ Public Class PurchasingJobsTests
             main.CallPurchaseModuleScreen(New XtraUserCtrlPurchaseMenu().Controls.Find("cmdPurchasePayment", True)(0).Text)
             Application.DoEvents()
             Dim screen = main.CtrlFrmPurchasePayment
+            ' a bank typed that the bank box's list lacks is added and kept, as the load fills the box after the
+            ' step it stops at (the box's add wrote column 1 of its one-column list, Bank_Code: it threw)
+            session.Execute("INSERT INTO Bank_Credit_Card (Company_Code, CREDIT_CARD_NAME) VALUES (@p0, 'BBL')", Globals.g_CompanyID)
+            Dim bank = MasterDataJobsTests.Member(Of DevExpress.XtraEditors.GridLookUpEdit)(screen, "glkBankName")
+            ResourceCommon.PopulateBankNameLookup(session.Db, Globals.g_CompanyID, bank)
+            bank.Text = "KBANK"
+            Assert.Equal("KBANK", CStr(bank.EditValue))
             GetType(XtraFrmPurchasePayment).GetField("m_lngTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, rev)
             GetType(XtraFrmPurchasePayment).GetField("m_strTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, pay.MasterRow.strTxnNo)
             ' the status a payment's load reads (the load stops before it, at the supplier lookup) locks the
