@@ -268,9 +268,9 @@ Partial Public Class XtraFrmPurchasePayment
 
     Protected Sub ViewBillDetail(ByVal RowHandle As Integer)
         Dim info As New InitScreenInfo
-        info.TxnNo = gv.GetRowCellValue(gv.FocusedRowHandle, "BillTxnNo").ToString
-        ' BillRevNo must hold an integer; CInt throws on anything else.
-        info.RevTxnNo = CInt(gv.GetRowCellValue(gv.FocusedRowHandle, "BillRevNo").ToString)
+        info.TxnNo = gv.GetRowCellValue(gv.FocusedRowHandle, "BillNo").ToString
+        ' BillNoRevNo must hold an integer; CInt throws on anything else.
+        info.RevTxnNo = CInt(gv.GetRowCellValue(gv.FocusedRowHandle, "BillNoRevNo").ToString)
         Dim g As New GetPurchaseViewScreen(XtraFrmMain.PurchaseModule.ViewPurchaseBill, info)
         g.ShowViewEditScreen()
         g = Nothing

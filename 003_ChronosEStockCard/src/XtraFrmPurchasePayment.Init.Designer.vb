@@ -270,7 +270,7 @@ Partial Class XtraFrmPurchasePayment
         Me.gcBalance.Caption = "Balance"
         Me.gcBalance.Visible = True
         Me.gcBalance.VisibleIndex = 19
-        Me.gcBillRevNo.FieldName = "BillRevNo"
+        Me.gcBillRevNo.FieldName = "BillNoRevNo"
         Me.gcBillRevNo.Caption = "Bill Rev No"
         Me.gcBillRevNo.Visible = True
         Me.gcBillRevNo.VisibleIndex = 20

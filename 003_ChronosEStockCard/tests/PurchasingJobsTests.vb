@@ -603,6 +603,14 @@ Public Class PurchasingJobsTests
             Assert.Contains("CalculateNetAmount", pick.InnerException.StackTrace) ' the lines' totals read another design's grid columns (PayAmtChange)
             Assert.Equal({"2021-03-04", "THB", "30", "10", "3"}, {CDate(MasterDataJobsTests.Member(Of DevExpress.XtraEditors.BaseEdit)(screen, "dtTxnDate").EditValue).ToString("yyyy-MM-dd")}.Concat(
                 {"glkCurrency", "glkPaymentType", "txtTotalBillAmount", "txtBalance"}.Select(Function(n) CStr(MasterDataJobsTests.Member(Of DevExpress.XtraEditors.BaseEdit)(screen, n).EditValue))))
+            ' the bill button of the loaded line opens its bill read-only (it read BillTxnNo and BillRevNo,
+            ' which no line carries, where the lines and the save have BillNo and BillNoRevNo: it threw)
+            Dim opened As InitScreenInfo = Nothing
+            boxes.OnDialog = Sub(d) If TypeOf d Is XtraFrmPurchaseBill Then opened = CType(d, XtraFrmPurchaseBill).m_InitScreenInfo
+            Dim billButton = MasterDataJobsTests.Member(Of DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit)(screen, "RepBillNo")
+            MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(screen, "gv").FocusedRowHandle = 0
+            GetType(XtraFrmPurchasePayment).GetMethod("RepBillNo_ButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {billButton, New DevExpress.XtraEditors.Controls.ButtonPressedEventArgs(billButton.Buttons(0))})
+            Assert.Equal({bill.MasterRow.strTxnNo, CStr(bill.MasterRow.intRevTxnNo)}, {opened.TxnNo, CStr(opened.RevTxnNo)})
         End Using
         RemoveHandler Application.ThreadException, recordFailure
     End Sub
