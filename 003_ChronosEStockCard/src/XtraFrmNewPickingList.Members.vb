@@ -541,7 +541,7 @@ Partial Public Class XtraFrmNewPickingList
     Private Const colShipToBillToSame As String = SalesTxnType.Column_IsShipToSameAsBillTo
     Private Const clmSalesPerson As String = "Description"
     Private Const clmPickBy As String = "Description"
-    Private Const clmPriority As String = "Description"
+    Private Const clmPriority As String = "Priority"
     Private Const ReservedCol1 As String = "ReservedCol1"
     Private Const UOMCode As String = "UOMCode"
     Private Const ItemDesc As String = "ItemDesc"

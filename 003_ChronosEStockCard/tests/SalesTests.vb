@@ -1580,6 +1580,12 @@ Public Class SalesTests
                 pickBy.EditValue = "U1"
                 Assert.Contains("DocNo", Record.Exception(Sub() Click(picks.Controls.Find("cmdClear", True).Single())).InnerException.Message)
                 Assert.Equal("", CStr(pickBy.EditValue))
+                ' A priority typed into its priority box (the list BindLookupToGrid fills, stopped before it at the
+                ' customer lookup's blank SQL) is added to the list under the list's column (it wrote Description: threw).
+                Dim priority = CType(picks.Controls.Find("glkPriority", True).Single(), DevExpress.XtraEditors.GridLookUpEdit)
+                ResourceCommon.PopulatePriorityLookup(s.Db, s.Co, priority)
+                priority.Text = "Urgent"
+                Assert.Equal("Urgent", CStr(priority.EditValue))
                 Dim picking As New clsNewSalesPicking(s.Db)
                 picking.MasterRow = New clsNewSalesPicking.SalesPickingMasterTable With {.strTxnNo = "", .intCompanyID = s.Co, .intRevTxnNo = -1}
                 Assert.Throws(Of SqlClient.SqlException)(Function() picking.Save())
