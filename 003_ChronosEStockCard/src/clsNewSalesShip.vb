@@ -1292,6 +1292,8 @@ Public Class clsNewSalesShip
 
                 If objDetailRow.dtShippedDate <> CDate("#12:00:00 AM#") Then  'R5
                     CType(cmd.Parameters("strUserCol1"), SqlClient.SqlParameter).Value = objDetailRow.dtShippedDate
+                Else
+                    CType(cmd.Parameters("strUserCol1"), SqlClient.SqlParameter).Value = DBNull.Value
                 End If
 
                 CType(cmd.Parameters("strColDTInfo1"), SqlClient.SqlParameter).Value = objDetailRow.strPackageNo

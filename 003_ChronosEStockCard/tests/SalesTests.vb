@@ -1149,18 +1149,22 @@ Public Class SalesTests
                     .intIdx = 1, .dtShippedDate = Today, .strPackageNo = "BOX1", .strShipMethod = "TRUCK", .strTrackingNo = "", .bShip = True,
                     .strDriverName = "Somchai", .strTruckName = "T1", .strDriverID = "D1", .strRefNo = "PK-1", .strReserveCol3 = "",
                     .strReserveCol4 = "", .strReserveCol5 = "", .intCompanyID = s.Co})
+                sh.AddRevDetail(New clsNewSalesShip.SalesShipRevRelDetailTable With {.intIdx = 2, .strPackageNo = "BOX2", .strShipMethod = "", .strTrackingNo = "",
+                    .strDriverName = "Lek", .strTruckName = "", .strDriverID = "", .strRefNo = "", .strReserveCol3 = "", .strReserveCol4 = "", .strReserveCol5 = ""})
                 sh.AttachmentTable = New DataTable
                 sh.FromConvertToInfo = New SalesModuleConvertToInfo
                 Assert.True(sh.Save())
                 Dim rev = sh.MasterRow.intRevTxnNo
                 Assert.Equal("SL-1", sh.MasterRow.strTxnNo)
+                ' A second line not yet shipped has no shipped date (it took the first line's date).
+                Assert.True(IsDBNull(s.Rows("SELECT strUserCol1 FROM T0030_SHIPLIST_DETAIL_REL WHERE intStrInfoKey = 2").Rows(0)(0)))
                 Assert.Equal(rev, CInt(s.Rows("SELECT intRevTxnNo FROM T0030_SHIPLIST_MASTER_REL WHERE strTxnNo = 'SL-1'").Rows(0)(0)))
                 Assert.Equal("C1", CStr(s.Rows("SELECT strCustomerCode FROM T0300_Job_MASTER_REL WHERE intRevTxnNo = " & rev).Rows(0)(0)))
                 Dim line = s.Rows("SELECT strUserCol3, strUserCol6, strUserCol8 FROM T0030_SHIPLIST_DETAIL_REL WHERE intSORevTxnNo = " & rev).Rows(0)
                 Assert.Equal({"TRUCK", "Somchai", "T1"}, line.ItemArray.Select(Function(v) CStr(v)).ToArray())
                 ' The Print's preview (clsPreviewSetting.vb:1764) reads those lines (it read T0350/intRevTxnNo, written by nothing).
                 Dim printed = sh.GetTransactionDetail(New clsNewSalesShip.GetTxnCriteria With {.strType = EnumDocType.SHP, .intRevTxnNo = rev}).Tables(0)
-                Assert.Equal("Somchai", CStr(printed.Rows.Cast(Of DataRow).Single()("strUserCol6")))
+                Assert.Equal({"Somchai", "Lek"}, printed.Rows.Cast(Of DataRow).Select(Function(x) CStr(x("strUserCol6"))))
                 Assert.Empty(s.Messages)
 
                 Dim screen = s.Main.CtrlFrmSalesShipping
