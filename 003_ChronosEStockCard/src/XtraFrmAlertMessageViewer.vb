@@ -380,8 +380,12 @@ Partial Public Class XtraFrmAlertMessageViewer
     ''' <summary>Date format of the window in the SQL text, and of the dates shown.</summary>
     Private Const gs_DATE_LOOK As String = "yyyy-MM-dd"
 
-    ''' <summary>Display format of quantities.</summary>
-    Private Const gs_NUM_MASK As String = "#,##0.00"
+    ''' <summary>Display format of quantities: the quantity places (decimalallowed).</summary>
+    Private ReadOnly Property gs_NUM_MASK As String
+        Get
+            Return "N" & g_DecimalPlace
+        End Get
+    End Property
 
     ''' <summary>Applies the user's kept column layout of a grid.</summary>
     Private Sub ChkUpgGridLayout(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As String, ByVal userID As String, ByVal companyID As Integer)

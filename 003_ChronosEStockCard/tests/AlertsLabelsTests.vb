@@ -120,18 +120,21 @@ Public Class AlertsLabelsTests
             Dim yesterday = Today.AddDays(-1).AddHours(9).ToString("yyyy-MM-dd HH:mm:ss")
             For Each code In {"A100", "B200"}
                 Exec(server, "INSERT INTO alert_message_Inventory (create_date, last_update, alert_type, alert_company_id, alert_description, alert_kind, ref1, ref2, ref3, ref4, ref5) " &
-                             "VALUES ('" & yesterday & "', '" & yesterday & "', 'LOWSTOCK', 1, 'Low stock', 'Inventory', '1', '" & code & "', '4', '10', '2')")
+                             "VALUES ('" & yesterday & "', '" & yesterday & "', 'LOWSTOCK', 1, 'Low stock', 'Inventory', '1', '" & code & "', '2.5', '10', '2')")
             Next
             For Each kind In {"ShelfLife", "Reserve"}
                 Exec(server, "INSERT INTO alert_message_" & kind & " (create_date, last_update, alert_type, alert_company_id, alert_description, ref1, ref2) " &
                              "VALUES ('" & yesterday & "', '" & yesterday & "', 'ALERT', 1, 'Alert', '2', '" & kind & "')")
             Next
             Dim frm As New XtraFrmAlertMessageViewer
+            Globals.g_DecimalPlace = 3 ' the quantity places, as the login reads decimalallowed
             frm.InitScreen()
+            Globals.g_DecimalPlace = 2
             frm.Show()
             Dim grid = Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcInv")
             Dim shown = CType(grid.DataSource, DataView)
             Assert.Equal(2, shown.Count)
+            Assert.Equal("2.500", CType(grid.MainView, DevExpress.XtraGrid.Views.Grid.GridView).GetRowCellDisplayText(0, "current_qty"))
             shown.Cast(Of DataRowView).Single(Function(r) CStr(r("item_code")) = "A100")("fl_select") = True
             Dim said = Answering(Sub() Ctl(Of Button)(frm, "cmdDelete").PerformClick())
             Assert.Equal(1, said.Count)
