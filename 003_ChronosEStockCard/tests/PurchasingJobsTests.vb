@@ -788,10 +788,13 @@ Public Class PurchasingJobsTests
     ' J40 confirm: the bill tab's Confirm (its load stops at hidden unit table names,
     ' XtraFrmPurchaseBill.5.vb:176) on a saved bill. A revision that is no bill's is refused; the
     ' saved bill is open ('O', its revision's TxnNo and Status written by the insert), its revision
-    ' is completed, then the order's paid amounts are updated in table PurchaseOrder, which no
-    ' order save writes (clsPurchaseBill.vb:1529): the confirm rolls back and reports the failure.
+    ' is completed, the paid amounts go to the orders of PurchaseOrder (another design's table no
+    ' order save writes: no row, clsPurchaseBill.vb:1530) and the lines' delivery numbers to the
+    ' stock movements (none: the save writes no DONo, :1610); the confirm commits. The tab posts the
+    ' statement of the supplier its box shows (none, as its load stopped: refused), says confirmed
+    ' and stops at its list, which its load never built (hidden names, XtraFrmPurchaseBill.5.vb:386).
     <Fact>
-    Public Sub SupplierBillConfirmPassesItsOpenCheckAndStopsAtTheOrdersPaidAmounts()
+    Public Sub SupplierBillIsConfirmedFromItsTabPastTheOrdersPaidAmounts()
         Dim failures As New List(Of Exception)
         Dim recordFailure As Threading.ThreadExceptionEventHandler = Sub(o, ev) failures.Add(ev.Exception)
         AddHandler Application.ThreadException, recordFailure
@@ -809,10 +812,12 @@ Public Class PurchasingJobsTests
 
             SetMember(screen, "m_RevTxnNo", rev)
             boxes.Texts.Clear()
-            Click(screen, "cmdConfirm_Click")
-            Assert.Contains("Invalid object name 'PurchaseOrder'", boxes.Texts.First())
-            Assert.Contains("Msg_COM_CONFIRM_FAILED", boxes.Texts.Last())
-            Assert.Equal("O", CStr(session.Scalar("SELECT Status FROM PurchaseBillRev WHERE RevTxnNo = @p0", rev)))
+            Dim halt = Record.Exception(Sub() Click(screen, "cmdConfirm_Click")).InnerException
+            Assert.Contains("Supplier Statement cannot be update", boxes.Texts.First())
+            Assert.Contains("Msg_COM_CONFIRM_OKAY", boxes.Texts.Last())
+            Assert.Equal("C", CStr(session.Scalar("SELECT Status FROM PurchaseBillRev WHERE RevTxnNo = @p0", rev)))
+            Assert.IsType(Of NullReferenceException)(halt)
+            Assert.Contains("UpdateBackTOLHSList", halt.StackTrace)
         End Using
         RemoveHandler Application.ThreadException, recordFailure
     End Sub

@@ -415,7 +415,23 @@ CREATE TABLE PurchaseBill (
     TxnNo nvarchar(50) NOT NULL,
     CompanyID int NOT NULL,
     RevTxnNo int NOT NULL,
-    Status nvarchar(10) NULL DEFAULT 'O'
+    Status nvarchar(10) NULL DEFAULT 'O',
+    PONO nvarchar(50) NULL,
+    PaidAmount float NULL
+);
+GO
+
+-- The orders the bill's PO pick lists (clsPurchaseBill.GetItemInfoByPO: status OP, CP or PP) and its
+-- confirm sets paid amounts on (UpdateBillAmountToPurchaseOrder): another design's order table, which
+-- no order save writes (the order tab writes purchasemaster).
+CREATE TABLE PurchaseOrder (
+    TxnNo nvarchar(50) NULL,
+    PONO nvarchar(50) NULL,
+    Status nvarchar(10) NULL,
+    CompanyID int NULL,
+    PaidAmount float NULL,
+    NetAmount float NULL,
+    BalanceAmount float NULL
 );
 GO
 
@@ -491,6 +507,7 @@ CREATE TABLE PurchaseBillRevRel (
     PONO nvarchar(50) NULL,
     GRNNO nvarchar(50) NULL,
     DOCode nvarchar(50) NULL,
+    DONo nvarchar(50) NULL,
     SuppInvoice nvarchar(50) NULL,
     SuppDONO nvarchar(50) NULL,
     SuppInvoiceAmt float NULL,
