@@ -193,6 +193,7 @@ Public Class Translator
     Public Function Emit(tk As List(Of Tok), a As Integer, b As Integer) As String
         Dim rw = RewriteApply(tk, a, b)
         If rw Is Nothing Then rw = AliasEquals(tk, a, b)
+        If rw Is Nothing Then rw = NestedJoins(tk, a, b)
         If rw IsNot Nothing Then Return Emit(rw, 0, rw.Count)
         Dim items As New List(Of Item)
         Dim pendingLimit As String = Nothing
@@ -470,6 +471,43 @@ Public Class Translator
                 r.RemoveRange(k - a + shift, 2)
             End If
             If t.IsOp(",") Then itemStart = k + 1
+        Next
+        Return r
+    End Function
+
+    ''' <summary>
+    ''' T-SQL's nested joins, where a JOIN's ON follows the joins of its right side
+    ''' (a JOIN b JOIN c ON b.x = c.x ON a.y = c.y), which SQLite does not take: the right side is put
+    ''' in parentheses (a JOIN (b JOIN c ON b.x = c.x) ON a.y = c.y). Each ON belongs to the nearest
+    ''' JOIN before it that has none yet. Nothing when [a,b) holds none at its top level.
+    ''' </summary>
+    Private Shared Function NestedJoins(tk As List(Of Tok), a As Integer, b As Integer) As List(Of Tok)
+        Dim open As New List(Of (Start As Integer, Nested As Boolean))
+        Dim wraps As New List(Of (Start As Integer, OnAt As Integer))
+        Dim depth = 0
+        For k = a To b - 1
+            If tk(k).IsOp("(") Then depth += 1
+            If tk(k).IsOp(")") Then depth -= 1
+            If depth <> 0 Then Continue For
+            If tk(k).IsWord("JOIN") AndAlso Not (k > a AndAlso tk(k - 1).IsWord("CROSS")) Then
+                If open.Count > 0 Then open(open.Count - 1) = (open(open.Count - 1).Start, True)
+                open.Add((k + 1, False))
+            ElseIf tk(k).IsWord("ON") AndAlso open.Count > 0 Then
+                Dim j = open(open.Count - 1)
+                open.RemoveAt(open.Count - 1)
+                If j.Nested Then wraps.Add((j.Start, k))
+            End If
+        Next
+        If wraps.Count = 0 Then Return Nothing
+        Dim r As New List(Of Tok)
+        For k = a To b - 1
+            For Each w In wraps
+                If w.OnAt = k Then r.Add(New Tok(TokKind.Op, ")"))
+            Next
+            For Each w In wraps
+                If w.Start = k Then r.Add(New Tok(TokKind.Op, "("))
+            Next
+            r.Add(tk(k))
         Next
         Return r
     End Function
