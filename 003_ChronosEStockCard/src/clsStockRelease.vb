@@ -100,7 +100,7 @@ Public Class clsStockRelease
             strSQLString.Append(VbCrLf & " RECEIVEINVENTORY.WX_Cost, ISNULL(RECEIVEINVENTORY.PO_No, '') AS PO_No, eSC_MS00_Item.Item_ID ")
             strSQLString.Append(VbCrLf & "FROM	      RECEIVEINVENTORY INNER JOIN ")
             strSQLString.Append(VbCrLf & "                (SELECT DISTINCT RESERVEINVENTORY.Reserve_Inv_Qty, RESERVEINVENTORY.Reserve_Inv_ID, RESERVEINVENTORY.Reserve_Inv_Item_Code, SERIALINVENTORY.Serial_No, RESERVEINVENTORY.Reserve_No, ")
-            strSQLString.Append(VbCrLf & "                          COALESCE (SERIALINVENTORY.Serial_Location, SERIALINVENTORY.Serial_IN_Location) AS Serial_Location, RESERVEINVENTORY.Reserve_Inv_Uom ")
+            strSQLString.Append(VbCrLf & "                          COALESCE (SERIALINVENTORY.Serial_Location, SERIALINVENTORY.Serial_IN_Location) AS Serial_Location, RESERVEINVENTORY.Reserve_Inv_Uom, RESERVEINVENTORY.Company_id ")
             strSQLString.Append(VbCrLf & "                 FROM         RESERVEINVENTORY INNER JOIN")
             strSQLString.Append(VbCrLf & "                             SERIALINVENTORY ON RESERVEINVENTORY.Reserve_Inv_Detail_No = SERIALINVENTORY.Reserve_ID AND RESERVEINVENTORY.Company_id = SERIALINVENTORY.Company_id")
             strSQLString.Append(VbCrLf & "                 WHERE (COALESCE (SERIALINVENTORY.Serial_Location, SERIALINVENTORY.Serial_IN_Location) IS NOT NULL) AND (RESERVEINVENTORY.Company_id = " & company_id & ")) AS bComplete INNER JOIN ")

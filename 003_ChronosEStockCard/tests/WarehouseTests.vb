@@ -444,23 +444,27 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J22: the release screen opened from the operation menu finds no reserved stock when none is
-    ' reserved; Pick and Release with nothing found is refused before a number is drawn. Clear lists the
-    ' reserved items again from RESERVEINVENTORY/eSC_MS00_* (clsStockRelease.vb:99, another design) and
-    ' stops at the empty result (XtraFrmStockRelease.2.vb:37); the screen's Load, past its texts, stops there too. Escape closes the screen.
+    ' J22: the release screen opened from the operation menu lists the reserved items and reservations
+    ' from RESERVEINVENTORY/eSC_MS00_* (clsStockRelease.vb:55/93, another design that nothing writes):
+    ' none, only the blank row; it finds no reserved stock when none is reserved; Pick and Release with
+    ' nothing found is refused before a number is drawn. Clear lists the reserved items again. Escape
+    ' closes the screen.
     <Fact>
     Public Sub ReleaseFindsNothingWhenNothingIsReserved()
         Using s = ProgramSession.Start()
             Press(OperationMenu(), "cmdUnlock")
-            Dim load = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() GetType(Form).GetMethod("OnLoad", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Globals.g_MainForm.frmStockRelease, {EventArgs.Empty}))
-            Assert.Contains("pnLoadComboReleaseItem", load.InnerException.StackTrace)
+            GetType(Form).GetMethod("OnLoad", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Globals.g_MainForm.frmStockRelease, {EventArgs.Empty})
+            Dim items = CType(Part(Of DevExpress.XtraEditors.GridLookUpEdit)(Globals.g_MainForm.frmStockRelease, "cboRItemCode").Properties.DataSource, DataTable)
+            Assert.Equal("", items.Rows.Cast(Of DataRow).Single()("Reserve_Inv_Item_Code")) ' the blank row only: nothing is reserved
+            Assert.True(items.Columns.Contains("Item_Desc")) ' the query ran (it failed before: a missing table and column, a column its derived table did not select)
+            Assert.Equal(1, CType(Part(Of DevExpress.XtraEditors.GridLookUpEdit)(Globals.g_MainForm.frmStockRelease, "cboRTxnNo").Properties.DataSource, DataTable).Rows.Count)
             Press(Globals.g_MainForm.frmStockRelease, "cmdRFind")
             Assert.Equal({"Msg_Title_INFO"}, Said.ToArray)
             Assert.Null(Part(Of DevExpress.XtraGrid.GridControl)(Globals.g_MainForm.frmStockRelease, "gc").DataSource)
             Press(Globals.g_MainForm.frmStockRelease, "cmdPickRls")
             Assert.Equal({"Msg_Title_WAR", "msg_0012"}, {Said.Last, Told.Last})
-            Dim clear = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Press(Globals.g_MainForm.frmStockRelease, "cmdClear"))
-            Assert.Contains("pnLoadComboReleaseItem", clear.InnerException.StackTrace)
+            Press(Globals.g_MainForm.frmStockRelease, "cmdClear")
+            Assert.NotSame(items, Part(Of DevExpress.XtraEditors.GridLookUpEdit)(Globals.g_MainForm.frmStockRelease, "cboRItemCode").Properties.DataSource)
             ' Reserved rows as a Find that found lists them (the grid's fields): releasing more than is
             ' reserved is refused; a release within it draws its number, reads the server's clock for its
             ' header (the query was built on the connection that OpenDB then replaced, and failed) and

@@ -319,6 +319,7 @@ GO
 CREATE TABLE eSC_MS00_Reserve (
     Company_id int NULL,
     Reserve_Active int NULL,
+    Reserve_Closed int NULL,
     Reserve_Customer nvarchar(255) NULL,
     Reserve_Customer_Int1 nvarchar(255) NULL,
     Reserve_Customer_Int2 nvarchar(255) NULL,
@@ -341,6 +342,14 @@ CREATE TABLE eSC_MS00_Customer (
     Customer_Code nvarchar(255) NULL,
     Customer_Id int NULL,
     Customer_Name nvarchar(255) NULL
+);
+GO
+
+CREATE TABLE eSC_MS00_Item (
+    Company_id int NULL,
+    Item_Code nvarchar(255) NULL,
+    Item_Desc nvarchar(255) NULL,
+    Item_ID int NULL
 );
 GO
 
