@@ -107,6 +107,9 @@ Partial Public Class XtraUserctrlGC : Inherits DevExpress.XtraEditors.XtraUserCo
         cbPayment.SelectedIndex = 0
         m_clsReport = New clsReports
         FormReport = False
+        ' The tab's report tree: the reports of its module that the user may use.
+        Dim errMsg As String = String.Empty
+        TVReportInfo(errMsg)
         If CustomizeValues Then
             CustomizeFilterDisplay(m_strReportType, CustomizeValues, True)
         End If

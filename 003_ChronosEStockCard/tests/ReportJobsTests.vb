@@ -150,21 +150,17 @@ Public Class ReportJobsTests
             tab.MenuReportClick(XtraFrmReportList.ReportNameList.SupplierStatement.ToString)
             Assert.Contains("c . company_ID = " & Globals.g_CompanyID & " ORDER", IO.File.ReadAllText(IO.Path.Combine(s.Program.Server.DataFolder, "unsupported.log")))
 
-            ' The stock transfer details node, clicked in the same report tab, opens in a tab of its own
-            ' and lists the company's transfer lines in its grid.
+            ' A company's transfer lines; the user may use the stock transfer details and cycle count by
+            ' transaction reports.
             s.Exec("SET IDENTITY_INSERT company ON; INSERT INTO company (company_id, company_name) VALUES (@p0, 'A'); SET IDENTITY_INSERT company OFF")
             s.Exec("INSERT INTO document_label (company_id, label) VALUES (@p0, 'L')")
             s.Exec("INSERT INTO document_codes (document_label_id, code) VALUES (1, 'TR')")
             s.Exec("INSERT INTO application_settings (trans_type_stock_transfer) VALUES ('1')")
             s.Exec("INSERT INTO document_data (document_codes_id, company_id, document_no, document_date) VALUES (1, @p0, 'TR-1', '2024-01-03')")
             s.Exec("INSERT INTO document_data_child (document_data_id, item_code, quantity) VALUES (1, 'I2', 3)")
-            s.Messages.Clear()
-            tab.MenuReportClick(XtraFrmReportList.ReportNameList.StockTransferDetail.ToString)
-            Assert.NotSame(tab, s.Tabs().SelectedTabPage.Tag)
-            Dim transfers = CType(GetType(XtraUserctrlGC).GetField("m_dataSet", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(s.Tabs().SelectedTabPage.Tag), DataSet).Tables("StockTransferDetail")
-            Assert.Equal("TR-1", CStr(transfers.Rows.Cast(Of DataRow).Single()("document_no")))
-            Assert.Same(transfers, Grid(CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC), "gc"))
-            Assert.Empty(s.Messages)
+            s.Exec("INSERT INTO Privileges (Code, Name) VALUES ('StockTransferDetail', 'x'), ('CycleCountStatisticsByTxn', 'x')")
+            s.Exec("INSERT INTO VerifyGroupForUser (UserID, CompanyID, GroupName, Code) SELECT 'admin', @p0, 'Administrator', Code FROM Privileges WHERE Name = 'x'")
+            Globals.g_CurrentUser.ReadPrivileges(Globals.g_CompanyID)
 
             ' Enter on a group of the report tree (as the window's Load builds and names it) opens its
             ' tab headed by the node's text, which is how IsTabAlreadyThere finds it.
@@ -190,6 +186,19 @@ Public Class ReportJobsTests
             range.EditValue = range.Properties.Items.Cast(Of DevExpress.XtraEditors.Controls.ImageComboBoxItem).Single(Function(i) i.Description = "LastQuarter").Value
             Dim quarter As New Date(Now.Year, ((Now.Month - 1) \ 3) * 3 + 1, 1)
             Assert.Equal({quarter.AddMonths(-3), quarter.AddDays(-1)}, {"updStartDate", "updEndDate"}.Select(Function(n) CDate(CType(groupTab.Controls.Find(n, True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue).Date).ToArray())
+
+            ' The Load also filled the tab's own tree with the warehouse reports the user may use. Enter
+            ' on the stock transfer details node runs it in the tab: the company's transfer lines.
+            Dim reports = CType(groupTab.Controls.Find("tvreport", True).Single(), TreeView)
+            Assert.Equal({"StockTransferDetail", "CycleCountStatisticsByTxn"}, reports.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray())
+            s.Messages.Clear()
+            reports.SelectedNode = reports.Nodes(0)
+            Invoke(groupTab, "tvreport_KeyDown", reports, New KeyEventArgs(Keys.Enter))
+            Dim dataSet = GetType(XtraUserctrlGC).GetField("m_dataSet", BindingFlags.Instance Or BindingFlags.NonPublic)
+            Dim transfers = CType(dataSet.GetValue(groupTab), DataSet).Tables("StockTransferDetail")
+            Assert.Equal("TR-1", CStr(transfers.Rows.Cast(Of DataRow).Single()("document_no")))
+            Assert.Same(transfers, Grid(groupTab, "gc"))
+            Assert.Empty(s.Messages)
         End Using
     End Sub
 
