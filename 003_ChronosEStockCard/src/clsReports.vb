@@ -344,7 +344,7 @@ Partial Public Class clsReports
 #Region "Cycle Count Statistic By Txn Report"
 
     Public Function GetCycleCountStatisticByTxn(ByRef dbconn As DBsetting, ByVal company_id As Integer, ByVal ds As DataSet, Optional ByVal strwhereclause As String = "", Optional ByVal intRowLimit As Integer = -1) As DataSet
-        Dim strSQL As String = ""
+        Dim strSQL As String = "SELECT"
 
         If intRowLimit <> -1 Then
             strSQL = "SELECT TOP " & intRowLimit
@@ -358,7 +358,7 @@ Partial Public Class clsReports
             strSQLCmd.Append("cast(d.qty/c.item_unit_qty AS Integer) [Counted Unit Qty],(d.qty%c.item_unit_qty) [Counted Loose Qty],cast(d.qty/c.item_unit_qty AS Integer)+(d.qty%c.item_unit_qty) as [Total Counted Qty], convert(varchar,d.created_on,103) as [Created Date], convert(varchar,d.updated_on,103) as [Verified Date] ")
             strSQLCmd.Append("FROM transaction_balance d ")
             strSQLCmd.Append("inner join item_info c on c.item_info_id=d.item_id and d.company_id=c.company_id ")
-            strSQLCmd.Append("inner join title_info a on a.title_id=a.title_id and d.company_id=e.company_id ")
+            strSQLCmd.Append("inner join title_info a on a.title_id=a.title_id and d.company_id=a.company_id ")
             strSQLCmd.Append("inner join [transaction] e on e.txn_id=d.entry_id and e.company_id=d.company_id and e.term_id=d.term_id ")
             strSQLCmd.Append("inner join title_info b on b.title_id=d.record_status and d.company_id=b.company_id ")
             strSQLCmd.Append("inner join general_info g on g.term_id=d.term_id and g.general_id=a.general_id and d.company_id=g.company_id ")

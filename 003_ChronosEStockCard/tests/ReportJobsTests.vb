@@ -150,14 +150,19 @@ Public Class ReportJobsTests
             tab.MenuReportClick(XtraFrmReportList.ReportNameList.SupplierStatement.ToString)
             Assert.Contains("c . company_ID = " & Globals.g_CompanyID & " ORDER", IO.File.ReadAllText(IO.Path.Combine(s.Program.Server.DataFolder, "unsupported.log")))
 
-            ' A company's transfer lines; the user may use the stock transfer details and cycle count by
-            ' transaction reports.
+            ' A company's transfer lines and a counted line; the user may use the stock transfer details
+            ' and cycle count by transaction reports.
             s.Exec("SET IDENTITY_INSERT company ON; INSERT INTO company (company_id, company_name) VALUES (@p0, 'A'); SET IDENTITY_INSERT company OFF")
             s.Exec("INSERT INTO document_label (company_id, label) VALUES (@p0, 'L')")
             s.Exec("INSERT INTO document_codes (document_label_id, code) VALUES (1, 'TR')")
             s.Exec("INSERT INTO application_settings (trans_type_stock_transfer) VALUES ('1')")
             s.Exec("INSERT INTO document_data (document_codes_id, company_id, document_no, document_date) VALUES (1, @p0, 'TR-1', '2024-01-03')")
             s.Exec("INSERT INTO document_data_child (document_data_id, item_code, quantity) VALUES (1, 'I2', 3)")
+            s.Exec("INSERT INTO item_info (company_id, item_unit_qty) VALUES (@p0, 12)")
+            s.Exec("INSERT INTO general_info (general_id, term_id, company_id) VALUES (1, 1, @p0)")
+            s.Exec("INSERT INTO title_info (title_id, company_id, general_id, title_name) VALUES (58, @p0, 1, 'Cycle Count'), (2, @p0, 2, 'Verified')")
+            s.Exec("INSERT INTO [transaction] (company_id, term_id, type_id, txn_no) VALUES (@p0, 1, 58, 'CC-0001')")
+            s.Exec("INSERT INTO transaction_balance (company_id, term_id, entry_id, item_id, qty, record_status, created_by, updated_by) VALUES (@p0, 1, 1, 1, 27, 2, 'counter', 'admin')")
             s.Exec("INSERT INTO Privileges (Code, Name) VALUES ('StockTransferDetail', 'x'), ('CycleCountStatisticsByTxn', 'x')")
             s.Exec("INSERT INTO VerifyGroupForUser (UserID, CompanyID, GroupName, Code) SELECT 'admin', @p0, 'Administrator', Code FROM Privileges WHERE Name = 'x'")
             Globals.g_CurrentUser.ReadPrivileges(Globals.g_CompanyID)
@@ -199,6 +204,15 @@ Public Class ReportJobsTests
             Assert.Equal("TR-1", CStr(transfers.Rows.Cast(Of DataRow).Single()("document_no")))
             Assert.Same(transfers, Grid(groupTab, "gc"))
             Assert.Empty(s.Messages)
+            ' The cycle count by transaction node opens in a tab of its own and lists the counted line;
+            ' its lines' filter and their relation read a TxnCode column neither query has
+            ' (XtraUserctrlGC.23.vb:37/60): no lines, and the relation fails.
+            reports.SelectedNode = reports.Nodes(1)
+            Invoke(groupTab, "tvreport_KeyDown", reports, New KeyEventArgs(Keys.Enter))
+            Dim counted = CType(dataSet.GetValue(s.Tabs().SelectedTabPage.Tag), DataSet).Tables("InventoryDetails")
+            Assert.Equal({"CC-0001", "Verified"}, {CStr(counted.Rows(0)("Inventory Cycle NO.")), CStr(counted.Rows(0)("Record Status"))})
+            Assert.Empty(CType(dataSet.GetValue(s.Tabs().SelectedTabPage.Tag), DataSet).Tables("InventoryTransaction").Rows)
+            Assert.Contains("'column'", s.Messages.Single())
         End Using
     End Sub
 
