@@ -706,6 +706,16 @@ Public Class SalesTests
                 screen.GetType().GetMethod("InitNewTransactionValue", flags).Invoke(screen, Nothing)
                 Click(screen.Controls.Find("cmdPrint", True).Single())
                 Assert.Empty(s.Messages)
+                ' Its Clear stops at the header row's ShipNo, which the header scheme lacks (XtraFrmPackList.4.vb:375); with the
+                ' lines bound as Clear binds them next, Auto Pack reads a line's item under MODEL_CODE (XtraFrmPackList.11.vb:25,
+                ' as its package match at :124) where the set has Item_Code and the grid ItemCode, and stops there.
+                Assert.Contains("ShipNo", Record.Exception(Sub() Click(screen.Controls.Find("cmdClear", True).Single())).InnerException.Message)
+                clsNewSalesPack.FillSalesPackListDetailScheme(screen.m_dsSalesPackingDetail)
+                screen.GetType().GetMethod("AddFormatToGridColumn", flags).Invoke(screen, Nothing)
+                screen.m_dsSalesPackingDetail.Tables(0).Rows.Add(1, "BOLT")
+                Dim pack = Assert.IsType(Of NullReferenceException)(Record.Exception(Sub() Click(screen.Controls.Find("cmdAutoPack", True).Single())).InnerException)
+                Assert.Contains("VerifyStockPackListDetail", pack.StackTrace)
+                Assert.Empty(s.Messages)
                 screen.GetType().GetField("m_intCurrentRevisionTxnNo", flags).SetValue(screen, rev)
                 screen.GetType().GetField("m_strTxnNo", flags).SetValue(screen, no)
                 Click(screen.Controls.Find("cmdPrint", True).Single())
@@ -1373,6 +1383,20 @@ Public Class SalesTests
                 Assert.Equal({"Msg_COM_CONFIRM_OKAY"}, s.Messages)
                 Assert.Equal(InTxnStatus.Confirm, CStr(s.Rows("SELECT strStatus FROM IN_TXN_MASTERREV_CASHSALES WHERE strTxnNo = 'CS-10'").Rows(0)(0)))
                 Assert.Contains("UpdateBackTOLHSList", relist.StackTrace)
+                ' A sale with a line goes on to its stock out (clsNewCashSalesOrder.vb:2160, AutoOUT): the stock proposal
+                ' (clsOUT.ProposedLocationAndSerialNo) adds ItemUOM, LocationCode and the other columns its own SELECT
+                ' already returns (clsOUT.vb:158), so the confirm fails and rolls its status back.
+                s.Exec("INSERT INTO IN_TXN_MASTERREV_CASHSALES (intCompanyID, intRevTxnNo, strTxnNo, strStatus, dtTxnDate) VALUES (" & s.Co & ", 7, 'CS-11', 'O', '2026-01-02')")
+                s.Exec("INSERT INTO IN_TXN_DETAILREV_CASHSALES (intCompanyID, intRevTxnNo, strItemCode, dbQty, strUOM) VALUES (" & s.Co & ", 7, 'BOLT', 4, 'PCS')")
+                screen.GetType().GetField("m_strTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, "CS-11")
+                screen.GetType().GetField("m_iRevTxnNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(screen, 7)
+                s.Messages.Clear()
+                Click(screen.Controls.Find("cmdConfirm", True).Single())
+                Assert.Equal({"Msg_COM_CONFIRM_FAILED"}, s.Messages)
+                Assert.Equal("O", CStr(s.Rows("SELECT strStatus FROM IN_TXN_MASTERREV_CASHSALES WHERE strTxnNo = 'CS-11'").Rows(0)(0)))
+                Dim stockOut As New clsNewCashSalesOrder.AutoOUTResult With {.TotalDetails = {New clsNewCashSalesOrder.AutoOUTItemRow With {.ItemCode = "BOLT", .TrackNo = "0", .UOM = "PCS", .Qty = 4}}}
+                Dim proposal = Assert.Throws(Of DuplicateNameException)(Function() New clsNewCashSalesOrder(s.Db).AutoOUT(stockOut))
+                Assert.Contains("ProposedLocationAndSerialNo", proposal.StackTrace)
                 ' A typed revision is checked under the sale's type, the case the check takes (as its revision
                 ' button's: DocType.CashSales; it sent "CashSalesOrder", which no case takes), and stops at
                 ' tblNewCashSales, which nothing writes (Chronos.BaseClass.vb:743).
@@ -1536,6 +1560,16 @@ Public Class SalesTests
                 picks.GetType().GetMethod("AddFormatToGridColumn", flags).Invoke(picks, Nothing)
                 Dim pickLines = CType(CType(picks.Controls.Find("gc", True).Single(), DevExpress.XtraGrid.GridControl).MainView, DevExpress.XtraGrid.Views.Grid.GridView)
                 Assert.Equal({"ItemCode", "UOMCode", "BatchNo", "ReservedCol5"}, pickLines.Columns.Cast(Of DevExpress.XtraGrid.Columns.GridColumn).Where(Function(c) c.OptionsColumn.AllowEdit).Select(Function(c) c.FieldName))
+                ' With a line, Auto Pick and the line's stock search (manual pick) check the lines under another grid's
+                ' names ("Item Code", "Quantity Request", "So No"; the set and the grid have Code and ItemCode) and stop at
+                ' the first (XtraFrmNewPickingList.14.vb:27), before the stock proposal.
+                picks.m_dsSalesPickingDetail.Tables(0).Rows.Add(Nothing, "BOLT")
+                s.Messages.Clear()
+                For Each pick As Action In {Sub() Click(picks.Controls.Find("cmdAutoPick", True).Single()), Sub() picks.GetType().GetMethod("RepSearchStock_Click", flags).Invoke(picks, {Nothing, EventArgs.Empty})}
+                    Dim halt = Assert.IsType(Of NullReferenceException)(Record.Exception(pick).InnerException)
+                    Assert.Contains("VerifyStockPickingDetail", halt.StackTrace)
+                Next
+                Assert.Empty(s.Messages)
                 Dim printing As ClsPrintingOptionsInfo = Nothing
                 s.OnDialog = Function(f)
                                  If Not TypeOf f Is XtraFrmSPPrintOptions Then Return False
