@@ -104,6 +104,22 @@ Partial Public Class XtraFrmMain
         NodeShape(tvRC, 7, 0, 0, 0, 0, 0, 3, 2)
         NodeShape(tvUtil, 0, 2, 3, 1)
         NodeShape(tvreport, 11, 1, 3, 4, 11, 2, 8, 5, 0)
+        ' The nodes the click handlers and the privileges name that the localization leaves out:
+        ' the utilities under a top node keyed UTIL (no text, so kept open like tvOperation's), the
+        ' PDA centre under the data node, and the item group's further lists.
+        Dim util As TreeNode = tvUtil.Nodes.Add(TagNameConstants.UtilitiesGroupNodes.UTIL, String.Empty)
+        util.Nodes.Add(TagNameConstants.UtilitiesGroupNodes.LABEL_REPRINT, NodeText_LabelReprint)
+        util.Nodes.Add(TagNameConstants.UtilitiesGroupNodes.STOCK_EDIT, NodeText_StockEdit)
+        util.Nodes.Add(TagNameConstants.UtilitiesGroupNodes.DATA_MIGRATION, String_FrmMain_tvUtil_nd_nd26_Text)
+        util.Nodes.Add(NodeText_ImportInventoryFromExcel)
+        tvUtil.BeginUpdate()
+        util.Expand()
+        tvUtil.EndUpdate()
+        tvUtil.Nodes(2).Nodes.Add(String_FrmMain_tvUtil_ndData_nd20_Text)
+        For Each caption As String In {My.Resources.String_FrmMain_tvRC_ndItem_nd17_Text, My.Resources.String_FrmMain_tvRC_ndItem_nd21_Text,
+                                       My.Resources.String_FrmMain_tvRC_ndItem_nd15_Text, My.Resources.String_FrmMain_tvRC_ndItem_nd13_Text, "Price Group Setup"}
+            tvRC.Nodes(0).Nodes.Add(caption)
+        Next
     End Sub
 
     ''' <summary>The navigation trees built again as the window's Load leaves them (after an activation or

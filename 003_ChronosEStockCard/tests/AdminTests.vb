@@ -823,8 +823,10 @@ Public Class AdminTests
             Dim before = If(IO.File.Exists(config), IO.File.ReadAllBytes(config), Nothing)
             Using answers As New DialogAnswer(DialogResult.OK), tabs = MainWindowWithTabs(New List(Of Exception)),
                   putBack As New DisposeAction(Sub() If before Is Nothing Then IO.File.Delete(config) Else IO.File.WriteAllBytes(config, before))
-                ' The utilities tree's PDA Center node opens the centre in its tab.
-                Run(Globals.g_MainForm, "tvUtil_ClickNode", New TreeNode("PDA Center"))
+                ' The utilities tree's PDA Center node (under Data) opens the centre in its tab.
+                Globals.g_MainForm.RebuildNavigation() ' the trees as the window's Load builds them
+                Dim pdaNode = CType(M(Globals.g_MainForm, "tvUtil"), TreeView).Nodes(2).Nodes(3)
+                Run(Globals.g_MainForm, "tvUtil_ClickNode", pdaNode)
                 Dim frm As XtraFrmPDACenter = M(Globals.g_MainForm, "frmPDACenter")
                 M(frm, "cmbIP").Text = "127.0.0.1"
                 M(frm, "txtURL").Text = "http://127.0.0.1/eStockCardMobile/eStockCardMobileWebSrv.asmx"
@@ -842,7 +844,7 @@ Public Class AdminTests
                 ' Its Close closes the centre; the node opens a new one, which shows the address.
                 M(frm, "btnClose").PerformClick()
                 Assert.True(frm.IsDisposed)
-                Run(Globals.g_MainForm, "tvUtil_ClickNode", New TreeNode("PDA Center"))
+                Run(Globals.g_MainForm, "tvUtil_ClickNode", pdaNode)
                 Dim again As XtraFrmPDACenter = M(Globals.g_MainForm, "frmPDACenter")
                 Assert.Equal({"127.0.0.1", "http://127.0.0.1/eStockCardMobile/eStockCardMobileWebSrv.asmx"}, {M(again, "cmbIP").Text, M(again, "txtURL").Text})
                 again.Close()

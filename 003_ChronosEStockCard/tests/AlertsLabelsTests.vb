@@ -181,10 +181,11 @@ Public Class AlertsLabelsTests
             Dim host As New Form
             host.Controls.Add(tabs)
             host.Show()
-            Dim nodeText = CStr(GetType(XtraFrmMain).Assembly.GetType("Chronos.EStockCard.My.Resources.Resources").GetProperty("String_FrmMain_tvUtil_ndBarcode_nd20_Text", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing))
+            main.RebuildNavigation() ' the trees as the window's Load builds them
+            Dim util = MasterDataJobsTests.Member(Of TreeView)(main, "tvUtil")
             For Each screen In {New With {.Open = CType(Sub() main.CallSettingsScreen("String_FrmMain_tvRC_ndAlert_nd24_Text"), Action), .Field = "frmAlertConfiguration"},
-                                New With {.Open = CType(Sub() GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, {New TreeNode(nodeText)}), Action), .Field = "frmLabelSummary"},
-                                New With {.Open = CType(Sub() GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, {New TreeNode("Label Reprint")}), Action), .Field = "frmLabelReprint"}}
+                                New With {.Open = CType(Sub() GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, {util.Nodes(1).Nodes(0)}), Action), .Field = "frmLabelSummary"},
+                                New With {.Open = CType(Sub() GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, {util.Nodes("UTIL").Nodes("LABEL_REPRINT")}), Action), .Field = "frmLabelReprint"}}
                 For Each time In {1, 2}
                     screen.Open.Invoke()
                     Dim frm = MasterDataJobsTests.Member(Of Form)(main, screen.Field)

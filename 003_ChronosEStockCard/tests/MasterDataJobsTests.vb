@@ -326,9 +326,11 @@ Public Class MasterDataJobsTests
         Using session = ProgramSession.Start(), putBack As New AdminTests.DisposeAction(Sub() settings("language") = language)
             Dim main = LogIn(session)
             session.Execute("INSERT INTO tbUOM (strUOMCode, strDescription, intCompanyID) VALUES ('UNIT', 'Unit', @p0)", Globals.g_CompanyID)
+            main.RebuildNavigation() ' the trees as the window's Load builds them: the shipper node is the item group's ninth
+            Dim shipperNode = Member(Of TreeView)(main, "tvRC").Nodes(0).Nodes(8).Text
             For Each screen In {New With {.Node = "String_FrmMain_tvRC_ndItem_nd14_Text", .Viewer = "frmUOMMaint", .Code = "PCS", .Table = "tbUOM", .Box = "String_FrmGeneralEditor_UOM_Code_Desc_Text"},
                                 New With {.Node = "String_FrmMain_tvRC_nd15_Text", .Viewer = "frmOperationTaskMaint", .Code = "RCV", .Table = "tblSrTxnType", .Box = "String_FrmGeneralEditor_Txn_Task_Desc_Text"},
-                                New With {.Node = "String_FrmMain_tvRC_ndItem_nd21_Text", .Viewer = "frmCstmrMaint", .Code = "AIR", .Table = "ShippingMethod", .Box = ""}}
+                                New With {.Node = shipperNode, .Viewer = "frmCstmrMaint", .Code = "AIR", .Table = "ShippingMethod", .Box = ""}}
                 main.CallSettingsScreen(screen.Node)
                 Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, screen.Viewer)
                 Dim messages As New List(Of String)

@@ -650,9 +650,9 @@ Public Class ReportJobsTests
     <Fact>
     Public Sub DesignerCentreStopsAtItsHiddenDocumentList()
         Using s As New Session()
-            Dim resources = GetType(XtraFrmMain).Assembly.GetType("Chronos.EStockCard.My.Resources.Resources")
-            Dim nodeText = CStr(resources.GetProperty("String_FrmMain_tvUtil_ndDocumentTool_ndDocumentDesigner_Text", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing))
-            Dim halt = Assert.Throws(Of TargetInvocationException)(Function() Invoke(s.Main, "tvUtil_ClickNode", New TreeNode(nodeText)))
+            s.Main.RebuildNavigation() ' the trees as the window's Load builds them
+            Dim node = CType(s.Main.GetType().GetProperty("tvUtil", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(s.Main), TreeView).Nodes(3).Nodes(0)
+            Dim halt = Assert.Throws(Of TargetInvocationException)(Function() Invoke(s.Main, "tvUtil_ClickNode", node))
             Assert.IsType(Of ArgumentException)(halt.InnerException)
             Assert.Contains("LookupReport", halt.InnerException.StackTrace)
         End Using

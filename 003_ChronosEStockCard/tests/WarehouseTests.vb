@@ -681,7 +681,8 @@ Public Class WarehouseTests
             s.Execute("INSERT INTO tblCurrency (Code, DESC_1, CompanyID) VALUES ('USD', 'US Dollar', @p0)", Globals.g_CompanyID)
             s.Execute("INSERT INTO tblCurrencyStatus (CurrencyStatus, Code, DESC_1) VALUES (1, 'ALL', 'All currencies')")
             OperationMenu()
-            GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", Any).Invoke(Globals.g_MainForm, {New TreeNode("Stock Edit")})
+            Globals.g_MainForm.RebuildNavigation() ' the trees as the window's Load builds them
+            GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", Any).Invoke(Globals.g_MainForm, {Part(Of TreeView)(Globals.g_MainForm, "tvUtil").Nodes("UTIL").Nodes("STOCK_EDIT")})
             Dim frm = Globals.g_MainForm.frmStockEdit
             Dim currencies = Part(Of DataSet)(frm, "m_dsCurrency").Tables(0)
             Assert.Equal({"USD", "ALL"}, currencies.Rows.Cast(Of DataRow).Select(Function(r) r("Code").ToString).Where(Function(c) c <> "").ToArray)
@@ -732,7 +733,8 @@ Public Class WarehouseTests
     Public Sub StockEditAsksBeforeClosingWithPendingEdits()
         Using s = ProgramSession.Start()
             OperationMenu()
-            Dim open As Action = Sub() GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", Any).Invoke(Globals.g_MainForm, {New TreeNode("Stock Edit")})
+            Globals.g_MainForm.RebuildNavigation() ' the trees as the window's Load builds them
+            Dim open As Action = Sub() GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", Any).Invoke(Globals.g_MainForm, {Part(Of TreeView)(Globals.g_MainForm, "tvUtil").Nodes("UTIL").Nodes("STOCK_EDIT")})
             open()
             Dim frm = Globals.g_MainForm.frmStockEdit
             Dim h = frm.Handle ' shown, as in the main window's tab
@@ -778,7 +780,8 @@ Public Class WarehouseTests
             s.Execute("INSERT INTO VerifyGroupForUser (UserID, CompanyID, GroupName, Code) VALUES (@p0, @p1, 'Administrator', 'STOCK_EDIT_UPD')", ProgramSession.UserID, Globals.g_CompanyID)
             Globals.g_CurrentUser.ReadPrivileges(Globals.g_CompanyID)
             OperationMenu()
-            GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", Any).Invoke(Globals.g_MainForm, {New TreeNode("Stock Edit")})
+            Globals.g_MainForm.RebuildNavigation() ' the trees as the window's Load builds them
+            GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", Any).Invoke(Globals.g_MainForm, {Part(Of TreeView)(Globals.g_MainForm, "tvUtil").Nodes("UTIL").Nodes("STOCK_EDIT")})
             Dim frm = Globals.g_MainForm.frmStockEdit
             Part(Of Control)(frm, "txtTxnNO").Text = "SE1"
             Dim found As New DataSet ' what a Find that found leaves: the search's rows and the grid's copy
@@ -833,7 +836,8 @@ Public Class WarehouseTests
     Public Sub StockEditClearEmptiesALoadedEdit()
         Using s = ProgramSession.Start()
             OperationMenu()
-            GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", Any).Invoke(Globals.g_MainForm, {New TreeNode("Stock Edit")})
+            Globals.g_MainForm.RebuildNavigation() ' the trees as the window's Load builds them
+            GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", Any).Invoke(Globals.g_MainForm, {Part(Of TreeView)(Globals.g_MainForm, "tvUtil").Nodes("UTIL").Nodes("STOCK_EDIT")})
             Dim frm = Globals.g_MainForm.frmStockEdit
             Dim found = Part(Of DataSet)(frm, "_dsStockEdit") ' what a Find that found leaves
             found.Tables.Add().Columns.Add("STE_QTY")
@@ -856,7 +860,8 @@ Public Class WarehouseTests
             Dim menu = OperationMenu()
             Press(menu, "cmdIN")
             Press(menu, "cmdOUT")
-            GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", Any).Invoke(Globals.g_MainForm, {New TreeNode("Stock Edit")})
+            Globals.g_MainForm.RebuildNavigation() ' the trees as the window's Load builds them
+            GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", Any).Invoke(Globals.g_MainForm, {Part(Of TreeView)(Globals.g_MainForm, "tvUtil").Nodes("UTIL").Nodes("STOCK_EDIT")})
             Dim main = Globals.g_MainForm
             Assert.Same(main.TpOUT, main.frmOUTScreen.Parent)
             Assert.Same(Part(Of Control)(main, "TpStockEdit"), main.frmStockEdit.Parent)
