@@ -356,6 +356,11 @@ Public Class MasterDataJobsTests
             Next
             ' The shipping-method boxes find it by code.
             Assert.NotNull(Common.LookupShippingMethod(session.Db, Globals.g_CompanyID, "air", True))
+            ' The item group's reason and price entries open their tabs with no list: the viewer has no case for Table11-14.
+            For Each entry In {"7:frmReasnMaint", "9:frmProductPriceView", "10:frmMajorProductSetup", "11:frmPriceGroupSetup"}
+                main.CallSettingsScreen(Member(Of TreeView)(main, "tvRC").Nodes(0).Nodes(CInt(entry.Split(":"c)(0))).Text)
+                Assert.Null(Member(Of DevExpress.XtraGrid.GridControl)(Member(Of XtraUserCtrlGeneralViewer)(main, entry.Split(":"c)(1)), "GridCtrlData").DataSource)
+            Next
         End Using
     End Sub
 
