@@ -104,14 +104,13 @@ Partial Public Class XtraFrmMain
         NodeShape(tvRC, 7, 0, 0, 0, 0, 0, 3, 2)
         NodeShape(tvUtil, 0, 2, 3, 1)
         NodeShape(tvreport, 11, 1, 3, 4, 11, 2, 8, 5, 0)
-        ' The nodes the click handlers and the privileges name that the localization leaves out:
-        ' the utilities under a top node keyed UTIL (no text, so kept open like tvOperation's), the
-        ' PDA centre under the data node, and the item group's further lists.
-        Dim util As TreeNode = tvUtil.Nodes.Add(TagNameConstants.UtilitiesGroupNodes.UTIL, String.Empty)
-        util.Nodes.Add(TagNameConstants.UtilitiesGroupNodes.LABEL_REPRINT, NodeText_LabelReprint)
-        util.Nodes.Add(TagNameConstants.UtilitiesGroupNodes.STOCK_EDIT, NodeText_StockEdit)
-        util.Nodes.Add(TagNameConstants.UtilitiesGroupNodes.DATA_MIGRATION, String_FrmMain_tvUtil_nd_nd26_Text)
-        util.Nodes.Add(NodeText_ImportInventoryFromExcel)
+        ' The nodes the click handlers name that the localization leaves out: the utilities under a
+        ' further top node (no text, so kept open like tvOperation's), the PDA centre under the data
+        ' node, and the item group's further lists. Like the trees' other nodes they carry no key.
+        Dim util As TreeNode = tvUtil.Nodes.Add(String.Empty)
+        For Each caption As String In {NodeText_LabelReprint, NodeText_StockEdit, String_FrmMain_tvUtil_nd_nd26_Text, NodeText_ImportInventoryFromExcel}
+            util.Nodes.Add(caption)
+        Next
         tvUtil.BeginUpdate()
         util.Expand()
         tvUtil.EndUpdate()

@@ -185,7 +185,7 @@ Public Class AlertsLabelsTests
             Dim util = MasterDataJobsTests.Member(Of TreeView)(main, "tvUtil")
             For Each screen In {New With {.Open = CType(Sub() main.CallSettingsScreen("String_FrmMain_tvRC_ndAlert_nd24_Text"), Action), .Field = "frmAlertConfiguration"},
                                 New With {.Open = CType(Sub() GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, {util.Nodes(1).Nodes(0)}), Action), .Field = "frmLabelSummary"},
-                                New With {.Open = CType(Sub() GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, {util.Nodes("UTIL").Nodes("LABEL_REPRINT")}), Action), .Field = "frmLabelReprint"}}
+                                New With {.Open = CType(Sub() GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, {util.Nodes(4).Nodes(0)}), Action), .Field = "frmLabelReprint"}}
                 For Each time In {1, 2}
                     screen.Open.Invoke()
                     Dim frm = MasterDataJobsTests.Member(Of Form)(main, screen.Field)

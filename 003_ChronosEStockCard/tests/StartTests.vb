@@ -181,10 +181,9 @@ Public Class StartTests
             Assert.All(tree("tvOperation").Nodes(0).Nodes.Cast(Of TreeNode), Sub(n) Assert.NotEqual("", n.Text))
             Assert.Equal(8, tree("tvRC").Nodes.Count)
             Assert.Equal(5, tree("tvUtil").Nodes.Count)
-            ' The utilities' top node has no text either, so it stays open; the Load's privilege step (XtraFrmMain.5.vb:348-414) then
-            ' removes its keyed utilities: the edition step before it (XtraFrmMain.6.vb:43-53) kept only the module's codes (P001..., ClsProductEdition.vb:692).
-            Assert.True(tree("tvUtil").Nodes("UTIL").IsExpanded)
-            Assert.Equal({"Import Inventory from Excel"}, tree("tvUtil").Nodes("UTIL").Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray())
+            ' The utilities' last top node has no text either, so it stays open.
+            Assert.True(tree("tvUtil").Nodes(4).IsExpanded)
+            Assert.Equal({"Label Reprint", "Stock Edit", "Migrate Data from v2.16 to v3", "Import Inventory from Excel"}, tree("tvUtil").Nodes(4).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray())
             Assert.True(tree("tvSales").Nodes.Count > 0 AndAlso tree("tvreport").Nodes.Count > 0)
             ' The product registration (nav bar) rebuilds the trees when it closes, as the Load built them.
             Dim shape = Function() String.Join(",", {"tvOperation", "tvRC", "tvUtil", "tvreport"}.Select(Function(t) String.Join("|", tree(t).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text & n.Nodes.Count))))

@@ -686,7 +686,7 @@ Public Class WarehouseTests
             s.Execute("INSERT INTO tblCurrencyStatus (CurrencyStatus, Code, DESC_1) VALUES (1, 'ALL', 'All currencies')")
             OperationMenu()
             Globals.g_MainForm.RebuildNavigation() ' the trees as the window's Load builds them
-            GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", Any).Invoke(Globals.g_MainForm, {Part(Of TreeView)(Globals.g_MainForm, "tvUtil").Nodes("UTIL").Nodes("STOCK_EDIT")})
+            GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", Any).Invoke(Globals.g_MainForm, {Part(Of TreeView)(Globals.g_MainForm, "tvUtil").Nodes(4).Nodes(1)})
             Dim frm = Globals.g_MainForm.frmStockEdit
             Dim currencies = Part(Of DataSet)(frm, "m_dsCurrency").Tables(0)
             Assert.Equal({"USD", "ALL"}, currencies.Rows.Cast(Of DataRow).Select(Function(r) r("Code").ToString).Where(Function(c) c <> "").ToArray)
@@ -738,7 +738,7 @@ Public Class WarehouseTests
         Using s = ProgramSession.Start()
             OperationMenu()
             Globals.g_MainForm.RebuildNavigation() ' the trees as the window's Load builds them
-            Dim open As Action = Sub() GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", Any).Invoke(Globals.g_MainForm, {Part(Of TreeView)(Globals.g_MainForm, "tvUtil").Nodes("UTIL").Nodes("STOCK_EDIT")})
+            Dim open As Action = Sub() GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", Any).Invoke(Globals.g_MainForm, {Part(Of TreeView)(Globals.g_MainForm, "tvUtil").Nodes(4).Nodes(1)})
             open()
             Dim frm = Globals.g_MainForm.frmStockEdit
             Dim h = frm.Handle ' shown, as in the main window's tab
@@ -785,7 +785,7 @@ Public Class WarehouseTests
             Globals.g_CurrentUser.ReadPrivileges(Globals.g_CompanyID)
             OperationMenu()
             Globals.g_MainForm.RebuildNavigation() ' the trees as the window's Load builds them
-            GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", Any).Invoke(Globals.g_MainForm, {Part(Of TreeView)(Globals.g_MainForm, "tvUtil").Nodes("UTIL").Nodes("STOCK_EDIT")})
+            GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", Any).Invoke(Globals.g_MainForm, {Part(Of TreeView)(Globals.g_MainForm, "tvUtil").Nodes(4).Nodes(1)})
             Dim frm = Globals.g_MainForm.frmStockEdit
             Part(Of Control)(frm, "txtTxnNO").Text = "SE1"
             Dim found As New DataSet ' what a Find that found leaves: the search's rows and the grid's copy
@@ -841,7 +841,7 @@ Public Class WarehouseTests
         Using s = ProgramSession.Start()
             OperationMenu()
             Globals.g_MainForm.RebuildNavigation() ' the trees as the window's Load builds them
-            GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", Any).Invoke(Globals.g_MainForm, {Part(Of TreeView)(Globals.g_MainForm, "tvUtil").Nodes("UTIL").Nodes("STOCK_EDIT")})
+            GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", Any).Invoke(Globals.g_MainForm, {Part(Of TreeView)(Globals.g_MainForm, "tvUtil").Nodes(4).Nodes(1)})
             Dim frm = Globals.g_MainForm.frmStockEdit
             Dim found = Part(Of DataSet)(frm, "_dsStockEdit") ' what a Find that found leaves
             found.Tables.Add().Columns.Add("STE_QTY")
@@ -865,7 +865,7 @@ Public Class WarehouseTests
             Press(menu, "cmdIN")
             Press(menu, "cmdOUT")
             Globals.g_MainForm.RebuildNavigation() ' the trees as the window's Load builds them
-            GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", Any).Invoke(Globals.g_MainForm, {Part(Of TreeView)(Globals.g_MainForm, "tvUtil").Nodes("UTIL").Nodes("STOCK_EDIT")})
+            GetType(XtraFrmMain).GetMethod("tvUtil_ClickNode", Any).Invoke(Globals.g_MainForm, {Part(Of TreeView)(Globals.g_MainForm, "tvUtil").Nodes(4).Nodes(1)})
             Dim main = Globals.g_MainForm
             Assert.Same(main.TpOUT, main.frmOUTScreen.Parent)
             Assert.Same(Part(Of Control)(main, "TpStockEdit"), main.frmStockEdit.Parent)
