@@ -46,6 +46,27 @@ Public Class StartTests
         DirectCast(Field(frm, name), Button).PerformClick()
     End Sub
 
+    ''' <summary>Runs the action inside the trial the first start grants (licence files of their own, read
+    ''' as modStartup.vb:117-118 reads them), then puts the session's licence state back.</summary>
+    Private Shared Sub InTrial(app As String, action As Action(Of Licensing.clsLicenseManager))
+        Dim free = Globals.gFCversion, mgr = Globals.g_LicenseManager, expired = Globals.g_IsEvalutionPeriodExpired
+        Dim trial As New Licensing.clsLicenseManager("StartTests", app)
+        If IO.Directory.Exists(trial.g_licenseFileFolder) Then IO.Directory.Delete(trial.g_licenseFileFolder, True)
+        trial.CreateTrialLicenseFile("EVAL", Today, Today.AddDays(30), False)
+        Licensing.Activation.SetLicenseManager(trial)
+        Licensing.Activation.RunLicenseReader()
+        Globals.g_LicenseManager = trial
+        Globals.gFCversion = Licensing.Activation.g_IsFreeVersion
+        Try
+            action(trial)
+        Finally
+            Licensing.Activation.SetLicenseManager(mgr)
+            Globals.g_LicenseManager = mgr
+            Globals.gFCversion = free
+            Globals.g_IsEvalutionPeriodExpired = expired
+        End Try
+    End Sub
+
     ' J01: the first-time server setup lists this machine's instance through its browse dialog and connects
     ' with what the user typed (SQL sign-in); that connection becomes the program's and is saved; a wrong
     ' password is refused and the setup stays.
@@ -318,7 +339,8 @@ Public Class StartTests
         Return True
     End Function
 
-    ' M1: the login's migration prompt (Yes: XtraFrmLogin.vb:606, g_migrationTools) opens 002's migration
+    ' M1: the login window's Load (shown outside the free version, modStartup.vb:335: here in the
+    ' trial) asks once (promptMigrate, cleared after; the database has its [Company Profile] table); Yes (XtraFrmLogin.vb:606, g_migrationTools) opens 002's migration
     ' form with the program's connection as the destination (002's tests cover the copy itself). The
     ' utilities tree builds no node with the caption or key its handler looks for (XtraFrmMain.11.vb:182,
     ' XtraFrmMain.5.vb:375 DATA_MIGRATION), so that entry isn't reached. The form shows after ~60 s: its
@@ -330,11 +352,20 @@ Public Class StartTests
             Dim main As New XtraFrmMain()
             Globals.g_MainForm = main
             Dim dest As DBsetting = Nothing
-            Answering(Sub() Globals.g_migrationTools.MigrateDatav216ToV3(),
-                      Function(w)
-                          If TypeOf w Is XtraFrmMigration Then dest = CType(GetType(XtraFrmMigration).Assembly.GetTypes().Single(Function(x) x.Name = "General").GetField("g_DestDbsetting", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).GetValue(Nothing), DBsetting)
-                          Return False
-                      End Function)
+            Dim settings = GetType(XtraFrmLogin).Assembly.GetType("Chronos.EStockCard.My.MySettings", True).GetProperty("Default").GetValue(Nothing)
+            settings("promptMigrate") = True
+            settings("MigratedBefore") = False
+            Dim login As New XtraFrmLogin()
+            Dim said As New List(Of String)
+            InTrial("Migration", Sub() Answering(Sub() login.Show(),
+                                                 Function(w)
+                                                     said.Add(w.Text)
+                                                     If TypeOf w Is XtraFrmMigration Then dest = CType(GetType(XtraFrmMigration).Assembly.GetTypes().Single(Function(x) x.Name = "General").GetField("g_DestDbsetting", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).GetValue(Nothing), DBsetting)
+                                                     Return TypeOf w IsNot XtraFrmMigration AndAlso Pick(w, DialogResult.Yes)
+                                                 End Function))
+            Assert.Equal({"eStockCard Pro", "Migrate Data"}, said) ' the prompt (Yes), the migration form
+            Assert.False(CBool(settings("promptMigrate")))
+            login.Dispose()
             Assert.Equal(session.Server.ServerName, dest.SQLServerName)
             Assert.Equal("eStock", dest.DatabaseName)
             Assert.Equal(session.Server.Login, dest.LoginUser)

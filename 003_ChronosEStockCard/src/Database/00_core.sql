@@ -108,3 +108,25 @@ CREATE TABLE tbSysSetting (
     Value int NULL
 );
 GO
+
+-- The registered company as the start reads it (modStartup.Main: registered when a row has UserID
+-- 'Administrator'); the login's migration prompt asks only where it exists (XtraFrmLogin Load).
+-- Only the registration's hidden SQL writes its rows.
+CREATE TABLE [Company Profile] (
+    [CompanyName] nvarchar(255) NULL,
+    [TAX No] nvarchar(100) NULL,
+    [Address] nvarchar(500) NULL,
+    [Telephone] nvarchar(100) NULL,
+    [Fax] nvarchar(100) NULL,
+    [BL Switch] nvarchar(50) NULL,
+    [Logo] varbinary(max) NULL,
+    [Curtype] nvarchar(50) NULL,
+    [ExRate] float NULL,
+    [curType2] nvarchar(50) NULL,
+    [ExRateRM] float NULL,
+    [UserID] nvarchar(50) NULL,
+    [Base Currency] nvarchar(50) NULL,
+    [Second Currency] nvarchar(50) NULL,
+    [CompLimit] int NULL
+);
+GO
