@@ -134,6 +134,56 @@ Public Class StartTests
         End Using
     End Sub
 
+    ' J02: the registration as the first start opens it (modStartup.vb:165-171, no registered
+    ' company): Create with a required field empty says so and the form stays; filled in, Create
+    ' writes the registration file (read at modStartup.vb:313) and closes. The form compares the
+    ' start's plain "NEW" with hidden strings (XtraFrmMiniCompanyProfile.vb:205), so no company is saved.
+    <Fact>
+    Public Sub RegistrationRefusesAnEmptyFieldAndCreateWritesTheRegistrationFile()
+        Using session = ProgramSession.Start()
+            Dim mgr = Globals.g_LicenseManager
+            Dim had = mgr.IsRegFileExist()
+            If had Then IO.File.Delete(mgr.g_CompanyFileName)
+            Dim frm As New XtraFrmMiniCompanyProfile()
+            frm.TableMode = "NEW"
+            frm.FirstTimeCreateCompany = True
+            frm.AllowTransparency = False
+            frm.Show()
+            Dim said As New List(Of String)
+            Answering(Sub() Press(frm, "btnCreate"), Function(w)
+                                                         said.Add(w.Text)
+                                                         Return False
+                                                     End Function)
+            Assert.Equal(1, said.Count)
+            Assert.True(frm.Visible)
+            Assert.True(frm.Canceled)
+            Field(frm, "txtName").Text = "Ann Lee"
+            Field(frm, "txtCompany").Text = "Acme Trading"
+            Field(frm, "txtEmail").Text = "ann@acme.test"
+            DirectCast(Field(frm, "cmbCountry"), ComboBox).SelectedIndex = 0
+            Dim sent As New List(Of String)
+            Answering(Sub()
+                          Press(frm, "btnCreate")
+                          Dim until = Date.Now.AddSeconds(10)
+                          While sent.Count < 2 AndAlso Date.Now < until
+                              Application.DoEvents()
+                          End While
+                      End Sub, Function(w)
+                                   sent.Add(w.Text)
+                                   Return False
+                               End Function)
+            Assert.Equal({"eStockCard", "eStockCard"}, sent) ' the background send's machine ID: the host's two WMI boxes
+            Assert.False(frm.Canceled)
+            Assert.Equal(DialogResult.OK, frm.DiagResult)
+            Assert.False(frm.Visible)
+            Assert.True(mgr.IsRegFileExist())
+            Assert.Equal(0, CInt(session.Scalar("SELECT COUNT(*) FROM tblCompany WHERE StrCompanyName = 'Acme Trading'")))
+            Assert.Equal(0, CInt(session.Scalar("SELECT COUNT(*) FROM [Company Profile]")))
+            If Not had Then IO.File.Delete(mgr.g_CompanyFileName)
+            frm.Dispose()
+        End Using
+    End Sub
+
     ' J04 (add company): the login's "<Add New Company>" entry opens the company profile, which saves
     ' the company and opens the administrator dialog for it (its ID read back by code); the dialog
     ' saves the user, says so and closes, the login lists the new company and its administrator logs
