@@ -259,6 +259,21 @@ Public Class StartTests
             Answering(Sub() CType(GetType(XtraFrmMain).GetProperty("nvProductRegister", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(main), DevExpress.XtraNavBar.NavBarItem).Links(0).PerformClick(),
                       Function(w) w.GetType() Is GetType(XtraFrmUpgrade) AndAlso w.BeginInvoke(New Action(Sub() Press(w, "cmdCancel"))) IsNot Nothing)
             Assert.Equal(loaded, shape())
+            ' Deactivate (nav bar) inside the trial the product grants (licence files of their own): its
+            ' warning's Cancel keeps the window and leaves the licence files as they were.
+            InTrial("Deactivate", Sub(trial)
+                                      Dim licence = Function() String.Join(",", IO.Directory.GetFiles(trial.g_licenseFileFolder, "*", IO.SearchOption.AllDirectories).OrderBy(Function(f) f).Select(Function(f) f & ":" & Convert.ToBase64String(IO.File.ReadAllBytes(f))))
+                                      Dim kept = licence()
+                                      Dim warned As New List(Of String)
+                                      Answering(Sub() CType(GetType(XtraFrmMain).GetProperty("nvDeactivate", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(main), DevExpress.XtraNavBar.NavBarItem).Links(0).PerformClick(),
+                                                Function(w)
+                                                    warned.Add(w.Text)
+                                                    Return Pick(w, DialogResult.Cancel)
+                                                End Function)
+                                      Assert.Equal({"Msg_Title_INFO"}, warned.Where(Function(t) t <> "eStockCard")) ' the warning; the host's WMI boxes (machine ID) aside
+                                      Assert.True(main.Visible)
+                                      Assert.Equal(kept, licence())
+                                  End Sub)
             ' The operation tree's first node opens the reserve in its tab; the program's culture
             ' (modStartup.Main: the language with the program's date pattern) stays, so a date is read
             ' afterwards with its day and month as the program writes them.
