@@ -46,6 +46,27 @@ Public Class StartTests
         DirectCast(Field(frm, name), Button).PerformClick()
     End Sub
 
+    ''' <summary>Runs the action inside the trial the first start grants (licence files of their own, read
+    ''' as modStartup.vb:117-118 reads them), then puts the session's licence state back.</summary>
+    Private Shared Sub InTrial(app As String, action As Action(Of Licensing.clsLicenseManager))
+        Dim free = Globals.gFCversion, mgr = Globals.g_LicenseManager, expired = Globals.g_IsEvalutionPeriodExpired
+        Dim trial As New Licensing.clsLicenseManager("StartTests", app)
+        If IO.Directory.Exists(trial.g_licenseFileFolder) Then IO.Directory.Delete(trial.g_licenseFileFolder, True)
+        trial.CreateTrialLicenseFile("EVAL", Today, Today.AddDays(30), False)
+        Licensing.Activation.SetLicenseManager(trial)
+        Licensing.Activation.RunLicenseReader()
+        Globals.g_LicenseManager = trial
+        Globals.gFCversion = Licensing.Activation.g_IsFreeVersion
+        Try
+            action(trial)
+        Finally
+            Licensing.Activation.SetLicenseManager(mgr)
+            Globals.g_LicenseManager = mgr
+            Globals.gFCversion = free
+            Globals.g_IsEvalutionPeriodExpired = expired
+        End Try
+    End Sub
+
     ' J01: the first-time server setup lists this machine's instance through its browse dialog and connects
     ' with what the user typed (SQL sign-in); that connection becomes the program's and is saved; a wrong
     ' password is refused and the setup stays.
@@ -110,6 +131,56 @@ Public Class StartTests
             Assert.Equal("master", Globals.g_DbConnection.DatabaseName)
             Assert.Equal({ProgramSession.CompanyName, "<Add New Company>"}, DirectCast(Field(login, "cmbCompany"), ComboBox).Items.Cast(Of Object).Select(Function(x) x.ToString()))
             login.Dispose()
+        End Using
+    End Sub
+
+    ' J02: the registration as the first start opens it (modStartup.vb:165-171, no registered
+    ' company): Create with a required field empty says so and the form stays; filled in, Create
+    ' writes the registration file (read at modStartup.vb:313) and closes. The form compares the
+    ' start's plain "NEW" with hidden strings (XtraFrmMiniCompanyProfile.vb:205), so no company is saved.
+    <Fact>
+    Public Sub RegistrationRefusesAnEmptyFieldAndCreateWritesTheRegistrationFile()
+        Using session = ProgramSession.Start()
+            Dim mgr = Globals.g_LicenseManager
+            Dim had = mgr.IsRegFileExist()
+            If had Then IO.File.Delete(mgr.g_CompanyFileName)
+            Dim frm As New XtraFrmMiniCompanyProfile()
+            frm.TableMode = "NEW"
+            frm.FirstTimeCreateCompany = True
+            frm.AllowTransparency = False
+            frm.Show()
+            Dim said As New List(Of String)
+            Answering(Sub() Press(frm, "btnCreate"), Function(w)
+                                                         said.Add(w.Text)
+                                                         Return False
+                                                     End Function)
+            Assert.Equal(1, said.Count)
+            Assert.True(frm.Visible)
+            Assert.True(frm.Canceled)
+            Field(frm, "txtName").Text = "Ann Lee"
+            Field(frm, "txtCompany").Text = "Acme Trading"
+            Field(frm, "txtEmail").Text = "ann@acme.test"
+            DirectCast(Field(frm, "cmbCountry"), ComboBox).SelectedIndex = 0
+            Dim sent As New List(Of String)
+            Answering(Sub()
+                          Press(frm, "btnCreate")
+                          Dim until = Date.Now.AddSeconds(10)
+                          While sent.Count < 2 AndAlso Date.Now < until
+                              Application.DoEvents()
+                          End While
+                      End Sub, Function(w)
+                                   sent.Add(w.Text)
+                                   Return False
+                               End Function)
+            Assert.Equal({"eStockCard", "eStockCard"}, sent) ' the background send's machine ID: the host's two WMI boxes
+            Assert.False(frm.Canceled)
+            Assert.Equal(DialogResult.OK, frm.DiagResult)
+            Assert.False(frm.Visible)
+            Assert.True(mgr.IsRegFileExist())
+            Assert.Equal(0, CInt(session.Scalar("SELECT COUNT(*) FROM tblCompany WHERE StrCompanyName = 'Acme Trading'")))
+            Assert.Equal(0, CInt(session.Scalar("SELECT COUNT(*) FROM [Company Profile]")))
+            If Not had Then IO.File.Delete(mgr.g_CompanyFileName)
+            frm.Dispose()
         End Using
     End Sub
 
@@ -191,6 +262,21 @@ Public Class StartTests
             Answering(Sub() CType(GetType(XtraFrmMain).GetProperty("nvProductRegister", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(main), DevExpress.XtraNavBar.NavBarItem).Links(0).PerformClick(),
                       Function(w) w.GetType() Is GetType(XtraFrmUpgrade) AndAlso w.BeginInvoke(New Action(Sub() Press(w, "cmdCancel"))) IsNot Nothing)
             Assert.Equal(loaded, shape())
+            ' Deactivate (nav bar) inside the trial the product grants (licence files of their own): its
+            ' warning's Cancel keeps the window and leaves the licence files as they were.
+            InTrial("Deactivate", Sub(trial)
+                                      Dim licence = Function() String.Join(",", IO.Directory.GetFiles(trial.g_licenseFileFolder, "*", IO.SearchOption.AllDirectories).OrderBy(Function(f) f).Select(Function(f) f & ":" & Convert.ToBase64String(IO.File.ReadAllBytes(f))))
+                                      Dim kept = licence()
+                                      Dim warned As New List(Of String)
+                                      Answering(Sub() CType(GetType(XtraFrmMain).GetProperty("nvDeactivate", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(main), DevExpress.XtraNavBar.NavBarItem).Links(0).PerformClick(),
+                                                Function(w)
+                                                    warned.Add(w.Text)
+                                                    Return Pick(w, DialogResult.Cancel)
+                                                End Function)
+                                      Assert.Equal({"Msg_Title_INFO"}, warned.Where(Function(t) t <> "eStockCard")) ' the warning; the host's WMI boxes (machine ID) aside
+                                      Assert.True(main.Visible)
+                                      Assert.Equal(kept, licence())
+                                  End Sub)
             ' The operation tree's first node opens the reserve in its tab; the program's culture
             ' (modStartup.Main: the language with the program's date pattern) stays, so a date is read
             ' afterwards with its day and month as the program writes them.
@@ -321,7 +407,8 @@ Public Class StartTests
         Return True
     End Function
 
-    ' M1: the login's migration prompt (Yes: XtraFrmLogin.vb:606, g_migrationTools) opens 002's migration
+    ' M1: the login window's Load (shown outside the free version, modStartup.vb:335: here in the
+    ' trial) asks once (promptMigrate, cleared after; the database has its [Company Profile] table); Yes (XtraFrmLogin.vb:606, g_migrationTools) opens 002's migration
     ' form with the program's connection as the destination (002's tests cover the copy itself). The
     ' utilities tree builds no node with the caption or key its handler looks for (XtraFrmMain.11.vb:182,
     ' XtraFrmMain.5.vb:375 DATA_MIGRATION), so that entry isn't reached. The form shows after ~60 s: its
@@ -333,11 +420,20 @@ Public Class StartTests
             Dim main As New XtraFrmMain()
             Globals.g_MainForm = main
             Dim dest As DBsetting = Nothing
-            Answering(Sub() Globals.g_migrationTools.MigrateDatav216ToV3(),
-                      Function(w)
-                          If TypeOf w Is XtraFrmMigration Then dest = CType(GetType(XtraFrmMigration).Assembly.GetTypes().Single(Function(x) x.Name = "General").GetField("g_DestDbsetting", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).GetValue(Nothing), DBsetting)
-                          Return False
-                      End Function)
+            Dim settings = GetType(XtraFrmLogin).Assembly.GetType("Chronos.EStockCard.My.MySettings", True).GetProperty("Default").GetValue(Nothing)
+            settings("promptMigrate") = True
+            settings("MigratedBefore") = False
+            Dim login As New XtraFrmLogin()
+            Dim said As New List(Of String)
+            InTrial("Migration", Sub() Answering(Sub() login.Show(),
+                                                 Function(w)
+                                                     said.Add(w.Text)
+                                                     If TypeOf w Is XtraFrmMigration Then dest = CType(GetType(XtraFrmMigration).Assembly.GetTypes().Single(Function(x) x.Name = "General").GetField("g_DestDbsetting", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).GetValue(Nothing), DBsetting)
+                                                     Return TypeOf w IsNot XtraFrmMigration AndAlso Pick(w, DialogResult.Yes)
+                                                 End Function))
+            Assert.Equal({"eStockCard Pro", "Migrate Data"}, said) ' the prompt (Yes), the migration form
+            Assert.False(CBool(settings("promptMigrate")))
+            login.Dispose()
             Assert.Equal(session.Server.ServerName, dest.SQLServerName)
             Assert.Equal("eStock", dest.DatabaseName)
             Assert.Equal(session.Server.Login, dest.LoginUser)
