@@ -409,9 +409,8 @@ Public Class StartTests
 
     ' M1: the login window's Load (shown outside the free version, modStartup.vb:335: here in the
     ' trial) asks once (promptMigrate, cleared after; the database has its [Company Profile] table); Yes (XtraFrmLogin.vb:606, g_migrationTools) opens 002's migration
-    ' form with the program's connection as the destination (002's tests cover the copy itself). The
-    ' utilities tree builds no node with the caption or key its handler looks for (XtraFrmMain.11.vb:182,
-    ' XtraFrmMain.5.vb:375 DATA_MIGRATION), so that entry isn't reached. The form shows after ~60 s: its
+    ' form with the program's connection as the destination (002's tests cover the copy itself); the
+    ' utilities tree's Migrate node makes the same call (XtraFrmMain.11.vb:182). The form shows after ~60 s: its
     ' constructor logs in to the fixed v2.16 source "(Local)" (XtraFrmMain.11.vb:223, DBsetting.Copy),
     ' and Mono's SqlClient retries the refused connection for the whole Connection TimeOut=60 (DBsetting.vb:197).
     <Fact>
