@@ -50,23 +50,26 @@ Partial Public Class XtraFrmMain
         UserLayoutFile.Save(panel, key, userID, product)
     End Sub
 
-    ' Layout keys (each its own name) and the report tab captions the report panel is kept for.
+    ' Layout keys and the report tab captions the report panel is kept for. A screen's lycMain is
+    ' saved under the key its Load restores it from (UserLayoutFile, the same company); the quote,
+    ' cash sale, purchase order and goods return screens restore theirs under a hidden, role or
+    ' blank key, so theirs keep their own names.
     Private Const cCategory As String = "cCategory"
     Private Const cCtrlFrmCashSales As String = "cCtrlFrmCashSales"
-    Private Const cCtrlFrmGoodsReceiving As String = "cCtrlFrmGoodsReceiving"
+    Private Const cCtrlFrmGoodsReceiving As String = "XtraFrmGoodsReceiving_IN_L_GRIL"
     Private Const cCtrlFrmGoodsReturn As String = "cCtrlFrmGoodsReturn"
-    Private Const cCtrlFrmPurchaseBill As String = "cCtrlFrmPurchaseBill"
+    Private Const cCtrlFrmPurchaseBill As String = "PurchaseTransactionlycMainXtraFrmPurchaseBill"
     Private Const cCtrlFrmPurchaseOrder As String = "cCtrlFrmPurchaseOrder"
-    Private Const cCtrlFrmPurchasePayment As String = "cCtrlFrmPurchasePayment"
-    Private Const cCtrlFrmSalesDeliveryOrder As String = "cCtrlFrmSalesDeliveryOrder"
-    Private Const cCtrlFrmSalesInvoice As String = "cCtrlFrmSalesInvoice"
-    Private Const cCtrlFrmSalesOrder As String = "cCtrlFrmSalesOrder"
-    Private Const cCtrlFrmSalesPackList As String = "cCtrlFrmSalesPackList"
-    Private Const cCtrlFrmSalesPicking As String = "cCtrlFrmSalesPicking"
+    Private Const cCtrlFrmPurchasePayment As String = "PurchasePaymentHeader"
+    Private Const cCtrlFrmSalesDeliveryOrder As String = "SalesDeliveryOrder.Main"
+    Private Const cCtrlFrmSalesInvoice As String = "XtraFrmInvoiceNo.Main"
+    Private Const cCtrlFrmSalesOrder As String = "XtraFrmNewSalesOrder_lycMain"
+    Private Const cCtrlFrmSalesPackList As String = "XtraFrmPackList.Main"
+    Private Const cCtrlFrmSalesPicking As String = "XtraFrmNewPickingList_lycMain"
     Private Const cCtrlFrmSalesQuote As String = "cCtrlFrmSalesQuote"
-    Private Const cCtrlFrmSalesReceivePay As String = "cCtrlFrmSalesReceivePay"
-    Private Const cCtrlFrmSalesReturn As String = "cCtrlFrmSalesReturn"
-    Private Const cCtrlFrmSalesShipping As String = "cCtrlFrmSalesShipping"
+    Private Const cCtrlFrmSalesReceivePay As String = "SalesReceivePayment"
+    Private Const cCtrlFrmSalesReturn As String = "XtraFrmSalesReturn.Main"
+    Private Const cCtrlFrmSalesShipping As String = "XtraFrmShipList.Module6.Transaction.SalesOrder.Shipping"
     Private Const cFrmOperationalAlertMessage As String = "cFrmOperationalAlertMessage"
     Private Const cFrmStockRelease As String = "cFrmStockRelease"
     Private Const cFrmStockReserve As String = "cFrmStockReserve"

@@ -524,8 +524,10 @@ Public Class StartTests
 
     ' J07: closing a document's tab saves its search panel's size under the company ID, which the
     ' screen's restore reads (XtraFrmPurchasePayment.9.vb:346, as nine other documents' docks do), so
-    ' the reopened tab has the width the user left. The tabs' grids are saved under keys their
-    ' restores do not read (cModulePurchase against PurchasePaymentDetail and the like).
+    ' the reopened tab has the width the user left; its header fields (lycMain) are saved under the
+    ' key the screen's Load restores (XtraFrmPurchasePayment.3.vb:101), so a field the user hid stays
+    ' hidden. The tabs' grids are saved under keys their restores do not read (cModulePurchase
+    ' against PurchasePaymentDetail and the like).
     <Fact>
     Public Sub ReopenedTabKeepsTheSearchPanelWidthItWasClosedWith()
         Using session = ProgramSession.Start()
@@ -540,8 +542,12 @@ Public Class StartTests
             Dim panel = open()
             Dim width = panel.Width + New Random().Next(20, 80)
             panel.Width = width
+            Dim fields = Function() MasterDataJobsTests.Member(Of DevExpress.XtraLayout.LayoutControl)(main.CtrlFrmPurchasePayment, "lycMain")
+            Dim field = fields().Items.OfType(Of DevExpress.XtraLayout.LayoutControlItem).Last(Function(i) i.Name <> "" AndAlso Not i.IsHidden)
+            field.HideToCustomization()
             Answering(Sub() main.XtraTabControlMain_CloseButtonClick(tabs, EventArgs.Empty), Function(w) False)
             Assert.Equal(width, open().Width)
+            Assert.True(fields().Items.First(Function(i) i.Name = field.Name).IsHidden)
             window.Dispose()
         End Using
     End Sub

@@ -1,7 +1,7 @@
 ' Plain stand-in for the DevExpress.XtraLayout namespace of the DevExpress WinForms suite.
 ' A LayoutControl places each item's control (and a label with the item's text) at the position
 ' and size its items hold; items on the right/bottom edge stretch with the control. Tabbed groups
-' show a tab strip and only the selected page's items. No customization form, no layout files.
+' show a tab strip and only the selected page's items. Layout files keep only the hidden items.
 Imports System.ComponentModel
 Imports System.Collections.ObjectModel
 Imports DevExpress.Utils
@@ -729,10 +729,29 @@ Namespace DevExpress.XtraLayout
             RaiseEvent HideCustomization(Me, EventArgs.Empty)
             _customization.Close()
         End Sub
-        ''' <summary>Layout files are not kept: saving writes nothing, restoring keeps the designed layout.</summary>
+        ''' <summary>The layout file keeps the items the user hid to the customization window;
+        ''' restoring hides them again. Positions and sizes stay the designed ones.</summary>
         Public Sub SaveLayoutToXml(path As String)
+            Dim doc As New Global.System.Xml.XmlDocument
+            Dim root = doc.AppendChild(doc.CreateElement("Layout"))
+            For Each i In HiddenItems.Where(Function(h) h.Name <> "")
+                Dim e = doc.CreateElement("Hidden")
+                e.SetAttribute("Name", i.Name)
+                root.AppendChild(e)
+            Next
+            doc.Save(path)
         End Sub
         Public Sub RestoreLayoutFromXml(path As String)
+            Dim doc As New Global.System.Xml.XmlDocument
+            Try
+                doc.Load(path)
+            Catch ex As Global.System.Xml.XmlException
+                Return
+            End Try
+            For Each e As Global.System.Xml.XmlElement In doc.SelectNodes("/Layout/Hidden")
+                Dim item = Items.FirstOrDefault(Function(i) i.Name = e.GetAttribute("Name"))
+                If item IsNot Nothing Then item.HideToCustomization()
+            Next
         End Sub
         Public Sub SaveLayoutToStream(stream As IO.Stream)
         End Sub
