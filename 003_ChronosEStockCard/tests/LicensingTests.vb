@@ -5,7 +5,7 @@ Imports Chronos.EStockCard
 Public Class LicensingTests
 
     ''' <summary>A licence manager over licence files of its own (a publisher folder no installation uses).</summary>
-    Private Shared Function NewManager(ByVal app As String) As Licensing.clsLicenseManager
+    Friend Shared Function NewManager(ByVal app As String) As Licensing.clsLicenseManager
         Dim manager As New Licensing.clsLicenseManager("LicensingTests", app)
         If IO.Directory.Exists(manager.g_licenseFileFolder) Then IO.Directory.Delete(manager.g_licenseFileFolder, True)
         Return manager

@@ -50,8 +50,7 @@ Public Class StartTests
     ''' as modStartup.vb:117-118 reads them), then puts the session's licence state back.</summary>
     Private Shared Sub InTrial(app As String, action As Action(Of Licensing.clsLicenseManager))
         Dim free = Globals.gFCversion, mgr = Globals.g_LicenseManager, expired = Globals.g_IsEvalutionPeriodExpired
-        Dim trial As New Licensing.clsLicenseManager("StartTests", app)
-        If IO.Directory.Exists(trial.g_licenseFileFolder) Then IO.Directory.Delete(trial.g_licenseFileFolder, True)
+        Dim trial = LicensingTests.NewManager(app)
         trial.CreateTrialLicenseFile("EVAL", Today, Today.AddDays(30), False)
         Licensing.Activation.SetLicenseManager(trial)
         Licensing.Activation.RunLicenseReader()
