@@ -28,6 +28,19 @@ Public Class SettingsAndResourcesTests
         End Try
     End Sub
 
+    ' A setting left at its default (the administrator's name) still holds it after a save and a reload;
+    ' its value is made anew, at its default, whatever an earlier run saved.
+    <Fact>
+    Public Sub SettingLeftAtItsDefaultKeepsItAfterSaveAndReload()
+        Dim settings = CType(SettingsType.GetProperty("Default").GetValue(Nothing), ApplicationSettingsBase)
+        Assert.NotNull(settings("default_user"))
+        settings.PropertyValues.Remove("default_user")
+        settings.PropertyValues.Add(New SettingsPropertyValue(settings.Properties("default_user")))
+        settings.Save()
+        settings.Reload()
+        Assert.Equal("admin", CStr(settings("default_user")))
+    End Sub
+
     ' The login window loads its button images from its .resx.
     <Fact>
     Public Sub LoginWindowLoadsItsImagesFromItsResources()

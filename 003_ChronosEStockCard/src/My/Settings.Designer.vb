@@ -19,6 +19,13 @@ Namespace My
             End Get
         End Property
 
+        ' For Mono's settings save, which writes a setting still at its default as empty: each is set to its own value first.
+        Private Sub MySettings_SettingsSaving(sender As Object, e As Global.System.ComponentModel.CancelEventArgs) Handles Me.SettingsSaving
+            For Each p As Global.System.Configuration.SettingsProperty In Me.Properties
+                Me(p.Name) = Me(p.Name)
+            Next
+        End Sub
+
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("True")>  _
