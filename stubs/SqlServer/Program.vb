@@ -2,7 +2,7 @@
 ' registry keys setup leaves behind). Starts with:
 '   dotnet SqlServer.dll --port 1433 --browser-port 1434 --instance ESTOCKCARD3 --data <folder>
 '                        --login sa --password <pw> [--schema <folder or .sql file>] [--no-schema]
-' and prints a line starting with READY once it listens on 127.0.0.1.
+' and prints a line starting with READY once it listens on every address of this machine (127.0.0.1 too).
 Imports System.IO
 Imports System.Net
 Imports System.Net.Sockets
@@ -53,11 +53,11 @@ Module Program
         End Try
 
         Dim listeners As New List(Of TcpListener)
-        Dim l4 As New TcpListener(IPAddress.Loopback, srv.Port)
+        Dim l4 As New TcpListener(IPAddress.Any, srv.Port)
         l4.Start()
         listeners.Add(l4)
         Try
-            Dim l6 As New TcpListener(IPAddress.IPv6Loopback, srv.Port)
+            Dim l6 As New TcpListener(IPAddress.IPv6Any, srv.Port)
             l6.Start()
             listeners.Add(l6)
         Catch
@@ -69,7 +69,7 @@ Module Program
         Next
         If browserPort > 0 Then
             Try
-                Dim udp As New UdpClient(New IPEndPoint(IPAddress.Loopback, browserPort))
+                Dim udp As New UdpClient(New IPEndPoint(IPAddress.Any, browserPort))
                 Dim th As New Thread(Sub() BrowserLoop(srv, udp)) With {.IsBackground = True}
                 th.Start()
             Catch ex As Exception
