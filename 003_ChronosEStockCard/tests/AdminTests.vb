@@ -491,12 +491,13 @@ Public Class AdminTests
     ' the backup (the SQL Server service's stop and start are the host's and do nothing).
     <Fact>
     Public Sub BackupNowWritesAFileAndThePlanIsSavedForTheScheduler()
-        Using session = ProgramSession.Start()
+        Using session = ProgramSession.Start(localInstance:=True)
             Dim folder = IO.Path.Combine(session.Server.DataFolder, "backups")
             IO.Directory.CreateDirectory(folder)
-            ' The server the program last used is this machine's instance (put back afterwards).
+            ' The server the program last used is the one it connected to, this machine's
+            ' instance, as the setup saves it (put back afterwards).
             Dim lastServer = ProgramSettings()("latest_db_server")
-            ProgramSettings()("latest_db_server") = Environment.MachineName & "\" & glb.DBMS_INSTANCE_NAME
+            ProgramSettings()("latest_db_server") = session.Db.SQLServerName
             Using answers As New DialogAnswer(DialogResult.Yes), putBack As New DisposeAction(Sub() ProgramSettings()("latest_db_server") = lastServer)
                 Dim frm As New XtraFrmDataTask
                 frm.Show()

@@ -24,13 +24,15 @@ Public Class ProgramSession
     Public ReadOnly Property Server As SqlServerStandIn
     Public ReadOnly Property Db As DBsetting
 
-    Public Shared Function Start() As ProgramSession
-        Return New ProgramSession()
+    ''' <summary>With localInstance:=True the program connects through this machine's instance
+    ''' (host name\ESTOCKCARD3, the stand-in's SQL Browser on UDP 1434).</summary>
+    Public Shared Function Start(Optional localInstance As Boolean = False) As ProgramSession
+        Return New ProgramSession(localInstance)
     End Function
 
-    Private Sub New()
-        Server = New SqlServerStandIn()
-        Db = New DBsetting With {.SQLServerName = Server.ServerName, .DatabaseName = "eStock",
+    Private Sub New(localInstance As Boolean)
+        Server = New SqlServerStandIn(browser:=localInstance)
+        Db = New DBsetting With {.SQLServerName = If(localInstance, Environment.MachineName & "\" & glb.DBMS_INSTANCE_NAME, Server.ServerName), .DatabaseName = "eStock",
                                  .DataBaseAuthentication = "SQL", .LoginUser = Server.Login, .Password = Server.Password}
         If Db.LoginDB() Is Nothing Then Throw New InvalidOperationException(Db.TestLogin())
         Globals.g_DbConnection = Db
