@@ -31,6 +31,9 @@ Public Class ProgramSession
     End Function
 
     Private Sub New(localInstance As Boolean)
+        ' Mono's file dialogs open in the desktop folder when the folder they last used is gone, and
+        ' refuse every name while that folder is missing: for the tests it is the temp folder.
+        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", IO.Path.GetTempPath())
         Server = New SqlServerStandIn(browser:=localInstance)
         Db = New DBsetting With {.SQLServerName = If(localInstance, Environment.MachineName & "\" & glb.DBMS_INSTANCE_NAME, Server.ServerName), .DatabaseName = "eStock",
                                  .DataBaseAuthentication = "SQL", .LoginUser = Server.Login, .Password = Server.Password}
