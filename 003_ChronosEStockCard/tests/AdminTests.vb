@@ -103,7 +103,7 @@ Public Class AdminTests
     End Function
 
     ''' <summary>The program's settings (My.Settings is Friend).</summary>
-    Private Shared Function ProgramSettings() As Configuration.ApplicationSettingsBase
+    Friend Shared Function ProgramSettings() As Configuration.ApplicationSettingsBase
         Return GetType(XtraFrmLogin).Assembly.GetType("Chronos.EStockCard.My.MySettings", True).GetProperty("Default").GetValue(Nothing)
     End Function
 

@@ -320,7 +320,7 @@ Public Class MasterDataJobsTests
     ' list's own table, whose DELETE (clsCustomInfoOp.vb:65) would empty the list after every save.
     <Fact>
     Public Sub UnitAndShippingMethodAreAddedInTheGeneralEditorAndListed()
-        Dim settings = GetType(XtraFrmLogin).Assembly.GetType("Chronos.EStockCard.My.MySettings", True).GetProperty("Default").GetValue(Nothing)
+        Dim settings = AdminTests.ProgramSettings()
         Dim language = settings("language")
         settings("language") = "English" ' the language in which the editor keeps the box caption its kind gives
         Using session = ProgramSession.Start(), putBack As New AdminTests.DisposeAction(Sub() settings("language") = language)

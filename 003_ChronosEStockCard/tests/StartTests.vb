@@ -33,7 +33,7 @@ Public Class StartTests
     ' The edition the main window reads (My.Settings.package_module, Friend; the user's settings file may
     ' hold another run's), set; answers the one it replaces.
     Private Shared Function Edition(value As String) As String
-        Dim settings = GetType(XtraFrmLogin).Assembly.GetType("Chronos.EStockCard.My.MySettings", True).GetProperty("Default").GetValue(Nothing)
+        Dim settings = AdminTests.ProgramSettings()
         Edition = CStr(settings("package_module"))
         settings("package_module") = value
     End Function
@@ -418,7 +418,7 @@ Public Class StartTests
             Dim main As New XtraFrmMain()
             Globals.g_MainForm = main
             Dim dest As DBsetting = Nothing
-            Dim settings = GetType(XtraFrmLogin).Assembly.GetType("Chronos.EStockCard.My.MySettings", True).GetProperty("Default").GetValue(Nothing)
+            Dim settings = AdminTests.ProgramSettings()
             settings("promptMigrate") = True
             settings("MigratedBefore") = False
             Dim login As New XtraFrmLogin()
@@ -450,7 +450,7 @@ Public Class StartTests
             Using service = Diagnostics.Process.Start(psi)
                 Try
                     Dim port = service.StandardOutput.ReadLine().Split(" "c)(1)
-                    Dim settings = GetType(XtraFrmLogin).Assembly.GetType("Chronos.EStockCard.My.MySettings", True).GetProperty("Default").GetValue(Nothing)
+                    Dim settings = AdminTests.ProgramSettings()
                     Dim url = settings("eStockCard3_eStockCardOnlineActivation_Activation")
                     settings("eStockCard3_eStockCardOnlineActivation_Activation") = "http://127.0.0.1:" & port & "/eStockCardOnlineActivation/Activation.asmx"
                     Dim mgr = Globals.g_LicenseManager
