@@ -538,6 +538,8 @@ Public Class StartTests
                            Answering(Sub() main.CallPurchaseModuleScreen(New XtraUserCtrlPurchaseMenu().Controls.Find("cmdPurchasePayment", True)(0).Text), Function(w) False)
                            Return MasterDataJobsTests.Member(Of Control)(main.CtrlFrmPurchasePayment, "DockPanelSearch")
                        End Function
+            ' The header's layout as no earlier run left it (each hides one more field).
+            IO.File.Delete(UserLayoutFile.FilePath("PurchasePaymentHeader", ProgramSession.UserID, Globals.g_CompanyID))
             Dim panel = open()
             Dim width = panel.Width + New Random().Next(20, 80)
             panel.Width = width
