@@ -24,7 +24,9 @@ Public Class CBrowseForSQLServer
 
         ' The result is read after ShowDialog returns, so it holds whatever the buttons set before
         ' the window closed.
-        Return f.m_browseforsqlserverresult
+        Dim result As BrowseForSqlServerResult = f.m_browseforsqlserverresult
+        f.Dispose()
+        Return result
     End Function
 
 
@@ -86,6 +88,7 @@ Public Class CBrowseForSQLServer
                     End If
                 Next
             End If
+            regSQLMsHkey.Close()
         End If
     End Sub
 
@@ -116,6 +119,7 @@ Public Class CBrowseForSQLServer
 
         ElseIf Not btnSQLServerName.Text.Trim = String.Empty Then
             'No listbox select
+            m_browseforsqlserverresult.nLocalServer = False
             m_browseforsqlserverresult.strServerName = btnSQLServerName.Text
         End If
 
