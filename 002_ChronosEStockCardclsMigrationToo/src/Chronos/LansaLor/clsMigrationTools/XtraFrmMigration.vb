@@ -17,6 +17,7 @@ Partial Public Class XtraFrmMigration
     ''' always drops both staging tables and closes both connections.
     ''' </summary>
     Public Function MigrateStraightTable(ByVal TableName As String, ByRef Msg As String) As Boolean
+        Dim bulkCopy As SqlBulkCopy = Nothing
         Try
             g_SourceDbSetting.OpenDB()
             g_DestDbsetting.OpenDB()
@@ -77,7 +78,6 @@ Partial Public Class XtraFrmMigration
                 mysqlcmd.ExecuteNonQuery()
             End If
             If dsTempTable.Tables("temp_backup").Rows.Count > 0 Then
-                Dim bulkCopy As SqlBulkCopy
                 ' KeepIdentity writes the source identity values as they are. SqlBulkCopy opens
                 ' its own connection from the connection string, so it does not share the session
                 ' of mysqlcmd. With a batch size of 5000, 12,000 rows go over in three batches.
@@ -119,7 +119,7 @@ Partial Public Class XtraFrmMigration
                     ' PrimaryKeys must be set whenever this flag is on, because its Length is read
                     ' without a null check.
                     If MigrateInfo.PrimaryKeys.Length > 1 Then
-                        mysqlcmd.CommandText = "DELETE " & TableName & "_temp FROM " & TableName & "_temp where " & strPrimkey
+                        mysqlcmd.CommandText = "DELETE " & TableName & "_temp FROM " & TableName & "_temp, " & TableName & " where " & strPrimkey
                         mysqlcmd.ExecuteNonQuery()
                     Else
                         ' With a single key, rows in _temp whose key already exists in TableName
@@ -235,6 +235,7 @@ Partial Public Class XtraFrmMigration
         Catch ex As Exception
             Msg = ex.Message
         Finally
+            If Not bulkCopy Is Nothing Then bulkCopy.Close()
             ' The staging tables are dropped after success and after failure alike, so neither one
             ' survives a run.
             If IsTableExists(g_DestDbsetting, TableName & "_temp", True) Then
@@ -348,7 +349,8 @@ Partial Public Class XtraFrmMigration
         ' Clearing Run makes DoMigrate stop before its next table. A table copy already under way
         ' is not interrupted.
         Run = False
-        While Run
+        While m_threadpool <> 0
+            Application.DoEvents()
             Thread.Sleep(100)
         End While
         EnableButton()
@@ -457,8 +459,6 @@ Partial Public Class XtraFrmMigration
             Exit While
         End While
         EnableButton()
-        ' Resetting the counter tells the next Migrate click that no run is in progress.
-        m_threadpool = 0
         If blnSuccess Then
             SetXtraMessage("Migrated data successfull, please log off and log in again, using the latest credential login information created.", False)
 
@@ -466,6 +466,8 @@ Partial Public Class XtraFrmMigration
             SetXtraMessage("Migrated data failed, Check which table failed and copy the message and send it back to support@vendor.example.", True)
 
         End If
+        ' Resetting the counter tells the next Migrate click that no run is in progress.
+        m_threadpool = 0
     End Sub
     Private Sub SetXtraMessage(ByVal Value As String, ByVal ErrorFlag As Boolean)
         If Me.InvokeRequired Then
@@ -601,12 +603,14 @@ Partial Public Class XtraFrmMigration
                     Dim result As DialogResult = sv.ShowDialog()
                     If result = Windows.Forms.DialogResult.OK Then
                         'Open file
+                        Dim fs As System.IO.FileStream = Nothing
+                        Dim writeBinary As System.IO.StreamWriter = Nothing
                         Try
                             Dim filename As String = sv.FileName
                             ' FileMode.Create overwrites an existing file of the same name.
                             ' StreamWriter with Encoding.UTF8 writes a byte-order mark first.
-                            Dim fs As New System.IO.FileStream(filename, System.IO.FileMode.Create)
-                            Dim writeBinary As New System.IO.StreamWriter(fs, System.Text.Encoding.UTF8)
+                            fs = New System.IO.FileStream(filename, System.IO.FileMode.Create)
+                            writeBinary = New System.IO.StreamWriter(fs, System.Text.Encoding.UTF8)
                             writeBinary.Write(sb.ToString)
                             writeBinary.Close()
                             fs.Close()
@@ -617,6 +621,9 @@ Partial Public Class XtraFrmMigration
                         Catch ioExcept As IO.IOException
 
                             MsgBox(ioExcept.Message)
+                        Finally
+                            If Not writeBinary Is Nothing Then writeBinary.Dispose()
+                            If Not fs Is Nothing Then fs.Dispose()
                         End Try
                     End If
                     sv.Dispose()
