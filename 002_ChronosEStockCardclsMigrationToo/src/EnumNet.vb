@@ -53,7 +53,7 @@ Module EnumNet
         Resource = String.Empty
         RType = String.Empty
 
-        If IsNothing(Net) Then
+        If Net.Equals(New NETRESOURCE) Then
             nivo = 0
             gProvider = ""
             gDomain = ""
@@ -113,7 +113,7 @@ Module EnumNet
                 ' PtrToStructure copies the strings out, which is needed because the next
                 ' WNetEnumResource call overwrites the buffer.
                 nrs = Marshal.PtrToStructure(ptr, GetType(NETRESOURCE))
-                p += Len(nrs)
+                p += Marshal.SizeOf(GetType(NETRESOURCE))
 
                 ' Deeper columns are cleared so a row never carries names left over from an
                 ' earlier sibling.
