@@ -193,9 +193,9 @@ Partial Public Class XtraFrmMigration
         If Not IsColumnExists(g_SourceDbSetting, "item_master", "item_type", True) Then
             AlterTable(g_SourceDbSetting, "item_master", "item_type", "NVARCHAR", 50, True)
         End If
-        ' This sits outside any existence check. Every run sets all items back to INVENTORY,
-        ' including items whose column already existed.
-        ExecuteScalar(g_SourceDbSetting, "Update item_master set item_type='INVENTORY' ;", True)
+        ' This sits outside any existence check. Every run sets only items with no type yet to
+        ' INVENTORY, so values already present are kept.
+        ExecuteScalar(g_SourceDbSetting, "Update item_master set item_type='INVENTORY' where item_type is null ;", True)
         If Not IsColumnExists(g_SourceDbSetting, "item_master", "item_warranty", True) Then
             AlterTable(g_SourceDbSetting, "item_master", "item_warranty", "int", 0, True)
         End If
