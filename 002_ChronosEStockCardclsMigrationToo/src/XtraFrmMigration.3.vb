@@ -173,6 +173,7 @@ Partial Public Class XtraFrmMigration
             MigrateV2ConvertData(_sqlcommand, _sqlconn)
             ' Runs last so the statements are rebuilt from the migrated sales data.
             RebuildCustomerStatement()
+            Result = True
 
         Catch SQLex As SqlClient.SqlException
             MsgBox(SQLex.Message)
@@ -342,7 +343,7 @@ Partial Public Class XtraFrmMigration
  " (select id from chronos_currency where currency_code = chronos_system.currency_code)," & _
  " (Select ratio from chronos_currency_conversion a inner join chronos_currency b on " & _
  " (a.from_curr=b.id) inner join chronos_currency c on (a.to_curr=c.id) where b.currency_code=sales_order.currency and c.currency_code=chronos_system.currency_code and " & _
- " a.company_id=sales_order.company_id and sales_order.create_datetime between dateadd(dd, 0, datediff(dd, 0, a.from_date)) and dateadd(dd, 0, datediff(dd, 0, a.to_date))),  " & _
+ " a.company_id=sales_order.company_id and sales_order.create_datetime >= dateadd(dd, 0, datediff(dd, 0, a.from_date)) and sales_order.create_datetime < dateadd(dd, 1, datediff(dd, 0, a.to_date))),  " & _
  " sales_order_detail.line_total, null, null, null, null, null, null, null, 0, 0, 0, null" & _
 " from sales_order inner join sales_order_detail on (sales_order.sales_order_no = sales_order_detail.sales_order_no) " & _
  " inner join chronos_system on (chronos_system.company_id = sales_order.company_id) left join item_master on (item_master.item_code = sales_order_detail.item_code and item_master.company_id = sales_order.company_id) " & _
