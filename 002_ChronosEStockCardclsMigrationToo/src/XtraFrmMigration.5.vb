@@ -178,15 +178,14 @@ Partial Public Class XtraFrmMigration
                 sql1stCmd.Parameters.AddWithValue("@uom", _uom)
                 ' Rows are matched on revision, item, uom and serial. Rows that agree on all four
                 ' get the same idx, with the last pass winning. A blank or whitespace serial is
-                ' matched as serial_no=''. Every matched row also has its batch_no, lot_no and
-                ' packing set to ''.
+                ' matched as serial_no='', and a missing item as item_id IS NULL.
                 If _serialNo.Trim = String.Empty Then
-                    sql1stCmd.CommandText = "update sales_delivery_order_rev_rel_detail set idx=" & _idxCounter & ", batch_no='', lot_no='', packing='' " _
-                      & "where rev_txn_no=" & _revTxnNo & " and item_id=" & _itemId & " and uom=@uom and serial_no='';"
+                    sql1stCmd.CommandText = "update sales_delivery_order_rev_rel_detail set idx=" & _idxCounter & " " _
+                      & "where rev_txn_no=" & _revTxnNo & If(_itemId = String.Empty, " and item_id IS NULL", " and item_id=" & _itemId) & " and uom=@uom and serial_no='';"
                 Else
                     sql1stCmd.Parameters.AddWithValue("@serial_no", _serialNo)
-                    sql1stCmd.CommandText = "update sales_delivery_order_rev_rel_detail set idx=" & _idxCounter & ", batch_no='', lot_no='', packing='' " _
-                     & "where rev_txn_no=" & _revTxnNo & " and item_id=" & _itemId & " and uom=@uom and serial_no=@serial_no;"
+                    sql1stCmd.CommandText = "update sales_delivery_order_rev_rel_detail set idx=" & _idxCounter & " " _
+                     & "where rev_txn_no=" & _revTxnNo & If(_itemId = String.Empty, " and item_id IS NULL", " and item_id=" & _itemId) & " and uom=@uom and serial_no=@serial_no;"
                 End If
 
                 _affrows = sql1stCmd.ExecuteNonQuery()
@@ -296,8 +295,9 @@ Partial Public Class XtraFrmMigration
                    & " cost6 = item_sub.cost6, cost6_currency = item_sub.cost6_currency, cost7 = item_sub.cost7, cost7_currency = item_sub.cost7_currency, cost8 = item_sub.cost8, cost8_currency = item_sub.cost8_currency, " _
                    & " cost9 = item_sub.cost9, cost9_currency = item_sub.cost9_currency, cost10 = item_sub.cost10, cost10_currency = item_sub.cost10_currency from item_sub where item_sub.item_id = item_uom.item_id ;"
 
-        ' The UPDATE runs through ExecuteScalar, and its result is not read.
-        ExecuteScalar(g_SourceDbSetting, _sqlstring)
+        ' The UPDATE runs through ExecuteScalar, and the trailing select returns 1 only when the UPDATE succeeds.
+        ' As the caller reads it, True tells that the step failed.
+        _boolReturn = ExecuteScalar(g_SourceDbSetting, _sqlstring & " select 1;") Is Nothing
 
         Return _boolReturn
 
@@ -344,7 +344,7 @@ Partial Public Class XtraFrmMigration
     ''' </summary>
     Public Function AlterTable(ByRef dbset As DBsetting, ByVal TableName As String, ByVal ColName As String, ByVal DataType As String, ByVal Length As Integer, Optional ByVal OpenConnection As Boolean = True) As Boolean
 
-        Dim _Rtn As Boolean = True
+        Dim _Rtn As Boolean = False
 
         Try
 
@@ -358,7 +358,7 @@ Partial Public Class XtraFrmMigration
 
             Dim affrow As Integer = sqlCmd.ExecuteNonQuery()
             If affrow = -1 Then
-                _Rtn = False
+                _Rtn = True
             End If
         Catch ex As SqlClient.SqlException
             MsgBox(ex.Message)
@@ -381,7 +381,7 @@ Partial Public Class XtraFrmMigration
     ''' </summary>
     Public Function AlterTable(ByRef sqlconn As SqlClient.SqlConnection, ByVal TableName As String, ByVal ColName As String, ByVal DataType As String, ByVal Length As Integer, Optional ByVal OpenConnection As Boolean = True) As Boolean
 
-        Dim _Rtn As Boolean = True
+        Dim _Rtn As Boolean = False
 
         Try
 
@@ -395,7 +395,7 @@ Partial Public Class XtraFrmMigration
 
             Dim affrow As Integer = sqlCmd.ExecuteNonQuery()
             If affrow = -1 Then
-                _Rtn = False
+                _Rtn = True
             End If
         Catch ex As SqlClient.SqlException
             MsgBox(ex.Message)
@@ -423,7 +423,7 @@ Partial Public Class XtraFrmMigration
     ''' </summary>
     Public Function DropColumn(ByRef dbset As DBsetting, ByVal TableName As String, ByVal ColName As String, Optional ByVal OpenConnection As Boolean = True) As Boolean
 
-        Dim _Rtn As Boolean = True
+        Dim _Rtn As Boolean = False
 
         Try
 
@@ -437,7 +437,7 @@ Partial Public Class XtraFrmMigration
 
             Dim affrow As Integer = sqlCmd.ExecuteNonQuery()
             If affrow = -1 Then
-                _Rtn = False
+                _Rtn = True
             End If
         Catch ex As SqlClient.SqlException
             MsgBox(ex.Message)
@@ -458,7 +458,7 @@ Partial Public Class XtraFrmMigration
     ''' </summary>
     Public Function DropColumn(ByRef sqlConn As SqlClient.SqlConnection, ByVal TableName As String, ByVal ColName As String, Optional ByVal OpenConnection As Boolean = True) As Boolean
 
-        Dim _Rtn As Boolean = True
+        Dim _Rtn As Boolean = False
 
         Try
 
@@ -472,7 +472,7 @@ Partial Public Class XtraFrmMigration
 
             Dim affrow As Integer = sqlCmd.ExecuteNonQuery()
             If affrow = -1 Then
-                _Rtn = False
+                _Rtn = True
             End If
         Catch ex As SqlClient.SqlException
             MsgBox(ex.Message)
