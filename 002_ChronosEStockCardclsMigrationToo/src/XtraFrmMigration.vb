@@ -239,6 +239,7 @@ Partial Public Class XtraFrmMigration
 
                 cmd.CommandText = "COMMIT TRANSACTION"
                 cmd.ExecuteNonQuery()
+                Return True
             End Using
         Catch ex As SqlException
             MsgBox(ex.Message)
@@ -246,6 +247,7 @@ Partial Public Class XtraFrmMigration
             g_DestDbsetting.CloseDB()
         End Try
 
+        Return False
     End Function
 
 #End Region
