@@ -14,6 +14,10 @@ Public Class XtraFrmSetupforFirst
     End Sub
 
     Private Sub cmdFinish_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdConnect.Click
+        Dim oldServerName = m_dbset.SQLServerName
+        Dim oldAuthentication = m_dbset.DataBaseAuthentication
+        Dim oldLoginUser = m_dbset.LoginUser
+        Dim oldPassword = m_dbset.Password
         If cmbLocalSqlServerInstance.Text.Trim() <> String.Empty Then
             m_dbset.SQLServerName = cmbLocalSqlServerInstance.Text.Trim()
         End If
@@ -49,6 +53,10 @@ Public Class XtraFrmSetupforFirst
         Dim msg As String = DB.TestLogin()
         Me.Cursor = Cursors.Default
         If (msg <> "OK") Then
+            m_dbset.SQLServerName = oldServerName
+            m_dbset.DataBaseAuthentication = oldAuthentication
+            m_dbset.LoginUser = oldLoginUser
+            m_dbset.Password = oldPassword
             XtraMessageBox.Show(Me.LookAndFeel, "Failed to connect to server." + cmbLocalSqlServerInstance.Text + " " & vbCrLf & msg, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return
         End If
@@ -74,6 +82,7 @@ Public Class XtraFrmSetupforFirst
                     End If
                 Next
             End If
+            localMachineRegistryKey.Close()
         End If
     End Sub
 
@@ -110,6 +119,8 @@ Public Class XtraFrmSetupforFirst
                 End If
                 cmbLocalSqlServerInstance.SelectedItem = m_browseforsqlserverresult.strServerName
                 cmbLocalSqlServerInstance.Text = m_browseforsqlserverresult.strServerName
+            Else
+                cmbLocalSqlServerInstance.Text = m_dbset.SQLServerName
             End If
         End If
     End Sub
