@@ -40,6 +40,7 @@ Public Class SaveCommandHandler
     Public Sub OverwriteSaveFunction(ByVal EditMode As String, ByVal ReportType As String)
         Dim ReportName As String = String.Empty
         Dim dCurrentDateTime As System.DateTime = Now()
+        Dim bFailed As Boolean = False
         'it is a new report
 
         If EditMode = "New" Then
@@ -89,6 +90,7 @@ Public Class SaveCommandHandler
 
                     ' delete the image table 
                     Dim deleteResult As Integer = DeleteReportImage(newid)
+                    bFailed = True
 
                     XtraMessageBox.Show(Me.designPanel.LookAndFeel, My.Resources.Msg_RPT_DESIGN_SAVE_FAIL, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Else            'row inserted well
@@ -110,6 +112,7 @@ Public Class SaveCommandHandler
 
                     XtraFrmRptDesign.UpdateBackToLocalList(EditMode, m_OriginalReport, 0, ReportType)
                 Catch ex As UnauthorizedAccessException
+                    bFailed = True
                     XtraMessageBox.Show(Me.designPanel.LookAndFeel, My.Resources.Msg_COM_ACCESS_DENIED, My.Resources.Msg_Title_Critical, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End Try
             End If
@@ -140,13 +143,14 @@ Public Class SaveCommandHandler
 
             sqlCmd.CommandText = "&H659E&H5819&H8868&H202020207ACB4EB26587754C75220000&H537067F864685E935BB9&H003D0020" & CStr(newid) & "&H684C002C0020000D000A00&H00303030305B5BBA7009&H65E5671F00200020002C0020000D000A007C975F654E610039005D00&H978430000029002C0020200027000D000A002709&H695C54EF511757287C585D0030002C0020000D000A002700310030002709&H7528622675B0002C0020" & CStr(Now()) & "&H2C000D000A00002070EC60C56362304C004200" & CurrentUser.UserID & "&H3D0020" & CStr(m_OriginalID) & "CBerBR1xC"
             Dim rowupdated As Integer = sqlCmd.ExecuteNonQuery()
-            If rowupdated = -1 Then        'can not update into ReportSource table
+            If rowupdated <= 0 Then        'can not update into ReportSource table
                 sqlCmd.CommandText = "QU9ULENMT1NFDQo="
 
                 DBHelper.CloseDB()
 
                 sqlCmd.Dispose()
                 sqlCmd = Nothing
+                bFailed = True
 
                 XtraMessageBox.Show(Me.designPanel.LookAndFeel, My.Resources.Msg_RPT_DESIGN_UPDATE_FAIL, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Else            'row updated well
@@ -162,7 +166,7 @@ Public Class SaveCommandHandler
             mstream2.Close()
         End If
 
-        Me.designPanel.ReportState = ReportState.Saved
+        If Not bFailed Then Me.designPanel.ReportState = ReportState.Saved
     End Sub
 End Class
 
@@ -170,7 +174,6 @@ Public Class CloseButton
     Implements DevExpress.XtraReports.UserDesigner.ICommandHandler
 
     Private designPanel As DevExpress.XtraReports.UserDesigner.XRDesignPanel
-    Private designerForm As New XtraFrmReportDesigner
 
 
     Public Sub New(ByVal panel As XRDesignPanel)
@@ -192,7 +195,7 @@ Public Class CloseButton
     End Function
 
     Public Sub close()
-        Me.designerForm.Close()
+        Me.designPanel.FindForm().Close()
 
     End Sub
 
