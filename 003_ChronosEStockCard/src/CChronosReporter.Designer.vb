@@ -52,7 +52,7 @@
         '
         'cmdSendByEmail
         '
-        Me.cmdSendByEmail.Location = New System.Drawing.Point(378, 354)
+        Me.cmdSendByEmail.Location = New System.Drawing.Point(297, 354)
         Me.cmdSendByEmail.Name = "cmdSendByEmail"
         Me.cmdSendByEmail.Size = New System.Drawing.Size(75, 23)
         Me.cmdSendByEmail.TabIndex = 2
