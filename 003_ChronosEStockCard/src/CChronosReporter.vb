@@ -87,6 +87,7 @@ Public Class CChronosReporter
             blnRet = True
         Catch exp As Exception
             blnRet = False
+            XtraMessageBox.Show(Me.LookAndFeel, exp.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return blnRet
     End Function
