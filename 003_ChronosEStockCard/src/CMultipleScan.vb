@@ -93,6 +93,7 @@ Partial Public Class CMultipleScan
             ' Only NewRow's values are used, and the detached row is discarded.
             MultipleScanITEMDs.Tables.Item(TBL_SCAN).LoadDataRow(NewRow.ItemArray, False)
             MultipleScanITEMDs.Tables(TBL_SCAN).AcceptChanges()
+            result = True
         End If
         Return result
     End Function
