@@ -136,7 +136,7 @@ Public Class SalesComm
                     ' Convert raise an error.
                     Dim cadvCredit As Double = 0
                     Dim cadvDebit As Double = 0
-                    Comm.CommandText = "Select CreditAmt,DebitAmt from tblCusterStatement where ID=" & intCustomerID & " and Convert(int,substring(RefNo,1,(CharIndex('_',RefNo + '_')-1)))=(Select TxnNo from tblNewSalesOrder where CustomerID=" & intCustomerID & _
+                    Comm.CommandText = "Select CreditAmt,DebitAmt from tblCusterStatement where CustomerID=" & intCustomerID & " and Convert(int,substring(RefNo,1,(CharIndex('_',RefNo + '_')-1)))=(Select TxnNo from tblNewSalesOrder where CustomerID=" & intCustomerID & _
                     " and RefNo like @RefNo)"
                     Comm.Parameters.Clear()
                     Comm.Parameters.AddWithValue("@RefNo", If(refno, String.Empty))
@@ -272,7 +272,7 @@ Public Class SalesComm
                 If ds.Tables(0).Rows(0).Item("Address").ToString.Trim = String.Empty Then
                     ds.Tables(0).Rows(0).Item("Address") = ShipAddress
                 End If
-            ElseIf ds.Tables(0).Rows.Count = 0 Then
+            ElseIf ds.Tables.Count > 0 AndAlso ds.Tables(0).Rows.Count = 0 Then
                 Dim dtr As DataRow = ds.Tables(0).NewRow
                 AddDBNullValueIntoDataRow(dtr)
                 dtr.Item("Address") = ShipAddress
@@ -552,6 +552,8 @@ Public Class SalesComm
 
         Catch sqlExp As SqlException
 
+        Finally
+            m_dbset.CloseDB()
         End Try
 
         Return ds
@@ -563,8 +565,8 @@ Public Class SalesComm
     ''' Replaced revisions are ignored.
     ''' </summary>
     Public Shared Function IsNoBalanceToConvert(ByRef dbset As DBsetting, ByRef SalesOrderNo As String, ByVal CompanyID As Integer) As Boolean
-        ' The result starts True, and a swallowed SqlException keeps it, so a failed query reports
-        ' no balance.
+        ' The result starts True. A swallowed SqlException sets it to False, so a failed query
+        ' reports a balance.
         Dim m_blnIsNoBalanceExists As Boolean = True
         Try
             Using conn As New SqlConnection(dbset.DBConnectionString)
@@ -595,6 +597,7 @@ Public Class SalesComm
             End Using
 
         Catch sqlExp As SqlException
+            m_blnIsNoBalanceExists = False
         End Try
 
         Return m_blnIsNoBalanceExists
@@ -627,7 +630,7 @@ Public Class SalesComm
                 rd = cmd.ExecuteReader
                 rd.Read()
                 ' GetInt32 requires the summed Qty to be an int.
-                If rd.HasRows = True And Convert.IsDBNull(rd.GetInt32(0)) = False AndAlso rd.GetInt32(0) > 0 Then
+                If rd.HasRows = True AndAlso rd.IsDBNull(0) = False AndAlso rd.GetInt32(0) > 0 Then
                     blnAutoNeed = False
                 Else
                     blnAutoNeed = True
@@ -699,6 +702,7 @@ Public Class SalesComm
 
             m_dbset.CloseDB()
         Catch sqlExp As SqlException
+            m_dbset.CloseDB()
             MsgBox(sqlExp.Message)
             blnRemove = False
         End Try
@@ -764,7 +768,7 @@ Public Class SalesComm
                         comm.CommandText = "Select RevTxnNo From tblNewStockIn " & _
                                            "where TxnNo=@TxnNo and RevTxnNo=@RevTxnNo"
                     Case DocType.Transfer
-                        comm.CommandText = "Select RevTxnNo From tblNewStockTake " & _
+                        comm.CommandText = "Select RevTxnNo From tblNewTransfer " & _
                                            "where TxnNo=@TxnNo and RevTxnNo=@RevTxnNo"
                     Case DocType.StockReturn
                         comm.CommandText = "Select RevTxnNo From tblNewStockReturn " & _
@@ -875,7 +879,7 @@ Public Class SalesComm
                                             "where CompanyID=" & _RevisionInfo.intCompanyID & " and TxnNo=@TxnNo" & _
                                             " and RevTxnNo>" & _RevisionInfo.intRevTxnNo & ""
                     Case DocType.Transfer
-                        comm.CommandText = "Select RevtxnNo From tblNewStockTake " & _
+                        comm.CommandText = "Select RevtxnNo From tblNewTransfer " & _
                                             "where CompanyID=" & _RevisionInfo.intCompanyID & " and TxnNo=@TxnNo" & _
                                             " and RevTxnNo>" & _RevisionInfo.intRevTxnNo & ""
                     Case DocType.StockReturn
