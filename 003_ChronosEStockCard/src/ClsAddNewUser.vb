@@ -81,7 +81,7 @@ Partial Public Class ClsAddNewUser
             txtPassword.Focus()
             Return -1
         ElseIf txtPassword.Text.Trim <> String.Empty AndAlso
-             txtPassword.Text.Length < 6 Then
+             txtPassword.Text.Trim.Length < 6 Then
             ' The password must be at least 6 characters long.
             XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_SET_USER_PASS_LENGTH_NOT_OK, My.Resources.Msg_Title_Critical, MessageBoxButtons.OK, MessageBoxIcon.Error)
             txtPassword.Focus()
