@@ -38,11 +38,11 @@ Partial Public Class ClsAssignDefaultOperationTask
         ' though it still appears in the header.
         If m_Operation = "IN" Then
             If My.Settings.Default_IN_OPE.Trim <> String.Empty Then
-                Me.OperationTaskLookup.EditValue = GetTxnTaskDescFromCode(frmMainMenu.MySession.DefaultUserTSK, frmMainMenu.MySession.DefaultServerTSK, My.Settings.Default_IN_OPE)
+                Me.OperationTaskLookup.EditValue = My.Settings.Default_IN_OPE
             End If
         ElseIf m_Operation = "OUT" Then
             If My.Settings.Default_OUT_OPE.Trim <> String.Empty Then
-                Me.OperationTaskLookup.EditValue = GetTxnTaskDescFromCode(frmMainMenu.MySession.DefaultUserTSK, frmMainMenu.MySession.DefaultServerTSK, My.Settings.Default_OUT_OPE)
+                Me.OperationTaskLookup.EditValue = My.Settings.Default_OUT_OPE
             End If
         End If
 
@@ -56,6 +56,7 @@ Partial Public Class ClsAssignDefaultOperationTask
         AddEmptyRowToTxnTaskDataset(ds_Details)
 
         If ds_Details.Tables.Count = 0 Then
+            ds_Details.Tables.Add()
             ds_Details.Tables(0).Columns.Add("OPERATION CODE")
             ds_Details.Tables(0).Columns.Add("DESCRIPTION")
             ds_Details.Tables(0).Columns.Add("COMBINED")
