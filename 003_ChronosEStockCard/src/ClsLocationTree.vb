@@ -109,7 +109,7 @@ Partial Public Class ClsLocationTree
           For Each drd2 As DataRow In cDr2
             If (drd2.RowState <> DataRowState.Deleted) And Not strCompareTracking.Equals(drd2("tracking").ToString) Then
               Dim trn As New TreeNode(drd2("tLocation2").ToString)
-              trn.Tag = New treeData("Level2", dNode1.Text, drd2("tracking").ToString, String.Empty)
+              trn.Tag = New treeData("Level2", CType(dNode1.Tag, treeData).tarea, drd2("tracking").ToString, String.Empty)
               dNode1.Nodes.Add(trn)
               strCompareTracking = drd2("tracking").ToString
               ' Level2 children are built up front. Deeper levels are loaded lazily from
