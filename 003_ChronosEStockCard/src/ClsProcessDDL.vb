@@ -486,16 +486,14 @@ Partial Public Class ClsProcessDDL
     ''' otherwise the column becomes NULL.
     ''' </summary>
     Public Function AlterCOlumn(ByRef dbset As DBsetting, ByVal TableName As String, ByVal ColName As String, ByVal DataType As String, ByVal Length As Integer, Optional ByVal OpenConnection As Boolean = True, Optional ByVal NotNuLLCOll As Boolean = False) As Boolean
-        Dim returnValue As Boolean = True
+        Dim returnValue As Boolean = False
         Try
             If OpenConnection Then dbset.OpenDB()
             Dim sqlcomm As New SqlClient.SqlCommand
             sqlcomm.Connection = dbset.DBConnection
             sqlcomm.CommandText = "ALTER Table " & TableName & " ALTER COLUMN " & ColName & " " & DataType & IIf(NotNuLLCOll, " Not NULL", " NULL ").ToString & " "
             Dim i As Integer = sqlcomm.ExecuteNonQuery()
-            If i = -1 Then
-                returnValue = False
-            End If
+            returnValue = True
         Catch ex As SqlClient.SqlException
             MsgBox(ex.Message)
         Finally
@@ -508,7 +506,7 @@ Partial Public Class ClsProcessDDL
     ''' Open and then leaves the connection open for the caller.
     ''' </summary>
     Public Function AlterTable(ByRef dbset As DBsetting, ByVal TableName As String, ByVal ColName As String, ByVal DataType As String, ByVal Length As Integer, Optional ByVal OpenConnection As Boolean = True, Optional ByVal NotNuLLCOll As Boolean = False) As Boolean
-        Dim returnValue As Boolean = True
+        Dim returnValue As Boolean = False
         Try
             If OpenConnection Then dbset.OpenDB()
             If dbset.DBConnection.State <> ConnectionState.Open Then
@@ -520,9 +518,7 @@ Partial Public Class ClsProcessDDL
             sqlcomm.Connection = dbset.DBConnection
             sqlcomm.CommandText = "ALTER Table " & TableName & " ADD " & ColName & " " & DataType & IIf(NotNuLLCOll, " Not NULL", " NULL ").ToString & " "
             Dim i As Integer = sqlcomm.ExecuteNonQuery()
-            If i = -1 Then
-                returnValue = False
-            End If
+            returnValue = True
         Catch ex As SqlClient.SqlException
             MsgBox(ex.Message)
         Finally
@@ -535,7 +531,7 @@ Partial Public Class ClsProcessDDL
    ''' connection it had to open stays open afterwards.
    ''' </summary>
    Public Function AlterTable(ByRef sqlconn As SqlConnection, ByVal TableName As String, ByVal ColName As String, ByVal DataType As String, ByVal Length As Integer, Optional ByVal OpenConnection As Boolean = True, Optional ByVal NotNullColl As Boolean = False) As Boolean
-        Dim returnValue As Boolean = True
+        Dim returnValue As Boolean = False
         Try
             If OpenConnection Then sqlconn.Open()
             If sqlconn.State <> ConnectionState.Open Then
@@ -545,9 +541,7 @@ Partial Public Class ClsProcessDDL
             sqlcomm.Connection = sqlconn
             sqlcomm.CommandText = "ALTER Table " & TableName & " ADD " & ColName & " " & DataType & IIf(NotNullColl, " Not NULL", " NULL ").ToString & " "
             Dim i As Integer = sqlcomm.ExecuteNonQuery()
-            If i = -1 Then
-                returnValue = False
-            End If
+            returnValue = True
         Catch ex As SqlClient.SqlException
             MsgBox(ex.Message)
         Finally
@@ -560,16 +554,14 @@ Partial Public Class ClsProcessDDL
     ''' overload does not check its state.
     ''' </summary>
     Public Function DropColumn(ByRef dbset As DBsetting, ByVal TableName As String, ByVal ColName As String, Optional ByVal OpenConnection As Boolean = True) As Boolean
-        Dim returnValue As Boolean = True
+        Dim returnValue As Boolean = False
         Try
             If OpenConnection Then dbset.OpenDB()
             Dim sqlcomm As New SqlClient.SqlCommand
             sqlcomm.Connection = dbset.DBConnection
             sqlcomm.CommandText = "ALTER TABLE " & TableName & " DROP COLUMN " & ColName & ""
             Dim i As Integer = sqlcomm.ExecuteNonQuery()
-            If i = -1 Then
-                returnValue = False
-            End If
+            returnValue = True
         Catch ex As SqlClient.SqlException
             MsgBox(ex.Message)
         Finally
@@ -582,7 +574,7 @@ Partial Public Class ClsProcessDDL
     ''' is neither checked nor opened.
     ''' </summary>
     Public Function DropColumn(ByRef sqlConn As SqlConnection, ByVal TableName As String, ByVal ColName As String, Optional ByVal OpenConnection As Boolean = True) As Boolean
-        Dim returnValue As Boolean = True
+        Dim returnValue As Boolean = False
         Try
             If OpenConnection Then sqlConn.Open()
 
@@ -590,9 +582,7 @@ Partial Public Class ClsProcessDDL
             sqlcomm.Connection = sqlConn
             sqlcomm.CommandText = "ALTER TABLE " & TableName & " DROP COLUMN " & ColName & ""
             Dim i As Integer = sqlcomm.ExecuteNonQuery()
-            If i = -1 Then
-                returnValue = False
-            End If
+            returnValue = True
         Catch ex As SqlClient.SqlException
             MsgBox(ex.Message)
         Finally
