@@ -236,6 +236,7 @@ Public Class ClsStockTransfer
 
         Catch ex As SqlClient.SqlException
             MsgBox(ex.Message)
+            IsSerialAvailableToTransfer = False
         Finally
             If OpenConnection = True Then
                 dbset.CloseDB()
@@ -699,6 +700,7 @@ Public Class ClsStockTransfer
             DBSetng.CloseDB()
             sqlstring = Nothing
         Catch ex As Exception
+            GetTransactionDetail = Nothing
             da.Dispose()
             DBSetng.CloseDB()
             sqlstring = Nothing
