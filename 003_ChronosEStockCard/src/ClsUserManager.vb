@@ -96,6 +96,7 @@ Partial Public Class ClsUserManager
 		lstUserPrivilegesData.Clear()
 		lstOriginalUserPrivilegesData.Clear()
 		readComm = New SqlClient.SqlCommand
+		Try
 		Call _DBsetting.OpenDB()
 		readComm.Connection = _DBsetting.DBConnection
 		readComm.CommandText = "Select Distinct Privileges.Code " & _
@@ -106,9 +107,11 @@ Partial Public Class ClsUserManager
 			lstUserPrivilegesData.Add(readCommPrivileges.GetString(0).ToString)
 			lstOriginalUserPrivilegesData.Add(readCommPrivileges.GetString(0).ToString)
 		End While
-		readCommPrivileges.Close()
-		_DBsetting.CloseDB()
-		readComm.Dispose()
+		Finally
+			If readCommPrivileges IsNot Nothing Then readCommPrivileges.Close()
+			_DBsetting.CloseDB()
+			readComm.Dispose()
+		End Try
 	End Sub
 
 	Public Function DeleteUser(ByVal UserName As String, ByVal CompanyID As Integer) As Boolean
@@ -208,6 +211,7 @@ Partial Public Class ClsUserManager
 		Dim sInsertUser As New StringBuilder
 		Dim sDeleteUser As New StringBuilder
 		Dim sModifyUser As New StringBuilder
+		Try
 		DaUserTable.InsertCommand = New SqlCommand
 		DaUserTable.InsertCommand.Connection = _DBsetting.DBConnection
 		DaUserTable.InsertCommand.CommandText = "Select RowPointer From [User] Where FirmID = 0"
@@ -343,10 +347,6 @@ Partial Public Class ClsUserManager
 				End With
 			End If
 		Next
-		lstUserData.Clear()
-		lstGroupData.Clear()
-		lstUserGroupData.Clear()
-		lstGroupPrivilegesData.Clear()
 		If sDeleteUser.ToString.Trim <> String.Empty Then
 			DaUserTable.InsertCommand.CommandText = sDeleteUser.ToString
 			iRes = DaUserTable.InsertCommand.ExecuteNonQuery()
@@ -383,9 +383,19 @@ Partial Public Class ClsUserManager
 
 		DaUserTable.InsertCommand.CommandText = "If @@TRANCOUNT > 0 Commit transaction;"
 		DaUserTable.InsertCommand.ExecuteNonQuery()
+		lstUserData.Clear()
+		lstGroupData.Clear()
+		lstUserGroupData.Clear()
+		lstGroupPrivilegesData.Clear()
 		_DBsetting.CloseDB()
 		DaUserTable.Dispose()
 		Return Common.RESULT_SAVED
+		Catch
+			If DaUserTable.InsertCommand IsNot Nothing Then DaUserTable.InsertCommand.Dispose()
+			_DBsetting.CloseDB()
+			DaUserTable.Dispose()
+			Throw
+		End Try
 	End Function
 
 
