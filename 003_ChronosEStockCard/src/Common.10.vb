@@ -3,6 +3,7 @@ Partial Public Class Common
         dbconn.OpenDB()
         Dim ds As New DataSet
         Dim da As New SqlClient.SqlDataAdapter
+        Try
 
         da.SelectCommand = New SqlClient.SqlCommand
         da.SelectCommand.Connection = dbconn.DBConnection
@@ -17,8 +18,10 @@ Partial Public Class Common
             da.SelectCommand.CommandText = "SELECT " & strSelLimit & " C.* FROM tblCompanyItem AS C WHERE RECORDSTATUS IN ('A','E') AND CompanyID = " & CompanyID & " ORDER BY C.ITEMDESCRIPTION"
             da.Fill(ds, "ITEM")
         End If
-        da.Dispose()
-        dbconn.CloseDB()
+        Finally
+            da.Dispose()
+            dbconn.CloseDB()
+        End Try
         Return ds
     End Function
 
@@ -34,9 +37,12 @@ Partial Public Class Common
         If intRowLimit <> -1 Then strSelLimit = "TOP " & intRowLimit
 
         da.SelectCommand.CommandText = "SELECT " & strSelLimit & " I.* FROM ITEM AS I WHERE ItmsGrpCod <> 149 AND CompanyID = " & CompanyID & " ORDER BY I.ItemName"
-        da.Fill(ds, "ITEM")
-        da.Dispose()
-        dbSet.CloseDB()
+        Try
+            da.Fill(ds, "ITEM")
+        Finally
+            da.Dispose()
+            dbSet.CloseDB()
+        End Try
         Return ds
     End Function
 
@@ -65,10 +71,12 @@ Partial Public Class Common
             Return ds
         End If
 
-        da.Fill(ds, "ITEM")
-
-        da.Dispose()
-        dbconn.CloseDB()
+        Try
+            da.Fill(ds, "ITEM")
+        Finally
+            da.Dispose()
+            dbconn.CloseDB()
+        End Try
         Return ds
     End Function
 
@@ -84,10 +92,12 @@ Partial Public Class Common
         da.SelectCommand.CommandText = "SELECT I.ITEMCODE, I.EPC FROM tblCompanyItem AS I WHERE EPC = @EPC "
         da.SelectCommand.Parameters.AddWithValue("@EPC", ItemEPC)
 
-        da.Fill(ds, "ITEM")
-
-        da.Dispose()
-        dbconn.CloseDB()
+        Try
+            da.Fill(ds, "ITEM")
+        Finally
+            da.Dispose()
+            dbconn.CloseDB()
+        End Try
         Return ds
     End Function
     Public Shared Function LookupItemByStatus(ByRef dbconn As DBsetting, ByVal CompanyID As Integer, Optional ByVal StatusID As Integer = 1, Optional ByVal intRowLimit As Integer = -1) As DataSet
@@ -103,9 +113,12 @@ Partial Public Class Common
 
         da.SelectCommand.CommandText = "SELECT " & strSelLimit & " C.* FROM tblCompanyItem AS C " _
                 & "WHERE CompanyID = " & CompanyID & " AND RECORDSTATUS = " & StatusID & " ORDER BY C.ITEMDESCRIPTION"
-        da.Fill(ds, "ITEM")
-        da.Dispose()
-        dbconn.CloseDB()
+        Try
+            da.Fill(ds, "ITEM")
+        Finally
+            da.Dispose()
+            dbconn.CloseDB()
+        End Try
         Return ds
     End Function
 
@@ -142,9 +155,12 @@ Partial Public Class Common
             End If
         End If
 
-        da.Fill(ds, "ITEM")
-        da.Dispose()
-        dbSet.CloseDB()
+        Try
+            da.Fill(ds, "ITEM")
+        Finally
+            da.Dispose()
+            dbSet.CloseDB()
+        End Try
         Return ds
     End Function
 
@@ -161,6 +177,7 @@ Partial Public Class Common
         da.SelectCommand.Connection = dbSet.DBConnection
         da.SelectCommand.CommandType = CommandType.Text
 
+        Try
         If Not OnlyVoidRecord Then
             da.SelectCommand.CommandText = "SELECT * FROM tblPacking " _
                 & "WHERE COMPANYID = " & CompanyID & ""
@@ -170,8 +187,10 @@ Partial Public Class Common
                 & "WHERE COMPANYID = " & CompanyID & ""
             da.Fill(ds, "ITEM")
         End If
-        da.Dispose()
-        dbSet.CloseDB()
+        Finally
+            da.Dispose()
+            dbSet.CloseDB()
+        End Try
         Return ds
     End Function
 
@@ -192,9 +211,12 @@ Partial Public Class Common
             da.SelectCommand.Parameters.AddWithValue("@PackingCode", PackingCode)
         End If
 
-        da.Fill(ds, "ITEM")
-        da.Dispose()
-        dbSet.CloseDB()
+        Try
+            da.Fill(ds, "ITEM")
+        Finally
+            da.Dispose()
+            dbSet.CloseDB()
+        End Try
         Return ds
     End Function
 
@@ -214,9 +236,12 @@ Partial Public Class Common
         da.SelectCommand.CommandText = strSql
         da.SelectCommand.Parameters.AddWithValue("@PackingCode", value)
 
-        da.Fill(ds, "Ds")
-        da.Dispose()
-        DBSet.CloseDB()
+        Try
+            da.Fill(ds, "Ds")
+        Finally
+            da.Dispose()
+            DBSet.CloseDB()
+        End Try
         Return ds
     End Function
     Public Shared Function LookupItemAlternate(ByRef dbSet As DBsetting, ByVal ItemCode As String, ByVal CompanyID As Integer, _
@@ -235,21 +260,24 @@ Partial Public Class Common
             If Not Condition Is Nothing AndAlso Not Condition.Trim = String.Empty Then
                 da.SelectCommand.CommandText = "SELECT A.* FROM tblItemAlternate AS A " _
                 & "WHERE (REFERENCECODE = @ItemCode" _
-                & " AND (ITEMCODE LIKE @ItemCode)" & Condition & ")" _
+                & " AND (ITEMCODE LIKE @ItemCode)" & Condition & ") AND COMPANYID = " & CompanyID _
                 & " ORDER BY LMU DESC "
                 da.SelectCommand.Parameters.AddWithValue("@ItemCode", ItemCode.Trim.ToUpper)
             Else
                 da.SelectCommand.CommandText = "SELECT A.* FROM tblItemAlternate AS A " _
                                             & "WHERE (REFERENCECODE = @ItemCode" _
-                                            & " AND (ITEMCODE LIKE @ItemCode)) " _
+                                            & " AND (ITEMCODE LIKE @ItemCode)) AND COMPANYID = " & CompanyID & " " _
                                             & "ORDER BY LMU DESC "
                 da.SelectCommand.Parameters.AddWithValue("@ItemCode", ItemCode.Trim.ToUpper)
             End If
         End If
 
-        da.Fill(ds, "ITEM")
-        da.Dispose()
-        dbSet.CloseDB()
+        Try
+            da.Fill(ds, "ITEM")
+        Finally
+            da.Dispose()
+            dbSet.CloseDB()
+        End Try
         Return ds
     End Function
 #End Region
@@ -264,14 +292,17 @@ Partial Public Class Common
         da.SelectCommand.CommandType = CommandType.Text
 
         If Not Condition Is Nothing Then
-            da.SelectCommand.CommandText = "SELECT TOP 2000 L.* FROM tblLocation AS L WHERE RECORDSTATUS IN (1,4) AND " & Condition & " ORDER BY L.LOCATIONCODE"
+            da.SelectCommand.CommandText = "SELECT TOP " & RecordLimit & " L.* FROM tblLocation AS L WHERE RECORDSTATUS IN (1,4) AND " & Condition & " ORDER BY L.LOCATIONCODE"
         Else
-            da.SelectCommand.CommandText = "SELECT TOP 2000 L.* FROM tblLocation AS L WHERE RECORDSTATUS IN (1,4) ORDER BY L.LOCATIONCODE"
+            da.SelectCommand.CommandText = "SELECT TOP " & RecordLimit & " L.* FROM tblLocation AS L WHERE RECORDSTATUS IN (1,4) ORDER BY L.LOCATIONCODE"
         End If
 
-        da.Fill(ds, "LOCATION")
-        da.Dispose()
-        dbSet.CloseDB()
+        Try
+            da.Fill(ds, "LOCATION")
+        Finally
+            da.Dispose()
+            dbSet.CloseDB()
+        End Try
         Return ds
     End Function
     Public Shared Function LookupLocationBasic(ByRef dbSet As DBsetting, Optional ByVal intRowLimit As Integer = -1) As DataSet
@@ -287,9 +318,12 @@ Partial Public Class Common
 
         da.SelectCommand.CommandText = "SELECT " & strSelLimit & " L.* FROM LOCATION AS L ORDER BY L.LocCode"
 
-        da.Fill(ds, "LOCATION")
-        da.Dispose()
-        dbSet.CloseDB()
+        Try
+            da.Fill(ds, "LOCATION")
+        Finally
+            da.Dispose()
+            dbSet.CloseDB()
+        End Try
         Return ds
     End Function
 
@@ -305,9 +339,12 @@ Partial Public Class Common
         da.SelectCommand.CommandText = "SELECT L.* FROM tblLocation AS L WHERE RECORDSTATUS IN (1,4) AND COMPANYID = " & CompanyID & " ORDER BY L.LOCATIONCODE"
 
 
-        da.Fill(ds, "LOCATION")
-        da.Dispose()
-        dbSet.CloseDB()
+        Try
+            da.Fill(ds, "LOCATION")
+        Finally
+            da.Dispose()
+            dbSet.CloseDB()
+        End Try
         Return ds
     End Function
 #End Region
@@ -329,9 +366,12 @@ Partial Public Class Common
         End If
 
 
-        da.Fill(ds, "Ds")
-        da.Dispose()
-        dbSet.CloseDB()
+        Try
+            da.Fill(ds, "Ds")
+        Finally
+            da.Dispose()
+            dbSet.CloseDB()
+        End Try
         Return ds
     End Function
 #End Region
