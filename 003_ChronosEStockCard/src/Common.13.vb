@@ -19,10 +19,13 @@ Partial Public Class Common
               "and TBItemSupplierList.CompanyID = " & CompanyID & " and TBUOM.companyID = " & CompanyID & " " & _
               "and SupplierID = '" & SqlHelper.EscapeQuote(Value.ToUpper.Trim) & "'"
     End If
-    da.Fill(ds, "TBINUsingUOM")
-    da.Dispose()
+    Try
+      da.Fill(ds, "TBINUsingUOM")
+    Finally
+      da.Dispose()
 
-    DbSet.CloseDB()
+      DbSet.CloseDB()
+    End Try
 
     Return ds
   End Function
@@ -189,10 +192,13 @@ Partial Public Class Common
               "and TBItemCustomerList.CompanyID = " & CompanyID & " and TBUOM.companyID = " & CompanyID & " " & _
               "and CustomerID = '" & SqlHelper.EscapeQuote(Value.ToUpper.Trim) & "'"
     End If
-    da.Fill(ds, "TBINUsingUOM")
-    da.Dispose()
+    Try
+      da.Fill(ds, "TBINUsingUOM")
+    Finally
+      da.Dispose()
 
-    DbSet.CloseDB()
+      DbSet.CloseDB()
+    End Try
 
     Return ds
   End Function
