@@ -12,6 +12,7 @@ Partial Public Class Common
         Dim da As New SqlDataAdapter
 
         DbSet.OpenDB()
+        Try
         da.SelectCommand = New SqlCommand
         da.SelectCommand.Connection = DbSet.DBConnection
         If WhichTable = UserManagerTable.User Then
@@ -53,8 +54,10 @@ Partial Public Class Common
             da.Fill(ds, "GroupPrivileges")
 
         End If
-        da.Dispose()
-        DbSet.CloseDB()
+        Finally
+            da.Dispose()
+            DbSet.CloseDB()
+        End Try
         Return ds
     End Function
 
@@ -70,6 +73,7 @@ Partial Public Class Common
         da.SelectCommand.Connection = DBSet.DBConnection
         da.SelectCommand.CommandType = CommandType.Text
 
+        Try
         If OnlyVoidRecord = False Then
             strSql = "SELECT RowNUM,Description,TableName,IsVoidStock FROM TSRSRTxnType Where CompanyID = " & CompanyID
             strSql += " Order By RowNum ASC"
@@ -81,8 +85,10 @@ Partial Public Class Common
             da.SelectCommand.CommandText = strSql
             da.Fill(ds, "TSRSRTxnType")
         End If
-        da.Dispose()
-        DBSet.CloseDB()
+        Finally
+            da.Dispose()
+            DBSet.CloseDB()
+        End Try
         Return ds
     End Function
 
@@ -110,8 +116,12 @@ Partial Public Class Common
         da.SelectCommand.Connection = DBSet.DBConnection
         da.SelectCommand.CommandType = CommandType.Text
         da.SelectCommand.CommandText = strSql
-        da.Fill(ds, "TSRSRTxnType")
-        da.Dispose()
+        Try
+            da.Fill(ds, "TSRSRTxnType")
+        Finally
+            da.Dispose()
+            DBSet.CloseDB()
+        End Try
 
         If IncludeAddNewItem = True Then
             Dim dr As DataRow
@@ -121,7 +131,6 @@ Partial Public Class Common
             dr("AltDescp") = "ADD NEW"
             ds.Tables(0).Rows.InsertAt(dr, 0)
         End If
-        DBSet.CloseDB()
         Return ds
     End Function
 
@@ -134,6 +143,7 @@ Partial Public Class Common
         Dim strSQL As String = "SELECT (Case When ISNULL(AltDescp,'') = '' Then Description Else AltDescp END) " & _
                   "FROM TSRSRTxnType WHERE CompanyID = " & CompanyID & " AND Description = '" & Functions.MakeSafeQuery(Description).ToUpper & "'"
         If OpenConnection Then DBSet.OpenDB()
+        Try
         cmdSR.Connection = DBSet.DBConnection
         cmdSR.CommandType = CommandType.Text
         cmdSR.CommandText = strSQL
@@ -144,9 +154,11 @@ Partial Public Class Common
                 strTxnTaskCode = drSR.GetString(0)
             End If
         End If
-        drSR.Close()
-        If OpenConnection Then DBSet.CloseDB()
-        cmdSR.Dispose()
+        Finally
+            If drSR IsNot Nothing Then drSR.Close()
+            If OpenConnection Then DBSet.CloseDB()
+            cmdSR.Dispose()
+        End Try
         Return strTxnTaskCode
     End Function
     Public Shared Function GetTxnTaskDescFromCode(ByRef DBSet As DBsetting, ByRef CompanyID As Integer, _
@@ -161,6 +173,7 @@ Partial Public Class Common
                                 " AND AltDescp = '" & Functions.MakeSafeQuery(TxnTaskCode).ToUpper & "'"
 
         DBSet.OpenDB()
+        Try
         cmdSR.Connection = DBSet.DBConnection
         cmdSR.CommandType = CommandType.Text
         cmdSR.CommandText = strSQL
@@ -171,9 +184,11 @@ Partial Public Class Common
                 strTxnTaskDesc = drSR.GetString(0)
             End If
         End If
-        drSR.Close()
-        DBSet.CloseDB()
-        cmdSR.Dispose()
+        Finally
+            If drSR IsNot Nothing Then drSR.Close()
+            DBSet.CloseDB()
+            cmdSR.Dispose()
+        End Try
         Return strTxnTaskDesc
 
     End Function
@@ -190,9 +205,12 @@ Partial Public Class Common
         da.SelectCommand.Connection = DBSet.DBConnection
         da.SelectCommand.CommandType = CommandType.Text
         da.SelectCommand.CommandText = strSql
-        da.Fill(ds, "TSRSRTxnType")
-        da.Dispose()
-        DBSet.CloseDB()
+        Try
+            da.Fill(ds, "TSRSRTxnType")
+        Finally
+            da.Dispose()
+            DBSet.CloseDB()
+        End Try
         Return ds
     End Function
     Public Shared Function LookupItembyGroupAndCategory(ByRef dbconn As DBsetting, ByVal CompanyID As Integer, _
@@ -257,9 +275,12 @@ Partial Public Class Common
         End If
 
 
-        da.Fill(ds, "TSRItem")
-        da.Dispose()
-        dbconn.CloseDB()
+        Try
+            da.Fill(ds, "TSRItem")
+        Finally
+            da.Dispose()
+            dbconn.CloseDB()
+        End Try
         Return ds
     End Function
 
@@ -293,9 +314,12 @@ Partial Public Class Common
         da.SelectCommand.Connection = dbconn.DBConnection
         da.SelectCommand.CommandType = CommandType.Text
         da.SelectCommand.CommandText = sql.ToString
-        da.Fill(ds, "ItemLevelAndShelfLife")
-        da.Dispose()
-        dbconn.CloseDB()
+        Try
+            da.Fill(ds, "ItemLevelAndShelfLife")
+        Finally
+            da.Dispose()
+            dbconn.CloseDB()
+        End Try
         Return ds
     End Function
 
@@ -321,9 +345,12 @@ Partial Public Class Common
         End If
         strSQL = strSQL & " Companyid = " & CompanyID & " Order By SN Desc"
         da.SelectCommand.CommandText = strSQL.Trim
-        da.Fill(ds, "SerialNo")
-        da.Dispose()
-        DBSet.CloseDB()
+        Try
+            da.Fill(ds, "SerialNo")
+        Finally
+            da.Dispose()
+            DBSet.CloseDB()
+        End Try
 
         Return ds
     End Function
@@ -348,7 +375,7 @@ Partial Public Class Common
             Finally
                 da.Dispose()
                 DBSet.CloseDB()
-                glk.Properties.DataSource = ds.Tables(0)
+                glk.Properties.DataSource = ds.Tables("Collation")
                 glk.Properties.DisplayMember = "name"
                 glk.Properties.ValueMember = "name"
                 glk.Properties.PopupFormMinSize = Functions._MinimumLookupPopUpSize
@@ -364,9 +391,12 @@ Partial Public Class Common
         da.SelectCommand.Connection = DBSet.DBConnection
         da.SelectCommand.CommandType = CommandType.Text
         da.SelectCommand.CommandText = "Select AlertDesc from Tsralertmaster"
-        da.Fill(ds, "TSRAlertMaster")
-        da.Dispose()
-        DBSet.CloseDB()
+        Try
+            da.Fill(ds, "TSRAlertMaster")
+        Finally
+            da.Dispose()
+            DBSet.CloseDB()
+        End Try
         Return ds
     End Function
 
