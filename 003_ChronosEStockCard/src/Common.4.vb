@@ -94,6 +94,7 @@ Partial Public Class Common
         ' A blank or whitespace operation returns a DataSet with no PrintItem table, not an empty
         ' table.
         If Operation.Trim = String.Empty Then
+            dbset.CloseDB()
             Return dsData
         End If
 
@@ -122,6 +123,7 @@ Partial Public Class Common
         ' A blank or whitespace name returns a DataSet with no LabelReportFormatName table.
         ' Callers must check that the table exists before reading it.
         If labelName.Trim = String.Empty Then
+            dbset.CloseDB()
             Return dsData
         End If
 
@@ -384,7 +386,7 @@ Partial Public Class Common
         ' this query. The result takes its column names from the first SELECT, so ORDER BY
         ' Parameter must name one of the view's columns. UNION also drops duplicate rows.
         sqlda.SelectCommand.CommandText = "SELECT * FROM vewitemsst WHERE itemid=" & CStr(ItemID) & _
-                                           " UNION SELECT f.custfield AS 'fields', d.data AS 'data',0 AS 'showindetail' " & _
+                                           " UNION SELECT f.custfield AS 'fields', e.data AS 'data',0 AS 'showindetail' " & _
                                            " ,0 AS 'tabledb',0 AS 'showinAttribute' FROM in_ictrn_c AS e RIGHT JOIN in_soptemp AS f ON e.sopcustfield = f.custfieldid  WHERE sopcustfield > 0 " & _
                                            " AND e.itemid=" & ItemID & " ORDER BY Parameter"
 
