@@ -33,6 +33,7 @@ Partial Public Class Common
 
                 gn_get_exist_username = dr("Username").ToString
                 gn_getexist_loginName = dr("FullName").ToString
+                GetExistAdmin = True
 
             End If
 
@@ -360,35 +361,35 @@ Partial Public Class Common
         Dim ds As New DataSet
         Dim da As New SqlClient.SqlDataAdapter
         da.SelectCommand = New SqlClient.SqlCommand
-        gc_dbSet.OpenDB()
-        da.SelectCommand.Connection = gc_dbSet.DBConnection
+        dbset.OpenDB()
+        da.SelectCommand.Connection = dbset.DBConnection
         da.SelectCommand.CommandType = CommandType.Text
 
         If GeneralOption = "Supplier" Then
             da.SelectCommand.CommandText = "SELECT Top 1 ID FROM [tbSupplier] where SuppCode = '" & CPMEncStr(GeneralCode.Trim) & _
-                                           "' and CompanyId='" & gn_company_id & "'"
+                                           "' and CompanyId='" & CompanyID & "'"
         ElseIf GeneralOption = "Customer" Then
             da.SelectCommand.CommandText = "SELECT Top 1 ID FROM [tbCustomer] where CustCode = '" & CPMEncStr(GeneralCode.Trim) & _
-                                           "' and CompanyId='" & gn_company_id & "'"
+                                           "' and CompanyId='" & CompanyID & "'"
         ElseIf GeneralOption = "UOM" Then
             da.SelectCommand.CommandText = "SELECT Top 1 ID FROM [tbUOM] where UOM = '" & CPMEncStr(GeneralCode.Trim) & _
-                                           "' and CompanyId='" & gn_company_id & "'"
+                                           "' and CompanyId='" & CompanyID & "'"
         ElseIf GeneralOption = "Item Category" Then
             da.SelectCommand.CommandText = "SELECT Top 1 ID FROM [tbCustomer] where CategoryType = '" & CPMEncStr(GeneralCode.Trim) & _
-                                           "' and CompanyId='" & gn_company_id & "'"
+                                           "' and CompanyId='" & CompanyID & "'"
         ElseIf GeneralOption = "Issue Reason" Then
             da.SelectCommand.CommandText = "SELECT Top 1 ID FROM [tbGeneral] where GCode = '" & CPMEncStr(GeneralCode.Trim) & _
-                                           "' and CompanyId='" & gn_company_id & "'"
+                                           "' and CompanyId='" & CompanyID & "'"
         ElseIf GeneralOption = "Item Custom" Then
             da.SelectCommand.CommandText = "SELECT Top 1 ID FROM [tbItemCustom] where ItemCode = '" & CPMEncStr(GeneralCode.Trim) & "'"
 
         ElseIf GeneralOption = "Adjustment Reason" Then
             da.SelectCommand.CommandText = "SELECT Top 1 ID FROM [tbGeneral] where GCode = '" & CPMEncStr(GeneralCode.Trim) & _
-                                           "' and CompanyId='" & gn_company_id & "'"
+                                           "' and CompanyId='" & CompanyID & "'"
 
         ElseIf GeneralOption = "Load Document" Then
             da.SelectCommand.CommandText = "SELECT Top 1 ID FROM [tbLoadDocument] where LoadDNo = '" & CPMEncStr(GeneralCode.Trim) & _
-                                           "' and CompanyId='" & gn_company_id & "'"
+                                           "' and CompanyId='" & CompanyID & "'"
 
         End If
 
