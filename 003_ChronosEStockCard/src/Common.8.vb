@@ -203,9 +203,9 @@ Partial Public Class Common
         da.SelectCommand.CommandType = CommandType.Text
         da.SelectCommand.CommandText = "SELECT DISTINCT " & strColumnName & " As Seq " & _
                                        "FROM " + strTableName & " " & _
-                                       "WHERE " & strColumnName & " Like " & strPrefixName & "% " & _
-                                       "AND " & _
-                                        IIf(UseSeperateSeq = "False", "CompanyID = " & CompanyID, "").ToString
+                                       "WHERE " & strColumnName & " Like @Prefix " & _
+                                        IIf(UseSeperateSeq = "False", "AND CompanyID = " & CompanyID, "").ToString
+        da.SelectCommand.Parameters.AddWithValue("@Prefix", strPrefixName & "%")
         da.Fill(ds, "SequenceNo")
 
         'special split for document number - that contain -
@@ -296,7 +296,7 @@ Partial Public Class Common
         da.SelectCommand.Connection = DBSet.DBConnection
         da.SelectCommand.CommandType = CommandType.Text
         da.SelectCommand.CommandText = "SELECT * FROM ( " & _
-                                       "SELECT DISTINCT QTStatus, QTStatus As RECNO, ROW_NUMBER() OVER (ORDER BY QTStatus) As ROW " & _
+                                       "SELECT DISTINCT QTStatus, QTStatus As RECNO, DENSE_RANK() OVER (ORDER BY QTStatus) As ROW " & _
                                         "FROM Buser1.Quotation Q " & _
                                         "WHERE CompanyID = " & CompanyID & " " & _
                                         ") As Quotation " & _
@@ -352,7 +352,7 @@ Partial Public Class Common
         da.SelectCommand.Connection = DBSet.DBConnection
         da.SelectCommand.CommandType = CommandType.Text
         da.SelectCommand.CommandText = "SELECT * FROM ( " & _
-                                       "SELECT DISTINCT SOStatus, SOStatus As RECNO, ROW_NUMBER() OVER (ORDER BY SOStatus) As ROW " & _
+                                       "SELECT DISTINCT SOStatus, SOStatus As RECNO, DENSE_RANK() OVER (ORDER BY SOStatus) As ROW " & _
                                         "FROM Buser1.SalesOrder S " & _
                                         "WHERE CompanyID = " & CompanyID & " " & _
                                         ") As SalesOrder " & _
@@ -408,7 +408,7 @@ Partial Public Class Common
         da.SelectCommand.Connection = DBSet.DBConnection
         da.SelectCommand.CommandType = CommandType.Text
         da.SelectCommand.CommandText = "SELECT * FROM ( " & _
-                                       "SELECT DISTINCT PLStatus, PLStatus As RECNO, ROW_NUMBER() OVER (ORDER BY PLStatus) As ROW " & _
+                                       "SELECT DISTINCT PLStatus, PLStatus As RECNO, DENSE_RANK() OVER (ORDER BY PLStatus) As ROW " & _
                                         "FROM Buser1.Picking P " & _
                                         "WHERE CompanyID = " & CompanyID & " " & _
                                         ") As Picking " & _
@@ -464,7 +464,7 @@ Partial Public Class Common
         da.SelectCommand.Connection = DBSet.DBConnection
         da.SelectCommand.CommandType = CommandType.Text
         da.SelectCommand.CommandText = "SELECT * FROM ( " & _
-                                       "SELECT DISTINCT PackingStatus, PackingStatus As RECNO, ROW_NUMBER() OVER (ORDER BY PackingStatus) As ROW " & _
+                                       "SELECT DISTINCT PackingStatus, PackingStatus As RECNO, DENSE_RANK() OVER (ORDER BY PackingStatus) As ROW " & _
                                         "FROM Buser1.Packing P " & _
                                         "WHERE CompanyID = " & CompanyID & " " & _
                                         ") As Packing " & _
