@@ -371,6 +371,7 @@ Partial Public Class Common
         ' Unlike the list lookups, this one wraps the query in OpenDB and CloseDB rather than
         ' relying on Fill alone.
         dbconn.OpenDB()
+        Try
         Dim tmpds As New DataSet
         Dim tmpdr As DataRow = Nothing
 
@@ -399,8 +400,10 @@ Partial Public Class Common
         End If
         tmpda.Dispose()
 
-        dbconn.CloseDB()
         Return tmpdr
+        Finally
+            dbconn.CloseDB()
+        End Try
     End Function
 
 #End Region
