@@ -127,7 +127,7 @@ Partial Public Class Common
             CType(c, DevExpress.XtraEditors.RadioGroup).LookAndFeel.SkinName = Common.g_strSkinName
             CType(c, DevExpress.XtraEditors.RadioGroup).LookAndFeel.UseDefaultLookAndFeel = False
 
-        ElseIf TypeOf c Is DevExpress.XtraEditors.TextEdit Then
+        ElseIf TypeOf c Is DevExpress.XtraEditors.TextEdit AndAlso Not TypeOf c Is DevExpress.XtraEditors.ButtonEdit AndAlso Not TypeOf c Is DevExpress.XtraEditors.HyperLinkEdit Then
             CType(c, TextEdit).BackColor = g_clrTextOutFocus
 
         ElseIf TypeOf c Is DevExpress.XtraEditors.LookUpEdit Then
