@@ -229,7 +229,7 @@ Public Class XtraGridLocalizer
             Case GridStringId.PrintDesignerFooterReportTotalText
                 Return res.GetString(My.Resources.res_gridcontrol_print_designer_footer_report_total_text)
             Case GridStringId.PrintDesignerFooterTypeTextCurrentPage
-                Return res.GetString(My.Resources.res_gridcontrol_print_designer_footer_type_text_group_current_report)
+                Return res.GetString(My.Resources.res_gridcontrol_print_designer_footer_type_text_current_page)
             Case GridStringId.PrintDesignerFooterTypeTextCurrentPageReportTotal
                 Return res.GetString(My.Resources.res_gridcontrol_print_designer_footer_type_text_current_page_report_total)
             Case GridStringId.PrintDesignerFooterTypeTextGroupCurrentReport

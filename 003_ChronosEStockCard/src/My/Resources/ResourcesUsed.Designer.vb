@@ -3283,6 +3283,12 @@ Namespace My.Resources
             End Get
         End Property
 
+        Friend ReadOnly Property res_gridcontrol_print_designer_footer_type_text_current_page() As String
+            Get
+                Return ResourceManager.GetString("res_gridcontrol_print_designer_footer_type_text_current_page", resourceCulture)
+            End Get
+        End Property
+
         Friend ReadOnly Property res_gridcontrol_print_designer_footer_type_text_current_page_report_total() As String
             Get
                 Return ResourceManager.GetString("res_gridcontrol_print_designer_footer_type_text_current_page_report_total", resourceCulture)
