@@ -21,7 +21,7 @@ Public Class Export
                     myStringBuilder.Append(Chr(34))
                     ' DBNull becomes an empty quoted field. Other values use ToString, so dates
                     ' and numbers follow the current culture.
-                    myStringBuilder.Append(IIf(IsDBNull(Row.Item(i)), "", Row.Item(i)).ToString)
+                    myStringBuilder.Append(IIf(IsDBNull(Row.Item(i)), "", Row.Item(i)).ToString.Replace("""", """"""))
                     myStringBuilder.Append(Chr(34))
                     If i <> objDataReader.Columns.Count - 1 Then
                         myStringBuilder.Append(",")
@@ -67,6 +67,8 @@ Public Class Export
             Throw
         Finally
             myStringBuilder = Nothing
+            objStreamWriter.Dispose()
+            objFilestream.Dispose()
             objStreamWriter = Nothing
             objFilestream = Nothing
         End Try
