@@ -40,7 +40,9 @@ Partial Public Class FrmSplashScreen
 
     Private Sub FrmSplashScreen_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' Closing waits here until the loading thread has finished.
-        splashthrd.Join()
+        Do While splashthrd.IsAlive AndAlso Not splashthrd.Join(50)
+            Application.DoEvents()
+        Loop
     End Sub
 
     Private Sub FrmSplashScreen_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -101,6 +103,7 @@ Partial Public Class FrmSplashScreen
             oNewSetup.gbsetup.Text = My.Resources.Msg_LOGIN_SETUP_FIRST_TIME
             oNewSetup.BringToFront()
             oNewSetup.ShowDialog()
+            oNewSetup.Dispose()
         End If
     End Sub
 
