@@ -19,7 +19,7 @@ Public Class XtraEditorsLocalizer
 
         ' Each resource key is spelled exactly like the enum member it serves. A new entry
         ' needs a case here and a key of the same name in the LocalizationRes table, or it
-        ' shows blank or Nothing.
+        ' shows the built-in default or Nothing.
         Select Case id
             Case StringId.CancelButton : Return res.GetString("CancelButton")
             Case StringId.ColorPickCustomText : Return res.GetString("ColorPickCustomText")
@@ -123,11 +123,11 @@ Public Class XtraEditorsLocalizer
             Case StringId.XtraFileImportWizardTabTextFilter : Return res.GetString("XtraFileImportWizardTabTextFilter")
             Case StringId.XtraFileImportWizardFixWidthTextFilter : Return res.GetString("XtraFileImportWizardFixWidthTextFilter")
         End Select
-        ' Identifiers not listed above return an empty text, not the library's built-in
-        ' default. Any new editor string the library starts using will show blank until a case
-        ' is added here. A listed identifier whose key is missing from the table gets Nothing
+        ' Identifiers not listed above return the library's built-in default. Any new editor
+        ' string the library starts using shows that default until a case is added here. A
+        ' listed identifier whose key is missing from the table gets Nothing
         ' from GetString, not an empty text.
-        Return String.Empty
+        Return MyBase.GetLocalizedString(id)
     End Function
 End Class
 
@@ -186,8 +186,8 @@ Public Class XtraLayoutLocalizer
             Case LayoutStringId.ItemMinSizeChanged : Return res.GetString("ItemMinSizeChanged")
             Case LayoutStringId.TabPageImageIndexChanged : Return res.GetString("TabPageImageIndexChanged")
         End Select
-        ' Identifiers not listed above return an empty text, not the layout control's built-in
-        ' default. A listed identifier whose key is missing from the table returns Nothing.
-        Return String.Empty
+        ' Identifiers not listed above return the layout control's built-in default. A listed
+        ' identifier whose key is missing from the table returns Nothing.
+        Return MyBase.GetLocalizedString(id)
     End Function
 End Class
