@@ -22,7 +22,7 @@ Public Class OperationCommon
 
         For Each dr_AdditionalInfo As DataRow In AddInfoDataset.Tables(0).Rows
             If dr_AdditionalInfo.RowState <> DataRowState.Deleted Then
-                If Not LayoutControlToFind.GetItemByControl(LayoutControlToFind.GetControlByName(dr_AdditionalInfo("AddInfoName").ToString)) Is Nothing Then
+                If Not LayoutControlToFind.GetItemByControl(LayoutControlToFind.GetControlByName(dr_AdditionalInfo("ControlName").ToString)) Is Nothing Then
                     DrawCompulsaryFieldColor(LayoutControlToFind.GetItemByControl(LayoutControlToFind.GetControlByName(dr_AdditionalInfo("ControlName").ToString)), CBool(dr_AdditionalInfo("Compulsary")))
                 End If
             End If
@@ -280,6 +280,7 @@ Public Class OperationCommon
                     End If
                 Next
             End If
+            blnResult = True
         Catch sqlEx As SqlException
             ' Only SqlException is caught. Any other exception propagates after Finally closes the
             ' connection.
@@ -323,6 +324,7 @@ Public Class OperationCommon
                     End If
                 Next
             End If
+            blnResult = True
         Catch sqlEx As SqlException
             MsgBox(sqlEx.Message)
         Finally
@@ -374,7 +376,7 @@ Public Class OperationCommon
                     If dr.RowState <> DataRowState.Deleted Then
                         'Update new average price calculated from grn
                         SqlCmdClient.CommandText = "uspUpdateItemAveragePrice"
-                        SqlCmdClient.CommandType = CommandType.Text
+                        SqlCmdClient.CommandType = CommandType.StoredProcedure
                         SqlCmdClient.Parameters.Clear()
                         SqlCmdClient.Parameters.Add("@iIntCompanyID", SqlDbType.NVarChar, 50).Value = dr("intCompanyID").ToString
                         SqlCmdClient.Parameters.Add("@strItemCode", SqlDbType.NVarChar, 50).Value = dr("strItemCode").ToString
@@ -392,6 +394,7 @@ Public Class OperationCommon
                     End If
                 Next
             End If
+            blnResult = True
         Catch sqlEx As SqlException
             MsgBox(sqlEx.Message)
         Finally
