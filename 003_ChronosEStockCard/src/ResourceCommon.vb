@@ -100,6 +100,7 @@ Partial Public Class ResourceCommon
         ' the three columns used below. The binding and the Value caption can then still find
         ' them.
         If ds Is Nothing OrElse ds.Tables.Count = 0 Then
+            If ds Is Nothing Then ds = New DataSet
             ds.Tables.Add("Currency")
             ds.Tables("Currency").Columns.Add("Code")
             ds.Tables("Currency").Columns.Add("Description")
@@ -156,6 +157,7 @@ Partial Public Class ResourceCommon
 
         If dsCustomerGroup Is Nothing OrElse dsCustomerGroup.Tables.Count = 0 Then
             dsCustomerGroup.Tables.Add("CustomerGroup")
+            dsCustomerGroup.Tables("CustomerGroup").Columns.Add("Code")
             dsCustomerGroup.Tables("CustomerGroup").Columns.Add("Description")
         End If
 
@@ -204,6 +206,7 @@ Partial Public Class ResourceCommon
 
         If dsSupplierGroup Is Nothing OrElse dsSupplierGroup.Tables.Count = 0 Then
             dsSupplierGroup.Tables.Add("SupplierGroup")
+            dsSupplierGroup.Tables("SupplierGroup").Columns.Add("Code")
             dsSupplierGroup.Tables("SupplierGroup").Columns.Add("Description")
             dsSupplierGroup.Tables("SupplierGroup").Columns.Add("Delete")
         End If
@@ -257,6 +260,7 @@ Partial Public Class ResourceCommon
 
         If dsCustomer Is Nothing OrElse dsCustomer.Tables.Count = 0 Then
             dsCustomer.Tables.Add("Customer")
+            dsCustomer.Tables("Customer").Columns.Add("Id")
             dsCustomer.Tables("Customer").Columns.Add("Code")
             dsCustomer.Tables("Customer").Columns.Add("Description")
         End If
@@ -393,7 +397,9 @@ Partial Public Class ResourceCommon
         dsShippingTerm = Common.LookupShippingTerm(dbset, CompanyID, False)
 
         If dsShippingTerm Is Nothing OrElse dsShippingTerm.Tables.Count = 0 Then
+            If dsShippingTerm Is Nothing Then dsShippingTerm = New DataSet
             dsShippingTerm.Tables.Add("ShippingTerm")
+            dsShippingTerm.Tables("ShippingTerm").Columns.Add("Id")
             dsShippingTerm.Tables("ShippingTerm").Columns.Add("Code")
             dsShippingTerm.Tables("ShippingTerm").Columns.Add("Description")
             dsShippingTerm.Tables("ShippingTerm").Columns.Add("Delete")
@@ -468,6 +474,8 @@ Partial Public Class ResourceCommon
 
         If dsCostCenter Is Nothing OrElse dsCostCenter.Tables.Count = 0 Then
             dsCostCenter.Tables.Add("CostCenter")
+            dsCostCenter.Tables("CostCenter").Columns.Add("Id")
+            dsCostCenter.Tables("CostCenter").Columns.Add("Level")
             dsCostCenter.Tables("CostCenter").Columns.Add("Code")
             dsCostCenter.Tables("CostCenter").Columns.Add("Description")
             dsCostCenter.Tables("CostCenter").Columns.Add("DescriptionDP")
@@ -1125,6 +1133,7 @@ Partial Public Class ResourceCommon
 
         If dsSupplier Is Nothing OrElse dsSupplier.Tables.Count = 0 Then
             dsSupplier.Tables.Add("Supplier")
+            dsSupplier.Tables("Supplier").Columns.Add("Id")
             dsSupplier.Tables("Supplier").Columns.Add("Code")
             dsSupplier.Tables("Supplier").Columns.Add("Description")
         End If
