@@ -83,7 +83,7 @@ Partial Public Class SalesReportScheme
             MyBase.Columns.Add(Me.columncus_full_address)
             Me.columnreg_tax_no = New Global.System.Data.DataColumn("reg_tax_no", GetType(Date), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnreg_tax_no)
-            Me.columnreg_address = New Global.System.Data.DataColumn("reg_address", GetType(Date), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnreg_address = New Global.System.Data.DataColumn("reg_address", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnreg_address)
             Me.columntot_txn_amount = New Global.System.Data.DataColumn("tot_txn_amount", GetType(Double), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columntot_txn_amount)
