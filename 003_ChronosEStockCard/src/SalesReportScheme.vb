@@ -38,7 +38,7 @@ Partial Public Class SalesReportScheme
             type.Attributes.Add(attribute1)
             Dim attribute2 As Global.System.Xml.Schema.XmlSchemaAttribute = New Global.System.Xml.Schema.XmlSchemaAttribute()
             attribute2.Name = "tableTypeName"
-            attribute2.FixedValue = "sales_shipping_detailDataTable"
+            attribute2.FixedValue = "sales_shipping_masterDataTable"
             type.Attributes.Add(attribute2)
             type.Particle = sequence
             ' Before adding, any schema already registered under the same target namespace is
