@@ -57,7 +57,7 @@ Module modStartup
         g_MalaysiaFormatInfo = New Globalization.CultureInfo(My.Settings.language)
         g_USFormatInfo.NumberFormat.NumberDecimalDigits = g_DecimalPlace
         g_USFormatInfo.NumberFormat.CurrencyDecimalDigits = g_CurrencyPlace
-        g_MalaysiaFormatInfo.NumberFormat.NumberDecimalDigits = g_CurrencyPlace
+        g_MalaysiaFormatInfo.NumberFormat.NumberDecimalDigits = g_DecimalPlace
         g_MalaysiaFormatInfo.NumberFormat.CurrencyDecimalDigits = g_CurrencyPlace
         ' With an empty Date_Format, the default g_DateFormat is kept and the culture's own date
         ' separator is left unchanged.
