@@ -111,7 +111,7 @@ Partial Public Class XtraFrmAddAttachment
             Dim chkRecord() As DataRow
 
             ' Duplicates are matched on file name only, so the same name from another folder
-            ' counts. Answering Yes adds a second row and leaves the existing one in place.
+            ' counts. Answering Yes removes the existing row once the new image is saved.
             If objAttachmentInfo.dtAttachment.Rows.Count > 0 Then
                 chkRecord = objAttachmentInfo.dtAttachment.Select("FileName = " & _
                                                             eStockCardBusiness.Common.General.FormatValue(fInfo.Name.ToString) & _
@@ -134,6 +134,7 @@ Partial Public Class XtraFrmAddAttachment
             lngFlLen = fInfo.Length
             flStr = New FileStream(strFilePath, FileMode.Open, FileAccess.Read)
             lbReader = New BinaryReader(flStr)
+            Try
             ' ReadBytes takes an Integer, so the Long length is converted. A file of 2 GB or more
             ' throws OverflowException here.
             lbytImagCont = lbReader.ReadBytes(lngFlLen)
@@ -145,8 +146,8 @@ Partial Public Class XtraFrmAddAttachment
                 DevExpress.XtraEditors.XtraMessageBox.Show(LookAndFeel, rm.GetString("Msg_Fail"), My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
                 Dim drAttach As DataRow = objAttachmentInfo.dtAttachment.NewRow()
-                ' RemoveAttachment skips rows whose AttachAutoId is empty, so rows added here with
-                ' DBNull are not removed by it.
+                ' RemoveAttachment treats rows whose AttachAutoId is empty as added here, and for
+                ' them deletes only the stored image and the row.
                 drAttach(AttachAutoId.FieldName) = DBNull.Value
                 drAttach(AttachID.FieldName) = lngRecordId
                 drAttach(AttachOrder.FieldName) = -1
@@ -156,13 +157,36 @@ Partial Public Class XtraFrmAddAttachment
                 ' Extension includes the leading dot, for example ".PDF".
                 drAttach(FileExtension.FieldName) = fInfo.Extension.ToUpper
                 objAttachmentInfo.dtAttachment.Rows.Add(drAttach)
+                If chkRecord IsNot Nothing Then
+                    For Each drOld As DataRow In chkRecord
+                        RemoveReplacedRow(drOld)
+                    Next
+                End If
             End If
 
-            ' The file stays open for reading until the save has finished.
-            lbReader.Close()
-            flStr.Close()
+            Finally
+                ' The file stays open for reading until the save has finished.
+                lbReader.Close()
+                flStr.Close()
+            End Try
         End If
 
+    End Sub
+
+    Private Sub RemoveReplacedRow(ByVal drOld As DataRow)
+        Dim lngOldId As Long = CLng(drOld(AttachID.FieldName).ToString())
+        If DeleteImage(lngOldId) = -1 Then
+            DevExpress.XtraEditors.XtraMessageBox.Show(LookAndFeel, rm.GetString("Msg_Fail"), My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+        If drOld(AttachAutoId.FieldName).ToString.Trim <> String.Empty Then
+            Dim RemoveAttachInfo As New RemoveAttachmentInfo()
+            RemoveAttachInfo.intAttachID = lngOldId
+            RemoveAttachInfo.intCompanyID = intCompanyID
+            Dim objCom As New SalesComm(objDatabase)
+            objCom.RemoveTxnAttachment(RemoveAttachInfo)
+        End If
+        drOld.Delete()
     End Sub
 
     Private Sub XtraFrmAddAttachment_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
@@ -313,7 +337,7 @@ Partial Public Class XtraFrmAddAttachment
         Dim lngRecordID As Long
         Dim lngSaveRecordId As Integer = -1
         lngRecordID = -1
-        ' A row with an empty AttachAutoId is left alone without a message.
+        ' A row with an empty AttachAutoId was added in this dialog and has no transaction link.
         If GridViewAttachment.GetRowCellValue(RowHandle, AttachAutoId.FieldName).ToString.Trim <> String.Empty Then
             lngRecordID = GridViewAttachment.GetRowCellValue(RowHandle, AttachID.FieldName).ToString()
             ' The stored image is deleted first. If that returns -1, the transaction link and the
@@ -338,6 +362,15 @@ Partial Public Class XtraFrmAddAttachment
             ' DataTable returned to the caller.
             GridViewAttachment.DeleteRow(RowHandle)
             GridViewAttachment.PostEditor()
+        Else
+            lngRecordID = GridViewAttachment.GetRowCellValue(RowHandle, AttachID.FieldName).ToString()
+            lngSaveRecordId = DeleteImage(lngRecordID)
+            If lngSaveRecordId = -1 Then
+                DevExpress.XtraEditors.XtraMessageBox.Show(LookAndFeel, rm.GetString("Msg_Fail"), My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End If
+            GridViewAttachment.DeleteRow(RowHandle)
+            GridViewAttachment.PostEditor()
         End If
 
     End Sub
@@ -356,10 +389,13 @@ Partial Public Class XtraFrmAddAttachment
                 Dim fs As FileStream
                 Dim TempName As String = GridViewAttachment.GetDataRow(GridViewAttachment.FocusedRowHandle)(Filename.FieldName).ToString
                 Dim Extension As String = GridViewAttachment.GetDataRow(GridViewAttachment.FocusedRowHandle)(FileExtension.FieldName).ToString
-                ' GetTempFileName creates a new empty file, and the name and extension are then
+                ' GetTempFileName creates a new empty file, which is deleted once its path is
+                ' taken, and the name and extension are then
                 ' appended to its path. For "report.pdf" stored with ".PDF", the result looks like
                 ' "...\tmp1A2B.tmpreport.pdf.PDF", so the shell opens it by the last extension.
-                tempFilePath = System.IO.Path.GetTempFileName() & TempName & Extension
+                Dim baseTempPath As String = System.IO.Path.GetTempFileName()
+                System.IO.File.Delete(baseTempPath)
+                tempFilePath = baseTempPath & TempName & Extension
                 fileExist = My.Computer.FileSystem.FileExists(tempFilePath)
                 If (fileExist = False) Then
                     fs = New FileStream(tempFilePath, FileMode.OpenOrCreate)
