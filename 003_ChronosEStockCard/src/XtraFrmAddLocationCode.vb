@@ -114,7 +114,7 @@ Partial Public Class XtraFrmAddLocationCode
             Return -1
         Else
             'check duplicate
-            Dim drSupCodes() As DataRow = dsLocationValue.Tables(0).Select(LOCATIONCODE_COLUMN & "='" & tosqlstr(txtLocationCode.Text) & "'")
+            Dim drSupCodes() As DataRow = If(dsLocationValue Is Nothing OrElse dsLocationValue.Tables.Count = 0, New DataRow() {}, dsLocationValue.Tables(0).Select(LOCATIONCODE_COLUMN & "='" & tosqlstr(txtLocationCode.Text) & "'"))
             ' Duplicates are checked against the first table of the set, by exact code.
             If drSupCodes.Length > 0 Then
                 XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_LOCATION_DUPLICATE_CODE, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -170,13 +170,13 @@ Partial Public Class XtraFrmAddLocationCode
             End If
 
             ' The counters are read only when they are integers. Otherwise they stay 0.
-            If Racking.GetStringProperty("RackLevel") IsNot Nothing Then
+            If Racking.GetStringProperty("RackColCounter") IsNot Nothing Then
                 If Common.IsInteger(Racking.GetStringProperty("RackColCounter")) Then
                     CountRecordsOnRow = Racking.GetStringProperty("RackColCounter")
                 End If
             End If
 
-            If Racking.GetStringProperty("RackCol") IsNot Nothing Then
+            If Racking.GetStringProperty("RackLevelCounter") IsNot Nothing Then
                 If Common.IsInteger(Racking.GetStringProperty("RackLevelCounter")) Then
                     CountLevel = Racking.GetStringProperty("RackLevelCounter")
                 End If
@@ -294,7 +294,7 @@ Partial Public Class XtraFrmAddLocationCode
                 ' plus column, joined by "-". For example, name "R1", level prefix "L", column
                 ' prefix "C", CountLevel 2 and CountRecordsOnRow 3 give R1-L3-C1, R1-L3-C2,
                 ' R1-L3-C3, then R1-L4-C1.
-                SuggestText = tosqlstr(txtRackingName.Text) & "-" & tosqlstr(TxtRackLevelPrefix.Text) & countRow & "-" & tosqlstr(txtRackColPrefix.Text) & countLocation
+                SuggestText = txtRackingName.Text & "-" & TxtRackLevelPrefix.Text & countRow & "-" & txtRackColPrefix.Text & countLocation
 
                 'check duplicate
                 Dim drSupCodes() As DataRow = dsLocationValue.Tables(0).Select(LOCATIONCODE_COLUMN & "='" & tosqlstr(SuggestText) & "'")
@@ -334,10 +334,17 @@ Partial Public Class XtraFrmAddLocationCode
         Me.Close()
     End Sub
 
+    Private PrevRackingName As String = String.Empty
+
     Private Sub txtRackingName_TextChanged(sender As Object, e As EventArgs) Handles txtRackingName.TextChanged
-        ' Each change puts the whole current racking name in front of the code. Setting the name
-        ' in Load also fires this.
-        txtLocationCode.Text = txtLocationCode.Text.Insert(0, txtRackingName.Text)
+        ' Each change replaces the racking name in front of the code with the current name.
+        ' Setting the name in Load also fires this.
+        Dim codeText As String = txtLocationCode.Text
+        If PrevRackingName <> String.Empty AndAlso codeText.StartsWith(PrevRackingName, StringComparison.Ordinal) Then
+            codeText = codeText.Substring(PrevRackingName.Length)
+        End If
+        txtLocationCode.Text = codeText.Insert(0, txtRackingName.Text)
+        PrevRackingName = txtRackingName.Text
     End Sub
 
 #End Region
