@@ -298,7 +298,8 @@ Partial Public Class XtraFrmAddRemoveList
       ' Only the focused row is checked. The moves then act on every selected row.
       If GridViewSelectedList.GetDataRow(GridViewSelectedList.FocusedRowHandle) IsNot Nothing Then
          Dim i As Integer
-         For i = 0 To GridViewSelectedList.GetSelectedRows.Length - 1
+         Dim selRows() As DataRow = Array.ConvertAll(Of Integer, DataRow)(GridViewSelectedList.GetSelectedRows, Function(h As Integer) GridViewSelectedList.GetDataRow(h))
+         For i = 0 To selRows.Length - 1
             If m_ShowTable = "EXCEPTIONID" Or m_ShowTable = "LOADINGTERMS" Then
                Dim rowcopy As DataRow
                ' The body runs at most once because of Exit For. The loop only confirms that the
@@ -306,16 +307,16 @@ Partial Public Class XtraFrmAddRemoveList
                For Each rowcopy In myOriginalDs.Tables(0).Rows
                   If rowcopy.RowState <> DataRowState.Deleted Then 'ignore deleted row in dataset
                      Dim DR As DataRow = myDsCopy.Tables(0).NewRow()
-                     DR(0) = GridViewSelectedList.GetDataRow(GridViewSelectedList.GetSelectedRows(i)).Item(3)
-                     DR(1) = GridViewSelectedList.GetDataRow(GridViewSelectedList.GetSelectedRows(i)).Item(1)
-                     DR(2) = GridViewSelectedList.GetDataRow(GridViewSelectedList.GetSelectedRows(i)).Item(2)
+                     DR(0) = selRows(i).Item(3)
+                     DR(1) = selRows(i).Item(1)
+                     DR(2) = selRows(i).Item(2)
 
-                     DR("ExtraRemark") = GridViewSelectedList.GetDataRow(GridViewSelectedList.GetSelectedRows(i)).Item("ExtraRemark")
+                     DR("ExtraRemark") = selRows(i).Item("ExtraRemark")
                      myDsCopy.Tables(0).Rows.Add(DR)
                      ' Delete only marks a loaded row as deleted, so Cancel's RejectChanges can
                      ' bring it back. A row added since the last AcceptChanges is detached
                      ' outright instead.
-                     GridViewSelectedList.GetDataRow(GridViewSelectedList.GetSelectedRows(i)).Delete()
+                     selRows(i).Delete()
                      Exit For
                   End If
                Next
@@ -326,9 +327,9 @@ Partial Public Class XtraFrmAddRemoveList
                   If Rowstill.RowState <> DataRowState.Deleted Then 'ignore deleted row in dataset
 
                      Dim DR As DataRow = myDsCopy.Tables(0).NewRow()
-                     DR(0) = GridViewSelectedList.GetDataRow(GridViewSelectedList.GetSelectedRows(i)).Item(0)
-                     DR(1) = GridViewSelectedList.GetDataRow(GridViewSelectedList.GetSelectedRows(i)).Item(1)
-                     DR(2) = GridViewSelectedList.GetDataRow(GridViewSelectedList.GetSelectedRows(i)).Item(2)
+                     DR(0) = selRows(i).Item(0)
+                     DR(1) = selRows(i).Item(1)
+                     DR(2) = selRows(i).Item(2)
                      If (DR.ItemArray.Length > 0) Then
                         ' DR(1) is the UOM code that the usage checks run against.
                         Select Case CheckUOMUsage(DbConnection, ValuetoMap, DR(1).ToString, CompnyCode)
@@ -364,7 +365,7 @@ Partial Public Class XtraFrmAddRemoveList
 
                      myDsCopy.Tables(0).Rows.Add(DR)
 
-                     Dim fromUOM As String = GridViewSelectedList.GetDataRow(GridViewSelectedList.GetSelectedRows(i)).Item(1).ToString
+                     Dim fromUOM As String = selRows(i).Item(1).ToString
                      Dim foundRows() As DataRow
                      ' This finds the identity rows added by move-right, where ITMNUM and TOUOM
                      ' both equal the UOM code. The ALTERITEM mode needs DatasetItemUOMMatrix to
@@ -377,7 +378,7 @@ Partial Public Class XtraFrmAddRemoveList
                         End If
                      Next
 
-                     GridViewSelectedList.GetDataRow(GridViewSelectedList.GetSelectedRows(i)).Delete()
+                     selRows(i).Delete()
                      Exit For
                   End If
                Next
@@ -387,13 +388,13 @@ Partial Public Class XtraFrmAddRemoveList
                For Each rowcopy In myOriginalDs.Tables(0).Rows
                   If rowcopy.RowState <> DataRowState.Deleted Then 'Ignore deleted rows
                      Dim DR As DataRow = myDsCopy.Tables(0).NewRow()
-                     DR(0) = GridViewSelectedList.GetDataRow(GridViewSelectedList.GetSelectedRows(i)).Item(3)
-                     DR(1) = GridViewSelectedList.GetDataRow(GridViewSelectedList.GetSelectedRows(i)).Item(1)
-                     DR(2) = GridViewSelectedList.GetDataRow(GridViewSelectedList.GetSelectedRows(i)).Item(2)
-                     DR(3) = GridViewSelectedList.GetDataRow(GridViewSelectedList.GetSelectedRows(i)).Item(4)
+                     DR(0) = selRows(i).Item(3)
+                     DR(1) = selRows(i).Item(1)
+                     DR(2) = selRows(i).Item(2)
+                     DR(3) = selRows(i).Item(4)
 
                      myDsCopy.Tables(0).Rows.Add(DR)
-                     GridViewSelectedList.GetDataRow(GridViewSelectedList.GetSelectedRows(i)).Delete()
+                     selRows(i).Delete()
                      Exit For
                   End If
                Next
@@ -402,12 +403,12 @@ Partial Public Class XtraFrmAddRemoveList
                For Each rowcopy In myOriginalDs.Tables(0).Rows
                   If rowcopy.RowState <> DataRowState.Deleted Then 'Ignore deleted rows
                      Dim DR As DataRow = myDsCopy.Tables(0).NewRow()
-                     DR(0) = GridViewSelectedList.GetDataRow(GridViewSelectedList.GetSelectedRows(i)).Item(3)
-                     DR(1) = GridViewSelectedList.GetDataRow(GridViewSelectedList.GetSelectedRows(i)).Item(1)
-                     DR(2) = GridViewSelectedList.GetDataRow(GridViewSelectedList.GetSelectedRows(i)).Item(2)
+                     DR(0) = selRows(i).Item(3)
+                     DR(1) = selRows(i).Item(1)
+                     DR(2) = selRows(i).Item(2)
 
                      myDsCopy.Tables(0).Rows.Add(DR)
-                     GridViewSelectedList.GetDataRow(GridViewSelectedList.GetSelectedRows(i)).Delete()
+                     selRows(i).Delete()
                      Exit For
                   End If
                Next
@@ -457,9 +458,9 @@ Partial Public Class XtraFrmAddRemoveList
 
                Dim DR1 As DataRow = DatasetItemUOMMatrix.Tables(0).NewRow()
                ' The first UOM added to an empty matrix becomes MAST; later ones do not.
-               ' Rows.Count includes rows marked deleted, so a matrix left with only deleted rows
-               ' still gives False.
-               If DatasetItemUOMMatrix.Tables(0).Rows.Count = 0 Then
+               ' Rows marked deleted are not counted, so a matrix left with only deleted rows
+               ' counts as empty.
+               If DatasetItemUOMMatrix.Tables(0).Select("", "", DataViewRowState.CurrentRows).Length = 0 Then
                   DR1("MAST") = True
                Else
                   DR1("MAST") = False
@@ -483,10 +484,11 @@ Partial Public Class XtraFrmAddRemoveList
             For myCounter = 0 To GridViewAllList.GetSelectedRows().Length - 1
                Dim DR As DataRow = myOriginalDs.Tables(0).NewRow()
                ' An empty key is stored as DBNull. The available column 3 goes into selected
-               ' column 4, and column 3 is left unset.
+               ' column 4, and column 3 keeps the available key for move-left.
                DR(0) = IIf(GridViewAllList.GetDataRow(GridViewAllList.GetSelectedRows(myCounter)).Item(0).ToString = "", System.DBNull.Value, GridViewAllList.GetDataRow(GridViewAllList.GetSelectedRows(myCounter)).Item(0))
                DR(1) = GridViewAllList.GetDataRow(GridViewAllList.GetSelectedRows(myCounter)).Item(1)
                DR(2) = GridViewAllList.GetDataRow(GridViewAllList.GetSelectedRows(myCounter)).Item(2)
+               DR(3) = GridViewAllList.GetDataRow(GridViewAllList.GetSelectedRows(myCounter)).Item(0)
                DR(4) = GridViewAllList.GetDataRow(GridViewAllList.GetSelectedRows(myCounter)).Item(3)
                myOriginalDs.Tables(0).Rows.Add(DR)
                myArr.Add(GridViewAllList.GetDataRow(GridViewAllList.GetSelectedRows(myCounter)))
@@ -596,20 +598,23 @@ Partial Public Class XtraFrmAddRemoveList
    Private Function RemoveUOMUsage(ByVal sNamatabela As String, ByVal Kod As String) As Integer
       Dim cmdUpdateTable As New SqlClient.SqlCommand
 
-      DbConnection.OpenDB()
-      cmdUpdateTable.CommandType = CommandType.Text
-      cmdUpdateTable.Connection = DbConnection.DBConnection
-      cmdUpdateTable.CommandText = "DELETE " & vbCrLf _
-      & "WHERE ITMNUM = @NAMATABELA" & vbCrLf _
-      & "   AND  ITMNUM= @ITMNUM" & vbCrLf _
-      & "   AND CMPCOD = @CMPCOD"
-      cmdUpdateTable.Parameters.AddWithValue("@NAMATABELA", sNamatabela)
-      cmdUpdateTable.Parameters.AddWithValue("@ITMNUM", Kod)
-      cmdUpdateTable.Parameters.AddWithValue("@CMPCOD", CompnyCode)
-      cmdUpdateTable.ExecuteNonQuery()
+      Try
+         DbConnection.OpenDB()
+         cmdUpdateTable.CommandType = CommandType.Text
+         cmdUpdateTable.Connection = DbConnection.DBConnection
+         cmdUpdateTable.CommandText = "DELETE " & vbCrLf _
+         & "WHERE ITMNUM = @NAMATABELA" & vbCrLf _
+         & "   AND  ITMNUM= @ITMNUM" & vbCrLf _
+         & "   AND CMPCOD = @CMPCOD"
+         cmdUpdateTable.Parameters.AddWithValue("@NAMATABELA", sNamatabela)
+         cmdUpdateTable.Parameters.AddWithValue("@ITMNUM", Kod)
+         cmdUpdateTable.Parameters.AddWithValue("@CMPCOD", CompnyCode)
+         cmdUpdateTable.ExecuteNonQuery()
 
-      DbConnection.CloseDB()
-      cmdUpdateTable.Dispose()
+      Finally
+         DbConnection.CloseDB()
+         cmdUpdateTable.Dispose()
+      End Try
 
       Return 0
    End Function
