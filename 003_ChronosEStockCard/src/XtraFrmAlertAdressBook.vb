@@ -65,6 +65,7 @@ Partial Public Class XtraFrmAlertAdressBook
 
         Common.ApplyDefaultSkin(Me)
         Common.setActiveBackColor(Me)
+        Me.KeyPreview = True
 
         Dim hasLayout As Boolean
         hasLayout = restoreLayout(Me.LayoutControl1, Me.Name, g_User.UserID, g_DBNetName)
