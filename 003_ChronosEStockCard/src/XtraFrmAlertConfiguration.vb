@@ -254,14 +254,14 @@ Partial Public Class XtraFrmAlertConfiguration
         If SaveValidation() = False Then Exit Sub
 
         Dim msgMailMessage As New System.Net.Mail.MailMessage
-        msgMailMessage.Subject = txtEmailSubject.Text
-        msgMailMessage.IsBodyHtml = True
-        msgMailMessage.From = New System.Net.Mail.MailAddress(txtEmailAddress.Text, txtDisplayName.Text)
-        msgMailMessage.Body = "This is a test mail"
-        msgMailMessage.To.Add(New System.Net.Mail.MailAddress(strEmail.ToString))
-        msgMailMessage.Priority = System.Net.Mail.MailPriority.Normal
+        Dim SmtpMail As System.Net.Mail.SmtpClient = Nothing
         Try
-            Dim SmtpMail As System.Net.Mail.SmtpClient = Nothing
+            msgMailMessage.Subject = txtEmailSubject.Text
+            msgMailMessage.IsBodyHtml = True
+            msgMailMessage.From = New System.Net.Mail.MailAddress(txtEmailAddress.Text, txtDisplayName.Text)
+            msgMailMessage.Body = "This is a test mail"
+            msgMailMessage.To.Add(New System.Net.Mail.MailAddress(strEmail.ToString))
+            msgMailMessage.Priority = System.Net.Mail.MailPriority.Normal
             ' If email alerts are unchecked, the port is not validated. A blank or non-numeric
             ' port then makes CInt throw, and the Catch reports the error.
             SmtpMail = New System.Net.Mail.SmtpClient(txtSMTP.Text, CInt(txtPort.Text))
@@ -274,6 +274,9 @@ Partial Public Class XtraFrmAlertConfiguration
             XtraMessageBox.Show(Me.LookAndFeel, "A test mail has been sent successfully", My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex As Exception
             XtraMessageBox.Show(Me.LookAndFeel, ex.Message, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            msgMailMessage.Dispose()
+            If SmtpMail IsNot Nothing Then SmtpMail.Dispose()
         End Try
     End Sub
 #Region "Session, layout and text helpers the screen reads"
