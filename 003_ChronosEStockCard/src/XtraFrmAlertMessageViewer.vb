@@ -108,7 +108,7 @@ Partial Public Class XtraFrmAlertMessageViewer
             End If
             If gvShelfLife.Columns("last_in_datetime") IsNot Nothing Then
                 gvShelfLife.Columns("last_in_datetime").DisplayFormat.FormatType = DevExpress.Utils.FormatType.Custom
-                gvShelfLife.Columns("last_in_datetime").DisplayFormat.FormatString = gs_NUM_MASK
+                gvShelfLife.Columns("last_in_datetime").DisplayFormat.FormatString = gs_DATE_LOOK
             End If
             AddISLog(gvShelfLife, LAYOUT_CURR, gClsCurrUser.UserID, gUserType)
             'item reserve
@@ -121,7 +121,7 @@ Partial Public Class XtraFrmAlertMessageViewer
 
             If gvItemReserve.Columns("lock_qty") IsNot Nothing Then
                 gvItemReserve.Columns("lock_qty").DisplayFormat.FormatType = DevExpress.Utils.FormatType.Custom
-                gvItemReserve.Columns("lock_qty").DisplayFormat.FormatString = gs_DATE_LOOK
+                gvItemReserve.Columns("lock_qty").DisplayFormat.FormatString = gs_NUM_MASK
             End If
 
             If gvItemReserve.Columns("current_qty") IsNot Nothing Then
@@ -264,6 +264,7 @@ Partial Public Class XtraFrmAlertMessageViewer
                     ' Archives the rows whose Select checkbox is ticked (fl_select = 1), not the
                     ' highlighted grid rows. With nothing ticked, AddRow is never called before
                     ' the archive call.
+                    If dsAlertMessageInventory Is Nothing Then Exit Sub
                     rowDB = dsAlertMessageInventory.Tables(0).Select("fl_select = 1")
                     If rowDB.Length > 0 Then
                         For Each rw In rowDB
@@ -287,6 +288,7 @@ Partial Public Class XtraFrmAlertMessageViewer
 
                     Dim config As clsAlertMsg = New clsAlertMsg
                     Dim rowDB() As System.Data.DataRow
+                    If dsAlertMessageShelfLife Is Nothing Then Exit Sub
                     rowDB = dsAlertMessageShelfLife.Tables(0).Select("fl_select = 1")
                     If rowDB.Length > 0 Then
                         For Each rw In rowDB
@@ -306,6 +308,7 @@ Partial Public Class XtraFrmAlertMessageViewer
 
                     Dim config As clsAlertMsg = New clsAlertMsg
                     Dim rowDB() As System.Data.DataRow
+                    If dsAlertMessageItemReserve Is Nothing Then Exit Sub
                     rowDB = dsAlertMessageItemReserve.Tables(0).Select("fl_select = 1")
                     If rowDB.Length > 0 Then
                         For Each rw In rowDB
