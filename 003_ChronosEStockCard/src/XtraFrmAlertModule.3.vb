@@ -404,6 +404,7 @@ Partial Public Class XtraFrmAlertModule
         ' Tells the configuration form which screen opened it.
         frm.FromScreen = "XtraFrmAlertModule"
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
