@@ -124,7 +124,7 @@ Partial Public Class XtraFrmCashSalesOrder
         If Not ds Is Nothing AndAlso ds.Tables.Count > 0 AndAlso ds.Tables(0).Rows.Count > 0 Then
             m_dsCustomerInfo.Tables.Clear()
             m_dsCustomerInfo.Tables.Add(ds.Tables(0).Copy)
-            If Not Convert.IsDBNull(m_dsCustomerInfo.Tables(TABLE_BDL_CUSTOMERINFO).Rows(0).Item(TABLE_BDL_CUSTOMERINFO_COL_CREDITTERMVALUE)) Then
+            If Not Convert.IsDBNull(m_dsCustomerInfo.Tables(TABLE_BDL_CUSTOMERINFO).Rows(0).Item(TABLE_BDL_CUSTOMERINFO_COL_SHIPTO_SAME_BILLTO)) Then
                 If Convert.ToBoolean(m_dsCustomerInfo.Tables(TABLE_BDL_CUSTOMERINFO).Rows(0).Item(TABLE_BDL_CUSTOMERINFO_COL_SHIPTO_SAME_BILLTO)) Then
                     ChkShipSameBill.CheckState = CheckState.Checked
                 Else
