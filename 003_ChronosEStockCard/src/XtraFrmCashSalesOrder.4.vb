@@ -77,8 +77,8 @@ Partial Public Class XtraFrmCashSalesOrder
                 If strAddress.Trim <> String.Empty Then strAddress += " "
                 strAddress += ds.Tables(0).Rows(0).Item("Customer Country").ToString
             End If
-            If ds.Tables(0).Rows(0).Item("Customer Country").ToString <> String.Empty Then
-                glkCurrency.EditValue = ds.Tables(0).Rows(0).Item("Customer Country").ToString
+            If ds.Tables(0).Rows(0).Item("Customer Currency").ToString <> String.Empty Then
+                glkCurrency.EditValue = ds.Tables(0).Rows(0).Item("Customer Currency").ToString
             End If
             If ds.Tables(0).Rows(0).Item("Customer Contact Person").ToString <> String.Empty Then
                 cboAttentionTo.EditValue = ds.Tables(0).Rows(0).Item("Customer Contact Person").ToString
