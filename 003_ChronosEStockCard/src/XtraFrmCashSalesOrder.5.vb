@@ -537,6 +537,7 @@ Partial Public Class XtraFrmCashSalesOrder
             End If
         Else
             XtraMessageBox.Show(LookAndFeel, My.Resources.Resources.Msg_COM_SAVE_FAILED, My.Resources.Resources.Msg_Title_INFO, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Information)
+            REQRst = False
         End If
         ' This runs after a failed save as well as a successful one.
         UpdateBackTOLHSList()
