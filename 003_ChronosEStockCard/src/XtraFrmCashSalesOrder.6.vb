@@ -256,8 +256,8 @@ Partial Public Class XtraFrmCashSalesOrder
 
         _MasterRevInFo.dblReservecol11 = Common.GetDouble(spnReserveCol11.Value.ToString)
         _MasterRevInFo.dblReservecol12 = Common.GetDouble(spnReserveCol12.Value.ToString)
-        _MasterRevInFo.dblReservecol13 = Common.GetDouble(spnReserveCol11.Value.ToString)
-        _MasterRevInFo.dblReservecol14 = Common.GetDouble(spnReserveCol12.Value.ToString)
+        _MasterRevInFo.dblReservecol13 = Common.GetDouble(spnReserveCol13.Value.ToString)
+        _MasterRevInFo.dblReservecol14 = Common.GetDouble(spnReserveCol14.Value.ToString)
         _MasterRevInFo.strReserveCol15 = MemoReserveCol15.Text
 
         _MasterRevInFo.intCompanyID = gCompany.ID
@@ -290,7 +290,7 @@ Partial Public Class XtraFrmCashSalesOrder
 
             ' The order is price, then currency conversion, then line total, so the total uses the
             ' converted price.
-            ConvertPriceToSellingCurrency(gDBsetting, glkCurrency.EditValue.ToString, gv.GetDataRow(iCnt), gStrConfigLocalCurrency, gCompany.ID)
+            ConvertPriceToSellingCurrency(gDBsetting, If(glkCurrency.EditValue Is Nothing, gStrConfigLocalCurrency, glkCurrency.EditValue.ToString), gv.GetDataRow(iCnt), gStrConfigLocalCurrency, gCompany.ID)
 
             Cal_Line_Total()
             gv.RefreshRow(iCnt)
