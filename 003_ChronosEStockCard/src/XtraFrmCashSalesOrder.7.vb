@@ -45,7 +45,7 @@ Partial Public Class XtraFrmCashSalesOrder
 
     Private Sub gv_CellValueChanged(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Base.CellValueChangedEventArgs) Handles gv.CellValueChanged
 
-        If e.Column.FieldName = "Qty" Or e.Column.FieldName = "UnitPrice" Or e.Column.FieldName = "Disc" Or e.Column.FieldName = "TaxSchemeCode" Or e.Column.FieldName = "TaxSchemeValue" Then
+        If e.Column.FieldName = "Qty" Or e.Column.FieldName = "UnitPrice" Or e.Column.FieldName = "Disc" Or e.Column.FieldName = "TaxSchemeCode" Or e.Column.FieldName = "TaxSchemeValue" Or e.Column.FieldName = "UOM" Then
             If e.Column.FieldName = "Qty" AndAlso IsNumeric(e.Value) Then
                 ' Zero is rejected here as well, while ValidatingEditor only rejects negative
                 ' quantities. The totals are recalculated and the quantity is then cleared.
@@ -86,7 +86,7 @@ Partial Public Class XtraFrmCashSalesOrder
                             If gv.GetRowCellValue(i, "ItemDesc").ToString.Equals(drow("ItemCode").ToString) AndAlso gv.GetRowCellValue(i, "UOM").ToString.Equals(drow("UOMCode").ToString) Then
 
                                 gv.GetDataRow(rowhandle)("UnitPrice") = drow("UnitPrice")
-                                SalesComm.ConvertPriceToSellingCurrency(CurrentCompany.DB, glkCurrency.EditValue.ToString, gv.GetDataRow(i), CurrentCompany.gdblSystemCurrency, CurrentCompany.gFuncPriceRound)
+                                SalesComm.ConvertPriceToSellingCurrency(CurrentCompany.DB, glkCurrency.EditValue.ToString, gv.GetDataRow(rowhandle), CurrentCompany.gdblSystemCurrency, CurrentCompany.gFuncPriceRound)
 
 
                             End If
@@ -109,7 +109,7 @@ Partial Public Class XtraFrmCashSalesOrder
             End If
         ElseIf Not gv.FocusedColumn Is Nothing AndAlso gv.FocusedColumn.FieldName = "Remark" Then
             ' An empty remark is stored as DBNull rather than an empty string.
-            If e.Value.ToString = String.Empty Then
+            If Not e.Value Is Nothing AndAlso e.Value.ToString = String.Empty Then
                 e.Value = System.DBNull.Value
             End If
         ElseIf Not gv.FocusedColumn Is Nothing AndAlso gv.FocusedColumn.FieldName = "UnitPrice" Then
@@ -133,7 +133,7 @@ Partial Public Class XtraFrmCashSalesOrder
                         ' Both prices are rounded to the company money decimals first, so
                         ' differences below that precision count as equal and fall to the last
                         ' branch.
-                        If Math.Round(dblNewPrice, CurrentCompany.gFuncMoneyRound) > Math.Round(dblOriginalPrice, CurrentCompany.gFuncMoneyRound) Then
+                        If Math.Round(dblOriginalPrice, CurrentCompany.gFuncMoneyRound) > 0 AndAlso Math.Round(dblNewPrice, CurrentCompany.gFuncMoneyRound) > Math.Round(dblOriginalPrice, CurrentCompany.gFuncMoneyRound) Then
                             Dim dlgresult As DialogResult = DevExpress.XtraEditors.XtraMessageBox.Show(LookAndFeel, "Unit Price was larger than original price, Would you want to replace the original Tax Scheme?", My.Resources.Msg_Title_QUES, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
                             If dlgresult = Windows.Forms.DialogResult.Yes Then
                                 Dim dblDiffPercent As Double
