@@ -96,8 +96,8 @@ Partial Public Class XtraFrmCashSalesOrder
         Dim ds As DataSet
         Dim clsData As New clsNewCashSalesOrder(gCon)
 
-        ' A customer must be chosen first, because EditValue.ToString throws on Nothing.
-        ds = clsData.GetCashItemInfobyItemCodeByCustomer(gUserName, ValueToMap, Me.glkCustomer.EditValue.ToString, Nothing)
+        ' With no customer chosen, an empty customer code is passed.
+        ds = clsData.GetCashItemInfobyItemCodeByCustomer(gUserName, ValueToMap, Convert.ToString(Me.glkCustomer.EditValue), Nothing)
 
         If Not ds Is Nothing Then
             If ds.Tables.Count > 0 Then
