@@ -266,8 +266,8 @@ Partial Public Class XtraFrmCashSalesOrder
                 If Not drMaster.Item("fld_CustCode").ToString = String.Empty Then
                     glkCustomer.EditValue = drMaster.Item("fld_CustCode").ToString.Trim
                 Else
-                    glkSearchCustomer.EditValue = Nothing
-                    glkSearchCustomer.EditValue = String.Empty
+                    glkCustomer.EditValue = Nothing
+                    glkCustomer.EditValue = String.Empty
                 End If
 
                 If Not drMaster.Item("fld_AttentionTo").ToString.Trim = String.Empty Then
@@ -392,7 +392,7 @@ Partial Public Class XtraFrmCashSalesOrder
                 If Not drMaster.Item("fld_ShipSameBill").ToString.Trim = String.Empty Then
                     ChkShipSameBill.Checked = CBool(drMaster.Item("fld_ShipSameBill"))
                 Else
-                    ChkShipSameBill.Checked = CBool(drMaster.Item("fld_ShipSameBill"))
+                    ChkShipSameBill.Checked = False
                 End If
 
                 ' Reserve columns
