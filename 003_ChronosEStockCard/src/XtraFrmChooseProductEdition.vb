@@ -4,8 +4,8 @@ Partial Public Class XtraFrmChooseProductEdition
     Dim isActivated As Boolean = False
 
     Private Sub XtraFrmChooseProductEdition_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Close() from Accept also reports UserClosing, so Accept without an edition change shows
-        ' this notice too; the close is never cancelled.
+        ' Close() from Accept also reports UserClosing, but Accept sets isActivated first, so
+        ' the notice is not shown then; the close is never cancelled.
         If e.CloseReason = CloseReason.UserClosing AndAlso Not isActivated Then
             XtraMessageBox.Show(LookAndFeel, "You need to choose the edition that fit to your need with eStockCard software.", My.Resources.Resources.Msg_Title_Info, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
         End If
@@ -30,7 +30,8 @@ Partial Public Class XtraFrmChooseProductEdition
 #End Region
 
     Private Sub cmdAccept_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAccept.Click
-        ' isActivated is set only when the chosen edition differs from the saved one.
+        ' isActivated is set on every Accept; the edition is stored only when it differs from the saved one.
+        isActivated = True
         If My.Settings.package_module <> Common.GetString(ctrlproductedition.lkProductEdition.EditValue) Then
             isActivated = True
             My.Settings.package_module = Common.GetString(ctrlproductedition.lkProductEdition.EditValue)
