@@ -29,8 +29,9 @@ Partial Public Class XtraFrmCommonSearch
     ''' that row.
     ''' </summary>
     Private Sub checkUncheckSingle(ByVal tmpchk As CheckedListBox, Optional ByVal IgnoreMultipleSelect As Boolean = True)
-        If tmpchk Is Nothing Then Exit Sub
+        If tmpchk Is Nothing OrElse tmpchk.Items.Count = 0 Then Exit Sub
         If IgnoreMultipleSelect = False Then
+            If tmpchk.SelectedIndex < 0 Then Exit Sub
             If tmpchk.SelectedIndex = 0 Then tmpchk.SetItemChecked(0, False) : Exit Sub
 
             Dim chkIdx = tmpchk.CheckedIndices
