@@ -175,11 +175,12 @@ Partial Public Class XtraFrmCompanyProfile
                 End If
             Case FORM_ACTION_DUPLICATE
                 If Not art Is Nothing Then
-                    art.Item(FIELD_NAME_COMPANY_CODE) = txtcompanyCode.Text.Trim
-                    art.Item(FIELD_NAME_COMPANY_NAME) = txtcompanyName.Text.Trim
-
                     dtnewRowCompany = qZkpnf9Roh.Tables(TABLE_NAME_COMPANY_PROFILE).NewRow
                     dtnewRowCompany.ItemArray = art.ItemArray
+
+                    dtnewRowCompany.Item(FIELD_NAME_COMPANY_ID) = Common.GetIDValue(IBaseDB, TABLE_NAME_COMPANY_PROFILE, txtcompanyCode.Text.Trim, FIELD_NAME_COMPANY_CODE)
+                    dtnewRowCompany.Item(FIELD_NAME_COMPANY_CODE) = txtcompanyCode.Text.Trim
+                    dtnewRowCompany.Item(FIELD_NAME_COMPANY_NAME) = txtcompanyName.Text.Trim
 
                     qZkpnf9Roh.Tables(TABLE_NAME_COMPANY_PROFILE).Rows.Add(dtnewRowCompany)
                 End If
@@ -256,8 +257,8 @@ Partial Public Class XtraFrmCompanyProfile
     ''' </summary>
     Private Function validateAddNewCompany() As Integer
 
-        ' Only new rows are checked against existing codes and names. An edit checks only for
-        ' empty fields, so it can keep its own code.
+        ' New rows are always checked against existing codes and names. An edit checks a code or
+        ' name only when it differs from the row's own, so it can keep its own code.
         If t6PpBZAWFS = FORM_ACTION_ADD Or _
             t6PpBZAWFS = FORM_ACTION_SAVE_AS Or _
             t6PpBZAWFS = FORM_ACTION_DUPLICATE Then
@@ -285,9 +286,15 @@ Partial Public Class XtraFrmCompanyProfile
             If txtcompanyCode.Text.Trim = String.Empty Then
                 XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COMPANY_CODE_CANNOT_EMPTY, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 txtcompanyCode.Focus() : Return -1
+            ElseIf Not art Is Nothing AndAlso Not String.Equals(txtcompanyCode.Text.Trim, art(FIELD_NAME_COMPANY_CODE).ToString.Trim, StringComparison.OrdinalIgnoreCase) AndAlso CheckDuplicateCompany(txtcompanyCode.Text.Trim) <> 0 Then
+                XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COMPANY_DUPLICATE_COMPANY_CODE, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                txtcompanyCode.Focus() : Return -1
             End If
             If txtcompanyName.Text.Trim = String.Empty Then
                 XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COMPANY_NAME_CANNOT_EMPTY, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                txtcompanyName.Focus() : Return -1
+            ElseIf Not art Is Nothing AndAlso Not String.Equals(txtcompanyName.Text.Trim, art(FIELD_NAME_COMPANY_NAME).ToString.Trim, StringComparison.OrdinalIgnoreCase) AndAlso CheckDuplicateCompanyName(txtcompanyName.Text.Trim) <> 0 Then
+                XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COMPANY_DUPLICATE_CODE, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 txtcompanyName.Focus() : Return -1
             End If
         End If
