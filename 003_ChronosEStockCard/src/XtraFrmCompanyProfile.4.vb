@@ -246,10 +246,10 @@ Partial Public Class XtraFrmCompanyProfile
                     LoadProfile()
                 End If
 
-                ' In "Delete" mode the delete button is disabled, so the profile cannot be deleted
+                ' In "Delete" mode the delete button is enabled, so the profile can be deleted
                 ' from this view.
                 If intAction = "Delete" Then
-                    Me.cmdDeleteProfile.Enabled = False
+                    Me.cmdDeleteProfile.Enabled = True
                 End If
 
             Case "New"
@@ -332,7 +332,7 @@ Partial Public Class XtraFrmCompanyProfile
     End Sub
 
     Private Sub txtCompanyURL_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
-        If e.KeyChar = Chr(39) Then System.Windows.Forms.SendKeys.Send(String.Empty)
+        If e.KeyChar = Chr(39) Then e.Handled = True
     End Sub
 #End Region
 
