@@ -205,20 +205,20 @@ Partial Public Class XtraFrmCurrency
             If Me.GridViewCurrencyConvert.GetRowCellValue(l_rowCount, cboCurrencyConvertGridViewNameCode).ToString() = String.Empty Then
                 XtraMessageBox.Show(Me.LookAndFeel, "Line " & (l_rowCount + 1) & " The Currency Code can't be empty, please check again!", My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Me.GridViewCurrencyConvert.FocusedRowHandle = l_rowCount
-                Me.GridViewCurrencyConvert.FocusedColumn = Me.GridViewCurrencyConvert.Columns(cboCurrencyConvertGridViewDescriptionCode)
+                Me.GridViewCurrencyConvert.FocusedColumn = Me.GridViewCurrencyConvert.Columns(cboCurrencyConvertGridViewNameCode)
                 Return CheckStatus.FoundDuplicate
             End If
             If Me.GridViewCurrencyConvert.GetRowCellValue(l_rowCount, cboCurrencyConvertGridViewDescriptionCode).ToString() = String.Empty Then
                 XtraMessageBox.Show(Me.LookAndFeel, "Line " & (l_rowCount + 1) & " The Description Code can't be empty, please check again!", My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Me.GridViewCurrencyConvert.FocusedRowHandle = l_rowCount
-                Me.GridViewCurrencyConvert.FocusedColumn = Me.GridViewCurrencyConvert.Columns(cboCurrencyConvertGridViewDefineCode)
+                Me.GridViewCurrencyConvert.FocusedColumn = Me.GridViewCurrencyConvert.Columns(cboCurrencyConvertGridViewDescriptionCode)
                 Return CheckStatus.FoundDuplicate
 
             End If
             If Me.GridViewCurrencyConvert.GetRowCellValue(l_rowCount, cboCurrencyConvertGridViewHBKLCode).ToString() = String.Empty Then
                 XtraMessageBox.Show(Me.LookAndFeel, "Line " & (l_rowCount + 1) & " The HBKL Code can't be empty, please check again!", My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Me.GridViewCurrencyConvert.FocusedRowHandle = l_rowCount
-                Me.GridViewCurrencyConvert.FocusedColumn = Me.GridViewCurrencyConvert.Columns(cboCurrencyConvertGridViewToCodeCode)
+                Me.GridViewCurrencyConvert.FocusedColumn = Me.GridViewCurrencyConvert.Columns(cboCurrencyConvertGridViewHBKLCode)
                 Return CheckStatus.FoundDuplicate
             End If
             If Me.GridViewCurrencyConvert.GetRowCellValue(l_rowCount, cboCurrencyConvertGridViewFromCode).ToString() = String.Empty Then
