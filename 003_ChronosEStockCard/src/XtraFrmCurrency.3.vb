@@ -384,7 +384,7 @@ Partial Public Class XtraFrmCurrency
 
         CreateTableStyle()
 
-        dsDetail = LookupCurrencyConvertDetail(gc_CREDENTIAL, drMaster(COL_CURRENCY_CODE).ToString, gnCurrentCompanyID)
+        dsDetail = LookupCurrencyConvertDetail(gc_CREDENTIAL, If(drMaster Is Nothing, String.Empty, drMaster(COL_CURRENCY_CODE).ToString), gnCurrentCompanyID)
 
         ' Loaded rows must start as Unchanged; otherwise they would be queued as inserts and the
         ' close prompt would always appear.
@@ -401,7 +401,9 @@ Partial Public Class XtraFrmCurrency
         Dim manager2 As New DataViewManager(dsMaster)
         dsMainView = manager.CreateDataView(dsMaster.Tables(0))
         ' The lookup offers only currencies with the same entity type as this master record.
-        dsMainView.RowFilter = "entity_type_id = " + drMaster(COL_ENTITY_TYPE_ID).ToString
+        If Not drMaster Is Nothing Then
+            dsMainView.RowFilter = "entity_type_id = " + drMaster(COL_ENTITY_TYPE_ID).ToString
+        End If
         RepLkCurrency.DataSource = dsMainView
         RepLkCurrency.DisplayMember = TABLE_CURRENCY_CODE
         RepLkCurrency.ValueMember = TABLE_CURRENCY_CODE
@@ -411,10 +413,10 @@ Partial Public Class XtraFrmCurrency
             RepLkCurrency.View.Columns(TABLE_CURRENCY_CODE).OptionsColumn.ShowInCustomizationForm = False
         End If
 
-        GridViewCurrencyConvert.Columns(COL_CONVERT_RATIO).DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
+        GridViewCurrencyConvert.Columns(COL_CONVERT_RATIO).DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
         GridViewCurrencyConvert.Columns(COL_CONVERT_RATIO).DisplayFormat.FormatString = FORMAT_CURRENCY_CONVERT_RATIO
 
-        GridViewCurrencyConvert.Columns(COL_PREV_CONVERT_RATIO).DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
+        GridViewCurrencyConvert.Columns(COL_PREV_CONVERT_RATIO).DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
         GridViewCurrencyConvert.Columns(COL_PREV_CONVERT_RATIO).DisplayFormat.FormatString = FORMAT_CURRENCY_CONVERT_RATIO
 
     End Sub
