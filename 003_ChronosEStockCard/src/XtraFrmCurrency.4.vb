@@ -131,6 +131,7 @@ Partial Public Class XtraFrmCurrency
                     Dim CustCurrCode As String = (GridViewCurrencyConvert.GetRowCellValue(RowHandle, Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2321352))).ToString
                     ' Date.Parse throws if the cell text is not a date. For that reason the two
                     ' cells above are checked for blanks first.
+                    If e.Value Is Nothing OrElse Common.GetString(e.Value).Trim = String.Empty Then Exit Sub
                     Dim FromDate As Date = Date.Parse(e.Value.ToString())
                     Dim ToDate As Date = Date.Parse((GridViewCurrencyConvert.GetRowCellValue(RowHandle, Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2321370))).ToString)
                     Dim DateDiffer As Long = DateDiff(DateInterval.Day, Date.Parse(GridViewCurrencyConvert.GetRowCellValue(RowHandle, Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2321388)).ToString), FromDate)
@@ -155,6 +156,7 @@ Partial Public Class XtraFrmCurrency
             If GridViewCurrencyConvert.GetRowCellValue(RowHandle, Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2321486)).ToString = String.Empty Then
                 Exit Sub
             End If
+            If e.Value Is Nothing OrElse Common.GetString(e.Value).Trim = String.Empty Then Exit Sub
             Dim dtFromDate As Date = Date.Parse(GridViewCurrencyConvert.GetDataRow(RowHandle).Item(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2321508)).ToString)
             ' An end date before the start date is rejected here. Checking still goes on to the
             ' range test below, which also fails on a reversed range.
