@@ -231,7 +231,7 @@ Partial Public Class XtraFrmCustomer
 #Region "Find txtbox and Key press event"
 
     Private Sub TextBox_KeyPress(sender As Object, e As KeyPressEventArgs)
-        If CStr(e.KeyChar) = ChrW(Keys.Delete) Then
+        If CStr(e.KeyChar) = ChrW(127) Then
             SendKeys.Send(ControlChars.Back)
         End If
     End Sub
