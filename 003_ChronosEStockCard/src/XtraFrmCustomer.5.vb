@@ -71,7 +71,7 @@ Partial Public Class XtraFrmCustomer
         If e.DisplayValue.ToString.Trim <> String.Empty Then
             If XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_ADD_LIST_START & e.DisplayValue.ToString & _
             My.Resources.Msg_COM_ADD_LIST_END, My.Resources.Msg_Title_QUES, _
-            MessageBoxButtons.YesNo, MessageBoxIcon.Question, Windows.Forms.MessageBoxDefaultButton.Button3) = Windows.Forms.DialogResult.Yes Then
+            MessageBoxButtons.YesNo, MessageBoxIcon.Question, Windows.Forms.MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
                 ' The group list the editor's Load fills (dsCustGroup) takes the typed description.
                 Dim row As DataRow = dsCustGroup.Tables(0).NewRow()
                 row("Description") = e.DisplayValue
