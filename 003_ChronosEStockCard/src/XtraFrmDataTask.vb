@@ -409,13 +409,13 @@ Partial Public Class XtraFrmDataTask
             With command
                 .CommandType = CommandType.Text
                 .Connection = gDBsetting.DBConnection
-                ' The WHERE matches on StatusID alone, so every row for that status is overwritten
-                ' and set to AutomaticType 1.
+                ' The WHERE matches on StatusID and AutomaticType 1, so only the automatic row for
+                ' that status is overwritten.
                 .CommandText = "Update tb_LogMethod Set DestDirectory = @DestDirectory," + _
                                                        "AutomaticPlan = @AutomaticPlan," + _
                                                        "StartTime = @StartTime," + _
                                                        "AutomaticType = 1" + _
-                                                 " Where StatusID = @StatusID"
+                                                 " Where StatusID = @StatusID AND AutomaticType = 1"
                 ' The command object is reused. Clearing drops the @StatusID added for the SELECT
                 ' before the parameters are added again.
                 .Parameters.Clear()
@@ -549,7 +549,9 @@ Partial Public Class XtraFrmDataTask
                         '-------Start all services------
                         startService()
                     Case Else
-
+                        Me.Cursor = Cursors.Default
+                        '-------Start all services------
+                        startService()
                 End Select
             End If
 
