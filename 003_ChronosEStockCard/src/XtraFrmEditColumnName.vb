@@ -125,6 +125,13 @@ Partial Public Class XtraFrmEditColumnName
             End If
         Catch ex As Exception
             XtraMessageBox.Show(ex.Message, My.Resources.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Try
+                If daLabel.InsertCommand IsNot Nothing AndAlso daLabel.InsertCommand.Connection IsNot Nothing AndAlso daLabel.InsertCommand.Connection.State = ConnectionState.Open Then
+                    daLabel.InsertCommand.CommandText = "IF @@TRANCOUNT > 0 ROLLBACK"
+                    daLabel.InsertCommand.ExecuteNonQuery()
+                End If
+            Catch
+            End Try
             daLabel.Dispose()
             DBAccess.CloseDB()
             sbSQL = Nothing
