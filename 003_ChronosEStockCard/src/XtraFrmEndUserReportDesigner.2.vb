@@ -316,6 +316,7 @@ Partial Public Class XtraFrmEndUserReportDesigner
 
             If rowcount = -1 Then
                 cmd.CommandText = "ROLLBACK TRAN"
+                cmd.ExecuteNonQuery()
                 gDBSetting.CloseDB()
                 cmd.Dispose()
                 cmd = Nothing
@@ -326,6 +327,7 @@ Partial Public Class XtraFrmEndUserReportDesigner
                 cmd.ExecuteNonQuery()
                 cmd.Dispose()
                 gDBSetting.CloseDB()
+                AddReportToDB = True
             End If
 
         Else
