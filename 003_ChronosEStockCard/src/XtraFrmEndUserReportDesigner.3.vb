@@ -157,13 +157,13 @@ Partial Public Class XtraFrmEndUserReportDesigner
         For i = 0 To gv.GetSelectedRows.Length - 1
             Dim dr As DataRow = gv.GetDataRow(gv.GetSelectedRows(i))
             If dr.Item("rpt_id").ToString <> "" Then
-                Dim rpt_id As Long = dr.Item("report_id").ToString
-                original_rpt_id = rpt_id
-                original_id = dr.Item("rpt_id")
-
                 Me.Cursor = Cursors.WaitCursor
 
                 Try
+                    Dim rpt_id As Long = dr.Item("report_id").ToString
+                    original_rpt_id = rpt_id
+                    original_id = dr.Item("rpt_id")
+
                     Dim ms As MemoryStream = getreportstream(rpt_id)
                     Dim rpt As ReportDocument = New ReportDocument
                     rpt.LoadLayout(ms)
@@ -264,7 +264,7 @@ Partial Public Class XtraFrmEndUserReportDesigner
 
                 ' Only rows whose rpt_id is "SA" write the new shared_per value to ss_report.
                 If gv.GetDataRow(e.RowHandle).Item("rpt_id").ToString = "SA" Then
-                    ' report_id must parse as a Long. There is no Try in this handler, so a
+                    ' report_id must parse as a Long. The parse runs before the Try, so a
                     ' FormatException goes to the caller.
                     Dim rpt_id As Long = Long.Parse(gv.GetDataRow(e.RowHandle).Item("report_id").ToString)
                     Me.Cursor = Cursors.WaitCursor
@@ -272,30 +272,37 @@ Partial Public Class XtraFrmEndUserReportDesigner
                     Dim i As Integer
                     Dim sSQLCmd As New SqlClient.SqlCommand
 
-                    Call gc_objLEDBConnection.OpenDB()
+                    Try
+                        Call gc_objLEDBConnection.OpenDB()
 
-                    'U000 SP_K0069 update shared_per in ss_report
-                    sSQLCmd.CommandType = CommandType.Text
-                    sSQLCmd.Connection = gc_objLEDBConnection.DBConnection
-                    sSQLCmd.CommandText = "update ss_report set shared_per='Y'"
-                    sSQLCmd.ExecuteNonQuery()
-                    sSQLCmd.CommandText = "update ss_report set shared_per='Y' where report_id=" & CStr(rpt_id) & ""
-                    i = sSQLCmd.ExecuteNonQuery()
-
-                    If i = -1 Then
-                        sSQLCmd.CommandText = "rollback transaction"
-                        gc_objLEDBConnection.CloseDB()
-                        sSQLCmd.Dispose()
-                        sSQLCmd = Nothing
-                        XtraMessageBox.Show(Me.DefaultLookAndFeel1.LookAndFeel, My.Resources.Msg_RPT_DESIGN_FAIL_UPDATE_SHARED_OPTION, My.Resources.Msg_Title_ERR, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Error)
-
-                    Else
-                        sSQLCmd.CommandText = "commit"
+                        'U000 SP_K0069 update shared_per in ss_report
+                        sSQLCmd.CommandType = CommandType.Text
+                        sSQLCmd.Connection = gc_objLEDBConnection.DBConnection
+                        sSQLCmd.CommandText = "begin transaction"
                         sSQLCmd.ExecuteNonQuery()
-                        sSQLCmd.Dispose()
+                        sSQLCmd.CommandText = "update ss_report set shared_per='Y' where report_id=" & CStr(rpt_id) & ""
+                        i = sSQLCmd.ExecuteNonQuery()
+
+                        If i = 0 Then
+                            sSQLCmd.CommandText = "rollback transaction"
+                            sSQLCmd.ExecuteNonQuery()
+                            gc_objLEDBConnection.CloseDB()
+                            sSQLCmd.Dispose()
+                            sSQLCmd = Nothing
+                            XtraMessageBox.Show(Me.DefaultLookAndFeel1.LookAndFeel, My.Resources.Msg_RPT_DESIGN_FAIL_UPDATE_SHARED_OPTION, My.Resources.Msg_Title_ERR, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Error)
+
+                        Else
+                            sSQLCmd.CommandText = "commit"
+                            sSQLCmd.ExecuteNonQuery()
+                            sSQLCmd.Dispose()
+                            gc_objLEDBConnection.CloseDB()
+                            XtraMessageBox.Show(Me.DefaultLookAndFeel1.LookAndFeel, My.Resources.Msg_RPT_DESIGN_SUCCESS_UPDATE_SHARED_OPTION, My.Resources.Msg_Title_CFM, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Information)
+                        End If
+                    Catch ex As Exception
                         gc_objLEDBConnection.CloseDB()
-                        XtraMessageBox.Show(Me.DefaultLookAndFeel1.LookAndFeel, My.Resources.Msg_RPT_DESIGN_SUCCESS_UPDATE_SHARED_OPTION, My.Resources.Msg_Title_CFM, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Information)
-                    End If
+                        If sSQLCmd IsNot Nothing Then sSQLCmd.Dispose()
+                        XtraMessageBox.Show(ex.Message)
+                    End Try
 
                 ElseIf gv.GetDataRow(e.RowHandle).Item("rpt_id").ToString = "L" Then
                     ' A shared_per edit on a row marked "L" is undone by copying back the Original
@@ -309,30 +316,37 @@ Partial Public Class XtraFrmEndUserReportDesigner
                     Dim i As Integer
                     Dim sSQLCmd As New SqlClient.SqlCommand
 
-                    Call gc_objLEDBConnection.OpenDB()
+                    Try
+                        Call gc_objLEDBConnection.OpenDB()
 
-                    'U000 SP_K0069 update shared_per in ss_report
-                    sSQLCmd.CommandType = CommandType.Text
-                    sSQLCmd.Connection = gc_objLEDBConnection.DBConnection
-                    sSQLCmd.CommandText = "update ss_report set shared_per='N'"
-                    sSQLCmd.ExecuteNonQuery()
-                    sSQLCmd.CommandText = "update ss_report set shared_per='N' where report_id=" & CStr(rpt_id) & ""
-                    i = sSQLCmd.ExecuteNonQuery()
-
-                    If i = -1 Then
-                        sSQLCmd.CommandText = "rollback transaction"
-                        gc_objLEDBConnection.CloseDB()
-                        sSQLCmd.Dispose()
-                        sSQLCmd = Nothing
-                        XtraMessageBox.Show(Me.DefaultLookAndFeel1.LookAndFeel, My.Resources.Msg_RPT_DESIGN_FAIL_UPDATE_SHARED_OPTION, My.Resources.Msg_Title_ERR, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Error)
-
-                    Else
-                        sSQLCmd.CommandText = "commit"
+                        'U000 SP_K0069 update shared_per in ss_report
+                        sSQLCmd.CommandType = CommandType.Text
+                        sSQLCmd.Connection = gc_objLEDBConnection.DBConnection
+                        sSQLCmd.CommandText = "begin transaction"
                         sSQLCmd.ExecuteNonQuery()
-                        sSQLCmd.Dispose()
+                        sSQLCmd.CommandText = "update ss_report set shared_per='N' where report_id=" & CStr(rpt_id) & ""
+                        i = sSQLCmd.ExecuteNonQuery()
+
+                        If i = 0 Then
+                            sSQLCmd.CommandText = "rollback transaction"
+                            sSQLCmd.ExecuteNonQuery()
+                            gc_objLEDBConnection.CloseDB()
+                            sSQLCmd.Dispose()
+                            sSQLCmd = Nothing
+                            XtraMessageBox.Show(Me.DefaultLookAndFeel1.LookAndFeel, My.Resources.Msg_RPT_DESIGN_FAIL_UPDATE_SHARED_OPTION, My.Resources.Msg_Title_ERR, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Error)
+
+                        Else
+                            sSQLCmd.CommandText = "commit"
+                            sSQLCmd.ExecuteNonQuery()
+                            sSQLCmd.Dispose()
+                            gc_objLEDBConnection.CloseDB()
+                            XtraMessageBox.Show(Me.DefaultLookAndFeel1.LookAndFeel, My.Resources.Msg_RPT_DESIGN_SUCCESS_UPDATE_SHARED_OPTION, My.Resources.Msg_Title_CFM, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Information)
+                        End If
+                    Catch ex As Exception
                         gc_objLEDBConnection.CloseDB()
-                        XtraMessageBox.Show(Me.DefaultLookAndFeel1.LookAndFeel, My.Resources.Msg_RPT_DESIGN_SUCCESS_UPDATE_SHARED_OPTION, My.Resources.Msg_Title_CFM, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Information)
-                    End If
+                        If sSQLCmd IsNot Nothing Then sSQLCmd.Dispose()
+                        XtraMessageBox.Show(ex.Message)
+                    End Try
                 ElseIf gv.GetDataRow(e.RowHandle).Item("rpt_id").ToString = "L" Then
                     gv.GetDataRow(e.RowHandle).Item("shared_per") = gv.GetDataRow(e.RowHandle).Item("shared_per", DataRowVersion.Original)
                 End If
