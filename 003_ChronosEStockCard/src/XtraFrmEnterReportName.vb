@@ -32,7 +32,7 @@ Partial Public Class XtraFrmEnterReportName
             If isDuplicate OrElse bCheckHardReport Then
                 Exit Sub
             Else
-                ReportName = txtReportName.Text
+                ReportName = txtReportName.Text.Trim()
                 bcanceled = False
             End If
 
