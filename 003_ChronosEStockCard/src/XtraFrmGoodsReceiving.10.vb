@@ -103,10 +103,10 @@ Partial Public Class XtraFrmGoodsReceiving
             If Not gv.Columns.ColumnByFieldName("UnitPrice") Is Nothing Then
                 gv.Columns("UnitPrice").Caption = "Unit Price"
                 gv.Columns("UnitPrice").AppearanceHeader.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Wrap
-                gv.Columns("UnitPrice").DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
+                gv.Columns("UnitPrice").DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
             End If
 
-            If Not gv.Columns.ColumnByName("Amount") Is Nothing Then
+            If Not gv.Columns.ColumnByFieldName("Amount") Is Nothing Then
                 gv.Columns("Amount").Caption = "Amount"
                 gv.Columns("Amount").AppearanceHeader.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Wrap
                 gv.Columns("Amount").DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
