@@ -135,7 +135,7 @@ Partial Public Class XtraFrmGoodsReceiving
                     If .Item("UpliftingPoint").ToString().Trim <> String.Empty Then
                         ChkShipSameBill.Checked = CBool(.Item("UpliftingPoint"))
                     Else
-                        ChkShipSameBill.Checked = CBool(.Item("UpliftingPoint"))
+                        ChkShipSameBill.Checked = False
                     End If
                     txtSuppDoNO.Text = GetString(.Item("SuppDoNO"))
                     ' A DBNull column gives an empty string through ToString, so null reserve
@@ -151,7 +151,7 @@ Partial Public Class XtraFrmGoodsReceiving
 
                     If .Item("ReserveCol9").ToString().Trim <> String.Empty Then
                         If IsDate(.Item("ReserveCol9")) Then
-                            dtpReserveCol10.EditValue = Date.Parse(.Item("ReserveCol9").ToString())
+                            dtpReserveCol9.EditValue = Date.Parse(.Item("ReserveCol9").ToString())
                         End If
                     End If
 
@@ -169,19 +169,19 @@ Partial Public Class XtraFrmGoodsReceiving
 
                     If .Item("ReserveCol12").ToString().Trim <> String.Empty Then
                         If IsNumeric(.Item("ReserveCol12").ToString()) Then
-                            spnReserveCol11.EditValue = GetDouble(.Item("ReserveCol12").ToString())
+                            spnReserveCol12.EditValue = GetDouble(.Item("ReserveCol12").ToString())
                         End If
                     End If
 
                     If .Item("ReserveCol13").ToString().Trim <> String.Empty Then
                         If IsNumeric(.Item("ReserveCol13").ToString()) Then
-                            spnReserveCol11.EditValue = GetDouble(.Item("ReserveCol13").ToString())
+                            spnReserveCol13.EditValue = GetDouble(.Item("ReserveCol13").ToString())
                         End If
                     End If
 
                     If .Item("ReserveCol14").ToString().Trim <> String.Empty Then
                         If IsNumeric(.Item("ReserveCol14").ToString()) Then
-                            spnReserveCol11.EditValue = GetDouble(.Item("ReserveCol14").ToString())
+                            spnReserveCol14.EditValue = GetDouble(.Item("ReserveCol14").ToString())
                         End If
                     End If
 
