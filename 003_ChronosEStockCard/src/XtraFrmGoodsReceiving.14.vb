@@ -155,7 +155,7 @@ Partial Public Class XtraFrmGoodsReceiving
         For intCntRow As Integer = 0 To gv.RowCount - 1
             If Not Common.GetString(gv.GetRowCellValue(intCntRow, Common.csStockCode)) = String.Empty Then
 
-                If Common.GetString(gv.GetRowCellValue(intCntRow, Common.csStockCode)) = String.Empty Then
+                If Not Common.GetString(gv.GetRowCellValue(intCntRow, Common.csStockCode)) = String.Empty Then
                     Dim intNo As Integer = Integer.Parse(gv.GetRowCellValue(intCntRow, XtraFrmArAdvancePayment.Get_Phrase(11382)).ToString())
                     If Not m_dsGoodsReceivingDetail Is Nothing AndAlso m_dsGoodsReceivingDetail.Tables.Count > 0 _
                     AndAlso m_dsGoodsReceivingDetail.Tables(0).Rows.Count > 0 Then
