@@ -24,7 +24,7 @@ Partial Public Class XtraFrmGoodsReceiving
         Dim iCount As Integer = 0
 
         For iCount = 0 To gv.RowCount - 1
-            ' The description, quantity and unit checks below run only for rows whose item code is
+            ' The description check below runs only for rows whose item code is
             ' empty. A row with neither item code nor description fails at once.
             If gv.GetRowCellValue(iCount, ColItemCodePur).ToString = String.Empty Then
                 If gv.GetRowCellValue(iCount, ColItemDescription).ToString = String.Empty Then
@@ -36,7 +36,8 @@ Partial Public Class XtraFrmGoodsReceiving
                     XtraTabControl1.SelectedTabPage = XtraTabPage1
                     Return (-1)
                 End If
-                gv.SetColumnError(gv.Columns(ColItemDescription), Nothing)
+            End If
+            gv.SetColumnError(gv.Columns(ColItemCodePur), Nothing)
 
                 '' Verify quantity
                 If gv.GetRowCellValue(iCount, ColQty).ToString = String.Empty Then
@@ -79,7 +80,6 @@ Partial Public Class XtraFrmGoodsReceiving
                 Else
                     gv.SetColumnError(gv.Columns(ColItemUOM), Nothing)
                 End If
-            End If
         Next
 
         Return (ReturnStatusCode)
@@ -200,10 +200,10 @@ Partial Public Class XtraFrmGoodsReceiving
     End Sub
 
     Protected Sub AutoIN()
-        If VerifyGoodsReceivingDetail() < 0 Then Exit Sub
-
         ' Commits the value still in the cell editor, so the rows read below include it.
         gv.PostEditor()
+
+        If VerifyGoodsReceivingDetail() < 0 Then Exit Sub
 
         Dim objIN As clsIN
         Dim dsAlreadyStored As DataSet
