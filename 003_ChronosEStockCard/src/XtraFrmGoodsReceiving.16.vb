@@ -273,16 +273,16 @@ Partial Public Class XtraFrmGoodsReceiving
                     Exit Sub
                 End If
             Else
-                ' In value mode, strSplit_Qty is the per-row amount and the row count is taken as
-                ' CInt(SplitQty).
-                TotalSplit = CInt(objSplitQtyResult.SplitQty)
+                ' In value mode, strSplit_Qty is the per-row amount and the row count is the
+                ' ceiling of the received quantity divided by that amount.
+                TotalSplit = CInt(Math.Ceiling(TotalOut / CDbl(strSplit_Qty)))
             End If
 
             'update current row receiving qty.
             i = 0
             Dim tempQtyToSplit As Double = TotalOut
 
-            gv.SetRowCellValue(RowHandle, My.Resources.Com_Flex_UnitRate, strSplit_Qty)
+            gv.SetRowCellValue(RowHandle, My.Resources.Com_Item_ItemQty, strSplit_Qty)
             ' Commit the edit first so that the DataRow copied below already holds the new per-row
             ' quantity.
             gv.UpdateCurrentRow()
@@ -299,7 +299,7 @@ Partial Public Class XtraFrmGoodsReceiving
                 Dim objNewSplitRow As DataRow = CType(gv.DataSource, DataView).Table.NewRow
                 objNewSplitRow.ItemArray = objDr.ItemArray
                 If tempQtyToSplit < Common.GetDouble(strSplit_Qty) Then
-                    objNewSplitRow.Item(My.Resources.Com_Flex_UnitRate) = tempQtyToSplit
+                    objNewSplitRow.Item(My.Resources.Com_Item_ItemQty) = tempQtyToSplit
                 End If
 
                 ' Each copy gets a new RowID. Copying ItemArray would otherwise repeat the source
