@@ -340,6 +340,7 @@ Partial Public Class XtraFrmGoodsReceiving
         Else
 
             XtraMessageBox.Show(LookAndFeel, Resources.Msg_COM_SAVE_FAILED, Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            IsSavedGoodsReceivingOK = False
         End If
         ' Runs after both a successful and a failed save.
         UpdateBackTOLHSList()
