@@ -55,9 +55,9 @@ Partial Public Class XtraFrmGoodsReceiving
             rowHandler = Integer.Parse(gv.GetRowCellValue(i, "RowHandler").ToString())
             Dim obj As Object = Nothing
 
-            ' The sum includes row i's own dblRcvdSQty, which is then overwritten with the total.
-            ' A later call on a row of the same group sums the overwritten value as well.
-            obj = TryCast(gv.DataSource, DataView).Table.Compute("SUM(dblRcvdSQty)", "RowHandler=" & rowHandler & "")
+            ' The sum is taken over TotalUOMQty, so the total written into dblRcvdSQty is not
+            ' summed again by a later call on a row of the same group.
+            obj = TryCast(gv.DataSource, DataView).Table.Compute("SUM(TotalUOMQty)", "RowHandler=" & rowHandler & "")
 
             If Not obj Is Nothing AndAlso Not Convert.IsDBNull(obj) Then
                 storeQty = GetDouble(obj)
