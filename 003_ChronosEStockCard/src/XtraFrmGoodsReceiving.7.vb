@@ -29,7 +29,7 @@ Partial Public Class XtraFrmGoodsReceiving
             _MasterRevInFo.strSuppCode = glkSupplier.EditValue.ToString
             _MasterRevInFo.strSuppName = glkSupplier.Text
         Else
-            _MasterRevInFo.strSuppName = String.Empty
+            _MasterRevInFo.strSuppCode = String.Empty
             _MasterRevInFo.strSuppName = String.Empty
         End If
 
