@@ -150,7 +150,7 @@ Partial Public Class XtraFrmGoodsReceiving
                 '~~~> Check the value of Qty, if less than zero column will be removed it
                 If e.Value.ToString.Trim <> String.Empty AndAlso GetDouble(e.Value) <= 0 Then
                     XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Resources.Msg_COM_MUST_POSITIVE_NUMERIC, My.Resources.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
-                    gv.GetDataRow(e.RowHandle)(Rejqty) = DBNull.Value
+                    gv.GetDataRow(e.RowHandle)(GoodQty) = DBNull.Value
                     gv.RefreshRow(e.RowHandle)
                     Exit Sub
                 End If
@@ -288,9 +288,9 @@ Partial Public Class XtraFrmGoodsReceiving
                     If GetDouble(e.Value) < 0.0 Then
                         e.ErrorText = My.Resources.Resources.Msg_COM_MUST_POSITIVE_NUMERIC
                         e.Valid = False
-                    ElseIf GetDouble(e.Valid) > GetDouble(gvNonInventory.GetFocusedRowCellValue(OrdQty)) Then
+                    ElseIf GetDouble(e.Value) > GetDouble(gvNonInventory.GetFocusedRowCellValue(OrdQty)) Then
                         e.ErrorText = Msg_IN_RECEIVE_QTY_MORE_OR_EQUAL_OPEN_QTY
-                        e.Valid = True
+                        e.Valid = False
                     End If
                 End If
             End If
