@@ -95,7 +95,7 @@ Partial Public Class XtraFrmGoodsReceiving
                 gvNonInventory.Columns.Item("Uomcode").AppearanceHeader.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Wrap
                 gvNonInventory.Columns.Item("Uomcode").DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
             End If
-            If gvNonInventory.Columns.ColumnByName("TotalCost") IsNot Nothing Then
+            If gvNonInventory.Columns.ColumnByFieldName("TotalCost") IsNot Nothing Then
                 gvNonInventory.Columns.Item("TotalCost").Caption = "Total Cost"
                 gvNonInventory.Columns.Item("TotalCost").AppearanceHeader.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Wrap
                 gvNonInventory.Columns.Item("TotalCost").DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
