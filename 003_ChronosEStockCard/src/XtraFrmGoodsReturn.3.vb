@@ -41,7 +41,6 @@ Partial Public Class XtraFrmGoodsReturn
             ' A form opened from a report returns here, before the main tab-control close call
             ' below. This happens whatever e.Cancel was set to above.
             If m_CallFromReport Then
-                Me.Close()
                 Return
             End If
             ' The main tab is told to close only when neither a failed save nor Cancel kept the
