@@ -177,14 +177,14 @@ Partial Public Class XtraFrmGoodsReturn
 
             If Not Convert.IsDBNull(dsSupplier.Tables(0).Rows(0)("FaxNo")) Then
                 If Not dsSupplier.Tables(0).Rows(0)("FaxNo").ToString.Trim = String.Empty Then
-                    txtSuppTelNo.EditValue = dsSupplier.Tables(0).Rows(0)("FaxNo").ToString.Trim
+                    txtFaxNo.EditValue = dsSupplier.Tables(0).Rows(0)("FaxNo").ToString.Trim
                 End If
             End If
 
             If Not Convert.IsDBNull(dsSupplier.Tables(0).Rows(0)("TelNo").ToString)
 
                 If Not dsSupplier.Tables(0).Rows(0)("TelNo").ToString.Trim = String.Empty Then
-                    txtFaxNo.EditValue = dsSupplier.Tables(0).Rows(0)("TelNo").ToString.Trim
+                    txtSuppTelNo.EditValue = dsSupplier.Tables(0).Rows(0)("TelNo").ToString.Trim
                 End If
             End If
             ' This value is replaced below by attentionTo when that column is not blank.
