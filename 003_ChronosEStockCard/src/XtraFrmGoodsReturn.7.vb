@@ -15,7 +15,7 @@ Partial Public Class XtraFrmGoodsReturn
 
 
    Private Sub gv_CellValueChanged(ByVal o As Object, ByVal e As DevExpress.XtraGrid.Views.Base.CellValueChangedEventArgs) Handles gv.CellValueChanged
-      If e.Column.FieldName = "ReturnQty" AndAlso e.Column.FieldName = "WarrantyExpireDate" Then
+      If e.Column.FieldName = "ReturnQty" Then
          If IsNumeric(e.Value) Then
             If e.Value.ToString.Trim <> String.Empty Then
                If CDbl(e.Value) <= 0 Then
@@ -211,7 +211,7 @@ Partial Public Class XtraFrmGoodsReturn
             If .Columns.ColumnByFieldName(TABLE_GOODSRETURNDETAIL_Col_WarrantyExpireDate) IsNot Nothing Then
                .Columns(TABLE_GOODSRETURNDETAIL_Col_WarrantyExpireDate).Caption = "Warranty Exp. Date"
                .Columns(TABLE_GOODSRETURNDETAIL_Col_WarrantyExpireDate).AppearanceHeader.TextOptions.WordWrap = WordWrap.Wrap
-               .Columns(TABLE_GOODSRETURNDETAIL_Col_WarrantyExpireDate).DisplayFormat.FormatType = FormatType.Numeric
+               .Columns(TABLE_GOODSRETURNDETAIL_Col_WarrantyExpireDate).DisplayFormat.FormatType = FormatType.DateTime
                .Columns(TABLE_GOODSRETURNDETAIL_Col_WarrantyExpireDate).DisplayFormat.FormatString = GS_SYSTEM_FORMAT_DISPLAYDATEFORMAT
 
             End If
@@ -219,7 +219,7 @@ Partial Public Class XtraFrmGoodsReturn
             If .Columns.ColumnByFieldName(TABLE_GOODSRETURNDETAIL_Col_ExpireDate) IsNot Nothing Then
                .Columns(TABLE_GOODSRETURNDETAIL_Col_ExpireDate).Caption = "Exp. Date"
                .Columns(TABLE_GOODSRETURNDETAIL_Col_ExpireDate).AppearanceHeader.TextOptions.WordWrap = WordWrap.Wrap
-               .Columns(TABLE_GOODSRETURNDETAIL_Col_ExpireDate).DisplayFormat.FormatType = FormatType.Numeric
+               .Columns(TABLE_GOODSRETURNDETAIL_Col_ExpireDate).DisplayFormat.FormatType = FormatType.DateTime
                .Columns(TABLE_GOODSRETURNDETAIL_Col_ExpireDate).DisplayFormat.FormatString = GS_SYSTEM_FORMAT_DISPLAYDATEFORMAT
 
             End If
