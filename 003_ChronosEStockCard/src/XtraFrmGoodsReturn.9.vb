@@ -48,15 +48,14 @@ Partial Public Class XtraFrmGoodsReturn
         Dim dsDetail As DataSet = obj.GetTransactionDetail(TxnCriteria)
 
         Dim bFound As Boolean
-        If Not dsDetail Is Nothing AndAlso dsDetail.Tables.Count > 0 AndAlso _
-        dsDetail.Tables(0).Rows.Count > 0 Then
+        If Not dsDetail Is Nothing AndAlso dsDetail.Tables.Count > 0 Then
             bFound = True
             If dsDetail.Tables(0).Rows.Count = 0 Then
                 gc.DataSource = Nothing
             Else
                 bFound = False
             End If
-            If dsDetail.Tables.Count > 1 AndAlso dsDetail.Tables(1).Rows.Count = 0 Then
+            If dsDetail.Tables.Count < 2 OrElse dsDetail.Tables(1).Rows.Count = 0 Then
                 gcNonInventory.DataSource = Nothing
             Else
                 bFound = False
@@ -251,15 +250,15 @@ Partial Public Class XtraFrmGoodsReturn
                 spnReserveCol11.EditValue = Double.Parse(row(DSGoodsReturn.ReserveCol11.ColumnName).ToString)
             End If
             If row(DSGoodsReturn.ReserveCol12.ColumnName).ToString.Trim <> String.Empty AndAlso IsNumeric(row(DSGoodsReturn.ReserveCol12.ColumnName).ToString) Then
-                spnReserveCol11.EditValue = Double.Parse(row(DSGoodsReturn.ReserveCol12.ColumnName).ToString)
+                spnReserveCol12.EditValue = Double.Parse(row(DSGoodsReturn.ReserveCol12.ColumnName).ToString)
             End If
 
             If row(DSGoodsReturn.ReserveCol13.ColumnName).ToString.Trim <> String.Empty AndAlso IsNumeric(row(DSGoodsReturn.ReserveCol13.ColumnName).ToString) Then
-                spnReserveCol11.EditValue = Double.Parse(row(DSGoodsReturn.ReserveCol13.ColumnName).ToString)
+                spnReserveCol13.EditValue = Double.Parse(row(DSGoodsReturn.ReserveCol13.ColumnName).ToString)
             End If
 
             If row(DSGoodsReturn.ReserveCol14.ColumnName).ToString.Trim <> String.Empty AndAlso IsNumeric(row(DSGoodsReturn.ReserveCol14.ColumnName).ToString) Then
-                spnReserveCol11.EditValue = Double.Parse(row(DSGoodsReturn.ReserveCol14.ColumnName).ToString)
+                spnReserveCol14.EditValue = Double.Parse(row(DSGoodsReturn.ReserveCol14.ColumnName).ToString)
             End If
             If row(DSGoodsReturn.ReserveCol15.ColumnName).ToString.Trim <> String.Empty Then
                 MemoReserveCol15.EditValue = row(DSGoodsReturn.ReserveCol15.ColumnName).ToString.Trim
@@ -293,7 +292,7 @@ Partial Public Class XtraFrmGoodsReturn
         If glkGReturnNo.EditValue Is Nothing = False AndAlso glkGReturnNo.EditValue.ToString.Trim <> String.Empty Then
             SearchCriteria.strGReturnNo = glkGReturnNo.EditValue.ToString
         Else
-            SearchCriteria.strGRNNo = String.Empty
+            SearchCriteria.strGReturnNo = String.Empty
         End If
 
         ' Get the Purchase Order No of the search criteria
