@@ -253,7 +253,7 @@ xxxx:           ShowProgress()
         If pnlSetting.Visible = True Then
             pnlFileType.Visible = True
             pnlFileType.BringToFront()
-            pnlTable.Visible = False
+            pnlSetting.Visible = False
             cmdBack.Visible = False
             lstboxFileType.Focus()
         ElseIf pnlTable.Visible = True Then
