@@ -25,14 +25,14 @@ Partial Public Class XtraFrmImport
         sfdExport.OverwritePrompt = True
         sfdExport.Filter = "All Files (*.*)|*.*|Delimited(csv)|*.csv|Word (*.txt)|*.txt|Excel (*.xls)|*.xls|Xml files (*.xml)|*.xml"
         Select Case lstboxFileType.Items(lstboxFileType.SelectedIndex).ToString
-            Case Is = "Delimited(csv)", Is = "Word (*.txt)", Is = "Excel (*.xls)", Is = "All Files (*.*)"
+            Case Is = "Word (*.txt)", Is = "All Files (*.*)"
                 sfdExport.FilterIndex = 1
             Case Is = "Excel (*.xls)"
-                sfdExport.FilterIndex = 3
+                sfdExport.FilterIndex = 4
             Case Is = "Delimited(csv)"
                 sfdExport.FilterIndex = 2
-            Case Is = "Xml files (*.xml)"
-                sfdExport.FilterIndex = 4
+            Case Is = "XML (*.xml)"
+                sfdExport.FilterIndex = 5
         End Select
         sfdExport.FileName = ""
         sfdExport.RestoreDirectory = True
@@ -106,7 +106,7 @@ Partial Public Class XtraFrmImport
         ' iColumnCount ends up as the field count of the widest row. Rows of 3 and 5 fields give
         ' 5.
         iColumnCount = 0
-        Dim sAV As IO.StreamReader
+        Dim sAV As IO.StreamReader = Nothing
         Dim sLine As String
         Dim s() As String
         Dim k As Integer
@@ -223,6 +223,7 @@ Partial Public Class XtraFrmImport
             sAV.Close()
             Return True
         Catch ex As Exception
+            If sAV IsNot Nothing Then sAV.Close()
             MessageBox.Show(My.Resources.Msg_TOOLS_IMPORT_EXCEPTION_READ_FILE & ex.Message)
             Return False
         End Try
@@ -230,7 +231,7 @@ Partial Public Class XtraFrmImport
 
     Private Function ReadXLS(ByRef aryList As ArrayList, ByVal stXLSPath As String) As Boolean
 
-        Dim objConn As OleDb.OleDbConnection
+        Dim objConn As OleDb.OleDbConnection = Nothing
         Dim objAdpt As OleDb.OleDbDataAdapter
         Dim objDS As DataSet
         Dim strConn As String
@@ -289,6 +290,7 @@ Partial Public Class XtraFrmImport
             aryHeader.Add(s)
             Return True
         Catch ex As Exception
+            If objConn IsNot Nothing Then objConn.Close()
             DevExpress.XtraEditors.XtraMessageBox.Show(Me.LookAndFeel, ex.Message, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try
@@ -404,24 +406,24 @@ Partial Public Class XtraFrmImport
 
                 sbSQlCmd.Append("SELECT [COLUMN_NAME] FROM ")
                 sbSQlCmd.Append(modGlobal.GetTableName(sTableName))
-                sbSQlCmd.Append("sys")
-                sbSQlCmd.Append(" INNER JOIN INFORMATION_SCHEMA.COLUMNS ON ")
+                sbSQlCmd.Append(" sys")
+                sbSQlCmd.Append(" INNER JOIN INFORMATION_SCHEMA.COLUMNS ON sys")
                 sbSQlCmd.Append(".Name = TABLE_NAME WHERE DataTypeID in (167,175,239) and [status]=1 and [COLUMN_NAME] != 'Status' order by [COLUMN_NAME] ")
 
             ElseIf modGlobal.GetTableName(sTableName).ToLower.Trim = "itemcode" Then
                 sbSQlCmd.Append("SELECT [COLUMN_NAME] FROM ")
                 sbSQlCmd.Append(modGlobal.GetTableName(sTableName))
-                sbSQlCmd.Append(" INNER JOIN INFORMATION_SCHEMA.COLUMNS ON .ITEMCODE = TABLE_NAME WHERE DataTypeID in (167,175,239) and [status]=1 and COLUMN_NAME not in ('MasterPrice2','MasterPrice3','Status','UpSize','DownSize','SpecialOfferEndDate','ManageType','tscode','TSCheckCode') and  order by [COLUMN_NAME] ")
+                sbSQlCmd.Append(" INNER JOIN INFORMATION_SCHEMA.COLUMNS ON " & modGlobal.GetTableName(sTableName) & ".ITEMCODE = TABLE_NAME WHERE DataTypeID in (167,175,239) and [status]=1 and COLUMN_NAME not in ('MasterPrice2','MasterPrice3','Status','UpSize','DownSize','SpecialOfferEndDate','ManageType','tscode','TSCheckCode') order by [COLUMN_NAME] ")
 
             ElseIf modGlobal.GetTableName(sTableName).ToLower.Trim = "customeritem" Then
 
                 sbSQlCmd.Append("SELECT [COLUMN_NAME] FROM ")
                 sbSQlCmd.Append(modGlobal.GetTableName(sTableName))
-                sbSQlCmd.Append(" INNER JOIN INFORMATION_SCHEMA.COLUMNS ON .DockID = TABLE_NAME WHERE DataTypeID in (167,175,239)  order by [COLUMN_NAME] ")
+                sbSQlCmd.Append(" INNER JOIN INFORMATION_SCHEMA.COLUMNS ON " & modGlobal.GetTableName(sTableName) & ".DockID = TABLE_NAME WHERE DataTypeID in (167,175,239)  order by [COLUMN_NAME] ")
             Else
                 sbSQlCmd.Append("SELECT [COLUMN_NAME] FROM ")
                 sbSQlCmd.Append(modGlobal.GetTableName(sTableName))
-                sbSQlCmd.Append(" INNER JOIN INFORMATION_SCHEMA.COLUMNS ON .Name = TABLE_NAME WHERE DataTypeID in (167,175,239)  order by [COLUMN_NAME] ")
+                sbSQlCmd.Append(" INNER JOIN INFORMATION_SCHEMA.COLUMNS ON " & modGlobal.GetTableName(sTableName) & ".Name = TABLE_NAME WHERE DataTypeID in (167,175,239)  order by [COLUMN_NAME] ")
             End If
             da.SelectCommand = New SqlClient.SqlCommand
             da.SelectCommand.Connection = myLogin.DBConnection
