@@ -1301,10 +1301,13 @@ Partial Public Class XtraFrmImport
                     ProgressForm.SetProgressValue(100)
 
                 Catch ex As Exception
-                    .CommandText = EStockCardQueries.GettbTransactionMonthlyDropTable()
-                    .ExecuteNonQuery()
-                    Da.Dispose()
-                    DBSession.CloseDB()
+                    Try
+                        .CommandText = EStockCardQueries.GettbTransactionMonthlyDropTable()
+                        .ExecuteNonQuery()
+                    Finally
+                        Da.Dispose()
+                        DBSession.CloseDB()
+                    End Try
 
                     DevExpress.XtraEditors.XtraMessageBox.Show(Me.LookAndFeel, ex.Message, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Me.EndProgress()
