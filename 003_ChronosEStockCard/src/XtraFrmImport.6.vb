@@ -59,10 +59,6 @@ Partial Public Class XtraFrmImport
             End Select
 
 
-            SQLquery.Append(varFieldNames(lstboxTable.SelectedIndex).ToString.Trim)
-            SQLquery.Append("")
-            SQLquery.Append(AppName)
-            SQLquery.Append("")
 
             Getdata.SelectCommand = New SqlClient.SqlCommand
             Getdata.SelectCommand.Connection = SelectedDB.DBConnection
@@ -123,7 +119,7 @@ Partial Public Class XtraFrmImport
                     ' untrimmed value is what gets written.
                     If ds.Tables(0).Rows(I2)(I3).ToString.Trim.Contains(CStr(FieldDelimiter)) OrElse ds.Tables(0).Rows(I2)(I3).ToString.Trim.Contains("""") = True Then
                         strText.Append("""") 'added the Quotation mark('") 1st
-                        strText.Append(ds.Tables(0).Rows(I2)(I3).ToString)
+                        strText.Append(ds.Tables(0).Rows(I2)(I3).ToString.Replace("""", """"""))
                         strText.Append("""")  'added the Quotation mark('") last
                     Else
                         strText.Append(ds.Tables(0).Rows(I2)(I3).ToString)
@@ -327,7 +323,8 @@ Partial Public Class XtraFrmImport
         Try
             da.SelectCommand = New SqlClient.SqlCommand
             da.SelectCommand.Connection = DBsetting.DBConnection
-            da.SelectCommand.CommandText = "SELECT COUNT(*) FROM BIN_LOCATION WHERE BIN_NO = " & CStr(AppName)
+            da.SelectCommand.CommandText = "SELECT COUNT(*) FROM BIN_LOCATION WHERE BIN_NO = @BinNo"
+            da.SelectCommand.Parameters.AddWithValue("@BinNo", CStr(AppName))
             da.Fill(ds, "RecCount")
             da.Dispose()
             If ds IsNot Nothing AndAlso ds.Tables.Count > 0 AndAlso ds.Tables(0).Rows.Count > 0 Then RowCount = CInt(ds.Tables(0).Rows(0)(0))
@@ -348,7 +345,8 @@ Partial Public Class XtraFrmImport
         Try
             da.SelectCommand = New SqlClient.SqlCommand
             da.SelectCommand.Connection = DBsetting.DBConnection
-            da.SelectCommand.CommandText = "SELECT COUNT(*) FROM BIN_LOCATION WHERE BIN_NO = " & CStr(AppName)
+            da.SelectCommand.CommandText = "SELECT COUNT(*) FROM BIN_LOCATION WHERE BIN_NO = @BinNo"
+            da.SelectCommand.Parameters.AddWithValue("@BinNo", CStr(AppName))
             da.Fill(ds, "RecCount")
             da.Dispose()
             If ds IsNot Nothing AndAlso ds.Tables.Count > 0 AndAlso ds.Tables(0).Rows.Count > 0 Then RowCount = CInt(ds.Tables(0).Rows(0)(0))
@@ -369,7 +367,8 @@ Partial Public Class XtraFrmImport
         Try
             da.SelectCommand = New SqlClient.SqlCommand
             da.SelectCommand.Connection = DBsetting.DBConnection
-            da.SelectCommand.CommandText = "SELECT COUNT(*) FROM BIN_LOCATION WHERE BIN_NO = " & CStr(AppName)
+            da.SelectCommand.CommandText = "SELECT COUNT(*) FROM BIN_LOCATION WHERE BIN_NO = @BinNo"
+            da.SelectCommand.Parameters.AddWithValue("@BinNo", CStr(AppName))
             da.Fill(ds, "RecCount")
             da.Dispose()
             If ds IsNot Nothing AndAlso ds.Tables.Count > 0 AndAlso ds.Tables(0).Rows.Count > 0 Then RowCount = CInt(ds.Tables(0).Rows(0)(0))
