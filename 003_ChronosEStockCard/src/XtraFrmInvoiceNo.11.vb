@@ -138,7 +138,7 @@ Partial Public Class XtraFrmInvoiceNo
                     If .Item(clsNewSalesOrder.ShipSame).ToString.Trim <> String.Empty Then
                         ChkShipSameBill.Checked = CBool(.Item(clsNewSalesOrder.ShipSame))
                     Else
-                        ChkShipSameBill.Checked = CBool(.Item(clsNewSalesOrder.ShipSame))
+                        ChkShipSameBill.Checked = False
                     End If
                     If .Item(clsNewSalesOrder.TTL_TXN_TAX_AMT).ToString.Trim <> String.Empty Then
                         txtTxnTaxAmount.Text = .Item(clsNewSalesOrder.TTL_TXN_TAX_AMT).ToString.Trim
