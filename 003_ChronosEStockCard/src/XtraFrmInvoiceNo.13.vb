@@ -121,7 +121,7 @@ Partial Public Class XtraFrmInvoiceNo
                 If dsMaster.Tables(0).Columns.Contains(My.Resources.COL_CONTACT_BILLING_ADDR) Then
                     ' Ship-to is cleared only when it still matches the bill-to text. A separately
                     ' typed ship-to address survives unticking.
-                    If GetString(dsMaster.Tables(0).Rows(0)(My.Resources.COL_BILLTO)).Equals(MemoBillTo.Text) Then
+                    If GetString(dsMaster.Tables(0).Rows(0)(My.Resources.COL_SHIPTO)).Equals(MemoBillTo.Text) Then
                         dsMaster.Tables(0).Rows(0)(My.Resources.COL_SHIPTO) = String.Empty
                     End If
                 End If
