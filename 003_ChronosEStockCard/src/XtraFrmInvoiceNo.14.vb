@@ -91,8 +91,10 @@ Partial Public Class XtraFrmInvoiceNo
             ' at some point.
             If Not m_CurrencyComm.IsCurrencyDefined(glkCurrency.EditValue.ToString, gv_str_DefCurrencyID, gv_key, Today, Today) Then
                 XtraMessageBox.Show(Me.LookAndFeel, "Selling Currency: '" & GetString(glkCurrency.EditValue) & "' hasn't defined/activated in home currency:" & gv_str_DefCurrencyID & ". Please define the exchange rate before proceeding.", My.Resources.Msg_Title_Alert, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                ' Leaving here skips the repricing loop, so the lines keep their previous prices
-                ' while the editor shows the rejected currency.
+                ' A currency the user picks falls back to the home currency, which reprices the
+                ' lines through this same handler, so the currency and the prices stay in step. A
+                ' currency set by a load keeps the stored value.
+                If glkCurrency.ContainsFocus Then glkCurrency.EditValue = gv_str_DefCurrencyID
                 Exit Sub
             End If
         End If
