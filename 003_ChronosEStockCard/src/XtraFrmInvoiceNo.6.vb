@@ -103,11 +103,11 @@ Partial Public Class XtraFrmInvoiceNo
         MemoReserveCol15.Enabled = Lock
 
         gv.OptionsBehavior.Editable = Lock
-        txtDeliveryCharges.Properties.ReadOnly = Lock
-        txtLessDeposit.Properties.ReadOnly = Lock
+        txtDeliveryCharges.Properties.ReadOnly = Not Lock
+        txtLessDeposit.Properties.ReadOnly = Not Lock
         txtReceiveAmount.Properties.ReadOnly = Lock
         txtNetAmount.Properties.ReadOnly = Lock
-        MemoRemark.Properties.ReadOnly = Lock
+        MemoRemark.Properties.ReadOnly = Not Lock
         ' The tax scheme is read-only in every state.
         glkTaxScheme.Properties.ReadOnly = True
 
@@ -171,7 +171,7 @@ Partial Public Class XtraFrmInvoiceNo
                 cmdConfirm.Enabled = False
                 cmdConvertTo.Enabled = False
                 EnableOrDisableIfSONOExists(False)
-                EnableEntry(False, VOID)
+                EnableEntry(False, Status)
             ' Any unrecognised status may still be saved but not printed, voided or confirmed.
             Case Else
                 cmdVoid.Enabled = False
@@ -231,7 +231,7 @@ Partial Public Class XtraFrmInvoiceNo
 
         '' hide column unnecessary
         Me.RepUOM.View.Columns(INDEX_ITEM_CODE).Visible = False
-        Me.RepUOM.View.Columns(ITEM_BASE_UOM).OptionsColumn.ShowInCustomizationForm = False
+        Me.RepUOM.View.Columns(INDEX_ITEM_CODE).OptionsColumn.ShowInCustomizationForm = False
 
         Me.RepUOM.View.Columns(UNIT_OF_MEASURE).OptionsColumn.ReadOnly = True
 
@@ -287,13 +287,12 @@ Partial Public Class XtraFrmInvoiceNo
     Protected Sub CallIsSaveSalesInvoiceOK()
 
         ' Only a confirmed invoice is posted to the customer statement, using the net amount and
-        ' transaction number shown on the form. This runs before the save and its validation.
-        If Me.txtStatus.Text = CONFIRMED Then
-            SalesComm.AddCustomerStatement(gconnSQL.DBConnection, Common.GetString(Me.glkCustomer.EditValue), Common.GetDouble(Me.txtNetAmount.EditValue), 0, 0, Me.txtTxnNo.Text, SALE_INVOICE_FORM_NO, True, True)
-
-        End If
-
+        ' transaction number shown on the form. This runs only after a successful save.
         If IsSavedSalesInvoiceOK() Then
+            If Me.txtStatus.Text = CONFIRMED Then
+                SalesComm.AddCustomerStatement(gconnSQL.DBConnection, Common.GetString(Me.glkCustomer.EditValue), Common.GetDouble(Me.txtNetAmount.EditValue), 0, 0, Me.txtTxnNo.Text, SALE_INVOICE_FORM_NO, True, True)
+
+            End If
             XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_SAVE_OK, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Return
         Else
