@@ -26,11 +26,11 @@ Partial Public Class XtraFrmInvoiceNo
                         If GetDouble(e.Value) <= 0 Then
                             XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_MUST_POSITIVE_NUMERIC, _
                             My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            ' Line totals are recalculated before the rejected quantity is
+                            ' Line totals are recalculated after the rejected quantity is
                             ' replaced with DBNull. The method then exits without the shared
                             ' recalculation below.
-                            Cal_Line_Total()
                             gv.GetDataRow(e.RowHandle)(csFieldColumn.FieldColumn_Quantity) = DBNull.Value
+                            Cal_Line_Total()
                             gv.RefreshRow(e.RowHandle)
                             Exit Sub
                         End If
@@ -68,10 +68,11 @@ Partial Public Class XtraFrmInvoiceNo
 
                             For i As Integer = 0 To gv.RowCount - 1
 
-                                If gv.GetRowCellValue(i, csFieldColumn.FieldColumn_LocationCode).ToString().Equals(row(tbSODfn.FieldName.LocationCode).ToString()) AndAlso _
+                                If i = rowhandle AndAlso _
+                                gv.GetRowCellValue(i, csFieldColumn.FieldColumn_LocationCode).ToString().Equals(row(tbSODfn.FieldName.LocationCode).ToString()) AndAlso _
                                 gv.GetRowCellValue(i, csFieldColumn.FieldColumn_UOM).ToString().Equals(row(tbSODfn.FieldName.UOM).ToString()) Then
-                                    ' The price goes to the edited row, but the currency
-                                    ' conversion runs on each grid row i that matches the location
+                                    ' The price goes to the edited row and the currency
+                                    ' conversion runs on that row when it matches the location
                                     ' and UOM. When several returned rows match, the last one's
                                     ' price stays.
                                     gv.GetDataRow(rowhandle)(csFieldColumn.FieldColumn_SOPrice) = row(tbSODfn.FieldName.Price)
@@ -120,7 +121,7 @@ Partial Public Class XtraFrmInvoiceNo
 
         ElseIf gv.FocusedColumn Is Nothing = False AndAlso gv.FocusedColumn.FieldName = csFieldColumn.FieldColumn_Contract Then
             ' An empty contract is stored as DBNull rather than an empty string.
-            If e.Value.ToString() = String.Empty Then
+            If e.Value Is Nothing OrElse e.Value.ToString() = String.Empty Then
                 e.Value = DBNull.Value
             End If
         End If
