@@ -247,6 +247,7 @@ Partial Public Class XtraFrmLabelDesigner
 
         Dim Label_cmd As New SqlCommand
         AppSetting.oHH.OpenDB()
+        Try
         With Label_cmd
             .CommandType = CommandType.Text
             .Connection = AppSetting.oHH.DBConnection
@@ -254,7 +255,7 @@ Partial Public Class XtraFrmLabelDesigner
                           & "WHERE (OPERATION_CODE = " & AppSetting.QuoteString(txtLabelName.Text.ToUpper) & ") AND (EVENT_NAME = @EventName)"
             .Parameters.AddWithValue("@EventName", CStr(AppSetting.PostEvent))
 
-            Dim SettingReader As SqlDataReader = .ExecuteReader()
+            Using SettingReader As SqlDataReader = .ExecuteReader()
             ' Read's return value is not checked. HasRows on the next line decides whether there
             ' is a row, and only the first matching row is used.
             SettingReader.Read()
@@ -270,10 +271,13 @@ Partial Public Class XtraFrmLabelDesigner
 
             ' The reader is closed before CloseDB, while the connection is still open.
             SettingReader.Close()
+            End Using
         End With
+        Finally
         AppSetting.oHH.CloseDB()
 
         Label_cmd.Dispose()
+        End Try
     End Sub
 
 End Class
