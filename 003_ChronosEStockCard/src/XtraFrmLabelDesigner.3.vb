@@ -165,6 +165,8 @@ Partial Public Class XtraFrmLabelDesigner
                 End Select
 
             End With
+        ElseIf TypeOf (sender) Is PPictureBox AndAlso PrintItemLookupEdit.EditValue.ToString = PI_Ponumber Then
+            CType(sender, PPictureBox).SetStringProperty(PPictureBox.KEY_ITEMNAME, PrintItemLookupEdit.EditValue)
         End If
     End Sub
 
@@ -284,6 +286,7 @@ Partial Public Class XtraFrmLabelDesigner
 
         txtLabelName.Text = String.Empty
         txtLabelName.Enabled = True
+        OperationLookupEdit.Enabled = True
         OperationLookupEdit.Focus()
 
         cmbPrinterPaper.EditValue = String.Empty
