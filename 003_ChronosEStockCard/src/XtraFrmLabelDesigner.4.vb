@@ -75,6 +75,20 @@ Partial Public Class XtraFrmLabelDesigner
                 Return -1
             End If
 
+            If ctlLabel.GetStringProperty("ParamType") Is Nothing OrElse (ctlLabel.GetStringProperty("ParamType").ToString.Trim) = String.Empty Then
+                XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_TOOLS_LABEL_009, My.Resources.Msg_Title_WAR, _
+                                MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                PCanvasLabel.Selected = ctlLabel
+                Return -1
+            End If
+
+            If ctlLabel.GetStringProperty("Orientation") Is Nothing OrElse (ctlLabel.GetStringProperty("Orientation").ToString.Trim) = String.Empty Then
+                XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_TOOLS_LABEL_012, My.Resources.Msg_Title_WAR, _
+                                MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                PCanvasLabel.Selected = ctlLabel
+                Return -1
+            End If
+
         Next
 
         Return 0
@@ -184,6 +198,7 @@ Partial Public Class XtraFrmLabelDesigner
             ' -- canvas picture
             Dim bm As Image = PCanvasLabel.PictureBoxes(0).GetCurrentPicture
             If PictOID <> Nothing Then g_User.DeleteBlob(PictOID)
+            PictOID = 0
             If bm IsNot Nothing Then
                 Dim objID As Long = g_User.CreateImageBlob(bm)
                 If objID <> -1 Then
@@ -215,6 +230,8 @@ Partial Public Class XtraFrmLabelDesigner
                     MyLabel.AddLabelFormatTable(objSaveData)
                 End If
             End If
+        Else
+            PictOID = 0
         End If
 
         ' Each text element gets its own TEXTBOX row with the same LabelID, layout id and PictOID.
