@@ -20,7 +20,7 @@ Partial Public Class XtraFrmLabelDesigner
     Private ZJY4DTg5ex As Integer
     Private j434g73Akl As Integer
     Private Nn44YW1KCq As Boolean
-    Private YVW4nQdLLm As String
+    Private YVW4nQdLLm As String = String.Empty
 
     Private Sub PCanvasLabel_DragDrop(ByVal c As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles PCanvasLabel.DragDrop
         If e.Data.GetDataPresent(GetType(PTextBox).FullName, True) = True Then
