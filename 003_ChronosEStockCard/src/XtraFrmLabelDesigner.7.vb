@@ -83,6 +83,8 @@ Partial Public Class XtraFrmLabelDesigner
     Private Sub cmbPaperOrientation_Enter(ByVal sender As Object, ByVal e As EventArgs) Handles cmbPaperOrientation.Enter
         If Not Me.cmbPaperOrientation.EditValue Is Nothing Then
             Me.m_CurrentPaperOrientation = Me.cmbPaperOrientation.EditValue.ToString
+        Else
+            Me.m_CurrentPaperOrientation = String.Empty
         End If
     End Sub
 
