@@ -123,10 +123,11 @@ Partial Public Class XtraFrmLabelReprint
       End If
 
       ' Exit Sub inside Try still runs Finally, so CloseDB runs on every path. After a
-      ' SqlException the grid keeps its previous rows and no message is shown.
+      ' SqlException the grid is cleared and the error message is shown.
       Exit Sub
     Catch ex As SqlException
-
+      ClearSearchGrid()
+      DevExpress.XtraEditors.XtraMessageBox.Show(LookAndFeel, ex.Message, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
       Exit Sub
     Finally
       objDBSetting.CloseDB()
@@ -611,6 +612,7 @@ Partial Public Class XtraFrmLabelReprint
         Dim objPrintingEngine As New clsLabelPrintingEngine
         ' The connection is opened and closed around each label.
         objDBSetting.OpenDB()
+        Try
 
         ' Labels print in grid order. The first failure status shows its message and stops the
         ' remaining labels, while labels already sent stay printed. Statuses not listed here let
@@ -653,7 +655,9 @@ Partial Public Class XtraFrmLabelReprint
             Me.Cursor = Cursors.Default
             Exit Sub
         End Select
-        objDBSetting.CloseDB()
+        Finally
+          objDBSetting.CloseDB()
+        End Try
       Next
     End If
 
