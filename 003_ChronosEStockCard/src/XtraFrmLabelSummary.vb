@@ -353,9 +353,12 @@ NEXTLOOP:
                     e.Cancel = True
                 Else
                     If result = Windows.Forms.DialogResult.Yes Then  'User choose Yes.
-                        ' SaveLabel never sets e.Cancel, so the form closes after it returns
-                        ' whatever Save reported.
+                        ' SaveLabel keeps pending changes when Save does not succeed, so the
+                        ' close is cancelled in that case.
                         SaveLabel()
+                        If Me.objDsLabelRel.HasChanges Or Me.objDsLabelActive.HasChanges Then
+                            e.Cancel = True
+                        End If
                     End If
                 End If
             Else
@@ -527,6 +530,7 @@ NEXTLOOP:
                         objLabelRelationship.strLabelName = CStr(Common.GetIDValue(g_CHQL, Common.TABLE_NAME_LABELACTIVE, rowRelMod.Item(Common.FIELD_LABEL_NAME).ToString, g_intUserCompanyKey))
                     Else ' tell middle for this operation that user remove all instruction linkage
                         objLabelRelationship.strType = DataSetOperation.Delete
+                        objLabelRelationship.strOperation = rowRelMod.Item(Common.FIELD_OPERATION, System.Data.DataRowVersion.Original).ToString
                     End If
                     'add relational table
                     objLabelLibrary.AddLabelRelationTable(objLabelRelationship)
@@ -622,6 +626,7 @@ NEXTLOOP:
                 Exit Sub
             End If
         End If
+        Me.Cursor = Cursors.Default
 
     End Sub
 
