@@ -70,7 +70,7 @@ Partial Public Class XtraFrmLayoutManagerRemoveLayout
                     ' Only this user's layouts are listed. Every occurrence of the user ID is
                     ' removed from the name shown; with strLayoutName "Layout" and ID "U1",
                     ' "Layout Sales U1.xml" shows as "Sales".
-                    If newFileName.EndsWith(myUserInfo.UserID) Then
+                    If newFileName = myUserInfo.UserID OrElse newFileName.EndsWith(" " & myUserInfo.UserID) Then
                         Dim dr As DataRow = ds.Tables(0).NewRow
                         dr("LayoutName") = newFileName.Replace(myUserInfo.UserID, "").Trim()
                         dr("LayoutFile") = layoutItem
