@@ -238,7 +238,7 @@ Partial Public Class XtraFrmLocationMaintenance
                 Dim lokCd As String = String.Empty
                 Dim areaCd As String = String.Empty
 
-                Dim dr() As DataRow = Me.DS.Tables(0).Select("[Rack name] = '" & selectedRacking & "'")
+                Dim dr() As DataRow = Me.DS.Tables(0).Select("[Rack name] = " & QuotedStr(selectedRacking))
                 If dr.Length > 0 Then
                     For Each r As DataRow In dr
                         lokCd = Me.LocationMap.XtraTabCtrlLocation.SelectedTabPage.Text
@@ -288,6 +288,7 @@ Partial Public Class XtraFrmLocationMaintenance
                         If PCVas.TextBoxes(index).GetStringProperty("LOCATION_NM").Trim = String.Empty Then
                             PCVas.Controls.Remove(PCVas.TextBoxes(index))
                             PCVas.Refresh()
+                            FE.Dispose()
                             Exit Sub
                         End If
                     End If
