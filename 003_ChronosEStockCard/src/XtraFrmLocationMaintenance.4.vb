@@ -48,7 +48,7 @@ Partial Public Class XtraFrmLocationMaintenance
 
                     If dtr.RowState <> DataRowState.Deleted Then
 
-                        If (locItem.IsNewLimitOverCurrentStoreSerialNo(clsActivationManager._Connection.DBConnection, dtr.Item("intLocationID").ToString, CInt(dtr.Item("pSerialNoLimitdr")), True) = True) Then
+                        If (locItem.IsNewLimitOverCurrentStoreSerialNo(clsActivationManager._Connection.DBConnection, dtr.Item("intLocationID").ToString, Common.GetInteger(dtr.Item("pSerialNoLimitdr")), True) = True) Then
                             DevExpress.XtraEditors.XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_SerialLimit_Need_Check, My.Resources.Resources.Msg_Title_Critical, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
 
