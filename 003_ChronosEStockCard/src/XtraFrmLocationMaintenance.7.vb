@@ -63,9 +63,10 @@ Partial Public Class XtraFrmLocationMaintenance
                 objPrintInfo.PreviewOnly = False
                 objPrintInfo.PrintValue = colPrintValue
 
-                ' The connection is opened for each row and closed only after that row's status
-                ' falls through the checks below.
+                ' The connection is opened for each row and closed once that row's status has
+                ' been checked below.
                 bcHelper.OpenDB()
+                Try
                 enuPrintStatus = objPrintEngine.PrintLabelByName(bcHelper, objPrintInfo)
                 Select Case enuPrintStatus
                     Case clsLabelPrintingEngine.PrintStatus.DefaultPrinterNotFound
@@ -105,7 +106,9 @@ Partial Public Class XtraFrmLocationMaintenance
                         Me.Cursor = Cursors.Default
                         Exit Sub
                 End Select
-                bcHelper.CloseDB()
+                Finally
+                    bcHelper.CloseDB()
+                End Try
             Next
         Else
             XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_ROW_MUST_HIGHLIGHT, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
