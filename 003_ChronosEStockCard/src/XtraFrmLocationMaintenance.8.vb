@@ -15,6 +15,12 @@ Partial Public Class XtraFrmLocationMaintenance
         ' Only edits to the stock limit column are checked; other columns pass unchanged.
         If GridViewLocation.FocusedColumn IsNot Nothing AndAlso GridViewLocation.FocusedColumn.FieldName = LOCATION.Columns.LimitStock Then
 
+            If e.Value Is Nothing OrElse IsDBNull(e.Value) Then
+                e.ErrorText = My.Resources.Msg_COM_MUST_POSITIVE_AND_GREATER_ZERO_INTEGER
+                e.Valid = False
+                Return
+            End If
+
             If CInt(e.Value) <= 0 Then
                 e.ErrorText = My.Resources.Msg_COM_MUST_POSITIVE_AND_GREATER_ZERO_INTEGER
                 e.Valid = False
