@@ -371,7 +371,7 @@ Partial Public Class XtraFrmLocationProperties
 
                     For J As Integer = 0 To Me.LocationGridView.GetSelectedRows.Length - 1
                         Dim strLOCID As String = Me.LocationGridView.GetRowCellValue(Me.LocationGridView.GetSelectedRows(J), "LOC_ID").ToString
-                        arrDR = Me.m_dsLocationProperties.Tables(ModuleName.ITEMSTOCKLOCATION).Select("LOC_ID = '" & strLOCID & "'")
+                        arrDR = Me.m_dsLocationProperties.Tables(ModuleName.ITEMSTOCKLOCATION).Select("LOC_ID = '" & FixQuote(strLOCID) & "'")
                         If arrDR.Length > 0 Then
                             For i As Integer = 0 To arrDR.Length - 1
                                 If arrDR(i).RowState <> DataRowState.Deleted Then
