@@ -85,8 +85,8 @@ Partial Public Class XtraFrmLocationRackEditing
 
     Private Function CheckValidInput() As Integer
 
-        ' Checks only that the rack code and both limits are filled in. The item limit's format is
-        ' checked when its box is validated.
+        ' Checks that the rack code and both limits are filled in, and that the item limit is
+        ' "Unlimited" or a positive whole number.
         If txtrackName.Text.Trim = String.Empty Then
             XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_SET_LOCATION_PROP_RACK_NAME_NOT_EMPTY, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             txtrackName.Focus()
@@ -99,6 +99,10 @@ Partial Public Class XtraFrmLocationRackEditing
         End If
         If Me.txtItemLimit.Text.Trim = String.Empty Then
             XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_ADDLOCATION_LOCATION_ITEM_LIMIT_EMPTY, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            txtItemLimit.Focus()
+            Return -1
+        End If
+        If txtItemLimit_TextChanged() < 0 Then
             txtItemLimit.Focus()
             Return -1
         End If
@@ -211,7 +215,7 @@ Partial Public Class XtraFrmLocationRackEditing
                 If txtrackName.Text.Trim.ToUpper = Racking.Text.Trim.ToUpper Then
                     Return 0
                 End If
-                foundRows = dsLocation.Tables(0).Select("taGName <> " & MakeSQLCompat(txtrackName.Text.Trim()) & " and taGName = " & MakeSQLCompat(Racking.Text.Trim()) & "")
+                foundRows = dsLocation.Tables(0).Select("taGName = " & MakeSQLCompat(txtrackName.Text.Trim()) & " and taGName <> " & MakeSQLCompat(Racking.Text.Trim()) & "")
             End If
 
             If foundRows.Length > 0 Then
@@ -235,10 +239,10 @@ Partial Public Class XtraFrmLocationRackEditing
                 ' unless ignore-dash is set. The level and column numbers carry their prefix
                 ' symbols. Example: rack "R1", level prefix "", column prefix "A", level 3, column
                 ' 12, dashes kept gives "R1-03-A12"; with ignore-dash it gives "R103A12".
-                rowLocations("taGNameLabel") = Me.txtrackName.Text.Trim & IIf(_isOrignIgnoreDash, "", "-").ToString & Common.GetString(IIf(i > 10, (txtPreFixLevel.Text & i), (txtPreFixLevel.Text & "0" & i))) & IIf(_isOrignIgnoreDash, "", "-").ToString & Common.GetString(IIf(j > 10, (txtprefixCol.Text & j), (txtprefixCol.Text & "0" & j)))
+                rowLocations("taGNameLabel") = Me.txtrackName.Text.Trim & IIf(_isOrignIgnoreDash, "", "-").ToString & Common.GetString(IIf(i >= 10, (txtPreFixLevel.Text & i), (txtPreFixLevel.Text & "0" & i))) & IIf(_isOrignIgnoreDash, "", "-").ToString & Common.GetString(IIf(j >= 10, (txtprefixCol.Text & j), (txtprefixCol.Text & "0" & j)))
                 ' The code label is built exactly like the display label above; keep the two
                 ' expressions in step.
-                rowLocations("taGNameCodeLabel") = Me.txtrackName.Text.Trim & IIf(_isOrignIgnoreDash, "", "-").ToString & Common.GetString(IIf(i > 10, (txtPreFixLevel.Text & i), (txtPreFixLevel.Text & "0" & i))) & IIf(_isOrignIgnoreDash, "", "-").ToString & Common.GetString(IIf(j > 10, (txtprefixCol.Text & j), (txtprefixCol.Text & "0" & j)))
+                rowLocations("taGNameCodeLabel") = Me.txtrackName.Text.Trim & IIf(_isOrignIgnoreDash, "", "-").ToString & Common.GetString(IIf(i >= 10, (txtPreFixLevel.Text & i), (txtPreFixLevel.Text & "0" & i))) & IIf(_isOrignIgnoreDash, "", "-").ToString & Common.GetString(IIf(j >= 10, (txtprefixCol.Text & j), (txtprefixCol.Text & "0" & j)))
                 rowLocations("isDumped") = LocationDumpedStatus.Created
                 rowLocations("taGName") = Me.txtrackName.Text
                 rowLocations("Location") = Me.LocationName
@@ -366,7 +370,7 @@ Partial Public Class XtraFrmLocationRackEditing
             Me.RemoveBinsFromExisting(olvl, 0, CInt(Me.NmRackLevel.Value) + 1, 0)
         ElseIf changeRowVal > 0 And changeColVal > 0 Then
             Me.RaisingAddBinsFromExisting(CInt(Me.NmRackLevel.Value), CInt(Me.NmRackCol.Value), olvl + 1, 1)
-            Me.RaisingAddBinsFromExisting(CInt(Me.NmRackLevel.Value), CInt(Me.NmRackCol.Value), 1, ocol + 1)
+            Me.RaisingAddBinsFromExisting(olvl, CInt(Me.NmRackCol.Value), 1, ocol + 1)
         ElseIf changeRowVal < 0 And changeColVal < 0 Then
             Me.RemoveBinsFromExisting(olvl, 0, CInt(Me.NmRackLevel.Value) + 1, 0)
             Me.RemoveBinsFromExisting(0, ocol, 0, CInt(Me.NmRackCol.Value) + 1)
@@ -396,8 +400,8 @@ Partial Public Class XtraFrmLocationRackEditing
                         ' Same label format as RaisingAddBinsFromExisting, rebuilt from each row's
                         ' stored row and col numbers, so changing a prefix relabels every bin of
                         ' the rack.
-                        row("taGNameLabel") = txtrackName.Text.Trim & IIf(_isOrignIgnoreDash, "", "-").ToString & Common.GetString(IIf(intRowVal > 10, (txtPreFixLevel.Text & intRowVal), (txtPreFixLevel.Text & "0" & intRowVal))) & IIf(_isOrignIgnoreDash, "", "-").ToString & Common.GetString(IIf(intColVal > 10, (txtprefixCol.Text & intColVal), (txtprefixCol.Text & "0" & intColVal)))
-                        row("taGNameCodeLabel") = txtrackName.Text.Trim & IIf(_isOrignIgnoreDash, "", "-").ToString & Common.GetString(IIf(intRowVal > 10, (txtPreFixLevel.Text & intRowVal), (txtPreFixLevel.Text & "0" & intRowVal))) & IIf(_isOrignIgnoreDash, "", "-").ToString & Common.GetString(IIf(intColVal > 10, (txtprefixCol.Text & intColVal), (txtprefixCol.Text & "0" & intColVal)))
+                        row("taGNameLabel") = txtrackName.Text.Trim & IIf(_isOrignIgnoreDash, "", "-").ToString & Common.GetString(IIf(intRowVal >= 10, (txtPreFixLevel.Text & intRowVal), (txtPreFixLevel.Text & "0" & intRowVal))) & IIf(_isOrignIgnoreDash, "", "-").ToString & Common.GetString(IIf(intColVal >= 10, (txtprefixCol.Text & intColVal), (txtprefixCol.Text & "0" & intColVal)))
+                        row("taGNameCodeLabel") = txtrackName.Text.Trim & IIf(_isOrignIgnoreDash, "", "-").ToString & Common.GetString(IIf(intRowVal >= 10, (txtPreFixLevel.Text & intRowVal), (txtPreFixLevel.Text & "0" & intRowVal))) & IIf(_isOrignIgnoreDash, "", "-").ToString & Common.GetString(IIf(intColVal >= 10, (txtprefixCol.Text & intColVal), (txtprefixCol.Text & "0" & intColVal)))
                     End If
                 Next
             End If
@@ -459,20 +463,16 @@ Partial Public Class XtraFrmLocationRackEditing
                     End If
                 End If
             End If
-            updateTextLabel()
-            ' Must run before SetRackOrignValue. It reads the old level and column counts from the
-            ' LEVEL_NAME and ROW_NAME tags and compares them with the spins.
-            UpdateLocationCodeBaseOnLevelAndColChanged()
             If Not Racking Is Nothing AndAlso Not Racking.Text = txtrackName.Text Then
                 foundRows = dsLocation.Tables(0).Select("taGName = " & MakeSQLCompat(strRackingName) & "")
                 If foundRows.Length > 0 Then
                     For Each row As DataRow In foundRows
-                        ' Only labels that start with the old rack code are renamed. Replace swaps
-                        ' every occurrence of the old code in the label. Example: "R1-03-A02"
+                        ' Only labels that start with the old rack code are renamed. Only that
+                        ' leading code is swapped in the label. Example: "R1-03-A02"
                         ' renamed to R2 becomes "R2-03-A02". The code label is copied into
                         ' taGNameCodeLabelValue as it stands.
                         If row("tagNameLabel").ToString.StartsWith(strRackingName) Then
-                            row("tagNameLabel") = row("tagNameLabel").ToString.Replace(strRackingName, txtrackName.Text.Trim)
+                            row("tagNameLabel") = txtrackName.Text.Trim & row("tagNameLabel").ToString.Substring(strRackingName.Length)
                             row("taGNameCodeLabelValue") = row("taGNameCodeLabel")
                             row("taGName") = txtrackName.Text
                         End If
@@ -483,6 +483,10 @@ Partial Public Class XtraFrmLocationRackEditing
                     RackingArrow.Name = txtrackName.Text
                 End If
             End If
+            updateTextLabel()
+            ' Must run before SetRackOrignValue. It reads the old level and column counts from the
+            ' LEVEL_NAME and ROW_NAME tags and compares them with the spins.
+            UpdateLocationCodeBaseOnLevelAndColChanged()
             ' Runs last because the checks above compare the form against tags that still hold the
             ' old values. Writing the tags earlier would hide every change.
             SetRackOrignValue()
@@ -613,7 +617,6 @@ Partial Public Class XtraFrmLocationRackEditing
             g.DrawLine(pens, ORIGIN_X + RACK_WIDTH, ORIGIN_Y + hLine * i, ORIGIN_X + CInt(Math.Floor(1 * RACK_WIDTH / 10)) + RACK_WIDTH, ORIGIN_Y - RACK_HEIGHT / m_WidthLen + hLine * i)
         Next
 
-        g.Dispose()
         penRackNO.Dispose()
         pens.Dispose()
         pen.Dispose()
