@@ -500,7 +500,7 @@ Partial Public Class XtraFrmLogin
     End Sub
 
     ''' <summary>
-    ''' Clears Common.tbCardStock and adjusts the fk_CardStk_Serialized foreign key on it. Returns
+    ''' Deletes the empty-serial rows of Common.tbCardStock and adjusts the fk_CardStk_Serialized foreign key on it. Returns
     ''' True only when the final delete was reached. Any exception shows its message, closes the
     ''' connection and returns False.
     ''' </summary>
@@ -513,13 +513,14 @@ Partial Public Class XtraFrmLogin
             With _sqlComm
                 .CommandType = CommandType.Text
                 .Connection = oDB.DBConnection
-                .CommandText = "Truncate table " & Common.tbCardStock
+                .CommandText = "DELETE FROM " & Common.tbCardStock _
+                            & " WHERE " & Common.CN_Serial & "=''"
 
                 .ExecuteNonQuery()
 
                 .CommandText = "ALTER TABLE " & Common.tbCardStock & " NOCHECK CONSTRAINT fk_CardStk_Serialized"
                 rowsaffected = .ExecuteNonQuery()
-                If rowsaffected = -1 Then
+                If rowsaffected <> -1 Then
                     .CommandText = "ALTER TABLE " & Common.tbCardStock & " ADD CONSTRAINT " _
                         & "fk_CardStk_Serialized FOREIGN KEY " _
                         & "(" & Common.tbCardStock & "." & Common.CN_Serial & ") " _
@@ -1043,6 +1044,9 @@ Partial Public Class XtraFrmLogin
                     LoadCompanyProfile()
 
                 End If
+            Else
+                obForm.Dispose()
+                obForm = Nothing
             End If
 
         End If
