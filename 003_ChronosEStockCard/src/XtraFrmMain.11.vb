@@ -285,8 +285,8 @@ Partial Class XtraFrmMain
         If frm Is Nothing Then
             frm = New XtraFrmLabelSummary
             frm.cmdClose.Visible = True
-            frm.cmdClose.Text = My.Resources.String_COM_cmdSave2_Text
-            frm.cmdSave.Text = My.Resources.String_COM_cmdClose2_Text
+            frm.cmdClose.Text = My.Resources.String_COM_cmdClose2_Text
+            frm.cmdSave.Text = My.Resources.String_COM_cmdSave2_Text
             ' Initialisation runs before the form is parented and shown, so the first display
             ' already holds data.
             frm.StartInitScreen()
