@@ -76,7 +76,7 @@ Partial Public Class XtraFrmMain
                 Me.Cursor = Cursors.Default
 
             Case My.Resources.String_COM_Packing_Text
-                Me.Cursor = Cursors.Default
+                Me.Cursor = Cursors.WaitCursor
                 Call LoadUserCtrlGeneralViewer(Screens.PackingMaint, frmPackingMaintenance, tbPackingMaintenance)
                 Me.Cursor = Cursors.Default
 
@@ -386,9 +386,9 @@ Partial Public Class XtraFrmMain
     Private Sub tvRC_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles tvRC.KeyDown
 
         If e.KeyCode = Keys.Enter Then
-            ' GetNodeCount(True) counts every descendant. A node with a single child therefore
-            ' gives 1 and is never expanded or collapsed by Enter.
-            If Me.tvRC.SelectedNode.GetNodeCount(True) > 1 Then
+            ' GetNodeCount(True) counts every descendant. A node with at least one child is
+            ' therefore expanded or collapsed by Enter.
+            If Me.tvRC.SelectedNode.GetNodeCount(True) > 0 Then
                 If Me.tvRC.SelectedNode.IsExpanded = False Then
                     Me.tvRC.SelectedNode.Expand()
                 Else
