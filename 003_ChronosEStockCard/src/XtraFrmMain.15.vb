@@ -361,7 +361,7 @@ Partial Public Class XtraFrmMain
 
             EnableReportPreviewPanel()
 
-            If RunReportInstant Then
+            If RunReportInstant AndAlso Not ReportMenu Is Nothing Then
                 ReportMenu.RunReport()
             End If
 
