@@ -81,7 +81,7 @@ Partial Public Class XtraFrmMain
 
     End Sub
     Private Sub e4bZL739Z(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvPacking.LinkClicked
-        Me.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
         'Set screen data
         CallManagementScreen(DocType.Packing, ucDoor, tbDoor)
         Me.Cursor = System.Windows.Forms.Cursors.Default
@@ -188,9 +188,9 @@ Partial Public Class XtraFrmMain
         If frmAlertConfig.IsDisposed Then
             frmAlertConfig = New XtraFrmAlertConfiguration()
         End If
-        frmAlertConfig.Show()
         frmAlertConfig.StartPosition = FormStartPosition.CenterScreen
         frmAlertConfig.WindowState = FormWindowState.Normal
+        frmAlertConfig.Show()
         frmAlertConfig.Activate()
         Me.Cursor = System.Windows.Forms.Cursors.Default
     End Sub
