@@ -604,11 +604,13 @@ Partial Public Class XtraFrmMain
         ' where a FileName without a folder is looked for. This path therefore decides which
         ' executable starts.
         oProcessStartInfo.WorkingDirectory = gc_strEstockCardFile
-        ' The updater is started and not waited on, so this window stays open while it runs. As
-        ' with the upgrade link, a failure to start it is swallowed.
+        ' The updater is started and not waited on, so this window stays open while it runs. A
+        ' failure to start it is reported to the user.
         System.Diagnostics.Process.Start(oProcessStartInfo)
 
       Catch ex As Exception
+
+        XtraMessageBox.Show(LookAndFeel, ex.Message, My.Resources.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
       End Try
 
