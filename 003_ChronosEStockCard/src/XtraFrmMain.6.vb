@@ -264,11 +264,13 @@ Partial Public Class XtraFrmMain
         ' The query is parameterised on CompanyProfileID; the same command object and parameter
         ' are reused for the second query below.
         GlobalVariables.DbControllerClass.OpenDB()
+        Dim CompanyProfileLastUpdateReader As SqlClient.SqlDataReader = Nothing
+        Try
         selectCMD.Connection = GlobalVariables.DbControllerClass.DBConnection
         selectCMD.CommandType = CommandType.Text
         selectCMD.CommandText = "SELECT LastUpdatedDate FROM Company_Profile where ProfileID=@ProfileID ;"
         selectCMD.Parameters.AddWithValue("@ProfileID", CompanyProfileID)
-        Dim CompanyProfileLastUpdateReader As SqlClient.SqlDataReader = selectCMD.ExecuteReader()
+        CompanyProfileLastUpdateReader = selectCMD.ExecuteReader()
         CompanyProfileLastUpdateReader.Read()
         If CompanyProfileLastUpdateReader.HasRows Then
 
@@ -420,11 +422,16 @@ Partial Public Class XtraFrmMain
                             End Select
                         End If
                     Next
-                    ' The connection is closed here only when at least one row came back.
+                    ' The connection is closed here when at least one row came back; otherwise in
+                    ' the Finally block below.
                     Call GlobalVariables.DbControllerClass.CloseDB()
                 End If
             End If
         End If
+        Finally
+            If CompanyProfileLastUpdateReader IsNot Nothing Then CompanyProfileLastUpdateReader.Close()
+            If GlobalVariables.DbControllerClass.DBConnection.State <> ConnectionState.Closed Then GlobalVariables.DbControllerClass.CloseDB()
+        End Try
     End Sub
 
 
