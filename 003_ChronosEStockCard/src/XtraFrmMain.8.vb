@@ -41,6 +41,7 @@ Partial Public Class XtraFrmMain
         ' The preview source follows the selected tab. A tab whose Tag holds an XtraUserctrlGC
         ' wins. Otherwise the page is matched by reference against TpMonthEnd, TpStkTake and TpSO,
         ' and any other tab previews nothing.
+        If XtraTabControlMain.SelectedTabPage Is Nothing Then Exit Sub
         If Not XtraTabControlMain.SelectedTabPage.Tag Is Nothing AndAlso TypeOf XtraTabControlMain.SelectedTabPage.Tag Is XtraUserctrlGC Then
             ctrlGC = CType(XtraTabControlMain.SelectedTabPage.Tag, XtraUserctrlGC)
             ' When the grid cannot print, the user gets msg_0024 and no preview is built.
