@@ -312,7 +312,7 @@ Partial Public Class XtraFrmNewPickingList
             If Not DR(clsNewSalesPicking.cTYPE_SAMEBILL).ToString.Trim = "" Then
                 ChkShipSameBill.Checked = DR(clsNewSalesPicking.cTYPE_SAMEBILL)
             Else
-                ChkShipSameBill.Checked = DR(clsNewSalesPicking.cTYPE_SAMEBILL)
+                ChkShipSameBill.Checked = False
             End If
 
             ' DBNull.ToString gives an empty string, so these text fields are always overwritten,
