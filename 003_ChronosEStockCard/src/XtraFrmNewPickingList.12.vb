@@ -93,7 +93,7 @@ Partial Public Class XtraFrmNewPickingList
                             gv.SetColumnError(gv.Columns("Unit"), Nothing)
 
                             For Each str_UDF As String In mListOfUDF
-                                If gv.Columns(str_UDF) Is Nothing Then
+                                If gv.Columns(str_UDF) IsNot Nothing Then
                                     If Common.GetString(gv.GetRowCellValue(intRow, str_UDF)).Trim = String.Empty Then
                                         XtraMessageBox.Show(LookAndFeel, GetStringResource(GetStringResource.MessageID.MSG0329), My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                                         gv.FocusedRowHandle = intRow
@@ -263,7 +263,7 @@ p1:
         dtStoreMaterial.Columns.Add(TxnDetailInfo.DBColumnName.SOUnitFactor)
         Dim intRow As Integer = 0
         For intRow = 0 To gv.RowCount - 1
-            If gv.GetRowCellValue(intRow, ColumnSONo).ToString = String.Empty Then
+            If gv.GetRowCellValue(intRow, ColumnSONo).ToString <> String.Empty Then
                 Dim r As DataRow = dtStoreMaterial.NewRow
                 r("SORowIndex") = intRow
                 r("SONo") = gv.GetRowCellValue(intRow, ColumnSONo).ToString
