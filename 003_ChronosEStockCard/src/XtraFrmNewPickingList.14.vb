@@ -54,9 +54,8 @@ Partial Public Class XtraFrmNewPickingList
                     Me.gv.SetColumnError(Me.gv.Columns("Quantity Request"), Nothing)
                 End If
 
-                ' The cell must hold a number here; CDbl throws on an empty string or DBNull
-                ' instead of failing the check.
-                If CDbl(gv.GetRowCellValue(m_lngIndex, "Quantity")) <= 0 Then
+                ' An empty or null cell fails the check; otherwise the cell must hold a number.
+                If Convert.ToString(gv.GetRowCellValue(m_lngIndex, "Quantity")).Trim = String.Empty OrElse CDbl(gv.GetRowCellValue(m_lngIndex, "Quantity")) <= 0 Then
                     DevExpress.XtraEditors.XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_PICK_ENTER_POSITIVE_VALUE, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Me.gv.FocusedRowHandle = m_lngIndex
                     Me.gv.SelectRow(m_lngIndex)
@@ -87,10 +86,10 @@ Partial Public Class XtraFrmNewPickingList
 
     Protected Sub AutoPick()
 
-        If Me.VerifyStockPickingDetail() < 0 Then Exit Sub
-
         ' Commits the value in the open cell editor so the cell reads below see the last edit.
         Me.gv.PostEditor()
+
+        If Me.VerifyStockPickingDetail() < 0 Then Exit Sub
 
         Dim dtInput As New DataTable
         dtInput.Columns.Add("Item Code", GetType(String))
@@ -100,7 +99,7 @@ Partial Public Class XtraFrmNewPickingList
         dtInput.Columns.Add("Alloc Qty", GetType(Double))
 
         For m_lngIndex As Integer = 0 To Me.gv.RowCount - 1
-            If gv.GetRowCellValue(m_lngIndex, "Item Code").ToString() = String.Empty Then
+            If gv.GetRowCellValue(m_lngIndex, "Item Code").ToString() <> String.Empty Then
                 Dim newrow As DataRow = dtInput.NewRow()
                 newrow(0) = gv.GetRowCellValue(m_lngIndex, "Item Code").ToString
                 newrow(1) = gv.GetRowCellValue(m_lngIndex, "Alloc Batch No").ToString
