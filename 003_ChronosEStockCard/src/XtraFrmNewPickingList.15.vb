@@ -60,8 +60,8 @@ Partial Public Class XtraFrmNewPickingList
             row(SalesPickingHeaderData.field.Note.ToString) = MemoRemark.Text.Trim
             ' When unchecked, the four shipping columns stay DBNull rather than empty strings.
             If (ChkShipSameBill.Checked = True) Then
-                ' The ship-to contact is set to the customer code, not to the attention-to text.
-                row(SalesPickingHeaderData.field.Picofship.ToString) = glkCustomer.EditValue.ToString
+                ' The ship-to contact is set to the attention-to text.
+                row(SalesPickingHeaderData.field.Picofship.ToString) = cboAttentionTo.Text.Trim
                 row(SalesPickingHeaderData.field.ShipSAddress.ToString) = MemoBillto.Text.Trim
                 row(SalesPickingHeaderData.field.ShipTelNo.ToString) = txtCustTelNo.Text.Trim
                 row(SalesPickingHeaderData.field.ShipFaxNo.ToString) = txtFaxNo.Text.Trim
