@@ -463,6 +463,8 @@ Partial Public Class XtraFrmNewPickingList
 
         Dim blnExit As Boolean = True
 
+        gv.PostEditor()
+        gv.UpdateCurrentRow()
         dsSearch = clsDataChecking.IsTxnDataIsCorrect(gcfHandler.DBSetting, TransactionType.PL, m_dsSalesPickingDetail, gcfHandler.Connection, blnExist)
 
 
