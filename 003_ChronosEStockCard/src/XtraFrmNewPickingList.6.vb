@@ -114,8 +114,9 @@ Partial Public Class XtraFrmNewPickingList
 
         Else
             DevExpress.XtraEditors.XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_SAVE_FAILED, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            bHasTransaction = False
         End If
-        ' Runs even when the save fails. The return value is False only when input checks fail.
+        ' Runs even when the save fails. The return value is False when input checks or the save fail.
         UpdateBackTOLHSList()
         Return bHasTransaction
     End Function
@@ -236,7 +237,7 @@ Partial Public Class XtraFrmNewPickingList
                 If eachRow.RowState <> DataRowState.Deleted AndAlso _
                 GetString(eachRow(strProductID)) = gv.GetRowCellValue(i, colProductID).ToString AndAlso _
                 GetString(eachRow(intWarehouseID)) = gv.GetRowCellValue(i, colWarehouse).ToString Then
-                    If Not Convert.IsDBNull(eachRow(strPickingForCBUOM)) Then
+                    If GetDouble(eachRow(strPickingForCBUOM)) <> 0 Then
                         lPickingQty = lPickingQty + GetDouble(eachRow(strPickingOrderQty)) / GetDouble(eachRow(strPickingForCBUOM))
                     Else
                         lPickingQty = lPickingQty + GetDouble(eachRow(strPickingOrderQty)) / 1
