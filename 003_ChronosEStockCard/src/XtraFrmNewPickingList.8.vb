@@ -132,7 +132,7 @@ Partial Public Class XtraFrmNewPickingList
             End If
             Dim ltno As Integer
             ltno = -1
-            ltno = gv.GetRowCellValue(gv.FocusedRowHandle, "SOD_NO").ToString
+            If GetString(gv.GetRowCellValue(gv.FocusedRowHandle, "SOD_NO")).Trim <> String.Empty Then ltno = gv.GetRowCellValue(gv.FocusedRowHandle, "SOD_NO").ToString
             If ltno <> -1 Then
                 If TypeOf gc.DataSource Is DataView Then
                     ' Selects from the underlying table rather than the view, so rows hidden by a
