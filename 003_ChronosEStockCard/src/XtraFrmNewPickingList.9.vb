@@ -113,10 +113,10 @@ Partial Public Class XtraFrmNewPickingList
     Protected Sub AddRecordIntoGridByItem(ByVal ValueToMap As String)
         If m_dsSalesPickingDetail IsNot Nothing Then
             If m_dsSalesPickingDetail.Tables.Count > 0 Then
-                Dim drCheckItemExists() As DataRow = m_dsSalesPickingDetail.Tables(0).Select("ItemCode='" & ValueToMap & "'")
+                Dim drCheckItemExists() As DataRow = m_dsSalesPickingDetail.Tables(0).Select("ItemCode='" & AddSQuote(ValueToMap) & "'")
                 If drCheckItemExists.Length > 0 Then
-                    ' The default button is No. Answering Yes clears every row of the table, not
-                    ' only the matching ones, and the item is then loaded fresh.
+                    ' The default button is No. Answering Yes removes only the rows of this item,
+                    ' and the item is then loaded fresh.
                     Dim iResponse As DialogResult = XtraMessageBox.Show(LookAndFeel, ItemWarnOverwriteExistingRow, My.Resources.Msg_Title_QUES, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
                     If iResponse = Windows.Forms.DialogResult.No Then
                         ' The lookup is reset so the rejected item does not stay selected.
@@ -124,7 +124,9 @@ Partial Public Class XtraFrmNewPickingList
                         glkItem.EditValue = String.Empty
                         Exit Sub
                     ElseIf iResponse = Windows.Forms.DialogResult.Yes Then
-                        m_dsSalesPickingDetail.Tables(0).Rows.Clear()
+                        For Each drExisting As DataRow In drCheckItemExists
+                            m_dsSalesPickingDetail.Tables(0).Rows.Remove(drExisting)
+                        Next
                     End If
                 End If
             End If
