@@ -102,10 +102,10 @@ Partial Public Class XtraFrmNewSalesOrder
                     glkCurrency.EditValue = String.Empty
                 End If
 
-                'Sales Person
-                If .Item(ColName.SalesPerson).ToString.Trim <> String.Empty Then
-                    If IsDate(.Item(ColName.SalesPerson)) Then
-                        dtTxnDate.EditValue = Date.Parse(.Item(ColName.SalesPerson).ToString)
+                'Txn Date
+                If .Item("TxnDate").ToString.Trim <> String.Empty Then
+                    If IsDate(.Item("TxnDate")) Then
+                        dtTxnDate.EditValue = Date.Parse(.Item("TxnDate").ToString)
                     End If
                 End If
 
