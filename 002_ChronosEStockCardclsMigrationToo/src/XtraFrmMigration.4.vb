@@ -328,13 +328,12 @@ Partial Public Class XtraFrmMigration
             & " null, null, null, sales_order.reserve_column13, sales_order.reserve_column14, " _
             & " sales_order.reserve_column15, null, null, null, null, "
         ' The ratio converts the order currency to the company's system currency, using the rate
-        ' whose from/to dates cover the invoice creation time. Both bounds are cut to midnight
-        ' while create_datetime keeps its time, so an invoice made at 10:00 on the to_date day
-        ' falls outside. No matching rate gives a null ratio, and more than one makes the scalar
-        ' subquery fail the whole insert.
+        ' whose from/to dates cover the invoice creation time, taken as whole days, so an invoice
+        ' made at 10:00 on the to_date day is inside. No matching rate gives a null ratio, and
+        ' more than one makes the scalar subquery fail the whole insert.
         _sqlcommand.CommandText &= "(Select ratio from chronos_currency_conversion a inner join chronos_currency b on  " _
             & "(a.from_curr=b.id) inner join chronos_currency c on (a.to_curr=c.id) where b.currency_code=sales_order.currency " _
-            & "and c.currency_code=chronos_system.currency_code and  a.company_id=sales_order.company_id and picking_invoice.create_datetime between dateadd(dd, 0, datediff(dd, 0, a.from_date)) and dateadd(dd, 0, datediff(dd, 0, a.to_date)))  " _
+            & "and c.currency_code=chronos_system.currency_code and  a.company_id=sales_order.company_id and picking_invoice.create_datetime >= dateadd(dd, 0, datediff(dd, 0, a.from_date)) and picking_invoice.create_datetime < dateadd(dd, 1, datediff(dd, 0, a.to_date)))  " _
             & " from picking_invoice inner join sales_invoice_master on (picking_invoice.invoice_no= sales_invoice_master.invoice_no) " _
             & "inner join picking on (picking.txn_no = picking_invoice.picking_txn_no) " _
             & " left join sales_order on (picking.sales_order_no = sales_order.sales_order_no)  " _
@@ -357,7 +356,7 @@ Partial Public Class XtraFrmMigration
 
         _sqlcommand.CommandText &= "(Select ratio from chronos_currency_conversion a inner join chronos_currency b on  " _
             & "(a.from_curr=b.id) inner join chronos_currency c on (a.to_curr=c.id) where b.currency_code=sales_order.currency " _
-            & "and c.currency_code=chronos_system.currency_code and  a.company_id=picking_invoice.company_id and picking_invoice.create_datetime between dateadd(dd, 0, datediff(dd, 0, a.from_date)) and dateadd(dd, 0, datediff(dd, 0, a.to_date))),  " _
+            & "and c.currency_code=chronos_system.currency_code and  a.company_id=picking_invoice.company_id and picking_invoice.create_datetime >= dateadd(dd, 0, datediff(dd, 0, a.from_date)) and picking_invoice.create_datetime < dateadd(dd, 1, datediff(dd, 0, a.to_date))),  " _
             & " sales_order_detail.line_total, null, picking_invoice.delivery_date, sales_order.company_id, null, null, null, null, null, " _
             & "sales_order.new_sales_order_no, sales_order_master.latest_rev_no, '' " _
             & "  from picking_invoice inner join picking on (picking_invoice.picking_txn_no = picking.txn_no) " _
