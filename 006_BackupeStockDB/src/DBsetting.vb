@@ -200,8 +200,8 @@ Public Class DBsetting
             Else
                 'Make connection to Database Server for database operation (Create DB table etc..)
 
-                m_connectionString = "Data Source=" & m_strServerName & "; Initial Catalog=eStock" _
-                        & "; Integrated Security=SSPI; Connection TimeOut=60;"
+                m_connectionString = "Data Source=" & m_strServerName & "; Initial Catalog=" _
+                        & m_StrServerDBName & "; Integrated Security=SSPI; Connection TimeOut=60;"
                 m_dbConn.ConnectionString = m_connectionString
                 m_dbConn.Open()
 
