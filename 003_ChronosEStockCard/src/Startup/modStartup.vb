@@ -321,6 +321,7 @@ Module modStartup
             frm.BringToFront()
 
             frm.ShowDialog()
+            frm.Dispose()
 
         End If
 
