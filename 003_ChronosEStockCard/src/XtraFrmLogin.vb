@@ -66,6 +66,7 @@ Partial Public Class XtraFrmLogin
             obForm.gbsetup.Text = My.Resources.Msg_LOGIN_SETUP_FIRST_TIME
             obForm.BringToFront()
             obForm.ShowDialog()
+            obForm.Dispose()
         End If
 
     End Sub
