@@ -165,11 +165,9 @@ Partial Public Class XtraFrmSalesQuotation
             End If
 
             If dRow(SQ.ship_bill_address_same).ToString.Trim <> String.Empty Then
-                ' CBool throws on DBNull, so this column must always hold a value convertible
-                ' to Boolean.
                 ChkShipSameBill.Checked = CBool(dRow(SQ.ship_bill_address_same))
             Else
-                ChkShipSameBill.Checked = CBool(dRow(SQ.ship_bill_address_same))
+                ChkShipSameBill.Checked = False
             End If
 
             'Tax Amount
