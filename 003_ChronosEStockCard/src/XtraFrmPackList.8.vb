@@ -129,7 +129,7 @@ Partial Public Class XtraFrmPackList
                 If .Item("IsCreateBySO").ToString().Trim <> String.Empty Then
                     ChkShipSameBill.Checked = .Item("IsCreateBySO")
                 Else
-                    ChkShipSameBill.Checked = .Item("IsCreateBySO")
+                    ChkShipSameBill.Checked = False
                 End If
 
                 If .Table.Columns.Contains("lngPackBy") Then
