@@ -189,7 +189,7 @@ Partial Public Class XtraFrmSalesReturn
         If dr(clsConstant.BCT_SHIP_SAME_AS_BILL).ToString().Trim() <> String.Empty Then
             ChkShipSameBill.Checked = CBool(dr(clsConstant.BCT_SHIP_SAME_AS_BILL))
         Else
-            ChkShipSameBill.Checked = CBool(dr(clsConstant.BCT_SHIP_SAME_AS_BILL))
+            ChkShipSameBill.Checked = False
         End If
 
         ' The operation task column may be absent; then the editor is left as it is.
