@@ -137,7 +137,7 @@ Partial Public Class XtraFrmShipList
             If dr(_strEventSalesConstantTxnType.SHIP_TO_SAME_BILL_TO).ToString().Trim() <> String.Empty Then
                 ChkShipSameBill.Checked = dr(_strEventSalesConstantTxnType.SHIP_TO_SAME_BILL_TO)
             Else
-                ChkShipSameBill.Checked = dr(_strEventSalesConstantTxnType.SHIP_TO_SAME_BILL_TO)
+                ChkShipSameBill.Checked = False
             End If
 
             ' SHIP_BY is optional in the source table. When the column is absent, glkShipBy keeps
