@@ -46,7 +46,7 @@ Partial Public Class XtraFrmSupplier
             Exit Sub
         Else
             If e.DisplayValue.ToString.Trim <> String.Empty Then
-                If DevExpress.XtraEditors.XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_ADD_LIST_START & e.DisplayValue.ToString & My.Resources.Msg_COM_ADD_LIST_END, My.Resources.Msg_Title_QUES, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button3) = Windows.Forms.DialogResult.Yes Then
+                If DevExpress.XtraEditors.XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_ADD_LIST_START & e.DisplayValue.ToString & My.Resources.Msg_COM_ADD_LIST_END, My.Resources.Msg_Title_QUES, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
                     Dim nr As DataRow = Me.objSuppGroupList.Tables(0).NewRow
                     ' Only the description column is filled, and it holds the text as typed,
                     ' untrimmed. Other columns keep their defaults.
