@@ -53,7 +53,6 @@ Partial Public Class XtraFrmCashSalesOrder
                 End If
             End If
             If m_CallFromReport Then
-                Me.Close()
             Else
                 ' The main tab is closed only when nothing above cancelled the close.
                 If e.Cancel = False Then

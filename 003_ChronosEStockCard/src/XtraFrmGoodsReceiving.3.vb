@@ -63,9 +63,8 @@ Partial Public Class XtraFrmGoodsReceiving
                 End If
             End If
 
-            ' Hide The Form When Calling from report
+            ' A form opened from a report returns here without closing a main tab
             If m_CallFromReport = True Then
-                Me.Close()
                 Return
             End If
 

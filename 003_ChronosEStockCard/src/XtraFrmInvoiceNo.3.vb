@@ -73,7 +73,6 @@ Partial Public Class XtraFrmInvoiceNo
                 End If
             End If
             If m_CallFromReport Then
-                Me.Close()
             Else
                 ' The main tab is closed only when no branch above has cancelled the close.
                 If e.Cancel = False Then

@@ -53,7 +53,6 @@ Partial Public Class XtraFrmNewPickingList
 
             If m_CallFromReport = True Then
                 'If User Click from Report to Create New Picking List, Don't close Other Form
-                Me.Close()
                 ' Returns before the main-form tab close below, so that call is skipped on this
                 ' path.
                 Exit Sub

@@ -78,10 +78,8 @@ Partial Public Class XtraFrmNewSalesOrder
                 End If
             End If
 
-            ' A form opened from a report closes itself and returns without touching the main
-            ' window's tabs.
+            ' A form opened from a report returns without touching the main window's tabs.
             If m_CallFromReport Then
-                Me.Close()
                 Exit Sub
             ElseIf e.Cancel Then
 

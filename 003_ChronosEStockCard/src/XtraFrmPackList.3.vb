@@ -58,7 +58,6 @@ Partial Public Class XtraFrmPackList
 
             ' A form opened from a report leaves without notifying the main tab control.
             If (m_CallFromReport) Then
-                Close()
                 Exit Sub
             End If
 

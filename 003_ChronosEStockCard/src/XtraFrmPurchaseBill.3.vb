@@ -61,7 +61,6 @@ Partial Public Class XtraFrmPurchaseBill
 			End If
 
 			If m_CallFromReport Then
-				Me.Close()
 			Else
 				' The tab is closed only when the close goes ahead; after Cancel or a failed
 				' save it stays open.

@@ -133,7 +133,6 @@ Partial Public Class XtraFrmPurchaseOrder
             End If
             ' Forms opened from a report return here and do not close their MDI tab.
             If m_CallFromReport Then
-                Me.Close()
                 Return
             End If
             ' The MDI tab is closed only when the close was not cancelled by the prompt or a

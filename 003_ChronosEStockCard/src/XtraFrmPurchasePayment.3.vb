@@ -67,7 +67,6 @@ Partial Public Class XtraFrmPurchasePayment
             End If
 
             If m_CallFromReport Then
-                Me.Close()
             Else
                 ' The main tab is only closed when the close was not cancelled above.
                 If Not e.Cancel Then

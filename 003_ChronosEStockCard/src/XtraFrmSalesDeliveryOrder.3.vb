@@ -63,7 +63,6 @@ Partial Public Class XtraFrmSalesDeliveryOrder
             ' This runs on every user close, even when nothing changed. The tab is closed through
             ' MasterPage only if the close was not cancelled.
             If m_CallFromReport Then
-                Me.Close()
             ElseIf Not e.Cancel Then
                 MasterPage.XtraTabControlMain_CloseButtonClick(Me, Nothing)
             End If

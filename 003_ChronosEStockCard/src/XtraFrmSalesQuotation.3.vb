@@ -60,7 +60,6 @@ Partial Public Class XtraFrmSalesQuotation
         End If
 
         If m_CallFromReport Then
-            Me.Close()
         Else
             ' The tab is closed only when the close was not cancelled: no changes, a successful
             ' save, or a discard.

@@ -59,10 +59,9 @@ Partial Public Class XtraFrmSalesReceivePayment
 
             End If
 
-            ' When the screen was opened from a report, it closes itself here and never reaches
-            ' the main tab control call below.
+            ' When the screen was opened from a report, it returns here and never reaches the
+            ' main tab control call below.
             If m_CallFromReport Then
-                Me.Close()
                 Exit Sub
             End If
 

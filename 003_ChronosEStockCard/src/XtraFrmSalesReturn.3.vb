@@ -62,7 +62,6 @@ Partial Public Class XtraFrmSalesReturn
             End If
 
             If m_CallFromReport Then
-                Me.Close()
             Else
                 ' The tab is closed through the main module control only when the close went
                 ' ahead. A cancelled close leaves it open.

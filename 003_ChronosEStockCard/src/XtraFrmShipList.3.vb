@@ -51,7 +51,6 @@ Partial Public Class XtraFrmShipList
         ' Screens opened from a report leave here, so the main tab control is never called for
         ' them.
         If m_CallFromReport Then
-            Me.Close()
             Exit Sub
         End If
 
