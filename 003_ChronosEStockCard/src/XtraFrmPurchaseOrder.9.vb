@@ -190,21 +190,21 @@ Partial Public Class XtraFrmPurchaseOrder
                     'Reserve Col12
                     If .Item("ReserveCol12").ToString().Trim() <> String.Empty Then
                         If IsNumeric(.Item("ReserveCol12").ToString()) Then
-                            spnReserveCol11.EditValue = GetDouble(.Item("ReserveCol12").ToString())
+                            spnReserveCol12.EditValue = GetDouble(.Item("ReserveCol12").ToString())
                         End If
                     End If
 
                     'Reserve Col13
                     If .Item("ReserveCol13").ToString().Trim() <> String.Empty Then
                         If IsNumeric(.Item("ReserveCol13").ToString()) Then
-                            spnReserveCol11.EditValue = GetDouble(.Item("ReserveCol13").ToString())
+                            spnReserveCol13.EditValue = GetDouble(.Item("ReserveCol13").ToString())
                         End If
                     End If
 
                     'Reserve Col14
                     If .Item("ReserveCol14").ToString().Trim() <> String.Empty Then
                         If IsNumeric(.Item("ReserveCol14").ToString()) Then
-                            spnReserveCol11.EditValue = GetDouble(.Item("ReserveCol14").ToString())
+                            spnReserveCol14.EditValue = GetDouble(.Item("ReserveCol14").ToString())
                         End If
                     End If
 
