@@ -76,6 +76,7 @@ Partial Public Class XtraFrmSearchItem
         If chkList Is Nothing Then Exit Sub
         If chkList.Items.Count = 0 Then Exit Sub
         If CheckAll = False Then
+            If chkList.SelectedIndex < 0 Then Exit Sub
             If chkList.SelectedIndex = 0 Then
                 chkList.SetItemChecked(0, False)
             Else
