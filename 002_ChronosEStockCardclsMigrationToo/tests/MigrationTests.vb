@@ -113,6 +113,41 @@ Public Class MigrationTests
         End Using
     End Sub
 
+    ' Job M1, full edition: the sales step turns a v2 delivery order of a serial-numbered line
+    ' into a v3 delivery order line that keeps the stock's batch, lot and packing.
+    <Fact>
+    Public Sub DeliveryOrderLineKeepsTheStockBatchLotAndPacking()
+        Using v3 As New SqlServerStandIn()
+            Exec(v3, "INSERT INTO item_master (item_code, item_desc, company_id) VALUES ('I1', 'Bolt', 1)")
+            Exec(v3, "INSERT INTO stock (serial_no, item_code, company_id, batch_no, lot_no, packing) VALUES ('S1', 'I1', 1, 'B1', 'L1', 'P1')")
+            Exec(v3, "INSERT INTO picking (txn_no, company_id) VALUES (8, 1)")
+            Exec(v3, "INSERT INTO picking_detail (txn_no, item_code, default_uom, stock_uom, pick_qty, serial_no) VALUES (8, 'I1', 'PC', 'PC', 1, 'S1')")
+            Exec(v3, "INSERT INTO picking_invoice (invoice_no, do_no, picking_txn_no, company_id) VALUES ('INV1', 'DO1', 8, 1)")
+            Exec(v3, "INSERT INTO picking_invoice_detail (picking_txn_no, item_code, item_desc, uom, delivered_qty) VALUES (8, 'I1', 'Bolt', 'PC', 1)")
+
+            Dim boxes = RunSalesStep(v3)
+
+            Assert.True(boxes.Count = 0, String.Join(" | ", boxes))
+            Assert.Equal({"S1 B1 L1 P1"}, Column(v3, "SELECT serial_no + ' ' + batch_no + ' ' + lot_no + ' ' + packing FROM sales_delivery_order_rev_rel_detail"))
+        End Using
+    End Sub
+
+    ' Runs the migration's v2 sales step (full edition) on a v3 database that holds the v2 sales
+    ' tables as the straight copy left them; returns the boxes it showed.
+    Private Shared Function RunSalesStep(v3 As SqlServerStandIn) As List(Of String)
+        Return RunForm(
+            Function()
+                Dim frm As New XtraFrmMigration(Login(v3, "eStock"), Login(v3, "eStock"), False, "Money Twins")
+                AddHandler frm.Shown,
+                    Sub()
+                        frm.MigrateV2SalesData()
+                        frm.Close()
+                    End Sub
+                Return frm
+            End Function,
+            Function(caption) False)
+    End Function
+
     Private Shared Function Login(server As SqlServerStandIn, database As String) As DBsetting
         Return New DBsetting With {.SQLServerName = server.ServerName, .DatabaseName = database,
                                    .LoginUser = server.Login, .Password = server.Password, .DataBaseAuthentication = "SQL"}
