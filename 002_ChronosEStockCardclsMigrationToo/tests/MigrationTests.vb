@@ -132,6 +132,25 @@ Public Class MigrationTests
         End Using
     End Sub
 
+    ' Job M1, full edition: a v2 sales order made during the last day of a rate's period takes
+    ' that rate (the sales step divides its price by it: 50 at 4 gives 12.5).
+    <Fact>
+    Public Sub SalesOrderOnTheRatesLastDayTakesThatRate()
+        Using v3 As New SqlServerStandIn()
+            Exec(v3, "INSERT INTO chronos_system (company_id, currency_code) VALUES (1, 'SGD')")
+            Exec(v3, "INSERT INTO chronos_currency (currency_code) VALUES ('USD'), ('SGD')")
+            Exec(v3, "INSERT INTO chronos_currency_conversion (ratio, company_id, from_curr, to_curr, from_date, to_date) " &
+                     "SELECT 4, 1, b.id, c.id, '2010-01-01', '2010-01-31' FROM chronos_currency b, chronos_currency c WHERE b.currency_code = 'USD' AND c.currency_code = 'SGD'")
+            Exec(v3, "INSERT INTO sales_order (sales_order_no, company_id, currency, create_datetime) VALUES ('SO1', 1, 'USD', '2010-01-31 10:00')")
+            Exec(v3, "INSERT INTO sales_order_detail (sales_order_no, item_code, uom, required_qty, unit_price, line_total) VALUES ('SO1', 'I1', 'PC', 1, 50, 50)")
+
+            Dim boxes = RunSalesStep(v3)
+
+            Assert.True(boxes.Count = 0, String.Join(" | ", boxes))
+            Assert.Equal({"12.5"}, Column(v3, "SELECT item_price FROM sales_order_rev_rel_detail"))
+        End Using
+    End Sub
+
     ' Runs the migration's v2 sales step (full edition) on a v3 database that holds the v2 sales
     ' tables as the straight copy left them; returns the boxes it showed.
     Private Shared Function RunSalesStep(v3 As SqlServerStandIn) As List(Of String)
