@@ -736,6 +736,32 @@ Public Class AdminTests
         End Using
     End Sub
 
+    ' J59, the Excel file type (Export.vb): a value with a double quote (an inch mark) stays one
+    ' quoted field, its quote doubled.
+    <Fact>
+    Public Sub ExportToExcelKeepsAQuoteInsideItsField()
+        Using session = ProgramSession.Start()
+            session.Execute("CREATE TABLE cat (cat_code nvarchar(20), cat_desc nvarchar(50), sort_order int)")
+            session.Execute("INSERT INTO cat VALUES ('B', 'Bolt 10"" long', 1)")
+            session.Execute("INSERT INTO tblGLTable (tbl_code, desc_en, cat_code, sort_order, is_active) VALUES ('cat', 'Categories', 'M', 1, '1')")
+            session.Execute("INSERT INTO tblGLColumn (col_tablecode, col_dbname, desc_en, col_recnum, col_expose, is_active) VALUES ('cat', 'cat_code', 'Code', 1, 1, '1'), ('cat', 'cat_desc', 'Description', 2, 1, '1')")
+            Dim file = IO.Path.Combine(session.Server.DataFolder, "categories.xls")
+            Using answers As New DialogAnswer(DialogResult.OK)
+                Dim frm As New XtraFrmExport
+                frm.Show()
+                M(frm, "lstboxFileType").SelectedIndex = 2
+                M(frm, "cmdNext").PerformClick()
+                M(frm, "cmdNext").PerformClick()
+                M(frm, "chkAll").Checked = True
+                M(frm, "cmdNext").PerformClick()
+                M(frm, "txtExportPath").Text = file
+                M(frm, "cmdFinish").PerformClick()
+                Assert.True(frm.IsDisposed)
+            End Using
+            Assert.Equal({"cat_code,cat_desc", """B"",""Bolt 10"""" long"""}, IO.File.ReadAllLines(file).Take(2))
+        End Using
+    End Sub
+
     ' J61: the handheld centre's connection test reaches the mobile web service at the URL typed
     ' (the stand-in, on this machine) and says so; with the service gone it says the test failed.
     <Fact>
