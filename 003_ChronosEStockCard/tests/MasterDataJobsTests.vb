@@ -815,6 +815,26 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
+    ' J17: a new user's password is saved trimmed, so its six-character minimum counts it trimmed:
+    ' "abc" typed with spaces after it is refused and no user is written.
+    <Fact>
+    Public Sub NewUserPasswordShortOnceTrimmedIsRefused()
+        Using session = ProgramSession.Start()
+            Dim messages As New List(Of String)
+            WhileModal(Sub() ClsAddNewUser.AddUserToGroupOnFly(Globals.g_CompanyID),
+                       Sub(frm)
+                           If Not TypeOf frm Is ClsAddNewUser Then Exit Sub
+                           Member(Of Control)(frm, "txtUserId").Text = "kid"
+                           Member(Of Control)(frm, "txtPassword").Text = "abc   "
+                           Member(Of Control)(frm, "txtRetypePassword").Text = "abc   "
+                           Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdSave").PerformClick()
+                           If frm.Visible Then frm.Close()
+                       End Sub, messages)
+            Assert.Equal({"ClsAddNewUser", "Msg_SET_USER_PASS_LENGTH_NOT_OK"}, messages)
+            Assert.Equal(0, CInt(session.Scalar("SELECT COUNT(*) FROM [User] WHERE UserID = 'kid'")))
+        End Using
+    End Sub
+
     ' J17: the resource centre's company-profile node opens the current company's profile; an emptied
     ' name is refused, the changed fields and a new logo are saved to tblCompany (the old logo's tblImage
     ' row removed) and the profile opened again shows them (the load shows the logo when Note, its id, is set).
