@@ -374,8 +374,8 @@ Public Class AdminTests
     ' J56: the resource centre's System Setting node opens the settings in their tab. Load stops at
     ' the tax schemes' blank SQL (Common.LookupTaxScheme, Common.11.vb:461), so the saved settings
     ' are not read and the buttons keep the main window's captions (cmdClose reads Save). Save
-    ' first wants a language; with one chosen it stops at the sequence check's SQL
-    ' (Common.LookupSequenceNoTable, Common.8.vb:200: `Like <prefix>% AND` with nothing after),
+    ' first wants a language; with one chosen it stops at the sequence check, whose first table
+    ' (Cash_Sales, XtraFrmSystemSetting.4.vb:53; Common.LookupSequenceNoTable) no schema holds,
     ' before Table_System is written.
     <Fact>
     Public Sub SystemSettingsOpenFromTheTreeAndTheirSaveStopsAtTheSequenceCheck()
@@ -394,7 +394,7 @@ Public Class AdminTests
                 Assert.Equal({Resource("Msg_Title_ERR") & "|OK"}, answers.Shown)
                 M(frm, "cmbLanguage").Text = "English (English)"
                 M(frm, "txtQuotePrefix").Text = "QT"
-                Assert.Contains("'%'", Assert.Throws(Of SqlException)(Sub() save.PerformClick()).Message)
+                Assert.Contains("Invalid object name 'Cash_Sales'", Assert.Throws(Of SqlException)(Sub() save.PerformClick()).Message)
             End Using
             Assert.Equal(0, session.Scalar("SELECT COUNT(*) FROM Table_System"))
         End Using
