@@ -455,6 +455,16 @@ Public Class AlertsLabelsTests
             Dim labels = Rows(server, "SELECT intLabelID, lngLabelOID FROM CPLABELLIBRARYFORMAT ORDER BY strName DESC").Rows
             Assert.NotEqual(labels(0)(0), labels(1)(0))
             Assert.Equal(1, Rows(server, "SELECT COUNT(*) FROM tblBlob WHERE BlobID = " & CStr(labels(0)(1))).Rows(0)(0))
+            ' A field added to the saved label with no orientation set stops the next save before the
+            ' label's stored layout is replaced: the layout it has stays.
+            Dim layout = Rows(server, "SELECT lngLabelOID FROM CPLABELLIBRARYFORMAT WHERE strName = 'SECOND'").Rows(0)(0)
+            at = canvas.PointToScreen(New Drawing.Point(20, 80))
+            GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(canvas, {New DragEventArgs(dragged, 0, at.X, at.Y, DragDropEffects.Copy, DragDropEffects.Copy)})
+            Ctl(Of DevExpress.XtraEditors.ComboBoxEdit)(frm, "FontType").EditValue = "Courier New"
+            validated.Invoke(size, {EventArgs.Empty})
+            validated.Invoke(Ctl(Of Control)(frm, "NMCharLength"), {EventArgs.Empty})
+            Assert.Single(Answering(Sub() Ctl(Of Button)(frm, "cmdSave").PerformClick()))
+            Assert.Equal(1, Rows(server, "SELECT COUNT(*) FROM tblBlob WHERE BlobID = " & CStr(layout)).Rows(0)(0))
             ' Closed, the printer and paper boxes would read the named printer from the host.
             frm.Dispose()
         End Using
