@@ -442,9 +442,13 @@ Public Class AlertsLabelsTests
             size.Text = "10"
             validated.Invoke(size, {EventArgs.Empty})
             validated.Invoke(Ctl(Of Control)(frm, "NMCharLength"), {EventArgs.Empty})
+            ' The paper orientation is picked in its box, entered while still empty.
+            Dim entered = GetType(Control).GetMethod("OnEnter", BindingFlags.NonPublic Or BindingFlags.Instance)
+            entered.Invoke(Ctl(Of Control)(frm, "cmbPaperOrientation"), {EventArgs.Empty})
             Ctl(Of DevExpress.XtraEditors.ComboBoxEdit)(frm, "cmbPrinter").EditValue = "P1"
             Ctl(Of DevExpress.XtraEditors.ComboBoxEdit)(frm, "cmbPrinterPaper").EditValue = "A4"
             Ctl(Of DevExpress.XtraEditors.ComboBoxEdit)(frm, "cmbPaperOrientation").EditValue = "Landscape"
+            validated.Invoke(Ctl(Of Control)(frm, "cmbPaperOrientation"), {EventArgs.Empty})
             Assert.Single(Answering(Sub() Ctl(Of Button)(frm, "cmdSave").PerformClick()))
             Assert.Equal("Free Text", Rows(server, "SELECT strPrintItemType FROM CPLABELLIBRARYFORMAT").Rows(0)(0))
             ' Cleared after the save, the next label is added under an id of its own and the last
