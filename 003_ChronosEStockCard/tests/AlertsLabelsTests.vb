@@ -491,6 +491,9 @@ Public Class AlertsLabelsTests
             Assert.NotNull(operations.Columns("OPERATION"))
             Assert.False(Ctl(Of Button)(frm, "cmdEditLabel").Enabled)
             Assert.Equal(1, Answering(Sub() Ctl(Of Button)(frm, "cmdRemovePrintingLabel").PerformClick()).Count)
+            ' Save with nothing pending gives the pointer back.
+            Ctl(Of Button)(frm, "cmdSave").PerformClick()
+            Assert.Equal(Cursors.Default, frm.Cursor)
             frm.Dispose()
 
             SeedLabel(server, "ITEMREPRINT")
