@@ -1063,6 +1063,16 @@ Public Class SalesTests
                 Assert.Equal("Confirmed", screen.Controls.Find("txtStatus", True).Single().Text)
                 Assert.DoesNotContain(True, {"dtpReserveCol9", "spnReserveCol13", "spnReserveCol14"}.Select(Function(n) screen.Controls.Find(n, True).Single().Enabled)) ' locked with the others (it locked the date and 11 and 12 twice)
                 Assert.True(screen.Controls.Find("cmdPrint", True).Single().Enabled And screen.Controls.Find("cmdConvertTo", True).Single().Enabled)
+                ' The confirmed invoice opened for editing (Edit Doc) and saved without its customer fails the
+                ' save's checks and leaves the customer statement as the confirm posted it (the save posted
+                ' the invoice again before its checks).
+                Dim posted = s.Rows("SELECT * FROM tblCusterStatement")
+                s.Messages.Clear()
+                screen.GetType().GetMethod("EnableControl", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {"True"}) ' (Edit Doc's, for a user allowed to edit)
+                Click(screen.Controls.Find("cmdSave", True).Single())
+                Assert.Equal({"Msg_ENTER_CUSTOMER", "Msg_COM_SAVE_FAILED"}, s.Messages)
+                Assert.Equal(posted.Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)), s.Rows("SELECT * FROM tblCusterStatement").Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)))
+                screen.GetType().GetMethod("EnableControl", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {"Confirmed"})
                 s.Messages.Clear()
                 ' Print previews the confirmed invoice with the chosen template and the company heading.
                 Dim shown = PrintWith(s, screen, "Inv", "Invoice", New XtraRptInvoiceNo())
