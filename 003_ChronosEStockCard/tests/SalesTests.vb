@@ -1413,6 +1413,18 @@ Public Class SalesTests
                 screen.Controls.Find("txtRevision", True).Single().Text = "2"
                 screen.GetType().GetMethod("txtRevision_Validated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {Nothing, EventArgs.Empty})
                 Assert.Contains("From tblNewCashSales", s.Unsupported())
+                ' A sale with no customer and no ship-same-as-bill flag, loaded after C1's sale CS-9, shows no
+                ' customer and an unticked box, and its load goes on to the same stop (it kept C1, then
+                ' stopped converting the empty flag).
+                s.Exec("INSERT INTO IN_TXN_MASTERREV_CASHSALES (intCompanyID, intRevTxnNo, strTxnNo, strStatus, dtTxnDate, strCurrency) VALUES (" & s.Co & ", 8, 'CS-12', 'Draft', '2026-01-03', 'THB')")
+                Dim customerBox = CType(screen.Controls.Find("glkCustomer", True).Single(), DevExpress.XtraEditors.BaseEdit)
+                Assert.Equal("C1", CStr(customerBox.EditValue))
+                Dim walkIn = listed.Table.NewRow()
+                walkIn.ItemArray = listed.ItemArray
+                walkIn("fld_CashNo") = "CS-12" : walkIn("fld_TxnRevNo") = 8
+                Assert.Contains("CalculateNetAmount", Assert.Throws(Of Reflection.TargetInvocationException)(Function() load.Invoke(screen, {walkIn, False})).InnerException.StackTrace)
+                Assert.Equal({"CS-12", "", "False"}, {screen.Controls.Find("txtTxnNo", True).Single().Text, CStr(customerBox.EditValue),
+                    CStr(CType(screen.Controls.Find("ChkShipSameBill", True).Single(), DevExpress.XtraEditors.CheckEdit).Checked)})
             Finally
                 Dump(s)
             End Try
