@@ -687,6 +687,8 @@ Public Class PurchasingJobsTests
             Assert.Equal(1, CInt(session.Scalar("SELECT COUNT(*) FROM eStockCard_PurchaseReturn")))
             session.Execute("DELETE FROM eStockCard_PurchaseReturn_rev_release_Det WHERE RevTxnNo = @p0", rev)
             load.Invoke(screen, {picked.Rows(0)})
+            ' a return left without lines no longer shows the lines loaded before it (it kept them: XtraFrmGoodsReturn.9.vb:51)
+            Assert.Equal(0, lines.RowCount)
             Assert.Equal(0, CType(GetType(XtraFrmGoodsReturn).GetProperty("TempAttachment", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataTable).Rows.Count)
             ' Void, answered Yes, sets the return's revision VOID (its COMMIT had no BEGIN, so the tab showed it failed)
             SetMember(screen, "strTxnNo", ret.MasterRow.strTxnNo)
