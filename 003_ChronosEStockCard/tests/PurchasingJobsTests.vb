@@ -345,6 +345,21 @@ Public Class PurchasingJobsTests
             Dim saveStop = Record.Exception(Sub() Click(screen, "cmdSave_Click")).InnerException.StackTrace
             Assert.DoesNotContain("VerifyInput", saveStop)
             Assert.Contains("ContructValueForRevDetail", saveStop)
+            ' a line of 10 received, split by a quantity of 3, becomes lines of 3, 3, 3 and 1 at its unit rate
+            ' (it made three lines of 10, counted from the 3, and put the 3 in their unit rate: XtraFrmGoodsReceiving.16.vb:280-288)
+            Dim received As New DataTable : received.Columns.Add("Com_Item_ItemQty", GetType(Double)) : received.Columns.Add("Com_Flex_UnitRate", GetType(Double)) : received.Columns.Add("Com_Tab_RowID", GetType(Integer))
+            received.Rows.Add(10.0, 2.5, 1)
+            gv.Columns.AddRange({"Com_Item_ItemQty", "Com_Flex_UnitRate"}.Select(Function(n) New DevExpress.XtraGrid.Columns.GridColumn With {.FieldName = n}).ToArray()) ' the line's quantity and rate columns
+            MasterDataJobsTests.Member(Of DevExpress.XtraGrid.GridControl)(screen, "gc").DataSource = received.DefaultView
+            gv.FocusedRowHandle = 0
+            boxes.Answer = DialogResult.Yes
+            boxes.OnDialog = Sub(f)
+                                 If Not TypeOf f Is XtraFrmSplitQuestionBox Then Exit Sub
+                                 MasterDataJobsTests.Member(Of Control)(f, "txtVal").Text = "3"
+                                 MasterDataJobsTests.Member(Of DevExpress.XtraEditors.SimpleButton)(f, "cmdOK").PerformClick()
+                             End Sub
+            GetType(XtraFrmGoodsReceiving).GetMethod("InventorySplitQty", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {gv, 0})
+            Assert.Equal({"3|2.5", "3|2.5", "3|2.5", "1|2.5"}, received.Rows.Cast(Of DataRow).Select(Function(r) r("Com_Item_ItemQty") & "|" & r("Com_Flex_UnitRate")))
             screen.FindForm().Dispose() ' no half-loaded screen is left to paint after the handler goes
         End Using
         RemoveHandler Application.ThreadException, recordFailure
