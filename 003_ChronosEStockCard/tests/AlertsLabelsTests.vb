@@ -200,6 +200,8 @@ Public Class AlertsLabelsTests
                     Assert.Equal(0, tabs.TabPages.Count)
                 Next
             Next
+            ' With every tab closed, the main window's Preview has nothing to preview.
+            GetType(XtraFrmMain).GetMethod("XtraBtnPreview_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, {MasterDataJobsTests.Member(Of Button)(main, "cmdPreview"), EventArgs.Empty})
             host.Dispose()
         End Using
     End Sub
