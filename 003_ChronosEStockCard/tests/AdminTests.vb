@@ -590,6 +590,28 @@ Public Class AdminTests
         End Using
     End Sub
 
+    ' J57 rule: saving the backup plan rewrites the automatic row of its status only; a manual
+    ' row of the same status keeps its folder and its type.
+    <Fact>
+    Public Sub SavingTheBackupPlanKeepsTheManualRowOfItsStatus()
+        Using session = ProgramSession.Start()
+            session.Execute("INSERT tb_LogMethod (DestDirectory, AutomaticPlan, StatusID, StartTime, AutomaticType) VALUES ('/manual', '0', 1, '08:00', 0), ('/backups', '2', 1, '23:30', 1)")
+            Dim folder = session.Server.DataFolder
+            Using answers As New DialogAnswer(DialogResult.OK), frm As New XtraFrmDataTask
+                frm.Show()
+                M(M(frm, "taskStep1"), "RGtaskSelect").SelectedIndex = 1
+                M(frm, "cmdNext").PerformClick()
+                Dim plan = M(frm, "backupSet")
+                M(plan, "txtBackupDirectory").Text = folder
+                M(plan, "RDBackupPlan").EditValue = "1"
+                M(plan, "tmBackup").EditValue = New Date(2026, 1, 1, 23, 30, 0)
+                M(frm, "cmdNext").PerformClick()
+            End Using
+            Assert.Equal(folder, session.Scalar("SELECT DestDirectory FROM tb_LogMethod WHERE AutomaticType = 1"))
+            Assert.Equal("/manual", session.Scalar("SELECT DestDirectory FROM tb_LogMethod WHERE AutomaticType = 0"))
+        End Using
+    End Sub
+
     ' J60: the sample database window (navigation Install Sample Database) lists the samples of the
     ' list at the download address (a file:// folder on this machine standing for the web site),
     ' downloads the one ticked, backs the current database up and restores the sample over it (the
