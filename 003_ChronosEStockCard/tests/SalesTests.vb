@@ -230,6 +230,32 @@ Public Class SalesTests
         End Try
     End Sub
 
+    ' The attachment dialog's Add of a file whose name is listed, answered Yes to replacing, replaces the
+    ' listed one (a second row and a second stored file were added), and its remove takes a file added
+    ' in the dialog off the list and out of tblImage (such a row was left, its file stored, silently).
+    <Fact>
+    Public Sub AttachmentDialogReplacesAFileOfTheSameNameAndRemovesOneJustAdded()
+        Dim file = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"), "offer.pdf")
+        Directory.CreateDirectory(Path.GetDirectoryName(file))
+        IO.File.WriteAllText(file, "%PDF")
+        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Try
+            Using s As New Session(), f As New XtraFrmAddAttachment With {.AttachmentInfo = New CheckAttachmentInfo With {.TxnStatus = "Draft"}}
+                f.Show()
+                GetType(XtraFrmAddAttachment).GetMethod("AttachObject", flags).Invoke(f, {file})
+                GetType(XtraFrmAddAttachment).GetMethod("AttachObject", flags).Invoke(f, {file})
+                Assert.Equal("offer.pdf", CStr(f.AttachmentInfo.dtAttachment.Select("").Single()("FileName")))
+                Assert.Equal(1, s.Rows("SELECT ImgID FROM tblImage").Rows.Count)
+                GetType(XtraFrmAddAttachment).GetMethod("RemoveAttachment", flags).Invoke(f, {0})
+                Assert.Empty(f.AttachmentInfo.dtAttachment.Select(""))
+                Assert.Equal(0, s.Rows("SELECT ImgID FROM tblImage").Rows.Count)
+                Assert.Single(s.Messages) ' the replace question, answered Yes
+            End Using
+        Finally
+            Directory.Delete(Path.GetDirectoryName(file), True)
+        End Try
+    End Sub
+
     ' J28, J30-J33: the customer pick of the order, packing, shipping, delivery order and invoice tabs
     ' lists the customers the customer editor wrote (T_Customer, a view over them) for the search type
     ' the dialog lists customers for (they passed "Customer", which lists nothing), and hands the chosen
