@@ -256,6 +256,21 @@ Public Class SalesTests
         End Try
     End Sub
 
+    ' The search dialog's list takes a double-click before a search has filled it, in the multi- and the
+    ' single-select mode (its check rules read row 0, or the selected row -1, of the empty list and threw).
+    <Fact>
+    Public Sub CommonSearchListTakesADoubleClickBeforeAnySearch()
+        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Using s As New Session(), f As New XtraFrmCommonSearch With {.m_TableName = "CUSTOMER"}
+            f.Show()
+            For Each multi In {True, False}
+                GetType(XtraFrmCommonSearch).GetField("m_AllowSMR", flags).SetValue(f, multi)
+                GetType(XtraFrmCommonSearch).GetMethod("chklist_DoubleClick", flags).Invoke(f, {Nothing, EventArgs.Empty})
+            Next
+            Assert.Empty(Descendants(f).OfType(Of CheckedListBox).Single().CheckedIndices)
+        End Using
+    End Sub
+
     ' J28, J30-J33: the customer pick of the order, packing, shipping, delivery order and invoice tabs
     ' lists the customers the customer editor wrote (T_Customer, a view over them) for the search type
     ' the dialog lists customers for (they passed "Customer", which lists nothing), and hands the chosen
