@@ -66,6 +66,7 @@ Partial Public Class XtraFrmLogin
             obForm.gbsetup.Text = My.Resources.Msg_LOGIN_SETUP_FIRST_TIME
             obForm.BringToFront()
             obForm.ShowDialog()
+            obForm.Dispose()
         End If
 
     End Sub
@@ -500,7 +501,7 @@ Partial Public Class XtraFrmLogin
     End Sub
 
     ''' <summary>
-    ''' Clears Common.tbCardStock and adjusts the fk_CardStk_Serialized foreign key on it. Returns
+    ''' Deletes the empty-serial rows of Common.tbCardStock and adjusts the fk_CardStk_Serialized foreign key on it. Returns
     ''' True only when the final delete was reached. Any exception shows its message, closes the
     ''' connection and returns False.
     ''' </summary>
@@ -513,13 +514,14 @@ Partial Public Class XtraFrmLogin
             With _sqlComm
                 .CommandType = CommandType.Text
                 .Connection = oDB.DBConnection
-                .CommandText = "Truncate table " & Common.tbCardStock
+                .CommandText = "DELETE FROM " & Common.tbCardStock _
+                            & " WHERE " & Common.CN_Serial & "=''"
 
                 .ExecuteNonQuery()
 
                 .CommandText = "ALTER TABLE " & Common.tbCardStock & " NOCHECK CONSTRAINT fk_CardStk_Serialized"
                 rowsaffected = .ExecuteNonQuery()
-                If rowsaffected = -1 Then
+                If rowsaffected <> -1 Then
                     .CommandText = "ALTER TABLE " & Common.tbCardStock & " ADD CONSTRAINT " _
                         & "fk_CardStk_Serialized FOREIGN KEY " _
                         & "(" & Common.tbCardStock & "." & Common.CN_Serial & ") " _
@@ -1043,6 +1045,9 @@ Partial Public Class XtraFrmLogin
                     LoadCompanyProfile()
 
                 End If
+            Else
+                obForm.Dispose()
+                obForm = Nothing
             End If
 
         End If

@@ -374,8 +374,8 @@ Public Class AdminTests
     ' J56: the resource centre's System Setting node opens the settings in their tab. Load stops at
     ' the tax schemes' blank SQL (Common.LookupTaxScheme, Common.11.vb:461), so the saved settings
     ' are not read and the buttons keep the main window's captions (cmdClose reads Save). Save
-    ' first wants a language; with one chosen it stops at the sequence check's SQL
-    ' (Common.LookupSequenceNoTable, Common.8.vb:200: `Like <prefix>% AND` with nothing after),
+    ' first wants a language; with one chosen it stops at the sequence check, whose first table
+    ' (Cash_Sales, XtraFrmSystemSetting.4.vb:53; Common.LookupSequenceNoTable) no schema holds,
     ' before Table_System is written.
     <Fact>
     Public Sub SystemSettingsOpenFromTheTreeAndTheirSaveStopsAtTheSequenceCheck()
@@ -394,7 +394,7 @@ Public Class AdminTests
                 Assert.Equal({Resource("Msg_Title_ERR") & "|OK"}, answers.Shown)
                 M(frm, "cmbLanguage").Text = "English (English)"
                 M(frm, "txtQuotePrefix").Text = "QT"
-                Assert.Contains("'%'", Assert.Throws(Of SqlException)(Sub() save.PerformClick()).Message)
+                Assert.Contains("Invalid object name 'Cash_Sales'", Assert.Throws(Of SqlException)(Sub() save.PerformClick()).Message)
             End Using
             Assert.Equal(0, session.Scalar("SELECT COUNT(*) FROM Table_System"))
         End Using
@@ -590,6 +590,28 @@ Public Class AdminTests
         End Using
     End Sub
 
+    ' J57 rule: saving the backup plan rewrites the automatic row of its status only; a manual
+    ' row of the same status keeps its folder and its type.
+    <Fact>
+    Public Sub SavingTheBackupPlanKeepsTheManualRowOfItsStatus()
+        Using session = ProgramSession.Start()
+            session.Execute("INSERT tb_LogMethod (DestDirectory, AutomaticPlan, StatusID, StartTime, AutomaticType) VALUES ('/manual', '0', 1, '08:00', 0), ('/backups', '2', 1, '23:30', 1)")
+            Dim folder = session.Server.DataFolder
+            Using answers As New DialogAnswer(DialogResult.OK), frm As New XtraFrmDataTask
+                frm.Show()
+                M(M(frm, "taskStep1"), "RGtaskSelect").SelectedIndex = 1
+                M(frm, "cmdNext").PerformClick()
+                Dim plan = M(frm, "backupSet")
+                M(plan, "txtBackupDirectory").Text = folder
+                M(plan, "RDBackupPlan").EditValue = "1"
+                M(plan, "tmBackup").EditValue = New Date(2026, 1, 1, 23, 30, 0)
+                M(frm, "cmdNext").PerformClick()
+            End Using
+            Assert.Equal(folder, session.Scalar("SELECT DestDirectory FROM tb_LogMethod WHERE AutomaticType = 1"))
+            Assert.Equal("/manual", session.Scalar("SELECT DestDirectory FROM tb_LogMethod WHERE AutomaticType = 0"))
+        End Using
+    End Sub
+
     ' J60: the sample database window (navigation Install Sample Database) lists the samples of the
     ' list at the download address (a file:// folder on this machine standing for the web site),
     ' downloads the one ticked, backs the current database up and restores the sample over it (the
@@ -733,6 +755,32 @@ Public Class AdminTests
                 Assert.True(frm.IsDisposed)
             End Using
             Assert.Equal({"cat_code,cat_desc", "A,Anchors", "B,""Bolts, steel"""}, IO.File.ReadAllLines(file))
+        End Using
+    End Sub
+
+    ' J59, the Excel file type (Export.vb): a value with a double quote (an inch mark) stays one
+    ' quoted field, its quote doubled.
+    <Fact>
+    Public Sub ExportToExcelKeepsAQuoteInsideItsField()
+        Using session = ProgramSession.Start()
+            session.Execute("CREATE TABLE cat (cat_code nvarchar(20), cat_desc nvarchar(50), sort_order int)")
+            session.Execute("INSERT INTO cat VALUES ('B', 'Bolt 10"" long', 1)")
+            session.Execute("INSERT INTO tblGLTable (tbl_code, desc_en, cat_code, sort_order, is_active) VALUES ('cat', 'Categories', 'M', 1, '1')")
+            session.Execute("INSERT INTO tblGLColumn (col_tablecode, col_dbname, desc_en, col_recnum, col_expose, is_active) VALUES ('cat', 'cat_code', 'Code', 1, 1, '1'), ('cat', 'cat_desc', 'Description', 2, 1, '1')")
+            Dim file = IO.Path.Combine(session.Server.DataFolder, "categories.xls")
+            Using answers As New DialogAnswer(DialogResult.OK)
+                Dim frm As New XtraFrmExport
+                frm.Show()
+                M(frm, "lstboxFileType").SelectedIndex = 2
+                M(frm, "cmdNext").PerformClick()
+                M(frm, "cmdNext").PerformClick()
+                M(frm, "chkAll").Checked = True
+                M(frm, "cmdNext").PerformClick()
+                M(frm, "txtExportPath").Text = file
+                M(frm, "cmdFinish").PerformClick()
+                Assert.True(frm.IsDisposed)
+            End Using
+            Assert.Equal({"cat_code,cat_desc", """B"",""Bolt 10"""" long"""}, IO.File.ReadAllLines(file).Take(2))
         End Using
     End Sub
 

@@ -200,6 +200,8 @@ Public Class AlertsLabelsTests
                     Assert.Equal(0, tabs.TabPages.Count)
                 Next
             Next
+            ' With every tab closed, the main window's Preview has nothing to preview.
+            GetType(XtraFrmMain).GetMethod("XtraBtnPreview_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, {MasterDataJobsTests.Member(Of Button)(main, "cmdPreview"), EventArgs.Empty})
             host.Dispose()
         End Using
     End Sub
@@ -442,9 +444,13 @@ Public Class AlertsLabelsTests
             size.Text = "10"
             validated.Invoke(size, {EventArgs.Empty})
             validated.Invoke(Ctl(Of Control)(frm, "NMCharLength"), {EventArgs.Empty})
+            ' The paper orientation is picked in its box, entered while still empty.
+            Dim entered = GetType(Control).GetMethod("OnEnter", BindingFlags.NonPublic Or BindingFlags.Instance)
+            entered.Invoke(Ctl(Of Control)(frm, "cmbPaperOrientation"), {EventArgs.Empty})
             Ctl(Of DevExpress.XtraEditors.ComboBoxEdit)(frm, "cmbPrinter").EditValue = "P1"
             Ctl(Of DevExpress.XtraEditors.ComboBoxEdit)(frm, "cmbPrinterPaper").EditValue = "A4"
             Ctl(Of DevExpress.XtraEditors.ComboBoxEdit)(frm, "cmbPaperOrientation").EditValue = "Landscape"
+            validated.Invoke(Ctl(Of Control)(frm, "cmbPaperOrientation"), {EventArgs.Empty})
             Assert.Single(Answering(Sub() Ctl(Of Button)(frm, "cmdSave").PerformClick()))
             Assert.Equal("Free Text", Rows(server, "SELECT strPrintItemType FROM CPLABELLIBRARYFORMAT").Rows(0)(0))
             ' Cleared after the save, the next label is added under an id of its own and the last
@@ -455,6 +461,16 @@ Public Class AlertsLabelsTests
             Dim labels = Rows(server, "SELECT intLabelID, lngLabelOID FROM CPLABELLIBRARYFORMAT ORDER BY strName DESC").Rows
             Assert.NotEqual(labels(0)(0), labels(1)(0))
             Assert.Equal(1, Rows(server, "SELECT COUNT(*) FROM tblBlob WHERE BlobID = " & CStr(labels(0)(1))).Rows(0)(0))
+            ' A field added to the saved label with no orientation set stops the next save before the
+            ' label's stored layout is replaced: the layout it has stays.
+            Dim layout = Rows(server, "SELECT lngLabelOID FROM CPLABELLIBRARYFORMAT WHERE strName = 'SECOND'").Rows(0)(0)
+            at = canvas.PointToScreen(New Drawing.Point(20, 80))
+            GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(canvas, {New DragEventArgs(dragged, 0, at.X, at.Y, DragDropEffects.Copy, DragDropEffects.Copy)})
+            Ctl(Of DevExpress.XtraEditors.ComboBoxEdit)(frm, "FontType").EditValue = "Courier New"
+            validated.Invoke(size, {EventArgs.Empty})
+            validated.Invoke(Ctl(Of Control)(frm, "NMCharLength"), {EventArgs.Empty})
+            Assert.Single(Answering(Sub() Ctl(Of Button)(frm, "cmdSave").PerformClick()))
+            Assert.Equal(1, Rows(server, "SELECT COUNT(*) FROM tblBlob WHERE BlobID = " & CStr(layout)).Rows(0)(0))
             ' Closed, the printer and paper boxes would read the named printer from the host.
             frm.Dispose()
         End Using
@@ -477,6 +493,9 @@ Public Class AlertsLabelsTests
             Assert.NotNull(operations.Columns("OPERATION"))
             Assert.False(Ctl(Of Button)(frm, "cmdEditLabel").Enabled)
             Assert.Equal(1, Answering(Sub() Ctl(Of Button)(frm, "cmdRemovePrintingLabel").PerformClick()).Count)
+            ' Save with nothing pending gives the pointer back.
+            Ctl(Of Button)(frm, "cmdSave").PerformClick()
+            Assert.Equal(Cursors.Default, frm.Cursor)
             frm.Dispose()
 
             SeedLabel(server, "ITEMREPRINT")
@@ -579,6 +598,8 @@ Public Class AlertsLabelsTests
             viewer.InitScreen()
             viewer.Show()
             Assert.Null(Ctl(Of DevExpress.XtraGrid.GridControl)(viewer, "gcInv").DataSource)
+            ' Delete, confirmed, with nothing listed archives nothing.
+            Answering(Sub() Ctl(Of Button)(viewer, "cmdDelete").PerformClick())
             viewer.Close()
         End Using
     End Sub

@@ -230,6 +230,47 @@ Public Class SalesTests
         End Try
     End Sub
 
+    ' The attachment dialog's Add of a file whose name is listed, answered Yes to replacing, replaces the
+    ' listed one (a second row and a second stored file were added), and its remove takes a file added
+    ' in the dialog off the list and out of tblImage (such a row was left, its file stored, silently).
+    <Fact>
+    Public Sub AttachmentDialogReplacesAFileOfTheSameNameAndRemovesOneJustAdded()
+        Dim file = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"), "offer.pdf")
+        Directory.CreateDirectory(Path.GetDirectoryName(file))
+        IO.File.WriteAllText(file, "%PDF")
+        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Try
+            Using s As New Session(), f As New XtraFrmAddAttachment With {.AttachmentInfo = New CheckAttachmentInfo With {.TxnStatus = "Draft"}}
+                f.Show()
+                GetType(XtraFrmAddAttachment).GetMethod("AttachObject", flags).Invoke(f, {file})
+                GetType(XtraFrmAddAttachment).GetMethod("AttachObject", flags).Invoke(f, {file})
+                Assert.Equal("offer.pdf", CStr(f.AttachmentInfo.dtAttachment.Select("").Single()("FileName")))
+                Assert.Equal(1, s.Rows("SELECT ImgID FROM tblImage").Rows.Count)
+                GetType(XtraFrmAddAttachment).GetMethod("RemoveAttachment", flags).Invoke(f, {0})
+                Assert.Empty(f.AttachmentInfo.dtAttachment.Select(""))
+                Assert.Equal(0, s.Rows("SELECT ImgID FROM tblImage").Rows.Count)
+                Assert.Single(s.Messages) ' the replace question, answered Yes
+            End Using
+        Finally
+            Directory.Delete(Path.GetDirectoryName(file), True)
+        End Try
+    End Sub
+
+    ' The search dialog's list takes a double-click before a search has filled it, in the multi- and the
+    ' single-select mode (its check rules read row 0, or the selected row -1, of the empty list and threw).
+    <Fact>
+    Public Sub CommonSearchListTakesADoubleClickBeforeAnySearch()
+        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Using s As New Session(), f As New XtraFrmCommonSearch With {.m_TableName = "CUSTOMER"}
+            f.Show()
+            For Each multi In {True, False}
+                GetType(XtraFrmCommonSearch).GetField("m_AllowSMR", flags).SetValue(f, multi)
+                GetType(XtraFrmCommonSearch).GetMethod("chklist_DoubleClick", flags).Invoke(f, {Nothing, EventArgs.Empty})
+            Next
+            Assert.Empty(Descendants(f).OfType(Of CheckedListBox).Single().CheckedIndices)
+        End Using
+    End Sub
+
     ' J28, J30-J33: the customer pick of the order, packing, shipping, delivery order and invoice tabs
     ' lists the customers the customer editor wrote (T_Customer, a view over them) for the search type
     ' the dialog lists customers for (they passed "Customer", which lists nothing), and hands the chosen
@@ -1063,6 +1104,16 @@ Public Class SalesTests
                 Assert.Equal("Confirmed", screen.Controls.Find("txtStatus", True).Single().Text)
                 Assert.DoesNotContain(True, {"dtpReserveCol9", "spnReserveCol13", "spnReserveCol14"}.Select(Function(n) screen.Controls.Find(n, True).Single().Enabled)) ' locked with the others (it locked the date and 11 and 12 twice)
                 Assert.True(screen.Controls.Find("cmdPrint", True).Single().Enabled And screen.Controls.Find("cmdConvertTo", True).Single().Enabled)
+                ' The confirmed invoice opened for editing (Edit Doc) and saved without its customer fails the
+                ' save's checks and leaves the customer statement as the confirm posted it (the save posted
+                ' the invoice again before its checks).
+                Dim posted = s.Rows("SELECT * FROM tblCusterStatement")
+                s.Messages.Clear()
+                screen.GetType().GetMethod("EnableControl", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {"True"}) ' (Edit Doc's, for a user allowed to edit)
+                Click(screen.Controls.Find("cmdSave", True).Single())
+                Assert.Equal({"Msg_ENTER_CUSTOMER", "Msg_COM_SAVE_FAILED"}, s.Messages)
+                Assert.Equal(posted.Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)), s.Rows("SELECT * FROM tblCusterStatement").Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)))
+                screen.GetType().GetMethod("EnableControl", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {"Confirmed"})
                 s.Messages.Clear()
                 ' Print previews the confirmed invoice with the chosen template and the company heading.
                 Dim shown = PrintWith(s, screen, "Inv", "Invoice", New XtraRptInvoiceNo())
@@ -1403,6 +1454,18 @@ Public Class SalesTests
                 screen.Controls.Find("txtRevision", True).Single().Text = "2"
                 screen.GetType().GetMethod("txtRevision_Validated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {Nothing, EventArgs.Empty})
                 Assert.Contains("From tblNewCashSales", s.Unsupported())
+                ' A sale with no customer and no ship-same-as-bill flag, loaded after C1's sale CS-9, shows no
+                ' customer and an unticked box, and its load goes on to the same stop (it kept C1, then
+                ' stopped converting the empty flag).
+                s.Exec("INSERT INTO IN_TXN_MASTERREV_CASHSALES (intCompanyID, intRevTxnNo, strTxnNo, strStatus, dtTxnDate, strCurrency) VALUES (" & s.Co & ", 8, 'CS-12', 'Draft', '2026-01-03', 'THB')")
+                Dim customerBox = CType(screen.Controls.Find("glkCustomer", True).Single(), DevExpress.XtraEditors.BaseEdit)
+                Assert.Equal("C1", CStr(customerBox.EditValue))
+                Dim walkIn = listed.Table.NewRow()
+                walkIn.ItemArray = listed.ItemArray
+                walkIn("fld_CashNo") = "CS-12" : walkIn("fld_TxnRevNo") = 8
+                Assert.Contains("CalculateNetAmount", Assert.Throws(Of Reflection.TargetInvocationException)(Function() load.Invoke(screen, {walkIn, False})).InnerException.StackTrace)
+                Assert.Equal({"CS-12", "", "False"}, {screen.Controls.Find("txtTxnNo", True).Single().Text, CStr(customerBox.EditValue),
+                    CStr(CType(screen.Controls.Find("ChkShipSameBill", True).Single(), DevExpress.XtraEditors.CheckEdit).Checked)})
             Finally
                 Dump(s)
             End Try
