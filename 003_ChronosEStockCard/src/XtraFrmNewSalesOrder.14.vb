@@ -48,6 +48,7 @@ Partial Public Class XtraFrmNewSalesOrder
             End If
         Catch UAE As System.UnauthorizedAccessException
             XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_ACCESS_DENIED, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return -1
         Finally
             openPfd.Dispose()
         End Try
@@ -200,6 +201,7 @@ Partial Public Class XtraFrmNewSalesOrder
     End Function
 
     Private Function LoadExcelWorksheet(ByRef dtSource As DataSet, ByVal pathName As String) As Boolean
+        Dim dbConn As OleDb.OleDbConnection = Nothing
 
         Try
             Dim strexten As String = My.Computer.FileSystem.GetFileInfo(pathName).Extension
@@ -215,7 +217,7 @@ Partial Public Class XtraFrmNewSalesOrder
                     Return False
 
             End Select
-            Dim dbConn As New OleDb.OleDbConnection(strConn)
+            dbConn = New OleDb.OleDbConnection(strConn)
             dbConn.Open()
 
             'this schema table will give the infomation about the overall schema of the excel work book, "TABLE" will be the flag to discriminatie the right worksheets
@@ -295,6 +297,9 @@ Partial Public Class XtraFrmNewSalesOrder
         Catch ex As Exception
             ' Any error is shown here and False is returned. The caller then shows its own
             ' import-failure message as well.
+            If dbConn IsNot Nothing Then
+                dbConn.Close()
+            End If
             XtraMessageBox.Show(Me.LookAndFeel, ex.Message, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try
