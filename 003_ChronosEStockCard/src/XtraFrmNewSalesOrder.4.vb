@@ -255,7 +255,7 @@ Partial Public Class XtraFrmNewSalesOrder
                 End If
             End If
 
-            cboAttentionTo.EditValue = ds.Tables(0).Rows(0)(DBCustomer.AttentionTo).ToString
+            If ds.Tables(0).Rows(0)(DBCustomer.AttentionTo).ToString <> String.Empty Then cboAttentionTo.EditValue = ds.Tables(0).Rows(0)(DBCustomer.AttentionTo).ToString
             Dim strCustBillAddress As String = ""
             ' The address parts are joined in a fixed order with CRLF between them. A separator is
             ' only added after text is already collected, and empty parts are skipped. For
