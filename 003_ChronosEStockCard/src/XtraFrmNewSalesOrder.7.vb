@@ -147,8 +147,8 @@ Partial Public Class XtraFrmNewSalesOrder
                 If IsNumeric(e.Value) Then
                     If e.Value.ToString.Trim <> String.Empty AndAlso CDbl(e.Value) <= 0 Then
                         XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_COM_MUST_POSITIVE_NUMERIC, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
-                        Cal_Line_Total()
                         gv.GetDataRow(e.RowHandle).Item(clsNewSalesOrderDetails.Fields.Qty.ToString) = DBNull.Value
+                        Cal_Line_Total()
                         gv.RefreshRow(e.RowHandle)
                         Exit Sub
                     End If
@@ -182,7 +182,7 @@ Partial Public Class XtraFrmNewSalesOrder
                                 If gv.GetRowCellValue(j1, clsNewSalesOrderDetails.Fields.ItemCode.ToString).ToString.Equals(drSQ.Item(clsItemITO.Fields.ItemCode.ToString).ToString) _
                                 AndAlso gv.GetRowCellValue(j1, clsNewSalesOrderDetails.Fields.ItemUOM.ToString).ToString.Equals(drSQ.Item(clsItemUOM.Fields.UOM.ToString).ToString) Then
                                     gv.GetDataRow(rowhandle).Item(clsNewSalesOrderDetails.Fields.Price.ToString) = drSQ.Item(clsSalesItem.Fields.UnitPrice.ToString)
-                                    SalesComm.ConvertPriceToSellingCurrency(CAPP.DefaultDBSetting, glkCurrency.EditValue.ToString, gv.GetDataRow(j1), CAPP.ExchangeRate, CAPP.UserID)
+                                    SalesComm.ConvertPriceToSellingCurrency(CAPP.DefaultDBSetting, glkCurrency.EditValue.ToString, gv.GetDataRow(rowhandle), CAPP.ExchangeRate, CAPP.UserID)
                                 End If
                             Next
                         End If
@@ -218,9 +218,9 @@ Partial Public Class XtraFrmNewSalesOrder
                     If Math.Round(dblNewPrice, CAPP.DecimalPlace) > Math.Round(dblOldPrice, CAPP.DecimalPlace) Then
                         ' ask want to change tax scheme
                         Dim dg As DialogResult = XtraMessageBox.Show(LookAndFeel, "Price increased, do you want to change the tax scheme?", My.Resources.Msg_Title_QUES, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
-                        If dg = Windows.Forms.DialogResult.Yes Then
+                        If dg = Windows.Forms.DialogResult.Yes AndAlso dblOldPrice <> 0 Then
                             Dim dblDiscPercentNew As Double = Math.Round((dblNewPrice - dblOldPrice) / dblOldPrice * 100, CAPP.DecimalPlace)
-                            Dim drTaxSchemeFilter As DataRow() = TryCast(RepTaxScheme.DataSource, DataTable).Select("TaxValue = " & dblDiscPercentNew.ToString & "")
+                            Dim drTaxSchemeFilter As DataRow() = TryCast(RepTaxScheme.DataSource, DataTable).Select("TaxValue = " & dblDiscPercentNew.ToString(System.Globalization.CultureInfo.InvariantCulture) & "")
 
                             If drTaxSchemeFilter.Length > 0 Then
                                 gv.SetFocusedRowCellValue(clsNewSalesOrderDetails.Fields.TaxCode.ToString, drTaxSchemeFilter(0).Item(clsTax.Fields.TaxCode.ToString).ToString)
