@@ -190,8 +190,8 @@ Partial Public Class XtraFrmNewSalesOrder
 
         Dim dsDetail As DataSet = clsTxn.GetTransactionDetail(criteria)
 
-        ' When the order has no detail rows, the grid keeps whatever lines it already showed.
-        If dsDetail IsNot Nothing AndAlso dsDetail.Tables.Count > 0 AndAlso dsDetail.Tables(0).Rows.Count > 0 Then
+        ' When the order has no detail rows, the grid is rebound to the empty table.
+        If dsDetail IsNot Nothing AndAlso dsDetail.Tables.Count > 0 Then
             GiveNumberToEachMasterRow(dsDetail, m_intSerialCount)
             PopulateTxnDetailData(dsDetail)
         End If
