@@ -157,7 +157,7 @@ Partial Public Class XtraFrmNewSearchStock
             ' These settings are applied after the user's layout is loaded, so a saved layout
             ' cannot move or resize Pick. This replaces the earlier VisibleIndex of 0.
             If Not gv.Columns("Pick") Is Nothing Then
-                gv.Columns("Pick").ColumnEdit = RepositoryItemColorEdit1
+                gv.Columns("Pick").ColumnEdit = RepChkEdit
                 gv.Columns("Pick").OptionsColumn.AllowSize = False
                 gv.Columns("Pick").Width = 30
                 gv.Columns("Pick").OptionsColumn.FixedWidth = True
@@ -235,7 +235,7 @@ Partial Public Class XtraFrmNewSearchStock
             ' Zero or less after rounding restores the original LogicalQty and unticks the row.
             If System.Math.Round(CDbl(gv.GetRowCellValue(e.RowHandle, "LogicalQty")), G_UOM_round_digit) <= 0 Then
                 DevExpress.XtraEditors.XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_OUT_REQUIRED_QTY_MUST_POSITIVE, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
-                gv.GetDataRow(e.RowHandle)("LogicalQty") = gv.GetDataRow(gv.FocusedRowHandle)("LogicalQty", DataRowVersion.Original).ToString
+                gv.GetDataRow(e.RowHandle)("LogicalQty") = gv.GetRowCellValue(e.RowHandle, "AvailableQty")
                 gv.GetDataRow(e.RowHandle)("Pick") = False
                 Return
             ElseIf System.Math.Round(CDbl(gv.GetRowCellValue(e.RowHandle, "LogicalQty")), G_UOM_round_digit) > System.Math.Round(CDbl(gv.GetRowCellValue(e.RowHandle, "AvailableQty")), G_UOM_round_digit) Then
@@ -244,12 +244,12 @@ Partial Public Class XtraFrmNewSearchStock
                 gv.GetDataRow(e.RowHandle)("Pick") = False
                 Return
             Else
-                If Not Convert.IsDBNull(gv.GetRowCellValue(gv.FocusedRowHandle, "ConvertUOMRatio")) Then
-                    If CDbl(gv.GetRowCellValue(gv.FocusedRowHandle, "ConvertUOMRatio")) > 0 Then
-                        stockConvertRatio = CDbl(gv.GetRowCellValue(gv.FocusedRowHandle, "ConvertUOMRatio"))
+                If Not Convert.IsDBNull(gv.GetRowCellValue(e.RowHandle, "ConvertUOMRatio")) Then
+                    If CDbl(gv.GetRowCellValue(e.RowHandle, "ConvertUOMRatio")) > 0 Then
+                        stockConvertRatio = CDbl(gv.GetRowCellValue(e.RowHandle, "ConvertUOMRatio"))
                     End If
                 End If
-                fQty = System.Math.Round(CDbl(gv.GetRowCellValue(gv.FocusedRowHandle, "LogicalQty")) / stockConvertRatio, G_UOM_round_digit)
+                fQty = System.Math.Round(CDbl(gv.GetRowCellValue(e.RowHandle, "LogicalQty")) / stockConvertRatio, G_UOM_round_digit)
                 gv.GetDataRow(e.RowHandle)("LogicalQty") = fQty
                 If fQty > 0 Then
                     gv.GetDataRow(e.RowHandle)("Pick") = True
