@@ -217,9 +217,9 @@ Partial Public Class XtraFrmPDACenter
         ' before any create-table script is generated.
         clsSDFOp.initOfflineColumns()
 
-        ' Only one data set needs a table for this branch to run, but every line below reads
-        ' Tables(0) of all five, so all five must be loaded first.
-        If ((dsIN IsNot Nothing AndAlso dsIN.Tables.Count > 0) Or (dsOut IsNot Nothing AndAlso dsOut.Tables.Count > 0) Or (dsStkQty IsNot Nothing AndAlso dsStkQty.Tables.Count > 0) Or (dsStkTrans IsNot Nothing AndAlso dsStkTrans.Tables.Count > 0) Or (dsCycleCount IsNot Nothing AndAlso dsCycleCount.Tables.Count > 0)) Then
+        ' All five data sets need a table for this branch to run, because every line below reads
+        ' Tables(0) of all five.
+        If ((dsIN IsNot Nothing AndAlso dsIN.Tables.Count > 0) AndAlso (dsOut IsNot Nothing AndAlso dsOut.Tables.Count > 0) AndAlso (dsStkQty IsNot Nothing AndAlso dsStkQty.Tables.Count > 0) AndAlso (dsStkTrans IsNot Nothing AndAlso dsStkTrans.Tables.Count > 0) AndAlso (dsCycleCount IsNot Nothing AndAlso dsCycleCount.Tables.Count > 0)) Then
             clsSDFOp.AddAddInfoToHash(dsIN.Tables(0))
             clsSDFOp.AddAddInfoToHash(dsOut.Tables(0))
             clsSDFOp.AddAddInfoToHash(dsStkQty.Tables(0))
