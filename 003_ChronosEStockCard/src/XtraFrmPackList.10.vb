@@ -72,6 +72,7 @@ Partial Public Class XtraFrmPackList
         Dim mQty As Double
 
         Dim dtReceive As New DataTable
+        dtReceive.Columns.Add("Row")
         dtReceive.Columns.Add("ItemCode")
         dtReceive.Columns.Add("UOM")
         dtReceive.Columns.Add("BatchNo")
@@ -333,6 +334,7 @@ Partial Public Class XtraFrmPackList
         Dim MenuStrip As New ContextMenuStrip
 
         MenuStrip.ShowImageMargin = False
+        AddHandler MenuStrip.Closed, Sub(s As Object, ev As ToolStripDropDownClosedEventArgs) Me.BeginInvoke(New MethodInvoker(Sub() CType(s, ContextMenuStrip).Dispose()))
 
         Dim ItemToolStripMenuItem As ToolStripMenuItem = Nothing
         ItemToolStripMenuItem = Nothing
