@@ -35,11 +35,11 @@ Partial Public Class XtraFrmPackList
         End If
 
         ' This runs last so that a voided list ends with these controls off, whatever the lines
-        ' above set.
+        ' above set. Any other status turns the clear and customer-form buttons back on.
+        cmdShowCustForm.Enabled = (Status <> "VOIDED")
+        cmdClear.Enabled = (Status <> "VOIDED")
         If Status = "VOIDED" Then
             txtRevision.Enabled = False
-            cmdShowCustForm.Enabled = False
-            cmdClear.Enabled = False
             ChkShipSameBill.Enabled = False
         End If
 
@@ -110,9 +110,8 @@ Partial Public Class XtraFrmPackList
                 cmdConfirm.Enabled = False
                 cmdConvertTo.Enabled = False
                 EnableOrDisableIfSONOExists(False)
-                ' Passing "NEW" leaves the revision box untouched and skips the VOIDED block in
-                ' EnableEntry.
-                EnableEntry(False, "NEW")
+                ' Passing the status lets the VOIDED block in EnableEntry turn its controls off.
+                EnableEntry(False, Status)
 
             ' This covers "PARTIAL PACKING", which a first save sets, and any other unlisted
             ' status. The list stays editable and savable, but it cannot be printed, confirmed or
@@ -138,6 +137,7 @@ Partial Public Class XtraFrmPackList
         If dsCommLHS.Tables.Count = 0 Then
             dsCommLHS.Tables.Add("StockUOM")
             dsCommLHS.Tables("StockUOM").Columns.Add("STOCK_UOM")
+            dsCommLHS.Tables.Add("STOCK_UOM_LIST")
             dsCommLHS.Tables("STOCK_UOM_LIST").Columns.Add("STOCK_UOM")
         End If
         If dsCommLHS.Tables.Contains("STOCK_UOM_LIST") Then
@@ -305,6 +305,7 @@ Partial Public Class XtraFrmPackList
 
             DevExpress.XtraEditors.XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_SAVE_OK, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
+            bIsOK = False
 
             DevExpress.XtraEditors.XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_SAVE_FAILED, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
@@ -312,8 +313,8 @@ Partial Public Class XtraFrmPackList
         ' The on-screen lists are refreshed after failed saves too.
         UpdateBackTOLHSList()
 
-        ' This returns True whenever a save was attempted, whatever its outcome. Only validation
-        ' or auto-picking failure returns False.
+        ' This returns True only when the save succeeds. Validation, auto-picking or save failure
+        ' returns False.
         Return bIsOK
     End Function
 
