@@ -236,10 +236,7 @@ Partial Public Class XtraFrmPackList
 
     Private Sub gv_CellValueChanged(ByVal sender As Object, ByVal e As CellValueChangedEventArgs) Handles gv.CellValueChanged
 
-        If e.Column.FieldName <> "Item_Qty" Then
-            Exit Sub
-        End If
-        If e.Column.FieldName <> "Kpk_Qty" Then
+        If e.Column.FieldName <> "Item_Qty" AndAlso e.Column.FieldName <> "Kpk_Qty" Then
             Exit Sub
         End If
         If Not IsNumeric(e.Value) Then
@@ -250,7 +247,7 @@ Partial Public Class XtraFrmPackList
         End If
         If Common.GetDouble(e.Value) <= 0 Then
             DevExpress.XtraEditors.XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_COM_MUST_POSITIVE_NUMERIC, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
-            gv.GetDataRow(e.RowHandle)("Item_Qty") = DBNull.Value
+            gv.GetDataRow(e.RowHandle)(e.Column.FieldName) = DBNull.Value
             gv.RefreshRow(e.RowHandle)
             Exit Sub
         End If
