@@ -451,7 +451,7 @@ Partial Public Class XtraFrmPackList : Inherits DevExpress.XtraEditors.XtraForm
 
         For Each dr As DataRow In Me.m_dsSalesPackingDetail.Tables(0).Rows
             If dr.RowState <> DataRowState.Deleted Then
-                AddUOMIntoHashTbl(dr(Chronos.Localization.cv(Chronos.Localization.LC.uom)).ToString)
+                AddUOMIntoHashTbl(dr(Chronos.Localization.cv(Chronos.Localization.LC.item_code)).ToString)
             End If
         Next
 
