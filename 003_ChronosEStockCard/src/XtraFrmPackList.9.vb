@@ -329,7 +329,7 @@ Partial Public Class XtraFrmPackList
                 gv.Focus()
                 Return -1
             Else
-                gv.SetColumnError(gv.Columns(DataConst.COL_STOCK_ITEM_ID), Nothing)
+                gv.SetColumnError(gv.Columns(DataConst.COL_STOCK_ITEM_NAME), Nothing)
             End If
 
 
