@@ -66,11 +66,16 @@ Partial Public Class XtraFrmPDACenter
     End Sub
 
     ''' <summary>
-    ''' The event only reports True. It does not refresh newDev, so DisplayDevStatus reads whatever
-    ''' device LoadRemoteDeviceMan stored last.
+    ''' The event refreshes newDev from the first connected device before DisplayDevStatus reads it.
+    ''' The previous handle is disposed first.
     ''' </summary>
     Private Sub deviceConnected(ByVal sender As Object, ByVal e As EventArgs)
-        Me.Invoke(New BoolMethod(AddressOf DisplayDevStatus), True)
+        If Not Me.newDev Is Nothing Then
+            Me.newDev.Dispose()
+            Me.newDev = Nothing
+        End If
+        Me.newDev = deviceMan.Devices.FirstConnectedDevice
+        Me.Invoke(New BoolMethod(AddressOf DisplayDevStatus), Not Me.newDev Is Nothing)
     End Sub
     Private Sub deviceMan_DeviceDisconnected(ByVal sender As Object, ByVal e As EventArgs)
         Me.Invoke(New BoolMethod(AddressOf DisplayDevStatus), False)
@@ -116,7 +121,11 @@ Partial Public Class XtraFrmPDACenter
         ' Version 6 and above read the x86 Program Files variable and the v1.0 Bin folder. Older
         ' versions use the ProgramFiles special folder.
         If myFunctions.WindowsVerNo >= 6 Then
-            myFilePath = System.Environment.GetEnvironmentVariable("ProgramFiles(x86)") & "\Microsoft Sync Framework\v1.0\Bin\Microsoft.Synchronization.dll"
+            Dim progFiles As String = System.Environment.GetEnvironmentVariable("ProgramFiles(x86)")
+            If String.IsNullOrEmpty(progFiles) Then
+                progFiles = System.Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles)
+            End If
+            myFilePath = progFiles & "\Microsoft Sync Framework\v1.0\Bin\Microsoft.Synchronization.dll"
             If myFunctions.IsFileExist(myFilePath) Then
                 bExist = True
             Else
