@@ -26,7 +26,7 @@ Partial Public Class XtraFrmProduct
             If UOMMatrix.Tables.Count = 0 Then Exit Sub
             Dim selectRow() As DataRow
             'find the conversion for the UOM
-            selectRow = UOMMatrix.Tables(0).Select("F_RowName='UOM_Qty'")
+            selectRow = UOMMatrix.Tables(0).Select("F_RowName=True")
             Dim UOM As Double
             If selectRow.Length > 0 Then
                 ''find the Unit UOM
@@ -52,16 +52,19 @@ Partial Public Class XtraFrmProduct
         aUOM.Tables.Clear()
         UOMDoM.Tables.Clear()
         oDB.OpenDB()
-        da.SelectCommand = New SqlClient.SqlCommand
-        da.SelectCommand.Connection = oDB.DBConnection
-        da.SelectCommand.CommandType = CommandType.Text
-        da.SelectCommand.Parameters.AddWithValue("@item_code", siRow("item_code").ToString)
-        da.SelectCommand.CommandText = "Select * From asal_dom dom THEN join uom uom ON uom.uom_code=dom.uom_code THEN join item_uom iuom ON uom.uom_code=iuom.uom_code where iuom.item_code=@item_code and " & DBCompany & ".dbo.uom.uom_qty=1 union all select distinct * From " & DBCompany & ".dbo.uom where " & DBCompany & ".dbo.uom.uom_qty=1"
-        da.Fill(aUOM, "UOM")
-        da.SelectCommand.CommandText = "Select * From " & DBCompany & ".dbo.asal_dom dom join uom uom ON uom.uom_code=dom.uom_code JOIN item_uom iuom ON iuom.uom_code=dom.uom_code where dom.item_code=@item_code"
-        da.Fill(UOMDoM, "ASAL_UOM")
-        oDB.CloseDB()
-        da.Dispose()
+        Try
+            da.SelectCommand = New SqlClient.SqlCommand
+            da.SelectCommand.Connection = oDB.DBConnection
+            da.SelectCommand.CommandType = CommandType.Text
+            da.SelectCommand.Parameters.AddWithValue("@item_code", siRow("item_code").ToString)
+            da.SelectCommand.CommandText = "Select uom.* From asal_dom dom join uom uom ON uom.uom_code=dom.uom_code join item_uom iuom ON uom.uom_code=iuom.uom_code where iuom.item_code=@item_code and uom.uom_qty=1 union all select distinct * From " & DBCompany & ".dbo.uom where " & DBCompany & ".dbo.uom.uom_qty=1"
+            da.Fill(aUOM, "UOM")
+            da.SelectCommand.CommandText = "Select * From " & DBCompany & ".dbo.asal_dom dom join uom uom ON uom.uom_code=dom.uom_code JOIN item_uom iuom ON iuom.uom_code=dom.uom_code where dom.item_code=@item_code"
+            da.Fill(UOMDoM, "ASAL_UOM")
+        Finally
+            oDB.CloseDB()
+            da.Dispose()
+        End Try
     End Sub
 
     ''' <summary>
@@ -93,7 +96,7 @@ Partial Public Class XtraFrmProduct
                             ' The diagonal cell holds the unit's own quantity.
                             Rcol.Item(Ronly.Item("UOM_Code").ToString) = Ronly.Item("UOM_Qty").ToString
 
-                            Dim retValue() As DataRow = aUOM.Tables(0).Select("UOM_Code='" & clsCommon.InsertStr(Ronly.Item("UOM_Code").ToString) & "'")
+                            Dim retValue() As DataRow = UOMDoM.Tables(0).Select("UOM_Code='" & clsCommon.InsertStr(Ronly.Item("UOM_Code").ToString) & "'")
                             'set chk box to true
                             If retValue.Length > 0 Then
                                 Rcol.Item("F_RowName") = True
@@ -118,7 +121,7 @@ Partial Public Class XtraFrmProduct
                     If Not Ronly.RowState = DataRowState.Deleted Then
                         For Each Rcol As DataRow In UOMMatrix.Tables(0).Rows
                             If Not Rcol.RowState = DataRowState.Deleted Then
-                                If Rcol.Item("UOM_Code").ToString = Ronly.Item("UOM_Code").ToString Then
+                                If Rcol.Item("_UOM").ToString = Ronly.Item("DescUOM").ToString Then
                                     Rcol.Item(Ronly.Item("UOM_UDFP").ToString) = Math.Round(Double.Parse(Ronly.Item("UOM_UDFV").ToString), ep)
                                 End If
                             End If
@@ -215,7 +218,7 @@ Partial Public Class XtraFrmProduct
     End Sub
     Private Sub UOMMatrixToDefOUTUOM()
         If aUOM IsNot Nothing Then
-            If aUOM.Tables("aUOM").Rows.Count > 0 Then
+            If aUOM.Tables(0).Rows.Count > 0 Then
                 Call cmbDefOUTUOM.Properties.Items.Clear()
                 ' The current choice is captured before clearing. It is restored only if a unit
                 ' with the same trimmed description is still listed, and otherwise stays blank.
@@ -223,7 +226,7 @@ Partial Public Class XtraFrmProduct
                 cmbDefOUTUOM.EditValue = Nothing
                 cmbDefOUTUOM.Text = String.Empty
                 Dim row As DataRow
-                For Each row In aUOM.Tables("aUOM").Rows
+                For Each row In aUOM.Tables(0).Rows
                     If Not row.RowState = DataRowState.Deleted Then
                         FillUsingUOM(row.Item("DescUOM").ToString)
                         If row.Item("DescUOM").ToString.Trim = DefOUT Then
