@@ -177,6 +177,7 @@ Partial Public Class XtraFrmProduct
     Private Function ValidateUomRecord() As Integer
         Dim i As Integer = 0
         Dim colName As DataColumn
+        Dim rowHandle As Integer = 0
 
         For i = 0 To _DsUOMMatrix.Tables(0).Rows.Count - 1
             If _DsUOMMatrix.Tables(0).Rows(i).RowState <> DataRowState.Deleted Then
@@ -185,11 +186,12 @@ Partial Public Class XtraFrmProduct
 
                     If _DsUOMMatrix.Tables(0).Rows(i)(colName) Is Nothing OrElse _DsUOMMatrix.Tables(0).Rows(i)(colName).ToString = String.Empty Then
                         XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_COM_NOT_ALLOWED_EMPTY, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
-                        GridViewUOMMatrix.FocusedRowHandle = i
+                        GridViewUOMMatrix.FocusedRowHandle = rowHandle
                         GridViewUOMMatrix.SetColumnError(GridViewUOMMatrix.Columns(colName.ColumnName), Msg_COM_NOT_ALLOWED_EMPTY, ErrorType.Default)
                         Return -1
                     End If
                 Next
+                rowHandle += 1
             End If
         Next
         Return 0
@@ -292,6 +294,7 @@ Partial Public Class XtraFrmProduct
 
                 ' Copies values only; the new row is independent of _fRowItems after this line.
                 NewRow.ItemArray = _fRowItems.ItemArray
+                NewRow("fn_ItemBorrowsID") = GetIDValue(dbconfig, "tbItemBorrows", txtItemCode.Text.Trim, USERID)
 
                 UpdateRowRecord(CInt(NewRow("fn_ItemBorrowsID").ToString), NewRow)
                 _Ds.Tables("tbItemBorrows").Rows.Add(NewRow)
@@ -334,6 +337,11 @@ Partial Public Class XtraFrmProduct
 
     Private Sub cmdEditPacking_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEditPacking.Click
         If _DsAlt IsNot Nothing Then
+            If Me.txtItemCode.Text.Trim = String.Empty Then
+                XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_SET_ITEM_CANNOT_PROCEED_WITHOUT_ITEMCODE, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End If
+
             ' generate condition before add new record
             Dim condition As String = String.Empty
             Dim idx As Integer = 0
@@ -356,8 +364,7 @@ Partial Public Class XtraFrmProduct
             frmAddRemoveList.OriginallDs = _DsAlt
             frmAddRemoveList.ShowTable = "tbItemAltMap"
             frmAddRemoveList.Condition = condition
-            ' The trimmed item code is the value rows are mapped to. This handler does not check
-            ' that it is non-empty.
+            ' The trimmed item code is the value rows are mapped to.
             frmAddRemoveList.ValuetoMap = Me.txtItemCode.Text.Trim
             frmAddRemoveList.StartPosition = FormStartPosition.CenterScreen
             frmAddRemoveList.ShowDialog()
