@@ -238,12 +238,14 @@ Partial Public Class XtraFrmProduct
                     GridViewUOMMatrix.FocusedColumn = e.Column
                     Exit Sub
                 End If
-                ' A UOM converted to itself must have factor 1. Unlike the two checks above, this
-                ' one leaves the cell value in place.
+                ' A UOM converted to itself must have factor 1. Like the two checks above, this
+                ' one clears the cell value.
                 If e.Column.GetCaption = GridViewUOMMatrix.GetDataRow(e.RowHandle).Item(StringTable.GetText(2412208)).ToString _
                     AndAlso dblValue <> 1.0 Then
                     XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_SET_ITEM_ONLY_ALLOW_VALUE_1,
                                         My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    GridViewUOMMatrix.GetDataRow(e.RowHandle).Item(strNewValue) = DBNull.Value
+                    GridViewUOMMatrix.FocusedColumn = e.Column
                     Exit Sub
                 End If
                 _cDR = Nothing
