@@ -360,10 +360,13 @@ Partial Public Class XtraFrmProduct
                             Exit Sub
                         End If
                         Dim strValue1Col As String = rowsUOM(0).Item(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2414290)).ToString.Trim
-                        ' Double.Parse throws on blank or non-numeric text. SetFillUOMBtn only
+                        ' Blank or non-numeric text stops the fill. SetFillUOMBtn only
                         ' checks that no cell in the focused row is blank, not that it is numeric.
-                        dblValue1 = Double.Parse(GridViewUOMMatrix.GetRowCellValue(GridViewUOMMatrix.FocusedRowHandle, strValue1Col).ToString.Trim)
-                        dblValue2 = Double.Parse(GridViewUOMMatrix.GetRowCellValue(GridViewUOMMatrix.FocusedRowHandle, GridViewUOMMatrix.Columns(j).FieldName).ToString.Trim)
+                        If Not Double.TryParse(GridViewUOMMatrix.GetRowCellValue(GridViewUOMMatrix.FocusedRowHandle, strValue1Col).ToString.Trim, dblValue1) OrElse _
+                        Not Double.TryParse(GridViewUOMMatrix.GetRowCellValue(GridViewUOMMatrix.FocusedRowHandle, GridViewUOMMatrix.Columns(j).FieldName).ToString.Trim, dblValue2) Then
+                            XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_COM_MUST_POSITIVE_NUMERIC, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                            Exit Sub
+                        End If
                         ' A zero divisor stops the whole fill. Focus moves to the offending column
                         ' and the column error is marked critical so the user can correct it.
                         If dblValue1 = 0 Then
@@ -384,7 +387,7 @@ Partial Public Class XtraFrmProduct
                             rowUOM(0).Item(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2414372)) = dblResult
                         Else
                             Dim rowNewUOM As DataRow = gm_dsDefUOMMatrix.Tables(0).NewRow
-                            rowNewUOM.Item(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2414386)) = EscapeQuote(Me.GridViewUOMMatrix.Columns(j).FieldName.ToString.Trim)
+                            rowNewUOM.Item(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2414386)) = Me.GridViewUOMMatrix.Columns(j).FieldName.ToString.Trim
                             rowNewUOM.Item(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2414400)) = rowUOMBase.Item(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2414414))
                             rowNewUOM.Item(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2414428)) = dblResult
                             ' Only the first entry added to an empty table gets the flag set to
