@@ -142,12 +142,15 @@ Partial Public Class XtraFrmProductPrice
                                                                      MessageBoxIcon.Question, _
                                                                      MessageBoxDefaultButton.Button2)
 
-                ' Cancel keeps the form open. Yes saves and then closes even when the save shows
-                ' its failure message. No closes without saving.
+                ' Cancel keeps the form open. Yes saves and then closes, but keeps the form open
+                ' when the save leaves rows unsaved. No closes without saving.
                 If mdrSave = DialogResult.Cancel Then
                     e.Cancel = True
                 ElseIf mdrSave = DialogResult.Yes Then
                     SaveItemPrice()
+                    If mdtLookupPriceValue.Tables(0).GetChanges(DataRowState.Modified) IsNot Nothing Then
+                        e.Cancel = True
+                    End If
                 End If
             End If
         End If
@@ -661,6 +664,7 @@ Nextstep2:
         mfrm.LabelTable = mdtLabelValue
         mfrm.StartPosition = FormStartPosition.CenterScreen
         mfrm.ShowDialog()
+        mfrm.Dispose()
     End Sub
 
     ''' <summary>
@@ -828,7 +832,7 @@ Nextstep2:
                     ResourceCommon.GetText(2420140, GlobalVariable.gcon), ResourceCommon.GetText(2420154, GlobalVariable.gcon), _
                     ResourceCommon.GetText(2420168, GlobalVariable.gcon), ResourceCommon.GetText(2420182, GlobalVariable.gcon), _
                     ResourceCommon.GetText(2420196, GlobalVariable.gcon), ResourceCommon.GetText(2420210, GlobalVariable.gcon)
-                    If GridViewitemUOMPrice.GetRowCellValue(e.RowHandle, e.Column.FieldName & ResourceCommon.GetText(2420226, GlobalVariable.gcon)).ToString.Trim = String.Empty Then
+                    If e.RowHandle <> DevExpress.XtraGrid.GridControl.AutoFilterRowHandle AndAlso GridViewitemUOMPrice.GetRowCellValue(e.RowHandle, e.Column.FieldName & ResourceCommon.GetText(2420226, GlobalVariable.gcon)).ToString.Trim = String.Empty Then
                         DirectCast(GridViewitemUOMPrice.GetDataRow(e.RowHandle), DataRow)(e.Column.FieldName & ResourceCommon.GetText(2420248, GlobalVariable.gcon)) = GlobalVariable.gstrdefaultCurrencyCode
                     End If
                 Case Else

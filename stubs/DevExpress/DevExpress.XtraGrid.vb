@@ -104,6 +104,7 @@ Namespace DevExpress.XtraGrid
 
         Public Const InvalidRowHandle As Integer = Integer.MinValue
         Public Const NewItemRowHandle As Integer = Integer.MinValue + 1
+        Public Const AutoFilterRowHandle As Integer = Integer.MinValue + 2
 
         Private ReadOnly _grid As New DataGridView()
         Private ReadOnly _footer As New Label()
