@@ -27,7 +27,14 @@ Partial Public Class XtraFrmPurchaseOrder
         menuConvert.Items.Add(menuAction)
 
         'add to menu of action
+        AddHandler menuConvert.Closed, AddressOf ConvertMenuClosed
         menuConvert.Show(Me.lycMain.PointToScreen(Button.Location), ToolStripDropDownDirection.AboveRight)
+    End Sub
+
+    Private Sub ConvertMenuClosed(ByVal sender As Object, ByVal e As ToolStripDropDownClosedEventArgs)
+        Dim menu As ContextMenuStrip = DirectCast(sender, ContextMenuStrip)
+        RemoveHandler menu.Closed, AddressOf ConvertMenuClosed
+        Me.BeginInvoke(New MethodInvoker(AddressOf menu.Dispose))
     End Sub
 
     Private Sub CalNetAmountEvent(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -151,19 +158,20 @@ Partial Public Class XtraFrmPurchaseOrder
             rowToken = .NewRow
             ' Each editor used here must hold a value, since EditValue.ToString is called directly
             ' on it.
-            rowToken("Ordered_to") = Me.glkShipTerm.EditValue.ToString
-            rowToken("Ship_To") = Me.glkShipMethod.EditValue.ToString
-            rowToken("Shipment") = Me.glkPaymentTerm.EditValue.ToString
-            rowToken("Payment_Term") = Me.glkCurrency.EditValue.ToString
-            rowToken("Currency") = Me.dtpReqDelivery.EditValue.ToString
-            rowToken("Required_date") = Me.txtPoNo.Text.Trim
-            rowToken("Reference_no") = Me.MemoAddress.Text.Trim
-            rowToken("Address") = Me.txtSuppTelNo.Text.Trim
-            rowToken("Telephone") = Me.txtFaxNo.Text.Trim
-            rowToken("Fax") = Me.cboAttentionTo.Text.Trim
-            rowToken("Attention") = Me.MemoRemark.Text.Trim
-            rowToken("Remark") = Me.glkSupplier.EditValue.ToString
-            rowToken("Supp_Code") = Me.txtNetAmount.Text.Trim
+            rowToken("Ordered_to") = Me.glkSupplier.EditValue.ToString
+            rowToken("Ship_To") = Me.glkShipTerm.EditValue.ToString
+            rowToken("Shipment") = Me.glkShipMethod.EditValue.ToString
+            rowToken("Payment_Term") = Me.glkPaymentTerm.EditValue.ToString
+            rowToken("Currency") = Me.glkCurrency.EditValue.ToString
+            rowToken("Required_date") = Me.dtpReqDelivery.EditValue.ToString
+            rowToken("Reference_no") = Me.txtPoNo.Text.Trim
+            rowToken("Address") = Me.MemoAddress.Text.Trim
+            rowToken("Telephone") = Me.txtSuppTelNo.Text.Trim
+            rowToken("Fax") = Me.txtFaxNo.Text.Trim
+            rowToken("Attention") = Me.cboAttentionTo.Text.Trim
+            rowToken("Remark") = Me.MemoRemark.Text.Trim
+            rowToken("Supp_Code") = Me.glkSupplier.EditValue.ToString
+            rowToken("Net_Amount") = Me.txtNetAmount.Text.Trim
 
             ' When the box is unchecked, the Buy_Company columns stay DBNull.
             If ChkShipSameBill.Checked Then
@@ -303,7 +311,7 @@ Partial Public Class XtraFrmPurchaseOrder
                         For i As Integer = 0 To Me.gv.RowCount - 1 Step 1
                             If (Me.gv.GetRowCellValue(i, "Item_Code").ToString).Equals(rowToken.Item("Item_Code").ToString) Then
                                 If (Me.gv.GetRowCellValue(i, "UOM").ToString).Equals(rowToken.Item("UOM").ToString) Then
-                                    Me.gv.GetDataRow(rowhandle).Item("Unit_price") = rowToken.Item("Unit_Price")
+                                    Me.gv.GetDataRow(i).Item("Unit_price") = rowToken.Item("Unit_Price")
                                     SalesComm.ConvertPriceToSellingCurrency(g_DBsetInfo, Me.glkCurrency.EditValue.ToString, Me.gv.GetDataRow(i), g_LocalCurrency, g_CompanyID)
                                 End If
                             End If
