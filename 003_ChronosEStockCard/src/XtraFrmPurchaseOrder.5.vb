@@ -189,9 +189,9 @@ Partial Public Class XtraFrmPurchaseOrder
                 cmdConfirm.Enabled = False
                 Me.cmdConvertTo.Enabled = False
 
-                ' An invoiced order is passed on as confirm, so the revision field keeps its
-                ' previous enabled state.
-                EnableEntry(False, STATUS_CONFIRM)
+                ' An invoiced order is passed on as invoiced, so the invoiced-only controls are
+                ' disabled as well.
+                EnableEntry(False, STATUS_INVOICED)
 
             ' An unknown or empty status leaves entry open and allows only saving.
             Case Else
@@ -298,7 +298,7 @@ Partial Public Class XtraFrmPurchaseOrder
     End Sub
     Protected Function IsSavedPurchaseOrderOK() As Boolean
 
-        ' This stays True; only a failed VerifyInput returns False.
+        ' This stays True unless the business layer save fails; a failed VerifyInput returns False.
         Dim blnOK As Boolean = True
 
         If VerifyInput() < 0 Then
@@ -400,6 +400,7 @@ Partial Public Class XtraFrmPurchaseOrder
             XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Resources.Msg_COM_SAVE_OK, My.Resources.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
         Else
+            blnOK = False
             XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Resources.Msg_COM_SAVE_FAILED, My.Resources.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
 
