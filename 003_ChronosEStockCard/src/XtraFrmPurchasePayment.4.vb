@@ -237,7 +237,7 @@ Partial Public Class XtraFrmPurchasePayment
         End If
 
         ' Under autosave status the revision box keeps whatever enabled state it already had.
-        If Status <> My.Resources.Resources.SALES_STATUS_AUTOSAVE Then
+        If Status <> My.Resources.Resources.SALES_STATUS_AUTOSAVE AndAlso Status <> My.Resources.Resources.SALES_STATUS_VOID Then
             txtRevision.Enabled = Lock
         End If
 
@@ -523,6 +523,7 @@ Partial Public Class XtraFrmPurchasePayment
 
             XtraMessageBox.Show(LookAndFeel, My.Resources.Resources.Msg_COM_SAVE_FAILED, My.Resources.Resources.Msg_Title_INFO, _
                                      MessageBoxButtons.OK, MessageBoxIcon.Information)
+            bVal = False
 
         End If
 
