@@ -61,8 +61,7 @@ Partial Public Class XtraFrmReconnect
     End Property
 
     ''' <summary>
-    ''' Defaults to True; only the timer path and btnRetry_Click set it False, so closing after the
-    ''' worker's 100 report leaves it True.
+    ''' Defaults to True; the timer path, btnRetry_Click and the worker's 100 report set it False.
     ''' </summary>
     Private _Canceled As Boolean = True
 
@@ -98,6 +97,7 @@ Partial Public Class XtraFrmReconnect
             bgReconnect.CancelAsync()
 
             ConnectionLost = False
+            _Canceled = False
             Me.Close()
         End If
     End Sub
