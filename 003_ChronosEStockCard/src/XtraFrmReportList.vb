@@ -751,8 +751,8 @@ Partial Public Class XtraFrmReportList
 
         iIndex = 0
         For Each szName In arrNames
-            ' Rows for members without privilege get no name here. The loop after AcceptChanges
-            ' deletes the rows whose text equals f_szNoPrivilege.
+            ' Rows for members without privilege get f_szNoPrivilege as their text here. The loop
+            ' after AcceptChanges deletes the rows whose text equals f_szNoPrivilege.
             If Not RenameText(szName).Equals(f_szNoPrivilege) Then
                 dtReportList.Rows(iIndex)(1) = szName
                 ' A row starts ticked when its member name is in SelectedList. The compare is
@@ -761,6 +761,9 @@ Partial Public Class XtraFrmReportList
                     dtReportList.Rows(iIndex)("") = True
                 End If
                 dtReportList.Rows(iIndex)("") = szName
+            Else
+                dtReportList.Rows(iIndex)(1) = f_szNoPrivilege
+                dtReportList.Rows(iIndex)("") = f_szNoPrivilege
             End If
             iIndex += 1
         Next
@@ -829,7 +832,7 @@ Partial Public Class XtraFrmReportList
         gvRptList.Columns("imgIndicator").Visible = False
         gvRptList.Columns("ck").Caption = "Select"
         gvRptList.Columns("Replace").Caption = "Stock Count Reports"
-        gvRptList.Columns("ck").OptionsColumn.AllowEdit = False
+        gvRptList.Columns("ck").OptionsColumn.AllowEdit = True
         gvRptList.Columns("ReportName").OptionsColumn.AllowEdit = False
         gvRptList.Columns("Replace").OptionsColumn.AllowEdit = False
         gvRptList.Columns("TAG").Visible = False
@@ -1250,6 +1253,7 @@ Partial Public Class XtraFrmReportList
         Catch ex As Exception
             ' Report Chose Applied to failed. And show message to user.
             XtraMessageBox.Show(My.Resources.Resources.Msg_GENERAL_UNABLE_SAVE_LAYOUT, My.Resources.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            SaveReportChosen = False
             Exit Function
         End Try
 
