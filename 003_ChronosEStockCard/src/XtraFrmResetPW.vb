@@ -68,34 +68,45 @@ Partial Public Class XtraFrmResetPW
         dbAdapter = New SqlClient.SqlDataAdapter
         dbAdapter.InsertCommand = New SqlClient.SqlCommand
         dbAdapter.InsertCommand.Connection = SyvovioSQL.DBConnection
-        dbAdapter.InsertCommand.CommandType = CommandType.Text
-        dbAdapter.InsertCommand.CommandText = "BEGIN TRANSACTION ST1"
-        dbAdapter.InsertCommand.ExecuteNonQuery()
-        'UPDATE
-        m_sql.Append("UPDATE UserTable SET  UserPassword=@UserPassword")
-        m_sql.Append(" WHERE UserID =@UserID")
-        m_sql.Append(" AND CompanyID=@CompanyID")
-        m_sql.Append(" AND UserStatus='A' ")
-        dbAdapter.InsertCommand.CommandText = m_sql.ToString
-        dbAdapter.InsertCommand.Parameters.AddWithValue("@UserPassword", txtNewPassword.Text.Trim)
-        dbAdapter.InsertCommand.Parameters.AddWithValue("@UserID", m_UserID.Trim)
-        dbAdapter.InsertCommand.Parameters.AddWithValue("@CompanyID", m_CompanyID)
-        m_sql = Nothing 'Clear or release resource
-        'Then executing query
-        iRecAffected = dbAdapter.InsertCommand.ExecuteNonQuery()
-        If iRecAffected = -1 Then
-            dbAdapter.InsertCommand.CommandText = "ROLLBACK TRANSACTION"
+        Try
+            dbAdapter.InsertCommand.CommandType = CommandType.Text
+            dbAdapter.InsertCommand.CommandText = "BEGIN TRANSACTION ST1"
             dbAdapter.InsertCommand.ExecuteNonQuery()
+            'UPDATE
+            m_sql.Append("UPDATE UserTable SET  UserPassword=@UserPassword")
+            m_sql.Append(" WHERE UserID =@UserID")
+            m_sql.Append(" AND CompanyID=@CompanyID")
+            m_sql.Append(" AND UserStatus='A' ")
+            dbAdapter.InsertCommand.CommandText = m_sql.ToString
+            dbAdapter.InsertCommand.Parameters.AddWithValue("@UserPassword", txtNewPassword.Text.Trim)
+            dbAdapter.InsertCommand.Parameters.AddWithValue("@UserID", m_UserID.Trim)
+            dbAdapter.InsertCommand.Parameters.AddWithValue("@CompanyID", m_CompanyID)
+            m_sql = Nothing 'Clear or release resource
+            'Then executing query
+            iRecAffected = dbAdapter.InsertCommand.ExecuteNonQuery()
+            If iRecAffected <= 0 Then
+                dbAdapter.InsertCommand.CommandText = "ROLLBACK TRANSACTION"
+                dbAdapter.InsertCommand.ExecuteNonQuery()
+                dbAdapter.Dispose()
+                SyvovioSQL.CloseDB()
+                Return False
+            Else
+                dbAdapter.InsertCommand.CommandText = "COMMIT TRANSACTION"
+                dbAdapter.InsertCommand.ExecuteNonQuery()
+                dbAdapter.Dispose()
+                SyvovioSQL.CloseDB()
+                Return True
+            End If
+        Catch ex As SqlClient.SqlException
+            Try
+                dbAdapter.InsertCommand.CommandText = "IF @@TRANCOUNT > 0 ROLLBACK TRANSACTION"
+                dbAdapter.InsertCommand.ExecuteNonQuery()
+            Catch
+            End Try
             dbAdapter.Dispose()
             SyvovioSQL.CloseDB()
             Return False
-        Else
-            dbAdapter.InsertCommand.CommandText = "COMMIT TRANSACTION"
-            dbAdapter.InsertCommand.ExecuteNonQuery()
-            dbAdapter.Dispose()
-            SyvovioSQL.CloseDB()
-            Return True
-        End If
+        End Try
     End Function
 
     Private Sub XtraFrmResetPW_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
