@@ -90,6 +90,8 @@ Partial Public Class XtraFrmRetrieve
     Private Sub LoadTxnType()
         dsSRTxnType = Common.LookupSRTxnType(CLS, m_iCompanyID, False, "")
         If dsSRTxnType.Tables.Count = 0 Then
+            dsSRTxnType.Tables.Add()
+            dsSRTxnType.Tables(0).Columns.Add("ReserveCol12")
             dsSRTxnType.Tables(0).Columns.Add(clsConstant.TXNTYPE_CODE)
             dsSRTxnType.Tables(0).Columns.Add(clsConstant.TXNTYPE_DESC)
             dsSRTxnType.Tables(0).Columns.Add(clsConstant.COMPANY_ID)
@@ -102,6 +104,7 @@ Partial Public Class XtraFrmRetrieve
     Private Sub LoadCurrency()
         dsCurrency = Common.LookupCurrency(CLS)
         If dsCurrency.Tables.Count = 0 Then
+            dsCurrency.Tables.Add()
             dsCurrency.Tables(0).Columns.Add(clsConstant.CURRENCY_CODE)
             dsCurrency.Tables(0).Columns.Add(clsConstant.CURRENCY_DESC)
         End If
