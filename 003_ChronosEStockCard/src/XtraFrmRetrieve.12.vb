@@ -28,10 +28,10 @@ Partial Public Class XtraFrmRetrieve
             ' Reading columns of a Deleted DataRow throws, so such rows must be filtered out
             ' before any field access.
             If dr.RowState <> DataRowState.Deleted Then
-                ' Every other configured field is skipped. The panel offers only these fields plus
+                ' These configured fields are skipped. The panel offers every other field plus
                 ' the two fixed ones added after the loop.
-                If (dr(csDBFieldColumnTblField).ToString() = csMoveDocNo Or _
-                   dr(csDBFieldColumnTblField).ToString() = csCreateBranch) AndAlso _
+                If dr(csDBFieldColumnTblField).ToString() <> csMoveDocNo AndAlso _
+                   dr(csDBFieldColumnTblField).ToString() <> csCreateBranch AndAlso _
                    dr(csDBFieldColumnTblField).ToString() <> csCreateUser AndAlso _
                    dr(csDBFieldColumnTblField).ToString() <> csApproveBranch Then
 
