@@ -49,7 +49,7 @@ Partial Public Class XtraFrmRetrieve
         ' Entries whose PTCODE has no entry in hash are never checked.
         If hash.Item(selectedRow.Item("PTCODE").ToString) Is Nothing = True Then Return 0
 
-        strSelectedLocationkUOM = hash.Item(selectedRow.Item("ITCODE").ToString).ToString
+        strSelectedLocationkUOM = hash.Item(selectedRow.Item("PTCODE").ToString).ToString
 
         If strSelectedLocationkUOM Is Nothing Then Return 0
         If strSelectedLocationkUOM.ToString.Trim.Equals(String.Empty) Then Return 0
