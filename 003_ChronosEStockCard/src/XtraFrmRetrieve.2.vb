@@ -61,7 +61,7 @@ Partial Public Class XtraFrmRetrieve
     myXtraRetrieveAddInfo.ShowDialog()
     myXtraRetrieveAddInfo.Dispose()
 
-    dr = _AdditionalDataTable.Tables(0).Select("FILTER_CODE =  " + String.Empty)
+    dr = _AdditionalDataTable.Tables(0).Select("FILTER_CODE = '" + String.Empty + "'")
     If dr.Length > 0 Then
       For Each row As DataRow In dr
         If row.RowState <> DataRowState.Deleted Then
