@@ -41,6 +41,7 @@ Partial Public Class XtraFrmRetrieve
                     End If
                     ' The separator is added only once the fragment has content, so it never
                     ' starts with ANDCriteria.
+                    Dim lvFilterLength As Integer = m_AdvanceSearchCriteria.m_strStockTableFilter.Length
                     If m_AdvanceSearchCriteria.m_strStockTableFilter.ToString.Trim <> String.Empty Then
                         m_AdvanceSearchCriteria.m_strStockTableFilter.Append(Me.tbSearchCriteria.ANDCriteria)
                     End If
@@ -60,6 +61,7 @@ Partial Public Class XtraFrmRetrieve
                             ' message instead of throwing.
                             If Not IsDate(lvDRV(Me.tbSelectFields.Value).ToString.Trim) Then
                                 XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_INVALID_DATE, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                m_AdvanceSearchCriteria.m_strStockTableFilter.Length = lvFilterLength
                                 Exit Sub
                             End If
 
@@ -76,34 +78,37 @@ Partial Public Class XtraFrmRetrieve
                             If lvDRV(Me.tbSelectFields.Value).ToString.Trim.ToUpper <> "Y" AndAlso _
                                 lvDRV(Me.tbSelectFields.Value).ToString.Trim.ToUpper <> "N" Then
                                 XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_INVALID_BOOL, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                m_AdvanceSearchCriteria.m_strStockTableFilter.Length = lvFilterLength
                                 Exit Sub
                             End If
 
                             m_AdvanceSearchCriteria.m_strStockTableFilter.Append(Me.tbSelectFields.TableAlias & ".[")
                             m_AdvanceSearchCriteria.m_strStockTableFilter.Append(lvDRV(tbSelectFields.DBColumn).ToString)
                             m_AdvanceSearchCriteria.m_strStockTableFilter.Append("] " & Me.tbSearchCriteria.EQUALCriteriaWithQuote)
-                            ' The value is appended as entered, not trimmed or uppercased; the
+                            ' The value is appended trimmed but not uppercased; the
                             ' check above only requires it to read Y or N once trimmed, in any
                             ' case.
-                            m_AdvanceSearchCriteria.m_strStockTableFilter.Append(lvDRV(Me.tbSelectFields.Value).ToString)
+                            m_AdvanceSearchCriteria.m_strStockTableFilter.Append(lvDRV(Me.tbSelectFields.Value).ToString.Trim)
                             m_AdvanceSearchCriteria.m_strStockTableFilter.Append(Me.tbSearchCriteria.QuoteWOComma)
 
                         Case StockFilterMetaData.NUMERIC_TYPE
                             If Not IsNumeric(lvDRV(Me.tbSelectFields.Value).ToString) Then
                                 XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_INVALID_NUMERIC, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                m_AdvanceSearchCriteria.m_strStockTableFilter.Length = lvFilterLength
                                 Exit Sub
                             End If
 
                             ' Negative numbers are rejected; zero passes.
                             If CDbl(lvDRV(Me.tbSelectFields.Value).ToString) < 0 Then
                                 XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_MUST_POSITIVE_NUMERIC, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                m_AdvanceSearchCriteria.m_strStockTableFilter.Length = lvFilterLength
                                 Exit Sub
                             End If
 
                             m_AdvanceSearchCriteria.m_strStockTableFilter.Append(Me.tbSelectFields.TableAlias & ".[")
                             m_AdvanceSearchCriteria.m_strStockTableFilter.Append(lvDRV(Me.tbSelectFields.DBColumn).ToString)
                             m_AdvanceSearchCriteria.m_strStockTableFilter.Append("] " & Me.tbSearchCriteria.EQUALCriteriaWOQuote)
-                            m_AdvanceSearchCriteria.m_strStockTableFilter.Append(lvDRV(Me.tbSelectFields.Value).ToString)
+                            m_AdvanceSearchCriteria.m_strStockTableFilter.Append(CDbl(lvDRV(Me.tbSelectFields.Value).ToString).ToString(System.Globalization.CultureInfo.InvariantCulture))
                     End Select
                 End If
             Next
@@ -115,6 +120,7 @@ Partial Public Class XtraFrmRetrieve
         Cursor = Cursors.WaitCursor
 
         Dim lvCriteria As New SearchOUTParams
+        Dim lvLookupItemAdded As Boolean = False
         ' Advanced criteria are used only when the advanced search finished with m_SearchOK;
         ' otherwise the stock filter is built from the entered fields.
         If m_AdvanceSearchCriteria IsNot Nothing AndAlso m_AdvanceSearchCriteria.m_SearchOK Then
@@ -122,17 +128,18 @@ Partial Public Class XtraFrmRetrieve
             If ItemLookupEdit.EditValue IsNot Nothing AndAlso ItemLookupEdit.EditValue.ToString.Trim <> String.Empty AndAlso _
                 m_AdvanceSearchCriteria.m_strItemCodeFilter.ToString = String.Empty Then
                 ' The lookup item is added only when the advanced search gave no item code filter,
-                ' so an advanced item code wins. It is appended into m_AdvanceSearchCriteria
-                ' itself, so it stays there for later searches with the same criteria.
-                m_AdvanceSearchCriteria.m_strItemCodeFilter.Append(String.Concat( _
+                ' so an advanced item code wins. It goes into this search's criteria only, so
+                ' m_AdvanceSearchCriteria keeps its own item code filter.
+                lvCriteria.m_StrItemCodeFilter = String.Concat( _
                                                                 Me.tbSearchCriteria.ANDCriteria, _
                                                                 GlobalVariables.FixSQLString(ItemLookupEdit.EditValue.ToString), _
-                                                                Me.tbSearchCriteria.QuoteWOComma))
+                                                                Me.tbSearchCriteria.QuoteWOComma)
+                lvLookupItemAdded = True
             End If
 
             lvCriteria.m_SerialNoFilter = m_AdvanceSearchCriteria.m_strSerialNoFilter.ToString
             lvCriteria.m_StrDisplaySerialNoFilter = m_AdvanceSearchCriteria.m_strDisplaySerialNoFilter.ToString
-            lvCriteria.m_StrItemCodeFilter = m_AdvanceSearchCriteria.m_strItemCodeFilter.ToString
+            If Not lvLookupItemAdded Then lvCriteria.m_StrItemCodeFilter = m_AdvanceSearchCriteria.m_strItemCodeFilter.ToString
             lvCriteria.m_StrDisplayItemCodeFilter = m_AdvanceSearchCriteria.m_strDisplayItemCodeFilter.ToString
             lvCriteria.m_StrLocationFilter = m_AdvanceSearchCriteria.m_strLocationCodeFilter.ToString
             lvCriteria.m_StrDisplayLocationFilter = m_AdvanceSearchCriteria.m_strDisplayLocationCodeFilter.ToString
@@ -195,7 +202,7 @@ Partial Public Class XtraFrmRetrieve
 
             'Check if only key in serial no then call retrieve stock by serial no
             If m_AdvanceSearchCriteria.m_strSerialNoFilter.ToString <> String.Empty AndAlso _
-               m_AdvanceSearchCriteria.m_strItemCodeFilter.ToString.Trim = String.Empty AndAlso _
+               m_AdvanceSearchCriteria.m_strItemCodeFilter.ToString.Trim = String.Empty AndAlso Not lvLookupItemAdded AndAlso _
                m_AdvanceSearchCriteria.m_strLocationCodeFilter.ToString.Trim = String.Empty AndAlso _
                m_AdvanceSearchCriteria.m_strStockTableFilter.ToString.Trim = String.Empty Then
 
