@@ -33,19 +33,19 @@ Partial Public Class XtraFrmRetrieve
         'Purpose:Setting qty format
         Me.GridViewStockResult.Columns("StockQty").AppearanceHeader.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Far
         Me.GridViewStockResult.Columns("StockQty").DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
-        ' With g_DecPlaceQty = 3 this builds "n000". The three quantity columns use the same
+        ' With g_DecPlaceQty = 3 this builds "n3". The three quantity columns use the same
         ' string and should stay in step.
-        Me.GridViewStockResult.Columns("StockQty").DisplayFormat.FormatString = "n" + StrDup(g_DecPlaceQty, "0"c) + ""
+        Me.GridViewStockResult.Columns("StockQty").DisplayFormat.FormatString = "n" + g_DecPlaceQty.ToString() + ""
 
         Me.GridViewStockResult.Columns("QuantityIssued").AppearanceHeader.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Far
         Me.GridViewStockResult.Columns("QuantityIssued").DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
-        Me.GridViewStockResult.Columns("QuantityIssued").DisplayFormat.FormatString = "n" + StrDup(g_DecPlaceQty, "0"c) + ""
+        Me.GridViewStockResult.Columns("QuantityIssued").DisplayFormat.FormatString = "n" + g_DecPlaceQty.ToString() + ""
 
         Me.GridViewStockResult.Columns("StockQtyUom").AppearanceCell.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Far
         Me.GridViewStockResult.Columns("StockQtyUom").AppearanceHeader.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Far
         Me.GridViewStockResult.Columns("StockQtyUom").DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
         Me.GridViewStockResult.Columns("StockQtyUom").AppearanceCell.BackColor = Color.LightGoldenrodYellow
-        Me.GridViewStockResult.Columns("StockQtyUom").DisplayFormat.FormatString = "n" + StrDup(g_DecPlaceQty, "0"c) + ""
+        Me.GridViewStockResult.Columns("StockQtyUom").DisplayFormat.FormatString = "n" + g_DecPlaceQty.ToString() + ""
         Me.GridViewStockResult.Columns("StockQtyUom").Caption = g_resString.String_LookupItemEditor_ColumnHeader_Quantity
         Me.GridViewStockResult.Columns("RemainStockQty").AppearanceCell.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Center
         Me.GridViewStockResult.Columns("RemainStockQty").AppearanceHeader.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Center
