@@ -22,15 +22,15 @@ Partial Public Class XtraFrmRetrieve
             Dim outQty As String = String.Empty
             Dim stockUOM As String = String.Empty
 
-            ' For CLOSING_QTY the quantity comes from AVAILABLE_QTY and the unit is the typed
-            ' value. For CLOSING_QTY_OTHER it is the other way round.
+            ' The quantity is the typed value. For CLOSING_QTY the unit is the row's ITEM_UOM;
+            ' for CLOSING_QTY_OTHER it comes from AVAILABLE_QTY_OTHER.
             If e.Column.FieldName = CLOSING_QTY Then
                 ' Rows without a TEMP_ITEM_CODE are not validated.
                 If GetString(GridViewStockResult.GetRowCellValue(e.RowHandle, TEMP_ITEM_CODE)) = String.Empty Then
                     Exit Sub
                 Else
-                    outQty = GetString(GridViewStockResult.GetRowCellValue(e.RowHandle, AVAILABLE_QTY))
-                    stockUOM = e.Value.ToString
+                    outQty = e.Value.ToString
+                    stockUOM = GetString(GridViewStockResult.GetRowCellValue(e.RowHandle, ITEM_UOM))
                 End If
 
             ElseIf e.Column.FieldName = CLOSING_QTY_OTHER Then
