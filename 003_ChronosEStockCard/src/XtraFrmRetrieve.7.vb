@@ -43,6 +43,7 @@ Partial Public Class XtraFrmRetrieve
                         dtbIns.ImportRow(row)
                         row = Nothing
                     Else
+                        Me.Cursor = Cursors.Default
                         Exit Sub
                     End If
                 Next
