@@ -198,8 +198,9 @@ Partial Public Class XtraFrmRetrieve
                 ' exits first and leaves them as they were.
                 v40pRX3phk.m_strLocationCodeFilter = New StringBuilder
                 v40pRX3phk.m_strDisplayLocationCodeFilter = New StringBuilder
-            Else
                 Call [me](CType(c, DevExpress.XtraEditors.ButtonEdit).Name, String.Empty, CType(c, DevExpress.XtraEditors.ButtonEdit).Tag.ToString())
+            Else
+                Call [me](CType(c, DevExpress.XtraEditors.ButtonEdit).Name, CType(c, DevExpress.XtraEditors.ButtonEdit).Text, CType(c, DevExpress.XtraEditors.ButtonEdit).Tag.ToString())
             End If
 
             ' Runs in both branches, so SearchOK is rechecked after every ButtonEdit change.
@@ -223,7 +224,7 @@ Partial Public Class XtraFrmRetrieve
                 AddNewComboBoxItem(c)
             End If
 
-            Call [me](CType(c, ComboBoxEdit).Name, CType(c, ComboBoxEdit).EditValue, CType(c, ComboBoxEdit).Tag.ToString())
+            Call [me](CType(c, ComboBoxEdit).Name, CType(c, ComboBoxEdit).EditValue, Convert.ToString(CType(c, ComboBoxEdit).Tag))
         End If
 
     End Sub
