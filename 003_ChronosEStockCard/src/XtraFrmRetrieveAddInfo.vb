@@ -145,8 +145,8 @@ Partial Public Class XtraFrmRetrieveAddInfo
     Private Sub FillCurrency()
         dsCurrency = Common.LookupCurrency(g_objDBConnection)
 
-        ' Without a table, the loop over Tables(0) in FillRepositoryItemComboBox_SrTxnType would
-        ' fail.
+        ' An empty table with the expected columns keeps Tables(0) valid when the lookup
+        ' returns nothing.
         If dsCurrency.Tables.Count = 0 Then
             dsCurrency.Tables.Add("Currency")
             dsCurrency.Tables(0).Columns.Add("X_CODE")
@@ -159,8 +159,8 @@ Partial Public Class XtraFrmRetrieveAddInfo
 
         Dim r As DataRow
 
-        For Each r In dsCurrency.Tables(0).Rows
-            cmbInSrTxnType.Items.Add(r("X_DESC").ToString)
+        For Each r In ds_SRTxnType.Tables(0).Rows
+            cmbInSrTxnType.Items.Add(r("X_TXN_DESC").ToString)
             r = Nothing
         Next
 
@@ -197,7 +197,7 @@ Partial Public Class XtraFrmRetrieveAddInfo
 
         Dim r As DataRow
         For Each r In ds_SRTxnType.Tables(0).Rows
-            cmbDefaultTxnTask.Items.Add(r("X_TXN_TYPE").ToString)
+            cmbDefaultTxnTask.Items.Add(r("X_TXN_DESC").ToString)
             r = Nothing
         Next
 
@@ -388,8 +388,8 @@ Partial Public Class XtraFrmRetrieveAddInfo
                     GridViewAddInfo.GetDataRow(e.RowHandle).Item("X_Desc") = Format(CDate(e.Value), gc_FormatShortDate)
                     GridViewAddInfo.RefreshRow(e.RowHandle)
                 End If
-            ElseIf caption = "Sr Txn Type (IN)" Then
-                If GridViewAddInfo.GetDataRow(e.RowHandle).Item("X_TYPE").ToString = "EZLOOKUP" And Not (e.Value).ToString.Trim = String.Empty Then
+            Else
+                If caption = "Sr Txn Type (IN)" AndAlso (GridViewAddInfo.GetDataRow(e.RowHandle).Item("X_TYPE").ToString = "EZLOOKUP" And Not (e.Value).ToString.Trim = String.Empty) Then
                     If cmbDefaultTxnTask.Items.Contains(e.Value.ToString()) = False Then
                         'new value not in existing lookup, then the user has the choice to add it to the lookup or not
                         If XtraMessageBox.Show(Me, My.Resources.Msg_COM_ADD_LIST_START & (e.Value).ToString() & My.Resources.Msg_COM_ADD_LIST_END, My.Resources.Msg_Title_CFM, MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
