@@ -106,7 +106,7 @@ Partial Public Class XtraFrmRptDesign
         Me.m_dsReportDefault.Tables(0).AcceptChanges()
 
         Dim objDir As New DirectoryInfo(ProjectPath & C_PATH_SLA_STD_RPT)
-        If Directory.Exists(ProjectPath & C_PATH_RPT_TEMPLATE_FOLDER) Then
+        If objDir.Exists Then
             Dim objFile() As FileInfo = objDir.GetFiles(C_FILE_RPR_PATTERN)
             Dim sLastModified As String = String.Empty
             Dim strReportName As String = String.Empty
@@ -126,7 +126,7 @@ Partial Public Class XtraFrmRptDesign
                     'Add new row
                     dr = Me.m_dsReport.Tables(0).NewRow
                     dr(XML_FLD_REPORT_NAME) = arrFile(0)
-                    dr(XML_FLD_REPORT_DESC) = arrFile(0)
+                    If dr.Table.Columns.Contains(XML_FLD_REPORT_DESC) Then dr(XML_FLD_REPORT_DESC) = arrFile(0)
                     dr(XML_FLD_CREATE_BY) = GUser.UserID
                     dr(XML_FLD_CREATE_DATE) = sLastModified
                     Me.m_dsReport.Tables(0).Rows.Add(dr)
@@ -214,7 +214,7 @@ Partial Public Class XtraFrmRptDesign
     End Function
 
     ''' <summary>
-    ''' Leaves at most one privilege row: every row is deleted, then one is inserted. Returns False
+    ''' Replaces the privilege row for newid: its rows are deleted, then one is inserted. Returns False
     ''' only when that insert affects no rows.
     ''' </summary>
     Private Function SaveReportPrivilegeToDB(ByVal objdb As DBsetting, ByVal newid As Long, ByVal iRead As Integer) As Boolean
@@ -228,9 +228,9 @@ Partial Public Class XtraFrmRptDesign
         'create SQL statement
         objCmd.CommandType = CommandType.Text
         objCmd.Connection = objdb.DBConnection
-        ' There is no WHERE clause, so this clears every row of the table, not only the row for
-        ' newid.
-        objCmd.CommandText = "delete " & CONS_R_TABLE
+        ' Only the rows for newid are cleared; other reports keep their rows.
+        objCmd.CommandText = "delete " & CONS_R_TABLE & " where id = @id"
+        objCmd.Parameters.AddWithValue("@id", newid)
         objCmd.ExecuteNonQuery()
 
         objCmd.CommandText = "insert into " & CONS_R_TABLE & " ( ID,XML_READ ) values ( " & newid & ", " & iRead & ")"
