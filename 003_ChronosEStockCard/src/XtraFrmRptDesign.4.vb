@@ -33,9 +33,10 @@ Partial Public Class XtraFrmRptDesign
             cmd.ExecuteNonQuery()
 
             cmd.CommandText = "INSERT INTO tcfcReportTemplate(img,sTempName,sCreateById,dCreateDate,nCompanyID) " _
-                 & "VALUES(" & length & ",'" & ReplaceSingleQuote(rpt_name) & "'," _
+                 & "VALUES(@img,'" & ReplaceSingleQuote(rpt_name) & "'," _
                  & "'" & ReplaceSingleQuote(User.UserID) & "'," _
                  & "'" & Now() & "'," & CompanyId & ")"
+            cmd.Parameters.Add("@img", SqlDbType.Image).Value = memStream.ToArray()
             resultValue = cmd.ExecuteNonQuery()
             If resultValue = -1 Then
                 cmd.CommandText = "DROP TABLE #tmp_blob"
@@ -56,6 +57,7 @@ Partial Public Class XtraFrmRptDesign
             cmd = Nothing
         End If
         memStream.Close()
+        Return resultValue > 0
     End Function
 
     Private Sub SaveCmd()
@@ -124,6 +126,7 @@ Partial Public Class XtraFrmRptDesign
                 Me.Cursor = Cursors.Default
             End If
         End If
+        Me.Cursor = Cursors.Default
     End Sub
 
     Private Sub RemoveDoc()
@@ -136,10 +139,15 @@ Partial Public Class XtraFrmRptDesign
             XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_ROW_MUST_HIGHLIGHT, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Hand)
             Exit Sub
         End If
-        For i = 0 To Me.GridViewDoc.GetSelectedRows.Length - 1
+        Dim selRows() As Integer = Me.GridViewDoc.GetSelectedRows
+        Dim delRows(selRows.Length - 1) As DataRow
+        For i = 0 To selRows.Length - 1
+            delRows(i) = Me.GridViewDoc.GetDataRow(selRows(i))
+        Next
+        For i = 0 To delRows.Length - 1
             Dim rowDel As DataRow
 
-            rowDel = Me.GridViewDoc.GetDataRow(Me.GridViewDoc.GetSelectedRows(i))
+            rowDel = delRows(i)
 
             For Each row As DataRow In Me.m_dsMaster.Tables(0).Rows
                 If row.RowState <> DataRowState.Deleted Then
@@ -194,7 +202,6 @@ Partial Public Class XtraFrmRptDesign
                 End If
             Next
             Me.m_dsReport.Tables(0).Rows.Remove(rowDel)
-            Exit Sub
         Next
     End Sub
 
