@@ -107,7 +107,7 @@ Partial Public Class XtraFrmRptDesign
                     Cmd = r(clsRPTD_Tbl.DOC_NAME).ToString.Trim
                     bln = DeleteReport(DBsetting, _rptid, AppUserKey)
                     Dim iRow As Integer = GetRptCatetory(_rptid)
-                    Arr.Add(Cmd)
+                    If bln Then Arr.Add(Cmd)
 
                     If Arr.Count > 0 Then
                         For Cnt As Integer = 0 To Arr.Count - 1
