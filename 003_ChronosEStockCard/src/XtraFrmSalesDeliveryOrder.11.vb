@@ -72,7 +72,7 @@ Partial Public Class XtraFrmSalesDeliveryOrder
 
             Dim DW As New DataViewManager(dsTxnList)
             Dim dv As DataView
-            dv = DW.CreateDataView(dsTxnList.Tables("Master"))
+            dv = DW.CreateDataView(dsTxnList.Tables("SalesDeliveryOrder"))
 
             ' Clearing the data source first forces the grid to rebind to the new view.
             gcTxnList.DataSource = Nothing
