@@ -56,7 +56,7 @@ Partial Public Class XtraFrmSalesDeliveryOrder
         ConvertFromInfo.FromRevNo = intRevNo
 
         ConvertFromInfo.FromType = "SS"
-        ConvertFromInfo.ToType = "SO"
+        ConvertFromInfo.ToType = "DO"
 
         ' A revision of -1 loads nothing.
         If intRevNo <> -1 Then
