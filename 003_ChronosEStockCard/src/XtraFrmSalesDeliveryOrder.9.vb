@@ -224,7 +224,7 @@ Partial Public Class XtraFrmSalesDeliveryOrder
             If Not SelectedRow.Item(CN.TxnNo).ToString = String.Empty Then txtTxnNo.Text = SelectedRow.Item(CN.TxnNo).ToString Else txtTxnNo.Text = String.Empty
         End If
         'glkCustomer
-        If Not SelectedRow.Item(CN.Cust).ToString = String.Empty Then glkCustomer.EditValue = SelectedRow.Item(CN.Cust).ToString.Trim Else glkSearchCustomer.EditValue = Nothing : glkSearchCustomer.EditValue = String.Empty
+        If Not SelectedRow.Item(CN.Cust).ToString = String.Empty Then glkCustomer.EditValue = SelectedRow.Item(CN.Cust).ToString.Trim Else glkCustomer.EditValue = Nothing : glkCustomer.EditValue = String.Empty
         'cboAttentionTo
         If Not SelectedRow.Item(CN.AttentionTo).ToString.Trim = String.Empty Then cboAttentionTo.EditValue = SelectedRow.Item(CN.AttentionTo).ToString.Trim Else cboAttentionTo.EditValue = String.Empty
         'txtFaxNo
