@@ -368,11 +368,15 @@ Partial Public Class XtraFrmSalesQuotation
        End If
    End Sub
 
+   Private mnuConvertTo As ContextMenuStrip = Nothing
+
    Protected Sub CreateContextMenuForConvertToButton(ByRef Button As DevExpress.XtraEditors.SimpleButton)
        Button.ContextMenu = Nothing
+       If mnuConvertTo IsNot Nothing Then mnuConvertTo.Dispose()
        ' A new menu is built on every click, so a change in privileges shows the next time it
        ' opens.
        Dim menu As New ContextMenuStrip
+       mnuConvertTo = menu
        Dim menuCustomImage As ToolStripMenuItem = Nothing
        menu.ShowImageMargin = False
 
