@@ -142,6 +142,8 @@ Partial Public Class XtraFrmSalesQuotation
 #End Region
 
     Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        ' Disabling the timer here makes the initialisation run only once per enable.
+        Timer1.Enabled = False
         ' Initialisation runs from the timer, so the form can show before data loads. Defaults
         ' must follow InitData, and the screen mode is applied after the quote details are loaded.
         ClearScreen()
@@ -150,8 +152,6 @@ Partial Public Class XtraFrmSalesQuotation
         GetQuoteDetails(Me)
         InitScreenMode(m_ScreenMode, m_InitScreenInfo)
         Me.GlkCustomer.Focus()
-        ' Disabling the timer here makes the initialisation run only once per enable.
-        Timer1.Enabled = False
     End Sub
 
     Private Sub glkCurrency_EditValueChanged(ByVal sender As Object, e As EventArgs) Handles glkCurrency.EditValueChanged
