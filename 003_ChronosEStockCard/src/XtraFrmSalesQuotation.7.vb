@@ -198,8 +198,8 @@ Partial Public Class XtraFrmSalesQuotation
                     ' unit price is cleared. A non-numeric quantity skips this check.
                     If e.Value.ToString.Trim <> String.Empty AndAlso CDbl(e.Value) <= 0 Then
                         XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_COM_MUST_POSITIVE_NUMERIC, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Hand)
-                        Cal_Line_Total()
                         gv.GetDataRow(e.RowHandle).Item(gcItemUnitPrice.FieldName) = DBNull.Value
+                        Cal_Line_Total()
                         gv.RefreshRow(e.RowHandle)
                         Exit Sub
                     End If
@@ -233,7 +233,7 @@ Partial Public Class XtraFrmSalesQuotation
                         If gv.GetRowCellValue(intX, gcItemCode.FieldName).ToString.Equals(drR.Item(clsItemUOM.C_STRITEMCODE).ToString) Then
                             If gv.GetRowCellValue(intX, gcItemUOM.FieldName).ToString.Equals(drR.Item(clsItemUOM.C_STRITEMUOMCODE).ToString) Then
                                 gv.GetDataRow(rowhandle).Item(gcItemUnitPrice.FieldName) = drR.Item(clsItemUOM.C_DBLITEMUOMPRICE)
-                                ConvertPriceToSellingCurrency(goCstd3, glkCurrency.EditValue.ToString, gv.GetDataRow(intX), mstrHomeCurrencyCode, mdtGSTEnabledFlag)
+                                ConvertPriceToSellingCurrency(goCstd3, glkCurrency.EditValue.ToString, gv.GetDataRow(rowhandle), mstrHomeCurrencyCode, mdtGSTEnabledFlag)
                             End If
                         End If
                     Next
@@ -289,7 +289,7 @@ Partial Public Class XtraFrmSalesQuotation
                     Dim dblUDFPrice As Double = GetDouble(gv.GetRowCellValue(gv.FocusedRowHandle, gcItemUnitPrice))
                     ' Both prices are rounded to mintCnt places before comparing, so differences
                     ' smaller than that precision count as equal.
-                    If Math.Round(strOldPrice, mintCnt) > Math.Round(strNewPrice, mintCnt) Then
+                    If Math.Round(strOldPrice, mintCnt) > Math.Round(strNewPrice, mintCnt) AndAlso strNewPrice <> 0 Then
 
                         Dim strResult As DialogResult = XtraMessageBox.Show(LookAndFeel, _
                                                                               Msg_NOT_ALLOW_LOWER_UNITPRICE, _
