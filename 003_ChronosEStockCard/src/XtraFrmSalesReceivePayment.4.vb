@@ -205,16 +205,15 @@ Partial Public Class XtraFrmSalesReceivePayment
         Me.gvSearch.BestFitColumns()
     End Sub
     Protected Sub CallIsSaveSalesInvoiceOK()
-        ' This runs before the save and whatever the save returns, so the statement entry is added
-        ' for a "New" document even if VerifyInput rejects it or Save returns False.
-        If Me.txtStatus.Text = "New" Then
-            AddCustomerStatement(m_MasterDB.DBConnection, _
-                                         GetString(Me.glkCustomer.EditValue), _
-                                         GetDouble(Me.txtNetAmount.EditValue), 0.0, 0.0, _
-                                         Me.txtTxnNo.Text, "SRC", True, True)
-        End If
-
+        ' The statement entry is added only after a successful save of a "New" document; a later
+        ' save reposts it under the same reference, replacing the earlier entry.
         If Me.IsSavedSalesInvoiceOK = True Then
+            If Me.txtStatus.Text = "New" Then
+                AddCustomerStatement(m_MasterDB.DBConnection, _
+                                             GetString(Me.glkCustomer.EditValue), _
+                                             GetDouble(Me.txtNetAmount.EditValue), 0.0, 0.0, _
+                                             Me.txtTxnNo.Text, "SRC", True, True)
+            End If
             XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_SAVE_OK, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
             XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_SAVE_FAILED, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
