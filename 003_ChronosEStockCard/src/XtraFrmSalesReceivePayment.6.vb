@@ -47,11 +47,11 @@ Partial Public Class XtraFrmSalesReceivePayment
             End If
             If dblReceive_Amount_Rem > 0 Then
                 If dblReceive_Amount_Rem - (dblprevious_paid_Amount + dblDeposit_Amount + dblAdjusting_Cost) > 0 Then
-                    ' The row takes its full customer amount, and only that amount is taken off
-                    ' what remains.
-                    gv.GetDataRow(j).Item(ColumnName.WRITE_OFF_AMOUNT) = gv.GetDataRow(j).Item(ColumnName.TOTAL_CUSTOMER_AMOUNT)
+                    ' The row takes its customer amount, or what remains if that is less, and only
+                    ' that amount is taken off what remains.
+                    gv.GetDataRow(j).Item(ColumnName.WRITE_OFF_AMOUNT) = Math.Min(dblReceive_Amount_Rem, Common.GetDouble(gv.GetDataRow(j).Item(ColumnName.TOTAL_CUSTOMER_AMOUNT)))
                     gv.GetDataRow(j).Item(ColumnName.CHECK_BOX) = True
-                    dblReceive_Amount_Rem = dblReceive_Amount_Rem - Common.GetDouble(gv.GetDataRow(j).Item(ColumnName.TOTAL_CUSTOMER_AMOUNT))
+                    dblReceive_Amount_Rem = dblReceive_Amount_Rem - Common.GetDouble(gv.GetDataRow(j).Item(ColumnName.WRITE_OFF_AMOUNT))
                 ElseIf dblReceive_Amount_Rem - (dblprevious_paid_Amount + dblDeposit_Amount + dblAdjusting_Cost) = 0 Then
                     ' The row takes whatever is left, and the remainder becomes 0, so the rest of
                     ' the rows fall into the Else branch.
