@@ -102,7 +102,7 @@ Partial Public Class XtraFrmSalesReceivePayment
                 gv.Columns(ResString.str_PayOption).DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
                 gv.Columns(ResString.str_PayOption).DisplayFormat.FormatString = m_str_Default_CurrencyFormat
                 gv.Columns(ResString.str_PayOption).SummaryItem.FieldName = ResString.str_ReceiveAmount
-                gv.Columns(ResString.str_PayOption).SummaryItem.SummaryType = SummaryItemType.Sum
+                gv.Columns(ResString.str_PayOption).SummaryItem.SummaryType = SummaryItemType.None
                 gv.Columns(ResString.str_PayOption).SummaryItem.DisplayFormat = "Sum={0:" & m_str_Default_CurrencyFormat & ";;}"
 
             End If
