@@ -150,8 +150,8 @@ Partial Public Class XtraFrmSalesReceivePayment
             If MasterRow("CustomerFK").ToString <> String.Empty Then
                 Me.glkCustomer.EditValue = MasterRow("CustomerFK").ToString.Trim
             Else
-                Me.glkCust.EditValue = Nothing
-                Me.glkCust.EditValue = String.Empty
+                Me.glkCustomer.EditValue = Nothing
+                Me.glkCustomer.EditValue = String.Empty
             End If
 
             If MasterRow("AttentionToFK").ToString.Trim <> String.Empty Then
