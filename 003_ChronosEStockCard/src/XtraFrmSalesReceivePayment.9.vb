@@ -459,7 +459,7 @@ Partial Public Class XtraFrmSalesReceivePayment
 
 
     Private Sub RepCheck_EditValueChanging(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.Controls.ChangingEventArgs) Handles RepCheck.EditValueChanging
-        If CBool(RepCheck.ValueChecked) = True Then
+        If Object.Equals(e.NewValue, RepCheck.ValueChecked) Then
             ' A receive amount of zero or less cancels the change, and the check cell keeps
             ' its previous value.
             If GetDouble(txtReceiveAmt.EditValue) <= 0 Then
