@@ -134,7 +134,7 @@ Partial Public Class XtraFrmSalesReturn
                             Return -1
                         End If
                     End If
-                    Me.gvNonInventory.SetColumnError(Me.gv.Columns(0), Nothing)
+                    Me.gvNonInventory.ClearColumnErrors()
                 End If
             Next
         End If
@@ -187,10 +187,10 @@ Partial Public Class XtraFrmSalesReturn
             End If
         ElseIf Me.ChkShipSameBill.CheckState = CheckState.Unchecked Then
             If Me.dsTxnAddress IsNot Nothing AndAlso Me.dsTxnAddress.Tables.Count > 0 AndAlso Me.dsTxnAddress.Tables(0).Rows.Count > 0 Then
-                ' Clear the bill address only if it still equals the bill-to text, so a separately
+                ' Clear the copied address only if it still equals the bill-to text, so a separately
                 ' entered address is kept.
-                If Me.dsTxnAddress.Tables(0).Columns.Contains("txnAddressBill") AndAlso GetString(Me.dsTxnAddress.Tables(0).Rows(0)("txnAddressBill")).Equals(Me.MemoBillTo.Text) Then
-                    Me.dsTxnAddress.Tables(0).Rows(0)("txnAddressBill") = String.Empty
+                If Me.dsTxnAddress.Tables(0).Columns.Contains("txnAddress") AndAlso GetString(Me.dsTxnAddress.Tables(0).Rows(0)("txnAddress")).Equals(Me.MemoBillTo.Text) Then
+                    Me.dsTxnAddress.Tables(0).Rows(0)("txnAddress") = String.Empty
                 End If
 
                 Me.dsTxnAddress.Tables(0).Rows(0)("txnChkShipSameBill") = False
