@@ -414,6 +414,7 @@ Partial Public Class XtraFrmSalesReturn
         dtSource.Columns.Add(SearchParams.SerialNoRequiredPropertyName, GetType(Integer))
         dtSource.Columns.Add(SearchParams.BalanceQtyOfDO, GetType(Integer))
         dtSource.Columns.Add(SearchParams.PreGenSerialNoPropertyName)
+        dtSource.Columns.Add(ColumnLineID.FieldName, GetType(String))
 
         Dim idx As Integer = 0
         For idx = 0 To gv.RowCount - 1
@@ -433,6 +434,7 @@ Partial Public Class XtraFrmSalesReturn
                 sourceRow.Item(SearchParams.SerialNoRequiredPropertyName) = 1
                 sourceRow.Item(SearchParams.BalanceQtyOfDO) = TABS.Application.CompanyID
                 sourceRow.Item(SearchParams.PreGenSerialNoPropertyName) = Common.GetString(gv.GetRowCellValue(idx, ColumnSerialNo).ToString)
+                sourceRow.Item(ColumnLineID.FieldName) = Common.GetString(gv.GetRowCellValue(idx, ColumnLineID))
                 dtSource.Rows.Add(sourceRow)
             End If
         Next
@@ -467,7 +469,7 @@ Partial Public Class XtraFrmSalesReturn
                 clsNewIN.SearchLocation(mySearchParam, myResult, Nothing, TABS.Application.DatabaseName, objAlReadyStore)
                 If Not myResult Is Nothing Then
                     If myResult.ReturnStatusCode > 0 Then
-                        AddSearchLocIntoPopulateDs(CType(sourcerow(ColumnLineID.FieldName).ToString, Integer), mySearchParam, myResult.ReturnDataSet, dsModified, objAlReadyStore)
+                        AddSearchLocIntoPopulateDs(CType(GetDouble(sourcerow(ColumnLineID.FieldName)), Integer), mySearchParam, myResult.ReturnDataSet, dsModified, objAlReadyStore)
                     Else
                         ' Only the first failure message is shown. Later failures are skipped
                         ' without a message, and the loop goes on with the remaining lines.
