@@ -27,9 +27,9 @@ Partial Public Class XtraFrmSalesReturn
             _dsToPopulate = _dsToAdd.Clone
         End If
 
-        ' The counter starts at 1 and is checked after each row. With LocationRequired = 3, two
-        ' rows are imported (the counter goes to 2, then 3) before the loop stops.
-        Dim iLocRequired As Integer = 1
+        ' The counter starts at 0 and is checked after each row. With LocationRequired = 3, three
+        ' rows are imported (the counter goes to 1, 2, then 3) before the loop stops.
+        Dim iLocRequired As Integer = 0
 
         For Each drLoc As DataRow In _dsToAdd.Tables(0).Rows
             If drLoc.RowState <> DataRowState.Deleted Then
@@ -112,45 +112,46 @@ Partial Public Class XtraFrmSalesReturn
     End Function
 
     Protected Sub CallManualSelectLocation(ByVal RowHandle As Integer)
-        Dim frmLoc As New XtraFrmSearchLocation
+        Using frmLoc As New XtraFrmSearchLocation
 
 
-        frmLoc.StartPosition = FormStartPosition.CenterScreen
+            frmLoc.StartPosition = FormStartPosition.CenterScreen
 
-        frmLoc.MaximumAllowSelect = 1
-        frmLoc.Table = "FAST_SEARCH_LOC"
-        frmLoc.DataReturnType = XtraFrmSearchLocation.ReturnType.DataSet
-        frmLoc.WindowState = FormWindowState.Normal
-        frmLoc.ShowDialog()
+            frmLoc.MaximumAllowSelect = 1
+            frmLoc.Table = "FAST_SEARCH_LOC"
+            frmLoc.DataReturnType = XtraFrmSearchLocation.ReturnType.DataSet
+            frmLoc.WindowState = FormWindowState.Normal
+            frmLoc.ShowDialog()
 
-        If frmLoc.Canceled = False Then
-            Dim strLocCode As String = String.Empty
+            If frmLoc.Canceled = False Then
+                Dim strLocCode As String = String.Empty
 
-            ' The batch code is checked again after the dialog closes, so a row cleared in the
-            ' meantime is not updated.
-            If Common.GetString(gv.GetRowCellValue(RowHandle, strARBatchCode)) = String.Empty Then
-                Exit Sub
-            End If
-
-            If Not frmLoc.ReturnDataset Is Nothing AndAlso frmLoc.ReturnDataset.Tables.Count > 0 AndAlso frmLoc.ReturnDataset.Tables(0).Rows.Count > 0 Then
-
-                ' Only one location may be picked, and the last non-deleted row wins.
-                For Each drLoc As DataRow In frmLoc.ReturnDataset.Tables(0).Rows
-                    If drLoc.RowState <> DataRowState.Deleted Then
-                        strLocCode = Common.GetString(drLoc(strINLoc))
-                    End If
-                Next
-
-                If Trim(strLocCode) = String.Empty Then Exit Sub
-
-                ' The proposed location is written only after the stock check accepts it.
-                If IsLocationCanStored(RowHandle, strLocCode) = False Then
+                ' The batch code is checked again after the dialog closes, so a row cleared in the
+                ' meantime is not updated.
+                If Common.GetString(gv.GetRowCellValue(RowHandle, strARBatchCode)) = String.Empty Then
                     Exit Sub
-                Else
-                    gv.SetRowCellValue(RowHandle, strARProLoc, strLocCode)
+                End If
+
+                If Not frmLoc.ReturnDataset Is Nothing AndAlso frmLoc.ReturnDataset.Tables.Count > 0 AndAlso frmLoc.ReturnDataset.Tables(0).Rows.Count > 0 Then
+
+                    ' Only one location may be picked, and the last non-deleted row wins.
+                    For Each drLoc As DataRow In frmLoc.ReturnDataset.Tables(0).Rows
+                        If drLoc.RowState <> DataRowState.Deleted Then
+                            strLocCode = Common.GetString(drLoc(strINLoc))
+                        End If
+                    Next
+
+                    If Trim(strLocCode) = String.Empty Then Exit Sub
+
+                    ' The proposed location is written only after the stock check accepts it.
+                    If IsLocationCanStored(RowHandle, strLocCode) = False Then
+                        Exit Sub
+                    Else
+                        gv.SetRowCellValue(RowHandle, strARProLoc, strLocCode)
+                    End If
                 End If
             End If
-        End If
+        End Using
     End Sub
     Protected Sub RemoveObsoleteReceiveRow(ByVal ds As DataSet)
 
