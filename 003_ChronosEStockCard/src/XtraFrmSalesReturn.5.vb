@@ -319,15 +319,15 @@ Partial Public Class XtraFrmSalesReturn
     End Sub
 
     ''' <summary>
-    ''' The customer statement entry is posted before IsSavedSalesReturnOK runs, and only when the
-    ''' status text is Confirmed; it uses the return amount and transaction number as they stand on
-    ''' screen, whatever the save result.
+    ''' The customer statement entry is posted only after IsSavedSalesReturnOK succeeds, and only
+    ''' when the status text is Confirmed; it uses the return amount and transaction number as they
+    ''' stand on screen, and a later save reposts it under the same reference.
     ''' </summary>
     Protected Sub CallIsSaveSalesReturnOK()
-        If txtStatus.Text = EnumTxnStatus.Confirmed Then
-            SalesComm.AddCustomerStatement(GetDBSetting.DBConnection, GetString(glkCustomer.EditValue), 0, Common.GetDouble(txtReturnAmount.EditValue), 0, txtTxnNo.Text, EnumTxnType.SO_RETURN, True, True)
-        End If
         If IsSavedSalesReturnOK() = True Then
+            If txtStatus.Text = EnumTxnStatus.Confirmed Then
+                SalesComm.AddCustomerStatement(GetDBSetting.DBConnection, GetString(glkCustomer.EditValue), 0, Common.GetDouble(txtReturnAmount.EditValue), 0, txtTxnNo.Text, EnumTxnType.SO_RETURN, True, True)
+            End If
 
             XtraMessageBox.Show(LookAndFeel, My.Resources.Resources.Msg_COM_SAVE_OK, My.Resources.Resources.Msg_Title_INFO, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Information)
 
