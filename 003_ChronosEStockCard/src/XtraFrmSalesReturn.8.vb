@@ -34,11 +34,12 @@ Partial Public Class XtraFrmSalesReturn
     ''' </summary>
     Private Sub gv_ValidatingEditor(ByVal sender As Object, ByVal e As BaseContainerValidateEditorEventArgs) Handles gv.ValidatingEditor
         If gv.FocusedColumn IsNot Nothing AndAlso gv.FocusedColumn.FieldName = "STR_3267576" AndAlso e.Value IsNot Nothing AndAlso e.Value.ToString().Trim() <> String.Empty AndAlso IsNumeric(e.Value) Then
-            ' There is no Exit Sub here, so the checks below still run after a negative value is
+            ' Leaving here keeps the checks below from running on a negative value already
             ' flagged.
             If Common.GetDouble(e.Value) < 0 Then
                 e.ErrorText = My.Resources.Msg_COM_MUST_POSITIVE_NUMERIC
                 e.Valid = False
+                Exit Sub
             End If
             Dim intRowHandle As Integer = gv.FocusedRowHandle
             ' The limit applies only when this row's reference cell is non-blank. A value equal to
@@ -57,8 +58,8 @@ Partial Public Class XtraFrmSalesReturn
                 If dlgResult = DialogResult.No Then
                     e.Valid = False
                 Else
-                    ' This sets Valid to True, replacing a False set earlier in this handler by
-                    ' the sign check.
+                    ' This sets Valid to True; a negative value has already left this handler
+                    ' at the sign check.
                     e.Valid = True
                 End If
             End If
