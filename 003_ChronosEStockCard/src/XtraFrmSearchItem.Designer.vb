@@ -220,7 +220,7 @@ Partial Class XtraFrmSearchItem
         Me.cmdSearch.Size = New System.Drawing.Size(89, 24)
         Me.cmdSearch.StyleController = Me.LayoutControl1
         Me.cmdSearch.TabIndex = 2
-        Me.cmdSearch.Text = "(&C) Cancel"
+        Me.cmdSearch.Text = "(&S) Search"
         '
         'LayoutControlGroup1
         '
