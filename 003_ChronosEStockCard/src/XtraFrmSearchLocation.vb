@@ -24,6 +24,8 @@ Partial Public Class XtraFrmSearchLocation
     Public SelectedLocationList As ArrayList
 
     Private _MaximumAllowSelect As Integer = -1
+    Private ReadOnly mAcceptBoldFont As New Font("Tahoma", 8.25!, FontStyle.Bold)
+    Private ReadOnly mAcceptRegularFont As New Font("Tahoma", 8.25!, FontStyle.Regular)
     Private _Table As String
 
     Public strLocationCode As String
@@ -370,7 +372,7 @@ Partial Public Class XtraFrmSearchLocation
     ''' OK is bold while the list has focus and turns regular again once the list validates.
     ''' </summary>
     Private Sub chklistLocation_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chklistLocation.GotFocus
-        cmdAccept.Font = New Font(New FontFamily("Tahoma"), 8.25!, FontStyle.Bold)
+        cmdAccept.Font = mAcceptBoldFont
     End Sub
 
     Private Sub chklistLocation_ItemChecking(ByVal sender As System.Object, ByVal e As DevExpress.XtraEditors.Controls.ItemCheckingEventArgs) Handles chklistLocation.ItemChecking
@@ -638,7 +640,7 @@ Partial Public Class XtraFrmSearchLocation
     End Sub
 
     Private Sub chklistLocation_Validated(ByVal sender As Object, ByVal e As EventArgs) Handles chklistLocation.Validated
-        cmdAccept.Font = New Font(New FontFamily("Tahoma"), 8.25!, FontStyle.Regular)
+        cmdAccept.Font = mAcceptRegularFont
 
     End Sub
 
