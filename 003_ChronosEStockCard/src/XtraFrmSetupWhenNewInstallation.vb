@@ -26,8 +26,8 @@ Partial Public Class XtraFrmSetupWhenNewInstallation
       My.Settings.FirstClientSetup = False
       My.Settings.Save()
 
-      ' Clearing the flag here lets the wizard's finish close the form without FormClosing
-      ' blocking it.
+      ' Finish need not raise NextClick; the flag is also cleared when the completion page is
+      ' shown, so FormClosing does not block the close.
       fIsFromWizardSetup = False
     End If
   End Sub
@@ -38,6 +38,7 @@ Partial Public Class XtraFrmSetupWhenNewInstallation
       'complete wizard GBFMS
       My.Settings.FirstClientSetup = False
       My.Settings.Save()
+      fIsFromWizardSetup = False
 
     ElseIf e.Page Is WizardPage1 Then
       ctrlProductEdition.InitScreen()
@@ -81,7 +82,7 @@ Partial Public Class XtraFrmSetupWhenNewInstallation
     My.Settings.decimalallowed = Common.GetInteger(cmbNumDecimal.SelectedItem)
     My.Settings.CurrencyPlaces = Common.GetInteger(cmbCurrDecimal.SelectedItem)
 
-    g_pclBasic.Currency = CurrencyLookupEdit.EditValue.ToString
+    g_pclBasic.Currency = Convert.ToString(CurrencyLookupEdit.EditValue)
 
     g_pclBasic.CurrencySymbol = txtCurrSymbol.Text.Trim
   End Sub
