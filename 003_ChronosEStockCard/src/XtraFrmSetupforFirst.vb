@@ -98,6 +98,7 @@ Public Class XtraFrmSetupforFirst
                     Next
                 End If
             End If
+            regKey.Close()
         End If
     End Sub
 
@@ -165,7 +166,7 @@ Public Class XtraFrmSetupforFirst
             cmbUser.Enabled = True
             cmbUser.Text = "sa"
             txtPassword.Enabled = True
-            txtPassword.Text = "******"
+            txtPassword.Text = My.Settings.db_user_passwd
         Else
             cmbUser.Text = My.Computer.Name & "\" & System.Environment.UserName
             cmbUser.Enabled = False
