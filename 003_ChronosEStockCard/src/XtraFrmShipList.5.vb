@@ -345,6 +345,7 @@ Partial Public Class XtraFrmShipList
 
             XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_SAVE_OK, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
+            pblnSuccess = False
             XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_SAVE_FAILED, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
 
@@ -387,9 +388,9 @@ Partial Public Class XtraFrmShipList
                     rowInsert.Item("strTxnNo") = txtTxnNo.Text
                     rowInsert.Item("strRefTxn") = m_strTxnNo
                     rowInsert.Item("strStatus") = txtStatus.Text
-                    ' The side list columns are untyped strings, so today's date is stored as
-                    ' text, not the transaction date from the form.
-                    rowInsert.Item("dtTxnDate") = Today
+                    ' The side list columns are untyped strings, so the transaction date from the
+                    ' form is stored as text.
+                    rowInsert.Item("dtTxnDate") = dtTxnDate.DateTime.Date
                     rowInsert.Item("Col_RevNo") = m_intRevTxnNo
                     m_dsSOListingTable.Tables(0).Rows.Add(rowInsert)
                 End If
