@@ -63,7 +63,7 @@ Protected Sub AddFormatToGridColumn()
         If gv.Columns.ColumnByFieldName(gc_col_LineNo) IsNot Nothing Then
             gv.Columns(gc_col_LineNo).Caption = Common.recermap(gc_col_LineNo)
             gv.Columns(gc_col_LineNo).AppearanceHeader.TextOptions.WordWrap = WordWrap.NoWrap
-            gv.Columns(gc_col_LineNo).DisplayFormat.FormatType = FormatType.DateTime
+            gv.Columns(gc_col_LineNo).DisplayFormat.FormatType = FormatType.Numeric
         End If
 
         If gv.Columns.ColumnByFieldName(gc_col_ETD) IsNot Nothing Then
