@@ -170,7 +170,8 @@ Partial Public Class XtraFrmStkReserve
             cmdPrintLbl.Enabled = True
             Me.Cursor = Cursors.Default
         Catch ex As Exception
-
+            Me.Cursor = Cursors.Default
+            XtraMessageBox.Show(Me.LookAndFeel, ex.Message, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -247,45 +248,48 @@ Partial Public Class XtraFrmStkReserve
                     ' message and ends the whole loop, so labels already printed for earlier rows
                     ' stay printed and later rows are skipped.
                     objGB.OpenDB()
-                    Select Case objLabelPrintingEngine.PrintLabelByName(objGB, objPrintLabelInfo)
-                        Case clsLabelPrintingEngine.PrintStatus.DefaultPrinterNotFound
-                            XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_TOOLS_DEFAULT_PRINTER_NOT_FOUND, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            Me.Cursor = Cursors.Default
-                            Exit Sub
-                        Case clsLabelPrintingEngine.PrintStatus.InvalidLabelName
-                            XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_TOOLS_INVALID_LABEL_NAME, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            Me.Cursor = Cursors.Default
-                            Exit Sub
-                        Case clsLabelPrintingEngine.PrintStatus.InvalidPrinter
-                            XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_TOOLS_INVALID_PRINTER, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            Me.Cursor = Cursors.Default
-                            Exit Sub
-                        Case clsLabelPrintingEngine.PrintStatus.LabelFormatRecordEmpty
-                            XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_TOOLS_LABEL_INFO_EMPTY, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            Me.Cursor = Cursors.Default
-                            Exit Sub
-                        Case clsLabelPrintingEngine.PrintStatus.NoRelationForLabel
-                            XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_TOOLS_NO_LABEL_FOR_OPERATION, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            Me.Cursor = Cursors.Default
-                            Exit Sub
-                        Case clsLabelPrintingEngine.PrintStatus.PrinterNotFound
-                            XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_TOOLS_PRINTER_NOT_FOUND, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            Me.Cursor = Cursors.Default
-                            Exit Sub
-                        Case clsLabelPrintingEngine.PrintStatus.PrintLabelInfoIsEmpty
-                            XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_TOOLS_PRINT_LABEL_INFO_EMPTY, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            Me.Cursor = Cursors.Default
-                            Exit Sub
-                        Case clsLabelPrintingEngine.PrintStatus.PrintValueListIsEmpty
-                            XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_TOOLS_NO_INFO_FOR_PRINT, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            Me.Cursor = Cursors.Default
-                            Exit Sub
-                        Case clsLabelPrintingEngine.PrintStatus.RPCServerNotOn
-                            XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_TOOLS_REMOTE_PRINT_DOWN, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            Me.Cursor = Cursors.Default
-                            Exit Sub
-                    End Select
-                    objGB.CloseDB()
+                    Try
+                        Select Case objLabelPrintingEngine.PrintLabelByName(objGB, objPrintLabelInfo)
+                            Case clsLabelPrintingEngine.PrintStatus.DefaultPrinterNotFound
+                                XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_TOOLS_DEFAULT_PRINTER_NOT_FOUND, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                Me.Cursor = Cursors.Default
+                                Exit Sub
+                            Case clsLabelPrintingEngine.PrintStatus.InvalidLabelName
+                                XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_TOOLS_INVALID_LABEL_NAME, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                Me.Cursor = Cursors.Default
+                                Exit Sub
+                            Case clsLabelPrintingEngine.PrintStatus.InvalidPrinter
+                                XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_TOOLS_INVALID_PRINTER, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                Me.Cursor = Cursors.Default
+                                Exit Sub
+                            Case clsLabelPrintingEngine.PrintStatus.LabelFormatRecordEmpty
+                                XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_TOOLS_LABEL_INFO_EMPTY, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                Me.Cursor = Cursors.Default
+                                Exit Sub
+                            Case clsLabelPrintingEngine.PrintStatus.NoRelationForLabel
+                                XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_TOOLS_NO_LABEL_FOR_OPERATION, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                Me.Cursor = Cursors.Default
+                                Exit Sub
+                            Case clsLabelPrintingEngine.PrintStatus.PrinterNotFound
+                                XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_TOOLS_PRINTER_NOT_FOUND, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                Me.Cursor = Cursors.Default
+                                Exit Sub
+                            Case clsLabelPrintingEngine.PrintStatus.PrintLabelInfoIsEmpty
+                                XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_TOOLS_PRINT_LABEL_INFO_EMPTY, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                Me.Cursor = Cursors.Default
+                                Exit Sub
+                            Case clsLabelPrintingEngine.PrintStatus.PrintValueListIsEmpty
+                                XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_TOOLS_NO_INFO_FOR_PRINT, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                Me.Cursor = Cursors.Default
+                                Exit Sub
+                            Case clsLabelPrintingEngine.PrintStatus.RPCServerNotOn
+                                XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_TOOLS_REMOTE_PRINT_DOWN, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                Me.Cursor = Cursors.Default
+                                Exit Sub
+                        End Select
+                    Finally
+                        objGB.CloseDB()
+                    End Try
                 End If
 
             Next
