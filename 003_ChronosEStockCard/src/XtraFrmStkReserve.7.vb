@@ -20,9 +20,10 @@ Partial Public Class XtraFrmStkReserve
             If TaskType = "LINK" Then
 
 
-                Dim GLinkDoc As XtraFrmGeneralViewer = New XtraFrmGeneralViewer("DOC\PDF\Order.pdf")
-                GLinkDoc.StartPosition = FormStartPosition.CenterScreen
-                GLinkDoc.ShowDialog()
+                Using GLinkDoc As XtraFrmGeneralViewer = New XtraFrmGeneralViewer("DOC\PDF\Order.pdf")
+                    GLinkDoc.StartPosition = FormStartPosition.CenterScreen
+                    GLinkDoc.ShowDialog()
+                End Using
 
 
                 ' ShowDialog blocks, so the task is cleared only after the viewer closes.
