@@ -95,7 +95,7 @@ Partial Public Class XtraFrmStockEdit
                 Select Case (TryCast(sender, DevExpress.XtraGrid.Views.Base.BaseView)).Name
                     Case gvSETxn.Name
                         SaveGridDesign(TryCast(sender, GridView), gcSETxn.Name, m_objUser.UserID, m_strCompanyID)
-                    Case gdStockEdit.Name
+                    Case gvStockEdit.Name
                         SaveGridDesign(TryCast(sender, GridView), gdStockEdit.Name, m_objUser.UserID, m_strCompanyID)
                     Case gcSETxn.Name
                         SaveGridDesign(TryCast(sender, GridView), gcDetails.Name, m_objUser.UserID, m_strCompanyID)
@@ -109,7 +109,7 @@ Partial Public Class XtraFrmStockEdit
             Select Case CType(sender, DevExpress.XtraGrid.Views.Base.BaseView).Name
                 Case gvSETxn.Name
                     SaveGridDesign(CType(sender, DevExpress.XtraGrid.Views.Grid.GridView), gcSETxn.Name, m_objUser.UserID, m_strCompanyID)
-                Case gdStockEdit.Name
+                Case gvStockEdit.Name
                     SaveGridDesign(CType(sender, DevExpress.XtraGrid.Views.Grid.GridView), gdStockEdit.Name, m_objUser.UserID, m_strCompanyID)
                 Case gcSETxn.Name
                     SaveGridDesign(CType(sender, DevExpress.XtraGrid.Views.Grid.GridView), gcDetails.Name, m_objUser.UserID, m_strCompanyID)
@@ -188,7 +188,7 @@ Partial Public Class XtraFrmStockEdit
             ' in the filter.
             dtTxnStock = mcStockEdit.GetStock(m_strConnectionString, m_strCompanyID, " Code = '" & strInvalidCode.Replace("'", "''") & "' ")
 
-            If dtTxnStock Is Nothing OrElse dtTxnStock.Tables.Count = 0 Then
+            If dtTxnStock Is Nothing OrElse dtTxnStock.Tables.Count = 0 OrElse dtTxnStock.Tables(0).Rows.Count = 0 Then
                 strInvalid = strInvalidCode
                 Return True
             End If
