@@ -256,7 +256,7 @@ Partial Public Class XtraFrmStockEdit
                 Dim dChildColumn As DataColumn = _dsStockEdit.Tables(1).Columns(clsDBConfig.Col_STKEDIT_Parent)
                 ' Detail movements are linked by each stock line's SeqNo, not by item code. The IN
                 ' list only narrows which movements are fetched.
-                _dsStockEdit.Relations.Add("SR_RelationID", dParentColumn, dChildColumn)
+                _dsStockEdit.Relations.Add("SR_RelationID", dParentColumn, dChildColumn, False)
                 gdStockEdit.DataSource = _dsStockEdit.Tables(0)
 
                 gvStockEdit.OptionsBehavior.Editable = False
@@ -272,6 +272,10 @@ Partial Public Class XtraFrmStockEdit
 
         ' A new detail view is built and added as a grid level on every search. It replaces the
         ' one from the previous search.
+        If gvDetails IsNot Nothing Then
+            gdStockEdit.LevelTree.Nodes.Clear()
+            gvDetails.Dispose()
+        End If
         gvDetails = Nothing
         gvDetails = New GridView(gdStockEdit)
         gvDetails.Name = ".Views.Grid"
@@ -280,7 +284,7 @@ Partial Public Class XtraFrmStockEdit
         gvDetails.OptionsView.ColumnAutoWidth = False
         gvDetails.OptionsBehavior.Editable = False
         gvDetails.BestFitColumns()
-        gdStockEdit.LevelTree.Nodes.Add("SR_Relation", gvDetails)
+        gdStockEdit.LevelTree.Nodes.Add("SR_RelationID", gvDetails)
         ' Both paths reach this point only with Tables(0) and Tables(1) loaded, because every
         ' empty result exits earlier.
         gvStockEdit.PopulateColumns(_dsStockEdit.Tables(0))
