@@ -195,13 +195,13 @@ Partial Public Class XtraFrmStockEdit
             dr = dt.NewRow()
             ' The serial goes into the first column, which must be the SerialNO column named as
             ' display and value member below.
-            dr(0) = cboSerialNO.EditValue
+            dr(0) = e.DisplayValue
             dt.Rows.InsertAt(dr, 0)
             dt.Rows.Add()
             cboSerialNO.Properties.DataSource = dt
             cboSerialNO.Properties.DisplayMember = "SerialNO"
             cboSerialNO.Properties.ValueMember = "SerialNO"
-            cboSerialNO.Text = cboSerialNO.EditValue.ToString()
+            cboSerialNO.Text = e.DisplayValue.ToString()
             SearchData(Me, Nothing)
         Else
             XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_INVALID_SERIAL_NO, My.Resources.Msg_Title_Alert, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
