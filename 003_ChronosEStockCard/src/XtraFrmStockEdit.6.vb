@@ -44,7 +44,7 @@ Partial Public Class XtraFrmStockEdit
             ' The dropdown source must already be a DataTable; any other type fails the cast, and
             ' Nothing fails at NewRow.
             dtC = CType(cboLctCode.Properties.DataSource, DataTable)
-            dsC = m_StockEditTools.Get_Location(gc_strAppPath, gc_strAppID, 500, cboLctCode.EditValue.ToString.Trim)
+            dsC = m_StockEditTools.Get_Location(gc_strAppPath, gc_strAppID, 500, cboLctCode.Text.Trim)
             drLRow = dtC.NewRow()
 
             ' Only row 0 of the lookup result is read, so an empty result throws here. The first
@@ -60,7 +60,7 @@ Partial Public Class XtraFrmStockEdit
 
             cboLctCode.Properties.DisplayMember = C_LOCATION_CODE
             cboLctCode.Properties.ValueMember = C_LOCATION_CODE
-            cboLctCode.Text = cboLctCode.EditValue.ToString
+            cboLctCode.EditValue = cboLctCode.Text
 
 
             ' The handler is called directly with Nothing as its event args, so it must not read
@@ -187,6 +187,8 @@ Partial Public Class XtraFrmStockEdit
             Else
                 Me.Cursor = Cursors.Default
                 XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_SAVE_FAILED, My.Resources.Msg_Title_Critical, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                PerformFindNSave = False
+                Exit Function
             End If
 
         Catch ex As Exception
@@ -196,8 +198,8 @@ Partial Public Class XtraFrmStockEdit
             Exit Function
         End Try
 
-        ' False is returned only when an exception is thrown; a save that SaveStockEdit reports as
-        ' failed still returns True after the failure message.
+        ' False is returned when an exception is thrown or when SaveStockEdit reports the save as
+        ' failed, after the failure message.
         PerformFindNSave = True
     End Function
 
