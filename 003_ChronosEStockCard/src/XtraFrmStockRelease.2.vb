@@ -75,7 +75,7 @@ Partial Public Class XtraFrmStockRelease
 
         If Not mstrSQLFilter Is Nothing AndAlso Not mstrSQLFilter.Trim() = String.Empty Then
             If cboRTxnNo.Properties.DataSource IsNot Nothing Then
-                cboRTxnNo.Properties.View.SelectRow(2)
+                cboRTxnNo.Properties.View.SelectRow(1)
                 ' Row 0 is the blank row inserted above, so row 1 is the first transaction
                 ' returned for the filter, and it is loaded straight into the grid.
                 Dim txnValue As String = CStr(cboRTxnNo.Properties.View.GetRowCellValue(1, cboRTxnNo.Properties.ValueMember))
