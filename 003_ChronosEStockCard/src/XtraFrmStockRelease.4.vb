@@ -142,15 +142,26 @@ Partial Public Class XtraFrmStockRelease
             '===>>>>> Save and Reset Form <<<<<===
             intSave = MyStockRelease.Save(gb_DBName, gi_CompanyID, False)
 
-            ' False marks a plain release; the pick-release button passes True. Only InsertSuccess
-            ' and StockMinLevelError show a message here, and any other result ends the click with
-            ' no message.
+            ' False marks a plain release; the pick-release button passes True. Lock, data and
+            ' general errors say that the save failed.
             Select Case intSave
                 Case SaveResult.InsertSuccess
                     ' The new number is shown in txtTxnNo before LoadData runs.
                     txtTxnNo.Text = intTxnNo
                     LoadData()
                     XtraMessageBox.Show(Me.LookAndFeel, My.Resources.msg_0017, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
+
+                Case SaveResult.LockRecordChangedError,
+                     SaveResult.LockModuleError,
+                     SaveResult.LockSettingError,
+                     SaveResult.LockPeriodError,
+                     SaveResult.DeleteError,
+                     SaveResult.DataIncompleteError,
+                     SaveResult.DataError,
+                     SaveResult.GeneralError,
+                     SaveResult.DataDuplicationError,
+                     SaveResult.DateAlreadyHaveDataError
+                    XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_SAVE_FAILED, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
                 Case SaveResult.StockMinLevelError
                     XtraMessageBox.Show(Me.LookAndFeel, My.Resources.msg_0019, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -161,6 +172,7 @@ Partial Public Class XtraFrmStockRelease
             Me.Cursor = Cursors.Default
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox(ex.Message)
         End Try
     End Sub
@@ -316,6 +328,7 @@ Partial Public Class XtraFrmStockRelease
             Me.Cursor = Cursors.Default
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox(ex.Message)
         End Try
     End Sub
@@ -366,6 +379,7 @@ Partial Public Class XtraFrmStockRelease
         frmReport.WindowState = FormWindowState.Maximized
         ' The report opens modally, so this screen waits until the report is closed.
         frmReport.ShowDialog()
+        frmReport.Dispose()
     End Sub
 
     'DP
