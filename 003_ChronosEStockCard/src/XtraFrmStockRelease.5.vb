@@ -23,10 +23,10 @@ Partial Public Class XtraFrmStockRelease
 
             For intRow = 0 To gv.RowCount - 1
 
-                ' And evaluates both sides, so the quantity cell is converted even on unticked
-                ' rows. A blank or non-numeric quantity on any row throws, and the Catch below
+                ' AndAlso converts the quantity cell only on ticked rows. A blank or non-numeric
+                ' quantity on a ticked row throws, and the Catch below
                 ' ends the whole run.
-                If CBool(gv.GetRowCellValue(intRow, Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(3470890))) = True And Not CDbl(gv.GetRowCellValue(intRow, Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(3470904))) = 0 Then
+                If CBool(gv.GetRowCellValue(intRow, Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(3470890))) = True AndAlso Not CDbl(gv.GetRowCellValue(intRow, Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(3470904))) = 0 Then
 
                     ' A new collection for each row, so no value from the previous label carries
                     ' over.
@@ -59,10 +59,14 @@ Partial Public Class XtraFrmStockRelease
                     objPrintInfo.PreviewOnly = False
                     objPrintInfo.PrintValue = oParam
 
-                    ' The connection is opened for each label and closed again after a successful
-                    ' print.
+                    ' The connection is opened for each label and closed again once the print
+                    ' call returns or throws.
                     adcAuditTrail.OpenDB()
-                    eReturnPrint = objLblPrintingEngine.PrintLabelByName(adcAuditTrail, objPrintInfo)
+                    Try
+                        eReturnPrint = objLblPrintingEngine.PrintLabelByName(adcAuditTrail, objPrintInfo)
+                    Finally
+                        adcAuditTrail.CloseDB()
+                    End Try
 
                     ' Any listed failure stops the whole batch at this row. Labels already sent
                     ' for earlier rows stay printed, so printing again reprints them. A status not
@@ -105,8 +109,6 @@ Partial Public Class XtraFrmStockRelease
                             Me.Cursor = Cursors.Default
                             Exit Sub
                     End Select
-
-                    adcAuditTrail.CloseDB()
 
                 End If
 
