@@ -117,7 +117,7 @@ Partial Public Class XtraFrmStockTake
                 strTxnNo = intSeq.ToString
                 oStockTakeTable.intTxnNo = intSeq
                 oStockTakeTable.strCreatorUserID = gcm.UserAccount.UserID
-                oStockTakeTable.strCreatorDatetime = gcm.UserAccount.UserID
+                oStockTakeTable.strCreatorDatetime = ConstantClass.DB_SYSDATE
                 oStockTakeTable.strTxnStatusID = 1
                 oStockTakeTable.strRemark = txtRemark.Text
 
