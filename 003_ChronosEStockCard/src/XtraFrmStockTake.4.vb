@@ -27,6 +27,7 @@ Partial Public Class XtraFrmStockTake
         Dim vINConfirmResult As INConfirmResult
         Dim vOUTConfirmResult As OUTConfirmResult
         Dim objStockRelease As clsStockRelease
+        Dim bTranOpen As Boolean = False
         Try
             Cursor = Cursors.WaitCursor
 
@@ -37,6 +38,7 @@ Partial Public Class XtraFrmStockTake
             End If
 
             If Not validateAllProcessingStock() Then
+                Cursor = Cursors.Default
                 Return
             End If
 
@@ -57,8 +59,8 @@ Partial Public Class XtraFrmStockTake
             Dim dtOutAdjList As New DataSet
             Dim drAdjOutList As DataRow
 
-            ' The OUT list has a location column. The IN list has a stock item code column
-            ' instead.
+            ' Both lists have a location column. The IN list also has a stock item code
+            ' column.
             dtAdjList.Tables.Add(Common.ConstantClass.DATAROW_ADJ)
             dtAdjList.Tables(0).Columns.Add(Common.ConstantClass.DATAROW_ITEM_CODE)
             dtAdjList.Tables(0).Columns.Add(Common.ConstantClass.DATAROW_SERIAL_NO)
@@ -74,6 +76,7 @@ Partial Public Class XtraFrmStockTake
             dtOutAdjList.Tables(0).Columns.Add(Common.ConstantClass.DATAROW_STOCK_ITEM_CODE)
             dtOutAdjList.Tables(0).Columns.Add(Common.ConstantClass.DATAROW_UOM)
             dtOutAdjList.Tables(0).Columns.Add(Common.ConstantClass.DATAROW_QTY)
+            dtOutAdjList.Tables(0).Columns.Add(Common.ConstantClass.DATAROW_LOCATION_CODE)
 
             ' Two lists are built from the checked rows. dtAdjList holds at most one row per item
             ' code and drives the single stock-out call. dtOutAdjList holds one row per line with
@@ -324,7 +327,7 @@ Partial Public Class XtraFrmStockTake
 
                             If dtItem.Tables(0).Rows.Count > 0 Then
                                 strItemCode = dtItem.Tables(0).Rows(0)(Common.ConstantClass.DATAROW_ITEM_CODE).ToString.Trim
-                                strUOM = dtItem.Tables(0).Rows(0)(Common.ConstantClass.DATAROW_UOM_RATE).ToString.Trim
+                                strUOM = dtItem.Tables(0).Rows(0)(Common.ConstantClass.DATAROW_UOM).ToString.Trim
 
                                 'validate if same serial no , the item code and item uom should same also
                                 If CType(dtManual.Tables(0), DataTable).Rows(intRowNo)(Common.ConstantClass.ITEM_CODE).ToString.Trim <> String.Empty Then
@@ -394,7 +397,7 @@ Partial Public Class XtraFrmStockTake
 
                         ' Only a positive adjusted qty books stock in. Rows with zero or negative
                         ' qty reach the ledger only through the OUT list.
-                        If CType(dtManual.Tables(0), DataTable).Rows(intRowNo)(Common.ConstantClass.ADJ_QTY).ToString.Trim > 0 Then
+                        If CType(dtManual.Tables(0), DataTable).Rows(intRowNo)(Common.ConstantClass.ADJ_QTY).ToString.Trim <> String.Empty AndAlso CType(dtManual.Tables(0), DataTable).Rows(intRowNo)(Common.ConstantClass.ADJ_QTY).ToString.Trim > 0 Then
 
                             Dim drAdjOutList1 As DataRow = dtOutAdjList.Tables(0).NewRow
 
@@ -425,6 +428,7 @@ Partial Public Class XtraFrmStockTake
                             End If
 
                             drAdjOutList1(Common.ConstantClass.DATAROW_QTY) = Math.Round(CType(CType(dtManual.Tables(0), DataTable).Rows(intRowNo)(Common.ConstantClass.ADJ_QTY).ToString.Trim, Double), CurrenctDigit)
+                            drAdjOutList1(Common.ConstantClass.DATAROW_LOCATION_CODE) = CType(dtManual.Tables(0), DataTable).Rows(intRowNo)(Common.ConstantClass.LOCATION_CODE).ToString.Trim
                             dtOutAdjList.Tables(0).Rows.Add(drAdjOutList1)
                         End If
 
@@ -509,6 +513,7 @@ Partial Public Class XtraFrmStockTake
             ' COMMIT or ROLLBACK below. The release script is empty when nothing was locked.
             cmd.CommandText = Common.ConstantClass.CONTROL_BEGIN_TRAN & strScriptStockRelease.Trim
             cmd.ExecuteNonQuery()
+            bTranOpen = True
 
             'write out record
             If dtAdjList.Tables(0).Rows.Count > 0 Then
@@ -580,6 +585,9 @@ Partial Public Class XtraFrmStockTake
                 ' header row and its own line, never rows left from earlier lines.
                 dsSerINInfo.Tables(0).Rows.Remove(drINList)
                 dsSerINInfo.Tables(0).AcceptChanges()
+                If Not IsNothing(vINConfirmResult) AndAlso vINConfirmResult.intRet < 0 Then
+                    Exit For
+                End If
             Next
 
             'Start Insert Reserve 
@@ -728,6 +736,7 @@ Partial Public Class XtraFrmStockTake
             End If
 
             cmd.ExecuteNonQuery()
+            bTranOpen = False
 
             ' The connection is closed only after COMMIT or ROLLBACK has been sent.
             DBSetting.CloseDB()
@@ -770,11 +779,11 @@ Partial Public Class XtraFrmStockTake
                                     strSerialNoMsg.Append(Common.ConstantClass.COMMA_SEP)
                                 End If
                                 'item code in result data table will be serial no in case sn retrun value happen
-                                strSerialNoMsg.Append(vOUTConfirmResult.dtResult.Rows(0)(Common.ConstantClass.RESULT_ITEM_CODE))
+                                strSerialNoMsg.Append(vOUTConfirmResult.dtResult.Rows(c_intX)(Common.ConstantClass.RESULT_ITEM_CODE))
                             End If
                         Next
 
-                        XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_OUT_INSERT_FAIL_SERIAL_NO_EXIST, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_OUT_INSERT_FAIL_SERIAL_NO_EXIST & strSerialNoMsg.ToString(), My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Select
             End If
 
@@ -819,8 +828,16 @@ Partial Public Class XtraFrmStockTake
                 dtManual.Tables(0).RejectChanges()
             End If
         Catch ex As Exception
-            ' Only the in-memory rows are reverted here. This path sends no ROLLBACK and does not
-            ' close the connection.
+            ' The in-memory rows are reverted here. An open transaction is rolled back and the
+            ' connection closed.
+            If bTranOpen Then
+                Try
+                    Dim cmdRollback As New SqlCommand(Common.ConstantClass.CONTROL_END_TRAN_ROLLBACK, DBSetting.DBConnection)
+                    cmdRollback.ExecuteNonQuery()
+                Catch exRollback As Exception
+                End Try
+                DBSetting.CloseDB()
+            End If
             dtManual.Tables(0).RejectChanges()
             Cursor = Cursors.Default
             XtraMessageBox.Show(LookAndFeel, ex.Message, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
