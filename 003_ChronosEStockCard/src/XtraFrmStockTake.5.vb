@@ -50,7 +50,7 @@ Partial Public Class XtraFrmStockTake
             Dim oDS As DataSet = Me.ods.Table.DataSet
             For i As Integer = 0 To oDS.Tables(0).Rows.Count - 1 Step 1
 
-                If CBool(oDS.Tables(0).Rows(i).Item("tkExcludeFromPrint")) OrElse (oDS.Tables(0).Rows(i).Item("Status").ToString().Trim() = gc_Completed) Then
+                If Not (CBool(oDS.Tables(0).Rows(i).Item("tkExcludeFromPrint")) OrElse (oDS.Tables(0).Rows(i).Item("Status").ToString().Trim() = gc_Completed)) Then
                     Dim prLabelInfoList As New NameValueCollection
                     prLabelInfoList.Set(LabelField.ItemNo, oDS.Tables(0).Rows(i).Item("ItemNo").ToString().Trim())
                     ' The row's own Desc wins, and the item's ItemDesc is used only when Desc is
@@ -90,6 +90,8 @@ Partial Public Class XtraFrmStockTake
 
                     If oDS.Tables(0).Rows(i).Item("tkZone_Name").ToString().Trim() = String.Empty Then
                         prLabelInfoList.Set(LabelField.Zone, oDS.Tables(0).Rows(i).Item("tkZone").ToString().Trim())
+                    Else
+                        prLabelInfoList.Set(LabelField.Zone, oDS.Tables(0).Rows(i).Item("tkZone_Name").ToString().Trim())
                     End If
 
                     ' Every label in one run gets the same date, formatted with the date-picker
@@ -110,55 +112,58 @@ Partial Public Class XtraFrmStockTake
 
                     m_arrPrintLabelInfo.Add(prLabelInfo)
 
-                    ' The database is opened before each print call. CloseDB below runs only when
-                    ' the status matches none of the failures listed.
+                    ' The database is opened before each print call. CloseDB below runs after the
+                    ' print call in every case, including a listed failure or an exception.
                     m_objSetting.OpenDB()
+                    Try
 
-                    Dim eStatus As clsLabelPrintingEngine.PrintStatus = prPrint_engine.PrintLabelByName(m_objSetting, prLabelInfo)
+                        Dim eStatus As clsLabelPrintingEngine.PrintStatus = prPrint_engine.PrintLabelByName(m_objSetting, prLabelInfo)
 
-                    ' Any listed status ends the whole run, and the remaining rows get no label.
-                    ' The cursor is reset here because Exit Sub skips the reset after the loop.
-                    ' Any status not listed counts as success.
-                    Select Case eStatus
-                        Case clsLabelPrintingEngine.PrintStatus.DefaultPrinterNotFound
-                            XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_TOOLS_DEFAULT_PRINTER_NOT_FOUND, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            Me.Cursor = Cursors.Default
-                            Exit Sub
-                        Case clsLabelPrintingEngine.PrintStatus.InvalidLabelName
-                            XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_TOOLS_INVALID_LABEL_NAME, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            Me.Cursor = Cursors.Default
-                            Exit Sub
-                        Case clsLabelPrintingEngine.PrintStatus.InvalidPrinter
-                            XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_TOOLS_INVALID_PRINTER, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            Me.Cursor = Cursors.Default
-                            Exit Sub
-                        Case clsLabelPrintingEngine.PrintStatus.LabelFormatRecordEmpty
-                            XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_TOOLS_LABEL_INFO_EMPTY, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            Me.Cursor = Cursors.Default
-                            Exit Sub
-                        Case clsLabelPrintingEngine.PrintStatus.NoRelationForLabel
-                            XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_TOOLS_NO_LABEL_FOR_OPERATION, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            Me.Cursor = Cursors.Default
-                            Exit Sub
-                        Case clsLabelPrintingEngine.PrintStatus.PrinterNotFound
-                            XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_TOOLS_PRINTER_NOT_FOUND, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            Me.Cursor = Cursors.Default
-                            Exit Sub
-                        Case clsLabelPrintingEngine.PrintStatus.PrintLabelInfoIsEmpty
-                            XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_TOOLS_PRINT_LABEL_INFO_EMPTY, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            Me.Cursor = Cursors.Default
-                            Exit Sub
-                        Case clsLabelPrintingEngine.PrintStatus.PrintValueListIsEmpty
-                            XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_TOOLS_NO_INFO_FOR_PRINT, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            Me.Cursor = Cursors.Default
-                            Exit Sub
-                        Case clsLabelPrintingEngine.PrintStatus.RPCServerNotOn
-                            XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_TOOLS_REMOTE_PRINT_DOWN, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            Me.Cursor = Cursors.Default
-                            Exit Sub
-                    End Select
+                        ' Any listed status ends the whole run, and the remaining rows get no label.
+                        ' The cursor is reset here because Exit Sub skips the reset after the loop.
+                        ' Any status not listed counts as success.
+                        Select Case eStatus
+                            Case clsLabelPrintingEngine.PrintStatus.DefaultPrinterNotFound
+                                XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_TOOLS_DEFAULT_PRINTER_NOT_FOUND, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                Me.Cursor = Cursors.Default
+                                Exit Sub
+                            Case clsLabelPrintingEngine.PrintStatus.InvalidLabelName
+                                XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_TOOLS_INVALID_LABEL_NAME, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                Me.Cursor = Cursors.Default
+                                Exit Sub
+                            Case clsLabelPrintingEngine.PrintStatus.InvalidPrinter
+                                XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_TOOLS_INVALID_PRINTER, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                Me.Cursor = Cursors.Default
+                                Exit Sub
+                            Case clsLabelPrintingEngine.PrintStatus.LabelFormatRecordEmpty
+                                XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_TOOLS_LABEL_INFO_EMPTY, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                Me.Cursor = Cursors.Default
+                                Exit Sub
+                            Case clsLabelPrintingEngine.PrintStatus.NoRelationForLabel
+                                XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_TOOLS_NO_LABEL_FOR_OPERATION, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                Me.Cursor = Cursors.Default
+                                Exit Sub
+                            Case clsLabelPrintingEngine.PrintStatus.PrinterNotFound
+                                XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_TOOLS_PRINTER_NOT_FOUND, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                Me.Cursor = Cursors.Default
+                                Exit Sub
+                            Case clsLabelPrintingEngine.PrintStatus.PrintLabelInfoIsEmpty
+                                XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_TOOLS_PRINT_LABEL_INFO_EMPTY, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                Me.Cursor = Cursors.Default
+                                Exit Sub
+                            Case clsLabelPrintingEngine.PrintStatus.PrintValueListIsEmpty
+                                XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_TOOLS_NO_INFO_FOR_PRINT, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                Me.Cursor = Cursors.Default
+                                Exit Sub
+                            Case clsLabelPrintingEngine.PrintStatus.RPCServerNotOn
+                                XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_TOOLS_REMOTE_PRINT_DOWN, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                Me.Cursor = Cursors.Default
+                                Exit Sub
+                        End Select
 
-                    m_objSetting.CloseDB()
+                    Finally
+                        m_objSetting.CloseDB()
+                    End Try
                 End If
 
             Next
