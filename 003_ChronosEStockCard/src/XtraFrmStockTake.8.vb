@@ -210,7 +210,7 @@ Partial Public Class XtraFrmStockTake
         Else
             _Count = 0
 
-            For i = 0 To gdStockTake.FocusedView.RowCount - 1
+            For i = 0 To DvStock.Table.Rows.Count - 1
 
                 ' A blank adjusted quantity is allowed here. Any text entered must be numeric and
                 ' not negative, so "-1" and "abc" are both rejected.
