@@ -84,7 +84,7 @@ Partial Public Class XtraFrmStockTake
 
                 If strWhere.ToString = String.Empty Then
                 Else
-                    strWhere.Append(" and ")
+                    strWhere.Append(" or ")
                 End If
 
                 strWhere.Append(" (ICODE = '" & SafeSqlLiteral(dsLot.Tables(0).Rows(idx)(0).ToString.Trim) & "')")
