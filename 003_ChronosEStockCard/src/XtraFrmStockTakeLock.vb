@@ -10,7 +10,9 @@ Partial Public Class XtraFrmStockTakeLock
         ' validate.
         LockFrm.ShowDialog()
 
-        Return LockFrm.m_ReLockResult
+        Dim result As ReLockResult = LockFrm.m_ReLockResult
+        LockFrm.Dispose()
+        Return result
 
     End Function
 
@@ -65,15 +67,15 @@ Partial Public Class XtraFrmStockTakeLock
             ' runs out; iRow serves as both table index and grid row handle, so the two must line
             ' up.
             For iRow As Integer = 0 To dsRelock.Tables(0).Rows.Count - 1 'lock qty is less than relock qty
-                If dsRelock.Tables(0).Rows(iRow).Item("ReLock").ToString.Trim <= dblReLockQty Then
-                    gvStockTakeLock.SetRowCellValue(iRow, "Qty", Round(CDbl(dsRelock.Tables(0).Rows(iRow).Item("Qty").ToString.Trim), ctn_Qty_DecPlc))
+                If dsRelock.Tables(0).Rows(iRow).Item("Qty").ToString.Trim <= dblReLockQty Then
+                    gvStockTakeLock.SetRowCellValue(iRow, "ReLock", Round(CDbl(dsRelock.Tables(0).Rows(iRow).Item("Qty").ToString.Trim), ctn_Qty_DecPlc))
                     dblReLockQty -= dsRelock.Tables(0).Rows(iRow).Item("Qty").ToString.Trim 'lock qty from grid
                     gvStockTakeLock.UpdateCurrentRow()
                 ElseIf dblReLockQty = 0 Then
-                    gvStockTakeLock.SetRowCellValue(iRow, "Qty", "")
+                    gvStockTakeLock.SetRowCellValue(iRow, "ReLock", 0)
                     gvStockTakeLock.UpdateCurrentRow()
                 Else
-                    gvStockTakeLock.SetRowCellValue(iRow, "Qty", Round(dblReLockQty, ctn_Qty_DecPlc))
+                    gvStockTakeLock.SetRowCellValue(iRow, "ReLock", Round(dblReLockQty, ctn_Qty_DecPlc))
                     gvStockTakeLock.UpdateCurrentRow()
                     dblReLockQty = 0
                 End If
@@ -84,15 +86,16 @@ Partial Public Class XtraFrmStockTakeLock
 
     End Sub
     Private Sub gvStockTakeLock_CellValueChanged(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Base.CellValueChangedEventArgs) Handles gvStockTakeLock.CellValueChanged
-        If Not IsNumeric(CStr(gvStockTakeLock.GetRowCellValue(gvStockTakeLock.FocusedRowHandle, "Qty"))) OrElse gvStockTakeLock.GetRowCellValue(gvStockTakeLock.FocusedRowHandle, "Qty").ToString < 0 Then
-            DevExpress.XtraEditors.XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_CYCLE_COUNT_LOCK_INVALID_QTY + vbNewLine + gvStockTakeLock.GetRowCellValue(gvStockTakeLock.FocusedRowHandle, "SerialNo").ToString.Trim + My.Resources.Msg_CYCLE_COUNT_LOCK_RESET_TO_ZERO, My.Resources.Msg_Title_Alert, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        If Not IsNumeric(e.Value) OrElse CDbl(e.Value) < 0 Then
+            DevExpress.XtraEditors.XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_CYCLE_COUNT_LOCK_INVALID_QTY + vbNewLine + gvStockTakeLock.GetRowCellValue(e.RowHandle, "SerialNo").ToString.Trim + My.Resources.Msg_CYCLE_COUNT_LOCK_RESET_TO_ZERO, My.Resources.Msg_Title_Alert, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            gvStockTakeLock.SetRowCellValue(e.RowHandle, e.Column, 0)
             Exit Sub
         End If
 
-        ' Catches more decimals than ctn_Qty_DecPlc allows, e.g. with 2 places 1.234 * 100 = 123.4
-        ' leaves 0.4, so Qty is replaced with its rounded value.
-        If gvStockTakeLock.GetRowCellValue(gvStockTakeLock.FocusedRowHandle, "Qty").ToString * (10 ^ ctn_Qty_DecPlc) Mod 1 <> 0 Then
-            gvStockTakeLock.SetRowCellValue(gvStockTakeLock.FocusedRowHandle, "Qty", Round(CDbl(dsRelock.Tables(0).Rows(gvStockTakeLock.FocusedRowHandle).Item("Qty").ToString.Trim), ctn_Qty_DecPlc))
+        ' Catches more decimals than ctn_Qty_DecPlc allows, e.g. with 2 places 1.234 rounds to
+        ' 1.23, so the changed cell is replaced with its rounded value.
+        If Round(CDbl(e.Value), ctn_Qty_DecPlc) <> CDbl(e.Value) Then
+            gvStockTakeLock.SetRowCellValue(e.RowHandle, e.Column, Round(CDbl(e.Value), ctn_Qty_DecPlc))
             gvStockTakeLock.UpdateCurrentRow()
             gvStockTakeLock.PostEditor()
         End If
@@ -118,7 +121,7 @@ Partial Public Class XtraFrmStockTakeLock
     Private Function ValidateQty() As Boolean
 
         For iRow As Integer = 0 To dsRelock.Tables(0).Rows.Count - 1
-            If Not IsNumeric(CStr(gvStockTakeLock.GetRowCellValue(iRow, "Qty"))) OrElse gvStockTakeLock.GetRowCellValue(iRow, "Qty").ToString < 0 Then
+            If Not IsNumeric(CStr(gvStockTakeLock.GetRowCellValue(iRow, "ReLock"))) OrElse gvStockTakeLock.GetRowCellValue(iRow, "ReLock").ToString < 0 Then
                 DevExpress.XtraEditors.XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_CYCLE_COUNT_LOCK_INVALID_QTY + vbNewLine + gvStockTakeLock.GetRowCellValue(iRow, "SerialNo").ToString.Trim + My.Resources.Msg_CYCLE_COUNT_LOCK_QTY_CAN_NOT_BE_NEGATIVE, My.Resources.Msg_Title_Alert, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Return False
             End If
