@@ -299,7 +299,7 @@ Partial Public Class XtraFrmStorage
         ' This covers a dataset not yet loaded, one with no tables, or an empty first table; in
         ' those cases nothing is changed.
         If M6OpcvUBnI IsNot Nothing AndAlso M6OpcvUBnI.Tables.Count > 0 AndAlso M6OpcvUBnI.Tables(0).Rows.Count > 0 Then
-            Dim drLocationData() As DataRow = M6OpcvUBnI.Tables(0).Select(clsSrTxnDtl.FieldSet.LocationName & " = '" & clsSrTxnDtl.FieldSet.LocationName & "'")
+            Dim drLocationData() As DataRow = M6OpcvUBnI.Tables(0).Select(clsINTmpltCustomDetails.FieldSet.FieldName & " = '" & clsSrTxnDtl.FieldSet.LocationName & "'")
             If drLocationData.Length > 0 Then
                 For Each drow As DataRow In drLocationData
                     ' This changes the cached rows of M6OpcvUBnI in memory only; nothing is saved
