@@ -61,7 +61,7 @@ Partial Public Class XtraFrmStorage
         frmAddInfo.ItemUOM = itemUOMLookup.Text.Trim
         frmAddInfo.LayoutControlChangesList = mLayoutControlValueListCH
         ' An empty quantity leaves StoreQty at whatever the dialog defaults to.
-        If TxtQty.Text.Trim <> String.Empty Then
+        If TxtQty.Text.Trim <> String.Empty AndAlso IsNumeric(TxtQty.Text) Then
             frmAddInfo.StoreQty = CDbl(TxtQty.Text)
         End If
 
@@ -312,14 +312,13 @@ Partial Public Class XtraFrmStorage
         srchParams = Nothing
 
         If mSearchResult IsNot Nothing Then
-            ' NO_PARAMETER_ENTERED and SUCCESS leave the sub here, before the result grid, the
+            ' NO_PARAMETER_ENTERED leaves the sub here, before the result grid, the
             ' maps and move mode are refreshed.
             Select Case mSearchResult.ReturnStatusCode
                 Case srchResult.NO_PARAMETER_ENTERED
                     XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_IN_SEARCH_WITHOUT_PARAMS, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Exit Sub
                 Case srchResult.SUCCESS
-                    Exit Sub
                 Case srchResult.FOUND_SERIAL_NO_IN_LAST_LOC_FIFO
                     XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_IN_SEARCH_SERIAL_STORE_AT_LAST_PLACE, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     ' When a serial number is found at its last location, the returned values,
