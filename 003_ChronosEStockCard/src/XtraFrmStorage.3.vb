@@ -87,9 +87,9 @@ Partial Public Class XtraFrmStorage
 
         ' Expiry and received dates are set only when those custom controls exist on the layout.
         If Me.LayoutControlINCustom.GetControlByName("Expiry Date") IsNot Nothing Then
-            ' DateInterval.Day adds the number as days. For example, 30 on 1 March gives 31 March,
-            ' and 100 from a missing row gives 9 June.
-            CType(Me.LayoutControlINCustom.GetControlByName("Expiry Date"), DevExpress.XtraEditors.DateEdit).EditValue = DateAdd(DateInterval.Day, intDefaultExpiryMonth, Today)
+            ' DateInterval.Month adds the number as months. For example, 12 on 1 March gives 1 March
+            ' of the next year, and 100 from a missing row gives a date 100 months away.
+            CType(Me.LayoutControlINCustom.GetControlByName("Expiry Date"), DevExpress.XtraEditors.DateEdit).EditValue = DateAdd(DateInterval.Month, intDefaultExpiryMonth, Today)
             dtExpiryDate_Validated(TryCast(Me.LayoutControlINCustom.GetControlByName("dtReceivedDate"), DevExpress.XtraEditors.DateEdit), Nothing)
         End If
         If Me.LayoutControlINCustom.GetControlByName("Received Date") IsNot Nothing Then
