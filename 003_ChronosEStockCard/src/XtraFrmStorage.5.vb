@@ -241,7 +241,13 @@ Partial Public Class XtraFrmStorage
                                             + " AND inventory_flag=1 "
         Adapter.SelectCommand.Parameters.AddWithValue("@item_code", icode.Trim())
         Adapter.SelectCommand.Parameters.AddWithValue("@did", classPublicVar.MYOB_DID)
-        Adapter.Fill(ds, "ITEMS")
+        Try
+            Adapter.Fill(ds, "ITEMS")
+        Catch
+            Adapter.Dispose()
+            classPublicVar.PublicDB.CloseDB()
+            Throw
+        End Try
         ' The connection is closed on both paths before returning.
         If ds.Tables.Count > 0 AndAlso ds.Tables(0).Rows.Count > 0 Then
             classPublicVar.PublicDB.CloseDB()
@@ -274,7 +280,13 @@ Partial Public Class XtraFrmStorage
                                             + " AND inventory_flag=1 "
         Adapter.SelectCommand.Parameters.AddWithValue("@item_code", icode.Trim())
         Adapter.SelectCommand.Parameters.AddWithValue("@did", classPublicVar.MYOB_DID)
-        Adapter.Fill(ds, "ITEMS")
+        Try
+            Adapter.Fill(ds, "ITEMS")
+        Catch
+            Adapter.Dispose()
+            classPublicVar.PublicDB.CloseDB()
+            Throw
+        End Try
         If ds.Tables.Count > 0 AndAlso ds.Tables(0).Rows.Count > 0 Then
             classPublicVar.PublicDB.CloseDB()
             Adapter.Dispose()
