@@ -162,25 +162,29 @@ Partial Public Class XtraFrmStorage
 
         ' The connection is opened and closed on each call, which is once per grid row.
         aStatistic1.OpenDB()
+        Try
 
-        SqlCmd.Connection = aStatistic1.DBConnection
-        SqlCmd.CommandType = CommandType.Text
+            SqlCmd.Connection = aStatistic1.DBConnection
+            SqlCmd.CommandType = CommandType.Text
 
-        ' This counts inventory rows for the material rather than summing quantities. Business
-        ' units marked 'DEL' are left out.
-        SqlCmd.CommandText = "SELECT COUNT(*) FROM TBLINVENTORY WHERE MATERIAL_PK=@MaterialPK" _
-                           & " AND LOCATION_BU_CODE NOT IN (SELECT BU_CODE FROM TBLBU WHERE STATUS='DEL')"
-        SqlCmd.Parameters.AddWithValue("@MaterialPK", MaterialPK)
+            ' This counts inventory rows for the material rather than summing quantities. Business
+            ' units marked 'DEL' are left out.
+            SqlCmd.CommandText = "SELECT COUNT(*) FROM TBLINVENTORY WHERE MATERIAL_PK=@MaterialPK" _
+                               & " AND LOCATION_BU_CODE NOT IN (SELECT BU_CODE FROM TBLBU WHERE STATUS='DEL')"
+            SqlCmd.Parameters.AddWithValue("@MaterialPK", MaterialPK)
 
-        Dim stockReader As SqlClient.SqlDataReader = SqlCmd.ExecuteReader
+            Using stockReader As SqlClient.SqlDataReader = SqlCmd.ExecuteReader
 
-        ' COUNT(*) always returns exactly one row, so Read needs no check.
-        stockReader.Read()
-        currentStock = stockReader.GetInt32(0)
-        stockReader.Close()
-        SqlCmd.Dispose()
+                ' COUNT(*) always returns exactly one row, so Read needs no check.
+                stockReader.Read()
+                currentStock = stockReader.GetInt32(0)
+                stockReader.Close()
+            End Using
+        Finally
+            SqlCmd.Dispose()
 
-        aStatistic1.CloseDB()
+            aStatistic1.CloseDB()
+        End Try
 
         Return currentStock
     End Function
@@ -192,24 +196,28 @@ Partial Public Class XtraFrmStorage
         Dim SqlCmd As New SqlClient.SqlCommand
 
         aStatistic1.OpenDB()
+        Try
 
-        SqlCmd.Connection = aStatistic1.DBConnection
-        SqlCmd.CommandType = CommandType.Text
+            SqlCmd.Connection = aStatistic1.DBConnection
+            SqlCmd.CommandType = CommandType.Text
 
-        ' Rows whose BU_STATUS is NULL are also excluded, because a comparison with NULL is never
-        ' true.
-        SqlCmd.CommandText = "SELECT COUNT(*) FROM VIEWINVENTORY_DETAILS WHERE LOCATION_BU_CODE=@LocationBUCode" _
-                           & " AND BU_STATUS<>'DEL'"
-        SqlCmd.Parameters.AddWithValue("@LocationBUCode", LocationBUCode)
+            ' Rows whose BU_STATUS is NULL are also excluded, because a comparison with NULL is never
+            ' true.
+            SqlCmd.CommandText = "SELECT COUNT(*) FROM VIEWINVENTORY_DETAILS WHERE LOCATION_BU_CODE=@LocationBUCode" _
+                               & " AND BU_STATUS<>'DEL'"
+            SqlCmd.Parameters.AddWithValue("@LocationBUCode", LocationBUCode)
 
-        Dim stockReader As SqlClient.SqlDataReader = SqlCmd.ExecuteReader
+            Using stockReader As SqlClient.SqlDataReader = SqlCmd.ExecuteReader
 
-        stockReader.Read()
-        currentStock = stockReader.GetInt32(0)
-        stockReader.Close()
-        SqlCmd.Dispose()
+                stockReader.Read()
+                currentStock = stockReader.GetInt32(0)
+                stockReader.Close()
+            End Using
+        Finally
+            SqlCmd.Dispose()
 
-        aStatistic1.CloseDB()
+            aStatistic1.CloseDB()
+        End Try
 
         Return currentStock
     End Function
@@ -266,11 +274,11 @@ Partial Public Class XtraFrmStorage
 
                     cc_x += 1
                     If cc_x >= LocationCount Then Exit Sub
-                    If cc_x <= LocationCount Then Exit Sub
                     dr = Nothing
                 Next
                 dt = Nothing
             Next
+            Exit While
         End While
     End Sub
 
