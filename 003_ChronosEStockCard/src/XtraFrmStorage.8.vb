@@ -182,6 +182,11 @@ Partial Public Class XtraFrmStorage
                 End If
             End If
 
+            If Not frmSearchLocation.IsDisposed Then
+                frmSearchLocation.Dispose()
+                frmSearchLocation = Nothing
+            End If
+
         Else
             Dim frmSearchLocation As XtraFrmSearchLocation
             frmSearchLocation = New XtraFrmSearchLocation
@@ -234,12 +239,13 @@ Partial Public Class XtraFrmStorage
 
                 End If
 
-                If Not frmSearchLocation.IsDisposed Then
-                    frmSearchLocation.Dispose()
-                    frmSearchLocation = Nothing
-                End If
-
             End If
+
+            If Not frmSearchLocation.IsDisposed Then
+                frmSearchLocation.Dispose()
+                frmSearchLocation = Nothing
+            End If
+
         End If
     End Sub
 
