@@ -51,6 +51,7 @@ Partial Public Class XtraFrmStorage
     Private Sub TextEdit_KeyPress(ByVal c As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
         If e.KeyChar = "'" Then
             SendKeys.Send("")
+            e.Handled = True
         End If
     End Sub
 
@@ -233,7 +234,7 @@ Partial Public Class XtraFrmStorage
             Else
                 ' Check Object Size
                 If (CType(c, TextEdit).Name = "txtINCusCol4") Then
-                    If IsInteger(CType(c, TextEdit).Text) = True Then
+                    If IsInteger(CType(c, TextEdit).Text) = False Then
                         CType(c, TextEdit).Text = CStr(dblMinObjectSize)
                     End If
                 End If
