@@ -86,7 +86,6 @@ Partial Public Class XtraFrmStorageAddInfoSetupScreen
                 If Not LayoutControlChangesList Is Nothing Then LayoutControlChangesList.Clear()
                 dsSelectedField.RejectChanges()
             ElseIf dlgResult = DialogResult.Cancel Then
-                If Not LayoutControlChangesList Is Nothing Then LayoutControlChangesList.Clear()
                 ' Stops the close, so FormClosed does not run and no layouts are saved.
                 e.Cancel = True
             End If
