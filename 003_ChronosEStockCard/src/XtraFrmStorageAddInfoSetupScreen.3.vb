@@ -36,9 +36,9 @@ Partial Public Class XtraFrmStorageAddInfoSetupScreen
                         XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Resources.Msg_STORAGE_LBL_NAME_MUST_UNIQUE, My.Resources.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                         nDRTarget = Nothing
                         nDRSource = Nothing
-                        ' Leaving here skips the source removal, the renumbering below and setting
+                        ' Leaving the loop here still removes the sources, renumbers and sets
                         ' mbChanged for the rows already copied in this loop.
-                        Exit Sub
+                        Exit For
                     End If
                 End If
                 mdstSelected.Tables(0).Rows.Add(nDRTarget)
@@ -76,13 +76,17 @@ Partial Public Class XtraFrmStorageAddInfoSetupScreen
         If GridViewSelectedField.GetDataRow(GridViewSelectedField.FocusedRowHandle) Is Nothing Then
             ' do nothing
         Else
-            For nIndex As Integer = 0 To GridViewSelectedField.GetSelectedRows.Length - 1
+            Dim objSelectedRows As New ArrayList
+            For Each nHandle As Integer In GridViewSelectedField.GetSelectedRows
+                objSelectedRows.Add(GridViewSelectedField.GetDataRow(nHandle))
+            Next
+            For nIndex As Integer = 0 To objSelectedRows.Count - 1
                 ' This loop only finds a row that is not deleted. Each selected grid row is then
                 ' handled once and the loop exits, so nothing runs if every row in the table is
                 ' deleted.
                 For Each nDRSourceRow In mdstSelected.Tables(0).Rows
                     If Not nDRSourceRow.RowState = DataRowState.Deleted Then
-                        nDRRemoveRow = GridViewSelectedField.GetDataRow(GridViewSelectedField.GetSelectedRows(nIndex))
+                        nDRRemoveRow = CType(objSelectedRows(nIndex), DataRow)
 
                         ' selected record has value
                         If Not nDRRemoveRow.Item(MagicStringEnum.GetMagicString(17)).ToString = String.Empty Then
@@ -138,7 +142,7 @@ Partial Public Class XtraFrmStorageAddInfoSetupScreen
     ''' <summary>
     ''' Both mode branches follow the same lock, begin, insert batch, then commit sequence, so a
     ''' change to one usually has to be made in the other as well. Only -1 counts as failure in
-    ''' cmdAccept_Click. Return False and falling off the end both give 0.
+    ''' cmdAccept_Click. Falling off the end gives 0.
     ''' </summary>
     Private Function SaveData() As Integer
         If mstrAction = MagicStringEnum.GetMagicString(40) Then
@@ -229,7 +233,7 @@ Partial Public Class XtraFrmStorageAddInfoSetupScreen
                             gClsDBUtil.CloseDB()
                             Return -1
                         End If
-                    Catch ex As DataException
+                    Catch ex As Exception
                         ' Rollback database transaction
                         .CommandText = MagicStringEnum.GetMagicString(62)
                         .ExecuteNonQuery()
@@ -240,7 +244,7 @@ Partial Public Class XtraFrmStorageAddInfoSetupScreen
 
                         gClsDBUtil.CloseDB()
                         XtraMessageBox.Show(Me.LookAndFeel, ex.Message, My.Resources.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
-                        Return False
+                        Return -1
                     End Try
                 End If
 
@@ -334,7 +338,7 @@ Partial Public Class XtraFrmStorageAddInfoSetupScreen
                             gClsDBUtil.CloseDB()
                             Return -1
                         End If
-                    Catch ex As DataException
+                    Catch ex As Exception
                         ' Rollback database transaction
                         .CommandText = MagicStringEnum.GetMagicString(86)
                         .ExecuteNonQuery()
@@ -345,7 +349,7 @@ Partial Public Class XtraFrmStorageAddInfoSetupScreen
 
                         gClsDBUtil.CloseDB()
                         XtraMessageBox.Show(Me.LookAndFeel, ex.Message, My.Resources.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
-                        Return False
+                        Return -1
                     End Try
                 End If
 
