@@ -235,9 +235,9 @@ Partial Public Class XtraFrmStorageAddInfoSetupScreen
         End If
 
 
-        ' Sorting by Code is applied after binding in either mode. The row handles used by cmdUp
+        ' Code is left unsorted after binding in either mode. The row handles used by cmdUp
         ' and cmdDown follow this displayed order.
-        GridViewSelectedField.Columns("Code").SortOrder = DevExpress.Data.ColumnSortOrder.Ascending
+        GridViewSelectedField.Columns("Code").SortOrder = DevExpress.Data.ColumnSortOrder.None
 
     End Sub
 
@@ -400,7 +400,7 @@ Partial Public Class XtraFrmStorageAddInfoSetupScreen
         ' update below and still marks the data as changed.
         If e.Column.FieldName = "Name" AndAlso (e.Value Is Nothing OrElse e.Value.ToString.Trim = String.Empty) Then
             XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_STORAGE_LBL_NAME_CNT_BLANK, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
-            GridViewSelectedField.GetDataRow(e.RowHandle)("NAME") = GridViewSelectedField.GetDataRow(e.RowHandle)("NAME", DataRowVersion.Original)
+            GridViewSelectedField.GetDataRow(e.RowHandle)("NAME") = GetOriginalName(GridViewSelectedField.GetDataRow(e.RowHandle))
         End If
 
         'Call update to data table and then call Save click later
@@ -408,6 +408,16 @@ Partial Public Class XtraFrmStorageAddInfoSetupScreen
         m_blnChangeData = True
 
     End Sub
+
+    Private Function GetOriginalName(ByVal pRow As DataRow) As Object
+        If pRow.HasVersion(DataRowVersion.Original) Then Return pRow("NAME", DataRowVersion.Original)
+        For Each row As DataRow In DsShowGridSELECTED.Tables(0).Rows
+            If row.RowState = DataRowState.Deleted AndAlso row("ROWID", DataRowVersion.Original).ToString.Equals(pRow("ROWID").ToString) Then
+                Return row("NAME", DataRowVersion.Original)
+            End If
+        Next
+        Return pRow("NAME")
+    End Function
 
     ''' <summary>
     ''' Counts rows whose CODE equals pstrCode in the first table of both data sets, and adds one
