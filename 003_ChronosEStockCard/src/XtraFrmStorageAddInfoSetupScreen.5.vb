@@ -74,7 +74,7 @@ Partial Public Class XtraFrmStorageAddInfoSetupScreen
     End Sub
     Private Sub GridViewSelectedField_FocusedRowChanged(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Base.FocusedRowChangedEventArgs) Handles GridViewSelectedField.FocusedRowChanged
         If DirectCast(sender, DevExpress.XtraGrid.Views.Grid.GridView).FocusedColumn IsNot Nothing Then
-            If e.FocusedRowHandle > 0 Then
+            If e.FocusedRowHandle >= 0 Then
                 If DirectCast(sender, DevExpress.XtraGrid.Views.Grid.GridView).FocusedColumn Is DirectCast(sender, DevExpress.XtraGrid.Views.Grid.GridView).Columns.Item("strLabelName") Then
                     Try
                         If CBool(DirectCast(sender, DevExpress.XtraGrid.Views.Grid.GridView).GetDataRow(e.FocusedRowHandle).Item("btMandatoryField")) = False Then
