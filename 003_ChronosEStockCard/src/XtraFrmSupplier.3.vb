@@ -280,9 +280,9 @@ Partial Public Class XtraFrmSupplier
             End If
 
 
-            ' New and SaveAndNew insert a record. Edit and Copy update the record whose SupplierID
-            ' comes from drCurrent, so drCurrent must be set in those modes.
-            If Mode = cMod_NewEntry Or Mode = cMod_SaveAndNew Then
+            ' New, SaveAndNew and Copy insert a record. Edit updates the record whose SupplierID
+            ' comes from drCurrent, so drCurrent must be set in that mode.
+            If Mode = cMod_NewEntry Or Mode = cMod_SaveAndNew Or Mode = cMod_Copy Then
 
                 objSupplier.AddInsertRow(objSupp)
                 Dim strMessage As String = objSupplier.Save
@@ -303,12 +303,12 @@ Partial Public Class XtraFrmSupplier
                 ElseIf strMessage = cMessage_OK Then
 
                     blnSaved = True
-                    ' The supplier count is raised only on the insert path, not on edit or copy.
+                    ' The supplier count is raised only on the insert path, not on edit.
                     gMainForm.SetSuppCount(1)
                     DevExpress.XtraEditors.XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_SAVE_OK, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
                 End If
-            ElseIf Mode = cMod_Edit Or Mode = cMod_Copy Then
+            ElseIf Mode = cMod_Edit Then
 
                 objSupp.intSupplierID = drCurrent.Item("SupplierID").ToString
                 objSupplier.AddUpdateRow(objSupp)
@@ -369,11 +369,12 @@ Partial Public Class XtraFrmSupplier
             End If
         ElseIf Mode = cMod_Copy Then
             If drCurrent IsNot Nothing Then
-                PopulateRowRecord(drCurrent)
-                ' The copy is added as a new row built from drCurrent's values after they are
-                ' refreshed from the form.
+                ' The copy is added as a new row built from drCurrent's values, given the new
+                ' supplier's ID and refreshed from the form.
                 Dim dr As DataRow = dsSupplierList.Tables(0).NewRow()
                 dr.ItemArray = drCurrent.ItemArray
+                dr(clsSupplier.Supplier_Col_SuppID) = GetIDValue(gDBSetting, clsSupplier.Supplier_const_Table_name, txtSuppCode.Text.Trim, gCompanyID)
+                PopulateRowRecord(dr)
                 dsSupplierList.Tables(0).Rows.Add(dr)
             End If
         End If
