@@ -15,7 +15,7 @@ Partial Public Class XtraFrmSupplier
     Private Function EntryValidation() As Integer
         'Validation
 
-        If _TableMode = Language.MODE_NEW Or _TableMode = Language.MODE_EDIT Then
+        If _TableMode = Language.MODE_NEW Or _TableMode = Language.MODE_COPY Then
 
             'Validate Supplier Code Cannot be Empty
             If Me.txtSuppCode.Text.Trim = String.Empty Then
@@ -52,7 +52,7 @@ Partial Public Class XtraFrmSupplier
             End If
 
 
-            ' In copy and edit-by-customer modes, a missing source row means the duplicate check
+            ' In edit and edit-by-customer modes, a missing source row means the duplicate check
             ' is skipped.
             If FocusedRow IsNot Nothing Then
                 ' The comparison trims both sides, so padding alone does not count as a change.
@@ -243,8 +243,8 @@ Partial Public Class XtraFrmSupplier
 
         ElseIf TableMode = Language.MODE_COPY Then
 
-            ' Copy mode leaves the code editable so a new code can be typed. The changed-code
-            ' duplicate check covers it.
+            ' Copy mode leaves the code editable so a new code can be typed. The duplicate check
+            ' covers it.
             Me.Text = My.Resources.XtraFrmSupplier_Copy
             If FocusedRow IsNot Nothing Then
                 Me.txtSuppCode.Text = FocusedRow.Item("Supp_Code").ToString
