@@ -25,7 +25,7 @@ Partial Public Class XtraFrmSystemSetting
     ''' </summary>
     Private Sub SetCurrencySymbol()
         'Set Symbol
-        If CurrencyLookupEdit.EditValue.ToString <> String.Empty Then
+        If CurrencyLookupEdit.EditValue IsNot Nothing AndAlso CurrencyLookupEdit.EditValue.ToString <> String.Empty Then
             ' Single quotes are doubled so the code is a valid DataTable.Select string literal;
             ' for example O'X becomes CURRENCY_CODE='O''X'.
             Dim rows() As DataRow = dsCurrecy.Tables(0).Select("CURRENCY_CODE='" & CurrencyLookupEdit.EditValue.ToString.Replace("'", "''") & "'")
