@@ -245,10 +245,12 @@ Partial Public Class XtraFrmSystemSetting
                 ' Written to My.Settings at once, but kept only when My.Settings.Save runs on a
                 ' successful save. If no code is found, the button shows the new description while
                 ' the old code stays.
+                If Not operationTaskCode.Trim.Equals(My.Settings.Default_IN_OPE.Trim) Then isSettingChanged = True
                 My.Settings.Default_IN_OPE = operationTaskCode
             End If
         Else
             btnChangeINOperationTask.Text = String.Empty
+            If My.Settings.Default_IN_OPE.Trim <> String.Empty Then isSettingChanged = True
             My.Settings.Default_IN_OPE = String.Empty
         End If
     End Sub
@@ -262,17 +264,19 @@ Partial Public Class XtraFrmSystemSetting
             Dim operationTaskCode As String = String.Empty
             operationTaskCode = Common.GetTxnTaskCodeFromDesc(fMain.TheInstance.DBstg, fMain.TheInstance.objLangCap, operationTaskDesc, True)
             If operationTaskCode IsNot Nothing AndAlso operationTaskCode.Trim <> String.Empty Then
+                If Not operationTaskCode.Trim.Equals(My.Settings.Default_OUT_OPE.Trim) Then isSettingChanged = True
                 My.Settings.Default_OUT_OPE = operationTaskCode
             End If
         Else
             BtnChangeOUTOperationTask.Text = String.Empty
+            If My.Settings.Default_OUT_OPE.Trim <> String.Empty Then isSettingChanged = True
             My.Settings.Default_OUT_OPE = String.Empty
         End If
     End Sub
 
     Private Sub btnChangeINOperationTask_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnChangeINOperationTask.Validated
         If btnChangeINOperationTask.Text.Trim <> String.Empty AndAlso My.Settings.Default_IN_OPE.Trim <> String.Empty Then
-            If btnChangeINOperationTask.Text.Trim.Equals(My.Settings.Default_IN_OPE) = False Then
+            If Common.GetString(Common.GetTxnTaskCodeFromDesc(fMain.TheInstance.DBstg, fMain.TheInstance.objLangCap, btnChangeINOperationTask.Text.Trim, True)).Trim.Equals(My.Settings.Default_IN_OPE.Trim) = False Then
                 isSettingChanged = True
             End If
         End If
@@ -280,7 +284,7 @@ Partial Public Class XtraFrmSystemSetting
 
     Private Sub BtnChangeOUTOperationTask_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnChangeOUTOperationTask.Validated
         If BtnChangeOUTOperationTask.Text.Trim <> String.Empty AndAlso My.Settings.Default_OUT_OPE.Trim <> String.Empty Then
-            If BtnChangeOUTOperationTask.Text.Trim.Equals(My.Settings.Default_OUT_OPE) = False Then
+            If Common.GetString(Common.GetTxnTaskCodeFromDesc(fMain.TheInstance.DBstg, fMain.TheInstance.objLangCap, BtnChangeOUTOperationTask.Text.Trim, True)).Trim.Equals(My.Settings.Default_OUT_OPE.Trim) = False Then
                 isSettingChanged = True
             End If
         End If
@@ -405,6 +409,8 @@ Partial Public Class XtraFrmSystemSetting
         'First Confirmation
         If XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_SET_IF_CHANGE_COLLATE, My.Resources.Msg_Title_QUES, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
 
+            Dim pRecMgtSetting As DBsetting = Nothing
+
             Try
 
                 Dim mSqlCommand As New SqlCommand
@@ -419,7 +425,7 @@ Partial Public Class XtraFrmSystemSetting
                 mSqlCommand.ExecuteNonQuery()
 
                 'Second: Change the collation for "ICRecMgt####" database
-                Dim pRecMgtSetting As DBsetting = fMain.TheInstance.DBstg.Copy
+                pRecMgtSetting = fMain.TheInstance.DBstg.Copy
                 ' The second ALTER runs against the database named in the resources, through its
                 ' own setting object.
                 pRecMgtSetting.DatabaseName = My.Resources.Databasename_MASTER_FILE
@@ -429,7 +435,6 @@ Partial Public Class XtraFrmSystemSetting
                     mSqlCommand.Connection = pRecMgtSetting.DBConnection
                     mSqlCommand.CommandText = "Alter Database [" & pRecMgtSetting.DatabaseName & "] Collate " & Common.GetString(glkCollation.EditValue).ToString & ";"
                     mSqlCommand.ExecuteNonQuery()
-                    pRecMgtSetting = Nothing
                 End If
 
                 XtraMessageBox.Show(Me.LookAndFeel, "[Change of collation successfully. The eStock Card system must restart for new configuration to take effect]", My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -441,6 +446,10 @@ Partial Public Class XtraFrmSystemSetting
             Finally
 
                 fMain.TheInstance.DBstg.CloseDB()
+                If pRecMgtSetting IsNot Nothing AndAlso pRecMgtSetting.DBConnection IsNot Nothing Then
+                    pRecMgtSetting.CloseDB()
+                End If
+                pRecMgtSetting = Nothing
 
             End Try
         End If
