@@ -252,7 +252,7 @@ SkipHere:
                         Dim sFileName As String = String.Empty
 
                         sFileName = Path.GetFileNameWithoutExtension(filename)
-                        sFileName = sFileName.Replace(gobjLogin.UserID, "")
+                        sFileName = sFileName.Replace(gobjLogin.UserID, "|")
                         Dim FileSplits() As String = sFileName.Split("|"c)
                         If FileSplits.Length > 1 Then
                             strScreenID = FileSplits(0).Trim
@@ -345,6 +345,7 @@ SkipHere:
                     data = Nothing
                 End If
             Next
+            gcnStockCard.CloseDB()
             Me.Cursor = Cursors.Default
         End Using
     End Sub
