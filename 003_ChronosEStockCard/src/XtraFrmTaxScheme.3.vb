@@ -210,8 +210,8 @@ Partial Public Class XtraFrmTaxScheme
             End If
         End If
 
-        ' This checks only that the value is present.
-        If Me.txtValue.Text.Trim.Equals(String.Empty) Then
+        ' This checks that the value is present and numeric.
+        If Me.txtValue.Text.Trim.Equals(String.Empty) OrElse Not IsNumeric(Me.txtValue.Text.Trim) Then
             ToolTipGeneral.ShowHint(My.Resources.Msg_COM_MUST_POSITIVE_NUMERIC, My.Resources.Msg_Title_ERR, txtValue, DevExpress.Utils.ToolTipLocation.RightBottom)
             Return -1
         End If
