@@ -137,7 +137,7 @@ Partial Public Class XtraFrmUserManager
                 PopulateUserListFromGroup()
             End If
         ElseIf e.Page Is XtraTabPageMain Then
-            If XtraTabControlUserDetail.SelectedTabPage Is XtraTabPageMain Then
+            If XtraTabControlUserDetail.SelectedTabPage Is XtraTabPageParticular Then
                 PopulateUserInfo()
             ElseIf XtraTabControlUserDetail.SelectedTabPage Is XtraTabPageGroup Then
                 PopulateGroupListFromUser()
@@ -328,9 +328,9 @@ Partial Public Class XtraFrmUserManager
             oPrivilegesList.Remove(e.Node.Tag)
             AddRemovePrivileges(e.Node, "Remove")
         ElseIf e.Node.Checked = True And (e.Action = TreeViewAction.ByMouse Or e.Action = TreeViewAction.ByKeyboard) Then
-            BrowseNodeAndMarkChild(e.Node, "Check")
+            BrowseNodeAndMarkChild(e.Node, "Add")
         ElseIf e.Node.Checked = False And (e.Action = TreeViewAction.ByMouse Or e.Action = TreeViewAction.ByKeyboard) Then
-            BrowseNodeAndMarkChild(e.Node, "UnCheck")
+            BrowseNodeAndMarkChild(e.Node, "Remove")
         End If
 
     End Sub
