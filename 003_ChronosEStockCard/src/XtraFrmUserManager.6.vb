@@ -278,13 +278,12 @@ Partial Public Class XtraFrmUserManager
                         End If
                     Next
 
-                    ' Only the first live membership row for the user is deleted here; Exit For
-                    ' ends the loop for the same enumeration reason.
-                    For Each x As DataRow In mdsUserManager.Tables(TABLE_GROUPACCESS).Rows
+                    ' Every live membership row for the user is deleted here; the loop runs over a
+                    ' copy of the rows so deleting an added row does not break the enumeration.
+                    For Each x As DataRow In mdsUserManager.Tables(TABLE_GROUPACCESS).Select()
                         If x.RowState <> DataRowState.Deleted Then
                             If x("userId").ToString.Trim = UtxtUserID.Trim Then
                                 x.Delete()
-                                Exit For
                             End If
                         End If
                     Next
