@@ -53,9 +53,11 @@ Partial Public Class XtraFrmUserManager
         ' Cancelling, or ending with no file name, returns Nothing, and setPic then changes
         ' nothing.
         If r = Windows.Forms.DialogResult.Cancel Then
+            od.Dispose()
             Exit Function
         End If
         If od.FileName = "" Then
+            od.Dispose()
             Exit Function
         End If
         Try
@@ -69,15 +71,30 @@ Partial Public Class XtraFrmUserManager
 
             Exit Function
         Catch ex As IOException
+            XtraMessageBox.Show(Me.LookAndFeel, ex.Message _
+                                , "Warning", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             od.Dispose()
             fstream = Nothing
             od = Nothing
 
             Exit Function
         End Try
+        od.Dispose()
+        od = Nothing
         ' Image.FromStream needs its stream to stay open for as long as the image is used, so the
-        ' stream is not closed here.
-        Dim img As Image = Image.FromStream(fstream)
+        ' image is copied into a new bitmap and the stream is then closed.
+        Dim img As Image
+        Try
+            Using src As Image = Image.FromStream(fstream)
+                img = New Bitmap(src)
+            End Using
+        Catch ex As ArgumentException
+            XtraMessageBox.Show(Me.LookAndFeel, ex.Message _
+                                , "Warning", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            img = Nothing
+        Finally
+            fstream.Dispose()
+        End Try
         fstream = Nothing
         Return img
     End Function
