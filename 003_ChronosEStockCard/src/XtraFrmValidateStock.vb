@@ -116,7 +116,7 @@ Partial Public Class XtraFrmValidateStock
 
                         For j As Integer = m_dsStk.Tables(0).Rows.Count - 1 To 0 Step -1
                             Dim tblStk As DataRow = m_dsStk.Tables(0).Rows(j)
-                            If Not tblTrans.RowState = DataRowState.Deleted Then
+                            If Not tblTrans.RowState = DataRowState.Deleted AndAlso Not tblStk.RowState = DataRowState.Deleted Then
                                 ' Every stock row of the same part is checked, not only the row
                                 ' with the line's serial: any serialised row with QTY 0 or less
                                 ' fails the whole set.
@@ -136,7 +136,7 @@ Partial Public Class XtraFrmValidateStock
                         Dim tblTrans As DataRow = m_dsTrans.Tables(0).Rows(i)
                         For j As Integer = m_dsStk.Tables(0).Rows.Count - 1 To 0 Step -1
                             Dim tblStk As DataRow = m_dsStk.Tables(0).Rows(j)
-                            If Not tblTrans.RowState = DataRowState.Deleted Then
+                            If Not tblTrans.RowState = DataRowState.Deleted AndAlso Not tblStk.RowState = DataRowState.Deleted Then
                                 If tblTrans.Item("PART_NO").ToString.Trim = tblStk.Item("PART_NO").ToString.Trim Then
                                     If Not IsDBNull(tblStk.Item("SERIAL_NO")) Then
                                         If Not CDbl(tblStk.Item("QTY")) > 0 Then
@@ -228,7 +228,7 @@ Partial Public Class XtraFrmValidateStock
 
             ' -- Add Col for Delete Button --
             Dim colDel As GridColumn = gvTransaction.Columns.Add
-            colDel.FieldName = "Delete"
+            colDel.FieldName = "DELETE"
             colDel.Caption = "Remove"
             colDel.ColumnEdit = repoBtnDel
             ' VisibleIndex 0 puts Remove as the first column.
@@ -389,11 +389,10 @@ Partial Public Class XtraFrmValidateStock
                     End If
                     'Check is New Serial No
                     If CDbl(gvStockStorage.GetRowCellValue(e.RowHandle, "QTY")) > 0 Then
-                        ' Serials are compared as numbers, so both values must convert with CDbl
-                        ' or an InvalidCastException is thrown. For example, "0012" and "12" count
-                        ' as the same serial.
-                        If Not CDbl(gvStockStorage.GetRowCellValue(e.RowHandle, "SERIAL_NO")) = _
-                            CDbl(gvTransaction.GetRowCellValue(e.RowHandle, "SERIAL_NO")) Then
+                        ' Serials are compared as trimmed text, so "0012" and "12" are different
+                        ' serials.
+                        If Not Convert.ToString(gvStockStorage.GetRowCellValue(e.RowHandle, "SERIAL_NO")).Trim = _
+                            Convert.ToString(gvTransaction.GetRowCellValue(e.RowHandle, "SERIAL_NO")).Trim Then
                             'Check the Serial is Exist on the Location
                             If isNew = True Then
                                 Dim restore() As DataRow = m_dsTrans.Tables(0).Select("SERIAL_NO ='" & CheckDbNull(gvTransaction.GetRowCellValue(gvTransaction.FocusedRowHandle, "SERIAL_NO").ToString) & "'")
@@ -459,10 +458,10 @@ Partial Public Class XtraFrmValidateStock
             ' NEW_SN ends with the serial count.
             result = m_dsTrans.Tables(0).Compute("max(SQ_NO)", "NEW_SN LIKE '%" & CheckDbNull(serial_no) & "%' and NEW_SN LIKE '%" & CheckDbNull(serial_no) & "'")
             If Not Convert.IsDBNull(result) Then
-                ' The database maximum and the in-memory maximum are added, not compared. For
-                ' example, a stored max of 2 plus an in-grid max of 1 gives 3, and the function
-                ' returns 4.
-                value += result
+                ' The larger of the database maximum and the in-memory maximum is kept. For
+                ' example, a stored max of 2 and an in-grid max of 1 gives 2, and the function
+                ' returns 3.
+                value = Math.Max(value, CInt(result))
             End If
         End If
 
