@@ -21,7 +21,7 @@ Public Class XtraNavBarLocalizer 'Chronos.EStockCard.XtraNavBarLocalizer.
                 Return rm.GetString("NavBarGroupLinkContainerAccDesription")
         End Select
 
-        ' Any other id gets an empty caption rather than the base localizer's text.
-        Return ""
+        ' Any other id gets the base localizer's text.
+        Return MyBase.GetLocalizedString(id)
     End Function
 End Class
