@@ -7,7 +7,7 @@ Public Class XtraPivotGridLocalizer
 #Region "Methods"
     ''' <summary>
     ''' Looks up the translation for one pivot grid string id. The result is the resource value,
-    ''' Nothing when the key has no entry, or an empty string for ids without a case.
+    ''' Nothing when the key has no entry, or the base localizer's text for ids without a case.
     ''' </summary>
     Public Overrides Function GetLocalizedString(ByVal id As DevExpress.XtraPivotGrid.Localization.PivotGridStringId) As String
         ' Me.GetType().Assembly is the assembly of the runtime type, so a subclass in another
@@ -129,10 +129,10 @@ Public Class XtraPivotGridLocalizer
                 Return rm.GetString("FilterGroupOperationAndHub")
             Case CType(37, DevExpress.XtraPivotGrid.Localization.PivotGridStringId)
                 Return rm.GetString("CustomFilterDialogGroupOrHub")
-            ' Every id not listed returns an empty string rather than the base localizer's own
-            ' text. Adding a case is the only way to make a further interface string visible.
+            ' Every id not listed returns the base localizer's own text. Adding a case is the
+            ' only way to give a further interface string a resource translation.
             Case Else
-                Return ""
+                Return MyBase.GetLocalizedString(id)
         End Select
     End Function
 #End Region
