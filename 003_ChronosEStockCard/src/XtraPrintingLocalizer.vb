@@ -278,7 +278,7 @@ Public Class XtraPrintingLocalizer
             Case PreviewStringId.PrintTool_TitleWaiting
                 Return res.GetString("xtpPrint_ToolStatus_Waiting")
             Case PreviewStringId.PrintTool_TitleCalculatingPageCount
-                Return res.GetString("xtpPrint_ToolStatus_Cancelling")
+                Return MyBase.GetLocalizedString(id)
             Case PreviewStringId.PrintTool_TitlePrinting
                 Return res.GetString("xtpPrint_ToolStatus_Printing")
             Case PreviewStringId.PrintTool_TitleCancelling
@@ -573,7 +573,7 @@ Public Class XtraPrintingLocalizer
                 Return res.GetString("xtpBorders_Grid")
         End Select
         ' Reached only for ids that no Case lists. These get an empty string, not the base class
-        ' text, because MyBase.GetLocalizedString is never called. A listed id whose key is absent
+        ' text, because MyBase.GetLocalizedString is not called on this path. A listed id whose key is absent
         ' returns Nothing from GetString instead. Code that tests the result sees either an empty
         ' string or Nothing depending on which path was taken.
         Return ("")
