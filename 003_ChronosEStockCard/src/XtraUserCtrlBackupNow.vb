@@ -3,17 +3,18 @@ Partial Public Class XtraUserCtrlBackupNow
     Private Sub txtDestDirectory_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles txtDestDirectory.ButtonClick
         Dim DRes As DialogResult
         Dim IsDExisted As Boolean
-        ' An empty or blank box returns here, so the picker only opens once a path has been typed.
-        If Me.txtDestDirectory.Text.Trim = String.Empty Then Return
-        'If the directory does not exist, create it
-        IsDExisted = My.Computer.FileSystem.DirectoryExists(Me.txtDestDirectory.Text)
-        If Not IsDExisted Then
-            DRes = DevExpress.XtraEditors.XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_DATA_MAIN_BACKUP_CREATE_FOLDER, My.Resources.Msg_Title_ERR, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
-            If DRes = Windows.Forms.DialogResult.Yes Then
-                My.Computer.FileSystem.CreateDirectory(Me.txtDestDirectory.Text)
-            Else
-                ' Declining to create the folder ends the handler without opening the picker.
-                Return
+        ' An empty or blank box skips the folder check and goes straight to the picker.
+        If Me.txtDestDirectory.Text.Trim <> String.Empty Then
+            'If the directory does not exist, create it
+            IsDExisted = My.Computer.FileSystem.DirectoryExists(Me.txtDestDirectory.Text)
+            If Not IsDExisted Then
+                DRes = DevExpress.XtraEditors.XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_DATA_MAIN_BACKUP_CREATE_FOLDER, My.Resources.Msg_Title_ERR, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+                If DRes = Windows.Forms.DialogResult.Yes Then
+                    My.Computer.FileSystem.CreateDirectory(Me.txtDestDirectory.Text)
+                Else
+                    ' Declining to create the folder ends the handler without opening the picker.
+                    Return
+                End If
             End If
         End If
         'Select Directory
