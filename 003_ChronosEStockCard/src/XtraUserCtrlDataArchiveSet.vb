@@ -48,18 +48,22 @@ Partial Public Class XtraUserCtrlDataArchiveSet
         ' sysaltfiles sizes are 8 KB pages, so dividing by 128 gives megabytes: 12800 pages shows
         ' 100. Summing as BIGINT avoids int overflow.
         cmd.CommandText = "SELECT CONVERT (FLOAT,SUM(CONVERT (BIGINT,SA.size)))/128 FROM dbo.sysaltfiles SA WHERE SA.dbid = DB_ID('eStockCardArchive')"
-        Dim dr As SqlClient.SqlDataReader = cmd.ExecuteReader
-        dr.Read()
+        Dim dr As SqlClient.SqlDataReader = Nothing
+        Try
+            dr = cmd.ExecuteReader
+            dr.Read()
 
-        ' A NULL sum means no such database; the label keeps its previous text and Success is
-        ' still returned.
-        If dr.HasRows And Not dr.IsDBNull(0) Then
-            lblDatabaseSize.Text = dr.GetDouble(0).ToString()
-        End If
+            ' A NULL sum means no such database; the label keeps its previous text and Success is
+            ' still returned.
+            If dr.HasRows And Not dr.IsDBNull(0) Then
+                lblDatabaseSize.Text = dr.GetDouble(0).ToString()
+            End If
+        Finally
+            If dr IsNot Nothing Then dr.Close()
+            cmd.Dispose()
 
-        dr.Close()
-
-        dbsetting.CloseDB()
+            dbsetting.CloseDB()
+        End Try
 
         Return ReadDatabaseStatus.Success
     End Function
