@@ -148,10 +148,10 @@ Partial Public Class XtraUserCtrlGeneralViewer
                 GridCtrlKIVItem.DataSource = Nothing
                 GridCtrlKIVItem.DataSource = dvKIVItemLookup
 
+                GridViewKIVItemList.PopulateColumns()
                 GridViewKIVItemList.Columns(0).Visible = False
                 GridViewKIVItemList.Columns(0).OptionsColumn.ShowInCustomizationForm = False
                 GridViewKIVItemList.Focus()
-                GridViewKIVItemList.PopulateColumns()
 
                 ' The KIV captions follow the same column order as the active grid.
                 GridViewKIVItemList.Columns(1).Caption = (My.Resources.Resources.Cmp_GRID1_ITEM_CODE)
