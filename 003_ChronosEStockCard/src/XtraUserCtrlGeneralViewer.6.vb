@@ -151,11 +151,13 @@ Partial Class XtraUserCtrlGeneralViewer
                         ' A successful removal leaves the Select and reaches the final Return
                         ' bolDeletable, which is still True.
                         If Not clsDataChecking.RemoveItemFromFixedLoc(clsUtility.objCurrentLogInInfo.dbName, _
-                                        GridViewData.GetDataRow(GridViewData.FocusedRowHandle)("utm_biz_entity_code").ToString, clsUtility.objCurrentLogInInfo.blnActive) Then
+                                        GridViewData.GetDataRow(GridViewData.FocusedRowHandle)("itm_code").ToString, clsUtility.objCurrentLogInInfo.blnActive) Then
                             XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_DELETE_ITEM_FIXED_LOC_FAIL, My.Resources.Msg_Title_ERR, _
                                                 MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Return False
                         End If
+                    Else
+                        Return False
                     End If
                 Else
                     Return True
