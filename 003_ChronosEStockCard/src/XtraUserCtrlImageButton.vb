@@ -126,11 +126,17 @@ Partial Public Class XtraUserCtrlImageButton
         CloseThread.Set()   'signal to stop the thread
     End Sub
     Public Sub [Start]()
-        ' A thread can be started only once, so after the first call Start signals the running
-        ' thread instead.
+        ' A thread can be started only once, so while it runs Start signals it instead, and after
+        ' it has ended a new thread is made.
         If newthreading_instance.IsAlive Then  'if isalive
             ManualResetEvents_New.Set()     'set to true
         Else
+            If (newthreading_instance.ThreadState And Threading.ThreadState.Unstarted) = 0 Then
+                newthreading_instance = New Threading.Thread(New Threading.ThreadStart(AddressOf ThreadFunction))
+                newthreading_instance.Priority = Threading.ThreadPriority.Normal
+                newthreading_instance.IsBackground = True
+            End If
+            CloseThread.Reset()
             newthreading_instance.Start()
         End If
     End Sub
