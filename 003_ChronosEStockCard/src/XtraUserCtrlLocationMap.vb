@@ -206,7 +206,14 @@ Partial Public Class XtraUserCtrlLocationMap
                             ArrowLine.PenStyle = penStyle
 
 
-                            If CType(ct, CPM.Controls.PCanvas).Lines.Contains(ArrowLine) Then
+                            Dim bArrowExists As Boolean = False
+                            For Each PL As CPM.Controls.PLine In CType(ct, CPM.Controls.PCanvas).Lines
+                                If PL.Name = ArrowLine.Name Then
+                                    bArrowExists = True
+                                    Exit For
+                                End If
+                            Next
+                            If bArrowExists Then
                                 ArrowLine.Top = Pt.Top + ArrowLine.Height + 10
                             Else
                                 ArrowLine.Top = Pt.Top
@@ -232,15 +239,18 @@ Partial Public Class XtraUserCtrlLocationMap
         Dim adapter As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter
 
         dbset.OpenDB()
-        adapter.SelectCommand = New SqlClient.SqlCommand
+        Try
+            adapter.SelectCommand = New SqlClient.SqlCommand
 
-        adapter.SelectCommand.Connection = dbset.DBConnection
-        adapter.SelectCommand.CommandType = CommandType.Text
-        adapter.SelectCommand.CommandText = "select drawingid,Codes.Code,DrawLocation.* from Codes right join drawinglocation on Codes.id=drawinglocation.locationid where companyid=0"
-        adapter.Fill(ds)
-
-        dbset.CloseDB()
-        adapter.Dispose()
+            adapter.SelectCommand.Connection = dbset.DBConnection
+            adapter.SelectCommand.CommandType = CommandType.Text
+            adapter.SelectCommand.CommandText = "select drawingid,Codes.Code,drawinglocation.* from Codes right join drawinglocation on Codes.id=drawinglocation.locationid where companyid=@CompanyID"
+            adapter.SelectCommand.Parameters.AddWithValue("@CompanyID", CompanyID)
+            adapter.Fill(ds)
+        Finally
+            dbset.CloseDB()
+            adapter.Dispose()
+        End Try
 
         ' Reset on every load; tabs already shown are kept and new ones are appended after them.
         Me.DrawingIDCollection = New ArrayList()
