@@ -124,6 +124,11 @@ Partial Public Class XtraUserCtrlMonthEnd
         gc.DataSource = Cjp4rHGS8T.Tables("p_GetMonthEndReport")
         gc.ForceInitialize()
         gridview = Nothing
+        Dim oldNode As DevExpress.XtraGrid.GridLevelNode = gc.LevelTree.Nodes("MasterDetail")
+        If oldNode IsNot Nothing Then
+            gc.LevelTree.Nodes.Remove(oldNode)
+            If oldNode.LevelTemplate IsNot Nothing Then oldNode.LevelTemplate.Dispose()
+        End If
         gridview = New DevExpress.XtraGrid.Views.Grid.GridView(gc)
         gridview.HorzScrollVisibility = DevExpress.XtraGrid.Views.Base.ScrollVisibility.Always
         gridview.VertScrollVisibility = DevExpress.XtraGrid.Views.Base.ScrollVisibility.Always

@@ -76,6 +76,11 @@ Namespace DevExpress.XtraGrid
 
     Public Class GridLevelNodeCollection
         Inherits System.Collections.ObjectModel.Collection(Of GridLevelNode)
+        Default Public Overloads ReadOnly Property Item(relationName As String) As GridLevelNode
+            Get
+                Return Me.FirstOrDefault(Function(n) n.RelationName = relationName)
+            End Get
+        End Property
         Public Overloads Function Add(relationName As String, template As BaseView) As GridLevelNode
             Dim n As New GridLevelNode() With {.RelationName = relationName, .LevelTemplate = template}
             Add(n)
