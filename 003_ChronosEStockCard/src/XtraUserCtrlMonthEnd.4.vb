@@ -29,10 +29,10 @@ Partial Public Class XtraUserCtrlMonthEnd
             Case Range.LastWeek
                 updStartDate.EditValue = Format(DateUtil.GetStartOfLastWeek(Now.Date), modGlobal.DateFormat)
                 updEndDate.EditValue = Format(DateUtil.GetEndOfLastWeek(Now.Date), modGlobal.DateFormat)
-            ' The start is seven days before today and the end is today. For example, the 10th
-            ' gives the 3rd to the 10th.
+            ' The start is six days before today and the end is today. For example, the 10th
+            ' gives the 4th to the 10th.
             Case Range.Last7Days
-                updStartDate.EditValue = Format(Now.Date.AddDays(-7), modGlobal.DateFormat)
+                updStartDate.EditValue = Format(Now.Date.AddDays(-6), modGlobal.DateFormat)
                 updEndDate.EditValue = Format(Now.Date, modGlobal.DateFormat)
             ' Only the month cases go through _udc, and they pass the date as text together with
             ' modGlobal.DateFormat. The other cases pass the Date to DateUtil directly.
