@@ -183,42 +183,51 @@ Partial Public Class XtraUserCtrlOperationMenu
 
     ''' <summary>
     ''' Each worker sets a different flag on its viewer: b_ShowTPInv here, b_ShowTPShelfLife and
-    ''' b_ShowTPItemReserve below. In the Else branch, ShowDialog blocks this worker until the
-    ''' viewer closes.
+    ''' b_ShowTPItemReserve below. The viewer is made and shown on the thread that owns this
+    ''' control, and ShowDialog blocks that thread until the viewer closes.
     ''' </summary>
     Private Sub bgInvoice_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
-        Dim f1 As New XtraFrmAlertMessageViewer
-        f1.b_ShowTPInv = True
-        If f1.InvokeRequired Then
-            Dim d As New CallAlertMessageViewerForm(AddressOf PopupAlertMessageViewerForm)
+        Dim d As New CallAlertMessageViewerForm(Sub()
+                                                    Dim f1 As New XtraFrmAlertMessageViewer
+                                                    f1.b_ShowTPInv = True
+                                                    f1.ShowDialog()
+                                                    f1.Dispose()
+                                                End Sub)
+        If Me.InvokeRequired Then
             Me.Invoke(d)
         Else
-            f1.ShowDialog()
+            d.Invoke()
         End If
 
 
     End Sub
 
     Private Sub bgShelfLife_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker2.DoWork
-        Dim f2 As New XtraFrmAlertMessageViewer
-        f2.b_ShowTPShelfLife = True
-        If f2.InvokeRequired Then
-            Dim d As New CallAlertMessageViewerForm(AddressOf PopupAlertMessageViewerForm)
+        Dim d As New CallAlertMessageViewerForm(Sub()
+                                                    Dim f2 As New XtraFrmAlertMessageViewer
+                                                    f2.b_ShowTPShelfLife = True
+                                                    f2.ShowDialog()
+                                                    f2.Dispose()
+                                                End Sub)
+        If Me.InvokeRequired Then
             Me.Invoke(d)
         Else
-            f2.ShowDialog()
+            d.Invoke()
         End If
     End Sub
 
 
     Private Sub bgItemReserve_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker3.DoWork
-        Dim f3 As New XtraFrmAlertMessageViewer
-        f3.b_ShowTPItemReserve = True
-        If f3.InvokeRequired Then
-            Dim d As New CallAlertMessageViewerForm(AddressOf PopupAlertMessageViewerForm)
+        Dim d As New CallAlertMessageViewerForm(Sub()
+                                                    Dim f3 As New XtraFrmAlertMessageViewer
+                                                    f3.b_ShowTPItemReserve = True
+                                                    f3.ShowDialog()
+                                                    f3.Dispose()
+                                                End Sub)
+        If Me.InvokeRequired Then
             Me.Invoke(d)
         Else
-            f3.ShowDialog()
+            d.Invoke()
         End If
 
     End Sub
@@ -230,6 +239,7 @@ Partial Public Class XtraUserCtrlOperationMenu
     Private Sub PopupAlertMessageViewerForm()
         Dim f1 As New XtraFrmAlertMessageViewer
         f1.ShowDialog()
+        f1.Dispose()
     End Sub
 
 #End Region
