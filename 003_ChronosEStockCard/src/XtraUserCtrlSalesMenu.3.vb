@@ -66,13 +66,15 @@ Partial Public Class XtraUserCtrlSalesMenu
     ''' b_ShowTPShelfLife and b_ShowTPItemReserve in the next two.
     ''' </summary>
     Private Sub BackgroundWorker1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
-        Dim frmAlertMsgViewer As New XtraFrmAlertMessageViewer
-        frmAlertMsgViewer.b_ShowTPInv = True
-        If frmAlertMsgViewer.InvokeRequired Then
-            Dim di As New CallAlertMessageViewerForm(AddressOf CallAlertMessageFrom)
+        Dim di As New CallAlertMessageViewerForm(Sub()
+                                                     Dim frmAlertMsgViewer As New XtraFrmAlertMessageViewer
+                                                     frmAlertMsgViewer.b_ShowTPInv = True
+                                                     frmAlertMsgViewer.ShowDialog()
+                                                 End Sub)
+        If Me.InvokeRequired Then
             Me.Invoke(di, New Object() {})
         Else
-            frmAlertMsgViewer.ShowDialog()
+            di.Invoke()
         End If
     End Sub
 
@@ -81,13 +83,15 @@ Partial Public Class XtraUserCtrlSalesMenu
     End Sub
 
     Private Sub BackgroundWorker2_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker2.DoWork
-        Dim frmAlertMsgViewer As New XtraFrmAlertMessageViewer
-        frmAlertMsgViewer.b_ShowTPShelfLife = True
-        If frmAlertMsgViewer.InvokeRequired Then
-            Dim di As New CallAlertMessageViewerForm(AddressOf CallAlertMessageFrom)
+        Dim di As New CallAlertMessageViewerForm(Sub()
+                                                     Dim frmAlertMsgViewer As New XtraFrmAlertMessageViewer
+                                                     frmAlertMsgViewer.b_ShowTPShelfLife = True
+                                                     frmAlertMsgViewer.ShowDialog()
+                                                 End Sub)
+        If Me.InvokeRequired Then
             Me.Invoke(di, New Object() {})
         Else
-            frmAlertMsgViewer.ShowDialog()
+            di.Invoke()
         End If
     End Sub
 
@@ -96,13 +100,15 @@ Partial Public Class XtraUserCtrlSalesMenu
     End Sub
 
     Private Sub BackgroundWorker3_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker3.DoWork
-        Dim frmAlertMsgViewer As New XtraFrmAlertMessageViewer
-        frmAlertMsgViewer.b_ShowTPItemReserve = True
-        If frmAlertMsgViewer.InvokeRequired Then
-            Dim di As New CallAlertMessageViewerForm(AddressOf CallAlertMessageFrom)
+        Dim di As New CallAlertMessageViewerForm(Sub()
+                                                     Dim frmAlertMsgViewer As New XtraFrmAlertMessageViewer
+                                                     frmAlertMsgViewer.b_ShowTPItemReserve = True
+                                                     frmAlertMsgViewer.ShowDialog()
+                                                 End Sub)
+        If Me.InvokeRequired Then
             Me.Invoke(di, New Object() {})
         Else
-            frmAlertMsgViewer.ShowDialog()
+            di.Invoke()
         End If
     End Sub
 
@@ -141,6 +147,7 @@ Partial Public Class XtraUserCtrlSalesMenu
         Common.PreventDPIResizeLocate(Me.lblLineC7, g, True)
         Common.PreventDPIResizeLocate(Me.lblLineC8, g, True)
         Common.PreventDPIResizeLocate(Me.lblLineC10, g, True)
+        g.Dispose()
         ' The default skin goes on first and the module colors after it, so the colors are the
         ' last styling set on the title, lines and panel.
         Common.ApplyDefaultSkin(Me)
