@@ -40,7 +40,7 @@ Partial Public Class XtraUserCtrlSampleDBInstall
         End Get
     End Property
 
-    ''' <summary>Kinds of progress line; only Step lines are shown (in lblDownload).</summary>
+    ''' <summary>Kinds of progress line; Step lines are shown in lblDownload, Warning and Success lines in lblStatus.</summary>
     Private NotInheritable Class InfoLine
         Public Const NormalLine As String = "Normal"
         Public Const [Step] As String = "Step"

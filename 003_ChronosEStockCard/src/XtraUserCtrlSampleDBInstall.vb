@@ -222,6 +222,8 @@ Partial Public Class XtraUserCtrlSampleDBInstall
             Me.Invoke(New AddNewLineCallback(AddressOf AddNewLine), state, s)
         ElseIf state = InfoLine.Step Then
             Me.lblDownload.Text = s
+        ElseIf state = InfoLine.Warning OrElse state = InfoLine.Success Then
+            Me.lblStatus.Text = s
         End If
     End Sub
     Private Delegate Sub AddNewLineCallback(ByVal state As String, ByVal s As String)
@@ -253,6 +255,9 @@ Partial Public Class XtraUserCtrlSampleDBInstall
             If Not My.Computer.FileSystem.DirectoryExists(c_DATAPATH & "\SQLScripts") Then
                 My.Computer.FileSystem.CreateDirectory(c_DATAPATH & "\SQLScripts")
             End If
+            If client IsNot Nothing Then
+                client.Dispose()
+            End If
             client = New System.Net.WebClient()
             AddNewLine(InfoLine.Step, "File Name: " & FileName)
             AddHandler client.DownloadProgressChanged, AddressOf HandlerDownloadProcessChanged
@@ -270,7 +275,10 @@ Partial Public Class XtraUserCtrlSampleDBInstall
     End Sub
 
     Protected Sub HandlerDownloadFileCompleted(sender As Object, e As System.ComponentModel.AsyncCompletedEventArgs)
-        If Not e.Cancelled Then
+        If e.Error IsNot Nothing Then
+            ShowMessageInvoke(e.Error.Message)
+            EnableAllControlDuringRestoreDBEndCall()
+        ElseIf Not e.Cancelled Then
             If thread_restoredb.ThreadState <> System.Threading.ThreadState.Running Then
                 EnableAllControlDuringRestoreDBEndCall()
                 If thread_restoredb.ThreadState = Threading.ThreadState.Stopped Then
