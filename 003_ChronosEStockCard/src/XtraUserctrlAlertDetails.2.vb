@@ -40,10 +40,10 @@ Partial Public Class XtraUserctrlAlertDetails
                 updStartDate.EditValue = DateUtil.GetStartOfLastWeek(Now.Date)
                 updEndDate.EditValue = DateUtil.GetEndOfLastWeek(Now.Date)
             Case Range.Last7Days
-                ' This range starts seven days back and ends today, so both ends are included. If
-                ' today is the 10th, it covers the 3rd through the 10th, which is eight calendar
+                ' This range starts six days back and ends today, so both ends are included. If
+                ' today is the 10th, it covers the 4th through the 10th, which is seven calendar
                 ' days.
-                updStartDate.EditValue = Now.Date.AddDays(-7)
+                updStartDate.EditValue = Now.Date.AddDays(-6)
                 updEndDate.EditValue = Now.Date
             Case Range.ThisMonth
                 ' The month helpers take the date as text in the current culture's default format,
