@@ -29,6 +29,8 @@ Partial Public Class XtraUserctrlGC
     Private m_strSNWhereClause As String
     Private m_strSuppCustWhereClause As String
     Private m_strAreaWhereClause As String
+    Private ReadOnly m_fntFindBold As New Font(gcVERDANA_FONT, 8.25!, FontStyle.Bold)
+    Private ReadOnly m_fntFindRegular As New Font(gcVERDANA_FONT, 8.25!, FontStyle.Regular)
 
     Private Sub updStartDate_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles updStartDate.MouseDown
         Dim strDateRange As String
@@ -49,12 +51,12 @@ Partial Public Class XtraUserctrlGC
 
     Private Sub cmdFind_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdFind.GotFocus
         ' The Find button turns bold while focused and back to regular on LostFocus. Each change
-        ' creates a new Font at 8.25 pt.
-        Me.cmdFind.Appearance.Font = New Font(gcVERDANA_FONT, 8.25!, FontStyle.Bold)
+        ' reuses one of two Fonts at 8.25 pt.
+        Me.cmdFind.Appearance.Font = m_fntFindBold
     End Sub
 
     Private Sub cmdFind_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdFind.LostFocus
-        Me.cmdFind.Appearance.Font = New Font(gcVERDANA_FONT, 8.25!, FontStyle.Regular)
+        Me.cmdFind.Appearance.Font = m_fntFindRegular
     End Sub
 
     Private Sub cmdItemFilter_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdItemFilter.Click
@@ -183,6 +185,7 @@ Partial Public Class XtraUserctrlGC
             ' other filters do. Report queries must expect that form.
             m_strLctWhereClause = frmSearch.strLocationCode
         End If
+        frmSearch.Dispose()
     End Sub
 
     Private Sub cmdAreaFilter_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdAreaFilter.Click
@@ -285,6 +288,7 @@ Partial Public Class XtraUserctrlGC
         Me.cboLctCode.Properties.ValueMember = "Location_Code"
         ' Needs a Location_ID column in the view once the new DataSource is bound. If no such
         ' column exists, indexing by name fails here.
+        Me.cboLctCode.Properties.PopulateViewColumns()
         Me.cboLctCode.Properties.View.Columns("Location_ID").Visible = False
 
     End Sub
