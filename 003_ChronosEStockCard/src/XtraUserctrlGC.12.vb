@@ -52,8 +52,8 @@ Partial Public Class XtraUserctrlGC
                     rowNL = tab.Tables("EventToColumn").NewRow
                     rowNL("ID") = 1
                     rowNL("Description") = resultDS1.Tables(0).Rows(0)(0).ToString
-                    ' Every row gets the same empty ValueMember, so the selected value alone
-                    ' cannot tell the labels apart.
+                    ' Every row gets the same empty ValueMember, so the picker selects by the ID
+                    ' column instead.
                     rowNL("ValueMember") = ""
                     tab.Tables("EventToColumn").Rows.Add(rowNL)
 
@@ -134,7 +134,7 @@ Partial Public Class XtraUserctrlGC
         '' set datasource
         cboCommon.Properties.DataSource = tab.Tables(0)
         cboCommon.Properties.DisplayMember = "Description"
-        cboCommon.Properties.ValueMember = "ValueMember"
+        cboCommon.Properties.ValueMember = "ID"
         ' The ID column may not exist in the view yet, so check it before hiding it.
         If Not cboCommon.Properties.View.Columns("ID") Is Nothing Then
             cboCommon.Properties.View.Columns("ID").Visible = False
@@ -142,7 +142,7 @@ Partial Public Class XtraUserctrlGC
 
         '' set default value
         If cboCommon.Properties.View.RowCount > 0 Then
-            cboCommon.EditValue = 1
+            cboCommon.EditValue = "1"
         End If
     End Sub
 
