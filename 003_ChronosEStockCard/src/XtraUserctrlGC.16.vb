@@ -57,14 +57,16 @@ Partial Public Class XtraUserctrlGC
             ' pairs detail views to relations by name.
             dsDefault.Relations.Add("Relation", prntCol, chldCol)
 
-            gc.DataSource = dsDefault.Tables("Table1")
+            gc.DataSource = dsDefault.Tables("Table")
 
 
             ' Makes the grid initialize its main view before the detail level is registered and
             ' the columns are populated.
             gc.ForceInitialize()
 
+            If Not gvChild Is Nothing Then gvChild.Dispose()
             gvChild = Nothing
+            gc.LevelTree.Nodes.Clear()
             ' A new detail view is made on every run, so the handlers attached in the formatting
             ' method go on this fresh view.
             gvChild = New GridView(gc)
@@ -76,7 +78,7 @@ Partial Public Class XtraUserctrlGC
 
             gc.LevelTree.Nodes.Add("Relation", gvChild)
 
-            gvChild.PopulateColumns(dsDefault.Tables("Parent1"))
+            gvChild.PopulateColumns(dsDefault.Tables("Parent"))
             gv.PopulateColumns(dsDefault.Tables(0))
             FormatReportGridViewIV002(Me.gv, gvChild)
         End If
@@ -127,7 +129,7 @@ Partial Public Class XtraUserctrlGC
             detailgridview.Columns("AdjGainQty").DisplayFormat.FormatType = FormatType.Numeric
             detailgridview.Columns("AdjGainQty").DisplayFormat.FormatString = "n" & oMain.DecimalPlaces & ""
         End If
-        detailgridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Sum, "AdjGainQty", Nothing, "{0} " & oMain.CountCaption & "Transaction(s)")
+        detailgridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Count, "AdjGainQty", Nothing, "{0} " & oMain.CountCaption & "Transaction(s)")
         If Not detailgridview.Columns("Variance") Is Nothing Then
             detailgridview.Columns("Variance").DisplayFormat.FormatType = FormatType.Custom
             detailgridview.Columns("Variance").DisplayFormat.FormatString = oMain.QuantityPlaces
@@ -140,17 +142,17 @@ Partial Public Class XtraUserctrlGC
         maingridview.OptionsView.ShowFooter = True
         If Not maingridview.Columns("UnitCost") Is Nothing Then
             maingridview.Columns("UnitCost").SummaryItem.FieldName = "UnitCost"
-            maingridview.Columns("UnitCost").SummaryItem.SummaryType = SummaryItemType.Sum
+            maingridview.Columns("UnitCost").SummaryItem.SummaryType = SummaryItemType.Average
             maingridview.Columns("UnitCost").SummaryItem.DisplayFormat = "Avg={0:n" & oMain.DecimalPlaces & "}"
         End If
         If Not maingridview.Columns("Quantity") Is Nothing Then
             maingridview.Columns("Quantity").SummaryItem.FieldName = "Quantity"
-            maingridview.Columns("Quantity").SummaryItem.SummaryType = SummaryItemType.Sum
+            maingridview.Columns("Quantity").SummaryItem.SummaryType = SummaryItemType.Average
             maingridview.Columns("Quantity").SummaryItem.DisplayFormat = "Avg={0:n" & oMain.DecimalPlaces & "}"
         End If
         If Not maingridview.Columns("LastUnitCost") Is Nothing Then
             maingridview.Columns("LastUnitCost").SummaryItem.FieldName = "LastUnitCost"
-            maingridview.Columns("LastUnitCost").SummaryItem.SummaryType = SummaryItemType.Sum
+            maingridview.Columns("LastUnitCost").SummaryItem.SummaryType = SummaryItemType.Average
             maingridview.Columns("LastUnitCost").SummaryItem.DisplayFormat = "Avg={0:n" & oMain.DecimalPlaces & "}"
         End If
         If Not maingridview.Columns("TotalTransactionPrice") Is Nothing Then
@@ -163,7 +165,7 @@ Partial Public Class XtraUserctrlGC
         End If
         If Not maingridview.Columns("DocGrandTotal") Is Nothing Then
             maingridview.Columns("DocGrandTotal").DisplayFormat.FormatType = FormatType.Custom
-            maingridview.Columns("DocGrandTotal").DisplayFormat.FormatString = oMain.QuantityPlaces
+            maingridview.Columns("DocGrandTotal").DisplayFormat.FormatString = oMain.CurrencyPlaces
         End If
         If Not maingridview.Columns("Variance") Is Nothing Then
             maingridview.Columns("Variance").DisplayFormat.FormatType = FormatType.Custom
@@ -184,7 +186,7 @@ Partial Public Class XtraUserctrlGC
             maingridview.Columns("Out_Qty").DisplayFormat.FormatString = "n" & oMain.DecimalPlaces & ""
         End If
 
-        maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Sum, "GCItem", Nothing, "{0} " & oMain.CountCaption & "Transaction(s)")
+        maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Count, "GCItem", Nothing, "{0} " & oMain.CountCaption & "Transaction(s)")
     End Sub
 
 End Class
