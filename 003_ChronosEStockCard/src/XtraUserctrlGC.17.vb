@@ -67,11 +67,13 @@ Partial Public Class XtraUserctrlGC
                     ' "MasterDetail" must match the level-tree node added below, or the detail
                     ' view is not used.
                     ds.Relations.Add("MasterDetail", myMDLevelsParent, myMDLevelsChild)
-                    gc.DataSource = ds.Tables("TABLE0")
+                    gc.DataSource = ds.Tables("TABLE3")
                     'DETAILS FILE
                     '--------------------------------------------------------------------------------------------------------------------
                     gc.ForceInitialize()
 
+                    gc.LevelTree.Nodes.Clear()
+                    If Not gvDetails Is Nothing Then gvDetails.Dispose()
                     gvDetails = Nothing
                     gvDetails = New GridView(gc)
                     gvDetails.HorzScrollVisibility = ScrollVisibility.Auto
@@ -83,7 +85,7 @@ Partial Public Class XtraUserctrlGC
                     ' The node name must equal the DataRelation name for the child rows to open in
                     ' gvDetails.
                     gc.LevelTree.Nodes.Add("MasterDetail", gvDetails)
-                    gvDetails.PopulateColumns(ds.Tables("TABLE3"))
+                    gvDetails.PopulateColumns(ds.Tables("TABLE0"))
                     gv.PopulateColumns(ds.Tables(0))
 
                     FormatReportGridViewIV004(gv, gvDetails)
@@ -133,12 +135,14 @@ Partial Public Class XtraUserctrlGC
                     myMDLevelsParent = ds.Tables("TABLE3").Columns("xID")
                     myMDLevelsChild = ds.Tables("TABLE0").Columns("xID")
                     ds.Relations.Add("MasterDetail", myMDLevelsParent, myMDLevelsChild)
-                    ' This report binds the parent table (TABLE3) as the master, unlike IV004.
+                    ' This report binds the parent table (TABLE3) as the master, as IV004 does.
                     gc.DataSource = ds.Tables("TABLE3")
                     'DETAILS FILE
                     '--------------------------------------------------------------------------------------------------------------------
                     gc.ForceInitialize()
 
+                    gc.LevelTree.Nodes.Clear()
+                    If Not gvDetails Is Nothing Then gvDetails.Dispose()
                     gvDetails = Nothing
                     gvDetails = New GridView(gc)
                     gvDetails.HorzScrollVisibility = ScrollVisibility.Auto
