@@ -66,6 +66,7 @@ Partial Public Class XtraUserctrlGC
         gc.DataSource = m_dataSet.Tables(MAIN_TABLE)
         gc.ForceInitialize()
 
+        ReleaseDetailGridView()
         mv_detail_gridview = Nothing
         mv_detail_gridview = New DevExpress.XtraGrid.Views.Grid.GridView(gc)
 
@@ -180,6 +181,7 @@ Partial Public Class XtraUserctrlGC
         gc.DataSource = m_dataSet.Tables(MAIN_TABLE)
         gc.ForceInitialize()
 
+        ReleaseDetailGridView()
         mv_detail_gridview = Nothing
         mv_detail_gridview = New DevExpress.XtraGrid.Views.Grid.GridView(gc)
 
@@ -241,7 +243,7 @@ Partial Public Class XtraUserctrlGC
             ' The footer summary under "QTY Var" is computed from the Quantity field, not from the
             ' column's own values.
             detailgridview.Columns("QTY Var").SummaryItem.FieldName = "Quantity"
-            detailgridview.Columns("QTY Var").SummaryItem.SummaryType = DevExpress.Data.SummaryItemType.Average
+            detailgridview.Columns("QTY Var").SummaryItem.SummaryType = DevExpress.Data.SummaryItemType.Sum
             detailgridview.Columns("QTY Var").SummaryItem.DisplayFormat = "Total {0:n0} Items"
 
         End If
@@ -269,13 +271,22 @@ Partial Public Class XtraUserctrlGC
 
             ' The main footer under "QTY Var" is computed from AddQty.
             maingridview.Columns("QTY Var").SummaryItem.FieldName = "AddQty"
-            maingridview.Columns("QTY Var").SummaryItem.SummaryType = DevExpress.Data.SummaryItemType.Average
+            maingridview.Columns("QTY Var").SummaryItem.SummaryType = DevExpress.Data.SummaryItemType.Sum
             maingridview.Columns("QTY Var").SummaryItem.DisplayFormat = "Total {0:n0} Items"
 
         End If
         UpdateGridProperties(maingridview, FORM_NAME_GC_ADD, gobjCurrentUser.UserID, gblnVMI)
 
 
+    End Sub
+
+    Private Sub ReleaseDetailGridView()
+        Dim node As GridLevelNode = gc.LevelTree.Nodes("Master2Detail")
+        If node IsNot Nothing Then gc.LevelTree.Nodes.Remove(node)
+        If mv_detail_gridview Is Nothing Then Exit Sub
+        RemoveHandler mv_detail_gridview.DragObjectDrop, AddressOf HandleReportChildDoDragDrop
+        RemoveHandler mv_detail_gridview.ColumnWidthChanged, AddressOf HandleReportChildDoColumnWidthChanged
+        mv_detail_gridview.Dispose()
     End Sub
 
 #End Region
