@@ -72,6 +72,7 @@ Partial Public Class XtraUserctrlGC
         ama.OptionsBehavior.Editable = False
         ama.BestFitColumns()
 
+        gc.LevelTree.Nodes.Clear()
         gc.LevelTree.Nodes.Add("Items", ama)
         ama.PopulateColumns(ycrD6psMZZ.Tables("GRNNO"))
         gv.PopulateColumns(ycrD6psMZZ.Tables("ItemsReserve"))
@@ -154,8 +155,9 @@ Partial Public Class XtraUserctrlGC
         ama.OptionsBehavior.Editable = False
         ama.BestFitColumns()
 
+        gc.LevelTree.Nodes.Clear()
         gc.LevelTree.Nodes.Add("Items", ama)
-        ama.PopulateColumns(ycrD6psMZZ.Tables("GRN"))
+        ama.PopulateColumns(ycrD6psMZZ.Tables(DetailTbl))
         gv.PopulateColumns(ycrD6psMZZ.Tables(MasterTbl))
 
         FormatReportgridViewSR003(gv, ama)
