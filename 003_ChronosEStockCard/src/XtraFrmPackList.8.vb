@@ -47,8 +47,8 @@ Partial Public Class XtraFrmPackList
                 If .Item("lngCustomerID").ToString() <> String.Empty Then
                     glkCustomer.EditValue = .Item("lngCustomerID").ToString().Trim()
                 Else
-                    glkSearchCustomer.EditValue = Nothing
-                    glkSearchCustomer.EditValue = String.Empty
+                    glkCustomer.EditValue = Nothing
+                    glkCustomer.EditValue = String.Empty
                 End If
 
                 If .Item("strAttentionTo").ToString().Trim <> String.Empty Then
