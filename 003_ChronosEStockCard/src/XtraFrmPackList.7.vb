@@ -399,8 +399,8 @@ Partial Public Class XtraFrmPackList : Inherits DevExpress.XtraEditors.XtraForm
 
         Dim dsDetail As DataSet = objNewPack.GetTransactionDetail(oGetTxnCriteria)
 
-        ' When the record has no detail rows, the grid keeps whatever lines it showed before.
-        If Not dsDetail Is Nothing AndAlso dsDetail.Tables.Count > 0 AndAlso dsDetail.Tables(0).Rows.Count > 0 Then
+        ' When the record has no detail rows, the grid is rebound to the empty table.
+        If Not dsDetail Is Nothing AndAlso dsDetail.Tables.Count > 0 Then
 
             GiveNumberToEachMasterRow(dsDetail, iMaxNo)
             PopulateTxnDetailData(dsDetail)
