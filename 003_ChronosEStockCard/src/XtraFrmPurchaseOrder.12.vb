@@ -220,6 +220,7 @@ Partial Public Class XtraFrmPurchaseOrder
 #Region "Read From Excel File to Dataset"
     Private Function ReadExcelFileIntoDataset(ByRef objDataSet As DataSet, ByVal objCSVFileName As String) As Boolean
         Dim drItem As DataRow
+        Dim xlConn As OleDbConnection = Nothing
         Try
 
             Dim strExcelDBName As String = FileIO.FileSystem.GetFileInfo(objCSVFileName).Extension
@@ -236,7 +237,7 @@ Partial Public Class XtraFrmPurchaseOrder
                     Return False
             End Select
 
-            Dim xlConn As New OleDbConnection(strConnXls)
+            xlConn = New OleDbConnection(strConnXls)
             xlConn.Open()
             'Read Datasource from Excel file
             Dim tblSOHeader As DataTable
@@ -318,6 +319,9 @@ Partial Public Class XtraFrmPurchaseOrder
         Catch ex As Exception
             ' Any failure shows the exception text and returns False. The caller then shows a
             ' second, general read error.
+            If xlConn IsNot Nothing Then
+                xlConn.Close()
+            End If
             XtraMessageBox.Show(LookAndFeel, ex.Message, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try
