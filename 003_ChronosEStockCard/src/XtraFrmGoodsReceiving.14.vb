@@ -362,6 +362,7 @@ Partial Public Class XtraFrmGoodsReceiving
         Dim cmsSub As System.Windows.Forms.ToolStripMenuItem = Nothing
         Dim cmsSub1 As System.Windows.Forms.ToolStripMenuItem = Nothing
         cmsOperation.ShowImageMargin = False
+        AddHandler cmsOperation.Closed, Sub(s As Object, ev As ToolStripDropDownClosedEventArgs) Me.BeginInvoke(New MethodInvoker(Sub() CType(s, ContextMenuStrip).Dispose()))
         cmsSub1 = New System.Windows.Forms.ToolStripMenuItem(XtraFrmArAdvancePayment.Get_Phrase(11383), Nothing, AddressOf ConvertToMenuItem_Click)
         cmsSub1.Tag = Common.DocType.GoodsReturn
         ' Without the conversion privilege the item is shown disabled, not removed.
