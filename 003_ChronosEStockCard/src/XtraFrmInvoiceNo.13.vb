@@ -341,6 +341,7 @@ Partial Public Class XtraFrmInvoiceNo
 
         SubmitButtonMenu = New System.Windows.Forms.ContextMenuStrip
         SubmitButtonMenu.ShowImageMargin = False
+        AddHandler SubmitButtonMenu.Closed, Sub(s As Object, ev As ToolStripDropDownClosedEventArgs) Me.BeginInvoke(New MethodInvoker(Sub() CType(s, ContextMenuStrip).Dispose()))
 
         actionOn1 = Nothing
         actionOn2 = Nothing
