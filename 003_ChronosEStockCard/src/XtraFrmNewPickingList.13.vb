@@ -357,6 +357,7 @@ Partial Public Class XtraFrmNewPickingList
         Button.ContextMenuStrip = Nothing
         SaveRevMenuStrip = New System.Windows.Forms.ContextMenuStrip
         SaveRevMenuStrip.ShowImageMargin = False
+        AddHandler SaveRevMenuStrip.Closed, Sub(s As Object, ev As ToolStripDropDownClosedEventArgs) Me.BeginInvoke(New MethodInvoker(Sub() CType(s, ContextMenuStrip).Dispose()))
 
         cmbMenuItem = Nothing
         cmbMenuItem = New ToolStripMenuItem(UCase(GetCaptionFromDataTable(TXN_NewPacking)), Nothing, AddressOf mnuPickingConvertTo_Click)
