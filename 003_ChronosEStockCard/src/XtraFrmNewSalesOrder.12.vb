@@ -375,6 +375,7 @@ Partial Public Class XtraFrmNewSalesOrder
         Button.ContextMenu = Nothing
         Dim cmsConvertTo As New ContextMenuStrip
         cmsConvertTo.ShowImageMargin = False
+        AddHandler cmsConvertTo.Closed, Sub(s As Object, ev As ToolStripDropDownClosedEventArgs) Me.BeginInvoke(New MethodInvoker(Sub() CType(s, ContextMenuStrip).Dispose()))
         Dim mnuItem As ToolStripMenuItem = Nothing
 
         mnuItem = New ToolStripMenuItem("", Nothing, AddressOf ToType_Clicked)
