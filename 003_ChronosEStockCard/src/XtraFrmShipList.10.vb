@@ -200,6 +200,7 @@ Partial Public Class XtraFrmShipList
         Dim cMenus As ContextMenuStrip
         cMenus = New ContextMenuStrip
         cMenus.ShowImageMargin = False
+        AddHandler cMenus.Closed, Sub(s As Object, ev As ToolStripDropDownClosedEventArgs) Me.BeginInvoke(New MethodInvoker(Sub() CType(s, ContextMenuStrip).Dispose()))
         Dim Item As ToolStripMenuItem = Nothing
 
         Item = New ToolStripMenuItem(DocumentKeys.Decode(3302618), Nothing, AddressOf Convert_ToButton_ItemClick)
