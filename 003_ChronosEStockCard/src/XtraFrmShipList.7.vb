@@ -346,16 +346,14 @@ Protected Sub GetTxnMasterRow(ByVal SelectedRow As DataRow)
         End If
     End If
 
-    ' Details load even when no master row came back; with no detail rows the grid keeps
-    ' the lines it already showed.
+    ' Details load even when no master row came back; with no detail rows the grid is
+    ' rebound to the empty table.
     dsTransactionDetail = clsData.GetTransactionDetail(clsTxnCriteria)
     If dsTransactionDetail IsNot Nothing Then
         If dsTransactionDetail.Tables.Count > 0 Then
-            If dsTransactionDetail.Tables(0).Rows.Count > 0 Then
-                GiveNumberToEachMasterRow(dsTransactionDetail, intBusRowNo)
+            GiveNumberToEachMasterRow(dsTransactionDetail, intBusRowNo)
 
-                PopulateTxnDetailData(dsTransactionDetail)
-            End If
+            PopulateTxnDetailData(dsTransactionDetail)
         End If
     End If
 
