@@ -434,10 +434,8 @@ Partial Public Class XtraFrmSalesReturn
         Dim ds2 As DataSet = m_clsSalesReturn.GetTransactionDetail(sICriteria)
         If Not ds2 Is Nothing Then
             If ds2.Tables.Count > 0 Then
-                If ds2.Tables(0).Rows.Count > 0 Then
-                    GiveNumberToEachMasterRow(ds2, jgh9RveVrE)
-                    PopulateTxnDetailData(ds2)
-                End If
+                GiveNumberToEachMasterRow(ds2, jgh9RveVrE)
+                PopulateTxnDetailData(ds2)
             End If
         End If
 
