@@ -140,7 +140,7 @@ Partial Public Class XtraFrmSalesDeliveryOrder
             End If
             '#2 Get Detail
             Dim dsDetail As DataSet = .GetTransactionDetail(sdr)
-            If Not dsDetail Is Nothing AndAlso dsDetail.Tables.Count > 0 AndAlso dsDetail.Tables(0).Rows.Count > 0 Then
+            If Not dsDetail Is Nothing AndAlso dsDetail.Tables.Count > 0 Then
                 ' Rows are numbered before binding, so the grid shows the numbers as soon as it is
                 ' bound.
                 Call GiveNumberToEachMasterRow(dsDetail, m_SalesDeliveryOrder)
