@@ -219,8 +219,8 @@ Partial Public Class XtraFrmSalesDeliveryOrder
     End Sub
 
     ''' <summary>
-    ''' Returns False when input checks or auto-picking fail. Exit Function leaves the Boolean at
-    ''' its default of False.
+    ''' Returns False when input checks, auto-picking or the save fail. Exit Function leaves the
+    ''' Boolean at its default of False.
     ''' </summary>
     Protected Function IsSavedSalesDeliveryOrder() As Boolean
         Dim bln As Boolean = True
@@ -324,6 +324,7 @@ Partial Public Class XtraFrmSalesDeliveryOrder
             m_dsSalesDeliveryOrderDetail.AcceptChanges()
             XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_SAVE_OK, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
+            bln = False
             XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_SAVE_FAILED, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
         End If
