@@ -247,8 +247,8 @@ Partial Public Class XtraFrmPurchaseBill
 
     ' Update table
     Protected Function IsSavedPurchaseBillOK() As Boolean
-        ' Returns False without saving only when VerifyInput reports a negative result. The
-        ' outcome of the save itself is shown to the user in a message box.
+        ' Returns False without saving when VerifyInput reports a negative result, and False
+        ' when the save itself fails. The outcome of the save is also shown in a message box.
         Dim laPurchaseRevRelDetailTable As clsPurchaseBill.PurchaseBillRevRelDetailTable
 
         ' verify input
@@ -348,6 +348,7 @@ Partial Public Class XtraFrmPurchaseBill
 
             XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_SAVE_OK, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
+            IsOK = False
             XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_SAVE_FAILED, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
 
