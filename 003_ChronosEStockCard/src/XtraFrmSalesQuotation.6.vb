@@ -57,8 +57,8 @@ Partial Public Class XtraFrmSalesQuotation
 #Region "Event Handling"
     'Common function for check saved or not
     Protected Function IsSavedSalesQuote() As Boolean
-        ' This stays True, so False comes only from failed input validation. The save result
-        ' is reported by message box.
+        ' False comes from failed input validation or a failed save. The save result is also
+        ' reported by message box.
         Dim bReturn As Boolean = True
 
         'Verify Date Validity
@@ -155,6 +155,7 @@ Partial Public Class XtraFrmSalesQuotation
             My.Resources.Msg_Title_INFO, Windows.Forms.MessageBoxButtons.OK, _
             Windows.Forms.MessageBoxIcon.Information)
         Else
+            bReturn = False
             Call XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_COM_SAVE_FAILED, _
             My.Resources.Msg_Title_INFO, Windows.Forms.MessageBoxButtons.OK, _
             Windows.Forms.MessageBoxIcon.Information)
