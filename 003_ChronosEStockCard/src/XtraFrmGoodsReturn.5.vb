@@ -278,8 +278,8 @@ Partial Public Class XtraFrmGoodsReturn
     ''' Check the goods return item is ok before saving
     ''' </summary>
     Protected Function IsSavedGoodsReturnOK() As Boolean
-        ' bolReturn is never changed, so once VerifyInput passes this returns True whether or not
-        ' Save succeeded; the outcome shows only in the message box.
+        ' Once VerifyInput passes this returns whether Save succeeded; the outcome also shows in
+        ' the message box.
         Dim bolReturn As Boolean = True
         Dim dtDetail As GoodsReturnRevRelDetailTable
         Dim nGoodsReturn As clsNewGoodsReturn
@@ -383,6 +383,7 @@ Partial Public Class XtraFrmGoodsReturn
             m_dsGoodsReturnDetail.AcceptChanges()
             XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_SAVE_OK, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
+            bolReturn = False
             XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_SAVE_FAILED, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
 
