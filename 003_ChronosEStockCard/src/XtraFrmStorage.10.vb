@@ -247,6 +247,8 @@ Partial Public Class XtraFrmStorage
     Private Sub LookupSRTxnType()
         dsSRTxnType = Common.LookupSRTxnType(gcUMS, geSU, False, "")
         If dsSRTxnType.Tables.Count = 0 Then
+            dsSRTxnType.Tables.Add()
+            dsSRTxnType.Tables(0).Columns.Add("Column2")
             dsSRTxnType.Tables(0).Columns.Add("Column3")
             dsSRTxnType.Tables(0).Columns.Add("Column4")
             dsSRTxnType.Tables(0).Columns.Add("Column5")
@@ -260,6 +262,7 @@ Partial Public Class XtraFrmStorage
     Private Sub LookupSOCurrency()
         dsCurrency = Common.LookupCurrency(gcUMS)
         If (dsCurrency.Tables.Count = 0) Then
+            dsCurrency.Tables.Add()
             dsCurrency.Tables(0).Columns.Add("Column3")
             dsCurrency.Tables(0).Columns.Add("Column4")
         End If
