@@ -325,7 +325,7 @@ Partial Public Class XtraFrmGoodsReceiving
             _dsToPopulate = _dsToAdd.Clone()
         End If
 
-        Dim iCount As Integer = 1
+        Dim iCount As Integer = 0
         For Each _drToInspect As DataRow In _dsToAdd.Tables(0).Rows
             If _drToInspect.RowState <> DataRowState.Deleted Then
                 ''''''''''''''''''''''''''''''''''''''''''''''''
@@ -353,9 +353,9 @@ Partial Public Class XtraFrmGoodsReceiving
                 iCount = iCount + 1
             End If
 
-            ' iCount starts at 1 and the check runs after each row, so the count of imported rows
-            ' is one less than LocationRequired, with at least one. For example, LocationRequired
-            ' = 3 imports two rows, and 1 or 0 imports one.
+            ' iCount starts at 0 and the check runs after each row, so LocationRequired rows are
+            ' imported, with at least one. For example, LocationRequired = 3 imports three rows,
+            ' and 1 or 0 imports one.
             If (iCount >= SearchPara.LocationRequired) Then Exit Sub
         Next
 
