@@ -190,10 +190,10 @@ Partial Public Class XtraFrmSalesQuotation
                     Me.cmbValidFor.SelectedIndex = Me.cmbValidFor.Properties.Items.IndexOf(System.Math.Abs(datediff).ToString)
                 Else
                     ' Fallback when no item matches: pick the first item whose number is at or
-                    ' below the signed difference. If none qualifies, the current selection is
+                    ' below the absolute difference. If none qualifies, the current selection is
                     ' kept. Every item must convert with CInt or this loop throws.
                     For i = 0 To Me.cmbValidFor.Properties.Items.Count - 1
-                        If CInt(datediff) >= CInt(Me.cmbValidFor.Properties.Items(i)) Then
+                        If CInt(System.Math.Abs(datediff)) >= CInt(Me.cmbValidFor.Properties.Items(i)) Then
                             Me.cmbValidFor.SelectedIndex = i
                             Exit For
                         End If
