@@ -426,7 +426,7 @@ Partial Public Class XtraFrmSalesReturn
 
             Dim info As New clsNewCashSalesOrder.GetTxnCriteria
             info.intRevTxnNo = intRevTxnNo
-            info.strCashNo = strSONo
+            info.strCashNo = strCSONo
             info.strType = ConstDocumentModuleType.Sales.SALES_RETURN
 
             Dim objOp As New clsNewCashSalesOrder(sqlDBOp)
