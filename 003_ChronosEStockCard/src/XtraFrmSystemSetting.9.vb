@@ -73,6 +73,7 @@ Partial Public Class XtraFrmSystemSetting
 
                 End If
             Next
+            oDBEngine.CloseDB()
             Me.Cursor = Cursors.Default
         End Using
     End Sub
