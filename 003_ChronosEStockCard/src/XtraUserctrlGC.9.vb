@@ -160,9 +160,9 @@ Partial Public Class XtraUserctrlGC
                 updStartDate.EditValue = Format(DateUtil.GetStartOfLastWeek(Now.Date), g_strDateFormat)
                 updEndDate.EditValue = Format(DateUtil.GetEndOfLastWeek(Now.Date), g_strDateFormat)
             Case Range.Last7Days
-                ' Both ends are inclusive, so this spans eight calendar days: on the 10th the
-                ' range runs from the 3rd to the 10th.
-                updStartDate.EditValue = Format(Now.Date.AddDays(-7), g_strDateFormat)
+                ' Both ends are inclusive, so this spans seven calendar days: on the 10th the
+                ' range runs from the 4th to the 10th.
+                updStartDate.EditValue = Format(Now.Date.AddDays(-6), g_strDateFormat)
                 updEndDate.EditValue = Format(Now.Date, g_strDateFormat)
             Case Range.ThisMonth
                 updStartDate.EditValue = Format(f6MDLoAHSH.GetStartOfMonth(Now.Date.ToString, g_strDateFormat), g_strDateFormat)
