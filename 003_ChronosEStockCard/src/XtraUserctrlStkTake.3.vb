@@ -217,9 +217,9 @@ Partial Public Class XtraUserctrlStkTake
                 Me.updStartDate.EditValue = DateUtil.GetStartOfLastWeek(DateTime.Now.Date)
                 Me.updEndDate.EditValue = DateUtil.GetEndOfLastWeek(DateTime.Now.Date)
             Case Range.Last7Days
-                ' Counts back 7 days, so the range spans 8 calendar days including today. For
-                ' example, on the 10th it gives the 3rd to the 10th.
-                Me.updStartDate.EditValue = DateTime.Now.Date.AddDays(-7)
+                ' Counts back 6 days, so the range spans 7 calendar days including today. For
+                ' example, on the 10th it gives the 4th to the 10th.
+                Me.updStartDate.EditValue = DateTime.Now.Date.AddDays(-6)
                 Me.updEndDate.EditValue = DateTime.Now.Date
             Case Range.ThisMonth
                 ' The month helpers take the date as text plus the UC_DATE format rather than a
