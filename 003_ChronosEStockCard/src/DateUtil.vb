@@ -298,7 +298,7 @@ Public Class DateUtil
         End If
 
         'check if date range is: Last 7 Days
-        If m_StartDate = Now.Date.AddDays(-7) Then
+        If m_StartDate = Now.Date.AddDays(-6) Then
             If m_EndDate = Now.Date Then
                 Return My.Resources.String_COM_cbRange_Last7Days_Text
             End If
