@@ -67,6 +67,8 @@ Partial Public Class XtraUserctrlGC
             gc.DataSource = m_dsReserve.Tables(Sql.Resource.Purchasing.DefaultValue.TRAN_TABLE)
             gc.ForceInitialize()
 
+            gc.LevelTree.Nodes.Clear()
+            If Not gvDtl Is Nothing Then gvDtl.Dispose()
             gvDtl = Nothing
             gvDtl = New DevExpress.XtraGrid.Views.Grid.GridView(gc)
             gvDtl.HorzScrollVisibility = DevExpress.XtraGrid.Views.Base.ScrollVisibility.Always
