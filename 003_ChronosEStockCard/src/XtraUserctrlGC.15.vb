@@ -161,6 +161,8 @@ Partial Public Class XtraUserctrlGC
             ' and level are created.
             gc.ForceInitialize()
 
+            gc.LevelTree.Nodes.Clear()
+            If Not gv_child Is Nothing Then gv_child.Dispose()
             gv_child = Nothing
             ' A fresh child view is created on each run and is owned by gc.
             gv_child = New GridView(gc)
