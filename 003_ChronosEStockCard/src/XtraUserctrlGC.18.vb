@@ -119,6 +119,8 @@ Partial Public Class XtraUserctrlGC
             ' Forces the main view to be created before the detail level and columns are set up.
             gc.ForceInitialize()
 
+            gc.LevelTree.Nodes.Clear()
+            If Not m_gdChild Is Nothing Then m_gdChild.Dispose()
             m_gdChild = Nothing
             m_gdChild = New DevExpress.XtraGrid.Views.Grid.GridView(gc)
             m_gdChild.HorzScrollVisibility = DevExpress.XtraGrid.Views.Base.ScrollVisibility.Always
