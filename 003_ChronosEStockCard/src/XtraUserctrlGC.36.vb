@@ -96,8 +96,10 @@ Partial Public Class XtraUserctrlGC
             ' Makes the grid create its main view now, so the level-tree node and detail view
             ' below attach to an initialized grid.
             gc.ForceInitialize() '::Add for 2nd underlying gridview
-            ' A new detail view is made on every run and owned by gc. The previous reference is
-            ' dropped.
+            ' A new detail view is made on every run and owned by gc. The previous one and its
+            ' level are removed first.
+            gc.LevelTree.Nodes.Clear()
+            If Not detailGridview Is Nothing Then detailGridview.Dispose()
             detailGridview = Nothing : detailGridview = New DevExpress.XtraGrid.Views.Grid.GridView(gc) '::Add for 2nd underlying gridview Item Details
             detailGridview.HorzScrollVisibility = DevExpress.XtraGrid.Views.Base.ScrollVisibility.Always
             detailGridview.VertScrollVisibility = DevExpress.XtraGrid.Views.Base.ScrollVisibility.Always
