@@ -126,6 +126,8 @@ Partial Public Class XtraUserctrlGC
         gc.ForceInitialize()
 
         '3rd level detail
+        gc.LevelTree.Nodes.Clear()
+        If Not gv_New Is Nothing Then gv_New.Dispose()
         gv_New = Nothing
         gv_New = New DevExpress.XtraGrid.Views.Grid.GridView(gc)
         gv_New.HorzScrollVisibility = ScrollVisibility.Always
