@@ -178,6 +178,8 @@ Partial Public Class XtraUserctrlGC
             ' ForceInitialize completes the grid's initialization before level-tree nodes and
             ' pattern views are attached.
             gc.ForceInitialize()
+            gc.LevelTree.Nodes.Clear()
+            If Not m_gridviewSODetails Is Nothing Then m_gridviewSODetails.Dispose()
             m_gridviewSODetails = Nothing
 
             m_gridviewSODetails = New DevExpress.XtraGrid.Views.Grid.GridView(gc)
@@ -192,6 +194,7 @@ Partial Public Class XtraUserctrlGC
 
             gc.LevelTree.Nodes.Add("SalesOrderDetail", m_gridviewSODetails)
 
+            If Not m_gridviewSPDetails Is Nothing Then m_gridviewSPDetails.Dispose()
             m_gridviewSPDetails = Nothing
 
             m_gridviewSPDetails = New DevExpress.XtraGrid.Views.Grid.GridView(gc)
