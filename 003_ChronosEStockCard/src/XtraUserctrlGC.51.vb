@@ -180,6 +180,8 @@ Partial Public Class XtraUserctrlGC
             ' Makes the grid build its main view now, before the level tree and columns are set
             ' up.
             gc.ForceInitialize()
+            gc.LevelTree.Nodes.Clear()
+            If Not detailGridView Is Nothing Then detailGridView.Dispose()
             detailGridView = Nothing
             ' A new detail view is made on every run and replaces the previous one.
             detailGridView = New DevExpress.XtraGrid.Views.Grid.GridView(gc)
