@@ -70,6 +70,7 @@ Partial Public Class XtraUserCtrlSalesMenu
                                                      Dim frmAlertMsgViewer As New XtraFrmAlertMessageViewer
                                                      frmAlertMsgViewer.b_ShowTPInv = True
                                                      frmAlertMsgViewer.ShowDialog()
+                                                     frmAlertMsgViewer.Dispose()
                                                  End Sub)
         If Me.InvokeRequired Then
             Me.Invoke(di, New Object() {})
@@ -87,6 +88,7 @@ Partial Public Class XtraUserCtrlSalesMenu
                                                      Dim frmAlertMsgViewer As New XtraFrmAlertMessageViewer
                                                      frmAlertMsgViewer.b_ShowTPShelfLife = True
                                                      frmAlertMsgViewer.ShowDialog()
+                                                     frmAlertMsgViewer.Dispose()
                                                  End Sub)
         If Me.InvokeRequired Then
             Me.Invoke(di, New Object() {})
@@ -104,6 +106,7 @@ Partial Public Class XtraUserCtrlSalesMenu
                                                      Dim frmAlertMsgViewer As New XtraFrmAlertMessageViewer
                                                      frmAlertMsgViewer.b_ShowTPItemReserve = True
                                                      frmAlertMsgViewer.ShowDialog()
+                                                     frmAlertMsgViewer.Dispose()
                                                  End Sub)
         If Me.InvokeRequired Then
             Me.Invoke(di, New Object() {})
