@@ -160,6 +160,7 @@ Partial Public Class XtraFrmNewSalesOrder
                     MessageBoxButtons.OK, _
                     MessageBoxIcon.Information)
         Else
+            IsSavedSalesOrder = False
             XtraMessageBox.Show(Me.LookAndFeel, _
                     My.Resources.Msg_COM_SAVE_FAILED, My.Resources.Msg_Title_INFO, _
                     MessageBoxButtons.OK, _
