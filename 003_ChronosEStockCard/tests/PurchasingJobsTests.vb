@@ -609,6 +609,8 @@ Public Class PurchasingJobsTests
             ' and the tab locks the voided payment under its void case (SALES_STATUS_VOID, which held
             ' only its own name where the void shows VOID: Save and Auto Fill stayed open)
             Assert.False(button("cmdSave").Enabled Or button("cmdAutoFill").Enabled)
+            ' its revision box stays open for the void (the lock set it back closed right after)
+            Assert.True(MasterDataJobsTests.Member(Of Control)(screen, "txtRevision").Enabled)
             ' past the supplier (a payment without one, dated as a later revision writes it) the load
             ' fills the header from the columns the save writes (it read PurchasePaytTxnDate, which the
             ' payment's view lacked, and threw there; then CurrencyCode, PaymentType, TotalBillAmount,
