@@ -479,6 +479,7 @@ Public Class WarehouseTests
             reserved.Rows(0)("ReleaseQty") = 2
             Press(Globals.g_MainForm.frmStockRelease, "cmdRelease")
             Assert.Equal("Object reference not set to an instance of an object", Told.Last)
+            Assert.Equal(Cursors.Default, Globals.g_MainForm.frmStockRelease.Cursor) ' the failed release gives the cursor back (it kept the wait cursor)
             ' Escape closes the screen with its tab, as Close does (its KeyPress handler was joined to nothing).
             Dim frm = Globals.g_MainForm.frmStockRelease
             frm.GetType.GetMethod("OnKeyPress", Any).Invoke(frm, {New KeyPressEventArgs(ChrW(27))})
