@@ -429,6 +429,9 @@ Public Class AdminTests
                 Dim loaded = IO.Directory.GetFiles(grids).Single()
                 Assert.StartsWith("7admin1", IO.Path.GetFileName(loaded))
                 Assert.Equal("<layout grid='7'/>", IO.File.ReadAllText(loaded))
+                ' Saved again as the load named it (grid, user, edition): the server keeps the layout.
+                M(frm, "cmdSaveGridLayoutIntoServer").PerformClick()
+                Assert.Equal(7L, session.Scalar("SELECT GridID FROM tblUserGridLayout WHERE EditionID = 1"))
 
                 ' Screen layouts the same way: saved from the ScreenLayout folder, loaded into the
                 ' program's SavedLayout folder under the screen's name.
