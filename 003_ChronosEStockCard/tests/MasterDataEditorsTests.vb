@@ -103,6 +103,23 @@ Public Class MasterDataEditorsTests
         End Using
     End Sub
 
+    ' J09: the supplier editor in Edit mode checks its (locked) code only when it changed, so a
+    ' supplier is not refused as a duplicate of itself (XtraFrmSupplier.vb:18).
+    <Fact>
+    Public Sub SupplierEditIsNotRefusedAsItsOwnDuplicate()
+        Using session = ProgramSession.Start()
+            LogIn(session)
+            session.Execute("INSERT INTO Chronos_Supplier (strSuppCode, strSuppName, intCompanyID, intStatusID) VALUES ('S000', 'Old', @p0, 1)", Globals.g_CompanyID)
+            Dim list As New DataTable
+            list.Columns.Add("Supp_Code")
+            Using editor As New XtraFrmSupplier With {.TableMode = "Edit", .FocusedRow = list.Rows.Add("S000")}
+                Member(Of Control)(editor, "txtSuppCode").Text = "S000"
+                Member(Of DevExpress.XtraEditors.BaseEdit)(editor, "LookUpCurrency").EditValue = Globals.g_BaseCurrency
+                Assert.Equal(0, CInt(GetType(XtraFrmSupplier).GetMethod("EntryValidation", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(editor, Nothing)))
+            End Using
+        End Using
+    End Sub
+
     ' J09: in the supplier editor, a group typed into the group box is offered for the list and,
     ' answered Yes, joins the groups the box lists (objSuppGroupList, which the editor's Load fills);
     ' "same as company address" copies the company's profile (LookupCompanyProfile) into the ship-to fields,
