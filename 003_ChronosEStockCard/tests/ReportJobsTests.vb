@@ -416,6 +416,9 @@ Public Class ReportJobsTests
             range.EditValue = range.Properties.Items.Cast(Of DevExpress.XtraEditors.Controls.ImageComboBoxItem).Single(Function(i) i.Description = "ThisMonth").Value
             Dim first As New Date(Now.Year, Now.Month, 1)
             Assert.Equal({first, first.AddMonths(1).AddDays(-1)}, {"updStartDate", "updEndDate"}.Select(Function(n) CDate(CType(ctrl.Controls.Find(n, True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue).Date).ToArray())
+            ' Last 7 Days sets them to seven days: the six before today, and today.
+            range.EditValue = range.Properties.Items.Cast(Of DevExpress.XtraEditors.Controls.ImageComboBoxItem).Single(Function(i) i.Description = "Last7Days").Value
+            Assert.Equal({Now.Date.AddDays(-6), Now.Date}, {"updStartDate", "updEndDate"}.Select(Function(n) CDate(CType(ctrl.Controls.Find(n, True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue).Date).ToArray())
             ' The event box lists the alerts defined (tbl_Alert, view Tsralertmaster) after a blank choice.
             s.Exec("INSERT INTO tbl_Alert (EventName, Company_ID) VALUES ('Low stock', @p0)")
             Dim events = Entered(ctrl, "cboEventCode").Rows.Cast(Of DataRow).Select(Function(r) r("AlertDesc").ToString()).ToList()
