@@ -936,6 +936,26 @@ Public Class SalesTests
                 ' another design's table (clsNewSalesOrder.3.vb:113); the panel keeps the packing lists.
                 Record.Exception(Sub() CType(screen.Controls.Find("cmbSearchBy", True).Single(), DevExpress.XtraEditors.ComboBoxEdit).EditValue = "Sales")
                 Assert.Contains("chronos_sales_order", s.Unsupported())
+                ' The tab's Save of a new order (its new marker and conversion set as the save reads them) whose lines
+                ' the server refuses rolls back, says so and reports the failure (it returned True, as saved: the
+                ' closing's Yes closed the tab on the unsaved order).
+                screen.GetType().GetField("strTxnNo", flags).SetValue(screen, "UCT") : screen.GetType().GetProperty("iRevTxnNo", flags).SetValue(screen, -1)
+                screen.GetType().GetField("m_FromConvertToInfo", flags).SetValue(screen, New SalesModuleConvertToInfo)
+                CType(screen.Controls.Find("glkCustomer", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "C1"
+                screen.Controls.Find("glkCustomer", True).Single().Text = "C1"
+                CType(screen.Controls.Find("glkPaymentTerm", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "30"
+                Dim lines As New DataTable
+                For Each c In {"ServiceName", "Quantity", "intIdx", "ItemCode", "Qty", "UOM", "ReserveCol1", "ReserveCol2", "ReserveCol3", "ReserveCol4", "ReserveCol5"}
+                    lines.Columns.Add(c)
+                Next
+                lines.Rows.Add("Bolt", 4, 1, "BOLT", 4, "PCS", "", "", "", "", "")
+                CType(screen.Controls.Find("gc", True).Single(), DevExpress.XtraGrid.GridControl).DataSource = lines
+                s.Messages.Clear()
+                s.Exec("EXEC sp_rename 'PUR_SDR_B_TXNRELPARTY', 'PUR_SDR_B_OFF'")
+                Assert.False(CBool(screen.GetType().GetMethod("IsSavedSalesDeliveryOrder", flags).Invoke(screen, Nothing)))
+                s.Exec("EXEC sp_rename 'PUR_SDR_B_OFF', 'PUR_SDR_B_TXNRELPARTY'")
+                Assert.Equal("Msg_COM_SAVE_FAILED", s.Messages.Last())
+                Assert.Equal(1, CInt(s.Rows("SELECT COUNT(*) FROM SALESDELIVERYORDER").Rows(0)(0)))
             Finally
                 Dump(s)
             End Try
