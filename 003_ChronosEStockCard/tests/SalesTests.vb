@@ -311,6 +311,11 @@ Public Class SalesTests
             Next
             Assert.Equal(5 * 2, listed.Count)
             Assert.Equal({"---", "C1 | Customer One"}, listed.Take(2))
+            ' On the order tab a customer with no contact keeps the contact shown, as a blank phone and fax keep theirs (it blanked it).
+            s.Exec("INSERT INTO CustomerInfo (strCustCode, strCustName, intCompanyID) VALUES ('C3', 'Customer Three', " & s.Co & ")")
+            Dim order = s.Main.CtrlFrmSalesOrder
+            Assert.Contains("GetSelectedCustomerInfo", Record.Exception(Sub() CType(order.Controls.Find("glkCustomer", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "C3").StackTrace)
+            Assert.Equal("Ann", CStr(CType(order.Controls.Find("cboAttentionTo", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue))
             For Each screen As Form In {s.Main.CtrlFrmSalesDeliveryOrder, s.Main.CtrlFrmSalesInvoice}
                 Dim fly = Record.Exception(Sub() CType(screen.Controls.Find("glkCustomer", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = Common.gEntity)
                 Assert.Contains("LookupCustomerSchema", fly.StackTrace)
