@@ -1575,6 +1575,13 @@ Public Class SalesTests
                 Dim saving = Record.Exception(Sub() Click(screen.Controls.Find("cmdSave", True).Single()))
                 Assert.Equal("ContructValueForRevDetail", saving.InnerException.TargetSite.Name)
                 Assert.Empty(s.Messages)
+                ' An order loaded with no lines takes their empty set (the tab kept the lines it showed, here the BOLT
+                ' line); binding it stops at the set's name, "Detail", where the view reads "tblDetail" (XtraFrmNewSalesOrder.9.vb:237).
+                Dim noLines As New DataTable
+                noLines.Columns.Add("strTxnNo") : noLines.Columns.Add("intRevTxnNo", GetType(Integer))
+                Dim loading = Record.Exception(Sub() screen.GetType().GetMethod("GetTxnMasterRow", flags).Invoke(screen, {noLines.Rows.Add("SO-8", 8), False}))
+                Assert.Empty(CType(screen.GetType().GetField("m_dsSalesOrderDetail", flags Or Reflection.BindingFlags.Public).GetValue(screen), DataSet).Tables(0).Rows)
+                Assert.Contains("PopulateTxnDetailData", loading.InnerException.StackTrace)
                 screen.GetType().GetMethod("InitNewTransactionValue", flags).Invoke(screen, Nothing)
                 s.Messages.Clear()
                 For Each button In {"cmdPrint", "cmdConfirm", "cmdDup"}
