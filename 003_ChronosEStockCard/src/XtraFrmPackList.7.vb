@@ -399,8 +399,8 @@ Partial Public Class XtraFrmPackList : Inherits DevExpress.XtraEditors.XtraForm
 
         Dim dsDetail As DataSet = objNewPack.GetTransactionDetail(oGetTxnCriteria)
 
-        ' When the record has no detail rows, the grid keeps whatever lines it showed before.
-        If Not dsDetail Is Nothing AndAlso dsDetail.Tables.Count > 0 AndAlso dsDetail.Tables(0).Rows.Count > 0 Then
+        ' When the record has no detail rows, the grid is rebound to the empty table.
+        If Not dsDetail Is Nothing AndAlso dsDetail.Tables.Count > 0 Then
 
             GiveNumberToEachMasterRow(dsDetail, iMaxNo)
             PopulateTxnDetailData(dsDetail)
@@ -451,7 +451,7 @@ Partial Public Class XtraFrmPackList : Inherits DevExpress.XtraEditors.XtraForm
 
         For Each dr As DataRow In Me.m_dsSalesPackingDetail.Tables(0).Rows
             If dr.RowState <> DataRowState.Deleted Then
-                AddUOMIntoHashTbl(dr(Chronos.Localization.cv(Chronos.Localization.LC.uom)).ToString)
+                AddUOMIntoHashTbl(dr(Chronos.Localization.cv(Chronos.Localization.LC.item_code)).ToString)
             End If
         Next
 

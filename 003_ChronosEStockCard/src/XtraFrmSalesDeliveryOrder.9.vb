@@ -140,7 +140,7 @@ Partial Public Class XtraFrmSalesDeliveryOrder
             End If
             '#2 Get Detail
             Dim dsDetail As DataSet = .GetTransactionDetail(sdr)
-            If Not dsDetail Is Nothing AndAlso dsDetail.Tables.Count > 0 AndAlso dsDetail.Tables(0).Rows.Count > 0 Then
+            If Not dsDetail Is Nothing AndAlso dsDetail.Tables.Count > 0 Then
                 ' Rows are numbered before binding, so the grid shows the numbers as soon as it is
                 ' bound.
                 Call GiveNumberToEachMasterRow(dsDetail, m_SalesDeliveryOrder)
@@ -224,7 +224,7 @@ Partial Public Class XtraFrmSalesDeliveryOrder
             If Not SelectedRow.Item(CN.TxnNo).ToString = String.Empty Then txtTxnNo.Text = SelectedRow.Item(CN.TxnNo).ToString Else txtTxnNo.Text = String.Empty
         End If
         'glkCustomer
-        If Not SelectedRow.Item(CN.Cust).ToString = String.Empty Then glkCustomer.EditValue = SelectedRow.Item(CN.Cust).ToString.Trim Else glkSearchCustomer.EditValue = Nothing : glkSearchCustomer.EditValue = String.Empty
+        If Not SelectedRow.Item(CN.Cust).ToString = String.Empty Then glkCustomer.EditValue = SelectedRow.Item(CN.Cust).ToString.Trim Else glkCustomer.EditValue = Nothing : glkCustomer.EditValue = String.Empty
         'cboAttentionTo
         If Not SelectedRow.Item(CN.AttentionTo).ToString.Trim = String.Empty Then cboAttentionTo.EditValue = SelectedRow.Item(CN.AttentionTo).ToString.Trim Else cboAttentionTo.EditValue = String.Empty
         'txtFaxNo

@@ -311,6 +311,11 @@ Public Class SalesTests
             Next
             Assert.Equal(5 * 2, listed.Count)
             Assert.Equal({"---", "C1 | Customer One"}, listed.Take(2))
+            ' On the order tab a customer with no contact keeps the contact shown, as a blank phone and fax keep theirs (it blanked it).
+            s.Exec("INSERT INTO CustomerInfo (strCustCode, strCustName, intCompanyID) VALUES ('C3', 'Customer Three', " & s.Co & ")")
+            Dim order = s.Main.CtrlFrmSalesOrder
+            Assert.Contains("GetSelectedCustomerInfo", Record.Exception(Sub() CType(order.Controls.Find("glkCustomer", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "C3").StackTrace)
+            Assert.Equal("Ann", CStr(CType(order.Controls.Find("cboAttentionTo", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue))
             For Each screen As Form In {s.Main.CtrlFrmSalesDeliveryOrder, s.Main.CtrlFrmSalesInvoice}
                 Dim fly = Record.Exception(Sub() CType(screen.Controls.Find("glkCustomer", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = Common.gEntity)
                 Assert.Contains("LookupCustomerSchema", fly.StackTrace)
@@ -936,6 +941,26 @@ Public Class SalesTests
                 ' another design's table (clsNewSalesOrder.3.vb:113); the panel keeps the packing lists.
                 Record.Exception(Sub() CType(screen.Controls.Find("cmbSearchBy", True).Single(), DevExpress.XtraEditors.ComboBoxEdit).EditValue = "Sales")
                 Assert.Contains("chronos_sales_order", s.Unsupported())
+                ' The tab's Save of a new order (its new marker and conversion set as the save reads them) whose lines
+                ' the server refuses rolls back, says so and reports the failure (it returned True, as saved: the
+                ' closing's Yes closed the tab on the unsaved order).
+                screen.GetType().GetField("strTxnNo", flags).SetValue(screen, "UCT") : screen.GetType().GetProperty("iRevTxnNo", flags).SetValue(screen, -1)
+                screen.GetType().GetField("m_FromConvertToInfo", flags).SetValue(screen, New SalesModuleConvertToInfo)
+                CType(screen.Controls.Find("glkCustomer", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "C1"
+                screen.Controls.Find("glkCustomer", True).Single().Text = "C1"
+                CType(screen.Controls.Find("glkPaymentTerm", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "30"
+                Dim lines As New DataTable
+                For Each c In {"ServiceName", "Quantity", "intIdx", "ItemCode", "Qty", "UOM", "ReserveCol1", "ReserveCol2", "ReserveCol3", "ReserveCol4", "ReserveCol5"}
+                    lines.Columns.Add(c)
+                Next
+                lines.Rows.Add("Bolt", 4, 1, "BOLT", 4, "PCS", "", "", "", "", "")
+                CType(screen.Controls.Find("gc", True).Single(), DevExpress.XtraGrid.GridControl).DataSource = lines
+                s.Messages.Clear()
+                s.Exec("EXEC sp_rename 'PUR_SDR_B_TXNRELPARTY', 'PUR_SDR_B_OFF'")
+                Assert.False(CBool(screen.GetType().GetMethod("IsSavedSalesDeliveryOrder", flags).Invoke(screen, Nothing)))
+                s.Exec("EXEC sp_rename 'PUR_SDR_B_OFF', 'PUR_SDR_B_TXNRELPARTY'")
+                Assert.Equal("Msg_COM_SAVE_FAILED", s.Messages.Last())
+                Assert.Equal(1, CInt(s.Rows("SELECT COUNT(*) FROM SALESDELIVERYORDER").Rows(0)(0)))
             Finally
                 Dump(s)
             End Try
@@ -1550,6 +1575,13 @@ Public Class SalesTests
                 Dim saving = Record.Exception(Sub() Click(screen.Controls.Find("cmdSave", True).Single()))
                 Assert.Equal("ContructValueForRevDetail", saving.InnerException.TargetSite.Name)
                 Assert.Empty(s.Messages)
+                ' An order loaded with no lines takes their empty set (the tab kept the lines it showed, here the BOLT
+                ' line); binding it stops at the set's name, "Detail", where the view reads "tblDetail" (XtraFrmNewSalesOrder.9.vb:237).
+                Dim noLines As New DataTable
+                noLines.Columns.Add("strTxnNo") : noLines.Columns.Add("intRevTxnNo", GetType(Integer))
+                Dim loading = Record.Exception(Sub() screen.GetType().GetMethod("GetTxnMasterRow", flags).Invoke(screen, {noLines.Rows.Add("SO-8", 8), False}))
+                Assert.Empty(CType(screen.GetType().GetField("m_dsSalesOrderDetail", flags Or Reflection.BindingFlags.Public).GetValue(screen), DataSet).Tables(0).Rows)
+                Assert.Contains("PopulateTxnDetailData", loading.InnerException.StackTrace)
                 screen.GetType().GetMethod("InitNewTransactionValue", flags).Invoke(screen, Nothing)
                 s.Messages.Clear()
                 For Each button In {"cmdPrint", "cmdConfirm", "cmdDup"}

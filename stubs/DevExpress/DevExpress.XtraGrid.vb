@@ -76,6 +76,11 @@ Namespace DevExpress.XtraGrid
 
     Public Class GridLevelNodeCollection
         Inherits System.Collections.ObjectModel.Collection(Of GridLevelNode)
+        Default Public Overloads ReadOnly Property Item(relationName As String) As GridLevelNode
+            Get
+                Return Me.FirstOrDefault(Function(n) n.RelationName = relationName)
+            End Get
+        End Property
         Public Overloads Function Add(relationName As String, template As BaseView) As GridLevelNode
             Dim n As New GridLevelNode() With {.RelationName = relationName, .LevelTemplate = template}
             Add(n)
@@ -104,6 +109,7 @@ Namespace DevExpress.XtraGrid
 
         Public Const InvalidRowHandle As Integer = Integer.MinValue
         Public Const NewItemRowHandle As Integer = Integer.MinValue + 1
+        Public Const AutoFilterRowHandle As Integer = Integer.MinValue + 2
 
         Private ReadOnly _grid As New DataGridView()
         Private ReadOnly _footer As New Label()
