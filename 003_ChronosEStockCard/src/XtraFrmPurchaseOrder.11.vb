@@ -27,14 +27,8 @@ Partial Public Class XtraFrmPurchaseOrder
         menuConvert.Items.Add(menuAction)
 
         'add to menu of action
-        AddHandler menuConvert.Closed, AddressOf ConvertMenuClosed
+        AddHandler menuConvert.Closed, Sub(s As Object, ev As ToolStripDropDownClosedEventArgs) Me.BeginInvoke(New MethodInvoker(Sub() CType(s, ContextMenuStrip).Dispose()))
         menuConvert.Show(Me.lycMain.PointToScreen(Button.Location), ToolStripDropDownDirection.AboveRight)
-    End Sub
-
-    Private Sub ConvertMenuClosed(ByVal sender As Object, ByVal e As ToolStripDropDownClosedEventArgs)
-        Dim menu As ContextMenuStrip = DirectCast(sender, ContextMenuStrip)
-        RemoveHandler menu.Closed, AddressOf ConvertMenuClosed
-        Me.BeginInvoke(New MethodInvoker(AddressOf menu.Dispose))
     End Sub
 
     Private Sub CalNetAmountEvent(ByVal sender As Object, ByVal e As System.EventArgs)

@@ -49,7 +49,7 @@ Partial Public Class XtraFrmSalesDeliveryOrder
         ' context menu of its own.
         Button.ContextMenuStrip = Nothing
         Dim ConvertTo_ContextMenuStrip As New ContextMenuStrip
-        AddHandler ConvertTo_ContextMenuStrip.Closed, AddressOf ConvertTo_ContextMenuStrip_Closed
+        AddHandler ConvertTo_ContextMenuStrip.Closed, Sub(s As Object, ev As ToolStripDropDownClosedEventArgs) Me.BeginInvoke(New MethodInvoker(Sub() CType(s, ContextMenuStrip).Dispose()))
         ConvertTo_ContextMenuStrip.ShowImageMargin = False
         Dim ConvertToSalesInvoiceToolStripMenuItem As ToolStripMenuItem = Nothing
         Dim Adjustment_ToolStripMenuItem As ToolStripMenuItem = Nothing
@@ -65,11 +65,6 @@ Partial Public Class XtraFrmSalesDeliveryOrder
 
         'Show AttachContextStrip
         ConvertTo_ContextMenuStrip.Show(lycMain.PointToScreen(Button.Location), ToolStripDropDownDirection.AboveRight)
-    End Sub
-
-    Private Sub ConvertTo_ContextMenuStrip_Closed(ByVal sender As Object, ByVal e As ToolStripDropDownClosedEventArgs)
-        Dim Strip As ContextMenuStrip = CType(sender, ContextMenuStrip)
-        Me.BeginInvoke(New MethodInvoker(AddressOf Strip.Dispose))
     End Sub
 
     Private Sub cmbSearchBy_EditValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbSearchBy.EditValueChanged

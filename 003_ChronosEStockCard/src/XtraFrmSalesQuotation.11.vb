@@ -368,15 +368,12 @@ Partial Public Class XtraFrmSalesQuotation
        End If
    End Sub
 
-   Private mnuConvertTo As ContextMenuStrip = Nothing
-
    Protected Sub CreateContextMenuForConvertToButton(ByRef Button As DevExpress.XtraEditors.SimpleButton)
        Button.ContextMenu = Nothing
-       If mnuConvertTo IsNot Nothing Then mnuConvertTo.Dispose()
        ' A new menu is built on every click, so a change in privileges shows the next time it
        ' opens.
        Dim menu As New ContextMenuStrip
-       mnuConvertTo = menu
+       AddHandler menu.Closed, Sub(s As Object, ev As ToolStripDropDownClosedEventArgs) Me.BeginInvoke(New MethodInvoker(Sub() CType(s, ContextMenuStrip).Dispose()))
        Dim menuCustomImage As ToolStripMenuItem = Nothing
        menu.ShowImageMargin = False
 

@@ -66,7 +66,8 @@ Partial Public Class XtraUserctrlGC
         gc.DataSource = m_dataSet.Tables(MAIN_TABLE)
         gc.ForceInitialize()
 
-        ReleaseDetailGridView()
+        gc.LevelTree.Nodes.Clear()
+        If Not mv_detail_gridview Is Nothing Then mv_detail_gridview.Dispose()
         mv_detail_gridview = Nothing
         mv_detail_gridview = New DevExpress.XtraGrid.Views.Grid.GridView(gc)
 
@@ -181,7 +182,8 @@ Partial Public Class XtraUserctrlGC
         gc.DataSource = m_dataSet.Tables(MAIN_TABLE)
         gc.ForceInitialize()
 
-        ReleaseDetailGridView()
+        gc.LevelTree.Nodes.Clear()
+        If Not mv_detail_gridview Is Nothing Then mv_detail_gridview.Dispose()
         mv_detail_gridview = Nothing
         mv_detail_gridview = New DevExpress.XtraGrid.Views.Grid.GridView(gc)
 
@@ -278,15 +280,6 @@ Partial Public Class XtraUserctrlGC
         UpdateGridProperties(maingridview, FORM_NAME_GC_ADD, gobjCurrentUser.UserID, gblnVMI)
 
 
-    End Sub
-
-    Private Sub ReleaseDetailGridView()
-        Dim node As GridLevelNode = gc.LevelTree.Nodes("Master2Detail")
-        If node IsNot Nothing Then gc.LevelTree.Nodes.Remove(node)
-        If mv_detail_gridview Is Nothing Then Exit Sub
-        RemoveHandler mv_detail_gridview.DragObjectDrop, AddressOf HandleReportChildDoDragDrop
-        RemoveHandler mv_detail_gridview.ColumnWidthChanged, AddressOf HandleReportChildDoColumnWidthChanged
-        mv_detail_gridview.Dispose()
     End Sub
 
 #End Region
