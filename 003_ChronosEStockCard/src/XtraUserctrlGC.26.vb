@@ -43,6 +43,7 @@ Partial Public Class XtraUserctrlGC
 
         ' The group summary is added by field name, so it is added even when no NETVALUE column
         ' exists. With Cur "$", a group total of 1234.5 shows "Total Purchase = $1,234.50".
+        maingridview.GroupSummary.Clear()
         maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Sum, "NETVALUE", Nothing, "Total Purchase = " + modCore.Cur + "{0:n}")
 
         If Not maingridview.Columns("QTY") Is Nothing Then
@@ -58,7 +59,7 @@ Partial Public Class XtraUserctrlGC
 
         End If
         If Not maingridview.Columns("UnitCost") Is Nothing Then
-            maingridview.Columns("UnitCost").DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
+            maingridview.Columns("UnitCost").DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
             maingridview.Columns("UnitCost").DisplayFormat.FormatString = modCore.strNumberFormat
         End If
         If Not maingridview.Columns("qtyonhand") Is Nothing Then
@@ -202,6 +203,7 @@ Partial Public Class XtraUserctrlGC
     ''' columns, and adds group and footer totals.
     ''' </summary>
     Public Sub FormatReportgridViewRS029Details(ByRef maingridview As GridView)
+        maingridview.GroupSummary.Clear()
 
         'Style the gridview
         modCore.StyleGridView(maingridview, ReportID.PurchaseByItemDetails, modCore.objUserInfo.UserID, modCore.strConnectionString)
