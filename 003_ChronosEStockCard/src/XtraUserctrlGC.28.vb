@@ -93,6 +93,7 @@ Partial Public Class XtraUserctrlGC
         ' shape do not stay on the view. PopulateColumns below adds columns rather than replacing
         ' them.
         gv.Columns.Clear()
+        gv.GroupSummary.Clear()
         ' A new DataSet is made on each run, so the grid binds only to this run's result and never
         ' to tables from an earlier call.
         m_dsReportData = Nothing
