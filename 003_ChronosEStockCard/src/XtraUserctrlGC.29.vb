@@ -27,6 +27,7 @@ Partial Public Class XtraUserctrlGC
         ' The same gv serves every report, so the previous report's columns are cleared before the
         ' new table's columns are added.
         Me.gv.Columns.Clear()
+        Me.gv.GroupSummary.Clear()
         ' A new DataSet and clsReports are made on each run, so m_DSGC only ever holds the latest
         ' report's data.
         m_DSGC = Nothing
@@ -78,12 +79,12 @@ Partial Public Class XtraUserctrlGC
         maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Sum, "GrandTotal", Nothing, "Total Good Reject   " & gCurrencySymbol & "#,###,###,###,###,###,##0.00")
 
         If Not maingridview.Columns("AmountBeforeGST") Is Nothing Then
-            maingridview.Columns("AmountBeforeGST").DisplayFormat.FormatType = FormatType.DateTime
-            maingridview.Columns("AmountBeforeGST").DisplayFormat.FormatString = gDisplayFormat
+            maingridview.Columns("AmountBeforeGST").DisplayFormat.FormatType = FormatType.Numeric
+            maingridview.Columns("AmountBeforeGST").DisplayFormat.FormatString = gCurrencySymbol & "#,###,###,###,###,###,##0.00"
         End If
         If Not maingridview.Columns("GoodReject") Is Nothing Then
-            maingridview.Columns("GoodReject").DisplayFormat.FormatType = FormatType.DateTime
-            maingridview.Columns("GoodReject").DisplayFormat.FormatString = gDisplayFormat
+            maingridview.Columns("GoodReject").DisplayFormat.FormatType = FormatType.Numeric
+            maingridview.Columns("GoodReject").DisplayFormat.FormatString = gCurrencySymbol & "#,###,###,###,###,###,##0.00"
         End If
 
         ' Column summary items are shown only in the footer, so the footer must be on for the
@@ -106,6 +107,7 @@ Partial Public Class XtraUserctrlGC
     ''' </summary>
     Public Sub RunReportRS006(ByRef m_strMasterwhereclause As String)
         Me.gv.Columns.Clear()
+        Me.gv.GroupSummary.Clear()
         m_DSGC = Nothing
         m_DSGC = New DataSet
         m_ObjGC = New clsReports
@@ -163,6 +165,7 @@ Partial Public Class XtraUserctrlGC
     ''' </summary>
     Public Sub RunReportRS012(ByRef m_strMasterwhereclause As String)
         Me.gv.Columns.Clear()
+        Me.gv.GroupSummary.Clear()
         m_DSGC = Nothing
         m_DSGC = New DataSet
         m_ObjGC = New clsReports
@@ -190,8 +193,8 @@ Partial Public Class XtraUserctrlGC
         Call FormatGridColumns(maingridview, "eStockCardItemSupplierTxn_Col", oUser.UserID, owner)
 
         If Not maingridview.Columns("UnitPrice") Is Nothing Then
-            maingridview.Columns("UnitPrice").DisplayFormat.FormatType = FormatType.DateTime
-            maingridview.Columns("UnitPrice").DisplayFormat.FormatString = gDisplayFormat
+            maingridview.Columns("UnitPrice").DisplayFormat.FormatType = FormatType.Custom
+            maingridview.Columns("UnitPrice").DisplayFormat.FormatString = gUnitPriceFormat
         End If
         If Not maingridview.Columns("Currency") Is Nothing Then
             maingridview.Columns("Currency").DisplayFormat.FormatType = FormatType.Numeric
@@ -221,6 +224,7 @@ Partial Public Class XtraUserctrlGC
     ''' </summary>
     Public Sub RunReportRS005(ByRef m_strMasterwhereclause As String)
         Me.gv.Columns.Clear()
+        Me.gv.GroupSummary.Clear()
         m_DSGC = Nothing
         m_DSGC = New DataSet
         m_ObjGC = New clsReports
@@ -274,6 +278,7 @@ Partial Public Class XtraUserctrlGC
     ''' </summary>
     Public Sub RunReportRS007(ByRef m_strMasterwhereclause As String, ByRef m_strDetailwhereclause As String)
         Me.gv.Columns.Clear()
+        Me.gv.GroupSummary.Clear()
         m_DSGC = Nothing
         m_DSGC = New DataSet
         m_ObjGC = New clsReports
