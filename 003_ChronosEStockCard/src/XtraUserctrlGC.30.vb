@@ -92,8 +92,8 @@ Partial Public Class XtraUserctrlGC
         FormatGridView(maingridview, "9CED1268-3D77-4E26-9B92-EB65F010FB17", objUserInfo.UserID, sEpos_LocationCode)
         maingridview.GroupSummary.Clear()
         ' Clearing first stops repeated runs from stacking duplicate group subtotals. The item
-        ' sums the TotalPax field in each group row.
-        maingridview.GroupSummary.Add(SummaryItemType.Sum, "TotalPax", Nothing, "Subtotal:" & sEpos_Rpt_SubtotalFormat & "")
+        ' sums the ColumnTotalPax field in each group row.
+        maingridview.GroupSummary.Add(SummaryItemType.Sum, "ColumnTotalPax", Nothing, "Subtotal:" & sEpos_Rpt_SubtotalFormat & "")
         If Not maingridview.Columns("ColumnCustomer") Is Nothing Then
             maingridview.Columns("ColumnCustomer").Visible = False
         End If
@@ -105,7 +105,7 @@ Partial Public Class XtraUserctrlGC
         End If
 
         If Not maingridview.Columns("ColumnTotal") Is Nothing Then
-            maingridview.Columns("ColumnTotal").DisplayFormat.FormatType = FormatType.DateTime
+            maingridview.Columns("ColumnTotal").DisplayFormat.FormatType = FormatType.Numeric
             maingridview.Columns("ColumnTotal").DisplayFormat.FormatString = sPOSRpts_AmtFormat
         End If
         If Not maingridview.Columns("ColumnSales") Is Nothing Then
