@@ -112,6 +112,7 @@ Partial Public Class XtraUserctrlGC
 
         fxFormatGrid(maingridview, REPORT_ID, goCurrentUser.UserID, gsProject)
 
+        maingridview.GroupSummary.Clear()
         maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Sum, "lngItemStockID", Nothing, "[" & gsSumLabel & "={0:" & gsValueFormat & "}]")
 
         '---------------------- Default Formatting ----------------------
@@ -122,7 +123,7 @@ Partial Public Class XtraUserctrlGC
         End If
 
         If maingridview.Columns("Unit Cost") IsNot Nothing Then
-            maingridview.Columns("Unit Cost").DisplayFormat.FormatType = FormatType.DateTime
+            maingridview.Columns("Unit Cost").DisplayFormat.FormatType = FormatType.Numeric
             maingridview.Columns("Unit Cost").DisplayFormat.FormatString = gsUnitCostFormat
         End If
         If maingridview.Columns("Closing Quantity") IsNot Nothing Then
@@ -151,7 +152,7 @@ Partial Public Class XtraUserctrlGC
         If maingridview.Columns("Closing Quantity") IsNot Nothing Then
             maingridview.Columns("Closing Quantity").SummaryItem.FieldName = "Closing Quantity"
             maingridview.Columns("Closing Quantity").SummaryItem.SummaryType = DevExpress.Data.SummaryItemType.Sum
-            maingridview.Columns("Closing Quantity").SummaryItem.DisplayFormat = gsCurrSymbol & gsValueFormat & " "
+            maingridview.Columns("Closing Quantity").SummaryItem.DisplayFormat = gsCurrSymbol & gsQtyFormat & " "
         End If
 
         '----------------------------------------------------------------
