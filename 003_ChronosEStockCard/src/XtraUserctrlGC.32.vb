@@ -14,13 +14,14 @@ Partial Public Class XtraUserctrlGC
         pbUserLayoutLoad(maingridview, "", pbCurrentUser.UserID, pbUserName)
         If maingridview.Columns.Item("UnitID") IsNot Nothing Then maingridview.Columns.Item("UnitID").Visible = False
         If maingridview.Columns.Item("Oun_ID") IsNot Nothing Then maingridview.Columns.Item("Oun_ID").Visible = False
+        maingridview.GroupSummary.Clear()
         maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Sum, "ItemID", Nothing, "(Products:{0}" & pbkey & ")")
-        maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Sum, "ITemCode", Nothing, "(Products:{0}" & pbkey & ")")
-        maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Sum, "ITemName", Nothing, "(Products:{0}" & pbkey & ")")
-        maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Sum, "sCategory_Name", Nothing, Chr(13) & "Category")
+        maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Count, "ITemCode", Nothing, "(Products:{0}" & pbkey & ")")
+        maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Count, "ITemName", Nothing, "(Products:{0}" & pbkey & ")")
+        maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Count, "sCategory_Name", Nothing, Chr(13) & "Category")
         If maingridview.Columns.Item("Begin_Qty") IsNot Nothing Then maingridview.Columns.Item("Begin_Qty").DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric : maingridview.Columns.Item("Begin_Qty").DisplayFormat.FormatString = "#,###,###,###,###,###,##0.00" & pbQty & ""
         If maingridview.Columns.Item("Begin_Cost") IsNot Nothing Then maingridview.Columns.Item("Begin_Cost").DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric : maingridview.Columns.Item("Begin_Cost").DisplayFormat.FormatString = "" & pbkey & ""
-        If maingridview.Columns.Item("Beg_Tran_Cost") IsNot Nothing Then maingridview.Columns.Item("Beg_Tran_Cost").DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime : maingridview.Columns.Item("Beg_Tran_Cost").DisplayFormat.FormatString = pbUcFilterUC
+        If maingridview.Columns.Item("Beg_Tran_Cost") IsNot Nothing Then maingridview.Columns.Item("Beg_Tran_Cost").DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric : maingridview.Columns.Item("Beg_Tran_Cost").DisplayFormat.FormatString = pbUcFilterUC
         If maingridview.Columns.Item("Begin_Cost") IsNot Nothing Then maingridview.Columns.Item("Begin_Cost").DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric : maingridview.Columns.Item("Begin_Cost").DisplayFormat.FormatString = "" & pbQty & ""
         If maingridview.Columns.Item("AverageCost") IsNot Nothing Then maingridview.Columns.Item("AverageCost").DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric : maingridview.Columns.Item("AverageCost").DisplayFormat.FormatString = "" & pbQty & ""
         If maingridview.Columns.Item("Begin_Tran_Cost") IsNot Nothing Then maingridview.Columns.Item("Begin_Tran_Cost").DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric : maingridview.Columns.Item("Begin_Tran_Cost").DisplayFormat.FormatString = "f"
@@ -30,8 +31,8 @@ Partial Public Class XtraUserctrlGC
         If maingridview.Columns.Item("Begin_Cost") IsNot Nothing Then maingridview.Columns.Item("Begin_Cost").SummaryItem.FieldName = "Begin_Cost" : maingridview.Columns.Item("Begin_Cost").SummaryItem.SummaryType = DevExpress.Data.SummaryItemType.Sum : maingridview.Columns.Item("Begin_Cost").SummaryItem.DisplayFormat = "{0:#,###,###,###,###,###,##0.00" & pbQty & "}"
         If maingridview.Columns.Item("AverageCost") IsNot Nothing Then maingridview.Columns.Item("AverageCost").SummaryItem.FieldName = "AverageCost" : maingridview.Columns.Item("AverageCost").SummaryItem.SummaryType = DevExpress.Data.SummaryItemType.Sum : maingridview.Columns.Item("AverageCost").SummaryItem.DisplayFormat = "{0:#,###,###,###,###,###,##0.00" & pbQty & "}"
         If maingridview.Columns.Item("Begin_Tran_Cost") IsNot Nothing Then
-            If CDbl(maingridview.Columns.Item("AverageCost").SummaryItem.SummaryValue) <> "0" Then
-                ' Only runs when the AverageCost total is non-zero. The ratio is worked out once
+            If CDbl(maingridview.Columns.Item("Begin_Qty").SummaryItem.SummaryValue) <> "0" Then
+                ' Only runs when the Begin_Qty total is non-zero. The ratio is worked out once
                 ' from the current footer sums and stored as fixed footer text, so it does not
                 ' follow later filtering. For example, 250 / 1000 * 100 gives "25.00".
                 maingridview.Columns.Item("Begin_Tran_Cost").SummaryItem.FieldName = "Begin_Tran_Cost" : maingridview.Columns.Item("Begin_Tran_Cost").SummaryItem.SummaryType = DevExpress.Data.SummaryItemType.Custom : maingridview.Columns.Item("Begin_Tran_Cost").SummaryItem.DisplayFormat = Format(CDbl(maingridview.Columns.Item("AverageCost").SummaryItem.SummaryValue) / CDbl(maingridview.Columns.Item("Begin_Qty").SummaryItem.SummaryValue) * 100, "#,###,###,###,###,###,##0.00")
