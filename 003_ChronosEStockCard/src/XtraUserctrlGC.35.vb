@@ -15,6 +15,7 @@ Partial Public Class XtraUserctrlGC
     Public Sub FormatReportgridViewSC001(ByRef maingridview As DevExpress.XtraGrid.Views.Grid.GridView)
         '   Add formatting to the grid
         FormatGridColumn(maingridview, "SC001.1", gObjCurrentUser.UserID, gDTDefaultDate)
+        maingridview.GroupSummary.Clear()
         ' gStrCountFormat is appended straight after "{0", so it must be empty or start with a
         ' colon. For example, ":n0" gives "{0:n0}".
         maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Sum, "SC001.1", Nothing, "(Items Count = {0" & gStrCountFormat & "})")
@@ -108,11 +109,11 @@ Partial Public Class XtraUserctrlGC
         maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Sum, "GM001.1", Nothing, "(Items Count = {0" & gStrCountFormat & "})")
         If maingridview.Columns("GM001.10") IsNot Nothing Then
             ' The summary is added only when the column exists in the loaded data.
-            maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Sum, "GM001.10", Nothing, "(Max Item Cost = {0:n" & gCurrencyDecimal & "})")
+            maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Max, "GM001.10", Nothing, "(Max Item Cost = {0:n" & gCurrencyDecimal & "})")
         End If
         maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Sum, "GM001.2", Nothing, "(Serial Count = {0" & gStrCountFormat & "})")
         If maingridview.Columns("GM001.3") IsNot Nothing Then
-            maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Sum, "GM001.3", Nothing, "(Max Item Cost = {0:n" & gCurrencyDecimal & "})")
+            maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Max, "GM001.3", Nothing, "(Max Item Cost = {0:n" & gCurrencyDecimal & "})")
         End If
         If maingridview.Columns("GM001.7") IsNot Nothing Then
             maingridview.Columns("GM001.7").DisplayFormat.FormatType = DevExpress.Utils.FormatType.Custom
