@@ -32,7 +32,7 @@ Partial Public Class XtraUserctrlGC
         ' A column is looked up by name and is Nothing when the result set lacks that field, so
         ' each setting is guarded to avoid a NullReferenceException.
         If maingridview.Columns("CheckInSec") IsNot Nothing Then
-            maingridview.Columns("CheckInSec").DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
+            maingridview.Columns("CheckInSec").DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
             maingridview.Columns("CheckInSec").DisplayFormat.FormatString = "HH:mm:ss"
         End If
 
@@ -103,8 +103,8 @@ Partial Public Class XtraUserctrlGC
     Public Sub FormatReportgridViewPM001(ByRef maingridview As DevExpress.XtraGrid.Views.Grid.GridView)
         FormatMainGridView(maingridview, "BalancevaluationatFinalMovingAverage", gc_User.UserID, gc_sysDB)
 
-        maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Sum, "ItemCode", Nothing, "Item Count= {0:n" & UserDefinedQty & "}")
-        maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Sum, "ItemCode", Nothing, "Item Count= {0:n" & UserDefinedQty & "}")
+        maingridview.GroupSummary.Clear()
+        maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Count, "ItemCode", Nothing, "Item Count= {0}")
 
         DisableGridControlSorting("Posting Date")
         DisableGridControlSorting("Posting Time")
