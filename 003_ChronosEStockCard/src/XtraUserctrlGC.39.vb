@@ -115,8 +115,8 @@ Partial Public Class XtraUserctrlGC
         detailgridview.OptionsView.ShowFooter = True
         If detailgridview.Columns("ItemNo") Is Nothing = False Then
             detailgridview.Columns("ItemNo").SummaryItem.FieldName = "ItemNo"
-            detailgridview.Columns("ItemNo").SummaryItem.SummaryType = DevExpress.Data.SummaryItemType.Sum
-            detailgridview.Columns("ItemNo").SummaryItem.DisplayFormat = "{0:c " & g_clmPrice & " }"
+            detailgridview.Columns("ItemNo").SummaryItem.SummaryType = DevExpress.Data.SummaryItemType.Count
+            detailgridview.Columns("ItemNo").SummaryItem.DisplayFormat = "{0}"
         End If
 
         If detailgridview.Columns("ForeignNAmt") Is Nothing = False Then
