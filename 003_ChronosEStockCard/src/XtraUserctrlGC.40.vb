@@ -30,7 +30,7 @@ Partial Public Class XtraUserctrlGC
         FormatColDevGridControl(maingridview, Resources.ProdConstants.My.Resources.rsProdItemCode, SystemSettings.UserID, gSystemLanguage)
 
         If maingridview.Columns("EndBal_Quantity") IsNot Nothing Then
-            maingridview.Columns("EndBal_Quantity").DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
+            maingridview.Columns("EndBal_Quantity").DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
             maingridview.Columns("EndBal_Quantity").DisplayFormat.FormatString = gQtyFormat
         End If
 
@@ -38,7 +38,8 @@ Partial Public Class XtraUserctrlGC
 
         ' Group summaries show only when the user groups the grid; the footer turned on above
         ' holds the per-group lines.
-        maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Sum, Resources.ProdConstants.My.Resources.rsProdItemCode, Nothing, "Item Count = " & gItemCountFormat & "")
+        maingridview.GroupSummary.Clear()
+        maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Count, Resources.ProdConstants.My.Resources.rsProdItemCode, Nothing, "Item Count = " & gItemCountFormat & "")
         maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Sum, "ROP", Nothing, "RP Count = " & gItemCountFormat & "")
 
 
@@ -221,7 +222,8 @@ Partial Public Class XtraUserctrlGC
 
         'Setting Summary and Total on Grid's footer.
 
-        maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Sum, Resources.ProdConstants.My.Resources.rsProdTransferNo, Nothing, "Transfer Count = " & gItemCountFormat & "")
+        maingridview.GroupSummary.Clear()
+        maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Count, Resources.ProdConstants.My.Resources.rsProdTransferNo, Nothing, "Transfer Count = " & gItemCountFormat & "")
 
         maingridview.OptionsView.ShowFooter = True
 
@@ -295,7 +297,7 @@ Partial Public Class XtraUserctrlGC
         ' assumed present whenever it is, and a missing one throws here.
         If Not maingridview.Columns(Resources.ProdConstants.My.Resources.rsProdItemClassCodeDesc) Is Nothing Then
             maingridview.Columns(Resources.ProdConstants.My.Resources.rsProdItemClass).Visible = False
-            maingridview.Columns(Resources.ProdConstants.My.Resources.rsProdQty).DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
+            maingridview.Columns(Resources.ProdConstants.My.Resources.rsProdQty).DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
             maingridview.Columns(Resources.ProdConstants.My.Resources.rsProdQty).DisplayFormat.FormatString = gItemQtyFormat
         End If
 
