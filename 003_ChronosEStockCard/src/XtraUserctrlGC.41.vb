@@ -30,7 +30,8 @@ Partial Public Class XtraUserctrlGC
     Sub FormatReportgridViewRS016Details(ByRef maingridview As GridView)
 
         FormatDevGridView(maingridview, "gvRS016Details", g_objUser.UserID, g_DBCurrentConnectionString)
-        maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Sum, "Description", Nothing, "(Jumlah Product=" & strRecordCount & ")")
+        maingridview.GroupSummary.Clear()
+        maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Count, "Description", Nothing, "(Jumlah Product=" & strRecordCount & ")")
 
         ' These key columns stay in the data but are hidden from the user.
         Dim strcolumnitem0 As String = "MINMAXKEY"
@@ -50,7 +51,7 @@ Partial Public Class XtraUserctrlGC
 
         strcolumnitem0 = "QTY_PUR"
         If maingridview.Columns(strcolumnitem0) IsNot Nothing Then
-            maingridview.Columns(strcolumnitem0).DisplayFormat.FormatType = FormatType.DateTime
+            maingridview.Columns(strcolumnitem0).DisplayFormat.FormatType = FormatType.Custom
             maingridview.Columns(strcolumnitem0).DisplayFormat.FormatString = g_strNumericQtyPicture
         End If
 
@@ -63,7 +64,7 @@ Partial Public Class XtraUserctrlGC
         strcolumnitem0 = "AMT_PUR_F"
         If maingridview.Columns(strcolumnitem0) IsNot Nothing Then
             maingridview.Columns(strcolumnitem0).DisplayFormat.FormatType = FormatType.Numeric
-            maingridview.Columns(strcolumnitem0).DisplayFormat.FormatString = "c" & strRecordCount
+            maingridview.Columns(strcolumnitem0).DisplayFormat.FormatString = "c" & g_CurrencyDecimalPoint
         End If
 
         strcolumnitem0 = "QTY_SAL"
@@ -136,7 +137,8 @@ Partial Public Class XtraUserctrlGC
         ' The layout name passed here must match the one passed to FormatDeveGridSelectionOption
         ' at the end of this method.
         FormatDevGridView(maingridview, "gvRS017Summary", g_objUser.UserID, g_DBCurrentConnectionString)
-        maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Sum, "Description", Nothing, "(Jumlah Product=" & strRecordCount & ")")
+        maingridview.GroupSummary.Clear()
+        maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Count, "Description", Nothing, "(Jumlah Product=" & strRecordCount & ")")
 
         FormatQuotationSummaryColumnOrder("RS017")
        
