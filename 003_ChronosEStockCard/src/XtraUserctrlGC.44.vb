@@ -77,30 +77,30 @@ Partial Public Class XtraUserctrlGC
 
         If maingridview.Columns("PV_ObligatedAmt") IsNot Nothing Then
             maingridview.Columns("PV_ObligatedAmt").DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
-            ' The single quotes make the currency symbol literal text inside the format string.
-            maingridview.Columns("PV_ObligatedAmt").DisplayFormat.FormatString = "'" & gCurrencySymbol & "' "
+            ' The currency symbol is placed before the amount, which is formatted with gAmountFormat.
+            maingridview.Columns("PV_ObligatedAmt").DisplayFormat.FormatString = gCurrencySymbol & " {0:" & gAmountFormat & "}"
         End If
 
         If maingridview.Columns("CI_Amount") IsNot Nothing Then
             maingridview.Columns("CI_Amount").DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
-            maingridview.Columns("CI_Amount").DisplayFormat.FormatString = "'" & gCurrencySymbol & "' "
+            maingridview.Columns("CI_Amount").DisplayFormat.FormatString = gCurrencySymbol & " {0:" & gAmountFormat & "}"
         End If
 
         If maingridview.Columns("CN_AUTO") IsNot Nothing Then
             maingridview.Columns("CN_AUTO").DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
-            maingridview.Columns("CN_AUTO").DisplayFormat.FormatString = "'" & gCurrencySymbol & "' "
+            maingridview.Columns("CN_AUTO").DisplayFormat.FormatString = gCurrencySymbol & " {0:" & gAmountFormat & "}"
         End If
 
         If maingridview.Columns("obligatedAmt") IsNot Nothing Then
             maingridview.Columns("obligatedAmt").DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
-            maingridview.Columns("obligatedAmt").DisplayFormat.FormatString = "'" & gCurrencySymbol & "' "
+            maingridview.Columns("obligatedAmt").DisplayFormat.FormatString = gCurrencySymbol & " {0:" & gAmountFormat & "}"
         End If
         ' The footer must be visible for the column SummaryItem totals set below to appear at all.
         maingridview.OptionsView.ShowFooter = True
 
         If maingridview.Columns("paymentdate") IsNot Nothing Then
             maingridview.Columns("paymentdate").SummaryItem.FieldName = "PaymentDate"
-            maingridview.Columns("paymentdate").SummaryItem.SummaryType = DevExpress.Data.SummaryItemType.Sum
+            maingridview.Columns("paymentdate").SummaryItem.SummaryType = DevExpress.Data.SummaryItemType.Max
             maingridview.Columns("paymentdate").SummaryItem.DisplayFormat = "Max: {0:d}"
 
         End If
@@ -108,28 +108,28 @@ Partial Public Class XtraUserctrlGC
         If maingridview.Columns("InvoiceNetAmount") IsNot Nothing Then
             maingridview.Columns("InvoiceNetAmount").SummaryItem.FieldName = "InvoiceNetAmount"
             maingridview.Columns("InvoiceNetAmount").SummaryItem.SummaryType = DevExpress.Data.SummaryItemType.Sum
-            maingridview.Columns("InvoiceNetAmount").SummaryItem.DisplayFormat = "'" & gCurrencySymbol & "' "
+            maingridview.Columns("InvoiceNetAmount").SummaryItem.DisplayFormat = gCurrencySymbol & " {0:" & gAmountFormat & "}"
 
         End If
 
         If maingridview.Columns("SO_NetAmount") IsNot Nothing Then
             maingridview.Columns("SO_NetAmount").SummaryItem.FieldName = "SO_NetAmount"
             maingridview.Columns("SO_NetAmount").SummaryItem.SummaryType = DevExpress.Data.SummaryItemType.Sum
-            maingridview.Columns("SO_NetAmount").SummaryItem.DisplayFormat = "'" & gCurrencySymbol & "' "
+            maingridview.Columns("SO_NetAmount").SummaryItem.DisplayFormat = gCurrencySymbol & " {0:" & gAmountFormat & "}"
 
         End If
 
         If maingridview.Columns("DONetAmount") IsNot Nothing Then
             maingridview.Columns("DONetAmount").SummaryItem.FieldName = "DONetAmount"
             maingridview.Columns("DONetAmount").SummaryItem.SummaryType = DevExpress.Data.SummaryItemType.Sum
-            maingridview.Columns("DONetAmount").SummaryItem.DisplayFormat = "'" & gCurrencySymbol & "' "
+            maingridview.Columns("DONetAmount").SummaryItem.DisplayFormat = gCurrencySymbol & " {0:" & gAmountFormat & "}"
 
         End If
 
         If maingridview.Columns("PaymentAmount") IsNot Nothing Then
             maingridview.Columns("PaymentAmount").SummaryItem.FieldName = "PaymentAmount"
             maingridview.Columns("PaymentAmount").SummaryItem.SummaryType = DevExpress.Data.SummaryItemType.Sum
-            maingridview.Columns("PaymentAmount").SummaryItem.DisplayFormat = "'" & gCurrencySymbol & "' "
+            maingridview.Columns("PaymentAmount").SummaryItem.DisplayFormat = gCurrencySymbol & " {0:" & gAmountFormat & "}"
 
         End If
 
