@@ -99,6 +99,7 @@ Partial Public Class XtraUserctrlGC
     Public Sub RunReportRS025(ByRef m_strMasterwhereclause As String, Optional ByRef m_strRefDate As String = "")
         ' Clears columns left by a previous report before new ones are generated from this result.
         gv.Columns.Clear()
+        gv.GroupSummary.Clear()
         dsStockCardViewSearchAdvanced = Nothing
         dsStockCardViewSearchAdvanced = New DataSet
         objclsReports = New clsReports
