@@ -181,12 +181,12 @@ Partial Public Class XtraUserctrlGC
         Call Me.RenameColumn(_fld_CUS_Code)
 
         If maingridview.Columns(strDisplayColumnPrefix & _fld_PID_dEXRate) IsNot Nothing Then
-            maingridview.Columns(strDisplayColumnPrefix & _fld_PID_dEXRate).DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
+            maingridview.Columns(strDisplayColumnPrefix & _fld_PID_dEXRate).DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
             maingridview.Columns(strDisplayColumnPrefix & _fld_PID_dEXRate).DisplayFormat.FormatString = _UI_Decimal_OutPut_Format
         End If
 
         If maingridview.Columns(strDisplayColumnPrefix & _fld_STL_dMCPreTaxAmt) IsNot Nothing Then
-            maingridview.Columns(strDisplayColumnPrefix & _fld_STL_dMCPreTaxAmt).DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
+            maingridview.Columns(strDisplayColumnPrefix & _fld_STL_dMCPreTaxAmt).DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
             maingridview.Columns(strDisplayColumnPrefix & _fld_STL_dMCPreTaxAmt).DisplayFormat.FormatString = _UI_Decimal_OutPut_Format
         End If
         If maingridview.Columns(strDisplayColumnPrefix & _fld_STL_dMCTaxAmt) IsNot Nothing Then
@@ -267,7 +267,7 @@ Partial Public Class XtraUserctrlGC
 
         If maingridview.Columns(strDisplayColumnPrefix & _fld_STH_txdate) IsNot Nothing Then
             maingridview.Columns(strDisplayColumnPrefix & _fld_STH_txdate).DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
-            maingridview.Columns(strDisplayColumnPrefix & _fld_STH_txdate).DisplayFormat.FormatString = _UI_Decimal_OutPut_Format
+            maingridview.Columns(strDisplayColumnPrefix & _fld_STH_txdate).DisplayFormat.FormatString = "d"
         End If
 
         If maingridview.Columns(strDisplayColumnPrefix & _fld_dMCUnitPrice) IsNot Nothing Then
