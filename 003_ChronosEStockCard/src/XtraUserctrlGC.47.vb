@@ -18,7 +18,7 @@ Partial Public Class XtraUserctrlGC
 #Region "Reports"
 
     ''' <summary>
-    ''' Formats the RS036 columns: number and date display, one hidden column, then saves the
+    ''' Formats the RS036 columns: number and price display, one hidden column, then saves the
     ''' layout.
     ''' </summary>
     Public Sub FormatReportgridViewRS036(ByRef maingridview As GridView)
@@ -30,7 +30,7 @@ Partial Public Class XtraUserctrlGC
             maingridview.Columns(CType(2111456, String)).DisplayFormat.FormatString = gv_DisplayFormatString
         End If
         If maingridview.Columns(CType(2111468, String)) IsNot Nothing Then
-            maingridview.Columns(CType(2111494, String)).DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
+            maingridview.Columns(CType(2111494, String)).DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
             maingridview.Columns(CType(2111520, String)).DisplayFormat.FormatString = CType(2111546, String) + gv_CurrencyToFormat + CType(2111556, String)
         End If
         If maingridview.Columns(CType(2111562, String)) IsNot Nothing Then
