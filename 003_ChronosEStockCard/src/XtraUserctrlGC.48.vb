@@ -30,7 +30,7 @@ Partial Public Class XtraUserctrlGC
             maingridview.Columns("TotalCost").DisplayFormat.FormatString = "c2" & " " & GlobalVariables.gv_strCurrSymbolText & " "
         End If
         If Not maingridview.Columns("Qty") Is Nothing Then
-            maingridview.Columns("Qty").DisplayFormat.FormatType = FormatType.DateTime
+            maingridview.Columns("Qty").DisplayFormat.FormatType = FormatType.Numeric
             maingridview.Columns("Qty").DisplayFormat.FormatString = GlobalVariables.gv_strStringFormatCurrency
         End If
         If Not maingridview.Columns("NetTotalAmount") Is Nothing Then
