@@ -101,7 +101,7 @@ Partial Public Class XtraUserctrlGC
 
         If Not maingridview.Columns(EtxtColumnCaption.MemberList_creditlimit) Is Nothing Then
             maingridview.Columns(EtxtColumnCaption.MemberList_creditlimit).DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
-            maingridview.Columns(EtxtColumnCaption.MemberList_creditlimit).DisplayFormat.FormatString = "{0:c" & g_intQtyDecimalPlaces & "}"
+            maingridview.Columns(EtxtColumnCaption.MemberList_creditlimit).DisplayFormat.FormatString = "{0:c" & g_intDecimalPlaces & "}"
         End If
 
         If Not maingridview.Columns(EtxtColumnCaption.MemberList_balance) Is Nothing Then
@@ -185,7 +185,7 @@ Partial Public Class XtraUserctrlGC
 
         If Not maingridview.Columns(EtxtColumnCaption.SupplierList_creditlimit) Is Nothing Then
             maingridview.Columns(EtxtColumnCaption.SupplierList_creditlimit).DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
-            maingridview.Columns(EtxtColumnCaption.SupplierList_creditlimit).DisplayFormat.FormatString = "{0:c" & g_intQtyDecimalPlaces & "}"
+            maingridview.Columns(EtxtColumnCaption.SupplierList_creditlimit).DisplayFormat.FormatString = "{0:c" & g_intDecimalPlaces & "}"
         End If
 
         If Not maingridview.Columns(EtxtColumnCaption.SupplierList_balance) Is Nothing Then
