@@ -171,8 +171,8 @@ Partial Public Class XtraUserctrlGC
             ' Both relations use the two-column key TRX plus RECORDTYPE from Master. With
             ' createConstraints False, no unique or foreign-key constraints are added, so
             ' duplicate master keys or detail rows without a matching order do not throw.
-            m_ds.Relations.Add("Picking", salesorderPrimary, salesorderforeign, False)
-            m_ds.Relations.Add("DeliveredOrders", salesorderPrimary, salesorderforeign1, False)
+            m_ds.Relations.Add("SalesOrderDetail", salesorderPrimary, salesorderforeign, False)
+            m_ds.Relations.Add("Picking", salesorderPrimary, salesorderforeign1, False)
 
             gc.DataSource = m_ds.Tables("Master")
             ' ForceInitialize completes the grid's initialization before level-tree nodes and
