@@ -158,7 +158,7 @@ Partial Public Class XtraUserctrlGC
             Dim f1, f2, f3 As DataColumn
             Dim f(2) As DataColumn
             f1 = dsGC.Tables("ls_mstr").Columns("ggpo_nbr")
-            f2 = dsGC.Tables("grt_hdr").Columns("grh_po_nbr")
+            f2 = dsGC.Tables("ls_mstr").Columns("grh_po_nbr")
             f3 = dsGC.Tables("ls_mstr").Columns("ggpo_line")
             f(0) = f1
             f(1) = f2
@@ -166,7 +166,7 @@ Partial Public Class XtraUserctrlGC
             '----------------------------
             Dim p1, p2, p3 As DataColumn
             Dim P(2) As DataColumn
-            p1 = dsGC.Tables("grt_hdr").Columns("grh_nbr")
+            p1 = dsGC.Tables("grt_det").Columns("grh_nbr")
             p2 = dsGC.Tables("grt_det").Columns("grd_trn_nbr")
             p3 = dsGC.Tables("grt_det").Columns("grd_line")
             P(0) = p1
