@@ -25,16 +25,14 @@ Partial Public Class XtraUserctrlGC
             If cnt = 0 Then
                 strRetn = ds.Tables(0).Rows(cnt).Item(strFieldName).ToString
             Else
-                ' An empty first value leaves the result empty for the whole loop, so an empty
-                ' first row yields "".
-                If strRetn <> "" Then
-                    If ds.Tables(0).Rows(cnt).Item(strFieldName).ToString <> String.Empty Then
-                        ' The comparison is with the raw previous row, not the last value
-                        ' appended. So A, "", A gives "A, A".
-                        If ds.Tables(0).Rows(cnt - 1).Item(strFieldName).ToString <> ds.Tables(0).Rows(cnt).Item(strFieldName).ToString Then
-                            strRetn &= ", "
-                            strRetn &= ds.Tables(0).Rows(cnt).Item(strFieldName).ToString
-                        End If
+                ' The separator is added only when something is already in the result, so an
+                ' empty first row does not hide the later values.
+                If ds.Tables(0).Rows(cnt).Item(strFieldName).ToString <> String.Empty Then
+                    ' The comparison is with the raw previous row, not the last value
+                    ' appended. So A, "", A gives "A, A".
+                    If ds.Tables(0).Rows(cnt - 1).Item(strFieldName).ToString <> ds.Tables(0).Rows(cnt).Item(strFieldName).ToString Then
+                        If strRetn <> "" Then strRetn &= ", "
+                        strRetn &= ds.Tables(0).Rows(cnt).Item(strFieldName).ToString
                     End If
                 End If
             End If
@@ -166,8 +164,8 @@ Partial Public Class XtraUserctrlGC
         ' default merging.
         If e.Column.FieldName = "strItem" Then
             Dim view As GridView = CType(sender, GridView)
-            Dim text1 As String = CStr(view.GetRowCellValue(e.RowHandle1, e.Column))
-            Dim text2 As String = CStr(view.GetRowCellValue(e.RowHandle2, e.Column))
+            Dim text1 As String = Convert.ToString(view.GetRowCellValue(e.RowHandle1, e.Column))
+            Dim text2 As String = Convert.ToString(view.GetRowCellValue(e.RowHandle2, e.Column))
             ' Adjacent rows merge only when their item text is exactly equal.
             e.Merge = (text1.ToString() = text2.ToString())
             e.Handled = True
