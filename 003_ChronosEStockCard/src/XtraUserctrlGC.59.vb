@@ -100,12 +100,12 @@ Partial Public Class XtraUserctrlGC
                 Else
                     Dim dtColumnDate As Date
                     ' Names that IsDate accepts must be in dd/MM/yyyy form, or ParseExact throws a
-                    ' FormatException. Names IsDate rejects go through CDate under the current
-                    ' culture.
+                    ' FormatException. Names IsDate rejects are not dates, so the click does
+                    ' nothing.
                     If IsDate(gv.FocusedColumn.FieldName) Then
                         dtColumnDate = Date.ParseExact(gv.FocusedColumn.FieldName, "dd/MM/yyyy", CultureInfo.InvariantCulture.DateTimeFormat)
                     Else
-                        dtColumnDate = CDate(gv.FocusedColumn.FieldName)
+                        Exit Sub
                     End If
                     ' The date is sent as text in gsDisplayFormat, so the procedure has to read
                     ' that same format.
@@ -190,8 +190,8 @@ Partial Public Class XtraUserctrlGC
                         End If
                         If Not gv.Columns.ColumnByFieldName("DocDtl_PaidAmt") Is Nothing Then
                             gv.Columns("DocDtl_PaidAmt").Visible = True
-                            gv.Columns("DocDtl_PaidAmt").DisplayFormat.FormatType = FormatType.DateTime
-                            gv.Columns("DocDtl_PaidAmt").DisplayFormat.FormatString = gsDisplayFormat
+                            gv.Columns("DocDtl_PaidAmt").DisplayFormat.FormatType = FormatType.Numeric
+                            gv.Columns("DocDtl_PaidAmt").DisplayFormat.FormatString = "n"
                             gv.Columns("DocDtl_PaidAmt").VisibleIndex = gv.VisibleColumns.Count + 1
                         End If
                     End If
