@@ -95,6 +95,7 @@ Partial Public Class XtraUserctrlStkTake
         cboLctCode.Properties.DataSource = dsListLink.Tables(0)
         cboLctCode.Properties.DisplayMember = "LocationCode"
         cboLctCode.Properties.ValueMember = "LocationID"
+        cboLctCode.Properties.PopulateViewColumns()
         ' This must follow the DataSource assignment, because the columns were cleared above and
         ' only exist again once the view rebuilds them from the table.
         cboLctCode.Properties.View.Columns("LocationID").Visible = False
