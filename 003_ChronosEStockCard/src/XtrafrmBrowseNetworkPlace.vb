@@ -92,8 +92,7 @@ Public Class XtrafrmBrowseNetworkPlace
         'create the first node in the tree
         rootNode = New TreeNode("Microsoft Networks")
         tvNetWorkPlace.Nodes.Add(rootNode)
-        Dim rows As DataRow() = dt.Select("ndisplaytype= 1" _
-                     & " AND nType = 9")
+        Dim rows As DataRow() = dt.Select("ndisplaytype= 1")
 
         Dim row As DataRow
         For Each row In rows
