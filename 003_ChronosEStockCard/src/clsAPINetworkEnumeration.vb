@@ -77,7 +77,7 @@ Module clsAPINetworkEnumeration
 
 
         ' Start the enumeration.
-        If IsNothing(NetResource) Then
+        If NetResource.Equals(New NETRESOURCE) Then
             g_nEntryCount = 0
             g_strProvidingContainer = ""
             g_strProvider = ""
@@ -143,7 +143,7 @@ Module clsAPINetworkEnumeration
                 nr = Marshal.PtrToStructure(P, GetType(NETRESOURCE))
                 ' Entries are laid out one after another, so the next one starts right after this
                 ' one.
-                pBuff = pBuff + Len(nr)    ' Calculate offset of next structure.
+                pBuff = pBuff + Marshal.SizeOf(GetType(NETRESOURCE))    ' Calculate offset of next structure.
 
                 ' Determine the level of the network resource in the tree.
                 Select Case g_nEntryCount
@@ -164,10 +164,10 @@ Module clsAPINetworkEnumeration
                         strDisplayType = ""
                     Case 3
                         strResourceName = nr.RemoteName
-                        ' Only 1 and 2 get a label; any other type is stored as its number.
+                        ' Disk (1) and print (2) shares get a label; other types are stored as their number.
                         Select Case CInt(nr.ResourceType)
-                            Case 1 : strDisplayType = ("Domain")
-                            Case 2 : strDisplayType = ("Server")
+                            Case 1 : strDisplayType = ("Disk")
+                            Case 2 : strDisplayType = ("Print")
                             Case Else : strDisplayType = CStr(nr.ResourceType)
 
                         End Select
@@ -179,6 +179,8 @@ Module clsAPINetworkEnumeration
                 NewRow("nType") = g_nEntryCount
                 NewRow("strContainer") = g_strProvidingContainer
                 NewRow("strProvider") = g_strProvider
+                ' The values go by column position, as in EnumNet (002): level, provider, domain, PC,
+                ' share and type, whatever the column names say.
                 NewRow("nDisplayType") = g_strLocalName
                 NewRow("strDisplayType") = strResourceName
                 NewRow("strLocalName") = strDisplayType
