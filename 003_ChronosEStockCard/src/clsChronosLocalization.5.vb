@@ -245,7 +245,7 @@ Partial Public Class clsChronosLocalization
 
         frm.cmdAccept.Text = My.Resources.String_COM_cmdAccept2_Text
         frm.cmdCancel.Text = My.Resources.String_COM_cmdCancel2_Text
-        Return False
+        Return True
     End Function
     ''' <summary>
     ''' Title, label and buttons are always set. Only the layout group caption is skipped when
