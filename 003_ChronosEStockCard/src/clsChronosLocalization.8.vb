@@ -116,7 +116,7 @@ Partial Public Class clsChronosLocalization
         frm.tvreport.Nodes(4).Nodes(0).ToolTipText = My.Resources.String_FrmMain_tvReport_Node4_nd39_Text
         'tvReport_ndCustomer()
         frm.tvreport.Nodes(4).Text = My.Resources.String_COM_Customer_Text
-        frm.tvreport.Nodes(3).ToolTipText = My.Resources.String_COM_Customer_Text
+        frm.tvreport.Nodes(4).ToolTipText = My.Resources.String_COM_Customer_Text
         'tvReport_ndCustomer_nd038()
         frm.tvreport.Nodes(4).Nodes(0).Text = "Ranking (Frequency)"
         'tvReport_ndCustomer_nd039()
