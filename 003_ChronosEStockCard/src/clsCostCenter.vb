@@ -61,13 +61,13 @@ Public Class clsCostCenter
                     strSQL.Append(1)
                 End If
 
-                If field.dtReserveCol11 Is Nothing OrElse field.dtReserveCol11.Trim = String.Empty OrElse (IsDate(field.dtReserveCol11) And CDate(field.dtReserveCol11) = "12:00:00 AM") Then
+                If field.dtReserveCol11 Is Nothing OrElse field.dtReserveCol11.Trim = String.Empty OrElse (IsDate(field.dtReserveCol11) AndAlso CDate(field.dtReserveCol11) = "12:00:00 AM") Then
                     strSQL.Append(",NULL")
                 Else
                     strSQL.Append(",'").Append(ReplaceSQLString(field.dtReserveCol11)).Append("'")
                 End If
 
-                If field.dtReserveCol12 Is Nothing OrElse field.dtReserveCol12.Trim = String.Empty OrElse (IsDate(field.dtReserveCol12) And CDate(field.dtReserveCol12) = "12:00:00 AM") Then
+                If field.dtReserveCol12 Is Nothing OrElse field.dtReserveCol12.Trim = String.Empty OrElse (IsDate(field.dtReserveCol12) AndAlso CDate(field.dtReserveCol12) = "12:00:00 AM") Then
                     strSQL.Append(",NULL")
                 Else
                     strSQL.Append(",'").Append(ReplaceSQLString(field.dtReserveCol12)).Append("'")
@@ -84,7 +84,11 @@ Public Class clsCostCenter
             CostCenterSet.InsertCommand.CommandText = strSQL.ToString
             strSQL = Nothing
             Dim r As Integer
-            r = CostCenterSet.InsertCommand.ExecuteNonQuery()
+            Try
+                r = CostCenterSet.InsertCommand.ExecuteNonQuery()
+            Catch ex As Exception
+                r = -1
+            End Try
             If r = -1 Then
                 CostCenterSet.InsertCommand.CommandText = "ROLLBACK TRANSACTION"
                 CostCenterSet.InsertCommand.ExecuteNonQuery()
@@ -99,6 +103,7 @@ Public Class clsCostCenter
             conString.CloseDB()
             Return "S,Cost Center Created Successfully"
         End If
+        conString.CloseDB()
         Return "I," & "No Records to Insert"
     End Function
 
@@ -141,13 +146,13 @@ Public Class clsCostCenter
                     strSQL.Append(1)
                 End If
 
-                If field.dtReserveCol11 Is Nothing OrElse field.dtReserveCol11.Trim = String.Empty OrElse (IsDate(field.dtReserveCol11) And CDate(field.dtReserveCol11) = "12:00:00 AM") Then
+                If field.dtReserveCol11 Is Nothing OrElse field.dtReserveCol11.Trim = String.Empty OrElse (IsDate(field.dtReserveCol11) AndAlso CDate(field.dtReserveCol11) = "12:00:00 AM") Then
                     strSQL.Append(",dtReserveCol11 = NULL")
                 Else
                     strSQL.Append("  ,dtReserveCol11 = '").Append(ReplaceSQLString(field.dtReserveCol11)).Append("'")
                 End If
 
-                If field.dtReserveCol12 Is Nothing OrElse field.dtReserveCol12.Trim = String.Empty OrElse (IsDate(field.dtReserveCol12) And CDate(field.dtReserveCol12) = "12:00:00 AM") Then
+                If field.dtReserveCol12 Is Nothing OrElse field.dtReserveCol12.Trim = String.Empty OrElse (IsDate(field.dtReserveCol12) AndAlso CDate(field.dtReserveCol12) = "12:00:00 AM") Then
                     strSQL.Append(",dtReserveCol12 = NULL")
                 Else
                     strSQL.Append("  ,dtReserveCol12 = '").Append(ReplaceSQLString(field.dtReserveCol12)).Append("'")
@@ -162,7 +167,17 @@ Public Class clsCostCenter
             CostCenterSet.InsertCommand.CommandText = strSQL.ToString
             strSQL = Nothing
             Dim r As Integer
-            r = CostCenterSet.InsertCommand.ExecuteNonQuery()
+            Try
+                r = CostCenterSet.InsertCommand.ExecuteNonQuery()
+            Catch ex As Exception
+                ' XtraFrmCostCenter takes only the insert failure text as a failure, so the error
+                ' goes on to it once the update is rolled back and the connection closed.
+                CostCenterSet.InsertCommand.CommandText = "ROLLBACK TRANSACTION"
+                CostCenterSet.InsertCommand.ExecuteNonQuery()
+                CostCenterSet.Dispose()
+                conString.CloseDB()
+                Throw
+            End Try
             If r = -1 Then
                 CostCenterSet.InsertCommand.CommandText = "ROLLBACK TRANSACTION"
                 CostCenterSet.InsertCommand.ExecuteNonQuery()
