@@ -15,10 +15,16 @@ Public Class clsCreateCustomSequece
             Case ""
                 Me.dbSetting.OpenDB()
                 Dim intRecAffected As Integer
-                Dim SQLCmd As New SqlClient.SqlCommand
-                SQLCmd.Connection = Me.dbSetting.DBConnection
-                SQLCmd.CommandText = "" & strSequenceType.ToUpper & "" & intCompanyID & "" & intCompanyID & ""
-                intRecAffected = SQLCmd.ExecuteNonQuery
+                Try
+                    Using SQLCmd As New SqlClient.SqlCommand
+                        SQLCmd.Connection = Me.dbSetting.DBConnection
+                        SQLCmd.CommandText = "" & strSequenceType.ToUpper & "" & intCompanyID & "" & intCompanyID & ""
+                        intRecAffected = SQLCmd.ExecuteNonQuery
+                    End Using
+                Catch
+                    Me.dbSetting.CloseDB()
+                    Throw
+                End Try
                 If intRecAffected < 0 Then
                     'Create Fail
                     Me.dbSetting.CloseDB()
