@@ -1,6 +1,7 @@
 Option Explicit On
 
 Imports System.Data.SqlClient
+Imports System.Globalization
 Imports System.Text
 Imports Chronos.EStockCard.Common
 
@@ -107,11 +108,11 @@ Public Class clsCurrency
             sqlComm.Parameters.Add("@dtFromDate", SqlDbType.DateTime).Value = FromDate
             sqlComm.Parameters.Add("@dtToDate", SqlDbType.DateTime).Value = ToDate
 
-            ' A stored range matches when it holds the new start (from <= start < to) or the new
-            ' end (from < end <= to), e.g. a stored 1 to 10 Jan matches a new 5 to 20 Jan because
-            ' 5 Jan falls inside.
+            ' A stored range matches when it holds the new start (from <= start < to), the new
+            ' end (from < end <= to), or lies wholly inside the new range, e.g. a stored 1 to 10
+            ' Jan matches a new 5 to 20 Jan because 5 Jan falls inside.
             sqlComm.CommandText = "select count(*) from tbCurrencyConvert where strFromCurrency=@strFromCurrency " & _
-            " and strToCurrency=@strToCurrency and intCompanyID=@intCompanyID and ((dtToDate > @dtFromDate  and dtFromDate <= @dtFromDate) or   (dtToDate >= @dtToDate  and dtFromDate < @dtToDate))"
+            " and strToCurrency=@strToCurrency and intCompanyID=@intCompanyID and ((dtToDate > @dtFromDate  and dtFromDate <= @dtFromDate) or   (dtToDate >= @dtToDate  and dtFromDate < @dtToDate) or (dtFromDate >= @dtFromDate and dtToDate <= @dtToDate))"
 
             If CInt(sqlComm.ExecuteScalar) > 0 Then
                 boolIsCurrencyDefined = True
@@ -184,6 +185,7 @@ Public Class clsCurrency
         Catch ex As SqlException
 
             MsgBox(ex.Message)
+            boolIsCurrencyInUsed = True
 
         Finally
 
@@ -200,6 +202,7 @@ Public Class clsCurrency
         Dim result As Integer
 
         Dim sqlDa As New SqlDataAdapter
+        Try
 
         sqlDa.InsertCommand = New SqlCommand
         sqlDa.InsertCommand.Connection = oDBSetting.DBConnection
@@ -248,7 +251,7 @@ Public Class clsCurrency
 
             For Each row As CurencyConvertTable In UpdateList
                 sb.Append("UPDATE tbCurrencyConvert SET dblConvertRatio =")
-                sb.Append(row.dblConvertRatio)
+                sb.Append(row.dblConvertRatio.ToString(CultureInfo.InvariantCulture))
                 sb.Append(",dtFromDate = '")
                 sb.Append(Format(row.dtFromDate, CmsDateFormat))
                 sb.Append("',dtToDate = '")
@@ -286,7 +289,7 @@ Public Class clsCurrency
 
                 sb.Append("INSERT INTO tbCurrencyConvert (dblConvertRatio, dtFromDate, dtToDate, intCompanyID, strFromCurrency, strToCurrency) VALUES ")
                 sb.Append("(")
-                sb.Append(row.dblConvertRatio)
+                sb.Append(row.dblConvertRatio.ToString(CultureInfo.InvariantCulture))
                 sb.Append(",'")
                 sb.Append(Format(row.dtFromDate, CmsDateFormat))
                 sb.Append("','")
@@ -311,7 +314,7 @@ Public Class clsCurrency
                     If GetInteger(sqlCmdCheck.ExecuteScalar) = 0 Then
                         sb.Append("INSERT INTO tbCurrencyConvert (dblConvertRatio, dtFromDate, dtToDate, intCompanyID, strFromCurrency, strToCurrency) VALUES ")
                         sb.Append("(")
-                        sb.Append(GetDouble(1 / row.dblConvertRatio))
+                        sb.Append(Convert.ToString(GetDouble(1 / row.dblConvertRatio), CultureInfo.InvariantCulture))
                         sb.Append(",'")
                         sb.Append(Format(row.dtFromDate, CmsDateFormat))
                         sb.Append("','")
@@ -352,6 +355,11 @@ Public Class clsCurrency
         sqlDa.Dispose()
         oDBSetting.CloseDB()
         Return "3"
+        Catch
+            sqlDa.Dispose()
+            oDBSetting.CloseDB()
+            Throw
+        End Try
 
 
     End Function
