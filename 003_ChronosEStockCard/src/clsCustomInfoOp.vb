@@ -1,8 +1,8 @@
 Imports System.Data.SqlClient
 ''' <summary>
 ''' Keeps captions and column-list text for the reserve fields. The lists and builders only grow
-''' across calls, and nothing in this class clears them, so every call adds to what earlier calls
-''' left.
+''' across calls, except the INSERT builder, which InsertCustomInfo clears before each batch, so
+''' every other call adds to what earlier calls left.
 ''' </summary>
 Public Class clsCustomInfoOp
     Private cInfoAdapter As New SqlDataAdapter
@@ -84,6 +84,7 @@ Public Class clsCustomInfoOp
                 dbSet.CloseDB()
                 command.Dispose()
                 command = Nothing
+                Exit Sub
             End If
 
             command.CommandText = "Commit"
@@ -253,6 +254,7 @@ Public Class clsCustomInfoOp
         Dim command As New SqlCommand
         Dim sqlString As String
 
+        sqlStrBuilder.Length = 0
         sqlString = SQLStringBuilder(cDataList, "")
         Try
             dbSet.OpenDB()
@@ -272,6 +274,7 @@ Public Class clsCustomInfoOp
                 dbSet.CloseDB()
                 command.Dispose()
                 command = Nothing
+                Exit Sub
             End If
 
             command.CommandText = "Commit"
