@@ -290,7 +290,12 @@ Partial Public Class clsDataChecking
             Next
             ' Drops the comma after the last code, so " N'A', N'B'," becomes " N'A', N'B'" before
             ' the closing bracket.
-            strTemp.Length = strTemp.Length - 1
+            ' With no code at all, NULL keeps the list valid and matches nothing.
+            If strTemp(strTemp.Length - 1) = ","c Then
+                strTemp.Length = strTemp.Length - 1
+            Else
+                strTemp.Append("NULL")
+            End If
             strTemp.Append(")")
             Dim dsItem As DataSet = Common.SelectCommand(dbset, strTemp.ToString, True)
 
