@@ -10,7 +10,7 @@ Public Class clsDataLookupThread
     Private m_oTreeActiveNode As Object = Nothing
     Private m_oManualResetEvent As New ManualResetEvent(False)
     ''' <summary>
-    ''' Neither event is ever reset, so once Stop has been called, every later thread of this
+    ''' The stop event is never reset, so once Stop has been called, every later thread of this
     ''' instance leaves its loop at once.
     ''' </summary>
     Private m_oManualResetEventSE As New ManualResetEvent(False)
@@ -41,13 +41,14 @@ Public Class clsDataLookupThread
             '   doing its work.
             m_oManualResetEvent.Set()
         Else
-            ' Start the thread.  Note, we don't signal it to
-            '   start work yet, until after it's running.
+            ' Start the thread, then signal it to work.  The
+            '   event stays set until the worker picks it up.
             '
             ' We create the thread suspended, so we have to
             '   start it to get the thread up and running so
             '   it can listen for our signal to work.
             m_oThread.Start()
+            m_oManualResetEvent.Set()
         End If
     End Sub
 
@@ -64,6 +65,7 @@ Public Class clsDataLookupThread
             Select Case WaitHandle.WaitAny(oEventArray)
                 Case 0
                 Case 1
+                    m_oManualResetEvent.Reset()
                     UpdateThrough()
                 Case Else
                     [Stop]()
