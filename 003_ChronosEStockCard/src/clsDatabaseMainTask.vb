@@ -171,6 +171,8 @@ Public Class clsDatabaseMainTask
                 Catch ex As IO.IOException
                     Return DBTaskStatus.IOException
                 End Try
+            Else
+                Return DBTaskStatus.SQLServerNotInstalled
             End If
         Else
             'SQL SERVER IS NOT FOUND
@@ -248,8 +250,12 @@ Public Class clsDatabaseMainTask
                         Return DBTaskStatus.IOException
                     End If
                 Catch ex As UnauthorizedAccessException
+                    Conn.Close()
+                    Conn.Dispose()
                     Return DBTaskStatus.UnauthorizedPermission
                 Catch ex As IO.IOException
+                    Conn.Close()
+                    Conn.Dispose()
                     Return DBTaskStatus.IOException
                 End Try
 
@@ -290,6 +296,10 @@ Public Class clsDatabaseMainTask
 
                 ' The return value is ignored here, because ShrinkDatabase reports its own errors.
                 ShrinkDatabase(Conn)
+            Else
+                Conn.Close()
+                Conn.Dispose()
+                Return DBTaskStatus.SQLServerNotInstalled
             End If
         Else
             Conn.Close()
@@ -366,7 +376,13 @@ Public Class clsDatabaseMainTask
             ccm.ExecuteNonQuery()
             Conn.Close()
             Conn.Close()
+            Return DBTaskStatus.Fail
+        Finally
+            ccm.Dispose()
+            Conn.Dispose()
+            srv.ConnectionContext.Disconnect()
         End Try
+        Return DBTaskStatus.Success
     End Function
 
 End Class
