@@ -55,6 +55,7 @@ Public Class clsDocumentLibrary
             .OpenDB()
 
             myCommand = New SqlCommand
+            Try
             myCommand.CommandType = CommandType.Text
             myCommand.Connection = .DBConnection
 
@@ -185,6 +186,11 @@ Public Class clsDocumentLibrary
 
             myCommand.CommandText = "COMMIT TRANSACTION"
             myCommand.ExecuteNonQuery()
+            Catch
+                .CloseDB()
+                myCommand.Dispose()
+                Throw
+            End Try
 
 
             .CloseDB()
