@@ -145,7 +145,7 @@ Partial Public Class clsIN
                         End If
                     Else
                         drExpiryInfo = UpdateInfo.dsAddInfo.Tables(0).Select(clsUtilPublic.CommentField.Comment_fld & "= '" & DBField.sExpiry_Fld & "'")
-                        If drExpiryInfo.Length > 0 Then
+                        If drExpiryInfo.Length > 0 AndAlso IsDate(drExpiryInfo(0).Item(clsUtilPublic.CommentField.FieldValue)) Then
                             dtExpiryDate = DateAdd(DateInterval.Day, intExpiryDays,
                                                    CDate(drExpiryInfo(0).Item(clsUtilPublic.CommentField.FieldValue)))
                         Else
@@ -178,7 +178,7 @@ Partial Public Class clsIN
                         intExpiryDays = DateDiff(DateInterval.Day, dtWarningDate, dtExpiryDate)
                     End If
                 End If
-                ts1.Append(")")
+                ts1.Append(",ExpiryDays")
                 If bIsStoresItems Then
                     ts2.Append("," & intExpiryDays)
                 Else
@@ -216,8 +216,8 @@ Partial Public Class clsIN
                 Next
 
             Else
-                ts1.Append(",Expiry)")
-                ts2.Append("," & "'" & Format(Today, clsIN.FormatString.DateFormat) & "'" & ")")
+                ts1.Append(",Expiry")
+                ts2.Append("," & "'" & Format(Today, clsIN.FormatString.DateFormat) & "'")
 
                 SQLCmd.CommandText = "select " & clsItemMasterV1.BaseField.sExpiry_Fld & " from ItemMaster where " & clsItemMasterV1.BaseField.sItemCode_Fld & " = " & clsTreasureReport.ConvSqlStr(UpdateInfo.strItemCode) & " and CompanyID = " & UpdateInfo.intCompanyID & ""
                 oReader = SQLCmd.ExecuteReader
@@ -229,7 +229,7 @@ Partial Public Class clsIN
                 End If
                 oReader.Close()
                 ts1.Append(",ExpiryDateasDefault")
-                ts2.Append("," & "'" & Format(ItemExpiryDate, clsIN.FormatString.DateFormat) & "'" & ")")
+                ts2.Append("," & "'" & Format(ItemExpiryDate, clsIN.FormatString.DateFormat) & "'")
                 ts1.Append(",ExpiryDays")
                 ts2.Append("," & clsStockBalanceReport.DefaultNumber)
             End If
