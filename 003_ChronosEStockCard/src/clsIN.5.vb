@@ -31,6 +31,7 @@ Partial Public Class clsIN
         command.CommandText = "SELECT PRICE FROM [IN] WHERE SERIALNO = " & SQLs(UpdateInfo.strSerialNo) & _
                               " AND COMPANYID = " & UpdateInfo.intCompanyID & " "
         dr = command.ExecuteReader
+        Try
         dr.Read()
 
         If dr.HasRows = True Then
@@ -43,7 +44,9 @@ Partial Public Class clsIN
 
         ' The reader must be closed before the command runs again; a connection without MARS
         ' allows only one open reader at a time.
+        Finally
         dr.Close()
+        End Try
 
 
         command.CommandText = "SELECT Stocklevel FROM IC WHERE ITEMCODE = " & SQLs(UpdateInfo.strItemCode) & _
@@ -61,7 +64,7 @@ Partial Public Class clsIN
         dr.Close()
 
 
-        strInsertBuilder.Append("insert into theInLog")
+        strInsertBuilder.Append("insert into InLog")
         strInsertBuilder.Append("(TxnNo, SeqNo, TxnType, SERIALNO, ItemCode,uom, Qty, LocationCode, Created, Createdby, currPrice, avgPrice, Modified, CompanyID, PRICE")
 
         strValuesBuilder.Append("select " & UpdateInfo.intTxnNo & "," & UpdateInfo.intSeqNo & "," & SQLs(UpdateInfo.strTxnType) & "," & SQLs(UpdateInfo.strSerialNo))
@@ -139,9 +142,9 @@ Partial Public Class clsIN
                 End Select
 
                 ' Every 'IN' row, whatever its ReftYpe, adds a GODT test, and the tests are joined
-                ' with AND.
+                ' with OR.
                 If iCounter <> 0 Then
-                    strGodtSerialInDoBuilder.Append(" and ")
+                    strGodtSerialInDoBuilder.Append(" or ")
                 End If
 
                 strGodtSerialInDoBuilder.Append(" GODT = " & SQLs(drAC.Item("Oldvalue").ToString) & " ")
@@ -158,7 +161,7 @@ Partial Public Class clsIN
             If strGodtSerialInDoBuilder.ToString.Trim <> String.Empty Then
                 ' The filter is applied to the same table, so it picks rows with an empty
                 ' SerialNo. Without GODT tests, it picks every such row.
-                strGodtSerialWhere = strGodtSerialInDoBuilder.ToString & "and ISNULL(SerialNo,'') = '' "
+                strGodtSerialWhere = "(" & strGodtSerialInDoBuilder.ToString & ") and ISNULL(SerialNo,'') = '' "
             Else
                 strGodtSerialWhere = "ISNULL(SerialNo,'') = '' "
             End If
@@ -346,7 +349,7 @@ Partial Public Class clsIN
         Else
             strSQLBuilder.Append("INSERT INTO SR ")
             strSQLBuilder.Append("(SERIALNO, STOCKINDATE, STOCKINNO, LOCATIONCODE) SELECT " & SQLs(UpdateInfo.strSerialNo))
-            strSQLBuilder.Append(", getdate(), " & UpdateInfo.intSeqNo & "," & SQLs(UpdateInfo.strLocationCode) & ", '' ")
+            strSQLBuilder.Append(", getdate(), " & UpdateInfo.intSeqNo & "," & SQLs(UpdateInfo.strLocationCode) & " ")
             ' The insert runs only when no SR row already uses this location code.
             strSQLBuilder.Append(" WHERE " & SQLs(UpdateInfo.strLocationCode) & " NOT IN (SELECT locationCode from sr)")
         End If
