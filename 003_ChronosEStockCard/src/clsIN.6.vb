@@ -370,9 +370,9 @@ Partial Public Class clsIN
                               UpdateInfo.intCompanyID & ")")
 
             wSQLstring.Append("UPDATE IND_InventoryDetail SET " & _
-                              "ind_ActualQty = 0 " & _
+                              "ind_ActualQty = " & dblNewBalanceQty & " " & _
                               "WHERE ind_companyId = " & UpdateInfo.intCompanyID & _
-                              " AND ind_itemid = @ItemCode")
+                              " AND ind_itemid = @ItemCode AND ind_uom = @ItemUOM")
 
         End If
 
@@ -444,7 +444,7 @@ Partial Public Class clsIN
 
                     wSQLCmd.CommandText = "SELECT ind_qty, ind_movementOutQty " & _
                                           "FROM dbo.IND_InventoryDetail " & _
-                                          "WHERE ind_itemId = @ItemCode" & _
+                                          "WHERE ind_itemId = " & strChildCodeParam & _
                                           " AND ind_uom = " & strChildUOMParam & _
                                           " AND ind_companyId = " & UpdateInfo.intCompanyID & " "
 
@@ -490,7 +490,7 @@ Partial Public Class clsIN
                                           "(ind_itemId, ind_uom, ind_qty, ind_movementOutQty, ind_ActualQty, " & _
                                           "ind_companyId) " & _
                                           "VALUES( ")
-                        wSQLstring.Append("@ItemCode, " & _
+                        wSQLstring.Append(strChildCodeParam & ", " & _
                                           strChildUOMParam & ", " & _
                                           dblOldQty & ", ")
                         wSQLstring.Append(" " & dblTotalQtyOut & ", " & _
@@ -498,9 +498,10 @@ Partial Public Class clsIN
                                           UpdateInfo.intCompanyID & ") ")
 
                         wSQLstring.Append("UPDATE IND_InventoryDetail SET " & _
-                                          "ind_ActualQty = 0 " & _
+                                          "ind_ActualQty = " & dblNewBallance & " " & _
                                           "WHERE ind_companyId = " & UpdateInfo.intCompanyID & _
-                                          " AND ind_itemid = " & strChildCodeParam & " ")
+                                          " AND ind_itemid = " & strChildCodeParam & _
+                                          " AND ind_uom = " & strChildUOMParam & " ")
 
                     End If
 
