@@ -10,6 +10,7 @@ Partial Public Class clsIN
     ''' ds.
     ''' </summary>
     Public Shared Function GetExcelContents(ByRef look As DevExpress.LookAndFeel.UserLookAndFeel, ByRef ds As DataSet, ByVal strFileName As String) As Boolean
+        Dim myExCon As System.Data.OleDb.OleDbConnection = Nothing
         Try
             Dim strExt As String = My.Computer.FileSystem.GetFileInfo(strFileName).Extension
             Dim strConnection As String = String.Empty
@@ -17,14 +18,14 @@ Partial Public Class clsIN
                 Case ".XLS"
                     ' IMEX=1 makes the driver read mixed-type columns as text, so values are
                     ' converted later.
-                    strConnection = "Provider=Microsoft.Jet.OLEDB.4.0;Extended Properties=""Excel 8.0;HDR=No;IMEX=1"";" & "Data Source=" & strFileName
+                    strConnection = "Provider=Microsoft.Jet.OLEDB.4.0;Extended Properties=""Excel 8.0;HDR=Yes;IMEX=1"";" & "Data Source=" & strFileName
                 Case ".XLSX"
-                    strConnection = "Provider=Microsoft.ACE.OLEDB.12.0;Extended Properties=""Excel 12.0;HDR=No;IMEX=1"";" & "Data Source=" & strFileName
+                    strConnection = "Provider=Microsoft.ACE.OLEDB.12.0;Extended Properties=""Excel 12.0;HDR=Yes;IMEX=1"";" & "Data Source=" & strFileName
                 Case Else
                     DevExpress.XtraEditors.XtraMessageBox.Show(look, "File extension is not correct. It must be .XLS or .XLSX", My.Resources.Msg_Title_Alert, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Return False
             End Select
-            Dim myExCon As New System.Data.OleDb.OleDbConnection(strConnection)
+            myExCon = New System.Data.OleDb.OleDbConnection(strConnection)
             myExCon.Open()
             Dim dt As DataTable = myExCon.GetOleDbSchemaTable(System.Data.OleDb.OleDbSchemaGuid.Tables, Nothing)
             Dim TableName As String
@@ -68,6 +69,7 @@ Partial Public Class clsIN
 
             myExCon.Close()
         Catch ex As System.Exception
+            If myExCon IsNot Nothing Then myExCon.Dispose()
             DevExpress.XtraEditors.XtraMessageBox.Show(look, ex.Message, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Stop)
             Return False
         End Try
