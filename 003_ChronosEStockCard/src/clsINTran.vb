@@ -152,6 +152,7 @@ Partial Public Class clsIN
                             If CInt(drArray(0).Item("BalanceSerialNo")) = 0 Then
                                 ' Stop it from proceeding
                                 AlreadyBeenProposedLoc.Add(idx)
+                                idx = idx + 1
                                 Continue For
                             ElseIf CInt(drArray(0).Item("BalanceSerialNo")) - balSerialReqd = 0 Then
                                 drArray(0).Item("BalanceSerialNo") = 0
@@ -194,8 +195,8 @@ Partial Public Class clsIN
         End If
 
         ' Loop end ==> now look at the already been proposed Array
-        For Each toRemove As Integer In AlreadyBeenProposedLoc
-            result.ReturnDataSet.Tables(0).Rows.RemoveAt(toRemove)
+        For i As Integer = AlreadyBeenProposedLoc.Count - 1 To 0 Step -1
+            result.ReturnDataSet.Tables(0).Rows.RemoveAt(CInt(AlreadyBeenProposedLoc(i)))
         Next
         result.ReturnDataSet.AcceptChanges()
 
@@ -241,8 +242,9 @@ Partial Public Class clsIN
         If OpenConnection = True Then
             DbSet.OpenDB()
         End If
-        Dim dr As SqlDataReader
+        Dim dr As SqlDataReader = Nothing
         Dim da As New SqlDataAdapter
+        Try
         da.SelectCommand = New SqlCommand
         da.SelectCommand.CommandType = CommandType.Text
         da.SelectCommand.Connection = DbSet.DBConnection
@@ -255,10 +257,10 @@ Partial Public Class clsIN
                 da.SelectCommand.CommandText = "select COUNT(*) from dtLocation Where LocationCode='" & SafeSqlLiteral(DtRw.Item("LocationCode").ToString) & "' and Status=1"
                 dr = da.SelectCommand.ExecuteReader
                 dr.Read()
-                If dr.HasRows = False Then
+                If dr.GetInt32(0) = 0 Then
                     DtRw.Item("Status") = "Invalid Location Code"
                     isOK = False
-                ElseIf dr.HasRows = True Then
+                Else
                     DtRw.Item("Status") = "1"
                 End If
                 dr.Close()
@@ -345,11 +347,14 @@ Partial Public Class clsIN
             Next
         End If
 
+        Finally
+        If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
         If OpenConnection = True Then
             DbSet.CloseDB()
         End If
         dr = Nothing
         da.Dispose()
+        End Try
     End Sub
 
 
