@@ -39,10 +39,10 @@ Partial Public Class clsIN
 
                         SQLord.Append("***** Update INTO ITM_Configure Table <br>")
 
-                        SQLStr.Append("INSERT INTO [ITM_Config] ([IFC_Item_Code],[IFC_Item_UOM],[IFC_Company_ID],[IFC_TrackFlavor]) VALUES (")
+                        SQLStr.Append("INSERT INTO [ITM_Config] ([IFC_Item_Code],[IFC_Item_UOM],[IFC_Company_ID]) VALUES (")
                         SQLStr.Append("'" & MY.Functions.ReplaceQuoteChar(UpdateInfo.strItemCode) & "', ")
                         SQLStr.Append("'" & MY.Functions.ReplaceQuoteChar(UpdateInfo.strItemUOM) & "', ")
-                        SQLStr.Append("'" & UpdateInfo.intCompanyID & "', ")
+                        SQLStr.Append("'" & UpdateInfo.intCompanyID & "'")
 
                         'Get Add-Info Value
                         If UpdateInfo.dsAddInfo.Tables.Count > 0 Then
@@ -50,13 +50,15 @@ Partial Public Class clsIN
                                 Select Case dataRow1("Table_Column").ToString
                                     Case "IFC_TrackFlavor"
                                         SQLord.Append("ITM_Config.IFC_TrackFlavor=" & MY.Functions.ReplaceQuoteChar(dataRow1("Column_Value").ToString))
-                                        SQLStr.Append("'" & MY.Functions.ReplaceQuoteChar(dataRow1("Column_Value").ToString) & "'")
+                                        SQLStr.Insert(SQLStr.ToString.IndexOf(") VALUES ("), ",[IFC_TrackFlavor]")
+                                        SQLStr.Append(", '" & MY.Functions.ReplaceQuoteChar(dataRow1("Column_Value").ToString) & "'")
                                     Case "IFC_Flavor_Code"
                                         SQLord.Append("ITM_Config.IFC_Flavor_Code=" & MY.Functions.ReplaceQuoteChar(dataRow1("Column_Value").ToString))
+                                        SQLStr.Insert(SQLStr.ToString.IndexOf(") VALUES ("), ",[IFC_Flavor_Code]")
                                         If dataRow1("Column_Value").ToString.ToUpper = "NULL" Then
-                                            SQLStr.Append("NULL")
+                                            SQLStr.Append(", NULL")
                                         Else
-                                            SQLStr.Append("''")
+                                            SQLStr.Append(", ''")
                                         End If
                                     Case "IFC_LastUpdate"
                                         SQLord.Append("ITM_Config.IFC_LastUpdate=" & MY.Functions.ReplaceQuoteChar(dataRow1("Column_Value").ToString))
@@ -357,7 +359,7 @@ Partial Public Class clsIN
         '========================================================================================================================================
         Dim drs() As DataRow = UpdateInfo.dsAddInfo.Tables(0).Select("Table_Name='ITM_MasterInfo' AND Column_Name='IM_Base_ItemCode'")
         If drs.Length > 0 AndAlso IsNumeric(drs(0)("Column_Value")) Then
-            MySQLStr.Append("UPDATE ITM_MasterInfo Set IM_Base_RetailPrice=" & CDbl(drs(0)("Column_Value")) & ", im_base_retailDiscount=IM_Retail_Discount ")
+            MySQLStr.Append("UPDATE ITM_MasterInfo Set IM_Base_RetailPrice=" & CDbl(drs(0)("Column_Value")).ToString(System.Globalization.CultureInfo.InvariantCulture) & ", im_base_retailDiscount=IM_Retail_Discount ")
             MySQLStr.Append("WHERE Company_ID='" & UpdateInfo.intCompanyID & "' ")
             MySQLStr.Append("AND IM_Item_Code='" & MY.Functions.ReplaceQuoteChar(UpdateInfo.strItemCode) & "' ;")
         End If
