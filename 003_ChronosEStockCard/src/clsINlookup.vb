@@ -145,6 +145,7 @@ Partial Public Class clsIN
                     vReturn.ReturnStatusCode = 12
                     vParam.LocationRequired = 0
                     vReturn.ReturnStatusMsg = ""
+                    vDB.CloseDB()
                     Exit Sub
                 End If
             End If
@@ -170,6 +171,7 @@ Partial Public Class clsIN
                     vReturn.ReturnStatusCode = 13
                     vParam.LocationRequired = 0
                     vReturn.ReturnStatusMsg = ""
+                    vDB.CloseDB()
                     Exit Sub
                 End If
             End If
@@ -184,6 +186,7 @@ Partial Public Class clsIN
 
         sSQL = Nothing
         rst = New DataSet
+        vDB.CloseDB()
     End Sub
 
     Private Sub SearchLocationByItem(ByRef vParam As SearchParams, ByRef vReturn As SearchResult, ByRef vRecordset As DataSet, ByRef vDB As DBsetting)
