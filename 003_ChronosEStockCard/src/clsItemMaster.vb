@@ -160,20 +160,21 @@ Public Class clsItemMaster
         sqlCmd.Parameters.Add("@strItemCode", SqlDbType.NVarChar).Value = If(CObj(StrItemCode), DBNull.Value)
         sqlCmd.Parameters.Add("@strUOMY", SqlDbType.NVarChar).Value = If(CObj(strUOMY), DBNull.Value)
 
-        sqlCmd.CommandText = "SELECT TAB.DblQty ,TAB.dblRsvQty,TAB.dblQty-TAB.dblRsvQty as dblQtyAvailable " & _
+        sqlCmd.CommandText = "SELECT TAB.DblQty ,TAB.dblRsvQty,TAB.dblQty-TAB.dblRsvQty as dblQtyAvailable,TAB.STRUOMX,TAB.STRRATIO,TAB.STRITEMCODE,TAB.STRUOMY " & _
                                 "FROM " & _
                                 "( " & _
-                                "SELECT DblQty,dblRsvQty " & _
-                                "FROM EBS_INVENTORY_DETAIL_VIEW WHERE INTCOMPANYID=@intCompanyID AND STRITEMCODE LIKE '%' + @strItemCode + '%' AND STRUOM=@strUOMY " & _
+                                "SELECT DblQty,dblRsvQty,STRUOMX,STRRATIO,STRITEMCODE,STRUOMY " & _
+                                "FROM EBS_INVENTORY_DETAIL_VIEW WHERE INTCOMPANYID=@intCompanyID AND STRITEMCODE=@strItemCode AND STRUOM=@strUOMY " & _
                                 ") TAB"
         daInventory.SelectCommand = sqlCmd
         daInventory.Fill(dsInventory, "TAB")
 
         'If dsInventory have table and row
         If dsInventory.Tables.Count > 0 AndAlso dsInventory.Tables(0).Rows.Count > 0 Then
+            Try
 
             'Get Qty, RsvQty Based on UOMY in EBS_INVENTORY
-            sqlCmd.CommandText = "SELECT dblQty,dblRsvQty FROM EBS_INVENTORY_VIEW WHERE STRITEMCODE LIKE '%' + @strItemCode + '%' AND STRUOM=@strUOMY AND INTCOMPANYID=@intCompanyID"
+            sqlCmd.CommandText = "SELECT dblQty,dblRsvQty FROM EBS_INVENTORY_VIEW WHERE STRITEMCODE=@strItemCode AND STRUOM=@strUOMY AND INTCOMPANYID=@intCompanyID"
 
             Reader = sqlCmd.ExecuteReader
             Reader.Read()
@@ -190,7 +191,7 @@ Public Class clsItemMaster
 
                     sqlCmd.Parameters("@strUOMX").Value = dr("STRUOMX").ToString
                     sqlCmd.CommandText = "SELECT dblQty,dblRsvQty FROM EBS_INVENTORY_VIEW " & _
-                                             "WHERE STRITEMCODE LIKE '%' + @strItemCode + '%' AND STRUOM= @strUOMX AND INTCOMPANYID=@intCompanyID"
+                                             "WHERE STRITEMCODE=@strItemCode AND STRUOM= @strUOMX AND INTCOMPANYID=@intCompanyID"
 
                     Reader = sqlCmd.ExecuteReader
                     Reader.Read()
@@ -208,7 +209,7 @@ Public Class clsItemMaster
                         If (dblNewQty - dblFromInvTotalQty > 0) Then
                             dblForCalculation = dblNewQty - dblFromInvTotalQty
                         Else
-                            dblForCalculation = dblNewQty - dblFromInvTotalQty
+                            dblForCalculation = 0
                         End If
 
 
@@ -244,6 +245,9 @@ Public Class clsItemMaster
             Else
                 Reader.Close()
             End If
+            Finally
+                If Reader IsNot Nothing AndAlso Not Reader.IsClosed Then Reader.Close()
+            End Try
         End If
 
         'Close all object
@@ -279,6 +283,7 @@ Public Class clsItemMaster
         Dim ItemAlternateUpdate As ItemAlternateTable
         Dim ItemUOMMatrixUpdate As ItemUOMMatrixTable
         m_DBSetting.OpenDB()
+        Try
         If alItemUpdate.Count > 0 Then
             SqlAdapter = New SqlDataAdapter
             SqlAdapter.InsertCommand = New SqlCommand
@@ -330,7 +335,7 @@ Public Class clsItemMaster
                 End If
                 Str.Append("intLeadTime=" & MUpdate.intLeadTime & ",")
                 Str.Append("strmanufacturer=" & FilterString(MUpdate.strItemManufacturer) & ",")
-                Str.Append("dimension=" & FilterString(MUpdate.strItemdimension) & ",")
+                Str.Append("strdimension=" & FilterString(MUpdate.strItemdimension) & ",")
                 Str.Append("btImag=" & MUpdate.btImag & ",")
                 Str.Append("strreservecol1= " & FilterString(MUpdate.StrReserveCol1) & ",")
                 Str.Append("strreservecol2= " & FilterString(MUpdate.StrReserveCol2) & ",")
@@ -369,6 +374,7 @@ Public Class clsItemMaster
 
                 Str.Append("WHERE intItemId=" & MUpdate.intItemID & ";")
             Next
+            alItemUpdate.Clear()
             'This is main sql which update the code
             SqlAdapter.InsertCommand.CommandText = Str.ToString
             intAff = SqlAdapter.InsertCommand.ExecuteNonQuery
@@ -411,6 +417,7 @@ Public Class clsItemMaster
                     Str.Append(PackUpdate.intCompanyID & " AND strItemCode=" & FilterString(PackUpdate.strItemCode.Trim.ToUpper) & ";")
                 End If
             Next
+            alPackingUpdate.Clear()
 
             If Not Str.ToString.Trim = String.Empty Then
                 SqlAdapter.InsertCommand.CommandText = Str.ToString
@@ -613,8 +620,8 @@ Public Class clsItemMaster
                         Str.Append(FilterString(ItemUOMMatrixUpdate.StrUOMY) & ",")
                         Str.Append(ItemUOMMatrixUpdate.StrRatio & ",")
 
-                        Str.Append(UOMUpdate.intCompanyID & ",strItemCode from ITEM_MASTER_INFO where intCompanyID=")
-                        Str.Append(UOMUpdate.intCompanyID & " AND strItemCode=" & FilterString(ItemUOMMatrixUpdate.StrItemCode.Trim.ToUpper) & ";")
+                        Str.Append(ItemUOMMatrixUpdate.intCompanyID & ",strItemCode from ITEM_MASTER_INFO where intCompanyID=")
+                        Str.Append(ItemUOMMatrixUpdate.intCompanyID & " AND strItemCode=" & FilterString(ItemUOMMatrixUpdate.StrItemCode.Trim.ToUpper) & ";")
                     End If
                 Else
                     Str.Append("Insert into ITEM_UOM_MATRIX(")
@@ -634,8 +641,8 @@ Public Class clsItemMaster
                     Str.Append(FilterString(ItemUOMMatrixUpdate.StrUOMY) & ",")
                     Str.Append(ItemUOMMatrixUpdate.StrRatio & ",")
 
-                    Str.Append(UOMUpdate.intCompanyID & ",strItemCode from ITEM_MASTER_INFO where intCompanyID=")
-                    Str.Append(UOMUpdate.intCompanyID & " AND strItemCode=" & FilterString(ItemUOMMatrixUpdate.StrItemCode.Trim.ToUpper) & ";")
+                    Str.Append(ItemUOMMatrixUpdate.intCompanyID & ",strItemCode from ITEM_MASTER_INFO where intCompanyID=")
+                    Str.Append(ItemUOMMatrixUpdate.intCompanyID & " AND strItemCode=" & FilterString(ItemUOMMatrixUpdate.StrItemCode.Trim.ToUpper) & ";")
                 End If
             Next
             alItemUOMMatrix.Clear()
@@ -687,6 +694,7 @@ Public Class clsItemMaster
                 End If
 
             Next
+            alItemAlternateUpdate.Clear()
 
             If Not Str.ToString.Trim = String.Empty Then
                 SqlAdapter.InsertCommand.CommandText = Str.ToString
@@ -711,6 +719,17 @@ Public Class clsItemMaster
                 Return "Update Success"
             End If
         End If
+        Catch
+            Try
+                If SqlAdapter IsNot Nothing AndAlso SqlAdapter.InsertCommand IsNot Nothing Then
+                    SqlAdapter.InsertCommand.CommandText = "IF @@TRANCOUNT > 0 ROLLBACK TRANSACTION"
+                    SqlAdapter.InsertCommand.ExecuteNonQuery()
+                End If
+            Finally
+                m_DBSetting.CloseDB()
+            End Try
+            Throw
+        End Try
         m_DBSetting.CloseDB()
         Return "No Updatable Data"
     End Function
@@ -731,6 +750,7 @@ Public Class clsItemMaster
         Dim strSQLQuery As String
 
         m_DBSetting.OpenDB()
+        Try
         If alMasterUpdate.Count > 0 Then
             SqlAdapter = New SqlDataAdapter
             SqlAdapter.InsertCommand = New SqlCommand
@@ -1064,8 +1084,8 @@ Public Class clsItemMaster
                         Str.Append(FilterString(ItemUOMMatrixUpdate.StrUOMX) & ",")
                         Str.Append(FilterString(ItemUOMMatrixUpdate.StrUOMY) & ",")
                         Str.Append(ItemUOMMatrixUpdate.StrRatio & ",")
-                        Str.Append(UOMUpdate.intCompanyID & ",strItemCode from ITEM_MASTER_INFO where intCompanyID=")
-                        Str.Append(UOMUpdate.intCompanyID & " AND strItemCode=" & FilterString(ItemUOMMatrixUpdate.StrItemCode.Trim.ToUpper) & ";")
+                        Str.Append(ItemUOMMatrixUpdate.intCompanyID & ",strItemCode from ITEM_MASTER_INFO where intCompanyID=")
+                        Str.Append(ItemUOMMatrixUpdate.intCompanyID & " AND strItemCode=" & FilterString(ItemUOMMatrixUpdate.StrItemCode.Trim.ToUpper) & ";")
                     End If
                 Else
                     Str.Append("Insert into ITEM_UOM_MATRIX(")
@@ -1084,8 +1104,8 @@ Public Class clsItemMaster
                     Str.Append(FilterString(ItemUOMMatrixUpdate.StrUOMX) & ",")
                     Str.Append(FilterString(ItemUOMMatrixUpdate.StrUOMY) & ",")
                     Str.Append(ItemUOMMatrixUpdate.StrRatio & ",")
-                    Str.Append(UOMUpdate.intCompanyID & ",strItemCode from ITEM_MASTER_INFO where intCompanyID=")
-                    Str.Append(UOMUpdate.intCompanyID & " AND strItemCode=" & FilterString(ItemUOMMatrixUpdate.StrItemCode.Trim.ToUpper) & ";")
+                    Str.Append(ItemUOMMatrixUpdate.intCompanyID & ",strItemCode from ITEM_MASTER_INFO where intCompanyID=")
+                    Str.Append(ItemUOMMatrixUpdate.intCompanyID & " AND strItemCode=" & FilterString(ItemUOMMatrixUpdate.StrItemCode.Trim.ToUpper) & ";")
                 End If
             Next
             alItemUOMMatrix.Clear()
@@ -1163,6 +1183,17 @@ Public Class clsItemMaster
                 Return "Update Success"
             End If
         End If
+        Catch
+            Try
+                If SqlAdapter IsNot Nothing AndAlso SqlAdapter.InsertCommand IsNot Nothing Then
+                    SqlAdapter.InsertCommand.CommandText = "IF @@TRANCOUNT > 0 ROLLBACK TRANSACTION"
+                    SqlAdapter.InsertCommand.ExecuteNonQuery()
+                End If
+            Finally
+                m_DBSetting.CloseDB()
+            End Try
+            Throw
+        End Try
         m_DBSetting.CloseDB()
         Return "No Savable Data"
     End Function
@@ -1179,7 +1210,7 @@ Public Class clsItemMaster
         tDBCommand.InsertCommand.Parameters.Add("@dtVoidDate", SqlDbType.DateTime).Value = VoidDate
         tDBCommand.InsertCommand.Parameters.Add("@ItemId", SqlDbType.Int).Value = ItemID
         intAff = tDBCommand.InsertCommand.ExecuteNonQuery
-        If intAff = -1 Then
+        If intAff <= 0 Then
             tDBCommand.Dispose()
             m_DBSetting.CloseDB()
             Return "No Data has been void"
