@@ -75,6 +75,7 @@ Public Class clsItemPrice
         ' With nothing queued, the database is still opened and closed, and nothing is executed.
         If mCollection.Count > 0 Then
             Dim SQLcommand As New SqlDataAdapter
+            Try
             SQLcommand.InsertCommand = New SqlCommand
             SQLcommand.InsertCommand.Connection = pv_DBSetting.DBConnection
             SQLcommand.InsertCommand.CommandType = CommandType.Text
@@ -82,6 +83,9 @@ Public Class clsItemPrice
             ' tempItemCode is emptied on every non-empty Update, before either price table is
             ' touched. An empty queue skips this.
             SQLcommand.InsertCommand.CommandText = "truncate table tempItemCode"
+            SQLcommand.InsertCommand.ExecuteNonQuery()
+
+            SQLcommand.InsertCommand.CommandText = "Begin transaction"
             SQLcommand.InsertCommand.ExecuteNonQuery()
 
             ' Purchase writes only pairs 1 to 5 into tblPurchasePrice, and Selling writes only
@@ -155,6 +159,7 @@ Public Class clsItemPrice
                     ' and the queue is not cleared, so a later Update call sends every queued row
                     ' again.
                     If Not intRes = 1 Then
+                        SQLcommand.InsertCommand.Parameters.Clear()
                         SQLcommand.InsertCommand.CommandText = "Rollback transaction"
                         SQLcommand.InsertCommand.ExecuteNonQuery()
                         SQLcommand.Dispose()
@@ -223,6 +228,7 @@ Public Class clsItemPrice
 
                     Dim intRes As Integer = SQLcommand.InsertCommand.ExecuteNonQuery
                     If Not intRes = 1 Then
+                        SQLcommand.InsertCommand.Parameters.Clear()
                         SQLcommand.InsertCommand.CommandText = "Rollback transaction"
                         SQLcommand.InsertCommand.ExecuteNonQuery()
                         SQLcommand.Dispose()
@@ -239,6 +245,7 @@ Public Class clsItemPrice
             mCollection.Clear()
             ' The commit is sent on the same connection as the updates, after the queue is
             ' cleared.
+            SQLcommand.InsertCommand.Parameters.Clear()
             SQLcommand.InsertCommand.CommandText = "Commit transaction"
             SQLcommand.InsertCommand.ExecuteNonQuery()
             SQLcommand.Dispose()
@@ -247,6 +254,18 @@ Public Class clsItemPrice
 
 
             Return "Process Completed"
+
+            Catch
+                Try
+                    SQLcommand.InsertCommand.Parameters.Clear()
+                    SQLcommand.InsertCommand.CommandText = "If @@TRANCOUNT > 0 Rollback transaction"
+                    SQLcommand.InsertCommand.ExecuteNonQuery()
+                Finally
+                    SQLcommand.Dispose()
+                    pv_DBSetting.CloseDB()
+                End Try
+                Throw
+            End Try
 
         End If
 
