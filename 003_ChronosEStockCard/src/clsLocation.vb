@@ -129,15 +129,19 @@ Public Class clsLocation
                 strImportLocationMap.Append(QuotedStr(LocationMapTableInfo.StrDrawName))
                 strImportLocationMap.Append("),")
             Next
+            strImportLocationMap.Length -= 1
 
             ' The map list is cleared before the insert runs, so its records are dropped whether
             ' or not the insert succeeds.
             mLocationMapArray.Clear()
             If strImportLocationMap.ToString.Trim <> String.Empty Then
                 Dim cmdImportLocation As New SqlCommand
+                Try
                 cmdImportLocation.CommandType = CommandType.Text
-                cmdImportLocation.CommandText = strImportLocationMap.ToString
                 cmdImportLocation.Connection = DBSetting.DBConnection
+                cmdImportLocation.CommandText = "Begin Tran"
+                cmdImportLocation.ExecuteNonQuery()
+                cmdImportLocation.CommandText = strImportLocationMap.ToString
                 Dim tempRow As Integer = cmdImportLocation.ExecuteNonQuery
 
                 If tempRow = -1 Then
@@ -151,6 +155,17 @@ Public Class clsLocation
                     DBSetting.CloseDB()
                     Return "Successful Insert Location Map."
                 End If
+                Catch
+                    Try
+                        cmdImportLocation.CommandText = "If @@TRANCOUNT > 0 Rollback Tran"
+                        cmdImportLocation.ExecuteNonQuery()
+                    Finally
+                        DBSetting.CloseDB()
+                    End Try
+                    Throw
+                Finally
+                    cmdImportLocation.Dispose()
+                End Try
             End If
         End If
 
@@ -224,12 +239,15 @@ Public Class clsLocation
         DBSetting.OpenDB()
         'INSERT LOCATION INTO DATABASE
         Dim cmdImportLocation As New SqlCommand
+        Try
         cmdImportLocation.Connection = DBSetting.DBConnection
         cmdImportLocation.CommandType = CommandType.Text
         cmdImportLocation.CommandTimeout = PDAEstockCard.SqlQueryTimeOut
         ' The reset procedure runs on every call, before any pending change is applied, even when
         ' all lists are empty.
         cmdImportLocation.CommandText = "execute spu_reset_Location"
+        cmdImportLocation.ExecuteNonQuery()
+        cmdImportLocation.CommandText = "Begin Tran"
         cmdImportLocation.ExecuteNonQuery()
 
         Dim strImportLocationFixed As StringBuilder
@@ -354,6 +372,7 @@ Public Class clsLocation
             Dim n As Integer = cmdImportLocation.ExecuteNonQuery
             If n = -1 Then
                 cmdImportLocation.CommandText = "Rollback Tran"
+                cmdImportLocation.ExecuteNonQuery()
                 cmdImportLocation.Dispose()
                 DBSetting.CloseDB()
                 Return "Insert Location Errors."
@@ -369,6 +388,7 @@ Public Class clsLocation
             Dim n As Integer = cmdImportLocation.ExecuteNonQuery
             If n = -1 Then
                 cmdImportLocation.CommandText = "Rollback Tran"
+                cmdImportLocation.ExecuteNonQuery()
                 cmdImportLocation.Dispose()
                 DBSetting.CloseDB()
                 Return "Update Location Errors."
@@ -380,6 +400,7 @@ Public Class clsLocation
             Dim n As Integer = cmdImportLocation.ExecuteNonQuery
             If n = -1 Then
                 cmdImportLocation.CommandText = "Rollback Tran"
+                cmdImportLocation.ExecuteNonQuery()
                 cmdImportLocation.Dispose()
                 DBSetting.CloseDB()
                 Return "Insert Location Errors."
@@ -462,6 +483,7 @@ Public Class clsLocation
         For Each RecalcLocationInfo As LocationTable In mAddLocationArray
             If Not RecalculateBalSerialNo(DBSetting.DBConnection, RecalcLocationInfo.strLctCode, False) Then
                 cmdImportLocation.CommandText = "Rollback Tran"
+                cmdImportLocation.ExecuteNonQuery()
                 cmdImportLocation.Dispose()
                 DBSetting.CloseDB()
                 Return "An error occurred when recalculating balance of serial no."
@@ -482,6 +504,16 @@ Public Class clsLocation
         cmdImportLocation.Dispose()
         DBSetting.CloseDB()
         Return " Synchronize Location Successfully."
+        Catch
+            Try
+                cmdImportLocation.CommandText = "If @@TRANCOUNT > 0 Rollback Tran"
+                cmdImportLocation.ExecuteNonQuery()
+            Finally
+                cmdImportLocation.Dispose()
+                DBSetting.CloseDB()
+            End Try
+            Throw
+        End Try
     End Function
 
     Public Sub UpdateAreaIntoDB(ByVal area As String, ByVal LctCode As String, ByVal strRackName As String)
@@ -491,6 +523,7 @@ Public Class clsLocation
         cmdImportLocation.Connection = DBSetting.DBConnection
         cmdImportLocation.CommandText = "Begin tran"
         cmdImportLocation.ExecuteNonQuery()
+        Try
         ' The area changes only on rows whose location code and rack name both match. No matching
         ' row gives a count of 0, which is then committed.
         cmdImportLocation.CommandText = "Update nDownLoad_Location set strArea=" & QuotedStr(area) & " where strLocationCode=" & QuotedStr(LctCode) & "and strRackName=" & QuotedStr(strRackName) & ""
@@ -500,9 +533,20 @@ Public Class clsLocation
             cmdImportLocation.ExecuteNonQuery()
             cmdImportLocation.Dispose()
             DBSetting.CloseDB()
+            Exit Sub
         End If
         cmdImportLocation.CommandText = "Commit Tran"
         cmdImportLocation.ExecuteNonQuery()
+        Catch
+            Try
+                cmdImportLocation.CommandText = "If @@TRANCOUNT > 0 Rollback Tran"
+                cmdImportLocation.ExecuteNonQuery()
+            Finally
+                cmdImportLocation.Dispose()
+                DBSetting.CloseDB()
+            End Try
+            Throw
+        End Try
         DBSetting.CloseDB()
         cmdImportLocation.Dispose()
     End Sub
