@@ -725,7 +725,7 @@ Partial Public Class clsNewCashSalesOrder
       .Columns("intCompanyID").DataType = GetType(Double)
 
       .Columns.Add("strTaxScheme")
-      .Columns("strTaxScheme").DataType = GetType(Double)
+      .Columns("strTaxScheme").DataType = GetType(String)
       .Columns.Add("dblTaxAmount")
 
       .Columns.Add("strSerialNo")
@@ -1012,8 +1012,10 @@ Partial Public Class clsNewCashSalesOrder
 
     Catch ex As Exception
       objSQLDA.Dispose()
-      ' The catch closes the connection even when OpenConnection is False.
-      moDBsetting.CloseDB()
+      ' The catch closes the connection only when this method opened it.
+      If OpenConnection Then
+        moDBsetting.CloseDB()
+      End If
       objSQLCmd = Nothing
     End Try
     Return dsTransaction
@@ -1038,8 +1040,8 @@ Partial Public Class clsNewCashSalesOrder
 
         Case SalesTxnType.CashSales
           objSQLCmd.Append("SELECT DISTINCT " & DBTableRev.Detail & ".strItemCode, " & DBTableRev.Detail & ".strDesc, " & DBTableRev.Detail & ".dbQty, " & DBTableRev.Detail & ".strUOM, " & DBTableRev.Detail & ".dblQty as dblQty1," & DBTableRev.Detail & ".strUOM as strUOM1, " & vbCrLf)
-          objSQLCmd.Append("CLng(" & DBTableRev.Detail & ".dblItemPrice*100)/100 as dblItemPrice, CLng(" & DBTableRev.Detail & ".dblDiscount*100)/100 as dblDiscount, CLng(" & DBTableRev.Detail & ".dblLineTotal*100)/100 as dblLineTotal, " & vbCrLf)
-          objSQLCmd.Append("CLng(" & DBTableRev.Detail & ".dblLocalLineTotal*100)/100 as dblLocalLineTotal, " & DBTableRev.Detail & ".strFromCurr, " & vbCrLf)
+          objSQLCmd.Append("ROUND(" & DBTableRev.Detail & ".dblItemPrice*100, 0)/100 as dblItemPrice, ROUND(" & DBTableRev.Detail & ".dblDiscount*100, 0)/100 as dblDiscount, ROUND(" & DBTableRev.Detail & ".dblLineTotal*100, 0)/100 as dblLineTotal, " & vbCrLf)
+          objSQLCmd.Append("ROUND(" & DBTableRev.Detail & ".dblLocalLineTotal*100, 0)/100 as dblLocalLineTotal, " & DBTableRev.Detail & ".strFromCurr, " & vbCrLf)
           objSQLCmd.Append("" & DBTableRev.Detail & ".strToCurr, " & DBTableRev.Detail & ".dblCurrRatio, " & DBTableRev.Detail & ".dblReserveCol1, " & vbCrLf)
           objSQLCmd.Append("" & DBTableRev.Detail & ".dblReserveCol2, " & DBTableRev.Detail & ".strReserveCol3, " & DBTableRev.Detail & ".strReserveCol4, " & vbCrLf)
           objSQLCmd.Append("" & DBTableRev.Detail & ".strReserveCol5 " & vbCrLf)
@@ -1221,7 +1223,7 @@ Partial Public Class clsNewCashSalesOrder
         ' on insert, so an update keeps the original creator and date.
         If CInt(ExistSQL) > 0 Then
 
-          ' The update stores status as strStatus text. The insert path instead stores intStatusID
+          ' The update stores status as strStatus text. The insert path also stores intStatusID
           ' looked up from S_TXN_STATUS.
           sqlcmd.CommandText = "UPDATE IN_TXN_MASTERREV_CASHSALES " & _
                                "SET strRevisionNo = @strRevisionNo, strStatus = @strStatus, strModUser = @strModUser, " & _
@@ -1301,7 +1303,7 @@ Partial Public Class clsNewCashSalesOrder
 
         Else
 
-          strSQLstring.Append("INSERT INTO IN_TXN_MASTERREV_CASHSALES (intTxnID, intRevTxnNo, strRevisionNo, intStatusID, dtTxnDate, strCreator, ")
+          strSQLstring.Append("INSERT INTO IN_TXN_MASTERREV_CASHSALES (intTxnID, intRevTxnNo, strRevisionNo, intStatusID, strStatus, dtTxnDate, strCreator, ")
           strSQLstring.Append("strModUser, dtModDate, strCusCode, strCusName, strCusBillTo, strCusContact, strCusFaxNo, strCusTelNo, ")
           strSQLstring.Append("strCustPONo, strPayTerm, strSalesRep, strCurrency, strShipTo, bShipToSame, ")
           strSQLstring.Append("dtRequestDeliveryDate, intPriceScheme, intTaxScheme, dblTaxTxnAmount,strTaxTxnScheme, ")
@@ -1309,7 +1311,7 @@ Partial Public Class clsNewCashSalesOrder
           strSQLstring.Append("strReserveCol2, strReserveCol3, strReserveCol4, strReserveCol5, strReserveCol6, strReserveCol7,")
           strSQLstring.Append("strReserveCol8, dtReserveCol9, dtReserveCol10, dblReserveCol11, ")
           strSQLstring.Append("dblReserveCol12, dblReserveCol13, dblReserveCol14, strReserveCol15)")
-          strSQLstring.Append(" VALUES (@intTxnID, @intRevTxnNo, @strRevisionNo, @intStatusID, @dtTxnDate, @strCreator, ")
+          strSQLstring.Append(" VALUES (@intTxnID, @intRevTxnNo, @strRevisionNo, @intStatusID, @strStatus, @dtTxnDate, @strCreator, ")
           strSQLstring.Append("@strModUser, @dtModDate, @strCusCode, @strCusName, @strCusBillTo, @strCusContact, @strCusFaxNo, @strCusTelNo, ")
           strSQLstring.Append("@strCustPoNo, @strPayTerm, @strSalesRep, @strCurrency, @strShipTo, @bShipToSame, ")
           strSQLstring.Append("@dtRequestDeliveryDate, @intPriceScheme, @intTaxScheme, @dblTaxTxnAmount, @strTaxTxnScheme, ")
@@ -1627,6 +1629,8 @@ Partial Public Class clsNewCashSalesOrder
     Catch ex As SqlClient.SqlException
       MsgBox(ex.Message)
       bSuccess = False
+    Finally
+      moDBsetting.CloseDB()
     End Try
 
     Return bSuccess
@@ -2169,7 +2173,7 @@ Partial Public Class clsNewCashSalesOrder
 
       cmd.Parameters.Add("@strItemCode", SqlDbType.NVarChar)
       cmd.Parameters.Add("@strUOM", SqlDbType.NVarChar)
-      cmd.Parameters.Add("@dblRatio", SqlDbType.Int)
+      cmd.Parameters.Add("@dblRatio", SqlDbType.Float)
       cmd.Parameters.Add("@intCompanyID", SqlDbType.NVarChar)
 
       cmd.Parameters.Add("@strSerialNo", SqlDbType.NVarChar)
@@ -2262,7 +2266,7 @@ Partial Public Class clsNewCashSalesOrder
         drCancelSalesOrderTxn.Item("strSerialNo") = oitem.SerialNo
         drCancelSalesOrderTxn.Item("strStockItemCode") = oitem.ItemCode
         drCancelSalesOrderTxn.Item("strLocationCode") = oitem.LocationCode
-        drCancelSalesOrderTxn.Item("strStockUOM") = oitem.UOM
+        drCancelSalesOrderTxn.Item("strStockUOM") = oitem.StockUOM
         drCancelSalesOrderTxn.Item("dbActualQty") = oitem.Qty
         drCancelSalesOrderTxn.Item("strUOM") = oitem.UOM
         dsCancelSalesOutTxn.Tables(0).Rows.Add(drCancelSalesOrderTxn)
@@ -2403,8 +2407,8 @@ Partial Public Class clsNewCashSalesOrder
       dbSqlCmd.Parameters.Add("@intCompanyID", SqlDbType.Int).Value = CompanyID
       dbSqlCmd.Parameters.Add("@dbOutQty", SqlDbType.Float).Value = Qty
 
-      ' No row gives Nothing, which CInt turns into 0, so the result is False.
-      If CInt(dbSqlCmd.ExecuteScalar) > 0 Then
+      ' No row gives Nothing, which CDbl turns into 0, so the result is False.
+      If CDbl(dbSqlCmd.ExecuteScalar) > 0 Then
         IsEnough = True
       End If
 
