@@ -397,8 +397,8 @@ Partial Public Class clsNewGoodsReceiving
                     sqlcmd.ExecuteNonQuery()
 
 
-                    sqlcmd.CommandText = "LOCK TABLE B040_P_GOODS_RECEIVING_REV,B040_P_GOODS_RECEIVING_DETAIL_REV," & _
-                                         "B040_P_PO_REV,B040_P_PO_DETAIL_REV,SR_MOVEMENT IN SHARE UPDATE MODE"
+                    sqlcmd.CommandText = "SELECT TOP 1 1 FROM B040_P_GOODS_RECEIVING_REV WITH (HOLDLOCK);SELECT TOP 1 1 FROM B040_P_GOODS_RECEIVING_DETAIL_REV WITH (HOLDLOCK);" & _
+                                         "SELECT TOP 1 1 FROM B040_P_PO_REV WITH (HOLDLOCK);SELECT TOP 1 1 FROM B040_P_PO_DETAIL_REV WITH (HOLDLOCK);SELECT TOP 1 1 FROM SR_MOVEMENT WITH (HOLDLOCK)"
                     sqlcmd.ExecuteNonQuery()
 
                     ' Order matters: receiving, then purchase, then non-inventory purchase, then
@@ -446,9 +446,13 @@ Partial Public Class clsNewGoodsReceiving
 
             ' Any exception, including a FormatException thrown inside the helpers, ends up here
             ' and attempts a rollback.
+            MsgBox(ex.Message)
+            Try
+                sqlcmd.CommandText = "Rollback"
+                sqlcmd.ExecuteNonQuery()
+            Catch
+            End Try
             sqlcmd.Dispose()
-            sqlcmd.CommandText = "Rollback"
-            sqlcmd.ExecuteNonQuery()
             strsql = Nothing
         Finally
 
@@ -462,8 +466,8 @@ Partial Public Class clsNewGoodsReceiving
 #Region " Criteria "
 
     ''' <summary>
-    ''' Returns True unless the count is greater than zero. On an SqlException the message is shown
-    ''' and True is still returned.
+    ''' Returns True when the count is greater than zero. On an SqlException the message is shown
+    ''' and False is returned.
     ''' </summary>
     Protected Function IsSerialNoGenerated(ByRef _confirmInfo As ConfirmInfo) As Boolean
 
@@ -472,12 +476,13 @@ Partial Public Class clsNewGoodsReceiving
         Try
             Dim cmd As New SqlCommand()
             cmd.Connection = db.DBConnection
-            cmd.CommandText = "select count(Absolute 1 SER_NO from B040_P_GOODS_RECEIVING_DETAIL_REV where rev_txn_no = " & _confirmInfo.intRevTxnNo & " and ser_no is not null "
-            If CInt(cmd.ExecuteScalar) > 0 Then
+            cmd.CommandText = "select count(SER_NO) from B040_P_GOODS_RECEIVING_DETAIL_REV where rev_txn_no = " & _confirmInfo.intRevTxnNo & " and ser_no is not null "
+            If CInt(cmd.ExecuteScalar) = 0 Then
                 blnSerialNoGenerated = False
             End If
         Catch ex As SqlException
             MsgBox(ex.Message)
+            blnSerialNoGenerated = False
         End Try
 
         Return blnSerialNoGenerated
