@@ -189,10 +189,10 @@ Partial Public Class clsNewGoodsReceiving
                 cmd.Connection = objDBSetting.DBConnection
 
                 If Not GRNNO.Trim = String.Empty Then
-                    cmd.CommandText = "SELECT DT.ChildItemQty AS ChildItemQty FROM Item_Link AS IL INNER JOIN GRTN_Dtl AS DT ON IL.Child_Item = DT.Item_Code INNER JOIN GRTN_Hdr AS HD ON DT.GRTN_Key = HD.GRTN_Key WHERE HD.LEDGER_KEY IN (SELECT GRNKEY FROM TAX_INVOICE_HDR WHERE GRN_NO = " & modGlobal.objGlobal.SQLStr(ItemCode) & " AND COMPANY_ID = " & modGlobal.objGlobal.intCompanyID & ")"
+                    cmd.CommandText = "SELECT DT.ChildItemQty AS ChildItemQty FROM Item_Link AS IL INNER JOIN GRTN_Dtl AS DT ON IL.Child_Item = DT.Item_Code INNER JOIN GRTN_Hdr AS HD ON DT.GRTN_Key = HD.GRTN_Key WHERE HD.LEDGER_KEY IN (SELECT GRNKEY FROM TAX_INVOICE_HDR WHERE GRN_NO = " & modGlobal.objGlobal.SQLStr(GRNNO) & " AND COMPANY_ID = " & modGlobal.objGlobal.intCompanyID & ")"
                 End If
 
-                cmd.Parameters.Add("@ReturnQty", SqlDbType.Float).Value = Round(ReturnQty, modGlobal.objGlobal.intCompanyID)
+                cmd.Parameters.Add("@ReturnQty", SqlDbType.Float).Value = ReturnQty
                 obj = cmd.ExecuteScalar()
 
                 If CInt(obj) > 0 Then
@@ -221,10 +221,10 @@ Partial Public Class clsNewGoodsReceiving
                 objDBSetting.OpenDB()
                 cmd.Connection = objDBSetting.DBConnection
                 cmd.CommandText = "SELECT COUNT(TraceItemSN_Key) FROM TraceItem_SerialNo WHERE SerialNo_key IN (SELECT SerialNo_key FROM SerialNo WHERE SerialNo = " & modGlobal.objGlobal.SQLStr(SerialNo) & " AND Company_id = " & modGlobal.objGlobal.intCompanyID & ")"
-                cmd.Parameters.Add("@ReturnQty", SqlDbType.Float).Value = Round(ReturnQty, modGlobal.objGlobal.intCompanyID)
+                cmd.Parameters.Add("@ReturnQty", SqlDbType.Float).Value = ReturnQty
                 obj = cmd.ExecuteScalar()
 
-                If CInt(obj) >= 0 Then
+                If CInt(obj) > 0 Then
                     Flag = False
                 Else
                     Flag = True
