@@ -914,7 +914,7 @@ Partial Public Class clsNewGoodsReturn
                     sql1.Append("left join (select totxnno,torevno, fromlocation,itemcode, sum(perunit) as returnqty ")
                     sql1.Append("from eStockCard_PO_Details_SRmovement ")
                     sql1.Append("where fromtype='GoodsReturn' ")
-                    sql1.Append("Group by totxnno,itemcode,TOREVNO,fromlocation )cr on cr.totxnno=mv.txnno and cr.torevno=mv.revtxnno and cr.itemcode=mv.itemcode and cr.serialno=mv.fromlocation ")
+                    sql1.Append("Group by totxnno,itemcode,TOREVNO,fromlocation )cr on cr.totxnno=mv.txnno and cr.torevno=mv.revtxnno and cr.itemcode=mv.itemcode and cr.fromlocation=mv.fromlocation ")
                     sql1.Append("where mv.txntype='GRN' and mv.fromrevno =-1 and mv.revtxnno=(select top 1 revtxnno from eStockCard_GRN_rev b where b.txnno=mv.txnno and b.status='APPROVED' order by revtxnno desc) ")
                     sql1.Append("and mv.revtxnno in (SELECT distinct(c.RevTxnNo) FROM [eStockCard_PurchaseReturn_rev_release_Det] c ")
                     sql1.Append("where c.[RevTxnNo] = " & TxnCriteria.IntRevTxnNo & " )")
@@ -1295,10 +1295,10 @@ Partial Public Class clsNewGoodsReturn
                 sqlCmd.Parameters.Clear()
                 sqlCmd.CommandText = sql.ToString
 
-                sqlCmd.Parameters.Add("@TxnNo", SqlDbType.Int).Value = CInt(rtnVal)
+                sqlCmd.Parameters.Add("@TxnNo", SqlDbType.NVarChar).Value = MasterRow.strTxnNo
                 sqlCmd.Parameters.Add("@RevTxnNo", SqlDbType.Int).Value = MasterRow.intRevTxnNo
                 sqlCmd.Parameters.Add("@RevisionNo", SqlDbType.NVarChar).Value = dgrRevRel.strRevisionNo
-                sqlCmd.Parameters.Add("@Status", SqlDbType.Int).Value = CInt(rtnVal2)
+                sqlCmd.Parameters.Add("@Status", SqlDbType.NVarChar).Value = dgrRevRel.strStatus
                 sqlCmd.Parameters.Add("@TxnDate", SqlDbType.DateTime).Value = dgrRevRel.dtTxnDate
                 sqlCmd.Parameters.Add("@Creator", SqlDbType.NVarChar).Value = dgrRevRel.strCreator
                 sqlCmd.Parameters.Add("@ModUser", SqlDbType.NVarChar).Value = dgrRevRel.strModUser
@@ -1524,6 +1524,8 @@ Partial Public Class clsNewGoodsReturn
         Catch ex As SqlClient.SqlException
             MsgBox(ex.Message)
             bRet = False
+        Finally
+            m_DBSetting.CloseDB()
         End Try
 
         Return bRet
@@ -1650,6 +1652,7 @@ Partial Public Class clsNewGoodsReturn
                 sqlCmd.Parameters("@TxnNo").Value = dgrRevRelDet.intTxnNo
                 sqlCmd.Parameters("@GRnNo").Value = dgrRevRelDet.GrnNo
                 sqlCmd.Parameters("@ItemType").Value = dgrRevRelDet.ItemType
+                sqlCmd.Parameters("@GRnRevNo").Value = DBNull.Value
 
                 If dgrRevRelDet.GrnNo.Trim <> String.Empty Then
                     Dim q As Object = Nothing
@@ -1933,7 +1936,12 @@ Partial Public Class clsNewGoodsReturn
                 ' Both parameters are added once. Only @SerialNo changes from row to row.
                 sqlCmd.Parameters.Add("@ModUser", SqlDbType.NVarChar).Value = _confirmInfo.UserID
                 sqlCmd.Parameters.Add("@SerialNo", SqlDbType.NVarChar)
+                Dim doneSerials As New System.Collections.Generic.List(Of String)
                 For Each dRetList As DataRow In dsImportItems.Tables("dsStockRelease").Rows
+                    If doneSerials.Contains(dRetList("SerialNo").ToString) Then
+                        Continue For
+                    End If
+                    doneSerials.Add(dRetList("SerialNo").ToString)
                     sqlCmd.Parameters("@SerialNo").Value = dRetList("SerialNo").ToString
                     ' Adds the line's return quantity to what the GRN detail has already had
                     ' returned. For example, 2 already returned plus 3 on this line gives 5. That
