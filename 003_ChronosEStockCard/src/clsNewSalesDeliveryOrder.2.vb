@@ -109,7 +109,7 @@ Partial Public Class clsNewSalesDeliveryOrder
                 " 	dbo.GS_NEW_SA_DO.do_status_id,dbo.GS_NEW_SA_DO.do_status_desc,dbo.GS_NEW_SA_DO.default_info_tag,dbo.GS_NEW_SA_DO.default_info1, " & _
                 " 	dbo.GS_NEW_SA_DO.default_info2,dbo.GS_NEW_SA_DO.default_info3,dbo.GS_NEW_SA_DO.default_info4, " & _
                 " 	dbo.GS_NEW_SA_DO.default_info5,dbo.GS_NEW_SA_DO.default_info6,dbo.GS_NEW_SA_DO.default_info7,dbo.GS_NEW_SA_DO.default_info8 " & _
-                " ,(SELECT   CASE WHEN count(not do_qty = doqty.doqty ) = 0 AND count(doqty.doqty) <> 0 AND SUM(not do_qty = doqty.doqty) = 0 THEN " & _
+                " ,(SELECT   CASE WHEN SUM(CASE WHEN do_qty = doqty.doqty THEN 0 ELSE 1 END) = 0 AND count(doqty.doqty) <> 0 THEN " & _
                 " 	'COMPLETED' WHEN SUM(do_qty) <> SUM(ISNULL(doqty.doqty,0)) AND  SUM(ISNULL(doqty.doqty,0)) <> 0  THEN 'ACTIVE' ELSE " & _
                 " 	'PENDING' END AS [Description] FROM    dbo.GS_NEW_SA_DO_DETAIL left JOIN " & _
                 " 	(select itemcode, do_no, do_revision, SUM(item_qty) AS DoQty  " & _
@@ -179,7 +179,7 @@ Partial Public Class clsNewSalesDeliveryOrder
             daGetCount.SelectCommand.Connection = dbconn.DBConnection()
             daGetCount.SelectCommand.CommandType = CommandType.Text
 
-            daGetCount.SelectCommand.CommandText = "Select distinct Top 1 do_no_revision from GS_NEW_DELI_ORDER where do_no_revision=@do_revision or do_no=@do_revision" & _
+            daGetCount.SelectCommand.CommandText = "Select distinct Top 1 do_no_revision from GS_NEW_DELI_ORDER where (do_no_revision=@do_revision or do_no=@do_revision)" & _
                 " and company_id=" & company_id & ""
             ' Nothing is sent as an empty string. A parameter whose value is Nothing counts as
             ' not supplied, and the command would fail.
@@ -253,11 +253,11 @@ Partial Public Class clsNewSalesDeliveryOrder
                         "(select DorDL.do_no,DorDL.itemcode,sum(DorDL.item_qty) as item_order_qty ,isnull(Dn_DL.item_order_qty,0) as invoice_qty ,sum(DorDL.item_qty)-isnull(Dn_DL.item_order_qty,0) as virtual_balance_qty " & _
                         "from GS_NEW_DELI_ORDER_DETAIL as DorDL LEFT OUTER JOIN " & _
                         "(select deli_do_no,item_code,sum(item_order_qty) as item_order_qty  from dbo.GS_INVOICE_DETAIL " & _
-                        "group by itemcode,deli_do_no ) " & _
+                        "group by item_code,deli_do_no ) " & _
                         "as Dn_DL ON DorDL.itemcode = Dn_DL.item_code and " & _
                         "DorDL.do_no = Dn_DL.deli_do_no" & _
                         " where DorDL.do_no in (" & StrTempListDODetail & ") and DorDL.company_id=" & modGeneral.CurrentCompanyID & " " & _
-                        "group by DorDL.do_no,toitemdet,DorDL.itemcode) as do_balance " & _
+                        "group by DorDL.do_no,toitemdet,DorDL.itemcode,Dn_DL.item_order_qty) as do_balance " & _
                    " where do_balance.virtual_balance_qty>0"
 
             Else
@@ -280,12 +280,12 @@ Partial Public Class clsNewSalesDeliveryOrder
                 daCheckInv.SelectCommand.CommandText = "select count(*) from " & _
                       "(select DorDL.do_no,DorDL.itemcode,sum(DorDL.item_qty) as item_order_qty ,isnull(Dn_DL.item_order_qty,0) as invoice_qty ,sum(DorDL.item_qty)-isnull(Dn_DL.item_order_qty,0) as virtual_balance_qty " & _
                       "from GS_NEW_DELI_ORDER_DETAIL as DorDL LEFT OUTER JOIN " & _
-                      "(select deli_do_no,item_code,sum(item_order_qty) as item_order_qty  from dbo.GS_INVOICE_DETAIL " & _
-                      "group by itemcode,do_toitemdet ) " & _
+                      "(select do_toitemdet as deli_toitemdet,item_code,sum(item_order_qty) as item_order_qty  from dbo.GS_INVOICE_DETAIL " & _
+                      "group by item_code,do_toitemdet ) " & _
                       "as Dn_DL ON DorDL.itemcode = Dn_DL.item_code and " & _
                       "DorDL.toitemdet = Dn_DL.deli_toitemdet" & _
                       " where DorDL.toitemdet in (" & StrTempListDODetail & ") and DorDL.company_id=" & modGeneral.CurrentCompanyID & " " & _
-                      "group by DorDL.do_no,toitemdet,DorDL.itemcode) as do_balance " & _
+                      "group by DorDL.do_no,toitemdet,DorDL.itemcode,Dn_DL.item_order_qty) as do_balance " & _
                    " where do_balance.virtual_balance_qty>0"
 
 
