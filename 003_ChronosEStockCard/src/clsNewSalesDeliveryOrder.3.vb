@@ -33,7 +33,7 @@ Partial Public Class clsNewSalesDeliveryOrder
         ds.Tables(clsSysEnum.TableName.SalesDeliveryOrderMaster).Columns.Add(clsSysEnum.SalesDeliveryOrderMasterField.dtDoDate)
         ds.Tables(clsSysEnum.TableName.SalesDeliveryOrderMaster).Columns(clsSysEnum.SalesDeliveryOrderMasterField.dtDoDate).DataType = GetType(System.DateTime)
         ds.Tables(clsSysEnum.TableName.SalesDeliveryOrderMaster).Columns.Add(clsSysEnum.SalesDeliveryOrderMasterField.dblExchangeRate)
-        ds.Tables(clsSysEnum.TableName.SalesDeliveryOrderMaster).Columns(clsSysEnum.SalesDeliveryOrderMasterField.dblExchangeRate).DataType = GetType(System.Boolean)
+        ds.Tables(clsSysEnum.TableName.SalesDeliveryOrderMaster).Columns(clsSysEnum.SalesDeliveryOrderMasterField.dblExchangeRate).DataType = GetType(System.Double)
         ds.Tables(clsSysEnum.TableName.SalesDeliveryOrderMaster).Columns.Add(clsSysEnum.SalesDeliveryOrderMasterField.strCustCode)
         ds.Tables(clsSysEnum.TableName.SalesDeliveryOrderMaster).Columns.Add(clsSysEnum.SalesDeliveryOrderMasterField.strDoNo)
         ds.Tables(clsSysEnum.TableName.SalesDeliveryOrderMaster).Columns.Add(clsSysEnum.SalesDeliveryOrderMasterField.intAddressNo)
@@ -61,7 +61,7 @@ Partial Public Class clsNewSalesDeliveryOrder
         ds.Tables(clsSysEnum.TableName.SalesDeliveryOrderMaster).Columns.Add(clsSysEnum.SalesDeliveryOrderMasterField.dtDueDate)
         ds.Tables(clsSysEnum.TableName.SalesDeliveryOrderMaster).Columns(clsSysEnum.SalesDeliveryOrderMasterField.dtDueDate).DataType = GetType(System.DateTime)
         ds.Tables(clsSysEnum.TableName.SalesDeliveryOrderMaster).Columns.Add(clsSysEnum.SalesDeliveryOrderMasterField.SaleAgentName)
-        ds.Tables(clsSysEnum.TableName.SalesDeliveryOrderMaster).Columns(clsSysEnum.SalesDeliveryOrderMasterField.SaleAgentName).DataType = GetType(System.DateTime)
+        ds.Tables(clsSysEnum.TableName.SalesDeliveryOrderMaster).Columns(clsSysEnum.SalesDeliveryOrderMasterField.SaleAgentName).DataType = GetType(System.String)
         ds.Tables(clsSysEnum.TableName.SalesDeliveryOrderMaster).Columns.Add(clsSysEnum.SalesDeliveryOrderMasterField.SaleAgentCommissionAmount)
         ds.Tables(clsSysEnum.TableName.SalesDeliveryOrderMaster).Columns(clsSysEnum.SalesDeliveryOrderMasterField.SaleAgentCommissionAmount).DataType = GetType(Double)
         ds.Tables(clsSysEnum.TableName.SalesDeliveryOrderMaster).Columns.Add(clsSysEnum.SalesDeliveryOrderMasterField.TotalDOAmount)
@@ -248,8 +248,9 @@ Partial Public Class clsNewSalesDeliveryOrder
                         ' The command is created inside this branch because only this branch runs
                         ' a query of its own. The other branch delegates to the sales order class.
                         Dim cmd As New SqlCommand
+                        Dim strDoParams As String = AddDoNoParameters(cmd, TxnCriteria.strDoNo)
                         sbSql.Append("Select * From SL_DO_MTx As Header " & _
-                            "Where Header.DONO In (" & AddDoNoParameters(cmd, TxnCriteria.strDoNo) & ")")
+                            "Where Header.DONO In (" & strDoParams & ")")
 
                         sbSql.Append("SELECT Header.DONO, Detl.*, Header.TaxAmt, Header.NetTotalAmt, " & _
                         "Header.GrossAmt, Header.DiscPerc, Header.DiscAmt, Header.TaxCode, Header.TaxPerc ")
@@ -258,7 +259,8 @@ Partial Public Class clsNewSalesDeliveryOrder
                         ' added by the second SELECT.
                         sbSql.Append("FROM SL_DO_MTx As Header, SL_DO_DTx As Detl, SL_SO_DTx As SODET " & _
                         "WHERE Header.RevTxnNo=Detl.RevTxnNo AND Header.DONO=Detl.DONO AND Detl.SOTxnNo=SODET.SoTxnNo AND Detl.SORevTxnNo=SODET.SoRevTxnNo AND Detl.SOSysGenDtlNo=SODET.genDtlNo " & _
-                        "AND Header.CompanyID=Detl.CompanyID ")
+                        "AND Header.CompanyID=Detl.CompanyID AND Header.DONO In (" & strDoParams & ") " & _
+                        "AND Header.RevTxnNo=" & CStr(TxnCriteria.intRevTxnNo) & " ")
 
                         If TxnCriteria.strSONO Is Nothing OrElse TxnCriteria.strSONO.Trim = String.Empty Then
                             sbSql.Append("AND SODET.Status <> 'X' ")
