@@ -19,6 +19,7 @@ Partial Public Class clsNewSalesDeliveryOrder
             Dim sFilter As String = String.Empty
             Select Case TxnCriteria.strType
                 Case "Latest"
+                    sbSql.Append(" SELECT a.* FROM tblNewSalesDeliveryOrderHd AS a")
                     ' Without an SO number, the header is matched on the DO number alone.
                     If TxnCriteria.strSONO Is Nothing OrElse TxnCriteria.strSONO.Trim = String.Empty Then
                         sbSql.Append(" WHERE a.strDONO = @strDONo")
@@ -30,7 +31,7 @@ Partial Public Class clsNewSalesDeliveryOrder
                     sbSql.Append(" AND a.uSysRowID NOT IN")
                     sbSql.Append("                      (SELECT DO1.uSysRowID")
                     sbSql.Append("                       FROM tblNewSalesDeliveryOrderHd AS DO1 INNER JOIN")
-                    sbSql.Append("                            tblNewSalesCreditNoteHd AS SOH This ON DO1.strSONo = SOH.strSONo AND ")
+                    sbSql.Append("                            tblNewSalesCreditNoteHd AS SOH ON DO1.strSONo = SOH.strSONo AND ")
                     sbSql.Append("                            DO1.strDONO = SOH.strDONO AND DO1.intRevTxnNo = SOH.intRevTxnNo)")
                     ' The revision goes into the SQL text as a literal. Only the DO and SO numbers
                     ' are passed as parameters.
@@ -51,7 +52,7 @@ Partial Public Class clsNewSalesDeliveryOrder
                     sbSql.Append(" And a.uSysRowID NOT IN")
                     sbSql.Append("                      (SELECT DO1.uSysRowID")
                     sbSql.Append("                       FROM tblNewSalesDeliveryOrderHd AS DO1 INNER JOIN")
-                    sbSql.Append("                            tblNewSalesCreditNoteHd AS SOH This ON DO1.strSONo = SOH.strSONo AND ")
+                    sbSql.Append("                            tblNewSalesCreditNoteHd AS SOH ON DO1.strSONo = SOH.strSONo AND ")
                     sbSql.Append("                            DO1.strDONO = SOH.strDONO AND DO1.intRevTxnNo = SOH.intRevTxnNo)")
                     sbSql.Append(" AND a.intRevTxnNo = " & TxnCriteria.intRevTxnNo)
             End Select
@@ -145,8 +146,7 @@ Partial Public Class clsNewSalesDeliveryOrder
                                 SoTxnCriteria.strType = "Latest"
                                 SoTxnCriteria.strSoNoNo = drSO.Item("strSONo").ToString.Trim
                                 ' A blank or non-numeric revision throws here. The outer Catch
-                                ' then returns the empty DataSet made at the start, and rows
-                                ' already imported are dropped.
+                                ' then passes the error on to the caller.
                                 SoTxnCriteria.intRevTxnNo = Integer.Parse(drSO.Item("intRevTxnNo").ToString)
 
                                 Dim DoCls As New clsNewSalesOrder(myDBSetting)
@@ -204,7 +204,7 @@ Partial Public Class clsNewSalesDeliveryOrder
                         sbSql.Append("             ROUND(SUM(c.dblDOItemCopiedQty * c.dblDOItemNetAmount), 5) AS dblDOItemNetAmountForeignCurrency, (Case when b.dblQtyPerUnit2 = 0 then ISNULL(Sum(c.dblDOItemCopiedQty),0) else  (ISNULL(Sum(c.dblDOItemCopiedQty),0) % ISNULL(b.dblQtyPerUnit2, 1)) End) AS dblOddUnit2Qty , (Case when b.dblQtyPerUnit3 = 0 then ISNULL(Sum(c.dblDOItemCopiedQty),0) Else (ISNULL(Sum(c.dblDOItemCopiedQty),0) % ISNULL(b.dblQtyPerUnit3, 1)) End) AS dblOddUnit3Qty")
                         sbSql.Append(" FROM   tblNewSalesDeliveryOrderHd AS a INNER JOIN")
                         sbSql.Append("             tblCPItemUOM AS b ON a.strCompanyID = b.strCompanyID INNER JOIN")
-                        sbSql.Append("             tblNewSalesDeliveryOrderDt AS c ON a.uSysRowID = c.uSysMasterRowID ON ")
+                        sbSql.Append("             tblNewSalesDeliveryOrderDt AS c ON a.uSysRowID = c.uSysMasterRowID AND ")
                         sbSql.Append("             b.strItemUOMID = c.strItemUOMID AND b.intCompanyLocationID = c.intCompanyLocationID LEFT OUTER JOIN")
                         sbSql.Append("             tblCPItem AS e ON c.strItemNo = e.strItemNo LEFT OUTER JOIN")
                         ' A line links to an invoice header only when its module is 'IVC' and its
@@ -213,10 +213,11 @@ Partial Public Class clsNewSalesDeliveryOrder
                         sbSql.Append("             AND c.strINVTTransNo = d.strInvoiceNo INNER JOIN")
                         sbSql.Append("             tblNewSalesInvoiceDt AS IVCD ON d.uSysRowID = IVCD.uSysMasterRowID ")
                         sbSql.Append(" WHERE 1=1")
+                        sbSql.Append(" AND a.strDONo = @strDONo")
                         sbSql.Append(" AND a.uSysRowID NOT IN")
                         sbSql.Append("                      (SELECT DO1.uSysRowID")
                         sbSql.Append("                       FROM tblNewSalesDeliveryOrderHd AS DO1 INNER JOIN")
-                        sbSql.Append("                            tblNewSalesCreditNoteHd AS SOH This ON DO1.strSONo = SOH.strSONo AND ")
+                        sbSql.Append("                            tblNewSalesCreditNoteHd AS SOH ON DO1.strSONo = SOH.strSONo AND ")
                         sbSql.Append("                            DO1.strDONO = SOH.strDONO AND DO1.intRevTxnNo = SOH.intRevTxnNo)")
                         sbSql.Append(" AND a.intRevTxnNo = " & TxnCriteria.intRevTxnNo)
                         sbSql.Append(" GROUP  BY IVCD.uSysRowID, d.strInvoiceNo, e.strItemNo, e.strItemDescription, a.strDONo, c.strDOItemNo, b.strUnit1, ISNULL(b.strUnit2, ''), ")
@@ -227,8 +228,8 @@ Partial Public Class clsNewSalesDeliveryOrder
                         ' This query uses the plain delivered quantity and the line's own UOM for
                         ' all three unit names. The first query uses the copied quantity and the
                         ' item UOM table.
-                        sbSql1.Append(" SELECT a.uSysRowID AS uSysMasterRowID, b.uSysRowID, c.strDONo, NULL AS CurrencyField, b.strItemNo, ")
-                        sbSql1.Append(" b.strDOItemDesc AS strItemDescription, c.strDONo, b.strDOItemNo, b.strDOItemUOM AS strNUnit1,")
+                        sbSql1.Append(" SELECT a.uSysRowID AS uSysMasterRowID, b.uSysRowID, IvcH.strInvoiceNo, NULL AS CurrencyField, b.strItemNo, ")
+                        sbSql1.Append(" b.strDOItemDesc AS strItemDescription, b.strDONo, b.strDOItemNo, b.strDOItemUOM AS strNUnit1,")
                         sbSql1.Append("             ISNULL(Sum(b.dblDOItemQty),0) AS dblNUnit1Qty,")
                         sbSql1.Append("             ISNULL(b.strDOItemUOM, '') AS strNUnit2, (Case when Isnull(d.dblQtyPerUnit2,0) = 0 then 0 else ISNULL(Sum(b.dblDOItemQty),0) / ISNULL(d.dblQtyPerUnit2, 1) End) AS dblNUnit2Qty,")
                         sbSql1.Append("             ISNULL(b.strDOItemUOM, '') AS strNUnit3, (Case when Isnull(d.dblQtyPerUnit3,0) = 0 then 0 else ISNULL(Sum(b.dblDOItemQty),0) / ISNULL(d.dblQtyPerUnit3, 1) End) AS dblNUnit3Qty,")
@@ -239,21 +240,23 @@ Partial Public Class clsNewSalesDeliveryOrder
                         sbSql1.Append(" FROM   tblNewSalesDeliveryOrderHd As a Inner join tblNewSalesDeliveryOrderDt AS b On b.uSysMasterRowID = a.uSysRowID")
                         sbSql1.Append(" INNER JOIN  tblNewSalesInvoiceDt As Ivcd ON IvcD.strDONO = b.strDONo And Ivcd.strDOItemNo = b.strDOItemNo ")
                         sbSql1.Append(" INNER JOIN tblNewSalesInvoiceHd As IvcH ON IvcH.uSysRowID = IvcD.uSysmasterRowID ")
-                        sbSql1.Append(" INNER JOIN tblCPItemUom As d ON a.strCompanyid = d.strcompanyid where 1=1 ")
+                        sbSql1.Append(" INNER JOIN tblCPItemUom As d ON a.strCompanyid = d.strcompanyid AND d.strItemUOMID = b.strItemUOMID AND d.intCompanyLocationID = b.intCompanyLocationID where 1=1 ")
+                        sbSql1.Append(" AND a.strDONo = @strDONo")
                         sbSql1.Append(" AND a.uSysRowID NOT IN")
                         sbSql1.Append("                      (SELECT DO1.uSysRowID")
                         sbSql1.Append("                       FROM tblNewSalesDeliveryOrderHd AS DO1 INNER JOIN")
-                        sbSql1.Append("                            tblNewSalesCreditNoteHd AS SOH This ON DO1.strSONo = SOH.strSONo AND ")
+                        sbSql1.Append("                            tblNewSalesCreditNoteHd AS SOH ON DO1.strSONo = SOH.strSONo AND ")
                         sbSql1.Append("                            DO1.strDONO = SOH.strDONO AND DO1.intRevTxnNo = SOH.intRevTxnNo)")
                         sbSql1.Append(" AND a.intRevTxnNo = " & TxnCriteria.intRevTxnNo)
                         sbSql1.Append(" GROUP  BY  ivch.strInvoiceNo, ivcD.uSysRowID, b.strItemNo,ivcd.strIVCItemDescription, b.strDONo, b.strDOItemNo, b.strDOItemUOM, ")
-                        sbSql1.Append("             ISNULL(b.strDOItemUOM, ''), d.dblQtyPerUnit2, d.dblQtyPerUnit3, a.uSysRowID, ivcp.uSysmasterRowID ")
+                        sbSql1.Append("             ISNULL(b.strDOItemUOM, ''), d.dblQtyPerUnit2, d.dblQtyPerUnit3, a.uSysRowID, ivcd.uSysmasterRowID, b.uSysRowID, b.strDOItemDesc ")
                         sbSql1.Append(" Order By strDOItemNo Asc")
 
                         myDBSetting.OpenDB()
                         sda.SelectCommand = New SqlCommand
                         sda.SelectCommand.Connection = myDBSetting.DBConnection
                         sda.SelectCommand.CommandText = sbSql.ToString()
+                        sda.SelectCommand.Parameters.AddWithValue("@strDONo", If(TxnCriteria.strDoNo, String.Empty))
                         ' Both queries fill the same "Transaction" table, so the rows of the
                         ' second query are added after those of the first, matched by column name.
                         sda.Fill(GetTransactionDetailConvertToSalesReturn, "Transaction")
@@ -270,12 +273,11 @@ Partial Public Class clsNewSalesDeliveryOrder
                     End If
             End Select
         Catch ex As Exception
-            ' Errors are swallowed. The caller gets the DataSet made at the start, holding
-            ' whatever tables were filled before the failure.
+            ' The connection is closed and the error is passed on to the caller.
             sda.Dispose()
             myDBSetting.CloseDB()
             sbSql = Nothing
-            Exit Function
+            Throw
         End Try
     End Function
 
