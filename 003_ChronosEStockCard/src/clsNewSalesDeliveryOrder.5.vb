@@ -122,7 +122,7 @@ Partial Public Class clsNewSalesDeliveryOrder
                             SQLStmt.Append("(SELECT strTxnNo, strItemCode, strLocation, intQty, strLoco, strBatchNo FROM ItemLocationTxn WHERE (strTxnType = N'DO')) AS tbSILoc ")
                             SQLStmt.Append("ON tbSODtl.strDONO = tbSILoc.strTxnNo AND tbSODtl.strItemCode = tbSILoc.strItemCode ")
                             SQLStmt.Append("LEFT JOIN (SELECT strTxnNo, strItemCode, strLocation, strBatchNo, strLoco, intQty FROM ItemLocationTxn WHERE (strTxnType = 'DO')) AS tbSILoc_0 ")
-                            SQLStmt.Append("ON tbSODtl.strDONO = tbSILoc_0.strTxnNo AND tbSODtl.strItemCode = tbSILoc_0.strItemCode ")
+                            SQLStmt.Append("ON tbSODtl.strDONO = tbSILoc_0.strTxnNo AND tbSODtl.strItemCode = tbSILoc_0.strItemCode AND tbSILoc.strLocation = tbSILoc_0.strLocation AND ISNULL(tbSILoc.strBatchNo, '') = ISNULL(tbSILoc_0.strBatchNo, '') ")
                             SQLStmt.Append("WHERE (tbSODtl.intRevTxnNo = " & TxnCriteria.intRevTxnNo & ") ORDER BY tbSILoc.strItemCode, tbSODtl.strItemCode, tbSILoc.strLocation")
 
                             cDBsetting.OpenDB()
@@ -150,7 +150,7 @@ Partial Public Class clsNewSalesDeliveryOrder
                             SQLStmt.Append("(SELECT strTxnNo, strItemCode, strLocation, intQty, strLoco, strBatchNo FROM ItemLocationTxn WHERE (strTxnType = N'DO')) AS tbSILoc ")
                             SQLStmt.Append("ON tbSODtl.strDONO = tbSILoc.strTxnNo AND tbSODtl.strItemCode = tbSILoc.strItemCode ")
                             SQLStmt.Append("LEFT JOIN (SELECT strTxnNo, strItemCode, strLocation, strBatchNo, strLoco, intQty FROM ItemLocationTxn WHERE (strTxnType = 'DO')) AS tbSILoc_0 ")
-                            SQLStmt.Append("ON tbSODtl.strDONO = tbSILoc_0.strTxnNo AND tbSODtl.strItemCode = tbSILoc_0.strItemCode ")
+                            SQLStmt.Append("ON tbSODtl.strDONO = tbSILoc_0.strTxnNo AND tbSODtl.strItemCode = tbSILoc_0.strItemCode AND tbSILoc.strLocation = tbSILoc_0.strLocation AND ISNULL(tbSILoc.strBatchNo, '') = ISNULL(tbSILoc_0.strBatchNo, '') ")
                             SQLStmt.Append("WHERE tbSODtl.intRevTxnNo = " & TxnCriteria.intRevTxnNo & "")
 
                             cDBsetting.OpenDB()
@@ -171,11 +171,11 @@ Partial Public Class clsNewSalesDeliveryOrder
             End Select
 
         Catch ex As Exception
-            ' Every failure is swallowed here. dsDO is only replaced at the end of each path, so
-            ' the caller usually gets the empty DataSet made at the start.
+            ' The adapter and connection are released and the failure is passed on to the caller.
             daDO.Dispose()
             cDBsetting.CloseDB()
             SQLStmt = Nothing
+            Throw
         End Try
         Return dsDO
     End Function
