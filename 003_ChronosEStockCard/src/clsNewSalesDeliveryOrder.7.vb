@@ -225,6 +225,8 @@ Partial Public Class clsNewSalesDeliveryOrder
         Catch ex As SqlException
             MsgBox(ex.Message)
             bln_Result = False
+        Finally
+            _dbset.CloseDB()
         End Try
         Return bln_Result
     End Function
@@ -313,9 +315,10 @@ Partial Public Class clsNewSalesDeliveryOrder
                 Case "SalesDeliveryOrder"
                     ' the transaction the COMMIT below ends
                     strBuilder.Append("BEGIN TRAN ")
-                    strBuilder.Append("UPDATE PUR_SDR_REVISIONHISTORY SET Flag='D' from   PUR_SDR_REVISIONHISTORY WHERE sdra_no='' AND sdra_revision_no in(SELECT sdra_revision_no FROM PUR_SDR_REV WHERE sdra_no='');")
-                    strBuilder.Append("UPDATE PUR_SDR_REV SET Flag='D' WHERE sdra_no='';")
-                    strBuilder.Append("UPDATE PUR_SDR_B SET Flag='D' WHERE sdra_no='';")
+                    Dim strSdrNo As String = "(SELECT sdra_no FROM PUR_SDR_REV WHERE sdra_revision_no=" & _voidInfo.intRevTxnNo & ")"
+                    strBuilder.Append("UPDATE PUR_SDR_REVISIONHISTORY SET Flag='D' from   PUR_SDR_REVISIONHISTORY WHERE sdra_no IN " & strSdrNo & " AND sdra_revision_no in(SELECT sdra_revision_no FROM PUR_SDR_REV WHERE sdra_no IN " & strSdrNo & ");")
+                    strBuilder.Append("UPDATE PUR_SDR_REV SET Flag='D' WHERE sdra_no IN " & strSdrNo & ";")
+                    strBuilder.Append("UPDATE PUR_SDR_B SET Flag='D' WHERE sdra_no IN " & strSdrNo & ";")
                     strBuilder.Append("update ARM_ATTACHMENT_TXN_LINK set sahh_status='D' where sahh_revision_no=" & _voidInfo.intRevTxnNo & ";")
             End Select
             _dbset.OpenDB()
@@ -325,6 +328,7 @@ Partial Public Class clsNewSalesDeliveryOrder
             If intDone = -1 Then
                 sqlcmd.CommandText = "ROLLBACK Tran"
                 sqlcmd.ExecuteNonQuery()
+                Exit Try
             End If
             sqlcmd.CommandText = "COMMIT TRANSACTION"
             sqlcmd.ExecuteNonQuery()
