@@ -192,13 +192,13 @@ NotOK:
                             ' comparing with the line's Qty. Example: 24 delivered with factor 12
                             ' counts as 2.
                             If GetDouble(dr("DOQty")) + DOQty / dblFactor > GetDouble(dr("Qty")) Then
-                                ' Over-delivery only fills the line up to BalDOQty minus DOQty,
+                                ' Over-delivery only fills the line up to BalDOQty,
                                 ' and the remainder stays in DOQty for the next line.
-                                dblAffectBalance = GetDouble(dr("BalDOQty")) - GetDouble(dr("DOQty"))
-                                DOQty = DOQty - CDbl(dblAffectBalance)
+                                dblAffectBalance = GetDouble(dr("BalDOQty"))
+                                DOQty = DOQty - CDbl(dblAffectBalance) * dblFactor
 
                             ElseIf GetDouble(dr("DOQty")) + DOQty / dblFactor = GetDouble(dr("Qty")) Then
-                                dblAffectBalance = GetDouble(dr("BalDOQty")) - GetDouble(dr("DOQty"))
+                                dblAffectBalance = GetDouble(dr("BalDOQty"))
                                 DOQty = 0
 
                             ElseIf GetDouble(dr("DOQty")) + DOQty / dblFactor < GetDouble(dr("Qty")) Then
@@ -214,7 +214,8 @@ NotOK:
                             cmd.CommandText = "update Salesorder_Details set Status= @Status, DOQty=DOQty+@DOQty  where ID=@ID"
                             cmd.Parameters.Clear()
                             cmd.Parameters.Add("@ID", SqlDbType.BigInt).Value = dr("ID")
-                            cmd.Parameters.Add("@DOQty", SqlDbType.BigInt).Value = _ConfirmInfo.intRevTxnNo
+                            cmd.Parameters.Add("@DOQty", SqlDbType.Float).Value = dblAffectBalance
+                            cmd.Parameters.AddWithValue("@Status", dr("Status"))
                             cmd.Parameters.Add("@Qty", SqlDbType.Float).Value = dblAffectBalance
                             cmd.Parameters.Add("@ItemID", SqlDbType.Int).Value = dr("ItemID")
                             cmd.Parameters.Add("@PartNo", SqlDbType.NVarChar).Value = dr("PartNo")
