@@ -144,9 +144,9 @@ Partial Public Class clsNewSalesDeliveryOrder
 
                                     m_sqlcommand.Parameters.Add("@Qty", SqlDbType.Float).Value = _dr2("Qty").ToString
                                     ' The delivery number comes from the outer picking row, while
-                                    ' the line is matched by that detail's Ref_IDX.
+                                    ' the line is matched by that detail's own IDX.
                                     m_sqlcommand.Parameters.Add("@DONo", SqlDbType.NVarChar).Value = _dr1("Delivery_OrderTxnno").ToString
-                                    m_sqlcommand.Parameters.Add("@IDX", SqlDbType.Int).Value = _dr2("Ref_IDX")
+                                    m_sqlcommand.Parameters.Add("@IDX", SqlDbType.Int).Value = _dr2("IDX")
                                     Dim iRes As Integer = m_sqlcommand.ExecuteNonQuery
                                     ' The first failure returns False straight away and leaves
                                     ' earlier updates in place, so the caller has to roll back.
@@ -242,8 +242,10 @@ Partial Public Class clsNewSalesDeliveryOrder
         Catch ex As Exception
             ' The @@trancount guard covers an exception raised before "Begin tran" or after a
             ' commit or rollback. The exception is swallowed here, so callers only see False.
-            m_sqlcommand.CommandText = "if @@trancount > 0 rollback tran"
-            m_sqlcommand.ExecuteNonQuery()
+            If m_sqlcommand.Connection IsNot Nothing AndAlso m_sqlcommand.Connection.State = ConnectionState.Open Then
+                m_sqlcommand.CommandText = "if @@trancount > 0 rollback tran"
+                m_sqlcommand.ExecuteNonQuery()
+            End If
             m_sqlcommand.Dispose()
             strMsg = Nothing
         Finally
