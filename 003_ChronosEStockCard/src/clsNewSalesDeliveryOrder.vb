@@ -147,8 +147,8 @@ Partial Public Class clsNewSalesDeliveryOrder
 
             Dim strCon As String = String.Empty
 
-            ' Every criteria string must be non-Nothing. Trim on Nothing throws, that is caught,
-            ' and the search returns an empty DataSet.
+            ' Every criteria string must be non-Nothing. Trim on Nothing throws, and the error is
+            ' passed on to the caller.
             If SearchSalesDeliveryOrderCriteria.strSOReturnNo.Trim <> String.Empty Then
                 ' Each filter is a contains match, and all given filters are combined with AND. An
                 ' empty field adds no condition.
@@ -189,9 +189,9 @@ Partial Public Class clsNewSalesDeliveryOrder
             ' text. A one-sided range adds no date condition.
             If IsDate(SearchSalesDeliveryOrderCriteria.TxnDateFrom) AndAlso IsDate(SearchSalesDeliveryOrderCriteria.TxnDateTo) Then
                 If SearchSalesDeliveryOrderCriteria.TxnDateFrom <> "12:00:00 AM" AndAlso SearchSalesDeliveryOrderCriteria.TxnDateTo <> "12:00:00 AM" Then
-                    ' The range runs from midnight on the From day to 23:59:00 on the To day, so
-                    ' records in the last minute of the To day fall outside.
-                    strCon += "AND (SR.Doc_Date Between N'" & Format(SearchSalesDeliveryOrderCriteria.TxnDateFrom, sDateFmt) & " 00:00:00 AM' AND N'" & Format(SearchSalesDeliveryOrderCriteria.TxnDateTo, sDateFmt) & " 23:59:00 PM') "
+                    ' The range runs from midnight on the From day up to, but not including,
+                    ' midnight after the To day.
+                    strCon += "AND (SR.Doc_Date >= N'" & Format(SearchSalesDeliveryOrderCriteria.TxnDateFrom, sDateFmt) & " 00:00:00 AM' AND SR.Doc_Date < DATEADD(day, 1, N'" & Format(SearchSalesDeliveryOrderCriteria.TxnDateTo, sDateFmt) & "')) "
                 End If
             End If
 
@@ -214,7 +214,7 @@ Partial Public Class clsNewSalesDeliveryOrder
                        ",UserType.UserName As SalesPerson " & _
                        ",SR.CreatorUserID as CreatorUserID " & _
                        ",SR.LastModifyUserID as LastModifyUserID " & _
-                       ",IsNull(NullIf(Replace(Convert(varchar,SR.Last_Modify_On,106),' ','-') + ' ' + Convert(varchar,SR.Last_Modify_On,108),'1900-Jan-01 00:00'),'') as LastModifyOn ")
+                       ",IsNull(NullIf(Replace(Convert(varchar,SR.Last_Modify_On,106),' ','-') + ' ' + Convert(varchar,SR.Last_Modify_On,108),'01-Jan-1900 00:00:00'),'') as LastModifyOn ")
             cmd.Append("FROM tblsda as SR " & _
                        "LEFT OUTER JOIN tblcompany as Debtor on SR.DBDocNo = Debtor.Company_code and SR.Company_ID = debtor.company_ID " & _
                        "LEFT OUTER JOIN tblCompanyUser as UserType on SR.SalesPerson = UserType.Uid and SR.company_ID = UserType.company_ID ")
@@ -244,6 +244,7 @@ Partial Public Class clsNewSalesDeliveryOrder
             _dbset.CloseDB()
 
             cmd = Nothing
+            Throw
         End Try
 
         Return data
@@ -297,7 +298,7 @@ Partial Public Class clsNewSalesDeliveryOrder
 
             If IsDate(SearchSalesDeliveryOrderCriteria.TxnDateFrom) AndAlso IsDate(SearchSalesDeliveryOrderCriteria.TxnDateTo) Then
                 If SearchSalesDeliveryOrderCriteria.TxnDateFrom <> "12:00:00 AM" AndAlso SearchSalesDeliveryOrderCriteria.TxnDateTo <> "12:00:00 AM" Then
-                    strCon += "AND (SDO.Doc_Date Between N'" & Format(SearchSalesDeliveryOrderCriteria.TxnDateFrom, sDateFmt) & " 00:00:00 AM' AND N'" & Format(SearchSalesDeliveryOrderCriteria.TxnDateTo, sDateFmt) & " 23:59:00 PM') "
+                    strCon += "AND (SDO.Doc_Date >= N'" & Format(SearchSalesDeliveryOrderCriteria.TxnDateFrom, sDateFmt) & " 00:00:00 AM' AND SDO.Doc_Date < DATEADD(day, 1, N'" & Format(SearchSalesDeliveryOrderCriteria.TxnDateTo, sDateFmt) & "')) "
                 End If
             End If
 
@@ -315,7 +316,7 @@ Partial Public Class clsNewSalesDeliveryOrder
             cmd.Append(",UserType.UserName As SalesPerson " & _
                        ",SDO.CreatorUserID as CreatorUserID " & _
                        ",SDO.LastModifyUserID as LastModifyUserID " & _
-                       ",IsNull(NullIf(Replace(Convert(varchar,SDO.Last_Modify_On,106),' ','-') + ' ' + Convert(varchar,SDO.Last_Modify_On,108),'1900-Jan-01 00:00'),'') as LastModifyOn ")
+                       ",IsNull(NullIf(Replace(Convert(varchar,SDO.Last_Modify_On,106),' ','-') + ' ' + Convert(varchar,SDO.Last_Modify_On,108),'01-Jan-1900 00:00:00'),'') as LastModifyOn ")
             cmd.Append("FROM tblsda as sdo " & _
                        "LEFT OUTER JOIN tblcompany as Debtor on SDO.DBDocNo = Debtor.Company_code and SDO.Company_ID = debtor.company_ID " & _
                        "Left Outer Join tblsdadtl as dtl on sdo.txn_no = dtl.Sdo_txnno and sdo.company_ID = dtl.company_ID " & _
@@ -351,6 +352,7 @@ Partial Public Class clsNewSalesDeliveryOrder
             _dbset.CloseDB()
 
             cmd = Nothing
+            Throw
         End Try
 
         Return data
