@@ -44,8 +44,9 @@ Partial Public Class clsNewSalesDeliveryOrder
                         'Get Item From tForSalesDO
                         cmd.CommandText = "select item_code,unit_price from tforsaleDO WHERE  code  = '" & esvc.SafeSqlLiteral(dr1!item_code.ToString) & "'"
                         da.SelectCommand = cmd
-                        ' dst is created once, outside the loop, so each Fill adds this row's
-                        ' matches to the rows already in "Items".
+                        ' dst is created again for each row, so "Items" holds only this row's
+                        ' matches.
+                        dst = New DataSet
                         da.Fill(dst, "Items")
                         If dst Is Nothing Then Return True
                         If Not dst.Tables.Contains("Items") Then Return True
@@ -185,6 +186,9 @@ Partial Public Class clsNewSalesDeliveryOrder
                             Continue For
                         End If
                         ' GetItem From tForSalesDO
+                        ' UpdatePicking fills dst; a new one per row keeps earlier rows' picking
+                        ' orders out of this row's update.
+                        dst = New DataSet
                         Dim dsRelations As DataSet = Me.GetSalesRelationsFromType(CYip7XVFK, _ConfirmInfo.intRevTxnNo)
                         ' With no relation rows, nothing is updated for this row and the loop
                         ' moves on.
@@ -198,22 +202,22 @@ Partial Public Class clsNewSalesDeliveryOrder
                                     Case "DI"
                                         cmd.CommandText = "select item_code,unit_price from tforsale_DispatchNote WHERE  code  = '" & esvc.SafeSqlLiteral(dr1!item_code.ToString) & "' and rev_txn_no =" & _ConfirmInfo.intRevTxnNo
                                         ' The first UpdatePicking call that returns True ends the
-                                        ' whole method with True. Later relations and later rows
-                                        ' are then skipped, so the order of the relation rows
-                                        ' decides which source is updated.
+                                        ' relation loop for this row. Later relations are then
+                                        ' skipped, so the order of the relation rows decides which
+                                        ' source is updated; later rows are still processed.
                                         If Me.UpdatePicking(_ConfirmInfo, dr1!item_code.ToString, cmd, dst, da) = True Then
-                                            Return True
+                                            Exit For
                                         End If
                                     Case "SAP"
                                         cmd.CommandText = "select item_code,unit_price from tforsalePreparedPickList WHERE  code  = '" & esvc.SafeSqlLiteral(dr1!item_code.ToString) & "' and rev_txn_no = " & _ConfirmInfo.intRevTxnNo
                                         If Me.UpdatePicking(_ConfirmInfo, dr1!item_code.ToString, cmd, dst, da) = True Then
-                                            Return True
+                                            Exit For
                                         End If
 
                                     Case "SO"
                                         cmd.CommandText = "select item_code,unit_price from tforsalesdo WHERE  code  = '" & esvc.SafeSqlLiteral(dr1!item_code.ToString) & "' and rev_txn_no = " & _ConfirmInfo.intRevTxnNo
                                         If Me.UpdatePicking(_ConfirmInfo, dr1!item_code.ToString, cmd, dst, da) = True Then
-                                            Return True
+                                            Exit For
                                         End If
 
                                 End Select
