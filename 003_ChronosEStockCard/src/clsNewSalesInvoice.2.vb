@@ -89,7 +89,7 @@ Partial Public Class clsNewSalesInvoice
                 End If
             End If
 
-            sbSQL.Append("SELECT sales_invoice_no_revision ,SI.sales_person,SIR.invoice_no,SIR.sales_invoice_status, SIR.Remark ")
+            sbSQL.Append("SELECT SIR.sales_invoice_no_revision ,SI.sales_person,SIR.invoice_no,SIR.sales_invoice_status, SIR.Remark ")
             sbSQL.Append(",SIR.remark,SIR.sales_invoice_date,SIR.customer_code_name,SIR.creator_user_id ")
             sbSQL.Append(",SIR.created_timestamp,SIR.mod_user_id,SIR.last_mod_timestamp ")
             ' The base query ends on the company_id condition with no trailing AND, because every
@@ -117,6 +117,7 @@ Partial Public Class clsNewSalesInvoice
             oDataAdapter.Dispose()
             objDBsetting.CloseDB()
             sbSQL = Nothing
+            Throw
         End Try
 
         Return oDataSet
@@ -186,17 +187,18 @@ Partial Public Class clsNewSalesInvoice
                         If i <> 0 Then
                             strSalesInvoiceNoItemNo = strSalesInvoiceNoItemNo & ","
                         End If
-                        strSalesInvoiceNoItemNo = strSalesInvoiceNoItemNo & Common.ReplaceSQLChar(dsResult.Tables("InvoiceItem").Rows(i)("sales_invoice_no_item_no").ToString())
+                        strSalesInvoiceNoItemNo = strSalesInvoiceNoItemNo & "'" & Common.ReplaceSQLChar(dsResult.Tables("InvoiceItem").Rows(i)("sales_invoice_no_item_no").ToString()) & "'"
                     Next
                     ' An invoice with no items is never reported as fully delivered.
                     If strSalesInvoiceNoItemNo.Trim() = String.Empty Then
+                        dbconn.CloseDB()
                         Return False
                     End If
                     ' This filters by Common.COMPANY_ID, not by the company_id argument.
                     .CommandText = "select SUM(warehouse_active_qty) from WarehouseTransactionDetail where sales_invoice_no_item_no IN (" & strSalesInvoiceNoItemNo & ") and company_id=" & Common.COMPANY_ID & ""
                     ' A zero total of active warehouse quantity for the invoice items counts as
                     ' fully delivered. Any other total means delivery is still outstanding.
-                    If CInt(.ExecuteScalar) = 0 Then
+                    If Common.GetDouble(.ExecuteScalar) = 0 Then
                         dbconn.CloseDB()
                         daResult.Dispose()
                         If Not dsResult Is Nothing Then
@@ -218,7 +220,7 @@ Partial Public Class clsNewSalesInvoice
                             strSalesInvoiceJoinDONoItemNo = strSalesInvoiceJoinDONoItemNo & ","
                         End If
                         ' Each item number is quoted here, e.g. two rows give 'A','B'. The
-                        ' InvoiceItem path joins values without quotes.
+                        ' InvoiceItem path quotes values the same way.
                         strSalesInvoiceJoinDONoItemNo = strSalesInvoiceJoinDONoItemNo & "'" & Common.ReplaceSQLChar(dsResult.Tables("SalesInvoiceJoinDOItem").Rows(i)("sales_invoice_no_item_no").ToString()) & "'"
                     Next
                     ' No link rows gives False. This matches the empty-invoice case above.
@@ -230,7 +232,7 @@ Partial Public Class clsNewSalesInvoice
                     .CommandText = "select SUM(inventory_active_qty) from DOItemJoinInventoryItem where sales_invoice_no_item_no IN (" & strSalesInvoiceJoinDONoItemNo & ") and company_id=" & Common.COMPANY_ID & ""
                     ' A zero total of active inventory quantity for the linked items counts as
                     ' fully delivered. Any other total means delivery is still outstanding.
-                    If CInt(.ExecuteScalar) = 0 Then
+                    If Common.GetDouble(.ExecuteScalar) = 0 Then
                         dbconn.CloseDB()
                         daResult.Dispose()
                         If Not dsResult Is Nothing Then
