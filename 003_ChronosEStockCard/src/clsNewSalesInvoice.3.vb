@@ -212,6 +212,8 @@ Partial Public Class clsNewSalesInvoice
             myAdapter.Dispose()
             DB.CloseDB()
 
+            If strSQL.Length > 0 Then Throw
+
             strSQL = Nothing
 
         End Try
