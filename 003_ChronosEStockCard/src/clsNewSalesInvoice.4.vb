@@ -163,6 +163,8 @@ Partial Public Class clsNewSalesInvoice
         Catch ex As Exception
             sqlDA.Dispose()
             objDBSetting.CloseDB()
+            ' Another type builds no SQL and gets the empty DataSet; a failed query is passed on.
+            If strSQL.Length > 0 Then Throw
             strSQL = Nothing
         End Try
 
