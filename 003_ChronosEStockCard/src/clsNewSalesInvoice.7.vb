@@ -155,13 +155,13 @@ Partial Public Class clsNewSalesInvoice
                 End If
 
                 ' BalToInvoice drops by the sum of all SELL lines per sales order. For example,
-                ' lines of 4 and 6 reduce it by 10. This query has no Exclude filter, so excluded
-                ' SELL lines also reduce the balance.
+                ' lines of 4 and 6 reduce it by 10. SELL lines flagged Exclude are skipped, as in
+                ' the qtyDoneToInvoice update above.
                 sqlComm.CommandText = "update tblSalesOrderTxn set BalToInvoice =  BalToInvoice - InvoiceQty.TotalQty " & _
                                                             "from tblSalesOrderTxn inner join " & _
                                                             "(select Company_ID, Ref_TXN_No, sum(quantity) as TotalQty from tblInvoiceTxnItem " & _
                                                             "where Rev_TXN_No = " & _ConfirmInfo.intRevTxnNo & " " & _
-                                                            "and item_type = 'SELL' group by Company_ID, Ref_TXN_No) as InvoiceQty " & _
+                                                            "and item_type = 'SELL' and Exclude = 'False' group by Company_ID, Ref_TXN_No) as InvoiceQty " & _
                                                             "on InvoiceQty.Company_ID = tblSalesOrderTxn.Company_ID " & _
                                                             "and InvoiceQty.Ref_TXN_No = tblSalesOrderTxn.Txn_No;"
                 intRowAffected = sqlComm.ExecuteNonQuery()
@@ -274,17 +274,16 @@ Partial Public Class clsNewSalesInvoice
                                     For Each rowPicking As DataRow In sqlDS2.Tables("tblPickingTxnItem").Rows
                                         ' Slip lines are used in the order the query returns them,
                                         ' with quantities rounded to gc_ep decimal places before
-                                        ' comparing. When the remaining invoice quantity minus the
-                                        ' line's already invoiced quantity is zero or less, the
-                                        ' whole remainder goes to that line and nothing carries to
-                                        ' the next one.
+                                        ' comparing. When the remaining invoice quantity does not
+                                        ' exceed the line's quantity, the whole remainder goes to
+                                        ' that line and nothing carries to the next one.
                                         If Math.Round(dblQuantity, gc_ep) - Math.Round(Common.GetDouble(rowPicking("Quantity")), gc_ep) > 0.0 Then
                                             dblUnallocate = Math.Round(Common.GetDouble(rowPicking("Quantity")), gc_ep)
-                                            dblQuantity = Math.Round(dblQuantity, gc_ep) - Math.Round(Common.GetDouble(rowPicking("qty_Done_To_Invoice")), gc_ep)
+                                            dblQuantity = Math.Round(dblQuantity, gc_ep) - dblUnallocate
                                         ElseIf Math.Round(dblQuantity, gc_ep) - Math.Round(Common.GetDouble(rowPicking("qty_Done_To_Invoice")), gc_ep) = 0.0 Then
                                             dblUnallocate = dblQuantity
                                             dblQuantity = 0.0
-                                        ElseIf Math.Round(dblQuantity, gc_ep) - Math.Round(Common.GetDouble(rowPicking("qty_Done_To_Invoice")), gc_ep) < 0.0 Then
+                                        Else
                                             dblUnallocate = dblQuantity
                                             dblQuantity = 0.0
                                         End If
@@ -439,9 +438,9 @@ Partial Public Class clsNewSalesInvoice
                 If Not ds.Tables(0).Columns("deliveryOrder") Is Nothing Then
                     If ds.Tables(0).Rows(i)("deliveryOrder").ToString <> "" Then
                         str1 = ds.Tables(0).Rows(i)("deliveryOrder").ToString
-                        ' Remove drops only the final character, so "A, B, " becomes "A, B,".
+                        ' Remove drops the final two characters, so "A, B, " becomes "A, B".
                         If str1.EndsWith(", ") Then
-                            str2 = str1.Remove(str1.Length - 1)
+                            str2 = str1.Remove(str1.Length - 2)
                             ds.Tables(0).Rows(i)("deliveryOrder") = str2
                         End If
                     End If
