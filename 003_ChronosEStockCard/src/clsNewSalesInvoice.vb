@@ -193,6 +193,7 @@ Partial Public Class clsNewSalesInvoice
             da.Dispose()
             m_DBSetting.CloseDB()
             sb = Nothing
+            Throw
         End Try
         Return ds
     End Function
@@ -270,7 +271,7 @@ Partial Public Class clsNewSalesInvoice
 
             ' Each criterion is added only when its trimmed value is non-empty. The test runs on
             ' the value as passed, and only the bound parameter is decrypted. A field that is
-            ' Nothing throws in Trim, and the catch then returns the empty DataSet.
+            ' Nothing throws in Trim, and the catch then passes the error to the caller.
             If Not SearchSalesInvoiceCriteria.strCustomer.Trim = String.Empty Then
                 ' Every fragment starts with AND and ends with a space, so fragments can be
                 ' appended in any order after the company clause.
@@ -347,6 +348,7 @@ Partial Public Class clsNewSalesInvoice
             da.Dispose()
             m_DBSetting.CloseDB()
             sb = Nothing
+            Throw
         End Try
 
         Return ds
@@ -384,12 +386,12 @@ Partial Public Class clsNewSalesInvoice
             dbCmd = New SqlCommand
             dbCmd.Connection = dbset.DBConnection
             dbCmd.CommandText = "SELECT len_PayAmt From tb_SIV2SI WHERE fld_RevTxnNo = @RevTxnNo"
-            ' The invoice number is decrypted and bound as fld_RevTxnNo. Any error returns 0, and
-            ' only the first matching row is read.
+            ' The invoice number is decrypted and bound as fld_RevTxnNo. Any error is passed to
+            ' the caller, and only the first matching row is read.
             dbCmd.Parameters.AddWithValue("@RevTxnNo", DecryptData(InvoiceNo))
             GetCurrentInvoicePayAmout = Common.GetDouble(dbCmd.ExecuteScalar())
         Catch ex As Exception
-
+            Throw
         Finally
             dbset.CloseDB()
         End Try
