@@ -207,8 +207,8 @@ Public Class clsNewSalesInvoicePayment
             samplerdr.Close()
 
             SetDb.OpenDB()
-            ' This sums every payment line for the invoice, whatever its status or revision.
-            mysqlcomm.CommandText = "select sum(payamount) from CRD_SalesInvoicePaymentDt where InvoiceNoRevNo = (select txnno from CRD_SalesInvoiceMst where txnno='" & TxnCriteria.intRevTxnNo & "')"
+            ' This sums only the latest revision's lines of each active payment for the invoice.
+            mysqlcomm.CommandText = "select sum(ip1.payamount) from CRD_SalesInvoicePaymentDt ip1 left join CRD_SalesInvoicePaymentMst ip2 on ip1.TxnNo = ip2.TxnNo where ip2.Status = 1 and ip1.RevTxnNo = (Select Max(RevTxnNo) from CRD_SalesInvoicePaymentDt ip3 where ip3.InvoiceNORevNo = ip1.InvoiceNORevNo and ip3.TxnNo = ip1.TxnNo) and ip1.InvoiceNoRevNo = (select txnno from CRD_SalesInvoiceMst where txnno='" & TxnCriteria.intRevTxnNo & "')"
             samplerdr = mysqlcomm.ExecuteReader
             samplerdr.Read()
             If samplerdr.HasRows Then
@@ -250,7 +250,7 @@ Public Class clsNewSalesInvoicePayment
                 Case "Invoice"
                     sqlStr.Append("SELECT top 1 RevTxnNo FROM CRD_SalesInvoicePaymentMst invmst ")
                     sqlStr.Append("  WHERE Status = 1")
-                    sqlStr.Append(" ORDER BY RevTxnNo desc")
+                    sqlStr.Append(" ORDER BY RevTxnNo desc ")
                     sqlStr.Append("select ReceiptNO,InvoiceNO,InvoiceNoRevNO,DebtorCode from CRD_SalesInvoicePaymentDt")
                     sqlStr.Append(" where RevTxnNo=" & TxnCriteria.intRevTxnNo & "")
 
@@ -269,6 +269,7 @@ Public Class clsNewSalesInvoicePayment
             sqlDA.Dispose()
             SetDb.CloseDB()
             sqlStr = Nothing
+            Throw
         End Try
         Return ds
 
@@ -374,8 +375,8 @@ Public Class clsNewSalesInvoicePayment
                 ' and returns Nothing.
                 ExecCustomid = ExecuteScalar(SetDb, sqlCompanyID)
 
-                ' A debtor whose Customerid is NULL stops the whole save with False.
-                If Convert.IsDBNull(ExecCustomid) Then
+                ' A missing debtor, a failed lookup or a NULL Customerid stops the whole save with False.
+                If ExecCustomid Is Nothing OrElse Convert.IsDBNull(ExecCustomid) Then
                     SavePayment = False
                     Exit Function
                 End If
@@ -410,24 +411,24 @@ Public Class clsNewSalesInvoicePayment
                     sqlCmd.Parameters("@ReceivedDate").Value = dtrw.ReceivedDate
                 End If
 
-                sqlCmd.Parameters("@BankName").Value = dtrw.BankName
-                sqlCmd.Parameters("@PaymentType").Value = dtrw.PaymentType
-                sqlCmd.Parameters("@DebtorCode").Value = dtrw.DebtorCode
-                sqlCmd.Parameters("@ChequeNo").Value = dtrw.ChequeNo
-                sqlCmd.Parameters("@DraftNo").Value = dtrw.DraftNo
-                sqlCmd.Parameters("@PaymentVoucher").Value = dtrw.PaymentVoucher
+                sqlCmd.Parameters("@BankName").Value = If(CObj(dtrw.BankName), DBNull.Value)
+                sqlCmd.Parameters("@PaymentType").Value = If(CObj(dtrw.PaymentType), DBNull.Value)
+                sqlCmd.Parameters("@DebtorCode").Value = If(CObj(dtrw.DebtorCode), DBNull.Value)
+                sqlCmd.Parameters("@ChequeNo").Value = If(CObj(dtrw.ChequeNo), DBNull.Value)
+                sqlCmd.Parameters("@DraftNo").Value = If(CObj(dtrw.DraftNo), DBNull.Value)
+                sqlCmd.Parameters("@PaymentVoucher").Value = If(CObj(dtrw.PaymentVoucher), DBNull.Value)
                 ' The customer id found for the debtor is stored in the ItemNo column.
                 sqlCmd.Parameters("@ItemNo").Value = CInt(ExecCustomid)
-                sqlCmd.Parameters("@Currency").Value = dtrw.DebtorCurrency
+                sqlCmd.Parameters("@Currency").Value = If(CObj(dtrw.DebtorCurrency), DBNull.Value)
                 sqlCmd.Parameters("@PayAmount").Value = dtrw.PayAmount
                 sqlCmd.Parameters("@Credit").Value = dtrw.Credit
                 sqlCmd.Parameters("@Debit").Value = dtrw.Debit
                 sqlCmd.Parameters("@Balance").Value = dtrw.Balance
                 sqlCmd.Parameters("@ReserveCol1").Value = dtrw.ReserveCol1
                 sqlCmd.Parameters("@ReserveCol2").Value = dtrw.ReserveCol2
-                sqlCmd.Parameters("@ReserveCol3").Value = dtrw.ReserveCol3
-                sqlCmd.Parameters("@ReserveCol4").Value = dtrw.ReserveCol4
-                sqlCmd.Parameters("@ReserveCol5").Value = dtrw.ReserveCol5
+                sqlCmd.Parameters("@ReserveCol3").Value = If(CObj(dtrw.ReserveCol3), DBNull.Value)
+                sqlCmd.Parameters("@ReserveCol4").Value = If(CObj(dtrw.ReserveCol4), DBNull.Value)
+                sqlCmd.Parameters("@ReserveCol5").Value = If(CObj(dtrw.ReserveCol5), DBNull.Value)
                 sqlCmd.Parameters("@CompanyID").Value = dtrw.CompanyID
 
                 intRecNo = sqlCmd.ExecuteNonQuery
@@ -502,8 +503,10 @@ Public Class clsNewSalesInvoicePayment
 
         Catch ex As Exception
             blnOK = False
-            sqlCmd.CommandText = "Rollback Tran"
-            sqlCmd.ExecuteNonQuery()
+            If SetDb.DBConnection IsNot Nothing AndAlso SetDb.DBConnection.State = ConnectionState.Open Then
+                sqlCmd.CommandText = "Rollback Tran"
+                sqlCmd.ExecuteNonQuery()
+            End If
         Finally
             SetDb.CloseDB()
 
