@@ -44,9 +44,9 @@ Partial Public Class clsNewSalesOrder
 
             Dim intExeRes As Integer = SQLQuery.ExecuteNonQuery
 
-            ' The CR counter advances only when the order update reports -1, not when it reports a
-            ' positive row count.
-            If intExeRes = -1 Then
+            ' The CR counter advances when the order update reports a positive row count, or -1
+            ' when row counts are not reported.
+            If intExeRes <> 0 Then
                 ' All statements reuse one command and connection with no transaction, so each
                 ' update stays committed even if a later one throws.
                 SQLQuery.CommandText = "UPDATE CurrentNoTable SET CurrentNo=CurrentNo+1 WHERE ColName IN ('CR')"
@@ -54,7 +54,8 @@ Partial Public Class clsNewSalesOrder
             End If
 
             ' This statement runs whether or not the counter step ran.
-            SQLQuery.CommandText = "UPDATE SalesOrderRevRelTable SET Confirm=1 WHERE RevisionNo="
+            SQLQuery.CommandText = "UPDATE SalesOrderRevRelTable SET Confirm=1 WHERE RevisionNo=@RevisionNo"
+            SQLQuery.Parameters.AddWithValue("@RevisionNo", CStr(_ConfirmInfo.intRevTxnNo))
             SQLQuery.ExecuteNonQuery()
 
             Return True
