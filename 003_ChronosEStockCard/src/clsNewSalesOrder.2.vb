@@ -79,7 +79,7 @@ Partial Public Class clsNewSalesOrder
             strSqlStatement.Append(" SELECT  distinct  a.Doc_no Code,a.Doc_no,a.Status alter_status,a.Quote_no QuoteNo,a.Quote_id,ISNULL(r.code,'') + ' ' + a.Cus_Company + ' ' + a.Cus_Name_1 + ' ' + a.Cus_Name_2 cusName,")
             ' Style 103 gives dd/mm/yyyy as text, exactly ten characters, so DocDate sorts as a
             ' string, not as a date.
-            strSqlStatement.Append(" CONVERT(CHAR(10), a.ETA_DateTime, 103) DocDate,e.Code AccNo,ISNULL(r.code,'') + ' ' + a.Cus_Company + ' ' + a.Cus_Name_1 + ' ' + a.Cus_Name_2 Name,a.Document_amt Amount,a.Debtor_id,  SalesOpenQty OpenQty, SalesArrivalqty ArrivalQty, ")
+            strSqlStatement.Append(" CONVERT(CHAR(10), a.ETA_DateTime, 103) DocDate,e.Code AccNo,ISNULL(r.code,'') + ' ' + a.Cus_Company + ' ' + a.Cus_Name_1 + ' ' + a.Cus_Name_2 Name,a.Document_amt Amount,a.Debtor_id,  w.SalesOpenQty OpenQty, w.SalesArrivalqty ArrivalQty, ")
             strSqlStatement.Append(" f.Mem_Name CreatorUser, ")
             strSqlStatement.Append(" ISNULL(g.Mem_Name,'') LastModUser, ")
             strSqlStatement.Append(" a.post_date LastModifiedDate, ")
@@ -89,7 +89,7 @@ Partial Public Class clsNewSalesOrder
             strSqlStatement.Append(" ISNULL(a.Salesperson_Id,0) as SalesID, ")
             strSqlStatement.Append(" i.Description Status, ")
             ' When gp is 0 the division is skipped. For example gp 25 on 200 gives 12.5.
-            strSqlStatement.Append(" case when a.gp <> 0 then (a.gp / a.Document_amt) * 100 ELSE 0 End as GP, ")
+            strSqlStatement.Append(" case when a.gp <> 0 AND a.Document_amt <> 0 then (a.gp / a.Document_amt) * 100 ELSE 0 End as GP, ")
             ' Returns the percentage by which the arrival value exceeds cost times quantity; for
             ' example 1200 / (10 * 100) gives 1.2, so 20. Either side being zero or NULL gives 0
             ' instead of dividing.
@@ -115,7 +115,7 @@ Partial Public Class clsNewSalesOrder
             strSqlStatement.Append(" LEFT JOIN mastercode l WITH (NOLOCK) ON l.Code = k.Alter_4 AND l.Type = 'SOShipmentStatus' ")
             strSqlStatement.Append(" LEFT JOIN dbo.ServiceProvider as q2 WITH (NOLOCK) ON q2.Id = a.Forwarder_id ")
             strSqlStatement.Append(" LEFT JOIN dbo.ServiceProvider as q WITH (NOLOCK) ON q.Id = a.Shipment_Via ")
-            strSqlStatement.Append(" LEFT JOIN dbo.SO_SalesArrivalDetails u WITH (NOLOCK) ON u.So_ID = a.ID ")
+            strSqlStatement.Append(" LEFT JOIN dbo.SO_SalesArrivalDetails u2 WITH (NOLOCK) ON u2.So_ID = a.ID ")
             strSqlStatement.Append(" LEFT join dbo.Mastercode as v WITH (NOLOCK) ON a.Alter_4 = v.Code and v.Type = 'SOPaymentStatus' ")
             strSqlStatement.Append(" INNER JOIN dbo.SO_SalesArrivalDetails w WITH (NOLOCK) On w.So_ID = a.ID ")
             strSqlStatement.Append(" LEFT JOIN dbo.mastercode x WITH (NOLOCK) ON a.Alter_5 = x.Code AND x.Type = 'POSalesDBTerm' ")
