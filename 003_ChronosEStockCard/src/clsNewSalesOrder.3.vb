@@ -56,7 +56,7 @@ Partial Public Class clsNewSalesOrder
                 objCommand.Parameters.AddWithValue("@ModUser", SearchSalesOrderCriteria.ModUser)
             End If
             If SearchSalesOrderCriteria.SalesPerson.Trim() <> String.Empty Then
-                strSearch += " AND sum.ref_txn_no LIKE '%' + @SalesPerson + '%' "
+                strSearch += " AND he.name LIKE '%' + @SalesPerson + '%' "
                 objCommand.Parameters.AddWithValue("@SalesPerson", SearchSalesOrderCriteria.SalesPerson)
             End If
             ' The date filter is applied only when both ends are dates and neither is 1 Jan 1900,
@@ -65,7 +65,7 @@ Partial Public Class clsNewSalesOrder
             ' Mar 23:59:59.
             If (IsDate(SearchSalesOrderCriteria.TxnDateFrom) AndAlso IsDate(SearchSalesOrderCriteria.TxnDateTo)) Then
                 If (SearchSalesOrderCriteria.TxnDateFrom <> CDate("01 Jan 1900") AndAlso SearchSalesOrderCriteria.TxnDateTo <> CDate("01 Jan 1900")) Then
-                    strSearch += " AND pd.modified_time BETWEEN '" + Format(SearchSalesOrderCriteria.TxnDateFrom, PRINT_DATE_FORMAT) + "' " + _
+                    strSearch += " AND st.modified_time BETWEEN '" + Format(SearchSalesOrderCriteria.TxnDateFrom, PRINT_DATE_FORMAT) + "' " + _
                     "AND '" + Format(SearchSalesOrderCriteria.TxnDateTo, PRINT_DATE_FORMAT) + " 23:59:59' "
                 End If
             End If
@@ -245,13 +245,13 @@ Partial Public Class clsNewSalesOrder
             End If
 
             If SearchSalesOrderCriteria.SalesPerson.Trim() <> String.Empty Then
-                strSearch += " AND sum.ref_txn_no LIKE '%' + @SalesPerson + '%' "
+                strSearch += " AND he.name LIKE '%' + @SalesPerson + '%' "
                 objCommand.Parameters.AddWithValue("@SalesPerson", SearchSalesOrderCriteria.SalesPerson)
             End If
 
             If (IsDate(SearchSalesOrderCriteria.TxnDateFrom) AndAlso IsDate(SearchSalesOrderCriteria.TxnDateTo)) Then
                 If (SearchSalesOrderCriteria.TxnDateFrom <> CDate("01 Jan 1900") AndAlso SearchSalesOrderCriteria.TxnDateTo <> CDate("01 Jan 1900")) Then
-                    strSearch += " AND pd.modified_time BETWEEN '" + Format(SearchSalesOrderCriteria.TxnDateFrom, PRINT_DATE_FORMAT) + "' " + _
+                    strSearch += " AND st.modified_time BETWEEN '" + Format(SearchSalesOrderCriteria.TxnDateFrom, PRINT_DATE_FORMAT) + "' " + _
                     "AND '" + Format(SearchSalesOrderCriteria.TxnDateTo, PRINT_DATE_FORMAT) + " 23:59:59' "
                 End If
             End If
@@ -376,13 +376,13 @@ Partial Public Class clsNewSalesOrder
             End If
 
             If SearchSalesOrderCriteria.SalesPerson.Trim() <> String.Empty Then
-                strSearch += " AND sum.ref_txn_no LIKE '%' + @SalesPerson + '%' "
+                strSearch += " AND he.name LIKE '%' + @SalesPerson + '%' "
                 objCommand.Parameters.AddWithValue("@SalesPerson", SearchSalesOrderCriteria.SalesPerson)
             End If
 
             If (IsDate(SearchSalesOrderCriteria.TxnDateFrom) AndAlso IsDate(SearchSalesOrderCriteria.TxnDateTo)) Then
                 If (SearchSalesOrderCriteria.TxnDateFrom <> CDate("01 Jan 1900") AndAlso SearchSalesOrderCriteria.TxnDateTo <> CDate("01 Jan 1900")) Then
-                    strSearch += " AND pd.modified_time BETWEEN '" + Format(SearchSalesOrderCriteria.TxnDateFrom, PRINT_DATE_FORMAT) + "' " + _
+                    strSearch += " AND st.modified_time BETWEEN '" + Format(SearchSalesOrderCriteria.TxnDateFrom, PRINT_DATE_FORMAT) + "' " + _
                     "AND '" + Format(SearchSalesOrderCriteria.TxnDateTo, PRINT_DATE_FORMAT) + " 23:59:59' "
                 End If
             End If
