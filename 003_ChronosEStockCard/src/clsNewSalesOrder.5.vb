@@ -71,7 +71,7 @@ Partial Public Class clsNewSalesOrder
             sqlCmd = New StringBuilder
 
             ' The inner JOIN leaves out attachments whose SysFileID has no SysFiles row.
-            sqlCmd.Append("SELECT ATT.*, FILE.SysFilesFname,FILE.SysFilesFExtension,txnatt.UploadDateTime, " _
+            sqlCmd.Append("SELECT TXNATT.*, FILE.SysFilesFname,FILE.SysFilesFExtension,txnatt.UploadDateTime, " _
                 & " FILE.SysFilesLongFile " _
                 & " FROM dbo.TxnAttachment TXNATT" _
                 & " JOIN dbo.SysFiles FILE ON TXNATT.SysFileID =FILE.SysFilesID ")
