@@ -183,12 +183,12 @@ Partial Public Class clsNewSalesOrder
                                 If Not dsGetOpenPicking Is Nothing AndAlso dsGetOpenPicking.Tables.Count > 0 AndAlso dsGetOpenPicking.Tables(0).Rows.Count > 0 Then
                                     For Each drTxn As DataRow In dsGetOpenPicking.Tables(0).Rows
                                         If drTxn.RowState <> DataRowState.Deleted Then
-                                            ' Picked lines are merged by ItemKey: when the order
+                                            ' Picked lines without a lot number are merged by ItemKey: when the order
                                             ' table already holds the item, its quantity is added
                                             ' to every live row with that key, so pickings of 5
                                             ' and 3 for one item give a single row of 8.
                                             Dim drFound As DataRow() = objds.Tables(0).Select("ItemKey = " & Stock.GetItemKey(drTxn.Item("ItemCode").ToString) & "")
-                                            If drFound.Length > 0 Then
+                                            If drFound.Length > 0 AndAlso GetString(drTxn.Item("LotNo").ToString).Trim = String.Empty Then
                                                 For Each drFoundDO As DataRow In drFound
                                                     If drFoundDO.RowState <> DataRowState.Deleted Then
                                                         drFoundDO.Item("Qty") = GetDouble(drFoundDO.Item("Qty")) + GetDouble(drTxn.Item("Qty"))
@@ -383,8 +383,8 @@ Partial Public Class clsNewSalesOrder
                     sbSql.Append("    LEFT JOIN (")
                     sbSql.Append("    SELECT PLD.LineItemTxnID AS txnSh, SUM(PLD.Qty) AS ListConvertedPL, PLD.ItemKey, DL.LinkSrcTxnNo")
                     sbSql.Append("              FROM SalesPickingDetail PLD")
-                    sbSql.Append("              INNER JOIN DocTxnLink DL ON DL.LinkTgtTxnNo = PLD.DocKey")
-                    sbSql.Append("                  WHERE DL.LinkType = 'SO-PL' AND DL.LinkSrcTxn = 'SO' AND DL.LinkTgtTxn = 'PL'")
+                    sbSql.Append("              INNER JOIN (SELECT DISTINCT LinkTgtTxnNo, LinkSrcTxnNo FROM DocTxnLink")
+                    sbSql.Append("                  WHERE LinkType = 'SO-PL' AND LinkSrcTxn = 'SO' AND LinkTgtTxn = 'PL') DL ON DL.LinkTgtTxnNo = PLD.DocKey")
                     sbSql.Append("                      GROUP BY PLD.ItemKey, PLD.LineItemTxnID, DL.LinkSrcTxnNo")
                     sbSql.Append("    ) Shipped")
                     ' Picked quantity is matched per order line (ItemKey, line ID and order
