@@ -116,7 +116,7 @@ Partial Public Class clsNewSalesOrder
                 strTxnNo = strTxnNo & mstObj.strTxnNo
 
                 'Append Date Stamp
-                If Not DEV_DELACT_appendTxnNoDateStamp.Trim = String.Empty Then
+                If DEV_DELACT_appendTxnNoDateStamp.Equals(DEV_YES_valueString) Then
                     strTxnNo = strTxnNo & DEV_DELACT_SN_devider & strDateStamp
                 End If
 
