@@ -224,14 +224,14 @@ Partial Public Class clsNewSalesOrder
                 ' Switch the command back to the insert text built earlier.
                 cmd.CommandText = commandSQL.ToString
 
-                ' vParent and vStatus are converted with CType, so each must hold a value
-                ' convertible to Integer.
+                ' vParent is converted with CType, so it must hold a value convertible to
+                ' Integer.
                 cmd.Parameters.Add("@intParent", SqlDbType.Int).Value = CType(vParent, Integer)
                 ' intChild stores this revision's own transaction number.
                 cmd.Parameters.Add("@intChild", SqlDbType.Int).Value = SalesOrderMasterData.intRevTxnNo
-                cmd.Parameters.Add("@strTxnNo", SqlDbType.NVarChar).Value = SalesOrderMasterRevRelData.strRevisionNo
-                ' The value from the docStatus lookup is bound to this parameter as Int.
-                cmd.Parameters.Add("@strRevisionNo", SqlDbType.Int).Value = CType(vStatus, Integer)
+                cmd.Parameters.Add("@strTxnNo", SqlDbType.NVarChar).Value = SalesOrderMasterData.strTxnNo
+                ' The revision number is bound as in the update branch.
+                cmd.Parameters.Add("@strRevisionNo", SqlDbType.NVarChar).Value = SalesOrderMasterRevRelData.strRevisionNo
                 cmd.Parameters.Add("@dtTxnDate", SqlDbType.DateTime).Value = SalesOrderMasterRevRelData.dtTxnDate
                 cmd.Parameters.Add("@strCreator", SqlDbType.NVarChar).Value = SalesOrderMasterRevRelData.strCreator
                 cmd.Parameters.Add("@strModUser", SqlDbType.NVarChar).Value = SalesOrderMasterRevRelData.strModUser
@@ -297,9 +297,9 @@ Partial Public Class clsNewSalesOrder
                 ' saving the same rep and company again adds no duplicate.
                 cmd.CommandText = " IF NOT EXISTS (Select null from CPMSys_Register where strCode = @strCode and intCompanyID=@intCompanyID)" & _
                    " Insert Into CPMSys_Register (strCode, intCompanyID) Values (@strCode, @intCompanyID)"
-                ' These lines set parameters that already exist on the command by name. They do
-                ' not add new ones.
-                cmd.Parameters("@strCode").Value = SalesOrderMasterRevRelData.strSalesRep
+                ' @strCode is added here. @intCompanyID already exists on the command and is set
+                ' by name.
+                cmd.Parameters.Add("@strCode", SqlDbType.NVarChar).Value = SalesOrderMasterRevRelData.strSalesRep
                 cmd.Parameters("@intCompanyID").Value = SalesOrderMasterRevRelData.intCompanyID
                 vParam = cmd.ExecuteScalar
                 If CType(vParam, Integer) = 0 Then      'New record create
