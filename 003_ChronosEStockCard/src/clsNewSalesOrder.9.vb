@@ -89,6 +89,7 @@ Partial Public Class clsNewSalesOrder
 
                     If effectcount = -1 Then
                         iFlag = False
+                        Return iFlag
                     End If
 
                     ' Marking the conversion done means a later Save on the same object does not
@@ -116,8 +117,8 @@ Partial Public Class clsNewSalesOrder
     ''' </summary>
     Public Function RemoveTxnAttachment(ByVal _AttachInfo As RemoveAttachmentInfo) As Boolean
         Dim iFlag As Boolean = True
+        Dim cmd As New SqlCommand
         Try
-            Dim cmd As New SqlCommand
             cmd.CommandText = StringDecoder.Decode(2601110) & CStr(_AttachInfo.intAttachID) & StringDecoder.Decode(2601202)
             m_DBSetting.OpenDB()
             cmd.Connection = m_DBSetting.DBConnection
@@ -132,6 +133,9 @@ Partial Public Class clsNewSalesOrder
         Catch ex As SqlException
             MsgBox(ex.Message)
             iFlag = False
+        Finally
+            cmd.Dispose()
+            m_DBSetting.CloseDB()
         End Try
 
         Return iFlag
