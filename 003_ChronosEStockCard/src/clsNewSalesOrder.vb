@@ -182,7 +182,8 @@ Partial Public Class clsNewSalesOrder
 
                 _da.SelectCommand.CommandText = sb.ToString()
 
-                If CInt(_da.SelectCommand.ExecuteScalar) = 0 Then
+                Dim balQty As Object = _da.SelectCommand.ExecuteScalar
+                If Convert.IsDBNull(balQty) OrElse CDbl(balQty) = 0 Then
                     dbset.CloseDB()
                     _da.Dispose()
                     dsSOBalItems.Dispose()
@@ -194,6 +195,7 @@ Partial Public Class clsNewSalesOrder
                     Return False
                 End If
             End If
+            dbset.CloseDB()
         Catch ex As SqlException
             dbset.CloseDB()
             Return True
@@ -216,11 +218,12 @@ Partial Public Class clsNewSalesOrder
 
             ' The last argument, 1, selects the delivery check; IsSalesOrderOverInvoiced calls the
             ' same function with 0.
-            _da.SelectCommand.CommandText = "select sum(qty) from dbo.UFN_CalculateItemDeliveredOutstandingBySOIDByBusinessPartner(@ItemCode,@UOM," & company_id & "," & CurrentQty & "," & PublicVariable.ep & ",@SalesOrderRevision,1)"
+            _da.SelectCommand.CommandText = "select sum(qty) from dbo.UFN_CalculateItemDeliveredOutstandingBySOIDByBusinessPartner(@ItemCode,@UOM," & company_id & "," & CurrentQty.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & PublicVariable.ep & ",@SalesOrderRevision,1)"
             _da.SelectCommand.Parameters.AddWithValue("@ItemCode", If(ItemCode, String.Empty))
             _da.SelectCommand.Parameters.AddWithValue("@UOM", If(UOM, String.Empty))
             _da.SelectCommand.Parameters.AddWithValue("@SalesOrderRevision", If(strSalesOrderRevision, String.Empty))
-            If CInt(_da.SelectCommand.ExecuteScalar) = 0 Then
+            Dim outstandingQty As Object = _da.SelectCommand.ExecuteScalar
+            If Convert.IsDBNull(outstandingQty) OrElse CDbl(outstandingQty) = 0 Then
                 dbconn.CloseDB()
                 _da.Dispose()
                 dsSOBalItems.Dispose()
@@ -251,11 +254,12 @@ Partial Public Class clsNewSalesOrder
             _da.SelectCommand.CommandType = CommandType.Text
 
             ' The final argument 0 is the only difference from the delivery query.
-            _da.SelectCommand.CommandText = "select sum(qty) from dbo.UFN_CalculateItemDeliveredOutstandingBySOIDByBusinessPartner(@ItemCode,@UOM," & company_id & "," & CurrentQty & "," & PublicVariable.ep & ",@SalesOrderRevision,0)"
+            _da.SelectCommand.CommandText = "select sum(qty) from dbo.UFN_CalculateItemDeliveredOutstandingBySOIDByBusinessPartner(@ItemCode,@UOM," & company_id & "," & CurrentQty.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & PublicVariable.ep & ",@SalesOrderRevision,0)"
             _da.SelectCommand.Parameters.AddWithValue("@ItemCode", If(ItemCode, String.Empty))
             _da.SelectCommand.Parameters.AddWithValue("@UOM", If(UOM, String.Empty))
             _da.SelectCommand.Parameters.AddWithValue("@SalesOrderRevision", If(strSalesOrderRevision, String.Empty))
-            If CInt(_da.SelectCommand.ExecuteScalar) = 0 Then
+            Dim outstandingQty As Object = _da.SelectCommand.ExecuteScalar
+            If Convert.IsDBNull(outstandingQty) OrElse CDbl(outstandingQty) = 0 Then
                 dbconn.CloseDB()
                 _da.Dispose()
                 dsSOBalItems.Dispose()
@@ -292,7 +296,7 @@ Partial Public Class clsNewSalesOrder
             If UOM IsNot Nothing Then
                 ' The alias subquery compares against the UOM exactly as passed, while the ppd.uom
                 ' filter uses the upper-cased, trimmed value.
-                sb.Append("isnull((select prod_uom.alias_name from product_packing_detail prod_uom where prod_uom.alias_name=@UOMAlias),ppd.uom) uom_name,")
+                sb.Append("isnull((select top 1 prod_uom.alias_name from product_packing_detail prod_uom where prod_uom.alias_name=@UOMAlias),ppd.uom) uom_name,")
             Else
                 sb.Append("isnull(ppd.alias_name,ppd.uom) uom_name,")
             End If
@@ -394,8 +398,9 @@ Partial Public Class clsNewSalesOrder
                 RevCmd.Connection = dbset.DBConnection
                 RevCmd.CommandText = "select tax_registered_id from SalesOrderRevision where order_no=@OrderNo and company_id=" & CompanyID & " and is_current_revision=1"
                 RevCmd.Parameters.AddWithValue("@OrderNo", If(SONO, String.Empty))
-                If Not Convert.IsDBNull(RevCmd.ExecuteScalar) Then
-                    strTaxSchemeText = RevCmd.ExecuteScalar
+                Dim taxScheme As Object = RevCmd.ExecuteScalar
+                If taxScheme IsNot Nothing AndAlso Not Convert.IsDBNull(taxScheme) Then
+                    strTaxSchemeText = CStr(taxScheme)
                 End If
             End Using
         Catch ex As SqlException
@@ -423,7 +428,7 @@ Partial Public Class clsNewSalesOrder
             sb = New StringBuilder
             sb.Append("select item.item_id,isnull(ibp.bin_pallet,'') bin_pallet,item.item_code,item.item_long_desc,ppd.uom,")
             If UOM IsNot Nothing Then
-                sb.Append("isnull((select prod_uom.alias_name from product_packing_detail prod_uom where prod_uom.alias_name=@UOMAlias),ppd.uom) uom_name,")
+                sb.Append("isnull((select top 1 prod_uom.alias_name from product_packing_detail prod_uom where prod_uom.alias_name=@UOMAlias),ppd.uom) uom_name,")
             Else
                 sb.Append("isnull(ppd.alias_name,ppd.uom) uom_name,")
             End If
