@@ -21,6 +21,8 @@ Partial Public Class clsNewSalesPicking
             sqlcmd.Parameters.Add("@cid", SqlDbType.Int)
             sqlcmd.Parameters.Add("@item_code", SqlDbType.NVarChar, MAX_LEN_CODE)
             sqlcmd.Parameters.Add("@serial_no", SqlDbType.NVarChar, MAX_LEN_CODE)
+            sqlcmd.Parameters.Add("@storage_bin", SqlDbType.NVarChar, MAX_LEN_CODE)
+            sqlcmd.Parameters.Add("@doc_no", SqlDbType.NVarChar, MAX_LEN_CODE)
             sqlcmd.Parameters("@item_code").Value = DBNull.Value
             sqlcmd.Parameters("@serial_no").Value = DBNull.Value
             sqlcmd.Parameters("@storage_bin").Value = DBNull.Value
@@ -43,13 +45,14 @@ Partial Public Class clsNewSalesPicking
                     sqlcmd.CommandText = sb.ToString
                     sqlcmd.Connection = sqlconn
                     sqldata.SelectCommand = sqlcmd
+                    ds = New DataSet
                     sqldata.Fill(ds, "ds")
                     sqldata.Dispose()
 
                     sb = New StringBuilder
                     If ds Is Nothing OrElse ds.Tables.Count = 0 OrElse ds.Tables(0).Rows.Count <= 0 Then
                         RtnResult = True
-                        GoTo success_exit_function
+                        Continue For
                     End If
                     Dim objStockRelease As New clsStockRelease
                     For i As Integer = 0 To ds.Tables(0).Rows.Count - 1
@@ -58,10 +61,11 @@ Partial Public Class clsNewSalesPicking
                         If ds.Tables(0).Rows(i)("Line_SerialNo").ToString <> String.Empty Then
                             ' The line's remaining balance quantity (Line_BalQty) is the amount
                             ' released.
-                            sqlcmd = objStockRelease.SqlCommand_UpdStockAndInvenotyReserveQty(sqlconn, ds.Tables(0).Rows(i)("Line_ItemCode").ToString, ds.Tables(0).Rows(i)("Line_SerialNo").ToString, ds.Tables(0).Rows(i)("Line_StorageBin").ToString, CDbl(ds.Tables(0).Rows(i)("Line_BalQty")), CompanyID, False, TxnNo)
+                            Dim cmdRelease As SqlClient.SqlCommand = objStockRelease.SqlCommand_UpdStockAndInvenotyReserveQty(sqlconn, ds.Tables(0).Rows(i)("Line_ItemCode").ToString, ds.Tables(0).Rows(i)("Line_SerialNo").ToString, ds.Tables(0).Rows(i)("Line_StorageBin").ToString, CDbl(ds.Tables(0).Rows(i)("Line_BalQty")), CompanyID, False, TxnNo)
                             ' Each update runs at once on sqlconn and no transaction is opened
                             ' here, so an exception part-way leaves the earlier updates applied.
-                            sqlcmd.ExecuteNonQuery()
+                            ' sqlcmd keeps the lookup text and @cid for the next document.
+                            cmdRelease.ExecuteNonQuery()
                         End If
                     Next
                 Next
