@@ -52,7 +52,7 @@ Partial Public Class clsNewSalesPicking
             _SqlCommand.Parameters.Add("@intIDX", SqlDbType.Int)
             _SqlCommand.Parameters.Add("@intRevTxnNo", SqlDbType.Int)
             _SqlCommand.Parameters.Add("@strSONO", SqlDbType.NVarChar, EIGHTY_STRING)
-            ' @intStockID starts as DBNull and is only overwritten by the lookup below.
+            ' @intStockID starts as DBNull, is reset for each row and is set by the lookup below.
             _SqlCommand.Parameters.Add("@intStockID", SqlDbType.Int).Value = DBNull.Value
             _SqlCommand.Parameters.Add("@strItemCode", SqlDbType.NVarChar, EIGHTY_STRING)
             _SqlCommand.Parameters.Add("@strItemDesc", SqlDbType.NVarChar, EIGHTY_STRING)
@@ -104,12 +104,13 @@ Partial Public Class clsNewSalesPicking
                     End If
                 End If
 
-                ' The stock id lookup runs only for a non-blank strSONO. A DBNull result leaves
-                ' @intStockID with the value it already had.
+                ' The stock id lookup runs only for a non-blank strSONO. A DBNull or missing
+                ' result leaves @intStockID as DBNull for this row.
+                _SqlCommand.Parameters("@intStockID").Value = DBNull.Value
                 If _SalesPickingDtl.strSONO.Trim <> String.Empty Then
                     Dim _stockid As Object
                     _stockid = ExecuteScalar(sqlconn, "SELECT intStockID FROM vew_Stock WHERE strSerialNo = " & strToSQL(_SalesPickingDtl.strSONO) & " AND intCompanyID = " & _SalesPickingDtl.intCompanyID & " ")
-                    If Not Convert.IsDBNull(_stockid) Then
+                    If _stockid IsNot Nothing AndAlso Not Convert.IsDBNull(_stockid) Then
                         _SqlCommand.Parameters("@intStockID").Value = CType(_stockid, Integer)
                     End If
                 End If
@@ -423,9 +424,10 @@ Partial Public Class clsNewSalesPicking
 
                     If iReturn = -1 Then
                         _result = False
+                        Return _result
                     End If
 
-                    ' After the insert, the conversion is marked done and points at this picking's
+                    ' After a successful insert, the conversion is marked done and points at this picking's
                     ' transaction and revision. A second call therefore writes no duplicate
                     ' relation.
                     sKxIGwihw.AlreadyConvert = True
