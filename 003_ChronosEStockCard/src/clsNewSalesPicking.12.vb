@@ -78,6 +78,8 @@ TheEnd:
         Catch ex As SqlClient.SqlException
             MsgBox(ex.Message)
             blnReturnValue = False
+        Finally
+            p_Db.CloseDB()
         End Try
 
 TheEnd:
@@ -338,6 +340,7 @@ TheEnd:
             End Using
         Catch ex As SqlClient.SqlException
             MsgBox(ex.Message)
+            blnRetrieveSuccess = False
         End Try
 
 TheEnd:
