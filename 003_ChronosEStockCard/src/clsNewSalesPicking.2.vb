@@ -124,7 +124,7 @@ Partial Public Class clsNewSalesPicking
                     With sqlBuilder
                         .Append("SELECT SalesOrderMaster.SoNo,PickQtyAsOrdQty,SalesOrderMaster.CompanyID,SalesOrderMaster.LocationID,SalesOrderMaster.LogisticInvNo,SalesOrderMaster.GroupInvoiceNo,")
                         .Append("TxnDate, BillTo,Status,Contact, CreationDate, CustCode, CustName, CustPoNo, FaxNo, ModDate, ModUser, PayTerm, Creator,")
-                        .Append("Remark,TxnNo,Currency,ShipTo, SalesRep, TelNo,ReservedCol1,ReservedCol2,ReservedCol3,ReservedCol4,ReservedCol5,")
+                        .Append("Remark,SalesOrderMaster.TxnNo,Currency,SalesOrderMaster.ShipTo, SalesRep, TelNo,ReservedCol1,ReservedCol2,ReservedCol3,ReservedCol4,ReservedCol5,")
                         .Append("ReservedCol6,ReservedCol7,ReservedCol8,ReservedCol9,ReservedCol10,ReservedCol11,ReservedCol12,ReservedCol13,ReservedCol14,")
                         .Append("ReservedCol15,RevisionNo,IsConvertToPO,Priority,ISNULL(RecordID,SalesOrderDetail.SoNo) as 'RecordID',AutoAllocateWhenConsign,BillingCurrencyCode,BillingExchangeRate,BillingConversionFormula,")
                         ' IsShiptoSame is 'True' only when the order's detail lines have exactly
