@@ -151,7 +151,7 @@ Partial Public Class XtraUserctrlGC
         maingridview.OptionsView.ShowFooter = True
         If maingridview.Columns(FLD_NAME.LCName) IsNot Nothing = True Then
             maingridview.Columns(FLD_NAME.LCName).SummaryItem.FieldName = FLD_NAME.LCName
-            maingridview.Columns(FLD_NAME.LCName).SummaryItem.SummaryType = DevExpress.Data.SummaryItemType.Sum
+            maingridview.Columns(FLD_NAME.LCName).SummaryItem.SummaryType = DevExpress.Data.SummaryItemType.Count
             ' {0} is replaced by the summary value of the LCName column.
             maingridview.Columns(FLD_NAME.LCName).SummaryItem.DisplayFormat = "Total Count : {0} item(s)"
         End If
