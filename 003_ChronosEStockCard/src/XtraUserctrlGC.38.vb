@@ -51,7 +51,7 @@ Partial Public Class XtraUserctrlGC
         Me.FormatReportColumn("item_type")
         Me.FormatReportColumn("item_type_group")
         Me.FormatReportColumn("region_code_and_desc")
-        Me.FormatReportColumn("alt_alt_region_code_and_desc")
+        Me.FormatReportColumn("alt_region_code_and_desc")
 
         ' Only the display format changes; the stored amount value is not altered.
         If Not maingridview.Columns("currency_amount") Is Nothing Then
@@ -141,7 +141,7 @@ Partial Public Class XtraUserctrlGC
         gv.OptionsView.RowAutoHeight = True
         gc.LevelTree.Nodes.Add("EStockCardTrans02", gv_New)
         gv_New.PopulateColumns(m_dsAllData.Tables(strDetails1TableName))
-        gv.PopulateColumns(m_dsAllData.Tables(strDetails2TableName))
+        gv.PopulateColumns(m_dsAllData.Tables(strMasterTableName))
 
         'format reports
         FormatReportgridViewPM004(gv, gv_New)
