@@ -262,6 +262,7 @@ Partial Public Class XtraUserctrlGC
 
         ''Gridview Summary
         maingridview.OptionsView.ShowFooter = True
+        maingridview.GroupSummary.Clear()
         ' Both group totals use the price pattern and are shown in the group row, not under a
         ' column.
         maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Sum, StringTable.GetString(2050170), Nothing, StringTable.GetString(2050186) & g_PriceNumberPattern & StringTable.GetString(2050224))
