@@ -22,11 +22,12 @@ Partial Public Class XtraUserctrlGC
             maingridview.Columns(CONS_GRIDCOLNAME_RS030_GOODSCATEGORY1).Visible = False
         End If
 
+        maingridview.GroupSummary.Clear()
         ' Keyed by field name, so this group summary is added even when the column is absent.
         maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Sum, CONS_GRIDCOLNAME_RS030_GOODSCATEGORY1, Nothing, CONS_TOTALS & strLocalCurrencySymbol & CONS_CLOSEBRACKETS)
 
         If Not maingridview.Columns(CONS_GRIDCOLNAME_RS030_RECEIVINGPRICE) Is Nothing Then
-            maingridview.Columns(CONS_GRIDCOLNAME_RS030_RECEIVINGPRICE).DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
+            maingridview.Columns(CONS_GRIDCOLNAME_RS030_RECEIVINGPRICE).DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
             maingridview.Columns(CONS_GRIDCOLNAME_RS030_RECEIVINGPRICE).DisplayFormat.FormatString = strUnitPriceFormat
         End If
 
@@ -122,18 +123,19 @@ Partial Public Class XtraUserctrlGC
             maingridview.Columns(CONS_GRIDCOLNAME_RS031_GOODSCATEGORY1).Visible = False
         End If
 
+        maingridview.GroupSummary.Clear()
         ' Group summaries are keyed by field name, so they are added whether or not the matching
         ' column exists.
         maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Sum, CONS_GRIDCOLNAME_RS031_GOODSCATEGORY1, Nothing, CONS_TOTALS & strLocalCurrencySymbol & CONS_CLOSEBRACKETS)
         maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Sum, CONS_GRIDCOLNAME_RS031_GOODSCATEGORY0, Nothing, CONS_TOTALS & strLocalCurrencySymbol & CONS_CLOSEBRACKETS)
 
         If Not maingridview.Columns(CONS_GRIDCOLNAME_RS031_PURCHASEQTY) Is Nothing Then
-            maingridview.Columns(CONS_GRIDCOLNAME_RS031_PURCHASEQTY).DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
+            maingridview.Columns(CONS_GRIDCOLNAME_RS031_PURCHASEQTY).DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
             maingridview.Columns(CONS_GRIDCOLNAME_RS031_PURCHASEQTY).DisplayFormat.FormatString = strUnitPriceFormat
         End If
 
         If Not maingridview.Columns(CONS_GRIDCOLNAME_RS031_SUBTOTAL) Is Nothing Then
-            maingridview.Columns(CONS_GRIDCOLNAME_RS031_SUBTOTAL).DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
+            maingridview.Columns(CONS_GRIDCOLNAME_RS031_SUBTOTAL).DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
             maingridview.Columns(CONS_GRIDCOLNAME_RS031_SUBTOTAL).DisplayFormat.FormatString = strUnitPriceFormat
         End If
         maingridview.OptionsView.ShowFooter = True
