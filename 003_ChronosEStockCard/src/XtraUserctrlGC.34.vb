@@ -63,6 +63,7 @@ Partial Public Class XtraUserctrlGC
             maingridview.Columns.Item("CustomerID").Visible = False
         End If
 
+        maingridview.GroupSummary.Clear()
         ' The format is built at run time; with gc_intDecimals = 2 it holds "{2:n2}", so 1234.5
         ' shows as "1,234.50".
         maingridview.GroupSummary.Add(SummaryItemType.Sum, "TotalCost" & gc_strSummaryFooterDelimeter & "AccumCost", Nothing, gc_strGroupSummaryText & "Sum={2:n" & gc_intDecimals & "})")
