@@ -19,8 +19,8 @@ Partial Public Class XtraUserctrlGC
     Public Sub FormatReportgridViewRS020(ByRef maingridview As GridView)
         ExpandAllGroups(maingridview, "FRDT", LoginUser.UserID, CompanyDBName)
 
-        ' Items are appended to the view's GroupSummary on every call, and gv.Columns.Clear does
-        ' not remove them.
+        ' gv.Columns.Clear does not remove the view's group summaries, so they are cleared here.
+        maingridview.GroupSummary.Clear()
         maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Sum, "CNT", Nothing, "{0:" & GroupSummaryFormat & "}")
         maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Sum, "DOCNO", Nothing, "Sum = {0:" & GroupSummaryFormat & "}")
 
@@ -99,6 +99,7 @@ LoginUser.UserID, CompanyDBName)
     Public Sub FormatReportgridViewRS021(ByRef maingridview As GridView)
         ExpandAllGroups(maingridview, "PPID", LoginUser.UserID, CompanyDBName)
 
+        maingridview.GroupSummary.Clear()
         maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Sum, "CNT", Nothing, "{0:" & GroupSummaryFormat & "}")
         maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Sum, "DOCNO", Nothing, "Sum = {0:" & GroupSummaryFormat & "}")
 
