@@ -17,6 +17,7 @@ Partial Public Class XtraUserctrlGC
 
         FormatGridView(maingridview, "Sales Invoice Report By Customer", gobjCurrentUser.UserID, gBlnShowFooterSummary)
 
+        maingridview.GroupSummary.Clear()
         ' gstrNumFormat is placed inside the braces, so it must be a valid .NET numeric format.
         maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Sum, "RowCount", Nothing, "(Total: {0:" & gstrNumFormat & "})")
 
