@@ -16,9 +16,10 @@ Partial Public Class XtraUserctrlGC
 
         DisplayCustomReportSetting(maingridview, "RS023", gCurrentUser.UserID, gcon)
 
-        ' Each call appends these group summaries, so formatting the same view twice shows each
-        ' one twice. The amount format goes inside the placeholder: with gAmountFormat "n2" the
-        ' text is "Total Amt {0:n2}".
+        ' Cleared first, so formatting the same view again does not show each summary twice. The
+        ' amount format goes inside the placeholder: with gAmountFormat "n2" the text is
+        ' "Total Amt {0:n2}".
+        maingridview.GroupSummary.Clear()
         maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Sum, "Count", Nothing, "Cust Code {0:" & gAmountFormat & "}")
         maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Sum, "TotalAmount", Nothing, "Total Amt {0:" & gAmountFormat & "}")
         maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Sum, "PaymentAmount", Nothing, "Pymt Amt {0:" & gAmountFormat & "}")
