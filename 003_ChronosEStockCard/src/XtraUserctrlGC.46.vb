@@ -97,6 +97,7 @@ Partial Public Class XtraUserctrlGC
         If maingridview.Columns(strDisplayColumnPrefix & _fld_STL_dPreTaxAmt) IsNot Nothing Then
             maingridview.Columns(strDisplayColumnPrefix & _fld_STL_dPreTaxAmt).Visible = False
         End If
+        maingridview.GroupSummary.Clear()
         ' The group summary is tied to the raw field name, not the prefixed column name.
         maingridview.GroupSummary.Add(DevExpress.Data.SummaryItemType.Sum, _fld_STH_txref, Nothing, "                                                 Tax Code: " & "[" & g_strTaxCodeFieldName & "]" & " , Tax Rate (%): ")
         If maingridview.Columns(strDisplayColumnPrefix & _fld_dTaxRate) IsNot Nothing Then
