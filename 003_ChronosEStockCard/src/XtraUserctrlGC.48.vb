@@ -97,15 +97,15 @@ Partial Public Class XtraUserctrlGC
         'columns not to be displayed but required
         GlobalVariables.HideGridColumns(maingridview, "RS039", GlobalVariables.gv_objUser.UserID, GlobalVariables.gv_strCurrentFinYear)
         If Not maingridview.Columns("Value") Is Nothing Then
-            maingridview.Columns("Value").DisplayFormat.FormatType = FormatType.DateTime
+            maingridview.Columns("Value").DisplayFormat.FormatType = FormatType.Numeric
             maingridview.Columns("Value").DisplayFormat.FormatString = GlobalVariables.gv_strStringFormatCurrency
         End If
         If Not maingridview.Columns("SValue") Is Nothing Then
-            maingridview.Columns("SValue").DisplayFormat.FormatType = FormatType.DateTime
+            maingridview.Columns("SValue").DisplayFormat.FormatType = FormatType.Numeric
             maingridview.Columns("SValue").DisplayFormat.FormatString = GlobalVariables.gv_strStringFormatCurrency
         End If
         If Not maingridview.Columns("Value1") Is Nothing Then
-            maingridview.Columns("Value1").DisplayFormat.FormatType = FormatType.DateTime
+            maingridview.Columns("Value1").DisplayFormat.FormatType = FormatType.Numeric
             maingridview.Columns("Value1").DisplayFormat.FormatString = GlobalVariables.gv_strStringFormatCurrency
         End If
         If Not maingridview.Columns("Value2") Is Nothing Then
