@@ -74,6 +74,7 @@ Partial Public Class ResourceCommon
         LookupList.Properties.DataSource = ds.Tables(0)
         LookupList.Properties.DisplayMember = "Code"
         LookupList.Properties.ValueMember = "Code"
+        LookupList.Properties.PopulateViewColumns()
         ' Id stays in the table but is hidden from the popup. Description2 takes its caption from
         ' LocationDescriptor3, so the returned table must contain that column.
         LookupList.Properties.View.Columns("Id").Visible = False
