@@ -212,6 +212,7 @@ Partial Public Class clsNewSalesInvoice
                     intN9 = cmd.ExecuteNonQuery
                     If intN9 = -1 Then
                         blnReturnValue = False
+                        Return blnReturnValue
                     End If
 
                     ' Marking the conversion done keeps a later Save from inserting a second link
