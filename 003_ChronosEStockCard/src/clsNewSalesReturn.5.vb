@@ -431,6 +431,7 @@ Partial Public Class clsNewSalesReturn
                     Dim iReturnVal As Integer = cmd.ExecuteNonQuery()
                     If iReturnVal = -1 Then
                         bRet = False
+                        Return bRet
                     End If
 
                     _FromConvertToInfo.AlreadyConvert = True
