@@ -1449,7 +1449,7 @@ Public Class clsNewSalesReceivePayment
 
                     If recordCount = -1 Then
                         successfullySaved = False
-
+                        Return successfullySaved
                     End If
                     ' Marking AlreadyConvert stops a repeated call from inserting a second link
                     ' row for the same conversion.
