@@ -1382,6 +1382,7 @@ Public Class clsNewSalesShip
 
                 If intRowAffected = -1 Then
                     Result = False
+                    Return Result
                 End If
 
                 ' Marked as converted so that a second Save does not rewrite the relation.
