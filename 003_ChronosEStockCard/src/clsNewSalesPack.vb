@@ -1737,6 +1737,7 @@ Public Class clsNewSalesPack
 
                 If sqlResult = -1 Then
                     returnValue = False
+                    Return returnValue
                 End If
 
                 ' AlreadyConvert stops a later Save on the same object from inserting the relation
