@@ -80,6 +80,7 @@ Partial Public Class clsIN
                sp.LocationRequired = 0
                sr.ReturnStatusCode = 5
                sr.ReturnStatusMsg = "Please set-up the storage location for this item."
+               dbset.CloseDB()
                Exit Sub
             End If
          End If
@@ -115,6 +116,7 @@ Partial Public Class clsIN
                sp.LocationRequired = 0
                sr.ReturnStatusCode = 6
                sr.ReturnStatusMsg = "Please set storage location for this item."
+               dbset.CloseDB()
                Exit Sub
             End If
          End If
@@ -129,6 +131,7 @@ Partial Public Class clsIN
 
       sSQL = Nothing
       tmpds = New DataSet()
+      dbset.CloseDB()
    End Sub
 
    ''' <summary>
