@@ -63,6 +63,8 @@ Public Class clsDocumentLibrary
             ' this connection.
             myCommand.CommandText = "SET DATEFORMAT DMY "
             myCommand.ExecuteNonQuery()
+            myCommand.CommandText = "BEGIN TRANSACTION"
+            myCommand.ExecuteNonQuery()
 
             ' An empty queue still commits and reports "Save Complete!".
             If alDocRelTable.Count > 0 Then
@@ -187,8 +189,14 @@ Public Class clsDocumentLibrary
             myCommand.CommandText = "COMMIT TRANSACTION"
             myCommand.ExecuteNonQuery()
             Catch
-                .CloseDB()
-                myCommand.Dispose()
+                Try
+                    myCommand.Parameters.Clear()
+                    myCommand.CommandText = "IF @@TRANCOUNT > 0 ROLLBACK TRANSACTION"
+                    myCommand.ExecuteNonQuery()
+                Finally
+                    .CloseDB()
+                    myCommand.Dispose()
+                End Try
                 Throw
             End Try
 
