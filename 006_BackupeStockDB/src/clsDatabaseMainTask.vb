@@ -113,8 +113,8 @@ Public Class clsDatabaseMainTask
             End If
         End If
 
-        ' Only this key decides SQLServerNotInstalled. Its BackupDirectory value is the server
-        ' folder where SQL Server writes the .bak file.
+        ' This key and its BackupDirectory value decide SQLServerNotInstalled. The value is the
+        ' server folder where SQL Server writes the .bak file.
         regKey = Registry.LocalMachine.OpenSubKey(strInstanceName & "\" & strInstanceMSSQL & "\MSSQLServer")
 
         If regKey IsNot Nothing Then
@@ -203,6 +203,8 @@ Public Class clsDatabaseMainTask
                     Return DBTaskStatus.IOException
                 End Try
 
+            Else
+                Return DBTaskStatus.SQLServerNotInstalled
             End If
         Else
             'Bug 4184
@@ -288,8 +290,12 @@ Public Class clsDatabaseMainTask
                         Return DBTaskStatus.IOException
                     End If
                 Catch ex As UnauthorizedAccessException
+                    dbmySQL.Close()
+                    dbmySQL.Dispose()
                     Return DBTaskStatus.UnauthorizedPermission
                 Catch ex As IO.IOException
+                    dbmySQL.Close()
+                    dbmySQL.Dispose()
                     Return DBTaskStatus.IOException
                 End Try
 
@@ -327,6 +333,10 @@ Public Class clsDatabaseMainTask
 
                 ' The shrink result is ignored, so a failed shrink still returns Success.
                 ShrinkDatabase(dbmySQL)
+            Else
+                dbmySQL.Close()
+                dbmySQL.Dispose()
+                Return DBTaskStatus.SQLServerNotInstalled
             End If
         Else
             dbmySQL.Close()
@@ -406,7 +416,12 @@ Public Class clsDatabaseMainTask
             ccm.ExecuteNonQuery()
             Conn.Close()
             Conn.Close()
+            Return DBTaskStatus.Fail
+        Finally
+            ccm.Dispose()
+            Conn.Dispose()
         End Try
+        Return DBTaskStatus.Success
     End Function
 
 End Class
