@@ -241,14 +241,14 @@ Public Class clsSupplier
                     strB.Append("1, ")
                 End If
 
-                If row.dtReserveCol11 Is Nothing OrElse row.dtReserveCol11.Trim = String.Empty OrElse (IsDate(row.dtReserveCol11) And CDate(row.dtReserveCol11) = "#12:00:00 AM#") Then
+                If row.dtReserveCol11 Is Nothing OrElse row.dtReserveCol11.Trim = String.Empty OrElse (IsDate(row.dtReserveCol11) AndAlso CDate(row.dtReserveCol11) = "#12:00:00 AM#") Then
                     strB.Append("Null" & " ,")
                 Else
                     strB.Append(Common.parseSQL(row.dtReserveCol11))
                     strB.Append(", ")
                 End If
 
-                If row.dtReserveCol12 Is Nothing OrElse row.dtReserveCol12.Trim = String.Empty OrElse (IsDate(row.dtReserveCol12) And CDate(row.dtReserveCol12) = "#12:00:00 AM#") Then
+                If row.dtReserveCol12 Is Nothing OrElse row.dtReserveCol12.Trim = String.Empty OrElse (IsDate(row.dtReserveCol12) AndAlso CDate(row.dtReserveCol12) = "#12:00:00 AM#") Then
                     strB.Append("Null" & " ,")
                 Else
                     strB.Append(Common.parseSQL(row.dtReserveCol12))
@@ -456,7 +456,7 @@ Public Class clsSupplier
                     strB.Append("bReserveCol10=1, ")
                 End If
 
-                If row.dtReserveCol11 Is Nothing OrElse row.dtReserveCol11.Trim = String.Empty OrElse (IsDate(row.dtReserveCol11) And CDate(row.dtReserveCol11) = "#12:00:00 AM#") Then
+                If row.dtReserveCol11 Is Nothing OrElse row.dtReserveCol11.Trim = String.Empty OrElse (IsDate(row.dtReserveCol11) AndAlso CDate(row.dtReserveCol11) = "#12:00:00 AM#") Then
                     strB.Append("dtReserveCol11=Null" & " ,")
                 Else
                     strB.Append("dtReserveCol11=")
@@ -464,7 +464,7 @@ Public Class clsSupplier
                     strB.Append(", ")
                 End If
 
-                If row.dtReserveCol12 Is Nothing OrElse row.dtReserveCol12.Trim = String.Empty OrElse (IsDate(row.dtReserveCol12) And CDate(row.dtReserveCol12) = "#12:00:00 AM#") Then
+                If row.dtReserveCol12 Is Nothing OrElse row.dtReserveCol12.Trim = String.Empty OrElse (IsDate(row.dtReserveCol12) AndAlso CDate(row.dtReserveCol12) = "#12:00:00 AM#") Then
                     strB.Append("dtReserveCol12=Null" & " ,")
                 Else
                     strB.Append("dtReserveCol12=")
