@@ -96,7 +96,7 @@ Public Class clsSrTxnType
                 If CurRow.dtReserveCol11 Is Nothing OrElse CurRow.dtReserveCol11.Trim = String.Empty Then
                     strSQL.Append(",NULL")
                 Else
-                    If IsDate(CurRow.dtReserveCol11) And CDate(CurRow.dtReserveCol11) = CDate("1 Jan 1900") Then
+                    If IsDate(CurRow.dtReserveCol11) AndAlso CDate(CurRow.dtReserveCol11) = CDate("1 Jan 1900") Then
                         strSQL.Append(",NULL")
                     Else
                         strSQL.Append(",'")
@@ -107,7 +107,7 @@ Public Class clsSrTxnType
                 If CurRow.dtReserveCol12 Is Nothing OrElse CurRow.dtReserveCol12.Trim = String.Empty Then
                     strSQL.Append(",NULL")
                 Else
-                    If IsDate(CurRow.dtReserveCol12) And CDate(CurRow.dtReserveCol12) = CDate("1 Jan 1900") Then
+                    If IsDate(CurRow.dtReserveCol12) AndAlso CDate(CurRow.dtReserveCol12) = CDate("1 Jan 1900") Then
                         strSQL.Append(",NULL")
                     Else
                         strSQL.Append(",'")
@@ -204,7 +204,7 @@ Public Class clsSrTxnType
                 If CurRow.dtReserveCol11 Is Nothing OrElse CurRow.dtReserveCol11.Trim = String.Empty Then
                     strSQL.Append(",dtReserveCol11=NULL")
                 Else
-                    If IsDate(CurRow.dtReserveCol11) And CDate(CurRow.dtReserveCol11) = CDate("1 Jan 1900") Then
+                    If IsDate(CurRow.dtReserveCol11) AndAlso CDate(CurRow.dtReserveCol11) = CDate("1 Jan 1900") Then
                         strSQL.Append(",dtReserveCol11=NULL")
                     Else
                         strSQL.Append(",dtReserveCol11='")
@@ -215,7 +215,7 @@ Public Class clsSrTxnType
                 If CurRow.dtReserveCol12 Is Nothing OrElse CurRow.dtReserveCol12.Trim = String.Empty Then
                     strSQL.Append(",dtReserveCol12=NULL")
                 Else
-                    If IsDate(CurRow.dtReserveCol12) And CDate(CurRow.dtReserveCol12) = CDate("1 Jan 1900") Then
+                    If IsDate(CurRow.dtReserveCol12) AndAlso CDate(CurRow.dtReserveCol12) = CDate("1 Jan 1900") Then
                         strSQL.Append(",dtReserveCol12=NULL")
                     Else
                         strSQL.Append(",dtReserveCol12='")
