@@ -90,7 +90,7 @@ Public Class clsPacking
                     str.Append(1)
                 End If
 
-                If rPacking.dtReserveCol11 Is Nothing OrElse rPacking.dtReserveCol11.Trim = String.Empty OrElse (IsDate(rPacking.dtReserveCol11) And CDate(rPacking.dtReserveCol11) = "#12:00:00 AM#") Then
+                If rPacking.dtReserveCol11 Is Nothing OrElse rPacking.dtReserveCol11.Trim = String.Empty OrElse (IsDate(rPacking.dtReserveCol11) AndAlso CDate(rPacking.dtReserveCol11) = "#12:00:00 AM#") Then
                     str.Append(", Null")
                 Else
                     str.Append(", '")
@@ -98,7 +98,7 @@ Public Class clsPacking
                     str.Append("' ")
 
                 End If
-                If rPacking.dtReserveCol12 Is Nothing OrElse rPacking.dtReserveCol12.Trim = String.Empty OrElse (IsDate(rPacking.dtReserveCol12) And CDate(rPacking.dtReserveCol12) = "#12:00:00 AM#") Then
+                If rPacking.dtReserveCol12 Is Nothing OrElse rPacking.dtReserveCol12.Trim = String.Empty OrElse (IsDate(rPacking.dtReserveCol12) AndAlso CDate(rPacking.dtReserveCol12) = "#12:00:00 AM#") Then
                     str.Append(", Null")
                 Else
                     str.Append(", '")
@@ -186,7 +186,7 @@ Public Class clsPacking
                 Else
                     str.Append(1)
                 End If
-                If rPacking.dtReserveCol11 Is Nothing OrElse rPacking.dtReserveCol11.Trim = String.Empty OrElse (IsDate(rPacking.dtReserveCol11) And CDate(rPacking.dtReserveCol11) = "#12:00:00 AM#") Then
+                If rPacking.dtReserveCol11 Is Nothing OrElse rPacking.dtReserveCol11.Trim = String.Empty OrElse (IsDate(rPacking.dtReserveCol11) AndAlso CDate(rPacking.dtReserveCol11) = "#12:00:00 AM#") Then
                     str.Append(", ReserveCol11 = Null ")
                 Else
                     str.Append(", ReserveCol11 = '")
@@ -194,7 +194,7 @@ Public Class clsPacking
                     str.Append("' ")
 
                 End If
-                If rPacking.dtReserveCol12 Is Nothing OrElse rPacking.dtReserveCol12.Trim = String.Empty OrElse (IsDate(rPacking.dtReserveCol12) And CDate(rPacking.dtReserveCol12) = "#12:00:00 AM#") Then
+                If rPacking.dtReserveCol12 Is Nothing OrElse rPacking.dtReserveCol12.Trim = String.Empty OrElse (IsDate(rPacking.dtReserveCol12) AndAlso CDate(rPacking.dtReserveCol12) = "#12:00:00 AM#") Then
                     str.Append(", ReserveCol12 = Null ")
                 Else
                     str.Append(", ReserveCol12 = '")
