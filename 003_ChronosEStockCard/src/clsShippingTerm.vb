@@ -115,7 +115,7 @@ Public Class clsShippingTerm
         End If
         If rowInsert.dtReserveCol11 Is Nothing OrElse _
         rowInsert.dtReserveCol11.Trim = String.Empty OrElse _
-          (IsDate(rowInsert.dtReserveCol11) And CDate(rowInsert.dtReserveCol11) = CDate("01/01/1900")) Then
+          (IsDate(rowInsert.dtReserveCol11) AndAlso CDate(rowInsert.dtReserveCol11) = CDate("01/01/1900")) Then
           strBuilder.Append(",Null")
         Else
           strBuilder.Append(",")
@@ -123,7 +123,7 @@ Public Class clsShippingTerm
         End If
         If rowInsert.dtReserveCol12 Is Nothing OrElse _
         rowInsert.dtReserveCol12.Trim = String.Empty OrElse _
-          (IsDate(rowInsert.dtReserveCol12) And CDate(rowInsert.dtReserveCol12) = CDate("01/01/1900")) Then
+          (IsDate(rowInsert.dtReserveCol12) AndAlso CDate(rowInsert.dtReserveCol12) = CDate("01/01/1900")) Then
           strBuilder.Append(",Null")
         Else
           strBuilder.Append(",")
@@ -221,7 +221,7 @@ Public Class clsShippingTerm
         End If
         If rowModified.dtReserveCol11 Is Nothing OrElse _
         rowModified.dtReserveCol11.Trim = String.Empty OrElse _
-          (IsDate(rowModified.dtReserveCol11) And CDate(rowModified.dtReserveCol11) = CDate("01/01/1900")) Then
+          (IsDate(rowModified.dtReserveCol11) AndAlso CDate(rowModified.dtReserveCol11) = CDate("01/01/1900")) Then
           strBuilder.Append(",ReserveCol11=NULL")
         Else
           strBuilder.Append(",ReserveCol11=")
@@ -229,7 +229,7 @@ Public Class clsShippingTerm
         End If
         If rowModified.dtReserveCol12 Is Nothing OrElse _
         rowModified.dtReserveCol12.Trim = String.Empty OrElse _
-          (IsDate(rowModified.dtReserveCol12) And CDate(rowModified.dtReserveCol12) = CDate("01/01/1900")) Then
+          (IsDate(rowModified.dtReserveCol12) AndAlso CDate(rowModified.dtReserveCol12) = CDate("01/01/1900")) Then
           strBuilder.Append(",ReserveCol12=NULL")
         Else
           strBuilder.Append(",ReserveCol12=")
