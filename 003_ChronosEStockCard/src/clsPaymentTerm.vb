@@ -102,7 +102,7 @@ Public Class clsPaymentTerm
                     sqlStr.Append(1)
                 End If
                 If Not InsertTable.dtReserveCol11 Is Nothing Then
-                    If InsertTable.dtReserveCol11.Trim = String.Empty OrElse (IsDate(InsertTable.dtReserveCol11) And CDate(InsertTable.dtReserveCol11) = CDate("30/12/1899")) Then
+                    If InsertTable.dtReserveCol11.Trim = String.Empty OrElse (IsDate(InsertTable.dtReserveCol11) AndAlso CDate(InsertTable.dtReserveCol11) = CDate("30/12/1899")) Then
                         sqlStr.Append(",null")
                     Else
                         sqlStr.Append(",@dtReserveCol11_" & CStr(i))
@@ -112,7 +112,7 @@ Public Class clsPaymentTerm
                     sqlStr.Append(",null")
                 End If
                 If Not InsertTable.dtReserveCol12 Is Nothing Then
-                    If InsertTable.dtReserveCol12.Trim = String.Empty OrElse (IsDate(InsertTable.dtReserveCol12) And CDate(InsertTable.dtReserveCol12) = CDate("30/12/1899")) Then
+                    If InsertTable.dtReserveCol12.Trim = String.Empty OrElse (IsDate(InsertTable.dtReserveCol12) AndAlso CDate(InsertTable.dtReserveCol12) = CDate("30/12/1899")) Then
                         sqlStr.Append(",null")
                     Else
                         sqlStr.Append(",@dtReserveCol12_" & CStr(i))
@@ -206,7 +206,7 @@ Public Class clsPaymentTerm
                 End If
 
                 If Not UpdateTable.dtReserveCol11 Is Nothing Then
-                    If UpdateTable.dtReserveCol11.Trim = String.Empty OrElse (IsDate(UpdateTable.dtReserveCol11) And CDate(UpdateTable.dtReserveCol11) = CDate("30/12/1899")) Then
+                    If UpdateTable.dtReserveCol11.Trim = String.Empty OrElse (IsDate(UpdateTable.dtReserveCol11) AndAlso CDate(UpdateTable.dtReserveCol11) = CDate("30/12/1899")) Then
                         sqlStr.Append(",dtReserveCol11=null")
                     Else
                         sqlStr.Append(",dtReserveCol11=@dtReserveCol11_" & CStr(i))
@@ -217,7 +217,7 @@ Public Class clsPaymentTerm
                 End If
 
                 If Not UpdateTable.dtReserveCol12 Is Nothing Then
-                    If UpdateTable.dtReserveCol12.Trim = String.Empty OrElse (IsDate(UpdateTable.dtReserveCol12) And CDate(UpdateTable.dtReserveCol12) = CDate("30/12/1899")) Then
+                    If UpdateTable.dtReserveCol12.Trim = String.Empty OrElse (IsDate(UpdateTable.dtReserveCol12) AndAlso CDate(UpdateTable.dtReserveCol12) = CDate("30/12/1899")) Then
                         sqlStr.Append(",dtReserveCol12=null")
                     Else
                         sqlStr.Append(",dtReserveCol12=@dtReserveCol12_" & CStr(i))
