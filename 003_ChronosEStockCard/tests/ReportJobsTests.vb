@@ -238,6 +238,9 @@ Public Class ReportJobsTests
             Assert.Equal({"A-01", "I1", "Bolt"}, {CStr(card("LO_CODE")), CStr(card("IT_CODE")), CStr(card("IT_NAME"))})
             Assert.Equal(4.0, CDbl(card("IB_QUANTITY")))
             Assert.Empty(s.Messages)
+            ' Run again on its tab, the stock card keeps one item and one serial count per group.
+            CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC).MenuReportClick(XtraFrmReportList.ReportNameList.StockCard.ToString)
+            Assert.Equal(2, View(CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC), "gc").GroupSummary.Count)
         End Using
     End Sub
 
