@@ -142,6 +142,14 @@ Public Class ReportJobsTests
             Press(s.Main, "Refresh")
             Assert.Contains("Cog Ltd", Grid(tab, "gc").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Supplier"))))
 
+            ' The sales invoice summary's grid shows its amounts, and formatting it again (a second run)
+            ' keeps one set of group totals.
+            Dim invoices As New DataTable : invoices.Columns.Add("PV_ObligatedAmt", GetType(Decimal))
+            Dim invoiceView As New DevExpress.XtraGrid.Views.Grid.GridView : invoiceView.PopulateColumns(invoices)
+            tab.FormatReportgridViewRS023(invoiceView) : tab.FormatReportgridViewRS023(invoiceView)
+            Assert.Contains("1,234.50", invoiceView.Columns("PV_ObligatedAmt").DisplayFormat.GetDisplayText(1234.5D))
+            Assert.Equal(4, invoiceView.GroupSummary.Count)
+
             ' The stock transfer summary, as GEN_SQL runs it for its report code, stops at its movement
             ' table, which nothing writes.
             tab.RunReportSTRANS001(String.Empty)
