@@ -568,6 +568,9 @@ Public Class SalesTests
             Assert.True(clsNewSalesOrder.IsSalesOrderOverDelivered(s.Db, 1, 5, "BOLT", "PCS", "7"))
             Assert.True(clsNewSalesOrder.IsSalesOrderOverInvoiced(s.Db, 1, 1, "BOLT", "PCS", "7"))
             Assert.False(clsNewSalesOrder.IsSalesOrderOverInvoiced(s.Db, 1, 0, "BOLT", "PCS", "7"))
+            ' A fraction over the balance is over too (it was rounded to 0).
+            Assert.True(clsNewSalesOrder.IsSalesOrderOverDelivered(s.Db, 1, 4.4, "BOLT", "PCS", "7"))
+            Assert.True(clsNewSalesOrder.IsSalesOrderOverInvoiced(s.Db, 1, 0.4, "BOLT", "PCS", "7"))
         End Using
     End Sub
 
