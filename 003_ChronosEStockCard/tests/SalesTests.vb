@@ -1595,14 +1595,19 @@ Public Class SalesTests
                 Click(screen.Controls.Find("cmdConfirm", True).Single())
                 Assert.Equal({"Fail to confirm! The Sales Order already fully process by Delivery Order and Credit Note/Invoice"}, s.Messages) ' no open order 7
                 ' An open order 7 is confirmed under the type its class takes ("SaleOrder"; the tab sent "SO",
-                ' which builds no statement); the revision link's update then stops at its stripped value
-                ' (clsNewSalesOrder.10.vb:57 "WHERE RevisionNo=").
+                ' which builds no statement), and so is its revision link (its update lacked the revision and
+                ' failed the confirm, clsNewSalesOrder.10.vb:57); the tab then stops adding it to its list, whose
+                ' set the load (stopped before it) builds (XtraFrmNewSalesOrder.6.vb:203).
                 s.Exec("INSERT INTO chronos_sales_transaction (ref_txn_no, open_flag, status) VALUES ('7', 'F', '')")
                 s.Exec("INSERT INTO SaleOrderMasterTable (RevTxnNo, Status) VALUES (7, 'Open')")
+                s.Exec("INSERT INTO SalesOrderRevRelTable (Confirm, RevisionNo) VALUES (0, '7')")
                 s.Messages.Clear()
-                Click(screen.Controls.Find("cmdConfirm", True).Single())
+                Dim relist = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Click(screen.Controls.Find("cmdConfirm", True).Single())).InnerException
+                Assert.Contains("UpdateBackTOLHSList", relist.StackTrace)
+                Assert.Null(screen.GetType().GetField("m_LHSList", flags).GetValue(screen))
                 Assert.Equal("Confirmed", CStr(s.Rows("SELECT Status FROM SaleOrderMasterTable WHERE RevTxnNo = 7").Rows(0)(0)))
-                Assert.Equal({"Msg_COM_CONFIRM_FAILED"}, s.Messages)
+                Assert.Equal(1, CInt(s.Rows("SELECT Confirm FROM SalesOrderRevRelTable WHERE RevisionNo = '7'").Rows(0)(0)))
+                Assert.Equal({"Msg_COM_CONFIRM_OKAY"}, s.Messages)
                 ' A typed revision is checked under the order's type, the case the check takes (DocType.SalesOrder;
                 ' it sent "RevisionType", which no case takes), and stops at tblNewSalesOrder, which nothing writes.
                 screen.Controls.Find("txtRevision", True).Single().Text = "2"
