@@ -1124,8 +1124,13 @@ Public Class SalesTests
                     f.SetValue(screen, Convert.ChangeType(field.Split(":"c)(1), f.FieldType))
                 Next
                 s.Exec("INSERT INTO tb_SIV2SI (fld_RevTxnNo, fld_Status) VALUES (5, '4')")
+                ' An invoice line of 15 (excluded from the order's figures) fills the picking's two lines of 10 in turn.
+                s.Exec("INSERT INTO tblInvoiceTxnItem (Company_ID, Item_code, Quantity, Rev_TXN_No, Item_Line_no, item_type, Exclude) VALUES (" & s.Co & ", 'BOLT', 15, 5, '1', 'SELL', 'True')")
+                s.Exec("INSERT INTO tblPickingTxn (Rev_Txn_No, Txn_no) VALUES (5, '7')")
+                s.Exec("INSERT INTO tblPickingTxnItem (Txn_no, Rev_Txn_Ref_No, item_code, Quantity, qty_Done_To_Invoice, Company_id) VALUES ('71', 7, 'BOLT', 10, 0, " & s.Co & "), ('72', 7, 'BOLT', 10, 0, " & s.Co & ")")
                 Click(screen.Controls.Find("cmdConfirm", True).Single())
                 Assert.Equal({"Msg_COM_CONFIRM_OKAY"}, s.Messages)
+                Assert.Equal(15.0, CDbl(s.Rows("SELECT SUM(qty_Done_To_Invoice) FROM tblPickingTxnItem").Rows(0)(0))) ' (the second line took 15 again)
                 Assert.False(IsDBNull(s.Rows("SELECT Confirmed_On FROM tblInvoiceTxn WHERE Rev_TXN_NO = 5").Rows(0)(0)))
                 Assert.Equal(1, CInt(s.Rows("SELECT COUNT(*) FROM tblCusterStatement").Rows(0)(0)))
                 ' The confirmed invoice's buttons are its CONFIRMED case's: Print and Convert To (its status read "Unallocated", no case).
