@@ -1155,7 +1155,10 @@ Public Class SalesTests
                 Assert.Contains(ProgramSession.CompanyName, shown(1))
                 ' Convert To's delivery order asks the picking's remaining lines of a table named by the
                 ' resource DB_TABLE_SALESINVOICE, which holds its own name, and would count them with SQL
-                ' no server runs (clsNewSalesPicking.vb:244-256): it finds none.
+                ' no server runs (clsNewSalesPicking.vb:244-256): it finds none. Its delivery check first finds 2.5
+                ' of the invoice's item still in the warehouse (its item numbers were put in the SQL unquoted).
+                s.Exec("INSERT INTO InvoiceItem (invoice_no_revision, sales_invoice_no_item_no) VALUES ('5', 'INV 5-1')")
+                s.Exec("INSERT INTO WarehouseTransactionDetail (company_id, sales_invoice_no_item_no, warehouse_active_qty) VALUES (" & s.Co & ", 'INV 5-1', 2.5)")
                 screen.GetType().GetMethod("ConvertToMenu_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {New ToolStripMenuItem With {.Tag = "Delivery Order"}, EventArgs.Empty})
                 Assert.Equal({"Msg_SI_ALLOCATED_ALL_INVOICE"}, s.Messages)
                 s.Messages.Clear()
