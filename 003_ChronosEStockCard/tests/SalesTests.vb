@@ -898,6 +898,14 @@ Public Class SalesTests
                 s.Messages.Clear()
                 screen.GetType().GetMethod("ConvertToMenuStripItem_Click", flags).Invoke(screen, {New ToolStripMenuItem With {.Tag = "SalesInvoice"}, EventArgs.Empty})
                 Assert.StartsWith("This delivery order already fully invoice", Assert.Single(s.Messages))
+                ' The check counts a delivered line not yet invoiced (its query joined and grouped by columns it never
+                ' selected: every order read as fully invoiced).
+                s.Exec("INSERT INTO GS_NEW_SA_DO (do_no, do_revision, previous_revision_no, company_id) VALUES ('DO 9', 'R2', 1, " & s.Co & ")")
+                s.Exec("INSERT INTO GS_NEW_SA_DO_DETAIL (do_no, do_revision, item_no) VALUES ('DO 9', '1', 'L1')")
+                s.Exec("INSERT INTO GS_NEW_DELI_ORDER_DETAIL (company_id, do_no, itemcode, item_qty, toitemdet) VALUES (" & s.Co & ", 'DO 9', 'BOLT', 4, 'L1')")
+                Assert.False(clsNewSalesDeliveryOrder.IsDeliveryOrderFullyInvoice(s.Db, s.Co, "R2"))
+                s.Exec("INSERT INTO GS_INVOICE_DETAIL (do_toitemdet, item_code, item_order_qty) VALUES ('L1', 'BOLT', 4)")
+                Assert.True(clsNewSalesDeliveryOrder.IsDeliveryOrderFullyInvoice(s.Db, s.Co, "R2"))
                 ' A conversion the main window hands the open tab is the one its InitConvertFromData reads
                 ' (ConvertFromInfo, a copy nothing set): one already converted loads nothing again.
                 s.Messages.Clear()
