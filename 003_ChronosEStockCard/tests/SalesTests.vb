@@ -906,6 +906,12 @@ Public Class SalesTests
                 Assert.False(clsNewSalesDeliveryOrder.IsDeliveryOrderFullyInvoice(s.Db, s.Co, "R2"))
                 s.Exec("INSERT INTO GS_INVOICE_DETAIL (do_toitemdet, item_code, item_order_qty) VALUES ('L1', 'BOLT', 4)")
                 Assert.True(clsNewSalesDeliveryOrder.IsDeliveryOrderFullyInvoice(s.Db, s.Co, "R2"))
+                ' Converted to an invoice, an order hands on its own lines (the sales-order-linked lines of every order came too).
+                s.Exec("INSERT INTO SL_DO_MTx (CompanyID, DONO, RevTxnNo) VALUES (" & s.Co & ", 'DO A', 7), (" & s.Co & ", 'DO B', 8)")
+                s.Exec("INSERT INTO SL_DO_DTx (CompanyID, DONO, RevTxnNo, SOTxnNo, SORevTxnNo, SOSysGenDtlNo) VALUES (" & s.Co & ", 'DO A', 7, 'SO A', 1, '1'), (" & s.Co & ", 'DO B', 8, 'SO B', 2, '1')")
+                s.Exec("INSERT INTO SL_SO_DTx (SoTxnNo, SoRevTxnNo, genDtlNo, Status) VALUES ('SO A', 1, '1', 'N'), ('SO B', 2, '1', 'N')")
+                Dim toInvoice = d.GetTransactionMasterConvertToInvoice(New clsNewSalesDeliveryOrder.GetTxnCriteria With {.strType = "DO", .strDoNo = "DO A", .intRevTxnNo = 7})
+                Assert.Equal({"DO A"}, toInvoice.Tables("MasterTbl1").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("DONO"))))
                 ' A conversion the main window hands the open tab is the one its InitConvertFromData reads
                 ' (ConvertFromInfo, a copy nothing set): one already converted loads nothing again.
                 s.Messages.Clear()
