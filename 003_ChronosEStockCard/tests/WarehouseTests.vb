@@ -214,6 +214,7 @@ Public Class WarehouseTests
     Public Sub StockInConfirmTakesThePickedLocation()
         Using s = ProgramSession.Start()
             SeedItem(s)
+            s.Execute("INSERT INTO nDownLoad_Location (strLocationCode, intStatus) VALUES ('A1', 1)")
             Press(OperationMenu(), "cmdIN")
             Dim frm = Globals.g_MainForm.frmStorage
             Part(Of Object)(frm, "ItemLookupEdit").EditValue = "BOLT"
@@ -261,6 +262,13 @@ Public Class WarehouseTests
             Assert.Contains("'A1'", check.InnerException.Message) ' the blank query's text is the location code alone
             Assert.Contains("ValidateLoc", check.InnerException.StackTrace)
             Assert.Empty(Said)
+            ' A location the location list lacks is marked invalid, and no further query runs for it
+            ' (its count row was taken for a found location).
+            Dim unknown As New SearchResult
+            unknown.ReturnDataSet.Tables.Add("dtLocationCode").Columns.Add("LocationCode")
+            unknown.ReturnDataSet.Tables("dtLocationCode").Rows.Add("Z9")
+            Call New clsIN().ValidateLoc(unknown, s.Db, New SearchParams, True)
+            Assert.Equal("Invalid Location Code", unknown.ReturnDataSet.Tables("dtLocationCode").Rows(0)("Status"))
         End Using
     End Sub
 
