@@ -663,6 +663,8 @@ Public Class PurchasingJobsTests
             Assert.True(ret.Save())
             Dim rev = ret.MasterRow.intRevTxnNo
             Assert.Equal(rev, CInt(session.Scalar("SELECT RevTxnNo FROM eStockCard_PurchaseReturn WHERE TxnNo = @p0", ret.MasterRow.strTxnNo)))
+            ' its revision keeps the return's number and status (it took the company id and a supplier lookup's answer)
+            Assert.Equal({ret.MasterRow.strTxnNo, "Draft"}, {"TxnNo", "Status"}.Select(Function(c) CStr(session.Scalar("SELECT " & c & " FROM eStockCard_PurchaseReturn_rev WHERE RevTxnNo = @p0", rev))))
             Assert.Equal(2.0, CDbl(session.Scalar("SELECT ReturnQty FROM eStockCard_PurchaseReturn_rev_release_Det WHERE RevTxnNo = @p0 AND ItemCode = 'BOLT'", rev)))
             ' picked in the return tab's list: its lines stop at the line number no detail query returns
             ' (XtraFrmGoodsReturn.4.vb:120); with none, its (empty) attachments load
