@@ -743,6 +743,11 @@ Public Class MasterDataJobsTests
             Assert.Contains("InstantiateParentChildRelation", fault.StackTrace)
             Assert.Equal({"A01"}, Member(Of DataSet)(main.frmLocationMaintenance, "dsLocation").Tables(0).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("locCode"))).ToArray())
             main.frmLocationMaintenance.Dispose() ' its closing would stop at the same unfilled relation
+            ' Behind it, the save's map step (clsLocation.InsertLocationMap) stores a tab's drawing.
+            Dim map As New clsLocation(session.Db)
+            map.AddLocationMap(New clsLocation.LocationMapTable With {.lngdrawingId = 7, .intCompanyID = Globals.g_CompanyID, .intSeq = 1, .StrDrawName = "Hall"})
+            Assert.Equal("Successful Insert Location Map.", map.InsertLocationMap())
+            Assert.Equal("Hall", session.Scalar("SELECT strDrawName FROM tbllocationmap WHERE lngdrawingID = 7"))
         End Using
     End Sub
 
