@@ -692,6 +692,11 @@ Public Class ReportJobsTests
             Dim halt = Assert.Throws(Of TargetInvocationException)(Function() Invoke(s.Main, "tvUtil_ClickNode", node))
             Assert.IsType(Of ArgumentException)(halt.InnerException)
             Assert.Contains("LookupReport", halt.InnerException.StackTrace)
+            ' Behind it, the document types its save hands on (clsDocumentLibrary.Save) are stored.
+            Dim docs As New clsDocumentLibrary(s.Program.Db)
+            docs.AddDocumentRelationTable(New clsDocumentLibrary.DocumentRelTable With {.strDocName = "Invoice", .strDocType = "7", .intCompanyID = Globals.g_CompanyID, .strType = DataSetOperation.Added})
+            Assert.Equal("Save Complete!", docs.Save())
+            Assert.Equal("Invoice", s.Program.Scalar("SELECT DocumentName FROM ComDocRelationshipTable WHERE DocType = '7'"))
         End Using
     End Sub
 
