@@ -588,6 +588,12 @@ Public Class AlertsLabelsTests
             Ctl(Of DevExpress.XtraEditors.TimeEdit)(frm, "updScanTime").Time = Today.AddHours(8)
             Assert.Equal(1, Answering(Sub() Ctl(Of Button)(frm, "cmdSave").PerformClick()).Count)
             Assert.Equal(0, Rows(server, "SELECT COUNT(*) FROM tbleStockAlertOption").Rows(0)(0))
+            ' Workstation alerts alone need no mail server: the saved switch stays.
+            Ctl(Of DevExpress.XtraEditors.CheckEdit)(frm, "chkEnableAlertEmail").Checked = False
+            Ctl(Of DevExpress.XtraEditors.CheckEdit)(frm, "chkEnableWorkstation").Checked = True
+            Answering(Sub() Ctl(Of Button)(frm, "cmdSave").PerformClick())
+            Assert.Equal(1, CInt(Rows(server, "SELECT COUNT(*) FROM tbleStockAlertOption WHERE bEnableWkstnSend = 1").Rows(0)(0)))
+            Ctl(Of DevExpress.XtraEditors.CheckEdit)(frm, "chkEnableWorkstation").Checked = False
             Ctl(Of DevExpress.XtraEditors.CheckEdit)(frm, "chkEnableAlertEmail").Checked = False
             Answering(Sub() Ctl(Of Button)(frm, "cmdSave").PerformClick())
             frm.Close()
