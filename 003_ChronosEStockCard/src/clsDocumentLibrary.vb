@@ -55,12 +55,15 @@ Public Class clsDocumentLibrary
             .OpenDB()
 
             myCommand = New SqlCommand
+            Try
             myCommand.CommandType = CommandType.Text
             myCommand.Connection = .DBConnection
 
             ' This setting applies to the whole session, so it covers every later statement on
             ' this connection.
             myCommand.CommandText = "SET DATEFORMAT DMY "
+            myCommand.ExecuteNonQuery()
+            myCommand.CommandText = "BEGIN TRANSACTION"
             myCommand.ExecuteNonQuery()
 
             ' An empty queue still commits and reports "Save Complete!".
@@ -185,6 +188,17 @@ Public Class clsDocumentLibrary
 
             myCommand.CommandText = "COMMIT TRANSACTION"
             myCommand.ExecuteNonQuery()
+            Catch
+                Try
+                    myCommand.Parameters.Clear()
+                    myCommand.CommandText = "IF @@TRANCOUNT > 0 ROLLBACK TRANSACTION"
+                    myCommand.ExecuteNonQuery()
+                Finally
+                    .CloseDB()
+                    myCommand.Dispose()
+                End Try
+                Throw
+            End Try
 
 
             .CloseDB()

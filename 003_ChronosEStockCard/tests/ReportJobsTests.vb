@@ -142,6 +142,14 @@ Public Class ReportJobsTests
             Press(s.Main, "Refresh")
             Assert.Contains("Cog Ltd", Grid(tab, "gc").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Supplier"))))
 
+            ' The sales invoice summary's grid shows its amounts, and formatting it again (a second run)
+            ' keeps one set of group totals.
+            Dim invoices As New DataTable : invoices.Columns.Add("PV_ObligatedAmt", GetType(Decimal))
+            Dim invoiceView As New DevExpress.XtraGrid.Views.Grid.GridView : invoiceView.PopulateColumns(invoices)
+            tab.FormatReportgridViewRS023(invoiceView) : tab.FormatReportgridViewRS023(invoiceView)
+            Assert.Contains("1,234.50", invoiceView.Columns("PV_ObligatedAmt").DisplayFormat.GetDisplayText(1234.5D))
+            Assert.Equal(4, invoiceView.GroupSummary.Count)
+
             ' The stock transfer summary, as GEN_SQL runs it for its report code, stops at its movement
             ' table, which nothing writes.
             tab.RunReportSTRANS001(String.Empty)
@@ -238,6 +246,9 @@ Public Class ReportJobsTests
             Assert.Equal({"A-01", "I1", "Bolt"}, {CStr(card("LO_CODE")), CStr(card("IT_CODE")), CStr(card("IT_NAME"))})
             Assert.Equal(4.0, CDbl(card("IB_QUANTITY")))
             Assert.Empty(s.Messages)
+            ' Run again on its tab, the stock card keeps one item and one serial count per group.
+            CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC).MenuReportClick(XtraFrmReportList.ReportNameList.StockCard.ToString)
+            Assert.Equal(2, View(CType(s.Tabs().SelectedTabPage.Tag, XtraUserctrlGC), "gc").GroupSummary.Count)
         End Using
     End Sub
 
@@ -681,6 +692,11 @@ Public Class ReportJobsTests
             Dim halt = Assert.Throws(Of TargetInvocationException)(Function() Invoke(s.Main, "tvUtil_ClickNode", node))
             Assert.IsType(Of ArgumentException)(halt.InnerException)
             Assert.Contains("LookupReport", halt.InnerException.StackTrace)
+            ' Behind it, the document types its save hands on (clsDocumentLibrary.Save) are stored.
+            Dim docs As New clsDocumentLibrary(s.Program.Db)
+            docs.AddDocumentRelationTable(New clsDocumentLibrary.DocumentRelTable With {.strDocName = "Invoice", .strDocType = "7", .intCompanyID = Globals.g_CompanyID, .strType = DataSetOperation.Added})
+            Assert.Equal("Save Complete!", docs.Save())
+            Assert.Equal("Invoice", s.Program.Scalar("SELECT DocumentName FROM ComDocRelationshipTable WHERE DocType = '7'"))
         End Using
     End Sub
 

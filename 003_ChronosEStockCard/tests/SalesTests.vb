@@ -568,6 +568,9 @@ Public Class SalesTests
             Assert.True(clsNewSalesOrder.IsSalesOrderOverDelivered(s.Db, 1, 5, "BOLT", "PCS", "7"))
             Assert.True(clsNewSalesOrder.IsSalesOrderOverInvoiced(s.Db, 1, 1, "BOLT", "PCS", "7"))
             Assert.False(clsNewSalesOrder.IsSalesOrderOverInvoiced(s.Db, 1, 0, "BOLT", "PCS", "7"))
+            ' A fraction over the balance is over too (it was rounded to 0).
+            Assert.True(clsNewSalesOrder.IsSalesOrderOverDelivered(s.Db, 1, 4.4, "BOLT", "PCS", "7"))
+            Assert.True(clsNewSalesOrder.IsSalesOrderOverInvoiced(s.Db, 1, 0.4, "BOLT", "PCS", "7"))
         End Using
     End Sub
 
@@ -895,6 +898,20 @@ Public Class SalesTests
                 s.Messages.Clear()
                 screen.GetType().GetMethod("ConvertToMenuStripItem_Click", flags).Invoke(screen, {New ToolStripMenuItem With {.Tag = "SalesInvoice"}, EventArgs.Empty})
                 Assert.StartsWith("This delivery order already fully invoice", Assert.Single(s.Messages))
+                ' The check counts a delivered line not yet invoiced (its query joined and grouped by columns it never
+                ' selected: every order read as fully invoiced).
+                s.Exec("INSERT INTO GS_NEW_SA_DO (do_no, do_revision, previous_revision_no, company_id) VALUES ('DO 9', 'R2', 1, " & s.Co & ")")
+                s.Exec("INSERT INTO GS_NEW_SA_DO_DETAIL (do_no, do_revision, item_no) VALUES ('DO 9', '1', 'L1')")
+                s.Exec("INSERT INTO GS_NEW_DELI_ORDER_DETAIL (company_id, do_no, itemcode, item_qty, toitemdet) VALUES (" & s.Co & ", 'DO 9', 'BOLT', 4, 'L1')")
+                Assert.False(clsNewSalesDeliveryOrder.IsDeliveryOrderFullyInvoice(s.Db, s.Co, "R2"))
+                s.Exec("INSERT INTO GS_INVOICE_DETAIL (do_toitemdet, item_code, item_order_qty) VALUES ('L1', 'BOLT', 4)")
+                Assert.True(clsNewSalesDeliveryOrder.IsDeliveryOrderFullyInvoice(s.Db, s.Co, "R2"))
+                ' Converted to an invoice, an order hands on its own lines (the sales-order-linked lines of every order came too).
+                s.Exec("INSERT INTO SL_DO_MTx (CompanyID, DONO, RevTxnNo) VALUES (" & s.Co & ", 'DO A', 7), (" & s.Co & ", 'DO B', 8)")
+                s.Exec("INSERT INTO SL_DO_DTx (CompanyID, DONO, RevTxnNo, SOTxnNo, SORevTxnNo, SOSysGenDtlNo) VALUES (" & s.Co & ", 'DO A', 7, 'SO A', 1, '1'), (" & s.Co & ", 'DO B', 8, 'SO B', 2, '1')")
+                s.Exec("INSERT INTO SL_SO_DTx (SoTxnNo, SoRevTxnNo, genDtlNo, Status) VALUES ('SO A', 1, '1', 'N'), ('SO B', 2, '1', 'N')")
+                Dim toInvoice = d.GetTransactionMasterConvertToInvoice(New clsNewSalesDeliveryOrder.GetTxnCriteria With {.strType = "DO", .strDoNo = "DO A", .intRevTxnNo = 7})
+                Assert.Equal({"DO A"}, toInvoice.Tables("MasterTbl1").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("DONO"))))
                 ' A conversion the main window hands the open tab is the one its InitConvertFromData reads
                 ' (ConvertFromInfo, a copy nothing set): one already converted loads nothing again.
                 s.Messages.Clear()
@@ -1121,8 +1138,13 @@ Public Class SalesTests
                     f.SetValue(screen, Convert.ChangeType(field.Split(":"c)(1), f.FieldType))
                 Next
                 s.Exec("INSERT INTO tb_SIV2SI (fld_RevTxnNo, fld_Status) VALUES (5, '4')")
+                ' An invoice line of 15 (excluded from the order's figures) fills the picking's two lines of 10 in turn.
+                s.Exec("INSERT INTO tblInvoiceTxnItem (Company_ID, Item_code, Quantity, Rev_TXN_No, Item_Line_no, item_type, Exclude) VALUES (" & s.Co & ", 'BOLT', 15, 5, '1', 'SELL', 'True')")
+                s.Exec("INSERT INTO tblPickingTxn (Rev_Txn_No, Txn_no) VALUES (5, '7')")
+                s.Exec("INSERT INTO tblPickingTxnItem (Txn_no, Rev_Txn_Ref_No, item_code, Quantity, qty_Done_To_Invoice, Company_id) VALUES ('71', 7, 'BOLT', 10, 0, " & s.Co & "), ('72', 7, 'BOLT', 10, 0, " & s.Co & ")")
                 Click(screen.Controls.Find("cmdConfirm", True).Single())
                 Assert.Equal({"Msg_COM_CONFIRM_OKAY"}, s.Messages)
+                Assert.Equal(15.0, CDbl(s.Rows("SELECT SUM(qty_Done_To_Invoice) FROM tblPickingTxnItem").Rows(0)(0))) ' (the second line took 15 again)
                 Assert.False(IsDBNull(s.Rows("SELECT Confirmed_On FROM tblInvoiceTxn WHERE Rev_TXN_NO = 5").Rows(0)(0)))
                 Assert.Equal(1, CInt(s.Rows("SELECT COUNT(*) FROM tblCusterStatement").Rows(0)(0)))
                 ' The confirmed invoice's buttons are its CONFIRMED case's: Print and Convert To (its status read "Unallocated", no case).
@@ -1147,7 +1169,10 @@ Public Class SalesTests
                 Assert.Contains(ProgramSession.CompanyName, shown(1))
                 ' Convert To's delivery order asks the picking's remaining lines of a table named by the
                 ' resource DB_TABLE_SALESINVOICE, which holds its own name, and would count them with SQL
-                ' no server runs (clsNewSalesPicking.vb:244-256): it finds none.
+                ' no server runs (clsNewSalesPicking.vb:244-256): it finds none. Its delivery check first finds 2.5
+                ' of the invoice's item still in the warehouse (its item numbers were put in the SQL unquoted).
+                s.Exec("INSERT INTO InvoiceItem (invoice_no_revision, sales_invoice_no_item_no) VALUES ('5', 'INV 5-1')")
+                s.Exec("INSERT INTO WarehouseTransactionDetail (company_id, sales_invoice_no_item_no, warehouse_active_qty) VALUES (" & s.Co & ", 'INV 5-1', 2.5)")
                 screen.GetType().GetMethod("ConvertToMenu_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {New ToolStripMenuItem With {.Tag = "Delivery Order"}, EventArgs.Empty})
                 Assert.Equal({"Msg_SI_ALLOCATED_ALL_INVOICE"}, s.Messages)
                 s.Messages.Clear()
@@ -1592,14 +1617,19 @@ Public Class SalesTests
                 Click(screen.Controls.Find("cmdConfirm", True).Single())
                 Assert.Equal({"Fail to confirm! The Sales Order already fully process by Delivery Order and Credit Note/Invoice"}, s.Messages) ' no open order 7
                 ' An open order 7 is confirmed under the type its class takes ("SaleOrder"; the tab sent "SO",
-                ' which builds no statement); the revision link's update then stops at its stripped value
-                ' (clsNewSalesOrder.10.vb:57 "WHERE RevisionNo=").
+                ' which builds no statement), and so is its revision link (its update lacked the revision and
+                ' failed the confirm, clsNewSalesOrder.10.vb:57); the tab then stops adding it to its list, whose
+                ' set the load (stopped before it) builds (XtraFrmNewSalesOrder.6.vb:203).
                 s.Exec("INSERT INTO chronos_sales_transaction (ref_txn_no, open_flag, status) VALUES ('7', 'F', '')")
                 s.Exec("INSERT INTO SaleOrderMasterTable (RevTxnNo, Status) VALUES (7, 'Open')")
+                s.Exec("INSERT INTO SalesOrderRevRelTable (Confirm, RevisionNo) VALUES (0, '7')")
                 s.Messages.Clear()
-                Click(screen.Controls.Find("cmdConfirm", True).Single())
+                Dim relist = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Click(screen.Controls.Find("cmdConfirm", True).Single())).InnerException
+                Assert.Contains("UpdateBackTOLHSList", relist.StackTrace)
+                Assert.Null(screen.GetType().GetField("m_LHSList", flags).GetValue(screen))
                 Assert.Equal("Confirmed", CStr(s.Rows("SELECT Status FROM SaleOrderMasterTable WHERE RevTxnNo = 7").Rows(0)(0)))
-                Assert.Equal({"Msg_COM_CONFIRM_FAILED"}, s.Messages)
+                Assert.Equal(1, CInt(s.Rows("SELECT Confirm FROM SalesOrderRevRelTable WHERE RevisionNo = '7'").Rows(0)(0)))
+                Assert.Equal({"Msg_COM_CONFIRM_OKAY"}, s.Messages)
                 ' A typed revision is checked under the order's type, the case the check takes (DocType.SalesOrder;
                 ' it sent "RevisionType", which no case takes), and stops at tblNewSalesOrder, which nothing writes.
                 screen.Controls.Find("txtRevision", True).Single().Text = "2"
