@@ -90,29 +90,6 @@ Public Class clsAlertConfiguration
                     ' two must match for the save to replace the company's settings rather than
                     ' add a second row.
                     sbCommand.Append("DELETE FROM tbleStockAlertOption WHERE intCompanyId = " & company_id & "; ")
-                    sbCommand.Append("DELETE FROM tbleStockAlertOption WHERE intCompanyId = " & company_id & " AND bEnableMailSend = ")
-                    If .bEnableMailSend.ToString.ToUpper = "TRUE" Then
-                        sbCommand.Append("'1'")
-                    Else
-                        sbCommand.Append("'0'")
-                    End If
-                    sbCommand.Append(" ")
-                    sbCommand.Append("AND bEnableWkstnSend = ")
-                    If .bEnableWkstnSend.ToString.ToUpper = "TRUE" Then
-                        sbCommand.Append("'1'")
-                    Else
-                        sbCommand.Append("'0'")
-                    End If
-                    sbCommand.Append(" ")
-                    sbCommand.Append("AND strSMTPServer IS NULL AND strPortNo IS NULL AND dtmScanTime = ")
-                    If Not .dtmScanTime.ToString = String.Empty Then
-                        sbCommand.Append("'")
-                        sbCommand.Append(Format(.dtmScanTime, DateTimeFormat))
-                        sbCommand.Append("'")
-                    Else
-                        sbCommand.Append("Null")
-                    End If
-                    sbCommand.Append("; ")
                     sbCommand.Append("INSERT INTO tbleStockAlertOption " & _
                                      "(bEnableMailSend , bEnableWkstnSend , dtmScanTime , strSMTPServer , strPortNo , " & _
                                      "strEmailSubject , strDisplayName , strEmailAddress , strUserID , strPassword , intCompanyId) " & _
