@@ -16,13 +16,15 @@ Partial Public Class clsNewSalesPicking
         objMastertable.strTxnNo = "RS"
         objMastertable.intCompanyID = _info.GetAutoPickInfo.intCompanyID
         objMastertable.intRevTxnNo = -1
+        pSalesPickingTable = objMastertable
         If SaveMaster(mobjDB.DBConnection) = False Then
             _info.strError = "Save picking failed"
             Return False
         Else
             ' AutoPickingConfirmTxn reads MasterInfo, so it may only run after this method has
             ' returned True.
-            _info.MasterInfo = mobjMasterTable
+            _info.MasterInfo = pSalesPickingTable
+            objMastertable = pSalesPickingTable
         End If
         ClearMasterRev()
 
@@ -62,7 +64,7 @@ Partial Public Class clsNewSalesPicking
             objSalesPickingRevRelDetailTable = New clsNewSalesPicking.SalesPickingRevRelDetailTable
             ' The table holds two row shapes. One branch fills order fields and blanks the stock
             ' fields, the other does the reverse. Both copy the ten reserve columns.
-            If GetString(objRow("_STKOutHeaderQtyIDXNumericType")).Trim = String.Empty Then
+            If GetString(objRow("_STKOutHeaderQtyIDXNumericType")).Trim <> String.Empty Then
                 objSalesPickingRevRelDetailTable.intIDX = CInt(objRow("_STKOutHeaderQtyIDXNumericType").ToString())
                 objSalesPickingRevRelDetailTable.intRevTxnNo = objMastertable.intRevTxnNo
                 objSalesPickingRevRelDetailTable.strSONO = GetString(objRow("_STKOutHeaderOrderNo"))
@@ -237,7 +239,7 @@ Partial Public Class clsNewSalesPicking
         Dim dtAlloc As New DataTable
         Dim objInsertRow As DataRow
         Dim objCount As Integer = 0
-        Dim introwapper As Integer = 1
+        Dim introwapper As Integer = 0
         ' Proposed rows are inserted into a copy of the first table only. Other tables of
         ' dsTotalDetails do not reach the result.
         dtAlloc = dsTotalDetail.Tables(0).Copy()
@@ -259,8 +261,8 @@ Partial Public Class clsNewSalesPicking
 
                         If drSelectNewItemRows.Length = 0 Then
                             ' objCount is the source row index, and introwapper counts inserted
-                            ' rows plus one. For source row 0 the first proposal goes to index 2
-                            ' and the next to 3. An index past the end appends the row.
+                            ' rows. For source row 0 the first proposal goes to index 1
+                            ' and the next to 2. An index past the end appends the row.
                             dtAlloc.Rows.InsertAt(objInsertRow, objCount + introwapper + 1)
                             introwapper += 1
                         End If
