@@ -64,8 +64,10 @@ Partial Public Class clsNewSalesPicking
             result = True
         Catch ex As SqlException
             result = False
-            cmd.CommandText = "delete from tmp_tblSalesPickingDTL_autopicked_alloc where userid = ''"
-            cmd.ExecuteNonQuery()
+            If cmd.Connection IsNot Nothing Then
+                cmd.CommandText = "delete from tmp_tblSalesPickingDTL_autopicked_alloc where userid = ''"
+                cmd.ExecuteNonQuery()
+            End If
         Finally
             DB.CloseDB()
         End Try
@@ -147,7 +149,7 @@ Partial Public Class clsNewSalesPicking
 
             ' These aliases become the DataTable column names, so renaming one changes what
             ' callers read.
-            str_sql.Append("select v.sales_picking_id, v.prefix_doc_no as 'UC Temp No', " &
+            str_sql.Append("select distinct v.sales_picking_id, v.prefix_doc_no as 'UC Temp No', " &
                            "sos.prefix_doc_no as 'SO No', c.customername as 'Customer', " &
                            "c.contactperson as 'Sales Person', ct.customertypename as 'Customer Type(LBO)', ")
             ' A null user id gives ''. An id with no employee gives NULL. If several employees
@@ -252,7 +254,7 @@ Partial Public Class clsNewSalesPicking
 
             ' Invoice No is prefix, " - ", then number. If either part is NULL, the whole value is
             ' NULL.
-            str_sql.Append("select v.sales_invoice_id, v.prefix_InvoiceNo + ' - ' + v.InvoiceNo as 'Invoice No', " &
+            str_sql.Append("select distinct v.sales_invoice_id, v.prefix_InvoiceNo + ' - ' + v.InvoiceNo as 'Invoice No', " &
                            "sos.prefix_doc_no as 'SO No', c.customername as 'Customer', " &
                            "c.contactperson as 'Sales Person', ct.customertypename as 'Customer Type(LBO)', ")
             str_sql.Append("N'Creator User'=(case when v.useridcreate is null then '' else (select top 1 empname from tblemployee where useridaddress=v.useridcreate) end), " &
@@ -356,7 +358,7 @@ Partial Public Class clsNewSalesPicking
                 End If
             End If
 
-            str_sql.Append("select v.delivery_order_id, v.prefix_dono + ' - ' + v.dono as 'DO No', " &
+            str_sql.Append("select distinct v.delivery_order_id, v.prefix_dono + ' - ' + v.dono as 'DO No', " &
                            "sos.prefix_doc_no as 'SO No', c.customername as 'Customer', " &
                            "c.contactperson as 'Sales Person', ct.customertypename as 'Customer Type(LBO)', ")
             str_sql.Append("N'Creator User'=(case when v.useridcreate is null then '' else (select top 1 empname from tblemployee where useridaddress=v.useridcreate) end), " &
