@@ -293,6 +293,7 @@ Partial Public Class clsNewSalesPicking
             da.Dispose()
             dbset.CloseDB()
             sb = Nothing
+            Throw
         End Try
 
     End Function
@@ -330,6 +331,7 @@ Partial Public Class clsNewSalesPicking
             da.Dispose()
             dbset.CloseDB()
             sb = Nothing
+            Throw
         End Try
 
     End Function
