@@ -296,7 +296,7 @@ Partial Public Class clsNewSalesPicking
                         Dim strSONOValue As String = String.Empty
 
                         'query for pass transaction
-                        sql.Append("select a.* from tblDOTxnMaster a inner join (select DOTxnNo from tblSOTxn Where TxnNo = @PickingNo) as b on a.TxnNo=b.DOTxnNo ")
+                        sql.Append("select distinct a.* from tblDOTxnMaster a inner join (select DOTxnNo from tblSOTxn Where TxnNo = @PickingNo) as b on a.TxnNo=b.DOTxnNo ")
                         sql.Append("left join tblDOTxnAging c on a.TxnNo=c.TxnNo ")
                         sql.Append("left join tblDOTxnAlc d on a.TxnNo=d.TxnNo ")
 
