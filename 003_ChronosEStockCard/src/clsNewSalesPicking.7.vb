@@ -25,12 +25,12 @@ Partial Public Class clsNewSalesPicking
                 ' A blank or Nothing sales order number filters by picking number only;
                 ' otherwise both values must match.
                 If TxnCriteria.strSONO Is Nothing OrElse TxnCriteria.strSONO.Trim() = String.Empty Then
-                    query.Append("      WHERE		" & _
-                                 "					NewSalesPickingNo = @PickingNo")
+                    sWHERE = "      WHERE		" & _
+                                 "					NewSalesPickingNo = @PickingNo"
                 Else
-                    query.Append("      WHERE		" & _
+                    sWHERE = "      WHERE		" & _
                                  "					RefNo = @SONO " & _
-                                 "					AND NewSalesPickingNo = @PickingNo")
+                                 "					AND NewSalesPickingNo = @PickingNo"
                 End If
                 query.Append("")
 
@@ -78,7 +78,7 @@ Partial Public Class clsNewSalesPicking
                               "             QtationNo " & _
                               " FROM		xtSalesPickingMaster ")
 
-                query.Append(" WHERE     TAutoNumber = " & TxnCriteria.intRevTxnNo & " ")
+                query.Append(sWHERE)
 
             Case "Reserve"
 
@@ -93,8 +93,7 @@ Partial Public Class clsNewSalesPicking
                 ' Reserve columns are aliased to the saved names (CurrencyCode as Cur, TaxAmt
                 ' as GSTVal and so on), so callers read the Master table the same way
                 ' whichever source it came from.
-                query.Append("  UNION ALL" & _
-                "  SELECT      CustomKey as ID," & _
+                query.Append("  SELECT      CustomKey as ID," & _
                               "             NewSalesPickingNo as TxnNo, " & _
                               "             PickingDate as TxnDate, " & _
                               "             RefNo, " & _
@@ -301,10 +300,9 @@ Partial Public Class clsNewSalesPicking
                 ' table.
                 If Not TxnCriteria.strSONO Is Nothing AndAlso TxnCriteria.strSONO.Trim() <> String.Empty Then
 
-                    ' strPickingNo must not be Nothing when a sales order number is given.
-                    ' Trim on Nothing throws, and the Catch then returns the DataSet without a
-                    ' Detail table.
-                    If TxnCriteria.strPickingNo.Trim() <> String.Empty Then
+                    ' A Nothing strPickingNo is treated like a blank one, so the RefNo filter
+                    ' below is used.
+                    If TxnCriteria.strPickingNo IsNot Nothing AndAlso TxnCriteria.strPickingNo.Trim() <> String.Empty Then
 
                         ' Account mode reads every open line of the picking. Otherwise the
                         ' lines are also limited to PPQty equal to Sys.PPQtyLevel, whose value
@@ -473,6 +471,10 @@ Partial Public Class clsNewSalesPicking
                                  " WHERE (ISNULL(TQty,0) > ISNULL(TDoQty,0)) " & _
                                  " AND (ISNULL(TUOMQty,0) > ISNULL(TUOMDoQty,0)) ")
 
+                    query.Append(" GROUP BY " & If(modGlobal.Sys.IsAccountMode, "DocNo", "RefItemInvtID") & " ,TBatchNumber ,TTxnSequence, TDescription,TDisPercent ,TDisAmt ,TUnitCost, " & _
+                     " TToLocation ,TTotalAmt , TToLocation , TBatchNumber , TExpDate ,  TTaxCode , TProject   ,   TRemark1 ," & _
+                     " TRemark4   , TRemark5   , TSONo   , TDeliveryNo   , TUnitMeasure , TUOMQty  ,   TUOMShortQty ")
+
                     ' UNION ALL pairs columns by position, not by name, so this list must keep
                     ' the same count and order as the first SELECT. Rows that appear in both
                     ' parts are kept twice.
@@ -507,14 +509,6 @@ Partial Public Class clsNewSalesPicking
                     "           TUOMShortQty as UOMShortQty " & _
                     " FROM tmp" & _
                     " WHERE     TAutoNumber = " & TxnCriteria.intRevTxnNo & " ")
-
-                    If modGlobal.Sys.IsAccountMode Then
-
-                        query.Append(" GROUP BY DocNo ,TBatchNumber ,TTxnSequence, TDescription,TDisPercent ,TDisAmt ,TUnitCost, " & _
-                         " TToLocation ,TTotalAmt , TToLocation , TBatchNumber , TExpDate ,  TTaxCode , TProject   ,   TRemark1 ," & _
-                         " TRemark4   , TRemark5   , TSONo   , TDeliveryNo   , TUnitMeasure , TUOMQty  ,   TUOMShortQty ")
-
-                    End If
 
 
                 End If
@@ -579,8 +573,7 @@ Partial Public Class clsNewSalesPicking
                               "             A.TExpDate as ExpiryDate, " & _
                               "             A.TTaxCode as Tax, " & _
                               "             A.TProject as Project " & _
-                              " FROM tmp" & _
-                              " WHERE     A.TAutoNumber = " & TxnCriteria.intRevTxnNo & " ")
+                              " FROM tmp A ")
 
 
 
@@ -602,10 +595,11 @@ Partial Public Class clsNewSalesPicking
        "				A.TItemCode = B.TItemCode " & _
        "				AND A.TSONo = B.TSONo " & _
        "				AND A.TBatchNumber = B.TBatchNumber " & _
-       " WHERE (ISNULL(B.UOMShortQty,0) > 0) " & _
+       " AND (ISNULL(B.UOMShortQty,0) > 0) " & _
        "    And A.TSONo = @SONO ")
                     End If
                 End If
+                query.Append(" WHERE     A.TAutoNumber = " & TxnCriteria.intRevTxnNo & " ")
 
         End Select
 
