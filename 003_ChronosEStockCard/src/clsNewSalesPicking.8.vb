@@ -37,6 +37,8 @@ Partial Public Class clsNewSalesPicking
                     ' The revision number picks the table, e.g. intRevTxnNo 12 reads
                     ' tbl_Transaction_12.
                     strSQL.Append("FROM     tbl_Transaction_" & TxnCriteria.intRevTxnNo & " Txn (NOLOCK), ")
+                    strSQL.Append("         tbl_Inventory_" & TxnCriteria.intRevTxnNo & " inv (NOLOCK) ")
+                    strSQL.Append("WHERE    Txn.fld_TxnNo = inv.fld_TxnNo ")
 
             End Select
             DB.OpenDB()
@@ -91,6 +93,8 @@ Partial Public Class clsNewSalesPicking
                     strSQL.Append("         Txn.fld_TxnDate, Txn.fld_Quantity, Txn.fld_UOM, Txn.fld_BaseQty, ")
                     strSQL.Append("         Txn.fld_BaseUOM, Txn.fld_CreatedUserID ")
                     strSQL.Append("FROM     tbl_Transaction_" & TxnCriteria.intRevTxnNo & " Txn (NOLOCK), ")
+                    strSQL.Append("         tbl_Inventory_" & TxnCriteria.intRevTxnNo & " inv (NOLOCK) ")
+                    strSQL.Append("WHERE    Txn.fld_TxnNo = inv.fld_TxnNo ")
 
             End Select
             DB.OpenDB()
@@ -145,13 +149,14 @@ Partial Public Class clsNewSalesPicking
                     strSQL.Append("         tbl_ItemBranch.fld_ReplacementCost AS fld_ReplacementCost, inv.fld_Quantity, tbl_ItemMaster.fld_BaseUOM, inv.fld_ExpiryDate, ")
                     strSQL.Append("         inv.fld_FromLocation, inv.fld_BatchNo, Txn.fld_Remark1, Txn.fld_Remark2, Txn.fld_Remark3, Txn.fld_Remark4, ")
                     strSQL.Append("         Txn.fld_DateCreated, Txn.fld_UpdatedUserID ")
-                    strSQL.Append("         tbl_ItemMaster (NOLOCK), tbl_ItemBranch (NOLOCK) ")
+                    strSQL.Append("FROM     tbl_Transaction_" & TxnCriteria.intRevTxnNo & " Txn (NOLOCK), ")
+                    strSQL.Append("         tbl_Inventory_" & TxnCriteria.intRevTxnNo & " inv (NOLOCK), tbl_ItemMaster (NOLOCK), tbl_ItemBranch (NOLOCK) ")
                     ' VIEW_TXN keeps only positive inventory lines and shows fld_FromLocation.
                     ' VIEW_TXN_TFR keeps the negative lines and shows fld_ToLocation.
                     strSQL.Append("WHERE    Txn.fld_TxnNo = inv.fld_TxnNo AND inv.fld_Quantity > 0 ")
                     strSQL.Append("AND      Txn.fld_CompanyID = tbl_ItemMaster.fld_CompanyID ")
                     strSQL.Append("AND      inv.fld_ItemNo = tbl_ItemMaster.fld_ItemNo ")
-                    strSQL.Append("FROM     tbl_Transaction_" & TxnCriteria.intRevTxnNo & " Txn (NOLOCK), ")
+                    strSQL.Append("AND      tbl_ItemMaster.fld_ItemNo = tbl_ItemBranch.fld_ItemNo ")
 
                 Case "VIEW_TXN_TFR"
 
@@ -159,12 +164,12 @@ Partial Public Class clsNewSalesPicking
                     strSQL.Append("         tbl_ItemBranch.fld_ReplacementCost AS fld_ReplacementCost, inv.fld_Quantity, tbl_ItemMaster.fld_BaseUOM, inv.fld_ExpiryDate, ")
                     strSQL.Append("         inv.fld_ToLocation, inv.fld_BatchNo, Txn.fld_Remark1, Txn.fld_Remark2, Txn.fld_Remark3, Txn.fld_Remark4, ")
                     strSQL.Append("         Txn.fld_DateCreated, Txn.fld_UpdatedUserID ")
-                    strSQL.Append("         tbl_ItemMaster (NOLOCK), tbl_ItemBranch (NOLOCK) ")
+                    strSQL.Append("FROM     tbl_Transaction_" & TxnCriteria.intRevTxnNo & " Txn (NOLOCK), ")
+                    strSQL.Append("         tbl_Inventory_" & TxnCriteria.intRevTxnNo & " inv (NOLOCK), tbl_ItemMaster (NOLOCK), tbl_ItemBranch (NOLOCK) ")
                     strSQL.Append("WHERE    Txn.fld_TxnNo = inv.fld_TxnNo AND inv.fld_Quantity < 0 ")
                     strSQL.Append("AND      Txn.fld_CompanyID = tbl_ItemMaster.fld_CompanyID ")
                     strSQL.Append("AND      inv.fld_ItemNo = tbl_ItemMaster.fld_ItemNo ")
                     strSQL.Append("AND      tbl_ItemMaster.fld_ItemNo = tbl_ItemBranch.fld_ItemNo ")
-                    strSQL.Append("FROM     tbl_Transaction_" & TxnCriteria.intRevTxnNo & " Txn (NOLOCK), ")
 
                 Case "VIEW_TXN_SUMMARY"
 
@@ -289,7 +294,7 @@ Partial Public Class clsNewSalesPicking
             Else
                 ' The master row already exists, so its number and company are copied into a
                 ' new row carrying the new revision.
-                strSQL.Append("INSERT INTO tbl_Transaction_Master SELECT tra.fld_TxnNo, tra.fld_CompanyID, @RevTxnNo FROM tbl_Transaction_Master tra ")
+                strSQL.Append("INSERT INTO tbl_Transaction_Master SELECT DISTINCT tra.fld_TxnNo, tra.fld_CompanyID, @RevTxnNo FROM tbl_Transaction_Master tra ")
                 strSQL.Append("WHERE tra.fld_txnno = @TxnNo AND   tra.fld_companyid = @CompanyID ")
 
             End If
