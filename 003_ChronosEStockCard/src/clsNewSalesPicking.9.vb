@@ -163,7 +163,7 @@ Partial Public Class clsNewSalesPicking
                 objjj = sqlcmd.ExecuteScalar
 
                 ' A NULL Id stops the save before anything is inserted.
-                If Convert.IsDBNull(objjj) Then
+                If objjj Is Nothing OrElse Convert.IsDBNull(objjj) Then
                     bIsSuccess = False
                     Return bIsSuccess
                 Else
@@ -172,7 +172,7 @@ Partial Public Class clsNewSalesPicking
                     ' branch passes the status code text itself. A NULL Id stops the save.
                     sqlcmd.CommandText = "SELECT Id FROM laMetaData WHERE  Code='" & FixApostrophe(orm.strStatus) & "' "
                     objjjj = sqlcmd.ExecuteScalar
-                    If Convert.IsDBNull(objjjj) Then
+                    If objjjj Is Nothing OrElse Convert.IsDBNull(objjjj) Then
                         bIsSuccess = False
                         Return bIsSuccess
                     End If
