@@ -19,7 +19,7 @@ Partial Public Class clsNewSalesReturn
         ds.Tables("tbInvoice").Columns("CashDesk").DataType = GetType(Int32)
         ds.Tables("tbInvoice").Columns.Add("CashDeskName")
 
-        ds.Tables("tbInvoice").Columns("CashDeskName").DataType = GetType(Int32)
+        ds.Tables("tbInvoice").Columns("CashDeskName").DataType = GetType(String)
         'COMMON COLUMNS FOR ALL SALE PostingDocumentS
         ds.Tables("tbInvoice").Columns.Add("CustomerAccount")
 
