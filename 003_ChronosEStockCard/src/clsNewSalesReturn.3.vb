@@ -147,10 +147,10 @@ Partial Public Class clsNewSalesReturn
                     TxnSB.Append("l.TaxType,")
                     TxnSB.Append("0.000000 AS [UnitCost] ") '#Already remove unit cost from PO transaction on 2008-10-16
                     TxnSB.Append(" FROM [dbo].[SalesOrderDetail] AS d,")
-                    TxnSB.Append(" WHERE d.RevTxnNo='" & TxnCriteria.intRevTxnNo.ToString.Trim & "'")
                     TxnSB.Append("[dbo].[SalesReturnDetail] AS l,[dbo].[LineItem] AS i")
+                    TxnSB.Append(" WHERE d.RevTxnNo='" & TxnCriteria.intRevTxnNo.ToString.Trim & "'")
                     TxnSB.Append(" AND d.ItemID = i.ID")
-                    TxnSB.Append(" AND d.SOReturnNo = '' OR d.SOReturnNo IS NULL ")
+                    TxnSB.Append(" AND (d.SOReturnNo = '' OR d.SOReturnNo IS NULL) ")
                     TxnSB.Append(" AND d.Status<>4 ") 'Status 4 = 'Deleted'
                     TxnSB.Append(" AND l.RevTxnNo='" & TxnCriteria.intRevTxnNo.ToString.Trim & "' GROUP BY i.Code,i.Description,i.InvUOM,l.TaxType,d.UnitPrice") 'Add on 08-03-17
 
