@@ -106,6 +106,8 @@ Partial Public Class clsNewSalesReturn
 
             CYip7XVFK.OpenDB()
             command.Connection = CYip7XVFK.DBConnection
+            command.CommandText = "BEGIN TRAN"
+            command.ExecuteNonQuery()
             command.CommandText = strSQL.ToString
             Dim intResult As Integer = command.ExecuteNonQuery
             If intResult = -1 Then
@@ -167,9 +169,10 @@ Partial Public Class clsNewSalesReturn
                 ' method shows a message and returns False.
                 For Each row As DataRow In da.Tables(0).Rows
                     If row.RowState <> DataRowState.Deleted Then
-                        command1.CommandText = "UPDATE CashSales_MASTER SET curTaxAmount = curTaxAmount + @curTaxAmount,curTaxAmountBaseCurrency = curTaxAmountBaseCurrency + @curTaxAmountBaseCurrency  WHERE sono = @sono  AND Status<>'V'"
+                        command1.CommandText = "UPDATE CashSales_MASTER SET curTaxAmount = curTaxAmount + @curTaxAmount,curTaxAmountBaseCurrency = curTaxAmountBaseCurrency + @curTaxAmountBaseCurrency  WHERE sono = @sono  AND intCompanyID = @intCompanyID AND Status<>'V'"
                         command1.Parameters.Clear()
                         command1.Parameters.AddWithValue("@sono", row.Item("sono"))
+                        command1.Parameters.AddWithValue("@intCompanyID", _ConfirmInfo.intCompanyID)
                         command1.Parameters.Add("@curTaxAmount", SqlDbType.Float).Value = dblTaxForeignAmount
                         command1.Parameters.Add("@curTaxAmountBaseCurrency", SqlDbType.Float).Value = dblTaxAmount
                         Dim intResult As Integer = command1.ExecuteNonQuery()
@@ -190,8 +193,8 @@ Partial Public Class clsNewSalesReturn
                 Dim dblTaxForeignAmount As Double = Common.GetDouble(command1.ExecuteScalar)
                 command1.CommandText = "SELECT IsNull(curTaxAmountBaseCurrency,0) FROM Sales_MASTER WHERE sono = @sono AND Status<>'V'"
                 Dim dblTaxAmount As Double = Common.GetDouble(command1.ExecuteScalar)
-                ' Unlike the cash-sale branch, this UPDATE also filters on intCompanyID; it must
-                ' change exactly one row, or the method returns False.
+                ' As in the cash-sale branch, this UPDATE filters on intCompanyID; it must change
+                ' exactly one row, or the method returns False.
                 command1.CommandText = "UPDATE Sales_MASTER SET curTaxAmount = curTaxAmount + @curTaxAmount,curTaxAmountBaseCurrency = curTaxAmountBaseCurrency + @curTaxAmountBaseCurrency  WHERE sono = " & SqlFormat.QuoteText(_ConfirmInfo.sono) & " AND intCompanyID = " & _ConfirmInfo.intCompanyID & " AND Status<>'V'"
                 command1.Parameters.Clear()
                 command1.Parameters.Add("@curTaxAmount", SqlDbType.Float).Value = dblTaxForeignAmount
