@@ -147,7 +147,9 @@ Partial Public Class clsNewSalesReturn
                         ' A non-empty Col4 sends the line through the serial-number route. Its
                         ' item-specific values overwrite the matching "Add" cells.
                         If Common.GetString(dr.Item("Col4")).Trim <> String.Empty Then
-                            RetrieveItemSpecificInfoForStockUpdate(_ConfirmInfo, dsMovement, Common.GetString(dr.Item("Col4")).Trim)
+                            If RetrieveItemSpecificInfoForStockUpdate(_ConfirmInfo, dsMovement, Common.GetString(dr.Item("Col4")).Trim) = False Then
+                                Return False
+                            End If
 
                             ' ti is created anew for each line, so adding a table named "Location"
                             ' never meets an existing one.
