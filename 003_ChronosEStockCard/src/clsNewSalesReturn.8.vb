@@ -51,6 +51,7 @@ Partial Public Class clsNewSalesReturn
                                 Continue For
                             End If
                             For Each drCashSales As DataRow In dsCashSales.Tables(0).Rows
+                                If dblReturnQty <= 0 Then Exit For
                                 Dim dblRatio As Double = 1
                                 ' The ratio stays 1 when the source row already uses the return
                                 ' line's UOM.
@@ -66,13 +67,14 @@ Partial Public Class clsNewSalesReturn
                                 ' both become 3.00 and take this branch.
                                 If Math.Round(dblReturnQty / dblRatio, gDecimalPlace) - Math.Round(Common.GetDouble(drCashSales("")), gDecimalPlace) = 0 Then
                                     cmd.Parameters.Add("", SqlDbType.Float).Value = dblReturnQty / dblRatio
+                                    dblReturnQty = 0
                                 ElseIf Math.Round(dblReturnQty / dblRatio, gDecimalPlace) - Math.Round(Common.GetDouble(drCashSales("")), gDecimalPlace) < 0 Then
-                                    cmd.Parameters.Add("", SqlDbType.Float).Value = Common.GetDouble(drCashSales(""))
-                                    dblReturnQty = dblReturnQty / dblRatio - Common.GetDouble(drCashSales(""))
+                                    cmd.Parameters.Add("", SqlDbType.Float).Value = dblReturnQty / dblRatio
+                                    dblReturnQty = 0
                                 Else
                                     ' Example with ratio 1: returning 10 against a row quantity of
-                                    ' 4 sends 6 and carries 6 forward to the next row.
-                                    cmd.Parameters.Add("", SqlDbType.Float).Value = dblReturnQty / dblRatio - Common.GetDouble(drCashSales(""))
+                                    ' 4 sends 4 and carries 6 forward to the next row.
+                                    cmd.Parameters.Add("", SqlDbType.Float).Value = Common.GetDouble(drCashSales(""))
                                     dblReturnQty = dblReturnQty / dblRatio - Common.GetDouble(drCashSales(""))
                                 End If
                                 cmd.Parameters.Add("", SqlDbType.Int).Value = Common.GetInteger(dr(""))
@@ -96,6 +98,7 @@ Partial Public Class clsNewSalesReturn
                                 Continue For
                             End If
                             For Each drSalesOrder As DataRow In dsSalesOrder.Tables(0).Rows
+                                If dblReturnQty <= 0 Then Exit For
                                 Dim dblRatio As Double = 1
                                 If drSalesOrder("").ToString().ToUpper() <> Common.GetString(dr("")) Then
                                     dblRatio = Common.GetItemPickingUOMRatio(gDBSetting, dr("").ToString(), dr("").ToString(), drSalesOrder("").ToString(), gCompanyID, False)
@@ -104,11 +107,12 @@ Partial Public Class clsNewSalesReturn
                                 cmd.Parameters.Clear()
                                 If Math.Round(dblReturnQty / dblRatio, gDecimalPlace) - Math.Round(Common.GetDouble(drSalesOrder("")), gDecimalPlace) = 0 Then
                                     cmd.Parameters.Add("", SqlDbType.Float).Value = dblReturnQty / dblRatio
+                                    dblReturnQty = 0
                                 ElseIf Math.Round(dblReturnQty / dblRatio, gDecimalPlace) - Math.Round(Common.GetDouble(drSalesOrder("")), gDecimalPlace) < 0 Then
-                                    cmd.Parameters.Add("", SqlDbType.Float).Value = Common.GetDouble(drSalesOrder(""))
-                                    dblReturnQty = dblReturnQty / dblRatio - Common.GetDouble(drSalesOrder(""))
+                                    cmd.Parameters.Add("", SqlDbType.Float).Value = dblReturnQty / dblRatio
+                                    dblReturnQty = 0
                                 Else
-                                    cmd.Parameters.Add("", SqlDbType.Float).Value = dblReturnQty / dblRatio - Common.GetDouble(drSalesOrder(""))
+                                    cmd.Parameters.Add("", SqlDbType.Float).Value = Common.GetDouble(drSalesOrder(""))
                                     dblReturnQty = dblReturnQty / dblRatio - Common.GetDouble(drSalesOrder(""))
                                 End If
                                 cmd.Parameters.Add("", SqlDbType.Int).Value = Common.GetInteger(dr(""))
@@ -189,8 +193,10 @@ Partial Public Class clsNewSalesReturn
             End Select
         Catch ex As Exception
             ' bResult is still False here, so any exception makes the confirm report failure.
-            cmd.CommandText = ""
-            cmd.ExecuteNonQuery()
+            If cmd.Connection IsNot Nothing Then
+                cmd.CommandText = ""
+                cmd.ExecuteNonQuery()
+            End If
             cmd.Dispose()
             sb = Nothing
         Finally
@@ -202,7 +208,7 @@ Partial Public Class clsNewSalesReturn
 
     ''' <summary>
     ''' Returns False when the count query finds any row for this revision. A SqlException shows a
-    ''' message and leaves the result True. A DBNull scalar makes CInt throw, and that error is not
+    ''' message and returns False. A DBNull scalar makes CInt throw, and that error is not
     ''' caught here.
     ''' </summary>
     Protected Function IsSerialNoGenerated(ByRef _confirmInfo As ConfirmInfo) As Boolean
@@ -216,6 +222,7 @@ Partial Public Class clsNewSalesReturn
             End If
         Catch ex As SqlException
             MsgBox(ex.Message)
+            bResult = False
         End Try
         Return bResult
     End Function
@@ -223,7 +230,7 @@ Partial Public Class clsNewSalesReturn
     ''' <summary>
     ''' TxnNo must not be Nothing, because Trim would throw outside the handled SqlException. With
     ''' OpenConnection False, the caller must already have dbset open and must close it. A
-    ''' SqlException shows a message and returns True.
+    ''' SqlException shows a message and returns False.
     ''' </summary>
     Public Shared Function IsSerialCanBeReturned(ByVal SerialNo As String, ByVal currentReturnQty As Double, ByVal TxnNo As String, ByRef dbset As DBsetting, ByVal OriDeliveryQty As Double, Optional ByVal OpenConnection As Boolean = True) As Boolean
         Dim bResult As Boolean = True
@@ -268,6 +275,7 @@ Partial Public Class clsNewSalesReturn
             End If
         Catch ex As SqlException
             MsgBox(ex.Message)
+            bResult = False
         Finally
             ' Finally also runs after the early Returns above, so a connection opened here is
             ' always closed.
