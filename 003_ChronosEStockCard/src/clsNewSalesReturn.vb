@@ -94,7 +94,7 @@ Partial Public Class clsNewSalesReturn
                             "Where RR.TxnNo = RevItem.TxnNo Group by IsNull(RR.ExtraDisc,0) ) as 'TotalAmount' ")
             sqlBuild.Append("From SalesReturnRev RevItem ")
             sqlBuild.Append("inner join SalesReturnRevRel relItem on RevItem.TxnNo = relItem.RevTxnNo ")
-            sqlBuild.Append("Inner join salesReturn mstItem on relItem.TxnNo = mstItem.TxnNo ")
+            sqlBuild.Append("Inner join salesReturn mstItem on relItem.RefTxnNo = mstItem.TxnNo ")
             sqlBuild.Append("Inner Join SalesReturnDet dtlItem on mstItem.TxnNo = dtlItem.TxnNo and dtlItem.Item_Code = RevItem.Item_Code ")
             ' SItem has one row per customer, item and location, summing the SalesReturnDet Qty
             ' reached through invoice, delivery and DeliveryRel.
@@ -264,7 +264,7 @@ Partial Public Class clsNewSalesReturn
             If SearchSalesReturnCriteria.SalesPerson.Trim <> String.Empty Then
                 ' Matches either the sales person name alone or the SpId text followed directly by
                 ' the name.
-                strSQLString &= " and (tsp.sales like " & FormatSQLString(SearchSalesReturnCriteria.SalesPerson) & " OR Convert(NVarChar(30), SpId)+tsp.sales like " & FormatSQLString(SearchSalesReturnCriteria.SalesPerson) & ") "
+                strSQLString &= " and (tsp.sales like " & FormatSQLString(SearchSalesReturnCriteria.SalesPerson) & " OR Convert(NVarChar(30), tsp.SpId)+tsp.sales like " & FormatSQLString(SearchSalesReturnCriteria.SalesPerson) & ") "
             End If
 
             ' The date filter needs both bounds. 1/1/1900 in either bound means no date was chosen
@@ -272,9 +272,9 @@ Partial Public Class clsNewSalesReturn
             If IsDate(SearchSalesReturnCriteria.TxnDateFrom) AndAlso _
                 IsDate(SearchSalesReturnCriteria.TxnDateTo) AndAlso _
                 SearchSalesReturnCriteria.TxnDateFrom <> CDate("1/1/1900") AndAlso SearchSalesReturnCriteria.TxnDateTo <> CDate("1/1/1900") Then
-                strSQLString &= " AND CONVERT(nvarchar(10),view_transaction.DocDate, 101) BETWEEN '" _
-                     & Format(SearchSalesReturnCriteria.TxnDateFrom, SQLDateFormat) _
-                     & "' AND '" & Format(SearchSalesReturnCriteria.TxnDateTo, SQLDateFormat) & "'"
+                strSQLString &= " AND CONVERT(nvarchar(8),view_transaction.DocDate, 112) BETWEEN '" _
+                     & Format(SearchSalesReturnCriteria.TxnDateFrom, "yyyyMMdd") _
+                     & "' AND '" & Format(SearchSalesReturnCriteria.TxnDateTo, "yyyyMMdd") & "'"
             End If
 
 
@@ -317,10 +317,11 @@ Partial Public Class clsNewSalesReturn
                                           "left join " &
                                           "(Select SalesReturn.TxnNo As TxnNo, sa_transaction.ModUser As ModUser, sa_transaction.DTMMod As DTMMod " &
                                           "from view_transaction INNER JOIN SalesReturn ON view_transaction.TxnNo = SalesReturn.TxnNo AND view_transaction.doctype = 'SR' " &
-                                          "Left join (Select Top (1) sa_transaction.ModUser As ModUser, sa_transaction.DtmMod As DTMMod, sa_transaction.TxnNo As TxnNo, sa_transaction.company_id from sa_transaction " &
+                                          "Left join (Select sa_transaction.ModUser As ModUser, sa_transaction.DtmMod As DTMMod, sa_transaction.TxnNo As TxnNo, sa_transaction.company_id from sa_transaction " &
                                           "Where DocType = 'SR' " &
+                                          "and DTMMod = (Select Max(latest.DTMMod) from sa_transaction latest Where latest.DocType = 'SR' and latest.TxnNo = sa_transaction.TxnNo and latest.company_id = sa_transaction.company_id) " &
                                           "GROUP BY CreatorUser,ModUser,TxnNo,DTMMod,company_id " &
-                                          "Order by DTMMod DESC) sa_transaction on SalesReturn.TxnNo = sa_transaction.TxnNo " &
+                                          ") sa_transaction on SalesReturn.TxnNo = sa_transaction.TxnNo " &
                                           "and SalesReturn.company_id = sa_transaction.company_id " &
                                           ") rt1 ON SalesReturn.TxnNo = rt1.TxnNo ")
             ' rt2 fills confirmation columns only for status 'C', and rt3 fills cancel columns
