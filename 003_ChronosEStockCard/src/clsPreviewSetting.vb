@@ -71,7 +71,10 @@ Public Class clsPreviewSetting
             ' Double is used when the field declares no type.
             typeCalFld = GetType(Double) ' default
             If CalcField.FieldType <> DevExpress.XtraReports.UI.FieldType.None Then
-                typeCalFld = CalcField.FieldType.GetType
+                Dim strFieldType As String = CalcField.FieldType.ToString
+                If strFieldType = "Float" Then strFieldType = "Single"
+                Dim typeDeclared As Type = Type.GetType("System." & strFieldType)
+                If typeDeclared IsNot Nothing Then typeCalFld = typeDeclared
             End If
             ' Only the "_Detail" suffix is tested, so "_DetailDetail" fields and fields with no
             ' suffix all fall to the Else branch and need a second table.
