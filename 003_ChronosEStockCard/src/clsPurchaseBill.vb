@@ -713,7 +713,7 @@ Partial Public Class clsPurchaseBill
                     sb.Append("A.ReserveCol5,A.ReserveCol6,A.ReserveCol7,A.ReserveCol8 ,RN = ROW_NUMBER() OVER ( ORDER BY  Lineno asc ) ")
                     sb.Append(" FROM PurchaseBillRevRel A ")
                     sb.Append("WHERE  ")
-                    sb.Append(" RevTxnNo= " & TxnCriteria.intRevTxnNo & " ) AS tbl WHERE    RN  NOT BETWEEN 0 AND 50 ")
+                    sb.Append(" RevTxnNo= " & TxnCriteria.intRevTxnNo & " ) AS tbl WHERE    RN  BETWEEN 0 AND 50 ")
 
             End Select
 
@@ -1213,6 +1213,8 @@ Partial Public Class clsPurchaseBill
         Catch exp As SqlClient.SqlException
             MsgBox(exp.Message)
             blnRes = False
+        Finally
+            Me._DBSetting.CloseDB()
         End Try
 
         Return blnRes
@@ -1299,7 +1301,7 @@ Partial Public Class clsPurchaseBill
                     ' documents, just one of their numbers is stored in TxnNo. This lookup runs on
                     ' Me._DBSetting, the same object Save passes in.
                     parent_id = ExecuteScalar(Me._DBSetting, "select distinct Totxnno from blinkfromto where blinkfromto.FromTxnNo = " & SetSQLChar(rowRev.PONO) & " and CompanyID = " & rowRev.IntCompanyID & "")
-                    If Not Convert.IsDBNull(parent_id) Then
+                    If parent_id IsNot Nothing AndAlso Not Convert.IsDBNull(parent_id) Then
                         objCmd.Parameters("@A3").Value = CInt(parent_id)
                     Else
                         objCmd.Parameters("@A3").Value = DBNull.Value
