@@ -55,7 +55,7 @@ Partial Public Class clsReports
                                 Exit For
                             Else
                                 If InStr(.Rows(j).Item("storage_area").ToString, ", ") = 0 Then
-                                    .Rows(j).Item("storage_area") = .Rows(j).Item("storage_area").ToString + ", "
+                                    .Rows(j).Item("storage_area") = .Rows(j).Item("storage_area").ToString + ", " + ds.Tables("tblLocation").Rows(i).Item("loc_code").ToString
                                 End If
                                 Exit For
                             End If
