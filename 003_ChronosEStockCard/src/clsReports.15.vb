@@ -31,7 +31,7 @@ Partial Public Class clsReports
             End If
             sb.Append(" GROUP BY dbo.tblARInvoice.SalespersonUID, dbo.tblARInvoice.SalesPerson")
             sb.Append(" UNION ALL")
-            sb.Append(" SELECT dbo.tblARCreditMemoHdr.SalespersonUID, dbo.tblARCreditMemoHdr.Salesperson, Sum(dbo.tblARCreditMemoHdr.TotalAmount) AS GrossSales, Sum(dbo.tblARCreditMemoHdr.Balance) AS Receivables,")
+            sb.Append(" SELECT dbo.tblARCreditMemoHdr.SalespersonUID, dbo.tblARCreditMemoHdr.Salesperson, -1 * Sum(dbo.tblARCreditMemoHdr.TotalAmount) AS GrossSales, -1 * Sum(dbo.tblARCreditMemoHdr.Balance) AS Receivables,")
             sb.Append(" -1 * (Sum(dbo.tblARCreditMemoHdr.TotalAmount) - Sum(dbo.tblARCreditMemoHdr.Balance)) AS Collections")
             sb.Append(" FROM tblARCreditMemoHdr")
             sb.Append(" LEFT JOIN dbo.tblARInvoice ON dbo.tblARCreditMemoHdr.InvoiceNo = dbo.tblARInvoice.InvoiceNo")
@@ -179,7 +179,7 @@ Partial Public Class clsReports
             sb.Append(" WHERE tblARInvoice.Status >= 7 ")
             sb.Append(" AND tblARInvoice.DeleteMark = 0 ")
             sb.Append(" AND tblARInvoice.CompanyUID = " & company_id & ") tblARInvoiceDisplay_1 ")
-            sb.Append(" ON dbo.tblARInvoice.DeleteMark = tblARInvoiceDisplay_1.DeleteMark AND dbo.tblARInvoice.CompanyUID = tblARInvoiceDisplay_1.CompanyUID AND dbo.tblARInvoice.BranchUID = tblARInvoiceDisplay_1.BranchUID INNER JOIN dbo.tblARInvoiceDtl ON tblARInvoiceDisplay_1.ItemDescription = dbo.tblARInvoiceDtl.ItemDescription AND tblARInvoiceDisplay_1.UoM = dbo.tblARInvoiceDtl.UoM ")
+            sb.Append(" ON dbo.tblARInvoice.DeleteMark = tblARInvoiceDisplay_1.DeleteMark AND dbo.tblARInvoice.CompanyUID = tblARInvoiceDisplay_1.CompanyUID AND dbo.tblARInvoice.BranchUID = tblARInvoiceDisplay_1.BranchUID AND dbo.tblARInvoice.Status = tblARInvoiceDisplay_1.Status AND dbo.tblARInvoice.InvoiceDate = tblARInvoiceDisplay_1.TranDate INNER JOIN dbo.tblARInvoiceDtl ON dbo.tblARInvoice.InvoiceUID = dbo.tblARInvoiceDtl.InvoiceUID AND tblARInvoiceDisplay_1.ItemDescription = dbo.tblARInvoiceDtl.ItemDescription AND tblARInvoiceDisplay_1.UoM = dbo.tblARInvoiceDtl.UoM ")
             sb.Append(" LEFT JOIN dbo.tblInvTran ON dbo.tblInvTran.SourceNo = dbo.tblARInvoice.InvoiceNo")
             sb.Append(" WHERE dbo.tblARInvoice.Status >= 6")
             sb.Append(" AND dbo.tblARInvoice.ReversedDate IS NULL")
@@ -223,7 +223,8 @@ Partial Public Class clsReports
             sb.Append(" AND tblARCreditMemoHdr.DeleteMark = 0 ")
             sb.Append(" AND tblARCreditMemoHdr.CompanyUID = " & company_id & ") tblARCreditMemoDisplay_2")
 
-            sb.Append(" ON dbo.tblARCreditMemoHdr.DeleteMark = tblARCreditMemoDisplay_2.DeleteMark AND dbo.tblARCreditMemoHdr.CompanyUID = tblARCreditMemoDisplay_2.CompanyUID AND dbo.tblARCreditMemoHdr.BranchUID = tblARCreditMemoDisplay_2.BranchUID  INNER JOIN dbo.tblARCreditMemoDtl ON tblARCreditMemoDisplay_2.ItemDescription = dbo.tblARCreditMemoDtl.ItemDescription AND tblARCreditMemoDisplay_2.UoM = dbo.tblARCreditMemoDtl.UoM ")
+            sb.Append(" ON dbo.tblARCreditMemoHdr.DeleteMark = tblARCreditMemoDisplay_2.DeleteMark AND dbo.tblARCreditMemoHdr.CompanyUID = tblARCreditMemoDisplay_2.CompanyUID AND dbo.tblARCreditMemoHdr.BranchUID = tblARCreditMemoDisplay_2.BranchUID AND dbo.tblARCreditMemoHdr.CreditMemoDate = tblARCreditMemoDisplay_2.TranDate  INNER JOIN dbo.tblARCreditMemoDtl ON dbo.tblARCreditMemoHdr.CreditMemoUID = dbo.tblARCreditMemoDtl.CreditMemoUID AND tblARCreditMemoDisplay_2.ItemDescription = dbo.tblARCreditMemoDtl.ItemDescription AND tblARCreditMemoDisplay_2.UoM = dbo.tblARCreditMemoDtl.UoM ")
+            sb.Append(" LEFT JOIN dbo.tblARInvoice ON dbo.tblARInvoice.InvoiceNo = dbo.tblARCreditMemoHdr.InvoiceNo")
             sb.Append(" WHERE tblARCreditMemoHdr.Status >= 6")
 
             sb.Append(" AND dbo.tblARInvoice.ReversedDate IS NULL")
