@@ -182,7 +182,7 @@ Partial Public Class clsReports
 
             If sCost = "" Then sCost = "Cost"
 
-            sb.Append("Select x.customerkey as 'salestab-customerkey', x.*, isnull(r.credit_total,0) [Return]" & vbCrLf)
+            sb.Append("Select " & strRowLimit & " x.customerkey as 'salestab-customerkey', x.*, isnull(r.credit_total,0) [Return]" & vbCrLf)
             sb.Append(" from " & vbCrLf)
             sb.Append(" (Select i.company_id, i.branch_id, i.CustomerKey, k.customer_code [Customer Code], " & vbCrLf)
             sb.Append("     k.customer_name [Customer Name], d.item_name [Item Description], " & vbCrLf)
@@ -190,7 +190,7 @@ Partial Public Class clsReports
             sb.Append("     d.item_id Itemkey, d.Item_code ItemID, " & vbCrLf)
             sb.Append("     case i.doctype_id when 1 then (-d.Price) else d.Price end as Amount, " & vbCrLf)
             sb.Append("     isnull((select Top 1 " & sCost & " from tblBOItemCostLedger lc Where lc.item_id = d.item_id And lc.analysis_id = 1 " & vbCrLf)
-            sb.Append("     And lc.costdate <= d.dateadded ORDER By Id Desc),0) [Cost]" & vbCrLf)
+            sb.Append("     And lc.costdate <= d.dateadded and lc.company_id = " & company_id & " ORDER By Id Desc),0) [Cost]" & vbCrLf)
             sb.Append(" from tblBOArInvoiceDet d " & vbCrLf)
             sb.Append("     inner join tblBOArInvoice i " & vbCrLf)
             sb.Append("         on i.branch_id = d.branch_id and i.ArInvoiceKey = d.ArInvoiceKey and i.CO_branch_id is null and i.CO_ArInvoiceKey is null " & vbCrLf)
@@ -198,6 +198,9 @@ Partial Public Class clsReports
             sb.Append("         and d.Enable = 1 and isnull(d.void, 0) = 0" & vbCrLf)
             If strMasterWhereclause.ToString <> String.Empty Then
                 sb.Append(" and " & strMasterWhereclause)
+            End If
+            If strDetailWhereclause.ToString <> String.Empty Then
+                sb.Append(" and " & strDetailWhereclause)
             End If
             sb.Append("     left join tblBOCustomer k on k.Company_id = i.Company_id and k.CustomerKey = i.CustomerKey" & vbCrLf)
             sb.Append(" Union All " & vbCrLf)
@@ -207,11 +210,14 @@ Partial Public Class clsReports
             sb.Append("     d.item_id Itemkey, d.Item_code ItemID, " & vbCrLf)
             sb.Append("     case m.doctype_id when 1 then (-d.Price) else d.Price end as Amount, " & vbCrLf)
             sb.Append("     isnull((select Top 1 " & sCost & " from tblBOItemCostLedger lc Where lc.item_id = d.item_id And lc.analysis_id = 1 " & vbCrLf)
-            sb.Append("     And lc.costdate <= m.ARinvoicedate ORDER By Id Desc),0) [Cost]" & vbCrLf)
+            sb.Append("     And lc.costdate <= m.ARinvoicedate and lc.company_id = " & company_id & " ORDER By Id Desc),0) [Cost]" & vbCrLf)
             sb.Append(" from tblBORetailSalesInvoice m " & vbCrLf)
             sb.Append("     inner join tblBORetailSalesInvoiceDet d on m.branch_id = d.branch_id and m.SalesInvoiceKey = d.SalesInvoiceKey and m.Company_id = " & company_id & vbCrLf)
             If strMasterWhereclause.ToString <> String.Empty Then
-                sb.Append(" and " & strMasterWhereclause)
+                sb.Append(" and " & strMasterWhereclause.Replace("i.", "m."))
+            End If
+            If strDetailWhereclause.ToString <> String.Empty Then
+                sb.Append(" and " & strDetailWhereclause)
             End If
             sb.Append("     left join tblBOCustomer k on k.Company_id = m.Company_id and k.CustomerKey = m.CustomerKey)  x" & vbCrLf)
             sb.Append(" left Join (Select r.company_id, rd.customerkey, sum(rd.amount) [credit_total] from tblBOARReturnInvDet rd " & vbCrLf)
