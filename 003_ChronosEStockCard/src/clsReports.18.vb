@@ -243,6 +243,7 @@ Partial Public Class clsReports
             sqlDa.SelectCommand = New SqlClient.SqlCommand
             sqlDa.SelectCommand.Connection = dbconn.DBConnection
             sqlDa.SelectCommand.CommandText = strBuilder.ToString
+            sqlDa.SelectCommand.CommandTimeout = gintCommandTimeOut
             sqlDa.Fill(ds, dbtmpCompositeView)
 
             With ds.Tables(dbtmpCompositeView)
