@@ -25,9 +25,9 @@ Partial Public Class clsReports
                 Return ds
             End If
 
-            ' This text is later passed to CDate in the last block. For month 3 of year Y it reads
-            ' "DAY 3 OF Y".
-            Dim py_month As String = "DAY " & CDate(ReferenceDate).Month & " OF " & CDate(ReferenceDate).Year
+            ' This text is later passed to CDate in the last block. It holds the first day of the
+            ' reference month.
+            Dim py_month As String = CStr(DateSerial(CDate(ReferenceDate).Year, CDate(ReferenceDate).Month, 1))
 
             sqlDA = New SqlClient.SqlDataAdapter
             sqlSTR = New StringBuilder
