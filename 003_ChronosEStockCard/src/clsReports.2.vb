@@ -128,7 +128,7 @@ Partial Public Class clsReports
             If bSorting Then
                 sbSql.Append("ORDER BY ITEM.CODE ASC")
             Else
-                sbSql.Append("ORDER BY PA.ID ASC")
+                sbSql.Append("ORDER BY MIN(PA.ID) ASC")
             End If
 
             dbconn.OpenDB()
