@@ -115,7 +115,7 @@ Partial Public Class clsReports
             sbSQL.Append("  case when clsItem.item_code IS NULL then 'Total Packing No : ' + convert(nvarchar(10),sum(PACKB.packb_qty)) + case when clsPB.packb_code is null then '' else ' ,  ' + clsPB.packb_code  end   ELSE '' END as Packing_NO_TOTAL   " &
                          " ,MAX(RTrim(PackDetail.doc_no)) as Hidden_Packing_No,MAX(PackDetail.doc_date) as Packing_Date, MAX(clsNSC.non_sys_desc) as Packing_Type,  ")
             sbSQL.Append(" case when clsItem.item_code IS NULL then case when clsPB.packb_code is null then '' else 'Package : ' + clsPB.packb_code end ELSE '' END as Package,   ")
-            sbSQL.Append(" case when clsItem.item_code IS NULL then'' ELSE PackB.Packb_Qty end as Packing_QTY, ")
+            sbSQL.Append(" case when clsItem.item_code IS NULL then'' ELSE sum(PackB.Packb_Qty) end as Packing_QTY, ")
             sbSQL.Append(" SOT.SOTX_UNIT_PRICE as SO_TXN_U_Price, SOT.sotx_txnuomcode as SO_TXN_UOM, clsItemU.uom_code as INV_STK_UOM,   ")
             sbSQL.Append(" clsD.details_code as STK_CATAGORY, ")
             sbSQL.Append(" case when clsItem.item_code IS NULL then '' ELSE sum(PackB.packb_sysumqty) end as Pack_INV_STK_QTY, ")
@@ -157,8 +157,8 @@ Partial Public Class clsReports
             sbSQL.Append(" " & mCustomLNameOp.GetColStrBuilder())
             sbSQL.Append(" Ps.Doc_No, SRVNT.EMPLOYEE_NAME, Ps.Doc_date, ")
             sbSQL.Append(" clsItemUO.uom_code, clsItemUO.uom_rate, clsItem.item_code, clsItem.item_desc, clsPB.packb_code, PackB.packb_itmstkcode, ")
-            sbSQL.Append(" SOT.UNASSIGN_UNIT_PRICE , ")
-            sbSQL.Append(" SOT.sotx_txnuomcode, clsItemU.uom_code, clsD.details_code, clsItemSUO.uom_code,  AL.SALES_ITEM, SI.SISH_CTCTX_REFINFO ,SI.SISH_MISCINFO1 ,SI.SISH_MISCINFO2 ,SI.SISH_MISCINFO3 ,SI.SISH_MISCINFO4 ,SI.SISH_MISCINFO5,SI.SISH_MISCINFO6,SI.SISH_MISCINFO7,SI.SISH_MISCINFO8 ")
+            sbSQL.Append(" SOT.UNASSIGN_UNIT_PRICE , SOT.SOTX_UNIT_PRICE , ")
+            sbSQL.Append(" SOT.sotx_txnuomcode, clsItemU.uom_code, clsD.details_code, clsItemSUO.uom_code,  AL.SALES_ITEM, SI.SISH_CTCTX_REFINFO ,SI.SISH_MISCINFO1 ,SI.SISH_MISCINFO2 ,SI.SISH_MISCINFO3 ,SI.SISH_MISCINFO4 ,SI.SISH_MISCINFO5,SI.SISH_MISCINFO6,SI.SISH_MISCINFO7,SI.SISH_MISCINFO8, SO.sosh_sohash, SI.SISH_SOHASH ")
 
 
             dbconn.OpenDB()
@@ -212,11 +212,11 @@ Partial Public Class clsReports
             sbSQL.Append(" SC.Doc_No AS SC_NO,SCT3.SST3_TRACKING_NO AS Trcking_no, SRVNT.EMPLOYEE_NAME as SAlES_PSL, ")  'Sales PS NO.
             sbSQL.Append(" SC.Doc_date AS SC_Date, ")
             sbSQL.Append(" case when clsItem.item_code IS NULL then 'Total Package No : ' + convert(nvarchar(10),sum(PACKB.packb_qty)) + case when clsPB.packb_code is null then '' else ' ,  ' + clsPB.packb_code  end  ELSE '' END as Pack_NO_TOTAL  ")
-            sbSQL.Append(" ,RTrim(PackDetail.doc_no) as Hidden_Packing_No,PackDetail.doc_date as Packing_Date, PackB.Packb_Qty as Packing_QTY, ")
+            sbSQL.Append(" ,MAX(RTrim(PackDetail.doc_no)) as Hidden_Packing_No,MAX(PackDetail.doc_date) as Packing_Date, sum(PackB.Packb_Qty) as Packing_QTY, ")
             sbSQL.Append(" case when clsItem.item_code IS NULL then case when clsPB.packb_code is null then '' else 'Package : ' + clsPB.packb_code end ELSE '' END as Package,   ")
             sbSQL.Append(" SOT.SOTX_UNIT_PRICE as SO_TXN_U_Price, SOT.sotx_txnuomcode as SO_TXN_UOM, clsItemU.uom_code as INV_STK_UOM, ")
             sbSQL.Append(" clsD.details_code as STK_CATAGORY,  ")
-            sbSQL.Append(" case when clsItem.item_code IS NULL then '' ELSE PackB.packb_sysumqty end as Pack_INV_STK_QTY,  ")
+            sbSQL.Append(" case when clsItem.item_code IS NULL then '' ELSE sum(PackB.packb_sysumqty) end as Pack_INV_STK_QTY,  ")
             sbSQL.Append(" case when clsItem.item_code IS NULL then sum(PackB.packb_g1qty) ELSE sum(PackB.packb_sysumqty) END as ACT_DELI_QTY, ")
             sbSQL.Append(" case when clsItem.item_code IS NULL then max(InsG1.uom_code) ELSE max(clsItemU.uom_code) END as ACT_DELI_UOM,  ")
             sbSQL.Append(" max(SOT.sotx_itmid) as Item_id, max(case when clsItem.item_code IS NULL then PackB.PACKB_ITMSTKCODE ELSE clsItem.item_code END) as STK_CODE, ")
@@ -258,9 +258,9 @@ Partial Public Class clsReports
             sbSQL.Append(" So.So_NO, So.So_Date, PRJ.PROJECT_NAME,PRJ.PROJECT_NO, DN.Doc_No , DN.doc_date, SO.UDF_CUS_SO , DN.Remark ,SCT3.SST3_TRACKING_NO, ")
             sbSQL.Append(" Sc.Doc_No, SRVNT.EMPLOYEE_NAME, Sc.Doc_date, ")
             sbSQL.Append(" clsItemUO.uom_code, clsItemUO.uom_rate, clsItem.item_code, clsItem.item_desc, clsPB.packb_code, PackB.packb_itmstkcode, ")
-            sbSQL.Append(" SOT.UNASSIGN_UNIT_PRICE , ")
+            sbSQL.Append(" SOT.UNASSIGN_UNIT_PRICE , SOT.SOTX_UNIT_PRICE , ")
             sbSQL.Append(" SOT.sotx_txnuomcode, clsItemU.uom_code, clsD.details_code, clsItemSUO.uom_code, AL.SALES_ITEM, ")
-            sbSQL.Append(" DN.DNSH_REMARK2 ,DN.DNSH_MISCINFO1 ,DN.DNSH_MISCINFO8 ,DN.DNSH_MISCINFO7 ,DN.DNSH_MISCINFO6 ,DN.DNSH_MISCINFO5 ,DN.DNSH_MISCINFO4 ,DN.DNSH_MISCINFO3 ,DN.DNSH_MISCINFO2 ,DN.DNSH_MISCINFO1 ")
+            sbSQL.Append(" DN.DNSH_REMARK2 ,DN.DNSH_MISCINFO1 ,DN.DNSH_MISCINFO8 ,DN.DNSH_MISCINFO7 ,DN.DNSH_MISCINFO6 ,DN.DNSH_MISCINFO5 ,DN.DNSH_MISCINFO4 ,DN.DNSH_MISCINFO3 ,DN.DNSH_MISCINFO2 ,DN.DNSH_MISCINFO1, SO.sosh_sohash, DN.dnsh_sohash ")
 
 
             dbconn.OpenDB()
