@@ -25,6 +25,7 @@ Partial Public Class clsReports
         Try
             da = New SqlDataAdapter
             strSQL = New StringBuilder
+            strSQL.Append("SELECT" & strLimit & " * FROM (" & vbCrLf)
             strSQL.Append("SELECT " & vbCrLf)
             strSQL.Append("	Tax.ID" & vbCrLf)
             strSQL.Append("	,Tax.Name" & vbCrLf)
@@ -169,7 +170,7 @@ Partial Public Class clsReports
             strSQL.Append("	,Tax.Description" & vbCrLf)
             strSQL.Append("	,Tax.RateFigure" & vbCrLf)
             strSQL.Append("	,Ass.Name" & vbCrLf)
-            strSQL.Append("ORDER BY Tax.ID ")
+            strSQL.Append(") TaxSummary ORDER BY TaxSummary.ID ")
 
             dbconn.OpenDB()
             da.SelectCommand = New SqlCommand
