@@ -55,7 +55,7 @@ Partial Public Class clsReports
             sb.Append("Case when cn.cnlst_DocQty > (ISNULL(t5.Quantity,0.00)+ CAST(ISNULL(t6.RemainingQty,0.00) as Decimal(13,2))) then (CAST(ISNULL(t6.RemainingQty,0.00) as Decimal(13,2)) - cn.cnlst_DocQty) ELSE CAST(ISNULL(t6.RemainingQty,0.00) as Decimal(13,2)) END as RemainingQty, ISNULL(v.Prd_UOM,0.00) as UOM," & vbNewLine)
             sb.Append("Case when exists(select * from Data_PickingGroupHdr as x inner join Data_PickingGroupLinesDetail as y on x.PickingGroupHdr_ID = y.PickingGroupHdr_ID  where x.TransactionID = right(t1.voucherno,9) and (ISNULL(y.PickQty4,0.00) + ISNULL(y.PickQty1,0.00) + ISNULL(y.PickQty2,0.00) + ISNULL(y.PickQty3,0.00)) = 0 and y.Product_ID = cn.Product_ID and y.ActiveInd = 1 ) " & vbNewLine)
             sb.Append("then'Pending Pick' " & vbNewLine)
-            sb.Append("when exists(select * from Data_PickingGroupHdr as x inner join Data_PickingGroupLinesDetail as y on x.PickingGroupHdr_ID = y.PickingGroupHdr_ID  where x.TransactionID = right(t1.voucherno,9) and (ISNULL(y.PickQty4,0.00) + ISNULL(y.PickQty1,0.00) + ISNULL(y.PickQty2,0.00) + ISNULL(y.PickQty3,0.00)) >= '1' and y.Product_ID = cn.Product_ID and y.ActiveInd = 1 ) " & vbNewLine)
+            sb.Append("when exists(select * from Data_PickingGroupHdr as x inner join Data_PickingGroupLinesDetail as y on x.PickingGroupHdr_ID = y.PickingGroupHdr_ID  where x.TransactionID = right(t1.voucherno,9) and (ISNULL(y.PickQty4,0.00) + ISNULL(y.PickQty1,0.00) + ISNULL(y.PickQty2,0.00) + ISNULL(y.PickQty3,0.00)) >= '1' and (ISNULL(y.PickQty4,0.00) + ISNULL(y.PickQty1,0.00) + ISNULL(y.PickQty2,0.00) + ISNULL(y.PickQty3,0.00)) < ISNULL(y.Quantity,0.00) and y.Product_ID = cn.Product_ID and y.ActiveInd = 1 ) " & vbNewLine)
             sb.Append("then'Partially Picked' " & vbNewLine)
             sb.Append("Else 'Fully Picked' " & vbNewLine)
             sb.Append("End as PickStatus, " & vbNewLine)
@@ -186,6 +186,7 @@ Partial Public Class clsReports
             sb.Append("Where x.ActiveInd = 1 and y.ActiveInd =1) as t6 " & vbNewLine)
             sb.Append("on t6.Product_ID = t2.Product_ID and t6.GroupOrderNo = t1.OrderNO And t5.Prd_Part1 = t6.Prd_Part1 " & vbNewLine)
             sb.Append("Left Join Data_CustomerAdvOrderListingHdr as t8 on t6.GroupHdr_ID = t8.ParentGroupHdr_ID " & vbNewLine)
+            sb.Append("Left Join Data_GroupHdr as t7 on t6.ParentGroupHdr_ID = t7.GroupHdr_ID " & vbNewLine)
             sb.Append("Left Join Mst_Customer v on t1.Customer_ID =v.cus_CusCode" & vbNewLine)
             sb.Append("left join ( " & vbNewLine)
             sb.Append("Select Distinct y.PickEmp_ID,y.PickingGroupHdr_ID, pickemp.emp_Username  From Data_PickingGroupHdr as x " & vbNewLine)
@@ -207,7 +208,7 @@ Partial Public Class clsReports
             sb.Append("Select y.GroupHdr_ID,  y.TransactionID As BalanceOrderNo From Data_PickingGroupHdr as x Left Join Data_GroupHdr as y " & vbNewLine)
             sb.Append("on CONVERT(VARCHAR(250),x.GroupHdr_ID) = CONVERT(VARCHAR(250),y.Parentgrouphdr_ID) Where x.ActiveInd = 1 and x.Company_ID = " & company_id & "  " & vbNewLine)
             sb.Append("and y.ActiveInd = 1 and y.FormCode='SOR' " & vbNewLine)
-            sb.Append(") as t6 On CONVERT(VARCHAR(250),t1.GroupHdr_ID) =  CONVERT(VARCHAR(250),t6.GroupHdr_ID) " & vbNewLine)
+            sb.Append(") as t9 On CONVERT(VARCHAR(250),t1.GroupHdr_ID) =  CONVERT(VARCHAR(250),t9.GroupHdr_ID) " & vbNewLine)
             sb.Append("left join Data_automationHdr as aut on aut.ParentGroupHdr_ID =  CONVERT(VARCHAR(250),rvr.GroupHdr_ID)" & vbNewLine)
 
             sb.Append("Where t1.ActiveInd = 1 and t1.Company_ID = " & company_id & "  " & vbNewLine)
@@ -224,6 +225,7 @@ Partial Public Class clsReports
             sb.Append("From Data_PickingGroupHdr as t1 " & vbNewLine)
             sb.Append("Left Join Data_PickingGroupLinesDetail as t2 on t1.PickingGroupHdr_ID = t2.PickingGroupHdr_ID " & vbNewLine)
             sb.Append("Left Join Mst_Product as t5 on t2.Product_ID= t5.Prd_Code " & vbNewLine)
+            sb.Append("Left Join mst_salesperson as SLS on t1.salesp_ID = sls.sls_SlsCode " & vbNewLine)
 
             sb.Append("Left Join ( " & vbNewLine)
             sb.Append("Select x.GroupHdr_ID,x.OrderNo, y.* From Data_GroupHdr as x  " & vbNewLine)
@@ -240,7 +242,11 @@ Partial Public Class clsReports
             sb.Append("left join data_picklinesdetailnotesMap as notemap on notemap.PickingGroupLinesDetail_ID = t2.PickingGroupLinesDetail_ID" & vbNewLine)
             sb.Append("LEFT JOIN data_picklinesdetailnotes as notes on notes.PickLnNotes_ID = notemap.PickLnNotes_ID  " & vbNewLine)
 
-            sb.Append("Where t1.ActiveInd = 1 " & vbNewLine)
+            sb.Append("Where t1.ActiveInd = 1 and t1.Company_ID = " & company_id & "  " & vbNewLine)
+
+            If strwhereclause.ToString <> String.Empty Then
+                sb.Append(" and " & strwhereclause)
+            End If
 
             dbconn.OpenDB()
 
