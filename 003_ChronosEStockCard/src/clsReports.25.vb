@@ -110,7 +110,7 @@ Partial Public Class clsReports
             Sqlstr.Append(cstrAnd & cFldApprDate & cstrSpace & cstrLargerSign & cFldClosingDate)
             Sqlstr.Append(cstrAndSpace)
 
-            Sqlstr.Append(cFldPricesId & cstrSpace & cstrEqualsSpace & "(" & cstrSelectSQL & strRowLimit & cstrSpace)
+            Sqlstr.Append(cFldPricesId & cstrSpace & cstrEqualsSpace & "(" & cstrSelectSQL & cstrTopSQL & "1" & cstrSpace)
             Sqlstr.Append(cFldPricesId & cstrSpace & cstrFromSQL & cstrSpace & cTblPrices & crlf)
             Sqlstr.Append(cstrRIGHTOuterJoin & cTblStock & cstrSpace & crlf)
             Sqlstr.Append(cstrOn & cTblStock & cstrDotSpace & cFldStockItemId & cstrSpace & cstrEqualsSpace & cTblPrices & cstrDotSpace & cFldPricesItemId & crlf)
@@ -166,7 +166,7 @@ Partial Public Class clsReports
             ds2 = New DataSet
             Sqlstr = New StringBuilder
 
-            Sqlstr.Append(cstrSelectSQL)
+            Sqlstr.Append(cstrSelectSQL & strRowLimit & cstrSpace)
 
             Sqlstr.Append(clsCusIro.RemoveLastChar(clsCusIro.GetColStrBuilderAs))
 
@@ -184,7 +184,7 @@ Partial Public Class clsReports
                 Sqlstr.Append(cstrAnd & strwhereclause)
             End If
 
-            Sqlstr.Append(cstrOrderby)
+            Sqlstr.Append(cstrOrderby & cstrSpace & clsCusIro.GetColStrBuilder.TrimEnd(","c, " "c))
 
             dbconn.OpenDB()
 
@@ -221,7 +221,7 @@ Partial Public Class clsReports
             ds2 = New DataSet
             Sqlstr = New StringBuilder
 
-            Sqlstr.Append(cstrSelectSQL)
+            Sqlstr.Append(cstrSelectSQL & strRowLimit & cstrSpace)
 
             Sqlstr.Append(clsCusIro.RemoveLastChar(clsCusIro.GetColStrBuilderAs))
 
@@ -241,8 +241,8 @@ Partial Public Class clsReports
 
             Sqlstr.Append(cstrGroupBy)
 
-            Sqlstr.Append(cstrSpace & clsCusIro.GetColStrBuilder)
-            Sqlstr.Append(cstrOrderby)
+            Sqlstr.Append(cstrSpace & clsCusIro.GetColStrBuilder.TrimEnd(","c, " "c))
+            Sqlstr.Append(cstrOrderby & cstrSpace & clsCusIro.GetColStrBuilder.TrimEnd(","c, " "c))
 
             dbconn.OpenDB()
 
