@@ -128,7 +128,7 @@ Partial Public Class clsReports
             sbSQLString.Append("SELECT DISTINCT " & rowlimit & " BB.tran_id, BB.RDID, doc_date, CONVERT(VARCHAR(5), BB.created_time, 114) AS created_time, salesperson_id, cust_code,")
             sbSQLString.Append(" sales_location, currency_code, local_doc_amt, doc_amt, BB.submitted_by, BB.modified_by, accepted_by, CA.description")
             sbSQLString.Append(" FROM Cust_Inv_Data_30000 BB")
-            sbSQLString.Append(" LEFT JOIN Cust_Account_30000 CA ON BB.tran_id = CA.tran_id AND CA.document_id = CA.document_id AND BB.RDID = CA.RDID")
+            sbSQLString.Append(" LEFT JOIN Cust_Account_30000 CA ON BB.tran_id = CA.tran_id AND BB.document_id = CA.document_id AND BB.RDID = CA.RDID")
             sbSQLString.Append(" LEFT JOIN Customer_30000 CU ON BB.cust_code = CU.customer_code AND BB.company_id = CU.company_id")
             sbSQLString.Append(" LEFT JOIN Company_30000 CP ON BB.company_id = CP.company_id")
             sbSQLString.Append(" WHERE BB.printable=1")
