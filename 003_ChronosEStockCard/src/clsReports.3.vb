@@ -21,13 +21,13 @@ Partial Public Class clsReports
             WG74cfbLf = New SqlClient.SqlDataAdapter
             ZdaDs3noq = New StringBuilder
             ZdaDs3noq.Append("SELECT " & strPagingRowlimit & " a.Item_Code, a.Item_Description, a.Item_Description_Long, ")
-            ZdaDs3noq.Append("sum(DISTINCT PC.quantity_0_to_30) as quantity_0_to_30, ")
-            ZdaDs3noq.Append("sum(DISTINCT PC.quantity_31_to_60) as quantity_31_to_60, ")
-            ZdaDs3noq.Append("sum(DISTINCT PC.quantity_61_to_90) as quantity_61_to_90, ")
-            ZdaDs3noq.Append("sum(DISTINCT PC.quantity_91_and_up) as quantity_91_and_up, ")
-            ZdaDs3noq.Append("sum(DISTINCT PC.beyond_365_days) as quantity_beyond_365_days, ")
+            ZdaDs3noq.Append("sum(PC.quantity_0_to_30) as quantity_0_to_30, ")
+            ZdaDs3noq.Append("sum(PC.quantity_31_to_60) as quantity_31_to_60, ")
+            ZdaDs3noq.Append("sum(PC.quantity_61_to_90) as quantity_61_to_90, ")
+            ZdaDs3noq.Append("sum(PC.quantity_91_and_up) as quantity_91_and_up, ")
+            ZdaDs3noq.Append("sum(PC.beyond_365_days) as quantity_beyond_365_days, ")
             ZdaDs3noq.Append("sum(DISTINCT PC.stock_on_hand) as stock_on_hand_quantity ")
-            ZdaDs3noq.Append("FROM lists_of_items a LEFT JOIN ( SELECT CASE WHEN (ent.entry_code = 'BG' OR ent.entry_code = 'BF') THEN DATEADD(d,1,ei.date_of_reconciliation) ELSE ei.date_of_reconciliation END as Date, stock_on_hand = (select sum(qty_inventory_count) from view_inventory_entries where item_code = ei.item_code And date_of_reconciliation <= CAST('" & Format(CDate(ReferenceDate), machine_format) & "' AS datetime)), ")
+            ZdaDs3noq.Append("FROM lists_of_items a LEFT JOIN ( SELECT CASE WHEN (ent.entry_code = 'BG' OR ent.entry_code = 'BF') THEN DATEADD(d,1,ei.date_of_reconciliation) ELSE ei.date_of_reconciliation END as Date, stock_on_hand = (select sum(qty_inventory_count) from view_inventory_entries where item_code = ei.item_code And company_id = ei.company_id And date_of_reconciliation <= CAST('" & Format(CDate(ReferenceDate), machine_format) & "' AS datetime)), ")
             ZdaDs3noq.Append("sum(case when (CASE WHEN (ent.entry_code = 'BG' OR ent.entry_code = 'BF') THEN DATEADD(d,1,ei.date_of_reconciliation) ")
             ZdaDs3noq.Append("ELSE ei.date_of_reconciliation END) ")
             ZdaDs3noq.Append("BETWEEN DATEADD(d,-30,CAST('" & Format(CDate(ReferenceDate), machine_format) & "' AS datetime)) AND DATEADD(d,1,CAST('" & Format(CDate(ReferenceDate), machine_format) & "' AS datetime)) then qty_inventory_count else 0 end) as quantity_0_to_30, ")
@@ -85,7 +85,7 @@ Partial Public Class clsReports
             ZdaDs3noq.Append("SUM(CASE WHEN (CASE WHEN (ent.entry_code = 'BG' OR ent.entry_code = 'BF') THEN DATEADD(d,1,read_entries.date_of_reconciliation) ELSE read_entries.date_of_reconciliation END) BETWEEN DATEADD(d,-90,CAST('" & Format(CDate(ReferenceDate), machine_format) & "' AS datetime)) AND DATEADD(d,-61,CAST('" & Format(CDate(ReferenceDate), machine_format) & "' AS datetime)) THEN read_entries.qty_inventory_count ELSE 0 END) AS 'quantity_61_to_90', ")
             ZdaDs3noq.Append("SUM(CASE WHEN (CASE WHEN (ent.entry_code = 'BG' OR ent.entry_code = 'BF') THEN DATEADD(d,1,read_entries.date_of_reconciliation) ELSE read_entries.date_of_reconciliation END) BETWEEN DATEADD(yy,-100,CAST('" & Format(CDate(ReferenceDate), machine_format) & "' AS datetime)) AND DATEADD(d,-91,CAST('" & Format(CDate(ReferenceDate), machine_format) & "' AS datetime)) THEN read_entries.qty_inventory_count ELSE 0 END) AS 'quantity_91_and_up', ")
             ZdaDs3noq.Append("SUM(CASE WHEN (CASE WHEN (ent.entry_code = 'BG' OR ent.entry_code = 'BF') THEN DATEADD(d,1,read_entries.date_of_reconciliation) ELSE read_entries.date_of_reconciliation END) <= DATEADD(d,-366,CAST('" & Format(CDate(ReferenceDate), machine_format) & "' AS datetime)) THEN read_entries.qty_inventory_count ELSE 0 END) AS 'beyond_365_days' ")
-            ZdaDs3noq.Append("FROM view_inventory_entries read_entries LEFT JOIN entries ent ON read_entries.entry_id=ent.id INNER JOIN view_inventory_entries buffer_entries ON read_entries.item_code=buffer_entries.item_code and read_entries.stock_card_no=buffer_entries.stock_card_no WHERE read_entries.company_id = " & company_id)
+            ZdaDs3noq.Append("FROM view_inventory_entries read_entries LEFT JOIN entries ent ON read_entries.entry_id=ent.id WHERE EXISTS (SELECT 1 FROM view_inventory_entries buffer_entries WHERE read_entries.item_code=buffer_entries.item_code and read_entries.stock_card_no=buffer_entries.stock_card_no) AND read_entries.company_id = " & company_id)
             If stritemwhereclause.ToString <> String.Empty Then
                 ZdaDs3noq.Append(" AND " & stritemwhereclause)
             End If
