@@ -135,7 +135,12 @@ Partial Public Class clsReports
                 strSQL.Append(" ")
             End If
 
-            strSQL.Append(" UNION ")
+            strSQL.Append("AND CompanyId = " & company_id & " ")
+            If strwhereclause.ToString <> String.Empty Then
+                strSQL.Append(" AND " + strwhereclause + " ")
+            End If
+
+            strSQL.Append(" UNION ALL ")
             strSQL.Append(" Select ProductId , LotNumber, ProductName , InvDate, 'GR/IV ' eTXNP6, CurStock, QtyPurchased, QtyIssued,  ")
             strSQL.Append("StorageLocationId, GRJLotNumber,GRJExpiryBatchFlag, GRJHasExpiryDate,  GRJHasAdditionalFields, InvoiceBaseUOMName, ")
             strSQL.Append("ExpiryDate , 'DateIssued' as SortFld ")
@@ -154,7 +159,7 @@ Partial Public Class clsReports
 
             If StrUnitCost IsNot Nothing AndAlso StrUnitCost.ToString.Trim <> String.Empty Then
                 strSQL.Append("AND INVUNITCOST IN (Select u.unitprice From MstUnitPrice u inner join (select k.productid, k.UnitPrice ")
-                strSQL.Append(", (select active from MstCurrency ww where ww.CompanyId = " & CStr(company_id) & " and ww.currencyid = k.currencyid) as Active from VW_masterdatapriceproductcurrencysetup k where k.Active = 1 and k.CompanyId = " & CStr(company_id) & ") as x on x.productid = u.productid where u.ProductId = VW_TRN_StockCARD_GI_ST_IV.ProductId and u.CompanyId = CompanyId) AND CompanyId = " & CStr(company_id))
+                strSQL.Append(", (select active from MstCurrency ww where ww.CompanyId = " & CStr(company_id) & " and ww.currencyid = k.currencyid) as Active from VW_masterdatapriceproductcurrencysetup k where k.Active = 1 and k.CompanyId = " & CStr(company_id) & ") as x on x.productid = u.productid where u.ProductId = VW_TRN_StockCARD_GI_ST_IV.ProductId and u.CompanyId = VW_TRN_StockCARD_GI_ST_IV.CompanyId) AND CompanyId = " & CStr(company_id))
             Else
                 strSQL.Append("AND CompanyId = " & company_id)
             End If
