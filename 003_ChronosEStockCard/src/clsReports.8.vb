@@ -97,10 +97,6 @@ Partial Public Class clsReports
             strSQLQuery.Append("FROM txn_transaction_item_lct t ")
             strSQLQuery.Append("inner join txn_transaction tr on tr.transaction_id = t.transaction_id ")
 
-            If strlctwhereclause.ToString <> String.Empty Then
-                strSQLQuery.Append("and " & strlctwhereclause)
-            End If
-
             strSQLQuery.Append("left outer join lct_master l on l.lct_id = t.lct_id and l.company_id = " & company_id & " ")
             strSQLQuery.Append("where t.company_id = " & company_id & " ")
 
