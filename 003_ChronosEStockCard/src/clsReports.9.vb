@@ -37,8 +37,11 @@ Partial Public Class clsReports
             _sb = New StringBuilder
 
             'Initialize the sql to be executed
-            _sb.Append("SELECT" & strLimit & " * " & " FROM lib_grouping_codes" & strwhereclause)
+            _sb.Append("SELECT" & strLimit & " * " & " FROM lib_grouping_codes")
             _sb.Append(" WHERE company_id = " & company_id)
+            If strwhereclause.ToString <> String.Empty Then
+                _sb.Append(" AND " & strwhereclause)
+            End If
             _sb.Append(" ORDER BY lib_grouping_codes.group_description")
 
             ''Open the database
@@ -307,10 +310,9 @@ Partial Public Class clsReports
                                 .Rows(y).Item("alternates") = _
                                     ds.Tables("alternate_items").Rows(x).Item("description").ToString
                             Else
-                                If InStr(.Rows(y).Item("alternates").ToString, vbCrLf) = 0 Then
-                                    .Rows(y).Item("alternates") = _
-                                        .Rows(y).Item("alternates").ToString & vbCrLf
-                                End If
+                                .Rows(y).Item("alternates") = _
+                                    .Rows(y).Item("alternates").ToString & vbCrLf & _
+                                    ds.Tables("alternate_items").Rows(x).Item("description").ToString
                             End If
                             Exit For
                         End If
@@ -329,10 +331,9 @@ Partial Public Class clsReports
                                 .Rows(y).Item("itempacking") = _
                                     ds.Tables("lib_item_packing").Rows(x).Item("description").ToString
                             Else
-                                If InStr(.Rows(y).Item("itempacking").ToString, vbCrLf) = 0 Then
-                                    .Rows(y).Item("itempacking") = _
-                                        .Rows(y).Item("itempacking").ToString & vbCrLf
-                                End If
+                                .Rows(y).Item("itempacking") = _
+                                    .Rows(y).Item("itempacking").ToString & vbCrLf & _
+                                    ds.Tables("lib_item_packing").Rows(x).Item("description").ToString
                             End If
                             Exit For
                         End If
@@ -347,8 +348,11 @@ Partial Public Class clsReports
                 With ds.Tables("lib_item_description")
                     For y As Integer = 0 To .Rows.Count - 1
                         If .Rows(y).Item("itemid").ToString = ds.Tables("lib_item_uom_matrix").Rows(x).Item("item_id").ToString Then
-                            If InStr(.Rows(y).Item("uom_matrix").ToString, vbCrLf) = 0 Then
-                                .Rows(y).Item("uom_matrix") = .Rows(y).Item("uom_matrix").ToString & vbCrLf
+                            If .Rows(y).Item("uom_matrix").ToString = String.Empty Then
+                                .Rows(y).Item("uom_matrix") = ds.Tables("lib_item_uom_matrix").Rows(x).Item("uom").ToString
+                            Else
+                                .Rows(y).Item("uom_matrix") = .Rows(y).Item("uom_matrix").ToString & vbCrLf & _
+                                    ds.Tables("lib_item_uom_matrix").Rows(x).Item("uom").ToString
                             End If
                             Exit For
                         End If
@@ -520,7 +524,9 @@ Partial Public Class clsReports
                        "lib_unit_of_measurement.unit_of_measurement AS uom " & _
                        "FROM lib_item_uom_conversions " & _
                        "LEFT OUTER JOIN lib_unit_of_measurement " & _
-                       "ON lib_item_uom_conversions.uom_id = lib_unit_of_measurement.uom_id ")
+                       "ON lib_item_uom_conversions.uom_id = lib_unit_of_measurement.uom_id " & _
+                       "LEFT OUTER JOIN lib_item_description " & _
+                       "ON lib_item_uom_conversions.item_id = lib_item_description.item_id ")
             _sb.Append("WHERE lib_item_uom_conversions.company_id = " & company_id)
             If strwhereclause.ToString <> String.Empty Then
                 _sb.Append(" AND " & strwhereclause)
