@@ -326,7 +326,7 @@ Partial Public Class clsReports
 
             ' 02apr09; upgrade cr-item; build 2.4.6; EIMS 2255 - items are not displaying on storage reort - 
             ' it's because region left join of tb_company is incorrectly put inside bracket
-            sqlSelectBuilder.Append(My.Resources.ResourceSQLGenReports.SQL_STORAGE_REPORT_SELECT & My.Resources.ResourceSQLGenReports.SQL_STORAGE_REPORT_FROM)
+            sqlSelectBuilder.Append(My.Resources.ResourceSQLGenReports.SQL_STORAGE_REPORT_SELECT & strSqlLimit & My.Resources.ResourceSQLGenReports.SQL_STORAGE_REPORT_FROM)
             sqlSelectBuilder.Append(My.Resources.ResourceSQLGenReports.SQL_STORAGE_REPORT_INNER_JOIN_1)
             sqlSelectBuilder.Append(My.Resources.ResourceSQLGenReports.SQL_STORAGE_REPORT_INNER_JOIN_2)
             sqlSelectBuilder.Append(My.Resources.ResourceSQLGenReports.SQL_STORAGE_REPORT_INNER_JOIN_3)
