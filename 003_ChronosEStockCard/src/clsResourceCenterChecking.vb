@@ -36,5 +36,6 @@ Public Class clsResourceCenterChecking
         End If
         reader.Close()
 
+        Return If(ItemUsed, 1, 0)
     End Function
 End Class
