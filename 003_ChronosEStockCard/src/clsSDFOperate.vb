@@ -85,11 +85,13 @@ Public Class clsSDFOperate
     Public Function CreateSDFDatabase() As Boolean
 
         Try
+            closeCon()
             If (IO.File.Exists(CreateDatabase)) Then
                 IO.File.Delete(CreateDatabase)
             End If
-            Dim en As SqlCeEngine = New SqlCeEngine(ConnectionString())
-            en.CreateDatabase()
+            Using en As SqlCeEngine = New SqlCeEngine(ConnectionString())
+                en.CreateDatabase()
+            End Using
         Catch ex As Exception
             MsgBox("Create database error: " & ex.Message)
             Return False
@@ -112,7 +114,9 @@ Public Class clsSDFOperate
             openCon()
 
             cmd = New SqlCeCommand(strCreate, conSDFDB)
-            cmd.ExecuteNonQuery()
+            Using cmd
+                cmd.ExecuteNonQuery()
+            End Using
         Catch ex As Exception
             MsgBox("Creating table error: " & ex.Message)
         Finally
@@ -380,7 +384,9 @@ Public Class clsSDFOperate
         Try
             openCon()
             cmd = New SqlCeCommand(strinsert, conSDFDB)
-            cmd.ExecuteNonQuery()
+            Using cmd
+                cmd.ExecuteNonQuery()
+            End Using
         Catch ex As Exception
             MsgBox("Insert Error: " & ex.Message)
         Finally
@@ -403,7 +409,9 @@ Public Class clsSDFOperate
         Try
             openCon()
             cmd = New SqlCeCommand(strinsert, conSDFDB)
-            cmd.ExecuteNonQuery()
+            Using cmd
+                cmd.ExecuteNonQuery()
+            End Using
         Catch ex As Exception
             MsgBox("Insert Error: " & ex.Message)
         Finally
@@ -424,7 +432,9 @@ Public Class clsSDFOperate
         Try
             openCon()
             cmd = New SqlCeCommand(strinsert, conSDFDB)
-            cmd.ExecuteNonQuery()
+            Using cmd
+                cmd.ExecuteNonQuery()
+            End Using
         Catch ex As Exception
             MsgBox("Insert Error: " & ex.Message)
         Finally
@@ -444,7 +454,9 @@ Public Class clsSDFOperate
         Try
             openCon()
             cmd = New SqlCeCommand(strinsert, conSDFDB)
-            cmd.ExecuteNonQuery()
+            Using cmd
+                cmd.ExecuteNonQuery()
+            End Using
         Catch ex As Exception
             MsgBox("Insert Error: " & ex.Message)
         Finally
@@ -464,7 +476,9 @@ Public Class clsSDFOperate
         Try
             openCon()
             cmd = New SqlCeCommand(strinsert, conSDFDB)
-            cmd.ExecuteNonQuery()
+            Using cmd
+                cmd.ExecuteNonQuery()
+            End Using
         Catch ex As Exception
             MsgBox("Insert Error: " & ex.Message)
         Finally
@@ -482,7 +496,9 @@ Public Class clsSDFOperate
         Try
             openCon()
             cmd = New SqlCeCommand(strinsert, conSDFDB)
-            cmd.ExecuteNonQuery()
+            Using cmd
+                cmd.ExecuteNonQuery()
+            End Using
         Catch ex As Exception
             MsgBox("Insert Error: " & ex.Message)
         Finally
@@ -503,7 +519,9 @@ Public Class clsSDFOperate
         Try
             openCon()
             cmd = New SqlCeCommand(strinsert, conSDFDB)
-            cmd.ExecuteNonQuery()
+            Using cmd
+                cmd.ExecuteNonQuery()
+            End Using
         Catch ex As Exception
             MsgBox("Insert Error: " & ex.Message)
         Finally
@@ -521,7 +539,9 @@ Public Class clsSDFOperate
         Try
             openCon()
             cmd = New SqlCeCommand(strinsert, conSDFDB)
-            cmd.ExecuteNonQuery()
+            Using cmd
+                cmd.ExecuteNonQuery()
+            End Using
         Catch ex As Exception
             MsgBox("Insert Error: " & ex.Message)
         Finally
@@ -559,7 +579,9 @@ Public Class clsSDFOperate
         Try
             openCon()
             cmd = New SqlCeCommand(strInsert, conSDFDB)
-            cmd.ExecuteNonQuery()
+            Using cmd
+                cmd.ExecuteNonQuery()
+            End Using
         Catch ex As Exception
             MsgBox("Insert Error: " & ex.Message)
             Return False

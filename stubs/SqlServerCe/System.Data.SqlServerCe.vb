@@ -18,6 +18,7 @@ Namespace System.Data.SqlServerCe
 
     ''' <summary>Creates the database file a connection string names.</summary>
     Public Class SqlCeEngine
+        Implements IDisposable
         Private ReadOnly m_file As String
 
         Public Sub New(connectionString As String)
@@ -28,6 +29,9 @@ Namespace System.Data.SqlServerCe
         Public Sub CreateDatabase()
             If File.Exists(m_file) Then Throw New SqlCeException("The database file already exists. [ File name = " & m_file & " ]")
             SqliteConnection.CreateFile(m_file)
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
         End Sub
     End Class
 
@@ -74,6 +78,7 @@ Namespace System.Data.SqlServerCe
 
     ''' <summary>One SQL statement on a connection.</summary>
     Public Class SqlCeCommand
+        Implements IDisposable
         Private ReadOnly m_inner As SqliteCommand
 
         Public Sub New(commandText As String, connection As SqlCeConnection)
@@ -87,6 +92,10 @@ Namespace System.Data.SqlServerCe
                 Throw New SqlCeException(ex.Message, ex)
             End Try
         End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            m_inner.Dispose()
+        End Sub
     End Class
 
 End Namespace
