@@ -147,6 +147,7 @@ Public Class clsSequence
                     SplitSequenceForCompany.SetValue(s, SplitSequenceForCompany.Length - 1)
 
                 Catch ex As Exception
+                    SplitSequenceForCompany = {}
                     MsgBox(ex.Message) 'SKIP ERROR
                 End Try
 
