@@ -37,11 +37,14 @@ Public Class clsSettings
         Dim cmd As New SqlClient.SqlDataAdapter
         Dim str As New System.Text.StringBuilder
         Dim setting As New Settings
+        Dim tran As SqlClient.SqlTransaction = Nothing
         Try : db.OpenDB()
 
             If arr.Count > 0 Then
                 cmd.InsertCommand = New SqlClient.SqlCommand
                 cmd.InsertCommand.Connection = db.DBConnection
+                tran = db.DBConnection.BeginTransaction()
+                cmd.InsertCommand.Transaction = tran
                 cmd.InsertCommand.CommandType = CommandType.Text
                 ' All existing rows are deleted before the queued rows are inserted.
                 cmd.InsertCommand.CommandText = "DELETE From " & _table
@@ -76,12 +79,14 @@ Public Class clsSettings
                 If chk = -1 Then
                     cmd.InsertCommand.CommandText = "DELETE From " & _table
                     cmd.InsertCommand.ExecuteNonQuery()
+                    tran.Commit()
+                    tran = Nothing
                     db.CloseDB()
                     Return "Error in updating settings. Please try again"
 
                 Else
-                    cmd.InsertCommand.CommandText = "INSERT into " & _table & "(label_name, in_pda, field_name, field_group, company_id) SELECT label_name, in_pda, field_name, field_group, company_id From " & _table
-                    cmd.InsertCommand.ExecuteNonQuery()
+                    tran.Commit()
+                    tran = Nothing
                     cmd.Dispose()
                     db.CloseDB()
                     Return "Success"
@@ -90,6 +95,9 @@ Public Class clsSettings
             End If
 
         Catch ex As Exception
+            If tran IsNot Nothing Then
+                Try : tran.Rollback() : Catch : End Try
+            End If
             Return ex.ToString()
         Finally
 
