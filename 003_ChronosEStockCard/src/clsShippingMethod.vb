@@ -130,7 +130,7 @@ Public Class clsShippingMethod
 
                 ' Nothing, a blank string, or a value equal to 30/12/1899 is stored as NULL. Any
                 ' other string is sent as text and the server converts it under the dmy setting.
-                If TmpRow.dtReserveCol11 Is Nothing OrElse TmpRow.dtReserveCol11.Trim = String.Empty OrElse (IsDate(TmpRow.dtReserveCol11) = True And TmpRow.dtReserveCol11 = CDate("30/12/1899")) Then
+                If TmpRow.dtReserveCol11 Is Nothing OrElse TmpRow.dtReserveCol11.Trim = String.Empty OrElse (IsDate(TmpRow.dtReserveCol11) = True AndAlso TmpRow.dtReserveCol11 = CDate("30/12/1899")) Then
                     InsertSqlString.Append(",NULL")
                 Else
                     InsertSqlString.Append(",")
@@ -138,7 +138,7 @@ Public Class clsShippingMethod
                     SqlComm.InsertCommand.Parameters.AddWithValue("@dtReserveCol11_" & i, TmpRow.dtReserveCol11)
                 End If
 
-                If TmpRow.dtReserveCol12 Is Nothing OrElse TmpRow.dtReserveCol12.Trim = String.Empty OrElse (IsDate(TmpRow.dtReserveCol12) = True And TmpRow.dtReserveCol12 = CDate("30/12/1899")) Then
+                If TmpRow.dtReserveCol12 Is Nothing OrElse TmpRow.dtReserveCol12.Trim = String.Empty OrElse (IsDate(TmpRow.dtReserveCol12) = True AndAlso TmpRow.dtReserveCol12 = CDate("30/12/1899")) Then
                     InsertSqlString.Append(",NULL")
                 Else
                     InsertSqlString.Append(",")
@@ -163,7 +163,13 @@ Public Class clsShippingMethod
             InsertSqlString = Nothing
 
             Dim JustCheck As Integer
-            JustCheck = SqlComm.InsertCommand.ExecuteNonQuery
+            Try
+                JustCheck = SqlComm.InsertCommand.ExecuteNonQuery
+            Catch
+                SqlComm.Dispose()
+                mDBSetting.CloseDB()
+                Throw
+            End Try
             ' Parameters are cleared so the same command can run the follow-up statement without
             ' the row values.
             SqlComm.InsertCommand.Parameters.Clear()
@@ -185,6 +191,7 @@ Public Class clsShippingMethod
             mDBSetting.CloseDB()
             Return "eSC_SaveSuccessful"
         Else
+            mDBSetting.CloseDB()
             Return "eSC_NoChange"
         End If
     End Function
@@ -242,7 +249,7 @@ Public Class clsShippingMethod
                 End If
 
                 ' Follows the same NULL rule as Save.
-                If TmpRow.dtReserveCol11 Is Nothing OrElse TmpRow.dtReserveCol11.Trim = String.Empty OrElse (IsDate(TmpRow.dtReserveCol11) = True And TmpRow.dtReserveCol11 = CDate("30/12/1899")) Then
+                If TmpRow.dtReserveCol11 Is Nothing OrElse TmpRow.dtReserveCol11.Trim = String.Empty OrElse (IsDate(TmpRow.dtReserveCol11) = True AndAlso TmpRow.dtReserveCol11 = CDate("30/12/1899")) Then
                     InsertSqlString.Append(" , dtReserveCol11 = NULL")
                 Else
                     InsertSqlString.Append(" , dtReserveCol11=")
@@ -250,7 +257,7 @@ Public Class clsShippingMethod
                     SqlComm.InsertCommand.Parameters.AddWithValue("@dtReserveCol11_" & i, TmpRow.dtReserveCol11)
                 End If
 
-                If TmpRow.dtReserveCol12 Is Nothing OrElse TmpRow.dtReserveCol12.Trim = String.Empty OrElse (IsDate(TmpRow.dtReserveCol12) = True And TmpRow.dtReserveCol12 = CDate("30/12/1899")) Then
+                If TmpRow.dtReserveCol12 Is Nothing OrElse TmpRow.dtReserveCol12.Trim = String.Empty OrElse (IsDate(TmpRow.dtReserveCol12) = True AndAlso TmpRow.dtReserveCol12 = CDate("30/12/1899")) Then
                     InsertSqlString.Append(" , dtReserveCol12 = NULL")
                 Else
                     InsertSqlString.Append(" , dtReserveCol12=")

@@ -315,7 +315,7 @@ Public Class MasterDataJobsTests
     ' J11: a unit (resource centre's unit node), a transaction type (its operation-task node) and a shipping method (its shipper node) are added in the
     ' general editor and listed, their editors' boxes captioned for their kind (named as setFormControls compares it,
     ' "Unit"/"TxnTask", not iEditor's "UOM"/"SR_TYPE"). The unit's and the type's saves are told as saved; the shipping method's save writes the
-    ' row and then stops: its SQL commits a transaction it never began (clsShippingMethod.vb:182). Left so:
+    ' row and then stops: its SQL commits a transaction it never began (clsShippingMethod.vb:188). Left so:
     ' past it the editor's custom fields go to table "ShippingMethod" (XtraFrmGeneralEditor.3.vb:548), the
     ' list's own table, whose DELETE (clsCustomInfoOp.vb:65) would empty the list after every save.
     <Fact>
@@ -370,7 +370,7 @@ Public Class MasterDataJobsTests
     ' the editor reads them: it read DESC_1 and "PaymentTerm Id"; the shipping methods' list also names its code and
     ' description Code/Desc and the editor reads the key as the list names it, shipping_method_id, where it read
     ' "Shipping Method Id" (the shipping terms' likewise, shipping_term_id for "Shipping Term Id"); the transaction types' list names them Code/Desc too and the key is its RowNum, where
-    ' the editor read "Sr Txn Type ID"; the method's save then stops at its COMMIT with no BEGIN, clsShippingMethod.vb:287); Copy in the unit list refuses the copied entry's own
+    ' the editor read "Sr Txn Type ID"; the method's save then stops at its COMMIT with no BEGIN, clsShippingMethod.vb:300); Copy in the unit list refuses the copied entry's own
     ' code (the code check skipped the copied row as if it were the entry edited) and saves the entry under a new code. The unit's save is told as saved; the item group's writes the
     ' row and then stops: it drops a procedure SP_UP_item_group that nothing makes or calls (clsItemGroup.vb:277;
     ' no shape follows from it, and a copy in the schema would be gone after the first save).
