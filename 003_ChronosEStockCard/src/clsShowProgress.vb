@@ -103,7 +103,7 @@ Partial Public Class ClsShowProgress
                     If Not drow(0).ToString().Trim() = String.Empty Then
                         Me._lookup.Items.Add(drow(1).ToString())
                     End If
-                ElseIf Me._TableName = "ItemGroup" Or Me._TableName = "ItemCategory" Or Me._TableName = "ProdStageHistory" Then
+                ElseIf Me._TableName = "ItemGroup" Or Me._TableName = "ItemCategory" Or Me._TableName = "ProdStageHistory" Or Me._TableName = "Supplier" Or Me._TableName = "Customer" Or Me._TableName = "Packing" Then
                     If Not drow(0).ToString().Trim() = String.Empty Then
                         Me._lookup.Items.Add(drow(1).ToString())
                     End If
