@@ -337,6 +337,8 @@ Partial Public Class clsStockEdit
 
             SB = Nothing
         Catch ex As SqlClient.SqlException
+            XtraMessageBox.Show(ex.Message, My.Resources.Msg_Title_ERR, System.Windows.Forms.MessageBoxButtons.OK, _
+                            System.Windows.Forms.MessageBoxIcon.Error)
             mySQLAdapter.Dispose()
             dbconn.CloseDB()
             SB = Nothing
@@ -361,22 +363,25 @@ Partial Public Class clsStockEdit
 
             dbconn.CloseDB()
         Catch ex As Exception
+            XtraMessageBox.Show(ex.Message, My.Resources.Msg_Title_ERR, System.Windows.Forms.MessageBoxButtons.OK, _
+                            System.Windows.Forms.MessageBoxIcon.Error)
             mySQLAdapter.Dispose()
             dbconn.CloseDB()
         End Try
         Return dsData
     End Function
     Public Function IsValidTxnNO(ByRef DbSet As DBsetting, ByVal Value As String, ByVal CompanyID As Integer) As Boolean
+        Dim dr_AuditTable As SqlClient.SqlDataReader = Nothing
         Try
             'Search for the TxnNo in the AuditTrail table
             Dim SearchTxnNOInAuditTable As New SqlClient.SqlCommand
-            AppDbSetting.OpenDB()
+            DbSet.OpenDB()
             SearchTxnNOInAuditTable.CommandType = CommandType.Text
             SearchTxnNOInAuditTable.Connection = DbSet.DBConnection
             SearchTxnNOInAuditTable.CommandText = "SELECT * FROM AuditTrail WHERE TxnNo= @TxnNo AND  AuditTrail.CompanyID= @CompanyID"
             SearchTxnNOInAuditTable.Parameters.AddWithValue("@TxnNo", Value.Trim)
             SearchTxnNOInAuditTable.Parameters.AddWithValue("@CompanyID", CompanyID)
-            Dim dr_AuditTable As SqlClient.SqlDataReader = SearchTxnNOInAuditTable.ExecuteReader
+            dr_AuditTable = SearchTxnNOInAuditTable.ExecuteReader
             dr_AuditTable.Read()
 
             If dr_AuditTable.HasRows Then
@@ -392,6 +397,10 @@ Partial Public Class clsStockEdit
             End If
 
         Catch ex As Exception
+            XtraMessageBox.Show(ex.Message, My.Resources.Msg_Title_ERR, System.Windows.Forms.MessageBoxButtons.OK, _
+                            System.Windows.Forms.MessageBoxIcon.Error)
+            If dr_AuditTable IsNot Nothing Then dr_AuditTable.Close()
+            DbSet.CloseDB()
             Return False
         End Try
     End Function

@@ -180,13 +180,6 @@ Partial Public Class clsStockEdit
         End Get
     End Property
 
-    ''' <summary>The session's connection, on which the audit-trail check runs.</summary>
-    Private ReadOnly Property AppDbSetting As DBsetting
-        Get
-            Return g_DbConnection
-        End Get
-    End Property
-
     ''' <summary>Formats of the dates written into the SQL text.</summary>
     Private Const _DATETIME_FORMAT As String = "yyyy-MM-dd HH:mm:ss"
     Private Const gc_DateFormat As String = "yyyy-MM-dd"
