@@ -18,10 +18,11 @@ Partial Public Class clsStockEdit
             DsEditStock = New DataSet
             Dim sql_get_editno As System.Text.StringBuilder
             sql_get_editno = New System.Text.StringBuilder
-            sql_get_editno.Append("select distinct she_editno from c_stock_edit_head where delete_flag = 0 ")
-            If rowLimit <> 0 Then
-                sql_get_editno.Append(" and top " & rowLimit)
+            sql_get_editno.Append("select distinct ")
+            If rowLimit > 0 Then
+                sql_get_editno.Append(" top " & rowLimit)
             End If
+            sql_get_editno.Append(" she_editno from c_stock_edit_head where delete_flag = 0 ")
             sql_get_editno.Append(" and company_id = " & company_id)
             If TxnNO.Trim <> "" Then
                 sql_get_editno.Append(" and she_editno = @TxnNO")
