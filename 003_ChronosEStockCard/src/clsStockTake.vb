@@ -142,7 +142,7 @@ Public Class clsStockTake
                 itmSQL_stocktake.Append(" ORDER BY NEWID() ")
             End If
             If orderField.Trim <> String.Empty Then
-                itmSQL_stocktake.Append(" ORDER BY ")
+                itmSQL_stocktake.Append(If(bRandom, ", ", " ORDER BY "))
                 itmSQL_stocktake.Append(orderField)
             End If
 
@@ -338,10 +338,12 @@ Public Class clsStockTake
             itmSQL_stocktake.Append("SELECT * FROM imv_lock_summ ")
 
             If whereclause.Trim() <> String.Empty Then
-                itmSQL_stocktake.Append("WHERE  ")
+                itmSQL_stocktake.Append("WHERE  (")
                 itmSQL_stocktake.Append(whereclause)
+                itmSQL_stocktake.Append(") AND dblQty > 0 ")
+            Else
+                itmSQL_stocktake.Append(" WHERE dblQty > 0 ")
             End If
-            itmSQL_stocktake.Append(" WHERE dblQty > 0 ")
             If orderField.Trim <> String.Empty Then
                 itmSQL_stocktake.Append(" ORDER BY ")
                 itmSQL_stocktake.Append(orderField)
@@ -768,6 +770,14 @@ Public Class clsStockTake
                 Return False
             End If
         Catch ex As Exception
+            Try
+                If dbconn.DBConnection IsNot Nothing AndAlso dbconn.DBConnection.State = ConnectionState.Open Then
+                    Dim rbCommand As New SqlCommand("IF @@TRANCOUNT > 0 ROLLBACK TRANSACTION;", dbconn.DBConnection)
+                    rbCommand.ExecuteNonQuery()
+                    rbCommand.Dispose()
+                End If
+            Catch
+            End Try
             dbconn.CloseDB()
             MsgBox(ex.Message)
             Return False
