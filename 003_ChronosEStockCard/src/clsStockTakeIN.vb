@@ -40,7 +40,7 @@ Public Class clsStockTakeIN
                         End If
                     End If
                 End If
-                If SerialNo = "0" Then
+                If SerialNo = "0" OrElse SerialNo.Length = 0 Then
                     SerialNo = GetSeqByName(Dbset.DBConnection, SERIAL_NO, SearchCriteria.CompanyID, Nothing).ToString
                 End If
                
