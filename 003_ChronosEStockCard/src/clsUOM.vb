@@ -128,7 +128,7 @@ Public Class clsUOM
                     End If
 
                     'Reserver Date1
-                    If .dtReserveCol11 Is Nothing OrElse CStr(.dtReserveCol11).Trim = String.Empty OrElse (IsDate(.dtReserveCol11) And .dtReserveCol11 = CDate("Jan 1, 1900")) Then
+                    If .dtReserveCol11 Is Nothing OrElse CStr(.dtReserveCol11).Trim = String.Empty OrElse (IsDate(.dtReserveCol11) AndAlso .dtReserveCol11 = CDate("Jan 1, 1900")) Then
                         strSQLQueryString.Append(", NULL")
                     Else
                         strSQLQueryString.Append(",'")
@@ -164,7 +164,19 @@ Public Class clsUOM
             ArrUOM.Clear()
             xSqlDA.InsertCommand.CommandText = strSQLQueryString.ToString
             strSQLQueryString = Nothing
-            Dim rSaveRow As Integer = xSqlDA.InsertCommand.ExecuteNonQuery
+            Dim rSaveRow As Integer
+            Try
+                rSaveRow = xSqlDA.InsertCommand.ExecuteNonQuery
+            Catch
+                Try
+                    xSqlDA.InsertCommand.CommandText = "IF @@TRANCOUNT > 0 ROLLBACK TRANSACTION"
+                    xSqlDA.InsertCommand.ExecuteNonQuery()
+                Catch
+                End Try
+                xSqlDA.Dispose()
+                objDBsetting.CloseDB()
+                Throw
+            End Try
             If rSaveRow = -1 Then
                 xSqlDA.InsertCommand.CommandText = "ROLLBACK TRANSACTION"
                 xSqlDA.InsertCommand.ExecuteNonQuery()
@@ -179,6 +191,7 @@ Public Class clsUOM
                 Return "Saved"
             End If
         Else
+            objDBsetting.CloseDB()
             Return "NoRow"
         End If
     End Function
@@ -263,7 +276,7 @@ Public Class clsUOM
                     End If
 
                     'Reserver Date1
-                    If .dtReserveCol11 Is Nothing OrElse CStr(.dtReserveCol11).Trim = String.Empty OrElse (IsDate(.dtReserveCol11) And .dtReserveCol11 = CDate("Jan 1, 1900")) Then
+                    If .dtReserveCol11 Is Nothing OrElse CStr(.dtReserveCol11).Trim = String.Empty OrElse (IsDate(.dtReserveCol11) AndAlso .dtReserveCol11 = CDate("Jan 1, 1900")) Then
                         strSQLQueryString.Append(" , dtReserveCol11 = NULL")
                     Else
                         strSQLQueryString.Append(" , dtReserveCol11 = '")
@@ -300,7 +313,19 @@ Public Class clsUOM
             ArrUpdateUOM.Clear()
             xSqlDA.InsertCommand.CommandText = strSQLQueryString.ToString
             strSQLQueryString = Nothing
-            Dim rSaveRow As Integer = xSqlDA.InsertCommand.ExecuteNonQuery
+            Dim rSaveRow As Integer
+            Try
+                rSaveRow = xSqlDA.InsertCommand.ExecuteNonQuery
+            Catch
+                Try
+                    xSqlDA.InsertCommand.CommandText = "IF @@TRANCOUNT > 0 ROLLBACK TRANSACTION"
+                    xSqlDA.InsertCommand.ExecuteNonQuery()
+                Catch
+                End Try
+                xSqlDA.Dispose()
+                objDBsetting.CloseDB()
+                Throw
+            End Try
             If rSaveRow = -1 Then
                 xSqlDA.InsertCommand.CommandText = "ROLLBACK TRANSACTION"
                 xSqlDA.InsertCommand.ExecuteNonQuery()
