@@ -93,6 +93,7 @@ Partial Public Class XtraUserctrlAlertDetails
         ' Old columns are cleared so the view can take its columns from the new table.
         cboEventCode.Properties.View.Columns.Clear()
         cboEventCode.Properties.DataSource = ds.Tables(0)
+        cboEventCode.Properties.View.PopulateColumns(ds.Tables(0))
         cboEventCode.Properties.DisplayMember = gc_AllName
         ' The ID, not the code or name, becomes EditValue, while the name is what is shown.
         cboEventCode.Properties.ValueMember = gn_AllID
@@ -150,7 +151,7 @@ Partial Public Class XtraUserctrlAlertDetails
 
 
                 dvMainManager1 = New DataViewManager(ds1)
-                dvMain1 = dvMainManager.CreateDataView(ds1.Tables(0))
+                dvMain1 = dvMainManager1.CreateDataView(ds1.Tables(0))
                 gcShelfLife.DataSource = dvMain1
                 gvShelfLife.PopulateColumns(ds1.Tables(0))
                 FormatReportgridViewAL001ForShelfLife(gvShelfLife)
@@ -172,7 +173,7 @@ Partial Public Class XtraUserctrlAlertDetails
 
 
                     dvMainManager2 = New DataViewManager(ds2)
-                    dvMain2 = dvMainManager.CreateDataView(ds2.Tables(0))
+                    dvMain2 = dvMainManager2.CreateDataView(ds2.Tables(0))
                     gcItemReserve.DataSource = dvMain2
                     gvItemReserve.PopulateColumns(ds2.Tables(0))
                     FormatReportgridViewAL001ForItemReserve(gvItemReserve)
@@ -215,7 +216,7 @@ Partial Public Class XtraUserctrlAlertDetails
         End If
         If Not maingridview.Columns("PRICE") Is Nothing Then
             maingridview.Columns("PRICE").DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
-            maingridview.Columns("PRICE").DisplayFormat.FormatString = SQL_DATE_FORMAT
+            maingridview.Columns("PRICE").DisplayFormat.FormatString = gc_OnlyNumeric
         End If
 
         If Not maingridview.Columns("LINEITEMGUID") Is Nothing Then
@@ -234,7 +235,7 @@ Partial Public Class XtraUserctrlAlertDetails
         End If
         If Not maingridview.Columns("PRICE") Is Nothing Then
             maingridview.Columns("PRICE").DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
-            maingridview.Columns("PRICE").DisplayFormat.FormatString = SQL_DATE_FORMAT
+            maingridview.Columns("PRICE").DisplayFormat.FormatString = gc_OnlyNumeric
         End If
         If Not maingridview.Columns("LINEITEMGUID") Is Nothing Then
             maingridview.Columns("LINEITEMGUID").Visible = False
