@@ -362,6 +362,16 @@ Namespace DevExpress.XtraGrid.Views.Base
             Return GetDataRow(_focused)
         End Function
 
+        ''' <summary>The handle of the row at an index of the data source (before the view's filter and sort); InvalidRowHandle if the view does not show it.</summary>
+        Public Function GetRowHandle(listSourceIndex As Integer) As Integer
+            If _dv Is Nothing Then Return If(listSourceIndex >= 0 AndAlso listSourceIndex < RowCount, listSourceIndex, DevExpress.XtraGrid.GridControl.InvalidRowHandle)
+            If listSourceIndex < 0 OrElse listSourceIndex >= _dv.Table.Rows.Count Then Return DevExpress.XtraGrid.GridControl.InvalidRowHandle
+            For i = 0 To _dv.Count - 1
+                If _dv(i).Row Is _dv.Table.Rows(listSourceIndex) Then Return i
+            Next
+            Return DevExpress.XtraGrid.GridControl.InvalidRowHandle
+        End Function
+
         Private Function FindColumn(column As Object) As GridColumn
             If TypeOf column Is GridColumn Then Return DirectCast(column, GridColumn)
             Return _columns.ColumnByFieldName(CStr(column))

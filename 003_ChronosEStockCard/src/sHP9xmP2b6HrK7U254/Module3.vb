@@ -17,14 +17,15 @@ Module Module3
     Sub ResetGLKEJustSaved(ByRef glk As GridLookUpEdit, ByVal SelectedText As String)
         If glk.Properties.DataSource IsNot Nothing Then
             Dim idx As Integer = glk.Properties.GetIndexByKeyValue(SelectedText)
-            If idx <> -1 Then
+            Dim rowHandle As Integer = If(idx <> -1, glk.Properties.View.GetRowHandle(idx), DevExpress.XtraGrid.GridControl.InvalidRowHandle)
+            If idx <> -1 AndAlso glk.Properties.View.IsValidRowHandle(rowHandle) Then
                 ' The cast to XPLiteObject lets this work for both item_master and inventory_view
                 ' rows.
-                With CType(glk.Properties.View.GetRow(idx), XPLiteObject)
+                With CType(glk.Properties.View.GetRow(rowHandle), XPLiteObject)
                     .Reload()
                 End With
                 ' Reload changes only the object, so the grid row must be redrawn as well.
-                glk.Properties.View.RefreshRow(idx)
+                glk.Properties.View.RefreshRow(rowHandle)
             End If
         End If
     End Sub
@@ -112,6 +113,8 @@ Module Module3
                     xpCollection = New XPServerCollectionSource(xpoSession, classInfo, CriteriaOperator.Parse(" item_type='Non Inventory' AND company_id=" & company_id & ""))
                 Case ItemType.Services
                     xpCollection = New XPServerCollectionSource(xpoSession, classInfo, CriteriaOperator.Parse(" item_type='Service' AND company_id=" & company_id & ""))
+                Case ItemType.NonInventoryAndServices
+                    xpCollection = New XPServerCollectionSource(xpoSession, classInfo, CriteriaOperator.Parse(" item_type<>'Inventory' AND company_id=" & company_id & ""))
                 Case ItemType.All
                     xpCollection = New XPServerCollectionSource(xpoSession, classInfo, CriteriaOperator.Parse("company_id=" & company_id & ""))
             End Select
