@@ -3,7 +3,7 @@ Imports DevExpress.XtraReports.Localization
 
 ''' <summary>
 ''' Reads report texts from this application's resources rather than the built-in ones. Only the
-''' ids listed in GetLocalizedString get a text.
+''' ids listed in GetLocalizedString read from these resources; the rest keep the built-in texts.
 ''' </summary>
 Public Class XtraReportsLocalizer
     Inherits ReportLocalizer
@@ -448,12 +448,11 @@ Public Class XtraReportsLocalizer
                 Return manager.GetString("strLayoutOptionsAreUnavailable_NewLayoutIsNotSet")
             Case ReportStringId.ServiceInstanceWasNotFoundReportComponentException
                 Return manager.GetString("strServiceInstanceWasNotFoundReportComponentException")
-            ' Any id not listed above gets an empty string, and the base localizer is never
-            ' consulted, so such texts show blank in the designer and viewer. A listed id
-            ' whose key is absent from the resources behaves differently:
-            ' ResourceManager.GetString then returns Nothing, not "".
+            ' Any id not listed above is passed to the base localizer, which supplies its
+            ' built-in text. A listed id whose key is absent from the resources behaves
+            ' differently: ResourceManager.GetString then returns Nothing.
             Case Else
-                Return ""
+                Return MyBase.GetLocalizedString(id)
         End Select
     End Function
 End Class
