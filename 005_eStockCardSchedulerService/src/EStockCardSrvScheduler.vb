@@ -116,7 +116,7 @@ Public Class EStockCardSrvScheduler
                 If (IsDate(dtScanDateTime)) Then
                     ' With a scan time of 02:00, the run is allowed from 02:00 to 02:10 inclusive.
                     ' With five-minute sleeps, about two or three passes fall inside that window.
-                    If Now.TimeOfDay >= dtScanDateTime.TimeOfDay And Now.TimeOfDay <= dtScanDateTime.AddMinutes(10).TimeOfDay _
+                    If ((Now.TimeOfDay - dtScanDateTime.TimeOfDay).TotalMinutes + 1440) Mod 1440 <= 10 _
                         And m_bScanned = False Then
                         EventLog.WriteEntry("EStockSchedular Log", "Data Backup Maintenance - Current Date: " & CStr(Now.Date) & " Last Backup Date: " & CStr(m_strLastDate), EventLogEntryType.Information)
                         strError = String.Empty
