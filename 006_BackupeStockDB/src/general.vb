@@ -19,7 +19,7 @@ Module General
             Dim isBind As Boolean = False
             ' Any registry error leaves isBind False, so the native path is returned.
             Try
-                Dim sqlInstances As RegistryKey = Registry.LocalMachine.OpenSubKey(SqlVersion)
+                Using sqlInstances As RegistryKey = Registry.LocalMachine.OpenSubKey(SqlVersion)
                 If sqlInstances IsNot Nothing Then
                     Dim instances As String() = CType(sqlInstances.GetValue("InstalledInstances"), String())
                     If instances IsNot Nothing AndAlso instances.Length > 0 Then
@@ -33,6 +33,7 @@ Module General
                     End If
                     instances = Nothing
                 End If
+                End Using
             Catch ex As Exception
             End Try
 
