@@ -531,7 +531,7 @@ Partial Public Class clsReports
             If strwhereclause.ToString <> String.Empty Then
                 _sb.Append(" AND " & strwhereclause)
             End If
-            _sb.Append(" ORDER BY lib_unit_of_measurement.unit_of_measurement")
+            _sb.Append(" ORDER BY uom")
 
             ''Open the database
             dbconn.OpenDB()
