@@ -1032,6 +1032,14 @@ Public Class clsStockTake
                 Return False
             End If
         Catch ex As Exception
+            Try
+                If dbconn.DBConnection IsNot Nothing AndAlso dbconn.DBConnection.State = ConnectionState.Open Then
+                    Dim rbCommand As New SqlCommand("IF @@TRANCOUNT > 0 ROLLBACK TRANSACTION;", dbconn.DBConnection)
+                    rbCommand.ExecuteNonQuery()
+                    rbCommand.Dispose()
+                End If
+            Catch
+            End Try
             dbconn.CloseDB()
             MsgBox(ex.Message)
             Return False
@@ -1095,6 +1103,14 @@ Public Class clsStockTake
                 Return False
             End If
         Catch ex As Exception
+            Try
+                If dbconn.DBConnection IsNot Nothing AndAlso dbconn.DBConnection.State = ConnectionState.Open Then
+                    Dim rbCommand As New SqlCommand("IF @@TRANCOUNT > 0 ROLLBACK TRANSACTION;", dbconn.DBConnection)
+                    rbCommand.ExecuteNonQuery()
+                    rbCommand.Dispose()
+                End If
+            Catch
+            End Try
             dbconn.CloseDB()
             MsgBox(ex.Message)
             Return False
@@ -1158,6 +1174,14 @@ Public Class clsStockTake
                 Return False
             End If
         Catch ex As Exception
+            Try
+                If dbconn.DBConnection IsNot Nothing AndAlso dbconn.DBConnection.State = ConnectionState.Open Then
+                    Dim rbCommand As New SqlCommand("IF @@TRANCOUNT > 0 ROLLBACK TRANSACTION;", dbconn.DBConnection)
+                    rbCommand.ExecuteNonQuery()
+                    rbCommand.Dispose()
+                End If
+            Catch
+            End Try
             dbconn.CloseDB()
             MsgBox(ex.Message)
             Return False
