@@ -229,6 +229,14 @@ Public Class clsAlertConfiguration
                 End If
             End If
         Catch ex As Exception
+            Try
+                If dbconn.DBConnection IsNot Nothing AndAlso dbconn.DBConnection.State = ConnectionState.Open Then
+                    Dim rbCommand As New SqlCommand("IF @@TRANCOUNT > 0 ROLLBACK TRANSACTION;", dbconn.DBConnection)
+                    rbCommand.ExecuteNonQuery()
+                    rbCommand.Dispose()
+                End If
+            Catch
+            End Try
             dbconn.CloseDB()
             dtaInquiry.Dispose()
             sbCommand = Nothing
