@@ -32,7 +32,7 @@ Partial Public Class XtraFrmStockTake
         _StockTake = Nothing
         _StockTake = New clsStockTake
 
-        dsStock = _StockTake.Get_Loc_Info(DBSetting, IntCurrentCompany, "", clsMessage.Transaction.StockTakeNoOfSample, txtNoSample.Text.Trim, True, True)
+        dsStock = _StockTake.Get_Loc_Info(DBSetting, IntCurrentCompany, clsMessage.Transaction.StockTakeNoOfSample, "", txtNoSample.Text.Trim, True, True)
 
         If dsStock.Tables.Count = 0 Then
 
