@@ -320,9 +320,12 @@ Public Class clsDatabaseMainTask
 
                 Catch ex As Exception
                     ' Resets access so the database is not left locked to a single session. If
-                    ' this statement also throws, that exception reaches the caller.
-                    sqlComm.CommandText = "ALTER DATABASE eStock SET MULTI_USER;"
-                    sqlComm.ExecuteNonQuery()
+                    ' this statement also throws, Fail is still returned.
+                    Try
+                        sqlComm.CommandText = "ALTER DATABASE eStock SET MULTI_USER;"
+                        sqlComm.ExecuteNonQuery()
+                    Catch
+                    End Try
 
                     dbmySQL.Close()
                     dbmySQL.Dispose()
