@@ -4,8 +4,7 @@ Imports System.Resources
 ''' <summary>
 ''' Supplies the preview strings by overriding PreviewLocalizer. Each PreviewStringId that the
 ''' Select Case below lists gets its text from the embedded "eStockCard3.XtraPrintingStrings"
-''' resource. Every other id gets an empty string, so this class fully replaces the built-in wording
-''' rather than adding to it.
+''' resource. Every other id keeps the built-in wording.
 ''' </summary>
 Public Class XtraPrintingLocalizer
     Inherits PreviewLocalizer
@@ -572,10 +571,8 @@ Public Class XtraPrintingLocalizer
             Case PreviewStringId.Borders_Grid
                 Return res.GetString("xtpBorders_Grid")
         End Select
-        ' Reached only for ids that no Case lists. These get an empty string, not the base class
-        ' text, because MyBase.GetLocalizedString is not called on this path. A listed id whose key is absent
-        ' returns Nothing from GetString instead. Code that tests the result sees either an empty
-        ' string or Nothing depending on which path was taken.
-        Return ("")
+        ' Reached only for ids that no Case lists. These get the base class text. A listed id
+        ' whose key is absent returns Nothing from GetString instead.
+        Return MyBase.GetLocalizedString(id)
     End Function
 End Class
