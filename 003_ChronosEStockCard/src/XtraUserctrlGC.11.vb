@@ -133,6 +133,7 @@ Partial Public Class XtraUserctrlGC
         cboSuppCust.EditValue = ""
         cboSuppCust.Properties.View.Columns.Clear()
         cboSuppCust.Properties.DataSource = dsCustSuppList.Tables(0)
+        cboSuppCust.Properties.View.PopulateColumns(dsCustSuppList.Tables(0))
         cboSuppCust.Properties.DisplayMember = "custsupp_code"
         cboSuppCust.Properties.ValueMember = "custsupp_name"
         cboSuppCust.Properties.View.Columns("custsupp_id").Visible = False
@@ -176,6 +177,7 @@ Partial Public Class XtraUserctrlGC
         cboSuppCust.EditValue = ""
         cboSuppCust.Properties.View.Columns.Clear()
         cboSuppCust.Properties.DataSource = dsCustomerList.Tables(0)
+        cboSuppCust.Properties.View.PopulateColumns(dsCustomerList.Tables(0))
         cboSuppCust.Properties.DisplayMember = "cust_code"
         cboSuppCust.Properties.ValueMember = "cust_name"
         cboSuppCust.Properties.View.Columns("cust_id").Visible = False
@@ -239,6 +241,7 @@ Partial Public Class XtraUserctrlGC
         cboArea.EditValue = ""
         cboArea.Properties.View.Columns.Clear()
         cboArea.Properties.DataSource = dsAreaList.Tables(0)
+        cboArea.Properties.View.PopulateColumns(dsAreaList.Tables(0))
         cboArea.Properties.DisplayMember = "areaCode"
         ' Here the value member is areaId, so unlike the other pickers EditValue holds the id
         ' rather than a name or description.
