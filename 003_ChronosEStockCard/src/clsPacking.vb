@@ -107,9 +107,9 @@ Public Class clsPacking
 
                 End If
                 str.Append(", ")
-                str.Append(rPacking.StrReserveCol13)
+                str.Append(rPacking.StrReserveCol13.ToString(System.Globalization.CultureInfo.InvariantCulture))
                 str.Append(", ")
-                str.Append(rPacking.StrReserveCol14)
+                str.Append(rPacking.StrReserveCol14.ToString(System.Globalization.CultureInfo.InvariantCulture))
                 str.Append(", '")
                 str.Append(EscapeQuote(rPacking.StrReserveCol15))
                 str.Append("', ")
@@ -117,10 +117,22 @@ Public Class clsPacking
                 str.Append("); ")
 
             Next
-            ListInsert.Clear()
             Adapter.InsertCommand.CommandText = str.ToString
             str = Nothing
-            Dim intResult As Integer = Adapter.InsertCommand.ExecuteNonQuery
+            Dim intResult As Integer
+            Try
+                intResult = Adapter.InsertCommand.ExecuteNonQuery
+            Catch
+                Try
+                    Adapter.InsertCommand.CommandText = " SET DATEFORMAT MDY;"
+                    Adapter.InsertCommand.ExecuteNonQuery()
+                Catch
+                End Try
+                Adapter.Dispose()
+                mDBSetting.CloseDB()
+                Throw
+            End Try
+            ListInsert.Clear()
             If intResult = -1 Then
 
                 Adapter.InsertCommand.CommandText = " SET DATEFORMAT MDY;"
@@ -137,6 +149,7 @@ Public Class clsPacking
                 Return "Packing table has been updated"
             End If
         End If
+        mDBSetting.CloseDB()
         Return "No data need update"
     End Function
     Public Function Update() As String
@@ -203,18 +216,30 @@ Public Class clsPacking
                 End If
 
                 str.Append(",   ReserveCol13 = ")
-                str.Append(rPacking.StrReserveCol13)
+                str.Append(rPacking.StrReserveCol13.ToString(System.Globalization.CultureInfo.InvariantCulture))
                 str.Append(",   ReserveCol14 = ")
-                str.Append(rPacking.StrReserveCol14)
+                str.Append(rPacking.StrReserveCol14.ToString(System.Globalization.CultureInfo.InvariantCulture))
                 str.Append(",   ReserveCol15 = '")
                 str.Append(EscapeQuote(rPacking.StrReserveCol15))
                 str.Append("'  Where " & _
                    "  PackID = " & rPacking.intPackID & ";")
             Next
-            ListUpdate.Clear()
             Adapter.InsertCommand.CommandText = str.ToString
             str = Nothing
-            Dim intResult As Integer = Adapter.InsertCommand.ExecuteNonQuery
+            Dim intResult As Integer
+            Try
+                intResult = Adapter.InsertCommand.ExecuteNonQuery
+            Catch
+                Try
+                    Adapter.InsertCommand.CommandText = " SET DATEFORMAT MDY;"
+                    Adapter.InsertCommand.ExecuteNonQuery()
+                Catch
+                End Try
+                Adapter.Dispose()
+                mDBSetting.CloseDB()
+                Throw
+            End Try
+            ListUpdate.Clear()
             If intResult = -1 Then
                 Adapter.InsertCommand.CommandText = " SET DATEFORMAT MDY;"
                 Adapter.InsertCommand.ExecuteNonQuery()
