@@ -123,9 +123,9 @@ Public Class clsPaymentTerm
                 End If
 
                 sqlStr.Append(",")
-                sqlStr.Append(InsertTable.StrReserveCol13)
+                sqlStr.Append(InsertTable.StrReserveCol13.ToString(System.Globalization.CultureInfo.InvariantCulture))
                 sqlStr.Append(",")
-                sqlStr.Append(InsertTable.StrReserveCol14)
+                sqlStr.Append(InsertTable.StrReserveCol14.ToString(System.Globalization.CultureInfo.InvariantCulture))
                 sqlStr.Append(",'")
                 sqlStr.Append(FixQuote(InsertTable.StrReserveCol15))
                 sqlStr.Append("') ")
@@ -134,7 +134,19 @@ Public Class clsPaymentTerm
             DACom.InsertCommand.CommandText = sqlStr.ToString
             sqlStr = Nothing
             Dim intResult As Integer
-            intResult = DACom.InsertCommand.ExecuteNonQuery()
+            Try
+                intResult = DACom.InsertCommand.ExecuteNonQuery()
+            Catch
+                Try
+                    DACom.InsertCommand.Parameters.Clear()
+                    DACom.InsertCommand.CommandText = "IF @@TRANCOUNT > 0 ROLLBACK"
+                    DACom.InsertCommand.ExecuteNonQuery()
+                Catch
+                End Try
+                DACom.Dispose()
+                objDBSetting.CloseDB()
+                Throw
+            End Try
             If intResult = -1 Then
 
                 DACom.InsertCommand.CommandText = "ROLLBACK"
@@ -150,6 +162,7 @@ Public Class clsPaymentTerm
                 Return "Save payment term setting completed."
             End If
         End If
+        objDBSetting.CloseDB()
         Return "There are found no payment term row to save."
     End Function
 
@@ -228,9 +241,9 @@ Public Class clsPaymentTerm
                 End If
 
                 sqlStr.Append(",StrReserveCol13=")
-                sqlStr.Append(UpdateTable.StrReserveCol13)
+                sqlStr.Append(UpdateTable.StrReserveCol13.ToString(System.Globalization.CultureInfo.InvariantCulture))
                 sqlStr.Append(",StrReserveCol14=")
-                sqlStr.Append(UpdateTable.StrReserveCol14)
+                sqlStr.Append(UpdateTable.StrReserveCol14.ToString(System.Globalization.CultureInfo.InvariantCulture))
                 sqlStr.Append(",StrReserveCol15='")
                 sqlStr.Append(FixQuote(UpdateTable.StrReserveCol15))
                 sqlStr.Append("' WHERE intPaymentTermID=" & CStr(UpdateTable.intPaymentTermID) & " ")
@@ -239,7 +252,19 @@ Public Class clsPaymentTerm
             DACom.InsertCommand.CommandText = sqlStr.ToString
             sqlStr = Nothing
             Dim intResult As Integer
-            intResult = DACom.InsertCommand.ExecuteNonQuery()
+            Try
+                intResult = DACom.InsertCommand.ExecuteNonQuery()
+            Catch
+                Try
+                    DACom.InsertCommand.Parameters.Clear()
+                    DACom.InsertCommand.CommandText = "IF @@TRANCOUNT > 0 ROLLBACK"
+                    DACom.InsertCommand.ExecuteNonQuery()
+                Catch
+                End Try
+                DACom.Dispose()
+                objDBSetting.CloseDB()
+                Throw
+            End Try
             If intResult = -1 Then
 
                 DACom.InsertCommand.CommandText = "ROLLBACK"
