@@ -44,6 +44,8 @@ Public Class clsSrTxnType
 
             Dim sqlcomm As New SqlClient.SqlDataAdapter
             Dim intResult As Integer
+            Dim bTxnStarted As Boolean = False
+            Try
             sqlcomm.InsertCommand = New SqlClient.SqlCommand
             sqlcomm.InsertCommand.Connection = dbSetting.DBConnection
             sqlcomm.InsertCommand.CommandType = CommandType.Text
@@ -51,6 +53,7 @@ Public Class clsSrTxnType
 
             sqlcomm.InsertCommand.CommandText = gc_strCommandStartWith
             sqlcomm.InsertCommand.ExecuteNonQuery()
+            bTxnStarted = True
 
             Dim i As Integer
             For i = 0 To Me.SrTxnTypeArrayList.Count - 1
@@ -142,6 +145,18 @@ Public Class clsSrTxnType
             sqlcomm.Dispose()
             dbSetting.CloseDB()
             Return gc_strSuccess
+            Catch ex As Exception
+                If bTxnStarted Then
+                    Try
+                        sqlcomm.InsertCommand.CommandText = gc_strCommandRollBack
+                        sqlcomm.InsertCommand.ExecuteNonQuery()
+                    Catch
+                    End Try
+                End If
+                sqlcomm.Dispose()
+                dbSetting.CloseDB()
+                Throw
+            End Try
         End If
         dbSetting.CloseDB()
         Return gc_strNothing
@@ -154,6 +169,8 @@ Public Class clsSrTxnType
 
             Dim sqlcomm As New SqlClient.SqlDataAdapter
             Dim intResult As Integer
+            Dim bTxnStarted As Boolean = False
+            Try
             sqlcomm.InsertCommand = New SqlClient.SqlCommand
             sqlcomm.InsertCommand.Connection = dbSetting.DBConnection
             sqlcomm.InsertCommand.CommandType = CommandType.Text
@@ -161,6 +178,7 @@ Public Class clsSrTxnType
 
             sqlcomm.InsertCommand.CommandText = gc_strCommandStartWith
             sqlcomm.InsertCommand.ExecuteNonQuery()
+            bTxnStarted = True
 
             Dim i As Integer
             For i = 0 To Me.UpdateSrTxnTypeArrayList.Count - 1
@@ -254,6 +272,18 @@ Public Class clsSrTxnType
             sqlcomm.Dispose()
             dbSetting.CloseDB()
             Return gc_strSuccess
+            Catch ex As Exception
+                If bTxnStarted Then
+                    Try
+                        sqlcomm.InsertCommand.CommandText = gc_strCommandRollBack
+                        sqlcomm.InsertCommand.ExecuteNonQuery()
+                    Catch
+                    End Try
+                End If
+                sqlcomm.Dispose()
+                dbSetting.CloseDB()
+                Throw
+            End Try
         End If
         dbSetting.CloseDB()
         Return gc_strNothing
