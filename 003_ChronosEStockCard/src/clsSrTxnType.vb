@@ -119,9 +119,9 @@ Public Class clsSrTxnType
                     End If
                 End If
                 strSQL.Append(",")
-                strSQL.Append(CurRow.StrReserveCol13)
+                strSQL.Append(CurRow.StrReserveCol13.ToString(System.Globalization.CultureInfo.InvariantCulture))
                 strSQL.Append(",")
-                strSQL.Append(CurRow.StrReserveCol14)
+                strSQL.Append(CurRow.StrReserveCol14.ToString(System.Globalization.CultureInfo.InvariantCulture))
                 strSQL.Append(",'")
                 strSQL.Append(CurRow.StrReserveCol15.Replace("'", "''"))
                 strSQL.Append("',")
@@ -244,9 +244,9 @@ Public Class clsSrTxnType
 
 
                 strSQL.Append(",StrReserveCol13=")
-                strSQL.Append(CurRow.StrReserveCol13)
+                strSQL.Append(CurRow.StrReserveCol13.ToString(System.Globalization.CultureInfo.InvariantCulture))
                 strSQL.Append(",StrReserveCol14=")
-                strSQL.Append(CurRow.StrReserveCol14)
+                strSQL.Append(CurRow.StrReserveCol14.ToString(System.Globalization.CultureInfo.InvariantCulture))
 
                 strSQL.Append(",StrReserveCol15='")
                 strSQL.Append(CurRow.StrReserveCol15.Replace("'", "''"))
