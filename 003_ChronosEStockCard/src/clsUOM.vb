@@ -137,7 +137,7 @@ Public Class clsUOM
                     End If
 
                     'Reserver Date2
-                    If .dtReserveCol12 Is Nothing OrElse CStr(.dtReserveCol12).Trim = String.Empty OrElse (IsDate(.dtReserveCol12) And .dtReserveCol12 = CDate("Jan 1, 1900")) Then
+                    If .dtReserveCol12 Is Nothing OrElse CStr(.dtReserveCol12).Trim = String.Empty OrElse (IsDate(.dtReserveCol12) AndAlso .dtReserveCol12 = CDate("Jan 1, 1900")) Then
                         strSQLQueryString.Append(", NULL")
                     Else
                         strSQLQueryString.Append(",'")
@@ -285,7 +285,7 @@ Public Class clsUOM
                     End If
 
                     'Reserver Date2
-                    If .dtReserveCol12 Is Nothing OrElse CStr(.dtReserveCol12).Trim = String.Empty OrElse (IsDate(.dtReserveCol12) And .dtReserveCol12 = CDate("Jan 1, 1900")) Then
+                    If .dtReserveCol12 Is Nothing OrElse CStr(.dtReserveCol12).Trim = String.Empty OrElse (IsDate(.dtReserveCol12) AndAlso .dtReserveCol12 = CDate("Jan 1, 1900")) Then
                         strSQLQueryString.Append(" , dtReserveCol12 = NULL")
                     Else
                         strSQLQueryString.Append(" , dtReserveCol12 = '")
