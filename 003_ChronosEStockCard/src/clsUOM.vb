@@ -147,10 +147,10 @@ Public Class clsUOM
                     strSQLQueryString.Append(",")
 
                     'ReserveNumber1
-                    strSQLQueryString.Append(.StrReserveCol13)
+                    strSQLQueryString.Append(.StrReserveCol13.ToString(System.Globalization.CultureInfo.InvariantCulture))
                     strSQLQueryString.Append(",")
                     'ReserveNumber2
-                    strSQLQueryString.Append(.StrReserveCol14)
+                    strSQLQueryString.Append(.StrReserveCol14.ToString(System.Globalization.CultureInfo.InvariantCulture))
                     strSQLQueryString.Append(",'")
                     'ReserveText15
                     strSQLQueryString.Append(ReplaceQuote(.StrReserveCol15))
@@ -296,11 +296,11 @@ Public Class clsUOM
                     strSQLQueryString.Append(" , " &
                         "StrReserveCol13 = ")
                     'ReserveNumber1
-                    strSQLQueryString.Append(.StrReserveCol13)
+                    strSQLQueryString.Append(.StrReserveCol13.ToString(System.Globalization.CultureInfo.InvariantCulture))
                     strSQLQueryString.Append(", " &
                         "StrReserveCol14 = ")
                     'ReserveNumber2
-                    strSQLQueryString.Append(.StrReserveCol14)
+                    strSQLQueryString.Append(.StrReserveCol14.ToString(System.Globalization.CultureInfo.InvariantCulture))
                     strSQLQueryString.Append(", " &
                         "StrReserveCol15 = '")
                     'ReserveText15
