@@ -280,7 +280,13 @@ Public Class clsShippingMethod
             InsertSqlString = Nothing
 
             Dim JustCheck As Integer
-            JustCheck = SqlComm.InsertCommand.ExecuteNonQuery
+            Try
+                JustCheck = SqlComm.InsertCommand.ExecuteNonQuery
+            Catch
+                SqlComm.Dispose()
+                mDBSetting.CloseDB()
+                Throw
+            End Try
             SqlComm.InsertCommand.Parameters.Clear()
 
             If JustCheck = -1 Then
