@@ -73,8 +73,8 @@ Public Class clsCostCenter
                     strSQL.Append(",'").Append(ReplaceSQLString(field.dtReserveCol12)).Append("'")
                 End If
 
-                strSQL.Append(",").Append(field.StrReserveCol13)
-                strSQL.Append(",").Append(field.StrReserveCol14)
+                strSQL.Append(",").Append(field.StrReserveCol13.ToString(System.Globalization.CultureInfo.InvariantCulture))
+                strSQL.Append(",").Append(field.StrReserveCol14.ToString(System.Globalization.CultureInfo.InvariantCulture))
                 strSQL.Append(",'").Append(ReplaceSQLString(field.StrReserveCol15))
                 strSQL.Append("',").Append(field.intCompanyID)
                 strSQL.Append(" )")
