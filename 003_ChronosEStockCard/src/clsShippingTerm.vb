@@ -130,9 +130,9 @@ Public Class clsShippingTerm
           strBuilder.Append(p(rowInsert.dtReserveCol12))
         End If
         strBuilder.Append(",")
-        strBuilder.Append(rowInsert.StrReserveCol13)
+        strBuilder.Append(rowInsert.StrReserveCol13.ToString(System.Globalization.CultureInfo.InvariantCulture))
         strBuilder.Append(",")
-        strBuilder.Append(rowInsert.StrReserveCol14)
+        strBuilder.Append(rowInsert.StrReserveCol14.ToString(System.Globalization.CultureInfo.InvariantCulture))
         strBuilder.Append(",")
         strBuilder.Append(p(rowInsert.StrReserveCol15))
         strBuilder.Append(",")
@@ -236,9 +236,9 @@ Public Class clsShippingTerm
           strBuilder.Append(p(rowModified.dtReserveCol12))
         End If
         strBuilder.Append(",ReserveCol13=")
-        strBuilder.Append(rowModified.StrReserveCol13)
+        strBuilder.Append(rowModified.StrReserveCol13.ToString(System.Globalization.CultureInfo.InvariantCulture))
         strBuilder.Append(",ReserveCol14=")
-        strBuilder.Append(rowModified.StrReserveCol14)
+        strBuilder.Append(rowModified.StrReserveCol14.ToString(System.Globalization.CultureInfo.InvariantCulture))
         strBuilder.Append(",ReserveCol15=")
         strBuilder.Append(p(rowModified.StrReserveCol15))
 
