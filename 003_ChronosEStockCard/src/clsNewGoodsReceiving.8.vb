@@ -104,6 +104,8 @@ Partial Public Class clsNewGoodsReceiving
         Catch ex As SqlClient.SqlException
             MsgBox(ex.Message)
             Return False
+        Finally
+            myDBSetting.CloseDB()
         End Try
     End Function
 
