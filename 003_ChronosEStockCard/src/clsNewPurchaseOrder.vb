@@ -1580,6 +1580,8 @@ Partial Public Class clsNewPurchaseOrder
         Catch ex As SqlException
             MsgBox(ex.Message)
             bResult = False
+        Finally
+            Me.m_DBSetting.CloseDB()
         End Try
         Return bResult
     End Function
