@@ -1375,6 +1375,8 @@ Partial Public Class clsNewPurchasePayment
         Catch ex As SqlClient.SqlException
             MsgBox(ex.Message)
             result = False
+        Finally
+            Me.moDBsetting.CloseDB()
         End Try
 
         Return result
