@@ -310,6 +310,8 @@ Partial Public Class clsNewSalesInvoice
         Catch sqle As SqlException
             MsgBox(sqle.Message)
             blnReturnValue = False
+        Finally
+            CS.CloseDB()
         End Try
         Return blnReturnValue
     End Function
