@@ -1864,6 +1864,8 @@ Public Class clsNewSalesPack
         Catch ex As SqlException
             MsgBox(ex.Message)
             returnValue = False
+        Finally
+            m_DBSetting.CloseDB()
         End Try
 
         Return returnValue
