@@ -1568,6 +1568,8 @@ Public Class clsNewSalesReceivePayment
         Catch ex As SqlException
             MsgBox(ex.Message)
             successfullySaved = False
+        Finally
+            m_dbSetting.CloseDB()
         End Try
         Return successfullySaved
     End Function
