@@ -1511,6 +1511,8 @@ Public Class clsNewSalesShip
         Catch ex As SqlClient.SqlException
             MsgBox(ex.Message)
             Result = False
+        Finally
+            m_dbset.CloseDB()
         End Try
 
         Return Result
