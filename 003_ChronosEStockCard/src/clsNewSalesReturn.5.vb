@@ -547,6 +547,8 @@ Partial Public Class clsNewSalesReturn
         Catch exSQL As SqlClient.SqlException
             MsgBox(exSQL.Message)
             bRet = False
+        Finally
+            dbSettingObject.CloseDB()
         End Try
 
         Return bRet
