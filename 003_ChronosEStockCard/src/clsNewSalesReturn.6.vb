@@ -153,10 +153,11 @@ Partial Public Class clsNewSalesReturn
             If _ConfirmInfo.SalesOrderOrCashSales = "CashSales" Then
                 command1.Parameters.Clear()
                 command1.Parameters.AddWithValue("@sono", _ConfirmInfo.sono)
+                command1.Parameters.AddWithValue("@intCompanyID", _ConfirmInfo.intCompanyID)
                 ' Voided orders are excluded, and IsNull turns a null tax amount into 0.
-                command1.CommandText = "SELECT IsNull(curTaxAmount,0) FROM CashSales_MASTER WHERE sono = @sono AND Status<>'V'"
+                command1.CommandText = "SELECT IsNull(curTaxAmount,0) FROM CashSales_MASTER WHERE sono = @sono AND intCompanyID = @intCompanyID AND Status<>'V'"
                 Dim dblTaxForeignAmount As Double = Common.GetDouble(command1.ExecuteScalar)
-                command1.CommandText = "SELECT IsNull(curTaxAmountBaseCurrency,0) FROM CashSales_MASTER WHERE sono = @sono AND Status<>'V'"
+                command1.CommandText = "SELECT IsNull(curTaxAmountBaseCurrency,0) FROM CashSales_MASTER WHERE sono = @sono AND intCompanyID = @intCompanyID AND Status<>'V'"
                 Dim dblTaxAmount As Double = Common.GetDouble(command1.ExecuteScalar)
 
                 Dim da As New DataSet
@@ -189,9 +190,10 @@ Partial Public Class clsNewSalesReturn
 
                 command1.Parameters.Clear()
                 command1.Parameters.AddWithValue("@sono", _ConfirmInfo.sono)
-                command1.CommandText = "SELECT IsNull(curTaxAmount,0) FROM Sales_MASTER WHERE sono = @sono AND Status<>'V'"
+                command1.Parameters.AddWithValue("@intCompanyID", _ConfirmInfo.intCompanyID)
+                command1.CommandText = "SELECT IsNull(curTaxAmount,0) FROM Sales_MASTER WHERE sono = @sono AND intCompanyID = @intCompanyID AND Status<>'V'"
                 Dim dblTaxForeignAmount As Double = Common.GetDouble(command1.ExecuteScalar)
-                command1.CommandText = "SELECT IsNull(curTaxAmountBaseCurrency,0) FROM Sales_MASTER WHERE sono = @sono AND Status<>'V'"
+                command1.CommandText = "SELECT IsNull(curTaxAmountBaseCurrency,0) FROM Sales_MASTER WHERE sono = @sono AND intCompanyID = @intCompanyID AND Status<>'V'"
                 Dim dblTaxAmount As Double = Common.GetDouble(command1.ExecuteScalar)
                 ' As in the cash-sale branch, this UPDATE filters on intCompanyID; it must change
                 ' exactly one row, or the method returns False.
