@@ -859,8 +859,7 @@ Public Class AdminTests
     End Sub
 
     ' J61: Refresh lists each operation's active fields in the settings grids, the user ticks
-    ' the one wanted and Save writes each operation's fields with their ticks (each row stands twice:
-    ' UpdateSettings copies the table into itself, clsSettings.vb:83), which the handheld database's
+    ' the one wanted and Save writes each operation's fields with their ticks, which the handheld database's
     ' build reads back (only the ticked), and the server address typed, which the centre shows when
     ' opened again. Save is called as its button does: the button waits for SQL Server Compact on
     ' this PC (the host's). The build stops at GenerateInsert: the IN operation's settings are read
@@ -903,6 +902,18 @@ Public Class AdminTests
             End Using
             Dim saved = Sql(session.Server, "SELECT DISTINCT label_name, in_pda, field_name, field_group FROM StkTrans ORDER BY label_name").Rows.Cast(Of DataRow)()
             Assert.Equal({"From|True|from_loc|Default", "Note|False|remark|Standard"}, saved.Select(Function(r) String.Join("|", r.ItemArray)).ToArray())
+        End Using
+    End Sub
+
+    ' J61: Save writes each ticked field once: UpdateSettings used to copy the table into itself
+    ' after the inserts, so every setting stood twice.
+    <Fact>
+    Public Sub PdaCentreSettingsSaveStoresEachFieldOnce()
+        Using session = ProgramSession.Start()
+            Dim settings As New clsSettings(Globals.g_DbConnection, "StkTrans")
+            settings.AddUpdateRow(New clsSettings.Settings With {.label_name = "From", .in_pda = True, .field_name = "from_loc", .field_group = "Default", .company_id = 1})
+            Assert.Equal("Success", settings.UpdateSettings())
+            Assert.Equal({"From|True|from_loc|Default"}, Sql(session.Server, "SELECT label_name, in_pda, field_name, field_group FROM StkTrans").Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", r.ItemArray)).ToArray())
         End Using
     End Sub
 
