@@ -206,6 +206,18 @@ Public Class WarehouseTests
         End Using
     End Sub
 
+    ' J19: the add-info dialogs' customer list (ClsShowProgress.GetDataForLookup "Customer") lists
+    ' the company's customer codes; it used to be cleared and left empty.
+    <Fact>
+    Public Sub AddInfoCustomerListShowsTheCustomerCodes()
+        Using s = ProgramSession.Start()
+            s.Execute("INSERT INTO CustomerInfo (strCustCode, strCustName, intCompanyID, intStatusID) VALUES ('C001', 'First', @p0, 1)", Globals.g_CompanyID)
+            Dim list As New DevExpress.XtraEditors.Repository.RepositoryItemComboBox
+            Call New ClsShowProgress().GetDataForLookup("Customer", list)
+            Assert.Equal({"C001"}, list.Items.Cast(Of Object).Select(Function(i) CStr(i)).ToArray)
+        End Using
+    End Sub
+
     ' J19: the locations the picker hands on (XtraFrmSearchLocation's ReturnDataset) are the ones
     ' Confirm checks: it goes past "no location selected" to ValidateLoc, which reads A1's status
     ' and lock (view dtLocation) and stops at the next query, blank in the first commit
