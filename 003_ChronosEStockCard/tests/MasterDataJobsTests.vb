@@ -470,6 +470,40 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
+    ' J11: under a culture whose decimal separator is a comma (as the French language setting gives), a
+    ' packing whose number field holds a fraction is saved with it (clsPacking wrote "1,5" into its value
+    ' list: one value too many, and the save stopped).
+    <Fact>
+    Public Sub PackingWithAFractionIsSavedUnderACommaCulture()
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Dim comma = CType(New Globalization.CultureInfo("en-GB").Clone(), Globalization.CultureInfo)
+        comma.NumberFormat.NumberDecimalSeparator = ","
+        comma.NumberFormat.NumberGroupSeparator = " "
+        Threading.Thread.CurrentThread.CurrentCulture = comma
+        Using session = ProgramSession.Start(), putBack As New AdminTests.DisposeAction(Sub() Threading.Thread.CurrentThread.CurrentCulture = culture)
+            Dim main = LogIn(session)
+            Dim messages As New List(Of String)
+            Click(main, "nvPacking")
+            Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, "ucDoor")
+            WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdNew").PerformClick(),
+                       Sub(frm)
+                           If Not TypeOf frm Is XtraFrmGeneralEditor Then Exit Sub
+                           Member(Of Control)(frm, "txtCode").Text = "BX10"
+                           Member(Of Control)(frm, "txtDesc").Text = "Box of 10"
+                           Member(Of DevExpress.XtraEditors.SpinEdit)(frm, "reserve_col13").Value = 1.5D
+                           Try
+                               Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdSave").PerformClick()
+                           Catch ex As SqlClient.SqlException
+                               messages.Add(ex.Message)
+                           End Try
+                           If frm.Visible Then frm.Close()
+                       End Sub, messages)
+            Dim stored = session.Scalar("SELECT ReserveCol13 FROM Packing WHERE PackCode = 'BX10'")
+            Assert.True(TypeOf stored Is Double AndAlso CDbl(stored) = 1.5, String.Join(" | ", messages))
+            Assert.Contains("Msg_COM_SAVE_OK", messages)
+        End Using
+    End Sub
+
     ' J11: Void in the unit, item-group, packing, payment-term, shipping-term, shipping-method and
     ' transaction-type lists voids the focused entry: the list reads each class's own success answer (not
     ' "T", which none gives; clsItemGroup's was inverted) and moves the entry to the void tab (the void
