@@ -504,6 +504,28 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
+    ' J15: a transaction type added on the fly (the type box of the stock screens, XtraFrmRetrieve.10.vb:133)
+    ' is queued with its text fields unset, so clsSrTxnType's save stops; it left its transaction open on
+    ' the shared connection, and the unit saved next on that connection was rolled back with it.
+    <Fact>
+    Public Sub AFailedTransactionTypeSaveDoesNotTakeTheNextSaveWithIt()
+        Using session = ProgramSession.Start()
+            Dim types As New clsSrTxnType(session.Db)
+            types.AddRow(New clsSrTxnType.SrTxnTypeTable With {.strCode = "RCV", .strDesc = "RCV", .intCompanyID = Globals.g_CompanyID, .dtReserveCol11 = String.Empty, .dtReserveCol12 = String.Empty, .intStatusID = 1})
+            Try
+                types.Save()
+            Catch ex As NullReferenceException
+            End Try
+            Dim units As New clsUOM(session.Db)
+            units.AddRow(New clsUOM.UOMTable With {.strCode = "BOX", .strDesc = "Box", .intStatusID = 1, .intCompanyID = Globals.g_CompanyID,
+                                                   .StrReserveCol1 = "", .StrReserveCol2 = "", .StrReserveCol3 = "", .StrReserveCol4 = "", .StrReserveCol5 = "",
+                                                   .StrReserveCol6 = "", .StrReserveCol7 = "", .StrReserveCol8 = "", .dtReserveCol11 = "", .dtReserveCol12 = "", .StrReserveCol15 = ""})
+            Assert.Equal("Saved", units.Save())
+            SqlClient.SqlConnection.ClearAllPools() ' the pooled connections end, as at the program's exit
+            Assert.Equal(1, CInt(session.Scalar("SELECT COUNT(*) FROM tbUOM WHERE strUOMCode = 'BOX'")))
+        End Using
+    End Sub
+
     ' J11: Void in the unit, item-group, packing, payment-term, shipping-term, shipping-method and
     ' transaction-type lists voids the focused entry: the list reads each class's own success answer (not
     ' "T", which none gives; clsItemGroup's was inverted) and moves the entry to the void tab (the void
