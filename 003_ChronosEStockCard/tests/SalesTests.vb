@@ -1119,6 +1119,17 @@ Public Class SalesTests
         End Using
     End Sub
 
+    ' J34: a return's void (the type its class handles, "SRET") marks the revision void and reports
+    ' it done (its COMMIT had no BEGIN TRAN: the COMMIT failed, then the ROLLBACK, and the void threw).
+    <Fact>
+    Public Sub SalesReturnVoidMarksTheRevisionVoid()
+        Using s As New Session()
+            s.Exec("INSERT INTO REV_REL_MASTER (intRevTxnNo, strStatus) VALUES (7, 'P')")
+            Assert.True(New clsNewSalesReturn(s.Db).VoidTxn(New VoidInfo With {.strType = "SRET", .strTxnNo = "SR 7", .intRevTxnNo = 7}))
+            Assert.Equal("V", CStr(s.Rows("SELECT strStatus FROM REV_REL_MASTER WHERE intRevTxnNo = 7").Rows(0)(0)))
+        End Using
+    End Sub
+
     ' J33: the invoice tab's Confirm and Void take the open invoice (intRevNo, strTxnNo: the ones its
     ' save fills) and pass the type their class handles ("Invoicing"). Confirm, past its open check,
     ' stamps the revision confirmed and posts the customer statement; Print previews it; Convert To
