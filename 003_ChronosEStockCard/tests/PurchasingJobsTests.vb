@@ -512,6 +512,17 @@ Public Class PurchasingJobsTests
         RemoveHandler Application.ThreadException, recordFailure
     End Sub
 
+    ' J40: the first save of a bill made from an order, whose order has no link rows yet (the save
+    ' writes them after the lines): the line's source number is left empty (the lookup found no row,
+    ' its Nothing was stored as 0).
+    <Fact>
+    Public Sub SupplierBillFirstSaveLeavesTheLinesSourceNumberEmpty()
+        Using session = ProgramSession.Start(), boxes As New MessageBoxes
+            Dim bill = SavedBill(session.Db, SavedOrder(session.Db))
+            Assert.IsType(Of DBNull)(session.Scalar("SELECT TxnNo FROM PurchaseBillRevRel WHERE RevTxnNo = @p0", bill.MasterRow.intRevTxnNo))
+        End Using
+    End Sub
+
     ' J41: a supplier payment of the bill, saved as the payment screen's save builds it: numbered, its
     ' revision with the amount paid and its line against the bill. The payment tab's Confirm on it
     ' stops at the open check (clsNewPurchasePayment.vb:285), which counts the revision's rows (it read
