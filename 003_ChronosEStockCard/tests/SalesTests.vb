@@ -1130,6 +1130,28 @@ Public Class SalesTests
         End Using
     End Sub
 
+    ' J34: a returned item picked in the return's line grid finds the return's revision lines through the
+    ' revision's link rows, by the return each row refers to (RefTxnNo; it joined the link row's own
+    ' number, TxnNo, and found nothing).
+    <Fact>
+    Public Sub SalesReturnItemPickFindsTheRevisionLinesOfItsReturn()
+        Using s As New Session()
+            For Each statement In {"INSERT INTO SalesReturnRev (TxnNo, item_code, location_id, Qty, TotalAmount, ExtraDisc, UOM) VALUES ('1', 'BOLT', 1, 2, 10, 0, 'PCS')",
+                             "INSERT INTO SalesReturnRevRel (RevTxnNo, RefTxnNo, TxnNo, active_flag) VALUES (1, 'SR1', 'REL1', 'Y')",
+                             "INSERT INTO SalesReturn (TxnNo, CustCode, RefTxnNo, schedule_delivery_date) VALUES ('SR1', 'C1', 'DR1', GETDATE())",
+                             "INSERT INTO SalesReturnDet (TxnNo, item_code, location_id, Qty, company_id) VALUES ('SR1', 'BOLT', 1, 2, " & s.Co & ")",
+                             "INSERT INTO SalesInvoice (TxnNo, RefTxnNo, schedule_delivery_date) VALUES ('SI1', 'D1', DATEADD(day, -1, GETDATE()))",
+                             "INSERT INTO salesInvoiceDet (TxnNo) VALUES ('SI1')",
+                             "INSERT INTO Delivery (TxnNo) VALUES ('D1')",
+                             "INSERT INTO DeliveryRel (RefTxnNo, TxnNo) VALUES ('D1', 'DR1')",
+                             "INSERT INTO transaction_d (TxnNo, DocType, RefDate) VALUES ('1', 'SRR', GETDATE())"}
+                s.Exec(statement)
+            Next
+            Dim found = New clsNewSalesReturn(s.Db).GetSalesReturnDetailsByItemCode(s.Co, "BOLT")
+            Assert.Equal({"1|2|2"}, found.Tables("Details").Rows.Cast(Of DataRow).Select(Function(r) r("TxnNo") & "|" & r("Return Qty") & "|" & r("Sold Qty")))
+        End Using
+    End Sub
+
     ' J33: the invoice tab's Confirm and Void take the open invoice (intRevNo, strTxnNo: the ones its
     ' save fills) and pass the type their class handles ("Invoicing"). Confirm, past its open check,
     ' stamps the revision confirmed and posts the customer statement; Print previews it; Convert To
