@@ -128,7 +128,7 @@ Public Class clsUOM
                     End If
 
                     'Reserver Date1
-                    If .dtReserveCol11 Is Nothing OrElse CStr(.dtReserveCol11).Trim = String.Empty OrElse (IsDate(.dtReserveCol11) And .dtReserveCol11 = CDate("Jan 1, 1900")) Then
+                    If .dtReserveCol11 Is Nothing OrElse CStr(.dtReserveCol11).Trim = String.Empty OrElse (IsDate(.dtReserveCol11) AndAlso .dtReserveCol11 = CDate("Jan 1, 1900")) Then
                         strSQLQueryString.Append(", NULL")
                     Else
                         strSQLQueryString.Append(",'")
@@ -137,7 +137,7 @@ Public Class clsUOM
                     End If
 
                     'Reserver Date2
-                    If .dtReserveCol12 Is Nothing OrElse CStr(.dtReserveCol12).Trim = String.Empty OrElse (IsDate(.dtReserveCol12) And .dtReserveCol12 = CDate("Jan 1, 1900")) Then
+                    If .dtReserveCol12 Is Nothing OrElse CStr(.dtReserveCol12).Trim = String.Empty OrElse (IsDate(.dtReserveCol12) AndAlso .dtReserveCol12 = CDate("Jan 1, 1900")) Then
                         strSQLQueryString.Append(", NULL")
                     Else
                         strSQLQueryString.Append(",'")
@@ -147,10 +147,10 @@ Public Class clsUOM
                     strSQLQueryString.Append(",")
 
                     'ReserveNumber1
-                    strSQLQueryString.Append(.StrReserveCol13)
+                    strSQLQueryString.Append(.StrReserveCol13.ToString(System.Globalization.CultureInfo.InvariantCulture))
                     strSQLQueryString.Append(",")
                     'ReserveNumber2
-                    strSQLQueryString.Append(.StrReserveCol14)
+                    strSQLQueryString.Append(.StrReserveCol14.ToString(System.Globalization.CultureInfo.InvariantCulture))
                     strSQLQueryString.Append(",'")
                     'ReserveText15
                     strSQLQueryString.Append(ReplaceQuote(.StrReserveCol15))
@@ -164,7 +164,19 @@ Public Class clsUOM
             ArrUOM.Clear()
             xSqlDA.InsertCommand.CommandText = strSQLQueryString.ToString
             strSQLQueryString = Nothing
-            Dim rSaveRow As Integer = xSqlDA.InsertCommand.ExecuteNonQuery
+            Dim rSaveRow As Integer
+            Try
+                rSaveRow = xSqlDA.InsertCommand.ExecuteNonQuery
+            Catch
+                Try
+                    xSqlDA.InsertCommand.CommandText = "IF @@TRANCOUNT > 0 ROLLBACK TRANSACTION"
+                    xSqlDA.InsertCommand.ExecuteNonQuery()
+                Catch
+                End Try
+                xSqlDA.Dispose()
+                objDBsetting.CloseDB()
+                Throw
+            End Try
             If rSaveRow = -1 Then
                 xSqlDA.InsertCommand.CommandText = "ROLLBACK TRANSACTION"
                 xSqlDA.InsertCommand.ExecuteNonQuery()
@@ -179,6 +191,7 @@ Public Class clsUOM
                 Return "Saved"
             End If
         Else
+            objDBsetting.CloseDB()
             Return "NoRow"
         End If
     End Function
@@ -263,7 +276,7 @@ Public Class clsUOM
                     End If
 
                     'Reserver Date1
-                    If .dtReserveCol11 Is Nothing OrElse CStr(.dtReserveCol11).Trim = String.Empty OrElse (IsDate(.dtReserveCol11) And .dtReserveCol11 = CDate("Jan 1, 1900")) Then
+                    If .dtReserveCol11 Is Nothing OrElse CStr(.dtReserveCol11).Trim = String.Empty OrElse (IsDate(.dtReserveCol11) AndAlso .dtReserveCol11 = CDate("Jan 1, 1900")) Then
                         strSQLQueryString.Append(" , dtReserveCol11 = NULL")
                     Else
                         strSQLQueryString.Append(" , dtReserveCol11 = '")
@@ -272,7 +285,7 @@ Public Class clsUOM
                     End If
 
                     'Reserver Date2
-                    If .dtReserveCol12 Is Nothing OrElse CStr(.dtReserveCol12).Trim = String.Empty OrElse (IsDate(.dtReserveCol12) And .dtReserveCol12 = CDate("Jan 1, 1900")) Then
+                    If .dtReserveCol12 Is Nothing OrElse CStr(.dtReserveCol12).Trim = String.Empty OrElse (IsDate(.dtReserveCol12) AndAlso .dtReserveCol12 = CDate("Jan 1, 1900")) Then
                         strSQLQueryString.Append(" , dtReserveCol12 = NULL")
                     Else
                         strSQLQueryString.Append(" , dtReserveCol12 = '")
@@ -283,11 +296,11 @@ Public Class clsUOM
                     strSQLQueryString.Append(" , " &
                         "StrReserveCol13 = ")
                     'ReserveNumber1
-                    strSQLQueryString.Append(.StrReserveCol13)
+                    strSQLQueryString.Append(.StrReserveCol13.ToString(System.Globalization.CultureInfo.InvariantCulture))
                     strSQLQueryString.Append(", " &
                         "StrReserveCol14 = ")
                     'ReserveNumber2
-                    strSQLQueryString.Append(.StrReserveCol14)
+                    strSQLQueryString.Append(.StrReserveCol14.ToString(System.Globalization.CultureInfo.InvariantCulture))
                     strSQLQueryString.Append(", " &
                         "StrReserveCol15 = '")
                     'ReserveText15
@@ -300,7 +313,19 @@ Public Class clsUOM
             ArrUpdateUOM.Clear()
             xSqlDA.InsertCommand.CommandText = strSQLQueryString.ToString
             strSQLQueryString = Nothing
-            Dim rSaveRow As Integer = xSqlDA.InsertCommand.ExecuteNonQuery
+            Dim rSaveRow As Integer
+            Try
+                rSaveRow = xSqlDA.InsertCommand.ExecuteNonQuery
+            Catch
+                Try
+                    xSqlDA.InsertCommand.CommandText = "IF @@TRANCOUNT > 0 ROLLBACK TRANSACTION"
+                    xSqlDA.InsertCommand.ExecuteNonQuery()
+                Catch
+                End Try
+                xSqlDA.Dispose()
+                objDBsetting.CloseDB()
+                Throw
+            End Try
             If rSaveRow = -1 Then
                 xSqlDA.InsertCommand.CommandText = "ROLLBACK TRANSACTION"
                 xSqlDA.InsertCommand.ExecuteNonQuery()

@@ -315,7 +315,7 @@ Public Class MasterDataJobsTests
     ' J11: a unit (resource centre's unit node), a transaction type (its operation-task node) and a shipping method (its shipper node) are added in the
     ' general editor and listed, their editors' boxes captioned for their kind (named as setFormControls compares it,
     ' "Unit"/"TxnTask", not iEditor's "UOM"/"SR_TYPE"). The unit's and the type's saves are told as saved; the shipping method's save writes the
-    ' row and then stops: its SQL commits a transaction it never began (clsShippingMethod.vb:182). Left so:
+    ' row and then stops: its SQL commits a transaction it never began (clsShippingMethod.vb:188). Left so:
     ' past it the editor's custom fields go to table "ShippingMethod" (XtraFrmGeneralEditor.3.vb:548), the
     ' list's own table, whose DELETE (clsCustomInfoOp.vb:65) would empty the list after every save.
     <Fact>
@@ -370,7 +370,7 @@ Public Class MasterDataJobsTests
     ' the editor reads them: it read DESC_1 and "PaymentTerm Id"; the shipping methods' list also names its code and
     ' description Code/Desc and the editor reads the key as the list names it, shipping_method_id, where it read
     ' "Shipping Method Id" (the shipping terms' likewise, shipping_term_id for "Shipping Term Id"); the transaction types' list names them Code/Desc too and the key is its RowNum, where
-    ' the editor read "Sr Txn Type ID"; the method's save then stops at its COMMIT with no BEGIN, clsShippingMethod.vb:287); Copy in the unit list refuses the copied entry's own
+    ' the editor read "Sr Txn Type ID"; the method's save then stops at its COMMIT with no BEGIN, clsShippingMethod.vb:300); Copy in the unit list refuses the copied entry's own
     ' code (the code check skipped the copied row as if it were the entry edited) and saves the entry under a new code. The unit's save is told as saved; the item group's writes the
     ' row and then stops: it drops a procedure SP_UP_item_group that nothing makes or calls (clsItemGroup.vb:277;
     ' no shape follows from it, and a copy in the schema would be gone after the first save).
@@ -467,6 +467,62 @@ Public Class MasterDataJobsTests
             Next
             Assert.Equal(2, messages.Where(Function(m) m = "Msg_COM_SAVE_OK").Count())
             Assert.Equal("Gold|14/03/2020", CStr(session.Scalar("SELECT ReserveCol1 + '|' + COALESCE(ReserveCol11, '') FROM Packing")))
+        End Using
+    End Sub
+
+    ' J11: under a culture whose decimal separator is a comma (as the French language setting gives), a
+    ' packing whose number field holds a fraction is saved with it (clsPacking wrote "1,5" into its value
+    ' list: one value too many, and the save stopped).
+    <Fact>
+    Public Sub PackingWithAFractionIsSavedUnderACommaCulture()
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Dim comma = CType(New Globalization.CultureInfo("en-GB").Clone(), Globalization.CultureInfo)
+        comma.NumberFormat.NumberDecimalSeparator = ","
+        comma.NumberFormat.NumberGroupSeparator = " "
+        Threading.Thread.CurrentThread.CurrentCulture = comma
+        Using session = ProgramSession.Start(), putBack As New AdminTests.DisposeAction(Sub() Threading.Thread.CurrentThread.CurrentCulture = culture)
+            Dim main = LogIn(session)
+            Dim messages As New List(Of String)
+            Click(main, "nvPacking")
+            Dim viewer = Member(Of XtraUserCtrlGeneralViewer)(main, "ucDoor")
+            WhileModal(Sub() Member(Of DevExpress.XtraEditors.SimpleButton)(viewer, "cmdNew").PerformClick(),
+                       Sub(frm)
+                           If Not TypeOf frm Is XtraFrmGeneralEditor Then Exit Sub
+                           Member(Of Control)(frm, "txtCode").Text = "BX10"
+                           Member(Of Control)(frm, "txtDesc").Text = "Box of 10"
+                           Member(Of DevExpress.XtraEditors.SpinEdit)(frm, "reserve_col13").Value = 1.5D
+                           Try
+                               Member(Of DevExpress.XtraEditors.SimpleButton)(frm, "cmdSave").PerformClick()
+                           Catch ex As SqlClient.SqlException
+                               messages.Add(ex.Message)
+                           End Try
+                           If frm.Visible Then frm.Close()
+                       End Sub, messages)
+            Dim stored = session.Scalar("SELECT ReserveCol13 FROM Packing WHERE PackCode = 'BX10'")
+            Assert.True(TypeOf stored Is Double AndAlso CDbl(stored) = 1.5, String.Join(" | ", messages))
+            Assert.Contains("Msg_COM_SAVE_OK", messages)
+        End Using
+    End Sub
+
+    ' J15: a transaction type added on the fly (the type box of the stock screens, XtraFrmRetrieve.10.vb:133)
+    ' is queued with its text fields unset, so clsSrTxnType's save stops; it left its transaction open on
+    ' the shared connection, and the unit saved next on that connection was rolled back with it.
+    <Fact>
+    Public Sub AFailedTransactionTypeSaveDoesNotTakeTheNextSaveWithIt()
+        Using session = ProgramSession.Start()
+            Dim types As New clsSrTxnType(session.Db)
+            types.AddRow(New clsSrTxnType.SrTxnTypeTable With {.strCode = "RCV", .strDesc = "RCV", .intCompanyID = Globals.g_CompanyID, .dtReserveCol11 = String.Empty, .dtReserveCol12 = String.Empty, .intStatusID = 1})
+            Try
+                types.Save()
+            Catch ex As NullReferenceException
+            End Try
+            Dim units As New clsUOM(session.Db)
+            units.AddRow(New clsUOM.UOMTable With {.strCode = "BOX", .strDesc = "Box", .intStatusID = 1, .intCompanyID = Globals.g_CompanyID,
+                                                   .StrReserveCol1 = "", .StrReserveCol2 = "", .StrReserveCol3 = "", .StrReserveCol4 = "", .StrReserveCol5 = "",
+                                                   .StrReserveCol6 = "", .StrReserveCol7 = "", .StrReserveCol8 = "", .dtReserveCol11 = "", .dtReserveCol12 = "", .StrReserveCol15 = ""})
+            Assert.Equal("Saved", units.Save())
+            SqlClient.SqlConnection.ClearAllPools() ' the pooled connections end, as at the program's exit
+            Assert.Equal(1, CInt(session.Scalar("SELECT COUNT(*) FROM tbUOM WHERE strUOMCode = 'BOX'")))
         End Using
     End Sub
 
