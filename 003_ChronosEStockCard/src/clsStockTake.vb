@@ -770,20 +770,28 @@ Public Class clsStockTake
                 Return False
             End If
         Catch ex As Exception
-            Try
-                If dbconn.DBConnection IsNot Nothing AndAlso dbconn.DBConnection.State = ConnectionState.Open Then
-                    Dim rbCommand As New SqlCommand("IF @@TRANCOUNT > 0 ROLLBACK TRANSACTION;", dbconn.DBConnection)
-                    rbCommand.ExecuteNonQuery()
-                    rbCommand.Dispose()
-                End If
-            Catch
-            End Try
+            RollbackOpenTransaction(dbconn)
             dbconn.CloseDB()
             MsgBox(ex.Message)
             Return False
         End Try
         Return True
     End Function
+
+    ''' <summary>
+    ''' Rolls back the transaction that a failed save, update, void or close left open on the
+    ''' connection. An error of the rollback itself is ignored, so the caller's error is shown.
+    ''' </summary>
+    Private Shared Sub RollbackOpenTransaction(ByRef dbconn As DBsetting)
+        Try
+            If dbconn.DBConnection IsNot Nothing AndAlso dbconn.DBConnection.State = ConnectionState.Open Then
+                Dim rbCommand As New SqlCommand("IF @@TRANCOUNT > 0 ROLLBACK TRANSACTION;", dbconn.DBConnection)
+                rbCommand.ExecuteNonQuery()
+                rbCommand.Dispose()
+            End If
+        Catch
+        End Try
+    End Sub
 
     Public Function Update(ByRef dbconn As DBsetting, ByVal strucMaster As StockTakeTable, ByVal dsStockTake As DataSet) As Boolean
 
@@ -1032,14 +1040,7 @@ Public Class clsStockTake
                 Return False
             End If
         Catch ex As Exception
-            Try
-                If dbconn.DBConnection IsNot Nothing AndAlso dbconn.DBConnection.State = ConnectionState.Open Then
-                    Dim rbCommand As New SqlCommand("IF @@TRANCOUNT > 0 ROLLBACK TRANSACTION;", dbconn.DBConnection)
-                    rbCommand.ExecuteNonQuery()
-                    rbCommand.Dispose()
-                End If
-            Catch
-            End Try
+            RollbackOpenTransaction(dbconn)
             dbconn.CloseDB()
             MsgBox(ex.Message)
             Return False
@@ -1103,14 +1104,7 @@ Public Class clsStockTake
                 Return False
             End If
         Catch ex As Exception
-            Try
-                If dbconn.DBConnection IsNot Nothing AndAlso dbconn.DBConnection.State = ConnectionState.Open Then
-                    Dim rbCommand As New SqlCommand("IF @@TRANCOUNT > 0 ROLLBACK TRANSACTION;", dbconn.DBConnection)
-                    rbCommand.ExecuteNonQuery()
-                    rbCommand.Dispose()
-                End If
-            Catch
-            End Try
+            RollbackOpenTransaction(dbconn)
             dbconn.CloseDB()
             MsgBox(ex.Message)
             Return False
@@ -1174,14 +1168,7 @@ Public Class clsStockTake
                 Return False
             End If
         Catch ex As Exception
-            Try
-                If dbconn.DBConnection IsNot Nothing AndAlso dbconn.DBConnection.State = ConnectionState.Open Then
-                    Dim rbCommand As New SqlCommand("IF @@TRANCOUNT > 0 ROLLBACK TRANSACTION;", dbconn.DBConnection)
-                    rbCommand.ExecuteNonQuery()
-                    rbCommand.Dispose()
-                End If
-            Catch
-            End Try
+            RollbackOpenTransaction(dbconn)
             dbconn.CloseDB()
             MsgBox(ex.Message)
             Return False
