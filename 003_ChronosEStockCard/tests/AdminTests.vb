@@ -9,7 +9,7 @@ Imports TestSupport
 Imports Chronos.EStockCard
 Imports Chronos.EStockCard.clsMigrationTools
 
-' Administration and utilities (J55-J62): the screens are opened as the main window's utilities
+' Administration and utilities: the screens are opened as the main window's utilities
 ' tree and navigation links open them, on a database the schema makes, with rows the tests insert.
 Public Class AdminTests
 
@@ -137,7 +137,7 @@ Public Class AdminTests
         link.PerformClick()
     End Sub
 
-    ' J55: a group is given a privilege, a new user is put in it, and Save writes them; the new
+    ' A group is given a privilege, a new user is put in it, and Save writes them; the new
     ' user then logs in at the login window (XtraFrmLogin.LoginToSystem: a wrong password is
     ' refused) and holds the group's privilege, not the administrator's.
     <Fact>
@@ -232,7 +232,7 @@ Public Class AdminTests
         End Using
     End Sub
 
-    ' J55: a picture set for the user (Set Picture, a file picked) and a new password typed twice on
+    ' A picture set for the user (Set Picture, a file picked) and a new password typed twice on
     ' the user's Password tab are applied and saved: the login takes the new password and refuses
     ' the old, and the user manager opened again shows the picture. A group removed goes with its
     ' privileges and members. Opened from the resource centre's User Manager node, in its tab: the
@@ -290,7 +290,7 @@ Public Class AdminTests
         End Using
     End Sub
 
-    ' J55: the group's Members page puts a user into the group, and Save gives the user the group's
+    ' The group's Members page puts a user into the group, and Save gives the user the group's
     ' privileges and keeps the description typed on the group's page (left for the Members page);
     ' the administrator can't be taken out of the Administrator group (the user manager's own check
     ' against the default user; the test host's Mono user.config keeps that setting blank, so it is
@@ -332,7 +332,7 @@ Public Class AdminTests
         End Using
     End Sub
 
-    ' J55: the user manager's Load builds the privilege tree from the modules and their privileges
+    ' The user manager's Load builds the privilege tree from the modules and their privileges
     ' it reads (ADM_MODULE, ModuleDetail): the designer's nodes go and the root is added, then it
     ' stops at the tree's column names, which it takes from resources no resx has
     ' (LocRM.GetString("LocPrivilegeName"), XtraFrmUserManager.2.vb:48).
@@ -371,7 +371,7 @@ Public Class AdminTests
                                  End Sub)
     End Function
 
-    ' J56: the resource centre's System Setting node opens the settings in their tab. Load stops at
+    ' The resource centre's System Setting node opens the settings in their tab. Load stops at
     ' the tax schemes' blank SQL (Common.LookupTaxScheme, Common.11.vb:461), so the saved settings
     ' are not read and the buttons keep the main window's captions (cmdClose reads Save). Save
     ' first wants a language; with one chosen it stops at the sequence check, whose first table
@@ -400,7 +400,7 @@ Public Class AdminTests
         End Using
     End Sub
 
-    ' J56: the system settings' layout tools keep the user's layouts on the server: Save Grid
+    ' The system settings' layout tools keep the user's layouts on the server: Save Grid
     ' Layout stores each layout file of the user's GridView folder (named grid|edition) as a blob
     ' with its grid, Remove Grid Layout empties the folder and Load Grid Layout writes each stored
     ' layout back under the grid's name; screen layouts likewise (VAScreenLayout reads what Save
@@ -450,7 +450,7 @@ Public Class AdminTests
         End Using
     End Sub
 
-    ' J18: the system settings' IN add-info button opens the field setup with the company's IN
+    ' The system settings' IN add-info button opens the field setup with the company's IN
     ' fields (vewCustomField) as the chosen ones. Its grid set-up stops at the Code and Name columns the view lacks
     ' (XtraFrmStorageAddInfoSetupScreen.4.vb:71); moving and saving fields go by hidden names
     ' (MagicStringEnum), so Accept without changes closes the setup and writes nothing.
@@ -488,7 +488,7 @@ Public Class AdminTests
         End Using
     End Sub
 
-    ' J57: the data task wizard, its task picked on the first step as a user clicks it, backs
+    ' The data task wizard, its task picked on the first step as a user clicks it, backs
     ' the database up now into a folder (a backup file lands there), shows the archive size step,
     ' saves the automatic backup plan as the row the scheduler service (005) reads, and restores
     ' the backup (the SQL Server service's stop and start are the host's and do nothing).
@@ -561,7 +561,7 @@ Public Class AdminTests
         End Using
     End Sub
 
-    ' J57: the navigation's Backup and Restore link opens the wizard as a dialog; closed and opened
+    ' The navigation's Backup and Restore link opens the wizard as a dialog; closed and opened
     ' again it starts at its first step once more, and its plan step shows the stored plan.
     <Fact>
     Public Sub BackupAndRestoreLinkOpensTheWizardAgain()
@@ -593,7 +593,7 @@ Public Class AdminTests
         End Using
     End Sub
 
-    ' J57 rule: saving the backup plan rewrites the automatic row of its status only; a manual
+    ' Saving the backup plan rewrites the automatic row of its status only; a manual
     ' row of the same status keeps its folder and its type.
     <Fact>
     Public Sub SavingTheBackupPlanKeepsTheManualRowOfItsStatus()
@@ -615,7 +615,7 @@ Public Class AdminTests
         End Using
     End Sub
 
-    ' J60: the sample database window (navigation Install Sample Database) lists the samples of the
+    ' The sample database window (navigation Install Sample Database) lists the samples of the
     ' list at the download address (a file:// folder on this machine standing for the web site),
     ' downloads the one ticked, backs the current database up and restores the sample over it (the
     ' window refuses to close meanwhile). The sample is a backup the product made; the company added
@@ -674,7 +674,7 @@ Public Class AdminTests
         End Using
     End Sub
 
-    ' J58: the import wizard (navigation Import) reads a comma separated file, offers the tables it
+    ' The import wizard (navigation Import) reads a comma separated file, offers the tables it
     ' imports into, maps the file's columns to the product table's and Finish writes the rows.
     ' Without a path it stays on the settings step; Finish with nothing mapped writes nothing.
     ' An Excel file's sheets are read through OleDb (host): the wizard falls back to the
@@ -733,7 +733,7 @@ Public Class AdminTests
         End Using
     End Sub
 
-    ' J59: the export wizard writes the checked columns of a table its catalogue (tblGLTable,
+    ' The export wizard writes the checked columns of a table its catalogue (tblGLTable,
     ' tblGLColumn) offers to a file, header (database column names) first; clicked through with the first file type and
     ' table as shown (plain text, comma between fields); the catalogue and its table are seeded.
     <Fact>
@@ -761,7 +761,7 @@ Public Class AdminTests
         End Using
     End Sub
 
-    ' J59, the Excel file type (Export.vb): a value with a double quote (an inch mark) stays one
+    ' The export's Excel file type (Export.vb): a value with a double quote (an inch mark) stays one
     ' quoted field, its quote doubled.
     <Fact>
     Public Sub ExportToExcelKeepsAQuoteInsideItsField()
@@ -787,7 +787,7 @@ Public Class AdminTests
         End Using
     End Sub
 
-    ' J61: the handheld centre's connection test reaches the mobile web service at the URL typed
+    ' The handheld centre's connection test reaches the mobile web service at the URL typed
     ' (the stand-in, on this machine) and says so; with the service gone it says the test failed.
     <Fact>
     Public Sub PdaCentreTestsTheWebServiceUrl()
@@ -813,7 +813,7 @@ Public Class AdminTests
         End Using
     End Sub
 
-    ' J61: the steps of Sync (SaveAndSyncToPDA) that build the handheld's database and send it, with
+    ' The steps of Sync (SaveAndSyncToPDA) that build the handheld's database and send it, with
     ' the handheld connected (the device folder stand-in): the file is made, its five settings tables
     ' created, and the built file lands in the device's Program Files. (Sync's reading of the marked
     ' settings stops first: Database.GetMarkedSetting reads tables IN and OUT, the stock ledgers.)
@@ -839,7 +839,7 @@ Public Class AdminTests
         End Using
     End Sub
 
-    ' J61: the handheld centre opens with its settings grids read without a fault, and Sync's first
+    ' The handheld centre opens with its settings grids read without a fault, and Sync's first
     ' step reads back only the stock-info fields marked for the handheld. (The IN and OUT operations'
     ' settings tables go by the warehouse's ledger names: those reads fail.)
     <Fact>
@@ -858,7 +858,7 @@ Public Class AdminTests
         End Using
     End Sub
 
-    ' J61: Refresh lists each operation's active fields in the settings grids, the user ticks
+    ' Refresh lists each operation's active fields in the settings grids, the user ticks
     ' the one wanted and Save writes each operation's fields with their ticks, which the handheld database's
     ' build reads back (only the ticked), and the server address typed, which the centre shows when
     ' opened again. Save is called as its button does: the button waits for SQL Server Compact on
@@ -905,7 +905,7 @@ Public Class AdminTests
         End Using
     End Sub
 
-    ' J61: Save writes each ticked field once: UpdateSettings used to copy the table into itself
+    ' Save writes each ticked field once: UpdateSettings used to copy the table into itself
     ' after the inserts, so every setting stood twice.
     <Fact>
     Public Sub PdaCentreSettingsSaveStoresEachFieldOnce()
@@ -917,7 +917,7 @@ Public Class AdminTests
         End Using
     End Sub
 
-    ' J61: Restore Default reads the IN operation's fields again and ticks them by their group: the
+    ' Restore Default reads the IN operation's fields again and ticks them by their group: the
     ' default and mandatory ones start unticked, the others ticked.
     <Fact>
     Public Sub PdaCentreRestoresTheDefaultTicksOfTheInFields()
@@ -934,7 +934,7 @@ Public Class AdminTests
         End Using
     End Sub
 
-    ' J62: the about box (main window's About link) shows its localized texts and closes on Close.
+    ' The about box (main window's About link) shows its localized texts and closes on Close.
     <Fact>
     Public Sub AboutBoxShowsItsTextsAndCloses()
         Dim frm As New XtraFrmAbout

@@ -5,7 +5,7 @@ Imports TestSupport
 Imports Chronos.EStockCard
 Imports Chronos.EStockCard.clsMigrationTools
 
-' Alerts and labels (J49-J54): in a logged-in session (company 1), each screen opened as the main
+' Alerts and labels: in a logged-in session (company 1), each screen opened as the main
 ' window's entry opens it, filled, its buttons pressed, and the rows read back.
 Public Class AlertsLabelsTests
 
@@ -64,7 +64,7 @@ Public Class AlertsLabelsTests
         Return seen
     End Function
 
-    ' J49: the alert settings are saved with the password encoded, read back on the next opening,
+    ' The alert settings are saved with the password encoded, read back on the next opening,
     ' and the test mail goes out through the SMTP server on screen.
     <Fact>
     Public Sub AlertSettingsAreSavedAndTheTestMailIsSent()
@@ -106,8 +106,8 @@ Public Class AlertsLabelsTests
         End Using
     End Sub
 
-    ' J51: the alert viewer (the operations tree's alert entry) lists the week's messages while
-    ' workstation alerts are on (the switch J49 saves); Delete on the inventory tab copies the
+    ' The alert viewer (the operations tree's alert entry) lists the week's messages while
+    ' workstation alerts are on (the switch the alert settings save); Delete on the inventory tab copies the
     ' ticked one to the archive. The live row stays: the given SQL that should clear it is a
     ' SELECT, then an UPDATE without SET (clsAlertMsg.vb:382-400). The shelf-life tab's Delete finds its tab by the
     ' caption the localizer gives it (String_TP_ShelfLife) and archives its ticked message likewise;
@@ -152,7 +152,7 @@ Public Class AlertsLabelsTests
         End Using
     End Sub
 
-    ' J51: the operations tree's alert entry opens the viewer in a tab of the main window; its
+    ' The operations tree's alert entry opens the viewer in a tab of the main window; its
     ' Close closes the tab.
     <Fact>
     Public Sub AlertViewerTabOpensAndCloses()
@@ -171,7 +171,7 @@ Public Class AlertsLabelsTests
         End Using
     End Sub
 
-    ' J49, J53, J54: the alert settings, label summary and label reprint tabs close from the main
+    ' The alert settings, label summary and label reprint tabs close from the main
     ' window's tab close and from their own Close, and open again from their tree nodes.
     <Fact>
     Public Sub AlertSettingsAndLabelSummaryTabsOpenAgainAfterTheyAreClosed()
@@ -206,7 +206,7 @@ Public Class AlertsLabelsTests
         End Using
     End Sub
 
-    ' J50: in the alert module (the utilities tree's alert node) an event is picked from the
+    ' In the alert module (the utilities tree's alert node) an event is picked from the
     ' catalogue (and is offered no more); its limit and the users' addresses picked from the
     ' address book are saved for it.
     <Fact>
@@ -292,7 +292,7 @@ Public Class AlertsLabelsTests
         End Using
     End Sub
 
-    ' J50: the alert module opened in its tab from the utilities tree shows each event's
+    ' The alert module opened in its tab from the utilities tree shows each event's
     ' activation in its check column, where a click switches it; a recipient edited to an address
     ' already saved for the event is reported; Delete removes the ticked event with its rows, and Close asks
     ' before it drops a parameter typed but not saved.
@@ -339,7 +339,7 @@ Public Class AlertsLabelsTests
         Exec(server, "INSERT INTO CPLABELLIBRARY (strLabelName, intCompanyID, intStatus, strOperation) VALUES ('STOCKLBL', 1, 1, '" & operation & "')")
     End Sub
 
-    ' J54: the label reprint (the utilities tree's reprint node), by item, lists the stock on hand at
+    ' The label reprint (the utilities tree's reprint node), by item, lists the stock on hand at
     ' the location picked, ticked, and Print lays out the label assigned to the reprint for each ticked row; its
     ' serial search lists the serials on hand.
     <Fact>
@@ -403,7 +403,7 @@ Public Class AlertsLabelsTests
         End Using
     End Sub
 
-    ' J52: the label designer (the navigation bar's entry) opens with the operations a label can be
+    ' The label designer (the navigation bar's entry) opens with the operations a label can be
     ' designed for; a text field dragged from the tool box takes the print item, text, font and
     ' orientation set in the editors. The save then asks for a printer picked from the installed
     ' ones: this host has none (XtraFrmLabelDesigner.2.vb:142), so nothing is saved; with a printer
@@ -476,7 +476,7 @@ Public Class AlertsLabelsTests
         End Using
     End Sub
 
-    ' J53: the label summary (the utilities tree's label node: StartInitScreen) lists the company's
+    ' The label summary (the utilities tree's label node: StartInitScreen) lists the company's
     ' designed labels and, on the right, each label under the operation it prints for; ">>" on a
     ' label links it to that operation and Save writes the link, which the printing engine then
     ' finds for the operation, and "<<" with Save drops it again; Modify opens the designer on the selected label. With no label yet, the screen builds its own empty operations list
@@ -553,7 +553,7 @@ Public Class AlertsLabelsTests
         End Using
     End Sub
 
-    ' J53 rule: a label still linked to an operation is deleted from the summary (here the
+    ' A label still linked to an operation is deleted from the summary (here the
     ' navigation bar's label listing) only after the user agrees to unlink it; Save then removes
     ' it from the library and the link.
     <Fact>
@@ -575,7 +575,7 @@ Public Class AlertsLabelsTests
         End Using
     End Sub
 
-    ' J49, J51 rules: with e-mail alerts on, a blank mail server stops the save; with workstation
+    ' With e-mail alerts on, a blank mail server stops the save; with workstation
     ' alerts off, the viewer lists nothing.
     <Fact>
     Public Sub BlankMailServerIsRefusedAndSwitchedOffViewerListsNothing()

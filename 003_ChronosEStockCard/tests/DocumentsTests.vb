@@ -3,9 +3,9 @@ Imports System.IO
 Imports Chronos.EStockCard
 Imports DevExpress.XtraReports.UI
 
-' Printing a document (J42): the preview renames the fetched master/detail tables to the names
+' Printing a document: the preview renames the fetched master/detail tables to the names
 ' designer layouts bind to, binds them to the document's template with the company heading, and
-' rebinds calculated fields by suffix; a layout saved in the designer (J48) loads over a template.
+' rebinds calculated fields by suffix; a layout saved in the designer loads over a template.
 Public Class DocumentsTests
 
     ''' <summary>A sales order as GetTableForReportPreview returns it: master, then its lines.</summary>

@@ -1,6 +1,6 @@
 Imports Chronos.EStockCard
 
-' J02: the trial licence the program grants at its first start (the licence file 001 reads),
+' The trial licence the program grants at its first start (the licence file 001 reads),
 ' and the expiry rules the main window and login act on.
 Public Class LicensingTests
 

@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports Chronos.EStockCard
 Imports Chronos.EStockCard.Tests.MasterDataJobsTests
 
-' The master-data editors of suppliers (J09), tax schemes (J14) and cost centres (J15): the list
+' The master-data editors of suppliers, tax schemes and cost centres: the list
 ' (XtraUserCtrlGeneralViewer) with its TableName, New, the editor filled and saved, the row its
 ' class writes read back. The lists' own queries are blank in the first commit (Common.11.vb:181-202
 ' LookupSupplier, :413/416 LookupCostCenter, :461/464 LookupTaxScheme), so the list stops loading
@@ -61,7 +61,7 @@ Public Class MasterDataEditorsTests
         End Try
     End Sub
 
-    ' J09: the suppliers' link of the navigation bar opens the supplier list; New opens the supplier
+    ' The suppliers' link of the navigation bar opens the supplier list; New opens the supplier
     ' editor, which refuses a code the company has (any case) and saves the supplier (clsSupplier) into
     ' Chronos_Supplier with its payment term, contact, phone and custom fields.
     <Fact>
@@ -103,7 +103,7 @@ Public Class MasterDataEditorsTests
         End Using
     End Sub
 
-    ' J09: the supplier editor in Edit mode checks its (locked) code only when it changed, so a
+    ' The supplier editor in Edit mode checks its (locked) code only when it changed, so a
     ' supplier is not refused as a duplicate of itself (XtraFrmSupplier.vb:18).
     <Fact>
     Public Sub SupplierEditIsNotRefusedAsItsOwnDuplicate()
@@ -120,7 +120,7 @@ Public Class MasterDataEditorsTests
         End Using
     End Sub
 
-    ' J09: in the supplier editor, a group typed into the group box is offered for the list and,
+    ' In the supplier editor, a group typed into the group box is offered for the list and,
     ' answered Yes, joins the groups the box lists (objSuppGroupList, which the editor's Load fills);
     ' "same as company address" copies the company's profile (LookupCompanyProfile) into the ship-to fields,
     ' which the save writes. The typed group is listed with its description only (XtraFrmSupplier.4.vb:45-49):
@@ -170,7 +170,7 @@ Public Class MasterDataEditorsTests
         End Using
     End Sub
 
-    ' J14: the tax scheme list (TableName TAXSCHEME; no navigation entry of the main window gives it);
+    ' The tax scheme list (TableName TAXSCHEME; no navigation entry of the main window gives it);
     ' New opens the tax scheme editor, which saves the scheme (clsTaxScheme) into TaxScheme.
     <Fact>
     Public Sub TaxSchemeIsAddedInTheEditor()
@@ -189,7 +189,7 @@ Public Class MasterDataEditorsTests
         End Using
     End Sub
 
-    ' J15: the cost centre list (TableName COSTCENTER; no navigation entry gives it); New opens the
+    ' The cost centre list (TableName COSTCENTER; no navigation entry gives it); New opens the
     ' cost centre editor, which saves the centre (clsCostCenter) into CostCenter.
     <Fact>
     Public Sub CostCenterIsAddedInTheEditor()

@@ -4,7 +4,7 @@ Imports TestSupport
 Imports Chronos.EStockCard
 Imports Chronos.EStockCard.clsMigrationTools
 
-' The master-data jobs (J08-J18) as a user runs them: the main window's navigation entry opens the
+' The master-data jobs as a user runs them: the main window's navigation entry opens the
 ' list (XtraUserCtrlGeneralViewer) or the screen, its buttons open the editor, the editor saves,
 ' and the list and the look-ups of the other screens read the rows back.
 Public Class MasterDataJobsTests
@@ -238,7 +238,7 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
-    ' J11: the payment terms of the resource centre's tree: New opens the general editor, which saves
+    ' The payment terms of the resource centre's tree: New opens the general editor, which saves
     ' the term (clsPaymentTerm); the list and the customer screen's payment-term box list it.
     <Fact>
     Public Sub PaymentTermIsAddedInTheGeneralEditorAndListed()
@@ -270,7 +270,7 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
-    ' J11: units and item groups as the general editor's classes write them (tbUOM, tblItemGroup), and item
+    ' Units and item groups as the general editor's classes write them (tbUOM, tblItemGroup), and item
     ' categories as the migration writes them (item_category; clsItemCategory's SQL is blank in the first
     ' commit): their lists in the resource centre and the look-ups read them. The first unit (ID 1) is the one the unit list leaves out.
     <Fact>
@@ -312,7 +312,7 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
-    ' J11: a unit (resource centre's unit node), a transaction type (its operation-task node) and a shipping method (its shipper node) are added in the
+    ' A unit (resource centre's unit node), a transaction type (its operation-task node) and a shipping method (its shipper node) are added in the
     ' general editor and listed, their editors' boxes captioned for their kind (named as setFormControls compares it,
     ' "Unit"/"TxnTask", not iEditor's "UOM"/"SR_TYPE"). The unit's and the type's saves are told as saved; the shipping method's save writes the
     ' row and then stops: its SQL commits a transaction it never began (clsShippingMethod.vb:188). Left so:
@@ -364,7 +364,7 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
-    ' J11: the transaction types' navigation link lists them (the viewer's type Table5, as the tree's node sets it: the
+    ' The transaction types' navigation link lists them (the viewer's type Table5, as the tree's node sets it: the
     ' link set "TransactionType", which no list takes). Modify in the unit, payment-term, shipping-method, shipping-term, transaction-type and item-group lists opens the general editor on the focused entry (its code
     ' locked); a new description is saved (the payment terms' list names the description Desc and the key ID, as
     ' the editor reads them: it read DESC_1 and "PaymentTerm Id"; the shipping methods' list also names its code and
@@ -438,7 +438,7 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
-    ' J11: the packings' navigation link lists the packings clsPacking writes (Packing, read as tblPacking);
+    ' The packings' navigation link lists the packings clsPacking writes (Packing, read as tblPacking);
     ' New in the list adds one in the general editor with a custom field and date, Modify changes its name and keeps
     ' them (the list carries the custom fields the editor loads and its save writes back; the date, kept as text,
     ' came back as no date and the save dropped it).
@@ -470,7 +470,7 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
-    ' J11: under a culture whose decimal separator is a comma (as the French language setting gives), a
+    ' Under a culture whose decimal separator is a comma (as the French language setting gives), a
     ' packing whose number field holds a fraction is saved with it (clsPacking wrote "1,5" into its value
     ' list: one value too many, and the save stopped).
     <Fact>
@@ -504,7 +504,7 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
-    ' J15: a transaction type added on the fly (the type box of the stock screens, XtraFrmRetrieve.10.vb:133)
+    ' A transaction type added on the fly (the type box of the stock screens, XtraFrmRetrieve.10.vb:133)
     ' is queued with its text fields unset, so clsSrTxnType's save stops; it left its transaction open on
     ' the shared connection, and the unit saved next on that connection was rolled back with it.
     <Fact>
@@ -526,7 +526,7 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
-    ' J11: Void in the unit, item-group, packing, payment-term, shipping-term, shipping-method and
+    ' Void in the unit, item-group, packing, payment-term, shipping-term, shipping-method and
     ' transaction-type lists voids the focused entry: the list reads each class's own success answer (not
     ' "T", which none gives; clsItemGroup's was inverted) and moves the entry to the void tab (the void
     ' list's own table); the row is written void (a unit's
@@ -588,7 +588,7 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
-    ' J11: Reuse on the void tab opens the general editor on the voided entry; its save (as an edit) brings
+    ' Reuse on the void tab opens the general editor on the voided entry; its save (as an edit) brings
     ' a voided packing or payment term back (status 1) and the list takes it off the void tab, matching the entry by its
     ' code (Code). A reused unit is saved but stays void: clsUOM.Update writes no record status (Void adds
     ' 128 to it), and its custom fields go to table UOM, the migration's unit table (XtraFrmGeneralEditor.3.vb:327).
@@ -651,7 +651,7 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
-    ' J10: New in the items' list opens the item screen (its unit, category and group boxes loaded); an item
+    ' New in the items' list opens the item screen (its unit, category and group boxes loaded); an item
     ' without a type is refused and not written. With a type the checks read the unit matrix the grid shows
     ' and refuse an item without units (XtraFrmProduct.6.vb:132); a new item's matrix has no rows, and the
     ' unit button stops at OriginallDs, which nothing fills (XtraFrmProduct.7.vb:112).
@@ -683,7 +683,7 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
-    ' J10: the items' navigation link lists the items clsItemMaster keeps (a voided one on the void tab).
+    ' The items' navigation link lists the items clsItemMaster keeps (a voided one on the void tab).
     ' Modify opens the item screen filled from the list's row; its details' load then stops at
     ' LookupItemDetail's given SQL (Common.4.vb:386: alias d joined nowhere, in_ictrn_c/in_soptemp written by nothing).
     ' Void reads clsItemMaster's own answer (Data has been void) and moves the item to the void tab; Reuse
@@ -736,7 +736,7 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
-    ' J10: the item search (XtraFrmSearchItem, here from the OUT screen's advanced search) lists the
+    ' The item search (XtraFrmSearchItem, here from the OUT screen's advanced search) lists the
     ' items clsItemMaster writes (T_Item; not a voided one) and hands the picked one back. Its inventory
     ' filter reads the item type's group (T_ItemType: MERCHANDISE in group INV).
     <Fact>
@@ -779,7 +779,7 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
-    ' J16: the locations' navigation link shows the maintenance screen, whose Load reads the locations
+    ' The locations' navigation link shows the maintenance screen, whose Load reads the locations
     ' clsLocation writes (tblLocation) and relates them to a parent-child copy (dsParentChild) that no
     ' line fills, by a locParentID no list has (XtraFrmLocationMaintenance.3.vb:158): the screen stops there.
     <Fact>
@@ -807,7 +807,7 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
-    ' J17: the company profile's navigation link lists the companies in the viewer's company list; Void there
+    ' The company profile's navigation link lists the companies in the viewer's company list; Void there
     ' removes a company (clsCompanyProfile.Void deletes its row) and moves it to the void tab; Reuse there
     ' finds the entry by its code (Code, as the profile reads it).
     <Fact>
@@ -845,7 +845,7 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
-    ' J17: New in the company list opens an empty profile; the saved company is given its first user
+    ' New in the company list opens an empty profile; the saved company is given its first user
     ' (ClsAddNewUser) and the list shows it. The user's login check joins the group privileges
     ' (VerifyGroupForUser, ClsUserManager.vb:145), which nothing writes for a new company.
     <Fact>
@@ -876,7 +876,7 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
-    ' J17: a new user's password is saved trimmed, so its six-character minimum counts it trimmed:
+    ' A new user's password is saved trimmed, so its six-character minimum counts it trimmed:
     ' "abc" typed with spaces after it is refused and no user is written.
     <Fact>
     Public Sub NewUserPasswordShortOnceTrimmedIsRefused()
@@ -896,7 +896,7 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
-    ' J17: the resource centre's company-profile node opens the current company's profile; an emptied
+    ' The resource centre's company-profile node opens the current company's profile; an emptied
     ' name is refused, the changed fields and a new logo are saved to tblCompany (the old logo's tblImage
     ' row removed) and the profile opened again shows them (the load shows the logo when Note, its id, is set).
     <Fact>

@@ -89,7 +89,7 @@ Public Class MasterDataTests
         End Using
     End Sub
 
-    ' J10: the item search by group (all types: the reports' item filter, XtraUserctrlGC.cmdItemFilter;
+    ' The item search by group (all types: the reports' item filter, XtraUserctrlGC.cmdItemFilter;
     ' inventory: the transaction screens' item search) lists the group's items of that type and hands the
     ' ticked one on: its SQL had AND twice before the type clause, and its FROM lacked the item type groups
     ' the type clause names (Common.14.vb; joined as the keyword search joins them).

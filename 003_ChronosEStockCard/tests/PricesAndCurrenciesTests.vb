@@ -5,7 +5,7 @@ Imports TestSupport
 Imports Chronos.EStockCard
 Imports Chronos.EStockCard.Tests.AdminTests
 
-' Purchase and selling prices (J12) and currencies with their exchange rates (J13), opened where
+' Purchase and selling prices and currencies with their exchange rates, opened where
 ' the program opens them: the navigation bar's price links, and the currency rate dialog the
 ' customer editor opens for a currency without a rate.
 Public Class PricesAndCurrenciesTests
@@ -49,7 +49,7 @@ Public Class PricesAndCurrenciesTests
         link.PerformClick()
     End Sub
 
-    ' J12: the resource centre's product price node opens the price screen in a tab and reads it
+    ' The resource centre's product price node opens the price screen in a tab and reads it
     ' (StartInitScreen). The first step binds the currency box and captions its Value column,
     ' which the currency list (Common.LookupCurrency, Common.6.vb:339) does not select
     ' (ResourceCommon.vb:114): the read stops there and no price is listed or saved. (Behind it
@@ -70,7 +70,7 @@ Public Class PricesAndCurrenciesTests
         End Using
     End Sub
 
-    ' J13: a customer saved with a currency that has no rate for today gets the product's notice
+    ' A customer saved with a currency that has no rate for today gets the product's notice
     ' and the currency rate dialog (XtraFrmCurrency.AddCurrencyOnFly) on that currency of the list
     ' (tblCurrency, and tblCurrency_temp for those typed in). The dialog reads the currency's
     ' rates through Common.LookupCurrencyConvertDetail, whose given SQL returns the currency's own
@@ -92,7 +92,7 @@ Public Class PricesAndCurrenciesTests
         End Using
     End Sub
 
-    ' J13: with a dollar rate to the base currency that covers today (tbCurrencyConvert, as
+    ' With a dollar rate to the base currency that covers today (tbCurrencyConvert, as
     ' clsCurrency.IsCurrencyDefined reads it) the customer is saved with no other notice or dialog.
     <Fact>
     Public Sub CustomerCurrencyWithTodaysRateNeedsNoRateDialog()
@@ -105,7 +105,7 @@ Public Class PricesAndCurrenciesTests
         End Using
     End Sub
 
-    ' J13: once the rate dialog closes, the currency is checked again for a rate into the base
+    ' Once the rate dialog closes, the currency is checked again for a rate into the base
     ' currency in the company's rates (XtraFrmCurrency.AddCurrencyOnFly; it passed the company id as
     ' the target currency, so no rate was ever found). The dialog's own save stores nothing (its
     ' rates are read as table CurrencyCodeList, Common.6.vb:409, where the save looks for
@@ -157,7 +157,7 @@ Public Class PricesAndCurrenciesTests
                           Try
                               M(editor, "cmdSave").PerformClick()
                           Catch ex As ArgumentException
-                              ' the customer's own save stops after the currency check (J08)
+                              ' the customer's own save stops after the currency check
                           End Try
                           If editor.Visible Then M(editor, "cmdClose").PerformClick()
                       End Sub, shown)

@@ -2,7 +2,7 @@ Imports System.Data
 Imports Chronos.EStockCard
 Imports Chronos.EStockCard.clsMigrationTools
 
-' Purchasing jobs (J37-J41) from the main window: each document is a tab that XtraFrmMain's
+' Purchasing jobs from the main window: each document is a tab that XtraFrmMain's
 ' Call*ToTabPage opener shows; the test fills it, presses its buttons and reads the rows back.
 Public Class PurchasingJobsTests
 
@@ -86,7 +86,7 @@ Public Class PurchasingJobsTests
         Return bill
     End Function
 
-    ' J37: the order tab opens from the purchase menu's button (its load stops at the supplier lookup,
+    ' The order tab opens from the purchase menu's button (its load stops at the supplier lookup,
     ' whose SQL the first commit leaves empty: Common.11.vb:181); an item picked becomes a line with its
     ' unit; an order saved as its save builds it is voided by the screen's Void, which now sends the
     ' order's type.
@@ -233,7 +233,7 @@ Public Class PurchasingJobsTests
         RemoveHandler Application.ThreadException, recordFailure
     End Sub
 
-    ' J38: a goods receiving note against the order, saved as the receiving screen's save builds it:
+    ' A goods receiving note against the order, saved as the receiving screen's save builds it:
     ' numbered, its header revision and its line written through the pieces' one connection and header.
     <Fact>
     Public Sub GoodsReceivedAgainstAnOrderAreSavedWithTheirLine()
@@ -365,7 +365,7 @@ Public Class PurchasingJobsTests
         RemoveHandler Application.ThreadException, recordFailure
     End Sub
 
-    ' J40: a supplier bill made from the order, saved as the bill screen's save builds it: numbered,
+    ' A supplier bill made from the order, saved as the bill screen's save builds it: numbered,
     ' its header revision with the amounts and its line for the supplier's invoice. Saved again from
     ' its tab once confirmed, it reposts the supplier's statement.
     <Fact>
@@ -512,7 +512,7 @@ Public Class PurchasingJobsTests
         RemoveHandler Application.ThreadException, recordFailure
     End Sub
 
-    ' J40: the first save of a bill made from an order, whose order has no link rows yet (the save
+    ' The first save of a bill made from an order, whose order has no link rows yet (the save
     ' writes them after the lines): the line's source number is left empty (the lookup found no row,
     ' its Nothing was stored as 0).
     <Fact>
@@ -523,7 +523,7 @@ Public Class PurchasingJobsTests
         End Using
     End Sub
 
-    ' J41: a supplier payment of the bill, saved as the payment screen's save builds it: numbered, its
+    ' A supplier payment of the bill, saved as the payment screen's save builds it: numbered, its
     ' revision with the amount paid and its line against the bill. The payment tab's Confirm on it
     ' stops at the open check (clsNewPurchasePayment.vb:285), which counts the revision's rows (it read
     ' PurchasePaytNo, the save writes PurchasePaytRevisionNo) whose status is 'Closed' (a saved payment
@@ -643,7 +643,7 @@ Public Class PurchasingJobsTests
         RemoveHandler Application.ThreadException, recordFailure
     End Sub
 
-    ' J39: a goods return to the supplier, saved as the return screen's save builds it: numbered, its
+    ' A goods return to the supplier, saved as the return screen's save builds it: numbered, its
     ' revision and the returned line of the receipt.
     <Fact>
     Public Sub GoodsReturnToTheSupplierIsSavedWithItsLine()
@@ -770,7 +770,7 @@ Public Class PurchasingJobsTests
         RemoveHandler Application.ThreadException, recordFailure
     End Sub
 
-    ' J37 confirm: the screen's Confirm acts on the order its save left open. An order whose
+    ' The order's Confirm: the screen's Confirm acts on the order its save left open. An order whose
     ' revision is not the one purchasemaster points at is refused as closed (I10000208); the open
     ' one (a new order's purchasemaster.Status is the draft's) is set 'GD' in both tables, and the
     ' screen shows it confirmed and keeps it for a conversion.
@@ -817,7 +817,7 @@ Public Class PurchasingJobsTests
         RemoveHandler Application.ThreadException, recordFailure
     End Sub
 
-    ' J40 confirm: the bill tab's Confirm (its load stops at hidden unit table names,
+    ' The bill's Confirm: the bill tab's Confirm (its load stops at hidden unit table names,
     ' XtraFrmPurchaseBill.5.vb:176) on a saved bill. A revision that is no bill's is refused; the
     ' saved bill is open ('O', its revision's TxnNo and Status written by the insert), its revision
     ' is completed, the paid amounts go to the orders of PurchaseOrder (another design's table no
@@ -854,7 +854,7 @@ Public Class PurchasingJobsTests
         RemoveHandler Application.ThreadException, recordFailure
     End Sub
 
-    ' Each tab's attachment link (J37-J41) starts the dialog from the table the screen's save sends
+    ' Each tab's attachment link starts the dialog from the table the screen's save sends
     ' and hands the files back to it (the links kept tables of their own that nothing created; the
     ' order's started with columns of its own, so the dialog's Load, which adds its columns to a table
     ' without any, stopped at CreateUserID). The
@@ -910,7 +910,7 @@ Public Class PurchasingJobsTests
         RemoveHandler Application.ThreadException, recordFailure
     End Sub
 
-    ' The supplier pick of each tab (J37-J41) lists the suppliers the supplier editor wrote (T_Supplier,
+    ' The supplier pick of each tab lists the suppliers the supplier editor wrote (T_Supplier,
     ' a view over them) for the search type every tab now passes (the dialog's "SUPPLIER"; four tabs
     ' passed "Supplier", which lists nothing) and hands the chosen one to the tab's supplier box. The
     ' supplier's details are then read by LookupSupplier, whose SQL the first commit leaves empty
@@ -959,7 +959,7 @@ Public Class PurchasingJobsTests
         RemoveHandler Application.ThreadException, recordFailure
     End Sub
 
-    ' J39, J40, J41 from their screens: the return, bill and payment buttons of the purchase menu
+    ' The goods return, supplier bill and supplier payment from their screens: the return, bill and payment buttons of the purchase menu
     ' open their tabs; Save with no supplier chosen (the supplier lookup's SQL is blank in the first
     ' commit, Common.11.vb:181) is refused by each screen's own check and writes nothing.
     <Fact>
@@ -991,7 +991,7 @@ Public Class PurchasingJobsTests
         RemoveHandler Application.ThreadException, recordFailure
     End Sub
 
-    ' J37-J41: each tab's extra number and date fields are saved, locked and cleared from their own
+    ' Each tab's extra number and date fields are saved, locked and cleared from their own
     ' boxes (the five tabs' copied lines named boxes 11 and 12 and one date box twice: boxes 13 and 14
     ' stayed open on a voided document and kept their text on Clear, the save wrote boxes 11 and 12
     ' into columns 13 and 14, and Clear left one of the two dates as it was).

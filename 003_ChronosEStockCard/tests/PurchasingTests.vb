@@ -3,7 +3,7 @@ Imports TestSupport
 Imports Chronos.EStockCard
 Imports Chronos.EStockCard.clsMigrationTools
 
-' Purchase order (J37): saving an order through clsNewPurchaseOrder numbers it from the company's
+' Purchase order: saving an order through clsNewPurchaseOrder numbers it from the company's
 ' PO sequence and writes its header, its first revision and its lines in one transaction.
 Public Class PurchasingTests
 

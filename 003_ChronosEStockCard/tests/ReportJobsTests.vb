@@ -6,7 +6,7 @@ Imports Chronos.EStockCard.clsMigrationTools
 Imports DevExpress.XtraTab
 Imports DevExpress.XtraReports.UI
 
-' The report jobs as the main window opens them (J44-J47, J63): a report group of the report tree
+' The report jobs as the main window opens them: a report group of the report tree
 ' opens the report tab (XtraUserctrlGC) in the main window's tab control; a report of the tab's own
 ' tree runs the RunReport routine of its name; the month-end, stock-take and alert-detail reports
 ' open their own tabs.
@@ -109,7 +109,7 @@ Public Class ReportJobsTests
         editor.GetType().GetProperty("EditValue").SetValue(editor, value)
     End Sub
 
-    ' J44: the warehouse group of the report tree opens the report tab; its purchases-by-supplier
+    ' The warehouse group of the report tree opens the report tab; its purchases-by-supplier
     ' report lists each supplier's delivered value of the company.
     <Fact>
     Public Sub ReportTreeRunsTheReportOfItsNode()
@@ -224,7 +224,7 @@ Public Class ReportJobsTests
         End Using
     End Sub
 
-    ' J44: the item shelf-life summary lists the stock on hand per location, item and serial (the
+    ' The item shelf-life summary lists the stock on hand per location, item and serial (the
     ' available stock rows), with the item's description and expiry; the stock card lists it too.
     <Fact>
     Public Sub ShelfLifeReportListsTheStockOnHand()
@@ -252,7 +252,7 @@ Public Class ReportJobsTests
         End Using
     End Sub
 
-    ' J44: the empty-location report lists the active locations that hold no available stock
+    ' The empty-location report lists the active locations that hold no available stock
     ' (locations over nDownLoad_Location, storage bins over StockTable), the location box all
     ' locations with their descriptions (view Location); the purchases-by-item
     ' report sums the company's delivered quantity per item of the item master.
@@ -295,7 +295,7 @@ Public Class ReportJobsTests
         End Using
     End Sub
 
-    ' J44: the audit trail node lists the lines the document saves and confirmations write
+    ' The audit trail node lists the lines the document saves and confirmations write
     ' (Audit.SaveAuditTrail), in the order written; the main window's Preview previews the tab's grid.
     <Fact>
     Public Sub AuditTrailNodeListsTheSavedRevisions()
@@ -315,7 +315,7 @@ Public Class ReportJobsTests
         End Using
     End Sub
 
-    ' J45: the month-end node opens the month-end tab in the main window (CallMonthEndReportToTabPage),
+    ' The month-end node opens the month-end tab in the main window (CallMonthEndReportToTabPage),
     ' its month box offering the last twelve months (dates, read back as dates); Find runs
     ' RunReportIV007, whose month-end query (clsReports.GetMonthEndReport) sums per item, store and lot the goods received in the month (goods-receiving lines) and before it (its
     ' opening balance, OPQty). The tab then relates the lines to their stock card lines, which
@@ -349,7 +349,7 @@ Public Class ReportJobsTests
         End Using
     End Sub
 
-    ' J46: the cycle count summary node opens the stock-take statistics tab; Find runs the count
+    ' The cycle count summary node opens the stock-take statistics tab; Find runs the count
     ' summary query (clsReports.GetCycleCountSummary) with no filter and lists the company's counted
     ' lines of its count transactions (type 58), in units and loose pieces; its document button
     ' searches the count numbers; Max View shows them.
@@ -411,7 +411,7 @@ Public Class ReportJobsTests
         End Using
     End Sub
 
-    ' J47: the alert details node opens the alert tab, its range box setting its dates, its event box listing the alerts defined;
+    ' The alert details node opens the alert tab, its range box setting its dates, its event box listing the alerts defined;
     ' Find (cmdFind.Click) runs the alert query,
     ' which the resources hold hidden (Rpt_AlertInventory_SQL1.., clsReports.18.vb:31).
     <Fact>
@@ -441,7 +441,7 @@ Public Class ReportJobsTests
         End Using
     End Sub
 
-    ' J63: the column chooser button opens the chooser of the current report tab's grid, for a
+    ' The column chooser button opens the chooser of the current report tab's grid, for a
     ' report of the tree and for the month-end tab (kept in the main window's month-end fields).
     <Fact>
     Public Sub ColumnChooserOpensForTheCurrentReportTab()
@@ -459,7 +459,7 @@ Public Class ReportJobsTests
         End Using
     End Sub
 
-    ' J63: the navigation layout written at exit (WriteNaviCfg) is the one the next main window
+    ' The navigation layout written at exit (WriteNaviCfg) is the one the next main window
     ' restores (ReadNavCfg): pane width, visible groups and the open group.
     <Fact>
     Public Sub NavigationLayoutIsRestoredAsWritten()
@@ -480,7 +480,7 @@ Public Class ReportJobsTests
         End Using
     End Sub
 
-    ' J42: a supplier payment's print button asks for the template in the document selector, which
+    ' A supplier payment's print button asks for the template in the document selector, which
     ' offers the layouts saved for the document type (table report) after "None"; the chosen layout
     ' is read from the layout store. The preview shows the company heading (the company profile,
     ' Common.LookupCompanyProfile), the chosen layout's title, the payment and its bill lines (joined
@@ -548,7 +548,7 @@ Public Class ReportJobsTests
         End Using
     End Sub
 
-    ' J42: a document type with a default layout (report_setting) offers its own default first as
+    ' A document type with a default layout (report_setting) offers its own default first as
     ' "(Default)" (not another type's), then its other layouts (not the default again); choosing the
     ' default hands the previews 1, the id they read as the default document.
     <Fact>
@@ -578,7 +578,7 @@ Public Class ReportJobsTests
         End Using
     End Sub
 
-    ' J42: a sales return's print (XtraFrmSalesReturn) previews the return with its lines: the lines the
+    ' A sales return's print (XtraFrmSalesReturn) previews the return with its lines: the lines the
     ' save writes (SalesReturn_SLRRRD) are the ones the preview reads (view SaleRetDetail). The first
     ' layout of a new database is the one chosen (its id is not the selector's 1, "the default
     ' document"); Cancel in the selector previews nothing. The preview's Export writes the return to
@@ -636,7 +636,7 @@ Public Class ReportJobsTests
         End Using
     End Sub
 
-    ' J43: a report row opens its document read-only: GetPurchaseViewScreen (what XtraUserctrlGC's
+    ' A report row opens its document read-only: GetPurchaseViewScreen (what XtraUserctrlGC's
     ' row double-click calls; the double-click's report types are hidden: XtraUserctrlGC.57.vb:33)
     ' shows the payment form as a dialog in view mode. Its load stops at the supplier lookup, whose SQL
     ' the first commit leaves empty (Common.11.vb:181), before InitScreenMode loads the payment and
@@ -680,7 +680,7 @@ Public Class ReportJobsTests
         End Using
     End Sub
 
-    ' J48: the utilities tree's document designer node opens the designer centre (CallGeneralFormToTab,
+    ' The utilities tree's document designer node opens the designer centre (CallGeneralFormToTab,
     ' CallRptDesign, XtraFrmRptDesign.InitScreen), which stops at its document list: the SQL and table
     ' name of Common.LookupReport are hidden (Common.11.vb:62-63). The designer's save SQL is hidden too
     ' (BtnSaveHandler.vb:74-78).

@@ -3,7 +3,7 @@ Imports TestSupport
 Imports Chronos.EStockCard
 Imports Chronos.EStockCard.clsMigrationTools
 
-' A report of the report tree, as clsReports runs its query (J44): the stock transfer details report
+' A report of the report tree, as clsReports runs its query: the stock transfer details report
 ' lists the lines of the company's transfer documents, which it tells from other documents by the
 ' document codes application_settings lists for transfers.
 Public Class ReportQueryTests

@@ -3,7 +3,7 @@ Imports System.IO
 Imports Chronos.EStockCard
 Imports Chronos.EStockCard.clsMigrationTools
 
-' Sales documents (J27-J36): each opens in a tab of the main window through its CallSales*ToTabPage
+' Sales documents: each opens in a tab of the main window through its CallSales*ToTabPage
 ' opener; its buttons save, confirm and convert; the rows are read back from the database.
 Public Class SalesTests
 
@@ -185,7 +185,7 @@ Public Class SalesTests
         End Using
     End Sub
 
-    ' J28-J34, J36: the invoice, delivery order, return, order, packing, shipping, cash sale and picking
+    ' The invoice, delivery order, return, order, packing, shipping, cash sale and picking
     ' tabs' attachment link hands the files chosen in the attachment dialog to the table each save sends
     ' (the link, the list row's load and the closing of the first four read copies of their own that
     ' nothing created; the packing's link read its table before anything created it; the picking's link,
@@ -271,7 +271,7 @@ Public Class SalesTests
         End Using
     End Sub
 
-    ' J28, J30-J33: the customer pick of the order, packing, shipping, delivery order and invoice tabs
+    ' The customer pick of the order, packing, shipping, delivery order and invoice tabs
     ' lists the customers the customer editor wrote (T_Customer, a view over them) for the search type
     ' the dialog lists customers for (they passed "Customer", which lists nothing), and hands the chosen
     ' one to the tab's customer box. The order, packing, shipping and delivery order then show the
@@ -323,7 +323,7 @@ Public Class SalesTests
         End Using
     End Sub
 
-    ' J27, J29, J35, J36: the quotation, picking list, receive payment and cash sale tabs' customer pick
+    ' The quotation, picking list, receive payment and cash sale tabs' customer pick
     ' passes the search type the dialog lists customers for (each passed a name of its own) and hands
     ' the chosen customer to the tab's customer box. The picking list and the receive payment then
     ' show the customer's phone, fax and contact under the names Common.LookupCustomer selects and stop
@@ -370,7 +370,7 @@ Public Class SalesTests
         Return Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("OnLoad", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {EventArgs.Empty})).InnerException
     End Function
 
-    ' J27: the quotation tab opens from the sales tree; its save numbers the quotation and writes
+    ' The quotation tab opens from the sales tree; its save numbers the quotation and writes
     ' header, revision and lines; confirm marks the revision confirmed.
     <Fact>
     Public Sub QuotationIsNumberedSavedAndConfirmed()
@@ -428,7 +428,7 @@ Public Class SalesTests
         screen.Controls.Find("txtNetAmount", True).Single().Text = "20"
     End Sub
 
-    ' J27 from its screen: the tab's first tick clears it (ClearScreen, as here), then stops at the
+    ' The quotation from its screen: the tab's first tick clears it (ClearScreen, as here), then stops at the
     ' customer lookup's stripped SQL (Common.11.vb:291). Its Save, given customer, currency, payment term, a
     ' line and the net amount (CalculateNetAmount reads a "NetAmount" summary; the grid defines no
     ' summary on any column, XtraFrmSalesQuotation.8.vb:259), writes the quotation with the line's
@@ -552,7 +552,7 @@ Public Class SalesTests
         End Using
     End Sub
 
-    ' The rule delivery order and invoice lines rest on (J32, J33): a line may take an item up to what
+    ' The rule delivery order and invoice lines rest on: a line may take an item up to what
     ' the sales order revision ordered, less what its delivery orders delivered or its invoices
     ' invoiced already.
     <Fact>
@@ -574,7 +574,7 @@ Public Class SalesTests
         End Using
     End Sub
 
-    ' J35: the tab's Load (raised as the program shows it) builds its list panel (the columns it
+    ' The tab's Load (raised as the program shows it) builds its list panel (the columns it
     ' captions) and lists the bank names in its bank box (Bank_Credit_Card, under the table and column
     ' names the box reads, Bank/Bank_Code; the query filled BkName/Column1) and the payment types in
     ' its type box (tblPaymentType, under the Code the query selects; the box read PayType), then stops
@@ -671,7 +671,7 @@ Public Class SalesTests
         End Using
     End Sub
 
-    ' J33's customer statement (SalesComm.AddCustomerStatement, posted when an invoice or a cash sale
+    ' The invoice's customer statement (SalesComm.AddCustomerStatement, posted when an invoice or a cash sale
     ' is confirmed): each posting adds an entry whose balance carries on from the customer's last.
     <Fact>
     Public Sub CustomerStatementCarriesTheBalance()
@@ -695,7 +695,7 @@ Public Class SalesTests
         End Using
     End Sub
 
-    ' J30: the packing tab opens from the sales tree; a packing list is saved the way the screen's
+    ' The packing tab opens from the sales tree; a packing list is saved the way the screen's
     ' Save (IsSavedSalesPacking) builds it. A new one ("NEW", as the screen marks it) is numbered and
     ' written with its revision, status and line; saved again it is updated in place, its sales rep
     ' listed once. Its list row pressed (the list searched by packing list number; the press's cases
@@ -834,7 +834,7 @@ Public Class SalesTests
         Return p
     End Function
 
-    ' J32: the delivery order tab opens from the sales tree; a delivery order is saved the way the
+    ' The delivery order tab opens from the sales tree; a delivery order is saved the way the
     ' screen's Save (IsSavedSalesDeliveryOrder) builds it, with no reserve or delivery date picked.
     ' A new one ("UCT", as the screen marks it) is numbered and written with its revision and line;
     ' saved again it is updated in place. The screen's Confirm finds the order's lines still open
@@ -1003,7 +1003,7 @@ Public Class SalesTests
         Return d
     End Function
 
-    ' J34: the return tab opens from the sales tree; a return is saved the way the screen's Save
+    ' The return tab opens from the sales tree; a return is saved the way the screen's Save
     ' (IsSavedSalesReturnOK) builds it: numbered, its revision and its returned line written.
     <Fact>
     Public Sub SalesReturnIsNumberedAndSavedWithItsLine()
@@ -1119,7 +1119,7 @@ Public Class SalesTests
         End Using
     End Sub
 
-    ' J34: a return's void (the type its class handles, "SRET") marks the revision void and reports
+    ' A return's void (the type its class handles, "SRET") marks the revision void and reports
     ' it done (its COMMIT had no BEGIN TRAN: the COMMIT failed, then the ROLLBACK, and the void threw).
     <Fact>
     Public Sub SalesReturnVoidMarksTheRevisionVoid()
@@ -1130,7 +1130,7 @@ Public Class SalesTests
         End Using
     End Sub
 
-    ' J34: a returned item picked in the return's line grid finds the return's revision lines through the
+    ' A returned item picked in the return's line grid finds the return's revision lines through the
     ' revision's link rows, by the return each row refers to (RefTxnNo; it joined the link row's own
     ' number, TxnNo, and found nothing).
     <Fact>
@@ -1152,7 +1152,7 @@ Public Class SalesTests
         End Using
     End Sub
 
-    ' J33: the invoice tab's Confirm and Void take the open invoice (intRevNo, strTxnNo: the ones its
+    ' The invoice tab's Confirm and Void take the open invoice (intRevNo, strTxnNo: the ones its
     ' save fills) and pass the type their class handles ("Invoicing"). Confirm, past its open check,
     ' stamps the revision confirmed and posts the customer statement; Print previews it; Convert To
     ' stops at a placeholder table name; Void marks the revision's rows deleted in the transaction it
@@ -1263,7 +1263,7 @@ Public Class SalesTests
         End Using
     End Sub
 
-    ' J31: the shipping tab opens from the sales tree; a shipping list (driver, truck, ship method) is
+    ' The shipping tab opens from the sales tree; a shipping list (driver, truck, ship method) is
     ' numbered and saved with its revision and line. The screen's own row for a new list stops at
     ' hidden strings (XtraFrmShipList.6.vb:132 status Decode(3296928), :139 the date's separator), so
     ' the test gives the status and date itself. The tab's Load (raised as the program shows it)
@@ -1368,7 +1368,7 @@ Public Class SalesTests
         End Using
     End Sub
 
-    ' J30-J34: a new packing, shipping, delivery order, invoice or return tab's "add more info" link
+    ' A new packing, shipping, delivery order, invoice or return tab's "add more info" link
     ' hands the customer's extra info to the more-info dialog (the set it hands was created by
     ' nothing: each link threw before the dialog opened).
     <Fact>
@@ -1385,7 +1385,7 @@ Public Class SalesTests
         End Using
     End Sub
 
-    ' J36: the cash sale tab opens from the sales tree; its save writes the header, revision and line,
+    ' The cash sale tab opens from the sales tree; its save writes the header, revision and line,
     ' then stops where each line's last price for the customer is looked up with hidden SQL
     ' (clsNewSalesOrder.9.vb:154, Decode(2601208), via clsNewCashSalesOrder.vb:1746): the whole save
     ' rolls back. The tab's Save & Confirm of an open sale posts its customer statement first (each
@@ -1555,7 +1555,7 @@ Public Class SalesTests
         End Using
     End Sub
 
-    ' J36: closing the cash sale tab's screen (its Close button's Me.Close, raised here as the shown
+    ' Closing the cash sale tab's screen (its Close button's Me.Close, raised here as the shown
     ' window raises it) with unsaved lines asks whether to save them (its closing handler, joined as
     ' the other documents' are): Cancel keeps the tab, No closes it.
     <Fact>
@@ -1579,7 +1579,7 @@ Public Class SalesTests
         End Using
     End Sub
 
-    ' J28, J29, J33: the sales order, picking list and invoice saves open their transaction with a
+    ' The sales order, picking list and invoice saves open their transaction with a
     ' statement the first commit hides or strips (clsNewSalesOrder.9.vb:321 Decode(2606558),
     ' clsNewSalesPicking.12.vb:102 cV8pjxMN6(2697958), clsNewSalesInvoice.6.vb:332 "NP"): each save
     ' stops there and writes nothing; the picking list's and the invoice's Catch run such a statement
@@ -1812,7 +1812,7 @@ Public Class SalesTests
         End Using
     End Sub
 
-    ' J27: the quotation's item pick puts the item's units (Common.LookupItemUOM, the item_package view over
+    ' The quotation's item pick puts the item's units (Common.LookupItemUOM, the item_package view over
     ' the units the item screen writes) into the unit box's table, the one its load builds (it filled a set
     ' of its own that nothing built); the line's query finds no customer price (VendorItemOthersCharges,
     ' which nothing writes) and reads the item from the item master (itemMaster, a view over the items the
@@ -1864,7 +1864,7 @@ Public Class SalesTests
         End Using
     End Sub
 
-    ' J27 to J28: a confirmed quotation's Convert To (Sales Order) hands the quotation to the open order
+    ' A confirmed quotation's Convert To (Sales Order) hands the quotation to the open order
     ' tab (whose load stops at the customer lookup's blank SQL, Common.11.vb:291): the order read its
     ' conversion from a field of its own that nothing set, compared the source with a name no screen
     ' sends, and built its key row in a set nothing created. It now asks the quotation's class for the

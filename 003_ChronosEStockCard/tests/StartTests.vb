@@ -66,7 +66,7 @@ Public Class StartTests
         End Try
     End Sub
 
-    ' J01: the first-time server setup lists this machine's instance through its browse dialog and connects
+    ' The first-time server setup lists this machine's instance through its browse dialog and connects
     ' with what the user typed (SQL sign-in); that connection becomes the program's and is saved; a wrong
     ' password is refused and the setup stays.
     <Fact>
@@ -108,7 +108,7 @@ Public Class StartTests
         End Using
     End Sub
 
-    ' J01 (from the login): the login's DB setup button opens the same setup; the server and SQL
+    ' The server setup from the login: the login's DB setup button opens the same setup; the server and SQL
     ' sign-in the user types become the login's connection (master, as the login connects), and
     ' the company list is read again from it.
     <Fact>
@@ -133,7 +133,7 @@ Public Class StartTests
         End Using
     End Sub
 
-    ' J02: the registration as the first start opens it (modStartup.vb:165-171, no registered
+    ' The registration as the first start opens it (modStartup.vb:165-171, no registered
     ' company): Create with a required field empty says so and the form stays; filled in, Create
     ' writes the registration file (read at modStartup.vb:313) and closes. The form compares the
     ' start's plain "NEW" with hidden strings (XtraFrmMiniCompanyProfile.vb:205), so no company is saved.
@@ -183,7 +183,7 @@ Public Class StartTests
         End Using
     End Sub
 
-    ' J04 (add company): the login's "<Add New Company>" entry opens the company profile, which saves
+    ' Adding a company: the login's "<Add New Company>" entry opens the company profile, which saves
     ' the company and opens the administrator dialog for it (its ID read back by code); the dialog
     ' saves the user, says so and closes, the login lists the new company and its administrator logs
     ' in. Nothing plain writes the new company's GroupPrivilege rows (only the registration's hidden
@@ -235,7 +235,7 @@ Public Class StartTests
         End Using
     End Sub
 
-    ' J04 (main window): after the login the main window's Load builds the navigation trees and
+    ' The main window: after the login the main window's Load builds the navigation trees and
     ' localizes them (the operation group's six nodes, the resource centre and utilities groups).
     <Fact>
     Public Sub MainWindowOpensWithItsNavigationTreesBuilt()
@@ -440,7 +440,7 @@ Public Class StartTests
         End Using
     End Sub
 
-    ' J03: activating from the upgrade window (the main window's product registration) asks for the
+    ' Activating from the upgrade window (the main window's product registration) asks for the
     ' serial number and the activation service; the licence server refuses, the product's own refusal
     ' box shows, the window stays open and the trial's licence files stay as they were.
     <Fact>
@@ -480,7 +480,7 @@ Public Class StartTests
         End Using
     End Sub
 
-    ' J06: the main window's background check (bgServerCon) pings the server's host: while the host
+    ' The main window's background check (bgServerCon) pings the server's host: while the host
     ' doesn't answer, the reconnect window shows; once it answers again, the check clears the flag and
     ' the program goes on. The check pings the host only, so a stopped SQL Server on a host that still
     ' answers (the stand-in on 127.0.0.1) is not noticed (XtraFrmMain.19.vb:219).
@@ -521,7 +521,7 @@ Public Class StartTests
         End Using
     End Sub
 
-    ' J07: closing a document's tab saves its search panel's size under the company ID, which the
+    ' Closing a document's tab saves its search panel's size under the company ID, which the
     ' screen's restore reads (XtraFrmPurchasePayment.9.vb:346, as nine other documents' docks do), so
     ' the reopened tab has the width the user left; its header fields (lycMain) are saved under the
     ' key the screen's Load restores (XtraFrmPurchasePayment.3.vb:101), so a field the user hid stays
@@ -553,7 +553,7 @@ Public Class StartTests
         End Using
     End Sub
 
-    ' J07: closing the main window asks first; No keeps it open, Yes saves the navigation layout
+    ' Closing the main window asks first; No keeps it open, Yes saves the navigation layout
     ' (the file the next start reads back: the pane's width, how many group buttons it shows, the
     ' open group) and closes it.
     <Fact>
@@ -608,7 +608,7 @@ Public Class StartTests
         End Using
     End Sub
 
-    ' J04: the login's own steps (XtraFrmLogin.LoginToSystem, the Login button's twin that the free
+    ' The login's own steps (XtraFrmLogin.LoginToSystem, the Login button's twin that the free
     ' edition calls) refuse a wrong password, then find the company, verify the administrator, find
     ' the new database's schema at the program's version (ClsProcessDDL: nothing to upgrade) and
     ' read the privileges.

@@ -77,7 +77,7 @@ Public Class WarehouseTests
         Return frm
     End Function
 
-    ' J24: the stock found is ticked, given B1 and saved as an open transfer (before and after lines),
+    ' The stock found is ticked, given B1 and saved as an open transfer (before and after lines),
     ' then voided. Confirm fills its field rows (Field/Type/Mandatory/Value, the IN field table's
     ' shape) and reads the serial (view vw_SerialNumberComplete); it fails and leaves the transfer
     ' open where the IN posting reads location rows as table SearchResults (clsIN.3.vb:22) while the
@@ -107,7 +107,7 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J24's OUT half (clsOUT.InsertOUTTransaction, shared with J20/J22 and goods return): the saved
+    ' The transfer's OUT half (clsOUT.InsertOUTTransaction, shared with the OUT and release screens and goods return): the saved
     ' transfer's before row is posted out of A1: the serial's stock (the company's own: the UPDATE took
     ' every company's serial of that number, clsOUT.vb:705) and the item's balance go down,
     ' the OUT ledger row (SrMovementHistory) is written and the OUT screen lists what is left. (The
@@ -175,7 +175,7 @@ Public Class WarehouseTests
         s.Execute("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemUOM, strItemDesc, intCompanyID, bVoid) VALUES ('BOLT', 'PCS', 'Bolt', @p0, 0)", Globals.g_CompanyID)
     End Sub
 
-    ' J19: the IN screen opened from the operation menu lists the company's items; the item picked
+    ' The IN screen opened from the operation menu lists the company's items; the item picked
     ' looks its units up (view item_package) and stops at the hidden names of their columns
     ' (XtraFrmStorage.7.vb:206); an IN without a quantity is refused before the location search
     ' (the search itself is hidden SQL, clsINlookup). Add Info's dialog, as the button builds it for
@@ -206,7 +206,7 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J19: the add-info dialogs' customer list (ClsShowProgress.GetDataForLookup "Customer") lists
+    ' The add-info dialogs' customer list (ClsShowProgress.GetDataForLookup "Customer") lists
     ' the company's customer codes; it used to be cleared and left empty.
     <Fact>
     Public Sub AddInfoCustomerListShowsTheCustomerCodes()
@@ -218,7 +218,7 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J19: the locations the picker hands on (XtraFrmSearchLocation's ReturnDataset) are the ones
+    ' The locations the picker hands on (XtraFrmSearchLocation's ReturnDataset) are the ones
     ' Confirm checks: it goes past "no location selected" to ValidateLoc, which reads A1's status
     ' and lock (view dtLocation) and stops at the next query, blank in the first commit
     ' (clsINTran.vb:294, and 304 after it): the command sent is the location code alone.
@@ -284,7 +284,7 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J19 tag print: Reprint sends again the labels the location choice collected (arrPrintValue, as
+    ' The IN screen's tag print: Reprint sends again the labels the location choice collected (arrPrintValue, as
     ' InitialGridStorageInGridview builds them; it read a list of its own nothing filled, and did
     ' nothing): the printing engine looks up the STORAGEIN label, here none set, and says so.
     <Fact>
@@ -299,7 +299,7 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J19: a code typed into the IN screen's item box that the item master holds (here voided) is
+    ' A code typed into the IN screen's item box that the item master holds (here voided) is
     ' refused as already there; a new one is offered to the item master (view Product, Common.9.vb:386)
     ' and, answered Yes, stops in the item save, an UPDATE of columns ITEM_MASTER_INFO lacks
     ' (strmanufacturer, ..., clsItemMaster.vb:743-818; no line of 003 inserts an item row). Enter in
@@ -341,7 +341,7 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J21: the reserve screen opened from the operation menu lists the company's items by code; Escape closes it.
+    ' The reserve screen opened from the operation menu lists the company's items by code; Escape closes it.
     <Fact>
     Public Sub ReserveListsTheCompanysItems()
         Using s = ProgramSession.Start()
@@ -357,7 +357,7 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J21: Find lists the stock of the item picked (table stock, filtered as alias a), which Print
+    ' Find lists the stock of the item picked (table stock, filtered as alias a), which Print
     ' List previews; Select All ticks its rows; a ticked row with more than its available quantity is refused, with a quantity it is saved as a
     ' reservation, its header and its line, and the listed serial's reserved quantity is raised (read as serial_no).
     ' Clear then drops the picked customer (it blanked the box's text, where the pick keeps the code as the
@@ -403,7 +403,7 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J21: the advanced filter's dialog (opening for a company with no stock transaction types yet:
+    ' The advanced filter's dialog (opening for a company with no stock transaction types yet:
     ' the empty list its look-up returns is kept, XtraFrmAdvancedSearch.vb:71), accepted without
     ' criteria, lists the company's stock; with a serial typed (checked against the serials on hand,
     ' view Serial) and a location picked it lists that stock (a.Serial_No, a.Location_Code: the serial
@@ -435,7 +435,7 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J21: the customer filter's search (type "CUSTOMER", as the dialog names it) lists the customers
+    ' The customer filter's search (type "CUSTOMER", as the dialog names it) lists the customers
     ' the customer editor writes; the one picked is shown in the customer box (its null text, the
     ' box's text while it holds no value, which Reserve saves).
     Private Shared Function PickCustomerC1(s As ProgramSession, frm As Form) As List(Of String)
@@ -464,7 +464,7 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J22: the release screen opened from the operation menu lists the reserved items and reservations
+    ' The release screen opened from the operation menu lists the reserved items and reservations
     ' from RESERVEINVENTORY/eSC_MS00_* (clsStockRelease.vb:55/93, another design that nothing writes):
     ' none, only the blank row; it finds no reserved stock when none is reserved; Pick and Release with
     ' nothing found is refused before a number is drawn. Clear lists the reserved items again. Escape
@@ -508,7 +508,7 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J23: the operation menu's cycle-count entry creates the stock-take screen, whose designer
+    ' The operation menu's cycle-count entry creates the stock-take screen, whose designer
     ' builds its dock panel's ID from a hidden string (XtraFrmStockTake.Designer.vb:733,
     ' ResourceStrings.GetString(3512062)): no Guid, so the screen is never made.
     <Fact>
@@ -521,7 +521,7 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J20: the advanced search dialog lists the stock transaction types the general editor writes
+    ' The advanced search dialog lists the stock transaction types the general editor writes
     ' (tblSrTxnType, read as TSRSRTxnType); its criteria are the ones the OUT screen's item box and
     ' stock search use.
     <Fact>
@@ -549,7 +549,7 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J20: the plain search of an item builds its stock-field filter from the search-information
+    ' The plain search of an item builds its stock-field filter from the search-information
     ' fields the screen loaded (none defined: no filter) and finds the stock at A1; the grid shows
     ' the search's one table (StockTable, keyed by SerialNo). It stops there: the grid's formatting
     ' names columns no search returns (StockQty, XtraFrmRetrieve.4.vb:34; with QuantityIssued,
@@ -582,7 +582,7 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J20: a stock-field condition (" CustomField1 LIKE 'RED%'", handed as the criteria; the dialog's
+    ' A stock-field condition (" CustomField1 LIKE 'RED%'", handed as the criteria; the dialog's
     ' own Accept builds none: it reads ColumnName/FilterValue/DataType, which its field rows from
     ' vewCustomField lack, and quotes with the code lists' quote, XtraFrmAdvancedSearch.vb:366/376)
     ' narrows the OUT search to the stock that carries it (the search took it in brackets,
@@ -605,7 +605,7 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J20: an advanced search of a serial alone (typed into the dialog's serial box, which hands it
+    ' An advanced search of a serial alone (typed into the dialog's serial box, which hands it
     ' quoted) shows the serial in the screen's serial box (it showed the location filter there,
     ' XtraFrmRetrieve.2.vb:185) and runs the serial search, which finds that serial (it compared the
     ' company with the serial, clsOUT.vb:73) and stops at the grid's formatting, as the plain search does.
@@ -632,7 +632,7 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J20: Again clears the advanced search's criteria (it renewed a criteria field of its own, which
+    ' Again clears the advanced search's criteria (it renewed a criteria field of its own, which
     ' no search reads, XtraFrmRetrieve.5.vb:17/129): the next Search without an item is refused.
     <Fact>
     Public Sub StockOutAgainDropsTheAdvancedCriteria()
@@ -648,7 +648,7 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J20: a search-information box emptied (the PO number's, which the screen always builds) drops the
+    ' A search-information box emptied (the PO number's, which the screen always builds) drops the
     ' location filter the criteria held and, with no filter left, the search status: the next Search
     ' without an item is refused (the boxes' check read a criteria copy of its own, nothing created).
     <Fact>
@@ -668,7 +668,7 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J20 multi-scan: Enter in the OUT screen's scan box without a serial is refused; with serial S1 the
+    ' The OUT screen's multi-scan: Enter in the OUT screen's scan box without a serial is refused; with serial S1 the
     ' scan looks it up (only on the OUT screen, known by its class: the designer blanks the form's
     ' Name) and stops in the stock search at the documents that issued a serial: the scan's condition
     ' names views vwOutDoc2... and their StockID columns (CMultipleScan.vb:193-215), which nothing makes.
@@ -689,7 +689,7 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J25: the stock edit screen opened from the utilities tree reads the currencies (tblCurrency and
+    ' The stock edit screen opened from the utilities tree reads the currencies (tblCurrency and
     ' tblCurrencyStatus); its set-up then stops at the supplier look-up, whose SQL is blank in the
     ' first commit (Common.11.vb:198), and shows that error; the screen stays open. Find without a
     ' filter runs the stock search, which reads StockBatchCode joined to items, ItemGroups and
@@ -751,7 +751,7 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J25: the stock edit screen's Close button closes it through the main window, which leaves the
+    ' The stock edit screen's Close button closes it through the main window, which leaves the
     ' asking to the screen's own closing: with nothing loaded it closes at once; with edits pending
     ' (the set the Find loads and the save reads, dsStockEdit) it asks first.
     <Fact>
@@ -781,7 +781,7 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J25: Confirm and Void of a loaded edit hand on the edit the save stages (oStockEdit; they read a copy
+    ' Confirm and Void of a loaded edit hand on the edit the save stages (oStockEdit; they read a copy
     ' nothing created, then one nothing staged into, and Void read its audit rows from a list nothing
     ' filled, al_Sale): with nothing staged, the update says it failed. Save reads the rows the Find
     ' loaded (dsStockEdit and, as found, dsStockEditOriginal; it read sets nothing filled) and, having
@@ -855,7 +855,7 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J25: Clear after a Find that loaded an edit empties the screen for the next one (the discard check
+    ' Clear after a Find that loaded an edit empties the screen for the next one (the discard check
     ' read a serials set and the reset an item list that nothing created, and stopped at them).
     <Fact>
     Public Sub StockEditClearEmptiesALoadedEdit()
@@ -877,7 +877,7 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J20 and J25: the OUT screen (operation menu) and the stock edit screen (utilities tree) open in their
+    ' The OUT screen (operation menu) and the stock edit screen (utilities tree) open in their
     ' tabs; the OUT screen also after the IN screen, whose administrator check closes its connection.
     <Fact>
     Public Sub StockOutAndStockEditOpenInTabs()
@@ -904,7 +904,7 @@ Public Class WarehouseTests
         Return ds
     End Function
 
-    ' J26: a sheet row's location, item and unit are checked against the locations the location
+    ' A sheet row's location, item and unit are checked against the locations the location
     ' screen writes (view Location), the item master (view Item) and the units the unit list writes (tbUOM).
     <Fact>
     Public Sub ImportChecksRowsAgainstTheMasterData()
@@ -923,7 +923,7 @@ Public Class WarehouseTests
         End Using
     End Sub
 
-    ' J26: a row of an unknown location is only logged; a row that passes the checks goes on to
+    ' A row of an unknown location is only logged; a row that passes the checks goes on to
     ' ValidateLoc and stops where the import reads table ItemBalQty (LocationCode, ItemCode,
     ' BalQuantity) of the location result (clsIN.2.vb:148): no code makes it under any name
     ' (ValidateLoc, clsINTran.vb:240, only marks the rows of table dtLocationCode, which the

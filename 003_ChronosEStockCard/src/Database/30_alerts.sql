@@ -1,5 +1,5 @@
--- Alerts: options (J49), events with items, parameter, e-mail links and scan record (J50, 004),
--- messages and their archives (004 writes, J51 reads).
+-- Alerts: options, events with items, parameter, e-mail links and scan record (004),
+-- messages and their archives (004 writes, the alert viewer reads).
 
 CREATE TABLE tbleStockAlertOption (
     intCompanyId int NOT NULL,

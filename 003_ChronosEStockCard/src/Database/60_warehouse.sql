@@ -677,7 +677,7 @@ SELECT i.strItemCode AS item_code, i.intCompanyID AS company_id, u.intUOMID AS u
 FROM ITEM_UOM_INFO i LEFT JOIN tbUOM u ON u.strUOMCode = i.strItemUOM AND u.intCompanyID = i.intCompanyID;
 GO
 
--- J25: a stock edit's header (clsStockEdit.SaveTxn adds it; Confirm's UpdateMaster sets the user, date,
+-- A stock edit's header (clsStockEdit.SaveTxn adds it; Confirm's UpdateMaster sets the user, date,
 -- remark and reserve columns the screen's boxes give).
 CREATE TABLE cpEditAudit (
     TxnNo int NOT NULL,
@@ -713,7 +713,7 @@ SELECT TxnNo, TxnDatetime, CreatorUserID, LastModifiedDate AS UpdateDatetime, La
        ReserveCol15
 FROM cpEditAudit;
 GO
--- J25: a voided stock edit's audit line (clsStockEdit.Void adds it; GetEditAudit_Info reads it by TXN_No).
+-- A voided stock edit's audit line (clsStockEdit.Void adds it; GetEditAudit_Info reads it by TXN_No).
 CREATE TABLE SCG_Stock_Edit_Audit (
     CompanyID int NULL,
     Remark nvarchar(max) NULL,

@@ -1,30 +1,30 @@
--- Alerts and labels (J49-J54): what the alert screens read besides 30_alerts.sql, the label
+-- Alerts and labels: what the alert screens read besides 30_alerts.sql, the label
 -- designer's library (clsLabelLibrary), the printing engine's views of it (clsLabelPrintingEngine)
 -- and the designer's lookups. Where the code names one thing under several names, the other names
 -- are views over the one table.
 
--- J51: the workstation alert switch the message viewer reads (clsAlertMsg.IsWkstnMsgEnable) is the
--- one the alert configuration keeps (J49, tbleStockAlertOption.bEnableWkstnSend).
+-- The workstation alert switch the message viewer reads (clsAlertMsg.IsWkstnMsgEnable) is the
+-- one the alert configuration keeps (tbleStockAlertOption.bEnableWkstnSend).
 CREATE VIEW configuration AS
 SELECT 'advise_alert_message_enable' AS field_name, bEnableWkstnSend AS boolean_value, intCompanyId AS company_id
 FROM tbleStockAlertOption;
 GO
 
--- J50 address book (clsAlertModule.GetAlertUserEmailAddress): the company's users and their alert
+-- The alert module's address book (clsAlertModule.GetAlertUserEmailAddress): the company's users and their alert
 -- addresses.
 CREATE VIEW tbl_User AS
 SELECT UserID AS UserCode, UserName, AlertEmailAddress, CAST('1' AS nvarchar(1)) AS Status_ID, CompanyID AS Company_ID
 FROM [User];
 GO
 
--- J52: the binary objects of the label designer (BlobStore): a label's saved canvas and picture.
+-- The binary objects of the label designer (BlobStore): a label's saved canvas and picture.
 CREATE TABLE tblBlob (
     BlobID bigint IDENTITY(1,1) PRIMARY KEY,
     BlobData varbinary(max) NULL
 );
 GO
 
--- J52: one row per field (TEXTBOX) or picture (PICTURE) of a designed label (clsLabelLibrary.Save).
+-- One row per field (TEXTBOX) or picture (PICTURE) of a designed label (clsLabelLibrary.Save).
 -- strName is the label, strPrintFuncType its operation, lngLabelOID the saved canvas.
 CREATE TABLE CPLABELLIBRARYFORMAT (
     intLabelID int NULL,
@@ -59,7 +59,7 @@ CREATE TABLE CPLABELLIBRARYPICTURE (
 );
 GO
 
--- J53: which label prints for an operation (clsLabelLibrary relationship rows).
+-- Which label prints for an operation (clsLabelLibrary relationship rows).
 CREATE TABLE CPLABELLIBRARY (
     strLabelName nvarchar(100) NULL,
     intCompanyID int NULL,
@@ -68,7 +68,7 @@ CREATE TABLE CPLABELLIBRARY (
 );
 GO
 
--- J53: the label library (clsLabelLibrary active rows): a label, the operation it shows under
+-- The label library (clsLabelLibrary active rows): a label, the operation it shows under
 -- (strOperation) and when it was last changed.
 CREATE TABLE CPLABELLIBRARYMaster (
     intLabelID int IDENTITY(1,1) PRIMARY KEY,
@@ -81,7 +81,7 @@ CREATE TABLE CPLABELLIBRARYMaster (
 );
 GO
 
--- J53: the library as the label summary lists it (Common.LookupLabelActive,
+-- The library as the label summary lists it (Common.LookupLabelActive,
 -- LookupLabelFormatByLabelName, GetLabelDesignCount).
 CREATE VIEW IN_REPLABEL AS
 SELECT intLabelID AS LabelID, strLabelName AS LABEL_NAME, strOperation AS DISPLAY_NAME, strLabelDesc AS LABEL_DESC,
@@ -92,7 +92,7 @@ SELECT intLabelID AS LabelID, strLabelName AS LABEL_NAME, strOperation AS DISPLA
 FROM CPLABELLIBRARYMaster;
 GO
 
--- J53: the label names in use (Common.CheckLabelNameDuplicate) and, under the label summary's
+-- The label names in use (Common.CheckLabelNameDuplicate) and, under the label summary's
 -- names, each label with the operation it prints for (Common.LookupLabelRelation).
 CREATE VIEW setLabel AS
 SELECT intLabelID AS fbintLabelID, UPPER(strLabelName) AS fbstrLabelName, intCompanyID AS fbintCompanyID, 0 AS fbintDeleted,
@@ -101,7 +101,7 @@ SELECT intLabelID AS fbintLabelID, UPPER(strLabelName) AS fbstrLabelName, intCom
 FROM CPLABELLIBRARYMaster;
 GO
 
--- J52/J54: the label layout as the printing engine reads it: text fields (TEXT) and the picture.
+-- The label layout as the printing engine reads it: text fields (TEXT) and the picture.
 -- strLabelText is the field's free text (printed as it is, strPrintBarCodeValue '2') or else the
 -- print item whose value is printed; bolBold prints it as a barcode.
 CREATE VIEW tblLabelFormat AS
@@ -116,8 +116,8 @@ SELECT strName AS strLabelName, intCompanyID, strPrintFuncType AS strOperation, 
 FROM CPLABELLIBRARYFORMAT;
 GO
 
--- J52/J54: the label an operation prints (clsLabelPrintingEngine without a label name; the
--- designer's xtdbLabelPrinter columns). The label summary links a label by its library ID (J53),
+-- The label an operation prints (clsLabelPrintingEngine without a label name; the
+-- designer's xtdbLabelPrinter columns). The label summary links a label by its library ID,
 -- read here as the label's name.
 CREATE VIEW tblLabelPrinterConfig AS
 SELECT r.strOperation, r.strLabelName, r.intCompanyID,
@@ -129,7 +129,7 @@ FROM (SELECT l.strOperation, l.intCompanyID,
       FROM CPLABELLIBRARY l) r;
 GO
 
--- J52: the operations a label can be designed for (Common.LookupLabelOperation) and the items each
+-- The operations a label can be designed for (Common.LookupLabelOperation) and the items each
 -- prints (Common.LookupLabelPrintItemByOperation): the operations the program prints labels in.
 CREATE TABLE PDA_OPERATION (
     Operation nvarchar(100) NOT NULL,
@@ -162,14 +162,14 @@ INSERT INTO PDA_PRINT (Operation, ItemCode, PrintItem, PrintItemName, ValueMembe
 SELECT Operation, 'Blank', 'Blank', 'Blank', 'Blank', 2 FROM PDA_OPERATION;
 GO
 
--- J50 (clsAlertModule.GetAlertSelectedItembyAlertID): the items as the alert module lists them.
+-- The alert module (clsAlertModule.GetAlertSelectedItembyAlertID): the items as the alert module lists them.
 CREATE VIEW tbl_Item AS
 SELECT intItemId AS LOGICAL_ID, strItemCode AS ItemCode, strItemDesc AS ENAME, strItemSpec AS CNAME, strEPC AS BARCODE,
        intCompanyID AS Company_ID
 FROM ITEM_MASTER_INFO;
 GO
 
--- J54 (XtraFrmLabelReprint, by item): the stock on hand in the order it came in, each row ticked
+-- The label reprint (XtraFrmLabelReprint, by item): the stock on hand in the order it came in, each row ticked
 -- (Select) for its label to print.
 CREATE VIEW vw_FIFOINV AS
 SELECT CAST(0 AS bit) AS [Select], SerialNo AS LabelCode, ItemCode, LocationCode AS Location, ItemUOM AS UOM,
@@ -178,7 +178,7 @@ FROM StockTable
 WHERE Quantity > 0 AND (Status = 0 OR Status IS NULL);
 GO
 
--- J50 and the alert service (004 clsAlertScanner, Common.LookupItemLevelAndShelfLife): each item's
+-- The alert module and the alert service (004 clsAlertScanner, Common.LookupItemLevelAndShelfLife): each item's
 -- id (the alert item's Item_ID), stock level (available stock on hand, StockTable), its base level
 -- (the item's reorder level), and the earliest expiry of its stock as the shelf-life date to watch.
 CREATE VIEW vw_ItemLevelAndShelfLife AS

@@ -1,6 +1,6 @@
--- Documents (issue 22): print templates and the document designer.
+-- Documents: print templates and the document designer.
 
--- J42/J48: document layouts. The print preview's selector (XtraFrmDocSelector) lists them by type
+-- Document layouts. The print preview's selector (XtraFrmDocSelector) lists them by type
 -- (report_id, document); the designer centre reads a layout by id through report_layout. Ids start
 -- at 2: the selector takes 0 for "cancel" and 1 for "the default document".
 CREATE TABLE report (
@@ -14,14 +14,14 @@ CREATE VIEW report_layout AS
 SELECT report_id AS id, document, type, layout FROM report;
 GO
 
--- J42: each document type's default layout (report.report_id).
+-- Each document type's default layout (report.report_id).
 CREATE TABLE report_setting (
     report_type nvarchar(100) NOT NULL,
     default_document_id int NULL
 );
 GO
 
--- J48: documents assigned to document types (clsDocumentLibrary).
+-- Documents assigned to document types (clsDocumentLibrary).
 CREATE TABLE ComDocRelationshipTable (
     DocumentName nvarchar(200) NULL,
     DocType nvarchar(100) NULL,
@@ -47,7 +47,7 @@ CREATE TABLE RPT_SAV_TB (
 );
 GO
 
--- J42: the previews' reads under the names the saves write. The supplier payment's lines join the
+-- The previews' reads under the names the saves write. The supplier payment's lines join the
 -- bill revisions (written to PurchaseBillRev); the sales return's lines are SalesReturn_SLRRRD, by
 -- revision; the goods return's header is its revision (eStockCard_PurchaseReturn_rev).
 CREATE VIEW tblpurchasebilltxn_revision_master AS

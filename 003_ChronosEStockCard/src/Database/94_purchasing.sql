@@ -1,4 +1,4 @@
--- Purchasing (issue 19): the tables the purchase order, goods receiving, goods return, supplier
+-- Purchasing: the tables the purchase order, goods receiving, goods return, supplier
 -- bill and supplier payment write when a document is saved, linked and confirmed, and the views
 -- their screens read back. Each *.sql of this folder runs in name order on a new database.
 -- Document numbers come from sp_GetNextSequence (01_core_routines.sql).
