@@ -960,45 +960,6 @@ Namespace Global
             End Get
         End Property
 
-        ' The same session values under the names the main window, currency and retrieve screens use.
-        Public ReadOnly Property bJv475MJO1 As DBsetting
-            Get
-                Return g_DbConnection
-            End Get
-        End Property
-
-        Public ReadOnly Property ekX4Y4qS1v As Integer
-            Get
-                Return g_CompanyID
-            End Get
-        End Property
-
-        ''' <summary>Decimals of the month-end report's numbers.</summary>
-        Public ReadOnly Property PYkDggJwy9 As Integer
-            Get
-                Return g_DecimalPlace
-            End Get
-        End Property
-
-        ''' <summary>The user's saved layout of a month-end grid (UserLayoutFile), under these names.</summary>
-        Public Sub x1V1TXXis(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As String, ByVal userID As Object, ByVal company As Object)
-            UserLayoutFile.Restore(view, key, userID, company)
-        End Sub
-
-        Public Sub fu(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As String, ByVal userID As Object, ByVal company As Object)
-            UserLayoutFile.Restore(view, key, userID, company)
-        End Sub
-
-        Public Sub ft(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal key As String, ByVal userID As Object, ByVal company As Object)
-            UserLayoutFile.Restore(view, key, userID, company)
-        End Sub
-
-        Public ReadOnly Property en As String
-            Get
-                Return g_BaseCurrency
-            End Get
-        End Property
-
         Public Property ev As Boolean
             Get
                 Return Global.RAFramework.eStockCard.GlobalVariable.ev
@@ -1030,18 +991,6 @@ Namespace Global
             End Set
         End Property
 
-        Public ReadOnly Property W774gLPRdd As ClsUserManager
-            Get
-                Return g_CurrentUser
-            End Get
-        End Property
-
-        Public ReadOnly Property UcY4CtuMMq As String
-            Get
-                Return g_DateFormat
-            End Get
-        End Property
-
         Public ReadOnly Property Z1t4dLcctf As Licensing.clsLicenseManager
             Get
                 Return g_LicenseManager
@@ -1067,12 +1016,8 @@ Namespace Global
             End Get
         End Property
 
-        Public Function emu39aGO6(ByVal value As Object) As String
-            Return FixQuote(value)
-        End Function
-
         ''' <summary>True after the main window found the database server unreachable (it showed the reconnect dialog).</summary>
-        Public Jfc498Eblr As Boolean
+        Public ServerConnectionLost As Boolean
 
         Public Function EscapeSqlString(ByVal value As Object) As String
             Return FixQuote(value)
@@ -1100,22 +1045,6 @@ Namespace Global
             End Get
         End Property
 
-        Public ReadOnly Property ic As Integer
-            Get
-                Return g_CompanyID
-            End Get
-        End Property
-
-        Public ReadOnly Property bh As DBsetting
-            Get
-                Return g_DbConnection
-            End Get
-        End Property
-
-        Public Function destring(ByVal value As Object) As String
-            Return FixQuote(value)
-        End Function
-
         Public Function ReplaceSingleQuotation(ByVal value As Object) As String
             Return FixQuote(value)
         End Function
@@ -1130,12 +1059,6 @@ Namespace Global
         ''' can stop it).
         ''' </summary>
         Public Property IsAllowToReceiveFromIN As Boolean = True
-
-        Public ReadOnly Property nh9pyZohWS As Boolean
-            Get
-                Return IsAllowToReceiveFromIN
-            End Get
-        End Property
 
         ''' <summary>True when adding an item checks the edition's product limit first (the free edition).</summary>
         Public ReadOnly Property isExcceedCheckProductLimit As Boolean
@@ -2515,15 +2438,6 @@ Namespace Global.RAFramework.eStockCard
 End Namespace
 
 Namespace Global.Chronos.EStockCard
-
-    ''' <summary>The session object under the name the main window, currency and retrieve screens import.</summary>
-    Public NotInheritable Class piSGU5ig1rPoAgZion
-        Public Shared ReadOnly Property f As GlobalObjects
-            Get
-                Return Globals.f
-            End Get
-        End Property
-    End Class
 
     ' Common's SQL quoting helpers under the names the screens call through Common.
     Partial Public Class Common

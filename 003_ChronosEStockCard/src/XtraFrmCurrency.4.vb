@@ -1,7 +1,6 @@
 Imports Chronos.EStockCard.FwClass
 Imports Chronos.EStockCard.CoreClassLib
 Imports System.Data.DataView
-Imports Chronos.EStockCard.piSGU5ig1rPoAgZion
 Imports DevExpress.XtraGrid.Views.Grid
 
 Partial Public Class XtraFrmCurrency
@@ -183,8 +182,8 @@ Partial Public Class XtraFrmCurrency
             ' An empty value is accepted without any check.
             If e.Value Is Nothing Then Exit Sub
             If Common.GetString(e.Value).Trim = String.Empty Then Exit Sub
-            ' The in-use check runs only when the new value differs from piSGU5ig1rPoAgZion.f.en.
-            If CStr(e.Value) <> piSGU5ig1rPoAgZion.f.en Then
+            ' The in-use check runs only when the new value differs from f.BaseCurrency.
+            If CStr(e.Value) <> f.BaseCurrency Then
                 If CheckISCurrencyInUsed(GridViewCurrencyConvert.FocusedRowHandle) Then
                     e.ErrorText = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2321650)
                     e.Valid = False
@@ -255,8 +254,8 @@ Partial Public Class XtraFrmCurrency
 
                     ' The stored check is made only for rows with a currency code and both dates
                     ' filled in.
-                    Dim currClass As New clsCurrency(piSGU5ig1rPoAgZion.f.bJv475MJO1)
-                    If currClass.IsCurrencyInUsed(CurrCode, CustCurrCode, piSGU5ig1rPoAgZion.f.ekX4Y4qS1v, FromDate, ToDate) Then
+                    Dim currClass As New clsCurrency(f.DBConnection)
+                    If currClass.IsCurrencyInUsed(CurrCode, CustCurrCode, f.CompanyID, FromDate, ToDate) Then
                         result = True
                     End If
 

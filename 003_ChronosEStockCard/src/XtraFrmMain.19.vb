@@ -206,11 +206,11 @@ Partial Class XtraFrmMain
             Dim SvrNames() As String
             ' Only the host part before the backslash or comma is checked. The instance name or
             ' port after it is ignored, so "HOST\SQLEXPRESS" and "HOST,1433" ping HOST.
-            SvrNames = piSGU5ig1rPoAgZion.f.bJv475MJO1.SQLServerName.Split("\"c, ","c)
+            SvrNames = f.DBConnection.SQLServerName.Split("\"c, ","c)
             If SvrNames(0) = "(local)" Then
                 SvrNames(0) = "."
             End If
-            ' A server on this machine is never pinged and never reported, so Jfc498Eblr keeps
+            ' A server on this machine is never pinged and never reported, so ServerConnectionLost keeps
             ' whatever value it last had.
             If SvrNames(0).ToUpper().Trim = "." _
             Or SvrNames(0) = "(local)" _
@@ -246,9 +246,9 @@ Partial Class XtraFrmMain
                 Me.csl = Nothing
             End If
             ' This assignment runs only after the reconnect dialog has been closed.
-            piSGU5ig1rPoAgZion.f.Jfc498Eblr = True
+            f.ServerConnectionLost = True
         ElseIf e.ProgressPercentage = 100 Then
-            piSGU5ig1rPoAgZion.f.Jfc498Eblr = False
+            f.ServerConnectionLost = False
         End If
     End Sub
 
@@ -278,8 +278,8 @@ Partial Class XtraFrmMain
         If Activation.ActivatedSuccess = True Then
             ' The edition limits are rebuilt for the newly activated module before the skin is
             ' reapplied. A failed activation leaves them unchanged.
-            piSGU5ig1rPoAgZion.f.fj = New ProductEditionLimitControl(Activation.ActivateModule)
-            piSGU5ig1rPoAgZion.f.fj.ReadValueAfterLoginForms()
+            f.fj = New ProductEditionLimitControl(Activation.ActivateModule)
+            f.fj.ReadValueAfterLoginForms()
 
             Dim frmmain As DevExpress.XtraEditors.XtraForm = Me
             Common.ApplyDefaultSkin(frmmain)
@@ -289,13 +289,13 @@ Partial Class XtraFrmMain
     End Sub
 
     Private Sub btnBuy_Click(sender As Object, e As System.EventArgs) Handles btnBuy.Click
-        Process.Start(piSGU5ig1rPoAgZion.f.vFD4FENqA1)
+        Process.Start(f.vFD4FENqA1)
     End Sub
 
     Private Sub btnExtendTrial_Click(sender As Object, e As System.EventArgs) Handles btnExtendTrial.Click
         Dim dto As DataSet
 
-        Dim objLic As clsLicenseManager = Activation.GetLicenseManager(piSGU5ig1rPoAgZion.f.UUDD7QHIKH, piSGU5ig1rPoAgZion.f.kUIDYD0SIF)
+        Dim objLic As clsLicenseManager = Activation.GetLicenseManager(f.UUDD7QHIKH, f.kUIDYD0SIF)
         If objLic.ReadTrialLicenseFile Then
             Dim ExtendDate As Date = objLic.ExtendDate2
             ' Nothing here is the default Date. Any stored extend date means the trial was already
@@ -310,7 +310,7 @@ Partial Class XtraFrmMain
         frm.TableMode = "Company Profile"
         frm.btnCreate.Text = "&Apply"
 
-        dto = Common.LookupCompanyProfile(piSGU5ig1rPoAgZion.f.bJv475MJO1, piSGU5ig1rPoAgZion.f.ekX4Y4qS1v)
+        dto = Common.LookupCompanyProfile(f.DBConnection, f.CompanyID)
         ' The profile form is filled in only when the first table has at least one row. Otherwise
         ' it opens without OriginalDs.
         If dto IsNot Nothing AndAlso dto.Tables.Count > 0 AndAlso dto.Tables(0).Rows.Count > 0 Then
@@ -321,7 +321,7 @@ Partial Class XtraFrmMain
         frm.AllowTransparency = False
         frm.ShowDialog()
 
-        Dim objLicMgr As clsLicenseManager = piSGU5ig1rPoAgZion.f.Z1t4dLcctf
+        Dim objLicMgr As clsLicenseManager = f.Z1t4dLcctf
         If frm.Canceled = False Then
             DevExpress.XtraEditors.XtraMessageBox.Show(Me.LookAndFeel, "Activation is successful. Restart to Start using the Software." & vbCrLf & "Thank you for your patience.", "Activated Successfully", MessageBoxButtons.OK, MessageBoxIcon.Information)
             ' The extension takes effect only after a restart, so the main form closes instead of

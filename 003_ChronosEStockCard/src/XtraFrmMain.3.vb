@@ -433,23 +433,23 @@ Partial Public Class XtraFrmMain
     ''' </summary>
     Protected Sub SetupModuleAccessLevelByModuleForOperation()
 
-      If Not piSGU5ig1rPoAgZion.f.Z1t4dLcctf.IsModuleCodeAvailable(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(3710066)) Then
+      If Not f.Z1t4dLcctf.IsModuleCodeAvailable(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(3710066)) Then
         Me.tvOperation.Nodes(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(3710078)).Remove()
       End If
 
-      If Not piSGU5ig1rPoAgZion.f.Z1t4dLcctf.IsModuleCodeAvailable(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(3710104)) Then
+      If Not f.Z1t4dLcctf.IsModuleCodeAvailable(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(3710104)) Then
         Me.tvOperation.Nodes(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(3710116)).Remove()
       End If
 
-      If Not piSGU5ig1rPoAgZion.f.Z1t4dLcctf.IsModuleCodeAvailable(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(3710146)) Then
+      If Not f.Z1t4dLcctf.IsModuleCodeAvailable(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(3710146)) Then
         Me.tvOperation.Nodes(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(3710158)).Remove()
       End If
 
-      If Not piSGU5ig1rPoAgZion.f.Z1t4dLcctf.IsModuleCodeAvailable(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(3710188)) Then
+      If Not f.Z1t4dLcctf.IsModuleCodeAvailable(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(3710188)) Then
         Me.tvOperation.Nodes(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(3710200)).Remove()
       End If
 
-      If Not piSGU5ig1rPoAgZion.f.Z1t4dLcctf.IsModuleCodeAvailable(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(3710226)) Then
+      If Not f.Z1t4dLcctf.IsModuleCodeAvailable(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(3710226)) Then
         ' Only this entry is checked for Nothing before Remove. Removal is skipped when the lookup
         ' finds no node.
         If Not Me.tvOperation.Nodes(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(3710238)) Is Nothing Then
@@ -466,7 +466,7 @@ Partial Public Class XtraFrmMain
     ''' </summary>
     Private Sub DeActivateMenuItem(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvDeactivate.LinkClicked
 
-      If Not piSGU5ig1rPoAgZion.f.fc Then
+      If Not f.fc Then
 
         Dim message As String = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(3708576)
         Dim licenseTransferred As Boolean = False
@@ -474,9 +474,9 @@ Partial Public Class XtraFrmMain
 
         ' The loop stops at the first transferred licence, because only whether any exists matters
         ' for the wording. With LicenseCount 0 it does not run, and the first message is kept.
-        For i = 0 To piSGU5ig1rPoAgZion.f.Z1t4dLcctf.LicenseCount - 1
+        For i = 0 To f.Z1t4dLcctf.LicenseCount - 1
 
-          If piSGU5ig1rPoAgZion.f.Z1t4dLcctf.IsLicenseTransferred(piSGU5ig1rPoAgZion.f.Z1t4dLcctf.InstalledID(i)) Then
+          If f.Z1t4dLcctf.IsLicenseTransferred(f.Z1t4dLcctf.InstalledID(i)) Then
 
             licenseTransferred = True
             Exit For
@@ -503,22 +503,22 @@ Partial Public Class XtraFrmMain
 
           Dim uninstallCodesDialog As frmSecondLife = New frmSecondLife
 
-          For i = 0 To piSGU5ig1rPoAgZion.f.Z1t4dLcctf.LicenseCount - 1
+          For i = 0 To f.Z1t4dLcctf.LicenseCount - 1
 
             ' Licences that are already transferred are skipped, so the dialog only gets codes for
             ' licences transferred in this run. The check uses InstalledID(i), but
             ' GetUninstallCode below is given the position i itself.
-            If piSGU5ig1rPoAgZion.f.Z1t4dLcctf.IsLicenseTransferred(piSGU5ig1rPoAgZion.f.Z1t4dLcctf.InstalledID(i)) = False Then
+            If f.Z1t4dLcctf.IsLicenseTransferred(f.Z1t4dLcctf.InstalledID(i)) = False Then
 
               ' The first licence whose UpdateTransferFile returns False ends the handler.
               ' Licences handled earlier in this loop stay updated, because nothing here rolls
               ' them back. The package module file is kept and the program does not exit.
-              If piSGU5ig1rPoAgZion.f.Z1t4dLcctf.UpdateTransferFile(piSGU5ig1rPoAgZion.f.Z1t4dLcctf.InstalledID(i).ToString()) Then
+              If f.Z1t4dLcctf.UpdateTransferFile(f.Z1t4dLcctf.InstalledID(i).ToString()) Then
 
                 ' Each code is followed by the same separator text, so the box holds one entry per
                 ' licence handled. If every licence was already transferred, the box stays empty,
                 ' but the dialog is still shown and the program still exits.
-                uninstallCodesDialog.txtUninstallCode.Text &= piSGU5ig1rPoAgZion.f.Z1t4dLcctf.GetUninstallCode(i) & Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(3709034)
+                uninstallCodesDialog.txtUninstallCode.Text &= f.Z1t4dLcctf.GetUninstallCode(i) & Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(3709034)
 
               Else
 

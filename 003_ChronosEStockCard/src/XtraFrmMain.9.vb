@@ -55,7 +55,7 @@ Partial Public Class XtraFrmMain
         ' Only a status of 0 can raise the message, and only while the flag is False.
         If returnStatus = 0 Then
 
-            If piSGU5ig1rPoAgZion.f.ev = False Then
+            If f.ev = False Then
 
                 DevExpress.XtraEditors.XtraMessageBox.Show(Me.LookAndFeel, My.Resources.msg_0012, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
 
@@ -156,19 +156,19 @@ Partial Public Class XtraFrmMain
     Public Sub CallMonthEndReportToTabPage(ByRef strReportType As String)
         ' The flag is cleared before loading, and status(0) shows the no-data message only while
         ' it is still False.
-        piSGU5ig1rPoAgZion.f.ev = False
+        f.ev = False
         Me.LoadMonthEndTab(eReportName.InventoryMonthEnd, apnA0xwZk8, Me.DGB7D2txdi, strReportType)
         If apnA0xwZk8.gv.RowCount = 0 Then Me.status(0)
     End Sub
     Public Sub CallAlertDetailToTabPage(ByRef strReportType As String)
-        piSGU5ig1rPoAgZion.f.ev = False
+        f.ev = False
         Me.LoadAlertDetailTab(eReportName.AlertDetail, ctrlAlertDetail, Me.slG7Klg6qc, strReportType)
         ' The message is shown only when all three alert grids are empty.
         If ctrlAlertDetail.gvInv.RowCount = 0 And ctrlAlertDetail.gvShelfLife.RowCount = 0 And ctrlAlertDetail.gvItemReserve.RowCount = 0 Then Me.status(0)
     End Sub
 
     Public Sub CallStockTakeToTabPage(ByRef strReportType As String)
-        piSGU5ig1rPoAgZion.f.ev = False
+        f.ev = False
         Me.LoadStockTakeTab(eReportName.CycleCountStatisticBySum, sgoZmBnnpX, Me.Vh076iODGZ, strReportType)
         If sgoZmBnnpX.gv.RowCount = 0 Then Me.status(0)
     End Sub
@@ -374,7 +374,7 @@ Partial Public Class XtraFrmMain
         End With
         ' The license layout is hidden whenever the fc flag is False and is never made visible
         ' again here.
-        If piSGU5ig1rPoAgZion.f.fc = False Then
+        If f.fc = False Then
             Me.lycBottomLicense.Visible = False
         End If
 

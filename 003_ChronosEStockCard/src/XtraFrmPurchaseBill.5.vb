@@ -282,7 +282,7 @@ Partial Public Class XtraFrmPurchaseBill
         'Constuct value for PurchaseBill Rev Table
         Dim intCurrencyRate As Double = 0
         If glkCurrency.EditValue Is Nothing = False AndAlso glkCurrency.EditValue.ToString.Trim <> String.Empty Then
-            intCurrencyRate = getTodayCurrencyRate(f.DbConn, glkCurrency.EditValue.ToString, f.en, f.CompanyID)
+            intCurrencyRate = getTodayCurrencyRate(f.DbConn, glkCurrency.EditValue.ToString, f.BaseCurrency, f.CompanyID)
         End If
 
         ' No currency picked, or no rate found for today, both leave the rate at 0. Falling back

@@ -34,7 +34,7 @@ Partial Public Class XtraFrmRetrieve
                     If ur2.Length > 0 Then
                         Dim UserRow As System.Data.DataRow
                         For Each UserRow In ur2
-                            UserRow("USE_SYS") = f.en
+                            UserRow("USE_SYS") = f.BaseCurrency
                             UserRow = Nothing
                         Next
                     End If
@@ -47,7 +47,7 @@ Partial Public Class XtraFrmRetrieve
         If ItemLookupEdit.EditValue IsNot Nothing Then
             ' A blank item keeps the current picture and scan state.
             If ItemLookupEdit.EditValue.ToString().Trim() <> String.Empty Then
-                OperationCommon.LoadPictureIntoBox(PicItem, ItemLookupEdit.EditValue.ToString().Trim(), f.ic, f.bh, True)
+                OperationCommon.LoadPictureIntoBox(PicItem, ItemLookupEdit.EditValue.ToString().Trim(), f.CompanyID, f.DBConnection, True)
                 Me.ClearMultiScanControl()
                 ' Choosing an item ends serial scanning and clears the multi-scan entries.
                 Me.m_SerialScanMode = False
@@ -114,7 +114,7 @@ Partial Public Class XtraFrmRetrieve
                 ItemCode = GridViewStockResult.GetRowCellValue(Rowhandle, "IC").ToString().Trim()
                 ' A blank item code leaves the previous row's filter in place.
                 If Not ItemCode.Trim.Equals(String.Empty) Then
-                    CType(RepSender.View, GridView).ActiveFilterString = "IC = N" & "'" & f.destring(ItemCode).Trim() & "'"
+                    CType(RepSender.View, GridView).ActiveFilterString = "IC = N" & "'" & f.EscapeSqlString(ItemCode).Trim() & "'"
                 End If
                 RepSender.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.Standard
             End If
@@ -124,7 +124,7 @@ Partial Public Class XtraFrmRetrieve
     Protected Sub AddUOMIntoHashTbl(ByVal ItemCode As String)
         ' A fetch happens only when no unit for this item is cached yet, so an item is looked up
         ' at most once.
-        Dim UOMRows() As DataRow = Me.exV4lLg2wN.Tables("UOMs_Collection").Select("IC = N" & "'" & f.destring(ItemCode).Trim() & "'")
+        Dim UOMRows() As DataRow = Me.exV4lLg2wN.Tables("UOMs_Collection").Select("IC = N" & "'" & f.EscapeSqlString(ItemCode).Trim() & "'")
         If UOMRows.Length = 0 Then
             Me.LookupItemUOM(New String() {ItemCode})
         End If
@@ -132,7 +132,7 @@ Partial Public Class XtraFrmRetrieve
     Private Sub LookupItemUOM(ByVal ItemCodeCollection As String())
         Dim NewDs As System.Data.DataSet = Nothing
         For Each ITemStr As String In ItemCodeCollection
-            NewDs = Common.LookupItemUOM(f.bh, f.ic, ITemStr, False, Nothing)
+            NewDs = Common.LookupItemUOM(f.DBConnection, f.CompanyID, ITemStr, False, Nothing)
             If NewDs IsNot Nothing AndAlso NewDs.Tables.Count > 0 Then
                 For Each row As DataRow In NewDs.Tables(0).Rows
                     ' Values of deleted rows can't be read, so they are skipped.

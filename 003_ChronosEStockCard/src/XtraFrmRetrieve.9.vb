@@ -56,7 +56,7 @@ Partial Public Class XtraFrmRetrieve
                         Dim strArraySerialNo As String() = CType(c, TextEdit).Text.Trim.Split(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(765198).ToCharArray())
 
                         If strArraySerialNo.Length <= 1 Then
-                            OperationCommon.LoadPictureIntoBox(PicItem, CType(c, TextEdit).Text.Trim, piSGU5ig1rPoAgZion.f.ekX4Y4qS1v, piSGU5ig1rPoAgZion.f.bJv475MJO1, Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(765204))
+                            OperationCommon.LoadPictureIntoBox(PicItem, CType(c, TextEdit).Text.Trim, f.CompanyID, f.DBConnection, Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(765204))
                             Call ClearMultiScanControl()
                             m_SerialScanMode = False
                         End If
@@ -66,7 +66,7 @@ Partial Public Class XtraFrmRetrieve
                         ' keeps the text exactly as typed.
                         v40pRX3phk.m_SearchOK = True
                         v40pRX3phk.m_strSerialNoFilter = New StringBuilder
-                        v40pRX3phk.m_strSerialNoFilter.Append(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(765220) & piSGU5ig1rPoAgZion.f.emu39aGO6(CType(c, TextEdit).Text) & Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(765226))
+                        v40pRX3phk.m_strSerialNoFilter.Append(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(765220) & f.EscapeSqlString(CType(c, TextEdit).Text) & Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(765226))
                         v40pRX3phk.m_strDisplaySerialNoFilter = New StringBuilder
                         v40pRX3phk.m_strDisplaySerialNoFilter.Append(CType(c, TextEdit).Text)
                         ' Leaves before the shared [me] call below, so the serial field is never
@@ -85,8 +85,8 @@ Partial Public Class XtraFrmRetrieve
                                     If drFU.RowState <> DataRowState.Deleted Then
                                         If drFU(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(765286)).ToString.Trim = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(765310) AndAlso _
                                         drFU(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(765330)).ToString.Trim = String.Empty Then
-                                            If Common.GetTxnTaskCodeFromDesc(piSGU5ig1rPoAgZion.f.bJv475MJO1, piSGU5ig1rPoAgZion.f.ekX4Y4qS1v, Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(765344), True).Trim <> String.Empty Then
-                                                drFU(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(765398)) = Common.GetTxnTaskCodeFromDesc(piSGU5ig1rPoAgZion.f.bJv475MJO1, piSGU5ig1rPoAgZion.f.ekX4Y4qS1v, Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(765412), True).Trim
+                                            If Common.GetTxnTaskCodeFromDesc(f.DBConnection, f.CompanyID, Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(765344), True).Trim <> String.Empty Then
+                                                drFU(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(765398)) = Common.GetTxnTaskCodeFromDesc(f.DBConnection, f.CompanyID, Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(765412), True).Trim
                                             Else
                                                 ' An unresolved description blanks the stored code,
                                                 ' so the row keeps no stale code.
@@ -137,7 +137,7 @@ Partial Public Class XtraFrmRetrieve
 
             If CType(c, DateEdit).EditValue IsNot Nothing Then
                 ' An empty date reaches [me] as an empty string, not as a default DateTime.
-                Call [me](CType(c, DateEdit).Name, Format(CType(c, DateEdit).DateTime, piSGU5ig1rPoAgZion.f.UcY4CtuMMq), CType(c, DateEdit).Tag.ToString())
+                Call [me](CType(c, DateEdit).Name, Format(CType(c, DateEdit).DateTime, g_DateFormat), CType(c, DateEdit).Tag.ToString())
             Else
                 If OperationCommon.IsFieldIsCompulsary(CType(c, DateEdit).Name, iLqptPGCJZ, CType(c, DateEdit).Tag.ToString()) Then
                     If DevExpress.XtraEditors.XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_COM_COMPULSARY_FIELD, My.Resources.Msg_Title_WAR, MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
@@ -287,7 +287,7 @@ Partial Public Class XtraFrmRetrieve
         If TypeOf c Is ComboBoxEdit Then
             If Not CType(c, ComboBoxEdit).Properties.Items.Contains(CType(c, ComboBoxEdit).Text) Then
 
-                If Not piSGU5ig1rPoAgZion.f.nh9pyZohWS Then
+                If Not f.IsAllowToReceiveFromIN Then
 
                     DevExpress.XtraEditors.XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_IN_NOT_ALLOW_TO_UPDATE_FROM_IN_PART1 & Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(766046) & My.Resources.Msg_IN_NOT_ALLOW_TO_UPDATE_FROM_IN_PART2, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     CType(c, ComboBoxEdit).EditValue = String.Empty
@@ -296,9 +296,9 @@ Partial Public Class XtraFrmRetrieve
 
                 ' The privilege check applies to one named combo box only. Other combo boxes need
                 ' just the general flag.
-                If piSGU5ig1rPoAgZion.f.nh9pyZohWS Then
+                If f.IsAllowToReceiveFromIN Then
                     If CType(c, ComboBoxEdit).Name = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(766054) Then
-                        If piSGU5ig1rPoAgZion.f.W774gLPRdd.IsPrivilegesCodeAllowed(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(766084)) = False Then
+                        If f.CurrentUser.IsPrivilegesCodeAllowed(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(766084)) = False Then
                             DevExpress.XtraEditors.XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_RETRIEVE_NO_AUTHOR_ACCESS_CONTACT_ADMIN, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
                             CType(c, ComboBoxEdit).EditValue = String.Empty
                             Exit Sub

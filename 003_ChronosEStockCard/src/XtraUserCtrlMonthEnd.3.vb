@@ -13,7 +13,7 @@ Partial Public Class XtraUserCtrlMonthEnd
 
     Private Sub cboItemCode_Enter(sender As Object, e As EventArgs) Handles cboItemCode.Enter
         If Fvu4h2kwJF = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162002) Then
-            Call sHP9xmP2b6HrK7U254.P99sLwVK9xIeP0oGPR.fl74rYUME(f.bJv475MJO1, 1, f.ekX4Y4qS1v, cboItemCode, ItemType.Inventory)
+            Call sHP9xmP2b6HrK7U254.P99sLwVK9xIeP0oGPR.fl74rYUME(f.DBConnection, 1, f.CompanyID, cboItemCode, ItemType.Inventory)
         End If
     End Sub
 
@@ -72,19 +72,19 @@ Partial Public Class XtraUserCtrlMonthEnd
     End Sub
 
     Private Sub updEndDate_FormatEditValue(sender As Object, e As DevExpress.XtraEditors.Controls.ConvertEditValueEventArgs) Handles updEndDate.FormatEditValue
-        updEndDate.Properties.DisplayFormat.FormatString = f.UcY4CtuMMq
+        updEndDate.Properties.DisplayFormat.FormatString = g_DateFormat
         updEndDate.Properties.DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
-        updEndDate.Properties.EditFormat.FormatString = f.UcY4CtuMMq
+        updEndDate.Properties.EditFormat.FormatString = g_DateFormat
         updEndDate.Properties.EditFormat.FormatType = DevExpress.Utils.FormatType.DateTime
-        updEndDate.Properties.EditMask = f.UcY4CtuMMq
+        updEndDate.Properties.EditMask = g_DateFormat
     End Sub
 
     Private Sub updStartDate_FormatEditValue(sender As Object, e As DevExpress.XtraEditors.Controls.ConvertEditValueEventArgs) Handles updStartDate.FormatEditValue
-        updStartDate.Properties.DisplayFormat.FormatString = f.UcY4CtuMMq
+        updStartDate.Properties.DisplayFormat.FormatString = g_DateFormat
         updStartDate.Properties.DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
-        updStartDate.Properties.EditFormat.FormatString = f.UcY4CtuMMq
+        updStartDate.Properties.EditFormat.FormatString = g_DateFormat
         updStartDate.Properties.EditFormat.FormatType = DevExpress.Utils.FormatType.DateTime
-        updStartDate.Properties.EditMask = f.UcY4CtuMMq
+        updStartDate.Properties.EditMask = g_DateFormat
     End Sub
 
     Protected Sub RunReportIV007(ByRef m_strMasterwhereclause As String, ByRef m_strDetailwhereclause As String, ByRef m_strReferenceDate As String)
@@ -96,7 +96,7 @@ Partial Public Class XtraUserCtrlMonthEnd
         Dim vChildcolumninvdetails As DataColumn
 
         If m_strMasterwhereclause.Trim = String.Empty Then
-            GXt4Qd0Vfl.GetMonthEndReport(f.bJv475MJO1, f.ekX4Y4qS1v, Cjp4rHGS8T, m_strReferenceDate, m_strMasterwhereclause, -1)
+            GXt4Qd0Vfl.GetMonthEndReport(f.DBConnection, f.CompanyID, Cjp4rHGS8T, m_strReferenceDate, m_strMasterwhereclause, -1)
 
             If Cjp4rHGS8T.Tables("p_GetMonthEndReport").Rows.Count > 0 Then
                 m_strDetailwhereclause = "AutoSeq in (" & GXt4Qd0Vfl.GetFilterStringByMasterTable(Cjp4rHGS8T.Tables("p_GetMonthEndReport"), "PKey") & ")"
@@ -105,15 +105,15 @@ Partial Public Class XtraUserCtrlMonthEnd
                 m_strDetailwhereclause = m_strDetailwhereclause & " AND "
             End If
 
-            m_strDetailwhereclause = m_strDetailwhereclause & " (CONVERT(datetime,TransDate,101) BETWEEN '" & GXt4Qd0Vfl.GetStartOfMonth(m_strReferenceDate, f.UcY4CtuMMq).ToString & "' AND '" & GXt4Qd0Vfl.GetEndOfMonth(m_strReferenceDate, f.UcY4CtuMMq).ToString & "')"
-            GXt4Qd0Vfl.GetStockCard(f.bJv475MJO1, f.ekX4Y4qS1v, Cjp4rHGS8T, m_strDetailwhereclause, False, True, -1)
+            m_strDetailwhereclause = m_strDetailwhereclause & " (CONVERT(datetime,TransDate,101) BETWEEN '" & GXt4Qd0Vfl.GetStartOfMonth(m_strReferenceDate, g_DateFormat).ToString & "' AND '" & GXt4Qd0Vfl.GetEndOfMonth(m_strReferenceDate, g_DateFormat).ToString & "')"
+            GXt4Qd0Vfl.GetStockCard(f.DBConnection, f.CompanyID, Cjp4rHGS8T, m_strDetailwhereclause, False, True, -1)
         Else
-            GXt4Qd0Vfl.GetMonthEndReport(f.bJv475MJO1, f.ekX4Y4qS1v, Cjp4rHGS8T, m_strReferenceDate, m_strMasterwhereclause, -1)
+            GXt4Qd0Vfl.GetMonthEndReport(f.DBConnection, f.CompanyID, Cjp4rHGS8T, m_strReferenceDate, m_strMasterwhereclause, -1)
             If m_strDetailwhereclause.ToString.Trim <> String.Empty Then
                 m_strDetailwhereclause = m_strDetailwhereclause & " AND "
             End If
-            m_strDetailwhereclause = m_strDetailwhereclause & " (CONVERT(datetime,TransDate,101) BETWEEN '" & GXt4Qd0Vfl.GetStartOfMonth(m_strReferenceDate, f.UcY4CtuMMq).ToString & "' AND '" & GXt4Qd0Vfl.GetEndOfMonth(m_strReferenceDate, f.UcY4CtuMMq).ToString & "')"
-            GXt4Qd0Vfl.GetStockCard(f.bJv475MJO1, f.ekX4Y4qS1v, Cjp4rHGS8T, m_strDetailwhereclause, False, True, -1)
+            m_strDetailwhereclause = m_strDetailwhereclause & " (CONVERT(datetime,TransDate,101) BETWEEN '" & GXt4Qd0Vfl.GetStartOfMonth(m_strReferenceDate, g_DateFormat).ToString & "' AND '" & GXt4Qd0Vfl.GetEndOfMonth(m_strReferenceDate, g_DateFormat).ToString & "')"
+            GXt4Qd0Vfl.GetStockCard(f.DBConnection, f.CompanyID, Cjp4rHGS8T, m_strDetailwhereclause, False, True, -1)
         End If
         If Cjp4rHGS8T Is Nothing Then Exit Sub
         If Cjp4rHGS8T.Tables("p_GetStockCard") Is Nothing Then Exit Sub
@@ -143,8 +143,8 @@ Partial Public Class XtraUserCtrlMonthEnd
             gv.Columns("OPQty").Caption = "OP BAL"
         End If
         DoGridStandard(gv)
-        f.x1V1TXXis(gv, "IV_007", f.W774gLPRdd.UserID, f.ekX4Y4qS1v)
-        f.fu(gv, "IV_007", f.W774gLPRdd.UserID, f.ekX4Y4qS1v)
+        UserLayoutFile.Restore(gv, "IV_007", f.CurrentUser.UserID, f.CompanyID)
+        UserLayoutFile.Restore(gv, "IV_007", f.CurrentUser.UserID, f.CompanyID)
         If gridview IsNot Nothing Then
             Common.ApplyDefaultSkinGridView(gridview, Nothing, False, False)
         End If
@@ -161,18 +161,18 @@ Partial Public Class XtraUserCtrlMonthEnd
     Public Sub FormatReportgridViewIV007(ByRef maingridview As DevExpress.XtraGrid.Views.BandedGrid.BandedGridView, ByRef detailgridview As DevExpress.XtraGrid.Views.Grid.GridView)
 
         'maingridview
-        f.x1V1TXXis(maingridview, "IV_007", f.W774gLPRdd.UserID, f.ekX4Y4qS1v)
+        UserLayoutFile.Restore(maingridview, "IV_007", f.CurrentUser.UserID, f.CompanyID)
         If detailgridview IsNot Nothing Then
             Common.ApplyDefaultSkinGridView(detailgridview, Nothing, False, False)
 
             AddHandler detailgridview.DragObjectDrop, AddressOf HandleReportChildDoDragDrop
             AddHandler detailgridview.ColumnWidthChanged, AddressOf HandleReportChildDoColumnWidthChanged
 
-            f.ft(detailgridview, Fvu4h2kwJF & "_Detail", f.W774gLPRdd.UserID, f.ekX4Y4qS1v)
+            UserLayoutFile.Restore(detailgridview, Fvu4h2kwJF & "_Detail", f.CurrentUser.UserID, f.CompanyID)
         End If
 
 
-        f.fu(maingridview, "IV_007", f.W774gLPRdd.UserID, f.ekX4Y4qS1v)
+        UserLayoutFile.Restore(maingridview, "IV_007", f.CurrentUser.UserID, f.CompanyID)
         If detailgridview IsNot Nothing Then
             Common.ApplyDefaultSkinGridView(detailgridview, Nothing, False, False)
         End If
@@ -180,7 +180,7 @@ Partial Public Class XtraUserCtrlMonthEnd
         For intctr As Integer = 0 To maingridview.Columns.Count - 1
             If maingridview.Columns(intctr).FieldName <> "FromDate" And maingridview.Columns(intctr).FieldName <> "ToDate" And maingridview.Columns(intctr).FieldName <> "Type" And maingridview.Columns(intctr).FieldName <> "ModifyBy" And maingridview.Columns(intctr).FieldName <> "ModifyDate" And maingridview.Columns(intctr).FieldName <> Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2163342) Then
                 maingridview.Columns(intctr).DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
-                maingridview.Columns(intctr).DisplayFormat.FormatString = "n" & f.PYkDggJwy9 & Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2163378)
+                maingridview.Columns(intctr).DisplayFormat.FormatString = "n" & f.AllowDecimal & Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2163378)
             End If
         Next
 

@@ -512,7 +512,7 @@ Public Class StartTests
             Dim until2 = Date.Now.AddSeconds(5)
             While Not (flags.Contains(True) AndAlso Not flags.Last()) AndAlso Date.Now < until2
                 Application.DoEvents()
-                If flags.Count = 0 OrElse flags.Last() <> piSGU5ig1rPoAgZion.f.Jfc498Eblr Then flags.Add(piSGU5ig1rPoAgZion.f.Jfc498Eblr)
+                If flags.Count = 0 OrElse flags.Last() <> Globals.f.ServerConnectionLost Then flags.Add(Globals.f.ServerConnectionLost)
             End While
             ' Set when the reconnect window closes, cleared when the host answers again.
             Assert.Equal({True, False}, flags.SkipWhile(Function(f) Not f))
