@@ -13,7 +13,7 @@ Partial Public Class XtraUserCtrlMonthEnd
 
     Private Sub cboItemCode_Enter(sender As Object, e As EventArgs) Handles cboItemCode.Enter
         If Fvu4h2kwJF = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162002) Then
-            Call sHP9xmP2b6HrK7U254.P99sLwVK9xIeP0oGPR.fl74rYUME(f.DBConnection, 1, f.CompanyID, cboItemCode, ItemType.Inventory)
+            Call ResourceCommon.PopulateItemLookup(f.DBConnection, 1, f.CompanyID, cboItemCode, ItemType.Inventory)
         End If
     End Sub
 

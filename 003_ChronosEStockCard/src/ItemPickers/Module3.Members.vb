@@ -1,7 +1,7 @@
 Imports DevExpress.XtraGrid.Views.Base
 Imports DevExpress.XtraGrid.Views.Grid
 
-Namespace Global.sHP9xmP2b6HrK7U254
+Namespace Global.ItemPickers
     ' The column layout of the item pickers' drop-down grids, kept per user and company: restored
     ' when a picker is bound, saved when the user moves or resizes a column.
     Partial Module Module3

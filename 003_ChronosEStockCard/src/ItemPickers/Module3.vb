@@ -5,7 +5,7 @@ Imports DevExpress.Xpo.Metadata
 Imports DevExpress.XtraEditors
 Imports DevExpress.Data.Filtering
 
-Namespace Global.sHP9xmP2b6HrK7U254
+Namespace Global.ItemPickers
 Module Module3
 
 
