@@ -37,7 +37,7 @@ Partial Public Class XtraFrmMain
     ''' <summary>
     ''' Opens the alert viewer. The wait cursor covers the time spent creating the form.
     ''' </summary>
-    Private Sub mCu4VM9du(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles NvAlertViewer.LinkClicked
+    Private Sub NvAlertViewer_LinkClicked(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles NvAlertViewer.LinkClicked
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
         If frmAlertViewer Is Nothing Then
             frmAlertViewer = New XtraFrmAlertMessageViewer()
@@ -67,38 +67,38 @@ Partial Public Class XtraFrmMain
         CallRetrieveFormToTab(frmOUTScreen, TpOUT)
         Me.Cursor = System.Windows.Forms.Cursors.Default
     End Sub
-    Private Sub DqcDXulr8(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvCustomer.LinkClicked
+    Private Sub nvCustomer_LinkClicked(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvCustomer.LinkClicked
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
         'Set screen data
         CallManagementScreen(DocType.Customer, ucCOG, tbCUTOffListing)
         Me.Cursor = System.Windows.Forms.Cursors.Default
     End Sub
-    Private Sub cuo(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvItemMaster.LinkClicked
+    Private Sub nvItemMaster_LinkClicked(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvItemMaster.LinkClicked
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
         'Set screen data
         CallManagementScreen(DocType.Product, ucStockStatus, tbStockStatus)
         Me.Cursor = System.Windows.Forms.Cursors.Default
 
     End Sub
-    Private Sub e4bZL739Z(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvPacking.LinkClicked
+    Private Sub nvPacking_LinkClicked(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvPacking.LinkClicked
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
         'Set screen data
         CallManagementScreen(DocType.Packing, ucDoor, tbDoor)
         Me.Cursor = System.Windows.Forms.Cursors.Default
     End Sub
-    Private Sub cup(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvSrTxnType.LinkClicked
+    Private Sub nvSrTxnType_LinkClicked(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvSrTxnType.LinkClicked
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
         'Set screen data
         CallManagementScreen(DocType.TransactionType, ucProduct, tbTagRepackAdjustment)
         Me.Cursor = System.Windows.Forms.Cursors.Default
     End Sub
-    Private Sub T00neDCZ3(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvSupplier.LinkClicked
+    Private Sub nvSupplier_LinkClicked(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvSupplier.LinkClicked
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
         'Set screen data
         CallManagementScreen(DocType.Supplier, ucTransactionSummary, tbTransactionSummary)
         Me.Cursor = System.Windows.Forms.Cursors.Default
     End Sub
-    Private Sub YOatncT4y(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvUOM.LinkClicked
+    Private Sub nvUOM_LinkClicked(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvUOM.LinkClicked
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
         'Set screen data
         CallManagementScreen(DocType.UOM, ucItemPricing, tbProductPricing)
@@ -107,7 +107,7 @@ Partial Public Class XtraFrmMain
     ''' <summary>
     ''' Opens the price screen in purchase price mode. The screen is reused between clicks.
     ''' </summary>
-    Private Sub thMjSFOpb(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvItemPurchasePrice.LinkClicked
+    Private Sub nvItemPurchasePrice_LinkClicked(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvItemPurchasePrice.LinkClicked
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
 
         If frmPurchasePrice Is Nothing Then
@@ -133,7 +133,7 @@ Partial Public Class XtraFrmMain
         Me.Cursor = System.Windows.Forms.Cursors.Default
 
     End Sub
-    Private Sub mEOaMsgTS(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvItemSellPrice.LinkClicked
+    Private Sub nvItemSellPrice_LinkClicked(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvItemSellPrice.LinkClicked
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
 
         If frmItemSellingPrice Is Nothing Then
@@ -160,7 +160,7 @@ Partial Public Class XtraFrmMain
     ''' Opens the location maintenance screen. Unlike the other screens, its window state is left
     ''' unchanged, so a minimized instance stays minimized.
     ''' </summary>
-    Private Sub cuq(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvLocation.LinkClicked
+    Private Sub nvLocation_LinkClicked(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvLocation.LinkClicked
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
         'Set screen data
         If frmLocationMaintenance Is Nothing Then
@@ -174,13 +174,13 @@ Partial Public Class XtraFrmMain
         frmLocationMaintenance.Activate()
         Me.Cursor = System.Windows.Forms.Cursors.Default
     End Sub
-    Private Sub p0gUefbtH(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvCompanyProfile.LinkClicked
+    Private Sub nvCompanyProfile_LinkClicked(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvCompanyProfile.LinkClicked
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
         'Set screen data
         CallManagementScreen(DocType.CompanyProfile, ucLcoationMerge, tbLocationMerge)
         Me.Cursor = System.Windows.Forms.Cursors.Default
     End Sub
-    Private Sub PlKI15Ds2(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvAlertConfig.LinkClicked
+    Private Sub nvAlertConfig_LinkClicked(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvAlertConfig.LinkClicked
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
         If frmAlertConfig Is Nothing Then
             frmAlertConfig = New XtraFrmAlertConfiguration()
@@ -194,7 +194,7 @@ Partial Public Class XtraFrmMain
         frmAlertConfig.Activate()
         Me.Cursor = System.Windows.Forms.Cursors.Default
     End Sub
-    Private Sub cur(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles NvUserManager.LinkClicked
+    Private Sub NvUserManager_LinkClicked(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles NvUserManager.LinkClicked
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
         If frmUserManager Is Nothing Then
             frmUserManager = New XtraFrmUserManager
@@ -208,7 +208,7 @@ Partial Public Class XtraFrmMain
         frmUserManager.Activate()
         Me.Cursor = System.Windows.Forms.Cursors.Default
     End Sub
-    Private Sub X6n1R5eYq(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvSystemSetting.LinkClicked
+    Private Sub nvSystemSetting_LinkClicked(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvSystemSetting.LinkClicked
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
         If frmSystemSetting Is Nothing Then
             frmSystemSetting = New XtraFrmSystemSetting
@@ -225,7 +225,7 @@ Partial Public Class XtraFrmMain
     ''' <summary>
     ''' Opens the data archive screen as a modal dialog.
     ''' </summary>
-    Private Sub MJ1g5n7or(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvDataArchive.LinkClicked
+    Private Sub nvDataArchive_LinkClicked(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvDataArchive.LinkClicked
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
         If frmScheduleSetting Is Nothing Then
             frmScheduleSetting = New XtraFrmDataTask()
@@ -242,7 +242,7 @@ Partial Public Class XtraFrmMain
         frmScheduleSetting.Dispose()
         Me.Cursor = System.Windows.Forms.Cursors.Default
     End Sub
-    Private Sub yaB3eUaXY(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles NvImport.LinkClicked
+    Private Sub NvImport_LinkClicked(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles NvImport.LinkClicked
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
         If frmImport Is Nothing Then
             frmImport = New XtraFrmImport
@@ -256,7 +256,7 @@ Partial Public Class XtraFrmMain
         frmImport.Activate()
         Me.Cursor = System.Windows.Forms.Cursors.Default
     End Sub
-    Private Sub dRiGQZhFV(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvExport.LinkClicked
+    Private Sub nvExport_LinkClicked(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvExport.LinkClicked
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
         If frmExport Is Nothing Then
             frmExport = New XtraFrmExport
@@ -270,7 +270,7 @@ Partial Public Class XtraFrmMain
         frmExport.Activate()
         Me.Cursor = System.Windows.Forms.Cursors.Default
     End Sub
-    Private Sub MqoB7dUt1(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles NvLabelListing.LinkClicked
+    Private Sub NvLabelListing_LinkClicked(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles NvLabelListing.LinkClicked
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
         If frmLabelListing Is Nothing Then
             frmLabelListing = New XtraFrmLabelSummary
@@ -286,7 +286,7 @@ Partial Public Class XtraFrmMain
         frmLabelListing.Activate()
         Me.Cursor = System.Windows.Forms.Cursors.Default
     End Sub
-    Private Sub P8SepnHmZ(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvLabelDesigner.LinkClicked
+    Private Sub nvLabelDesigner_LinkClicked(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvLabelDesigner.LinkClicked
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
         If frmLabelDesigner Is Nothing Then
             frmLabelDesigner = New XtraFrmLabelDesigner
@@ -303,11 +303,11 @@ Partial Public Class XtraFrmMain
         frmLabelDesigner.Activate()
         Me.Cursor = System.Windows.Forms.Cursors.Default
     End Sub
-    Private Sub dNvFPRf8q(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvHelp.LinkClicked
+    Private Sub nvHelp_LinkClicked(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvHelp.LinkClicked
         ' Opens the help file named by SystemDataName.EBOOK, with this form as its parent.
         Help.ShowHelp(Me, SystemDataName.EBOOK)
     End Sub
-    Private Sub dKJXoFrqm(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvAboutDialog.LinkClicked
+    Private Sub nvAboutDialog_LinkClicked(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvAboutDialog.LinkClicked
         If frmAbt Is Nothing Then
             frmAbt = New XtraFrmAbout()
         End If
@@ -327,7 +327,7 @@ Partial Public Class XtraFrmMain
     ''' Shows product registration. Afterwards it reapplies the skin, rebuilds the menus and
     ''' reapplies privileges, so the main window reflects the new edition.
     ''' </summary>
-    Private Sub cus(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvProductRegister.LinkClicked
+    Private Sub nvProductRegister_LinkClicked(ByVal c As Object, ByVal e As NavBarLinkEventArgs) Handles nvProductRegister.LinkClicked
         ' A local instance, not a cached field. It is created, shown and disposed within this
         ' handler.
         Dim Register_Form As New XtraFrmUpgrade()
