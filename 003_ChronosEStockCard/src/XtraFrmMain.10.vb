@@ -123,14 +123,14 @@ Partial Public Class XtraFrmMain
 
             ' The month-end and stock-take report tabs let their report go with the page, so the
             ' report list opens them again.
-            ElseIf .SelectedTabPage Is DGB7D2txdi Then
+            ElseIf .SelectedTabPage Is tpMonthEndReport Then
                 XtraTabControlMain.TabPages.Remove(XtraTabControlMain.SelectedTabPage)          'Close TabPage
-                apnA0xwZk8.Dispose()
-                apnA0xwZk8 = Nothing
-            ElseIf .SelectedTabPage Is Vh076iODGZ Then
+                ctrlMonthEndReport.Dispose()
+                ctrlMonthEndReport = Nothing
+            ElseIf .SelectedTabPage Is tpStockTakeReport Then
                 XtraTabControlMain.TabPages.Remove(XtraTabControlMain.SelectedTabPage)          'Close TabPage
-                sgoZmBnnpX.Dispose()
-                sgoZmBnnpX = Nothing
+                ctrlStockTakeReport.Dispose()
+                ctrlStockTakeReport = Nothing
 
             ' Nothing is saved for the menu and administration pages; they are only removed and
             ' disposed.

@@ -5,22 +5,22 @@ Partial Public Class XtraFrmMain
 
     Private ReadOnly Property UserCtrlMonthEnd As XtraUserCtrlMonthEnd
         Get
-            Return apnA0xwZk8
+            Return ctrlMonthEndReport
         End Get
     End Property
     Private ReadOnly Property UserCtrlStktake As XtraUserctrlStkTake
         Get
-            Return sgoZmBnnpX
+            Return ctrlStockTakeReport
         End Get
     End Property
     Private ReadOnly Property TPAlertDetail As DevExpress.XtraTab.XtraTabPage
         Get
-            Return slG7Klg6qc
+            Return tpAlertDetailReport
         End Get
     End Property
     Private ReadOnly Property TPStockTaking As DevExpress.XtraTab.XtraTabPage
         Get
-            Return Vh076iODGZ
+            Return tpStockTakeReport
         End Get
     End Property
 

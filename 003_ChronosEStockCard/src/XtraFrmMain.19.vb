@@ -107,30 +107,30 @@ Partial Class XtraFrmMain
         Select Case My.Settings.package_module
             Case Policy.PO
                 If NavBarGroupOperation.Expanded Then
-                    cIUpBfhoIU(Me.UserCtrlOperationMenu, Me.Zjvn5ZiSxU)
+                    CallOperationMenu(Me.UserCtrlOperationMenu, Me.tpOperationMenu)
                 End If
-                Me.CloseTabPage(Me.OVNnsRgkty)
-                Me.CloseTabPage(Me.eGFn03cKPi)
+                Me.CloseTabPage(Me.tpSalesMenu)
+                Me.CloseTabPage(Me.tpPurchaseMenu)
             Case Policy.OM
                 If NavBarGroupSales.Expanded Then
-                    tTqpFd4K7U(Me.UserCtrlSalesMenu, Me.OVNnsRgkty)
+                    CallSalesMenu(Me.UserCtrlSalesMenu, Me.tpSalesMenu)
                 ElseIf NavBarGroupPurchasing.Expanded Then
-                    vkJpNM6kyU(Me.UserCtrlPurchaseMenu, Me.eGFn03cKPi)
+                    CallPurchaseMenu(Me.UserCtrlPurchaseMenu, Me.tpPurchaseMenu)
                 End If
-                Me.CloseTabPage(Me.Zjvn5ZiSxU)
+                Me.CloseTabPage(Me.tpOperationMenu)
             Case Policy.RT
-                Me.CloseTabPage(Me.OVNnsRgkty)
-                Me.CloseTabPage(Me.eGFn03cKPi)
-                Me.CloseTabPage(Me.Zjvn5ZiSxU)
+                Me.CloseTabPage(Me.tpSalesMenu)
+                Me.CloseTabPage(Me.tpPurchaseMenu)
+                Me.CloseTabPage(Me.tpOperationMenu)
             ' For the combined package, only the first expanded group in the order Sales,
             ' Purchasing, Operation, Report gets its menu opened. No pages are closed here.
             Case Policy.OM + "," + Policy.RT
                 If NavBarGroupSales.Expanded Then
-                    tTqpFd4K7U(Me.UserCtrlSalesMenu, Me.OVNnsRgkty)
+                    CallSalesMenu(Me.UserCtrlSalesMenu, Me.tpSalesMenu)
                 ElseIf NavBarGroupPurchasing.Expanded Then
-                    vkJpNM6kyU(Me.UserCtrlPurchaseMenu, Me.eGFn03cKPi)
+                    CallPurchaseMenu(Me.UserCtrlPurchaseMenu, Me.tpPurchaseMenu)
                 ElseIf NavBarGroupOperation.Expanded Then
-                    cIUpBfhoIU(Me.UserCtrlOperationMenu, Me.Zjvn5ZiSxU)
+                    CallOperationMenu(Me.UserCtrlOperationMenu, Me.tpOperationMenu)
                 ElseIf NavBarGroupReport.Expanded Then
                     If My.Settings.package_module <> "PM" Then
                         CallMenuReportToTab("RCRpt", "", "RCRptPageMain", False, False, "", True)
@@ -239,11 +239,11 @@ Partial Class XtraFrmMain
             ' ShowDialog keeps pumping messages, so more 0 reports can arrive while the reconnect
             ' dialog is open. The Nothing check stops a second dialog from stacking on top of the
             ' first.
-            If Me.csl Is Nothing Then
-                Me.csl = New XtraFrmReconnect
-                Me.csl.ShowDialog()
-                Me.csl.Dispose()
-                Me.csl = Nothing
+            If Me.reconnectDialog Is Nothing Then
+                Me.reconnectDialog = New XtraFrmReconnect
+                Me.reconnectDialog.ShowDialog()
+                Me.reconnectDialog.Dispose()
+                Me.reconnectDialog = Nothing
             End If
             ' This assignment runs only after the reconnect dialog has been closed.
             f.ServerConnectionLost = True
@@ -258,16 +258,16 @@ Partial Class XtraFrmMain
     Public Sub StartBackgroundThread()
         ' An existing thread object is reused. StopBackgroundThread clears it, so the next start
         ' creates a fresh one.
-        If F8MDIgoXcp Is Nothing Then
-            F8MDIgoXcp = New clsXtraFrmMainThread(Me)
+        If backgroundThread Is Nothing Then
+            backgroundThread = New clsXtraFrmMainThread(Me)
         End If
-        F8MDIgoXcp.Start()
+        backgroundThread.Start()
     End Sub
 
     Public Sub StopBackgroundThread()
-        If F8MDIgoXcp IsNot Nothing Then
-            F8MDIgoXcp.Stop()
-            F8MDIgoXcp = Nothing
+        If backgroundThread IsNot Nothing Then
+            backgroundThread.Stop()
+            backgroundThread = Nothing
         End If
     End Sub
 

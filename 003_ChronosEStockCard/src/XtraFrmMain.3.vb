@@ -29,7 +29,7 @@ Partial Public Class XtraFrmMain
 
     'Stock Transaction Tab Pages - Move From Menu Maintenance
 
-    Private F8MDIgoXcp As clsXtraFrmMainThread = Nothing
+    Private backgroundThread As clsXtraFrmMainThread = Nothing
 
     Private HLsDie2Fy4 As String = ""
 
@@ -44,8 +44,8 @@ Partial Public Class XtraFrmMain
     Private O8VDeuejlc As XtraRptStockAging = Nothing
 
     'Doc Type
-    Private csl As XtraFrmReconnect = Nothing
-    Private csm As CustomReport.XtraFrmMain = Nothing
+    Private reconnectDialog As XtraFrmReconnect = Nothing
+    Private frmCustomReportDesigner As CustomReport.XtraFrmMain = Nothing
     Private ePpDN8bdGs As XtraUserctrlInsufficientStk = Nothing
 
 #Region "Operation Alert Message Viewer"
@@ -158,7 +158,7 @@ Partial Public Class XtraFrmMain
     Private YHqAfoUuyX As XtraReportControl = Nothing
     Private cth As XtraReportControlPO = Nothing
     Private cti As XtraReportControlDO = Nothing
-    Private apnA0xwZk8 As XtraUserCtrlMonthEnd = Nothing
+    Private ctrlMonthEndReport As XtraUserCtrlMonthEnd = Nothing
     Private ybmAl2UYTF As XtraReportControlDN = Nothing
     Private knsAKKIMnX As XtraReportControlSO = Nothing
     Private qmyA2YUwa4 As XtraReportControlPL = Nothing
@@ -166,7 +166,7 @@ Partial Public Class XtraFrmMain
     Private wSTAuXTmqe As XtraReportControlDO = Nothing
     Private KmDAv2gj3n As XtraReportControlCN = Nothing
     Private wOPAzQTK3i As XtraReportControlPY = Nothing
-    Private sgoZmBnnpX As XtraUserctrlStkTake = Nothing
+    Private ctrlStockTakeReport As XtraUserctrlStkTake = Nothing
     Private vjZZp36JBb As XtraReportControlPI = Nothing
     Private ctj As XtraReportControlOperation = Nothing
     Private NTJZD8gfYr As XtraReportControlStock = Nothing
@@ -245,7 +245,7 @@ Partial Public Class XtraFrmMain
 
     Private D1g7pNGm7T As XtraReportControlPurchaseSummary = Nothing
     Private j7574ssHXl As XtraReportControlPurchaseDetailSupplier = Nothing
-    Private DGB7D2txdi As DevExpress.XtraTab.XtraTabPage = Nothing
+    Private tpMonthEndReport As DevExpress.XtraTab.XtraTabPage = Nothing
 
     Private Oe47AsxfZY As XtraReportControlPurchaseAnalysisProduct = Nothing
     Private jne7ZhPLdA As XtraReportControlPurchaseAnalysisSupplier = Nothing
@@ -305,9 +305,9 @@ Partial Public Class XtraFrmMain
     Private jiX7s7bnsk As XtraReportControlSupplierQuotation = Nothing
     Private VQM70WvP7s As XtraReportControlInternalPo = Nothing
     Private RhD7lmYTR8 As XtraReportControlGoodsIn = Nothing
-    Private slG7Klg6qc As DevExpress.XtraTab.XtraTabPage = Nothing
+    Private tpAlertDetailReport As DevExpress.XtraTab.XtraTabPage = Nothing
     Private t0r72U44Qb As XtraReportControlPurchasePayment = Nothing
-    Private Vh076iODGZ As DevExpress.XtraTab.XtraTabPage = Nothing
+    Private tpStockTakeReport As DevExpress.XtraTab.XtraTabPage = Nothing
 
 #Region "Custom Report"
 
@@ -383,9 +383,9 @@ Partial Public Class XtraFrmMain
 
 #Region "Document Type"
 
-    Private Zjvn5ZiSxU As DevExpress.XtraTab.XtraTabPage = Nothing
-    Private OVNnsRgkty As DevExpress.XtraTab.XtraTabPage = Nothing
-    Private eGFn03cKPi As DevExpress.XtraTab.XtraTabPage = Nothing
+    Private tpOperationMenu As DevExpress.XtraTab.XtraTabPage = Nothing
+    Private tpSalesMenu As DevExpress.XtraTab.XtraTabPage = Nothing
+    Private tpPurchaseMenu As DevExpress.XtraTab.XtraTabPage = Nothing
 
 #End Region
 

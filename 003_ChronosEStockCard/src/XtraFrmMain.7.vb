@@ -20,23 +20,23 @@ Partial Public Class XtraFrmMain
 #Region "Custom Form"
     Private ReadOnly Property ctrlStkTake As XtraUserctrlStkTake
         Get
-            Return sgoZmBnnpX
+            Return ctrlStockTakeReport
         End Get
     End Property
 
     Private ReadOnly Property Tab_Monthend_Acc_Clsing As DevExpress.XtraTab.XtraTabPage
         Get
-            Return DGB7D2txdi
+            Return tpMonthEndReport
         End Get
     End Property
     Private ReadOnly Property Tab_Alert As DevExpress.XtraTab.XtraTabPage
         Get
-            Return slG7Klg6qc
+            Return tpAlertDetailReport
         End Get
     End Property
     Private ReadOnly Property Tab_Inv_Panel As DevExpress.XtraTab.XtraTabPage
         Get
-            Return Vh076iODGZ
+            Return tpStockTakeReport
         End Get
     End Property
 

@@ -17,18 +17,18 @@ Partial Public Class XtraFrmMain
 
     Private ReadOnly Property TpMonthEnd As XtraTabPage
         Get
-            Return DGB7D2txdi
+            Return tpMonthEndReport
         End Get
     End Property
 
     Private ReadOnly Property TpStkTake As XtraTabPage
         Get
-            Return Vh076iODGZ
+            Return tpStockTakeReport
         End Get
     End Property
     Private ReadOnly Property TpSO As XtraTabPage
         Get
-            Return slG7Klg6qc
+            Return tpAlertDetailReport
         End Get
     End Property
     Private TpStockCard As XtraTabPage
@@ -238,15 +238,15 @@ Partial Public Class XtraFrmMain
     Private Sub CallCustomReportForm()
         ' A modeless form is disposed when it is closed, so a closed designer is rebuilt rather
         ' than shown again.
-        If csm Is Nothing Then csm = New CustomReport.XtraFrmMain(modGeneral.g_DBConfig.DBConnectionString, modGeneral.g_DBName, modGeneral.g_CurrentUser.UserID, modGeneral.g_CurrentUser.UserName)
-        If csm.IsDisposed Then csm = New CustomReport.XtraFrmMain(modGeneral.g_DBConfig.DBConnectionString, modGeneral.g_DBName, modGeneral.g_CurrentUser.UserID, modGeneral.g_CurrentUser.UserName)
+        If frmCustomReportDesigner Is Nothing Then frmCustomReportDesigner = New CustomReport.XtraFrmMain(modGeneral.g_DBConfig.DBConnectionString, modGeneral.g_DBName, modGeneral.g_CurrentUser.UserID, modGeneral.g_CurrentUser.UserName)
+        If frmCustomReportDesigner.IsDisposed Then frmCustomReportDesigner = New CustomReport.XtraFrmMain(modGeneral.g_DBConfig.DBConnectionString, modGeneral.g_DBName, modGeneral.g_CurrentUser.UserID, modGeneral.g_CurrentUser.UserName)
 
         ' These shared CustomReport settings are copied on every call, including when an existing
         ' designer is reused.
         CustomReport.General.PackageModule = My.Settings.package_module
         CustomReport.General.g_AllUserApplicationData = modGeneral.g_AllUserApplicationData
         CustomReport.General.g_ApplicationData = modGeneral.g_ApplicationData
-        With csm
+        With frmCustomReportDesigner
             ' The window takes the full screen width and 30 pixels less than the full height. On a
             ' 1920×1080 primary screen that is 1920×1050.
             .Size = New System.Drawing.Size(Screen.PrimaryScreen.Bounds.Width, Screen.PrimaryScreen.Bounds.Height - 30)

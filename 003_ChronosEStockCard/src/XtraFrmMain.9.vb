@@ -157,20 +157,20 @@ Partial Public Class XtraFrmMain
         ' The flag is cleared before loading, and status(0) shows the no-data message only while
         ' it is still False.
         f.ev = False
-        Me.LoadMonthEndTab(eReportName.InventoryMonthEnd, apnA0xwZk8, Me.DGB7D2txdi, strReportType)
-        If apnA0xwZk8.gv.RowCount = 0 Then Me.status(0)
+        Me.LoadMonthEndTab(eReportName.InventoryMonthEnd, ctrlMonthEndReport, Me.tpMonthEndReport, strReportType)
+        If ctrlMonthEndReport.gv.RowCount = 0 Then Me.status(0)
     End Sub
     Public Sub CallAlertDetailToTabPage(ByRef strReportType As String)
         f.ev = False
-        Me.LoadAlertDetailTab(eReportName.AlertDetail, ctrlAlertDetail, Me.slG7Klg6qc, strReportType)
+        Me.LoadAlertDetailTab(eReportName.AlertDetail, ctrlAlertDetail, Me.tpAlertDetailReport, strReportType)
         ' The message is shown only when all three alert grids are empty.
         If ctrlAlertDetail.gvInv.RowCount = 0 And ctrlAlertDetail.gvShelfLife.RowCount = 0 And ctrlAlertDetail.gvItemReserve.RowCount = 0 Then Me.status(0)
     End Sub
 
     Public Sub CallStockTakeToTabPage(ByRef strReportType As String)
         f.ev = False
-        Me.LoadStockTakeTab(eReportName.CycleCountStatisticBySum, sgoZmBnnpX, Me.Vh076iODGZ, strReportType)
-        If sgoZmBnnpX.gv.RowCount = 0 Then Me.status(0)
+        Me.LoadStockTakeTab(eReportName.CycleCountStatisticBySum, ctrlStockTakeReport, Me.tpStockTakeReport, strReportType)
+        If ctrlStockTakeReport.gv.RowCount = 0 Then Me.status(0)
     End Sub
 
 #Region "Show Report use menu item"
@@ -322,7 +322,7 @@ Partial Public Class XtraFrmMain
                     gcCtrl.gv.CustomizationForm.Hide()
                 End If
             Else
-                If e.PrevPage Is Me.slG7Klg6qc Then
+                If e.PrevPage Is Me.tpAlertDetailReport Then
 
                     If ctrlAlertDetail.gvInv.CustomizationForm Is Nothing = False Then
                         ctrlAlertDetail.gvInv.CustomizationForm.Hide()
@@ -336,10 +336,10 @@ Partial Public Class XtraFrmMain
                         ctrlAlertDetail.gvItemReserve.CustomizationForm.Hide()
                     End If
 
-                ElseIf e.PrevPage Is Me.DGB7D2txdi AndAlso apnA0xwZk8.gv.CustomizationForm Is Nothing = False Then
-                    apnA0xwZk8.gv.CustomizationForm.Hide()
-                ElseIf e.PrevPage Is Me.Vh076iODGZ AndAlso sgoZmBnnpX.gv.CustomizationForm Is Nothing = False Then
-                    sgoZmBnnpX.gv.CustomizationForm.Hide()
+                ElseIf e.PrevPage Is Me.tpMonthEndReport AndAlso ctrlMonthEndReport.gv.CustomizationForm Is Nothing = False Then
+                    ctrlMonthEndReport.gv.CustomizationForm.Hide()
+                ElseIf e.PrevPage Is Me.tpStockTakeReport AndAlso ctrlStockTakeReport.gv.CustomizationForm Is Nothing = False Then
+                    ctrlStockTakeReport.gv.CustomizationForm.Hide()
                 End If
             End If
         End If
@@ -357,14 +357,14 @@ Partial Public Class XtraFrmMain
                 Me.pnlReportControl.Visible = True
                 Me.pnlReportControl.Dock = DockStyle.Bottom
                 CType(.SelectedTabPage.Tag, XtraUserctrlGC).Dock = DockStyle.Fill
-            ElseIf Me.XtraTabControlMain.SelectedTabPage Is Me.slG7Klg6qc Then
+            ElseIf Me.XtraTabControlMain.SelectedTabPage Is Me.tpAlertDetailReport Then
                 Me.pnlReportControl.Visible = True
                 Me.pnlReportControl.Dock = DockStyle.Bottom
 
-            ElseIf .SelectedTabPage Is Me.DGB7D2txdi Then
+            ElseIf .SelectedTabPage Is Me.tpMonthEndReport Then
                 Me.pnlReportControl.Visible = True
                 Me.pnlReportControl.Dock = DockStyle.Bottom
-            ElseIf .SelectedTabPage Is Me.Vh076iODGZ Then
+            ElseIf .SelectedTabPage Is Me.tpStockTakeReport Then
                 Me.pnlReportControl.Visible = True
                 Me.pnlReportControl.Dock = DockStyle.Bottom
             Else
@@ -378,8 +378,8 @@ Partial Public Class XtraFrmMain
             Me.lycBottomLicense.Visible = False
         End If
 
-        tfXpInoauW()
-        anVpUg28aG(Me.XtraTabControlMain.SelectedTabPage)
+        UpdateMaxViewEnabled()
+        UpdatePrintDetailEnabled(Me.XtraTabControlMain.SelectedTabPage)
 
     End Sub
 #End Region

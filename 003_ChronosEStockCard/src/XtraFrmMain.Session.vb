@@ -204,12 +204,12 @@ Partial Public Class XtraFrmMain
     End Sub
 
     ''' <summary>The max view button applies to the report tabs (the report panel is shown for them).</summary>
-    Private Sub tfXpInoauW()
+    Private Sub UpdateMaxViewEnabled()
         Me.cmdMaxView.Enabled = Me.pnlReportControl.Visible
     End Sub
 
     ''' <summary>Print detail applies to the report tree's grids (their tab's Tag holds the report control).</summary>
-    Private Sub anVpUg28aG(ByVal tab As DevExpress.XtraTab.XtraTabPage)
+    Private Sub UpdatePrintDetailEnabled(ByVal tab As DevExpress.XtraTab.XtraTabPage)
         Me.chkPrintDetail.Enabled = tab IsNot Nothing AndAlso TypeOf tab.Tag Is XtraUserctrlGC
     End Sub
 
@@ -238,18 +238,6 @@ Partial Public Class XtraFrmMain
     End Sub
 
     Private Sub UserCtrlPurchaseMenu_ClickMenuGroup(ByRef c As XtraUserCtrlPurchaseMenu, ByRef e As DevExpress.XtraTab.XtraTabPage)
-        CallPurchaseMenu(c, e)
-    End Sub
-
-    Private Sub cIUpBfhoIU(ByRef c As XtraUserCtrlOperationMenu, ByRef e As DevExpress.XtraTab.XtraTabPage)
-        CallOperationMenu(c, e)
-    End Sub
-
-    Private Sub tTqpFd4K7U(ByRef c As XtraUserCtrlSalesMenu, ByRef e As DevExpress.XtraTab.XtraTabPage)
-        CallSalesMenu(c, e)
-    End Sub
-
-    Private Sub vkJpNM6kyU(ByRef c As XtraUserCtrlPurchaseMenu, ByRef e As DevExpress.XtraTab.XtraTabPage)
         CallPurchaseMenu(c, e)
     End Sub
 

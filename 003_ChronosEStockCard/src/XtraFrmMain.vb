@@ -102,7 +102,7 @@ Partial Public Class XtraFrmMain
     ''' </summary>
     Private ReadOnly Property ctrlMonthEnd As XtraUserCtrlMonthEnd
         Get
-            Return apnA0xwZk8
+            Return ctrlMonthEndReport
         End Get
     End Property
     Private ctrlOPStkTake As XtraUserctrlStkTake

@@ -375,7 +375,7 @@ Public Class StartTests
             Threading.Thread.CurrentThread.CurrentCulture.DateTimeFormat.ShortDatePattern = Globals.g_DateFormat
             Dim main = MasterDataJobsTests.LogIn(session)
             Dim tabs = CType(main.Controls.Find("XtraTabControlMain", True).Single(), DevExpress.XtraTab.XtraTabControl)
-            For Each report In {"InventoryMonthEndSummary:apnA0xwZk8", "CycleCountSummary:sgoZmBnnpX"}.Select(Function(n) n.Split(":"c))
+            For Each report In {"InventoryMonthEndSummary:ctrlMonthEndReport", "CycleCountSummary:ctrlStockTakeReport"}.Select(Function(n) n.Split(":"c))
                 For Each time In {1, 2}
                     main.CallMenuReportToTab("Inventory", "", "Inventory", True, False, String.Empty, False)
                     Dim list = tabs.SelectedTabPage
