@@ -19,18 +19,18 @@ Imports DevExpress.Data
 Partial Public Class XtraFrmRetrieve
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Private exV4lLg2wN As System.Data.DataSet
-    Private uq14npCKqC As RepositoryItemGridLookUpEdit
+    Private dsItemUOMs As System.Data.DataSet
+    Private repUOMLookup As RepositoryItemGridLookUpEdit
 
     Private Sub ApplyConfigForCustomLayout()
         If LayoutControlOUTCustom.GetControlByName("OPE_CODE") IsNot Nothing Then
             TryCast(LayoutControlOUTCustom.GetControlByName("OPE_CODE"), LookUpEdit).EditValue = My.Settings.Default_OUT_OPE
         End If
-        If iLqptPGCJZ IsNot Nothing Then
-            If iLqptPGCJZ.Tables.Count > 0 Then
-                If iLqptPGCJZ.Tables(0).Rows.Count > 0 Then
+        If dsFieldSettings IsNot Nothing Then
+            If dsFieldSettings.Tables.Count > 0 Then
+                If dsFieldSettings.Tables(0).Rows.Count > 0 Then
                     ' Only rows flagged IND = 'I' get USE_SYS set.
-                    Dim ur2 As System.Data.DataRow() = iLqptPGCJZ.Tables(0).Select("IND = N'I'")
+                    Dim ur2 As System.Data.DataRow() = dsFieldSettings.Tables(0).Select("IND = N'I'")
                     If ur2.Length > 0 Then
                         Dim UserRow As System.Data.DataRow
                         For Each UserRow In ur2
@@ -104,7 +104,7 @@ Partial Public Class XtraFrmRetrieve
                 ' an item seen for the first time.
                 AddUOMIntoHashTbl(GridViewStockResult.GetRowCellValue(GridViewStockResult.FocusedRowHandle, "IC").ToString().Trim())
             End If
-            SetUOMFilterForSelectedRow(uq14npCKqC, GridViewStockResult.FocusedRowHandle)
+            SetUOMFilterForSelectedRow(repUOMLookup, GridViewStockResult.FocusedRowHandle)
         End If
     End Sub
     Protected Sub SetUOMFilterForSelectedRow(ByRef RepSender As RepositoryItemGridLookUpEdit, ByVal Rowhandle As Integer)
@@ -124,7 +124,7 @@ Partial Public Class XtraFrmRetrieve
     Protected Sub AddUOMIntoHashTbl(ByVal ItemCode As String)
         ' A fetch happens only when no unit for this item is cached yet, so an item is looked up
         ' at most once.
-        Dim UOMRows() As DataRow = Me.exV4lLg2wN.Tables("UOMs_Collection").Select("IC = N" & "'" & f.EscapeSqlString(ItemCode).Trim() & "'")
+        Dim UOMRows() As DataRow = Me.dsItemUOMs.Tables("UOMs_Collection").Select("IC = N" & "'" & f.EscapeSqlString(ItemCode).Trim() & "'")
         If UOMRows.Length = 0 Then
             Me.LookupItemUOM(New String() {ItemCode})
         End If
@@ -140,14 +140,14 @@ Partial Public Class XtraFrmRetrieve
                         Dim searchUOMRow As DataRow = Nothing
                         ' Find with two values needs UOMs_Collection keyed on IC and UOM; a pair
                         ' already present is not added twice.
-                        searchUOMRow = Me.exV4lLg2wN.Tables("UOMs_Collection").Rows.Find(
+                        searchUOMRow = Me.dsItemUOMs.Tables("UOMs_Collection").Rows.Find(
                                                                                                           {row("IC").ToString(), row("UOM").ToString()})
                         If searchUOMRow Is Nothing Then
                             Dim newr As DataRow = Nothing
-                            newr = Me.exV4lLg2wN.Tables("UOMs_Collection").NewRow()
+                            newr = Me.dsItemUOMs.Tables("UOMs_Collection").NewRow()
                             newr("IC") = row("IC").ToString()
                             newr("UOM") = row("UOM").ToString()
-                            Me.exV4lLg2wN.Tables("UOMs_Collection").Rows.Add(newr)
+                            Me.dsItemUOMs.Tables("UOMs_Collection").Rows.Add(newr)
                         End If
                     End If
                 Next

@@ -16,13 +16,7 @@ Partial Public Class XtraFrmRetrieve
     Inherits DevExpress.XtraEditors.XtraForm
 
 #Region "Form Variables Declaration"
-    Dim iLqptPGCJZ As System.Data.DataSet
-    ' The search-information boxes change the criteria the search reads (m_AdvanceSearchCriteria).
-    Private ReadOnly Property v40pRX3phk As AdvancedSearchResult
-        Get
-            Return m_AdvanceSearchCriteria
-        End Get
-    End Property
+    Dim dsFieldSettings As System.Data.DataSet
 
 
 #End Region
@@ -44,7 +38,7 @@ Partial Public Class XtraFrmRetrieve
                     Case Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(765176)
 
                         'Serial numbers validations
-                        If VE0TBLdT1(CType(c, TextEdit).Text.Trim()) = False Then
+                        If IsSerialNoWellFormed(CType(c, TextEdit).Text.Trim()) = False Then
                             DevExpress.XtraEditors.XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_COM_INVALID_SERIAL_NO, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                             CType(c, TextEdit).Focus()
                             Exit Sub
@@ -64,11 +58,11 @@ Partial Public Class XtraFrmRetrieve
                         ' Each valid entry replaces the serial filter rather than appending to it.
                         ' The query filter wraps the transformed text, while the display filter
                         ' keeps the text exactly as typed.
-                        v40pRX3phk.m_SearchOK = True
-                        v40pRX3phk.m_strSerialNoFilter = New StringBuilder
-                        v40pRX3phk.m_strSerialNoFilter.Append(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(765220) & f.EscapeSqlString(CType(c, TextEdit).Text) & Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(765226))
-                        v40pRX3phk.m_strDisplaySerialNoFilter = New StringBuilder
-                        v40pRX3phk.m_strDisplaySerialNoFilter.Append(CType(c, TextEdit).Text)
+                        m_AdvanceSearchCriteria.m_SearchOK = True
+                        m_AdvanceSearchCriteria.m_strSerialNoFilter = New StringBuilder
+                        m_AdvanceSearchCriteria.m_strSerialNoFilter.Append(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(765220) & f.EscapeSqlString(CType(c, TextEdit).Text) & Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(765226))
+                        m_AdvanceSearchCriteria.m_strDisplaySerialNoFilter = New StringBuilder
+                        m_AdvanceSearchCriteria.m_strDisplaySerialNoFilter.Append(CType(c, TextEdit).Text)
                         ' Leaves before the shared [me] call below, so the serial field is never
                         ' passed to [me] while it has text.
                         Exit Sub
@@ -77,11 +71,11 @@ Partial Public Class XtraFrmRetrieve
                     ' non-deleted row that matches is updated, because of the Exit For.
                     Case Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(765232), Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(765254)
                         'change description to code
-                        If iLqptPGCJZ.Tables.Count > 0 Then
-                            If iLqptPGCJZ.Tables(0).Rows.Count > 0 Then
+                        If dsFieldSettings.Tables.Count > 0 Then
+                            If dsFieldSettings.Tables(0).Rows.Count > 0 Then
                                 Dim drFU As DataRow
 
-                                For Each drFU In iLqptPGCJZ.Tables(0).Rows
+                                For Each drFU In dsFieldSettings.Tables(0).Rows
                                     If drFU.RowState <> DataRowState.Deleted Then
                                         If drFU(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(765286)).ToString.Trim = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(765310) AndAlso _
                                         drFU(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(765330)).ToString.Trim = String.Empty Then
@@ -113,7 +107,7 @@ Partial Public Class XtraFrmRetrieve
             Else
                 ' Emptied compulsory field. The warning defaults to No, which keeps focus and
                 ' exits with all filters unchanged. Yes goes on to clear the field.
-                If OperationCommon.IsFieldIsCompulsary(CType(c, TextEdit).Name, iLqptPGCJZ, CType(c, TextEdit).Tag.ToString()) Then
+                If OperationCommon.IsFieldIsCompulsary(CType(c, TextEdit).Name, dsFieldSettings, CType(c, TextEdit).Tag.ToString()) Then
                     If DevExpress.XtraEditors.XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_COM_COMPULSARY_FIELD, My.Resources.Msg_Title_WAR, MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
                         CType(c, TextEdit).Focus()
                         Exit Sub
@@ -125,8 +119,8 @@ Partial Public Class XtraFrmRetrieve
                 Select Case CType(c, TextEdit).Name
 
                     Case Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(765534)
-                        v40pRX3phk.m_strSerialNoFilter = New StringBuilder
-                        v40pRX3phk.m_strDisplaySerialNoFilter = New StringBuilder
+                        m_AdvanceSearchCriteria.m_strSerialNoFilter = New StringBuilder
+                        m_AdvanceSearchCriteria.m_strDisplaySerialNoFilter = New StringBuilder
                 End Select
 
                 Call UpdateSearchStatus()
@@ -139,7 +133,7 @@ Partial Public Class XtraFrmRetrieve
                 ' An empty date reaches [me] as an empty string, not as a default DateTime.
                 Call [me](CType(c, DateEdit).Name, Format(CType(c, DateEdit).DateTime, g_DateFormat), CType(c, DateEdit).Tag.ToString())
             Else
-                If OperationCommon.IsFieldIsCompulsary(CType(c, DateEdit).Name, iLqptPGCJZ, CType(c, DateEdit).Tag.ToString()) Then
+                If OperationCommon.IsFieldIsCompulsary(CType(c, DateEdit).Name, dsFieldSettings, CType(c, DateEdit).Tag.ToString()) Then
                     If DevExpress.XtraEditors.XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_COM_COMPULSARY_FIELD, My.Resources.Msg_Title_WAR, MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
                         CType(c, DateEdit).Focus()
                         Exit Sub
@@ -153,7 +147,7 @@ Partial Public Class XtraFrmRetrieve
             If CType(c, CheckEdit).EditValue IsNot Nothing Then
                 Call [me](CType(c, CheckEdit).Name, CType(c, CheckEdit).EditValue, CType(c, CheckEdit).Tag.ToString())
             Else
-                If OperationCommon.IsFieldIsCompulsary(CType(c, CheckEdit).Name, iLqptPGCJZ, CType(c, CheckEdit).Tag.ToString()) Then
+                If OperationCommon.IsFieldIsCompulsary(CType(c, CheckEdit).Name, dsFieldSettings, CType(c, CheckEdit).Tag.ToString()) Then
                     If DevExpress.XtraEditors.XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_COM_COMPULSARY_FIELD, My.Resources.Msg_Title_WAR, MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
                         CType(c, CheckEdit).Focus()
                         Exit Sub
@@ -171,7 +165,7 @@ Partial Public Class XtraFrmRetrieve
         ElseIf c.GetType = GetType(DevExpress.XtraEditors.LookUpEdit) Then
 
             If CType(c, DevExpress.XtraEditors.LookUpEdit).EditValue Is Nothing OrElse CType(c, DevExpress.XtraEditors.LookUpEdit).EditValue.ToString.Trim = String.Empty Then
-                If OperationCommon.IsFieldIsCompulsary(CType(c, DevExpress.XtraEditors.LookUpEdit).Name, iLqptPGCJZ, CType(c, DevExpress.XtraEditors.LookUpEdit).Tag.ToString()) Then
+                If OperationCommon.IsFieldIsCompulsary(CType(c, DevExpress.XtraEditors.LookUpEdit).Name, dsFieldSettings, CType(c, DevExpress.XtraEditors.LookUpEdit).Tag.ToString()) Then
                     ' There is no default button here, so Enter answers Yes and accepts the empty
                     ' value.
                     If DevExpress.XtraEditors.XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_COM_COMPULSARY_FIELD, My.Resources.Msg_Title_QUES, MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.No Then
@@ -187,7 +181,7 @@ Partial Public Class XtraFrmRetrieve
         ElseIf c.GetType = GetType(DevExpress.XtraEditors.ButtonEdit) Then
 
             If CType(c, DevExpress.XtraEditors.ButtonEdit).Text.Trim = String.Empty Then
-                If OperationCommon.IsFieldIsCompulsary(CType(c, DevExpress.XtraEditors.ButtonEdit).Name, iLqptPGCJZ, CType(c, DevExpress.XtraEditors.ButtonEdit).Tag.ToString()) Then
+                If OperationCommon.IsFieldIsCompulsary(CType(c, DevExpress.XtraEditors.ButtonEdit).Name, dsFieldSettings, CType(c, DevExpress.XtraEditors.ButtonEdit).Tag.ToString()) Then
                     If DevExpress.XtraEditors.XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_COM_COMPULSARY_FIELD, My.Resources.Msg_Title_QUES, MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.No Then
                         CType(c, DevExpress.XtraEditors.ButtonEdit).Focus()
                         Exit Sub
@@ -196,8 +190,8 @@ Partial Public Class XtraFrmRetrieve
 
                 ' The location filters are cleared only after the compulsory prompt. Answering No
                 ' exits first and leaves them as they were.
-                v40pRX3phk.m_strLocationCodeFilter = New StringBuilder
-                v40pRX3phk.m_strDisplayLocationCodeFilter = New StringBuilder
+                m_AdvanceSearchCriteria.m_strLocationCodeFilter = New StringBuilder
+                m_AdvanceSearchCriteria.m_strDisplayLocationCodeFilter = New StringBuilder
                 Call [me](CType(c, DevExpress.XtraEditors.ButtonEdit).Name, String.Empty, CType(c, DevExpress.XtraEditors.ButtonEdit).Tag.ToString())
             Else
                 Call [me](CType(c, DevExpress.XtraEditors.ButtonEdit).Name, CType(c, DevExpress.XtraEditors.ButtonEdit).Text, CType(c, DevExpress.XtraEditors.ButtonEdit).Tag.ToString())
@@ -210,7 +204,7 @@ Partial Public Class XtraFrmRetrieve
 
             If CType(c, ComboBoxEdit).EditValue Is Nothing OrElse CType(c, ComboBoxEdit).EditValue.ToString.Trim = String.Empty Then
                 ' Passes Nothing as the tag, because combo boxes are matched by name only.
-                If OperationCommon.IsFieldIsCompulsary(CType(c, ComboBoxEdit).Name, iLqptPGCJZ, Nothing) Then
+                If OperationCommon.IsFieldIsCompulsary(CType(c, ComboBoxEdit).Name, dsFieldSettings, Nothing) Then
                     If DevExpress.XtraEditors.XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_COM_COMPULSARY_FIELD, My.Resources.Msg_Title_QUES, MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.No Then
                         CType(c, ComboBoxEdit).Focus()
                         Exit Sub
@@ -327,11 +321,11 @@ Partial Public Class XtraFrmRetrieve
     ''' three empty, SearchOK stays as it was.
     ''' </summary>
     Private Sub UpdateSearchStatus()
-        If v40pRX3phk.m_strItemCodeFilter.ToString = String.Empty AndAlso _
-        v40pRX3phk.m_strLocationCodeFilter.ToString = String.Empty AndAlso _
-        v40pRX3phk.m_strSerialNoFilter.ToString = String.Empty AndAlso _
-        v40pRX3phk.m_strStockTableFilter.ToString = String.Empty Then
-            v40pRX3phk.m_SearchOK = False
+        If m_AdvanceSearchCriteria.m_strItemCodeFilter.ToString = String.Empty AndAlso _
+        m_AdvanceSearchCriteria.m_strLocationCodeFilter.ToString = String.Empty AndAlso _
+        m_AdvanceSearchCriteria.m_strSerialNoFilter.ToString = String.Empty AndAlso _
+        m_AdvanceSearchCriteria.m_strStockTableFilter.ToString = String.Empty Then
+            m_AdvanceSearchCriteria.m_SearchOK = False
         End If
     End Sub
 End Class

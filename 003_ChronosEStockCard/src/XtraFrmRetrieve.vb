@@ -519,7 +519,7 @@ Partial Public Class XtraFrmRetrieve
         Return FixQuote(value)
     End Function
     ''' <summary>A serial number holds no quote and no spaces.</summary>
-    Private Shared Function VE0TBLdT1(ByVal value As String) As Boolean
+    Private Shared Function IsSerialNoWellFormed(ByVal value As String) As Boolean
         Return value <> String.Empty AndAlso Not value.Contains("'") AndAlso Not value.Contains(" ")
     End Function
     ''' <summary>True when the item is in the item box's list.</summary>
