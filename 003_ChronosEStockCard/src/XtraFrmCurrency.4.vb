@@ -7,12 +7,6 @@ Partial Public Class XtraFrmCurrency
     Inherits DevExpress.XtraEditors.XtraForm
 
 #Region "Variables & Declare"
-    ''' <summary>The rates the dialog's Load reads (dsDetail), as the rate buttons and checks name them.</summary>
-    Private ReadOnly Property DPYpFalbyP As DataSet
-        Get
-            Return dsDetail
-        End Get
-    End Property
 
 #End Region
 
@@ -29,11 +23,11 @@ Partial Public Class XtraFrmCurrency
         Dim newRow1 As DataRow = Nothing
 
 
-        newRow1 = DPYpFalbyP.Tables(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2320760)).NewRow()
+        newRow1 = dsDetail.Tables(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2320760)).NewRow()
 
         ' The key column is pre-filled from txtCode with spaces trimmed.
         newRow1(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2320796)) = txtCode.Text.Trim
-        DPYpFalbyP.Tables(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2320818)).Rows.Add(newRow1)
+        dsDetail.Tables(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2320818)).Rows.Add(newRow1)
 
 
         ' Focus moves to the last row and the chosen column, so the user can type straight into
@@ -73,7 +67,7 @@ Partial Public Class XtraFrmCurrency
         ' built from that value. A row without a value is only removed from the grid.
         If Not Convert.IsDBNull(dr(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2320954))) Then
             Dim drSet() As DataRow
-            drSet = DPYpFalbyP.Tables(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2320962)).Select(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2320998) & dr(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2321010)).ToString & "")
+            drSet = dsDetail.Tables(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2320962)).Select(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2320998) & dr(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2321010)).ToString & "")
             If drSet.Length > 0 Then
                 For Each drRow As DataRow In drSet
                     ' Rows already marked as deleted are left alone, since they are already gone
@@ -102,7 +96,7 @@ Partial Public Class XtraFrmCurrency
             Dim strCurr As String = (GridViewCurrencyConvert.GetRowCellValue(RowHandle, Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2321058))).ToString
             Dim strCustCurr As String = e.Value.ToString()
             Dim obj As Object
-            obj = DPYpFalbyP.Tables(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2321080)).Compute(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2321116), Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2321144) & strCurr & Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2321170) & strCustCurr & Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2321204))
+            obj = dsDetail.Tables(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2321080)).Compute(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2321116), Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2321144) & strCurr & Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2321170) & strCustCurr & Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2321204))
             If Not obj Is Nothing Then
                 If Not Convert.IsDBNull(obj) Then
                     ' Compute returns DBNull when no row matches, and then nothing is filled in.
