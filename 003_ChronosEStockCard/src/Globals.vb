@@ -1054,10 +1054,7 @@ Namespace Global
             UserLayoutFile.Restore(panel, screenName & "_" & panel.Name, userID, appDesc)
         End Sub
 
-        ''' <summary>
-        ''' True while stock IN may add the items and list values it does not know yet (CRQ20130711.1
-        ''' can stop it).
-        ''' </summary>
+        ''' <summary>True while stock IN may add the items and list values it does not know yet.</summary>
         Public Property IsAllowToReceiveFromIN As Boolean = True
 
         ''' <summary>True when adding an item checks the edition's product limit first (the free edition).</summary>
