@@ -960,7 +960,8 @@ Namespace Global
             End Get
         End Property
 
-        Public Property ev As Boolean
+        ''' <summary>Set when a report query failed (RAFramework.eStockCard.GlobalVariable.ev).</summary>
+        Public Property ReportQueryFailed As Boolean
             Get
                 Return Global.RAFramework.eStockCard.GlobalVariable.ev
             End Get
@@ -1050,7 +1051,7 @@ Namespace Global
         End Function
 
         ''' <summary>Restores the dock panel's size the user saved for the screen (UserLayoutFile).</summary>
-        Public Sub fr(ByVal panel As DevExpress.XtraBars.Docking.DockPanel, ByVal screenName As String, ByVal userID As String, ByVal appDesc As String)
+        Public Sub RestoreDockPanelSize(ByVal panel As DevExpress.XtraBars.Docking.DockPanel, ByVal screenName As String, ByVal userID As String, ByVal appDesc As String)
             UserLayoutFile.Restore(panel, screenName & "_" & panel.Name, userID, appDesc)
         End Sub
 

@@ -55,7 +55,7 @@ Partial Public Class XtraFrmMain
         ' Only a status of 0 can raise the message, and only while the flag is False.
         If returnStatus = 0 Then
 
-            If f.ev = False Then
+            If f.ReportQueryFailed = False Then
 
                 DevExpress.XtraEditors.XtraMessageBox.Show(Me.LookAndFeel, My.Resources.msg_0012, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
 
@@ -156,19 +156,19 @@ Partial Public Class XtraFrmMain
     Public Sub CallMonthEndReportToTabPage(ByRef strReportType As String)
         ' The flag is cleared before loading, and status(0) shows the no-data message only while
         ' it is still False.
-        f.ev = False
+        f.ReportQueryFailed = False
         Me.LoadMonthEndTab(eReportName.InventoryMonthEnd, ctrlMonthEndReport, Me.tpMonthEndReport, strReportType)
         If ctrlMonthEndReport.gv.RowCount = 0 Then Me.status(0)
     End Sub
     Public Sub CallAlertDetailToTabPage(ByRef strReportType As String)
-        f.ev = False
+        f.ReportQueryFailed = False
         Me.LoadAlertDetailTab(eReportName.AlertDetail, ctrlAlertDetail, Me.tpAlertDetailReport, strReportType)
         ' The message is shown only when all three alert grids are empty.
         If ctrlAlertDetail.gvInv.RowCount = 0 And ctrlAlertDetail.gvShelfLife.RowCount = 0 And ctrlAlertDetail.gvItemReserve.RowCount = 0 Then Me.status(0)
     End Sub
 
     Public Sub CallStockTakeToTabPage(ByRef strReportType As String)
-        f.ev = False
+        f.ReportQueryFailed = False
         Me.LoadStockTakeTab(eReportName.CycleCountStatisticBySum, ctrlStockTakeReport, Me.tpStockTakeReport, strReportType)
         If ctrlStockTakeReport.gv.RowCount = 0 Then Me.status(0)
     End Sub

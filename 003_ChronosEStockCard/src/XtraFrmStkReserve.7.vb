@@ -85,6 +85,6 @@ Partial Public Class XtraFrmStkReserve
     End Sub
 
     Private Sub dm_Load(ByVal c As Object, ByVal e As System.EventArgs) Handles dm.Load
-        f.fr(dpnlReserve, Me.Name, f.LoginUser.UserID, f.AppDesc)
+        f.RestoreDockPanelSize(dpnlReserve, Me.Name, f.LoginUser.UserID, f.AppDesc)
     End Sub
 End Class
