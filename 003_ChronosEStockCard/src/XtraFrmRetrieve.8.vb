@@ -39,7 +39,7 @@ Partial Public Class XtraFrmRetrieve
 #End Region
 
 #Region "Events - Other"
-	Private Sub cmdAdvanceSearch_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrintList.Click
+	Private Sub cmdPrintList_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrintList.Click
 		' An empty result grid prints nothing.
 		If GridViewStockResult.RowCount > 0 Then
 			PrintGridList(GridControlStock, gc_PERSTR_RECDATE, cMsg.V1, False, False)
