@@ -40,13 +40,13 @@ Partial Public Class XtraFrmMain
     Private no5DGUPcZ5 As New XtraUserctrlStkTake  'Stock Take
 
     'Reporting
-    Private dBGDBMTGOn As XtraRptBin = Nothing
-    Private O8VDeuejlc As XtraRptStockAging = Nothing
+    Private rptBin As XtraRptBin = Nothing
+    Private rptStockAging As XtraRptStockAging = Nothing
 
     'Doc Type
     Private reconnectDialog As XtraFrmReconnect = Nothing
     Private frmCustomReportDesigner As CustomReport.XtraFrmMain = Nothing
-    Private ePpDN8bdGs As XtraUserctrlInsufficientStk = Nothing
+    Private ctrlInsufficientStk As XtraUserctrlInsufficientStk = Nothing
 
 #Region "Operation Alert Message Viewer"
 
@@ -156,155 +156,155 @@ Partial Public Class XtraFrmMain
     Private J7oAP5iOYw As XtraReportControl = Nothing
     Private hFeAd5KShw As XtraReportControl = Nothing
     Private YHqAfoUuyX As XtraReportControl = Nothing
-    Private cth As XtraReportControlPO = Nothing
+    Private rptPO As XtraReportControlPO = Nothing
     Private cti As XtraReportControlDO = Nothing
     Private ctrlMonthEndReport As XtraUserCtrlMonthEnd = Nothing
-    Private ybmAl2UYTF As XtraReportControlDN = Nothing
-    Private knsAKKIMnX As XtraReportControlSO = Nothing
+    Private rptDN As XtraReportControlDN = Nothing
+    Private rptSO As XtraReportControlSO = Nothing
     Private qmyA2YUwa4 As XtraReportControlPL = Nothing
-    Private k4MA6RUay9 As XtraReportControlSI = Nothing
+    Private rptSI As XtraReportControlSI = Nothing
     Private wSTAuXTmqe As XtraReportControlDO = Nothing
-    Private KmDAv2gj3n As XtraReportControlCN = Nothing
-    Private wOPAzQTK3i As XtraReportControlPY = Nothing
+    Private rptCN As XtraReportControlCN = Nothing
+    Private rptPY As XtraReportControlPY = Nothing
     Private ctrlStockTakeReport As XtraUserctrlStkTake = Nothing
-    Private vjZZp36JBb As XtraReportControlPI = Nothing
-    Private ctj As XtraReportControlOperation = Nothing
-    Private NTJZD8gfYr As XtraReportControlStock = Nothing
-    Private Ho3ZAEW6AG As XtraReportControlSOQ = Nothing
-    Private yhuZZNpwm0 As XtraReportControlSingleMsg = Nothing
-    Private rQkZ7sASOV As XtraReportControlRSN = Nothing
-    Private W2dZnM3kWR As XtraReportControlPicking = Nothing
+    Private rptPI As XtraReportControlPI = Nothing
+    Private rptOperation As XtraReportControlOperation = Nothing
+    Private rptStock As XtraReportControlStock = Nothing
+    Private rptSOQ As XtraReportControlSOQ = Nothing
+    Private rptSingleMsg As XtraReportControlSingleMsg = Nothing
+    Private rptRSN As XtraReportControlRSN = Nothing
+    Private rptPicking As XtraReportControlPicking = Nothing
     Private baTZtaceEJ As XtraReportControlPackList = Nothing
-    Private EhGZjrrIYN As XtraReportControlGRN = Nothing
-    Private uhgZawvHjg As XtraReportControlSalesOrderBalance = Nothing
-    Private ctk As XtraReportControlStockTransfer = Nothing
-    Private ctl As XtraReportControlStockReserve = Nothing
-    Private SWrZI1JolR As XtraReportControlStockTaking = Nothing
-    Private NW8ZiHCrVh As XtraReportControlReorder = Nothing
-    Private rttZ1qwtRo As XtraReportControlInsufficientStk = Nothing
-    Private Mv5ZgtmyF6 As XtraReportControlItemReserve = Nothing
-    Private wWYZ31HKPA As XtraReportControlPackingModule = Nothing
-    Private qslZGmVIM4 As XtraReportControlPackingSlip = Nothing
-    Private QEdZB2jMLV As XtraReportControlPrinformaInvoice = Nothing
-    Private ctm As XtraReportControlSalesInvoice = Nothing
-    Private hbPZFVgSRU As XtraReportControlSalesReturn = Nothing
-    Private excZXLGLby As XtraRptStatementOfAccount = Nothing
+    Private rptGRN As XtraReportControlGRN = Nothing
+    Private rptSalesOrderBalance As XtraReportControlSalesOrderBalance = Nothing
+    Private rptStockTransfer As XtraReportControlStockTransfer = Nothing
+    Private rptStockReserve As XtraReportControlStockReserve = Nothing
+    Private rptStockTaking As XtraReportControlStockTaking = Nothing
+    Private rptReorder As XtraReportControlReorder = Nothing
+    Private rptInsufficientStk As XtraReportControlInsufficientStk = Nothing
+    Private rptItemReserve As XtraReportControlItemReserve = Nothing
+    Private rptPackingModule As XtraReportControlPackingModule = Nothing
+    Private rptPackingSlip As XtraReportControlPackingSlip = Nothing
+    Private rptPrinformaInvoice As XtraReportControlPrinformaInvoice = Nothing
+    Private rptSalesInvoice As XtraReportControlSalesInvoice = Nothing
+    Private rptSalesReturn As XtraReportControlSalesReturn = Nothing
+    Private rptStatementOfAccount As XtraRptStatementOfAccount = Nothing
 
-    Private lIiZN9o8x9 As XtraReportControlSalesItem = Nothing
-    Private QNxZro3uqw As XtraReportControlSalesCustomer = Nothing
-    Private QCQZyg3DoO As XtraReportControlSalesProject = Nothing
-    Private VN1ZwSFiOo As XtraReportControlSalesExec = Nothing
+    Private rptSalesItem As XtraReportControlSalesItem = Nothing
+    Private rptSalesCustomer As XtraReportControlSalesCustomer = Nothing
+    Private rptSalesProject As XtraReportControlSalesProject = Nothing
+    Private rptSalesExec As XtraReportControlSalesExec = Nothing
 
-    Private OgWZMft4iG As XtraReportControlPurchaseItem = Nothing
-    Private hnfZEe2nnI As XtraReportControlPurchaseSupplier = Nothing
-    Private uTGZRk0NQO As XtraReportControlPurchaseProject = Nothing
-    Private lqHZCdP2Fr As XtraReportControlPurchaseEmp = Nothing
+    Private rptPurchaseItem As XtraReportControlPurchaseItem = Nothing
+    Private rptPurchaseSupplier As XtraReportControlPurchaseSupplier = Nothing
+    Private rptPurchaseProject As XtraReportControlPurchaseProject = Nothing
+    Private rptPurchaseEmp As XtraReportControlPurchaseEmp = Nothing
 
-    Private lHHZVC1xi9 As XtraReportControlStkCard = Nothing
+    Private rptStkCard As XtraReportControlStkCard = Nothing
 
-    Private a4MZb6hKdY As XtraReportControlStkValueMovement = Nothing
-    Private jRTZO3VQOA As XtraReportControlFastMoving = Nothing
-    Private LeLZW6NgAA As XtraReportControlSlowMoving = Nothing
-    Private bwHZHfi3lI As XtraReportControlNonMoving = Nothing
+    Private rptStkValueMovement As XtraReportControlStkValueMovement = Nothing
+    Private rptFastMoving As XtraReportControlFastMoving = Nothing
+    Private rptSlowMoving As XtraReportControlSlowMoving = Nothing
+    Private rptNonMoving As XtraReportControlNonMoving = Nothing
 
-    Private ctn As XtraReportControlAgingItemStockLocation = Nothing
-    Private cto As XtraReportControlStockReconciliation = Nothing
+    Private rptAgingItemStockLocation As XtraReportControlAgingItemStockLocation = Nothing
+    Private rptStockReconciliation As XtraReportControlStockReconciliation = Nothing
 
     'Purchase Reporting
-    Private BRTZY2MDqZ As XtraReportControlPurchaseBill = Nothing
+    Private rptPurchaseBill As XtraReportControlPurchaseBill = Nothing
     Private DXYZk2bsnR As XtraReportControlPurchasePayment = Nothing
-    Private Y4uZcZZ5bX As XtraReportControlPurchaseExcessShort = Nothing
-    Private u1QZ8V04GI As XtraReportControlPurchaseProductivity = Nothing
-    Private tEVZTb5sMh As XtraReportControlStockReconciliationV3 = Nothing  'Stock Reconciliation VER3
-    Private SsuZxwj078 As XtraReportControlGoodsReceived = Nothing
-    Private ctp As XtraReportControlPurchaseMovement = Nothing
-    Private m2fZS0hAQf As XtraReportControlSalesQtyByPeriod = Nothing
+    Private rptPurchaseExcessShort As XtraReportControlPurchaseExcessShort = Nothing
+    Private rptPurchaseProductivity As XtraReportControlPurchaseProductivity = Nothing
+    Private rptStockReconciliationV3 As XtraReportControlStockReconciliationV3 = Nothing  'Stock Reconciliation VER3
+    Private rptGoodsReceived As XtraReportControlGoodsReceived = Nothing
+    Private rptPurchaseMovement As XtraReportControlPurchaseMovement = Nothing
+    Private rptSalesQtyByPeriod As XtraReportControlSalesQtyByPeriod = Nothing
     Private ctq As Object = Nothing
 
     'Gobal Variables for Searching 
-    Private UdKZJGkYLC As XtraReportControlSalesByProduct = Nothing
-    Private HVKZQ8kvnH As XtraReportControlSalesByCustomer = Nothing
-    Private ELnZPrMUdG As XtraReportControlSalesBySales = Nothing
-    Private cdKZdfiv23 As XtraReportControlSalesByProject = Nothing
+    Private rptSalesByProduct As XtraReportControlSalesByProduct = Nothing
+    Private rptSalesByCustomer As XtraReportControlSalesByCustomer = Nothing
+    Private rptSalesBySales As XtraReportControlSalesBySales = Nothing
+    Private rptSalesByProject As XtraReportControlSalesByProject = Nothing
 
-    Private QS1ZfHmbVD As XtraReportControlSalesSummary = Nothing
+    Private rptSalesSummary As XtraReportControlSalesSummary = Nothing
 
-    Private tQLZ5iZevp As XtraReportControlSalesAnalysisCustomer = Nothing
-    Private wTPZsaaf0e As XtraReportControlSalesAnalysisProduct = Nothing
-    Private f8WZ02M8E8 As XtraReportControlSalesAnalysisProject = Nothing
+    Private rptSalesAnalysisCustomer As XtraReportControlSalesAnalysisCustomer = Nothing
+    Private rptSalesAnalysisProduct As XtraReportControlSalesAnalysisProduct = Nothing
+    Private rptSalesAnalysisProject As XtraReportControlSalesAnalysisProject = Nothing
     Private ctr As Object = Nothing
 
-    Private OY1ZKDKTi6 As XtraReportControlSalesDetailByProduct = Nothing
-    Private MevZ2CB6tV As XtraReportControlSalesDetailByCustomer = Nothing
+    Private rptSalesDetailByProduct As XtraReportControlSalesDetailByProduct = Nothing
+    Private rptSalesDetailByCustomer As XtraReportControlSalesDetailByCustomer = Nothing
     Private cts As Object = Nothing
 
-    Private JN2Zu5VNrG As XtraReportControlSalesMovement = Nothing
-    Private wvXZvyeZyx As XtraReportControlSalesForecast = Nothing
+    Private rptSalesMovement As XtraReportControlSalesMovement = Nothing
+    Private rptSalesForecast As XtraReportControlSalesForecast = Nothing
     Private ctt As Object = Nothing
     Private ctu As Object = Nothing
 
-    Private D1g7pNGm7T As XtraReportControlPurchaseSummary = Nothing
-    Private j7574ssHXl As XtraReportControlPurchaseDetailSupplier = Nothing
+    Private rptPurchaseSummary As XtraReportControlPurchaseSummary = Nothing
+    Private rptPurchaseDetailSupplier As XtraReportControlPurchaseDetailSupplier = Nothing
     Private tpMonthEndReport As DevExpress.XtraTab.XtraTabPage = Nothing
 
-    Private Oe47AsxfZY As XtraReportControlPurchaseAnalysisProduct = Nothing
-    Private jne7ZhPLdA As XtraReportControlPurchaseAnalysisSupplier = Nothing
-    Private qxJ77rhZT4 As XtraReportControlPurchaseAnalysisProject = Nothing
+    Private rptPurchaseAnalysisProduct As XtraReportControlPurchaseAnalysisProduct = Nothing
+    Private rptPurchaseAnalysisSupplier As XtraReportControlPurchaseAnalysisSupplier = Nothing
+    Private rptPurchaseAnalysisProject As XtraReportControlPurchaseAnalysisProject = Nothing
 
-    Private oXw7nfbjoB As XtraReportControlPurchaseMovement_BI = Nothing  'Purchase Movement Bi
+    Private rptPurchaseMovement_BI As XtraReportControlPurchaseMovement_BI = Nothing  'Purchase Movement Bi
     Private ctv As Object = Nothing
 
     Private Pc17jQ8FiU As XtraReportControlAgingPayable = Nothing
     Private ctw As Object = Nothing
-    Private kcu7Lu51cs As XtraReportControlAgingReceivable = Nothing
+    Private rptAgingReceivable As XtraReportControlAgingReceivable = Nothing
 
-    Private pe37UT7QBt As XtraReportControlGoodsReceivedByDate = Nothing  'Goods Received By Date
-    Private eCJ7I7rXy7 As XtraReportControlGoodsReceivedByPurchased = Nothing 'Goods Received By Purchased
+    Private rptGoodsReceivedByDate As XtraReportControlGoodsReceivedByDate = Nothing  'Goods Received By Date
+    Private rptGoodsReceivedByPurchased As XtraReportControlGoodsReceivedByPurchased = Nothing 'Goods Received By Purchased
     Private ctx As Object = Nothing
 
-    Private OpO71jrqPg As XtraReportControlAgingItemStockByItemLocCutOff = Nothing 'ageing item stock by item location
-    Private OGh7gF8jxO As XtraReportControlAgingReceivableByMonthEnd = Nothing 'AgingSalesReceivableByMonthEnd
-    Private UXV73ZuU6l As XtraReportControlSalesByCustomerDetail = Nothing
-    Private wMC7GC496I As XtraRptOutstandingDoByPeriod = Nothing  'OutstandingDoByPeriod
+    Private rptAgingItemStockByItemLocCutOff As XtraReportControlAgingItemStockByItemLocCutOff = Nothing 'ageing item stock by item location
+    Private rptAgingReceivableByMonthEnd As XtraReportControlAgingReceivableByMonthEnd = Nothing 'AgingSalesReceivableByMonthEnd
+    Private rptSalesByCustomerDetail As XtraReportControlSalesByCustomerDetail = Nothing
+    Private rptOutstandingDoByPeriod As XtraRptOutstandingDoByPeriod = Nothing  'OutstandingDoByPeriod
     Private cty As Object = Nothing
-    Private h3C7ecXxgk As XtraReportControlAgingItemStock = Nothing
+    Private rptAgingItemStock As XtraReportControlAgingItemStock = Nothing
     Private ctz As Object = Nothing
     Private cua As Object = Nothing
-    Private thQ7NVx5MH As XtraReportControlCustomerSalesMovement = Nothing
-    Private NRe7r3134v As XtraReportControlProjectSalesMovement = Nothing
+    Private rptCustomerSalesMovement As XtraReportControlCustomerSalesMovement = Nothing
+    Private rptProjectSalesMovement As XtraReportControlProjectSalesMovement = Nothing
     Private cub As Object = Nothing
 
-    Private SOX7w45RTP As XtraReportControlRpBySalesExec = Nothing
-    Private TYh7MTOyus As XtraReportControlRpBySalesExecAnalysis = Nothing
+    Private rptRpBySalesExec As XtraReportControlRpBySalesExec = Nothing
+    Private rptRpBySalesExecAnalysis As XtraReportControlRpBySalesExecAnalysis = Nothing
 
-    Private tBa7EtsRBL As XtraReportControlExcessShort = Nothing
-    Private ODr7R41UKR As XtraReportControlAgingItemStockBI = Nothing
-    Private BGn7CsKycs As XtraReportControlSalesCustomerReturnMovement = Nothing
-    Private A5J7VeAhQr As XtraReportControlSalesProjectReturnMovement = Nothing
-    Private Zxk7b0rgnu As XtraReportControlPurchaseSupplierReturnMovement = Nothing
-    Private p2G7OjSri0 As XtraReportControlPurchaseProjectReturnMovement = Nothing
-    Private yKV7WivV7U As XtraReportControlStockReconciliationV2 = Nothing 'Stock Reconciliation V2
-    Private cuc As XtraReportControlOutofBalanceSummary = Nothing
-    Private TMN7qbxuf4 As XtraReportControlOutofBalanceDetail = Nothing
+    Private rptExcessShort As XtraReportControlExcessShort = Nothing
+    Private rptAgingItemStockBI As XtraReportControlAgingItemStockBI = Nothing
+    Private rptSalesCustomerReturnMovement As XtraReportControlSalesCustomerReturnMovement = Nothing
+    Private rptSalesProjectReturnMovement As XtraReportControlSalesProjectReturnMovement = Nothing
+    Private rptPurchaseSupplierReturnMovement As XtraReportControlPurchaseSupplierReturnMovement = Nothing
+    Private rptPurchaseProjectReturnMovement As XtraReportControlPurchaseProjectReturnMovement = Nothing
+    Private rptStockReconciliationV2 As XtraReportControlStockReconciliationV2 = Nothing 'Stock Reconciliation V2
+    Private rptOutofBalanceSummary As XtraReportControlOutofBalanceSummary = Nothing
+    Private rptOutofBalanceDetail As XtraReportControlOutofBalanceDetail = Nothing
     Private cud As Object = Nothing
-    Private olG7YGNOu9 As XtraReportControlOutofBalanceRecords = Nothing
-    Private wNf7kEPqMW As XtraRptOutstandingRsByPeriod = Nothing
-    Private yBK7ceMH0Z As XtraReportControlCustomerActivity = Nothing
-    Private eOI78V4N6Z As XtraReportControlCustomerSalesHistory = Nothing
-    Private w057TBfWgc As XtraReportControlSupplierActivity = Nothing
-    Private j8B7xQjnDo As XtraReportControlSupplierPurchaseHistory = Nothing
-    Private vRk79WdDHe As XtraReportControlQuotation = Nothing
-    Private GBx7SwINnc As XtraReportControlCustomerQuotation = Nothing
-    Private pJs7oC9bgv As XtraReportControlCustomerQuotation_HG = Nothing
-    Private VsU7JqDZpE As XtraReportControlCustomerOrder = Nothing
-    Private KFG7Q0f1eB As XtraReportControlInternalSO = Nothing
+    Private rptOutofBalanceRecords As XtraReportControlOutofBalanceRecords = Nothing
+    Private rptOutstandingRsByPeriod As XtraRptOutstandingRsByPeriod = Nothing
+    Private rptCustomerActivity As XtraReportControlCustomerActivity = Nothing
+    Private rptCustomerSalesHistory As XtraReportControlCustomerSalesHistory = Nothing
+    Private rptSupplierActivity As XtraReportControlSupplierActivity = Nothing
+    Private rptSupplierPurchaseHistory As XtraReportControlSupplierPurchaseHistory = Nothing
+    Private rptQuotation As XtraReportControlQuotation = Nothing
+    Private rptCustomerQuotation As XtraReportControlCustomerQuotation = Nothing
+    Private rptCustomerQuotation_HG As XtraReportControlCustomerQuotation_HG = Nothing
+    Private rptCustomerOrder As XtraReportControlCustomerOrder = Nothing
+    Private rptInternalSO As XtraReportControlInternalSO = Nothing
     Private cue As Object = Nothing
     Private U5H7dmlQau As XtraReportControlPL = Nothing
-    Private scc7fWBeKl As XtraReportControlSOA = Nothing
+    Private rptSOA As XtraReportControlSOA = Nothing
     Private yGo75l95Wi As XtraRptAgingPayable = Nothing
-    Private jiX7s7bnsk As XtraReportControlSupplierQuotation = Nothing
-    Private VQM70WvP7s As XtraReportControlInternalPo = Nothing
-    Private RhD7lmYTR8 As XtraReportControlGoodsIn = Nothing
+    Private rptSupplierQuotation As XtraReportControlSupplierQuotation = Nothing
+    Private rptInternalPo As XtraReportControlInternalPo = Nothing
+    Private rptGoodsIn As XtraReportControlGoodsIn = Nothing
     Private tpAlertDetailReport As DevExpress.XtraTab.XtraTabPage = Nothing
     Private t0r72U44Qb As XtraReportControlPurchasePayment = Nothing
     Private tpStockTakeReport As DevExpress.XtraTab.XtraTabPage = Nothing
@@ -312,72 +312,72 @@ Partial Public Class XtraFrmMain
 #Region "Custom Report"
 
     'Declare Custom Report object
-    Private eqM7uXkCCn As XtraReportControlLabelCustomDO = Nothing
-    Private A8M7v3KmZY As XtraReportControlSalesInvoiceDN = Nothing
-    Private J417zN9L4R As XtraReportControlSalesInvoiceDNCN = Nothing
+    Private rptLabelCustomDO As XtraReportControlLabelCustomDO = Nothing
+    Private rptSalesInvoiceDN As XtraReportControlSalesInvoiceDN = Nothing
+    Private rptSalesInvoiceDNCN As XtraReportControlSalesInvoiceDNCN = Nothing
     Private M4CnmJhm4v As DevExpress.XtraReports.UI.XtraReport = Nothing
-    Private beonpSmA4K As XtraReportControlDNExtra = Nothing
-    Private tXen42UcgG As XtraReportControlI_Zenvovik = Nothing
-    Private VkVnDJcByo As XtraReportControlLabelLetterFormat = Nothing
-    Private ElinAuoXko As XtraReportControlLabelQuameNo_HH = Nothing
+    Private rptDNExtra As XtraReportControlDNExtra = Nothing
+    Private rptI_Zenvovik As XtraReportControlI_Zenvovik = Nothing
+    Private rptLabelLetterFormat As XtraReportControlLabelLetterFormat = Nothing
+    Private rptLabelQuameNo_HH As XtraReportControlLabelQuameNo_HH = Nothing
 
-    Private ycqnZ5589q As XtraReportControlSlowMovingBi = Nothing
-    Private mNtn7Z5gbs As XtraReportControlNonMovingBi = Nothing
+    Private rptSlowMovingBi As XtraReportControlSlowMovingBi = Nothing
+    Private rptNonMovingBi As XtraReportControlNonMovingBi = Nothing
 
-    Private cuf As XtraReportControlSalesInvoicePIC = Nothing
+    Private rptSalesInvoicePIC As XtraReportControlSalesInvoicePIC = Nothing
 
-    Private K7tntWlKQW As XtraReportControlPoBalanceABI_GS = Nothing
+    Private rptPoBalanceABI_GS As XtraReportControlPoBalanceABI_GS = Nothing
     Private ABAnjXPPoU As DevExpress.XtraReports.UI.XtraReport = Nothing
-    Private cug As XtraReportControlStockCardTeldarel_BI_ReportV4 = Nothing
+    Private rptStockCardTeldarel_BI_ReportV4 As XtraReportControlStockCardTeldarel_BI_ReportV4 = Nothing
 
-    Private jJenLBa4ud As XtraReportControlLabelLAW_HH = Nothing
-    Private mV0nU0PEvl As XtraReportControlLabelSymevan_HH = Nothing
-    Private crLnIles0N As XtraReportControlLabelWelnoTix = Nothing
-    Private PZ1ninTFCP As XtraReportControlPackListBraretixBi = Nothing ' Pack List Phase II
-    Private dm2n173919 As XtraReportControlLaporanInvoiceHrByBulan_EX = Nothing
-    Private cuh As XtraReportControlSalesInvoice_Raltalor = Nothing
-    Private iLXn3SOf2c As XtraReportControlPurchaseMovement_BiRaltaLor = Nothing
-    Private cui As XtraReportControlPurchaseMovement_BiVelnelor = Nothing
-    Private nCGnBRk3P8 As XtraReportControlLabelDALDANEX_GE1000MaximumView = Nothing
-    Private EwWneeKVsg As XtraReportControlLabelDALDANEX_GE1000 = Nothing
-    Private erdnFoBuiZ As XtraReportControlLabelDALDANEX_HH = Nothing
-    Private Y61nX7i6HH As XtraReportControlLabelDALDANEX_GE1000_Telberex = Nothing
-    Private SHLnN6cl6U As XtraReportControlLabelDALDANEX_HH_Telberex = Nothing
-    Private YJSnr7POym As XtraReportControlLabelDALDANEX_GE1000_Raltadex = Nothing
-    Private WGZnyqCcBR As XtraReportControlLabelDALDANEX_Zendavan = Nothing
+    Private rptLabelLAW_HH As XtraReportControlLabelLAW_HH = Nothing
+    Private rptLabelSymevan_HH As XtraReportControlLabelSymevan_HH = Nothing
+    Private rptLabelWelnoTix As XtraReportControlLabelWelnoTix = Nothing
+    Private rptPackListBraretixBi As XtraReportControlPackListBraretixBi = Nothing ' Pack List Phase II
+    Private rptLaporanInvoiceHrByBulan_EX As XtraReportControlLaporanInvoiceHrByBulan_EX = Nothing
+    Private rptSalesInvoice_Raltalor As XtraReportControlSalesInvoice_Raltalor = Nothing
+    Private rptPurchaseMovement_BiRaltaLor As XtraReportControlPurchaseMovement_BiRaltaLor = Nothing
+    Private rptPurchaseMovement_BiVelnelor As XtraReportControlPurchaseMovement_BiVelnelor = Nothing
+    Private rptLabelDALDANEX_GE1000MaximumView As XtraReportControlLabelDALDANEX_GE1000MaximumView = Nothing
+    Private rptLabelDALDANEX_GE1000 As XtraReportControlLabelDALDANEX_GE1000 = Nothing
+    Private rptLabelDALDANEX_HH As XtraReportControlLabelDALDANEX_HH = Nothing
+    Private rptLabelDALDANEX_GE1000_Telberex As XtraReportControlLabelDALDANEX_GE1000_Telberex = Nothing
+    Private rptLabelDALDANEX_HH_Telberex As XtraReportControlLabelDALDANEX_HH_Telberex = Nothing
+    Private rptLabelDALDANEX_GE1000_Raltadex As XtraReportControlLabelDALDANEX_GE1000_Raltadex = Nothing
+    Private rptLabelDALDANEX_Zendavan As XtraReportControlLabelDALDANEX_Zendavan = Nothing
 
-    Private KSlnwCBIA5 As XtraReportControlPackListHD = Nothing
-    Private d3PnMDuj8a As XtraReportControlSalesInvoiceHD_Veldetor = Nothing
-    Private vFVnEC9ae4 As XtraReportControlSalesInvoiceHD_QuameNo = Nothing
-    Private dlWnRhjwUe As XtraReportControlSalesInvoiceHD_CalbeNix = Nothing
-    Private EYCnCjhBQ5 As XtraReportControlSalesInvoiceHD_Melvivik = Nothing
+    Private rptPackListHD As XtraReportControlPackListHD = Nothing
+    Private rptSalesInvoiceHD_Veldetor As XtraReportControlSalesInvoiceHD_Veldetor = Nothing
+    Private rptSalesInvoiceHD_QuameNo As XtraReportControlSalesInvoiceHD_QuameNo = Nothing
+    Private rptSalesInvoiceHD_CalbeNix As XtraReportControlSalesInvoiceHD_CalbeNix = Nothing
+    Private rptSalesInvoiceHD_Melvivik As XtraReportControlSalesInvoiceHD_Melvivik = Nothing
 
-    Private LtHnVH5Pp0 As XtraReportControlPackListInvR_Sim = Nothing
+    Private rptPackListInvR_Sim As XtraReportControlPackListInvR_Sim = Nothing
 
-    Private cStnbykaZQ As XtraReportControlLabelALVEDOR_Valreno_HH = Nothing
-    Private MmDnOg1HCm As XtraReportControlLabelALVEDOR_Valreno_10X14_HH = Nothing
+    Private rptLabelALVEDOR_Valreno_HH As XtraReportControlLabelALVEDOR_Valreno_HH = Nothing
+    Private rptLabelALVEDOR_Valreno_10X14_HH As XtraReportControlLabelALVEDOR_Valreno_10X14_HH = Nothing
 
-    Private kJ4nW5p5pR As XtraReportControlLabelTorbeVel_Valreno_HH = Nothing
-    Private n5CnH9ZTRn As XtraReportControlLabelTorbeVel_Valreno_10X14_HH = Nothing
-    Private hm1nqLHefO As XtraReportControlLabelBravenix_Valreno_HH = Nothing
-    Private EgsnhclREm As XtraReportControlLabelBravenix_Valreno_21X21PalletPiece_HH = Nothing
+    Private rptLabelTorbeVel_Valreno_HH As XtraReportControlLabelTorbeVel_Valreno_HH = Nothing
+    Private rptLabelTorbeVel_Valreno_10X14_HH As XtraReportControlLabelTorbeVel_Valreno_10X14_HH = Nothing
+    Private rptLabelBravenix_Valreno_HH As XtraReportControlLabelBravenix_Valreno_HH = Nothing
+    Private rptLabelBravenix_Valreno_21X21PalletPiece_HH As XtraReportControlLabelBravenix_Valreno_21X21PalletPiece_HH = Nothing
 
-    Private cuj As XtraReportControlContainerList = Nothing        'For Container List Report
-    Private AWonkFrjHw As XtraReportControlDnMimevik = Nothing     'For DN 3Ply/copies Report
-    Private VsSncqq1QY As XtraReportControlInvoiceMimevik = Nothing          'For Invoice 2Ply/copies Report
-    Private cuk As XtraReportControlLabelMimevik_Maxview_33X21_HH = Nothing  'For 33mm x 21mm ( Maxview )
-    Private cul As XtraReportControlLabelMimevik_Maxview_24X21_HH = Nothing  'For 24mm x 21mm ( Maxview )
-    Private W9ynxyD70e As XtraReportControlLabelPalletCalriTra_Maxview_A4 = Nothing
-    Private Qtyn9x9T8q As XtraReportControlLabelCustom_TelmelorA4 = Nothing         'Custom Label A4 Size
-    Private qPtnScWLG7 As XtraReportControlPurchaseOrderCustom = Nothing         'Purchase Order Custom
-    Private cum As XtraReportControlPackingListBraretixPGrh_PDF = Nothing
+    Private rptContainerList As XtraReportControlContainerList = Nothing        'For Container List Report
+    Private rptDnMimevik As XtraReportControlDnMimevik = Nothing     'For DN 3Ply/copies Report
+    Private rptInvoiceMimevik As XtraReportControlInvoiceMimevik = Nothing          'For Invoice 2Ply/copies Report
+    Private rptLabelMimevik_Maxview_33X21_HH As XtraReportControlLabelMimevik_Maxview_33X21_HH = Nothing  'For 33mm x 21mm ( Maxview )
+    Private rptLabelMimevik_Maxview_24X21_HH As XtraReportControlLabelMimevik_Maxview_24X21_HH = Nothing  'For 24mm x 21mm ( Maxview )
+    Private rptLabelPalletCalriTra_Maxview_A4 As XtraReportControlLabelPalletCalriTra_Maxview_A4 = Nothing
+    Private rptLabelCustom_TelmelorA4 As XtraReportControlLabelCustom_TelmelorA4 = Nothing         'Custom Label A4 Size
+    Private rptPurchaseOrderCustom As XtraReportControlPurchaseOrderCustom = Nothing         'Purchase Order Custom
+    Private rptPackingListBraretixPGrh_PDF As XtraReportControlPackingListBraretixPGrh_PDF = Nothing
     Private rqlnJP1iTR As Object = Nothing
-    Private iLynQsE434 As XtraReportControlBarcodeChronos_Maze = Nothing
+    Private rptBarcodeChronos_Maze As XtraReportControlBarcodeChronos_Maze = Nothing
 
-    Private cun As XtraReportControlPackingList_ALI = Nothing
-    Private ICAndT95yU As XtraReportControlPackingList_ALI_SIN = Nothing        'Packing List with Total
+    Private rptPackingList_ALI As XtraReportControlPackingList_ALI = Nothing
+    Private rptPackingList_ALI_SIN As XtraReportControlPackingList_ALI_SIN = Nothing        'Packing List with Total
 
-    Private lWUnfv8ifk As XtraReportControlAnnualStkTakingExp = Nothing ' Export report by annual stock taking
+    Private rptAnnualStkTakingExp As XtraReportControlAnnualStkTakingExp = Nothing ' Export report by annual stock taking
 
 #End Region
 
