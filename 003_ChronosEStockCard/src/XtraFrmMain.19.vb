@@ -284,7 +284,7 @@ Partial Class XtraFrmMain
             Dim frmmain As DevExpress.XtraEditors.XtraForm = Me
             Common.ApplyDefaultSkin(frmmain)
 
-            rlbrqPkXqWWA5iqQri.js87htrZFA9oYMFtjY.NGBg86HxL()
+            g_MainForm.ReloadAfterActivation()
         End If
     End Sub
 

@@ -214,7 +214,7 @@ Partial Public Class XtraFrmMain
     End Sub
 
     ''' <summary>After an activation: the skin, trees, edition and privileges are set again for the new licence.</summary>
-    Public Sub NGBg86HxL()
+    Public Sub ReloadAfterActivation()
         ReloadSkinOnMain()
         RebuildNavigation()
         SetupProductEdition()
@@ -399,15 +399,6 @@ Partial Public Class XtraFrmMain
     End Class
 #End Region
 
-End Class
-
-''' <summary>The main window, reloaded after an activation (NGBg86HxL).</summary>
-Public NotInheritable Class rlbrqPkXqWWA5iqQri
-    Public Shared ReadOnly Property js87htrZFA9oYMFtjY As XtraFrmMain
-        Get
-            Return g_MainForm
-        End Get
-    End Property
 End Class
 
 ''' <summary>
