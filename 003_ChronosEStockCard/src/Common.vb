@@ -25,7 +25,7 @@ Partial Public Class Common
     Public Shared g_ModuleSelectedFont As Color = Color.CornflowerBlue
     '#End Region
 
-    Private Shared Sub ed(ByVal c As Object, ByVal e As EventArgs)
+    Private Shared Sub XtraForm_Activated(ByVal c As Object, ByVal e As EventArgs)
 
         ' This handler is attached only to XtraForm.Activated, so the cast holds. Every activation
         ' resets the shared ButtonFontsize from this name list. Buttons themed afterwards
@@ -98,9 +98,9 @@ Partial Public Class Common
         Else
             ButtonFontsize = g_NormalButtonSize
         End If
-        ' Each call adds one more handler. Theming the same form twice makes ed run twice per
-        ' activation, which only reassigns the same size.
-        AddHandler frm.Activated, AddressOf ed
+        ' Each call adds one more handler. Theming the same form twice makes XtraForm_Activated run
+        ' twice per activation, which only reassigns the same size.
+        AddHandler frm.Activated, AddressOf XtraForm_Activated
 
         Dim c As Control
         For Each c In frm.Controls
