@@ -107,7 +107,7 @@ Partial Public Class XtraFrmMain
         If hitTestInfo.Location = TreeViewHitTestLocations.Label Then
             If hitTestInfo.Node Is Nothing = False Then
                 tvreport.SelectedNode = hitTestInfo.Node
-                ' A node whose Tag matches RC_ID_D calls cuy and opens no tab.
+                ' A node whose Tag matches RC_ID_D calls CallCustomReportForm and opens no tab.
                 If hitTestInfo.Node.Tag IsNot Nothing Then
                     If hitTestInfo.Node.Tag.ToString = EStockCardXmlInterface.V1VjBBHE9jponQ1mOW(EStockCardXmlInterface.ENu5NGA1f5Qkzx2o.RC_ID_D) Then
                         CallCustomReportForm()
