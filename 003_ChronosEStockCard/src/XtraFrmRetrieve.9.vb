@@ -63,8 +63,8 @@ Partial Public Class XtraFrmRetrieve
                         m_AdvanceSearchCriteria.m_strSerialNoFilter.Append(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(765220) & f.EscapeSqlString(CType(c, TextEdit).Text) & Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(765226))
                         m_AdvanceSearchCriteria.m_strDisplaySerialNoFilter = New StringBuilder
                         m_AdvanceSearchCriteria.m_strDisplaySerialNoFilter.Append(CType(c, TextEdit).Text)
-                        ' Leaves before the shared [me] call below, so the serial field is never
-                        ' passed to [me] while it has text.
+                        ' Leaves before the shared SetLookupFieldValue call below, so the serial field is
+                        ' never passed to SetLookupFieldValue while it has text.
                         Exit Sub
 
                     ' Both field names share the description-to-code mapping. Only the first
@@ -103,7 +103,7 @@ Partial Public Class XtraFrmRetrieve
                 End Select
 
 
-                Call [me](CType(c, TextEdit).Name, CType(c, TextEdit).Text, CType(c, TextEdit).Tag.ToString())
+                Call SetLookupFieldValue(CType(c, TextEdit).Name, CType(c, TextEdit).Text, CType(c, TextEdit).Tag.ToString())
             Else
                 ' Emptied compulsory field. The warning defaults to No, which keeps focus and
                 ' exits with all filters unchanged. Yes goes on to clear the field.
@@ -124,14 +124,15 @@ Partial Public Class XtraFrmRetrieve
                 End Select
 
                 Call UpdateSearchStatus()
-                Call [me](CType(c, TextEdit).Name, String.Empty, CType(c, TextEdit).Tag.ToString())
+                Call SetLookupFieldValue(CType(c, TextEdit).Name, String.Empty, CType(c, TextEdit).Tag.ToString())
             End If
 
         ElseIf c.GetType = GetType(DateEdit) Then
 
             If CType(c, DateEdit).EditValue IsNot Nothing Then
-                ' An empty date reaches [me] as an empty string, not as a default DateTime.
-                Call [me](CType(c, DateEdit).Name, Format(CType(c, DateEdit).DateTime, g_DateFormat), CType(c, DateEdit).Tag.ToString())
+                ' An empty date reaches SetLookupFieldValue as an empty string, not as a default
+                ' DateTime.
+                Call SetLookupFieldValue(CType(c, DateEdit).Name, Format(CType(c, DateEdit).DateTime, g_DateFormat), CType(c, DateEdit).Tag.ToString())
             Else
                 If OperationCommon.IsFieldIsCompulsary(CType(c, DateEdit).Name, dsFieldSettings, CType(c, DateEdit).Tag.ToString()) Then
                     If DevExpress.XtraEditors.XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_COM_COMPULSARY_FIELD, My.Resources.Msg_Title_WAR, MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
@@ -139,13 +140,13 @@ Partial Public Class XtraFrmRetrieve
                         Exit Sub
                     End If
                 End If
-                Call [me](CType(c, DateEdit).Name, String.Empty, CType(c, DateEdit).Tag.ToString())
+                Call SetLookupFieldValue(CType(c, DateEdit).Name, String.Empty, CType(c, DateEdit).Tag.ToString())
             End If
 
         ElseIf c.GetType = GetType(CheckEdit) Then
 
             If CType(c, CheckEdit).EditValue IsNot Nothing Then
-                Call [me](CType(c, CheckEdit).Name, CType(c, CheckEdit).EditValue, CType(c, CheckEdit).Tag.ToString())
+                Call SetLookupFieldValue(CType(c, CheckEdit).Name, CType(c, CheckEdit).EditValue, CType(c, CheckEdit).Tag.ToString())
             Else
                 If OperationCommon.IsFieldIsCompulsary(CType(c, CheckEdit).Name, dsFieldSettings, CType(c, CheckEdit).Tag.ToString()) Then
                     If DevExpress.XtraEditors.XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_COM_COMPULSARY_FIELD, My.Resources.Msg_Title_WAR, MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
@@ -153,14 +154,14 @@ Partial Public Class XtraFrmRetrieve
                         Exit Sub
                     End If
                 End If
-                Call [me](CType(c, CheckEdit).Name, String.Empty, CType(c, CheckEdit).Tag.ToString())
+                Call SetLookupFieldValue(CType(c, CheckEdit).Name, String.Empty, CType(c, CheckEdit).Tag.ToString())
             End If
 
         ElseIf c.GetType = GetType(SpinEdit) Then
 
             ' Spin values are passed without any compulsory-field check, so an empty spin value
-            ' goes straight to [me].
-            Call [me](CType(c, SpinEdit).Name, CType(c, SpinEdit).EditValue, CType(c, SpinEdit).Tag.ToString())
+            ' goes straight to SetLookupFieldValue.
+            Call SetLookupFieldValue(CType(c, SpinEdit).Name, CType(c, SpinEdit).EditValue, CType(c, SpinEdit).Tag.ToString())
 
         ElseIf c.GetType = GetType(DevExpress.XtraEditors.LookUpEdit) Then
 
@@ -176,7 +177,7 @@ Partial Public Class XtraFrmRetrieve
             End If
             ' The raw EditValue and the Tag object are passed, even when the value is Nothing or
             ' blank.
-            Call [me](CType(c, DevExpress.XtraEditors.LookUpEdit).Name, CType(c, DevExpress.XtraEditors.LookUpEdit).EditValue, CType(c, DevExpress.XtraEditors.LookUpEdit).Tag)
+            Call SetLookupFieldValue(CType(c, DevExpress.XtraEditors.LookUpEdit).Name, CType(c, DevExpress.XtraEditors.LookUpEdit).EditValue, CType(c, DevExpress.XtraEditors.LookUpEdit).Tag)
 
         ElseIf c.GetType = GetType(DevExpress.XtraEditors.ButtonEdit) Then
 
@@ -192,9 +193,9 @@ Partial Public Class XtraFrmRetrieve
                 ' exits first and leaves them as they were.
                 m_AdvanceSearchCriteria.m_strLocationCodeFilter = New StringBuilder
                 m_AdvanceSearchCriteria.m_strDisplayLocationCodeFilter = New StringBuilder
-                Call [me](CType(c, DevExpress.XtraEditors.ButtonEdit).Name, String.Empty, CType(c, DevExpress.XtraEditors.ButtonEdit).Tag.ToString())
+                Call SetLookupFieldValue(CType(c, DevExpress.XtraEditors.ButtonEdit).Name, String.Empty, CType(c, DevExpress.XtraEditors.ButtonEdit).Tag.ToString())
             Else
-                Call [me](CType(c, DevExpress.XtraEditors.ButtonEdit).Name, CType(c, DevExpress.XtraEditors.ButtonEdit).Text, CType(c, DevExpress.XtraEditors.ButtonEdit).Tag.ToString())
+                Call SetLookupFieldValue(CType(c, DevExpress.XtraEditors.ButtonEdit).Name, CType(c, DevExpress.XtraEditors.ButtonEdit).Text, CType(c, DevExpress.XtraEditors.ButtonEdit).Tag.ToString())
             End If
 
             ' Runs in both branches, so SearchOK is rechecked after every ButtonEdit change.
@@ -212,13 +213,13 @@ Partial Public Class XtraFrmRetrieve
                 End If
             End If
 
-            ' AddNewComboBoxItem may reset EditValue to empty. It must run before [me] reads
-            ' EditValue, so a refused or declined value reaches [me] blank.
+            ' AddNewComboBoxItem may reset EditValue to empty. It must run before SetLookupFieldValue
+            ' reads EditValue, so a refused or declined value reaches SetLookupFieldValue blank.
             If CType(c, ComboBoxEdit).EditValue IsNot Nothing AndAlso CType(c, ComboBoxEdit).EditValue.ToString.Trim <> String.Empty Then
                 AddNewComboBoxItem(c)
             End If
 
-            Call [me](CType(c, ComboBoxEdit).Name, CType(c, ComboBoxEdit).EditValue, Convert.ToString(CType(c, ComboBoxEdit).Tag))
+            Call SetLookupFieldValue(CType(c, ComboBoxEdit).Name, CType(c, ComboBoxEdit).EditValue, Convert.ToString(CType(c, ComboBoxEdit).Tag))
         End If
 
     End Sub

@@ -507,15 +507,12 @@ Partial Public Class XtraFrmRetrieve
         Call Editor_Validated(sender, e)
     End Sub
     ''' <summary>Keeps an entered value for its lookup field (GetInArgs).</summary>
-    Private Sub [me](ByVal strField As String, ByVal oValue As Object, ByVal strTag As Object)
+    Private Sub SetLookupFieldValue(ByVal strField As String, ByVal oValue As Object, ByVal strTag As Object)
         Call GetInArgs(strField, oValue, If(strTag Is Nothing, Nothing, strTag.ToString))
     End Sub
 
     ''' <summary>Text helpers of the filters.</summary>
     Private Shared Function GetPreFixApostrophe(ByVal value As String) As String
-        Return FixQuote(value)
-    End Function
-    Private Shared Function Encrypt(ByVal value As String) As String
         Return FixQuote(value)
     End Function
     ''' <summary>A serial number holds no quote and no spaces.</summary>
