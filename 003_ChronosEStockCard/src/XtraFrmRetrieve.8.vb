@@ -298,7 +298,7 @@ Partial Public Class XtraFrmRetrieve
         d_AdvancedSearchResult.m_SearchOK = True
 
         d_AdvancedSearchResult.m_strSerialNoFilter = New StringBuilder
-        ' The query filter carries the serial in encrypted form between cGeneral.V5 and
+        ' The query filter carries the serial, its quotes doubled, between cGeneral.V5 and
         ' cGeneral.V6, while the display filter keeps the text as typed.
         d_AdvancedSearchResult.m_strSerialNoFilter.Append(cGeneral.V5 & FixQuote(TryCast(sender, DevExpress.XtraEditors.TextEdit).Text.Trim) & cGeneral.V6)
         d_AdvancedSearchResult.m_strDisplaySerialNoFilter = New StringBuilder
