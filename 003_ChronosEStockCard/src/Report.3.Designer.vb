@@ -7,93 +7,93 @@ Partial Public Class Report
     Partial Public Class purchase_order_masterDataTable
         Inherits Global.System.Data.TypedTableBase(Of purchase_order_masterRow)
         
-        Private wOShtEXqI As Global.System.Data.DataColumn
+        Private columnstatus_id As Global.System.Data.DataColumn
         
-        Private YHUn5hLZg As Global.System.Data.DataColumn
+        Private columntxn_datetime As Global.System.Data.DataColumn
         
-        Private Jp2wMG7SD As Global.System.Data.DataColumn
+        Private columncreator_user As Global.System.Data.DataColumn
         
-        Private ayXt4DPAJ As Global.System.Data.DataColumn
+        Private columnmodified_user As Global.System.Data.DataColumn
         
-        Private kHOaw06Dj As Global.System.Data.DataColumn
+        Private columnmodified_datetime As Global.System.Data.DataColumn
         
-        Private Y7hKWf9sV As Global.System.Data.DataColumn
+        Private columnsupp_code As Global.System.Data.DataColumn
         
-        Private pP5FOTLcT As Global.System.Data.DataColumn
+        Private columnsupp_name As Global.System.Data.DataColumn
         
-        Private xwXrhCHXU As Global.System.Data.DataColumn
+        Private columnbill_to As Global.System.Data.DataColumn
         
-        Private wQWGAR9ZR As Global.System.Data.DataColumn
+        Private columncontact As Global.System.Data.DataColumn
         
-        Private vwE9tGNHP As Global.System.Data.DataColumn
+        Private columnfax As Global.System.Data.DataColumn
         
-        Private aay As Global.System.Data.DataColumn
+        Private columntel As Global.System.Data.DataColumn
         
-        Private bjAjDOBw9 As Global.System.Data.DataColumn
+        Private columnpay_term As Global.System.Data.DataColumn
         
-        Private bd1UeMRsm As Global.System.Data.DataColumn
+        Private columncurrency As Global.System.Data.DataColumn
         
-        Private NWl1yVWTf As Global.System.Data.DataColumn
+        Private columncost_center_id As Global.System.Data.DataColumn
         
-        Private RKTESYNUC As Global.System.Data.DataColumn
+        Private columnship_to As Global.System.Data.DataColumn
         
-        Private CQyL6LZZk As Global.System.Data.DataColumn
+        Private columnshiptosame As Global.System.Data.DataColumn
         
-        Private Jw4vsE2WH As Global.System.Data.DataColumn
+        Private columncompany_id As Global.System.Data.DataColumn
         
-        Private oDpgRwLeA As Global.System.Data.DataColumn
+        Private columnremark As Global.System.Data.DataColumn
         
-        Private h5h3Sh0K8 As Global.System.Data.DataColumn
+        Private columnrequest_delivery As Global.System.Data.DataColumn
         
-        Private JatAQcAF0 As Global.System.Data.DataColumn
+        Private columnship_term As Global.System.Data.DataColumn
         
-        Private diMsFSRR0 As Global.System.Data.DataColumn
+        Private columnship_method As Global.System.Data.DataColumn
         
-        Private i0v5RQ0hZ As Global.System.Data.DataColumn
+        Private columntxn_tax_scheme As Global.System.Data.DataColumn
         
-        Private PvbQgkh8M As Global.System.Data.DataColumn
+        Private columndelivery_charges As Global.System.Data.DataColumn
         
-        Private Zcb2oO57G As Global.System.Data.DataColumn
+        Private columnnet_amount As Global.System.Data.DataColumn
         
-        Private dRMyaL6Ld As Global.System.Data.DataColumn
+        Private columnreserve_col1 As Global.System.Data.DataColumn
         
-        Private NyPPDKmoh As Global.System.Data.DataColumn
+        Private columnreserve_col2 As Global.System.Data.DataColumn
         
-        Private BEcx2CiCU As Global.System.Data.DataColumn
+        Private columnreserve_col3 As Global.System.Data.DataColumn
         
-        Private PxKk5TZTq As Global.System.Data.DataColumn
+        Private columnreserve_col4 As Global.System.Data.DataColumn
         
-        Private ld3M6kxNI As Global.System.Data.DataColumn
+        Private columnreserve_col5 As Global.System.Data.DataColumn
         
-        Private cpGVPKuoG As Global.System.Data.DataColumn
+        Private columnreserve_col6 As Global.System.Data.DataColumn
         
-        Private ysPC7qSyb As Global.System.Data.DataColumn
+        Private columnreserve_col7 As Global.System.Data.DataColumn
         
-        Private aaz As Global.System.Data.DataColumn
+        Private columnreserve_col8 As Global.System.Data.DataColumn
         
-        Private wJxia9D8L As Global.System.Data.DataColumn
+        Private columnreserve_col9 As Global.System.Data.DataColumn
         
-        Private aba As Global.System.Data.DataColumn
+        Private columnreserve_col10 As Global.System.Data.DataColumn
         
-        Private COLJwUS1u As Global.System.Data.DataColumn
+        Private columnreserve_col11 As Global.System.Data.DataColumn
         
-        Private lDfXUFrno As Global.System.Data.DataColumn
+        Private columnreserve_col12 As Global.System.Data.DataColumn
         
-        Private tpWBmEtoc As Global.System.Data.DataColumn
+        Private columnreserve_col13 As Global.System.Data.DataColumn
         
-        Private uV68rF4F2 As Global.System.Data.DataColumn
+        Private columnreserve_col14 As Global.System.Data.DataColumn
         
-        Private nBuujMKo7 As Global.System.Data.DataColumn
+        Private columnreserve_col15 As Global.System.Data.DataColumn
         
-        Private EhpIbfaXk As Global.System.Data.DataColumn
+        Private columnbal_to_bill As Global.System.Data.DataColumn
         
-        Private OZvf0qivB As Global.System.Data.DataColumn
+        Private columnbal_to_pay As Global.System.Data.DataColumn
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property status_idColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.wOShtEXqI
+                Return Me.columnstatus_id
             End Get
         End Property
         
@@ -101,7 +101,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property txn_datetimeColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.YHUn5hLZg
+                Return Me.columntxn_datetime
             End Get
         End Property
         
@@ -109,7 +109,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property creator_userColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.Jp2wMG7SD
+                Return Me.columncreator_user
             End Get
         End Property
         
@@ -117,7 +117,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property modified_userColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.ayXt4DPAJ
+                Return Me.columnmodified_user
             End Get
         End Property
         
@@ -125,7 +125,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property modified_datetimeColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.kHOaw06Dj
+                Return Me.columnmodified_datetime
             End Get
         End Property
         
@@ -133,7 +133,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property supp_codeColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.Y7hKWf9sV
+                Return Me.columnsupp_code
             End Get
         End Property
         
@@ -141,7 +141,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property supp_nameColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.pP5FOTLcT
+                Return Me.columnsupp_name
             End Get
         End Property
         
@@ -149,7 +149,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property bill_toColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.xwXrhCHXU
+                Return Me.columnbill_to
             End Get
         End Property
         
@@ -157,7 +157,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property contactColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.wQWGAR9ZR
+                Return Me.columncontact
             End Get
         End Property
         
@@ -165,7 +165,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property faxColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.vwE9tGNHP
+                Return Me.columnfax
             End Get
         End Property
         
@@ -173,7 +173,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property telColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.aay
+                Return Me.columntel
             End Get
         End Property
         
@@ -181,7 +181,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property pay_termColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.bjAjDOBw9
+                Return Me.columnpay_term
             End Get
         End Property
         
@@ -189,7 +189,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property currencyColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.bd1UeMRsm
+                Return Me.columncurrency
             End Get
         End Property
         
@@ -197,7 +197,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property cost_center_idColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.NWl1yVWTf
+                Return Me.columncost_center_id
             End Get
         End Property
         
@@ -205,7 +205,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property ship_toColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.RKTESYNUC
+                Return Me.columnship_to
             End Get
         End Property
         
@@ -213,7 +213,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property shiptosameColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.CQyL6LZZk
+                Return Me.columnshiptosame
             End Get
         End Property
         
@@ -221,7 +221,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property company_idColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.Jw4vsE2WH
+                Return Me.columncompany_id
             End Get
         End Property
         
@@ -229,7 +229,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property remarkColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.oDpgRwLeA
+                Return Me.columnremark
             End Get
         End Property
         
@@ -237,7 +237,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property request_deliveryColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.h5h3Sh0K8
+                Return Me.columnrequest_delivery
             End Get
         End Property
         
@@ -245,7 +245,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property ship_termColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.JatAQcAF0
+                Return Me.columnship_term
             End Get
         End Property
         
@@ -253,7 +253,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property ship_methodColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.diMsFSRR0
+                Return Me.columnship_method
             End Get
         End Property
         
@@ -261,7 +261,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property txn_tax_schemeColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.i0v5RQ0hZ
+                Return Me.columntxn_tax_scheme
             End Get
         End Property
         
@@ -269,7 +269,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property delivery_chargesColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.PvbQgkh8M
+                Return Me.columndelivery_charges
             End Get
         End Property
         
@@ -277,7 +277,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property net_amountColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.Zcb2oO57G
+                Return Me.columnnet_amount
             End Get
         End Property
         
@@ -285,7 +285,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property reserve_col1Column() As Global.System.Data.DataColumn
             Get
-                Return Me.dRMyaL6Ld
+                Return Me.columnreserve_col1
             End Get
         End Property
         
@@ -293,7 +293,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property reserve_col2Column() As Global.System.Data.DataColumn
             Get
-                Return Me.NyPPDKmoh
+                Return Me.columnreserve_col2
             End Get
         End Property
         
@@ -301,7 +301,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property reserve_col3Column() As Global.System.Data.DataColumn
             Get
-                Return Me.BEcx2CiCU
+                Return Me.columnreserve_col3
             End Get
         End Property
         
@@ -309,7 +309,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property reserve_col4Column() As Global.System.Data.DataColumn
             Get
-                Return Me.PxKk5TZTq
+                Return Me.columnreserve_col4
             End Get
         End Property
         
@@ -317,7 +317,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property reserve_col5Column() As Global.System.Data.DataColumn
             Get
-                Return Me.ld3M6kxNI
+                Return Me.columnreserve_col5
             End Get
         End Property
         
@@ -325,7 +325,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property reserve_col6Column() As Global.System.Data.DataColumn
             Get
-                Return Me.cpGVPKuoG
+                Return Me.columnreserve_col6
             End Get
         End Property
         
@@ -333,7 +333,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property reserve_col7Column() As Global.System.Data.DataColumn
             Get
-                Return Me.ysPC7qSyb
+                Return Me.columnreserve_col7
             End Get
         End Property
         
@@ -341,7 +341,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property reserve_col8Column() As Global.System.Data.DataColumn
             Get
-                Return Me.aaz
+                Return Me.columnreserve_col8
             End Get
         End Property
         
@@ -349,7 +349,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property reserve_col9Column() As Global.System.Data.DataColumn
             Get
-                Return Me.wJxia9D8L
+                Return Me.columnreserve_col9
             End Get
         End Property
         
@@ -357,7 +357,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property reserve_col10Column() As Global.System.Data.DataColumn
             Get
-                Return Me.aba
+                Return Me.columnreserve_col10
             End Get
         End Property
         
@@ -365,7 +365,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property reserve_col11Column() As Global.System.Data.DataColumn
             Get
-                Return Me.COLJwUS1u
+                Return Me.columnreserve_col11
             End Get
         End Property
         
@@ -373,7 +373,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property reserve_col12Column() As Global.System.Data.DataColumn
             Get
-                Return Me.lDfXUFrno
+                Return Me.columnreserve_col12
             End Get
         End Property
         
@@ -381,7 +381,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property reserve_col13Column() As Global.System.Data.DataColumn
             Get
-                Return Me.tpWBmEtoc
+                Return Me.columnreserve_col13
             End Get
         End Property
         
@@ -389,7 +389,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property reserve_col14Column() As Global.System.Data.DataColumn
             Get
-                Return Me.uV68rF4F2
+                Return Me.columnreserve_col14
             End Get
         End Property
         
@@ -397,7 +397,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property reserve_col15Column() As Global.System.Data.DataColumn
             Get
-                Return Me.nBuujMKo7
+                Return Me.columnreserve_col15
             End Get
         End Property
         
@@ -405,7 +405,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property bal_to_billColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.EhpIbfaXk
+                Return Me.columnbal_to_bill
             End Get
         End Property
         
@@ -413,7 +413,7 @@ Partial Public Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property bal_to_payColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.OZvf0qivB
+                Return Me.columnbal_to_pay
             End Get
         End Property
         

@@ -94,7 +94,7 @@ Partial Class Report
         
         Private columntxn_no As Global.System.Data.DataColumn
         
-        Private _rev_txn_noColumn As Global.System.Data.DataColumn
+        Private columnrev_txn_no As Global.System.Data.DataColumn
         
         Private columnpo_no As Global.System.Data.DataColumn
         
@@ -215,7 +215,7 @@ Partial Class Report
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property rev_txn_noColumn() As Global.System.Data.DataColumn
             Get
-                Return Me._rev_txn_noColumn
+                Return Me.columnrev_txn_no
             End Get
         End Property
         
