@@ -111,13 +111,13 @@ Partial Public Class SalesReportScheme
         
         Private exPxodkBV As Global.System.Data.DataColumn
         
-        Private wIL742Y4W As sales_picking_detailRowChangeEventHandler
+        Private sales_picking_detailRowChangingHandler As sales_picking_detailRowChangeEventHandler
         
-        Private Qf930MAsV As sales_picking_detailRowChangeEventHandler
+        Private sales_picking_detailRowChangedHandler As sales_picking_detailRowChangeEventHandler
         
-        Private c3pTwfxMm As sales_picking_detailRowChangeEventHandler
+        Private sales_picking_detailRowDeletingHandler As sales_picking_detailRowChangeEventHandler
         
-        Private XYMsDoqiO As sales_picking_detailRowChangeEventHandler
+        Private sales_picking_detailRowDeletedHandler As sales_picking_detailRowChangeEventHandler
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
@@ -322,8 +322,8 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Protected Overrides Sub OnRowChanged(ByVal e As Global.System.Data.DataRowChangeEventArgs)
             MyBase.OnRowChanged(e)
-            If (Not (Me.Qf930MAsV) Is Nothing) Then
-                Me.Qf930MAsV.Invoke(Me, New sales_picking_detailRowChangeEvent(CType(e.Row,sales_picking_detailRow), e.Action))
+            If (Not (Me.sales_picking_detailRowChangedHandler) Is Nothing) Then
+                Me.sales_picking_detailRowChangedHandler.Invoke(Me, New sales_picking_detailRowChangeEvent(CType(e.Row,sales_picking_detailRow), e.Action))
             End If
         End Sub
         
@@ -331,8 +331,8 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Protected Overrides Sub OnRowChanging(ByVal e As Global.System.Data.DataRowChangeEventArgs)
             MyBase.OnRowChanging(e)
-            If (Not (Me.wIL742Y4W) Is Nothing) Then
-                Me.wIL742Y4W.Invoke(Me, New sales_picking_detailRowChangeEvent(CType(e.Row,sales_picking_detailRow), e.Action))
+            If (Not (Me.sales_picking_detailRowChangingHandler) Is Nothing) Then
+                Me.sales_picking_detailRowChangingHandler.Invoke(Me, New sales_picking_detailRowChangeEvent(CType(e.Row,sales_picking_detailRow), e.Action))
             End If
         End Sub
         
@@ -340,8 +340,8 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Protected Overrides Sub OnRowDeleted(ByVal e As Global.System.Data.DataRowChangeEventArgs)
             MyBase.OnRowDeleted(e)
-            If (Not (Me.XYMsDoqiO) Is Nothing) Then
-                Me.XYMsDoqiO.Invoke(Me, New sales_picking_detailRowChangeEvent(CType(e.Row,sales_picking_detailRow), e.Action))
+            If (Not (Me.sales_picking_detailRowDeletedHandler) Is Nothing) Then
+                Me.sales_picking_detailRowDeletedHandler.Invoke(Me, New sales_picking_detailRowChangeEvent(CType(e.Row,sales_picking_detailRow), e.Action))
             End If
         End Sub
         
@@ -349,8 +349,8 @@ Partial Public Class SalesReportScheme
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Protected Overrides Sub OnRowDeleting(ByVal e As Global.System.Data.DataRowChangeEventArgs)
             MyBase.OnRowDeleting(e)
-            If (Not (Me.c3pTwfxMm) Is Nothing) Then
-                Me.c3pTwfxMm.Invoke(Me, New sales_picking_detailRowChangeEvent(CType(e.Row,sales_picking_detailRow), e.Action))
+            If (Not (Me.sales_picking_detailRowDeletingHandler) Is Nothing) Then
+                Me.sales_picking_detailRowDeletingHandler.Invoke(Me, New sales_picking_detailRowChangeEvent(CType(e.Row,sales_picking_detailRow), e.Action))
             End If
         End Sub
         
