@@ -65,11 +65,11 @@ Partial Public Class Report
                     ByVal reserve_col15 As String,  _
                     ByVal bal_to_pay As Decimal,  _
                     ByVal c_ratio As Double) As purchase_bill_masterRow
-            Dim purchase_bill_masterRowpurchase_bill_masterRow As purchase_bill_masterRow = CType(Me.NewRow,purchase_bill_masterRow)
+            Dim rowpurchase_bill_masterRow As purchase_bill_masterRow = CType(Me.NewRow,purchase_bill_masterRow)
             Dim columnValuesArray() As Object = New Object() {bill_no, rev_txn_no, revision_no, status, txn_datetime, creator_user, modified_user, modified_datetime, supp_code, supp_name, bill_to, contact, fax, tel, pay_term, currency, cost_center_id, ship_to, shiptosame, company_id, remark, po_no, delivery_charges, paid_amount, balance_amount, net_amount, reserve_col1, reserve_col2, reserve_col3, reserve_col4, reserve_col5, reserve_col6, reserve_col7, reserve_col8, reserve_col9, reserve_col10, reserve_col11, reserve_col12, reserve_col13, reserve_col14, reserve_col15, bal_to_pay, c_ratio}
-            purchase_bill_masterRowpurchase_bill_masterRow.ItemArray = columnValuesArray
-            Me.Rows.Add(purchase_bill_masterRowpurchase_bill_masterRow)
-            Return purchase_bill_masterRowpurchase_bill_masterRow
+            rowpurchase_bill_masterRow.ItemArray = columnValuesArray
+            Me.Rows.Add(rowpurchase_bill_masterRow)
+            Return rowpurchase_bill_masterRow
         End Function
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _

@@ -455,11 +455,11 @@ Partial Public Class Report
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Overloads Function Addpurchase_order_masterRow(ByVal rev_txn_no As Integer, ByVal revision_no As String, ByVal status_id As Integer, ByVal txn_datetime As Date, ByVal creator_user As String, ByVal modified_user As String, ByVal modified_datetime As Date, ByVal supp_code As String, ByVal supp_name As String, ByVal bill_to As String, ByVal contact As String, ByVal fax As String, ByVal tel As String, ByVal pay_term As String, ByVal currency As String, ByVal cost_center_id As String, ByVal ship_to As String, ByVal shiptosame As Boolean, ByVal company_id As Integer, ByVal remark As String, ByVal request_delivery As Date, ByVal ship_term As Integer, ByVal ship_method As Integer, ByVal txn_tax_scheme As Integer, ByVal delivery_charges As Decimal, ByVal net_amount As Decimal, ByVal reserve_col1 As String, ByVal reserve_col2 As String, ByVal reserve_col3 As String, ByVal reserve_col4 As String, ByVal reserve_col5 As String, ByVal reserve_col6 As String, ByVal reserve_col7 As String, ByVal reserve_col8 As String, ByVal reserve_col9 As Date, ByVal reserve_col10 As Date, ByVal reserve_col11 As Double, ByVal reserve_col12 As Double, ByVal reserve_col13 As Double, ByVal reserve_col14 As Double, ByVal reserve_col15 As String, ByVal bal_to_bill As Decimal, ByVal bal_to_pay As Decimal) As purchase_order_masterRow
-            Dim purchase_order_masterRowById As purchase_order_masterRow = CType(Me.NewRow,purchase_order_masterRow)
+            Dim rowpurchase_order_masterRow As purchase_order_masterRow = CType(Me.NewRow,purchase_order_masterRow)
             Dim columnValuesArray() As Object = New Object() {Nothing, rev_txn_no, revision_no, status_id, txn_datetime, creator_user, modified_user, modified_datetime, supp_code, supp_name, bill_to, contact, fax, tel, pay_term, currency, cost_center_id, ship_to, shiptosame, company_id, remark, request_delivery, ship_term, ship_method, txn_tax_scheme, delivery_charges, net_amount, reserve_col1, reserve_col2, reserve_col3, reserve_col4, reserve_col5, reserve_col6, reserve_col7, reserve_col8, reserve_col9, reserve_col10, reserve_col11, reserve_col12, reserve_col13, reserve_col14, reserve_col15, bal_to_bill, bal_to_pay}
-            purchase_order_masterRowById.ItemArray = columnValuesArray
-            Me.Rows.Add(purchase_order_masterRowById)
-            Return purchase_order_masterRowById
+            rowpurchase_order_masterRow.ItemArray = columnValuesArray
+            Me.Rows.Add(rowpurchase_order_masterRow)
+            Return rowpurchase_order_masterRow
         End Function
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _

@@ -35,7 +35,7 @@ Partial Public Class Report
                     ByVal bal_to_pay As Decimal,  _
                     ByVal item_code As String,  _
                     ByVal moredesc As String) As purchase_order_detailRow
-            Dim purchase_order_detailRowTable As purchase_order_detailRow = CType(Me.NewRow,purchase_order_detailRow)
+            Dim rowpurchase_order_detailRow As purchase_order_detailRow = CType(Me.NewRow,purchase_order_detailRow)
             ' Values are placed by position, so this array must follow the order the columns are
             ' added in InitClass. A new column needs a new slot at the same place, or every later
             ' value lands in the wrong column.
@@ -49,11 +49,11 @@ Partial Public Class Report
             End If
             ' Setting ItemArray checks each value against its column, so a string longer than its
             ' MaxLength, or a value that cannot be converted, throws here before the row is added.
-            purchase_order_detailRowTable.ItemArray = columnValuesArray
+            rowpurchase_order_detailRow.ItemArray = columnValuesArray
             ' Rows.Add enforces the table's constraints and raises RowChanging and RowChanged, so
             ' the typed events fire for the new row before it is returned.
-            Me.Rows.Add(purchase_order_detailRowTable)
-            Return purchase_order_detailRowTable
+            Me.Rows.Add(rowpurchase_order_detailRow)
+            Return rowpurchase_order_detailRow
         End Function
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _

@@ -415,14 +415,14 @@ Partial Public Class SalesReportScheme
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Overloads Function Addsales_cash_detailRow(ByVal parentsales_cash_masterRowBysales_cash_master_sales_cash_detail As sales_cash_masterRow, ByVal item_code As Integer, ByVal uom As String, ByVal qty As Double, ByVal item_price As Decimal, ByVal discount As Decimal, ByVal line_total As Decimal, ByVal delivery_qty As Double, ByVal bal_to_pick As Double, ByVal from_curr As Integer, ByVal to_curr As Integer, ByVal ratio As Integer, ByVal local_line_total As Decimal, ByVal tax_scheme As String, ByVal tax_amount As Decimal, ByVal reserve_col1 As Double, ByVal reserve_col2 As Double, ByVal reserve_col3 As String, ByVal reserve_col4 As String, ByVal reserve_col5 As String, ByVal company_id As Integer, ByVal stock_pack As String, ByVal item_desc As String, ByVal moredesc As String) As sales_cash_detailRow
-            Dim sales_cash_detailRow1 As sales_cash_detailRow = CType(Me.NewRow,sales_cash_detailRow)
+            Dim rowsales_cash_detailRow As sales_cash_detailRow = CType(Me.NewRow,sales_cash_detailRow)
             Dim columnValuesArray() As Object = New Object() {Nothing, item_code, uom, qty, item_price, discount, line_total, delivery_qty, bal_to_pick, from_curr, to_curr, ratio, local_line_total, tax_scheme, tax_amount, reserve_col1, reserve_col2, reserve_col3, reserve_col4, reserve_col5, company_id, stock_pack, item_desc, moredesc}
             If (Not (parentsales_cash_masterRowBysales_cash_master_sales_cash_detail) Is Nothing) Then
                 columnValuesArray(0) = parentsales_cash_masterRowBysales_cash_master_sales_cash_detail(1)
             End If
-            sales_cash_detailRow1.ItemArray = columnValuesArray
-            Me.Rows.Add(sales_cash_detailRow1)
-            Return sales_cash_detailRow1
+            rowsales_cash_detailRow.ItemArray = columnValuesArray
+            Me.Rows.Add(rowsales_cash_detailRow)
+            Return rowsales_cash_detailRow
         End Function
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
