@@ -6,82 +6,82 @@ Partial Public Class XtraUserctrlGC
 
 #Region "Start CBO CONTRO FIELD"
 
-    Private iAmDfauW0i As String
+    Private m_strCachedItemCode As String
 
     Private Sub ItemLookupEdit_EditValueChanged( _
             ByVal c As Object, _
             ByVal e As System.EventArgs) Handles ItemLookupEdit.EditValueChanged
 
         ' Clearing this makes the next cboSuppCust_Enter filter by the live ItemLookupEdit value.
-        iAmDfauW0i = ""
+        m_strCachedItemCode = ""
 
     End Sub
 #End Region
 
 #Region "Serial No"
 
-    Private yHjDVrPHHW As String
+    Private m_strCachedSerialNo As String
 
     Private Sub cboSerialNo_EditValueChanged( _
             ByVal c As Object, _
             ByVal e As System.EventArgs) Handles cboSerialNo.EditValueChanged
 
-        yHjDVrPHHW = ""
+        m_strCachedSerialNo = ""
 
     End Sub
 #End Region
 
 #Region "Location Code"
-    Private cT6D9StiSd As String
+    Private m_strCachedLocationCode As String
 
     Private Sub cboLctCode_EditValueChanged( _
             ByVal c As Object, _
             ByVal e As System.EventArgs) Handles cboLctCode.EditValueChanged
 
-        cT6D9StiSd = ""
+        m_strCachedLocationCode = ""
 
     End Sub
 #End Region
 
 #Region "Extra Cost Code"
-    Private amc As String
+    Private m_strCachedExtraCostCode As String
 
     Private Sub cboCommon_EditValueChanged( _
             ByVal c As Object, _
             ByVal e As System.EventArgs) Handles cboCommon.EditValueChanged
 
-        amc = ""
+        m_strCachedExtraCostCode = ""
 
     End Sub
 #End Region
 
 
 #Region "Txn Status"
-    Private XpbDYVB0s2 As String
+    Private m_strCachedStatus As String
 
     Private Sub cboStatus_EditValueChanged( _
             ByVal c As Object, _
             ByVal e As System.EventArgs) Handles cboStatus.EditValueChanged
 
-        XpbDYVB0s2 = ""
+        m_strCachedStatus = ""
 
     End Sub
 #End Region
 
 #Region "Txn Event"
-    Private amb As String
+    Private m_strCachedEventCode As String
 
     Private Sub cboEventCode_EditValueChanged( _
             ByVal c As Object, _
             ByVal e As System.EventArgs) Handles cboEventCode.EditValueChanged
 
-        amb = ""
+        m_strCachedEventCode = ""
 
     End Sub
 #End Region
 
 #Region "Customer"
-    Private gYMDH1sNIe As String
+    Private m_strCachedSupplier As String
 
     Private Sub cboSuppCust_EditValueChanged( _
             ByVal c As Object, _
@@ -89,33 +89,33 @@ Partial Public Class XtraUserctrlGC
 
         ' Clearing this makes the next ItemLookupEdit_Enter filter by the live cboSuppCust value
         ' instead of an older one.
-        gYMDH1sNIe = ""
+        m_strCachedSupplier = ""
 
     End Sub
 #End Region
 
 #Region "Ref Txn No"
     ''' <summary>
-    ''' This clears amc, the same field cleared by cboCommon_EditValueChanged, so a change in either
+    ''' This clears m_strCachedExtraCostCode, the same field cleared by cboCommon_EditValueChanged, so a change in either
     ''' box empties it.
     ''' </summary>
     Private Sub cboTxnNo_EditValueChanged( _
             ByVal c As Object, _
             ByVal e As System.EventArgs) Handles cboTxnNo.EditValueChanged
 
-        amc = ""
+        m_strCachedExtraCostCode = ""
 
     End Sub
 #End Region
 
 #Region "Area"
-    Private OxODxPNUtd As String
+    Private m_strCachedArea As String
 
     Private Sub cboArea_EditValueChanged( _
             ByVal c As Object, _
             ByVal e As System.EventArgs) Handles cboArea.EditValueChanged
 
-        OxODxPNUtd = ""
+        m_strCachedArea = ""
 
     End Sub
 #End Region
@@ -156,10 +156,10 @@ Partial Public Class XtraUserctrlGC
 
                 ' A cached supplier takes priority. Only when it is empty does the current
                 ' cboSuppCust value filter the items.
-                If gYMDH1sNIe <> String.Empty Then
+                If m_strCachedSupplier <> String.Empty Then
                     ' Single quotes are doubled so the value stays inside the SQL string literal.
                     ' For example, AB'C becomes AB''C.
-                    PopulateInventoryLookup(" WHERE SupplierNo = '" + Replace(gYMDH1sNIe, "'", "''") + "'")
+                    PopulateInventoryLookup(" WHERE SupplierNo = '" + Replace(m_strCachedSupplier, "'", "''") + "'")
                 Else
                     ' EditValue is checked for Nothing before CStr. Trim sends a blank or
                     ' whitespace-only value to the unfiltered lookup.
@@ -176,8 +176,8 @@ Partial Public Class XtraUserctrlGC
             Case clsEnum.stckTxnDailySalesInvcPayment, clsEnum.stckTxnSalesByItemGrupWthDtl, clsEnum.stckTxnDailySalesWithDtl _
                  , clsEnum.stckTxnDailySalesCutOffDate
 
-                If gYMDH1sNIe <> String.Empty Then
-                    PopulateAllItemLookup(" WHERE SupplierNo = '" + Replace(gYMDH1sNIe, "'", "''") + "'")
+                If m_strCachedSupplier <> String.Empty Then
+                    PopulateAllItemLookup(" WHERE SupplierNo = '" + Replace(m_strCachedSupplier, "'", "''") + "'")
                 Else
                     If cboSuppCust.EditValue IsNot Nothing AndAlso CStr(cboSuppCust.EditValue).Trim() <> String.Empty Then
                         PopulateAllItemLookup(" WHERE SupplierNo = '" + Replace(CStr(cboSuppCust.EditValue), "'", "''") + "'")
@@ -241,8 +241,8 @@ Partial Public Class XtraUserctrlGC
             ' supplier/customer list.
             Case clsEnum.stckTxnItemByJob
 
-                If iAmDfauW0i <> String.Empty Then
-                    PopulateSuppCustLookup(" WHERE JobId = '" + Replace(iAmDfauW0i, "'", "''") + "' ")
+                If m_strCachedItemCode <> String.Empty Then
+                    PopulateSuppCustLookup(" WHERE JobId = '" + Replace(m_strCachedItemCode, "'", "''") + "' ")
                 Else
                     If ItemLookupEdit.EditValue IsNot Nothing AndAlso CStr(ItemLookupEdit.EditValue).Trim() <> String.Empty Then
                         PopulateSuppCustLookup(" WHERE JobId = '" + Replace(CStr(ItemLookupEdit.EditValue), "'", "''") + "' ")
