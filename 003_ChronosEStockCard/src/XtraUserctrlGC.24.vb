@@ -16,7 +16,7 @@ Imports DevExpress.Data
 Partial Public Class XtraUserctrlGC
     Inherits DevExpress.XtraEditors.XtraUserControl
 
-    Private ycrD6psMZZ As DataSet
+    Private m_dsReportResult As DataSet
 
     Private ama As GridView
 
@@ -28,39 +28,39 @@ Partial Public Class XtraUserctrlGC
 
         '--- Clear grid view's columns 
         gv.Columns.Clear()
-        ycrD6psMZZ = Nothing
-        ycrD6psMZZ = New DataSet
-        f6MDLoAHSH = New clsReports
+        m_dsReportResult = Nothing
+        m_dsReportResult = New DataSet
+        m_objReportQueries = New clsReports
 
         If m_strMasterwhereclause.Trim = String.Empty Then
-            f6MDLoAHSH.GetItemReserveSummarybyItem(gb_ControlUserGroup, gb_ControlUserID, ycrD6psMZZ, m_strMasterwhereclause, -1)
-            If ycrD6psMZZ.Tables(MasterTbl).Rows.Count > 0 Then
+            m_objReportQueries.GetItemReserveSummarybyItem(gb_ControlUserGroup, gb_ControlUserID, m_dsReportResult, m_strMasterwhereclause, -1)
+            If m_dsReportResult.Tables(MasterTbl).Rows.Count > 0 Then
                 ' With no master filter, the detail query is narrowed using the grn_no column of
                 ' the loaded master rows. If the master returns no rows, the caller's detail
                 ' clause is used unchanged. The parameter is ByRef, so the caller sees the
                 ' rewritten clause.
-                m_strDetailwhereclause = " AND a.grn_no in (" & f6MDLoAHSH.GetFilterStringByMasterTable(ycrD6psMZZ.Tables(MasterTbl), "grn_no") & ")"
+                m_strDetailwhereclause = " AND a.grn_no in (" & m_objReportQueries.GetFilterStringByMasterTable(m_dsReportResult.Tables(MasterTbl), "grn_no") & ")"
             End If
-            f6MDLoAHSH.GetItemReserveSummaryByItemDetails(gb_ControlUserGroup, gb_ControlUserID, ycrD6psMZZ, m_strDetailwhereclause)
+            m_objReportQueries.GetItemReserveSummaryByItemDetails(gb_ControlUserGroup, gb_ControlUserID, m_dsReportResult, m_strDetailwhereclause)
         Else
-            f6MDLoAHSH.GetItemReserveSummarybyItem(gb_ControlUserGroup, gb_ControlUserID, ycrD6psMZZ, m_strMasterwhereclause, -1)
-            f6MDLoAHSH.GetItemReserveSummaryByItemDetails(gb_ControlUserGroup, gb_ControlUserID, ycrD6psMZZ, m_strDetailwhereclause)
+            m_objReportQueries.GetItemReserveSummarybyItem(gb_ControlUserGroup, gb_ControlUserID, m_dsReportResult, m_strMasterwhereclause, -1)
+            m_objReportQueries.GetItemReserveSummaryByItemDetails(gb_ControlUserGroup, gb_ControlUserID, m_dsReportResult, m_strDetailwhereclause)
         End If
         ' The relation below needs both tables; without them the grid is left unbound to new data.
-        If ycrD6psMZZ Is Nothing Then Exit Sub
-        If ycrD6psMZZ.Tables("GRNNO") Is Nothing Then Exit Sub
-        If ycrD6psMZZ.Tables(DetailTbl) Is Nothing Then Exit Sub
+        If m_dsReportResult Is Nothing Then Exit Sub
+        If m_dsReportResult.Tables("GRNNO") Is Nothing Then Exit Sub
+        If m_dsReportResult.Tables(DetailTbl) Is Nothing Then Exit Sub
 
         Dim dcParent As DataColumn
         Dim dcChild As DataColumn
-        dcParent = ycrD6psMZZ.Tables("GRNNO").Columns("item_code")
-        dcChild = ycrD6psMZZ.Tables(DetailTbl).Columns("item_code")
+        dcParent = m_dsReportResult.Tables("GRNNO").Columns("item_code")
+        dcChild = m_dsReportResult.Tables(DetailTbl).Columns("item_code")
         ' The relation name must match the LevelTree node name "Items" added below, or the detail
         ' view is not bound to this relation. Relations.Add also creates constraints by default,
         ' so it throws if item_code repeats in GRNNO or a detail item_code has no parent row.
-        ycrD6psMZZ.Relations.Add("Items", dcParent, dcChild)
+        m_dsReportResult.Relations.Add("Items", dcParent, dcChild)
 
-        gc.DataSource = ycrD6psMZZ.Tables(MasterTbl)
+        gc.DataSource = m_dsReportResult.Tables(MasterTbl)
         gc.ForceInitialize()
         ama = Nothing
         ' A new detail view is created on every run. The handlers attached in the Format method
@@ -74,8 +74,8 @@ Partial Public Class XtraUserctrlGC
 
         gc.LevelTree.Nodes.Clear()
         gc.LevelTree.Nodes.Add("Items", ama)
-        ama.PopulateColumns(ycrD6psMZZ.Tables("GRNNO"))
-        gv.PopulateColumns(ycrD6psMZZ.Tables("ItemsReserve"))
+        ama.PopulateColumns(m_dsReportResult.Tables("GRNNO"))
+        gv.PopulateColumns(m_dsReportResult.Tables("ItemsReserve"))
 
         FormatReportgridViewSR002(gv, ama)
 
@@ -119,33 +119,33 @@ Partial Public Class XtraUserctrlGC
 
         '--- Clear grid view's columns 
         gv.Columns.Clear()
-        ycrD6psMZZ = Nothing
-        ycrD6psMZZ = New DataSet
-        f6MDLoAHSH = New clsReports
+        m_dsReportResult = Nothing
+        m_dsReportResult = New DataSet
+        m_objReportQueries = New clsReports
 
         If m_strMasterwhereclause.Trim = String.Empty Then
-            f6MDLoAHSH.GetItemReserveDetails(gb_ControlUserGroup, gb_ControlUserID, ycrD6psMZZ, m_strMasterwhereclause, -1)
-            If ycrD6psMZZ.Tables(MasterTbl).Rows.Count > 0 Then
-                m_strDetailwhereclause = " AND a.grn_no in (" & f6MDLoAHSH.GetFilterStringByMasterTable(ycrD6psMZZ.Tables(MasterTbl), "grn_no") & ")"
+            m_objReportQueries.GetItemReserveDetails(gb_ControlUserGroup, gb_ControlUserID, m_dsReportResult, m_strMasterwhereclause, -1)
+            If m_dsReportResult.Tables(MasterTbl).Rows.Count > 0 Then
+                m_strDetailwhereclause = " AND a.grn_no in (" & m_objReportQueries.GetFilterStringByMasterTable(m_dsReportResult.Tables(MasterTbl), "grn_no") & ")"
             End If
-            f6MDLoAHSH.GetItemReleaseDetails(gb_ControlUserGroup, gb_ControlUserID, ycrD6psMZZ, m_strDetailwhereclause)
+            m_objReportQueries.GetItemReleaseDetails(gb_ControlUserGroup, gb_ControlUserID, m_dsReportResult, m_strDetailwhereclause)
         Else
-            f6MDLoAHSH.GetItemReserveDetails(gb_ControlUserGroup, gb_ControlUserID, ycrD6psMZZ, m_strMasterwhereclause, -1)
-            f6MDLoAHSH.GetItemReleaseDetails(gb_ControlUserGroup, gb_ControlUserID, ycrD6psMZZ, m_strDetailwhereclause)
+            m_objReportQueries.GetItemReserveDetails(gb_ControlUserGroup, gb_ControlUserID, m_dsReportResult, m_strMasterwhereclause, -1)
+            m_objReportQueries.GetItemReleaseDetails(gb_ControlUserGroup, gb_ControlUserID, m_dsReportResult, m_strDetailwhereclause)
         End If
-        If ycrD6psMZZ Is Nothing Then Exit Sub
-        If ycrD6psMZZ.Tables("GRN") Is Nothing Then Exit Sub
-        If ycrD6psMZZ.Tables(DetailTbl) Is Nothing Then Exit Sub
+        If m_dsReportResult Is Nothing Then Exit Sub
+        If m_dsReportResult.Tables("GRN") Is Nothing Then Exit Sub
+        If m_dsReportResult.Tables(DetailTbl) Is Nothing Then Exit Sub
 
         Dim dcParent As DataColumn
         Dim dcChild As DataColumn
-        dcParent = ycrD6psMZZ.Tables("GRN").Columns("grn_no")
-        dcChild = ycrD6psMZZ.Tables(DetailTbl).Columns("grn_no")
+        dcParent = m_dsReportResult.Tables("GRN").Columns("grn_no")
+        dcChild = m_dsReportResult.Tables(DetailTbl).Columns("grn_no")
         ' Here parent and child are joined on grn_no, not item_code as in SR002. The same
         ' uniqueness and orphan rules apply.
-        ycrD6psMZZ.Relations.Add("Items", dcParent, dcChild)
+        m_dsReportResult.Relations.Add("Items", dcParent, dcChild)
 
-        gc.DataSource = ycrD6psMZZ.Tables("GRN")
+        gc.DataSource = m_dsReportResult.Tables("GRN")
         gc.ForceInitialize()
         ama = Nothing
         ama = New GridView(gc)
@@ -157,8 +157,8 @@ Partial Public Class XtraUserctrlGC
 
         gc.LevelTree.Nodes.Clear()
         gc.LevelTree.Nodes.Add("Items", ama)
-        ama.PopulateColumns(ycrD6psMZZ.Tables(DetailTbl))
-        gv.PopulateColumns(ycrD6psMZZ.Tables(MasterTbl))
+        ama.PopulateColumns(m_dsReportResult.Tables(DetailTbl))
+        gv.PopulateColumns(m_dsReportResult.Tables(MasterTbl))
 
         FormatReportgridViewSR003(gv, ama)
 
@@ -214,22 +214,22 @@ Partial Public Class XtraUserctrlGC
 
 
         gv.Columns.Clear()
-        ycrD6psMZZ = Nothing
-        ycrD6psMZZ = New DataSet
+        m_dsReportResult = Nothing
+        m_dsReportResult = New DataSet
 
-        f6MDLoAHSH = New clsReports
+        m_objReportQueries = New clsReports
 
-        f6MDLoAHSH.GetAlertStatistic(gb_ControlUserGroup, gb_ControlUserID, ycrD6psMZZ, m_strReferenceDate)
-        If ycrD6psMZZ Is Nothing Then Exit Sub
-        If ycrD6psMZZ.Tables.Count = 0 Then Exit Sub
+        m_objReportQueries.GetAlertStatistic(gb_ControlUserGroup, gb_ControlUserID, m_dsReportResult, m_strReferenceDate)
+        If m_dsReportResult Is Nothing Then Exit Sub
+        If m_dsReportResult.Tables.Count = 0 Then Exit Sub
 
         Dim dvTable1 As DataView
         Dim dvMGR As DataViewManager
-        dvMGR = New DataViewManager(ycrD6psMZZ)
+        dvMGR = New DataViewManager(m_dsReportResult)
         ' Only the first table returned is shown; any further tables in the DataSet are ignored.
-        dvTable1 = dvMGR.CreateDataView(ycrD6psMZZ.Tables(0))
+        dvTable1 = dvMGR.CreateDataView(m_dsReportResult.Tables(0))
         gc.DataSource = dvTable1
-        gv.PopulateColumns(ycrD6psMZZ.Tables(0))
+        gv.PopulateColumns(m_dsReportResult.Tables(0))
 
         FormatReportgridViewAL002(gv)
     End Sub
@@ -265,24 +265,24 @@ Partial Public Class XtraUserctrlGC
 
         gv.Columns.Clear()
 
-        ycrD6psMZZ = Nothing
-        ycrD6psMZZ = New DataSet
-        f6MDLoAHSH = New clsReports
+        m_dsReportResult = Nothing
+        m_dsReportResult = New DataSet
+        m_objReportQueries = New clsReports
 
         If m_strMasterwhereclause.Trim = String.Empty Then
-            f6MDLoAHSH.GetItemMasterMainteneance(gb_ControlUserGroup, gb_ControlUserID, ycrD6psMZZ, m_strMasterwhereclause, -1)
+            m_objReportQueries.GetItemMasterMainteneance(gb_ControlUserGroup, gb_ControlUserID, m_dsReportResult, m_strMasterwhereclause, -1)
         Else
-            f6MDLoAHSH.GetItemMasterMainteneance(gb_ControlUserGroup, gb_ControlUserID, ycrD6psMZZ, m_strMasterwhereclause, -1)
+            m_objReportQueries.GetItemMasterMainteneance(gb_ControlUserGroup, gb_ControlUserID, m_dsReportResult, m_strMasterwhereclause, -1)
         End If
 
-        If ycrD6psMZZ Is Nothing Then Exit Sub
-        If ycrD6psMZZ.Tables.Count = 0 Then Exit Sub
+        If m_dsReportResult Is Nothing Then Exit Sub
+        If m_dsReportResult.Tables.Count = 0 Then Exit Sub
         Dim dvTable1 As DataView
         Dim dvMGR As DataViewManager
-        dvMGR = New DataViewManager(ycrD6psMZZ)
-        dvTable1 = dvMGR.CreateDataView(ycrD6psMZZ.Tables(0))
+        dvMGR = New DataViewManager(m_dsReportResult)
+        dvTable1 = dvMGR.CreateDataView(m_dsReportResult.Tables(0))
         gc.DataSource = dvTable1
-        gv.PopulateColumns(ycrD6psMZZ.Tables(0))
+        gv.PopulateColumns(m_dsReportResult.Tables(0))
 
         FormatReportgridViewRS010(gv)
         ' This remark is made visible here and nowhere else in this class.

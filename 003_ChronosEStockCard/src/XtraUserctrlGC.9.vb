@@ -8,7 +8,7 @@ Imports DevExpress.XtraEditors.Repository
 Partial Public Class XtraUserctrlGC
     Inherits DevExpress.XtraEditors.XtraUserControl
 
-    Dim f6MDLoAHSH As New clsReports
+    Dim m_objReportQueries As New clsReports
 
 #Region "Field Setup"
     ''' <summary>
@@ -165,16 +165,16 @@ Partial Public Class XtraUserctrlGC
                 updStartDate.EditValue = Format(Now.Date.AddDays(-6), g_strDateFormat)
                 updEndDate.EditValue = Format(Now.Date, g_strDateFormat)
             Case Range.ThisMonth
-                updStartDate.EditValue = Format(f6MDLoAHSH.GetStartOfMonth(Now.Date.ToString, g_strDateFormat), g_strDateFormat)
-                updEndDate.EditValue = Format(f6MDLoAHSH.GetEndOfMonth(Now.Date.ToString, g_strDateFormat), g_strDateFormat)
+                updStartDate.EditValue = Format(m_objReportQueries.GetStartOfMonth(Now.Date.ToString, g_strDateFormat), g_strDateFormat)
+                updEndDate.EditValue = Format(m_objReportQueries.GetEndOfMonth(Now.Date.ToString, g_strDateFormat), g_strDateFormat)
             Case Range.ThisMonthToDate
-                updStartDate.EditValue = Format(f6MDLoAHSH.GetStartOfMonth(Now.Date.ToString, g_strDateFormat), g_strDateFormat)
+                updStartDate.EditValue = Format(m_objReportQueries.GetStartOfMonth(Now.Date.ToString, g_strDateFormat), g_strDateFormat)
                 updEndDate.EditValue = Format(Now.Date, g_strDateFormat)
             Case Range.LastMonth
                 ' AddMonths clamps the day to the shorter month, so on 31 March it gives the last
                 ' day of February and still lands in the previous month.
-                updStartDate.EditValue = Format(f6MDLoAHSH.GetStartOfMonth(Now.Date.AddMonths(-1).ToString, g_strDateFormat), g_strDateFormat)
-                updEndDate.EditValue = Format(f6MDLoAHSH.GetEndOfMonth(Now.Date.AddMonths(-1).ToString, g_strDateFormat), g_strDateFormat)
+                updStartDate.EditValue = Format(m_objReportQueries.GetStartOfMonth(Now.Date.AddMonths(-1).ToString, g_strDateFormat), g_strDateFormat)
+                updEndDate.EditValue = Format(m_objReportQueries.GetEndOfMonth(Now.Date.AddMonths(-1).ToString, g_strDateFormat), g_strDateFormat)
             Case Range.ThisQuarter
                 updStartDate.EditValue = Format(DateUtil.GetStartOfThisQuarter(Now.Date), g_strDateFormat)
                 updEndDate.EditValue = Format(DateUtil.GetEndOfThisQuarter(Now.Date), g_strDateFormat)
