@@ -9,7 +9,7 @@ Partial Public Class XtraUserCtrlMonthEnd
     Dim GXt4Qd0Vfl As clsReports
     Dim Fvu4h2kwJF As String
     Dim Cjp4rHGS8T As DataSet
-    Dim OSI4VKkEqs As String
+    Dim m_strItemWhereClause As String
 
     Private Sub cboItemCode_Enter(sender As Object, e As EventArgs) Handles cboItemCode.Enter
         If Fvu4h2kwJF = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162002) Then
@@ -43,32 +43,32 @@ Partial Public Class XtraUserCtrlMonthEnd
                 cboItemCode.EditValue = Nothing
                 cboItemCode.Properties.NullText = objRet.arrItemCode(0).ToString & Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162178)
             End If
-            OSI4VKkEqs = objRet.strWhereClause
+            m_strItemWhereClause = objRet.strWhereClause
         End If
     End Sub
 
     Private Sub updEndDate_EditValueChanged(sender As Object, e As EventArgs) Handles updEndDate.EditValueChanged
-        AcpKcddPm(DateUtil.GetDateRange(CDate(updStartDate.EditValue), CDate(updEndDate.EditValue)))
+        SetRangeFromText(DateUtil.GetDateRange(CDate(updStartDate.EditValue), CDate(updEndDate.EditValue)))
     End Sub
 
     Private Sub updEndDate_MouseDown(sender As Object, e As MouseEventArgs) Handles updEndDate.MouseDown
-        AcpKcddPm(DateUtil.GetDateRange(CDate(updStartDate.EditValue), CDate(updEndDate.EditValue)))
+        SetRangeFromText(DateUtil.GetDateRange(CDate(updStartDate.EditValue), CDate(updEndDate.EditValue)))
     End Sub
 
     Private Sub updEndDate_KeyDown(sender As Object, e As KeyEventArgs) Handles updEndDate.KeyDown
-        AcpKcddPm(DateUtil.GetDateRange(CDate(updStartDate.EditValue), CDate(updEndDate.EditValue)))
+        SetRangeFromText(DateUtil.GetDateRange(CDate(updStartDate.EditValue), CDate(updEndDate.EditValue)))
     End Sub
 
     Private Sub updStartDate_EditValueChanged(sender As Object, e As EventArgs) Handles updStartDate.EditValueChanged
-        AcpKcddPm(DateUtil.GetDateRange(CDate(updStartDate.EditValue), CDate(updEndDate.EditValue)))
+        SetRangeFromText(DateUtil.GetDateRange(CDate(updStartDate.EditValue), CDate(updEndDate.EditValue)))
     End Sub
 
     Private Sub updStartDate_MouseDown(sender As Object, e As MouseEventArgs) Handles updStartDate.MouseDown
-        AcpKcddPm(DateUtil.GetDateRange(CDate(updStartDate.EditValue), CDate(updEndDate.EditValue)))
+        SetRangeFromText(DateUtil.GetDateRange(CDate(updStartDate.EditValue), CDate(updEndDate.EditValue)))
     End Sub
 
     Private Sub updStartDate_KeyDown(sender As Object, e As KeyEventArgs) Handles updStartDate.KeyDown
-        AcpKcddPm(DateUtil.GetDateRange(CDate(updStartDate.EditValue), CDate(updEndDate.EditValue)))
+        SetRangeFromText(DateUtil.GetDateRange(CDate(updStartDate.EditValue), CDate(updEndDate.EditValue)))
     End Sub
 
     Private Sub updEndDate_FormatEditValue(sender As Object, e As DevExpress.XtraEditors.Controls.ConvertEditValueEventArgs) Handles updEndDate.FormatEditValue

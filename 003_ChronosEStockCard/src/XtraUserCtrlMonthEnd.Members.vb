@@ -85,11 +85,6 @@ Partial Public Class XtraUserCtrlMonthEnd
         UserLayoutFile.Save(view, CStr(key), userID, company)
     End Sub
 
-    ''' <summary>The period box follows the dates (SetRangeFromText).</summary>
-    Private Sub AcpKcddPm(ByVal rangeText As String)
-        SetRangeFromText(rangeText)
-    End Sub
-
     ''' <summary>The report can run only while the company database answers.</summary>
     Private Function CheckConnectPrimaryDatabase() As Boolean
         If Globals.g_DbConnection Is Nothing Then Return False
