@@ -18,7 +18,7 @@ Partial Public Class XtraUserctrlGC
 
     Private m_dsReportResult As DataSet
 
-    Private ama As GridView
+    Private m_gvItemsDetail As GridView
 
     ''' <summary>
     ''' Loads a master/detail pair and binds it to gc, with a new detail view under the "Items"
@@ -62,22 +62,22 @@ Partial Public Class XtraUserctrlGC
 
         gc.DataSource = m_dsReportResult.Tables(MasterTbl)
         gc.ForceInitialize()
-        ama = Nothing
+        m_gvItemsDetail = Nothing
         ' A new detail view is created on every run. The handlers attached in the Format method
         ' therefore bind once to each new view rather than stacking on one view.
-        ama = New GridView(gc)
-        ama.HorzScrollVisibility = ScrollVisibility.Always
-        ama.VertScrollVisibility = ScrollVisibility.Always
-        ama.OptionsView.ColumnAutoWidth = False
-        ama.OptionsBehavior.Editable = False
-        ama.BestFitColumns()
+        m_gvItemsDetail = New GridView(gc)
+        m_gvItemsDetail.HorzScrollVisibility = ScrollVisibility.Always
+        m_gvItemsDetail.VertScrollVisibility = ScrollVisibility.Always
+        m_gvItemsDetail.OptionsView.ColumnAutoWidth = False
+        m_gvItemsDetail.OptionsBehavior.Editable = False
+        m_gvItemsDetail.BestFitColumns()
 
         gc.LevelTree.Nodes.Clear()
-        gc.LevelTree.Nodes.Add("Items", ama)
-        ama.PopulateColumns(m_dsReportResult.Tables("GRNNO"))
+        gc.LevelTree.Nodes.Add("Items", m_gvItemsDetail)
+        m_gvItemsDetail.PopulateColumns(m_dsReportResult.Tables("GRNNO"))
         gv.PopulateColumns(m_dsReportResult.Tables("ItemsReserve"))
 
-        FormatReportgridViewSR002(gv, ama)
+        FormatReportgridViewSR002(gv, m_gvItemsDetail)
 
     End Sub
 
@@ -147,20 +147,20 @@ Partial Public Class XtraUserctrlGC
 
         gc.DataSource = m_dsReportResult.Tables("GRN")
         gc.ForceInitialize()
-        ama = Nothing
-        ama = New GridView(gc)
-        ama.HorzScrollVisibility = ScrollVisibility.Always
-        ama.VertScrollVisibility = ScrollVisibility.Always
-        ama.OptionsView.ColumnAutoWidth = False
-        ama.OptionsBehavior.Editable = False
-        ama.BestFitColumns()
+        m_gvItemsDetail = Nothing
+        m_gvItemsDetail = New GridView(gc)
+        m_gvItemsDetail.HorzScrollVisibility = ScrollVisibility.Always
+        m_gvItemsDetail.VertScrollVisibility = ScrollVisibility.Always
+        m_gvItemsDetail.OptionsView.ColumnAutoWidth = False
+        m_gvItemsDetail.OptionsBehavior.Editable = False
+        m_gvItemsDetail.BestFitColumns()
 
         gc.LevelTree.Nodes.Clear()
-        gc.LevelTree.Nodes.Add("Items", ama)
-        ama.PopulateColumns(m_dsReportResult.Tables(DetailTbl))
+        gc.LevelTree.Nodes.Add("Items", m_gvItemsDetail)
+        m_gvItemsDetail.PopulateColumns(m_dsReportResult.Tables(DetailTbl))
         gv.PopulateColumns(m_dsReportResult.Tables(MasterTbl))
 
-        FormatReportgridViewSR003(gv, ama)
+        FormatReportgridViewSR003(gv, m_gvItemsDetail)
 
     End Sub
 

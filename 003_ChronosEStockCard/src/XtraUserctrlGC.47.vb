@@ -63,9 +63,9 @@ Partial Public Class XtraUserctrlGC
                 Exit Sub
             Else
                 Dim dvTemp As DataView
-                Dim ibs As DataViewManager = New DataViewManager(dsTemp)
+                Dim dvmTemp As DataViewManager = New DataViewManager(dsTemp)
                 ' Only the first table of the result set is bound. Any further tables are ignored.
-                dvTemp = ibs.CreateDataView(dsTemp.Tables(0))
+                dvTemp = dvmTemp.CreateDataView(dsTemp.Tables(0))
                 gc.DataSource = dvTemp
                 ' Columns are created from the loaded table, so this must run before formatting,
                 ' which looks columns up by field name.
@@ -135,8 +135,8 @@ Partial Public Class XtraUserctrlGC
                 Exit Sub
             Else
                 Dim dvTemp As DataView
-                Dim ibs As DataViewManager = New DataViewManager(dsTemp)
-                dvTemp = ibs.CreateDataView(dsTemp.Tables(0))
+                Dim dvmTemp As DataViewManager = New DataViewManager(dsTemp)
+                dvTemp = dvmTemp.CreateDataView(dsTemp.Tables(0))
                 gc.DataSource = dvTemp
                 gv.PopulateColumns(CType(dsTemp.Tables(0), DataTable))
                 FormatReportgridViewRS038(gv)
@@ -205,8 +205,8 @@ Partial Public Class XtraUserctrlGC
                 Exit Sub
             Else
                 Dim dvTemp As DataView
-                Dim ibs As DataViewManager = New DataViewManager(dsTemp)
-                dvTemp = ibs.CreateDataView(dsTemp.Tables(0))
+                Dim dvmTemp As DataViewManager = New DataViewManager(dsTemp)
+                dvTemp = dvmTemp.CreateDataView(dsTemp.Tables(0))
                 gc.DataSource = dvTemp
                 gv.PopulateColumns(CType(dsTemp.Tables(0), DataTable))
                 FormatReportgridViewRS038Details(gv)
