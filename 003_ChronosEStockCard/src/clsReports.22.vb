@@ -6,9 +6,9 @@ Partial Public Class clsReports
 
 #Region "Sales Delivery Order"
     Public Function GetSalesDOSummary(ByRef dbconn As DBsetting, ByVal company_id As Integer, ByVal ds As DataSet, Optional ByVal strwhereclause As String = "", Optional ByVal intRowLimit As Integer = -1) As DataSet
-        Dim dboCCo As New clsCustomInfoOp
-        dboCCo.RestoreCustomLName(clsReports_lang.strSql_General_39)
-        dboCCo.ReserveColStr("A.SOHeadID,PfxDONum,DONo,Type,DocDate,STerms,DueDate,STypeID,Salesman,Remark,ShipRemark,HDisc1,HDisc,BCID" _
+        Dim objCustomInfoOp As New clsCustomInfoOp
+        objCustomInfoOp.RestoreCustomLName(clsReports_lang.strSql_General_39)
+        objCustomInfoOp.ReserveColStr("A.SOHeadID,PfxDONum,DONo,Type,DocDate,STerms,DueDate,STypeID,Salesman,Remark,ShipRemark,HDisc1,HDisc,BCID" _
                              & ",Status,Extra,SICount,PPCount,DCount,UID,TimeStamp,PickListID,PickedDraft,PickList,PickDate,PickTime" _
                              & ",HQID,HQNo,Code,Name,Addr1,Addr2,Addr3,Addr4,AttentionTo,mPhone,Phone1,Phone2,Fax1,mEmail,Email" _
                              & ",SDOCode,SDOName,SDOMPhone,SDOPhone1,SDOPhone2,SDOEmail,SDOSalesMan,Creator")
@@ -41,7 +41,7 @@ Partial Public Class clsReports
             strSQL.Append(clsReports_lang.strSql_SDOSum_09)
             strSQL.Append(clsReports_lang.strSql_SDOSum_10)
             strSQL.Append(clsReports_lang.strSql_SDOSum_11)
-            strSQL.Append(dboCCo.RemoveLastChar(dboCCo.GetColStrBuilderAs()))
+            strSQL.Append(objCustomInfoOp.RemoveLastChar(objCustomInfoOp.GetColStrBuilderAs()))
             strSQL.Append(clsReports_lang.strSql_SDOSum_12)
             strSQL.Append(clsReports_lang.strSql_SDOSum_13)
             strSQL.Append(clsReports_lang.strSql_SDOSum_14)
@@ -50,7 +50,7 @@ Partial Public Class clsReports
             strSQL.Append(clsReports_lang.strSql_SDOSum_17)
             strSQL.Append(clsReports_lang.strSql_IvcJoin_01 & company_id & clsReports_lang.strSql_UserJoin_01)
             If Not strwhereclause.ToString = String.Empty Then strSQL.Append(" and " & strwhereclause)
-            strSQL.Append(clsReports_lang.strSql_IvcSumOrderBy_01 & dboCCo.GetColStrBuilder() & clsReports_lang.strSql_SIGroupBy_01)
+            strSQL.Append(clsReports_lang.strSql_IvcSumOrderBy_01 & objCustomInfoOp.GetColStrBuilder() & clsReports_lang.strSql_SIGroupBy_01)
             strSQL.Append(clsReports_lang.strSql_OrderSumGroupBy_01)
             strSQL.Append(clsReports_lang.strSql_OrderSumGroupBy_02)
             strSQL.Append(clsReports_lang.strSql_OrderSumGroupBy_03)
@@ -75,9 +75,9 @@ Partial Public Class clsReports
 
 #Region "Sales Invoice"
     Public Function GetSalesInvoiceSummary(ByRef dbconn As DBsetting, ByVal company_id As Integer, ByVal ds As DataSet, Optional ByVal strwhereclause As String = "", Optional ByVal intRowLimit As Integer = -1) As DataSet
-        Dim dboCCo As New clsCustomInfoOp
-        dboCCo.RestoreCustomLName(clsReports_lang.strSql_General_40)
-        dboCCo.ReserveColStr("A.SIHeadID,PfxINVNum,InvoiceNo,Type,Company,DocDate,STerms,DueDate,STypeID,Salesman,Remark,ShipRemark,IRemark" _
+        Dim objCustomInfoOp As New clsCustomInfoOp
+        objCustomInfoOp.RestoreCustomLName(clsReports_lang.strSql_General_40)
+        objCustomInfoOp.ReserveColStr("A.SIHeadID,PfxINVNum,InvoiceNo,Type,Company,DocDate,STerms,DueDate,STypeID,Salesman,Remark,ShipRemark,IRemark" _
                              & ",SONo,DONo,HDisc1,HDisc,BCID" _
                              & ",Status,Extra,PPCount,DCount,IHInfo,UID,TimeStamp,PickListID,PickedDraft,PickList,PickDate,PickTime" _
                              & ",HQID,HQNo,Code,Name,Addr1,Addr2,Addr3,Addr4" _
@@ -110,7 +110,7 @@ Partial Public Class clsReports
             strSQL.Append(clsReports_lang.strSql_SISum_05)
             strSQL.Append(clsReports_lang.strSql_SISum_06)
             strSQL.Append(clsReports_lang.strSql_SISum_07)
-            strSQL.Append(dboCCo.RemoveLastChar(dboCCo.GetColStrBuilderAs()))
+            strSQL.Append(objCustomInfoOp.RemoveLastChar(objCustomInfoOp.GetColStrBuilderAs()))
             strSQL.Append(clsReports_lang.strSql_SISum_08)
             strSQL.Append(clsReports_lang.strSql_SISum_09)
             strSQL.Append(clsReports_lang.strSql_SISum_10)
@@ -119,7 +119,7 @@ Partial Public Class clsReports
             strSQL.Append(clsReports_lang.strSql_SISum_13)
             strSQL.Append(clsReports_lang.strSql_IvcJoin_01 & company_id & clsReports_lang.strSql_UserJoin_01)
             If Not strwhereclause.ToString = String.Empty Then strSQL.Append(" and " & strwhereclause)
-            strSQL.Append(clsReports_lang.strSql_IvcSumOrderBy_01 & dboCCo.GetColStrBuilder() & clsReports_lang.strSql_SIGroupBy_01)
+            strSQL.Append(clsReports_lang.strSql_IvcSumOrderBy_01 & objCustomInfoOp.GetColStrBuilder() & clsReports_lang.strSql_SIGroupBy_01)
             strSQL.Append(clsReports_lang.strSql_IvcSumOrderBy_02)
             strSQL.Append(clsReports_lang.strSql_IvcSumOrderBy_03)
             strSQL.Append(clsReports_lang.strSql_AgingGroupBy_03)
@@ -137,7 +137,7 @@ Partial Public Class clsReports
             dbconn.CloseDB()
             strSQL = Nothing
         Finally
-            dboCCo = Nothing
+            objCustomInfoOp = Nothing
         End Try
         Return ds
     End Function

@@ -14,15 +14,15 @@ Partial Public Class clsReports
 
         Try
             If Not IsDate(ReferenceDate) Then Return ds
-            Dim dt6MonthsAgo As String = GetStartOfMonth(ReferenceDate, sys_date_format)
-            Dim etd As String = GetEndOfMonth(ReferenceDate, sys_date_format)
+            Dim strStartOfMonth As String = GetStartOfMonth(ReferenceDate, sys_date_format)
+            Dim strEndOfMonth As String = GetEndOfMonth(ReferenceDate, sys_date_format)
             objDBAdp = New SqlClient.SqlDataAdapter
             strSQL = New System.Text.StringBuilder
             strSQL.Append("SELECT " & strRowLimit & " PrdId as ProductId , StorageLocationId, LotNumber as BatchNo, ")
             strSQL.Append("(SELECT ISNULL(SUM(iv.GRQty - iv.IssueQty),0) FROM VW_TRN_Invoice iv ")
             strSQL.Append("WHERE iv.ProductId = TblGRDetail.PrdId AND iv.BatchNo = TblGRDetail.LotNumber ")
             strSQL.Append("AND iv.StorageLocationId = TblGRDetail.StorageLocationId ")
-            strSQL.Append("AND iv.REFERENCEDATE >= '" & Format(DateAdd(DateInterval.Month, -6, CDate(dt6MonthsAgo)), sys_date_format) & "' AND iv.REFERENCEDATE < '" & Format(CDate(dt6MonthsAgo), sys_date_format) & "') AS OPQty, ")
+            strSQL.Append("AND iv.REFERENCEDATE >= '" & Format(DateAdd(DateInterval.Month, -6, CDate(strStartOfMonth)), sys_date_format) & "' AND iv.REFERENCEDATE < '" & Format(CDate(strStartOfMonth), sys_date_format) & "') AS OPQty, ")
             strSQL.Append("(SELECT ISNULL(SUM(iv.GRQty),0) ")
             strSQL.Append("FROM VW_TRN_Invoice iv ")
             strSQL.Append("WHERE iv.ProductId = TblGRDetail.PrdId ")
@@ -74,7 +74,7 @@ Partial Public Class clsReports
             Else
                 strSQL.Append("(SELECT ISNULL(SUM(iv.GRQty - iv.IssueQty),0) FROM VW_TRN_Invoice iv ")
                 strSQL.Append("WHERE iv.ProductId = TblGRDetail.PrdId AND iv.BatchNo = TblGRDetail.LotNumber ")
-                strSQL.Append("AND iv.REFERENCEDATE >= '" & Format(DateAdd(DateInterval.Month, -6, CDate(dt6MonthsAgo)), sys_date_format) & "' AND iv.REFERENCEDATE <= '" & Format(CDate(etd), sys_date_format) & "' ")
+                strSQL.Append("AND iv.REFERENCEDATE >= '" & Format(DateAdd(DateInterval.Month, -6, CDate(strStartOfMonth)), sys_date_format) & "' AND iv.REFERENCEDATE <= '" & Format(CDate(strEndOfMonth), sys_date_format) & "' ")
                 strSQL.Append("AND iv.StorageLocationId = TblGRDetail.StorageLocationId ")
                 strSQL.Append(") AS ClosingQty ")
             End If
