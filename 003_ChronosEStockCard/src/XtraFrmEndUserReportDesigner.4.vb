@@ -77,16 +77,16 @@ Partial Public Class XtraFrmEndUserReportDesigner
             If (r.Item(CN.report_type).ToString() = ReportType.FromEmerge3_cs) Then
                 report_mode = XtraFrmEndUserReportDesigner.MODE_EDIT
                 Dim code_with_no_ext As String = r.Item(CN.report_file_name).ToString
-                Dim xhForm As New XtraFrmReportDesigner()
-                Dim xdp As XRDesignPanel = xhForm.XrDesignPanel1
+                Dim frmReportDesigner As New XtraFrmReportDesigner()
+                Dim designPanel As XRDesignPanel = frmReportDesigner.XrDesignPanel1
                 ' Templates are saved by file name with zero ids; stored reports below pass an
                 ' empty name with their report and row ids instead.
-                xdp.AddCommandHandler(New SaveCommandHandler(xdp, report_mode, code_with_no_ext, 0, 0, m_dsReport))
-                xdp.AddCommandHandler(New CloseButton(xdp))
-                xdp.OpenReport(C.REPORT_PATH + FOLDER_DESIGN_TEMPLATE & code_with_no_ext & C.REPORT_EXT)
-                xhForm.Show()
-                xhForm.WindowState = FormWindowState.Maximized
-                xhForm.StartPosition = FormStartPosition.CenterScreen
+                designPanel.AddCommandHandler(New SaveCommandHandler(designPanel, report_mode, code_with_no_ext, 0, 0, m_dsReport))
+                designPanel.AddCommandHandler(New CloseButton(designPanel))
+                designPanel.OpenReport(C.REPORT_PATH + FOLDER_DESIGN_TEMPLATE & code_with_no_ext & C.REPORT_EXT)
+                frmReportDesigner.Show()
+                frmReportDesigner.WindowState = FormWindowState.Maximized
+                frmReportDesigner.StartPosition = FormStartPosition.CenterScreen
             Else
                 report_mode = XtraFrmEndUserReportDesigner.MODE_EDIT
                 ' Without a report_id there is no layout to load, so the user gets a message
@@ -102,15 +102,15 @@ Partial Public Class XtraFrmEndUserReportDesigner
                         Dim rp As New ReportDocument()
                         rp.LoadLayout(readreportdata)
 
-                        Dim xhForm As New XtraFrmReportDesigner()
-                        Dim xdp As XRDesignPanel = xhForm.XrDesignPanel1
+                        Dim frmReportDesigner As New XtraFrmReportDesigner()
+                        Dim designPanel As XRDesignPanel = frmReportDesigner.XrDesignPanel1
 
-                        xdp.AddCommandHandler(New SaveCommandHandler(xdp, report_mode, "", original_rpt_id, original_id, m_dsReport))
-                        xdp.AddCommandHandler(New CloseButton(xdp))
-                        xdp.OpenReport(rp)
-                        xhForm.Show()
-                        xhForm.WindowState = FormWindowState.Maximized
-                        xhForm.StartPosition = FormStartPosition.CenterScreen
+                        designPanel.AddCommandHandler(New SaveCommandHandler(designPanel, report_mode, "", original_rpt_id, original_id, m_dsReport))
+                        designPanel.AddCommandHandler(New CloseButton(designPanel))
+                        designPanel.OpenReport(rp)
+                        frmReportDesigner.Show()
+                        frmReportDesigner.WindowState = FormWindowState.Maximized
+                        frmReportDesigner.StartPosition = FormStartPosition.CenterScreen
                     Catch ex As System.Exception
                         XtraMessageBox.Show(ex.Message)
                     End Try
