@@ -3,7 +3,7 @@
 ' choices are kept in, and the text a report without privilege gets.
 Partial Public Class XtraFrmReportList
 
-    Private ReadOnly Property f_ActivationManager As ClsUserManager
+    Private ReadOnly Property f_CurrentUser As ClsUserManager
         Get
             Return g_CurrentUser
         End Get

@@ -242,268 +242,268 @@ Partial Public Class XtraFrmReportList
 
         Select Case strName.ToUpper
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return ""
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return ""
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return ""
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return ""
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return ""
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return ""
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return ""
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return ""
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return ""
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return ""
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_Node0_nd26_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_Node0_nd27_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_Node0_nd28_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_Node0_nd29_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_Node0_nd58_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_Node0_nd30_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_Node0_nd31_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_Node0_Nd073_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_DailyStock_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_Node1_nd33_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_Node2_nd33_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_Node2_nd34_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_Node2_nd63_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_Node3_nd35_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_Node3_nd36_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_Node3_nd37_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_tv_alert_details
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_Node4_nd39_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_Node5_nd40_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_Node5_nd41_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_Node5_nd42_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_Node5_nd43_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_Node5_nd44_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_NdSupplier_nd45_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_NdSupplier_nd46_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_Node5_nd47_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_ndCustomer_nd48_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_Node5_nd49_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_Node5_nd50_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_Node6_nd51_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_ndCustomer_Nd071_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_ndCustomer_Nd072_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_Node0_nd52_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_Node0_nd53_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_Node6_nd54_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_Node6_nd55_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_Node6_nd56_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_Node6_nd57_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_ndCustomer_nd069_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_ndCustomer_nd067_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_ndCustomer_nd066_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return ""
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return ""
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_ndCustomer_Node0_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_ndCustomer_Node1_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_ndCustomer_Node2_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_ndCustomer_Node3_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_ndCustomer_Node4_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_ndCustomer_Node5_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_ndCustomer_Node6_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_ndCustomer_Node7_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_ndCustomer_Node8_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_ndCustomer_Node9_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_ndCustomer_Node10_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_ndCustomer_Node11_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_NdSupplier_Node0_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_NdSupplier_Node1_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_NdSupplier_Node2_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_NdSupplier_Node3_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_NdSupplier_Node4_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_NdSupplier_Node5_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_NdSupplier_Node6_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_ndCustomer_Node12_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_Node2_Node0_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return My.Resources.Resources.String_FrmMain_tvReport_Node2_Node1_Text
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return ""
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return ""
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return ""
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return ""
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return ""
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return ""
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return ""
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return ""
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return ""
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return ""
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return ""
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return ""
             Case "".ToUpper
-                If Not f_ActivationManager.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
+                If Not f_CurrentUser.IsPrivilegesCodeAllowed("") Then Return szNoPrivilege
                 Return ""
         End Select
 
@@ -1021,38 +1021,38 @@ Partial Public Class XtraFrmReportList
     ''' the result to see whether Save was pressed.
     ''' </summary>
     Public Shared Function ReportListResults(ByVal SelectedList As ArrayList, ByVal MenuName As String) As ReportListResult
-        Dim audItem As New XtraFrmReportList
+        Dim frmReportList As New XtraFrmReportList
 
-        audItem.StartPosition = FormStartPosition.CenterScreen
-        audItem.WindowState = FormWindowState.Normal
+        frmReportList.StartPosition = FormStartPosition.CenterScreen
+        frmReportList.WindowState = FormWindowState.Normal
 
         '' Restore report list
-        audItem.SelectedList = SelectedList
-        audItem.SaveMenuName = MenuName
+        frmReportList.SelectedList = SelectedList
+        frmReportList.SaveMenuName = MenuName
 
-        audItem.ShowDialog()
+        frmReportList.ShowDialog()
 
-        audItem.Dispose()
-        Return (audItem.m_ReportListResult)
+        frmReportList.Dispose()
+        Return (frmReportList.m_ReportListResult)
     End Function
 
     ''' <summary>
     ''' Marks every row whose lRowIndex equals the given text. Rows already marked Deleted are
     ''' skipped. The rows stay in the table until AcceptChanges.
     ''' </summary>
-    Private Function DeleteDatasetRows(ByRef ds As Data.DataSet, ByVal ErrorMessage As String) As Data.DataSet
-        Dim associations As System.Data.DataRow() = ds.Tables(0).Select("lRowIndex='" + ErrorMessage + "'")
-        If associations.Length > 0 Then
-            Dim currentProduct As Data.DataRow
-            For Each currentProduct In associations
-                If currentProduct.RowState <> DataRowState.Deleted Then
-                    currentProduct.Delete()
+    Private Function DeleteDatasetRows(ByRef ds As Data.DataSet, ByVal rowIndex As String) As Data.DataSet
+        Dim matchingRows As System.Data.DataRow() = ds.Tables(0).Select("lRowIndex='" + rowIndex + "'")
+        If matchingRows.Length > 0 Then
+            Dim matchingRow As Data.DataRow
+            For Each matchingRow In matchingRows
+                If matchingRow.RowState <> DataRowState.Deleted Then
+                    matchingRow.Delete()
                 End If
-                currentProduct = Nothing
+                matchingRow = Nothing
             Next
         Else
             '' no record found
-            XtraMessageBox.Show(ErrorMessage + " record found.")
+            XtraMessageBox.Show(rowIndex + " record found.")
         End If
         Return ds
     End Function
@@ -1218,7 +1218,7 @@ Partial Public Class XtraFrmReportList
             End If
 
             ' Create a new file and write report chose layout.
-            Dim writer As New System.Xml.XmlTextWriter(f_szCfgPath & "\SaveReportChosen\" & MenuName & "_" & f_ActivationManager.UserID & "_" & f_iCompID.ToString & ".xml", enc)
+            Dim writer As New System.Xml.XmlTextWriter(f_szCfgPath & "\SaveReportChosen\" & MenuName & "_" & f_CurrentUser.UserID & "_" & f_iCompID.ToString & ".xml", enc)
 
             ' Start the document.
 
