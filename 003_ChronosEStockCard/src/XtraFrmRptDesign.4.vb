@@ -184,8 +184,8 @@ Partial Public Class XtraFrmRptDesign
                                 Dim oFile As FileInfo
                                 For Each oFile In oFiles
                                     Dim fileName As String = oFile.FullName.Substring(InStrRev(oFile.FullName, "\"))
-                                    Dim abc() As String = fileName.Split(CChar("."))
-                                    If row("SDOCNAME").ToString = abc(0) Then
+                                    Dim fileNameParts() As String = fileName.Split(CChar("."))
+                                    If row("SDOCNAME").ToString = fileNameParts(0) Then
                                         Dim WriteTime As String = oFile.LastWriteTime.ToString(DateTimeFormat)
                                         rowRemoveDoc("SDOCTYPEVER") = User.UserID
                                         rowRemoveDoc("SDOCTYPEDATE") = WriteTime
