@@ -222,7 +222,7 @@ Partial Public Class XtraFrmEndUserReportDesigner
         Try
 
             Dim newRow As DataRow
-            Dim lsR() As DataRow
+            Dim matchingRows() As DataRow
             Dim r As DataRow
             If Not m_dsReport Is Nothing AndAlso m_dsReport.Tables.Count > 0 Then
                 ' Modes other than MODE_ADD and MODE_EDIT leave the list untouched.
@@ -249,9 +249,9 @@ Partial Public Class XtraFrmEndUserReportDesigner
                 ElseIf mode = MODE_EDIT Then
                     ' Looks up the row by its old REPORT_ID. Only the first row that is not
                     ' deleted is updated, and its REPORT_ID is replaced with new_rpt_id.
-                    lsR = m_dsReport.Tables(0).Select("REPORT_ID=" + CStr(id))
-                    If lsR.Length > 0 Then
-                        For Each r In lsR
+                    matchingRows = m_dsReport.Tables(0).Select("REPORT_ID=" + CStr(id))
+                    If matchingRows.Length > 0 Then
+                        For Each r In matchingRows
                             If Not r.RowState = DataRowState.Deleted Then
                                 r("UPDATE_DATE") = Now.ToString(YYYY_MM_DD_HH_NN_SS_DASH2)
                                 r("USER_ID") = gUserInfo.UserID
