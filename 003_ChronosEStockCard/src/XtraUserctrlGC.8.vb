@@ -96,8 +96,8 @@ Partial Public Class XtraUserctrlGC
 
 #Region "Ref Txn No"
     ''' <summary>
-    ''' This clears m_strCachedExtraCostCode, the same field cleared by cboCommon_EditValueChanged, so a change in either
-    ''' box empties it.
+    ''' This clears m_strCachedExtraCostCode, the same field cleared by cboCommon_EditValueChanged,
+    ''' so a change in either box empties it.
     ''' </summary>
     Private Sub cboTxnNo_EditValueChanged( _
             ByVal c As Object, _
