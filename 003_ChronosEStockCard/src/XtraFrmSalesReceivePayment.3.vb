@@ -7,20 +7,20 @@ Partial Public Class XtraFrmSalesReceivePayment
 
 #Region "Screen Variable"
 
-    Private pbLrSfetFc As DataSet
-    Private CAQru26VpQ As DataSet
-    Private N58ryREjHQ As Integer 'revision no
-    Private RhorF6bsS4 As String 'Txn No
-    Private Fi0rGN2POR As String
-    Private bsNr7EQCL1 As DataTable 'Attachment
-    Private bpv As clsResultAdvancedSearchSales
-    Private ZSlr6GqlZM As SalesModuleConvertToInfo
+    Private m_dsMasterScheme As DataSet
+    Private m_dsTxnMaster As DataSet
+    Private m_RevTxnNo As Integer 'revision no
+    Private m_TxnNo As String 'Txn No
+    Private m_RevisionNo As String
+    Private m_Attachments As DataTable 'Attachment
+    Private m_SearchCriteria As clsResultAdvancedSearchSales
+    Private m_FromConvertToInfo As SalesModuleConvertToInfo
     Public Property FromConvertToInfo() As SalesModuleConvertToInfo
         Get
-            Return ZSlr6GqlZM
+            Return m_FromConvertToInfo
         End Get
         Set(ByVal value As SalesModuleConvertToInfo)
-            ZSlr6GqlZM = value
+            m_FromConvertToInfo = value
         End Set
     End Property
 
@@ -49,8 +49,8 @@ Partial Public Class XtraFrmSalesReceivePayment
 
                     ' On discard, attachments are removed only when the attachment table holds
                     ' pending changes.
-                    If bsNr7EQCL1 IsNot Nothing AndAlso bsNr7EQCL1.GetChanges IsNot Nothing Then
-                        RemoveAttachment(bsNr7EQCL1)
+                    If m_Attachments IsNot Nothing AndAlso m_Attachments.GetChanges IsNot Nothing Then
+                        RemoveAttachment(m_Attachments)
                     End If
 
                 ElseIf result = Windows.Forms.DialogResult.Cancel Then
@@ -186,18 +186,18 @@ Partial Public Class XtraFrmSalesReceivePayment
         ' Only View mode loads an existing transaction; other modes keep the blank screen.
         If ScreenMode = Global.Chronos.EStockCard.ScreenMode.View Then
             If Not InitScreenInfo Is Nothing Then
-                RhorF6bsS4 = InitScreenInfo.TxnNo
-                N58ryREjHQ = InitScreenInfo.RevTxnNo
+                m_TxnNo = InitScreenInfo.TxnNo
+                m_RevTxnNo = InitScreenInfo.RevTxnNo
                 ' NEWFLAG or a revision of -1 marks a transaction that was never saved, so there
                 ' is nothing to load.
-                If RhorF6bsS4.Trim <> NEWFLAG AndAlso N58ryREjHQ <> -1 Then
+                If m_TxnNo.Trim <> NEWFLAG AndAlso m_RevTxnNo <> -1 Then
 
                     ' The row is only a key holder for GetTxnMasterRow and is never added to the
-                    ' table. CAQru26VpQ must already hold a table with the txn no and revision
+                    ' table. m_dsTxnMaster must already hold a table with the txn no and revision
                     ' columns.
-                    Dim masterRow As DataRow = CAQru26VpQ.Tables(0).NewRow
-                    masterRow(COL_TXNNO) = RhorF6bsS4
-                    masterRow(COL_REVISIONNO) = N58ryREjHQ
+                    Dim masterRow As DataRow = m_dsTxnMaster.Tables(0).NewRow
+                    masterRow(COL_TXNNO) = m_TxnNo
+                    masterRow(COL_REVISIONNO) = m_RevTxnNo
                     GetTxnMasterRow(masterRow)
                     masterRow = Nothing
                     EnableControl(String.Empty)
@@ -323,12 +323,12 @@ Partial Public Class XtraFrmSalesReceivePayment
     Protected Sub InitNewTransactionValue()
         'This is used to initiate the screen value base on the DB store and also default
 
-        RhorF6bsS4 = NEWFLAG
+        m_TxnNo = NEWFLAG
         ' NEWFLAG together with revision -1 is the state InitScreenMode treats as an unsaved
         ' transaction.
-        N58ryREjHQ = -1
-        Fi0rGN2POR = "1"
-        Me.txtRevision.Text = Fi0rGN2POR
+        m_RevTxnNo = -1
+        m_RevisionNo = "1"
+        Me.txtRevision.Text = m_RevisionNo
         Me.txtTxnNo.Text = String.Empty
 
         Me.txtStatus.Text = String.Empty
@@ -352,7 +352,7 @@ Partial Public Class XtraFrmSalesReceivePayment
         Me.glkPayNo.EditValue = String.Empty
         Me.gcSearch.DataSource = Nothing
         ' A fresh, empty search result replaces any result from an earlier search.
-        Me.bpv = New clsResultAdvancedSearchSales
+        Me.m_SearchCriteria = New clsResultAdvancedSearchSales
     End Sub
 
     Protected Sub AddRestrictKeyStroke()
@@ -419,11 +419,11 @@ Partial Public Class XtraFrmSalesReceivePayment
         Me.gc.DataSource = Nothing
 
         'Clear Master DataSet
-        Me.pbLrSfetFc = Nothing
+        Me.m_dsMasterScheme = Nothing
         'fill in the master detail table
-        clsNewSalesReceivePayment.FillSalesReceivePaymentMasterScheme(Me.pbLrSfetFc)
+        clsNewSalesReceivePayment.FillSalesReceivePaymentMasterScheme(Me.m_dsMasterScheme)
 
-        data = Me.pbLrSfetFc.Tables(0).NewRow()
+        data = Me.m_dsMasterScheme.Tables(0).NewRow()
         Common.AddDBNullValueIntoDataRow(data)
 
         'Clear Detail DataSet

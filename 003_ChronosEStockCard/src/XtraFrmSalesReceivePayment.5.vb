@@ -71,7 +71,7 @@ Partial Public Class XtraFrmSalesReceivePayment
             _MasterRevInFo.strChequeNo = txtCheqRefNo.Text.Trim
         End If
         ' At -1 the status is forced to "5" instead of the text in the status box.
-        If N58ryREjHQ = -1 Then
+        If m_RevTxnNo = -1 Then
             _MasterRevInFo.strStatus = "5"
         Else
             _MasterRevInFo.strStatus = txtStatus.Text.Trim
@@ -122,13 +122,13 @@ Partial Public Class XtraFrmSalesReceivePayment
     ''' </summary>
     Protected Sub ShowAdvancedSearch(ByVal Sender As Object)
 
-        bpv.SoNo = Common.GetString(txtSearchSoNo.EditValue)
-        bpv.CustomerCode = Common.GetString(glkSearchCustomer.EditValue)
-        bpv = XtraFrmAdvancedSearchS.ShowAdvancdSearch(bpv)
+        m_SearchCriteria.SoNo = Common.GetString(txtSearchSoNo.EditValue)
+        m_SearchCriteria.CustomerCode = Common.GetString(glkSearchCustomer.EditValue)
+        m_SearchCriteria = XtraFrmAdvancedSearchS.ShowAdvancdSearch(m_SearchCriteria)
 
-        If Not bpv.Canceled Then
-            txtSearchSoNo.Text = bpv.SoNo
-            glkSearchCustomer.EditValue = bpv.CustomerCode
+        If Not m_SearchCriteria.Canceled Then
+            txtSearchSoNo.Text = m_SearchCriteria.SoNo
+            glkSearchCustomer.EditValue = m_SearchCriteria.CustomerCode
             ShowTransaction(Sender, Nothing)
         End If
     End Sub
@@ -228,7 +228,7 @@ Partial Public Class XtraFrmSalesReceivePayment
 
     End Sub
 
-    Dim uP2r52IfkT As Double
+    Dim m_ReceiveAmount As Double
 
     Private Sub cmdAutoFill_Click(ByVal c As Object, ByVal e As System.EventArgs) Handles cmdAutoFill.Click
         If gv.RowCount = 0 Then Exit Sub
@@ -238,7 +238,7 @@ Partial Public Class XtraFrmSalesReceivePayment
             If Common.GetDouble(txtReceiveAmt.Text) <= 0 Then
                 XtraMessageBox.Show(LookAndFeel, ("Receive Amount must be greater than Zero."), My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 ' A blank receive amount skips this check, and a zero or negative one stops here.
-                uP2r52IfkT = Common.GetDouble(txtReceiveAmt.Text)
+                m_ReceiveAmount = Common.GetDouble(txtReceiveAmt.Text)
                 Exit Sub
             End If
         End If
@@ -259,7 +259,7 @@ Partial Public Class XtraFrmSalesReceivePayment
         Next
 
         ' Set from the receive box before Cal_Receive_Amount runs.
-        uP2r52IfkT = Common.GetDouble(txtReceiveAmt.Text)
+        m_ReceiveAmount = Common.GetDouble(txtReceiveAmt.Text)
         Cal_Receive_Amount()
 
         If Common.GetDouble(txtNetAmount.EditValue) = 0 Then

@@ -325,7 +325,7 @@ Partial Public Class XtraFrmSalesReceivePayment
     End Sub
     ''' <summary>
     ''' Builds search criteria from the search editors, where Nothing or blank values become
-    ''' String.Empty, and adds the extra filters from bpv when it exists.
+    ''' String.Empty, and adds the extra filters from m_SearchCriteria when it exists.
     ''' </summary>
     Protected Sub GetSalesReceivePayDetail(ByVal Sender As System.Object)
         Dim criteria As New clsNewSalesReceivePayment.SearchSalesReceivePaymentCriteria
@@ -362,13 +362,13 @@ Partial Public Class XtraFrmSalesReceivePayment
         Else
             criteria.strStatus = String.Empty
         End If
-        If Not bpv Is Nothing Then
-            criteria.CustomerName = Common.GetString(bpv.CustomerName)
-            criteria.CreatorUser = Common.GetString(bpv.CreatorUser)
-            criteria.ModUser = Common.GetString(bpv.ModifiedUser)
-            criteria.SalesPerson = Common.GetString(bpv.SalesPerson)
-            criteria.TxnDateFrom = bpv.TxnFromDate
-            criteria.TxnDateTo = bpv.TxnToDate
+        If Not m_SearchCriteria Is Nothing Then
+            criteria.CustomerName = Common.GetString(m_SearchCriteria.CustomerName)
+            criteria.CreatorUser = Common.GetString(m_SearchCriteria.CreatorUser)
+            criteria.ModUser = Common.GetString(m_SearchCriteria.ModifiedUser)
+            criteria.SalesPerson = Common.GetString(m_SearchCriteria.SalesPerson)
+            criteria.TxnDateFrom = m_SearchCriteria.TxnFromDate
+            criteria.TxnDateTo = m_SearchCriteria.TxnToDate
         End If
 
         objBL = New clsNewSalesReceivePayment(objDBsetting)

@@ -143,10 +143,10 @@ Partial Public Class XtraFrmSalesReceivePayment
 #Region "The open payment under the names the pieces read it by"
     Private Property g_strTxnNo As String
         Get
-            Return If(RhorF6bsS4, String.Empty)
+            Return If(m_TxnNo, String.Empty)
         End Get
         Set(ByVal value As String)
-            RhorF6bsS4 = value
+            m_TxnNo = value
         End Set
     End Property
     Private Property strPreTxnNo As String
@@ -167,35 +167,35 @@ Partial Public Class XtraFrmSalesReceivePayment
     End Property
     Private Property g_intRevTxnNo As Integer
         Get
-            Return N58ryREjHQ
+            Return m_RevTxnNo
         End Get
         Set(ByVal value As Integer)
-            N58ryREjHQ = value
+            m_RevTxnNo = value
         End Set
     End Property
     Private Property intPreRevTxnNo As Integer
         Get
-            Return N58ryREjHQ
+            Return m_RevTxnNo
         End Get
         Set(ByVal value As Integer)
-            N58ryREjHQ = value
+            m_RevTxnNo = value
         End Set
     End Property
     Private Property m_intRevTxnNo As Integer
         Get
-            Return N58ryREjHQ
+            Return m_RevTxnNo
         End Get
         Set(ByVal value As Integer)
-            N58ryREjHQ = value
+            m_RevTxnNo = value
         End Set
     End Property
     ''' <summary>The revision text as loaded; a changed text saves a new revision.</summary>
     Private Property g_strRevisionNo As String
         Get
-            Return If(Fi0rGN2POR, String.Empty)
+            Return If(m_RevisionNo, String.Empty)
         End Get
         Set(ByVal value As String)
-            Fi0rGN2POR = value
+            m_RevisionNo = value
         End Set
     End Property
     Private Property strPreRevisionNo As String
@@ -217,11 +217,11 @@ Partial Public Class XtraFrmSalesReceivePayment
     ''' <summary>The attachments of the open payment.</summary>
     Private Property m_AttachmentDB As DataTable
         Get
-            If bsNr7EQCL1 Is Nothing Then bsNr7EQCL1 = New DataTable
-            Return bsNr7EQCL1
+            If m_Attachments Is Nothing Then m_Attachments = New DataTable
+            Return m_Attachments
         End Get
         Set(ByVal value As DataTable)
-            bsNr7EQCL1 = value
+            m_Attachments = value
         End Set
     End Property
     Private Property m_dsSalesRecPayTxnAttLinks As DataTable
@@ -338,7 +338,7 @@ Partial Public Class XtraFrmSalesReceivePayment
     Private Sub DeleteAttachment(ByVal attachID As Long)
         Dim info As New RemoveAttachmentInfo
         info.intAttachID = attachID
-        info.intRevTxnNo = N58ryREjHQ
+        info.intRevTxnNo = m_RevTxnNo
         info.intCompanyID = g_CompanyID
         Call New clsNewSalesReceivePayment(g_DbConnection).RemoveTxnAttachment(info)
     End Sub
