@@ -12,10 +12,8 @@ Imports clsZENREFEN.EmailFunction
 Partial Public Class XtraFrmSalesQuotation
     Inherits DevExpress.XtraEditors.XtraForm
 
-    'Required by the Windows Form Designer
-    Private DZdho0B72 As System.ComponentModel.IContainer
     Private bnp As DataSet = Nothing
-    Private bnq As New DataSet
+    Private m_dsOpenQuote As New DataSet
     Private pbLrSfetFc As DataSet = Nothing
     Private kX5rRM9Was As DataSet = Nothing
     Private pIQreOok9K As DataSet = Nothing
@@ -28,8 +26,8 @@ Partial Public Class XtraFrmSalesQuotation
     Private Fi0rGN2POR As Integer = -1
     Dim bsNr7EQCL1 As String = New clsZENREFENInflator.ZENREFENInflator.MindStar(3192580).LPInflator
     Dim gqbr0ObTMZ As String = New clsZENREFENInflator.ZENREFENInflator.MindStar(3192588).LPInflator
-    Dim bnr As New DataTable
-    Dim Myfr1lCiVs As New SalesModuleConvertToInfo
+    Dim m_AttachmentTable As New DataTable
+    Dim m_ConvertInfo As New SalesModuleConvertToInfo
     Dim MPCrCfpw04 As New clsResultAdvancedSearchSales
     ''' <summary>
     ''' A new form starts in View mode unless the caller assigns another mode.
@@ -57,8 +55,8 @@ Partial Public Class XtraFrmSalesQuotation
         ' already be finalized, so they are left alone.
         If disposing Then
             ' The container can still be Nothing, so it is checked first.
-            If Not DZdho0B72 Is Nothing Then
-                DZdho0B72.Dispose()
+            If Not components Is Nothing Then
+                components.Dispose()
             End If
         End If
         ' Runs in both paths so the base form always releases its own resources.

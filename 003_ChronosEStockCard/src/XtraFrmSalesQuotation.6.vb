@@ -124,7 +124,7 @@ Partial Public Class XtraFrmSalesQuotation
 
         ' Save works on a copy of the attachments. The copy is read back after success so the
         ' screen holds the saved state.
-        oSales.AttachmentTable = bnr.Copy()
+        oSales.AttachmentTable = m_AttachmentTable.Copy()
 
         If oSales.Save Then
             ' This must run before _CurrentTx is overwritten below, because it tests the
@@ -132,7 +132,7 @@ Partial Public Class XtraFrmSalesQuotation
             If _CurrentTx = "NEW" Then _
             txtStatus.Text = "NEW REVISION"
 
-            bnr = oSales.AttachmentTable.Copy()
+            m_AttachmentTable = oSales.AttachmentTable.Copy()
 
             ' The numbers returned by Save are kept so that the next save on this screen
             ' updates this record instead of creating another.
@@ -149,7 +149,7 @@ Partial Public Class XtraFrmSalesQuotation
             Call EnableControl(txtStatus.Text)
 
             'AcceptChange
-            bnq.AcceptChanges()
+            m_dsOpenQuote.AcceptChanges()
             p_dsAttachment.AcceptChanges()
             Call XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_COM_SAVE_OK, _
             My.Resources.Msg_Title_INFO, Windows.Forms.MessageBoxButtons.OK, _
@@ -316,8 +316,8 @@ Partial Public Class XtraFrmSalesQuotation
 
         ' A loaded quotation record supplies the ship-to. The memo and checkbox are used only
         ' when no record is loaded.
-        If Not bnq Is Nothing AndAlso bnq.Tables.Count > 0 AndAlso bnq.Tables(0).Rows.Count > 0 Then
-            _MasterRevInFo.strShipTo = bnq.Tables(0).Rows(0)("strShipTo").ToString
+        If Not m_dsOpenQuote Is Nothing AndAlso m_dsOpenQuote.Tables.Count > 0 AndAlso m_dsOpenQuote.Tables(0).Rows.Count > 0 Then
+            _MasterRevInFo.strShipTo = m_dsOpenQuote.Tables(0).Rows(0)("strShipTo").ToString
         Else
             If ChkShipSameBill.CheckState = Windows.Forms.CheckState.Checked Then
                 _MasterRevInFo.strShipTo = MemoBilLTo.Text
@@ -332,13 +332,13 @@ Partial Public Class XtraFrmSalesQuotation
             _MasterRevInFo.strSalesRep = ""
         End If
 
-        If Not bnq Is Nothing AndAlso bnq.Tables.Count > 0 AndAlso bnq.Tables(0).Rows.Count > 0 Then
+        If Not m_dsOpenQuote Is Nothing AndAlso m_dsOpenQuote.Tables.Count > 0 AndAlso m_dsOpenQuote.Tables(0).Rows.Count > 0 Then
 
             ' A null flag in the loaded record falls back to the checkbox.
-            If Convert.IsDBNull(bnq.Tables(0).Rows(0)(SQ.ship_bill_address_same)) Then
+            If Convert.IsDBNull(m_dsOpenQuote.Tables(0).Rows(0)(SQ.ship_bill_address_same)) Then
                 _MasterRevInFo.bShipToSame = ChkShipSameBill.Checked
             Else
-                _MasterRevInFo.bShipToSame = CBool(bnq.Tables(0).Rows(0)(SQ.ship_bill_address_same))
+                _MasterRevInFo.bShipToSame = CBool(m_dsOpenQuote.Tables(0).Rows(0)(SQ.ship_bill_address_same))
             End If
         Else
             _MasterRevInFo.bShipToSame = ChkShipSameBill.Checked

@@ -57,7 +57,6 @@ Partial Class XtraFrmSalesQuotation
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
-        Me.DZdho0B72 = Me.components
         Me.lycR5 = New DevExpress.XtraLayout.LayoutControlItem
         Me.lycR6 = New DevExpress.XtraLayout.LayoutControlItem
         Me.lycR7 = New DevExpress.XtraLayout.LayoutControlItem

@@ -232,7 +232,7 @@ Partial Public Class XtraFrmSalesQuotation
     ''' <summary>The loaded quotation's header (PopulateTxnMasterData): the set the save reads and accepts.</summary>
     Private ReadOnly Property dsOpenQuote As DataSet
         Get
-            Return bnq
+            Return m_dsOpenQuote
         End Get
     End Property
     Private PboClosedQuote As New DataSet
@@ -244,7 +244,7 @@ Partial Public Class XtraFrmSalesQuotation
     End Property
     Private ReadOnly Property m_dsSalesQuote As DataSet
         Get
-            Return bnq
+            Return m_dsOpenQuote
         End Get
     End Property
     Private ReadOnly Property dsMaster As DataSet
@@ -254,32 +254,32 @@ Partial Public Class XtraFrmSalesQuotation
     End Property
     Private Property m_dtAttachment As DataTable
         Get
-            Return bnr
+            Return m_AttachmentTable
         End Get
         Set(ByVal value As DataTable)
-            bnr = value
+            m_AttachmentTable = value
         End Set
     End Property
     Private Property dtiAttachment As DataTable
         Get
-            Return bnr
+            Return m_AttachmentTable
         End Get
         Set(ByVal value As DataTable)
-            bnr = value
+            m_AttachmentTable = value
         End Set
     End Property
     ''' <summary>The selected quotation's attachments, as the link and the save read them.</summary>
     Private Property dtAttachment As DataTable
         Get
-            Return bnr
+            Return m_AttachmentTable
         End Get
         Set(ByVal value As DataTable)
-            bnr = value
+            m_AttachmentTable = value
         End Set
     End Property
     Private ReadOnly Property p_dsAttachment As DataTable
         Get
-            Return bnr
+            Return m_AttachmentTable
         End Get
     End Property
     Private dsSO As DataSet
@@ -297,7 +297,7 @@ Partial Public Class XtraFrmSalesQuotation
     ''' <summary>Where the quotation is converted to.</summary>
     Private ReadOnly Property ConvertInfo As SalesModuleConvertToInfo
         Get
-            Return Myfr1lCiVs
+            Return m_ConvertInfo
         End Get
     End Property
     ''' <summary>The criteria of the last advanced search.</summary>
