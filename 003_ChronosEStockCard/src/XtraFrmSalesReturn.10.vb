@@ -11,12 +11,12 @@ Partial Public Class XtraFrmSalesReturn
 
 #Region "Global Variables Declaration"
 
-    Dim n5B9lYXDHw As DataSet 'UOM tables of the items
-    Dim ShB9b1Nolk As DataSet
-    Private brq As Integer 'Current revision Txn No
-    Private ZXb9dGpV0u As String 'Current sales return no
-    Private brr As String 'Current revision no
-    Private jgh9RveVrE As Integer
+    Dim m_dsItemUOM As DataSet 'UOM tables of the items
+    Dim m_dsCustomerLookup As DataSet
+    Private m_LoadedRevTxnNo As Integer 'Current revision Txn No
+    Private m_LoadedSalesReturnNo As String 'Current sales return no
+    Private m_LoadedRevisionNo As String 'Current revision no
+    Private m_NextRowNumber As Integer
 
 #End Region
 
@@ -131,7 +131,7 @@ Partial Public Class XtraFrmSalesReturn
                 If (dsSalesReturnDetailByCode.Tables(0).Rows.Count > 0) Then
                     ' Numbering runs on the fetched set before import, so the imported copies
                     ' carry the numbers it sets.
-                    GiveNumberToEachMasterRow(dsSalesReturnDetailByCode, jgh9RveVrE)
+                    GiveNumberToEachMasterRow(dsSalesReturnDetailByCode, m_NextRowNumber)
                     PopulateRowIntoSalesReturnDetail(dsSalesReturnDetailByCode)
                 End If
             End If
@@ -208,7 +208,7 @@ Partial Public Class XtraFrmSalesReturn
         ' The item code is escaped before it goes into the filter string, so a quote in the code
         ' does not break the expression. Any existing detail row for the item means its UOM list
         ' is already loaded, so the lookup runs at most once per item.
-        Dim foundRows As DataRow() = n5B9lYXDHw.Tables(TABLE_SALESUOM_DETAIL).Select("itemcode='" + pcPopUp.escape_copy(ItemCode).Trim() + "'")
+        Dim foundRows As DataRow() = m_dsItemUOM.Tables(TABLE_SALESUOM_DETAIL).Select("itemcode='" + pcPopUp.escape_copy(ItemCode).Trim() + "'")
 
         If foundRows.Length = 0 Then
             Dim dsUOMList As DataSet = Nothing
@@ -222,16 +222,16 @@ Partial Public Class XtraFrmSalesReturn
                             ' Rows.Find with a two-value key needs TABLE_SALESUOM to have a
                             ' two-column primary key (UOM code, then description). Without one it
                             ' throws.
-                            drFound = n5B9lYXDHw.Tables(TABLE_SALESUOM).Rows.Find(New String(1) {dtUOMList(FLD_UOMCODE).ToString(), _
+                            drFound = m_dsItemUOM.Tables(TABLE_SALESUOM).Rows.Find(New String(1) {dtUOMList(FLD_UOMCODE).ToString(), _
                                                                                                dtUOMList(FLD_UOMDESC).ToString()})
                             If drFound Is Nothing Then
                                 Dim dr As DataRow = Nothing
 
-                                dr = n5B9lYXDHw.Tables(TABLE_SALESUOM_DETAIL).NewRow()
+                                dr = m_dsItemUOM.Tables(TABLE_SALESUOM_DETAIL).NewRow()
                                 dr(FLD_UOMCODE_DETAIL) = dtUOMList(FLD_UOMCODE).ToString()
                                 dr(FLD_ITEMCODE) = dtUOMList(FLD_ITEMCODE).ToString()
 
-                                n5B9lYXDHw.Tables(TABLE_SALESUOM_DETAIL).Rows.Add(dr)
+                                m_dsItemUOM.Tables(TABLE_SALESUOM_DETAIL).Rows.Add(dr)
                             End If
 
                         End If
@@ -316,8 +316,8 @@ Partial Public Class XtraFrmSalesReturn
         dsCustomer.Dispose()
         dsCustomer = Nothing
         'Populate new record back into look up
-        PopulateCustomerLookup(gInfoSetting, gCompanyID, glkCustomer, ShB9b1Nolk, True)
-        PopulateCustomerLookup(gInfoSetting, gCompanyID, glkSearchCustomer, ShB9b1Nolk, True)
+        PopulateCustomerLookup(gInfoSetting, gCompanyID, glkCustomer, m_dsCustomerLookup, True)
+        PopulateCustomerLookup(gInfoSetting, gCompanyID, glkSearchCustomer, m_dsCustomerLookup, True)
     End Sub
 #End Region
 
@@ -420,12 +420,12 @@ Partial Public Class XtraFrmSalesReturn
             If ds.Tables.Count > 0 Then
                 If ds.Tables(0).Rows.Count > 0 Then
                     PopulateTxnMasterData(ds)
-                    Me.ZXb9dGpV0u = strDocCode
-                    Me.brq = intTxnNo
+                    Me.m_LoadedSalesReturnNo = strDocCode
+                    Me.m_LoadedRevTxnNo = intTxnNo
                     ' The revision number is read from the text box after PopulateTxnMasterData
                     ' has filled it. Reading it earlier would keep the previous revision. The
                     ' current document and revision are only updated when a master row was found.
-                    Me.brr = Me.txtrevision.Text.Trim()
+                    Me.m_LoadedRevisionNo = Me.txtrevision.Text.Trim()
                 End If
             End If
         End If
@@ -434,7 +434,7 @@ Partial Public Class XtraFrmSalesReturn
         Dim ds2 As DataSet = m_clsSalesReturn.GetTransactionDetail(sICriteria)
         If Not ds2 Is Nothing Then
             If ds2.Tables.Count > 0 Then
-                GiveNumberToEachMasterRow(ds2, jgh9RveVrE)
+                GiveNumberToEachMasterRow(ds2, m_NextRowNumber)
                 PopulateTxnDetailData(ds2)
             End If
         End If
@@ -446,21 +446,21 @@ Partial Public Class XtraFrmSalesReturn
                 If dsAtt.Tables(0).Rows.Count > 0 Then
                     ' A copy is kept so the attachment table does not depend on the returned
                     ' dataset.
-                    ZFi9HVAmCd = dsAtt.Tables(0).Copy
+                    m_dtAttachment = dsAtt.Tables(0).Copy
                 Else
                     ' Rows.Clear needs the attachment table to exist already. It must be set up
                     ' before the first record is loaded.
-                    ZFi9HVAmCd.Rows.Clear()
+                    m_dtAttachment.Rows.Clear()
                 End If
             Else
-                ZFi9HVAmCd.Rows.Clear()
+                m_dtAttachment.Rows.Clear()
             End If
         Else
-            ZFi9HVAmCd.Rows.Clear()
+            m_dtAttachment.Rows.Clear()
         End If
         ' The list is filled from a copy, so changes made through the list do not reach the stored
         ' attachment table.
-        PopulateAttachList(HyperLinkEditAttachment, ZFi9HVAmCd.Copy)
+        PopulateAttachList(HyperLinkEditAttachment, m_dtAttachment.Copy)
 
         PopulateConvertToInfo()
         m_clsSalesReturn = Nothing

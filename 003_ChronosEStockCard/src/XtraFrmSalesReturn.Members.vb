@@ -314,16 +314,8 @@ Partial Public Class XtraFrmSalesReturn
             Return m_dtAttachment
         End Get
     End Property
-    ''' <summary>The return's attachments as the link (m_dtAttach) and the list row's load (ZFi9HVAmCd) read them.</summary>
+    ''' <summary>The return's attachments as the link (m_dtAttach) and the list row's load (m_dtAttachment) read them.</summary>
     Private Property m_dtAttach As DataTable
-        Get
-            Return m_dtAttachment
-        End Get
-        Set(ByVal value As DataTable)
-            m_dtAttachment = value
-        End Set
-    End Property
-    Private Property ZFi9HVAmCd As DataTable
         Get
             Return m_dtAttachment
         End Get
