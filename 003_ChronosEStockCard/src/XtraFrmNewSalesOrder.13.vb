@@ -261,12 +261,12 @@ Partial Public Class XtraFrmNewSalesOrder
     Private Sub cmdPrint_Click(sender As Object, e As System.EventArgs) Handles cmdPrint.Click
 
         ' -1 means there is nothing to print, so the method exits before the cursor changes.
-        If RGkYrWYUt8 = -1 Then Exit Sub
+        If RevTxnNo = -1 Then Exit Sub
 
         Me.Cursor = Cursors.WaitCursor
 
         Dim fS As New clsPreviewSetting
-        If Not fS.PrintPrevieweStockCardReport(clsPreviewSetting.ReportTypeEnum.SalesOrder, RGkYrWYUt8.ToString, Me.LookAndFeel) Then
+        If Not fS.PrintPrevieweStockCardReport(clsPreviewSetting.ReportTypeEnum.SalesOrder, RevTxnNo.ToString, Me.LookAndFeel) Then
             ' The cursor is restored before the error dialog, so the wait cursor does not stay
             ' over the message.
             Me.Cursor = Cursors.Default

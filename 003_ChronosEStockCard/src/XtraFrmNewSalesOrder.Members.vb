@@ -189,7 +189,7 @@ Partial Public Class XtraFrmNewSalesOrder
         End Set
     End Property
     Private m_strRevisioNo As String = String.Empty
-    ''' <summary>The open revision as the clear and the report/convert opening (intRevTxnNo), confirm, convert and attachment (RevTxnNo) and print (RGkYrWYUt8) read it.</summary>
+    ''' <summary>The open revision as the clear and the report/convert opening (intRevTxnNo), confirm, convert, attachment and print (RevTxnNo) read it.</summary>
     Private Property intRevTxnNo As Integer
         Get
             Return m_intRevTxnNo
@@ -199,11 +199,6 @@ Partial Public Class XtraFrmNewSalesOrder
         End Set
     End Property
     Private ReadOnly Property RevTxnNo As Integer
-        Get
-            Return m_intRevTxnNo
-        End Get
-    End Property
-    Private ReadOnly Property RGkYrWYUt8 As Integer
         Get
             Return m_intRevTxnNo
         End Get
