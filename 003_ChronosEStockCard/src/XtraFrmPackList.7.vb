@@ -7,9 +7,9 @@ Imports Chronos.EStockCard.localhost
 
 Partial Public Class XtraFrmPackList : Inherits DevExpress.XtraEditors.XtraForm
 
-    Private CejDi3dMY6 As DataSet
-    Private NlmDHTPY4T As DataSet
-    Private Ma7Dfw9kbU As DataSet
+    Private m_dsSalesInChargeLookup As DataSet
+    Private m_dsItemUOMLookup As DataSet
+    Private m_dsCustomerLookup As DataSet
 
 #Region "Sub - Add Format to Grid Column"
     Protected Sub AddFormatToGridColumn()
@@ -180,7 +180,7 @@ Partial Public Class XtraFrmPackList : Inherits DevExpress.XtraEditors.XtraForm
     Protected Sub AddUOMIntoHashTbl(ByVal ItemCode As String)
 
         ' The filter uses the trimmed code, while the lookup below is given the code as passed.
-        Dim drArr() As DataRow = Me.NlmDHTPY4T.Tables("LookupItemUOM").Select("ItemCode" & _
+        Dim drArr() As DataRow = Me.m_dsItemUOMLookup.Tables("LookupItemUOM").Select("ItemCode" & _
                                                       "='" & RemoveSQuote(ItemCode).Trim & "'")
 
         If drArr.Length = 0 Then
@@ -194,14 +194,14 @@ Partial Public Class XtraFrmPackList : Inherits DevExpress.XtraEditors.XtraForm
                         Dim drFound As DataRow = Nothing
                         ' Rows.Find with two values needs a primary key of ItemCode plus UOM on
                         ' this table. Pairs already present are not added again.
-                        drFound = Me.NlmDHTPY4T.Tables("LookupItemUOM").Rows.Find(New String() {dr2("ItemCode").ToString, dr2("UOM").ToString})
+                        drFound = Me.m_dsItemUOMLookup.Tables("LookupItemUOM").Rows.Find(New String() {dr2("ItemCode").ToString, dr2("UOM").ToString})
                         If drFound Is Nothing Then
                             Dim drNew As DataRow = Nothing
-                            drNew = Me.NlmDHTPY4T.Tables("LookupItemUOM").NewRow
+                            drNew = Me.m_dsItemUOMLookup.Tables("LookupItemUOM").NewRow
 
                             drNew("ItemCode") = dr2("ItemCode").ToString
                             drNew("UOM") = dr2("UOM").ToString
-                            Me.NlmDHTPY4T.Tables("LookupItemUOM").Rows.Add(drNew)
+                            Me.m_dsItemUOMLookup.Tables("LookupItemUOM").Rows.Add(drNew)
                         End If
                     End If
                 Next
@@ -295,9 +295,9 @@ Partial Public Class XtraFrmPackList : Inherits DevExpress.XtraEditors.XtraForm
 
         ' Both customer lookups and the sales-in-charge lookup are reloaded however the dialog
         ' closed, so a customer added there becomes selectable.
-        ResourceCommon.PopulateCustomerLookup(m_objDBsetting, iCompID, Me.glkCustomer, Me.Ma7Dfw9kbU, True)
-        ResourceCommon.PopulateCustomerLookup(m_objDBsetting, iCompID, Me.glkSearchCustomer, Me.Ma7Dfw9kbU, True)
-        ResourceCommon.PopulateSalesInChargeLookup(m_objDBsetting, iCompID, Me.glkSalesInCharge, Me.CejDi3dMY6)
+        ResourceCommon.PopulateCustomerLookup(m_objDBsetting, iCompID, Me.glkCustomer, Me.m_dsCustomerLookup, True)
+        ResourceCommon.PopulateCustomerLookup(m_objDBsetting, iCompID, Me.glkSearchCustomer, Me.m_dsCustomerLookup, True)
+        ResourceCommon.PopulateSalesInChargeLookup(m_objDBsetting, iCompID, Me.glkSalesInCharge, Me.m_dsSalesInChargeLookup)
 
     End Sub
 
