@@ -9,7 +9,7 @@ Imports DevExpress.XtraGrid.Views.Base
 Partial Public Class XtraFrmSalesDeliveryOrder
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Private IpgDWjh0H8 As New DataSet
+    Private m_dsSearchList As New DataSet
 
     ''' <summary>
     ''' Rebuilds the status choices for the given search type, preselects the first one, then runs a
@@ -109,15 +109,15 @@ Partial Public Class XtraFrmSalesDeliveryOrder
         End If
 
         ''Advanced Search
-        If Not blo Is Nothing Then
-            ' Advanced criteria are copied only once blo is set. Until then these fields keep the
+        If Not objAdvancedSearch Is Nothing Then
+            ' Advanced criteria are copied only once objAdvancedSearch is set. Until then these fields keep the
             ' criteria object's own defaults.
-            soSearch.CustomerName = GetString(blo.CustomerName)
-            soSearch.CreatorUser = GetString(blo.CreatorUser)
-            soSearch.ModUser = GetString(blo.ModifiedUser)
-            soSearch.SalesPerson = GetString(blo.SalesPerson)
-            soSearch.TxnDateFrom = blo.TxnFromDate
-            soSearch.TxnDateTo = blo.TxnToDate
+            soSearch.CustomerName = GetString(objAdvancedSearch.CustomerName)
+            soSearch.CreatorUser = GetString(objAdvancedSearch.CreatorUser)
+            soSearch.ModUser = GetString(objAdvancedSearch.ModifiedUser)
+            soSearch.SalesPerson = GetString(objAdvancedSearch.SalesPerson)
+            soSearch.TxnDateFrom = objAdvancedSearch.TxnFromDate
+            soSearch.TxnDateTo = objAdvancedSearch.TxnToDate
         End If
 
 
@@ -129,14 +129,14 @@ Partial Public Class XtraFrmSalesDeliveryOrder
         ' When no DataSet or no table of this name comes back, the grid keeps its earlier rows and
         ' no message is shown.
         If Not ds Is Nothing AndAlso ds.Tables.Contains(MODULE_NAME_SO) Then
-            ' Clearing first keeps IpgDWjh0H8 to this one table, since adding a second table with
+            ' Clearing first keeps m_dsSearchList to this one table, since adding a second table with
             ' the same name would throw. Copy is needed because a DataTable can belong to only one
             ' DataSet.
-            IpgDWjh0H8.Tables.Clear()
-            IpgDWjh0H8.Tables.Add(ds.Tables(MODULE_NAME_SO).Copy)
+            m_dsSearchList.Tables.Clear()
+            m_dsSearchList.Tables.Add(ds.Tables(MODULE_NAME_SO).Copy)
 
-            Dim dvManager As New DataViewManager(IpgDWjh0H8)
-            Dim SOdv = dvManager.CreateDataView(IpgDWjh0H8.Tables(MODULE_NAME_SO))
+            Dim dvManager As New DataViewManager(m_dsSearchList)
+            Dim SOdv = dvManager.CreateDataView(m_dsSearchList.Tables(MODULE_NAME_SO))
 
 
             gcTxnList.DataSource = Nothing
@@ -199,14 +199,14 @@ Partial Public Class XtraFrmSalesDeliveryOrder
         End If
 
         ''Advanced Search
-        If Not blo Is Nothing Then
-            ' These apply only when advanced search criteria have been set in blo.
-            pickSearch.CustomerName = GetString(blo.CustomerName)
-            pickSearch.CreatorUser = GetString(blo.CreatorUser)
-            pickSearch.ModUser = GetString(blo.ModifiedUser)
-            pickSearch.SalesPerson = GetString(blo.SalesPerson)
-            pickSearch.TxnDateFrom = blo.TxnFromDate
-            pickSearch.TxnDateTo = blo.TxnToDate
+        If Not objAdvancedSearch Is Nothing Then
+            ' These apply only when advanced search criteria have been set in objAdvancedSearch.
+            pickSearch.CustomerName = GetString(objAdvancedSearch.CustomerName)
+            pickSearch.CreatorUser = GetString(objAdvancedSearch.CreatorUser)
+            pickSearch.ModUser = GetString(objAdvancedSearch.ModifiedUser)
+            pickSearch.SalesPerson = GetString(objAdvancedSearch.SalesPerson)
+            pickSearch.TxnDateFrom = objAdvancedSearch.TxnFromDate
+            pickSearch.TxnDateTo = objAdvancedSearch.TxnToDate
         End If
 
         Dim oPicking As New clsNewSalesPicking(ComboUtils.SqlConnection)
@@ -218,11 +218,11 @@ Partial Public Class XtraFrmSalesDeliveryOrder
         If Not ds Is Nothing AndAlso ds.Tables.Contains(MODULE_NAME_SP) Then
             ' Copy is needed because a DataTable can belong to only one DataSet. Clearing first
             ' avoids a duplicate table name.
-            IpgDWjh0H8.Tables.Clear()
-            IpgDWjh0H8.Tables.Add(ds.Tables(MODULE_NAME_SP).Copy)
+            m_dsSearchList.Tables.Clear()
+            m_dsSearchList.Tables.Add(ds.Tables(MODULE_NAME_SP).Copy)
 
-            Dim dvManager As New DataViewManager(IpgDWjh0H8)
-            Dim SOdv As Data.DataView = dvManager.CreateDataView(IpgDWjh0H8.Tables(MODULE_NAME_SP))
+            Dim dvManager As New DataViewManager(m_dsSearchList)
+            Dim SOdv As Data.DataView = dvManager.CreateDataView(m_dsSearchList.Tables(MODULE_NAME_SP))
 
             gcTxnList.DataSource = Nothing
             gcTxnList.DataSource = SOdv
@@ -284,14 +284,14 @@ Partial Public Class XtraFrmSalesDeliveryOrder
         End If
 
         ''Advanced Search
-        If Not blo Is Nothing Then
-            ' These apply only when advanced search criteria have been set in blo.
-            packSearch.CustomerName = GetString(blo.CustomerName)
-            packSearch.CreatorUser = GetString(blo.CreatorUser)
-            packSearch.ModUser = GetString(blo.ModifiedUser)
-            packSearch.SalesPerson = GetString(blo.SalesPerson)
-            packSearch.TxnDateFrom = blo.TxnFromDate
-            packSearch.TxnDateTo = blo.TxnToDate
+        If Not objAdvancedSearch Is Nothing Then
+            ' These apply only when advanced search criteria have been set in objAdvancedSearch.
+            packSearch.CustomerName = GetString(objAdvancedSearch.CustomerName)
+            packSearch.CreatorUser = GetString(objAdvancedSearch.CreatorUser)
+            packSearch.ModUser = GetString(objAdvancedSearch.ModifiedUser)
+            packSearch.SalesPerson = GetString(objAdvancedSearch.SalesPerson)
+            packSearch.TxnDateFrom = objAdvancedSearch.TxnFromDate
+            packSearch.TxnDateTo = objAdvancedSearch.TxnToDate
         End If
 
 
@@ -303,11 +303,11 @@ Partial Public Class XtraFrmSalesDeliveryOrder
         If Not ds Is Nothing AndAlso ds.Tables.Contains(MODULE_NAME_SPK) Then
             ' Copy is needed because a DataTable can belong to only one DataSet. Clearing first
             ' avoids a duplicate table name.
-            IpgDWjh0H8.Tables.Clear()
-            IpgDWjh0H8.Tables.Add(ds.Tables(MODULE_NAME_SPK).Copy)
+            m_dsSearchList.Tables.Clear()
+            m_dsSearchList.Tables.Add(ds.Tables(MODULE_NAME_SPK).Copy)
 
-            Dim dvManager As New DataViewManager(IpgDWjh0H8)
-            Dim SOdv As Data.DataView = dvManager.CreateDataView(IpgDWjh0H8.Tables(MODULE_NAME_SPK))
+            Dim dvManager As New DataViewManager(m_dsSearchList)
+            Dim SOdv As Data.DataView = dvManager.CreateDataView(m_dsSearchList.Tables(MODULE_NAME_SPK))
 
             gcTxnList.DataSource = Nothing
             gcTxnList.DataSource = SOdv
@@ -365,14 +365,14 @@ Partial Public Class XtraFrmSalesDeliveryOrder
         End If
 
         ''Advanced Search
-        If Not blo Is Nothing Then
-            ' These apply only when advanced search criteria have been set in blo.
-            shipSearch.CustomerName = GetString(blo.CustomerName)
-            shipSearch.CreatorUser = GetString(blo.CreatorUser)
-            shipSearch.ModUser = GetString(blo.ModifiedUser)
-            shipSearch.SalesPerson = GetString(blo.SalesPerson)
-            shipSearch.TxnDateFrom = blo.TxnFromDate
-            shipSearch.TxnDateTo = blo.TxnToDate
+        If Not objAdvancedSearch Is Nothing Then
+            ' These apply only when advanced search criteria have been set in objAdvancedSearch.
+            shipSearch.CustomerName = GetString(objAdvancedSearch.CustomerName)
+            shipSearch.CreatorUser = GetString(objAdvancedSearch.CreatorUser)
+            shipSearch.ModUser = GetString(objAdvancedSearch.ModifiedUser)
+            shipSearch.SalesPerson = GetString(objAdvancedSearch.SalesPerson)
+            shipSearch.TxnDateFrom = objAdvancedSearch.TxnFromDate
+            shipSearch.TxnDateTo = objAdvancedSearch.TxnToDate
         End If
 
         Dim oShip As New clsNewSalesShip(ComboUtils.SqlConnection)
@@ -382,11 +382,11 @@ Partial Public Class XtraFrmSalesDeliveryOrder
         If Not ds Is Nothing AndAlso ds.Tables.Contains(MODULE_NAME_SSH) Then
             ' Copy is needed because a DataTable can belong to only one DataSet. Clearing first
             ' avoids a duplicate table name.
-            IpgDWjh0H8.Tables.Clear()
-            IpgDWjh0H8.Tables.Add(ds.Tables(MODULE_NAME_SSH).Copy)
+            m_dsSearchList.Tables.Clear()
+            m_dsSearchList.Tables.Add(ds.Tables(MODULE_NAME_SSH).Copy)
 
-            Dim dvManager As New DataViewManager(IpgDWjh0H8)
-            Dim SOdv As Data.DataView = dvManager.CreateDataView(IpgDWjh0H8.Tables(MODULE_NAME_SSH))
+            Dim dvManager As New DataViewManager(m_dsSearchList)
+            Dim SOdv As Data.DataView = dvManager.CreateDataView(m_dsSearchList.Tables(MODULE_NAME_SSH))
 
             gcTxnList.DataSource = Nothing
             gcTxnList.DataSource = SOdv
@@ -442,14 +442,14 @@ Partial Public Class XtraFrmSalesDeliveryOrder
         End If
 
         ''Advanced Search
-        If Not blo Is Nothing Then
-            ' These apply only when advanced search criteria have been set in blo.
-            invSearch.CustomerName = GetString(blo.CustomerName)
-            invSearch.CreatorUser = GetString(blo.CreatorUser)
-            invSearch.ModUser = GetString(blo.ModifiedUser)
-            invSearch.SalesPerson = GetString(blo.SalesPerson)
-            invSearch.TxnDateFrom = blo.TxnFromDate
-            invSearch.TxnDateTo = blo.TxnToDate
+        If Not objAdvancedSearch Is Nothing Then
+            ' These apply only when advanced search criteria have been set in objAdvancedSearch.
+            invSearch.CustomerName = GetString(objAdvancedSearch.CustomerName)
+            invSearch.CreatorUser = GetString(objAdvancedSearch.CreatorUser)
+            invSearch.ModUser = GetString(objAdvancedSearch.ModifiedUser)
+            invSearch.SalesPerson = GetString(objAdvancedSearch.SalesPerson)
+            invSearch.TxnDateFrom = objAdvancedSearch.TxnFromDate
+            invSearch.TxnDateTo = objAdvancedSearch.TxnToDate
         End If
 
         Dim oInv As New clsNewSalesInvoice(ComboUtils.SqlConnection)
@@ -459,11 +459,11 @@ Partial Public Class XtraFrmSalesDeliveryOrder
         If Not ds Is Nothing AndAlso ds.Tables.Contains(MODULE_NAME_SI) Then
             ' Copy is needed because a DataTable can belong to only one DataSet. Clearing first
             ' avoids a duplicate table name.
-            IpgDWjh0H8.Tables.Clear()
-            IpgDWjh0H8.Tables.Add(ds.Tables(MODULE_NAME_SI).Copy)
+            m_dsSearchList.Tables.Clear()
+            m_dsSearchList.Tables.Add(ds.Tables(MODULE_NAME_SI).Copy)
 
-            Dim dvManager As New DataViewManager(IpgDWjh0H8)
-            Dim SOdv As Data.DataView = dvManager.CreateDataView(IpgDWjh0H8.Tables(MODULE_NAME_SI))
+            Dim dvManager As New DataViewManager(m_dsSearchList)
+            Dim SOdv As Data.DataView = dvManager.CreateDataView(m_dsSearchList.Tables(MODULE_NAME_SI))
 
             gcTxnList.DataSource = Nothing
             gcTxnList.DataSource = SOdv

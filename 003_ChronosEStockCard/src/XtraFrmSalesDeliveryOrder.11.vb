@@ -11,7 +11,7 @@ Partial Public Class XtraFrmSalesDeliveryOrder
 
     Private dsTransaction As New DataSet
     Private dsTxnList As DataSet
-    Private bnlConvertToInfo As New SalesModuleConvertToInfo
+    Private m_ConvertToMenuInfo As New SalesModuleConvertToInfo
     ''' <summary>
     ''' When non-empty, searches are limited to confirmed orders.
     ''' </summary>
@@ -341,13 +341,13 @@ Partial Public Class XtraFrmSalesDeliveryOrder
     End Sub
 
     Protected Sub PopulateConvertToInfo()
-        bnlConvertToInfo.AlreadyConvert = False
-        bnlConvertToInfo.StrSONO = txtSoNo.Text.Trim
-        bnlConvertToInfo.FromTxnNo = txtTxnNo.Text.Trim
-        bnlConvertToInfo.FromRevNo = intRevTxnNo
-        bnlConvertToInfo.FromType = "SalesDeliveryOrder"
+        m_ConvertToMenuInfo.AlreadyConvert = False
+        m_ConvertToMenuInfo.StrSONO = txtSoNo.Text.Trim
+        m_ConvertToMenuInfo.FromTxnNo = txtTxnNo.Text.Trim
+        m_ConvertToMenuInfo.FromRevNo = intRevTxnNo
+        m_ConvertToMenuInfo.FromType = "SalesDeliveryOrder"
         ' ToType stays empty and AlreadyConvert false until a conversion is chosen.
-        bnlConvertToInfo.ToType = ""
+        m_ConvertToMenuInfo.ToType = ""
 
     End Sub
 

@@ -7,22 +7,22 @@ Partial Public Class XtraFrmSalesDeliveryOrder
     Private Sub ConvertToMenuStripItem_Click(ByVal sender As Object, ByVal e As EventArgs)
         If TypeOf sender Is ToolStripMenuItem Then
             ' Tag holds the TransactionTypeEnum value given to the item when the menu was built.
-            bln.ToType = CType(sender, ToolStripMenuItem).Tag.ToString()
+            m_ConvertToMenuInfo.ToType = CType(sender, ToolStripMenuItem).Tag.ToString()
             ' Reset on every click so the invoice page always receives a fresh conversion request
-            ' in bln.
-            bln.AlreadyConvert = False
+            ' in m_ConvertToMenuInfo.
+            m_ConvertToMenuInfo.AlreadyConvert = False
             Select Case CType(sender, ToolStripMenuItem).Tag.ToString()
                 Case clsConvertTo.TransactionTypeEnum.SalesInvoice
                     ' The three checks run in this order, and each one exits before the invoice
                     ' tab is opened. A delivery order that was converted before is refused even if
                     ' it is not fully invoiced.
-                    If clsNewSalesDeliveryOrder.IsDeliveryOrderAlreadyConvertToinvoiceBefore(CommonClass.ActiveMDIMain.AppModule, CommonClass.ActiveMDIMain.ActivedCompanyToken, molDRV38GY.ToString) = True Then
+                    If clsNewSalesDeliveryOrder.IsDeliveryOrderAlreadyConvertToinvoiceBefore(CommonClass.ActiveMDIMain.AppModule, CommonClass.ActiveMDIMain.ActivedCompanyToken, intRevTxnNo.ToString) = True Then
                         XtraMessageBox.Show(LookAndFeel, "This delivery order is already convert to new sales invoice before and can't be convert again, if need for convert again Please delete all convert sales invoice or Please issue a credit note!", My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     End If
                     ' Fully invoiced is checked separately from earlier conversion, so either
                     ' condition alone blocks the conversion.
-                    If clsNewSalesDeliveryOrder.IsDeliveryOrderFullyInvoice(CommonClass.ActiveMDIMain.AppModule, CommonClass.ActiveMDIMain.ActivedCompanyToken, molDRV38GY.ToString) = True Then
+                    If clsNewSalesDeliveryOrder.IsDeliveryOrderFullyInvoice(CommonClass.ActiveMDIMain.AppModule, CommonClass.ActiveMDIMain.ActivedCompanyToken, intRevTxnNo.ToString) = True Then
                         XtraMessageBox.Show(LookAndFeel, "This delivery order already fully invoice and can't be convert again, if need for convert again Please delete all convert sales invoice or Please issue a credit note!", My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     End If
@@ -38,8 +38,8 @@ Partial Public Class XtraFrmSalesDeliveryOrder
                         End If
                     End If
 
-                    ' bln carries ToType and AlreadyConvert into the sales invoice tab.
-                    CommonClass.ActiveMDIMain.SalesModuleManager.CallSalesInvoiceToTabPage(XtraFrmMain.SalesModule.ViewSalesInvoice, CommonClass.ActiveMDIMain.SalesModuleManager.CtrlFrmSalesInvoice, CommonClass.ActiveMDIMain.SalesModuleManager.TpSalesInvoice, bln, "")
+                    ' m_ConvertToMenuInfo carries ToType and AlreadyConvert into the sales invoice tab.
+                    CommonClass.ActiveMDIMain.SalesModuleManager.CallSalesInvoiceToTabPage(XtraFrmMain.SalesModule.ViewSalesInvoice, CommonClass.ActiveMDIMain.SalesModuleManager.CtrlFrmSalesInvoice, CommonClass.ActiveMDIMain.SalesModuleManager.TpSalesInvoice, m_ConvertToMenuInfo, "")
             End Select
         End If
     End Sub
@@ -119,12 +119,12 @@ Partial Public Class XtraFrmSalesDeliveryOrder
 
     Private Sub cmdPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrint.Click
         ' -1 means no delivery order is loaded, so there is nothing to print.
-        If molDRV38GY = -1 Then Exit Sub
+        If intRevTxnNo = -1 Then Exit Sub
 
         Me.Cursor = Cursors.WaitCursor
 
         Dim ps = New clsPreviewSetting
-        Dim Result As Boolean = ps.PrintPrevieweStockCardReport(clsPreviewSetting.ReportTypeEnum.DeliveryOrder, molDRV38GY.ToString, LookAndFeel)
+        Dim Result As Boolean = ps.PrintPrevieweStockCardReport(clsPreviewSetting.ReportTypeEnum.DeliveryOrder, intRevTxnNo.ToString, LookAndFeel)
         If Result = False Then
             ' The cursor is restored before the error box so it does not stay busy while the box
             ' is open.

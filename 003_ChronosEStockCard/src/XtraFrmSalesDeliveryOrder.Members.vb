@@ -194,7 +194,7 @@ Partial Public Class XtraFrmSalesDeliveryOrder
     End Property
     ''' <summary>
     ''' -1 means no saved revision is loaded. Void and confirm do nothing in that state. The save
-    ''' (iRevTxnNo), void, confirm and convert (intRevTxnNo) and print (molDRV38GY) read it.
+    ''' (iRevTxnNo), void, confirm, convert and print (intRevTxnNo) read it.
     ''' </summary>
     Private Property intRevTxnNo As Integer
         Get
@@ -238,17 +238,6 @@ Partial Public Class XtraFrmSalesDeliveryOrder
             Return m_strCurrentTitleBarText
         End Get
     End Property
-    Private ReadOnly Property molDRV38GY As Integer
-        Get
-            Return m_nCurrentRevTxnNo
-        End Get
-    End Property
-    ''' <summary>The conversion the load and confirm fill (bnlConvertToInfo), as the Convert To menu hands it on.</summary>
-    Private ReadOnly Property bln As SalesModuleConvertToInfo
-        Get
-            Return bnlConvertToInfo
-        End Get
-    End Property
     ''' <summary>The conversion the main window hands the tab (FromConvertToInfo), as InitConvertFromData and the list's conversions read it.</summary>
     Private ReadOnly Property ConvertFromInfo As SalesModuleConvertToInfo
         Get
@@ -286,12 +275,6 @@ Partial Public Class XtraFrmSalesDeliveryOrder
         Set(ByVal value As clsResultAdvancedSearchSales)
             m_clsResultAdvancedSalesSearch = value
         End Set
-    End Property
-    ''' <summary>The advanced search's criteria, as the searches read them.</summary>
-    Private ReadOnly Property blo As clsResultAdvancedSearchSales
-        Get
-            Return m_clsResultAdvancedSalesSearch
-        End Get
     End Property
     Private ReadOnly Property objAdvancedSearch As clsResultAdvancedSearchSales
         Get

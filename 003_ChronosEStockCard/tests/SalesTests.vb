@@ -891,8 +891,8 @@ Public Class SalesTests
                 Next
                 Assert.StartsWith("Incorrect syntax", s.Messages(0)) ' the confirm's given INSERT PUR_SDR
                 Assert.Equal({"Msg_COM_CONFIRM_FAILED", "XtraFrmDocSelector"}, s.Messages.Skip(1))
-                ' Its Convert To takes the conversion the load and confirm fill (bnlConvertToInfo; the menu
-                ' read a copy, bln, and neither was created) and reaches its invoice checks: the fully-invoiced
+                ' Its Convert To takes the conversion the load and confirm fill (m_ConvertToMenuInfo; the menu
+                ' read it under another name, and it was not created) and reaches its invoice checks: the fully-invoiced
                 ' one reads tables of another design (GS_NEW_SA_DO, clsNewSalesDeliveryOrder.2.vb:220) and stops.
                 screen.GetType().GetMethod("PopulateConvertToInfo", flags).Invoke(screen, Nothing)
                 s.Messages.Clear()
@@ -947,7 +947,7 @@ Public Class SalesTests
                 Assert.IsType(Of NullReferenceException)(search)
                 Dim listed = Assert.IsType(Of DataView)(CType(screen.Controls.Find("gcTxnList", True).Single(), DevExpress.XtraGrid.GridControl).DataSource)
                 Assert.Equal(pack.MasterRow.strTxnNo, CStr(listed.Cast(Of DataRowView).Single()("PackReferenceNo")))
-                ' The searches take the advanced search's criteria (they read blo/objAdvancedSearch, set by nothing,
+                ' The searches take the advanced search's criteria (they read objAdvancedSearch, set by nothing,
                 ' where Advanced Search and Clear fill m_clsResultAdvancedSalesSearch): a date range the list lies outside finds none.
                 screen.GetType().GetField("m_clsResultAdvancedSalesSearch", flags).SetValue(screen, New clsResultAdvancedSearchSales With {.TxnFromDate = #1/1/2000#, .TxnToDate = #1/2/2000#})
                 Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("GetSalesPackDetail", flags).Invoke(screen, {screen})) ' (txt_no, as above)
