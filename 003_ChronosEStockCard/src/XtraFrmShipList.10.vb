@@ -10,30 +10,30 @@ Imports DevExpress.XtraEditors.Controls
 Partial Public Class XtraFrmShipList
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Private S2kDUjiNwd As DataSet
-    Private d6mDBkZPHy As DataSet
+    Private m_dsShipMaster As DataSet
+    Private m_dsTxnMaster As DataSet
 
     Private Sub ChkShipSameBill_CheckStateChanged(sender As Object, e As EventArgs) Handles ChkShipSameBill.CheckStateChanged
         ' The indeterminate check state changes nothing. With no dataset, no table or no row, both
         ' branches do nothing.
         If ChkShipSameBill.CheckState = CheckState.Checked Then
-            If Not S2kDUjiNwd Is Nothing AndAlso S2kDUjiNwd.Tables.Count > 0 AndAlso S2kDUjiNwd.Tables(0).Rows.Count > 0 Then
-                S2kDUjiNwd.Tables(0).Rows(0)(DocumentKeys.Decode(3302168)) = MemoBillto.Text
-                S2kDUjiNwd.Tables(0).Rows(0)(DocumentKeys.Decode(3302186)) = True
+            If Not m_dsShipMaster Is Nothing AndAlso m_dsShipMaster.Tables.Count > 0 AndAlso m_dsShipMaster.Tables(0).Rows.Count > 0 Then
+                m_dsShipMaster.Tables(0).Rows(0)(DocumentKeys.Decode(3302168)) = MemoBillto.Text
+                m_dsShipMaster.Tables(0).Rows(0)(DocumentKeys.Decode(3302186)) = True
             End If
         ElseIf ChkShipSameBill.CheckState = CheckState.Unchecked Then
-            If Not S2kDUjiNwd Is Nothing AndAlso S2kDUjiNwd.Tables.Count > 0 AndAlso S2kDUjiNwd.Tables(0).Rows.Count > 0 Then
-                If S2kDUjiNwd.Tables(0).Columns.Contains(DocumentKeys.Decode(3302210)) Then
+            If Not m_dsShipMaster Is Nothing AndAlso m_dsShipMaster.Tables.Count > 0 AndAlso m_dsShipMaster.Tables(0).Rows.Count > 0 Then
+                If m_dsShipMaster.Tables(0).Columns.Contains(DocumentKeys.Decode(3302210)) Then
                     ' The column is cleared only while it still equals the bill-to memo, so a
                     ' value that differs is kept.
-                    If GetString(S2kDUjiNwd.Tables(0).Rows(0)(DocumentKeys.Decode(3302228))).Equals(MemoBillto.Text) Then
-                        S2kDUjiNwd.Tables(0).Rows(0)(DocumentKeys.Decode(3302246)) = String.Empty
+                    If GetString(m_dsShipMaster.Tables(0).Rows(0)(DocumentKeys.Decode(3302228))).Equals(MemoBillto.Text) Then
+                        m_dsShipMaster.Tables(0).Rows(0)(DocumentKeys.Decode(3302246)) = String.Empty
                     End If
                 End If
 
                 ' Whenever a row exists, unchecking always resets this flag, even if no text was
                 ' cleared.
-                S2kDUjiNwd.Tables(0).Rows(0)(DocumentKeys.Decode(3302264)) = False
+                m_dsShipMaster.Tables(0).Rows(0)(DocumentKeys.Decode(3302264)) = False
             End If
         End If
 
@@ -65,7 +65,7 @@ Partial Public Class XtraFrmShipList
 
         ' This row only carries the transaction and revision numbers to GetTxnMasterRow. NewRow
         ' does not add it to the table.
-        Dim mDR As DataRow = d6mDBkZPHy.Tables(0).NewRow
+        Dim mDR As DataRow = m_dsTxnMaster.Tables(0).NewRow
         mDR(DocumentKeys.Decode(3302300)) = m_strTxnNo
         mDR(DocumentKeys.Decode(3302316)) = _RevisionInfo.intRevTxnNo
         GetTxnMasterRow(mDR)

@@ -182,13 +182,13 @@ Partial Public Class XtraFrmShipList
     ''' </summary>
     Protected Sub ShowAdvancedSearch(ByVal Sender As Object)
 
-        btl.SoNo = Common.GetString(txtSearchSoNo.EditValue)
-        btl.CustomerCode = Common.GetString(glkSearchCustomer.EditValue)
+        m_SearchCriteria.SoNo = Common.GetString(txtSearchSoNo.EditValue)
+        m_SearchCriteria.CustomerCode = Common.GetString(glkSearchCustomer.EditValue)
 
-        btl = XtraFrmAdvancedSearchS.ShowAdvancdSearch(btl)
-        If Not btl.Canceled Then
-            txtSearchSoNo.Text = btl.SoNo
-            glkSearchCustomer.EditValue = btl.CustomerCode
+        m_SearchCriteria = XtraFrmAdvancedSearchS.ShowAdvancdSearch(m_SearchCriteria)
+        If Not m_SearchCriteria.Canceled Then
+            txtSearchSoNo.Text = m_SearchCriteria.SoNo
+            glkSearchCustomer.EditValue = m_SearchCriteria.CustomerCode
             cmdSearch_Click(Sender, Nothing)
         End If
     End Sub

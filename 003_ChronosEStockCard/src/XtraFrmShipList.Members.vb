@@ -161,7 +161,7 @@ Partial Public Class XtraFrmShipList
         End Set
     End Property
     ''' <summary>The advanced search's criteria.</summary>
-    Private Property btl As clsResultAdvancedSearchSales
+    Private Property m_SearchCriteria As clsResultAdvancedSearchSales
         Get
             If advancedSearch Is Nothing Then advancedSearch = New clsResultAdvancedSearchSales
             Return advancedSearch
