@@ -375,7 +375,7 @@ Partial Public Class XtraFrmInvoiceNo
                 If Not strCustCodeOfSelectedRow.Trim().Equals(String.Empty) Then
                     ' This limits the UOM lookup to the row's item code. If the item code is
                     ' empty, the previous filter stays in place.
-                    RepSender.View.ActiveFilterString = " (" & csFieldColumn.FieldColumn_ItemCode & " = '" & _param.emu(strCustCodeOfSelectedRow).Trim() & "') "
+                    RepSender.View.ActiveFilterString = " (" & csFieldColumn.FieldColumn_ItemCode & " = '" & FixQuote(strCustCodeOfSelectedRow).Trim() & "') "
                 End If
 
             End If

@@ -170,9 +170,6 @@ Partial Public Class XtraFrmInvoiceNo
                 Return g_CurrencyPlace
             End Get
         End Property
-        Public Shared Function emu(ByVal value As Object) As String
-            Return FixQuote(value)
-        End Function
     End Class
     Private NotInheritable Class Terminal
         Public Shared ReadOnly Property DBConnection As DBsetting
