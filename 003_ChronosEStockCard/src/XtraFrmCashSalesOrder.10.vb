@@ -105,14 +105,14 @@ Partial Public Class XtraFrmCashSalesOrder
     End Sub
 
     Private Sub cmdCustomerFilter_Click(ByVal c As Object, ByVal e As EventArgs) Handles cmdCustomerFilter.Click
-        Dim gift As SearchRecordResult
+        Dim searchResult As SearchRecordResult
 
-        gift = XtraFrmCommonSearch.SearchRecordResults(view_VwCustomerInfoForDropDown, TABLE_BDL_CUSTOMERINFO, False)
+        searchResult = XtraFrmCommonSearch.SearchRecordResults(view_VwCustomerInfoForDropDown, TABLE_BDL_CUSTOMERINFO, False)
         ' Only a confirmed single selection fills the customer. A cancelled or multi-record result
         ' changes nothing.
-        If gift.bStatus = True AndAlso gift.arrCode.Count = 1 Then
-            glkCustomer.EditValue = gift.arrCode(0).ToString
-            GetSelectedCustomerInfo(gift.arrCode(0).ToString)
+        If searchResult.bStatus = True AndAlso searchResult.arrCode.Count = 1 Then
+            glkCustomer.EditValue = searchResult.arrCode(0).ToString
+            GetSelectedCustomerInfo(searchResult.arrCode(0).ToString)
         End If
     End Sub
 
