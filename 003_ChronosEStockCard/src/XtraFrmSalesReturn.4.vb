@@ -50,44 +50,44 @@ Partial Public Class XtraFrmSalesReturn
     End Sub
 
     ''' <summary>
-    ''' Does nothing once br.AlreadyConvert is set, or when br.FromType matches none of the cases
+    ''' Does nothing once SourceConvertInfo.AlreadyConvert is set, or when SourceConvertInfo.FromType matches none of the cases
     ''' below.
     ''' </summary>
     Public Sub InitConvertFromData()
         Dim drToFrom As DataRow
 
-        If br.AlreadyConvert = False Then
-            Select Case br.FromType
+        If SourceConvertInfo.AlreadyConvert = False Then
+            Select Case SourceConvertInfo.FromType
                 Case (MyXML("Transaction", "ModuleName")(0))
-                    br.ToType = (MyXML("Transaction", "ModuleName")(4))
+                    SourceConvertInfo.ToType = (MyXML("Transaction", "ModuleName")(4))
                     ' NewRow only borrows the schema of the master table and is never added to it.
                     ' It just carries the source number, transaction number and revision to the
                     ' converter.
                     drToFrom = dstData.Tables(0).NewRow
-                    drToFrom.Item(MyXML("Column", "Col")(1)) = br.StrSONO
-                    drToFrom.Item(MyXML("Column", "Col")(3)) = br.FromTxnNo
-                    drToFrom.Item(MyXML("Column", "Col")(2)) = br.FromRevNo
+                    drToFrom.Item(MyXML("Column", "Col")(1)) = SourceConvertInfo.StrSONO
+                    drToFrom.Item(MyXML("Column", "Col")(3)) = SourceConvertInfo.FromTxnNo
+                    drToFrom.Item(MyXML("Column", "Col")(2)) = SourceConvertInfo.FromRevNo
                     GetConvertSalesOrderToSalesReturn(drToFrom)
                 Case (MyXML("Transaction", "ModuleName")(1))
-                    br.ToType = (MyXML("Transaction", "ModuleName")(5))
+                    SourceConvertInfo.ToType = (MyXML("Transaction", "ModuleName")(5))
                     drToFrom = dstData.Tables(0).NewRow
-                    drToFrom.Item(MyXML("Column", "Col")(1)) = br.StrSONO
-                    drToFrom.Item(MyXML("Column", "Col")(3)) = br.FromTxnNo
-                    drToFrom.Item(MyXML("Column", "Col")(2)) = br.FromRevNo
+                    drToFrom.Item(MyXML("Column", "Col")(1)) = SourceConvertInfo.StrSONO
+                    drToFrom.Item(MyXML("Column", "Col")(3)) = SourceConvertInfo.FromTxnNo
+                    drToFrom.Item(MyXML("Column", "Col")(2)) = SourceConvertInfo.FromRevNo
                     GetConvertSalesPickingToSalesReturn(drToFrom)
                 Case (MyXML("Transaction", "ModuleName")(2))
-                    br.ToType = (MyXML("Transaction", "ModuleName")(3))
+                    SourceConvertInfo.ToType = (MyXML("Transaction", "ModuleName")(3))
                     drToFrom = dstData.Tables(0).NewRow
-                    drToFrom.Item(MyXML("Column", "Col")(1)) = br.StrSONO
-                    drToFrom.Item(MyXML("Column", "Col")(3)) = br.FromTxnNo
-                    drToFrom.Item(MyXML("Column", "Col")(2)) = br.FromRevNo
+                    drToFrom.Item(MyXML("Column", "Col")(1)) = SourceConvertInfo.StrSONO
+                    drToFrom.Item(MyXML("Column", "Col")(3)) = SourceConvertInfo.FromTxnNo
+                    drToFrom.Item(MyXML("Column", "Col")(2)) = SourceConvertInfo.FromRevNo
                     GetConvertSalesDeliveryOrderToSalesReturn(drToFrom)
                 Case (MyXML("Transaction", "ModuleName")(7))
-                    br.ToType = (MyXML("Transaction", "ModuleName")(8))
+                    SourceConvertInfo.ToType = (MyXML("Transaction", "ModuleName")(8))
                     drToFrom = dstData.Tables(0).NewRow
-                    drToFrom.Item(MyXML("Column", "Col")(1)) = br.StrSONO
-                    drToFrom.Item(MyXML("Column", "Col")(3)) = br.FromTxnNo
-                    drToFrom.Item(MyXML("Column", "Col")(2)) = br.FromRevNo
+                    drToFrom.Item(MyXML("Column", "Col")(1)) = SourceConvertInfo.StrSONO
+                    drToFrom.Item(MyXML("Column", "Col")(3)) = SourceConvertInfo.FromTxnNo
+                    drToFrom.Item(MyXML("Column", "Col")(2)) = SourceConvertInfo.FromRevNo
                     GetConvertCashSalesOrderToSalesReturn(drToFrom)
             End Select
         End If
@@ -308,19 +308,19 @@ Partial Public Class XtraFrmSalesReturn
             cmbSearchBy.SelectedIndex = 0
         End If
 
-        ' Runs before br is replaced, so the transaction fields reset whether or not a conversion
+        ' Runs before SourceConvertInfo is replaced, so the transaction fields reset whether or not a conversion
         ' is pending.
         InitNewTransactionValue()
 
 
-        If br Is Nothing Then
-            br = New SalesModuleConvertToInfo
+        If SourceConvertInfo Is Nothing Then
+            SourceConvertInfo = New SalesModuleConvertToInfo
         Else
-            ' br is replaced only after a finished conversion. A pending one keeps its source
+            ' SourceConvertInfo is replaced only after a finished conversion. A pending one keeps its source
             ' details for InitConvertFromData.
-            If br.AlreadyConvert = True Then
-                br = Nothing
-                br = New SalesModuleConvertToInfo
+            If SourceConvertInfo.AlreadyConvert = True Then
+                SourceConvertInfo = Nothing
+                SourceConvertInfo = New SalesModuleConvertToInfo
             End If
         End If
 

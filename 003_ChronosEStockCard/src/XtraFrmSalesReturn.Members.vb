@@ -271,7 +271,7 @@ Partial Public Class XtraFrmSalesReturn
         End Set
     End Property
     ''' <summary>The conversion the return was made from.</summary>
-    Private Property br As SalesModuleConvertToInfo
+    Private Property SourceConvertInfo As SalesModuleConvertToInfo
         Get
             If m_FromConvertToInfo Is Nothing Then m_FromConvertToInfo = New SalesModuleConvertToInfo
             Return m_FromConvertToInfo
