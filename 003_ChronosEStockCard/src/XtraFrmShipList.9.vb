@@ -416,10 +416,10 @@ Partial Public Class XtraFrmShipList
     ''' such as group rows or clicks outside any row, are ignored.
     ''' </summary>
     Private Sub GridViewTxnList_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles gcTxnList.MouseDown
-        Dim ev As GridHitInfo = GridViewTxnList.CalcHitInfo(e.X, e.Y)
-        If ev.RowHandle >= 0 Then
+        Dim hitInfo As GridHitInfo = GridViewTxnList.CalcHitInfo(e.X, e.Y)
+        If hitInfo.RowHandle >= 0 Then
             Dim dr As DataRow = Nothing
-            dr = GridViewTxnList.GetDataRow(ev.RowHandle)
+            dr = GridViewTxnList.GetDataRow(hitInfo.RowHandle)
             If Not dr Is Nothing Then
                 ' The conversion used depends on the current search-by choice. Any value not
                 ' listed here opens nothing.
