@@ -57,7 +57,7 @@ Partial Public Class clsNewSalesDeliveryOrder
         MyBase.New()
         _dbset = dbSet
         ' The pieces name the same connection under their own fields.
-        objDBSetting = dbSet : objDB = dbSet : myDBSetting = dbSet : cDBsetting = dbSet : mDBsetting = dbSet : _DB = dbSet : CYip7XVFK = dbSet
+        objDBSetting = dbSet : objDB = dbSet : myDBSetting = dbSet : cDBsetting = dbSet : mDBsetting = dbSet : _DB = dbSet : dbConnSetting = dbSet
         MasterRevRows = New ArrayList
         RevDetailRows = New ArrayList
     End Sub

@@ -3,7 +3,7 @@ Imports System.Data
 
 
 Partial Public Class clsNewSalesDeliveryOrder
-    Dim CYip7XVFK As DBsetting
+    Dim dbConnSetting As DBsetting
 
     ''' <summary>
     ''' Lowers Bal_to_Deliver on the delivery order lines of _ConfirmInfo.intRevTxnNo by each
@@ -16,7 +16,7 @@ Partial Public Class clsNewSalesDeliveryOrder
             Using cmd As New SqlClient.SqlCommand
                 ' Fill opens and closes a closed connection by itself, but ExecuteNonQuery does
                 ' not, so this connection must already be open before the UPDATE steps run.
-                cmd.Connection = CYip7XVFK.DBConnection
+                cmd.Connection = dbConnSetting.DBConnection
                 Dim code As String = ""
 
                 Dim intID As Integer = -1
@@ -85,7 +85,7 @@ Partial Public Class clsNewSalesDeliveryOrder
                                             If intUpdatedRows < 0 Then Return False
 
                                             'Update Delivery Order
-                                            If Not UpdateDeliveryQtyToSalesOrder(CYip7XVFK, _ConfirmInfo, CInt(dr2.Item("SequenceNo")), dr2!item_code.ToString(), CDbl(dr2!qty_delivery), _ConfirmInfo.intCompanyID, dr1!Item_Code.ToString, False) Then Return False
+                                            If Not UpdateDeliveryQtyToSalesOrder(dbConnSetting, _ConfirmInfo, CInt(dr2.Item("SequenceNo")), dr2!item_code.ToString(), CDbl(dr2!qty_delivery), _ConfirmInfo.intCompanyID, dr1!Item_Code.ToString, False) Then Return False
                                         Next
                                     End If
                                 End If
@@ -102,7 +102,7 @@ Partial Public Class clsNewSalesDeliveryOrder
                                     For Each drSeq As DataRow In dsSeqCheck.Tables("SEQ").Rows
                                         If drSeq.RowState = DataRowState.Deleted Then Continue For
                                         'Update Delivery Order
-                                        If Not UpdateDeliveryQtyToSalesOrder(CYip7XVFK, _ConfirmInfo, CInt(drSeq.Item("SequenceNo")), drSeq!item_code.ToString(), CDbl(drSeq!qty_delivery), _ConfirmInfo.intCompanyID, dr1!Item_Code.ToString, False) Then Return False
+                                        If Not UpdateDeliveryQtyToSalesOrder(dbConnSetting, _ConfirmInfo, CInt(drSeq.Item("SequenceNo")), drSeq!item_code.ToString(), CDbl(drSeq!qty_delivery), _ConfirmInfo.intCompanyID, dr1!Item_Code.ToString, False) Then Return False
                                     Next
                                 End If
                             End If
@@ -161,7 +161,7 @@ Partial Public Class clsNewSalesDeliveryOrder
     Public Function UpdateBalToDeliveryToPicking2(ByRef _ConfirmInfo As ConfirmInfo) As Boolean
         Try
             Using cmd As New SqlClient.SqlCommand
-                cmd.Connection = CYip7XVFK.DBConnection
+                cmd.Connection = dbConnSetting.DBConnection
                 Dim code As String = ""
 
                 Dim intID As Integer = -1
@@ -189,7 +189,7 @@ Partial Public Class clsNewSalesDeliveryOrder
                         ' UpdatePicking fills dst; a new one per row keeps earlier rows' picking
                         ' orders out of this row's update.
                         dst = New DataSet
-                        Dim dsRelations As DataSet = Me.GetSalesRelationsFromType(CYip7XVFK, _ConfirmInfo.intRevTxnNo)
+                        Dim dsRelations As DataSet = Me.GetSalesRelationsFromType(dbConnSetting, _ConfirmInfo.intRevTxnNo)
                         ' With no relation rows, nothing is updated for this row and the loop
                         ' moves on.
                         If dsRelations Is Nothing OrElse dsRelations.Tables.Count = 0 OrElse dsRelations.Tables(0).Rows.Count = 0 Then

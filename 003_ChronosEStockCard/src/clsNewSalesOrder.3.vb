@@ -3,7 +3,7 @@ Option Explicit On
 Imports System.Text
 Imports System.Data.SqlClient
 Partial Public Class clsNewSalesOrder
-    Private CYip7XVFK As DBsetting
+    Private dbConnSetting As DBsetting
 
     'ValidDO, PartialSO and CompleteSO will go this function
     Public Function GetSalesOrderDetailByDeliveryOrder(ByVal company_id As Integer, ByVal SearchSalesOrderCriteria As SearchSalesOrderCriteria) As DataSet
@@ -170,21 +170,21 @@ Partial Public Class clsNewSalesOrder
 
             ' OpenDB runs before DBConnection is read, and CloseDB runs both after Fill and in the
             ' Catch.
-            CYip7XVFK.OpenDB()
+            dbConnSetting.OpenDB()
 
             objDataAdapter.SelectCommand = objCommand
-            objDataAdapter.SelectCommand.Connection = CYip7XVFK.DBConnection
+            objDataAdapter.SelectCommand.Connection = dbConnSetting.DBConnection
             objDataAdapter.SelectCommand.CommandText = objStringBuilder.ToString
 
             ' The result table in the returned DataSet is named "Searching".
             objDataAdapter.Fill(objDataSet, "Searching")
             objDataAdapter.Dispose()
 
-            CYip7XVFK.CloseDB()
+            dbConnSetting.CloseDB()
             objStringBuilder = Nothing
         Catch ex As Exception
             objDataAdapter.Dispose()
-            CYip7XVFK.CloseDB()
+            dbConnSetting.CloseDB()
             objStringBuilder = Nothing
         End Try
         Return objDataSet
@@ -302,20 +302,20 @@ Partial Public Class clsNewSalesOrder
                 objStringBuilder.Append(strSearch)
             End If
 
-            CYip7XVFK.OpenDB()
+            dbConnSetting.OpenDB()
 
             objDataAdapter.SelectCommand = objCommand
-            objDataAdapter.SelectCommand.Connection = CYip7XVFK.DBConnection
+            objDataAdapter.SelectCommand.Connection = dbConnSetting.DBConnection
             objDataAdapter.SelectCommand.CommandText = objStringBuilder.ToString
 
             objDataAdapter.Fill(objDataSet, "Searching")
             objDataAdapter.Dispose()
 
-            CYip7XVFK.CloseDB()
+            dbConnSetting.CloseDB()
             objStringBuilder = Nothing
         Catch ex As Exception
             objDataAdapter.Dispose()
-            CYip7XVFK.CloseDB()
+            dbConnSetting.CloseDB()
             objStringBuilder = Nothing
         End Try
         Return objDataSet
@@ -429,20 +429,20 @@ Partial Public Class clsNewSalesOrder
                 objStringBuilder.Append(strSearch)
             End If
 
-            CYip7XVFK.OpenDB()
+            dbConnSetting.OpenDB()
 
             objDataAdapter.SelectCommand = objCommand
-            objDataAdapter.SelectCommand.Connection = CYip7XVFK.DBConnection
+            objDataAdapter.SelectCommand.Connection = dbConnSetting.DBConnection
             objDataAdapter.SelectCommand.CommandText = objStringBuilder.ToString
 
             objDataAdapter.Fill(objDataSet, "Searching")
             objDataAdapter.Dispose()
 
-            CYip7XVFK.CloseDB()
+            dbConnSetting.CloseDB()
             objStringBuilder = Nothing
         Catch ex As Exception
             objDataAdapter.Dispose()
-            CYip7XVFK.CloseDB()
+            dbConnSetting.CloseDB()
             objStringBuilder = Nothing
         End Try
         Return objDataSet

@@ -84,10 +84,10 @@ Partial Public Class clsNewSalesOrder
             'OpenDB
             'Note:  If dun open connection will looping forever
             '======================================================
-            Call CYip7XVFK.OpenDB()
+            Call dbConnSetting.OpenDB()
 
             Sqlda.SelectCommand = New SqlCommand
-            Sqlda.SelectCommand.Connection = Me.CYip7XVFK.DBConnection
+            Sqlda.SelectCommand.Connection = Me.dbConnSetting.DBConnection
             Sqlda.SelectCommand.CommandText = sqlCmd.ToString
 
             ' The connection is already open, so Fill leaves it open, and CloseDB below has to
@@ -97,7 +97,7 @@ Partial Public Class clsNewSalesOrder
             '======================================================
             'CloseDB
             '======================================================
-            Call CYip7XVFK.CloseDB()
+            Call dbConnSetting.CloseDB()
 
             sqlCmd = Nothing
 
@@ -108,7 +108,7 @@ Partial Public Class clsNewSalesOrder
             '======================================================
             'CloseDB
             '======================================================
-            Call CYip7XVFK.CloseDB()
+            Call dbConnSetting.CloseDB()
             sqlCmd = Nothing
         End Try
         Return ds
@@ -153,9 +153,9 @@ Partial Public Class clsNewSalesOrder
                 End Select
 
                 'from SP
-                Call CYip7XVFK.OpenDB()
+                Call dbConnSetting.OpenDB()
                 Sqlda.SelectCommand = New SqlCommand
-                Sqlda.SelectCommand.Connection = Me.CYip7XVFK.DBConnection
+                Sqlda.SelectCommand.Connection = Me.dbConnSetting.DBConnection
                 Sqlda.SelectCommand.CommandText = sqlCmd.ToString
                 ' A Nothing value would leave @SoNo without a value and the query would fail with
                 ' the parameter not supplied, so a missing SO number is sent as an empty string
@@ -165,7 +165,7 @@ Partial Public Class clsNewSalesOrder
 
                 Sqlda.Fill(ds, "TxnMaster")
                 Sqlda.Dispose()
-                Call CYip7XVFK.CloseDB()
+                Call dbConnSetting.CloseDB()
 
                 sqlCmd = Nothing
 
@@ -173,7 +173,7 @@ Partial Public Class clsNewSalesOrder
 
         Catch ex As Exception
             Sqlda.Dispose()
-            Call CYip7XVFK.CloseDB()
+            Call dbConnSetting.CloseDB()
             sqlCmd = Nothing
 
         End Try
@@ -220,16 +220,16 @@ Partial Public Class clsNewSalesOrder
                 End Select
 
                 'from SP
-                Call CYip7XVFK.OpenDB()
+                Call dbConnSetting.OpenDB()
                 Sqlda.SelectCommand = New SqlCommand
-                Sqlda.SelectCommand.Connection = Me.CYip7XVFK.DBConnection
+                Sqlda.SelectCommand.Connection = Me.dbConnSetting.DBConnection
                 Sqlda.SelectCommand.CommandText = sqlCmd.ToString
                 Sqlda.SelectCommand.Parameters.AddWithValue("@SoNo", If(TxnCriteria.strSoNoNo, String.Empty))
 
 
                 Sqlda.Fill(ds, "TxnMaster")
                 Sqlda.Dispose()
-                Call CYip7XVFK.CloseDB()
+                Call dbConnSetting.CloseDB()
 
                 sqlCmd = Nothing
 
@@ -237,7 +237,7 @@ Partial Public Class clsNewSalesOrder
 
         Catch ex As Exception
             Sqlda.Dispose()
-            Call CYip7XVFK.CloseDB()
+            Call dbConnSetting.CloseDB()
             sqlCmd = Nothing
 
         End Try
@@ -283,16 +283,16 @@ Partial Public Class clsNewSalesOrder
                 End Select
 
                 'from SP
-                Call CYip7XVFK.OpenDB()
+                Call dbConnSetting.OpenDB()
                 Sqlda.SelectCommand = New SqlCommand
-                Sqlda.SelectCommand.Connection = Me.CYip7XVFK.DBConnection
+                Sqlda.SelectCommand.Connection = Me.dbConnSetting.DBConnection
                 Sqlda.SelectCommand.CommandText = sqlCmd.ToString
                 Sqlda.SelectCommand.Parameters.AddWithValue("@SoNo", If(TxnCriteria.strSoNoNo, String.Empty))
 
 
                 Sqlda.Fill(ds, "TxnMaster")
                 Sqlda.Dispose()
-                Call CYip7XVFK.CloseDB()
+                Call dbConnSetting.CloseDB()
 
                 sqlCmd = Nothing
 
@@ -300,7 +300,7 @@ Partial Public Class clsNewSalesOrder
 
         Catch ex As Exception
             Sqlda.Dispose()
-            Call CYip7XVFK.CloseDB()
+            Call dbConnSetting.CloseDB()
             sqlCmd = Nothing
 
         End Try
@@ -366,9 +366,9 @@ Partial Public Class clsNewSalesOrder
                 End Select
 
                 'from SP
-                Call CYip7XVFK.OpenDB()
+                Call dbConnSetting.OpenDB()
                 Sqlda.SelectCommand = New SqlCommand
-                Sqlda.SelectCommand.Connection = Me.CYip7XVFK.DBConnection
+                Sqlda.SelectCommand.Connection = Me.dbConnSetting.DBConnection
                 Sqlda.SelectCommand.CommandText = sqlCmd.ToString
                 ' @SoNo is added for both cases, though only the SO_INQ text refers to it.
                 Sqlda.SelectCommand.Parameters.AddWithValue("@SoNo", If(TxnCriteria.strSoNoNo, String.Empty))
@@ -376,7 +376,7 @@ Partial Public Class clsNewSalesOrder
 
                 Sqlda.Fill(ds, "TxnMaster")
                 Sqlda.Dispose()
-                Call CYip7XVFK.CloseDB()
+                Call dbConnSetting.CloseDB()
 
                 sqlCmd = Nothing
 
@@ -384,7 +384,7 @@ Partial Public Class clsNewSalesOrder
 
         Catch ex As Exception
             Sqlda.Dispose()
-            Call CYip7XVFK.CloseDB()
+            Call dbConnSetting.CloseDB()
             sqlCmd = Nothing
 
         End Try
@@ -419,9 +419,9 @@ Partial Public Class clsNewSalesOrder
 
                     Dim iPos As Integer = -1
                     Dim tmpCmd As New SqlCommand
-                    Call CYip7XVFK.OpenDB()
+                    Call dbConnSetting.OpenDB()
                     Dim dsPickingKey As New DataSet
-                    tmpCmd.Connection = CYip7XVFK.DBConnection
+                    tmpCmd.Connection = dbConnSetting.DBConnection
                     tmpCmd.CommandText = "SELECT TXNMASTER.TxnNo,TXNMASTER.DocNo " & _
                                         "FROM txnmaster  " & _
                                         "WHERE ( (txnmaster.doctype = 'Picking') AND (TxnMaster.SORef= @SoNo )) order by TxnNo asc"
@@ -434,8 +434,8 @@ Partial Public Class clsNewSalesOrder
                     sqlda.SelectCommand = tmpCmd
                     sqlda.Fill(dsPickingKey, "TxnMaster")
                     ' The connection is closed before the loop; each picking lookup below is given
-                    ' the same CYip7XVFK instance.
-                    Call CYip7XVFK.CloseDB()
+                    ' the same dbConnSetting instance.
+                    Call dbConnSetting.CloseDB()
                     'Get the Picking Document End
 
                     If dsPickingKey Is Nothing Then
@@ -471,7 +471,7 @@ Partial Public Class clsNewSalesOrder
                         TxnCriteria1.intRevTxnNo = Integer.Parse(oRowsumDetail.Item("TxnNo").ToString)
                         TxnCriteria1.strSONO = TxnCriteria.strSoNoNo
 
-                        Dim oSalesPicking As New clsNewSalesPicking(CYip7XVFK)
+                        Dim oSalesPicking As New clsNewSalesPicking(dbConnSetting)
                         ' The sales return lines of one picking document, keyed by its DocNo and
                         ' TxnNo.
                         Dim ods As DataSet = oSalesPicking.GetTransactionDetailConvertToSalesReturn(TxnCriteria1)
@@ -509,7 +509,7 @@ Partial Public Class clsNewSalesOrder
         Finally
             ' This runs on every path, including the early returns for a missing picking table, so
             ' the connection is closed however the method exits.
-            Call CYip7XVFK.CloseDB()
+            Call dbConnSetting.CloseDB()
         End Try
 
         Return ds

@@ -62,7 +62,7 @@ Partial Public Class clsNewSalesOrder
     Public Sub New(ByRef dbSet As DBsetting)
         m_DBSetting = dbSet
         ' The pieces name the same connection under their own fields.
-        CYip7XVFK = dbSet
+        dbConnSetting = dbSet
         _oDB = dbSet
         m_cdb = dbSet
         DB = dbSet

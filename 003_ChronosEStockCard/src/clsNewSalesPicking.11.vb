@@ -2,13 +2,13 @@ Imports System.Data.SqlClient
 
 Partial Public Class clsNewSalesPicking
 
-    Private EG04SQtms As SalesPickingMasterTable
-    Private sKxIGwihw As SalesModuleConvertToInfo
+    Private pSaveMasterTable As SalesPickingMasterTable
+    Private pSaveConvertToInfo As SalesModuleConvertToInfo
     ''' <summary>
     ''' Every element must be a SalesPickingRevRelDetailTable, because the save loop casts each item
     ''' to that type.
     ''' </summary>
-    Private yegf6m2IW As ArrayList
+    Private pSaveRevRelDetailLines As ArrayList
 
 #Region "Save Records"
     ''' <summary>
@@ -23,19 +23,19 @@ Partial Public Class clsNewSalesPicking
             Dim _strBuilder As New Text.StringBuilder
             Dim _SqlCommand As New SqlCommand
 
-            If Me.EG04SQtms.intRevTxnNo = -1 Or (yegf6m2IW.Count = 0) Then
+            If Me.pSaveMasterTable.intRevTxnNo = -1 Or (pSaveRevRelDetailLines.Count = 0) Then
                 _result = False
                 Return _result
             End If
 
-            If yegf6m2IW.Count = 0 Then
+            If pSaveRevRelDetailLines.Count = 0 Then
                 _result = False
                 Return _result
             End If
 
             ' This runs before the old lines are deleted. If it returns False, nothing is deleted
             ' or inserted and the method returns False.
-            If Not UpdateReserveQtyAndUnlockInventory(sqlconn, EG04SQtms.strTxnNo, EG04SQtms.intCompanyID) Then
+            If Not UpdateReserveQtyAndUnlockInventory(sqlconn, pSaveMasterTable.strTxnNo, pSaveMasterTable.intCompanyID) Then
                 _result = False
                 Return _result
             End If
@@ -43,7 +43,7 @@ Partial Public Class clsNewSalesPicking
             _SqlCommand.Connection = sqlconn
             ' The revision's earlier lines are all removed and then rebuilt from the list. A save
             ' therefore replaces the lines rather than merging with them.
-            _SqlCommand.CommandText = "DELETE FROM tblPickingRevRelDetail WHERE intRevTxnNo = " & EG04SQtms.intRevTxnNo & " "
+            _SqlCommand.CommandText = "DELETE FROM tblPickingRevRelDetail WHERE intRevTxnNo = " & pSaveMasterTable.intRevTxnNo & " "
 
             _SqlCommand.ExecuteNonQuery()
 
@@ -88,7 +88,7 @@ Partial Public Class clsNewSalesPicking
             _SqlCommand.Parameters.Add("@ItemType", SqlDbType.NVarChar, EIGHTY_STRING)
 
 
-            For Each _SalesPickingDtl As SalesPickingRevRelDetailTable In yegf6m2IW
+            For Each _SalesPickingDtl As SalesPickingRevRelDetailTable In pSaveRevRelDetailLines
 
                 ' Only rows with a serial number and a nonzero reserve quantity are checked. A
                 ' negative quantity is checked here, but only a quantity above zero is reserved
@@ -270,7 +270,7 @@ Partial Public Class clsNewSalesPicking
                                         ")"
                 End If
                 _SqlCommand.Parameters("@intIDX").Value = _SalesPickingDtl.intIDX
-                _SqlCommand.Parameters("@intRevTxnNo").Value = EG04SQtms.intRevTxnNo
+                _SqlCommand.Parameters("@intRevTxnNo").Value = pSaveMasterTable.intRevTxnNo
                 If _SalesPickingDtl.strSerialNo.Trim = String.Empty Then
                     _SqlCommand.Parameters("@strItemCode").Value = _SalesPickingDtl.strItemCode
                     _SqlCommand.Parameters("@strItemDesc").Value = _SalesPickingDtl.strItemDesc
@@ -313,7 +313,7 @@ Partial Public Class clsNewSalesPicking
                 End If
                 ' The inserted company comes from the master record. The availability check and
                 ' the reserve update use the row's own intCompanyID.
-                _SqlCommand.Parameters("@intCompanyID").Value = EG04SQtms.intCompanyID
+                _SqlCommand.Parameters("@intCompanyID").Value = pSaveMasterTable.intCompanyID
                 _SqlCommand.Parameters("@strSerialNo").Value = _SalesPickingDtl.strSerialNo
                 _SqlCommand.Parameters("@strLctCode").Value = _SalesPickingDtl.strLctCode
                 _SqlCommand.Parameters("@strStockUOM").Value = _SalesPickingDtl.strStockUOM
@@ -358,7 +358,7 @@ Partial Public Class clsNewSalesPicking
                     Dim _strClsSalesPickingDtlTable As String
                     Dim _iReturnValue As Integer
 
-                    _strClsSalesPickingDtlTable = _objClsSalesPickingDtlTable.BuildString_UpdStockAndInvenotyReserveQty(sqlconn, _SalesPickingDtl.strSerialNo, _SalesPickingDtl.strStockItemCode, _SalesPickingDtl.strStockUOM, _SalesPickingDtl.dbReserveQty, _SalesPickingDtl.intCompanyID, False, Me.EG04SQtms.strTxnNo)
+                    _strClsSalesPickingDtlTable = _objClsSalesPickingDtlTable.BuildString_UpdStockAndInvenotyReserveQty(sqlconn, _SalesPickingDtl.strSerialNo, _SalesPickingDtl.strStockItemCode, _SalesPickingDtl.strStockUOM, _SalesPickingDtl.dbReserveQty, _SalesPickingDtl.intCompanyID, False, Me.pSaveMasterTable.strTxnNo)
 
                     ' An empty string means the reserve statement could not be built. The save
                     ' stops with a message, and this row's insert stays written.
@@ -401,24 +401,24 @@ Partial Public Class clsNewSalesPicking
         Try
             Dim _sqlCommand As New SqlClient.SqlCommand
 
-            If sKxIGwihw.AlreadyConvert = False Then
-                If sKxIGwihw.FromRevNo <> -1 AndAlso sKxIGwihw.FromTxnNo <> "" Then
+            If pSaveConvertToInfo.AlreadyConvert = False Then
+                If pSaveConvertToInfo.FromRevNo <> -1 AndAlso pSaveConvertToInfo.FromTxnNo <> "" Then
                     _sqlCommand.CommandText = "insert into tblSalesRelations (strSONo,strFromTxnNo,intFromRevNo,strFromType,strToTxnNo,intToRevNo,strToType,strRelUsrID,intCompanyID) values (@strSONo,@strFromTxnNo,@intFromRevNo,@strFromType,@strToTxnNo,@intToRevNo,@strToType,@strRelUsrID,@intCompanyID)"
                     _sqlCommand.Connection = sqlconn
 
                     _sqlCommand.Parameters.Clear()
 
-                    _sqlCommand.Parameters.Add("@strSONo", SqlDbType.NVarChar, EIGHTY_STRING).Value = sKxIGwihw.StrSONO
-                    _sqlCommand.Parameters.Add("@strFromTxnNo", SqlDbType.NVarChar, EIGHTY_STRING).Value = sKxIGwihw.FromTxnNo
-                    _sqlCommand.Parameters.Add("@intFromRevNo", SqlDbType.Int).Value = sKxIGwihw.FromRevNo
-                    _sqlCommand.Parameters.Add("@strFromType", SqlDbType.NVarChar, EIGHTY_STRING).Value = sKxIGwihw.FromType
-                    _sqlCommand.Parameters.Add("@strToTxnNo", SqlDbType.NVarChar, EIGHTY_STRING).Value = Me.EG04SQtms.strTxnNo
-                    _sqlCommand.Parameters.Add("@intToRevNo", SqlDbType.Int).Value = Me.EG04SQtms.intRevTxnNo
-                    _sqlCommand.Parameters.Add("@strToType", SqlDbType.NVarChar, EIGHTY_STRING).Value = sKxIGwihw.ToType
+                    _sqlCommand.Parameters.Add("@strSONo", SqlDbType.NVarChar, EIGHTY_STRING).Value = pSaveConvertToInfo.StrSONO
+                    _sqlCommand.Parameters.Add("@strFromTxnNo", SqlDbType.NVarChar, EIGHTY_STRING).Value = pSaveConvertToInfo.FromTxnNo
+                    _sqlCommand.Parameters.Add("@intFromRevNo", SqlDbType.Int).Value = pSaveConvertToInfo.FromRevNo
+                    _sqlCommand.Parameters.Add("@strFromType", SqlDbType.NVarChar, EIGHTY_STRING).Value = pSaveConvertToInfo.FromType
+                    _sqlCommand.Parameters.Add("@strToTxnNo", SqlDbType.NVarChar, EIGHTY_STRING).Value = Me.pSaveMasterTable.strTxnNo
+                    _sqlCommand.Parameters.Add("@intToRevNo", SqlDbType.Int).Value = Me.pSaveMasterTable.intRevTxnNo
+                    _sqlCommand.Parameters.Add("@strToType", SqlDbType.NVarChar, EIGHTY_STRING).Value = pSaveConvertToInfo.ToType
                     ' The relating user is taken from the logged-in session, not from the
                     ' conversion info.
                     _sqlCommand.Parameters.Add("@strRelUsrID", SqlDbType.NVarChar, EIGHTY_STRING).Value = gKlsLogin.UserID
-                    _sqlCommand.Parameters.Add("@intCompanyID", SqlDbType.Int).Value = Me.EG04SQtms.intCompanyID
+                    _sqlCommand.Parameters.Add("@intCompanyID", SqlDbType.Int).Value = Me.pSaveMasterTable.intCompanyID
 
                     Dim iReturn As Integer = _sqlCommand.ExecuteNonQuery
 
@@ -430,10 +430,10 @@ Partial Public Class clsNewSalesPicking
                     ' After a successful insert, the conversion is marked done and points at this picking's
                     ' transaction and revision. A second call therefore writes no duplicate
                     ' relation.
-                    sKxIGwihw.AlreadyConvert = True
-                    sKxIGwihw.ToType = Me.FromConvertToInfo.ToType
-                    sKxIGwihw.ToTxnNo = Me.EG04SQtms.strTxnNo
-                    sKxIGwihw.ToRevNo = Me.EG04SQtms.intRevTxnNo
+                    pSaveConvertToInfo.AlreadyConvert = True
+                    pSaveConvertToInfo.ToType = Me.FromConvertToInfo.ToType
+                    pSaveConvertToInfo.ToTxnNo = Me.pSaveMasterTable.strTxnNo
+                    pSaveConvertToInfo.ToRevNo = Me.pSaveMasterTable.intRevTxnNo
                     _result = True
 
                 End If

@@ -14,7 +14,7 @@ Imports System.Data.OleDb
 ''' <remarks></remarks>
 ''' 
 Partial Public Class clsNewSalesPicking
-    Private CYip7XVFK As DBsetting
+    Private dbConnSetting As DBsetting
     Function UpdatePickingToSales(ByRef _confirmInfo As ConfirmInfo, ByRef sqlconn As SqlConnection) As Boolean
         '//add to sales
         Dim bTemp As Boolean = True
@@ -182,7 +182,7 @@ Partial Public Class clsNewSalesPicking
         Dim output As Boolean = False
         ' Only the picking type (DocType.Picking, as the picking tab sends it) is handled; any other type
         ' falls through and returns False without running a step.
-        Using sqlconn As New SqlClient.SqlConnection(CYip7XVFK.DBConnectionString)
+        Using sqlconn As New SqlClient.SqlConnection(dbConnSetting.DBConnectionString)
             Try
                 sqlconn.Open()
                 sqlcommand = New SqlClient.SqlCommand
@@ -224,7 +224,7 @@ Partial Public Class clsNewSalesPicking
                     sqlcommand.Dispose()
                 End If
             Finally
-                CYip7XVFK.CloseDB()
+                dbConnSetting.CloseDB()
             End Try
         End Using
         Return output

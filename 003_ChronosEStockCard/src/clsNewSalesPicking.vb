@@ -62,7 +62,7 @@ Partial Public Class clsNewSalesPicking
     Public Sub New(ByRef dbSet As DBsetting)
         pDBSetting = dbSet
         ' The pieces name the same connection under their own fields.
-        p_Db = dbSet : objDb = dbSet : mobjDB = dbSet : DB = dbSet : m_DBSetting = dbSet : DBConnection = dbSet : CYip7XVFK = dbSet
+        p_Db = dbSet : objDb = dbSet : mobjDB = dbSet : DB = dbSet : m_DBSetting = dbSet : DBConnection = dbSet : dbConnSetting = dbSet
         pSalesPickingRevRelMasterTable = New ArrayList
         pSalesPickingRevRelDetailTable = New ArrayList
     End Sub

@@ -3,7 +3,7 @@ Imports System.Text
 
 Partial Public Class clsNewSalesReturn
 
-    Private CYip7XVFK As DBsetting
+    Private dbConnSetting As DBsetting
 
 #Region "Save Function"
     ''' <summary>
@@ -25,8 +25,8 @@ Partial Public Class clsNewSalesReturn
         command = New SqlCommand
         Try
 
-            CYip7XVFK.OpenDB()
-            command.Connection = CYip7XVFK.DBConnection
+            dbConnSetting.OpenDB()
+            command.Connection = dbConnSetting.DBConnection
             ' Each save step below is given the same DBsetting, so their statements run on this
             ' connection and fall inside this transaction.
             command.CommandText = "BEGIN TRAN"
@@ -34,48 +34,48 @@ Partial Public Class clsNewSalesReturn
 
             ' The master record is saved first and the other records after it; keep this order
             ' when adding steps.
-            If Not Me.SaveMaster(CYip7XVFK) Then
+            If Not Me.SaveMaster(dbConnSetting) Then
                 command.CommandText = "ROLLBACK TRAN"
                 command.ExecuteNonQuery()
-                CYip7XVFK.CloseDB()
+                dbConnSetting.CloseDB()
                 Return False
             End If
-            If Not Me.SaveMasterRev(CYip7XVFK) Then
+            If Not Me.SaveMasterRev(dbConnSetting) Then
                 command.CommandText = "ROLLBACK TRAN"
                 command.ExecuteNonQuery()
-                CYip7XVFK.CloseDB()
+                dbConnSetting.CloseDB()
                 Return False
             End If
-            If Not Me.SaveRevRelDetail(CYip7XVFK) Then
+            If Not Me.SaveRevRelDetail(dbConnSetting) Then
                 command.CommandText = "ROLLBACK TRAN"
                 command.ExecuteNonQuery()
-                CYip7XVFK.CloseDB()
+                dbConnSetting.CloseDB()
                 Return False
             End If
-            If Not Me.SaveAttachment(CYip7XVFK) Then
+            If Not Me.SaveAttachment(dbConnSetting) Then
                 command.CommandText = "ROLLBACK TRAN"
                 command.ExecuteNonQuery()
-                CYip7XVFK.CloseDB()
+                dbConnSetting.CloseDB()
                 Return False
             End If
 
-            If Not Me.SaveSalesRelations(CYip7XVFK) Then
+            If Not Me.SaveSalesRelations(dbConnSetting) Then
                 command.CommandText = "ROLLBACK TRAN"
                 command.ExecuteNonQuery()
-                CYip7XVFK.CloseDB()
+                dbConnSetting.CloseDB()
                 Return False
             End If
 
             command.CommandText = "COMMIT TRAN"
             command.ExecuteNonQuery()
-            CYip7XVFK.CloseDB()
+            dbConnSetting.CloseDB()
             Return True
         Catch ex As Exception
             blnResult = False
             command.CommandText = "ROLLBACK TRAN"
             command.ExecuteNonQuery()
         Finally
-            CYip7XVFK.CloseDB()
+            dbConnSetting.CloseDB()
         End Try
 
         Return blnResult
@@ -104,8 +104,8 @@ Partial Public Class clsNewSalesReturn
                     strSQL.Append("WHERE intRevTxnNo = " & _voidInfo.intRevTxnNo & " ")
             End Select
 
-            CYip7XVFK.OpenDB()
-            command.Connection = CYip7XVFK.DBConnection
+            dbConnSetting.OpenDB()
+            command.Connection = dbConnSetting.DBConnection
             command.CommandText = "BEGIN TRAN"
             command.ExecuteNonQuery()
             command.CommandText = strSQL.ToString
@@ -124,7 +124,7 @@ Partial Public Class clsNewSalesReturn
             strSQL = Nothing
             command.Dispose()
         Finally
-            CYip7XVFK.CloseDB()
+            dbConnSetting.CloseDB()
         End Try
 
 
@@ -143,7 +143,7 @@ Partial Public Class clsNewSalesReturn
             'Modification #SCF-0540
 
             Dim command1 As New SqlCommand
-            command1.Connection = Me.CYip7XVFK.DBConnection
+            command1.Connection = Me.dbConnSetting.DBConnection
             Dim strSQL As New StringBuilder
 
             strInsertInv = _ConfirmInfo.sono
@@ -231,7 +231,7 @@ Partial Public Class clsNewSalesReturn
 
         Try
             command = New SqlCommand
-            command.Connection = Me.CYip7XVFK.DBConnection
+            command.Connection = Me.dbConnSetting.DBConnection
             Dim intLineCount As Integer
             Dim strSQL As New StringBuilder
             strSQL.Append("UPDATE REV_REL_MASTER ")

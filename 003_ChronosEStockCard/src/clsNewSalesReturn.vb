@@ -52,7 +52,7 @@ Partial Public Class clsNewSalesReturn
     Public Sub New(ByRef dbSet As DBsetting)
         Me.DBSetting = dbSet
         ' The pieces name the same connection under their own fields.
-        mDBSetting = dbSet : dbSettingObject = dbSet : CYip7XVFK = dbSet
+        mDBSetting = dbSet : dbSettingObject = dbSet : dbConnSetting = dbSet
 
         al2Obj = New ArrayList
         al2Detail = New ArrayList

@@ -954,7 +954,7 @@ Public Class SalesTests
                 Assert.Empty(CType(CType(screen.Controls.Find("gcTxnList", True).Single(), DevExpress.XtraGrid.GridControl).DataSource, DataView).Cast(Of DataRowView))
                 screen.GetType().GetField("m_clsResultAdvancedSalesSearch", flags).SetValue(screen, New clsResultAdvancedSearchSales)
                 ' The list searched by sales order asks the order class, whose searches now have its connection
-                ' (CYip7XVFK, set by nothing: they threw in their Catch), and its query stops at chronos_sales_order,
+                ' (dbConnSetting, set by nothing: they threw in their Catch), and its query stops at chronos_sales_order,
                 ' another design's table (clsNewSalesOrder.3.vb:113); the panel keeps the packing lists.
                 Record.Exception(Sub() CType(screen.Controls.Find("cmbSearchBy", True).Single(), DevExpress.XtraEditors.ComboBoxEdit).EditValue = "Sales")
                 Assert.Contains("chronos_sales_order", s.Unsupported())
