@@ -148,19 +148,19 @@ Partial Public Class XtraFrmGoodsReceiving
                 gv.Columns("DefaultSupplierItemDescription").AppearanceHeader.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Wrap
             End If
 
-            ' su is fetched only on the first pass and reused afterwards, while the grid labels
+            ' dsLookupSettingLabels is fetched only on the first pass and reused afterwards, while the grid labels
             ' are refreshed on every pass.
-            If su Is Nothing Then
-                su = Common.ReplaceGridColumnNameWithLookupSettingLabel(BackOfficeSetting, gv, gnLocationCode, su, True, Common.LabelSettingSet.Both)
+            If dsLookupSettingLabels Is Nothing Then
+                dsLookupSettingLabels = Common.ReplaceGridColumnNameWithLookupSettingLabel(BackOfficeSetting, gv, gnLocationCode, dsLookupSettingLabels, True, Common.LabelSettingSet.Both)
             Else
-                Common.ReplaceGridColumnNameWithLookupSettingLabel(BackOfficeSetting, gv, gnLocationCode, su, True, Common.LabelSettingSet.Both)
+                Common.ReplaceGridColumnNameWithLookupSettingLabel(BackOfficeSetting, gv, gnLocationCode, dsLookupSettingLabels, True, Common.LabelSettingSet.Both)
             End If
 
             ' Clearing first keeps repeated formatting passes from piling up duplicate entries.
-            sv.Clear()
-            ESDY2Mt7Tx.Clear()
+            arrItemCodeColumns.Clear()
+            arrFreeOfChargeColumns.Clear()
 
-            For Each drDetailRow In su.Tables(0).Rows
+            For Each drDetailRow In dsLookupSettingLabels.Tables(0).Rows
 
                 ' Reading fields of a deleted DataRow throws, so deleted rows are skipped.
                 If drDetailRow.RowState <> DataRowState.Deleted Then
@@ -168,14 +168,14 @@ Partial Public Class XtraFrmGoodsReceiving
 
                     If CStr(GetString(drDetailRow.Item("ItemCode"))).Trim <> String.Empty Then
 
-                        ' sv holds item codes that are matched against grid field names below, so
+                        ' arrItemCodeColumns holds item codes that are matched against grid field names below, so
                         ' a column named after an item code stays editable.
-                        sv.Add(GetString(drDetailRow.Item("ItemCode")))
+                        arrItemCodeColumns.Add(GetString(drDetailRow.Item("ItemCode")))
 
                         If CStr(GetString(drDetailRow.Item("ItemCode"))).Trim <> String.Empty AndAlso CBool(GetString(drDetailRow.Item("IsFreeOfCharge"))) Then
                             ' Only rows with a non-blank item code that are marked free of charge
                             ' add their FreeOfChargeGridColName here.
-                            ESDY2Mt7Tx.Add(drDetailRow.Item("FreeOfChargeGridColName"))
+                            arrFreeOfChargeColumns.Add(drDetailRow.Item("FreeOfChargeGridColName"))
                         End If
 
                     End If
@@ -192,7 +192,7 @@ Partial Public Class XtraFrmGoodsReceiving
                 gv.Columns(i).OptionsColumn.ShowInCustomizationForm = True
 
                 ' Columns stay editable only if they are in this fixed list or their field name is
-                ' an item code in sv. Every other column is made read-only.
+                ' an item code in arrItemCodeColumns. Every other column is made read-only.
                 If "Remark" <> gv.Columns(i).FieldName And _
                     "Direction" <> gv.Columns(i).FieldName And _
                     "ItemCode" <> gv.Columns(i).FieldName And _
@@ -204,7 +204,7 @@ Partial Public Class XtraFrmGoodsReceiving
                     "CustomerRefNo" <> gv.Columns(i).FieldName And _
                     "IsServiceType" <> gv.Columns(i).FieldName And _
                     "DetailID" <> gv.Columns(i).FieldName And _
-                    Not sv.Contains(gv.Columns(i).FieldName) And _
+                    Not arrItemCodeColumns.Contains(gv.Columns(i).FieldName) And _
                     "Amount" <> gv.Columns(i).FieldName And _
                     "ConsignmentFlag" <> gv.Columns(i).FieldName And _
                     "IsFreeOfCharge" <> gv.Columns(i).FieldName Then
@@ -246,9 +246,9 @@ Partial Public Class XtraFrmGoodsReceiving
         ' Nothing is added when the lookup returns no dataset, no tables, or no rows, but the tab
         ' is still switched.
         If Not dsGRNItemInfo Is Nothing AndAlso dsGRNItemInfo.Tables.Count > 0 AndAlso dsGRNItemInfo.Tables(0).Rows.Count > 0 Then
-            ' The lookup rows are passed with sbVYdSvsPd to GiveNumberToEachMasterRow before they
+            ' The lookup rows are passed with nextLineNo to GiveNumberToEachMasterRow before they
             ' are copied into the detail.
-            GiveNumberToEachMasterRow(dsGRNItemInfo, sbVYdSvsPd)
+            GiveNumberToEachMasterRow(dsGRNItemInfo, nextLineNo)
 
             '20130128 - Populate to goods receiving detail object dataset
             PopulateRowIntoGoodsReceivingDetail(dsGRNItemInfo)
@@ -281,7 +281,7 @@ Partial Public Class XtraFrmGoodsReceiving
         ' Nothing is added when the lookup returns no dataset, no tables, or no rows, but the tab
         ' is still switched.
         If Not dsGRNItemInfo Is Nothing AndAlso dsGRNItemInfo.Tables.Count > 0 AndAlso dsGRNItemInfo.Tables(0).Rows.Count > 0 Then
-            GiveNumberToEachMasterRow(dsGRNItemInfo, sbVYdSvsPd)
+            GiveNumberToEachMasterRow(dsGRNItemInfo, nextLineNo)
 
             '20130128 - Populate to goods receiving detail object dataset
             PopulateRowIntoGoodsReceivingDetailNonInventory(dsGRNItemInfo)

@@ -268,13 +268,13 @@ Partial Public Class XtraFrmGoodsReceiving
 
         If Not dsGoodsReceiveSearchResult Is Nothing Then
             If dsGoodsReceiveSearchResult.Tables.Contains("GoodsReceive") Then
-                ' The result table is copied into sp for the same reason: a DataTable can sit in
-                ' only one DataSet. Clearing sp first drops the previous search, so only
+                ' The result table is copied into dsTxnListSource for the same reason: a DataTable can sit in
+                ' only one DataSet. Clearing dsTxnListSource first drops the previous search, so only
                 ' "GoodsReceive" remains.
-                sp.Tables.Clear()
-                sp.Tables.Add(dsGoodsReceiveSearchResult.Tables("GoodsReceive").Copy)
-                Dim dsManager As New DataViewManager(sp)
-                Dim defaultView2 As DataView = dsManager.CreateDataView(sp.Tables("GoodsReceive"))
+                dsTxnListSource.Tables.Clear()
+                dsTxnListSource.Tables.Add(dsGoodsReceiveSearchResult.Tables("GoodsReceive").Copy)
+                Dim dsManager As New DataViewManager(dsTxnListSource)
+                Dim defaultView2 As DataView = dsManager.CreateDataView(dsTxnListSource.Tables("GoodsReceive"))
                 gcTxnList.DataSource = Nothing
                 gcTxnList.DataSource = defaultView2
                 Call MyComp.ApplyGridLayout(GridViewTxnList, clsLayout.TransactionList, MyComp.UserProfile.UserID, MyComp.MyModule)
@@ -379,10 +379,10 @@ Partial Public Class XtraFrmGoodsReceiving
 
         objPurchaseOrder = New clsNewPurchaseOrder(MyComp.MyCompanyProfile)
 
-        ' A non-blank sw replaces whatever status the user picked with the string of
+        ' A non-blank completedOnlyFilter replaces whatever status the user picked with the string of
         ' TxnType.ssComplete. It runs after the criteria are built, so it always wins over
         ' cboStatus.
-        If sw IsNot Nothing AndAlso sw.Trim() <> String.Empty Then
+        If completedOnlyFilter IsNot Nothing AndAlso completedOnlyFilter.Trim() <> String.Empty Then
             criteria.strStatus = TxnType.ssComplete.ToString
         End If
 
@@ -392,10 +392,10 @@ Partial Public Class XtraFrmGoodsReceiving
             ' If the result has no "PO" table, the grid keeps its previous data source, but the
             ' column settings below still run.
             If dsPurchaseOrderSearchResult.Tables.Contains("PO") Then
-                sp.Tables.Clear()
-                sp.Tables.Add(dsPurchaseOrderSearchResult.Tables("PO").Copy)
-                Dim dsManager As New DataViewManager(sp)
-                Dim defaultView2 As DataView = dsManager.CreateDataView(sp.Tables("PO"))
+                dsTxnListSource.Tables.Clear()
+                dsTxnListSource.Tables.Add(dsPurchaseOrderSearchResult.Tables("PO").Copy)
+                Dim dsManager As New DataViewManager(dsTxnListSource)
+                Dim defaultView2 As DataView = dsManager.CreateDataView(dsTxnListSource.Tables("PO"))
                 gcTxnList.DataSource = Nothing
                 gcTxnList.DataSource = defaultView2
                 ' This sort is set before the saved layout is applied, while the Creator sort

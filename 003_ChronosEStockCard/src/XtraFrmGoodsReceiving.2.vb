@@ -5,13 +5,13 @@ Partial Public Class XtraFrmGoodsReceiving
 
 
 #Region "Define "
-    Private HBVrRGJsB As System.ComponentModel.IContainer
+    Private ownedComponents As System.ComponentModel.IContainer
     Dim wOvYeNEltj As DataSet = Nothing
     Dim YaNYhjy7ms As DataSet = Nothing
     Dim aAXYq7k5oM As DataSet = Nothing
     Dim xJMYnYUMqh As DataSet = Nothing
     Dim so As DataSet = New DataSet
-    Dim sp As DataSet = Nothing
+    Dim dsTxnListSource As DataSet = Nothing
     Dim sq As DataSet = Nothing
 
     Dim yUpYfwxyPT As Integer = 0
@@ -35,14 +35,14 @@ Partial Public Class XtraFrmGoodsReceiving
     Dim ss As DataSet = New DataSet
     Dim dlFYGbod7j As DataSet = New DataSet
     Dim bIvYI2BTlf As String = String.Empty
-    Dim su As DataSet = Nothing
-    Dim sv As ArrayList = New ArrayList
-    Dim ESDY2Mt7Tx As ArrayList = New ArrayList
+    Dim dsLookupSettingLabels As DataSet = Nothing
+    Dim arrItemCodeColumns As ArrayList = New ArrayList
+    Dim arrFreeOfChargeColumns As ArrayList = New ArrayList
     Dim pTYYEMCM9v As ArrayList = New ArrayList
     Public txtCustom As ArrayList = New ArrayList
     Dim XJTYsDKJZG As ArrayList = New ArrayList
-    Dim sw As String = String.Empty
-    Dim sbVYdSvsPd As Integer = 1
+    Dim completedOnlyFilter As String = String.Empty
+    Dim nextLineNo As Integer = 1
 #End Region
 
     Public Sub New()
@@ -53,8 +53,8 @@ Partial Public Class XtraFrmGoodsReceiving
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         ' Components in the container are released only on an explicit Dispose, not from the
         ' finalizer path.
-        If disposing AndAlso HBVrRGJsB IsNot Nothing Then
-            HBVrRGJsB.Dispose()
+        If disposing AndAlso ownedComponents IsNot Nothing Then
+            ownedComponents.Dispose()
         End If
         ' Called every time, even when no container was created, so the base form still releases
         ' its own resources.

@@ -192,7 +192,7 @@ Partial Public Class XtraFrmGoodsReceiving
         txtTxnNo.Text = String.Empty
         txtStatus.Text = String.Empty
         dtTxnDate.EditValue = Today
-        sv = New ArrayList
+        arrItemCodeColumns = New ArrayList
 
     End Sub
 
@@ -222,8 +222,8 @@ Partial Public Class XtraFrmGoodsReceiving
             CurrentRevNo = InitScreenInfo.RevTxnNo
             If CurrentTxnNo.Trim <> NEW_TXN_NO AndAlso CurrentRevNo <> -1 Then
                 ' The row only carries the keys into GetTxnMasterRow and is never added to
-                ' sp.Tables(0).
-                Dim dr As DataRow = sp.Tables(0).NewRow
+                ' dsTxnListSource.Tables(0).
+                Dim dr As DataRow = dsTxnListSource.Tables(0).NewRow
                 dr("TxnSchemeNo") = CurrentTxnNo
                 dr("TxnSchemeRevisionNo") = CurrentRevNo
                 ' The PO is looked up by the revision number passed as a string, not by the
