@@ -16,17 +16,17 @@ Partial Public Class XtraFrmGoodsReturn
     Protected Sub ClearGridDetail()
         gc.DataSource = Nothing
         gcNonInventory.DataSource = Nothing
-        DX9DsPAsJA = Nothing
-        FillGoodsReturnMasterScheme(DX9DsPAsJA)
+        mDsMaster = Nothing
+        FillGoodsReturnMasterScheme(mDsMaster)
 
         ' The master table gets exactly one row: all values null except no cost centre (-1, as the
         ' save writes an empty one) and a False ship-to flag.
-        Dim drMaster As DataRow = DX9DsPAsJA.Tables(0).NewRow
+        Dim drMaster As DataRow = mDsMaster.Tables(0).NewRow
         AddDBNullValueIntoDataRow(drMaster)
         drMaster.Item("CostCenter") = -1
         drMaster.Item("ShipToSame") = False
 
-        DX9DsPAsJA.Tables(0).Rows.Add(drMaster)
+        mDsMaster.Tables(0).Rows.Add(drMaster)
 
         m_dsGoodsReturnDetail = Nothing
         m_dsGoodsReturnDetail = New DataSet
@@ -62,8 +62,8 @@ Partial Public Class XtraFrmGoodsReturn
     ''' </summary>
     Protected Sub BindLookupToGrid()
         ResourceCommon.PopulateCurrencyLookup(M_DBSETTING, glkCurrency)
-        PopulateSupplierLookup(M_DBSETTING, M_COMPANY_ID, glkSupplier, DX38DsPAsJA, True)
-        PopulateSupplierLookup(M_DBSETTING, M_COMPANY_ID, glkSearchSupplier, DX2453aDsPAsJA, False)
+        PopulateSupplierLookup(M_DBSETTING, M_COMPANY_ID, glkSupplier, DsSupplierLookup, True)
+        PopulateSupplierLookup(M_DBSETTING, M_COMPANY_ID, glkSearchSupplier, DsSearchSupplierLookup, False)
         PopulateCostCenterLookup(M_DBSETTING, M_COMPANY_ID, glkCostCenter, DX9DsCostCenter)
         PopulateReasonLookup(M_DBSETTING, M_COMPANY_ID, RepReason)
     End Sub
@@ -379,7 +379,7 @@ Partial Public Class XtraFrmGoodsReturn
             EnableControl(txtStatus.Text)
 
             '' Update the DataSet Row State in Parent & ChildTable
-            DX9DsPAsJA.AcceptChanges()
+            mDsMaster.AcceptChanges()
             m_dsGoodsReturnDetail.AcceptChanges()
             XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_SAVE_OK, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else

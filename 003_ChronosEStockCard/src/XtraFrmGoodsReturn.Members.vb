@@ -351,15 +351,6 @@ Partial Public Class XtraFrmGoodsReturn
             mResultAdvancedSearchPurchase = value
         End Set
     End Property
-    ''' <summary>Header of the open return, its address and the lists and lookups of the screen.</summary>
-    Private Property DX9DsPAsJA As DataSet
-        Get
-            Return mDsMaster
-        End Get
-        Set(ByVal value As DataSet)
-            mDsMaster = value
-        End Set
-    End Property
     Private ReadOnly Property dsAddress As DataSet
         Get
             Return mDsMaster
@@ -373,8 +364,8 @@ Partial Public Class XtraFrmGoodsReturn
     Private dsList As New DataSet
     Private DsTxnList As DataSet
     Private DsItemUOM As DataSet
-    Private DX38DsPAsJA As DataSet
-    Private DX2453aDsPAsJA As DataSet
+    Private DsSupplierLookup As DataSet
+    Private DsSearchSupplierLookup As DataSet
     Private DX9DsCostCenter As DataSet
 #End Region
 

@@ -897,7 +897,7 @@ Public Class PurchasingJobsTests
                     ' "ship to the billing address" copies the address into the header's ShipTo
                     CType(screen.GetType().GetProperty("MemoAddress", flags).GetValue(screen), Control).Text = "1 Dock Road"
                     CType(screen.GetType().GetProperty("ChkShipSameBill", flags).GetValue(screen), DevExpress.XtraEditors.CheckEdit).Checked = True
-                    Dim header = CType(screen.GetType().GetProperty("DX9DsPAsJA", flags).GetValue(screen), DataSet).Tables(0).Rows(0)
+                    Dim header = CType(screen.GetType().GetField("mDsMaster", flags).GetValue(screen), DataSet).Tables(0).Rows(0)
                     Assert.Equal({"1 Dock Road", "True"}, {CStr(header("ShipTo")), CStr(header("ShipToSame"))})
                 End If
                 screen.FindForm().Dispose()
