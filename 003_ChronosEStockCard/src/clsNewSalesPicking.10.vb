@@ -125,7 +125,7 @@ success_exit_function:
             ' Unreserved stock is QtyOnHand minus RRReservedQty, rounded so floating-point residue
             ' does not decide the comparison. A null in either column makes CDbl throw, which ends
             ' in False.
-            Dim stockBalSerial_No_Balance As Double = Math.Round(CDbl(ds.Tables(0).Rows(0)("QtyOnHand")) - CDbl(ds.Tables(0).Rows(0)("RRReservedQty")), ep)
+            Dim stockBalSerial_No_Balance As Double = Math.Round(CDbl(ds.Tables(0).Rows(0)("QtyOnHand")) - CDbl(ds.Tables(0).Rows(0)("RRReservedQty")), g_DecimalPlace)
             ' Equal counts as enough: on hand 10, reserved 4 leaves 6, so locking 6 passes and 6.5
             ' fails.
             If stockBalSerial_No_Balance < Lock_Qty Then

@@ -417,7 +417,7 @@ Partial Public Class clsNewSalesPicking
                     _sqlCommand.Parameters.Add("@strToType", SqlDbType.NVarChar, EIGHTY_STRING).Value = pSaveConvertToInfo.ToType
                     ' The relating user is taken from the logged-in session, not from the
                     ' conversion info.
-                    _sqlCommand.Parameters.Add("@strRelUsrID", SqlDbType.NVarChar, EIGHTY_STRING).Value = gKlsLogin.UserID
+                    _sqlCommand.Parameters.Add("@strRelUsrID", SqlDbType.NVarChar, EIGHTY_STRING).Value = g_CurrentUser.UserID
                     _sqlCommand.Parameters.Add("@intCompanyID", SqlDbType.Int).Value = Me.pSaveMasterTable.intCompanyID
 
                     Dim iReturn As Integer = _sqlCommand.ExecuteNonQuery

@@ -47,20 +47,6 @@ Partial Public Class clsNewSalesPicking
     Public Const cTYPE_COL15 As String = "ReserveCol15"
     Public Const cTYPE_REMARK As String = "Remark"
 
-    ''' <summary>Decimals the stock balances are rounded to before they are compared.</summary>
-    Private ReadOnly Property ep As Integer
-        Get
-            Return g_DecimalPlace
-        End Get
-    End Property
-
-    ''' <summary>The logged-in user who releases stock.</summary>
-    Private ReadOnly Property gKlsLogin As ClsUserManager
-        Get
-            Return g_CurrentUser
-        End Get
-    End Property
-
     ''' <summary>The text with each quote doubled, for use inside an SQL string literal.</summary>
     Private Shared Function FixSQLString(ByVal value As Object) As String
         Return FixQuote(value)
