@@ -68,20 +68,20 @@ Partial Public Class clsNewSalesDeliveryOrder
 
 
                                                             'Check if SO value more than SO Blance value
-                                                            If System.Math.Round(dblInputNewBalQty - GetDouble(dod("BalDoQty")), ep) > 0 Then
+                                                            If System.Math.Round(dblInputNewBalQty - GetDouble(dod("BalDoQty")), g_DecimalPlace) > 0 Then
                                                                 ' Delivery balance exceeds this line's balance, so
                                                                 ' the line is used up and the rest carries on.
                                                                 ' Example: 10 to deliver, BalDoQty 4 gives update 4
                                                                 ' and 6 left.
                                                                 dblSOBalUpdate = GetDouble(dod("BalDoQty"))
                                                                 dblInputNewBalQty = dblInputNewBalQty - dblSOBalUpdate 'because now SO balance become Zero so need to minus to get new Balance
-                                                            ElseIf System.Math.Round((dblInputNewBalQty - GetDouble(dod("BalDoQty"))), ep) = 0 Then
-                                                                ' Differences are rounded to ep decimals before
+                                                            ElseIf System.Math.Round((dblInputNewBalQty - GetDouble(dod("BalDoQty"))), g_DecimalPlace) = 0 Then
+                                                                ' Differences are rounded to g_DecimalPlace decimals before
                                                                 ' comparing, so float noise cannot move an exact
                                                                 ' match into the greater or smaller branch.
                                                                 dblSOBalUpdate = GetDouble(dod("BalDoQty"))
                                                                 dblInputNewBalQty = 0
-                                                            ElseIf System.Math.Round((dblInputNewBalQty - GetDouble(dod("BalDoQty"))), ep) < 0 Then
+                                                            ElseIf System.Math.Round((dblInputNewBalQty - GetDouble(dod("BalDoQty"))), g_DecimalPlace) < 0 Then
                                                                 ' Delivery balance is smaller, so all of it goes
                                                                 ' here. Example: 3 to deliver, BalDoQty 4 gives
                                                                 ' update 3 and 0 left.

@@ -17,13 +17,6 @@ Partial Public Class clsNewSalesDeliveryOrder
     Private Const gTxnDateFormat As String = "yyyyMMdd"
     Private Const gTxnNoPrefix As String = "DO"
 
-    ''' <summary>Decimal places a balance quantity is rounded to before it is compared.</summary>
-    Private ReadOnly Property ep As Integer
-        Get
-            Return g_DecimalPlace
-        End Get
-    End Property
-
     ''' <summary>Text inside an SQL string literal (gEmu.EncodeString) and the main connection (esvc).</summary>
     Private NotInheritable Class gEmu
         Public Shared Function EncodeString(ByVal value As Object) As String
