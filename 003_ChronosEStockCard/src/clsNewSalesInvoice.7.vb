@@ -273,14 +273,14 @@ Partial Public Class clsNewSalesInvoice
                                     Dim dblUnallocate As Double = 0.0
                                     For Each rowPicking As DataRow In sqlDS2.Tables("tblPickingTxnItem").Rows
                                         ' Slip lines are used in the order the query returns them,
-                                        ' with quantities rounded to gc_ep decimal places before
+                                        ' with quantities rounded to g_DecimalPlace decimal places before
                                         ' comparing. When the remaining invoice quantity does not
                                         ' exceed the line's quantity, the whole remainder goes to
                                         ' that line and nothing carries to the next one.
-                                        If Math.Round(dblQuantity, gc_ep) - Math.Round(Common.GetDouble(rowPicking("Quantity")), gc_ep) > 0.0 Then
-                                            dblUnallocate = Math.Round(Common.GetDouble(rowPicking("Quantity")), gc_ep)
-                                            dblQuantity = Math.Round(dblQuantity, gc_ep) - dblUnallocate
-                                        ElseIf Math.Round(dblQuantity, gc_ep) - Math.Round(Common.GetDouble(rowPicking("qty_Done_To_Invoice")), gc_ep) = 0.0 Then
+                                        If Math.Round(dblQuantity, g_DecimalPlace) - Math.Round(Common.GetDouble(rowPicking("Quantity")), g_DecimalPlace) > 0.0 Then
+                                            dblUnallocate = Math.Round(Common.GetDouble(rowPicking("Quantity")), g_DecimalPlace)
+                                            dblQuantity = Math.Round(dblQuantity, g_DecimalPlace) - dblUnallocate
+                                        ElseIf Math.Round(dblQuantity, g_DecimalPlace) - Math.Round(Common.GetDouble(rowPicking("qty_Done_To_Invoice")), g_DecimalPlace) = 0.0 Then
                                             dblUnallocate = dblQuantity
                                             dblQuantity = 0.0
                                         Else

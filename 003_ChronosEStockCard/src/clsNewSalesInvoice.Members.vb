@@ -15,13 +15,6 @@ Partial Public Class clsNewSalesInvoice
     Public Const CCuryRate As String = clsNewTransaction.Scheme_Column.col_strCurrency
     Public Const CFConFlag As String = clsNewTransaction.Scheme_Column.col_IsPosted
 
-    ''' <summary>Decimal places a quantity is rounded to before it is compared.</summary>
-    Private ReadOnly Property gc_ep As Integer
-        Get
-            Return g_DecimalPlace
-        End Get
-    End Property
-
     ''' <summary>The logged-in user who saves.</summary>
     Private ReadOnly Property gblLoginUser As ClsUserManager
         Get
