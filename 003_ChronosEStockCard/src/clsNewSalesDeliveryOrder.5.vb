@@ -85,7 +85,7 @@ Partial Public Class clsNewSalesDeliveryOrder
                         If objRet.Tables.Contains("tbDoMst") = False Then Return New DataSet
 
                         Dim cloneDS2 As DataSet
-                        Dim objNewSalesInvoice2 As clsNewSalesPicking
+                        Dim objSalesPicking As clsNewSalesPicking
                         Dim TempDS2 As DataSet
 
                         cloneDS2 = Nothing
@@ -99,8 +99,8 @@ Partial Public Class clsNewSalesDeliveryOrder
                                 objSOTxnCrit.strPickingNo = drPick("strPickingNo").ToString.Trim
                                 objSOTxnCrit.strSONO = GetString(drPick("strSONO"))
                                 objSOTxnCrit.intRevTxnNo = Integer.Parse(drPick("intRevTxnNo").ToString)
-                                objNewSalesInvoice2 = New clsNewSalesPicking(cDBsetting)
-                                TempDS2 = objNewSalesInvoice2.GetTransactionDetailConvertToInvoice(objSOTxnCrit)
+                                objSalesPicking = New clsNewSalesPicking(cDBsetting)
+                                TempDS2 = objSalesPicking.GetTransactionDetailConvertToInvoice(objSOTxnCrit)
                                 If Not TempDS2 Is Nothing AndAlso TempDS2.Tables.Count > 0 AndAlso TempDS2.Tables(0).Rows.Count > 0 Then
                                     For Each r As DataRow In TempDS2.Tables(0).Rows
                                         If r.RowState = DataRowState.Deleted Then Continue For
