@@ -3,6 +3,7 @@ Imports DevExpress.XtraEditors
 Partial Public Class XtraFrmGoodsReturn
     Inherits DevExpress.XtraEditors.XtraForm
 
+    ''' <summary>Header of the open return, its address and the lists and lookups of the screen.</summary>
     Private mDsMaster As DataSet
     Private m_dsGoodsReturnDetailTemp As DataSet
     Private mintRevTxnNo As Integer
