@@ -24,7 +24,7 @@ Partial Public Class XtraFrmStorage
     End Property
     'The datatable save the selected location
     Private LocationDataTable As DataTable
-    ' CRQ20130219 [Bin Hub]
+    ' Bin Hub
     Private installedlocDt As SearchResult
     Private ItemDataSet As DataSet
     Private m_sParam As SearchParams
@@ -61,13 +61,13 @@ Partial Public Class XtraFrmStorage
         End If
 
 
-        ' CRQ20130219 [Bin Hub]
+        ' Bin Hub
         If SetInstalledLocDtINTransaction(StoreItemDataset, LayoutControlINCustom) < 0 Then
             Me.Cursor = Cursors.Default
             Exit Sub
         End If
 
-        ' CRQ20130219 [Bin Hub]
+        ' Bin Hub
         If Not installedlocDt.ReturnDataSet.Tables.Contains(LocationDataTable.TableName) Then
             ' The selected locations join the result dataset only once. When the table is already
             ' there, the Movement_Flag column is dropped instead.
@@ -78,7 +78,7 @@ Partial Public Class XtraFrmStorage
             End If
         End If
 
-        If Not installedlocDt Is Nothing Then installedlocDt.UserID = _globalObjects.CurrentUser.UserID 'CRQ20121205
+        If Not installedlocDt Is Nothing Then installedlocDt.UserID = _globalObjects.CurrentUser.UserID
 
         If _globalObjects.UserProfile.IsTransactionLimit Then
             _globalObjects.UserProfile.GetInitialTxnCountFromDB(_globalObjects.LocalDBConn)
@@ -116,7 +116,7 @@ Partial Public Class XtraFrmStorage
                     drLocation = Nothing 'add 20160513
                 Next
 
-                ' CRQ20130219 [Bin Hub]
+                ' Bin Hub
                 If displayString.Trim() <> String.Empty Then
                     XtraMessageBox.Show(LookAndFeel, displayString + My.Resources.Resources.Msg_IN_SEARCH_AGAIN, My.Resources.Resources.Msg_Title_INFO, MessageBoxButtons.OK)
                     Me.Cursor = Cursors.Default
@@ -138,7 +138,7 @@ Partial Public Class XtraFrmStorage
         sParam.StoreQty = CDbl(TxtQty.Text)
 
 
-        ' CRQ20130219 [Bin Hub]
+        ' Bin Hub
         Dim allLocationCount As Integer = (prdLocationRequired - installedlocDt.ReturnDataSet.Tables(TABLE_Location).Rows.Count)
         If allLocationCount > 0 Then
             Dim arrRow() As DataRow = installedlocDt.ReturnDataSet.Tables(TABLE_Location).Select(ConstColumnName.MoveFlag & " = '" & OperationMode.StorageLocation & "'")
@@ -231,7 +231,7 @@ Partial Public Class XtraFrmStorage
             Case 0
                 ' The lookup is updated only on success, before the grid and the history are
                 ' refreshed.
-                UpdateItemLookupEditAfterInsert(ItemLookupEdit, ItemLookupEdit.EditValue.ToString) ' CRQ20130711.1
+                UpdateItemLookupEditAfterInsert(ItemLookupEdit, ItemLookupEdit.EditValue.ToString)
 
             Case -2
                 XtraMessageBox.Show(LookAndFeel, My.Resources.Resources.Msg_IN_INSERT_FAIL_AT_ITEM, My.Resources.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -305,7 +305,6 @@ Partial Public Class XtraFrmStorage
         Dim dr As DataRow
         Dim arrRow() As DataRow = Nothing
         If Not ItemDataSet Is Nothing AndAlso ItemDataSet.Tables.Count > 0 AndAlso ItemDataSet.Tables(0).Rows.Count > 0 Then
-            ' CRQ20130711.1
             arrRow = ItemDataSet.Tables(0).Select(COLUMN_SKUCode & "='" & _globalObjects.ReplaceSingleQuotation(strItemCode) & "'")
             If arrRow.Length > 0 Then
                 ' An existing code counts as success, so it is never added twice.
@@ -332,7 +331,6 @@ Partial Public Class XtraFrmStorage
             ' The added row is marked unchanged, so it does not show as a pending edit.
             ItemDataSet.Tables(0).AcceptChanges()
 
-            ' CRQ20130711.1
             ItemLookupEdit.Properties.DataSource = Nothing
             ItemLookupEdit.Properties.DataSource = ItemDataSet.Tables(0)
             ItemLookupEdit.Properties.DisplayMember = ConstColumnName.ItemDisplayMem
@@ -354,7 +352,7 @@ Partial Public Class XtraFrmStorage
             Exit Sub
         End If
 
-        ' CRQ20130711.1 stop insert item
+        ' Stop inserting the item
         If Not _globalObjects.IsAllowToReceiveFromIN Then
             XtraMessageBox.Show(LookAndFeel, My.Resources.Resources.Msg_IN_NOT_ALLOW_TO_UPDATE_ITEM_FROM_IN + vbCrLf + My.Resources.Resources.Msg_IN_NOT_ALLOW_TO_UPDATE_FROM_IN_PART2, My.Resources.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
             e.Handled = False
