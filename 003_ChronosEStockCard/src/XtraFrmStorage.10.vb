@@ -64,7 +64,7 @@ Partial Public Class XtraFrmStorage
                         ' A blank sales order passes. An invalid one is cleared and refocused
                         ' before it can be stored.
                         If (Not ((CType(sender, DevExpress.XtraEditors.TextEdit).Text.Trim() = String.Empty) OrElse _
-                            (IsValidSalesOrderNo(gcUMS, CType(sender, DevExpress.XtraEditors.TextEdit).Text.Trim(), geSU)))) Then
+                            (IsValidSalesOrderNo(_DbSetting, CType(sender, DevExpress.XtraEditors.TextEdit).Text.Trim(), _CompanyID)))) Then
                             XtraMessageBox.Show(Me, My.Resources.Msg_SO_INVALID_SO_NO, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                             CType(sender, DevExpress.XtraEditors.TextEdit).Text = String.Empty
                             TryCast(sender, DevExpress.XtraEditors.TextEdit).Focus()
@@ -82,7 +82,7 @@ Partial Public Class XtraFrmStorage
                         XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_COM_MUST_POSITIVE_NUMERIC, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                         TryCast(sender, DevExpress.XtraEditors.TextEdit).Focus()
                     End If
-                ElseIf ((TryCast(sender, DevExpress.XtraEditors.TextEdit)).Name = strycushelvesperrow) Then
+                ElseIf ((TryCast(sender, DevExpress.XtraEditors.TextEdit)).Name = strShelvesPerRow) Then
                     ' Same as the zone count: a valid value goes only to intTotalSize.
                     If (IsInteger(CType(sender, DevExpress.XtraEditors.TextEdit).Text)) Then
                         intTotalSize = CType(CType(sender, DevExpress.XtraEditors.TextEdit).Text, Integer)
@@ -100,17 +100,17 @@ Partial Public Class XtraFrmStorage
                             For Each r As DataRow In dsINField.Tables(0).Rows
                                 If Not r.RowState = DataRowState.Deleted Then
                                     If r(0).ToString.Trim = strWarehouse AndAlso r(1).ToString.Trim = String.Empty Then
-                                        If (GetTxnTaskCodeFromDesc(gcUMS, geSU, strCommone6M6a, True).Trim <> String.Empty) Then
+                                        If (GetTxnTaskCodeFromDesc(_DbSetting, _CompanyID, strTxnTask, True).Trim <> String.Empty) Then
                                             r(2) = True
                                         Else
                                             r(2) = String.Empty
                                         End If
                                         ' Without the lookup control the loop ends and the row
                                         ' keeps the values set above.
-                                        If (LayoutControlINCustom.GetControlByName(strCommone6M6b) Is Nothing) Then
+                                        If (LayoutControlINCustom.GetControlByName(strTxnTaskLookup) Is Nothing) Then
                                             Exit For
                                         End If
-                                        TryCast(LayoutControlINCustom.GetControlByName(strCommone6M6b), DevExpress.XtraEditors.LookUpEdit).EditValue = r(3).ToString
+                                        TryCast(LayoutControlINCustom.GetControlByName(strTxnTaskLookup), DevExpress.XtraEditors.LookUpEdit).EditValue = r(3).ToString
                                         Exit For
                                     End If
                                 End If
@@ -226,7 +226,7 @@ Partial Public Class XtraFrmStorage
         ' Loads the field table when it is absent, empty or lacks the IN_Field table, so callers
         ' may run before the form has loaded it.
         If (dsINField Is Nothing) OrElse (dsINField.Tables.Count = 0) OrElse (Not dsINField.Tables.Contains("IN_Field")) Then
-            dsINField = LookupINField(gcUMS.DBConnection, geSU, False, False, True)
+            dsINField = LookupINField(_DbSetting.DBConnection, _CompanyID, False, False, True)
         End If
         For Each _Row In dsINField.Tables("IN_Field").Rows
             If Not _Row.RowState = DataRowState.Deleted Then
@@ -245,7 +245,7 @@ Partial Public Class XtraFrmStorage
     ''' column that does not exist throws.
     ''' </summary>
     Private Sub LookupSRTxnType()
-        dsSRTxnType = Common.LookupSRTxnType(gcUMS, geSU, False, "")
+        dsSRTxnType = Common.LookupSRTxnType(_DbSetting, _CompanyID, False, "")
         If dsSRTxnType.Tables.Count = 0 Then
             dsSRTxnType.Tables.Add()
             dsSRTxnType.Tables(0).Columns.Add("Column2")
@@ -260,7 +260,7 @@ Partial Public Class XtraFrmStorage
     ''' Loads currencies into dsCurrency.
     ''' </summary>
     Private Sub LookupSOCurrency()
-        dsCurrency = Common.LookupCurrency(gcUMS)
+        dsCurrency = Common.LookupCurrency(_DbSetting)
         If (dsCurrency.Tables.Count = 0) Then
             dsCurrency.Tables.Add()
             dsCurrency.Tables(0).Columns.Add("Column3")

@@ -6,11 +6,11 @@ Imports System.Resources
 Partial Public Class XtraFrmStorage
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Dim M6OpcvUBnI As DataSet
-    Dim prdpZBIYQq As Integer
-    Dim vCvpbOPHGB As Integer
-    Dim vY64xbX8ck As DataSet
-    Dim PTN4dTUFv9 As DataSet
+    Dim dsINCustomFields As DataSet
+    Dim intLastLevel As Integer
+    Dim intPrimaryID As Integer
+    Dim dsTxnTypeLookup As DataSet
+    Dim dsLevel1Lookup As DataSet
 
     Private Sub CreateCustomFieldControl(ByVal _ItemID As String, ByVal _FieldName As String, ByVal _LocalizeFieldName As String, ByVal _IsCompulsaryField As Boolean)
         Dim _Font As New System.Drawing.Font(gc_Form_Font, 10.25, System.Drawing.FontStyle.Regular)
@@ -25,9 +25,9 @@ Partial Public Class XtraFrmStorage
                     Dim _DispItemLookupEdit As New LookUpEdit
                     _DispItemLookupEdit.Font = _Font
                     _DispItemLookupEdit.Name = _FieldName
-                    ' vY64xbX8ck must already be loaded with at least one table before fields are
+                    ' dsTxnTypeLookup must already be loaded with at least one table before fields are
                     ' built. Otherwise Tables(0) throws.
-                    _DispItemLookupEdit.Properties.DataSource = vY64xbX8ck.Tables(0)
+                    _DispItemLookupEdit.Properties.DataSource = dsTxnTypeLookup.Tables(0)
                     _DispItemLookupEdit.Properties.DisplayMember = clsSrTxnType.FieldSet.DisplayCode
                     ' Display and value member are both DisplayCode, so the edit value is the
                     ' display text itself. Rows added in LookupEdit_ProcessNewValue only need
@@ -42,9 +42,9 @@ Partial Public Class XtraFrmStorage
                     Call DeactivateLookupEdit(_DispItemLookupEdit)
                     ' Only the transaction-type lookup gets the Enter handler; the level 1 lookup
                     ' does not.
-                    AddHandler _DispItemLookupEdit.Enter, AddressOf VHwqsN7Mk
-                    AddHandler _DispItemLookupEdit.KeyPress, AddressOf AKOH6H10Q
-                    AddHandler _DispItemLookupEdit.Validated, AddressOf nt
+                    AddHandler _DispItemLookupEdit.Enter, AddressOf CustomField_Enter
+                    AddHandler _DispItemLookupEdit.KeyPress, AddressOf CustomField_KeyPress
+                    AddHandler _DispItemLookupEdit.Validated, AddressOf CustomField_Validated
                     AddHandler _DispItemLookupEdit.ProcessNewValue, AddressOf LookupEdit_ProcessNewValue
                     _LayoutControlItem.Control = _DispItemLookupEdit
                     _LayoutControlItem.Text = eCrit_CS.GetLocalizeText(_LocalizeFieldName) + ":"
@@ -57,9 +57,9 @@ Partial Public Class XtraFrmStorage
                     _OBjDV_INTblLevel = New LookUpEdit
                     _OBjDV_INTblLevel.Font = _Font
                     _OBjDV_INTblLevel.Name = _FieldName
-                    ' PTN4dTUFv9 must already be loaded and have LookupDesc and LookupCode
+                    ' dsLevel1Lookup must already be loaded and have LookupDesc and LookupCode
                     ' columns.
-                    _OBjDV_INTblLevel.Properties.DataSource = PTN4dTUFv9.Tables(0)
+                    _OBjDV_INTblLevel.Properties.DataSource = dsLevel1Lookup.Tables(0)
                     _OBjDV_INTblLevel.Properties.DisplayMember = "LookupDesc"
                     _OBjDV_INTblLevel.Properties.ValueMember = "LookupCode"
                     _OBjDV_INTblLevel.Properties.NullText = String.Empty
@@ -67,8 +67,8 @@ Partial Public Class XtraFrmStorage
                     _OBjDV_INTblLevel.Properties.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.Standard
                     _OBjDV_INTblLevel.Properties.PopulateColumns()
                     Call DeactivateLookupEdit(_OBjDV_INTblLevel)
-                    AddHandler _OBjDV_INTblLevel.KeyPress, AddressOf AKOH6H10Q
-                    AddHandler _OBjDV_INTblLevel.Validated, AddressOf nt
+                    AddHandler _OBjDV_INTblLevel.KeyPress, AddressOf CustomField_KeyPress
+                    AddHandler _OBjDV_INTblLevel.Validated, AddressOf CustomField_Validated
                     AddHandler _OBjDV_INTblLevel.ProcessNewValue, AddressOf LookupEdit_ProcessNewValue
                     _LayoutControlItem.Control = _OBjDV_INTblLevel
                     _LayoutControlItem.Name = _LocalizeFieldName
@@ -88,10 +88,10 @@ Partial Public Class XtraFrmStorage
                     _comBoBoxEdit.Name = _FieldName
                     'Customize
                     _comBoBoxEdit.Tag = False
-                    AddHandler _comBoBoxEdit.KeyPress, AddressOf AKOH6H10Q
-                    AddHandler _comBoBoxEdit.Validated, AddressOf nt
-                    AddHandler _comBoBoxEdit.EditValueChanging, AddressOf H52jCnE4m
-                    AddHandler _comBoBoxEdit.MouseClick, AddressOf ns
+                    AddHandler _comBoBoxEdit.KeyPress, AddressOf CustomField_KeyPress
+                    AddHandler _comBoBoxEdit.Validated, AddressOf CustomField_Validated
+                    AddHandler _comBoBoxEdit.EditValueChanging, AddressOf CustomField_EditValueChanging
+                    AddHandler _comBoBoxEdit.MouseClick, AddressOf CustomField_MouseClick
                     _LayoutControlItem.Control = _comBoBoxEdit
                     _LayoutControlItem.Name = _LocalizeFieldName
                     _LayoutControlItem.Text = eCrit_CS.GetLocalizeText(_LocalizeFieldName) + ":"
@@ -103,8 +103,8 @@ Partial Public Class XtraFrmStorage
                     Dim _TextEdit As New TextEdit
                     _TextEdit.Name = _FieldName
                     _TextEdit.Font = _Font
-                    AddHandler _TextEdit.KeyPress, AddressOf AKOH6H10Q
-                    AddHandler _TextEdit.Validated, AddressOf nt
+                    AddHandler _TextEdit.KeyPress, AddressOf CustomField_KeyPress
+                    AddHandler _TextEdit.Validated, AddressOf CustomField_Validated
                     _LayoutControlItem.Control = _TextEdit
                     _LayoutControlItem.Name = _LocalizeFieldName
                     _LayoutControlItem.Text = eCrit_CS.GetLocalizeText(_LocalizeFieldName) + ":"
@@ -119,8 +119,8 @@ Partial Public Class XtraFrmStorage
                 _DateEdit.Name = _FieldName
                 _DateEdit.EditValue = Nothing
                 FormatDateField(_DateEdit)
-                AddHandler _DateEdit.KeyPress, AddressOf AKOH6H10Q
-                AddHandler _DateEdit.Validated, AddressOf nt
+                AddHandler _DateEdit.KeyPress, AddressOf CustomField_KeyPress
+                AddHandler _DateEdit.Validated, AddressOf CustomField_Validated
                 _LayoutControlItem.Control = _DateEdit
                 _LayoutControlItem.Name = _LocalizeFieldName
                 _LayoutControlItem.Text = eCrit_CS.GetLocalizeText(_LocalizeFieldName) + ":"
@@ -132,8 +132,8 @@ Partial Public Class XtraFrmStorage
                 Dim _CheckEdit As New CheckEdit
                 _CheckEdit.Name = _FieldName
                 _CheckEdit.Font = _Font
-                AddHandler _CheckEdit.KeyPress, AddressOf AKOH6H10Q
-                AddHandler _CheckEdit.Validated, AddressOf nt
+                AddHandler _CheckEdit.KeyPress, AddressOf CustomField_KeyPress
+                AddHandler _CheckEdit.Validated, AddressOf CustomField_Validated
                 _LayoutControlItem.Control = _CheckEdit
                 _LayoutControlItem.Name = _LocalizeFieldName
                 _LayoutControlItem.Text = eCrit_CS.GetLocalizeText(_LocalizeFieldName) + ":"
@@ -145,8 +145,8 @@ Partial Public Class XtraFrmStorage
                 Dim _SpinEdit As New SpinEdit
                 _SpinEdit.Name = _FieldName
                 _SpinEdit.Font = _Font
-                AddHandler _SpinEdit.KeyPress, AddressOf AKOH6H10Q
-                AddHandler _SpinEdit.Validated, AddressOf nt
+                AddHandler _SpinEdit.KeyPress, AddressOf CustomField_KeyPress
+                AddHandler _SpinEdit.Validated, AddressOf CustomField_Validated
                 _LayoutControlItem.Control = _SpinEdit
                 _LayoutControlItem.Name = _LocalizeFieldName
                 _LayoutControlItem.Text = eCrit_CS.GetLocalizeText(_LocalizeFieldName) + ":"
@@ -166,15 +166,15 @@ Partial Public Class XtraFrmStorage
             ' level 1 lookup is still marked handled, but no row is added for it.
             Select Case TryCast(sender, LookUpEdit).Name
                 Case clsSrTxnType.FieldSet.TxnCode
-                    Dim _NewRow As DataRow = vY64xbX8ck.Tables(0).NewRow
+                    Dim _NewRow As DataRow = dsTxnTypeLookup.Tables(0).NewRow
                     _NewRow.Item(clsSrTxnType.FieldSet.DisplayCode) = e.DisplayValue.ToString
                     _NewRow.Item(clsSrTxnType.FieldSet.TxnDesc) = e.DisplayValue.ToString
                     ' The row goes into the same table the lookup is bound to, so the new code
                     ' shows in the dropdown at once. AcceptChanges leaves it Unchanged rather than
                     ' Added. The database insert is done separately below through clsSrTxnType,
                     ' after the list has already been updated.
-                    vY64xbX8ck.Tables(0).Rows.Add(_NewRow)
-                    vY64xbX8ck.Tables(0).AcceptChanges()
+                    dsTxnTypeLookup.Tables(0).Rows.Add(_NewRow)
+                    dsTxnTypeLookup.Tables(0).AcceptChanges()
                     'New
                     Dim _savSrTxnType As clsSrTxnType.SrTxnTypeTable
                     Dim objSrTxnType As New clsSrTxnType(_MasterUser)
@@ -219,11 +219,11 @@ Partial Public Class XtraFrmStorage
         '----------------------------------------------------------------------
         ' Generate Field here
         '----------------------------------------------------------------------
-        M6OpcvUBnI = Common.LookupINField(_MasterUser.DBConnection, _CompanyID, False, False, True)
+        dsINCustomFields = Common.LookupINField(_MasterUser.DBConnection, _CompanyID, False, False, True)
         Dim _FieldRow As DataRow
         ' Rows marked Deleted are skipped because reading a field of a deleted DataRow throws
         ' DeletedRowInaccessibleException.
-        For Each _FieldRow In M6OpcvUBnI.Tables(clsINColumnTable.GetTableName).Rows
+        For Each _FieldRow In dsINCustomFields.Tables(clsINColumnTable.GetTableName).Rows
             If _FieldRow.RowState <> DataRowState.Deleted Then
                 ' IsCompulsary is cast straight to Boolean, so a DBNull in that column throws
                 ' InvalidCastException.
@@ -240,11 +240,11 @@ Partial Public Class XtraFrmStorage
             Dim _TextEdit As New TextEdit
             _TextEdit.Name = clsSrTxnType.FieldSet.strCode
             _TextEdit.Font = _Font
-            ' The Integer in vCvpbOPHGB is converted to text for the editor.
-            _TextEdit.Text = vCvpbOPHGB
-            AddHandler _TextEdit.KeyPress, AddressOf AKOH6H10Q
-            AddHandler _TextEdit.Validated, AddressOf nt
-            AddHandler _TextEdit.Enter, AddressOf VHwqsN7Mk
+            ' The Integer in intPrimaryID is converted to text for the editor.
+            _TextEdit.Text = intPrimaryID
+            AddHandler _TextEdit.KeyPress, AddressOf CustomField_KeyPress
+            AddHandler _TextEdit.Validated, AddressOf CustomField_Validated
+            AddHandler _TextEdit.Enter, AddressOf CustomField_Enter
             _layoutItem.Control = _TextEdit
             _layoutItem.Name = clsSrTxnType.FieldSet.PrimaryID
             _layoutItem.Text = eCrit_CS.GetLocalizeText(clsSrTxnType.FieldSet.PrimaryID)
@@ -253,7 +253,7 @@ Partial Public Class XtraFrmStorage
         End If
 
         ' The same rule applies to LastLevel: it is created only if no control of that name exists
-        ' yet, and it shows prdpZBIYQq as text.
+        ' yet, and it shows intLastLevel as text.
         If Me.LayoutControlINCustom.GetControlByName(clsSrStorage.FieldSet.LastLevel) Is Nothing Then
             'ID
             Dim _layoutItem As New LayoutControlItem(Me.LayoutControlGroupFloorMap)
@@ -261,10 +261,10 @@ Partial Public Class XtraFrmStorage
             Dim _TextEdit As New TextEdit
             _TextEdit.Name = clsSrStorage.FieldSet.LastLevel
             _TextEdit.Font = _Font
-            _TextEdit.Text = prdpZBIYQq
-            AddHandler _TextEdit.KeyPress, AddressOf AKOH6H10Q
-            AddHandler _TextEdit.Validated, AddressOf nt
-            AddHandler _TextEdit.Enter, AddressOf VHwqsN7Mk
+            _TextEdit.Text = intLastLevel
+            AddHandler _TextEdit.KeyPress, AddressOf CustomField_KeyPress
+            AddHandler _TextEdit.Validated, AddressOf CustomField_Validated
+            AddHandler _TextEdit.Enter, AddressOf CustomField_Enter
             _layoutItem.Control = _TextEdit
             ' The layout item is named IsLast while its editor is named LastLevel.
             ' GetControlByName lookups must use the editor name.
@@ -298,11 +298,11 @@ Partial Public Class XtraFrmStorage
         End If
         ' This covers a dataset not yet loaded, one with no tables, or an empty first table; in
         ' those cases nothing is changed.
-        If M6OpcvUBnI IsNot Nothing AndAlso M6OpcvUBnI.Tables.Count > 0 AndAlso M6OpcvUBnI.Tables(0).Rows.Count > 0 Then
-            Dim drLocationData() As DataRow = M6OpcvUBnI.Tables(0).Select(clsINTmpltCustomDetails.FieldSet.FieldName & " = '" & clsSrTxnDtl.FieldSet.LocationName & "'")
+        If dsINCustomFields IsNot Nothing AndAlso dsINCustomFields.Tables.Count > 0 AndAlso dsINCustomFields.Tables(0).Rows.Count > 0 Then
+            Dim drLocationData() As DataRow = dsINCustomFields.Tables(0).Select(clsINTmpltCustomDetails.FieldSet.FieldName & " = '" & clsSrTxnDtl.FieldSet.LocationName & "'")
             If drLocationData.Length > 0 Then
                 For Each drow As DataRow In drLocationData
-                    ' This changes the cached rows of M6OpcvUBnI in memory only; nothing is saved
+                    ' This changes the cached rows of dsINCustomFields in memory only; nothing is saved
                     ' here.
                     drow.Item(clsSrTxnDtl.FieldSet.TargetLocation) = _LocationID
                     drow = Nothing

@@ -27,7 +27,7 @@ Partial Public Class XtraFrmStorage
         ' old value and gets its picture from the Validated handler instead.
         If (Me.ItemLookupEdit.OldEditValue IsNot Nothing) AndAlso (Me.ItemLookupEdit.OldEditValue.ToString.Trim <> String.Empty) AndAlso (Me.ItemLookupEdit.EditValue IsNot Nothing) Then
             If Me.ItemLookupEdit.OldEditValue.Equals(Me.ItemLookupEdit.EditValue) = False Then
-                OperationCommon.LoadPictureIntoBox(Me.PicItem, Me.ItemLookupEdit.EditValue.ToString, intDefaultSiteID, bcmdlCenter.dblocalMSSQL, "NoPic")
+                OperationCommon.LoadPictureIntoBox(Me.PicItem, Me.ItemLookupEdit.EditValue.ToString, intDefaultSiteID, _session.dblocalMSSQL, "NoPic")
             End If
         End If
     End Sub
@@ -51,7 +51,7 @@ Partial Public Class XtraFrmStorage
                 SetDefaultItemPackingAndLookup()
                 SetDefaultExpiryDate(Me.ItemLookupEdit.EditValue.ToString, intDefaultSiteID)
                 SetItemBaseUOM(Me.ItemLookupEdit.Text, intDefaultSiteID)
-                OperationCommon.LoadPictureIntoBox(Me.PicItem, Me.ItemLookupEdit.EditValue.ToString.Trim, intDefaultSiteID, bcmdlCenter.dblocalMSSQL, "NoPic")
+                OperationCommon.LoadPictureIntoBox(Me.PicItem, Me.ItemLookupEdit.EditValue.ToString.Trim, intDefaultSiteID, _session.dblocalMSSQL, "NoPic")
                 Me.TxtQty.Focus()
             End If
         End If
@@ -60,9 +60,9 @@ Partial Public Class XtraFrmStorage
     Private Sub SetDefaultExpiryDate(ByVal strItemCode As String, ByVal intSiteID As Integer)
         Dim Cmd As New SqlClient.SqlCommand
         Dim intDefaultExpiryMonth As Integer
-        bcmdlCenter.dblocalMSSQL.OpenDB()
+        _session.dblocalMSSQL.OpenDB()
         Cmd.CommandType = CommandType.Text
-        Cmd.Connection = bcmdlCenter.dblocalMSSQL.DBConnection
+        Cmd.Connection = _session.dblocalMSSQL.DBConnection
         With Cmd
             .CommandText = "SELECT DISTINCT ISNULL(mstSetup_ItemMaster.ExpiryMonth,0) FROM mstSetup_ItemMaster WHERE mstSetup_ItemMaster.ItemCode = @ItemCode And mstSetup_ItemMaster.SiteID = @SiteID"
             .Parameters.AddWithValue("@ItemCode", strItemCode.Trim)
@@ -83,7 +83,7 @@ Partial Public Class XtraFrmStorage
             dr = Nothing
         End With
         Cmd.Dispose()
-        bcmdlCenter.dblocalMSSQL.CloseDB()
+        _session.dblocalMSSQL.CloseDB()
 
         ' Expiry and received dates are set only when those custom controls exist on the layout.
         If Me.LayoutControlINCustom.GetControlByName("Expiry Date") IsNot Nothing Then
@@ -102,9 +102,9 @@ Partial Public Class XtraFrmStorage
         Dim Cmd As New SqlClient.SqlCommand
         Dim dr As SqlClient.SqlDataReader
         Dim strDefaultUOM As String = String.Empty
-        bcmdlCenter.dblocalMSSQL.OpenDB()
+        _session.dblocalMSSQL.OpenDB()
         Cmd.CommandType = CommandType.Text
-        Cmd.Connection = bcmdlCenter.dblocalMSSQL.DBConnection
+        Cmd.Connection = _session.dblocalMSSQL.DBConnection
         With Cmd
             .CommandText = "SELECT DISTINCT mstItem.Base_UOM FROM mstItem WHERE mstItem.ItemCode = @ItemCode And mstItem.SiteID = @SiteID"
             .Parameters.AddWithValue("@ItemCode", strItemCode.Trim)
@@ -123,7 +123,7 @@ Partial Public Class XtraFrmStorage
             dr = Nothing
         End With
         Cmd.Dispose()
-        bcmdlCenter.dblocalMSSQL.CloseDB()
+        _session.dblocalMSSQL.CloseDB()
 
         Me.txtBasedUOM.Text = strDefaultUOM
     End Sub

@@ -5,30 +5,30 @@ Imports Chronos.CPM.Controls
 Partial Public Class XtraFrmStorage
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Dim URMpzUVNOO As DataTable
-    Dim ni As SearchResult
+    Dim dtSearchResult As DataTable
+    Dim locationSearchResult As SearchResult
 
-    Dim VxV4ptTpdo As DataSet
-    Dim D5I44VCrIH As DataSet
+    Dim dsItemLookup As DataSet
+    Dim dsUOMLookup As DataSet
 
     Private Sub PopulateGridCtrlResult(ByVal LocationCount As Integer)
-        URMpzUVNOO = New DataTable
-        If ni.ReturnDataSet Is Nothing Then
+        dtSearchResult = New DataTable
+        If locationSearchResult.ReturnDataSet Is Nothing Then
             Exit Sub
         End If
-        If ni.ReturnDataSet.Tables.Count = 0 Then
+        If locationSearchResult.ReturnDataSet.Tables.Count = 0 Then
             Exit Sub
         End If
         ' Clone copies the result schema only. Rows are added one by one below so duplicates can
         ' be filtered.
-        URMpzUVNOO = ni.ReturnDataSet.Tables(0).Clone
-        URMpzUVNOO.TableName = "Search_Result"
+        dtSearchResult = locationSearchResult.ReturnDataSet.Tables(0).Clone
+        dtSearchResult.TableName = "Search_Result"
 
         ' With LOCATION_PK as the key, ImportRow throws ConstraintException for a repeated
         ' location. The empty Catch skips that row, so it adds no memo line.
         Dim dc(0 To 1) As DataColumn
-        dc(0) = URMpzUVNOO.Columns.Item("LOCATION_PK")
-        URMpzUVNOO.PrimaryKey = dc
+        dc(0) = dtSearchResult.Columns.Item("LOCATION_PK")
+        dtSearchResult.PrimaryKey = dc
 
         'Added on 23 April 2015 for Failure Memo Note
         Dim failureMemo As New StringBuilder
@@ -36,10 +36,10 @@ Partial Public Class XtraFrmStorage
         Dim i As Integer = 1
 
         While True
-            For Each dt As DataTable In ni.ReturnDataSet.Tables
+            For Each dt As DataTable In locationSearchResult.ReturnDataSet.Tables
                 For Each dr As DataRow In dt.Rows
                     Try
-                        URMpzUVNOO.ImportRow(dr)
+                        dtSearchResult.ImportRow(dr)
 
                         'Added on 23 April 2015 for Failure Memo Note
                         failureMemo.Append(vbCrLf & "Location ID: ")
@@ -69,8 +69,8 @@ Partial Public Class XtraFrmStorage
             End If
         End While
 
-        If Not URMpzUVNOO.PrimaryKey Is Nothing Then
-            URMpzUVNOO.PrimaryKey = Nothing
+        If Not dtSearchResult.PrimaryKey Is Nothing Then
+            dtSearchResult.PrimaryKey = Nothing
         End If
 
         'Added on 23 April 2015 for Failure Memo Note
@@ -80,9 +80,9 @@ Partial Public Class XtraFrmStorage
         failureMemo = Nothing
 
         ' With no rows the grid is not rebound and keeps the previous result.
-        If URMpzUVNOO.Rows.Count > 0 Then
+        If dtSearchResult.Rows.Count > 0 Then
             Dim dtTempStore As New DataTable
-            dtTempStore = URMpzUVNOO.Copy
+            dtTempStore = dtSearchResult.Copy
 
             ' These columns are added without a type, so they hold strings, which is why every
             ' value is written through CStr.
@@ -110,7 +110,7 @@ Partial Public Class XtraFrmStorage
                 End If
                 ' DUMMY_INVENTORY must already exist in the search result, since it is not added
                 ' here. ItemLookupEdit.Text is the shown ITEM_SKU, not the ITEM_DESC value.
-                tempRow("DUMMY_INVENTORY") = OperationCommon.GetInventoryInfo(aStatistic1, ItemLookupEdit.Text, tempRow("LOCATION_ID").ToString, EmployeeCode)
+                tempRow("DUMMY_INVENTORY") = OperationCommon.GetInventoryInfo(_DbSetting, ItemLookupEdit.Text, tempRow("LOCATION_ID").ToString, _CompanyID)
                 tempRow = Nothing
             Next
 
@@ -149,8 +149,8 @@ Partial Public Class XtraFrmStorage
                 End If
             Next vti
 
-            PrepareView(GridViewLocationResult, "SearchBalanceStore", CurrentUser.UserID, EmployeeCode)
-            SearchLocationAc(GridViewLocationResult, "SearchBalanceStore", CurrentUser.UserID, EmployeeCode)
+            PrepareView(GridViewLocationResult, "SearchBalanceStore", CurrentUser.UserID, _CompanyID)
+            SearchLocationAc(GridViewLocationResult, "SearchBalanceStore", CurrentUser.UserID, _CompanyID)
         End If
     End Sub
 
@@ -161,10 +161,10 @@ Partial Public Class XtraFrmStorage
         Dim SqlCmd As New SqlClient.SqlCommand
 
         ' The connection is opened and closed on each call, which is once per grid row.
-        aStatistic1.OpenDB()
+        _DbSetting.OpenDB()
         Try
 
-            SqlCmd.Connection = aStatistic1.DBConnection
+            SqlCmd.Connection = _DbSetting.DBConnection
             SqlCmd.CommandType = CommandType.Text
 
             ' This counts inventory rows for the material rather than summing quantities. Business
@@ -183,7 +183,7 @@ Partial Public Class XtraFrmStorage
         Finally
             SqlCmd.Dispose()
 
-            aStatistic1.CloseDB()
+            _DbSetting.CloseDB()
         End Try
 
         Return currentStock
@@ -195,10 +195,10 @@ Partial Public Class XtraFrmStorage
 
         Dim SqlCmd As New SqlClient.SqlCommand
 
-        aStatistic1.OpenDB()
+        _DbSetting.OpenDB()
         Try
 
-            SqlCmd.Connection = aStatistic1.DBConnection
+            SqlCmd.Connection = _DbSetting.DBConnection
             SqlCmd.CommandType = CommandType.Text
 
             ' Rows whose BU_STATUS is NULL are also excluded, because a comparison with NULL is never
@@ -216,7 +216,7 @@ Partial Public Class XtraFrmStorage
         Finally
             SqlCmd.Dispose()
 
-            aStatistic1.CloseDB()
+            _DbSetting.CloseDB()
         End Try
 
         Return currentStock
@@ -231,7 +231,7 @@ Partial Public Class XtraFrmStorage
 
         ' The map is drawn only once. Later calls reuse its tabs and canvases.
         If LocationMap.XtraTabCtrlLocation.TabPages.Count = 0 Then
-            LocationMap.InitLocationDrawing(EmployeeCode, aStatistic1)
+            LocationMap.InitLocationDrawing(_CompanyID, _DbSetting)
             For Each CanvasTabPage In LocationMap.XtraTabCtrlLocation.TabPages
                 For Each Ctrl In CanvasTabPage.Controls
                     If TypeOf Ctrl Is PCanvas Then
@@ -261,7 +261,7 @@ Partial Public Class XtraFrmStorage
         cc_x = 0
 
         While True
-            For Each dt As DataTable In ni.ReturnDataSet.Tables
+            For Each dt As DataTable In locationSearchResult.ReturnDataSet.Tables
                 ' An empty result table ends the whole method, not just this table.
                 If dt.Rows.Count = 0 Then
                     Exit Sub
@@ -284,55 +284,55 @@ Partial Public Class XtraFrmStorage
 
     ''Populate item for searching
     Public Sub PopulateItemComboBox()
-        VxV4ptTpdo = Common.LookupItem(aStatistic1, EmployeeCode, False, -1)
+        dsItemLookup = Common.LookupItem(_DbSetting, _CompanyID, False, -1)
         ' An empty table with the expected columns is built so the removal and renames below still
         ' find them.
-        If VxV4ptTpdo.Tables.Count = 0 Then
+        If dsItemLookup.Tables.Count = 0 Then
 
-            VxV4ptTpdo.Tables.Add("Item")
+            dsItemLookup.Tables.Add("Item")
 
-            VxV4ptTpdo.Tables(0).Columns.Add("ITEMPK")
-            VxV4ptTpdo.Tables(0).Columns.Add("ITEMDESC")
-            VxV4ptTpdo.Tables(0).Columns.Add("PRINCIPAL")
-            VxV4ptTpdo.Tables(0).Columns.Add("IS_MATHPUCING")
-            VxV4ptTpdo.Tables(0).Columns.Add("ID")
-            VxV4ptTpdo.Tables(0).Columns.Add("ITEM_TYPE")
-            VxV4ptTpdo.Tables(0).Columns.Add("ITEM_DESC")
-            VxV4ptTpdo.Tables(0).Columns.Add("PRINCIPAL_NAME")
+            dsItemLookup.Tables(0).Columns.Add("ITEMPK")
+            dsItemLookup.Tables(0).Columns.Add("ITEMDESC")
+            dsItemLookup.Tables(0).Columns.Add("PRINCIPAL")
+            dsItemLookup.Tables(0).Columns.Add("IS_MATHPUCING")
+            dsItemLookup.Tables(0).Columns.Add("ID")
+            dsItemLookup.Tables(0).Columns.Add("ITEM_TYPE")
+            dsItemLookup.Tables(0).Columns.Add("ITEM_DESC")
+            dsItemLookup.Tables(0).Columns.Add("PRINCIPAL_NAME")
         End If
 
-        VxV4ptTpdo.Tables(0).Columns.Remove("ID")
+        dsItemLookup.Tables(0).Columns.Remove("ID")
 
-        VxV4ptTpdo.Tables(0).Columns.Item("ITEM_TYPE").ColumnName = "ITEM_TYPE"
-        VxV4ptTpdo.Tables(0).Columns("ITEM_DESC").ColumnName = "ITEM_DESC"
-        VxV4ptTpdo.Tables(0).Columns("PRINCIPAL_NAME").ColumnName = "PRINCIPAL_NAME"
+        dsItemLookup.Tables(0).Columns.Item("ITEM_TYPE").ColumnName = "ITEM_TYPE"
+        dsItemLookup.Tables(0).Columns("ITEM_DESC").ColumnName = "ITEM_DESC"
+        dsItemLookup.Tables(0).Columns("PRINCIPAL_NAME").ColumnName = "PRINCIPAL_NAME"
         ' The grid lookup shows ITEM_SKU, while its value is ITEM_DESC.
-        VxV4ptTpdo.Tables(0).Columns("ITEMPK").ColumnName = "ITEM_PK"
-        VxV4ptTpdo.Tables(0).Columns("ITEMDESC").ColumnName = "ITEM_SKU"
-        VxV4ptTpdo.Tables(0).Columns("PRINCIPAL").ColumnName = "PRINCIPAL_CODE"
+        dsItemLookup.Tables(0).Columns("ITEMPK").ColumnName = "ITEM_PK"
+        dsItemLookup.Tables(0).Columns("ITEMDESC").ColumnName = "ITEM_SKU"
+        dsItemLookup.Tables(0).Columns("PRINCIPAL").ColumnName = "PRINCIPAL_CODE"
 
-        ItemLookupEdit.Properties.DataSource = VxV4ptTpdo.Tables(0)
+        ItemLookupEdit.Properties.DataSource = dsItemLookup.Tables(0)
         ItemLookupEdit.Properties.DisplayMember = "ITEM_SKU"
         ItemLookupEdit.Properties.ValueMember = "ITEM_DESC"
         ' The list AddItemCodeToLookupTable adds a new item to.
-        ItemDataSet = VxV4ptTpdo
+        ItemDataSet = dsItemLookup
     End Sub
 
     Private Sub PopulateItemUOM()
-        D5I44VCrIH = Common.LookupUOM(aStatistic1, EmployeeCode, False)
+        dsUOMLookup = Common.LookupUOM(_DbSetting, _CompanyID, False)
 
         ' When no units come back, the lookup is left with whatever it was bound to before.
-        If D5I44VCrIH.Tables.Count > 0 AndAlso D5I44VCrIH.Tables(0).Rows.Count > 0 Then
+        If dsUOMLookup.Tables.Count > 0 AndAlso dsUOMLookup.Tables(0).Rows.Count > 0 Then
 
             ' Remove throws if LookupUOM ever returns a table without these columns.
-            D5I44VCrIH.Tables(0).Columns.Remove("Is Deleted")
-            D5I44VCrIH.Tables(0).Columns.Remove("Id")
+            dsUOMLookup.Tables(0).Columns.Remove("Is Deleted")
+            dsUOMLookup.Tables(0).Columns.Remove("Id")
 
             ' DESCRIPTION serves as both the shown text and the value, so unit names are expected
             ' to be unique.
-            D5I44VCrIH.Tables(0).Columns("Name").ColumnName = "DESCRIPTION"
+            dsUOMLookup.Tables(0).Columns("Name").ColumnName = "DESCRIPTION"
 
-            itemUOMLookup.Properties.DataSource = D5I44VCrIH.Tables(0)
+            itemUOMLookup.Properties.DataSource = dsUOMLookup.Tables(0)
             itemUOMLookup.Properties.DisplayMember = "DESCRIPTION"
             itemUOMLookup.Properties.ValueMember = "DESCRIPTION"
             ' PopulateColumns must run after DataSource is set, so the columns come from the

@@ -129,7 +129,7 @@ Partial Public Class XtraFrmStorage
         Me.mINFieldDataSet = New DataSet
         ' The field list is reloaded before ResetINFields so the clearing walks the current
         ' definitions.
-        Me.mINFieldDataSet = Common.LookupINField(goDBCon.DBConnection, goINLayoutFieldList, False, False, True)
+        Me.mINFieldDataSet = Common.LookupINField(goDBCon.DBConnection, _CompanyID, False, False, True)
         ResetINFields()
 
         Me.PCanvasMap.TextBoxes.Clear()
@@ -197,7 +197,7 @@ Partial Public Class XtraFrmStorage
         If Not Me.ItemLookupEdit.EditValue Is Nothing AndAlso _
           Not (Me.ItemLookupEdit.EditValue).ToString.Trim = String.Empty Then
 
-            mUOMDataSet = Common.LookupItemUOM(goDBCon, goINLayoutFieldList, (Me.ItemLookupEdit.EditValue).ToString, False, Nothing)
+            mUOMDataSet = Common.LookupItemUOM(goDBCon, _CompanyID, (Me.ItemLookupEdit.EditValue).ToString, False, Nothing)
             If mUOMDataSet.Tables.Count > 0 AndAlso _
                 mUOMDataSet.Tables(0).Rows.Count > 0 Then
 
@@ -213,7 +213,7 @@ Partial Public Class XtraFrmStorage
                 '######get all uom########
                 mUOMDataSet.Tables.Clear()
                 ' Fallback when the item has no UOM rows: the full UOM list is offered instead.
-                mUOMDataSet = Common.LookupUOM(goDBCon, goINLayoutFieldList, False)
+                mUOMDataSet = Common.LookupUOM(goDBCon, _CompanyID, False)
 
                 mUOMDataSet.Tables(0).Columns.Remove(EncryptedStrings.Decrypt(809914))
                 mUOMDataSet.Tables(0).Columns.Remove(EncryptedStrings.Decrypt(809922))
@@ -233,7 +233,7 @@ Partial Public Class XtraFrmStorage
 
             ' If no item record is found, the UOM lookup keeps its list but gets no selected
             ' value, and no custom field is filled.
-            xDtRet = Common.LookupItem(goDBCon, goINLayoutFieldList, (Me.ItemLookupEdit.EditValue).ToString, True)
+            xDtRet = Common.LookupItem(goDBCon, _CompanyID, (Me.ItemLookupEdit.EditValue).ToString, True)
             If Not xDtRet Is Nothing Then
                 Me.itemUOMLookup.EditValue = xDtRet(EncryptedStrings.Decrypt(810020)).ToString
                 Me.itemUOMLookup.Text = xDtRet(EncryptedStrings.Decrypt(810030)).ToString
@@ -339,7 +339,7 @@ Partial Public Class XtraFrmStorage
         If Not Me.ItemLookupEdit.EditValue Is Nothing AndAlso _
           Not (Me.ItemLookupEdit.EditValue).ToString.Trim = String.Empty Then
 
-            mPackingDataSet = Common.LookupItemPacking(goDBCon, (Me.ItemLookupEdit.EditValue).ToString.Trim(), goINLayoutFieldList, False, Nothing)
+            mPackingDataSet = Common.LookupItemPacking(goDBCon, (Me.ItemLookupEdit.EditValue).ToString.Trim(), _CompanyID, False, Nothing)
 
             If mPackingDataSet.Tables.Count > 0 AndAlso _
                 mPackingDataSet.Tables(0).Rows.Count > 0 Then

@@ -14,7 +14,7 @@ Partial Public Class XtraFrmStorage
         ' The cached dataset is reused unless it is missing, has no tables, or lacks the tare
         ' weight table.
         If INCustomDataset Is Nothing OrElse INCustomDataset.Tables.Count = 0 OrElse INCustomDataset.Tables.Contains(clsCustomFieldConst.CUSTOMER_TARE_WEIGHT) = False Then
-            INCustomDataset = LookupINField(MySessionGP.gdt.DBConnection, MySessionGP.gCulture, False, False, True)
+            INCustomDataset = LookupINField(_session.gdt.DBConnection, _session.gCulture, False, False, True)
         End If
         Dim tblCusRow As DataRow
         ' Only the first table's rows fill the controls.
@@ -108,7 +108,7 @@ Partial Public Class XtraFrmStorage
             ' Text already in the list needs no permission, confirmation or limit check.
             If Not CType(c, ComboBoxEdit).Properties.Items.Contains(CType(c, ComboBoxEdit).Text) Then
                 ' Add new lookup item to list data
-                If MySessionGP.AllowManageLookupListDataFlag = False Then
+                If _session.AllowManageLookupListDataFlag = False Then
                     ' Users without list management rights cannot add entries, so the typed text
                     ' is cleared.
                     XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_IN_NOT_ALLOW_TO_UPDATE_FROM_IN_PART1 & " " & My.Resources.Msg_IN_NOT_ALLOW_TO_UPDATE_FROM_IN_PART2, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -116,11 +116,11 @@ Partial Public Class XtraFrmStorage
                     Return
                 Else
                     ' Add to List privilege code check
-                    If MySessionGP.AllowManageLookupListDataFlag = True Then
+                    If _session.AllowManageLookupListDataFlag = True Then
                         ' This field also needs its own privilege code before a new entry can be
                         ' added.
                         If CType(c, ComboBoxEdit).Name = "lueINCusCol9" Then
-                            If MySessionGP.MyUserProfile.IsPrivilegesCodeAllowed(clsControl.cPrivilege_Add_CustomField_ProjectCode) = False Then
+                            If _session.MyUserProfile.IsPrivilegesCodeAllowed(clsControl.cPrivilege_Add_CustomField_ProjectCode) = False Then
                                 XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_RETRIEVE_NO_AUTHOR_ACCESS_CONTACT_ADMIN, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
                                 CType(c, ComboBoxEdit).EditValue = String.Empty
                                 Return
@@ -131,18 +131,18 @@ Partial Public Class XtraFrmStorage
                 If XtraMessageBox.Show(Me, My.Resources.Msg_COM_ADD_LIST_START & CType(c, ComboBoxEdit).Text & My.Resources.Msg_COM_ADD_LIST_END, My.Resources.Msg_Title_CFM, MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
 
                     ' Lookup edit checks the limit control
-                    If MySessionGP.CheckCustomLimit Then
+                    If _session.CheckCustomLimit Then
 
                         Dim boolExceedFlg As Boolean = False
 
                         ' Only these two fields are checked against the limits; new entries in
                         ' other fields are never blocked here.
                         If CType(c, ComboBoxEdit).Name = "lueINCusCol5" Then
-                            If MySessionGP.Customer.IsCustomerExceedLimit() Then
+                            If _session.Customer.IsCustomerExceedLimit() Then
                                 boolExceedFlg = True
                             End If
                         ElseIf CType(c, ComboBoxEdit).Name = "lueINCusCol9" Then
-                            If MySessionGP.Customer.IsSupplierExceedLimit() Then
+                            If _session.Customer.IsSupplierExceedLimit() Then
                                 boolExceedFlg = True
                             End If
                         End If
@@ -254,7 +254,7 @@ Partial Public Class XtraFrmStorage
                             If (strDefaultValue IsNot Nothing AndAlso strDefaultValue.Trim <> String.Empty) Then
 
                                 ' The task description is converted to its code
-                                strDefaultValue = GetTxnTaskCodeFromDesc(MySessionGP.gdt, MySessionGP.gCulture, strDefaultValue, True)
+                                strDefaultValue = GetTxnTaskCodeFromDesc(_session.gdt, _session.gCulture, strDefaultValue, True)
                                 CType(c, LookUpEdit).EditValue = strDefaultValue
                                 ' Once saved, later leaves apply this code without asking again.
                                 My.Settings.Default_IN_OPE = CType(c, LookUpEdit).EditValue.ToString()

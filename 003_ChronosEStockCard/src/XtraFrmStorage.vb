@@ -87,19 +87,19 @@ Partial Public Class XtraFrmStorage
 
 #Region "Members the other pieces use"
     ''' <summary>Handlers of the run-time custom-field controls, under the names CreateCustomFieldControl wires.</summary>
-    Private Sub AKOH6H10Q(ByVal sender As Object, ByVal e As KeyPressEventArgs)
+    Private Sub CustomField_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs)
         Call TextEdit_KeyPress(sender, e)
     End Sub
-    Private Sub VHwqsN7Mk(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub CustomField_Enter(ByVal sender As Object, ByVal e As EventArgs)
         Call INCustomFieldEmptyValue_Leave(sender, e)
     End Sub
-    Private Sub nt(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub CustomField_Validated(ByVal sender As Object, ByVal e As EventArgs)
         Call Field_Lostfocus(sender, e)
     End Sub
-    Private Sub ns(ByVal sender As Object, ByVal e As MouseEventArgs)
+    Private Sub CustomField_MouseClick(ByVal sender As Object, ByVal e As MouseEventArgs)
         Call NotLoadProperty_MouseClick(sender, e)
     End Sub
-    Private Sub H52jCnE4m(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.Controls.ChangingEventArgs)
+    Private Sub CustomField_EditValueChanging(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.Controls.ChangingEventArgs)
         Call ComboBoxEdit_EditValueChanging(sender, e)
     End Sub
     ''' <summary>The quantity box takes digits and one decimal point.</summary>
@@ -308,11 +308,6 @@ Partial Public Class XtraFrmStorage
     End Function
 
     ''' <summary>The session under the names the pieces use.</summary>
-    Private ReadOnly Property EmployeeCode As Integer
-        Get
-            Return g_CompanyID
-        End Get
-    End Property
     Private ReadOnly Property intDefaultSiteID As Integer
         Get
             Return g_CompanyID
@@ -328,27 +323,12 @@ Partial Public Class XtraFrmStorage
             Return g_CompanyID
         End Get
     End Property
-    Private ReadOnly Property geSU As Integer
-        Get
-            Return g_CompanyID
-        End Get
-    End Property
-    Private ReadOnly Property goINLayoutFieldList As Integer
-        Get
-            Return g_CompanyID
-        End Get
-    End Property
-    Private ReadOnly Property aStatistic1 As DBsetting
+    Private ReadOnly Property _DbSetting As DBsetting
         Get
             Return g_DbConnection
         End Get
     End Property
     Private ReadOnly Property gc_dbDesign As DBsetting
-        Get
-            Return g_DbConnection
-        End Get
-    End Property
-    Private ReadOnly Property gcUMS As DBsetting
         Get
             Return g_DbConnection
         End Get
@@ -417,11 +397,11 @@ Partial Public Class XtraFrmStorage
     Private Const strWarehouse As String = "txtWarehouse"
     Private Const strSONo As String = "txtSONo"
     Private Const strNoOfZones As String = "txtNoOfZones"
-    Private Const strycushelvesperrow As String = "txtShelvesPerRow"
+    Private Const strShelvesPerRow As String = "txtShelvesPerRow"
     Private Const strIssueUOM As String = "txtIssueUOM"
     Private Const strStockUOM As String = "txtStockUOM"
-    Private Const strCommone6M6a As String = "txtTxnTask"
-    Private Const strCommone6M6b As String = "txtTxnTask"
+    Private Const strTxnTask As String = "txtTxnTask"
+    Private Const strTxnTaskLookup As String = "txtTxnTask"
     ''' <summary>Tables and columns of the location search result the IN posts from.</summary>
     Private Const TABLE_Location As String = "SearchResults"
     Private Const TABLE_ValidationResult As String = "dtLocationCode"
@@ -646,17 +626,7 @@ Partial Public Class XtraFrmStorage
         End Sub
     End Class
     Private ReadOnly _session As New SessionView
-    Private ReadOnly Property bcmdlCenter As SessionView
-        Get
-            Return _session
-        End Get
-    End Property
     Private ReadOnly Property classPublicVar As SessionView
-        Get
-            Return _session
-        End Get
-    End Property
-    Private ReadOnly Property MySessionGP As SessionView
         Get
             Return _session
         End Get
