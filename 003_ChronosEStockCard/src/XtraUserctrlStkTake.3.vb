@@ -16,23 +16,23 @@ Partial Public Class XtraUserctrlStkTake
 
 #Region "Declaration"
 
-    Dim Dwb4XCaNJa As clsReports
+    Dim objReports As clsReports
 
     ''' <summary>
     ''' The report code. It decides which filters and lookups apply; GEN_SQL only builds anything
     ''' for XI_STOCKCOUNT.
     ''' </summary>
-    Dim LrS4CD01MN As String
+    Dim msReportType As String
     ''' <summary>
     ''' The three strings below hold the dialog results spliced into "IN (...)". An empty string
     ''' means no multi-select is active.
     ''' </summary>
-    Dim FXX420JRdC As String
-    Dim SrE4iHUAdk As String
-    Dim Nm046B9PvH As String
+    Dim strItemCodeList As String
+    Dim strLocationCodeList As String
+    Dim strTxnNoList As String
 
-    Private XqV482fFjS As String
-    Private aqi As String
+    Private strReportWhereClause As String
+    Private strDateRangeText As String
 
 #End Region
 
@@ -42,35 +42,35 @@ Partial Public Class XtraUserctrlStkTake
     ''' </summary>
     Sub GEN_SQL()
         Try
-            Select Case LrS4CD01MN
+            Select Case msReportType
                 Case XI_STOCKCOUNT
                     ' Reset so nothing from a previous run carries over into this one.
-                    XqV482fFjS = ""
-                    aqi = ""
-                    aqi = "From " & Format(CDate(updStartDate.Text.Trim()), UC_DATE) & " To " & Format(CDate(updEndDate.Text.Trim()), UC_DATE)
+                    strReportWhereClause = ""
+                    strDateRangeText = ""
+                    strDateRangeText = "From " & Format(CDate(updStartDate.Text.Trim()), UC_DATE) & " To " & Format(CDate(updEndDate.Text.Trim()), UC_DATE)
 
-                    If FXX420JRdC <> String.Empty Then
+                    If strItemCodeList <> String.Empty Then
                         ' The list picked in the search dialog outranks whatever the combo holds.
                         ' Each of the three filters keeps this precedence, so a dialog pick is
                         ' only dropped once the user edits the combo.
-                        XqV482fFjS = XqV482fFjS & " a.ItemNo IN ( " & FXX420JRdC & ") "
+                        strReportWhereClause = strReportWhereClause & " a.ItemNo IN ( " & strItemCodeList & ") "
                     ElseIf cboItemCode.EditValue IsNot Nothing AndAlso CStr(cboItemCode.EditValue).Trim <> String.Empty Then
-                        XqV482fFjS = XqV482fFjS & " AND a.ItemNo = '" & SqlSafeString(CStr(cboItemCode.EditValue)) & "'"
+                        strReportWhereClause = strReportWhereClause & " AND a.ItemNo = '" & SqlSafeString(CStr(cboItemCode.EditValue)) & "'"
                     End If
 
-                    If SrE4iHUAdk <> String.Empty Then
-                        XqV482fFjS = XqV482fFjS & " AND a.LocationCode IN ( " & SrE4iHUAdk & ")"
+                    If strLocationCodeList <> String.Empty Then
+                        strReportWhereClause = strReportWhereClause & " AND a.LocationCode IN ( " & strLocationCodeList & ")"
                     ElseIf cboLctCode.EditValue IsNot Nothing AndAlso CStr(cboLctCode.EditValue).Trim <> String.Empty Then
-                        XqV482fFjS = XqV482fFjS & " AND a.LocationCode = '" & SqlSafeString(CStr(cboLctCode.EditValue)) & "'"
+                        strReportWhereClause = strReportWhereClause & " AND a.LocationCode = '" & SqlSafeString(CStr(cboLctCode.EditValue)) & "'"
                     End If
 
-                    If Nm046B9PvH <> String.Empty Then
-                        XqV482fFjS = XqV482fFjS & " AND a.DocKey  IN ( " & Nm046B9PvH & ")"
+                    If strTxnNoList <> String.Empty Then
+                        strReportWhereClause = strReportWhereClause & " AND a.DocKey  IN ( " & strTxnNoList & ")"
                     ElseIf cboTxnNo.EditValue IsNot Nothing AndAlso CStr(cboTxnNo.EditValue).Trim <> String.Empty Then
-                        XqV482fFjS = XqV482fFjS & " AND a.DocKey = '" & SqlSafeString(CStr(cboTxnNo.EditValue)) & "'"
+                        strReportWhereClause = strReportWhereClause & " AND a.DocKey = '" & SqlSafeString(CStr(cboTxnNo.EditValue)) & "'"
                     End If
 
-                    RunReportST002(XqV482fFjS)
+                    RunReportST002(strReportWhereClause)
             End Select
 
         Catch ex As Exception
@@ -91,7 +91,7 @@ Partial Public Class XtraUserctrlStkTake
         Dim ItemResult As SearchItemResult
         Dim iItemType As ItemType = ItemType.All
 
-        Select Case LrS4CD01MN
+        Select Case msReportType
             ' These report codes restrict the item search to inventory items; every other code
             ' searches all item types.
             Case XI_COUNTSHEETBINLIST, XI_DAILYSTKADJBYITEMLOC, _
@@ -105,7 +105,7 @@ Partial Public Class XtraUserctrlStkTake
         If (ItemResult.bStatus = True) Then
             If ItemResult.arrItemCode.Count = 1 Then
                 ' EditValue is cleared before the list is stored below. Clearing it raises
-                ' EditValueChanged, which empties FXX420JRdC, so assigning the list first would
+                ' EditValueChanged, which empties strItemCodeList, so assigning the list first would
                 ' wipe it straight away.
                 Me.cboItemCode.EditValue = Nothing
                 ' With EditValue empty, NullText is the only place the picked code shows. A
@@ -117,7 +117,7 @@ Partial Public Class XtraUserctrlStkTake
             End If
             ' This is stored whenever the dialog succeeds, even when it returns no codes and
             ' NullText is left unchanged.
-            FXX420JRdC = ItemResult.strWhereClause
+            strItemCodeList = ItemResult.strWhereClause
         End If
     End Sub
 
@@ -130,22 +130,22 @@ Partial Public Class XtraUserctrlStkTake
         objSearchLocation.ShowDialog()
         If objSearchLocation.Canceled = False Then
             If objSearchLocation.SelectedLocationList.Count = 1 Then
-                ' EditValue is cleared before SrE4iHUAdk is assigned, because the EditValueChanged
-                ' handler empties SrE4iHUAdk.
+                ' EditValue is cleared before strLocationCodeList is assigned, because the EditValueChanged
+                ' handler empties strLocationCodeList.
                 Me.cboLctCode.EditValue = Nothing
                 Me.cboLctCode.Properties.NullText = objSearchLocation.SelectedLocationList(0).ToString
             ElseIf objSearchLocation.SelectedLocationList.Count > 1 Then
                 Me.cboLctCode.EditValue = Nothing
                 Me.cboLctCode.Properties.NullText = objSearchLocation.SelectedLocationList(0).ToString & XI_MULTIVALUE
             End If
-            SrE4iHUAdk = objSearchLocation.strLocationCode
+            strLocationCodeList = objSearchLocation.strLocationCode
         End If
     End Sub
 
     Private Sub cmdTxnNoFilter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdTxnNoFilter.Click
         Dim SearchResult As SearchRecordResult
 
-        Select Case LrS4CD01MN
+        Select Case msReportType
             ' Document numbers can only be searched for the stock count report; other codes ignore
             ' the button.
             Case XI_STOCKCOUNT
@@ -153,15 +153,15 @@ Partial Public Class XtraUserctrlStkTake
 
                 If (SearchResult.bStatus = True) Then
                     If SearchResult.arrCode.Count = 1 Then
-                        ' EditValue is cleared before Nm046B9PvH is assigned, because the
-                        ' EditValueChanged handler empties Nm046B9PvH.
+                        ' EditValue is cleared before strTxnNoList is assigned, because the
+                        ' EditValueChanged handler empties strTxnNoList.
                         Me.cboTxnNo.EditValue = Nothing
                         Me.cboTxnNo.Properties.NullText = SearchResult.arrCode(0).ToString
                     ElseIf SearchResult.arrCode.Count > 1 Then
                         Me.cboTxnNo.EditValue = Nothing
                         Me.cboTxnNo.Properties.NullText = SearchResult.arrCode(0).ToString & XI_MULTIVALUE
                     End If
-                    Nm046B9PvH = SearchResult.strWhereClause
+                    strTxnNoList = SearchResult.strWhereClause
                 End If
         End Select
     End Sub
@@ -169,19 +169,19 @@ Partial Public Class XtraUserctrlStkTake
     Private Sub cboItemCode_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboItemCode.EditValueChanged
         ' Choosing a single item by hand discards the dialog list, so GEN_SQL falls back to the
         ' combo value.
-        FXX420JRdC = ""
+        strItemCodeList = ""
     End Sub
 
     Private Sub cboLctCode_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboLctCode.EditValueChanged
-        SrE4iHUAdk = ""
+        strLocationCodeList = ""
     End Sub
 
     Private Sub cboTxnNo_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboTxnNo.EditValueChanged
-        Nm046B9PvH = ""
+        strTxnNoList = ""
     End Sub
 
     Private Sub cboItemCode_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboItemCode.Enter
-        Select Case LrS4CD01MN
+        Select Case msReportType
             Case XI_STOCKCOUNTRESULT
                 ' The item lookup is loaded on each entry, and only for XI_STOCKCOUNTRESULT.
                 Call LookupItemCode(gHQDBSetting, 1, gHQDBAdminID, cboItemCode, ItemType.Inventory)
@@ -194,7 +194,7 @@ Partial Public Class XtraUserctrlStkTake
     End Sub
 
     Private Sub cboTxnNo_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboTxnNo.Enter
-        Select Case LrS4CD01MN
+        Select Case msReportType
             Case XI_STOCKCOUNT
                 Call LookupTxnNo()
         End Select
@@ -224,16 +224,16 @@ Partial Public Class XtraUserctrlStkTake
             Case Range.ThisMonth
                 ' The month helpers take the date as text plus the UC_DATE format rather than a
                 ' Date value.
-                Me.updStartDate.EditValue = Dwb4XCaNJa.GetStartOfMonth(DateTime.Now.Date.ToString, UC_DATE)
-                Me.updEndDate.EditValue = Dwb4XCaNJa.GetEndOfMonth(DateTime.Now.Date.ToString, UC_DATE)
+                Me.updStartDate.EditValue = objReports.GetStartOfMonth(DateTime.Now.Date.ToString, UC_DATE)
+                Me.updEndDate.EditValue = objReports.GetEndOfMonth(DateTime.Now.Date.ToString, UC_DATE)
             Case Range.ThisMonthToDate
-                Me.updStartDate.EditValue = Dwb4XCaNJa.GetStartOfMonth(DateTime.Now.Date.ToString, UC_DATE)
+                Me.updStartDate.EditValue = objReports.GetStartOfMonth(DateTime.Now.Date.ToString, UC_DATE)
                 Me.updEndDate.EditValue = DateTime.Now.Date
             Case Range.LastMonth
                 ' Shifting by one month before taking the month bounds gives the whole previous
                 ' month. For example, on 15 March it gives 1 to the last day of February.
-                Me.updStartDate.EditValue = Dwb4XCaNJa.GetStartOfMonth(DateTime.Now.Date.AddMonths(-1).ToString, UC_DATE)
-                Me.updEndDate.EditValue = Dwb4XCaNJa.GetEndOfMonth(DateTime.Now.Date.AddMonths(-1).ToString, UC_DATE)
+                Me.updStartDate.EditValue = objReports.GetStartOfMonth(DateTime.Now.Date.AddMonths(-1).ToString, UC_DATE)
+                Me.updEndDate.EditValue = objReports.GetEndOfMonth(DateTime.Now.Date.AddMonths(-1).ToString, UC_DATE)
             Case Range.ThisQuarter
                 Me.updStartDate.EditValue = DateUtil.GetStartOfThisQuarter(DateTime.Now.Date)
                 Me.updEndDate.EditValue = DateUtil.GetEndOfThisQuarter(DateTime.Now.Date)

@@ -3,7 +3,7 @@ Partial Public Class XtraUserctrlStkTake
 
 #Region "Variable Declaration"
 
-    Dim u0V4B1yFW6 As DataSet
+    Dim dsCycleCountSummary As DataSet
 
 #End Region
 
@@ -131,23 +131,23 @@ Partial Public Class XtraUserctrlStkTake
     Protected Sub RunReportST002(ByRef m_strMasterwhereclause As String)
 
         ' A fresh DataSet stops rows from an earlier run from mixing into the new results.
-        u0V4B1yFW6 = Nothing
-        u0V4B1yFW6 = New DataSet
+        dsCycleCountSummary = Nothing
+        dsCycleCountSummary = New DataSet
         If m_strMasterwhereclause.Trim = String.Empty Then
-            Dwb4XCaNJa.GetCycleCountSummary(UserID, LocationID, u0V4B1yFW6, m_strMasterwhereclause, -1)
+            objReports.GetCycleCountSummary(UserID, LocationID, dsCycleCountSummary, m_strMasterwhereclause, -1)
         Else
-            Dwb4XCaNJa.GetCycleCountSummary(UserID, LocationID, u0V4B1yFW6, m_strMasterwhereclause, -1)
+            objReports.GetCycleCountSummary(UserID, LocationID, dsCycleCountSummary, m_strMasterwhereclause, -1)
 
         End If
 
         ' On an empty result the grid keeps its previous data source and formatting.
-        If u0V4B1yFW6 Is Nothing Then Exit Sub
-        If u0V4B1yFW6.Tables.Count = 0 Then Exit Sub
+        If dsCycleCountSummary Is Nothing Then Exit Sub
+        If dsCycleCountSummary.Tables.Count = 0 Then Exit Sub
 
         Dim view As DataView
-        Dim manage As New DataViewManager(u0V4B1yFW6)
+        Dim manage As New DataViewManager(dsCycleCountSummary)
         ' Only the first table returned is shown.
-        view = manage.CreateDataView(u0V4B1yFW6.Tables(0))
+        view = manage.CreateDataView(dsCycleCountSummary.Tables(0))
 
         gc.DataSource = view
 
@@ -198,9 +198,9 @@ Partial Public Class XtraUserctrlStkTake
 
         ' The reports object is created before the access check, so it exists even when loading
         ' stops early.
-        Dwb4XCaNJa = New clsReports
+        objReports = New clsReports
         CloseReportColumnChooser()
-        CustomizeFilterDisplay(LrS4CD01MN)
+        CustomizeFilterDisplay(msReportType)
 
         ' A denied user gets no query, skin or report list.
         If Not CheckUserAccessRight() Then Exit Sub

@@ -146,16 +146,6 @@ Partial Public Class XtraUserctrlStkTake
     ''' <summary>Money columns of the stock-take report (comma-separated).</summary>
     Private Const C_MONEY_DATA_FIELD As String = "UnitCost,Cost,Amount"
 
-    ''' <summary>The report type under the name the constructors give it (the one field LrS4CD01MN).</summary>
-    Private Property msReportType As String
-        Get
-            Return LrS4CD01MN
-        End Get
-        Set(ByVal value As String)
-            LrS4CD01MN = value
-        End Set
-    End Property
-
     Private msMasterWhereClause As String = String.Empty
     Private msDetailWhereClause As String = String.Empty
     ''' <summary>The quick-filter texts of the filter fields.</summary>
