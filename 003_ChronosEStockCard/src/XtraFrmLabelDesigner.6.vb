@@ -12,15 +12,15 @@ Partial Public Class XtraFrmLabelDesigner
     Inherits DevExpress.XtraEditors.XtraForm
 
     ''' <summary>
-    ''' Ir2pzODHM3's first table receives one row per text box for the preview. ZJY4DTg5ex and
-    ''' j434g73Akl hold the paper height and width. YVW4nQdLLm holds the paper value seen on
+    ''' dsLabelFormat's first table receives one row per text box for the preview. intPaperHeight and
+    ''' intPaperWidth hold the paper height and width. strPaperOnEnter holds the paper value seen on
     ''' entering its combo.
     ''' </summary>
-    Dim Ir2pzODHM3 As DataSet
-    Private ZJY4DTg5ex As Integer
-    Private j434g73Akl As Integer
-    Private Nn44YW1KCq As Boolean
-    Private YVW4nQdLLm As String = String.Empty
+    Dim dsLabelFormat As DataSet
+    Private intPaperHeight As Integer
+    Private intPaperWidth As Integer
+    Private bCanvasModified As Boolean
+    Private strPaperOnEnter As String = String.Empty
 
     Private Sub PCanvasLabel_DragDrop(ByVal c As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles PCanvasLabel.DragDrop
         If e.Data.GetDataPresent(GetType(PTextBox).FullName, True) = True Then
@@ -137,10 +137,10 @@ Partial Public Class XtraFrmLabelDesigner
     End Function
 
     ''' <summary>
-    ''' Every move or change of a placed text box or picture sets Nn44YW1KCq.
+    ''' Every move or change of a placed text box or picture sets bCanvasModified.
     ''' </summary>
     Private Sub PicMoved(ByVal c As Object, ByVal e As System.EventArgs)
-        Nn44YW1KCq = True
+        bCanvasModified = True
     End Sub
 
 
@@ -177,7 +177,7 @@ Partial Public Class XtraFrmLabelDesigner
     ''' </summary>
     Private Sub cmbPrinterPaper_Enter(ByVal c As Object, ByVal e As System.EventArgs) Handles cmbPrinterPaper.Enter
         If Not cmbPrinterPaper.EditValue Is Nothing Then
-            YVW4nQdLLm = cmbPrinterPaper.EditValue.ToString
+            strPaperOnEnter = cmbPrinterPaper.EditValue.ToString
         End If
 
     End Sub
@@ -186,9 +186,9 @@ Partial Public Class XtraFrmLabelDesigner
     Private Sub cmbPrinterPaper_Validated(ByVal c As Object, ByVal e As System.EventArgs) Handles cmbPrinterPaper.Validated
         If cmbPrinterPaper.EditValue IsNot Nothing AndAlso _
                cmbPrinterPaper.EditValue.ToString <> String.Empty Then
-            ' YVW4nQdLLm holds the value captured on entering the combo. A different trimmed value
-            ' sets Nn44YW1KCq.
-            If YVW4nQdLLm.Trim <> cmbPrinterPaper.EditValue.ToString.Trim Then Nn44YW1KCq = True
+            ' strPaperOnEnter holds the value captured on entering the combo. A different trimmed value
+            ' sets bCanvasModified.
+            If strPaperOnEnter.Trim <> cmbPrinterPaper.EditValue.ToString.Trim Then bCanvasModified = True
             Dim pdForReadPaperSize As New Printing.PrintDocument
             pdForReadPaperSize.PrinterSettings.PrinterName = cmbPrinter.EditValue.ToString
             ' The selected index is used directly as an index into the printer's PaperSizes, so
@@ -199,9 +199,9 @@ Partial Public Class XtraFrmLabelDesigner
                 ' PaperSize reports hundredths of an inch, and the canvas takes those numbers as
                 ' pixels. A 400 x 300 paper size (4 x 3 inches) gives a 400 x 300 canvas. Height
                 ' and width are also written into every preview row.
-                ZJY4DTg5ex = pdForReadPaperSize.PrinterSettings.PaperSizes.Item(cmbPrinterPaper.SelectedIndex).Height
-                j434g73Akl = pdForReadPaperSize.PrinterSettings.PaperSizes.Item(cmbPrinterPaper.SelectedIndex).Width
-                PCanvasLabel.Size = New System.Drawing.Size(j434g73Akl, ZJY4DTg5ex)
+                intPaperHeight = pdForReadPaperSize.PrinterSettings.PaperSizes.Item(cmbPrinterPaper.SelectedIndex).Height
+                intPaperWidth = pdForReadPaperSize.PrinterSettings.PaperSizes.Item(cmbPrinterPaper.SelectedIndex).Width
+                PCanvasLabel.Size = New System.Drawing.Size(intPaperWidth, intPaperHeight)
             End If
 
 
@@ -222,11 +222,11 @@ Partial Public Class XtraFrmLabelDesigner
         tobjPrintInfo.BarCodePrinterLandscape = cmbPaperOrientation.EditValue.ToString
         tobjPrintInfo.BarCodePrinterPaper = cmbPrinterPaper.EditValue.ToString
         tobjPrintInfo.BarCodePrinterName = cmbPrinter.EditValue.ToString
-        tobjPrintInfo.BarCodePrinterPaperHeight = ZJY4DTg5ex
-        tobjPrintInfo.BarCodePrinterPaperWidth = j434g73Akl
+        tobjPrintInfo.BarCodePrinterPaperHeight = intPaperHeight
+        tobjPrintInfo.BarCodePrinterPaperWidth = intPaperWidth
         ' Rows from an earlier preview are dropped here. A preview that stopped on a missing
         ' property can have left partial rows in the table.
-        Ir2pzODHM3.Tables(0).Rows.Clear()
+        dsLabelFormat.Tables(0).Rows.Clear()
         ' Only the first picture box is sent, and only when it holds an image. Its location is in
         ' canvas coordinates.
         If PCanvasLabel.PictureBoxes.Count > 0 Then
@@ -243,15 +243,15 @@ Partial Public Class XtraFrmLabelDesigner
         ' Each text box becomes one row. Every row repeats the same paper size, printer, paper and
         ' orientation settings.
         For Each tmpTestBox As PTextBox In PCanvasLabel.TextBoxes
-            Dim dr As DataRow = Ir2pzODHM3.Tables(0).NewRow
+            Dim dr As DataRow = dsLabelFormat.Tables(0).NewRow
             dr("PrintLabelKind") = "Label"
             dr("LabelName") = txtLabelName.Text
             dr("CompID") = SessionInfo.CompanyID
 
             dr("X") = tmpTestBox.Location.X
             dr("Y") = tmpTestBox.Location.Y
-            dr("Height") = ZJY4DTg5ex
-            dr("Width") = j434g73Akl
+            dr("Height") = intPaperHeight
+            dr("Width") = intPaperWidth
             dr("printer") = cmbPrinter.EditValue.ToString
             dr("OPCode") = OperationLookupEdit.EditValue.ToString()
             dr("PrinterPaper") = cmbPrinterPaper.EditValue.ToString
@@ -331,12 +331,12 @@ Partial Public Class XtraFrmLabelDesigner
             End If
 
             ' A row is added only after all required checks for its box have passed.
-            Ir2pzODHM3.Tables(0).Rows.Add(dr)
+            dsLabelFormat.Tables(0).Rows.Add(dr)
         Next
 
         ' Copy gives the engine its own DataSet, so the Rows.Clear at the start of the next
         ' preview does not empty a format that has already been passed on.
-        tobjPrintInfo.LabelFormat = Ir2pzODHM3.Copy
+        tobjPrintInfo.LabelFormat = dsLabelFormat.Copy
         ' Each failing status resets the cursor before leaving. Success and any unlisted status
         ' reach the reset after the select.
         Me.Cursor = Cursors.WaitCursor

@@ -359,7 +359,7 @@ Partial Public Class XtraFrmLabelDesigner
     Private Sub CloseInit()
         bDirtyRecord = False
         bObjectPropertyModified = False
-        Nn44YW1KCq = False
+        bCanvasModified = False
         m_PaperOrientationChange = False
         If Mode <> XMode.EditMode Then
             Dim saved As New DataTable
@@ -437,7 +437,7 @@ Partial Public Class XtraFrmLabelDesigner
     Private Sub LabelDeleted(ByVal sender As Object, ByVal e As EventArgs)
         PCanvasLabel_ControlRemoved(sender, e)
         SetDefPropeties(False, Nothing)
-        Nn44YW1KCq = True
+        bCanvasModified = True
     End Sub
 
 #End Region
