@@ -7,7 +7,7 @@ Partial Public Class XtraFrmStockTake
     ''' Returns True only when at least one code lies in the range; errors are shown, then False is
     ''' returned.
     ''' </summary>
-    Private Function ClkbICD03(ByRef dbSet As DBsetting, ByVal fromCode As String, ByVal toCode As String, ByRef dsItems As DataSet) As Boolean
+    Private Function GetItemCodesInRange(ByRef dbSet As DBsetting, ByVal fromCode As String, ByVal toCode As String, ByRef dsItems As DataSet) As Boolean
         dsItems = New DataSet
         Try
             Dim sqlAt As New SqlClient.SqlDataAdapter
@@ -49,7 +49,7 @@ Partial Public Class XtraFrmStockTake
     ''' bStatus is True whenever the query succeeds, even with no lot rows; both outputs are then
     ''' empty.
     ''' </summary>
-    Private Function EM1WryQTo(ByRef dbSet As DBsetting, ByVal docNo As String, ByVal docType As String) As SearchItemResult
+    Private Function GetLotDocumentItems(ByRef dbSet As DBsetting, ByVal docNo As String, ByVal docType As String) As SearchItemResult
         Dim result As New SearchItemResult
         Try
             Dim strWhere As New System.Text.StringBuilder
