@@ -18,7 +18,7 @@ Partial Public Class XtraFrmImport
     Private pOPSet As DataSet
     Private ReadOnly Property frmProgress As XtrafrmProgress
         Get
-            Return MxLpnQwq8s
+            Return m_ProgressForm
         End Get
     End Property
 

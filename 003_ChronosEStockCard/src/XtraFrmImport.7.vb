@@ -4,7 +4,7 @@ Imports DevExpress.XtraEditors
 Partial Public Class XtraFrmImport
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Private MxLpnQwq8s As XtrafrmProgress
+    Private m_ProgressForm As XtrafrmProgress
 
 #Region " Methods "
 
@@ -77,11 +77,11 @@ Partial Public Class XtraFrmImport
         ' Repaints this form before the modeless window opens over it, so it is not left
         ' half-drawn.
         Me.Update()
-        MxLpnQwq8s = New XtrafrmProgress(Me, False)
+        m_ProgressForm = New XtrafrmProgress(Me, False)
 
-        MxLpnQwq8s.Show()
+        m_ProgressForm.Show()
         ' Forces the new window to paint now instead of waiting for the message loop.
-        MxLpnQwq8s.Refresh()
+        m_ProgressForm.Refresh()
 
     End Sub
 
@@ -91,8 +91,8 @@ Partial Public Class XtraFrmImport
 
         ' Call only after ShowProgress; with no window shown the field is Nothing and Dispose
         ' throws. Clearing it lets a later ShowProgress start fresh.
-        MxLpnQwq8s.Dispose()
-        MxLpnQwq8s = Nothing
+        m_ProgressForm.Dispose()
+        m_ProgressForm = Nothing
 
     End Sub
 
