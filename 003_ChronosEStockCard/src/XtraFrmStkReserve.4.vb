@@ -8,7 +8,7 @@ Imports System.Text
 Partial Public Class XtraFrmStkReserve
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Private vvx4y9DrP4 As clsStockReserve
+    Private objStockReserve As clsStockReserve
     Private cdn As AdvancedSearchResult
 
     ''' <summary>
@@ -139,7 +139,7 @@ Partial Public Class XtraFrmStkReserve
 
     Public Sub InitScreen()
 
-        vvx4y9DrP4 = New clsStockReserve
+        objStockReserve = New clsStockReserve
         BarAndDockingController1.LookAndFeel.SkinName = g_strSkinName
         BarAndDockingController1.LookAndFeel.UseDefaultLookAndFeel = False
         ApplyDefaultSkin(Me)

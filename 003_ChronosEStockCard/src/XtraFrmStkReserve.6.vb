@@ -187,7 +187,7 @@ Partial Public Class XtraFrmStkReserve
 
     Private Sub cmdCustomerFilter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCustomerFilter.Click
 
-        Dim objCommSearch As SearchRecordResult = XtraFrmCommonSearch.SearchRecordResults(clsDocSigningHeader.MSCuM001, clsDocSigningHeader.Common_Search_Form_Section_CrCD, False)
+        Dim objCommSearch As SearchRecordResult = XtraFrmCommonSearch.SearchRecordResults(clsDocSigningHeader.CustomerSearchName, clsDocSigningHeader.Common_Search_Form_Section_CrCD, False)
         ' The customer box is filled only when exactly one code comes back. With no code or
         ' several codes it is left as it was. The code is shown as NullText while EditValue is
         ' cleared.

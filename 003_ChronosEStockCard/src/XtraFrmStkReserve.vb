@@ -222,7 +222,7 @@ Partial Public Class XtraFrmStkReserve
     ''' <summary>Report and search names of the history report and the customer search.</summary>
     Private NotInheritable Class clsDocSigningHeader
         Public Const SRM001 As String = "SR001"
-        Public Const MSCuM001 As String = "CUSTOMER"
+        Public Const CustomerSearchName As String = "CUSTOMER"
         Public Const Common_Search_Form_Section_CrCD As String = "CustomerCode"
     End Class
     ''' <summary>Sequence and table names of a reservation (master SR, details SRD).</summary>
