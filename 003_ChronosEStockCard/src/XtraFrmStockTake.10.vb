@@ -23,11 +23,11 @@ Partial Public Class XtraFrmStockTake
                         tblStockTake.Table.Rows(j).Item(COL_ITEM_CODE) = CONST_NO_DATA
                         tblStockTake.Table.Rows(j).Item(COL_ITEM_DESC) = CONST_NO_DATA
                         tblStockTake.Table.Rows(j).Item(COL_QTY_IS_VERIFY) = False
-                        ' The same index j is used in tblStockTake and cef, so both tables must
+                        ' The same index j is used in tblStockTake and dsStockTakeDetail, so both tables must
                         ' list the same rows in the same order.
-                        cef.Tables(0).Rows(j).Item(COL_ITEM_CODE) = CONST_NO_DATA
-                        cef.Tables(0).Rows(j).Item(COL_ITEM_DESC) = CONST_NO_DATA
-                        cef.Tables(0).Rows(j).Item(COL_QTY_IS_VERIFY) = False
+                        dsStockTakeDetail.Tables(0).Rows(j).Item(COL_ITEM_CODE) = CONST_NO_DATA
+                        dsStockTakeDetail.Tables(0).Rows(j).Item(COL_ITEM_DESC) = CONST_NO_DATA
+                        dsStockTakeDetail.Tables(0).Rows(j).Item(COL_QTY_IS_VERIFY) = False
                         gvStockTake.UpdateCurrentRow()
                     End If
                 Else
@@ -61,9 +61,9 @@ Partial Public Class XtraFrmStockTake
                         tblStockTake.Table.Rows(j).Item(COL_ITEM_CODE) = tblStockTake.Table.Rows(j).Item(COL_VERIFY_ITEM_CODE)
                         tblStockTake.Table.Rows(j).Item(COL_ITEM_DESC) = tblStockTake.Table.Rows(j).Item(COL_VERIFY_ITEM_DESC)
                         tblStockTake.Table.Rows(j).Item(COL_QTY_IS_VERIFY) = True
-                        cef.Tables(0).Rows(j).Item(COL_ITEM_CODE) = tblStockTake.Table.Rows(j).Item(COL_ITEM_CODE)
-                        cef.Tables(0).Rows(j).Item(COL_ITEM_DESC) = tblStockTake.Table.Rows(j).Item(COL_ITEM_DESC)
-                        cef.Tables(0).Rows(j).Item(COL_QTY_IS_VERIFY) = True
+                        dsStockTakeDetail.Tables(0).Rows(j).Item(COL_ITEM_CODE) = tblStockTake.Table.Rows(j).Item(COL_ITEM_CODE)
+                        dsStockTakeDetail.Tables(0).Rows(j).Item(COL_ITEM_DESC) = tblStockTake.Table.Rows(j).Item(COL_ITEM_DESC)
+                        dsStockTakeDetail.Tables(0).Rows(j).Item(COL_QTY_IS_VERIFY) = True
                         gvStockTake.UpdateCurrentRow()
                     End If
                 End If
@@ -78,9 +78,9 @@ Partial Public Class XtraFrmStockTake
                     Dim SerDt As DataSet = New DataSet
                     ' The verify serial takes precedence over the entered serial for the lookup.
                     If tblStockTake.Table.Rows(i).Item(COL_VERIFY_SERIAL_NO).ToString.Trim <> String.Empty Then
-                        SerDt = SearchSerialNo(gcm.Connection, tblStockTake.Table.Rows(i).Item(COL_VERIFY_SERIAL_NO).ToString.Trim, gcm.CompanyID)
+                        SerDt = SearchSerialNo(_session.Connection, tblStockTake.Table.Rows(i).Item(COL_VERIFY_SERIAL_NO).ToString.Trim, _session.CompanyID)
                     ElseIf tblStockTake.Table.Rows(i).Item(COL_SERIAL_NO).ToString.Trim <> String.Empty Then
-                        SerDt = SearchSerialNo(gcm.Connection, tblStockTake.Table.Rows(i).Item(COL_SERIAL_NO).ToString.Trim, gcm.CompanyID)
+                        SerDt = SearchSerialNo(_session.Connection, tblStockTake.Table.Rows(i).Item(COL_SERIAL_NO).ToString.Trim, _session.CompanyID)
                     End If
                     If SerDt.Tables.Count > 0 Then
                         If SerDt.Tables(0).Rows.Count > 0 Then
@@ -103,7 +103,7 @@ Partial Public Class XtraFrmStockTake
                             ' A lookup that returns a table with no rows means the serial is
                             ' unknown for this company.
                             Cursor = Cursors.Default
-                            XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_CYCLE_COUNT_INVALID_SERIAL_NO + cef.Tables(0).Rows(i).Item("Verify_serial").ToString, My.Resources.Msg_Title_Alert, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Exclamation)
+                            XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_CYCLE_COUNT_INVALID_SERIAL_NO + dsStockTakeDetail.Tables(0).Rows(i).Item("Verify_serial").ToString, My.Resources.Msg_Title_Alert, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Exclamation)
                             Exit Function
                         End If
                     End If
@@ -113,15 +113,15 @@ Partial Public Class XtraFrmStockTake
                 ' details are sent.
                 oStockTake.ClearAllRow()
 
-                Dim intSeq As Integer = CInt(Common.GetSeqByName(gcm.Connection, "StockTake", gcm.CompanyID, Nothing))
+                Dim intSeq As Integer = CInt(Common.GetSeqByName(_session.Connection, "StockTake", _session.CompanyID, Nothing))
                 strTxnNo = intSeq.ToString
                 oStockTakeTable.intTxnNo = intSeq
-                oStockTakeTable.strCreatorUserID = gcm.UserAccount.UserID
+                oStockTakeTable.strCreatorUserID = _session.UserAccount.UserID
                 oStockTakeTable.strCreatorDatetime = ConstantClass.DB_SYSDATE
                 oStockTakeTable.strTxnStatusID = 1
                 oStockTakeTable.strRemark = txtRemark.Text
 
-                oStockTakeTable.intCompanyID = gcm.CompanyID
+                oStockTakeTable.intCompanyID = _session.CompanyID
                 oStockTake.AddMasterRow(oStockTakeTable)
 
                 'detail row
@@ -136,9 +136,9 @@ Partial Public Class XtraFrmStockTake
                     If tblStockTake.Table.Rows(k).Item(COL_QTY).ToString.Trim = String.Empty Then
                         oStockTakeDetailTable.dblQty = 0
                     Else
-                        ' Rounds to gcm.DecimalPlace places. Math.Round rounds halves to even by
+                        ' Rounds to _session.DecimalPlace places. Math.Round rounds halves to even by
                         ' default, so with 0 places 2.5 becomes 2.
-                        oStockTakeDetailTable.dblQty = Math.Round(CDbl(tblStockTake.Table.Rows(k).Item(COL_QTY).ToString.Trim), gcm.DecimalPlace)
+                        oStockTakeDetailTable.dblQty = Math.Round(CDbl(tblStockTake.Table.Rows(k).Item(COL_QTY).ToString.Trim), _session.DecimalPlace)
                     End If
 
                     oStockTakeDetailTable.strUOM = tblStockTake.Table.Rows(k).Item(COL_UOM).ToString.Trim
@@ -157,13 +157,13 @@ Partial Public Class XtraFrmStockTake
                     ' through the Catch.
                     oStockTakeDetailTable.strItemStatusID = CInt(tblStockTake.Table.Rows(k).Item(COL_ITEM_STATUS_ID).ToString.Trim)
                     oStockTakeDetailTable.strItemRemark = tblStockTake.Table.Rows(k).Item(COL_ITEM_REMARK).ToString.Trim
-                    oStockTakeDetailTable.intCompanyID = gcm.CompanyID
+                    oStockTakeDetailTable.intCompanyID = _session.CompanyID
                     oStockTake.AddDetailRow(oStockTakeDetailTable)
                 Next
 
                 gvStockTake.PostEditor()
                 ' On a failed save the form keeps its state and the function returns False.
-                If Not oStockTake.Save(gcm.Connection, gcm.CompanyID) Then
+                If Not oStockTake.Save(_session.Connection, _session.CompanyID) Then
                     Exit Function
                 End If
                 cboRTxnNo.Text = CStr(intSeq)
@@ -172,7 +172,7 @@ Partial Public Class XtraFrmStockTake
                 cboRTxnNo.Properties.NullText = CStr(intSeq)
                 ' Marks all rows Unchanged, so the next save's RowState test treats them as not
                 ' edited.
-                cef.Tables(0).AcceptChanges()
+                dsStockTakeDetail.Tables(0).AcceptChanges()
                 lblStatusText.Text = My.Resources.String_FrmStockTake_lblStatusText_Active_Text
                 Call CancelTran()
             ElseIf strTxnNo = "" Then
@@ -184,9 +184,9 @@ Partial Public Class XtraFrmStockTake
                 For i As Integer = 0 To tblStockTake.Table.Rows.Count - 1
                     Dim SerDt As DataSet = New DataSet
                     If tblStockTake.Table.Rows(i).Item(COL_VERIFY_SERIAL_NO).ToString.Trim <> String.Empty Then
-                        SerDt = SearchSerialNo(gcm.Connection, tblStockTake.Table.Rows(i).Item(COL_VERIFY_SERIAL_NO).ToString.Trim, gcm.CompanyID)
+                        SerDt = SearchSerialNo(_session.Connection, tblStockTake.Table.Rows(i).Item(COL_VERIFY_SERIAL_NO).ToString.Trim, _session.CompanyID)
                     ElseIf tblStockTake.Table.Rows(i).Item(COL_SERIAL_NO).ToString.Trim <> String.Empty Then
-                        SerDt = SearchSerialNo(gcm.Connection, tblStockTake.Table.Rows(i).Item(COL_SERIAL_NO).ToString.Trim, gcm.CompanyID)
+                        SerDt = SearchSerialNo(_session.Connection, tblStockTake.Table.Rows(i).Item(COL_SERIAL_NO).ToString.Trim, _session.CompanyID)
                     End If
                     If SerDt.Tables.Count > 0 Then
                         If SerDt.Tables(0).Rows.Count > 0 Then
@@ -203,7 +203,7 @@ Partial Public Class XtraFrmStockTake
                             End If
                         Else
                             Cursor = Cursors.Default
-                            XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_CYCLE_COUNT_INVALID_SERIAL_NO + cef.Tables(0).Rows(i).Item("Verify_serial").ToString, My.Resources.Msg_Title_Alert, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Exclamation)
+                            XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_CYCLE_COUNT_INVALID_SERIAL_NO + dsStockTakeDetail.Tables(0).Rows(i).Item("Verify_serial").ToString, My.Resources.Msg_Title_Alert, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Exclamation)
                             Exit Function
                         End If
                     End If
@@ -211,8 +211,8 @@ Partial Public Class XtraFrmStockTake
 
                 ' A row that is not Modified and matches its recorded item, description, quantity
                 ' and unit skips the serial re-check. A Modified row is always re-checked.
-                For i As Integer = 0 To cef.Tables(0).Rows.Count - 1
-                    If cef.Tables(0).Rows(i).RowState <> DataRowState.Modified Then
+                For i As Integer = 0 To dsStockTakeDetail.Tables(0).Rows.Count - 1
+                    If dsStockTakeDetail.Tables(0).Rows(i).RowState <> DataRowState.Modified Then
                         If tblStockTake.Table.Rows(i).Item(COL_ITEM_CODE).ToString.Trim <> String.Empty AndAlso tblStockTake.Table.Rows(i).Item(COL_ITEM_CODE).ToString.ToUpper.Trim <> tblStockTake.Table.Rows(i).Item(COL_VERIFY_ITEM_CODE).ToString.ToUpper.Trim Then
                             GoTo ChkErr0
                         End If
@@ -230,34 +230,34 @@ Partial Public Class XtraFrmStockTake
                     End If
 ChkErr0:
 
-                    ' Only rows that have an item code in cef are re-checked against their serial.
-                    If cef.Tables(0).Rows(i).Item("itemcode").ToString.Trim <> String.Empty Then
+                    ' Only rows that have an item code in dsStockTakeDetail are re-checked against their serial.
+                    If dsStockTakeDetail.Tables(0).Rows(i).Item("itemcode").ToString.Trim <> String.Empty Then
                         Dim tmpDt As DataSet
                         If tblStockTake.Table.Rows(i).Item(COL_VERIFY_SERIAL_NO).ToString.Trim <> String.Empty Then
                             ' When a verify serial is present, the lookup uses the SerialNoCur
                             ' column instead of SerialNo.
-                            tmpDt = SearchSerialNo(gcm.Connection, cef.Tables(0).Rows(i).Item("SerialNoCur").ToString, gcm.CompanyID)
+                            tmpDt = SearchSerialNo(_session.Connection, dsStockTakeDetail.Tables(0).Rows(i).Item("SerialNoCur").ToString, _session.CompanyID)
                         Else
-                            tmpDt = SearchSerialNo(gcm.Connection, cef.Tables(0).Rows(i).Item("SerialNo").ToString, gcm.CompanyID)
+                            tmpDt = SearchSerialNo(_session.Connection, dsStockTakeDetail.Tables(0).Rows(i).Item("SerialNo").ToString, _session.CompanyID)
                         End If
                         ' The result must hold at least one table here. Without one, the exception
                         ' goes to the Catch and the save stops with its message.
                         If tmpDt.Tables(0).Rows.Count > 0 Then
-                            If cef.Tables(0).Rows(i).Item("itemcode").ToString.Trim <> String.Empty AndAlso tmpDt.Tables(0).Rows(0).Item("ItemCode").ToString.ToUpper.Trim <> cef.Tables(0).Rows(i).Item("Itemcode").ToString.ToUpper.Trim Then
+                            If dsStockTakeDetail.Tables(0).Rows(i).Item("itemcode").ToString.Trim <> String.Empty AndAlso tmpDt.Tables(0).Rows(0).Item("ItemCode").ToString.ToUpper.Trim <> dsStockTakeDetail.Tables(0).Rows(i).Item("Itemcode").ToString.ToUpper.Trim Then
                                 Cursor = Cursors.Default
-                                XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_CYCLE_COUNT_ADJ_ITEM_MUST_SAME_SERIAL_ITEM + cef.Tables(0).Rows(i).Item("Serialnocur").ToString.Trim, My.Resources.Msg_Title_Alert, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Exclamation)
+                                XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_CYCLE_COUNT_ADJ_ITEM_MUST_SAME_SERIAL_ITEM + dsStockTakeDetail.Tables(0).Rows(i).Item("Serialnocur").ToString.Trim, My.Resources.Msg_Title_Alert, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Exclamation)
                                 Exit Function
                             End If
-                            If cef.Tables(0).Rows(i).Item("UOM").ToString.Trim = String.Empty OrElse tmpDt.Tables(0).Rows(0).Item("uom").ToString.ToUpper.Trim = cef.Tables(0).Rows(i).Item("UOM").ToString.ToUpper.Trim Then
+                            If dsStockTakeDetail.Tables(0).Rows(i).Item("UOM").ToString.Trim = String.Empty OrElse tmpDt.Tables(0).Rows(0).Item("uom").ToString.ToUpper.Trim = dsStockTakeDetail.Tables(0).Rows(i).Item("UOM").ToString.ToUpper.Trim Then
                                 'ok
                             Else
                                 Cursor = Cursors.Default
-                                XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_CYCLE_COUNT_ADJ_UOM_MUST_SAME_SERIAL_UOM + cef.Tables(0).Rows(i).Item("Serialnocur").ToString.Trim, My.Resources.Msg_Title_Alert, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Exclamation)
+                                XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_CYCLE_COUNT_ADJ_UOM_MUST_SAME_SERIAL_UOM + dsStockTakeDetail.Tables(0).Rows(i).Item("Serialnocur").ToString.Trim, My.Resources.Msg_Title_Alert, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Exclamation)
                                 Exit Function
                             End If
                         Else
                             Cursor = Cursors.Default
-                            XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_CYCLE_COUNT_INVALID_SERIAL_NO + cef.Tables(0).Rows(i).Item("Serialnocur").ToString.Trim, My.Resources.Msg_Title_Alert, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Exclamation)
+                            XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_CYCLE_COUNT_INVALID_SERIAL_NO + dsStockTakeDetail.Tables(0).Rows(i).Item("Serialnocur").ToString.Trim, My.Resources.Msg_Title_Alert, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Exclamation)
                             Exit Function
                         End If
                     End If
@@ -265,18 +265,18 @@ ChkErr0:
                 oStockTake.ClearAllRow()
                 ' strTxnNo must be numeric, or CInt throws into the Catch.
                 oStockTakeTable.intTxnNo = CInt(strTxnNo)
-                oStockTakeTable.strUpdateUserID = gcm.UserAccount.UserID
-                oStockTakeTable.strUpdateDatetime = gcm.ServerDateTime
+                oStockTakeTable.strUpdateUserID = _session.UserAccount.UserID
+                oStockTakeTable.strUpdateDatetime = _session.ServerDateTime
 
-                ' The header status is derived from the item statuses in cef. Status 1 is later
+                ' The header status is derived from the item statuses in dsStockTakeDetail. Status 1 is later
                 ' shown as Active and any other value as Adjusted.
-                oStockTakeTable.strTxnStatusID = CheckAllItemStatusID(cef)
+                oStockTakeTable.strTxnStatusID = CheckAllItemStatusID(dsStockTakeDetail)
                 oStockTakeTable.strRemark = txtRemark.Text
-                oStockTakeTable.intCompanyID = gcm.CompanyID
+                oStockTakeTable.intCompanyID = _session.CompanyID
                 gvStockTake.PostEditor()
                 oStockTake.ClearAllRow()
 
-                Dim dsHeader As DataSet = GetStockTakeHeader(gcm.Connection, gcm.CompanyID, " AND T1.TxnNo = " + gcm.FormatSQL(cboRTxnNo.Text.Trim), "")
+                Dim dsHeader As DataSet = GetStockTakeHeader(_session.Connection, _session.CompanyID, " AND T1.TxnNo = " + _session.FormatSQL(cboRTxnNo.Text.Trim), "")
                 ' Rows(0) requires the transaction in cboRTxnNo to exist. If it does not, the
                 ' exception ends the save through the Catch.
                 Dim drHeader As DataRow = dsHeader.Tables(0).Rows(0)
@@ -288,17 +288,17 @@ ChkErr0:
                 Dim drDetail As DataRow
 
                 ' A new detail object is built for each row, so no row shares fields with another.
-                For Each drDetail In cef.Tables(0).Rows
+                For Each drDetail In dsStockTakeDetail.Tables(0).Rows
                     oStockTakeDetailTable = New clsStockTake.StockTakeDetailTable
                     oStockTakeDetailTable.intTxnNo = oStockTakeTable.intTxnNo
-                    oStockTakeDetailTable.intCompanyID = gcm.CompanyID
+                    oStockTakeDetailTable.intCompanyID = _session.CompanyID
                     oStockTakeDetailTable.strLocationCode = drDetail.Item(COL_LOCATION_CODE).ToString
                     oStockTakeDetailTable.strSerialNo = drDetail.Item(COL_SERIAL_NO).ToString
                     oStockTakeDetailTable.strItemCode = drDetail.Item(COL_ITEM_CODE).ToString
                     oStockTakeDetailTable.strItemDesc = drDetail.Item(COL_ITEM_DESC).ToString
                     ' Unlike the create path, an empty quantity is not mapped to 0 here. CDbl
                     ' throws and the Catch shows the message.
-                    oStockTakeDetailTable.dblQty = Math.Round(CDbl(drDetail.Item(COL_QTY).ToString.Trim), gcm.DecimalPlace)
+                    oStockTakeDetailTable.dblQty = Math.Round(CDbl(drDetail.Item(COL_QTY).ToString.Trim), _session.DecimalPlace)
                     oStockTakeDetailTable.strUOM = drDetail.Item(COL_UOM).ToString
                     oStockTakeDetailTable.strVerifySerialNo = drDetail.Item(COL_VERIFY_SERIAL_NO).ToString
                     oStockTakeDetailTable.strVerifyItemCode = drDetail.Item(COL_VERIFY_ITEM_CODE).ToString
@@ -312,15 +312,15 @@ ChkErr0:
 
                 oStockTake.AddMasterRow(oStockTakeTable)
 
-                ' cef is passed along with the master, and its changes are accepted only after
+                ' dsStockTakeDetail is passed along with the master, and its changes are accepted only after
                 ' Update succeeds.
-                If oStockTake.Update(gcm.Connection, oStockTakeTable, cef) Then
+                If oStockTake.Update(_session.Connection, oStockTakeTable, dsStockTakeDetail) Then
                     If oStockTakeTable.strTxnStatusID = 1 Then
                         lblStatusText.Text = My.Resources.String_FrmStockTake_lblStatusText_Active_Text
                     Else
                         lblStatusText.Text = My.Resources.String_FrmStockTake_lblStatusText_Adjusted_Text
                     End If
-                    cef.Tables(0).AcceptChanges()
+                    dsStockTakeDetail.Tables(0).AcceptChanges()
                 Else
                     Exit Function
                 End If

@@ -11,7 +11,7 @@ Partial Public Class XtraFrmStockTake
         Dim lDS As DataSet
         Dim drAdd As DataRow
         lDS = New DataSet
-        lDS = Common.LookupItem(_g.gStockCardUISetting, _g.gCompCode, False, -1)
+        lDS = Common.LookupItem(_session.gStockCardUISetting, _session.gCompCode, False, -1)
 
         ' The BARCODE1 column hidden below exists only after these renames.
         lDS.Tables(0).Columns(ItemInfo.DESC1).ColumnName = ItemInfo.DESCRIPTION1
@@ -36,7 +36,7 @@ Partial Public Class XtraFrmStockTake
         Dim lDS As DataSet
         Dim drAdd As DataRow
         lDS = New DataSet
-        lDS = PStkTakeTxn.Get_Location(_g.gStockCardUISetting, _g.gCompCode)
+        lDS = PStkTakeTxn.Get_Location(_session.gStockCardUISetting, _session.gCompCode)
 
         drAdd = lDS.Tables(0).NewRow
         drAdd(0) = ""
@@ -44,7 +44,7 @@ Partial Public Class XtraFrmStockTake
         cboLctCode.Properties.DataSource = lDS.Tables(0)
         cboLctCode.Properties.DisplayMember = Lctcode.CODE
         cboLctCode.Properties.ValueMember = Lctcode.CODE
-        _g.SetDefaultLocationCode(cboLctCode)
+        _session.SetDefaultLocationCode(cboLctCode)
     End Sub
 
     Private Sub ShowCycleCountNotEnoughMessage()
@@ -59,7 +59,7 @@ Partial Public Class XtraFrmStockTake
         Dim lDS As DataSet
         Dim drAdd As DataRow
         lDS = New DataSet
-        lDS = PStkTakeTxn.Get_StockTakeNo(_g.gStockCardUISetting, _g.gCompCode, PQtySpecXML, 0)
+        lDS = PStkTakeTxn.Get_StockTakeNo(_session.gStockCardUISetting, _session.gCompCode, PQtySpecXML, 0)
         ' On an empty result the combo keeps its previous data source and gets no blank row.
         If lDS Is Nothing OrElse lDS.Tables.Count = 0 Then
             XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_0062, My.Resources.Msg_Title_Alert, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -72,7 +72,7 @@ Partial Public Class XtraFrmStockTake
         cboRTxnNo.Properties.DataSource = lDS.Tables(0)
         cboRTxnNo.Properties.DisplayMember = StockTake.STKTKNO
         cboRTxnNo.Properties.ValueMember = StockTake.STKTKNO
-        _g.SetDefaultLocationCode(cboRTxnNo)
+        _session.SetDefaultLocationCode(cboRTxnNo)
     End Sub
 
     ''' <summary>
@@ -120,7 +120,7 @@ Partial Public Class XtraFrmStockTake
 
     Private Sub OnDockManagerLoad(sender As Object, e As System.EventArgs) Handles DockManager1.Load
         ' The layout is restored per form name, user and company.
-        _g.DeserializeWindowPosition(Me.DockPanel1, Me.Name, _g.gUser.UserID, _g.gCompCode)
+        _session.DeserializeWindowPosition(Me.DockPanel1, Me.Name, _session.gUser.UserID, _session.gCompCode)
     End Sub
 
     Private Sub XtraFrmStockTake_Load(sender As Object, e As System.EventArgs)

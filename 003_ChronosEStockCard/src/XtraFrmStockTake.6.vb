@@ -22,7 +22,7 @@ Partial Public Class XtraFrmStockTake
     ''' The duplicate check reads Tables(0) of this DataSet without a null test, so it must be
     ''' filled before any edit reaches that branch.
     ''' </summary>
-    Private cef As DataSet
+    Private dsStockTakeDetail As DataSet
 
     '#13606 Cycle Count Problems on Serial Item
     Private Sub gvStockTake_CellValueChanged(ByVal sender As Object, ByVal e As CellValueChangedEventArgs) Handles gvStockTake.CellValueChanged
@@ -51,10 +51,10 @@ Partial Public Class XtraFrmStockTake
                 End If
                 'check quantity is existed in memory table
                 If Me.gvStockTake.GetRowCellValue(Me.gvStockTake.FocusedRowHandle, Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(3522910)).ToString().Trim() <> String.Empty Then
-                    ' The warning needs more than one matching row in the first table of cef, so a
+                    ' The warning needs more than one matching row in the first table of dsStockTakeDetail, so a
                     ' single match passes. The trimmed cell text is passed through Parse before it
                     ' goes into the filter expression.
-                    If cef.Tables(0).Select(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(3522946) & Parse(Me.gvStockTake.GetRowCellValue(Me.gvStockTake.FocusedRowHandle, Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(3522988)).ToString().Trim()) & Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(3523024)).Length > 1 Then
+                    If dsStockTakeDetail.Tables(0).Select(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(3522946) & Parse(Me.gvStockTake.GetRowCellValue(Me.gvStockTake.FocusedRowHandle, Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(3522988)).ToString().Trim()) & Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(3523024)).Length > 1 Then
                         XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_0067, My.Resources.Msg_Title_WAR, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         Exit Sub
                     End If

@@ -325,16 +325,6 @@ Partial Public Class XtraFrmStockTake
         End Sub
     End Class
     Private ReadOnly _session As New SessionView
-    Private ReadOnly Property gcm As SessionView
-        Get
-            Return _session
-        End Get
-    End Property
-    Private ReadOnly Property _g As SessionView
-        Get
-            Return _session
-        End Get
-    End Property
     Private ReadOnly Property Program As SessionView
         Get
             Return _session
