@@ -12,7 +12,7 @@ Partial Public Class XtraFrmStkReserve
         Dim oRow As DataRow
         Dim oDS As New DataSet
 
-        oDS = Common.LookupSRTxnType(gcn.dbConnection, gcn.UserID, True, "")
+        oDS = Common.LookupSRTxnType(_lookupSession.dbConnection, _lookupSession.UserID, True, "")
         ' Values go in by position: id 0 plus two empty text columns. This must match the column
         ' order of the lookup result.
         oRow = oDS.Tables(0).NewRow : oRow(0) = 0 : oRow(1) = "" : oRow(2) = ""
@@ -25,14 +25,14 @@ Partial Public Class XtraFrmStkReserve
         ' The id column stays hidden because it is only the value member.
         RepcboTxnTask.View.Columns("id").Visible = False : RepcboTxnTask.View.BestFitColumns()
 
-        gcn.SetCombo(RepcboTxnTask)
+        _lookupSession.SetCombo(RepcboTxnTask)
     End Sub
 
     Private Sub LoadItemCombo()
         Dim oRow As DataRow
         Dim oDS As New DataSet
 
-        oDS = Common.LookupItem(gcn.dbConnection, gcn.UserID, False, -1)
+        oDS = Common.LookupItem(_lookupSession.dbConnection, _lookupSession.UserID, False, -1)
         ' Renaming the columns gives readable captions in the dropdown grid. Any later reference
         ' to these columns must use the new names.
         oDS.Tables(0).Columns("item_c").ColumnName = "Item Code"
@@ -86,7 +86,7 @@ Partial Public Class XtraFrmStkReserve
         Dim oRow As DataRow
         Dim oDS As New DataSet
 
-        oDS = GetCustomerList(gcn.dbConnection, gcn.UserID, -1)
+        oDS = GetCustomerList(_lookupSession.dbConnection, _lookupSession.UserID, -1)
 
         ' Values go in by position, so the result must have at least seven columns, with the first
         ' one numeric. Reordering the query's columns breaks this blank row.
@@ -104,7 +104,7 @@ Partial Public Class XtraFrmStkReserve
         cboCustomerID.Properties.ValueMember = "id"
         cboCustomerID.Properties.View.BestFitColumns()
 
-        gcn.SetCombo(cboCustomerID)
+        _lookupSession.SetCombo(cboCustomerID)
     End Sub
 
 End Class

@@ -9,7 +9,7 @@ Partial Public Class XtraFrmStkReserve
     Inherits DevExpress.XtraEditors.XtraForm
 
     Private objStockReserve As clsStockReserve
-    Private cdn As AdvancedSearchResult
+    Private advSearchResult As AdvancedSearchResult
 
     ''' <summary>
     ''' Disables every input so the grid, filter panel and reserve button can no longer change.
@@ -97,37 +97,37 @@ Partial Public Class XtraFrmStkReserve
                 TotalQty += CDbl(gv.GetRowCellValue(i, COM_FieldName_Abbr_Sug_Quantity))
             End If
         Next
-        lblTotalQty.Text = Math.Round(TotalQty, k_x5Txt).ToString
+        lblTotalQty.Text = Math.Round(TotalQty, g_DecimalPlace).ToString
     End Sub
 
 #Region "search filter"
     Private Sub searchFilter()
         ' New builders on each call keep filters from a previous search from carrying over.
         If cboItemCode.Text.Trim <> String.Empty Then
-            cdn.m_strItemCodeFilter = New StringBuilder
-            cdn.m_strDisplayItemCodeFilter = New StringBuilder
+            advSearchResult.m_strItemCodeFilter = New StringBuilder
+            advSearchResult.m_strDisplayItemCodeFilter = New StringBuilder
             ' Doubling single quotes keeps the typed text inside the SQL literal, and the trailing
             ' % makes it a prefix match. For example, AB'1 becomes AB''1%.
-            cdn.m_strItemCodeFilter.Append(" AND Item.Code LIKE '" & ConvertVNtoUnicodeChar(cboItemCode.Text.Trim.Replace("'", "''")) & "%'")
-            cdn.m_strDisplayItemCodeFilter.Append(cboItemCode.Text.Trim)
+            advSearchResult.m_strItemCodeFilter.Append(" AND Item.Code LIKE '" & ConvertVNtoUnicodeChar(cboItemCode.Text.Trim.Replace("'", "''")) & "%'")
+            advSearchResult.m_strDisplayItemCodeFilter.Append(cboItemCode.Text.Trim)
         Else
-            cdn.m_strItemCodeFilter = New StringBuilder
-            cdn.m_strDisplayItemCodeFilter = New StringBuilder
+            advSearchResult.m_strItemCodeFilter = New StringBuilder
+            advSearchResult.m_strDisplayItemCodeFilter = New StringBuilder
         End If
         If txtSerialNo.Text.Trim <> String.Empty Then
-            cdn.m_strSerialNoFilter = New StringBuilder
-            cdn.m_strDisplaySerialNoFilter = New StringBuilder
-            cdn.m_strSerialNoFilter.Append(" AND StockTrans.lot_number LIKE '" & ConvertVNtoUnicodeChar(txtSerialNo.Text.Trim.Replace("'", "''")) & "%'")
-            cdn.m_strDisplaySerialNoFilter.Append(txtSerialNo.Text.Trim)
+            advSearchResult.m_strSerialNoFilter = New StringBuilder
+            advSearchResult.m_strDisplaySerialNoFilter = New StringBuilder
+            advSearchResult.m_strSerialNoFilter.Append(" AND StockTrans.lot_number LIKE '" & ConvertVNtoUnicodeChar(txtSerialNo.Text.Trim.Replace("'", "''")) & "%'")
+            advSearchResult.m_strDisplaySerialNoFilter.Append(txtSerialNo.Text.Trim)
         Else
-            cdn.m_strSerialNoFilter = New StringBuilder
-            cdn.m_strDisplaySerialNoFilter = New StringBuilder
+            advSearchResult.m_strSerialNoFilter = New StringBuilder
+            advSearchResult.m_strDisplaySerialNoFilter = New StringBuilder
         End If
         ' This only sets m_SearchOK to False and never back to True. The location and stock-table
         ' filters are read here but not rebuilt.
-        If cdn.m_strItemCodeFilter.ToString = String.Empty AndAlso cdn.m_strLocationCodeFilter.ToString = String.Empty AndAlso _
-            cdn.m_strSerialNoFilter.ToString = String.Empty AndAlso cdn.m_strStockTableFilter.ToString = String.Empty Then
-            cdn.m_SearchOK = False
+        If advSearchResult.m_strItemCodeFilter.ToString = String.Empty AndAlso advSearchResult.m_strLocationCodeFilter.ToString = String.Empty AndAlso _
+            advSearchResult.m_strSerialNoFilter.ToString = String.Empty AndAlso advSearchResult.m_strStockTableFilter.ToString = String.Empty Then
+            advSearchResult.m_SearchOK = False
         End If
     End Sub
 #End Region

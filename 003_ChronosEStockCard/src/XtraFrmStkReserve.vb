@@ -206,12 +206,6 @@ Partial Public Class XtraFrmStkReserve
             Return g_MainForm
         End Get
     End Property
-    ''' <summary>Decimal places of the total quantity.</summary>
-    Private ReadOnly Property k_x5Txt As Integer
-        Get
-            Return g_DecimalPlace
-        End Get
-    End Property
     ''' <summary>Folder of the report and layout templates.</summary>
     Private ReadOnly Property g_strTemplatePath As String
         Get
@@ -357,7 +351,7 @@ Partial Public Class XtraFrmStkReserve
     End Sub
 
     ''' <summary>The session the combo lookups read: its connection and company, and the look every lookup gets.</summary>
-    Private ReadOnly gcn As New LookupSession
+    Private ReadOnly _lookupSession As New LookupSession
 
     ''' <summary>The connection the item boxes are filled from.</summary>
     Private ReadOnly Property _setting As DBsetting
