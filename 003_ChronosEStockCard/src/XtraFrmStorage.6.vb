@@ -120,34 +120,34 @@ Partial Public Class XtraFrmStorage
 
             GridCtrlLocationResult.DataSource = dvBalanced
 
-            Dim vti As Integer
+            Dim colIndex As Integer
             ' Only these five fields are shown. Every other column of the search result is hidden.
-            For vti = 0 To GridViewLocationResult.Columns.Count - 1
-                If GridViewLocationResult.Columns(vti).FieldName = "CURRENT_BU_STOCK" Then
-                    GridViewLocationResult.Columns(vti).Caption = "Current BU Total"
-                    GridViewLocationResult.Columns(vti).AppearanceCell.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Center
-                    GridViewLocationResult.Columns(vti).AppearanceHeader.Font = New Font("Tahoma", 11.25!, FontStyle.Regular)
-                    GridViewLocationResult.Columns(vti).AppearanceCell.BackColor = Color.LightGoldenrodYellow
-                ElseIf GridViewLocationResult.Columns(vti).FieldName = "CURRENT_STOCK" Then
-                    GridViewLocationResult.Columns(vti).Caption = "Current Stock"
-                    GridViewLocationResult.Columns(vti).AppearanceCell.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Center
-                    GridViewLocationResult.Columns(vti).AppearanceHeader.Font = New Font("Tahoma", 11.25!, FontStyle.Regular)
-                ElseIf GridViewLocationResult.Columns(vti).FieldName = "BALANCED_QTY" Then
-                    GridViewLocationResult.Columns(vti).Caption = "Balance"
-                    GridViewLocationResult.Columns(vti).AppearanceCell.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Far
-                    GridViewLocationResult.Columns(vti).AppearanceHeader.Font = New Font("Tahoma", 11.25!, FontStyle.Regular)
-                ElseIf GridViewLocationResult.Columns(vti).FieldName = "QTY" Then
-                    GridViewLocationResult.Columns(vti).Caption = "Transferred Qty"
-                    GridViewLocationResult.Columns(vti).AppearanceCell.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Far
-                    GridViewLocationResult.Columns(vti).AppearanceHeader.Font = New Font("Tahoma", 11.25!, FontStyle.Regular)
-                ElseIf GridViewLocationResult.Columns(vti).FieldName = "REMARKS" Then
-                    GridViewLocationResult.Columns(vti).Caption = "Remarks"
-                    GridViewLocationResult.Columns(vti).AppearanceCell.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Far
-                    GridViewLocationResult.Columns(vti).AppearanceHeader.Font = New Font("Tahoma", 11.25!, FontStyle.Regular)
+            For colIndex = 0 To GridViewLocationResult.Columns.Count - 1
+                If GridViewLocationResult.Columns(colIndex).FieldName = "CURRENT_BU_STOCK" Then
+                    GridViewLocationResult.Columns(colIndex).Caption = "Current BU Total"
+                    GridViewLocationResult.Columns(colIndex).AppearanceCell.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Center
+                    GridViewLocationResult.Columns(colIndex).AppearanceHeader.Font = New Font("Tahoma", 11.25!, FontStyle.Regular)
+                    GridViewLocationResult.Columns(colIndex).AppearanceCell.BackColor = Color.LightGoldenrodYellow
+                ElseIf GridViewLocationResult.Columns(colIndex).FieldName = "CURRENT_STOCK" Then
+                    GridViewLocationResult.Columns(colIndex).Caption = "Current Stock"
+                    GridViewLocationResult.Columns(colIndex).AppearanceCell.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Center
+                    GridViewLocationResult.Columns(colIndex).AppearanceHeader.Font = New Font("Tahoma", 11.25!, FontStyle.Regular)
+                ElseIf GridViewLocationResult.Columns(colIndex).FieldName = "BALANCED_QTY" Then
+                    GridViewLocationResult.Columns(colIndex).Caption = "Balance"
+                    GridViewLocationResult.Columns(colIndex).AppearanceCell.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Far
+                    GridViewLocationResult.Columns(colIndex).AppearanceHeader.Font = New Font("Tahoma", 11.25!, FontStyle.Regular)
+                ElseIf GridViewLocationResult.Columns(colIndex).FieldName = "QTY" Then
+                    GridViewLocationResult.Columns(colIndex).Caption = "Transferred Qty"
+                    GridViewLocationResult.Columns(colIndex).AppearanceCell.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Far
+                    GridViewLocationResult.Columns(colIndex).AppearanceHeader.Font = New Font("Tahoma", 11.25!, FontStyle.Regular)
+                ElseIf GridViewLocationResult.Columns(colIndex).FieldName = "REMARKS" Then
+                    GridViewLocationResult.Columns(colIndex).Caption = "Remarks"
+                    GridViewLocationResult.Columns(colIndex).AppearanceCell.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Far
+                    GridViewLocationResult.Columns(colIndex).AppearanceHeader.Font = New Font("Tahoma", 11.25!, FontStyle.Regular)
                 Else
-                    GridViewLocationResult.Columns(vti).Visible = False
+                    GridViewLocationResult.Columns(colIndex).Visible = False
                 End If
-            Next vti
+            Next colIndex
 
             PrepareView(GridViewLocationResult, "SearchBalanceStore", CurrentUser.UserID, _CompanyID)
             SearchLocationAc(GridViewLocationResult, "SearchBalanceStore", CurrentUser.UserID, _CompanyID)
