@@ -979,20 +979,20 @@ Partial Public Class clsStockEdit
 
             If strEditAudit.ToString <> String.Empty Then
                 dbconn.OpenDB()
-                cah.InsertCommand = New SqlClient.SqlCommand
-                cah.InsertCommand.Connection = dbconn.DBConnection
-                cah.InsertCommand.CommandType = CommandType.Text
-                cah.InsertCommand.CommandText = "BEGIN TRANSACTION " & strEditAudit.ToString
-                Dim RecCount As Integer = cah.InsertCommand.ExecuteNonQuery
+                adpt.InsertCommand = New SqlClient.SqlCommand
+                adpt.InsertCommand.Connection = dbconn.DBConnection
+                adpt.InsertCommand.CommandType = CommandType.Text
+                adpt.InsertCommand.CommandText = "BEGIN TRANSACTION " & strEditAudit.ToString
+                Dim RecCount As Integer = adpt.InsertCommand.ExecuteNonQuery
                 If RecCount > 0 Then
-                    cah.InsertCommand.CommandText = "COMMIT TRANSACTION"
-                    cah.InsertCommand.ExecuteNonQuery()
-                    cah.Dispose()
+                    adpt.InsertCommand.CommandText = "COMMIT TRANSACTION"
+                    adpt.InsertCommand.ExecuteNonQuery()
+                    adpt.Dispose()
                     dbconn.CloseDB()
                 Else
-                    cah.InsertCommand.CommandText = "ROLLBACK TRANSACTION"
-                    cah.InsertCommand.ExecuteNonQuery()
-                    cah.Dispose()
+                    adpt.InsertCommand.CommandText = "ROLLBACK TRANSACTION"
+                    adpt.InsertCommand.ExecuteNonQuery()
+                    adpt.Dispose()
                     dbconn.CloseDB()
                     Return False
                 End If

@@ -175,11 +175,6 @@ Partial Public Class clsStockEdit
     End Property
 
     ''' <summary>The class's adapter, whose insert command runs the edit-audit batch.</summary>
-    Private ReadOnly Property cah As SqlClient.SqlDataAdapter
-        Get
-            Return adpt
-        End Get
-    End Property
 
     ''' <summary>Formats of the dates written into the SQL text.</summary>
     Private Const _DATETIME_FORMAT As String = "yyyy-MM-dd HH:mm:ss"
