@@ -116,13 +116,13 @@ Partial Public Class XtraFrmProduct
                 Next
 
                 ' The second pass needs all unit columns in place first. It writes each conversion
-                ' value, rounded to ep decimals, into the column named by UOM_UDFP.
+                ' value, rounded to g_DecimalPlace decimals, into the column named by UOM_UDFP.
                 For Each Ronly In aUOM.Tables(0).Rows
                     If Not Ronly.RowState = DataRowState.Deleted Then
                         For Each Rcol As DataRow In UOMMatrix.Tables(0).Rows
                             If Not Rcol.RowState = DataRowState.Deleted Then
                                 If Rcol.Item("_UOM").ToString = Ronly.Item("DescUOM").ToString Then
-                                    Rcol.Item(Ronly.Item("UOM_UDFP").ToString) = Math.Round(Double.Parse(Ronly.Item("UOM_UDFV").ToString), ep)
+                                    Rcol.Item(Ronly.Item("UOM_UDFP").ToString) = Math.Round(Double.Parse(Ronly.Item("UOM_UDFV").ToString), g_DecimalPlace)
                                 End If
                             End If
                         Next

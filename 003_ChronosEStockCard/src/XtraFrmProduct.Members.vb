@@ -355,11 +355,6 @@ Partial Public Class XtraFrmProduct
     Private gv_ItemUOM As Integer
 
     ''' <summary>The decimal places user-defined unit values are rounded to.</summary>
-    Private ReadOnly Property ep As Integer
-        Get
-            Return g_DecimalPlace
-        End Get
-    End Property
 
     ''' <summary>The retrieve rule every edition allows (FIFO); LIFO and FEFO are edition features.</summary>
     Private NotInheritable Class clsGlobal

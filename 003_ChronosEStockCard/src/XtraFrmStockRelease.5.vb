@@ -161,8 +161,8 @@ Partial Public Class XtraFrmStockRelease
             If IsNumeric(e.Value) Then
                 SumTotal()
                 ' The rounded value is written to another column as text. Math.Round uses banker's
-                ' rounding, so with ep = 0 an entry of 2.5 is stored as "2".
-                gv.GetDataRow(e.RowHandle)(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(3471468)) = CStr(Math.Round(CDbl(e.Value), ep))
+                ' rounding, so with g_DecimalPlace = 0 an entry of 2.5 is stored as "2".
+                gv.GetDataRow(e.RowHandle)(Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(3471468)) = CStr(Math.Round(CDbl(e.Value), g_DecimalPlace))
                 ' The write goes to the DataRow directly, so the row is repainted to show it.
                 gv.RefreshRow(e.RowHandle)
             End If

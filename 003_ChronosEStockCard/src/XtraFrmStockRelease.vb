@@ -307,11 +307,6 @@ Partial Public Class XtraFrmStockRelease
         modGeneral.ShowGridPrintPreview(grid, strTitle, String.Empty, False, False)
     End Sub
     ''' <summary>Decimal places the release quantity is rounded to.</summary>
-    Private ReadOnly Property ep As Integer
-        Get
-            Return g_DecimalPlace
-        End Get
-    End Property
     ''' <summary>The logged-in user, whose saved grid layout is restored.</summary>
     Private ReadOnly Property gLoginUser As ClsUserManager
         Get
