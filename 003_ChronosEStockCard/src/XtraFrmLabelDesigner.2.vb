@@ -35,7 +35,7 @@ Partial Public Class XtraFrmLabelDesigner
     Private Sub GetLabelOperation()
 
         lookupLabelOpe.Tables.Clear()
-        lookupLabelOpe = Common.LookupLabelOperation(AppSetting.oHH, AppSetting.PostEvent)
+        lookupLabelOpe = Common.LookupLabelOperation(AppSetting.DBConnection, AppSetting.PostEvent)
 
         ' Checking the table count first keeps Tables(0) from being read on an empty DataSet.
         If Not lookupLabelOpe.Tables.Count = 0 AndAlso lookupLabelOpe.Tables(0).Rows.Count > 0 Then
@@ -75,7 +75,7 @@ Partial Public Class XtraFrmLabelDesigner
             Return
         End If
 
-        lookupLabelPrintItem = Common.LookupLabelPrintItemByOperation(AppSetting.oHH, AppSetting.PostEvent, OpeName)
+        lookupLabelPrintItem = Common.LookupLabelPrintItemByOperation(AppSetting.DBConnection, AppSetting.PostEvent, OpeName)
 
         If Not lookupLabelPrintItem.Tables.Count = 0 AndAlso lookupLabelPrintItem.Tables(0).Rows.Count > 0 Then
 
@@ -120,7 +120,7 @@ Partial Public Class XtraFrmLabelDesigner
 
         ' Copies ValueMember from the saved label settings. Names are compared trimmed and
         ' case-insensitively, and the first match wins. Items with no match keep their own value.
-        Dim ds As DataSet = Common.LookupSettingLabel(AppSetting.oHH, AppSetting.PostEvent, True, Common.LabelSettingSet.Both)
+        Dim ds As DataSet = Common.LookupSettingLabel(AppSetting.DBConnection, AppSetting.PostEvent, True, Common.LabelSettingSet.Both)
 
         ' The fallback table has no ValueMember column, but it has no rows either, so this loop
         ' does nothing in that case.
@@ -246,11 +246,11 @@ Partial Public Class XtraFrmLabelDesigner
     Private Sub LoadData()
 
         Dim Label_cmd As New SqlCommand
-        AppSetting.oHH.OpenDB()
+        AppSetting.DBConnection.OpenDB()
         Try
         With Label_cmd
             .CommandType = CommandType.Text
-            .Connection = AppSetting.oHH.DBConnection
+            .Connection = AppSetting.DBConnection.DBConnection
             .CommandText = "SELECT LABEL_INFO FROM T_LABEL_SETTING " _
                           & "WHERE (OPERATION_CODE = " & AppSetting.QuoteString(txtLabelName.Text.ToUpper) & ") AND (EVENT_NAME = @EventName)"
             .Parameters.AddWithValue("@EventName", CStr(AppSetting.PostEvent))
@@ -274,7 +274,7 @@ Partial Public Class XtraFrmLabelDesigner
             End Using
         End With
         Finally
-        AppSetting.oHH.CloseDB()
+        AppSetting.DBConnection.CloseDB()
 
         Label_cmd.Dispose()
         End Try

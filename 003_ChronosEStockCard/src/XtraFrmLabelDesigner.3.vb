@@ -52,7 +52,7 @@ Partial Public Class XtraFrmLabelDesigner
             'Label name.
             If Not drLabelDesign(xtdbLabelPrinter.LabelName) Is Nothing Then
                 txtLabelName.Text = drLabelDesign(xtdbLabelPrinter.LabelName).ToString
-                txtLabelName.Properties.MaxLength = CommonEJ.GetFieldLengthInfo(xtdbLabelPrinter.LabelName, xtdbLabelPrinter.TableName)
+                txtLabelName.Properties.MaxLength = SessionInfo.GetFieldLengthInfo(xtdbLabelPrinter.LabelName, xtdbLabelPrinter.TableName)
 
                 If sAddOrEditMode = FORM_DESIGNMODE_QUERY Then
                     txtLabelName.Enabled = False
@@ -60,18 +60,18 @@ Partial Public Class XtraFrmLabelDesigner
 
                 ' The ID is looked up by the label name, so the name must be in the text box
                 ' before this call, and InitLabelDB must follow it.
-                iLabelID = Common.GetIDValue(CommonEJ.DBConnection, xtdbLabelPrinter.TableName, txtLabelName.Text, CommonEJ.DBTransaction)
+                iLabelID = Common.GetIDValue(SessionInfo.DBConnection, xtdbLabelPrinter.TableName, txtLabelName.Text, SessionInfo.DBTransaction)
                 InitLabelDB()
             Else
                 txtLabelName.Enabled = True
-                txtLabelName.Properties.MaxLength = CommonEJ.GetFieldLengthInfo(xtdbLabelPrinter.LabelName, xtdbLabelPrinter.TableName)
+                txtLabelName.Properties.MaxLength = SessionInfo.GetFieldLengthInfo(xtdbLabelPrinter.LabelName, xtdbLabelPrinter.TableName)
 
             End If
         Else
             ' No row to show, so every key field starts editable.
             OperationLookupEdit.Properties.ReadOnly = False
             txtLabelName.Enabled = True
-            txtLabelName.Properties.MaxLength = CommonEJ.GetFieldLengthInfo(xtdbLabelPrinter.LabelName, xtdbLabelPrinter.TableName)
+            txtLabelName.Properties.MaxLength = SessionInfo.GetFieldLengthInfo(xtdbLabelPrinter.LabelName, xtdbLabelPrinter.TableName)
             cmbPrinter.Enabled = True
         End If
 

@@ -341,7 +341,7 @@ Partial Public Class XtraFrmLabelDesigner
         ' reach the reset after the select.
         Me.Cursor = Cursors.WaitCursor
         tobjPrintEngine = New clsLabelPrintingEngine
-        Select Case tobjPrintEngine.PrintLabelByName(SessionInfo.MySql, tobjPrintInfo)
+        Select Case tobjPrintEngine.PrintLabelByName(SessionInfo.DBConnection, tobjPrintInfo)
             Case clsLabelPrintingEngine.PrintStatus.Success
 
                 ' The engine builds PreviewDoc because PreviewOnly was set above.

@@ -46,17 +46,17 @@ Partial Public Class XtraFrmLabelDesigner
 
         ' The database stays open only for the print call. Only Success shows a message; other
         ' statuses return silently.
-        gclsLogin.SMSDB.OpenDB()
+        gclsLogin.DBConnection.OpenDB()
 
         Dim lePrintStatus As clsLabelPrintingEngine.PrintStatus
-        lePrintStatus = lclsPrintLabel.PrintLabelByName(gclsLogin.SMSDB, lclsLabelInfo)
+        lePrintStatus = lclsPrintLabel.PrintLabelByName(gclsLogin.DBConnection, lclsLabelInfo)
 
 
         If lePrintStatus = clsLabelPrintingEngine.PrintStatus.Success Then
             XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_COM_SAVE_OK, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
 
-        gclsLogin.SMSDB.CloseDB()
+        gclsLogin.DBConnection.CloseDB()
 
     End Sub
 

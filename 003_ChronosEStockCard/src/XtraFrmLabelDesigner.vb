@@ -104,7 +104,7 @@ Partial Public Class XtraFrmLabelDesigner
 
     ''' <summary>
     ''' The session as the designer's pieces read it under their names (g_User, oMainForm,
-    ''' SessionInfo, gclsLogin, AppSetting, CommonEJ): the program's one connection, company, user,
+    ''' SessionInfo, gclsLogin, AppSetting): the program's one connection, company, user,
     ''' edition and layout padding, and the label designer's blob store.
     ''' </summary>
     Private NotInheritable Class DesignerSession
@@ -114,21 +114,6 @@ Partial Public Class XtraFrmLabelDesigner
             End Get
         End Property
         Public ReadOnly Property SqlCon As DBsetting
-            Get
-                Return g_DbConnection
-            End Get
-        End Property
-        Public ReadOnly Property SMSDB As DBsetting
-            Get
-                Return g_DbConnection
-            End Get
-        End Property
-        Public ReadOnly Property MySql As DBsetting
-            Get
-                Return g_DbConnection
-            End Get
-        End Property
-        Public ReadOnly Property oHH As DBsetting
             Get
                 Return g_DbConnection
             End Get
@@ -251,11 +236,6 @@ Partial Public Class XtraFrmLabelDesigner
         End Get
     End Property
     Private ReadOnly Property AppSetting As DesignerSession
-        Get
-            Return New DesignerSession
-        End Get
-    End Property
-    Private ReadOnly Property CommonEJ As DesignerSession
         Get
             Return New DesignerSession
         End Get
