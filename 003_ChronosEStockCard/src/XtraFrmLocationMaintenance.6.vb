@@ -150,7 +150,7 @@ Partial Public Class XtraFrmLocationMaintenance
             If Not e.Value Is Nothing AndAlso Not e.Value.ToString.Trim = String.Empty Then
                 ' The in-use check uses the Original location name, not the typed one. A
                 ' location found in use keeps its old name.
-                If Common.IsLocationInUsed(msConnet, GridViewLocation.GetDataRow(e.RowHandle).Item(COL_LOCATION_NAME, DataRowVersion.Original).ToString) Then
+                If Common.IsLocationInUsed(SqlConn, GridViewLocation.GetDataRow(e.RowHandle).Item(COL_LOCATION_NAME, DataRowVersion.Original).ToString) Then
                     XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_SET_LOCATION_LOCATION_STILL_USE, My.Resources.Msg_Title_WAR, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     GridViewLocation.GetDataRow(e.RowHandle).Item(e.Column.FieldName) = GridViewLocation.GetDataRow(e.RowHandle).Item(e.Column.FieldName, DataRowVersion.Original)
                 Else
@@ -179,7 +179,7 @@ Partial Public Class XtraFrmLocationMaintenance
                     GridViewLocation.GetDataRow(e.RowHandle).Item(e.Column.FieldName) = GridViewLocation.GetDataRow(e.RowHandle).Item(e.Column.FieldName, DataRowVersion.Original)
                 ElseIf e.Value.ToString.Trim.ToUpper <> LOCATION_ITEM_IS_OK AndAlso Common.IsInteger(e.Value.ToString) AndAlso GridViewLocation.GetDataRow(e.RowHandle).Item(e.Column.FieldName, DataRowVersion.Original).ToString <> GridViewLocation.GetDataRow(e.RowHandle).Item(e.Column.FieldName, DataRowVersion.Current).ToString Then
                     '數值已修改時,需檢查修改的項目是否會影響暫存位置
-                    If Common.IsLocationInUsed(msConnet, GridViewLocation.GetDataRow(e.RowHandle).Item(COL_LOCATION_NAME, DataRowVersion.Original).ToString) Then
+                    If Common.IsLocationInUsed(SqlConn, GridViewLocation.GetDataRow(e.RowHandle).Item(COL_LOCATION_NAME, DataRowVersion.Original).ToString) Then
                         '位置已使用-不可修改已影響暫存的位置
                         GridViewLocation.SetColumnError(e.Column, My.Resources.Msg_SET_LOCATION_MODIFY_AFFECT_IN, DevExpress.XtraEditors.DXErrorProvider.ErrorType.Critical)
                     Else
@@ -206,7 +206,7 @@ Partial Public Class XtraFrmLocationMaintenance
                 ' This runs only when the Boolean flag differs from its original, so toggling
                 ' it back clears the warning. An in-use location gets only a warning, and the
                 ' new value is kept.
-                If Common.IsLocationInUsed(msConnet, GridViewLocation.GetDataRow(e.RowHandle).Item(COL_LOCATION_NAME, DataRowVersion.Original).ToString) Then
+                If Common.IsLocationInUsed(SqlConn, GridViewLocation.GetDataRow(e.RowHandle).Item(COL_LOCATION_NAME, DataRowVersion.Original).ToString) Then
                     '位置已使用-警示使用者含有已使用的位置
                     GridViewLocation.SetColumnError(e.Column, My.Resources.Msg_SET_LOCATION_MODIFY_AFFECT_IN, DevExpress.XtraEditors.DXErrorProvider.ErrorType.Warning)
                 Else
@@ -255,7 +255,7 @@ Partial Public Class XtraFrmLocationMaintenance
                                                                                   raGridShelfOri.Split(LOCATION_SPA)(2))
                 End If
 
-            ElseIf Common.IsLocationInUsed(msConnet, GridViewLocation.GetDataRow(e.RowHandle).Item(COL_LOCATION_NAME, DataRowVersion.Original).ToString) Then
+            ElseIf Common.IsLocationInUsed(SqlConn, GridViewLocation.GetDataRow(e.RowHandle).Item(COL_LOCATION_NAME, DataRowVersion.Original).ToString) Then
                 '位置已使用-警示使用者位置已使用不能進行修改
                 GridViewLocation.SetColumnError(e.Column, My.Resources.Msg_SET_LOCATION_LOCATION_STILL_USE, DevExpress.XtraEditors.DXErrorProvider.ErrorType.Warning)
                 'GridView警示還原原值
@@ -319,7 +319,7 @@ Partial Public Class XtraFrmLocationMaintenance
                                                                                   GridViewLocation.GetDataRow(e.RowHandle).Item(COL_FLOOR, DataRowVersion.Original).ToString, _
                                                                                   GridViewLocation.GetDataRow(e.RowHandle).Item(COL_STOCK_FLOOR, DataRowVersion.Original).ToString)
                 End If
-            ElseIf Common.IsLocationInUsed(msConnet, GridViewLocation.GetDataRow(e.RowHandle).Item(COL_LOCATION_NAME, DataRowVersion.Original).ToString) Then
+            ElseIf Common.IsLocationInUsed(SqlConn, GridViewLocation.GetDataRow(e.RowHandle).Item(COL_LOCATION_NAME, DataRowVersion.Original).ToString) Then
                 '位置已使用-警示使用者樓層，通道，條纜，位置已使用不能進行修改
                 GridViewLocation.SetColumnError(e.Column, My.Resources.Msg_SET_LOCATION_LOCATION_STILL_USE, DevExpress.XtraEditors.DXErrorProvider.ErrorType.Warning)
                 'GridView警示還原原值

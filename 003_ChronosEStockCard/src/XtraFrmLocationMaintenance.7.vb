@@ -65,9 +65,9 @@ Partial Public Class XtraFrmLocationMaintenance
 
                 ' The connection is opened for each row and closed once that row's status has
                 ' been checked below.
-                bcHelper.OpenDB()
+                SqlConn.OpenDB()
                 Try
-                enuPrintStatus = objPrintEngine.PrintLabelByName(bcHelper, objPrintInfo)
+                enuPrintStatus = objPrintEngine.PrintLabelByName(SqlConn, objPrintInfo)
                 Select Case enuPrintStatus
                     Case clsLabelPrintingEngine.PrintStatus.DefaultPrinterNotFound
                         XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_TOOLS_DEFAULT_PRINTER_NOT_FOUND, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -107,7 +107,7 @@ Partial Public Class XtraFrmLocationMaintenance
                         Exit Sub
                 End Select
                 Finally
-                    bcHelper.CloseDB()
+                    SqlConn.CloseDB()
                 End Try
             Next
         Else
@@ -219,7 +219,7 @@ Partial Public Class XtraFrmLocationMaintenance
             LocationCode = GridViewLocation.GetDataRow(GridViewLocation.GetSelectedRows(i)).Item(gc_strFieldLocationCode).ToString().Trim()
 
             'Call function to check if this location has been used in Stock Lot and StockIn action
-            If Common.IsLocationInUsed(bcHelper, LocationCode) = False Then
+            If Common.IsLocationInUsed(SqlConn, LocationCode) = False Then
                 ar.Add(LocationCode)
             Else
                 ' The first in-use code is wrapped in the P1/P2 text and each later one in
@@ -402,7 +402,7 @@ Partial Public Class XtraFrmLocationMaintenance
             Dim dataFiltedrow() As DataRow = _dsLocationList.Tables(gc_strTableLocation).Select(gc_strFieldLocationTabName & "='" & EncodeQuote(strTempSourceTabName) & "'")
 
             If dataFiltedrow.Length > 0 Then
-                Dim objLocation As New clsLocation(bcHelper)
+                Dim objLocation As New clsLocation(SqlConn)
                 'Update code to new code
                 For Each dataRow As DataRow In dataFiltedrow
                     dataRow(gc_strFieldLocationTabName) = strTempTargetTabName

@@ -13,18 +13,6 @@ Partial Public Class XtraFrmLocationMaintenance
         End Get
     End Property
 
-    Private ReadOnly Property bcHelper As DBsetting
-        Get
-            Return g_DbConnection
-        End Get
-    End Property
-
-    Private ReadOnly Property msConnet As DBsetting
-        Get
-            Return g_DbConnection
-        End Get
-    End Property
-
     ''' <summary>The company the maps and locations belong to.</summary>
     Private ReadOnly Property ConnStr As Integer
         Get
