@@ -61,22 +61,22 @@ Partial Public Class XtraFrmProduct
         DateEditFormat(reserve_col12.DateTime, reserve_col12)
 
         ' Lead time, shelf life and warranty use cleanDigitKeyPress; the level and quantity boxes
-        ' use cleanDigitKeyPress5.
+        ' use cleanDecimalKeyPress.
         AddHandler Me.txtLeadTime.KeyPress, AddressOf cleanDigitKeyPress
 
         AddHandler Me.txtShelfLife.KeyPress, AddressOf cleanDigitKeyPress
 
         'REORDER Qty N REORDER LVL digit only 
-        AddHandler Me.txtMaxLevel.KeyPress, AddressOf cleanDigitKeyPress5
-        AddHandler Me.txtMinLevel.KeyPress, AddressOf cleanDigitKeyPress5
+        AddHandler Me.txtMaxLevel.KeyPress, AddressOf cleanDecimalKeyPress
+        AddHandler Me.txtMinLevel.KeyPress, AddressOf cleanDecimalKeyPress
 
-        AddHandler Me.txtReorderlvl.KeyPress, AddressOf cleanDigitKeyPress5
-        AddHandler Me.txtReorderQty.KeyPress, AddressOf cleanDigitKeyPress5
+        AddHandler Me.txtReorderlvl.KeyPress, AddressOf cleanDecimalKeyPress
+        AddHandler Me.txtReorderQty.KeyPress, AddressOf cleanDecimalKeyPress
 
         AddHandler Me.txtItemWarranty.KeyPress, AddressOf cleanDigitKeyPress
 
         'heavy card cust info thick or white-FLAT
-        If IsHEAVYCARDLIBRARY(LoginInfo) Then
+        If CanUserCustomizeLayout(LoginInfo) Then
             Me.sbCustomization.Enabled = True
         Else
             Me.sbCustomization.Enabled = False

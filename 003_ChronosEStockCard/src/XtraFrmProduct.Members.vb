@@ -297,14 +297,14 @@ Partial Public Class XtraFrmProduct
     End Sub
 
     ''' <summary>Numbers with one decimal point (levels and quantities).</summary>
-    Private Sub cleanDigitKeyPress5(ByVal sender As Object, ByVal e As KeyPressEventArgs)
+    Private Sub cleanDecimalKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs)
         If Char.IsDigit(e.KeyChar) OrElse Char.IsControl(e.KeyChar) Then Exit Sub
         If e.KeyChar = "."c AndAlso Not CType(sender, Control).Text.Contains(".") Then Exit Sub
         e.Handled = True
     End Sub
 
     ''' <summary>Only administrators change the layout of the custom fields.</summary>
-    Private Function IsHEAVYCARDLIBRARY(ByVal user As ClsUserManager) As Boolean
+    Private Function CanUserCustomizeLayout(ByVal user As ClsUserManager) As Boolean
         Return user IsNot Nothing AndAlso user.IsAdministratorGroup(user.UserID)
     End Function
 
