@@ -34,7 +34,7 @@ Partial Public Class XtraFrmStockTake
             If Not IsDBNull(cboRTxnNo.Text) Then
                 If (cboRTxnNo.Text.Trim = "") Then Exit Sub
                 Cursor = Cursors.WaitCursor
-                ds = Get_Cycle(CPMComConnectControlLinq, PubCompanyID,
+                ds = Get_Cycle(m_objSetting, PubCompanyID,
                                String_COM_VALUE_IS_INVALID_ASSIGN_PARAMETER_VALUE & Escape_SQ(cboRTxnNo.Text.Trim),
                                String.Empty)
                 strTxnNo = cboRTxnNo.Text.Trim
@@ -55,7 +55,7 @@ Partial Public Class XtraFrmStockTake
                 lblStatusText.Text = ds.Tables(0).Rows(0)(Col_TxnStatus).ToString()
 
 
-                ds = GetDailyCountInfo(CPMComConnectControlLinq,
+                ds = GetDailyCountInfo(m_objSetting,
                                        String_COM_VALUE_IS_INVALID_ASSIGN_PARAMETER_VALUE & Escape_SQ(cboRTxnNo.Text.Trim),
                                        String.Empty)
 
@@ -116,7 +116,7 @@ Partial Public Class XtraFrmStockTake
                 cmdSave.Enabled = True
                 ocls = Nothing
                 ocls = New clsStockTake
-                ds = ocls.Get_Loc_Info(CPMComConnectControlLinq, PubCompanyID, "", String.Empty, txtNoSample.Text.Trim, True, chkEmpty.Checked)
+                ds = ocls.Get_Loc_Info(m_objSetting, PubCompanyID, "", String.Empty, txtNoSample.Text.Trim, True, chkEmpty.Checked)
                 If ds.Tables.Count = 0 Then
                     Cursor = Cursors.Default
                     Exit Sub
@@ -169,7 +169,7 @@ Partial Public Class XtraFrmStockTake
                     End If
                 End If
 
-                ds = ocls.Get_Loc_Info(CPMComConnectControlLinq, PubCompanyID, strWhere_Item.ToString(), String.Empty, "", False, True)
+                ds = ocls.Get_Loc_Info(m_objSetting, PubCompanyID, strWhere_Item.ToString(), String.Empty, "", False, True)
                 If ds.Tables.Count = 0 Then
                     Cursor = Cursors.Default
                     MsgNo_There_Is_No_Stocktake_Location()
@@ -208,7 +208,7 @@ Partial Public Class XtraFrmStockTake
                         End If
                     End If
                 End If
-                ds = ocls.Get_Loc_Info(CPMComConnectControlLinq, PubCompanyID, strWhere_Item.ToString, String.Empty, "", False, True)
+                ds = ocls.Get_Loc_Info(m_objSetting, PubCompanyID, strWhere_Item.ToString, String.Empty, "", False, True)
                 If ds.Tables.Count = 0 Then
                     Cursor = Cursors.Default
                     MsgNo_There_Is_No_Stocktake_Location()
@@ -261,12 +261,12 @@ Partial Public Class XtraFrmStockTake
                     Exit Sub
                 End If
 
-                strWhereItem = SearchItemSQL(CPMComConnectControlLinq, strWhere.ToString, PubCompanyID.ToString)
+                strWhereItem = SearchItemSQL(m_objSetting, strWhere.ToString, PubCompanyID.ToString)
                 If strWhereItem.bStatus AndAlso Trim(strWhereItem.strWhereClause) <> String.Empty Then
                     strWhere_Item.Append("Item_Code In (" & strWhereItem.strWhereClause & ")")
                     ocls = Nothing
                     ocls = New clsStockTake
-                    ds = ocls.Get_Loc_Info(CPMComConnectControlLinq, PubCompanyID, strWhere_Item.ToString.Trim, String.Empty, "", False, True)
+                    ds = ocls.Get_Loc_Info(m_objSetting, PubCompanyID, strWhere_Item.ToString.Trim, String.Empty, "", False, True)
                     If ds.Tables.Count = 0 Then
                         Cursor = Cursors.Default
                         MsgNo_There_Is_No_Stocktake_Location()
@@ -358,7 +358,7 @@ Partial Public Class XtraFrmStockTake
                 Cursor = Cursors.Default
                 Exit Sub
             End If
-            If ocls.Void(CPMComConnectControlLinq, objStockTake) Then
+            If ocls.Void(m_objSetting, objStockTake) Then
                 clear()
                 lblStatusText.Text = My.Resources.String_COM_cmdVoid2_Text
                 Cursor = Cursors.Default

@@ -119,7 +119,7 @@ Partial Public Class XtraFrmStockTake
             If str.ToString <> String.Empty Then
                 str.Append(" OR ")
             End If
-            str.Append("  (Item_Code = '" & ms(cboItemCode.Text.Trim) & "') ")
+            str.Append("  (Item_Code = '" & FixQuote(cboItemCode.Text.Trim) & "') ")
 
         End If
 
@@ -267,8 +267,8 @@ Partial Public Class XtraFrmStockTake
 
                 If dsStock.Tables(0).Rows(i).Item("Sample").ToString.Trim <> String.Empty Then
 
-                    strFilter = "Item_Code = '" & ms(dsStock.Tables(0).Rows(i)("Item_Code").ToString()) & "'"
-                    strFilter = strFilter & " AND Location_Code = '" & ms(dsStock.Tables(0).Rows(i)("Location_Code").ToString().Trim()) & "'"
+                    strFilter = "Item_Code = '" & FixQuote(dsStock.Tables(0).Rows(i)("Item_Code").ToString()) & "'"
+                    strFilter = strFilter & " AND Location_Code = '" & FixQuote(dsStock.Tables(0).Rows(i)("Location_Code").ToString().Trim()) & "'"
 
                     Dim FindRow() As DataRow = dsStock.Tables(0).Select(strFilter)
 
@@ -523,7 +523,7 @@ Partial Public Class XtraFrmStockTake
     End Function
 
     ''' <summary>
-    ''' The status is written into the SQL as a number. The code is passed through ms and wrapped in
+    ''' The status is written into the SQL as a number. The code is passed through FixQuote and wrapped in
     ''' quotes. Rows land in table "ScanSO". On error an empty dataset is returned.
     ''' </summary>
     Private Function Get_SO_Info(ByRef pDBsetting As DBsetting, ByVal pQTHCode As String, _
@@ -542,7 +542,7 @@ Partial Public Class XtraFrmStockTake
                           "INNER JOIN CMT_DET CMT ON SO.QSO_CODE = CMT.CMT_CUS " & _
                           "INNER JOIN Item_mstr ITM ON ITM.ITEM_CODE = CMT.CMT_ITM " & _
                           "WHERE SO.QSO_QTH_CODE = '")
-            strSQL.Append(ms(pQTHCode))
+            strSQL.Append(FixQuote(pQTHCode))
             strSQL.Append("' and SO.QSO_STATUS = ")
             strSQL.Append(pStatus.ToString)
             strSQL.Append("")

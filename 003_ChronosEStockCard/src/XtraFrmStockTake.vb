@@ -163,11 +163,6 @@ Partial Public Class XtraFrmStockTake
     Private objStockTake As New clsStockTake
 
     ''' <summary>The session under the names the pieces use.</summary>
-    Private ReadOnly Property CPMComConnectControlLinq As DBsetting
-        Get
-            Return g_DbConnection
-        End Get
-    End Property
     Private ReadOnly Property gl_CONN As DBsetting
         Get
             Return g_DbConnection
@@ -403,9 +398,6 @@ Partial Public Class XtraFrmStockTake
     ''' <summary>A value's opening quote and text with each ' doubled; the SQL pieces after it close the quote.</summary>
     Private Shared Function cFixSQLString(ByVal value As String) As String
         Return "'" & FixQuote(value)
-    End Function
-    Private Shared Function ms(ByVal value As String) As String
-        Return FixQuote(value)
     End Function
 
     ''' <summary>The sample count box takes digits only.</summary>
