@@ -135,7 +135,7 @@ Partial Class XtraFrmStockEdit
     ''' the form Name and the current user's ID.
     ''' </summary>
     Private Sub DockManager1_Load(ByVal c As Object, ByVal e As EventArgs) Handles DockManager1.Load
-        Call gFr(dpFilter, Name, gUser.UserID, gSetting)
+        Call RestoreDockPanelLayout(dpFilter, Name, gUser.UserID, gSetting)
     End Sub
 
 End Class

@@ -17,11 +17,11 @@ Partial Public Class XtraFrmStockEdit
     ''' user keeps a separate layout per language.
     ''' </summary>
     Private Sub XtraFrmStockEdit_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        Call CP.SaveLayout(Me.lycMain, M_LAY.sGridName_StockMain, gUser.UserID, gLanguageID)
-        Call CP.SaveLayout(Me.lycFilter, M_LAY.sGridName_StockFilter, gUser.UserID, gLanguageID)
-        Call CP.SaveDockPanelLayout(Me.dpFilter, Me.Name, gUser.UserID, gLanguageID)
-        Call CP.SaveGridLayout(Me.gvStockEdit, sGridName_StockEdit, gUser.UserID, gLanguageID)
-        Call CP.SaveGridLayout(Me.gvSETxn, sGridName_StockEditTxn, gUser.UserID, gLanguageID)
+        Call LayoutSaver.SaveLayout(Me.lycMain, LayoutNames.sGridName_StockMain, gUser.UserID, gLanguageID)
+        Call LayoutSaver.SaveLayout(Me.lycFilter, LayoutNames.sGridName_StockFilter, gUser.UserID, gLanguageID)
+        Call LayoutSaver.SaveDockPanelLayout(Me.dpFilter, Me.Name, gUser.UserID, gLanguageID)
+        Call LayoutSaver.SaveGridLayout(Me.gvStockEdit, sGridName_StockEdit, gUser.UserID, gLanguageID)
+        Call LayoutSaver.SaveGridLayout(Me.gvSETxn, sGridName_StockEditTxn, gUser.UserID, gLanguageID)
     End Sub
 
     ''' <summary>

@@ -389,7 +389,7 @@ Partial Public Class XtraFrmStockEdit
     Private Const sGridName_StockEditTxn As String = "XtraFrmStockEdit_gvSETxn"
 
     ''' <summary>Names the screen's layouts are saved under.</summary>
-    Private NotInheritable Class M_LAY
+    Private NotInheritable Class LayoutNames
         Public Const sGridName_StockMain As String = "XtraFrmStockEdit_lycMain"
         Public Const sGridName_StockFilter As String = "XtraFrmStockEdit_lycFilter"
     End Class
@@ -404,7 +404,7 @@ Partial Public Class XtraFrmStockEdit
     End Function
 
     ''' <summary>Saves and restores the user's layouts of the screen's layout controls and grids.</summary>
-    Private NotInheritable Class CP
+    Private NotInheritable Class LayoutSaver
         Public Shared Sub SaveLayout(ByVal lyc As DevExpress.XtraLayout.LayoutControl, ByVal strName As String, ByVal strUserID As String, ByVal strKey As String)
             Dim strFile As String = LayoutFile(strName, strUserID, strKey)
             IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(strFile))
@@ -432,10 +432,10 @@ Partial Public Class XtraFrmStockEdit
         Call RestoreGridLayout(view, strName, strUserID, strKey)
     End Sub
     Private Sub SaveGridDesign(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal strName As String, ByVal strUserID As String, ByVal strKey As String)
-        If view IsNot Nothing Then CP.SaveGridLayout(view, strName, strUserID, strKey)
+        If view IsNot Nothing Then LayoutSaver.SaveGridLayout(view, strName, strUserID, strKey)
     End Sub
     ''' <summary>Restores the dock panels the user saved for this screen.</summary>
-    Private Sub gFr(ByVal panel As DevExpress.XtraBars.Docking.DockPanel, ByVal strName As String, ByVal strUserID As String, ByVal strKey As String)
+    Private Sub RestoreDockPanelLayout(ByVal panel As DevExpress.XtraBars.Docking.DockPanel, ByVal strName As String, ByVal strUserID As String, ByVal strKey As String)
         Dim strFile As String = LayoutFile(strName & "_" & panel.Name, strUserID, strKey)
         If IO.File.Exists(strFile) Then DockManager1.RestoreLayoutFromXml(strFile)
     End Sub
