@@ -6,23 +6,12 @@ Imports System.Data.SqlClient
 Partial Public Class XtraFrmCompanyProfile
     Inherits DevExpress.XtraEditors.XtraForm
 
-    ' The profile writer is the one the form's first piece makes (moCompanyProfile).
-    Private ReadOnly Property DQvpD70AVZ As clsCompanyProfile
-        Get
-            Return moCompanyProfile
-        End Get
-    End Property
-    Dim t6PpBZAWFS As String
-    Dim EeppZ0OSQZ As Boolean
-    ' The company's row and list are the ones the caller hands in (FocusedRow, OriginalDs).
+    Dim m_strFormAction As String
+    Dim m_blnIsModified As Boolean
+    ' The company's row is the one the caller hands in (FocusedRow).
     Private ReadOnly Property art As DataRow
         Get
             Return FocusedRow
-        End Get
-    End Property
-    Private ReadOnly Property qZkpnf9Roh As DataSet
-        Get
-            Return OriginalDs
         End Get
     End Property
 
@@ -73,8 +62,8 @@ Partial Public Class XtraFrmCompanyProfile
         If Not PicLogo.Image Is Nothing Then
             Dim imageId As Long
 
-            If Ig1puJvUCo <> String.Empty Then
-                Dim removed As Integer = DeleteImage(CLng(Ig1puJvUCo))
+            If m_strPhotoPath <> String.Empty Then
+                Dim removed As Integer = DeleteImage(CLng(m_strPhotoPath))
             End If
 
             tbl.btImag = 0
@@ -83,9 +72,9 @@ Partial Public Class XtraFrmCompanyProfile
             If imageId <> -1 Then
                 tbl.btImag = imageId
             End If
-        ElseIf yR3plttIM6 Then
-            If Ig1puJvUCo <> String.Empty Then
-                Dim removed As Integer = DeleteImage(CLng(Ig1puJvUCo))
+        ElseIf m_blnIsPhotoDirty Then
+            If m_strPhotoPath <> String.Empty Then
+                Dim removed As Integer = DeleteImage(CLng(m_strPhotoPath))
                 tbl.btImag = 0
             End If
         Else
@@ -94,14 +83,14 @@ Partial Public Class XtraFrmCompanyProfile
 
         ' Add, save-as and duplicate all insert a new row. Only edit and sub-edit update an
         ' existing one.
-        If t6PpBZAWFS = FORM_ACTION_ADD Or _
-            t6PpBZAWFS = FORM_ACTION_SAVE_AS Or _
-            t6PpBZAWFS = FORM_ACTION_DUPLICATE Then
+        If m_strFormAction = FORM_ACTION_ADD Or _
+            m_strFormAction = FORM_ACTION_SAVE_AS Or _
+            m_strFormAction = FORM_ACTION_DUPLICATE Then
 
             Me.Cursor = Cursors.WaitCursor
 
-            DQvpD70AVZ.AddRow(tbl)
-            If DQvpD70AVZ.Save <> FORM_ACTION_SUCCESS Then
+            moCompanyProfile.AddRow(tbl)
+            If moCompanyProfile.Save <> FORM_ACTION_SUCCESS Then
                 Me.Cursor = Cursors.Default
                 XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COMPANY_ADD_COMPANY_FAILED, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
@@ -121,11 +110,11 @@ Partial Public Class XtraFrmCompanyProfile
                 gClsGlobal.SetCompanyCount(1)
                 result = Nothing
             End If
-        ElseIf t6PpBZAWFS = FORM_ACTION_EDIT Or t6PpBZAWFS = FORM_ACTION_SUB_EDIT Then
-            DQvpD70AVZ.AddUpdateRow(tbl)
+        ElseIf m_strFormAction = FORM_ACTION_EDIT Or m_strFormAction = FORM_ACTION_SUB_EDIT Then
+            moCompanyProfile.AddUpdateRow(tbl)
             Me.Cursor = Cursors.WaitCursor
 
-            If DQvpD70AVZ.Update <> FORM_ACTION_SUCCESS Then
+            If moCompanyProfile.Update <> FORM_ACTION_SUCCESS Then
                 Me.Cursor = Cursors.Default
                 XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COMPANY_ADD_COMPANY_FAILED_UPDATE, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
@@ -136,33 +125,33 @@ Partial Public Class XtraFrmCompanyProfile
         End If
 
         ' This is reached only after a successful save, because both failure branches exit first.
-        UpdateModifiedCompany(t6PpBZAWFS)
-        EeppZ0OSQZ = False
+        UpdateModifiedCompany(m_strFormAction)
+        m_blnIsModified = False
 
         Me.Close()
     End Sub
 
     ''' <summary>
-    ''' Keeps the in-memory company list in qZkpnf9Roh in step with what was just saved, so the
+    ''' Keeps the in-memory company list in OriginalDs in step with what was just saved, so the
     ''' caller does not have to reload it. FORM_ACTION_SUB_EDIT matches no case and changes nothing.
     ''' </summary>
     Private Sub UpdateModifiedCompany(ByVal sAction As String)
         Dim dtnewRowCompany As DataRow
         Select Case sAction
             Case FORM_ACTION_ADD, FORM_ACTION_SAVE_AS
-                If Not qZkpnf9Roh Is Nothing Then
-                    If qZkpnf9Roh.Tables.Count > 0 Then
+                If Not OriginalDs Is Nothing Then
+                    If OriginalDs.Tables.Count > 0 Then
 
-                        dtnewRowCompany = qZkpnf9Roh.Tables(TABLE_NAME_COMPANY_PROFILE).NewRow
+                        dtnewRowCompany = OriginalDs.Tables(TABLE_NAME_COMPANY_PROFILE).NewRow
 
                         dtnewRowCompany.Item(FIELD_NAME_COMPANY_ID) = Common.GetIDValue(IBaseDB, TABLE_NAME_COMPANY_PROFILE, txtcompanyCode.Text.Trim, FIELD_NAME_COMPANY_CODE)
                         dtnewRowCompany.Item(FIELD_NAME_COMPANY_CODE) = txtcompanyCode.Text.Trim
                         dtnewRowCompany.Item(FIELD_NAME_COMPANY_NAME) = txtcompanyName.Text.Trim
 
-                        qZkpnf9Roh.Tables(TABLE_NAME_COMPANY_PROFILE).Rows.Add(dtnewRowCompany)
+                        OriginalDs.Tables(TABLE_NAME_COMPANY_PROFILE).Rows.Add(dtnewRowCompany)
                         ' AcceptChanges marks the added row as unchanged, so it is not treated as
                         ' a pending insert later.
-                        qZkpnf9Roh.AcceptChanges()
+                        OriginalDs.AcceptChanges()
                     End If
                 End If
             Case FORM_ACTION_EDIT
@@ -171,18 +160,18 @@ Partial Public Class XtraFrmCompanyProfile
                     art.Item(FIELD_NAME_COMPANY_NAME) = txtcompanyName.Text.Trim
                     ' LoadDataRow with OverwriteChanges finds the row by primary key, overwrites
                     ' it, and leaves it unchanged. Without a primary key it adds a row instead.
-                    qZkpnf9Roh.Tables(TABLE_NAME_COMPANY_PROFILE).LoadDataRow(art.ItemArray, LoadOption.OverwriteChanges)
+                    OriginalDs.Tables(TABLE_NAME_COMPANY_PROFILE).LoadDataRow(art.ItemArray, LoadOption.OverwriteChanges)
                 End If
             Case FORM_ACTION_DUPLICATE
                 If Not art Is Nothing Then
-                    dtnewRowCompany = qZkpnf9Roh.Tables(TABLE_NAME_COMPANY_PROFILE).NewRow
+                    dtnewRowCompany = OriginalDs.Tables(TABLE_NAME_COMPANY_PROFILE).NewRow
                     dtnewRowCompany.ItemArray = art.ItemArray
 
                     dtnewRowCompany.Item(FIELD_NAME_COMPANY_ID) = Common.GetIDValue(IBaseDB, TABLE_NAME_COMPANY_PROFILE, txtcompanyCode.Text.Trim, FIELD_NAME_COMPANY_CODE)
                     dtnewRowCompany.Item(FIELD_NAME_COMPANY_CODE) = txtcompanyCode.Text.Trim
                     dtnewRowCompany.Item(FIELD_NAME_COMPANY_NAME) = txtcompanyName.Text.Trim
 
-                    qZkpnf9Roh.Tables(TABLE_NAME_COMPANY_PROFILE).Rows.Add(dtnewRowCompany)
+                    OriginalDs.Tables(TABLE_NAME_COMPANY_PROFILE).Rows.Add(dtnewRowCompany)
                 End If
         End Select
     End Sub
@@ -259,9 +248,9 @@ Partial Public Class XtraFrmCompanyProfile
 
         ' New rows are always checked against existing codes and names. An edit checks a code or
         ' name only when it differs from the row's own, so it can keep its own code.
-        If t6PpBZAWFS = FORM_ACTION_ADD Or _
-            t6PpBZAWFS = FORM_ACTION_SAVE_AS Or _
-            t6PpBZAWFS = FORM_ACTION_DUPLICATE Then
+        If m_strFormAction = FORM_ACTION_ADD Or _
+            m_strFormAction = FORM_ACTION_SAVE_AS Or _
+            m_strFormAction = FORM_ACTION_DUPLICATE Then
 
             If txtcompanyCode.Text.Trim = String.Empty Then
                 XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COMPANY_CODE_CANNOT_EMPTY, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -282,7 +271,7 @@ Partial Public Class XtraFrmCompanyProfile
                     txtcompanyName.Focus() : Return -1
                 End If
             End If
-        ElseIf t6PpBZAWFS = FORM_ACTION_EDIT Or t6PpBZAWFS = FORM_ACTION_SUB_EDIT Then
+        ElseIf m_strFormAction = FORM_ACTION_EDIT Or m_strFormAction = FORM_ACTION_SUB_EDIT Then
             If txtcompanyCode.Text.Trim = String.Empty Then
                 XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COMPANY_CODE_CANNOT_EMPTY, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 txtcompanyCode.Focus() : Return -1
@@ -339,7 +328,7 @@ Partial Public Class XtraFrmCompanyProfile
         AddHandler txtPhoneNo.KeyPress, AddressOf OnKeyPressNumbersOnly
         AddHandler txtFaxNo.KeyPress, AddressOf OnKeyPressNumbersOnly
 
-        Call PopulateAction(t6PpBZAWFS)
+        Call PopulateAction(m_strFormAction)
 
 
         ' The loop reaches only editors placed directly inside a GroupControl on the main tab.

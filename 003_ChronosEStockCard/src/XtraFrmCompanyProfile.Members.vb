@@ -46,8 +46,8 @@ Partial Public Class XtraFrmCompanyProfile
 
     ''' <summary>Takes the action from the editing mode (TableMode) and loads the profile for it.</summary>
     Private Sub PopulateAction(ByVal action As String)
-        If mTableName IsNot Nothing Then t6PpBZAWFS = mTableName
-        LoadProfiles(t6PpBZAWFS)
+        If mTableName IsNot Nothing Then m_strFormAction = mTableName
+        LoadProfiles(m_strFormAction)
     End Sub
 
     ''' <summary>Phone and fax numbers take digits only (and control keys such as Backspace).</summary>
@@ -116,18 +116,6 @@ Partial Public Class XtraFrmCompanyProfile
         Return clsPublic.LoadPhotoData(id)
     End Function
 
-    ''' <summary>The logo's picture ID the load keeps (m_strPhotoPath, the profile's Note), as the save reads it to remove the old logo.</summary>
-    Private ReadOnly Property Ig1puJvUCo As String
-        Get
-            Return m_strPhotoPath
-        End Get
-    End Property
-    ''' <summary>Whether the logo was changed or cleared (m_blnIsPhotoDirty, set by PicLogo's change), as the save reads it.</summary>
-    Private ReadOnly Property yR3plttIM6 As Boolean
-        Get
-            Return m_blnIsPhotoDirty
-        End Get
-    End Property
     ''' <summary>Removes the stored logo; the number of pictures removed.</summary>
     Private Shared Function DeleteImage(ByVal id As Long) As Integer
         Return clsPublic.DeletePhotoData(id)
