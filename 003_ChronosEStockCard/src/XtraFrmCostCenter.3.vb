@@ -17,10 +17,10 @@ Partial Public Class XtraFrmCostCenter
 
     ''' <summary>
     ''' Returns -1 when a row in the current company already has this trimmed description, and 0
-    ''' otherwise. When f6tpLHXmqU is not _CostCenter, it returns 0 without querying.
+    ''' otherwise. When TableName is not _CostCenter, it returns 0 without querying.
     ''' </summary>
     Private Function DuplicateDescCheck() As Integer
-        If f6tpLHXmqU = _CostCenter Then
+        If TableName = _CostCenter Then
             Dim dtSet As DataSet = New DataSet
             Dim dtAdapter As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter
             dtAdapter.SelectCommand = New SqlClient.SqlCommand
@@ -59,7 +59,7 @@ Partial Public Class XtraFrmCostCenter
         dtAdapter.SelectCommand.Connection = gn_Connection2DB.DBConnection
         dtAdapter.SelectCommand.CommandType = CommandType.Text
 
-        If f6tpLHXmqU = _CostCenter Then
+        If TableName = _CostCenter Then
             dtAdapter.SelectCommand.CommandText = "SELECT * FROM " & Tbl_COSTCENTER_Name & " " & _
                                                   "WHERE " & Tbl_COSTCENTER_Col_CostCenterCode & " = @CostCenterCode " & _
                                                   "AND " & Tbl_COSTCENTER_Col_CompanyID & " = @CompanyID"
@@ -92,7 +92,7 @@ Partial Public Class XtraFrmCostCenter
         End If
 
         ' check code duplicate
-        If OVfpaOGX50 = "Add" Or OVfpaOGX50 = "Duplicate" Then
+        If TableMode = "Add" Or TableMode = "Duplicate" Then
             If DuplicateCodeCheck() = -1 Then
                 ToolTipGeneral.ShowHint(My.Resources.Msg_GENERAL_EDITOR_DUPLICATE_CODE, My.Resources.Msg_Title_ERR, txtCode, DevExpress.Utils.ToolTipLocation.Default)
                 Return -1
@@ -104,7 +104,7 @@ Partial Public Class XtraFrmCostCenter
             Return -1
         End If
 
-        If OVfpaOGX50 = "Add" Or OVfpaOGX50 = "Duplicate" Then
+        If TableMode = "Add" Or TableMode = "Duplicate" Then
             If DuplicateDescCheck() = -1 Then
                 ToolTipGeneral.ShowHint(My.Resources.Msg_GENERAL_EDITOR_DUPLICATE_DESC, My.Resources.Msg_Title_ERR, txtDesc, DevExpress.Utils.ToolTipLocation.Default)
                 Return -1
@@ -112,9 +112,9 @@ Partial Public Class XtraFrmCostCenter
         End If
 
         ' Check duplicate only when the code or description have been modified
-        If OVfpaOGX50 = "Edit" Or OVfpaOGX50 = "Duplicate" Then
-            If Not SoapS6F7Gy Is Nothing Then
-                If SoapS6F7Gy.Item(Tbl_COSTCENTER_Col_CostCenterCode).ToString <> txtCode.Text.Trim Then
+        If TableMode = "Edit" Or TableMode = "Duplicate" Then
+            If Not FocusedRow Is Nothing Then
+                If FocusedRow.Item(Tbl_COSTCENTER_Col_CostCenterCode).ToString <> txtCode.Text.Trim Then
                     ' check if the code has been modified and duplicate or not
                     If txtCode.Text.Trim <> String.Empty Then
                         If DuplicateCodeCheck() = -1 Then
@@ -124,7 +124,7 @@ Partial Public Class XtraFrmCostCenter
                     End If
                 End If
 
-                If SoapS6F7Gy.Item(Tbl_COSTCENTER_Col_Department).ToString <> txtDesc.Text.Trim Then
+                If FocusedRow.Item(Tbl_COSTCENTER_Col_Department).ToString <> txtDesc.Text.Trim Then
                     ' check if the name has been modified and duplicate or not
                     If txtDesc.Text.Trim <> String.Empty Then
                         If DuplicateDescCheck() = -1 Then
@@ -157,7 +157,7 @@ Partial Public Class XtraFrmCostCenter
             Exit Sub
         End If
 
-        If f6tpLHXmqU = _CostCenter Then
+        If TableName = _CostCenter Then
             Dim StaffDB As clsCostCenter = New clsCostCenter(gn_Connection2DB)
             Dim objC3 As clsCostCenter.CostCenterTable
             objC3 = New clsCostCenter.CostCenterTable
@@ -202,7 +202,7 @@ Partial Public Class XtraFrmCostCenter
 
             ' Add and Duplicate both insert a new row through AddRow and Save. Edit goes through
             ' AddUpdateRow and Update.
-            If OVfpaOGX50 = "Add" Or OVfpaOGX50 = "Duplicate" Then
+            If TableMode = "Add" Or TableMode = "Duplicate" Then
                 StaffDB.AddRow(objC3)
                 Dim retString As String
                 retString = StaffDB.Save
@@ -212,11 +212,11 @@ Partial Public Class XtraFrmCostCenter
                 Else
                     XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_COM_SAVE_OK, My.Resources.Msg_Title_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
-            ElseIf OVfpaOGX50 = "Edit" Or OVfpaOGX50 = "Duplicate" Then
-                If Not SoapS6F7Gy Is Nothing Then
+            ElseIf TableMode = "Edit" Or TableMode = "Duplicate" Then
+                If Not FocusedRow Is Nothing Then
                     ' The stored ID is copied so that the update targets the loaded record. If
-                    ' SoapS6F7Gy is Nothing, intCostCenterID keeps its default value.
-                    objC3.intCostCenterID = SoapS6F7Gy.Item(Tbl_COSTCENTER_Col_CostCenterID)
+                    ' FocusedRow is Nothing, intCostCenterID keeps its default value.
+                    objC3.intCostCenterID = FocusedRow.Item(Tbl_COSTCENTER_Col_CostCenterID)
                 End If
 
                 StaffDB.AddUpdateRow(objC3)
@@ -242,11 +242,11 @@ Partial Public Class XtraFrmCostCenter
     End Sub
 
     Private Sub UpdateDataTableAfterSave()
-        If OVfpaOGX50 = "Add" Or OVfpaOGX50 = "Duplicate" Then
+        If TableMode = "Add" Or TableMode = "Duplicate" Then
             Dim row As DataRow
 
-            row = cqlpJsEGMR.Tables(0).NewRow
-            If f6tpLHXmqU = _CostCenter Then
+            row = OriginalDs.Tables(0).NewRow
+            If TableName = _CostCenter Then
                 ' The ID is not known locally, so it is looked up from the database by the trimmed
                 ' code and company after the insert. This relies on the code being unique per
                 ' company, which DuplicateCodeCheck enforces on Add and Duplicate.
@@ -254,33 +254,33 @@ Partial Public Class XtraFrmCostCenter
                 row.Item(Tbl_COSTCENTER_Col_CostCenterCode) = txtCode.Text.Trim
                 row.Item(Tbl_COSTCENTER_Col_Department) = txtDesc.Text.Trim
             End If
-            cqlpJsEGMR.Tables(0).Rows.Add(row)
+            OriginalDs.Tables(0).Rows.Add(row)
             ' AcceptChanges marks the new row Unchanged, so the table does not treat it as a
             ' pending insert. Only the ID, code and department are filled in; every other column
             ' keeps its default.
-            cqlpJsEGMR.Tables(0).AcceptChanges()
-        ElseIf OVfpaOGX50 = "Edit" Then
-            If Not SoapS6F7Gy Is Nothing Then
+            OriginalDs.Tables(0).AcceptChanges()
+        ElseIf TableMode = "Edit" Then
+            If Not FocusedRow Is Nothing Then
 
-                If f6tpLHXmqU = _CostCenter Then
-                    SoapS6F7Gy.Item(Tbl_COSTCENTER_Col_CostCenterCode) = txtCode.Text.Trim
-                    SoapS6F7Gy.Item(Tbl_COSTCENTER_Col_Department) = txtDesc.Text.Trim
+                If TableName = _CostCenter Then
+                    FocusedRow.Item(Tbl_COSTCENTER_Col_CostCenterCode) = txtCode.Text.Trim
+                    FocusedRow.Item(Tbl_COSTCENTER_Col_Department) = txtDesc.Text.Trim
                 End If
                 ' LoadDataRow finds the row by the table's primary key and overwrites it, leaving
-                ' it Unchanged. The value array comes from SoapS6F7Gy after its code and
+                ' it Unchanged. The value array comes from FocusedRow after its code and
                 ' department have been set to the saved text.
-                cqlpJsEGMR.Tables(0).LoadDataRow(SoapS6F7Gy.ItemArray, LoadOption.OverwriteChanges)
+                OriginalDs.Tables(0).LoadDataRow(FocusedRow.ItemArray, LoadOption.OverwriteChanges)
             End If
 
-        ElseIf OVfpaOGX50 = "Duplicate" Then
-            If Not SoapS6F7Gy Is Nothing Then
-                If f6tpLHXmqU = _CostCenter Then
-                    SoapS6F7Gy.Item(Tbl_COSTCENTER_Col_CostCenterCode) = txtCode.Text.Trim
-                    SoapS6F7Gy.Item(Tbl_COSTCENTER_Col_Department) = txtDesc.Text.Trim
+        ElseIf TableMode = "Duplicate" Then
+            If Not FocusedRow Is Nothing Then
+                If TableName = _CostCenter Then
+                    FocusedRow.Item(Tbl_COSTCENTER_Col_CostCenterCode) = txtCode.Text.Trim
+                    FocusedRow.Item(Tbl_COSTCENTER_Col_Department) = txtDesc.Text.Trim
                 End If
-                Dim row As DataRow = cqlpJsEGMR.Tables(0).NewRow
-                row.ItemArray = SoapS6F7Gy.ItemArray
-                cqlpJsEGMR.Tables(0).Rows.Add(row)
+                Dim row As DataRow = OriginalDs.Tables(0).NewRow
+                row.ItemArray = FocusedRow.ItemArray
+                OriginalDs.Tables(0).Rows.Add(row)
             End If
         End If
     End Sub

@@ -3,36 +3,6 @@
 ' helpers they call.
 Partial Public Class XtraFrmCostCenter
 
-    ''' <summary>
-    ''' What the list hands over under the save's names: the mode (OVfpaOGX50, compared with "Add",
-    ''' "Edit" and "Duplicate"), the list's key (f6tpLHXmqU: no query or save runs unless it is
-    ''' _CostCenter), the focused row Edit reads its code, description and ID from (SoapS6F7Gy) and
-    ''' the list updated after a save (cqlpJsEGMR).
-    ''' </summary>
-    Private ReadOnly Property OVfpaOGX50 As String
-        Get
-            Return TableMode
-        End Get
-    End Property
-
-    Private ReadOnly Property f6tpLHXmqU As String
-        Get
-            Return TableName
-        End Get
-    End Property
-
-    Private ReadOnly Property SoapS6F7Gy As DataRow
-        Get
-            Return FocusedRow
-        End Get
-    End Property
-
-    Private ReadOnly Property cqlpJsEGMR As DataSet
-        Get
-            Return OriginalDs
-        End Get
-    End Property
-
     ''' <summary>The viewer's key for the cost-centre list.</summary>
     Private Const _CostCenter As String = "department"
     Private Const frm_secondary_tbl As String = "CostCenter"
