@@ -12,17 +12,17 @@ Partial Public Class XtraFrmGeneralEditor
     ''' "item_deleted_reuse". The default "nothing" matches none of them, so setFormControls sets no
     ''' title or fields.
     ''' </summary>
-    Private nowpnGakl7 As String = "nothing"
+    Private strItemAction As String = "nothing"
     ''' <summary>
     ''' Lookup kind, such as "Packing" or "Unit". It is also the key under which the layout is
     ''' restored and saved for each user and database.
     ''' </summary>
-    Private SFrpu1u3fh As String = String.Empty
+    Private strLookupKind As String = String.Empty
     ''' <summary>
     ''' Source row, read through its "Code" and "Desc" columns. When it is Nothing the text boxes
     ''' stay blank.
     ''' </summary>
-    Private WDrpjk5fo3 As DataRow
+    Private drFocused As DataRow
     Private atv As Boolean = False
     Private atw As DataSet = New DataSet()
 
@@ -37,13 +37,13 @@ Partial Public Class XtraFrmGeneralEditor
 
     Private Sub setFormControls()
 
-        If nowpnGakl7 = "item_new" Then
+        If strItemAction = "item_new" Then
             Me.Text = My.Resources.String_FrmGeneralEditor_New_Entry_Text
-        ElseIf nowpnGakl7 = "item_modify" Then
+        ElseIf strItemAction = "item_modify" Then
             Me.Text = My.Resources.String_FrmGeneralEditor_Modify_Entry_Text
-            If Not WDrpjk5fo3 Is Nothing Then
-                Me.txtCode.Text = WDrpjk5fo3("Code").ToString
-                Me.txtDesc.Text = WDrpjk5fo3("Desc").ToString
+            If Not drFocused Is Nothing Then
+                Me.txtCode.Text = drFocused("Code").ToString
+                Me.txtDesc.Text = drFocused("Desc").ToString
             End If
             ' An existing code is locked so the entry's key cannot change. An empty code can still
             ' be typed.
@@ -51,22 +51,22 @@ Partial Public Class XtraFrmGeneralEditor
                 txtCode.Enabled = False
             End If
             LoadReserveColumns()
-        ElseIf nowpnGakl7 = "item_new_auto" Then
+        ElseIf strItemAction = "item_new_auto" Then
             Me.Text = My.Resources.String_FrmGeneralEditor_New_Entry_Text
-            If Not WDrpjk5fo3 Is Nothing Then
-                Me.txtCode.Text = WDrpjk5fo3("Code").ToString
-                Me.txtDesc.Text = WDrpjk5fo3("Desc").ToString
+            If Not drFocused Is Nothing Then
+                Me.txtCode.Text = drFocused("Code").ToString
+                Me.txtDesc.Text = drFocused("Desc").ToString
             End If
             ' Unlike modify and reuse, a new auto entry keeps its prefilled code editable.
             If txtCode.Text.Trim <> String.Empty Then
                 txtCode.Enabled = True
             End If
             LoadReserveColumns()
-        ElseIf nowpnGakl7 = "item_deleted_reuse" Then
+        ElseIf strItemAction = "item_deleted_reuse" Then
             Me.Text = My.Resources.String_FrmGeneralEditor_Reuse_Entry_Text
-            If Not WDrpjk5fo3 Is Nothing Then
-                txtCode.Text = WDrpjk5fo3("Code").ToString
-                txtDesc.Text = WDrpjk5fo3("Desc").ToString
+            If Not drFocused Is Nothing Then
+                txtCode.Text = drFocused("Code").ToString
+                txtDesc.Text = drFocused("Desc").ToString
             End If
             If txtCode.Text.Trim <> String.Empty Then
                 txtCode.Enabled = False
@@ -76,43 +76,43 @@ Partial Public Class XtraFrmGeneralEditor
 
         ' This runs before RestoreUILayout and localization in LoadForm, so both see these
         ' per-kind item names and captions.
-        If SFrpu1u3fh = "Packing" Then
+        If strLookupKind = "Packing" Then
             lblCode.Name = "PACKING_CODE"
             lbldesc.Name = "PACKING_DSC"
 
             grpBox.Text = My.Resources.String_FrmGeneralEditor_Packing_Code_Desc_Text
 
-        ElseIf SFrpu1u3fh = "TxnTask" Then
+        ElseIf strLookupKind = "TxnTask" Then
             lblCode.Name = "TXNTASK_CODE"
             lbldesc.Name = "TXNTASK_DESC"
 
             grpBox.Text = My.Resources.String_FrmGeneralEditor_Txn_Task_Desc_Text
 
-        ElseIf SFrpu1u3fh = "Unit" Then
+        ElseIf strLookupKind = "Unit" Then
             lblCode.Name = "UOM"
             lbldesc.Name = "UOM_DESC"
 
             grpBox.Text = My.Resources.String_FrmGeneralEditor_UOM_Code_Desc_Text
 
-        ElseIf SFrpu1u3fh = "ItemCategory" Then
+        ElseIf strLookupKind = "ItemCategory" Then
             lblCode.Name = "ITEM_CATEGORY"
             lbldesc.Name = "ITEM_CATEGORY_DESC"
 
             grpBox.Text = My.Resources.String_FrmGeneralEditor_ItemCategory_Code_Desc_Text
 
-        ElseIf SFrpu1u3fh = "ItemGroup" Then
+        ElseIf strLookupKind = "ItemGroup" Then
             lblCode.Name = "ITEM_GROUP"
             lbldesc.Name = "ITEM_GROUP_DESC"
 
             grpBox.Text = My.Resources.String_FrmGeneralEditor_ItemGrp_Code_Desc_Text
 
-        ElseIf SFrpu1u3fh = "ItemSelectionType" Then
+        ElseIf strLookupKind = "ItemSelectionType" Then
             lblCode.Name = "SEL_TYPE"
             lbldesc.Name = "SEL_DESC"
 
             grpBox.Text = "Item Selection Code & Description"
 
-        ElseIf SFrpu1u3fh = "ItemClassification" Then
+        ElseIf strLookupKind = "ItemClassification" Then
             lblCode.Name = "ITEM_CLASSIFICATION"
             lbldesc.Name = "DESCRIPTION"
 
@@ -129,7 +129,7 @@ Partial Public Class XtraFrmGeneralEditor
         ToolTipGeneral.HideHint()
 
         ' Saved on every close, whatever the reason, keyed by lookup kind, user and database.
-        SaveUILayout(Me.LayoutControlGeneralEditor, SFrpu1u3fh, gCurrUser.UserID, gDBName)
+        SaveUILayout(Me.LayoutControlGeneralEditor, strLookupKind, gCurrUser.UserID, gDBName)
     End Sub
 #End Region
 
@@ -148,7 +148,7 @@ Partial Public Class XtraFrmGeneralEditor
         InitControls()
         setFormControls()
 
-        Dim isChronosLayout As Boolean = RestoreUILayout(Me.LayoutControlGeneralEditor, SFrpu1u3fh, gCurrUser.UserID, gDBName)
+        Dim isChronosLayout As Boolean = RestoreUILayout(Me.LayoutControlGeneralEditor, strLookupKind, gCurrUser.UserID, gDBName)
 
         If isChronosLayout Then
             Dim oChronosLocalization As New clsChronosLocalization(Me, True)
@@ -199,16 +199,16 @@ Partial Public Class XtraFrmGeneralEditor
     ''' </summary>
     Private Sub ValidateNewRecord(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCode.Validated
 
-        If nowpnGakl7 = "item_new" Or (nowpnGakl7 = "item_new_auto" AndAlso txtCode.Text.Trim <> String.Empty) Then
+        If strItemAction = "item_new" Or (strItemAction = "item_new_auto" AndAlso txtCode.Text.Trim <> String.Empty) Then
             If CheckIfDuplicateCode() = -1 Then
                 Me.ToolTipGeneral.ShowHint(My.Resources.Msg_GENERAL_EDITOR_DUPLICATE_CODE, My.Resources.Msg_Title_ERR, txtCode, ToolTipLocation.RightBottom)
                 Me.txtCode.Focus()
             End If
-        ElseIf nowpnGakl7 = "item_modify" Or (nowpnGakl7 = "item_deleted_reuse" AndAlso txtCode.Text.Trim <> String.Empty) Then
-            If Not WDrpjk5fo3 Is Nothing Then
+        ElseIf strItemAction = "item_modify" Or (strItemAction = "item_deleted_reuse" AndAlso txtCode.Text.Trim <> String.Empty) Then
+            If Not drFocused Is Nothing Then
                 ' Only the text box value is trimmed, so a stored code with surrounding spaces
                 ' counts as changed and is checked again.
-                If WDrpjk5fo3("Code").ToString <> txtCode.Text.Trim Then
+                If drFocused("Code").ToString <> txtCode.Text.Trim Then
                     If CheckIfDuplicateCode() = -1 Then
                         Me.ToolTipGeneral.ShowHint(My.Resources.Msg_GENERAL_EDITOR_DUPLICATE_CODE, My.Resources.Msg_Title_ERR, txtCode, ToolTipLocation.RightBottom)
                         Me.txtCode.Focus()

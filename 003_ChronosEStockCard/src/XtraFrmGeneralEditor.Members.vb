@@ -64,37 +64,37 @@ Partial Public Class XtraFrmGeneralEditor
     ''' </summary>
     Private Sub InitControls()
         Select Case TableMode
-            Case "Edit" : nowpnGakl7 = "item_modify"
-            Case "Copy" : nowpnGakl7 = "item_new_auto"
-            Case "Reuse" : nowpnGakl7 = "item_deleted_reuse"
-            Case Else : nowpnGakl7 = "item_new"
+            Case "Edit" : strItemAction = "item_modify"
+            Case "Copy" : strItemAction = "item_new_auto"
+            Case "Reuse" : strItemAction = "item_deleted_reuse"
+            Case Else : strItemAction = "item_new"
         End Select
-        WDrpjk5fo3 = FocusedRow
+        drFocused = FocusedRow
         Select Case gstrIntegClassName
-            Case "clsItemCategory" : iEditor = "ITEM_CATEGORY" : SFrpu1u3fh = "ItemCategory"
-            Case "clsItemGroup" : iEditor = "ITEM_GROUP" : SFrpu1u3fh = "ItemGroup"
+            Case "clsItemCategory" : iEditor = "ITEM_CATEGORY" : strLookupKind = "ItemCategory"
+            Case "clsItemGroup" : iEditor = "ITEM_GROUP" : strLookupKind = "ItemGroup"
             Case "clsPaymentTerm" : iEditor = "PAYMENT_TERM"
             Case "clsShippingMethod" : iEditor = "SHIPPING_METHOD"
             Case "clsShippingTerm" : iEditor = "SHIPPING_TERM"
-            Case "clsUOM" : iEditor = "UOM" : SFrpu1u3fh = "Unit"
-            Case "clsPacking" : iEditor = "PACKING" : SFrpu1u3fh = "Packing"
-            Case "clsSrTxnType" : iEditor = "SR_TYPE" : SFrpu1u3fh = "TxnTask"
+            Case "clsUOM" : iEditor = "UOM" : strLookupKind = "Unit"
+            Case "clsPacking" : iEditor = "PACKING" : strLookupKind = "Packing"
+            Case "clsSrTxnType" : iEditor = "SR_TYPE" : strLookupKind = "TxnTask"
         End Select
-        If SFrpu1u3fh = String.Empty Then SFrpu1u3fh = iEditor
+        If strLookupKind = String.Empty Then strLookupKind = iEditor
         Me.Tag = iEditor
     End Sub
 
     ''' <summary>Fills the fifteen reserve fields from the row being edited, where it has them.</summary>
     Private Sub LoadReserveColumns()
-        If WDrpjk5fo3 Is Nothing Then Exit Sub
+        If drFocused Is Nothing Then Exit Sub
         Dim editors As BaseEdit() = {reserve_col1, reserve_col2, reserve_col3, reserve_col4, reserve_col5, reserve_col6, reserve_col7, reserve_col8,
                                      reserve_col9, reserve_col10, reserve_col11, reserve_col12, reserve_col13, reserve_col14, reserve_col15}
-        Dim columns As DataColumnCollection = WDrpjk5fo3.Table.Columns
+        Dim columns As DataColumnCollection = drFocused.Table.Columns
         For i As Integer = 1 To 15
             For Each name As String In {"StrReserveCol" & i, "bReserveCol" & i, "dtReserveCol" & i, "ReserveCol" & i}
-                If columns.Contains(name) AndAlso Not IsDBNull(WDrpjk5fo3(name)) Then
+                If columns.Contains(name) AndAlso Not IsDBNull(drFocused(name)) Then
                     ' the date fields are kept as text in gdtmShortFormat: the date editor takes the date
-                    editors(i - 1).EditValue = If(TypeOf editors(i - 1) Is DateEdit, CDate(WDrpjk5fo3(name)), WDrpjk5fo3(name))
+                    editors(i - 1).EditValue = If(TypeOf editors(i - 1) Is DateEdit, CDate(drFocused(name)), drFocused(name))
                     Exit For
                 End If
             Next
@@ -111,7 +111,7 @@ Partial Public Class XtraFrmGeneralEditor
         Next
         If codeColumn Is Nothing Then Return 0
         For Each row As DataRow In table.Rows
-            If row.RowState = DataRowState.Deleted OrElse (row Is WDrpjk5fo3 AndAlso strMode = "Edit") Then Continue For
+            If row.RowState = DataRowState.Deleted OrElse (row Is drFocused AndAlso strMode = "Edit") Then Continue For
             If String.Equals(Convert.ToString(row(codeColumn)).Trim, txtCode.Text.Trim, StringComparison.OrdinalIgnoreCase) Then Return -1
         Next
         Return 0
@@ -194,7 +194,7 @@ Partial Public Class XtraFrmGeneralEditor
     ''' <summary>The row being edited (the entry the viewer had focused); Nothing for a new entry.</summary>
     Private ReadOnly Property drCurrent As DataRow
         Get
-            Return WDrpjk5fo3
+            Return drFocused
         End Get
     End Property
 
