@@ -10,13 +10,13 @@ Partial Class XtraUserCtrlGeneralViewer
 
     ''' <summary>
     ''' Compared with frmCode.PRODUCT, CUSTOMER and SUPPLIER for the licence check, and passed
-    ''' unchanged to cFEZhAQi4 when copying.
+    ''' unchanged to OpenCopiedRowEditor when copying.
     ''' </summary>
     Dim XxHb97i3a As String
     ''' <summary>
     ''' Set from the focused row on copy and from the clicked row on mouse down or double-click.
     ''' </summary>
-    Dim baq As DataRow
+    Dim drSelectedRow As DataRow
 
 #Region "Voiding"
 
@@ -70,14 +70,14 @@ Partial Class XtraUserCtrlGeneralViewer
 
         ' GetDataRow gives Nothing when no data row is focused, which the next check reports to
         ' the user.
-        baq = GridViewData.GetDataRow(GridViewData.FocusedRowHandle)
-        If baq Is Nothing Then
+        drSelectedRow = GridViewData.GetDataRow(GridViewData.FocusedRowHandle)
+        If drSelectedRow Is Nothing Then
             XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COM_ROW_MUST_HIGHLIGHT, My.Resources.Msg_Title_INFO, _
                                 MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
 
-        cFEZhAQi4(XxHb97i3a, frmCode.MODE_COPY)
+        OpenCopiedRowEditor(XxHb97i3a, frmCode.MODE_COPY)
     End Sub
 
 #End Region
@@ -91,18 +91,18 @@ Partial Class XtraUserCtrlGeneralViewer
         ' MousePosition is in screen coordinates, so it is converted to the grid control's client
         ' area before the hit test.
         info = GridViewData.CalcHitInfo((TryCast(sender, Control)).PointToClient(MousePosition))
-        ' Negative handles cover group rows and clicks outside any row; they leave baq unchanged.
+        ' Negative handles cover group rows and clicks outside any row; they leave drSelectedRow unchanged.
         If info.RowHandle >= 0 Then
-            baq = GridViewData.GetDataRow(info.RowHandle)
-            WgTncjtW6(Me, Nothing)
+            drSelectedRow = GridViewData.GetDataRow(info.RowHandle)
+            cmdModify_Click(Me, Nothing)
         End If
     End Sub
 
 #End Region
 
     ''' <summary>
-    ''' Keeps baq on the row under the mouse on every press, not only on double-click. On the void
-    ''' list tab baq is left unchanged.
+    ''' Keeps drSelectedRow on the row under the mouse on every press, not only on double-click. On the void
+    ''' list tab drSelectedRow is left unchanged.
     ''' </summary>
     Private Sub GridCtrlData_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles GridCtrlData.MouseDown
         If XtraTabCtrlViewer.SelectedTabPage Is XtraTabPageVoidList Then Exit Sub
@@ -110,7 +110,7 @@ Partial Class XtraUserCtrlGeneralViewer
         Dim info As DevExpress.XtraGrid.Views.Grid.ViewInfo.GridHitInfo
         info = GridViewData.CalcHitInfo((TryCast(sender, Control)).PointToClient(MousePosition))
         If info.RowHandle >= 0 Then
-            baq = GridViewData.GetDataRow(info.RowHandle)
+            drSelectedRow = GridViewData.GetDataRow(info.RowHandle)
         End If
     End Sub
 
@@ -118,7 +118,7 @@ Partial Class XtraUserCtrlGeneralViewer
 
     ''' <summary>
     ''' Returns True when the focused record may be voided. Every check reads the grid's focused
-    ''' row, not baq. Each blocking case shows its own error before returning False.
+    ''' row, not drSelectedRow. Each blocking case shows its own error before returning False.
     ''' </summary>
     Private Function checkItemSelected(ByVal vstrTableName As String) As Boolean
         Dim bolDeletable As Boolean = True

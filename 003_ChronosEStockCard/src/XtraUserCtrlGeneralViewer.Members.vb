@@ -329,15 +329,10 @@ Partial Public Class XtraUserCtrlGeneralViewer
         _voidDs = dsVItemLookup
     End Sub
 
-    ''' <summary>Copy opens the editor on the copied row (cmdCopy's name for OpenEditorForm).</summary>
-    Private Sub cFEZhAQi4(ByVal table As String, ByVal actionMode As String)
-        _dr = baq
+    ''' <summary>Copy opens the editor on the copied row.</summary>
+    Private Sub OpenCopiedRowEditor(ByVal table As String, ByVal actionMode As String)
+        _dr = drSelectedRow
         OpenEditorForm(table, actionMode)
-    End Sub
-
-    ''' <summary>A double-click on an active row edits it (the double-click's name for Modify).</summary>
-    Private Sub WgTncjtW6(ByVal sender As Object, ByVal e As EventArgs)
-        cmdModify_Click(sender, e)
     End Sub
 
     ''' <summary>A double-click on a void row reuses it.</summary>
