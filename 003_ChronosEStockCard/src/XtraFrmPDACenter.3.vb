@@ -11,7 +11,7 @@ Imports DevExpress.XtraEditors.Controls
 Partial Public Class XtraFrmPDACenter
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Dim kQoDwSu68C As String
+    Dim strConfigFolder As String
     Dim pw As String
 
 #Region " Installation and connection verification "
@@ -254,13 +254,13 @@ Partial Public Class XtraFrmPDACenter
         Dim sArr() As String
         Dim objConfig As New Config
         ' Returns Nothing when the file is missing, so callers must check before using the result.
-        ' The path is kQoDwSu68C, then "\WebService.Config.", then pw (the file SaveToConfigFile writes).
-        If File.Exists(kQoDwSu68C & "\WebService.Config." & pw) = False Then Return Nothing
+        ' The path is strConfigFolder, then "\WebService.Config.", then pw (the file SaveToConfigFile writes).
+        If File.Exists(strConfigFolder & "\WebService.Config." & pw) = False Then Return Nothing
 
         Dim objReader As StreamReader
         Dim sLine As String
 
-        objReader = File.OpenText(kQoDwSu68C & "\WebService.Config." & pw)
+        objReader = File.OpenText(strConfigFolder & "\WebService.Config." & pw)
         sLine = objReader.ReadLine()
 
         ' Keys are matched with StartsWith on the raw line, so leading spaces stop a match. A key

@@ -15,13 +15,8 @@ Partial Public Class XtraFrmPDACenter
     Inherits DevExpress.XtraEditors.XtraForm
 
 #Region "Variables"
-    Dim Xg7Db3M426, pz, GgKD7NvEdH, iSZD5xoyy9 As DataSet
-    Dim fv4DAsAHaE As DataSet
-    Private ReadOnly Property ZvhDyTe2Lg As XtrafrmProgress
-        Get
-            Return f_progress
-        End Get
-    End Property
+    Dim dsIN, dsOut, dsStkQty, dsStkTrans As DataSet
+    Dim dsCycleCount As DataSet
 #End Region
 
 #Region "Controls"
@@ -153,7 +148,7 @@ Partial Public Class XtraFrmPDACenter
 
         Try
             ' StreamWriter opened this way replaces any existing file rather than appending to it.
-            i = New System.IO.StreamWriter(kQoDwSu68C & "\WebService.Config." & pw)
+            i = New System.IO.StreamWriter(strConfigFolder & "\WebService.Config." & pw)
             i.WriteLine("ServerIP=" & settings.ServerIP)
             i.WriteLine("WebServiceURL=" & settings.WebServiceURL)
             ' The Boolean is written with its string form, giving "EncryptVal=True" or
@@ -397,7 +392,7 @@ Partial Public Class XtraFrmPDACenter
         ' ShowProgress runs before the progress form is used.
         Me.ShowProgress()
         i = i + 0
-        ZvhDyTe2Lg.SetProgressValue(i)
+        f_progress.SetProgressValue(i)
 
         SaveToConfigFile()
 
@@ -409,29 +404,29 @@ Partial Public Class XtraFrmPDACenter
 
         QueryMarkedSettings()
         i = i + 10
-        ZvhDyTe2Lg.SetProgressValue(i)
+        f_progress.SetProgressValue(i)
         CreateSDFFile()
         i = i + 10
-        ZvhDyTe2Lg.SetProgressValue(i)
+        f_progress.SetProgressValue(i)
         CreateSettingTable()
         i = i + 20
-        ZvhDyTe2Lg.SetProgressValue(i)
+        f_progress.SetProgressValue(i)
         GenerateInsert()
         i = i + 10
-        ZvhDyTe2Lg.SetProgressValue(i)
+        f_progress.SetProgressValue(i)
         InsertIntoTable()
         i = i + 20
-        ZvhDyTe2Lg.SetProgressValue(i)
+        f_progress.SetProgressValue(i)
         CreateOffDataTable()
         i = i + 10
-        ZvhDyTe2Lg.SetProgressValue(i)
+        f_progress.SetProgressValue(i)
         ' The config file and the database are sent only after both are fully built.
         SendWebConfigToPDA()
         i = i + 10
-        ZvhDyTe2Lg.SetProgressValue(i)
+        f_progress.SetProgressValue(i)
         SendSDFFileToPDA()
         i = i + 10
-        ZvhDyTe2Lg.SetProgressValue(i)
+        f_progress.SetProgressValue(i)
         Me.EndProgress()
 
         XtraMessageBox.Show(LookAndFeel, "Settings Saved and Synchronised to PDA. Please close this screen to avoid data loss.", "Save and Sync", MessageBoxButtons.OK)
@@ -450,11 +445,11 @@ Partial Public Class XtraFrmPDACenter
         Dim i As Database
         i = New Database
 
-        Xg7Db3M426 = i.GetMarkedSetting(sConnStr, "IN")
-        pz = i.GetMarkedSetting(sConnStr, "OUT")
-        GgKD7NvEdH = i.GetMarkedSetting(sConnStr, "StkInfo")
-        iSZD5xoyy9 = i.GetMarkedSetting(sConnStr, "StkTrans")
-        fv4DAsAHaE = i.GetMarkedSetting(sConnStr, "CycleC")
+        dsIN = i.GetMarkedSetting(sConnStr, "IN")
+        dsOut = i.GetMarkedSetting(sConnStr, "OUT")
+        dsStkQty = i.GetMarkedSetting(sConnStr, "StkInfo")
+        dsStkTrans = i.GetMarkedSetting(sConnStr, "StkTrans")
+        dsCycleCount = i.GetMarkedSetting(sConnStr, "CycleC")
 
     End Sub
 

@@ -28,32 +28,6 @@ Partial Public Class XtraFrmPDACenter
     Private strMobilePW As String
     Private strDatabase_PDA As String
 
-    Private ReadOnly Property dsIN As DataSet
-        Get
-            Return Xg7Db3M426
-        End Get
-    End Property
-    Private ReadOnly Property dsOut As DataSet
-        Get
-            Return pz
-        End Get
-    End Property
-    Private ReadOnly Property dsStkQty As DataSet
-        Get
-            Return GgKD7NvEdH
-        End Get
-    End Property
-    Private ReadOnly Property dsStkTrans As DataSet
-        Get
-            Return iSZD5xoyy9
-        End Get
-    End Property
-    Private ReadOnly Property dsCycleCount As DataSet
-        Get
-            Return fv4DAsAHaE
-        End Get
-    End Property
-
     Dim f_progress As XtrafrmProgress 'For Show Progress
 
 #End Region
