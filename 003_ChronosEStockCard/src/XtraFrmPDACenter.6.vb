@@ -13,7 +13,7 @@ Partial Public Class XtraFrmPDACenter
     Inherits DevExpress.XtraEditors.XtraForm
 
 #Region "Field(s)"
-    Private py As String
+    Private strInstallerFolder As String
 #End Region
 
 #Region "Control Event(s)"
@@ -127,32 +127,32 @@ Partial Public Class XtraFrmPDACenter
         If String.Compare(G_sOSType.ToUpper.Trim, StringTable.GetString(863648)) = 0 Then
             ' A version of 5 or lower picks one installer; anything above picks the other.
             If G_oSQLVersion <= 5 Then
-                ' The folder in py is joined to the file name with no separator added, so py must
+                ' The folder in strInstallerFolder is joined to the file name with no separator added, so strInstallerFolder must
                 ' end with one.
-                If FileExist(py + sInstallMsiName) Then
+                If FileExist(strInstallerFolder + sInstallMsiName) Then
                     ' Shell does not wait, so this handler returns while the installer is still
                     ' running.
-                    Shell(py + sInstallMsiName, AppWinStyle.NormalFocus)
+                    Shell(strInstallerFolder + sInstallMsiName, AppWinStyle.NormalFocus)
                 Else
                     XtraMessageBox.Show(StringTable.GetString(863662), StringTable.GetString(863730), MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End If
             Else
-                If FileExist(py + sInstallMsiNameX86Convert) Then
-                    Shell(py + sInstallMsiNameX86Convert, AppWinStyle.NormalFocus)
+                If FileExist(strInstallerFolder + sInstallMsiNameX86Convert) Then
+                    Shell(strInstallerFolder + sInstallMsiNameX86Convert, AppWinStyle.NormalFocus)
                 Else
                     XtraMessageBox.Show(StringTable.GetString(863744), StringTable.GetString(863812), MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End If
             End If
         ElseIf String.Compare(G_sOSType.ToUpper.Trim, StringTable.GetString(863826)) = 0 Then
             If G_oSQLVersion <= 5 Then
-                If FileExist(py + sInstallMsiNameX86) Then
-                    Shell(py + sInstallMsiNameX86, AppWinStyle.NormalFocus)
+                If FileExist(strInstallerFolder + sInstallMsiNameX86) Then
+                    Shell(strInstallerFolder + sInstallMsiNameX86, AppWinStyle.NormalFocus)
                 Else
                     XtraMessageBox.Show(StringTable.GetString(863836), StringTable.GetString(863904), MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End If
             Else
-                If FileExist(py + sInstallMsiNameX64) Then
-                    Shell(py + sInstallMsiNameX64, AppWinStyle.NormalFocus)
+                If FileExist(strInstallerFolder + sInstallMsiNameX64) Then
+                    Shell(strInstallerFolder + sInstallMsiNameX64, AppWinStyle.NormalFocus)
                 Else
                     XtraMessageBox.Show(StringTable.GetString(863918), StringTable.GetString(863986), MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End If
