@@ -4,8 +4,6 @@ Imports System.Collections.Generic
 ' company and user, the layout's keys and the helpers they call.
 Partial Public Class XtraFrmTaxScheme
 
-    ''' <summary>The result text a save starts with (unused until a save reports).</summary>
-    Private Const edtA290856666abbc As String = ""
     Private Const DATEFORMAT_TYPE As String = "yyyy-MM-dd"
     ''' <summary>The padding the layout gets on its first load.</summary>
     Private GeneralEditorPad As Integer = 2

@@ -68,7 +68,7 @@ Partial Public Class XtraFrmTaxScheme
     Friend WithEvents lycValue As DevExpress.XtraLayout.LayoutControlItem
     Friend WithEvents EmptySpaceItem8 As DevExpress.XtraLayout.EmptySpaceItem
 
-    Dim conResult As String = edtA290856666abbc
+    Dim conResult As String = String.Empty
     Dim PrimeKey As String = String.Empty
     ''' <summary>
     ''' AddNewTaxSchemeSelected and DsCustomizeData start as Nothing. Code must check them before
