@@ -72,7 +72,7 @@ Partial Public Class XtraFrmSystemSetting
             If cmbNumDecimal.Text <> "" Then
                 If cmbNumDecimal.SelectedItem Is Nothing = False Then
                     My.Settings.curr_format = My.Settings.curr_format & "." & StrDup(CInt(cmbNumDecimal.SelectedItem), "0")
-                    ep = CInt(Me.cmbNumDecimal.SelectedItem)
+                    g_DecimalPlace = CInt(Me.cmbNumDecimal.SelectedItem)
                 End If
             End If
 
@@ -190,7 +190,7 @@ Partial Public Class XtraFrmSystemSetting
             If cmbNumDecimal.Text <> "" Then
                 If cmbNumDecimal.SelectedItem Is Nothing = False Then
                     My.Settings.curr_format = My.Settings.curr_format & "." & StrDup(CInt(cmbNumDecimal.SelectedItem), "0")
-                    ep = CInt(Me.cmbNumDecimal.SelectedItem)
+                    g_DecimalPlace = CInt(Me.cmbNumDecimal.SelectedItem)
                 End If
             End If
 

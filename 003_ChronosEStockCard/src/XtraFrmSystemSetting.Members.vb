@@ -19,12 +19,6 @@ Partial Public Class XtraFrmSystemSetting
         End Get
     End Property
 
-    Private Shared ReadOnly Property tOrAdo As DBsetting
-        Get
-            Return g_DbConnection
-        End Get
-    End Property
-
     Private Shared ReadOnly Property gsDBName As DBsetting
         Get
             Return g_DbConnection
@@ -133,16 +127,6 @@ Partial Public Class XtraFrmSystemSetting
             If g_USFormatInfo.IsReadOnly Then g_USFormatInfo = CType(g_USFormatInfo.Clone, CultureInfo)
             Return g_USFormatInfo
         End Get
-    End Property
-
-    ''' <summary>Decimal places of quantities and prices.</summary>
-    Private Shared Property ep As Integer
-        Get
-            Return g_DecimalPlace
-        End Get
-        Set(ByVal value As Integer)
-            g_DecimalPlace = value
-        End Set
     End Property
 
     ''' <summary>True for an administrator, who may run database tasks.</summary>
