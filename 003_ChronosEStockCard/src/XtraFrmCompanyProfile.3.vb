@@ -8,12 +8,6 @@ Partial Public Class XtraFrmCompanyProfile
 
     Dim m_strFormAction As String
     Dim m_blnIsModified As Boolean
-    ' The company's row is the one the caller hands in (FocusedRow).
-    Private ReadOnly Property art As DataRow
-        Get
-            Return FocusedRow
-        End Get
-    End Property
 
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
         ' validateAddNewCompany returns -1 on failure and 0 on success, so a nonzero result
@@ -50,10 +44,10 @@ Partial Public Class XtraFrmCompanyProfile
         tbl.StrPhoneNo = txtPhoneStart.Text.Trim & "-" & txtPhoneNo.Text.Trim
         tbl.StrFaxNo = txtfaxStart.Text.Trim & "-" & txtFaxNo.Text.Trim
 
-        ' art is only set when an existing row was handed in, so only then is its ID
+        ' FocusedRow is only set when an existing row was handed in, so only then is its ID
         ' carried into tbl.
-        If Not art Is Nothing Then
-            tbl.intCompanyID = CInt(art("ID").ToString)
+        If Not FocusedRow Is Nothing Then
+            tbl.intCompanyID = CInt(FocusedRow("ID").ToString)
         End If
 
 
@@ -155,17 +149,17 @@ Partial Public Class XtraFrmCompanyProfile
                     End If
                 End If
             Case FORM_ACTION_EDIT
-                If Not art Is Nothing Then
-                    art.Item(FIELD_NAME_COMPANY_CODE) = txtcompanyCode.Text.Trim
-                    art.Item(FIELD_NAME_COMPANY_NAME) = txtcompanyName.Text.Trim
+                If Not FocusedRow Is Nothing Then
+                    FocusedRow.Item(FIELD_NAME_COMPANY_CODE) = txtcompanyCode.Text.Trim
+                    FocusedRow.Item(FIELD_NAME_COMPANY_NAME) = txtcompanyName.Text.Trim
                     ' LoadDataRow with OverwriteChanges finds the row by primary key, overwrites
                     ' it, and leaves it unchanged. Without a primary key it adds a row instead.
-                    OriginalDs.Tables(TABLE_NAME_COMPANY_PROFILE).LoadDataRow(art.ItemArray, LoadOption.OverwriteChanges)
+                    OriginalDs.Tables(TABLE_NAME_COMPANY_PROFILE).LoadDataRow(FocusedRow.ItemArray, LoadOption.OverwriteChanges)
                 End If
             Case FORM_ACTION_DUPLICATE
-                If Not art Is Nothing Then
+                If Not FocusedRow Is Nothing Then
                     dtnewRowCompany = OriginalDs.Tables(TABLE_NAME_COMPANY_PROFILE).NewRow
-                    dtnewRowCompany.ItemArray = art.ItemArray
+                    dtnewRowCompany.ItemArray = FocusedRow.ItemArray
 
                     dtnewRowCompany.Item(FIELD_NAME_COMPANY_ID) = Common.GetIDValue(IBaseDB, TABLE_NAME_COMPANY_PROFILE, txtcompanyCode.Text.Trim, FIELD_NAME_COMPANY_CODE)
                     dtnewRowCompany.Item(FIELD_NAME_COMPANY_CODE) = txtcompanyCode.Text.Trim
@@ -275,14 +269,14 @@ Partial Public Class XtraFrmCompanyProfile
             If txtcompanyCode.Text.Trim = String.Empty Then
                 XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COMPANY_CODE_CANNOT_EMPTY, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 txtcompanyCode.Focus() : Return -1
-            ElseIf Not art Is Nothing AndAlso Not String.Equals(txtcompanyCode.Text.Trim, art(FIELD_NAME_COMPANY_CODE).ToString.Trim, StringComparison.OrdinalIgnoreCase) AndAlso CheckDuplicateCompany(txtcompanyCode.Text.Trim) <> 0 Then
+            ElseIf Not FocusedRow Is Nothing AndAlso Not String.Equals(txtcompanyCode.Text.Trim, FocusedRow(FIELD_NAME_COMPANY_CODE).ToString.Trim, StringComparison.OrdinalIgnoreCase) AndAlso CheckDuplicateCompany(txtcompanyCode.Text.Trim) <> 0 Then
                 XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COMPANY_DUPLICATE_COMPANY_CODE, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 txtcompanyCode.Focus() : Return -1
             End If
             If txtcompanyName.Text.Trim = String.Empty Then
                 XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COMPANY_NAME_CANNOT_EMPTY, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 txtcompanyName.Focus() : Return -1
-            ElseIf Not art Is Nothing AndAlso Not String.Equals(txtcompanyName.Text.Trim, art(FIELD_NAME_COMPANY_NAME).ToString.Trim, StringComparison.OrdinalIgnoreCase) AndAlso CheckDuplicateCompanyName(txtcompanyName.Text.Trim) <> 0 Then
+            ElseIf Not FocusedRow Is Nothing AndAlso Not String.Equals(txtcompanyName.Text.Trim, FocusedRow(FIELD_NAME_COMPANY_NAME).ToString.Trim, StringComparison.OrdinalIgnoreCase) AndAlso CheckDuplicateCompanyName(txtcompanyName.Text.Trim) <> 0 Then
                 XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_COMPANY_DUPLICATE_CODE, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 txtcompanyName.Focus() : Return -1
             End If
