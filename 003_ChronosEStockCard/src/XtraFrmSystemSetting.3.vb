@@ -145,7 +145,7 @@ Partial Public Class XtraFrmSystemSetting
         ' Column 0 of each returned row holds a TaskScreen member name and column 1 holds that
         ' task's number. UseSeperateSeq is passed through, so the numbers shown depend on that
         ' setting.
-        Dim dsDis As DataSet = LookupTransactionNo(g_DbConnection, connStr, UseSeperateSeq, -1)
+        Dim dsDis As DataSet = LookupTransactionNo(g_DbConnection, g_CompanyID, UseSeperateSeq, -1)
         For Each row As DataRow In dsDis.Tables(0).Rows
             ' Rows are matched by enum name text, so renaming a TaskScreen member stops its row
             ' from reaching the form. Unmatched names are ignored, and a task with no row keeps
@@ -258,7 +258,7 @@ Partial Public Class XtraFrmSystemSetting
             ' If the code has no description, the button keeps its current text instead of being
             ' cleared. Only an empty saved code clears it.
             Dim sMov As String = String.Empty
-            sMov = GetTxnTaskDescFromCode(g_DbConnection, connStr, My.Settings.Default_IN_OPE)
+            sMov = GetTxnTaskDescFromCode(g_DbConnection, g_CompanyID, My.Settings.Default_IN_OPE)
             If sMov.Trim <> String.Empty Then
                 btnChangeINOperationTask.Text = sMov
             End If
@@ -270,7 +270,7 @@ Partial Public Class XtraFrmSystemSetting
         'Set Default Operation Task
         If My.Settings.Default_OUT_OPE.Trim() <> String.Empty Then
             Dim sMov As String = String.Empty
-            sMov = GetTxnTaskDescFromCode(g_DbConnection, connStr, My.Settings.Default_OUT_OPE)
+            sMov = GetTxnTaskDescFromCode(g_DbConnection, g_CompanyID, My.Settings.Default_OUT_OPE)
             If sMov.Trim <> String.Empty Then
                 BtnChangeOUTOperationTask.Text = sMov
             End If

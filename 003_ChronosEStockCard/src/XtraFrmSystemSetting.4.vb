@@ -26,11 +26,11 @@ Partial Public Class XtraFrmSystemSetting
         'check operation task
         If Not btnChangeINOperationTask.Text.Trim = String.Empty Then
             'ensure it must be IN TxnType
-            If LookupSRTxnType(gsDBName, gsConnectionString, False, "TxnType = '" & Replace(GetTxnType(btnChangeINOperationTask.Text), "'", "''") & "'").Tables.Count > 0 Then
+            If LookupSRTxnType(g_DbConnection, g_CompanyID, False, "TxnType = '" & Replace(GetTxnType(btnChangeINOperationTask.Text), "'", "''") & "'").Tables.Count > 0 Then
                 ' IN0OUT1 = 0 marks an inbound type. An empty result here means the chosen task is
                 ' not inbound. If the first lookup returned no tables at all, this check is
                 ' skipped and the task is accepted.
-                If LookupSRTxnType(gsDBName, gsConnectionString, False, "TxnType = '" & Replace(GetTxnType(btnChangeINOperationTask.Text), "'", "''") & "' AND IN0OUT1 = 0").Tables(0).Rows.Count = 0 Then
+                If LookupSRTxnType(g_DbConnection, g_CompanyID, False, "TxnType = '" & Replace(GetTxnType(btnChangeINOperationTask.Text), "'", "''") & "' AND IN0OUT1 = 0").Tables(0).Rows.Count = 0 Then
                     XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_SET_SYSTEM_INVALID_IN_OPE, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     btnChangeINOperationTask.Focus()
                     Return -1
@@ -40,9 +40,9 @@ Partial Public Class XtraFrmSystemSetting
         ' A blank OUT task is allowed and skips the check. As with IN, quotes in the type name are
         ' doubled so the name stays inside the filter literal.
         If Not BtnChangeOUTOperationTask.Text.Trim = String.Empty Then
-            If LookupSRTxnType(gsDBName, gsConnectionString, False, "TxnType = '" & Replace(GetTxnType(BtnChangeOUTOperationTask.Text), "'", "''") & "'").Tables.Count > 0 Then
+            If LookupSRTxnType(g_DbConnection, g_CompanyID, False, "TxnType = '" & Replace(GetTxnType(BtnChangeOUTOperationTask.Text), "'", "''") & "'").Tables.Count > 0 Then
                 ' IN0OUT1 = 1 marks an outbound type, the mirror of the IN check above.
-                If LookupSRTxnType(gsDBName, gsConnectionString, False, "TxnType = '" & Replace(GetTxnType(BtnChangeOUTOperationTask.Text), "'", "''") & "' AND IN0OUT1 = 1").Tables(0).Rows.Count = 0 Then
+                If LookupSRTxnType(g_DbConnection, g_CompanyID, False, "TxnType = '" & Replace(GetTxnType(BtnChangeOUTOperationTask.Text), "'", "''") & "' AND IN0OUT1 = 1").Tables(0).Rows.Count = 0 Then
                     XtraMessageBox.Show(Me.LookAndFeel, My.Resources.Msg_SET_SYSTEM_INVALID_OUT_OPE, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     BtnChangeOUTOperationTask.Focus()
                     Return -1
@@ -115,7 +115,7 @@ Partial Public Class XtraFrmSystemSetting
         End Select
         ' Numbers are scoped per unit when separate sequences are ticked, otherwise per location.
         ' So the same prefix is checked against a different set of rows.
-        dstPONewTab = LookupSequenceNoTable(gsDBName, pColNamePre, pColNameSeq, pNewPre, gsConnectionString, IIf(chkUseSeperateSeq.Checked, "UnitRef", "LocationRef").ToString)
+        dstPONewTab = LookupSequenceNoTable(g_DbConnection, pColNamePre, pColNameSeq, pNewPre, g_CompanyID, IIf(chkUseSeperateSeq.Checked, "UnitRef", "LocationRef").ToString)
         If dstPONewTab IsNot Nothing AndAlso dstPONewTab.Tables.Count > 0 AndAlso dstPONewTab.Tables(0).Rows.Count > 0 Then
             For Each dr As DataRow In dstPONewTab.Tables(0).Rows
                 ' Deleted rows are skipped because their current field values cannot be read.

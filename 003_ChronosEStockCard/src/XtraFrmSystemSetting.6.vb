@@ -335,7 +335,7 @@ Partial Public Class XtraFrmSystemSetting
             g_UseSequenceTypeID = "2.0"
         ElseIf rdUseCustomCat.Checked = True Then
             g_UseSequenceTypeID = "1.0"
-            Dim thSequece As New clsCreateCustomSequece(g_LocalSQLConn, g_UseSequenceTypeID, g_UpdateBy)
+            Dim thSequece As New clsCreateCustomSequece(g_LocalSQLConn, g_UseSequenceTypeID, g_CompanyID)
             ' A failed custom sequence creation is only reported. The save carries on with
             ' g_UseSequenceTypeID already set to "1.0".
             If Not thSequece.IsCustomSequenceCreated() Then

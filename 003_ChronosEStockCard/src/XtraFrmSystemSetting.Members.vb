@@ -19,12 +19,6 @@ Partial Public Class XtraFrmSystemSetting
         End Get
     End Property
 
-    Private Shared ReadOnly Property gsDBName As DBsetting
-        Get
-            Return g_DbConnection
-        End Get
-    End Property
-
     Private Shared ReadOnly Property gcnStockCard As DBsetting
         Get
             Return g_DbConnection
@@ -55,27 +49,8 @@ Partial Public Class XtraFrmSystemSetting
         End Get
     End Property
 
-    Private Shared ReadOnly Property connStr As Integer
-        Get
-            Return g_CompanyID
-        End Get
-    End Property
-
-    Private Shared ReadOnly Property gsConnectionString As Integer
-        Get
-            Return g_CompanyID
-        End Get
-    End Property
-
     ''' <summary>The company the layouts on the server are kept for.</summary>
     Private Shared ReadOnly Property gintEditionID As Integer
-        Get
-            Return g_CompanyID
-        End Get
-    End Property
-
-    ''' <summary>The company a custom sequence is created for.</summary>
-    Private Shared ReadOnly Property g_UpdateBy As Integer
         Get
             Return g_CompanyID
         End Get
