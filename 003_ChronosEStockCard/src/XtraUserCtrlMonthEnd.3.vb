@@ -6,13 +6,13 @@ Imports DevExpress.XtraReports.UI
 Partial Public Class XtraUserCtrlMonthEnd
     Inherits DevExpress.XtraEditors.XtraUserControl
 
-    Dim GXt4Qd0Vfl As clsReports
-    Dim Fvu4h2kwJF As String
-    Dim Cjp4rHGS8T As DataSet
+    Dim m_objReports As clsReports
+    Dim m_strReportType As String
+    Dim m_dsReport As DataSet
     Dim m_strItemWhereClause As String
 
     Private Sub cboItemCode_Enter(sender As Object, e As EventArgs) Handles cboItemCode.Enter
-        If Fvu4h2kwJF = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162002) Then
+        If m_strReportType = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162002) Then
             Call ResourceCommon.PopulateItemLookup(f.DBConnection, 1, f.CompanyID, cboItemCode, ItemType.Inventory)
         End If
     End Sub
@@ -20,17 +20,17 @@ Partial Public Class XtraUserCtrlMonthEnd
     Private Sub cmdItemFilter_Click(sender As Object, e As EventArgs) Handles cmdItemFilter.Click
         Dim objRet As SearchItemResult
         Dim intItemType As ItemType = ItemType.All
-        If Fvu4h2kwJF = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162016) Or _
-        Fvu4h2kwJF = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162030) Or _
-        Fvu4h2kwJF = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162044) Or _
-        Fvu4h2kwJF = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162058) Or _
-        Fvu4h2kwJF = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162072) Or _
-        Fvu4h2kwJF = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162086) Or _
-        Fvu4h2kwJF = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162100) Or _
-        Fvu4h2kwJF = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162114) Or _
-        Fvu4h2kwJF = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162128) Or _
-        Fvu4h2kwJF = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162142) Or _
-        Fvu4h2kwJF = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162164) Then
+        If m_strReportType = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162016) Or _
+        m_strReportType = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162030) Or _
+        m_strReportType = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162044) Or _
+        m_strReportType = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162058) Or _
+        m_strReportType = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162072) Or _
+        m_strReportType = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162086) Or _
+        m_strReportType = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162100) Or _
+        m_strReportType = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162114) Or _
+        m_strReportType = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162128) Or _
+        m_strReportType = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162142) Or _
+        m_strReportType = Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162164) Then
             intItemType = ItemType.Inventory
         End If
 
@@ -89,39 +89,39 @@ Partial Public Class XtraUserCtrlMonthEnd
 
     Protected Sub RunReportIV007(ByRef m_strMasterwhereclause As String, ByRef m_strDetailwhereclause As String, ByRef m_strReferenceDate As String)
         'now lets run the reports
-        Cjp4rHGS8T = Nothing
-        Cjp4rHGS8T = New DataSet
+        m_dsReport = Nothing
+        m_dsReport = New DataSet
         Dim vmastercolumninvdetails As DataColumn
         Dim gridview As DevExpress.XtraGrid.Views.Grid.GridView = Nothing
         Dim vChildcolumninvdetails As DataColumn
 
         If m_strMasterwhereclause.Trim = String.Empty Then
-            GXt4Qd0Vfl.GetMonthEndReport(f.DBConnection, f.CompanyID, Cjp4rHGS8T, m_strReferenceDate, m_strMasterwhereclause, -1)
+            m_objReports.GetMonthEndReport(f.DBConnection, f.CompanyID, m_dsReport, m_strReferenceDate, m_strMasterwhereclause, -1)
 
-            If Cjp4rHGS8T.Tables("p_GetMonthEndReport").Rows.Count > 0 Then
-                m_strDetailwhereclause = "AutoSeq in (" & GXt4Qd0Vfl.GetFilterStringByMasterTable(Cjp4rHGS8T.Tables("p_GetMonthEndReport"), "PKey") & ")"
+            If m_dsReport.Tables("p_GetMonthEndReport").Rows.Count > 0 Then
+                m_strDetailwhereclause = "AutoSeq in (" & m_objReports.GetFilterStringByMasterTable(m_dsReport.Tables("p_GetMonthEndReport"), "PKey") & ")"
             End If
             If m_strDetailwhereclause.ToString.Trim <> String.Empty Then
                 m_strDetailwhereclause = m_strDetailwhereclause & " AND "
             End If
 
-            m_strDetailwhereclause = m_strDetailwhereclause & " (CONVERT(datetime,TransDate,101) BETWEEN '" & GXt4Qd0Vfl.GetStartOfMonth(m_strReferenceDate, g_DateFormat).ToString & "' AND '" & GXt4Qd0Vfl.GetEndOfMonth(m_strReferenceDate, g_DateFormat).ToString & "')"
-            GXt4Qd0Vfl.GetStockCard(f.DBConnection, f.CompanyID, Cjp4rHGS8T, m_strDetailwhereclause, False, True, -1)
+            m_strDetailwhereclause = m_strDetailwhereclause & " (CONVERT(datetime,TransDate,101) BETWEEN '" & m_objReports.GetStartOfMonth(m_strReferenceDate, g_DateFormat).ToString & "' AND '" & m_objReports.GetEndOfMonth(m_strReferenceDate, g_DateFormat).ToString & "')"
+            m_objReports.GetStockCard(f.DBConnection, f.CompanyID, m_dsReport, m_strDetailwhereclause, False, True, -1)
         Else
-            GXt4Qd0Vfl.GetMonthEndReport(f.DBConnection, f.CompanyID, Cjp4rHGS8T, m_strReferenceDate, m_strMasterwhereclause, -1)
+            m_objReports.GetMonthEndReport(f.DBConnection, f.CompanyID, m_dsReport, m_strReferenceDate, m_strMasterwhereclause, -1)
             If m_strDetailwhereclause.ToString.Trim <> String.Empty Then
                 m_strDetailwhereclause = m_strDetailwhereclause & " AND "
             End If
-            m_strDetailwhereclause = m_strDetailwhereclause & " (CONVERT(datetime,TransDate,101) BETWEEN '" & GXt4Qd0Vfl.GetStartOfMonth(m_strReferenceDate, g_DateFormat).ToString & "' AND '" & GXt4Qd0Vfl.GetEndOfMonth(m_strReferenceDate, g_DateFormat).ToString & "')"
-            GXt4Qd0Vfl.GetStockCard(f.DBConnection, f.CompanyID, Cjp4rHGS8T, m_strDetailwhereclause, False, True, -1)
+            m_strDetailwhereclause = m_strDetailwhereclause & " (CONVERT(datetime,TransDate,101) BETWEEN '" & m_objReports.GetStartOfMonth(m_strReferenceDate, g_DateFormat).ToString & "' AND '" & m_objReports.GetEndOfMonth(m_strReferenceDate, g_DateFormat).ToString & "')"
+            m_objReports.GetStockCard(f.DBConnection, f.CompanyID, m_dsReport, m_strDetailwhereclause, False, True, -1)
         End If
-        If Cjp4rHGS8T Is Nothing Then Exit Sub
-        If Cjp4rHGS8T.Tables("p_GetStockCard") Is Nothing Then Exit Sub
-        If Cjp4rHGS8T.Tables("p_GetMonthEndReport") Is Nothing Then Exit Sub
-        vmastercolumninvdetails = Cjp4rHGS8T.Tables("p_GetMonthEndReport").Columns("PKey")
-        vChildcolumninvdetails = Cjp4rHGS8T.Tables("p_GetStockCard").Columns("Ref1Key")
-        Cjp4rHGS8T.Relations.Add("MasterDetail", vmastercolumninvdetails, vChildcolumninvdetails)
-        gc.DataSource = Cjp4rHGS8T.Tables("p_GetMonthEndReport")
+        If m_dsReport Is Nothing Then Exit Sub
+        If m_dsReport.Tables("p_GetStockCard") Is Nothing Then Exit Sub
+        If m_dsReport.Tables("p_GetMonthEndReport") Is Nothing Then Exit Sub
+        vmastercolumninvdetails = m_dsReport.Tables("p_GetMonthEndReport").Columns("PKey")
+        vChildcolumninvdetails = m_dsReport.Tables("p_GetStockCard").Columns("Ref1Key")
+        m_dsReport.Relations.Add("MasterDetail", vmastercolumninvdetails, vChildcolumninvdetails)
+        gc.DataSource = m_dsReport.Tables("p_GetMonthEndReport")
         gc.ForceInitialize()
         gridview = Nothing
         Dim oldNode As DevExpress.XtraGrid.GridLevelNode = gc.LevelTree.Nodes("MasterDetail")
@@ -136,7 +136,7 @@ Partial Public Class XtraUserCtrlMonthEnd
         gridview.OptionsBehavior.Editable = False 'not editable
         gridview.BestFitColumns()
         gc.LevelTree.Nodes.Add("MasterDetail", gridview)
-        gridview.PopulateColumns(Cjp4rHGS8T.Tables("p_GetStockCard"))
+        gridview.PopulateColumns(m_dsReport.Tables("p_GetStockCard"))
         If (gv.Columns("OPQty") IsNot Nothing) And (Format(CDate(m_strReferenceDate), "MM") = Format(Now, "MM")) Then
             gv.Columns("OPQty").Caption = "BEG BAL"
         Else
@@ -168,7 +168,7 @@ Partial Public Class XtraUserCtrlMonthEnd
             AddHandler detailgridview.DragObjectDrop, AddressOf HandleReportChildDoDragDrop
             AddHandler detailgridview.ColumnWidthChanged, AddressOf HandleReportChildDoColumnWidthChanged
 
-            UserLayoutFile.Restore(detailgridview, Fvu4h2kwJF & "_Detail", f.CurrentUser.UserID, f.CompanyID)
+            UserLayoutFile.Restore(detailgridview, m_strReportType & "_Detail", f.CurrentUser.UserID, f.CompanyID)
         End If
 
 

@@ -118,7 +118,7 @@ Partial Public Class XtraUserCtrlMonthEnd
         ' created.
         cbRange.EditValue = Range.Last7Days
         _udc = New clsReports
-        GXt4Qd0Vfl = _udc
+        m_objReports = _udc
 
         '-----------------------------------------------------------------------
 

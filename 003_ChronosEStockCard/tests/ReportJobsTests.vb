@@ -339,7 +339,7 @@ Public Class ReportJobsTests
             s.Messages.Clear()
             Press(ctrl, "cmdFind")
 
-            Dim monthEnd = CType(GetType(XtraUserCtrlMonthEnd).GetField("Cjp4rHGS8T", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(ctrl), DataSet).Tables("p_GetMonthEndReport")
+            Dim monthEnd = CType(GetType(XtraUserCtrlMonthEnd).GetField("m_dsReport", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(ctrl), DataSet).Tables("p_GetMonthEndReport")
             Dim row = monthEnd.Rows.Cast(Of DataRow).First(Function(r) CStr(r("BatchNo")) = "L1")
             Assert.Equal({"I1", "S1", "L1"}, {CStr(row("ProductId")), CStr(row("StorageLocationId")), CStr(row("BatchNo"))})
             Assert.Equal(10.0, CDbl(row("GRQty")))
