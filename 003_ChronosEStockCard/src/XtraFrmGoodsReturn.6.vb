@@ -13,7 +13,7 @@ Partial Public Class XtraFrmGoodsReturn
     ''' <summary>
     ''' This function will set the value into detail revision record table row field Value for Inventory
     ''' </summary>
-    ''' <remarks>For Customization CR110-MY-02-005-10</remarks>
+    ''' <remarks>For Customization</remarks>
     Protected Sub ContructValueForRevDetail(ByRef _detailRow As clsNewGoodsReturn.GoodsReturnRevRelDetailTable, ByVal RowNumber As Integer)
         ' Integer.Parse throws unless the row already holds a numeric transaction number.
         _detailRow.intTxnNo = Integer.Parse(gv.GetRowCellValue(RowNumber, "intTxnNo").ToString())
@@ -49,7 +49,7 @@ Partial Public Class XtraFrmGoodsReturn
     ''' </summary>
     ''' <param name="_detailRow">GoodsReturnRevRelDetailTable row</param>
     ''' <param name="RowNumber">The row index</param>
-    ''' <remarks>This function is to use for Non Inventory details add more CR110-MY-02-005-10</remarks>
+    ''' <remarks>This function is to use for Non Inventory details add more</remarks>
     Protected Sub ContructValueForRevDetailForNonInventory(ByRef _detailRow As clsNewGoodsReturn.GoodsReturnRevRelDetailTable, ByVal RowNumber As Integer)
         ' Integer.Parse throws unless the row already holds a numeric transaction number.
         _detailRow.intTxnNo = Integer.Parse(gvNonInventory.GetRowCellValue(RowNumber, "intTxnNo").ToString())
@@ -79,7 +79,6 @@ Partial Public Class XtraFrmGoodsReturn
     ''' <summary>
     ''' Values construct into master Rev Return record table
     ''' </summary>
-    ''' <remarks>CR110-MY-02-005-10</remarks>
     Protected Sub ConstructValueForMasterRev(ByRef _MasterRevInFo As clsNewGoodsReturn.GoodsReturnRevRelTable, ByRef ratio As Double)
 
         If glkSupplier.EditValue IsNot Nothing AndAlso glkSupplier.EditValue.ToString.Trim <> String.Empty Then
@@ -202,7 +201,6 @@ Partial Public Class XtraFrmGoodsReturn
 
     ''' <summary>
     ''' Grid Inventory details
-    ''' CR110-MY-02-004-18
     ''' </summary>
     Private Sub gv_CustomRowCellEdit(ByVal sender As System.Object, ByVal e As DevExpress.XtraGrid.Views.Grid.CustomRowCellEditEventArgs) Handles gv.CustomRowCellEdit
         ' Negative handles are group, new-item and filter rows, so only data rows get the custom
@@ -225,7 +223,6 @@ Partial Public Class XtraFrmGoodsReturn
     ''' <summary>
     ''' Grid Inventory details
     ''' </summary>
-    ''' <remarks>CR110-MY-02-004-18</remarks>
     Private Sub gv_ShowingEditor(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles gv.ShowingEditor
         ' ShowingEditor runs before the editor opens, so the UOM list is cached and filtered for
         ' the focused row's item first. With no item code, nothing is cached, but the filter is
@@ -242,7 +239,6 @@ Partial Public Class XtraFrmGoodsReturn
 
     ''' <summary>
     ''' Grid for non -Inventory
-    ''' CR110-MY-02-004-18
     ''' </summary>
     Private Sub gvNonInventory_CustomRowCellEdit(ByVal sender As System.Object, ByVal e As DevExpress.XtraGrid.Views.Grid.CustomRowCellEditEventArgs) Handles gvNonInventory.CustomRowCellEdit
         If e.RowHandle >= 0 AndAlso Not e.Column Is Nothing Then
@@ -261,7 +257,6 @@ Partial Public Class XtraFrmGoodsReturn
     ''' <summary>
     ''' Grid for Non Inventory
     ''' </summary>
-    ''' <remarks>CR110-MY-02-004-18</remarks>
     Private Sub gvNonInventory_ShowingEditor(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles gvNonInventory.ShowingEditor
         ' This uses the same UOM caching and filtering as the inventory grid, keyed on the focused
         ' non-inventory row.

@@ -24,7 +24,7 @@ Partial Public Class XtraFrmStockTake
     ''' </summary>
     Private dsStockTakeDetail As DataSet
 
-    '#13606 Cycle Count Problems on Serial Item
+    'Cycle Count Problems on Serial Item
     Private Sub gvStockTake_CellValueChanged(ByVal sender As Object, ByVal e As CellValueChangedEventArgs) Handles gvStockTake.CellValueChanged
 
 

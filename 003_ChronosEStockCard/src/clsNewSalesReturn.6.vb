@@ -140,7 +140,6 @@ Partial Public Class clsNewSalesReturn
 
         Dim strInsertInv As String
         Try
-            'Modification #SCF-0540
 
             Dim command1 As New SqlCommand
             command1.Connection = Me.dbConnSetting.DBConnection

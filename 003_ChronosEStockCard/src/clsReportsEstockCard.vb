@@ -136,7 +136,7 @@ Partial Public Class clsReports
         Catch ex As Exception
             ' # 26 Mar 12. Converting MsgBox into Message Box Manager box.
             CommonConst.gError = True
-            ' # 09 Aug 12, 494 - Estockcard - Cycle count reconciliation report form error with device wizard, Ticket - WO05.0000208
+            ' Cycle count reconciliation report form error with device wizard
             DevExpress.XtraEditors.XtraMessageBox.Show(ex.Message, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
             sqlDAItemlist.Dispose()
