@@ -6,7 +6,7 @@ Imports DevExpress.XtraEditors
 Imports DevExpress.Data.Filtering
 
 Namespace Global.ItemPickers
-Module Module3
+Module ItemPicker
 
 
     ''' <summary>

@@ -4,7 +4,7 @@ Imports DevExpress.XtraGrid.Views.Grid
 Namespace Global.ItemPickers
     ' The column layout of the item pickers' drop-down grids, kept per user and company: restored
     ' when a picker is bound, saved when the user moves or resizes a column.
-    Partial Module Module3
+    Partial Module ItemPicker
 
         ''' <summary>The company the pickers' layouts are kept for.</summary>
         ReadOnly Property ChronosPersistence As Integer
