@@ -1,4 +1,0 @@
-Partial Class XtraFrmCashSalesOrder
-    Inherits DevExpress.XtraEditors.XtraForm
-
-End Class

@@ -1,4 +1,0 @@
-Partial Class XtraFrmLocationMaintenance
-    Inherits DevExpress.XtraEditors.XtraForm
-
-End Class

@@ -1,4 +1,0 @@
-Partial Class XtraFrmSupplier
-    Inherits DevExpress.XtraEditors.XtraForm
-
-End Class

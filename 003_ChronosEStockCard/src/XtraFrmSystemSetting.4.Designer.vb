@@ -1,4 +1,0 @@
-Partial Class XtraFrmSystemSetting
-    Inherits DevExpress.XtraEditors.XtraForm
-
-End Class
