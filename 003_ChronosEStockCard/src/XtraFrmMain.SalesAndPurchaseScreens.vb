@@ -239,7 +239,7 @@ Partial Public Class XtraFrmMain
     ''' forwards the close request to the custom report form's own handler.
     ''' </summary>
     ' Out of the build: a second XtraTabControlMain_CloseButtonClick of the same signature as the
-    ' window's close handler (XtraFrmMain.10); it belongs to the custom report window, which has its own.
+    ' window's close handler (XtraFrmMain.CloseButtonClick); it belongs to the custom report window, which has its own.
 #If False Then
     Private Sub XtraTabControlMain_CloseButtonClick(ByVal c As Object, ByVal e As System.EventArgs)
         GlobalForms.MainForm.CustomReportForm.XtraTabControlMain_CloseButtonClick(c, e)

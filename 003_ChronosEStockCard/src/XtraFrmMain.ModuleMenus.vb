@@ -25,7 +25,7 @@ Partial Public Class XtraFrmMain
     End Property
 
 
-    ' Out of the build: a repeat of CallPurchaseOrderToTabPage (XtraFrmMain.14 holds the copy in use).
+    ' Out of the build: a repeat of CallPurchaseOrderToTabPage (XtraFrmMain.SalesAndPurchaseScreens holds the copy in use).
 #If False Then
     ''' <summary>
     ''' UsrCtrl and TPage are ByRef, so the caller's fields keep the form and its tab page, and
