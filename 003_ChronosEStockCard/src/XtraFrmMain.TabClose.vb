@@ -1,4 +1,4 @@
-' What the tab close handler (XtraFrmMain.10) names: the signed-in user and company the saved
+' What the tab close handler (XtraFrmMain.CloseButtonClick) names: the signed-in user and company the saved
 ' layouts are filed under (the company ID, as the screens' restores read them), the layout keys of
 ' each screen, the save steps (UserLayoutFile), and the pages and screens it checks. Pages and
 ' screens the window never opens here stay Nothing, so their branches are not taken.

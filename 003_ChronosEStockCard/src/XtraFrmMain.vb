@@ -492,7 +492,7 @@ Partial Public Class XtraFrmMain
     Public TPReportMenu As DevExpress.XtraTab.XtraTabPage
 #End Region
 #Region "Grids"
-    ' Out of the build: repeats of the grid fields XtraFrmMain.3 declares and creates.
+    ' Out of the build: repeats of the grid fields XtraFrmMain.FieldsAndProductMenuItems declares and creates.
 #If False Then
     Public view As DevExpress.XtraGrid.Views.Grid.GridView
     Public gridItemReserve As DevExpress.XtraGrid.GridControl

@@ -503,14 +503,14 @@ Partial Public Class XtraFrmSalesQuotation
     Private Const CUSTOMER_NAME As String = "strCustName"
     Private Const TXN_DATE As String = "dtTxnDate"
 
-    ''' <summary>Search choices of the list panel (the one the status fill takes, XtraFrmSalesQuotation.5.vb:180).</summary>
+    ''' <summary>Search choices of the list panel (the one the status fill takes, XtraFrmSalesQuotation.ClearAndEnable.vb:180).</summary>
     Private NotInheritable Class XtraFrmSales
         Public Const col_QuoteNo As String = "DefaultSearch"
     End Class
 
     ''' <summary>Statuses a quotation is searched and shown by.</summary>
     Private NotInheritable Class EnumSOStatus
-        ''' <summary>The status the save writes for a new quotation (XtraFrmSalesQuotation.6.vb:350).</summary>
+        ''' <summary>The status the save writes for a new quotation (XtraFrmSalesQuotation.SaveQuote.vb:350).</summary>
         Public Const Active As String = "NEW REVISION"
         Public Const VOID As String = "VOID"
         Public Const Completed As String = "Completed"

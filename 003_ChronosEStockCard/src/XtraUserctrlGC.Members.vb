@@ -281,7 +281,7 @@ Partial Public Class XtraUserctrlGC
         End Get
     End Property
 
-    ''' <summary>The company the statement and pick-slip pieces (XtraUserctrlGC.49.vb) pass; the reports' timeout of the same name is Globals'.</summary>
+    ''' <summary>The company the statement and pick-slip pieces (XtraUserctrlGC.ReportsRS040RS041RS042ST038.vb) pass; the reports' timeout of the same name is Globals'.</summary>
     Private ReadOnly Property g_CommandTimeout As Integer
         Get
             Return Globals.g_CompanyID

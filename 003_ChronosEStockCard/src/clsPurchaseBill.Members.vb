@@ -74,7 +74,7 @@ Partial Public Class clsPurchaseBill
 
     ''' <summary>Numbering of a new bill.</summary>
     Private NotInheritable Class eStockCardStr
-        ''' <summary>Number a bill has until its first save: empty, as the bill's tab sets it (XtraFrmPurchaseBill.4.vb:211).</summary>
+        ''' <summary>Number a bill has until its first save: empty, as the bill's tab sets it (XtraFrmPurchaseBill.InitAndClearScreen.vb:211).</summary>
         Public Const NewPKDesc As String = ""
         Public Const PurchaseBillSeq As String = "PB"
         Public Const PurchaseBillRevSeq As String = "PBRevNo"

@@ -1,7 +1,7 @@
 ' Members the report queries of clsReports read and no piece declares. The command timeout and the
 ' flag a failed report query sets appear under many names: each reads the one value (clsReportsBase).
 ' Then the settings objects the pieces read them through, the SQL words, tables and fields the
-' query builders of clsReports.25 join, the DataSet table names and the codes the queries test.
+' query builders of clsReports.PriceHistoryAndPurchaseBills join, the DataSet table names and the codes the queries test.
 Partial Public Class clsReports
     Inherits clsReportsBase
 

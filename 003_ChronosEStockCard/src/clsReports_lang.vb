@@ -1,4 +1,4 @@
-' The SQL pieces the sales summary reports of clsReports.22 join (clsReports_lang.strSql_*). Their
+' The SQL pieces the sales summary reports of clsReports.SalesDeliveryOrderAndInvoice join (clsReports_lang.strSql_*). Their
 ' text is in no file of the product: each holds its own name, as a missing string resource does.
 Public NotInheritable Class clsReports_lang
     Public Const strSql_AgingGroupBy_03 As String = "strSql_AgingGroupBy_03"

@@ -206,7 +206,7 @@ Public Class AdminTests
     ' already taken; only the user typed right is written by the save. Remove User takes the
     ' focused user and stops at its check that the user removed is not the last: it reads a Group
     ' column the user rows lack and IDs nothing assigns (mstrTempUserID, mstrCurrentUserID,
-    ' XtraFrmUserManager.6.vb:255-258), so nothing is removed.
+    ' XtraFrmUserManager.SaveAndClearButtons.vb:255-258), so nothing is removed.
     <Fact>
     Public Sub MistypedPasswordOrTakenLoginAddsNoUser()
         Using server As New SqlServerStandIn()
@@ -335,7 +335,7 @@ Public Class AdminTests
     ' The user manager's Load builds the privilege tree from the modules and their privileges
     ' it reads (ADM_MODULE, ModuleDetail): the designer's nodes go and the root is added, then it
     ' stops at the tree's column names, which it takes from resources no resx has
-    ' (LocRM.GetString("LocPrivilegeName"), XtraFrmUserManager.2.vb:48).
+    ' (LocRM.GetString("LocPrivilegeName"), XtraFrmUserManager.PrivilegesTreeAndUserInfo.vb:48).
     <Fact>
     Public Sub PrivilegeTreeIsBuiltFromTheModulesUpToItsColumnNameResources()
         Using session = ProgramSession.Start()
@@ -372,10 +372,10 @@ Public Class AdminTests
     End Function
 
     ' The resource centre's System Setting node opens the settings in their tab. Load stops at
-    ' the tax schemes' blank SQL (Common.LookupTaxScheme, Common.11.vb:461), so the saved settings
+    ' the tax schemes' blank SQL (Common.LookupTaxScheme, Common.ReportSupplierAndCustomerLookups.vb:461), so the saved settings
     ' are not read and the buttons keep the main window's captions (cmdClose reads Save). Save
     ' first wants a language; with one chosen it stops at the sequence check, whose first table
-    ' (Cash_Sales, XtraFrmSystemSetting.4.vb:53; Common.LookupSequenceNoTable) no schema holds,
+    ' (Cash_Sales, XtraFrmSystemSetting.Validation.vb:53; Common.LookupSequenceNoTable) no schema holds,
     ' before Table_System is written.
     <Fact>
     Public Sub SystemSettingsOpenFromTheTreeAndTheirSaveStopsAtTheSequenceCheck()
@@ -452,7 +452,7 @@ Public Class AdminTests
 
     ' The system settings' IN add-info button opens the field setup with the company's IN
     ' fields (vewCustomField) as the chosen ones. Its grid set-up stops at the Code and Name columns the view lacks
-    ' (XtraFrmStorageAddInfoSetupScreen.4.vb:71); moving and saving fields go by hidden names
+    ' (XtraFrmStorageAddInfoSetupScreen.SelectedFieldGrid.vb:71); moving and saving fields go by hidden names
     ' (MagicStringEnum), so Accept without changes closes the setup and writes nothing.
     <Fact>
     Public Sub InAddInfoSetupOpensFromTheSystemSettingsWithTheCompanysFields()
@@ -678,8 +678,8 @@ Public Class AdminTests
     ' imports into, maps the file's columns to the product table's and Finish writes the rows.
     ' Without a path it stays on the settings step; Finish with nothing mapped writes nothing.
     ' An Excel file's sheets are read through OleDb (host): the wizard falls back to the
-    ' database's tables (its two lists were created by nothing, XtraFrmImport.4.vb:10-11), whose
-    ' Next reads the import kinds GetTable lists (DataNames, XtraFrmImport.3.vb:130).
+    ' database's tables (its two lists were created by nothing, XtraFrmImport.FileReading.vb:10-11), whose
+    ' Next reads the import kinds GetTable lists (DataNames, XtraFrmImport.WizardButtons.vb:130).
     <Fact>
     Public Sub ImportWritesTheMappedColumnsOfTheFileIntoTheProducts()
         Using session = ProgramSession.Start()

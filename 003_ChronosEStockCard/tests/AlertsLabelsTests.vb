@@ -241,7 +241,7 @@ Public Class AlertsLabelsTests
             events.FocusedRowHandle = DevExpress.XtraGrid.GridControl.InvalidRowHandle
             events.FocusedRowHandle = 0
             ' The item is ticked in the item search as its list shows it (the search's inventory
-            ' filter lists items by their type's group, Common.15.vb:174; this item has no type).
+            ' filter lists items by their type's group, Common.KeywordSearches.vb:174; this item has no type).
             Answering(Sub() Ctl(Of Button)(frm, "cmdAddItem").PerformClick(),
                       onScreen:=Sub(search)
                                     Dim list = Ctl(Of CheckedListBox)(search, "chklistItemCode")
@@ -406,7 +406,7 @@ Public Class AlertsLabelsTests
     ' The label designer (the navigation bar's entry) opens with the operations a label can be
     ' designed for; a text field dragged from the tool box takes the print item, text, font and
     ' orientation set in the editors. The save then asks for a printer picked from the installed
-    ' ones: this host has none (XtraFrmLabelDesigner.2.vb:142), so nothing is saved; with a printer
+    ' ones: this host has none (XtraFrmLabelDesigner.LoadLookups.vb:142), so nothing is saved; with a printer
     ' and paper named as if picked, the field is saved under its print item, which the printing
     ' engine looks its value up by; Clear after the save starts a new label.
     <Fact>

@@ -5,7 +5,7 @@ Imports Chronos.EStockCard.Tests.MasterDataJobsTests
 
 ' The master-data editors of suppliers, tax schemes and cost centres: the list
 ' (XtraUserCtrlGeneralViewer) with its TableName, New, the editor filled and saved, the row its
-' class writes read back. The lists' own queries are blank in the first commit (Common.11.vb:181-202
+' class writes read back. The lists' own queries are blank in the first commit (Common.ReportSupplierAndCustomerLookups.vb:181-202
 ' LookupSupplier, :413/416 LookupCostCenter, :461/464 LookupTaxScheme), so the list stops loading
 ' there and each save stops afterwards where it mirrors the new row into that never-loaded list.
 Public Class MasterDataEditorsTests
@@ -123,7 +123,7 @@ Public Class MasterDataEditorsTests
     ' In the supplier editor, a group typed into the group box is offered for the list and,
     ' answered Yes, joins the groups the box lists (objSuppGroupList, which the editor's Load fills);
     ' "same as company address" copies the company's profile (LookupCompanyProfile) into the ship-to fields,
-    ' which the save writes. The typed group is listed with its description only (XtraFrmSupplier.4.vb:45-49):
+    ' which the save writes. The typed group is listed with its description only (XtraFrmSupplier.ValidationAndCompanyAddress.vb:45-49):
     ' it has no SupplierGroupId for the box's value, so the supplier is saved without a group and no save
     ' writes the group. With no linked items the save queues one "Header" row, which its second statement
     ' now reads as "Header" (it compared "item", which no screen sends, and built the items' broken SQL);

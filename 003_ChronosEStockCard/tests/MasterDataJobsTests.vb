@@ -307,7 +307,7 @@ Public Class MasterDataJobsTests
                        End Sub, New List(Of String))
             Assert.Equal("HW|False", locked)
             Assert.Equal("PCS", CStr(Common.LookupUOM(session.Db, Globals.g_CompanyID, "pcs", True)("UOM_code")))
-            ' The group list and the group boxes (ActiveRecord True) list the active groups only: the voided OLD led the list (Common.12.vb:297).
+            ' The group list and the group boxes (ActiveRecord True) list the active groups only: the voided OLD led the list (Common.ShippingCustomerAndItemGroupLookups.vb:297).
             Assert.Equal({"TOOLS"}, Common.LookupItemGroup(session.Db, Globals.g_CompanyID, True).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("item_group_code"))).ToArray())
         End Using
     End Sub
@@ -316,7 +316,7 @@ Public Class MasterDataJobsTests
     ' general editor and listed, their editors' boxes captioned for their kind (named as setFormControls compares it,
     ' "Unit"/"TxnTask", not iEditor's "UOM"/"SR_TYPE"). The unit's and the type's saves are told as saved; the shipping method's save writes the
     ' row and then stops: its SQL commits a transaction it never began (clsShippingMethod.vb:188). Left so:
-    ' past it the editor's custom fields go to table "ShippingMethod" (XtraFrmGeneralEditor.3.vb:548), the
+    ' past it the editor's custom fields go to table "ShippingMethod" (XtraFrmGeneralEditor.Save.vb:548), the
     ' list's own table, whose DELETE (clsCustomInfoOp.vb:65) would empty the list after every save.
     <Fact>
     Public Sub UnitAndShippingMethodAreAddedInTheGeneralEditorAndListed()
@@ -504,7 +504,7 @@ Public Class MasterDataJobsTests
         End Using
     End Sub
 
-    ' A transaction type added on the fly (the type box of the stock screens, XtraFrmRetrieve.10.vb:133)
+    ' A transaction type added on the fly (the type box of the stock screens, XtraFrmRetrieve.TxnTypeAndCurrency.vb:133)
     ' is queued with its text fields unset, so clsSrTxnType's save stops; it left its transaction open on
     ' the shared connection, and the unit saved next on that connection was rolled back with it.
     <Fact>
@@ -563,9 +563,9 @@ Public Class MasterDataJobsTests
             Next
             ' The packing, item group, shipping term, shipping method and transaction type are voided and said
             ' so (clsShippingMethod answers "" and clsSrTxnType "OK" when their update ran); moving them to the
-            ' void tab then stops: the void lists' given SQL reads the active rows too (Common.10.vb:165-170,
-            ' Common.12.vb:298-301, 64-65, 163-164), so the entry is there already; the transaction types' selects
-            ' six of the active list's nine columns (Common.14.vb:79 and 99), so the row does not fit.
+            ' void tab then stops: the void lists' given SQL reads the active rows too (Common.ItemPackingAndLocationLookups.vb:165-170,
+            ' Common.ShippingCustomerAndItemGroupLookups.vb:298-301, 64-65, 163-164), so the entry is there already; the transaction types' selects
+            ' six of the active list's nine columns (Common.UserTxnTypeAndSerialLookups.vb:79 and 99), so the row does not fit.
             Dim terms As New XtraUserCtrlGeneralViewer With {.TableName = "SHIPPINGTERM"} ' no navigation entry gives it
             For Each list In {New With {.Open = CType(Function()
                                                           Click(main, "nvPacking")
@@ -591,7 +591,7 @@ Public Class MasterDataJobsTests
     ' Reuse on the void tab opens the general editor on the voided entry; its save (as an edit) brings
     ' a voided packing or payment term back (status 1) and the list takes it off the void tab, matching the entry by its
     ' code (Code). A reused unit is saved but stays void: clsUOM.Update writes no record status (Void adds
-    ' 128 to it), and its custom fields go to table UOM, the migration's unit table (XtraFrmGeneralEditor.3.vb:327).
+    ' 128 to it), and its custom fields go to table UOM, the migration's unit table (XtraFrmGeneralEditor.Save.vb:327).
     <Fact>
     Public Sub VoidedEntryIsReusedFromTheVoidTab()
         Using session = ProgramSession.Start()
@@ -630,7 +630,7 @@ Public Class MasterDataJobsTests
                 If list.Viewer = "frmCtrlTerm" Then list.Open.Invoke()
                 Assert.Equal(list.Left, CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlVoidItem").DataSource, DataView).Count)
             Next
-            ' The transaction types' void tab (its given SQL lists every type, Common.14.vb:79) names the code and description
+            ' The transaction types' void tab (its given SQL lists every type, Common.UserTxnTypeAndSerialLookups.vb:79) names the code and description
             ' Code/Desc, as the active list does: Reuse opens the editor on the type and its save is told as saved.
             session.Execute("INSERT INTO tblSrTxnType (strCode, strDesc, intStatusID, intCompanyID) VALUES ('ISS', 'Issue', 1, @p0)", Globals.g_CompanyID)
             Click(main, "nvSrTxnType")
@@ -653,8 +653,8 @@ Public Class MasterDataJobsTests
 
     ' New in the items' list opens the item screen (its unit, category and group boxes loaded); an item
     ' without a type is refused and not written. With a type the checks read the unit matrix the grid shows
-    ' and refuse an item without units (XtraFrmProduct.6.vb:132); a new item's matrix has no rows, and the
-    ' unit button stops at OriginallDs, which nothing fills (XtraFrmProduct.7.vb:112).
+    ' and refuse an item without units (XtraFrmProduct.ValidationAndUpdate.vb:132); a new item's matrix has no rows, and the
+    ' unit button stops at OriginallDs, which nothing fills (XtraFrmProduct.PriceAndLinkButtons.vb:112).
     <Fact>
     Public Sub ItemScreenOpensFromTheItemsListAndRefusesAnItemWithoutType()
         Using session = ProgramSession.Start()
@@ -685,7 +685,7 @@ Public Class MasterDataJobsTests
 
     ' The items' navigation link lists the items clsItemMaster keeps (a voided one on the void tab).
     ' Modify opens the item screen filled from the list's row; its details' load then stops at
-    ' LookupItemDetail's given SQL (Common.4.vb:386: alias d joined nowhere, in_ictrn_c/in_soptemp written by nothing).
+    ' LookupItemDetail's given SQL (Common.LabelAndItemLookups.vb:386: alias d joined nowhere, in_ictrn_c/in_soptemp written by nothing).
     ' Void reads clsItemMaster's own answer (Data has been void) and moves the item to the void tab; Reuse
     ' there opens the item screen and then looks for the item in the list's own table (ITEM).
     <Fact>
@@ -781,7 +781,7 @@ Public Class MasterDataJobsTests
 
     ' The locations' navigation link shows the maintenance screen, whose Load reads the locations
     ' clsLocation writes (tblLocation) and relates them to a parent-child copy (dsParentChild) that no
-    ' line fills, by a locParentID no list has (XtraFrmLocationMaintenance.3.vb:158): the screen stops there.
+    ' line fills, by a locParentID no list has (XtraFrmLocationMaintenance.LocationMapAndRacks.vb:158): the screen stops there.
     <Fact>
     Public Sub LocationLinkStopsAtTheParentChildRelation()
         Using session = ProgramSession.Start()

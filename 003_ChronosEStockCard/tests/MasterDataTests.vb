@@ -92,7 +92,7 @@ Public Class MasterDataTests
     ' The item search by group (all types: the reports' item filter, XtraUserctrlGC.cmdItemFilter;
     ' inventory: the transaction screens' item search) lists the group's items of that type and hands the
     ' ticked one on: its SQL had AND twice before the type clause, and its FROM lacked the item type groups
-    ' the type clause names (Common.14.vb; joined as the keyword search joins them).
+    ' the type clause names (Common.UserTxnTypeAndSerialLookups.vb; joined as the keyword search joins them).
     <Fact>
     Public Sub ItemSearchByGroupListsTheItemsOfTheTypeAndHandsOneOn()
         Using session = ProgramSession.Start()

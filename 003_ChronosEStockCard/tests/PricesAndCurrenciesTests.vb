@@ -51,7 +51,7 @@ Public Class PricesAndCurrenciesTests
 
     ' The resource centre's product price node opens the price screen in a tab and reads it
     ' (StartInitScreen). The first step binds the currency box and captions its Value column,
-    ' which the currency list (Common.LookupCurrency, Common.6.vb:339) does not select
+    ' which the currency list (Common.LookupCurrency, Common.PaymentAndCurrencyLookups.vb:339) does not select
     ' (ResourceCommon.vb:114): the read stops there and no price is listed or saved. (Behind it
     ' the list is chosen by comparing the table name with hidden texts, GetText(2415374)/(2415718),
     ' XtraFrmProductPrice.vb:292/309; the navigation bar's price links show the screen without
@@ -74,11 +74,11 @@ Public Class PricesAndCurrenciesTests
     ' and the currency rate dialog (XtraFrmCurrency.AddCurrencyOnFly) on that currency of the list
     ' (tblCurrency, and tblCurrency_temp for those typed in). The dialog reads the currency's
     ' rates through Common.LookupCurrencyConvertDetail, whose given SQL returns the currency's own
-    ' row as table CurrencyCodeList (Common.6.vb:409) where the rate grid and its save read
-    ' tbCurrencyConvert's rates (XtraFrmCurrency.3.vb:391): the grid stays empty, closing it saves
+    ' row as table CurrencyCodeList (Common.PaymentAndCurrencyLookups.vb:409) where the rate grid and its save read
+    ' tbCurrencyConvert's rates (XtraFrmCurrency.SaveAndLoad.vb:391): the grid stays empty, closing it saves
     ' nothing and the customer is told the currency is still not defined; the customer is saved.
     ' The dialog's New adds a rate row to those rates (dsDetail) under a hidden table name
-    ' (XtraFrmCurrency.4.vb:33, cV8pjxMN6(2320760)): it stops there.
+    ' (XtraFrmCurrency.RateGridValidation.vb:33, cV8pjxMN6(2320760)): it stops there.
     <Fact>
     Public Sub CustomerCurrencyWithoutRateOpensTheRateDialog()
         Using session = ProgramSession.Start()
@@ -108,8 +108,8 @@ Public Class PricesAndCurrenciesTests
     ' Once the rate dialog closes, the currency is checked again for a rate into the base
     ' currency in the company's rates (XtraFrmCurrency.AddCurrencyOnFly; it passed the company id as
     ' the target currency, so no rate was ever found). The dialog's own save stores nothing (its
-    ' rates are read as table CurrencyCodeList, Common.6.vb:409, where the save looks for
-    ' tbCurrencyConvert, XtraFrmCurrency.3.vb:52), so the rate comes in while it is open: no notice follows.
+    ' rates are read as table CurrencyCodeList, Common.PaymentAndCurrencyLookups.vb:409, where the save looks for
+    ' tbCurrencyConvert, XtraFrmCurrency.SaveAndLoad.vb:52), so the rate comes in while it is open: no notice follows.
     <Fact>
     Public Sub RateInPlaceWhenTheRateDialogClosesNeedsNoNotice()
         Using session = ProgramSession.Start()

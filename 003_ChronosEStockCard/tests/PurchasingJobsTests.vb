@@ -87,7 +87,7 @@ Public Class PurchasingJobsTests
     End Function
 
     ' The order tab opens from the purchase menu's button (its load stops at the supplier lookup,
-    ' whose SQL the first commit leaves empty: Common.11.vb:181); an item picked becomes a line with its
+    ' whose SQL the first commit leaves empty: Common.ReportSupplierAndCustomerLookups.vb:181); an item picked becomes a line with its
     ' unit; an order saved as its save builds it is voided by the screen's Void, which now sends the
     ' order's type.
     <Fact>
@@ -108,7 +108,7 @@ Public Class PurchasingJobsTests
             ' into the unit list (nothing had created it; the look-up names its columns UOM and
             ' Description); the line's add then asks for the item code (it was handed a filter text)
             ' under the supplier (the box keeps the code before the blank detail lookup stops,
-            ' Common.11.vb:262), finds it with its unit, numbers it (rowCount, which neither the
+            ' Common.ReportSupplierAndCustomerLookups.vb:262), finds it with its unit, numbers it (rowCount, which neither the
             ' look-up nor the line table had) and adds it as a line under the line table's names
             ' (the look-up named the unit and price PUOM and Price)
             session.Execute("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, strItemUOM, intCompanyID) VALUES ('BOLT', 'Bolt', 'PCS', @p0)", Globals.g_CompanyID)
@@ -119,9 +119,9 @@ Public Class PurchasingJobsTests
             box("glkItem").EditValue = "BOLT"
             Dim lines = MasterDataJobsTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(screen, "gv")
             Assert.Equal({"BOLT|PCS|0"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "ItemCode") & "|" & lines.GetRowCellValue(i, "UOM") & "|" & lines.GetRowCellValue(i, "rowCount")))
-            ' the grid locks every column but those of another design (po_R_*, XtraFrmPurchaseOrder.7.vb:104);
+            ' the grid locks every column but those of another design (po_R_*, XtraFrmPurchaseOrder.GridRecordsAndNetAmount.vb:104);
             ' a quantity set anyway stops at the line total, which reads and writes another design's
-            ' columns (PRICE, QUANTITY, GST_ID, LINE_AMOUNT: .8.vb:75-100), so the save, given its
+            ' columns (PRICE, QUANTITY, GST_ID, LINE_AMOUNT: XtraFrmPurchaseOrder.SupplierAndSearchEvents.vb:75-100), so the save, given its
             ' currency, term and price, refuses the line without a total
             Assert.IsType(Of NullReferenceException)(Record.Exception(Sub() lines.SetRowCellValue(0, "Qty", 5)))
             lines.SetRowCellValue(0, "ItemPrice", 2)
@@ -196,7 +196,7 @@ Public Class PurchasingJobsTests
 
             ' Load from Excel: asked to replace the lines (Yes), the workbook picked in the open-file
             ' dialog goes to the reader, which opens it through OleDb, which Mono lacks
-            ' (XtraFrmPurchaseOrder.12.vb:240): the host's error shows, then the load's own
+            ' (XtraFrmPurchaseOrder.CurrencyAndExcelImport.vb:240): the host's error shows, then the load's own
             Dim book = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".xls")
             IO.File.WriteAllText(book, "")
             boxes.OnDialog = Sub(dialog) ' the file typed into the dialog and Open pressed
@@ -264,7 +264,7 @@ Public Class PurchasingJobsTests
 
             ' the tab loads the note as its list's row hands it over and its Convert To menu hands
             ' the loaded note on to the goods return tab (the load filled one object, the menu read
-            ' another, neither created). The row's header read (clsNewGoodsReceiving.4.vb:150)
+            ' another, neither created). The row's header read (clsNewGoodsReceiving.TransactionMaster.vb:150)
             ' finds nothing yet, so the note's number stays blank.
             session.Execute("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, StrItemType, intStatus, intCompanyID) VALUES ('BOLT', 'Bolt', 'MERCHANDISE', 1, @p0)", Globals.g_CompanyID)
             session.Execute("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, StrItemType, intStatus, intCompanyID) VALUES ('FIX', 'Fitting', 'SERVICE', 1, @p0)", Globals.g_CompanyID)
@@ -273,7 +273,7 @@ Public Class PurchasingJobsTests
             Application.DoEvents()
             Dim screen = main.CtrlFrmGoodsReceiving
             ' the item box lists the stock items and the services box the services, as the load's lookups
-            ' fill them after the step it stops at (XtraFrmGoodsReceiving.4.vb:292; both listed every item:
+            ' fill them after the step it stops at (XtraFrmGoodsReceiving.InitAndClearScreen.vb:292; both listed every item:
             ' the tab's item lookup dropped the kind it was asked for)
             Record.Exception(Sub() GetType(XtraFrmGoodsReceiving).GetMethod("BindLookupToGrid", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, Nothing))
             Assert.Equal({"BOLT", "FIX"}, {"glkItem", "glkServices"}.Select(Function(n)
@@ -292,7 +292,7 @@ Public Class PurchasingJobsTests
             ' own, created empty) under the receipt's type name (the receiving sent a resource holding
             ' its own name) and hands it on in a key list (nothing had created it) to the receipt's
             ' header and lines, whose reads answer other types ("Type", "GRT") from tables of another
-            ' design (clsNewGoodsReceiving.4.vb:382, .5.vb:259): nothing is loaded
+            ' design (clsNewGoodsReceiving.TransactionMaster.vb:382, clsNewGoodsReceiving.TransactionDetail.vb:259): nothing is loaded
             SetMember(screen, "CurrentRevNo", rev)
             MasterDataJobsTests.Member(Of Control)(screen, "txtPoNo").Text = po.MasterRow.strTxnNo
             GetType(XtraFrmGoodsReceiving).GetMethod("PopulateConvertToInfo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, Nothing)
@@ -307,7 +307,7 @@ Public Class PurchasingJobsTests
             Dim units = MasterDataJobsTests.Member(Of DataSet)(screen, "m_dsUOM").Tables("UOM")
             Assert.Equal({"BOLT|PCS"}, units.Rows.Cast(Of DataRow).Select(Function(r) r("ItemCode") & "|" & r("UOM")))
 
-            ' a new note, as the tab's load sets it after the step it stops at (XtraFrmGoodsReceiving.4.vb:292):
+            ' a new note, as the tab's load sets it after the step it stops at (XtraFrmGoodsReceiving.InitAndClearScreen.vb:292):
             ' the revision box and Void read the open note the load and Clear fill (they read copies nothing set)
             GetType(XtraFrmGoodsReceiving).GetMethod("InitDefaultValue", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, Nothing)
             CType(GetType(XtraFrmGoodsReceiving).GetProperty("txtRevision", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), Control).Text = "7"
@@ -329,7 +329,7 @@ Public Class PurchasingJobsTests
             ' nothing created (the check threw on every such line): the line passes on to the save, which
             ' reads the open note as Clear and the load set it (its piece kept copies of number, revision
             ' and revision text that nothing set: the typed revision's compare threw) and stops at the
-            ' line's columns, which no table carries (SupplyServiceItem, XtraFrmGoodsReceiving.6.vb:123)
+            ' line's columns, which no table carries (SupplyServiceItem, XtraFrmGoodsReceiving.RevDetailValues.vb:123)
             Record.Exception(Sub() MasterDataJobsTests.Member(Of DevExpress.XtraEditors.BaseEdit)(screen, "glkSupplier").EditValue = "S1") ' its details' read stops at Common.LookupSupplier
             MasterDataJobsTests.Member(Of Control)(screen, "txtSuppDoNO").Text = "DO-10"
             Dim freeText As New DataTable : freeText.Columns.Add("ItemCode") : freeText.Columns.Add("ItemDesc") : freeText.Columns.Add("Qty") : freeText.Columns.Add("UOM")
@@ -346,7 +346,7 @@ Public Class PurchasingJobsTests
             Assert.DoesNotContain("VerifyInput", saveStop)
             Assert.Contains("ContructValueForRevDetail", saveStop)
             ' a line of 10 received, split by a quantity of 3, becomes lines of 3, 3, 3 and 1 at its unit rate
-            ' (it made three lines of 10, counted from the 3, and put the 3 in their unit rate: XtraFrmGoodsReceiving.16.vb:280-288)
+            ' (it made three lines of 10, counted from the 3, and put the 3 in their unit rate: XtraFrmGoodsReceiving.LocationPrintAndServices.vb:280-288)
             Dim received As New DataTable : received.Columns.Add("Com_Item_ItemQty", GetType(Double)) : received.Columns.Add("Com_Flex_UnitRate", GetType(Double)) : received.Columns.Add("Com_Tab_RowID", GetType(Integer))
             received.Rows.Add(10.0, 2.5, 1)
             gv.Columns.AddRange({"Com_Item_ItemQty", "Com_Flex_UnitRate"}.Select(Function(n) New DevExpress.XtraGrid.Columns.GridColumn With {.FieldName = n}).ToArray()) ' the line's quantity and rate columns
@@ -421,7 +421,7 @@ Public Class PurchasingJobsTests
             Assert.Equal({"ALERT_NEGATIVE_SUPPLIER_STMT_EQUAL", "Msg_ENTER_CURRENCY"}, boxes.Texts.Select(Function(t) t.Split("|"c)(0)))
 
             ' Void, answered Yes, ends the bill's revisions (no next revision, no final update); the list
-            ' refresh after it runs in hidden column names (XtraFrmPurchaseBill.5.vb:386-392)
+            ' refresh after it runs in hidden column names (XtraFrmPurchaseBill.EnableEntryAndSaveCheck.vb:386-392)
             SetMember(screen, "m_TxnNo", bill.MasterRow.strTxnNo)
             boxes.Texts.Clear()
             Record.Exception(Sub() Click(screen, "cmdVoid_Click"))
@@ -500,7 +500,7 @@ Public Class PurchasingJobsTests
             Next
             ' a press on the listed bill loads it (the press compared the search with "Bill", the list's
             ' search with "PO": no listed bill loaded); its header's supplier then stops at the blank
-            ' supplier lookup (Common.11.vb:262)
+            ' supplier lookup (Common.ReportSupplierAndCustomerLookups.vb:262)
             Dim grid = MasterDataJobsTests.Member(Of DevExpress.XtraGrid.GridControl)(screen, "gcTxnList")
             Dim cells = grid.Controls.OfType(Of DataGridView)().Single()
             Dim cell = cells.GetCellDisplayRectangle(0, 0, False)
@@ -581,7 +581,7 @@ Public Class PurchasingJobsTests
             Assert.False(button("cmdSave").Enabled Or button("cmdAutoFill").Enabled)
             session.Execute("UPDATE tblPurchasePayTxn_Revision_Master SET RecordStatus = 'Active' WHERE PurchasePaytRevisionNo = @p0", rev)
             ' the list's pick reads the row's order number (the list's view had none: the pick threw on it)
-            ' and goes on to the header's load, which stops at the supplier's blank lookup SQL (Common.11.vb:262)
+            ' and goes on to the header's load, which stops at the supplier's blank lookup SQL (Common.ReportSupplierAndCustomerLookups.vb:262)
             Dim listed = New clsNewPurchasePayment(session.Db).GetPurchasePaymentDetail(Globals.g_CompanyID, New clsNewPurchasePayment.SearchPurchasePaymentCriteria With {
                 .strPurchasePayNo = pay.MasterRow.strTxnNo, .strSupplier = "", .strStatus = "", .SupplierName = "", .CreatorUser = "", .ModUser = ""}).Tables("Master").Rows(0)
             Dim pick = Record.Exception(Sub() GetType(XtraFrmPurchasePayment).GetMethod("GetTxnMasterRow", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {listed}))
@@ -598,7 +598,7 @@ Public Class PurchasingJobsTests
             session.Execute("INSERT INTO Supplier_Statement (Supp_Code, CompanyID, Supp_Debit, Supp_Credit, Supp_Balance, Supp_Reference) VALUES ('S1', @p0, 4, 0, 100, @p1)", Globals.g_CompanyID, pay.MasterRow.strTxnNo)
             For Each field In {({"txtStatus", "CONFIRMED"}), ({"glkSupplier", "S1"}), ({"txtPayAmount", 10}), ({"txtPayAmt", 10}), ({"txtTxnNo", pay.MasterRow.strTxnNo})}
                 Dim box = CType(GetType(XtraFrmPurchasePayment).GetProperty(CStr(field(0)), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DevExpress.XtraEditors.BaseEdit)
-                Record.Exception(Sub() box.EditValue = field(1)) ' the supplier's pick stops at its blank lookup SQL (Common.11.vb:262)
+                Record.Exception(Sub() box.EditValue = field(1)) ' the supplier's pick stops at its blank lookup SQL (Common.ReportSupplierAndCustomerLookups.vb:262)
             Next
             session.Db.CloseDB() ' which leaves the program's connection open
             boxes.Texts.Clear()
@@ -678,11 +678,11 @@ Public Class PurchasingJobsTests
             Assert.Equal({ret.MasterRow.strTxnNo, "Draft"}, {"TxnNo", "Status"}.Select(Function(c) CStr(session.Scalar("SELECT " & c & " FROM eStockCard_PurchaseReturn_rev WHERE RevTxnNo = @p0", rev))))
             Assert.Equal(2.0, CDbl(session.Scalar("SELECT ReturnQty FROM eStockCard_PurchaseReturn_rev_release_Det WHERE RevTxnNo = @p0 AND ItemCode = 'BOLT'", rev)))
             ' picked in the return tab's list: its lines stop at the line number no detail query returns
-            ' (XtraFrmGoodsReturn.4.vb:120); with none, its (empty) attachments load
+            ' (XtraFrmGoodsReturn.ConvertFromGoodsReceivingAndInit.vb:120); with none, its (empty) attachments load
             ' the serial scan's search lists the serials in stock (it passed "SerialNo", which lists
             ' nothing, where the dialog's type is "SERIAL"); the picked serial then goes to the receipt
             ' lines' query as the quoted list "'SN1'" where it takes one serial, from tables of another
-            ' design the schema lacks (XtraFrmGoodsReturn.11.vb:191, clsNewGoodsReturn.vb:307-311)
+            ' design the schema lacks (XtraFrmGoodsReturn.ConfirmSearchAndPrint.vb:191, clsNewGoodsReturn.vb:307-311)
             session.Execute("INSERT INTO StockTable (CompanyID, SerialNo, ItemCode, ItemUOM, LocationCode, Quantity, Status) VALUES (@p0, 'SN1', 'BOLT', 'PCS', 'A1', 1, 0)", Globals.g_CompanyID)
             Dim listed As New List(Of String)
             boxes.OnDialog = Sub(dialog)
@@ -717,7 +717,7 @@ Public Class PurchasingJobsTests
             Assert.Equal(1, CInt(session.Scalar("SELECT COUNT(*) FROM eStockCard_PurchaseReturn")))
             session.Execute("DELETE FROM eStockCard_PurchaseReturn_rev_release_Det WHERE RevTxnNo = @p0", rev)
             load.Invoke(screen, {picked.Rows(0)})
-            ' a return left without lines no longer shows the lines loaded before it (it kept them: XtraFrmGoodsReturn.9.vb:51)
+            ' a return left without lines no longer shows the lines loaded before it (it kept them: XtraFrmGoodsReturn.TxnDisplay.vb:51)
             Assert.Equal(0, lines.RowCount)
             Assert.Equal(0, CType(GetType(XtraFrmGoodsReturn).GetProperty("TempAttachment", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), DataTable).Rows.Count)
             ' Void, answered Yes, sets the return's revision VOID (its COMMIT had no BEGIN, so the tab showed it failed)
@@ -806,7 +806,7 @@ Public Class PurchasingJobsTests
             GetType(XtraFrmPurchaseOrder).GetMethod("mnuConvertToPurchaseInvoiceClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {New ToolStripMenuItem With {.Tag = "CONV_TO_PI"}, EventArgs.Empty})
             Assert.Contains("Msg_NO_BALANCE_TO_CONVERT", boxes.Texts.Last())
             ' an open receiving tab handed the order (as the handler does past its checks) takes it as
-            ' an order to receive ("PO"); it stops at the order lookup nothing fills (XtraFrmGoodsReceiving.3.vb:344)
+            ' an order to receive ("PO"); it stops at the order lookup nothing fills (XtraFrmGoodsReceiving.LoadAndConvertFromPurchaseOrder.vb:344)
             main.CallPurchaseModuleScreen(New XtraUserCtrlPurchaseMenu().Controls.Find("cmdGoodsReceive", True)(0).Text)
             Application.DoEvents()
             Dim halt = Record.Exception(Sub() main.CallGoodsReceivingToTabPage(XtraFrmMain.PurchaseModule.ViewGoodsReceiving, main.CtrlFrmGoodsReceiving, main.TpGoodsReceiving, convert, ""))
@@ -818,13 +818,13 @@ Public Class PurchasingJobsTests
     End Sub
 
     ' The bill's Confirm: the bill tab's Confirm (its load stops at hidden unit table names,
-    ' XtraFrmPurchaseBill.5.vb:176) on a saved bill. A revision that is no bill's is refused; the
+    ' XtraFrmPurchaseBill.EnableEntryAndSaveCheck.vb:176) on a saved bill. A revision that is no bill's is refused; the
     ' saved bill is open ('O', its revision's TxnNo and Status written by the insert), its revision
     ' is completed, the paid amounts go to the orders of PurchaseOrder (another design's table no
     ' order save writes: no row, clsPurchaseBill.vb:1530) and the lines' delivery numbers to the
     ' stock movements (none: the save writes no DONo, :1610); the confirm commits. The tab posts the
     ' statement of the supplier its box shows (none, as its load stopped: refused), says confirmed
-    ' and stops at its list, which its load never built (hidden names, XtraFrmPurchaseBill.5.vb:386).
+    ' and stops at its list, which its load never built (hidden names, XtraFrmPurchaseBill.EnableEntryAndSaveCheck.vb:386).
     <Fact>
     Public Sub SupplierBillIsConfirmedFromItsTabPastTheOrdersPaidAmounts()
         Dim failures As New List(Of Exception)
@@ -861,7 +861,7 @@ Public Class PurchasingJobsTests
     ' return's and the bill's advanced search fill the criteria their list search reads (they were
     ' three objects each, the dialog's never created) and the return's ship-to box writes the
     ' header's columns; the receiving's More Info opens on the note's header (its own set was never set). The receiving tab's list on the left takes its designer's columns; its load
-    ' then stops at the header table built with other column names (XtraFrmGoodsReceiving.4.vb:292).
+    ' then stops at the header table built with other column names (XtraFrmGoodsReceiving.InitAndClearScreen.vb:292).
     <Fact>
     Public Sub AttachmentLinksHandTheirFilesToTheSaveAndTheReturnsAdvancedSearchFillsItsCriteria()
         Dim failures As New List(Of Exception)
@@ -914,7 +914,7 @@ Public Class PurchasingJobsTests
     ' a view over them) for the search type every tab now passes (the dialog's "SUPPLIER"; four tabs
     ' passed "Supplier", which lists nothing) and hands the chosen one to the tab's supplier box. The
     ' supplier's details are then read by LookupSupplier, whose SQL the first commit leaves empty
-    ' (Common.11.vb:262).
+    ' (Common.ReportSupplierAndCustomerLookups.vb:262).
     <Fact>
     Public Sub SupplierPickOfEachTabHandsTheChosenSupplierToItsSupplierBox()
         Dim failures As New List(Of Exception)
@@ -948,7 +948,7 @@ Public Class PurchasingJobsTests
                 ' the box's add-new row ("-Create New-", ResourceCommon.PopulateSupplierLookup) opens the supplier
                 ' form where the tab compares that value (the receiving and the bill compared "<Not in list>" and
                 ' Msg_ADD_NEW_ENTRY; the order's "<ADD NEW>" and the payment's "ADDNEW" differ): it stops at the
-                ' form's blank schema SQL (Common.11.vb:222)
+                ' form's blank schema SQL (Common.ReportSupplierAndCustomerLookups.vb:222)
                 Dim addNew = Record.Exception(Sub() supplierBox.EditValue = "-Create New-")
                 Assert.Equal(entry & ":" & (entry <> "cmdPO" AndAlso entry <> "cmdPurchasePayment"), entry & ":" & (addNew IsNot Nothing AndAlso addNew.StackTrace.Contains("AddNewSupplierOnFly")))
                 screen.FindForm().Dispose()
@@ -961,11 +961,11 @@ Public Class PurchasingJobsTests
 
     ' The goods return, supplier bill and supplier payment from their screens: the return, bill and payment buttons of the purchase menu
     ' open their tabs; Save with no supplier chosen (the supplier lookup's SQL is blank in the first
-    ' commit, Common.11.vb:181) is refused by each screen's own check and writes nothing.
+    ' commit, Common.ReportSupplierAndCustomerLookups.vb:181) is refused by each screen's own check and writes nothing.
     <Fact>
     Public Sub ReturnBillAndPaymentTabsOpenFromTheMenuAndRefuseASaveWithoutSupplier()
-        ' The loads stop part way (return and payment: the supplier lookup's blank SQL, Common.11.vb:181,
-        ' bill: hidden unit table names, XtraFrmPurchaseBill.5.vb:176); the program's start hands such
+        ' The loads stop part way (return and payment: the supplier lookup's blank SQL, Common.ReportSupplierAndCustomerLookups.vb:181,
+        ' bill: hidden unit table names, XtraFrmPurchaseBill.EnableEntryAndSaveCheck.vb:176); the program's start hands such
         ' exceptions to its handler (modStartup.vb:87) and the screen stays in its tab, as here.
         Dim failures As New List(Of Exception)
         Dim recordFailure As Threading.ThreadExceptionEventHandler = Sub(o, ev) failures.Add(ev.Exception)

@@ -214,7 +214,7 @@ Public Class ReportJobsTests
             Assert.Empty(s.Messages)
             ' The cycle count by transaction node opens in a tab of its own and lists the counted line;
             ' its lines' filter and their relation read a TxnCode column neither query has
-            ' (XtraUserctrlGC.23.vb:37/60): no lines, and the relation fails.
+            ' (XtraUserctrlGC.ReportsST001ST003.vb:37/60): no lines, and the relation fails.
             reports.SelectedNode = reports.Nodes(1)
             Invoke(groupTab, "tvreport_KeyDown", reports, New KeyEventArgs(Keys.Enter))
             Dim counted = CType(dataSet.GetValue(s.Tabs().SelectedTabPage.Tag), DataSet).Tables("InventoryDetails")
@@ -320,7 +320,7 @@ Public Class ReportJobsTests
     ' RunReportIV007, whose month-end query (clsReports.GetMonthEndReport) sums per item, store and lot the goods received in the month (goods-receiving lines) and before it (its
     ' opening balance, OPQty). The tab then relates the lines to their stock card lines, which
     ' stops: the month-end lines have no key (PKey) and the stock on hand (v_stock_balance) no
-    ' sequence, transaction date or key (AutoSeq, TransDate, Ref1Key: XtraUserCtrlMonthEnd.3.vb:102-122).
+    ' sequence, transaction date or key (AutoSeq, TransDate, Ref1Key: XtraUserCtrlMonthEnd.DateFiltersAndReportIV007.vb:102-122).
     <Fact>
     Public Sub MonthEndNodeOpensTheMonthEndTab()
         Using s As New Session()
@@ -413,7 +413,7 @@ Public Class ReportJobsTests
 
     ' The alert details node opens the alert tab, its range box setting its dates, its event box listing the alerts defined;
     ' Find (cmdFind.Click) runs the alert query,
-    ' which the resources hold hidden (Rpt_AlertInventory_SQL1.., clsReports.18.vb:31).
+    ' which the resources hold hidden (Rpt_AlertInventory_SQL1.., clsReports.AlertDetails.vb:31).
     <Fact>
     Public Sub AlertDetailsFindRunsTheReport()
         Using s As New Session()
@@ -519,7 +519,7 @@ Public Class ReportJobsTests
             ' A sales order's print reads its lines through the order class's DB (GetTransactionDetail),
             ' the connection it was given, and previews the chosen layout under the company heading.
             ' Its header and lines stay empty: the preview's type "SO" is none of the reads' cases
-            ' (SO_INQ/DB_INQ, clsNewSalesOrder.5.vb:330; New/Detail, .7.vb:31).
+            ' (SO_INQ/DB_INQ, clsNewSalesOrder.TransactionMaster.vb:330; New/Detail, clsNewSalesOrder.TransactionDetailAndSaveMaster.vb:31).
             Dim orderLayout As New IO.MemoryStream
             Call New XtraRptSalesOrder().SaveLayout(orderLayout)
             s.Program.Execute("INSERT INTO report (document, type, layout) VALUES ('Voucher', 'SalesOrder', @p0)", orderLayout.ToArray())
@@ -567,7 +567,7 @@ Public Class ReportJobsTests
 
             ' The preview given that choice asks for the type's default layout, which stops at the
             ' look-up of the document type's id: Common.GetIDValue has no case for it (frmStockCardNew),
-            ' before LookupDefaultDoc's blank SQL (Common.11.vb:117).
+            ' before LookupDefaultDoc's blank SQL (Common.ReportSupplierAndCustomerLookups.vb:117).
             s.OnDialog = Function(f)
                              If Not TypeOf f Is XtraFrmDocSelector Then Return False
                              Press(f, "Ok")
@@ -637,13 +637,13 @@ Public Class ReportJobsTests
     End Sub
 
     ' A report row opens its document read-only: GetPurchaseViewScreen (what XtraUserctrlGC's
-    ' row double-click calls; the double-click's report types are hidden: XtraUserctrlGC.57.vb:33)
+    ' row double-click calls; the double-click's report types are hidden: XtraUserctrlGC.DrillDownDoubleClick.vb:33)
     ' shows the payment form as a dialog in view mode. Its load stops at the supplier lookup, whose SQL
-    ' the first commit leaves empty (Common.11.vb:181), before InitScreenMode loads the payment and
+    ' the first commit leaves empty (Common.ReportSupplierAndCustomerLookups.vb:181), before InitScreenMode loads the payment and
     ' turns Save, Confirm and Void off; the program's start hands that to its handler (modStartup.vb:87).
     ' A sales return's row opens the return form the same way (GetSalesViewScreen); its load stops
     ' sooner, formatting its line grid at a return code column of another design that its grid lacks
-    ' (XtraFrmSalesReturn.9.vb:216).
+    ' (XtraFrmSalesReturn.GridColumnFormat.vb:216).
     <Fact>
     Public Sub ReportRowOpensItsDocumentReadOnly()
         Using s As New Session()
@@ -682,7 +682,7 @@ Public Class ReportJobsTests
 
     ' The utilities tree's document designer node opens the designer centre (CallGeneralFormToTab,
     ' CallRptDesign, XtraFrmRptDesign.InitScreen), which stops at its document list: the SQL and table
-    ' name of Common.LookupReport are hidden (Common.11.vb:62-63). The designer's save SQL is hidden too
+    ' name of Common.LookupReport are hidden (Common.ReportSupplierAndCustomerLookups.vb:62-63). The designer's save SQL is hidden too
     ' (BtnSaveHandler.vb:74-78).
     <Fact>
     Public Sub DesignerCentreStopsAtItsHiddenDocumentList()

@@ -169,9 +169,9 @@ Public Class SalesTests
             ' return's blank header row takes its TxnID and AdjustedPrice (its scheme lacked them) and its
             ' grid's column lists are created; formatting its line grid then stops at a return code
             ' column ("ReturnCodeColumn", with POS and outlet columns of another design) that neither its
-            ' line scheme nor its grid has (XtraFrmSalesReturn.9.vb:216). The invoice builds
+            ' line scheme nor its grid has (XtraFrmSalesReturn.GridColumnFormat.vb:216). The invoice builds
             ' its unit lookup, clears its document, formats its line grid and stops at the customer lookup,
-            ' whose SQL and table name are blank (Common.11.vb:291). The delivery order builds its unit
+            ' whose SQL and table name are blank (Common.ReportSupplierAndCustomerLookups.vb:291). The delivery order builds its unit
             ' lookup and list panel, clears its document and stops at the currency lookup, which reads a
             ' rate column "Value" the currency query (Common.LookupCurrency) does not select.
             For Each t In {Tuple.Create(CType(s.Main.CtrlFrmSalesPicking, Form), "'DocNo'", "Sales Picking List No"),
@@ -278,7 +278,7 @@ Public Class SalesTests
     ' customer's phone, fax and contact under the names Common.LookupCustomer selects them
     ' (phone_no_1_contact, fax_no_1_contact, contact_person) and stop at the address lines, which it
     ' does not select (only address_id); the invoice reads what its load, stopped at the blank
-    ' LookupCustomerBasic (Common.11.vb:291), never filled. The box's "-Create New-" row opens the new
+    ' LookupCustomerBasic (Common.ReportSupplierAndCustomerLookups.vb:291), never filled. The box's "-Create New-" row opens the new
     ' customer's form on the delivery order too (it compared "<New>") and the invoice, each stopping
     ' at the customer schema's blank SQL (Common.LookupCustomerSchema).
     <Fact>
@@ -429,9 +429,9 @@ Public Class SalesTests
     End Sub
 
     ' The quotation from its screen: the tab's first tick clears it (ClearScreen, as here), then stops at the
-    ' customer lookup's stripped SQL (Common.11.vb:291). Its Save, given customer, currency, payment term, a
+    ' customer lookup's stripped SQL (Common.ReportSupplierAndCustomerLookups.vb:291). Its Save, given customer, currency, payment term, a
     ' line and the net amount (CalculateNetAmount reads a "NetAmount" summary; the grid defines no
-    ' summary on any column, XtraFrmSalesQuotation.8.vb:259), writes the quotation with the line's
+    ' summary on any column, XtraFrmSalesQuotation.DetailGridRecords.vb:259), writes the quotation with the line's
     ' price and total and says so; reopened and saved again it keeps its ship-to; then Print previews it.
     <Fact>
     Public Sub QuotationScreenSavesItsLines()
@@ -456,7 +456,7 @@ Public Class SalesTests
                 ' it joins nowhere: the revision's own columns; the criteria read the advanced search's result,
                 ' which nothing created, as Advanced Search's seeding did), then stops at the list panel's
                 ' columns, whose designer names (TXNNO, Rev, STATUS, DATE, INTREVNO) are the save's relist's,
-                ' not the search's and the row load's (XtraFrmSalesQuotation.10.vb:334). Its customer and status
+                ' not the search's and the row load's (XtraFrmSalesQuotation.MasterLoadAndVoid.vb:334). Its customer and status
                 ' filters name the revision's customer and status (they named the header's, ST, which has neither:
                 ' nothing was listed). The status box lists the statuses (its fill takes the search choice
                 ' "DefaultSearch", which the list's one choice, project-added "Quotation No", did not meet: it
@@ -489,7 +489,7 @@ Public Class SalesTests
                 ' Dated 14 whole days before its expiry, its Valid For box shows 14 (the load finds the days among
                 ' the box's entries as text; the designer's entries were numbers, so the box kept the 30 days it
                 ' had). The screen's save stamps the date with the time of day, so one it saved counts a day short
-                ' and keeps the box as it was (XtraFrmSalesQuotation.10.vb:188, 6.vb:357).
+                ' and keeps the box as it was (XtraFrmSalesQuotation.MasterLoadAndVoid.vb:188, 6.vb:357).
                 Assert.Equal("14", CStr(CType(screen.Controls.Find("cmbValidFor", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue))
                 Assert.Empty(lines.Rows) ' (its lines are read through the quotation's order: none, clsSalesQuotation.vb:684)
                 lines.Rows.Add(kept)
@@ -583,7 +583,7 @@ Public Class SalesTests
     ' takes the screen's type "SARP"; given lines with the columns it reads (the screen's grid set
     ' plus the invoice number as txns_si_rev_rel_dtl_Reserved_Col2: the screen passes intRowHandle,
     ' AmtAllocated, AmtOutstanding instead, read from cells RowHandle, Amt Outstanding, Invoice No
-    ' that neither its grid's scheme nor its invoice query has, XtraFrmSalesReceivePayment.9.vb:251-255), it is refused
+    ' that neither its grid's scheme nor its invoice query has, XtraFrmSalesReceivePayment.SaveConfirmAndSearch.vb:251-255), it is refused
     ' while the invoice's receiving ratio is 0, then confirms and closes the invoice paid in full.
     ' Its void (the screen's type too) marks the revision void.
     <Fact>
@@ -639,7 +639,7 @@ Public Class SalesTests
                 Assert.Equal(1, CInt(s.Rows("SELECT COUNT(*) FROM AuditTrailMain WHERE TxnNo = '" & r.MasterRow.strTxnNo & "'").Rows(0)(0)))
                 Assert.Empty(s.Messages)
                 ' The tab's Confirm takes the draft as open (its open check said open only once a line was closed) and goes on to
-                ' the class's confirm, which finds no invoice in the rows the tab hands on (.9.vb:251-255): nothing is confirmed.
+                ' the class's confirm, which finds no invoice in the rows the tab hands on (XtraFrmSalesReceivePayment.SaveConfirmAndSearch.vb:251-255): nothing is confirmed.
                 Dim prop = Function(n As String) screen.GetType().GetProperty(n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                 prop("g_intRevTxnNo").SetValue(screen, rev) : prop("g_strTxnNo").SetValue(screen, r.MasterRow.strTxnNo)
                 Click(screen.Controls.Find("cmdConfirm", True).Single())
@@ -702,7 +702,7 @@ Public Class SalesTests
     ' compared "PA"/"PK"/"SO", no item of the search box) opens it (GetTxnMasterRow), its header is
     ' found by the revision the save keeps, and filling the screen stops: the header query's
     ' columns (So_no, PackNo, CurrencyCode, ...) meet none of the names it reads (lngCustomerID,
-    ' ...), XtraFrmPackList.8.vb:51. The screen's Confirm confirms
+    ' ...), XtraFrmPackList.MasterDataAndPackSearch.vb:51. The screen's Confirm confirms
     ' the open revision and its Convert To hands it to the delivery order tab; its Void voids an open
     ' revision, says so and rebuilds its list panel (its columns carry
     ' the names the list table and its captions use). The screen's Save without a customer asks
@@ -755,8 +755,8 @@ Public Class SalesTests
                 screen.GetType().GetMethod("InitNewTransactionValue", flags).Invoke(screen, Nothing)
                 Click(screen.Controls.Find("cmdPrint", True).Single())
                 Assert.Empty(s.Messages)
-                ' Its Clear stops at the header row's ShipNo, which the header scheme lacks (XtraFrmPackList.4.vb:375); with the
-                ' lines bound as Clear binds them next, Auto Pack reads a line's item under MODEL_CODE (XtraFrmPackList.11.vb:25,
+                ' Its Clear stops at the header row's ShipNo, which the header scheme lacks (XtraFrmPackList.InitAndClear.vb:375); with the
+                ' lines bound as Clear binds them next, Auto Pack reads a line's item under MODEL_CODE (XtraFrmPackList.AutoPackAndPrint.vb:25,
                 ' as its package match at :124) where the set has Item_Code and the grid ItemCode, and stops there.
                 Assert.Contains("ShipNo", Record.Exception(Sub() Click(screen.Controls.Find("cmdClear", True).Single())).InnerException.Message)
                 clsNewSalesPack.FillSalesPackListDetailScheme(screen.m_dsSalesPackingDetail)
@@ -799,7 +799,7 @@ Public Class SalesTests
                 ' Both lists are found by the list search, which takes the advanced search's criteria (it read advSearchResult, set by nothing, where Advanced
                 ' Search fills m_searchCriteria) and the list its class fills ("TABLE"; it read "SalesPacking"), filtered by the
                 ' customer name and creator the save writes (CustNameFld, TxnCreator; DOR's Cust_Name and CreatorUserID were
-                ' written by nothing); the panel then stops at a column the list lacks (strTxnLstNo, XtraFrmPackList.8.vb:282).
+                ' written by nothing); the panel then stops at a column the list lacks (strTxnLstNo, XtraFrmPackList.MasterDataAndPackSearch.vb:282).
                 For Each name In {"Customer One", "Nobody"}
                     screen.GetType().GetField("m_searchCriteria", flags).SetValue(screen, New clsResultAdvancedSearchSales With {.CustomerName = name, .CreatorUser = "admin"})
                     Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("GetSalesPackDetail", flags).Invoke(screen, {screen}))
@@ -839,7 +839,7 @@ Public Class SalesTests
     ' A new one ("UCT", as the screen marks it) is numbered and written with its revision and line;
     ' saved again it is updated in place. The screen's Confirm finds the order's lines still open
     ' and its confirm ("SalesDeliveryOrder") is taken and stops at its first statement, given SQL
-    ' no server runs (INSERT PUR_SDR without values, clsNewSalesDeliveryOrder.7.vb:350-360): the
+    ' no server runs (INSERT PUR_SDR without values, clsNewSalesDeliveryOrder.SaveAndVoid.vb:350-360): the
     ' order stays a draft.
     <Fact>
     Public Sub NewDeliveryOrderIsNumberedSavedAgainInPlaceAndItsConfirmStopsAtItsGivenSql()
@@ -893,7 +893,7 @@ Public Class SalesTests
                 Assert.Equal({"Msg_COM_CONFIRM_FAILED", "XtraFrmDocSelector"}, s.Messages.Skip(1))
                 ' Its Convert To takes the conversion the load and confirm fill (m_ConvertToMenuInfo; the menu
                 ' read it under another name, and it was not created) and reaches its invoice checks: the fully-invoiced
-                ' one reads tables of another design (GS_NEW_SA_DO, clsNewSalesDeliveryOrder.2.vb:220) and stops.
+                ' one reads tables of another design (GS_NEW_SA_DO, clsNewSalesDeliveryOrder.DetailAndLookup.vb:220) and stops.
                 screen.GetType().GetMethod("PopulateConvertToInfo", flags).Invoke(screen, Nothing)
                 s.Messages.Clear()
                 screen.GetType().GetMethod("ConvertToMenuStripItem_Click", flags).Invoke(screen, {New ToolStripMenuItem With {.Tag = "SalesInvoice"}, EventArgs.Empty})
@@ -929,18 +929,18 @@ Public Class SalesTests
                 Assert.Contains("tblsda", s.Unsupported())
                 ' Its Void runs its batch in the transaction it now begins (it committed one never begun,
                 ' and its rollback threw out of the click): the batch stops at PUR_SDR_REVISIONHISTORY,
-                ' another design's table, keyed by blank numbers (clsNewSalesDeliveryOrder.7.vb:314-317),
+                ' another design's table, keyed by blank numbers (clsNewSalesDeliveryOrder.SaveAndVoid.vb:314-317),
                 ' and the tab says the void failed.
                 Click(screen.Controls.Find("cmdVoid", True).Single())
                 Assert.Equal({"Do you want to void this transaction?", "Msg_COM_VOID_FAILED"}, s.Messages)
                 Assert.Contains("PUR_SDR_REVISIONHISTORY", s.Unsupported())
-                ' The status a void that goes through sets ("void", .11.vb:162) is the one its locked case takes (it compared "Void": Save stayed enabled).
+                ' The status a void that goes through sets ("void", XtraFrmSalesDeliveryOrder.SaveConfirmAndRevision.vb:162) is the one its locked case takes (it compared "Void": Save stayed enabled).
                 screen.GetType().GetMethod("EnableControl", flags).Invoke(screen, {"void"})
                 Assert.False(screen.Controls.Find("cmdSave", True).Single().Enabled Or screen.Controls.Find("cmdVoid", True).Single().Enabled)
                 ' The list searched by packing list ("Sales Pack") binds the packing lists found to the panel
                 ' (through the list set it now creates: the search threw on it and the panel kept its list),
                 ' then stops at the number column txt_no, which neither they nor the panel carry
-                ' (XtraFrmSalesDeliveryOrder.10.vb:316).
+                ' (XtraFrmSalesDeliveryOrder.SourceLists.vb:316).
                 Dim pack = NewPacking(s, "NEW", -1)
                 Assert.True(pack.Save())
                 Dim search = Record.Exception(Sub() CType(screen.Controls.Find("cmbSearchBy", True).Single(), DevExpress.XtraEditors.ComboBoxEdit).EditValue = "Sales Pack")
@@ -955,7 +955,7 @@ Public Class SalesTests
                 screen.GetType().GetField("m_clsResultAdvancedSalesSearch", flags).SetValue(screen, New clsResultAdvancedSearchSales)
                 ' The list searched by sales order asks the order class, whose searches now have its connection
                 ' (dbConnSetting, set by nothing: they threw in their Catch), and its query stops at chronos_sales_order,
-                ' another design's table (clsNewSalesOrder.3.vb:113); the panel keeps the packing lists.
+                ' another design's table (clsNewSalesOrder.DetailByDeliveryShippingPacking.vb:113); the panel keeps the packing lists.
                 Record.Exception(Sub() CType(screen.Controls.Find("cmbSearchBy", True).Single(), DevExpress.XtraEditors.ComboBoxEdit).EditValue = "Sales")
                 Assert.Contains("chronos_sales_order", s.Unsupported())
                 ' The tab's Save of a new order (its new marker and conversion set as the save reads them) whose lines
@@ -1073,7 +1073,7 @@ Public Class SalesTests
                 listRow.Columns.Add("SOReturnNo") : listRow.Columns.Add("RevTxnNo") : listRow.Columns.Add("SONO")
                 ' A list row (its load raised as the tab shows it) asks the class for the return's header as
                 ' "Normal", the case it has (it asked "SalesReturn"): the header is found and read under the
-                ' BCT_* names, which SaleRetMaster does not carry (XtraFrmSalesReturn.11.vb:96).
+                ' BCT_* names, which SaleRetMaster does not carry (XtraFrmSalesReturn.MasterDataAndSalesSearch.vb:96).
                 LoadStop(screen)
                 Dim open = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("GetTxnMasterRow", flags).Invoke(screen, {listRow.Rows.Add("SR 1", rev, "")}))
                 Assert.Contains("'BCT_SO_NO'", open.InnerException.Message)
@@ -1217,7 +1217,7 @@ Public Class SalesTests
                 ' A conversion the main window hands the open tab (as a delivery order's Convert To does) is
                 ' the one its InitConvertFromData reads (ConvertInfo, a copy nothing set): one already
                 ' converted loads nothing again. A new one stops at the transaction table nothing fills
-                ' (dsTransaction, XtraFrmInvoiceNo.4.vb:208).
+                ' (dsTransaction, XtraFrmInvoiceNo.ConvertFromPickingAndDelivery.vb:208).
                 s.Messages.Clear()
                 s.Main.CallSalesInvoiceToTabPage(XtraFrmMain.SalesModule.ViewSalesInvoice, s.Main.CtrlFrmSalesInvoice, s.Main.TpSalesInvoice, New SalesModuleConvertToInfo With {.AlreadyConvert = True, .FromTxnNo = "DO 1"})
                 Assert.Equal("DO 1", screen.FromConvertToInfo.FromTxnNo)
@@ -1230,7 +1230,7 @@ Public Class SalesTests
                 ' A list row pressed with the list searched by invoice number asks the class for that
                 ' invoice's header (the press's cases compared project-added resources holding their own
                 ' names, COL_TXN_NO, ..., no item of the search box): the header query reads tables of
-                ' another design, nothing writes them (tblARInvoice, tblUDC, clsNewSalesInvoice.4.vb:37).
+                ' another design, nothing writes them (tblARInvoice, tblUDC, clsNewSalesInvoice.TransactionMasterDetailAndSaveMaster.vb:37).
                 CType(screen.Controls.Find("cmbSearchBy", True).Single(), DevExpress.XtraEditors.ComboBoxEdit).EditValue = "Invoice No"
                 Dim listRow As New DataTable
                 listRow.Columns.Add("INVOICENO") : listRow.Columns.Add("REVISIONTXNNO") : listRow.Columns.Add("SONO")
@@ -1265,10 +1265,10 @@ Public Class SalesTests
 
     ' The shipping tab opens from the sales tree; a shipping list (driver, truck, ship method) is
     ' numbered and saved with its revision and line. The screen's own row for a new list stops at
-    ' hidden strings (XtraFrmShipList.6.vb:132 status Decode(3296928), :139 the date's separator), so
+    ' hidden strings (XtraFrmShipList.RevisionValuesAndGridEditing.vb:132 status Decode(3296928), :139 the date's separator), so
     ' the test gives the status and date itself. The tab's Load (raised as the program shows it)
     ' builds the list panel, then stops clearing the document: the master scheme it fills has no
-    ' SONo, ShipSameBillTo (XtraFrmShipList.4.vb:327). A list row opens the saved list (it asked the
+    ' SONo, ShipSameBillTo (XtraFrmShipList.InitAndClear.vb:327). A list row opens the saved list (it asked the
     ' class for "NewSalesShipBalance", a type none of its reads has, and copied the header into a set
     ' nothing created): its number is shown, then the header query's master table lacks the
     ' revision's columns, which the save writes to T0300_Job_MASTER_REL (strContact, clsNewSalesShip.vb:643).
@@ -1338,10 +1338,10 @@ Public Class SalesTests
                 ' The list searched by packing list number binds the packing lists found to the panel (through a list
                 ' set it now creates), joined by the list's revision and company as the packing save writes them
                 ' (it read DOP.Rev_No, DOR.ToRev_No and DOR.Company_ID, which nothing wrote), then stops at the amount
-                ' column, which neither they nor the panel carry (XtraFrmShipList.9.vb:185). One pressed has its lines
+                ' column, which neither they nor the panel carry (XtraFrmShipList.SourceListsVoidAndSave.vb:185). One pressed has its lines
                 ' read under the type the tab sends ("DO"; the class compared "ConvertIntoShipping", which no caller
                 ' sends), by its revision (To_Rev_No), and numbering them stops at INT, which that query lacks
-                ' (XtraFrmShipList.3.vb:392).
+                ' (XtraFrmShipList.LoadAndConvertFrom.vb:392).
                 Dim pack = NewPacking(s, "NEW", -1)
                 Assert.True(pack.Save())
                 Dim search = Record.Exception(Sub() CType(screen.Controls.Find("cmbSearchBy", True).Single(), DevExpress.XtraEditors.ComboBoxEdit).EditValue = "Packing List No")
@@ -1357,7 +1357,7 @@ Public Class SalesTests
                 Assert.Contains("'INT'", converted.InnerException.Message)
                 ' The sales order search takes the advanced search's criteria (it read theSearchSo, set by nothing, where
                 ' Advanced Search fills advancedSearch): the customer-name filter reaches its query, over another design's
-                ' tables (chronos_sales_order, clsNewSalesOrder.3.vb:260).
+                ' tables (chronos_sales_order, clsNewSalesOrder.DetailByDeliveryShippingPacking.vb:260).
                 screen.GetType().GetField("advancedSearch", flags).SetValue(screen, New clsResultAdvancedSearchSales With {.CustomerName = "Nobody"})
                 Assert.DoesNotContain("@CustomerName", s.Unsupported())
                 Record.Exception(Sub() screen.GetType().GetMethod("GetSalesDetails", flags).Invoke(screen, {screen}))
@@ -1387,7 +1387,7 @@ Public Class SalesTests
 
     ' The cash sale tab opens from the sales tree; its save writes the header, revision and line,
     ' then stops where each line's last price for the customer is looked up with hidden SQL
-    ' (clsNewSalesOrder.9.vb:154, Decode(2601208), via clsNewCashSalesOrder.vb:1746): the whole save
+    ' (clsNewSalesOrder.SaveAndVoid.vb:154, Decode(2601208), via clsNewCashSalesOrder.vb:1746): the whole save
     ' rolls back. The tab's Save & Confirm of an open sale posts its customer statement first (each
     ' posting now commits the transaction it begins), then its save asks for the currency; given one,
     ' it stops at the header's hidden date separator. The list panel's Search runs for the one search
@@ -1395,13 +1395,13 @@ Public Class SalesTests
     ' and the list row compare CASHSALES), run when that type is chosen, and lists the saved sales in the list set (created by nothing)
     ' under the names the list row, Duplicate and the panel read (fld_CashNo/fld_TxnRevNo; the query
     ' selected strTxnNo/intRevTxnNo); it stops hiding the revision column, which the panel's designer
-    ' columns lack (XtraFrmCashSalesOrder.10.vb:85: its one revision column is the load's "Rev",
+    ' columns lack (XtraFrmCashSalesOrder.TxnListVoidAndSave.vb:85: its one revision column is the load's "Rev",
     ' strRevisionNo). The listed row's load (the panel's row click, and Duplicate's) fills the header from
     ' the 32 fld_* columns it reads (the header query selected only the revision table's own str* names:
     ' it names them both now), then stops at the net amount's "dblTotalAmount" column, another design's
-    ' line column name with a summary the grid lacks (XtraFrmCashSalesOrder.8.vb:193). The
+    ' line column name with a summary the grid lacks (XtraFrmCashSalesOrder.DetailGridRecords.vb:193). The
     ' open sale's Void voids its revision; an open one's Confirm confirms it, then adds it to the
-    ' list under hidden column names in a list set the Search never fills (XtraFrmCashSalesOrder.6.vb:37-44).
+    ' list under hidden column names in a list set the Search never fills (XtraFrmCashSalesOrder.RevisionValuesPriceAndTax.vb:37-44).
     <Fact>
     Public Sub CashSaleStopsAtTheHiddenLastPriceQuery()
         Using s As New Session()
@@ -1431,7 +1431,7 @@ Public Class SalesTests
                 s.Messages.Clear()
                 Click(screen.Controls.Find("HyperLinkAddMoreInfo", True).Single()) ' (its set was created by nothing)
                 Assert.Equal({"XtraFrmCustAddMoreInfo"}, s.Messages)
-                ' (the customer pick, raised last, stops at "Customer Telephone 2", XtraFrmCashSalesOrder.4.vb:28)
+                ' (the customer pick, raised last, stops at "Customer Telephone 2", XtraFrmCashSalesOrder.InitAndClear.vb:28)
                 For Each fld In {"txtStatus:Open", "txtNetAmount:20", "txtTxnNo:CS-1", "glkCustomer:C1"}
                     Try
                         CType(screen.Controls.Find(fld.Split(":"c)(0), True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = fld.Split(":"c)(1)
@@ -1444,7 +1444,7 @@ Public Class SalesTests
                 Assert.Equal("CS-1", CStr(s.Rows("SELECT RefNo FROM tblCusterStatement").Rows(0)(0)))
                 ' With a currency, a term and a line in the screen's line set, the checks pass (the lines are
                 ' merged by item, location (strLocationCode, as the set names it), batch, serial and unit); the
-                ' save then builds its date with a hidden separator (XtraFrmCashSalesOrder.6.vb:190, 3034548).
+                ' save then builds its date with a hidden separator (XtraFrmCashSalesOrder.RevisionValuesPriceAndTax.vb:190, 3034548).
                 For Each fld In {"glkCurrency:THB", "glkPaymentTerm:30"}
                     CType(screen.Controls.Find(fld.Split(":"c)(0), True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = fld.Split(":"c)(1)
                 Next
@@ -1580,10 +1580,10 @@ Public Class SalesTests
     End Sub
 
     ' The sales order, picking list and invoice saves open their transaction with a
-    ' statement the first commit hides or strips (clsNewSalesOrder.9.vb:321 Decode(2606558),
-    ' clsNewSalesPicking.12.vb:102 cV8pjxMN6(2697958), clsNewSalesInvoice.6.vb:332 "NP"): each save
+    ' statement the first commit hides or strips (clsNewSalesOrder.SaveAndVoid.vb:321 Decode(2606558),
+    ' clsNewSalesPicking.SaveVoidAndStockMovement.vb:102 cV8pjxMN6(2697958), clsNewSalesInvoice.RepostAndSave.vb:332 "NP"): each save
     ' stops there and writes nothing; the picking list's and the invoice's Catch run such a statement
-    ' too (clsNewSalesPicking.12.vb:153, clsNewSalesInvoice.6.vb:382 "RB"), whose error reaches the
+    ' too (clsNewSalesPicking.SaveVoidAndStockMovement.vb:153, clsNewSalesInvoice.RepostAndSave.vb:382 "RB"), whose error reaches the
     ' caller.
     <Fact>
     Public Sub OrderPickingAndInvoiceSavesStopAtTheirOpeningStatement()
@@ -1604,7 +1604,7 @@ Public Class SalesTests
                 Assert.False(order.Save())
                 ' The order tab's print, confirm and convert take the revision the save keeps (m_iRevTxnNo;
                 ' three pieces read copies): none while new (print then stopped in the preview's order query,
-                ' clsNewSalesOrder.5.vb, documents), then the open one, which the confirm checks. A new order's
+                ' clsNewSalesOrder.TransactionMaster.vb, documents), then the open one, which the confirm checks. A new order's
                 ' Duplicate has nothing to copy (the new order's reset set its number as strTxnNo, a copy that
                 ' nothing else reads, and Duplicate threw reading m_strTxnNo).
                 Dim screen = s.Main.CtrlFrmSalesOrder
@@ -1615,7 +1615,7 @@ Public Class SalesTests
                 ' Its Save checks and sums a new order's lines under the line set's columns (ItemCode, FromQty,
                 ' BaseUOM, BaseAveUnitPrice, LineTotIncTax; the project-added names, strItemCode, dblQty and the
                 ' like, named none of them: the check threw), then stops building the line where it reads
-                ' dblDiscount and the other columns the set lacks (XtraFrmNewSalesOrder.6.vb:235).
+                ' dblDiscount and the other columns the set lacks (XtraFrmNewSalesOrder.SaveOrder.vb:235).
                 s.Exec("INSERT INTO CustomerInfo (strCustCode, strCustName, intCompanyID) VALUES ('C1', 'Customer One', " & s.Co & ")")
                 screen.GetType().GetMethod("InitNewTransactionValue", flags).Invoke(screen, Nothing)
                 Click(screen.Controls.Find("cmdClear", True).Single())
@@ -1634,7 +1634,7 @@ Public Class SalesTests
                 Assert.Equal("ContructValueForRevDetail", saving.InnerException.TargetSite.Name)
                 Assert.Empty(s.Messages)
                 ' An order loaded with no lines takes their empty set (the tab kept the lines it showed, here the BOLT
-                ' line); binding it stops at the set's name, "Detail", where the view reads "tblDetail" (XtraFrmNewSalesOrder.9.vb:237).
+                ' line); binding it stops at the set's name, "Detail", where the view reads "tblDetail" (XtraFrmNewSalesOrder.CustomerAndTxnLoad.vb:237).
                 Dim noLines As New DataTable
                 noLines.Columns.Add("strTxnNo") : noLines.Columns.Add("intRevTxnNo", GetType(Integer))
                 Dim loading = Record.Exception(Sub() screen.GetType().GetMethod("GetTxnMasterRow", flags).Invoke(screen, {noLines.Rows.Add("SO-8", 8), False}))
@@ -1651,8 +1651,8 @@ Public Class SalesTests
                 Assert.Equal({"Fail to confirm! The Sales Order already fully process by Delivery Order and Credit Note/Invoice"}, s.Messages) ' no open order 7
                 ' An open order 7 is confirmed under the type its class takes ("SaleOrder"; the tab sent "SO",
                 ' which builds no statement), and so is its revision link (its update lacked the revision and
-                ' failed the confirm, clsNewSalesOrder.10.vb:57); the tab then stops adding it to its list, whose
-                ' set the load (stopped before it) builds (XtraFrmNewSalesOrder.6.vb:203).
+                ' failed the confirm, clsNewSalesOrder.ConfirmAndStructures.vb:57); the tab then stops adding it to its list, whose
+                ' set the load (stopped before it) builds (XtraFrmNewSalesOrder.SaveOrder.vb:203).
                 s.Exec("INSERT INTO chronos_sales_transaction (ref_txn_no, open_flag, status) VALUES ('7', 'F', '')")
                 s.Exec("INSERT INTO SaleOrderMasterTable (RevTxnNo, Status) VALUES (7, 'Open')")
                 s.Exec("INSERT INTO SalesOrderRevRelTable (Confirm, RevisionNo) VALUES (0, '7')")
@@ -1670,12 +1670,12 @@ Public Class SalesTests
                 Assert.Contains("From tblNewSalesOrder", s.Unsupported())
                 ' Its Convert To items read the conversion the load and confirm fill (ConvertToInfo, created by
                 ' nothing: every item threw); the menu builds its items with stripped tags, which pick no target
-                ' (XtraFrmNewSalesOrder.12.vb:381-395). Its "Quotation No" search lists the quotations into its
+                ' (XtraFrmNewSalesOrder.RevisionConfirmConvert.vb:381-395). Its "Quotation No" search lists the quotations into its
                 ' list set (created by nothing; its criteria read an advanced search result of their own, set by
                 ' nothing: the one the order search reads), and sorts them by the list's date column under the name
                 ' every other reader gives it (TxnDate; the project-added DISPLAY_TXN_DATE named dtTxnDate, which the
                 ' panel lacks), then stops at hiding the list's number column under the quotation's name, strQuoteNo,
-                ' which the panel's designer columns lack (XtraFrmNewSalesOrder.11.vb:143).
+                ' which the panel's designer columns lack (XtraFrmNewSalesOrder.QuoteListVoidAndSave.vb:143).
                 screen.Controls.Find("txtTxnNo", True).Single().Text = "SO-7"
                 screen.GetType().GetMethod("PopulateConvertToInfo", flags).Invoke(screen, Nothing)
                 screen.GetType().GetMethod("ToType_Clicked", flags).Invoke(screen, {New ToolStripMenuItem With {.Tag = ""}, EventArgs.Empty})
@@ -1692,7 +1692,7 @@ Public Class SalesTests
                 Assert.Equal("SQ-3", CStr(CType(screen.GetType().GetField("m_dsTxnList", flags).GetValue(screen), DataSet).Tables("tblTxnList").Rows.Cast(Of DataRow).Single()("strQuoteNo")))
                 ' A listed quotation, pressed, is converted into a new order (the press compared the search choice with
                 ' project-added "SalesQuotation"/"SalesOrder", which the box does not list: nothing happened); it
-                ' stops where Convert To stops, at the order's header names (XtraFrmNewSalesOrder.10.vb:21-200).
+                ' stops where Convert To stops, at the order's header names (XtraFrmNewSalesOrder.MasterDataAndTxnList.vb:21-200).
                 Dim listGrid = CType(screen.Controls.Find("gcTxnList", True).Single(), DevExpress.XtraGrid.GridControl)
                 Dim row0 = listGrid.Controls.OfType(Of DataGridView).Single().GetRowDisplayRectangle(0, False)
                 Dim press = Record.Exception(Sub() GetType(Control).GetMethod("OnMouseDown", flags).Invoke(listGrid, {New MouseEventArgs(MouseButtons.Left, 1, row0.X + row0.Width \ 2, row0.Y + row0.Height \ 2, 0)}))
@@ -1700,8 +1700,8 @@ Public Class SalesTests
                 Assert.Equal({"SQ-3", "3"}, {screen.FromConvertToInfo.FromTxnNo, CStr(screen.FromConvertToInfo.FromRevNo)})
                 ' Its Sales Order No search asks the order class, whose searches now have their connection (_oDB, set by
                 ' nothing beside m_DBSetting: the search threw in the class's Catch); its query reads SO and
-                ' SO_SalesArrivalDetails, another design's tables (clsNewSalesOrder.2.vb:103-120), and the screen stops at
-                ' the list's NetAmount column, which the panel lacks (XtraFrmNewSalesOrder.10.vb:400).
+                ' SO_SalesArrivalDetails, another design's tables (clsNewSalesOrder.DetailByReturnAndInvoice.vb:103-120), and the screen stops at
+                ' the list's NetAmount column, which the panel lacks (XtraFrmNewSalesOrder.MasterDataAndTxnList.vb:400).
                 CType(screen.Controls.Find("cmbSearchBy", True).Single(), DevExpress.XtraEditors.ComboBoxEdit).SelectedIndex = 0
                 Dim sox = Record.Exception(Sub() Click(screen.Controls.Find("cmdSearch", True).Single())).InnerException
                 Assert.Equal("GetSalesDetails", sox.TargetSite.Name)
@@ -1720,7 +1720,7 @@ Public Class SalesTests
                 Assert.Equal({"ItemCode", "UOMCode", "BatchNo", "ReservedCol5"}, pickLines.Columns.Cast(Of DevExpress.XtraGrid.Columns.GridColumn).Where(Function(c) c.OptionsColumn.AllowEdit).Select(Function(c) c.FieldName))
                 ' With a line, Auto Pick and the line's stock search (manual pick) check the lines under another grid's
                 ' names ("Item Code", "Quantity Request", "So No"; the set and the grid have Code and ItemCode) and stop at
-                ' the first (XtraFrmNewPickingList.14.vb:27), before the stock proposal.
+                ' the first (XtraFrmNewPickingList.AutoAndManualPick.vb:27), before the stock proposal.
                 picks.m_dsSalesPickingDetail.Tables(0).Rows.Add(Nothing, "BOLT")
                 s.Messages.Clear()
                 For Each pick As Action In {Sub() Click(picks.Controls.Find("cmdAutoPick", True).Single()), Sub() picks.GetType().GetMethod("RepSearchStock_Click", flags).Invoke(picks, {Nothing, EventArgs.Empty})}
@@ -1749,7 +1749,7 @@ Public Class SalesTests
                 Assert.Equal({"PickingAlreadyInvoice", "msg_0002"}, s.Messages)
                 s.Answer = DialogResult.Yes
                 s.Exec("DELETE FROM SalesPickingRevRelDetail")
-                ' The status a void that goes through sets ("VOID", .11.vb:334) is the one its locked case takes (it compared "Voided": Save stayed on).
+                ' The status a void that goes through sets ("VOID", XtraFrmNewPickingList.TxnListVoidAndSave.vb:334) is the one its locked case takes (it compared "Voided": Save stayed on).
                 picks.GetType().GetMethod("EnableControl", flags).Invoke(picks, {"VOID"})
                 Assert.False(picks.Controls.Find("cmdSaveLock", True).Single().Enabled Or picks.Controls.Find("cmdVoid", True).Single().Enabled)
                 ' Its Convert To hands the conversion the confirm (and the load) fill (PopulateConvertToInfo's
@@ -1761,13 +1761,13 @@ Public Class SalesTests
                 Assert.Equal({"PL-9", "9", "SHIPPING"}, {handed.FromTxnNo, CStr(handed.FromRevNo), handed.ToType})
                 ' Its list's Search runs the search chosen (the list's search types carried other names than
                 ' the search and the list row compare): the picking search reads PICKING and CUSTOMER_ADDR,
-                ' another design than the picking tables (clsNewSalesPicking.5.vb:181-250), and stops.
+                ' another design than the picking tables (clsNewSalesPicking.DetailAndLookups.vb:181-250), and stops.
                 CType(picks.Controls.Find("cmbSearchBy", True).Single(), DevExpress.XtraEditors.ComboBoxEdit).SelectedIndex = 0
                 Assert.IsType(Of NullReferenceException)(Record.Exception(Sub() Click(picks.Controls.Find("cmdSearch", True).Single())).InnerException)
                 Assert.Contains("FROM PICKING A , CUSTOMER_ADDR B", s.Unsupported())
                 ' Its search by sales orders asks the order class the same way (m_cdb, set by nothing: it threw in the
                 ' class's Catch); its query runs and fills "PickingDetail", where the screen reads "SALES_ORDER" (pinned),
-                ' and stops at the list's iTxnNo column, which the panel lacks (XtraFrmNewPickingList.11.vb:54/89).
+                ' and stops at the list's iTxnNo column, which the panel lacks (XtraFrmNewPickingList.TxnListVoidAndSave.vb:54/89).
                 CType(picks.Controls.Find("cmbSearchBy", True).Single(), DevExpress.XtraEditors.ComboBoxEdit).SelectedIndex = 1
                 Dim pox = Record.Exception(Sub() Click(picks.Controls.Find("cmdSearch", True).Single())).InnerException
                 Assert.Equal("GetSalesDetails", pox.TargetSite.Name)
@@ -1788,7 +1788,7 @@ Public Class SalesTests
                 Assert.Throws(Of SqlClient.SqlException)(Function() picking.Save())
                 ' The picking confirm takes the type the picking tab sends (DocType.Picking; its case compared "S",
                 ' which no caller sends): it runs its upload procedure, which the schema lacks, and its Catch's
-                ' ROLLBACK has no BEGIN (clsNewSalesPicking.13.vb:194, 222).
+                ' ROLLBACK has no BEGIN (clsNewSalesPicking.ConfirmAndStructures.vb:194, 222).
                 Assert.Throws(Of SqlClient.SqlException)(Function() picking.ConfirmTxn(New ConfirmInfo With {.strType = DocType.Picking, .strTxnNo = "PL-9", .intRevTxnNo = 9, .intCompanyID = s.Co}))
                 Assert.Contains("EXEC Proc_SalesPickingUpload", s.Unsupported())
                 Dim invoice As New clsNewSalesInvoice(s.Db)
@@ -1817,7 +1817,7 @@ Public Class SalesTests
     ' of its own that nothing built); the line's query finds no customer price (VendorItemOthersCharges,
     ' which nothing writes) and reads the item from the item master (itemMaster, a view over the items the
     ' item screen writes), and numbering the line stops at its hidden column name
-    ' (XtraFrmSalesQuotation.4.vb:341, ScreenID.GetText(3208602)), which the query's table lacks.
+    ' (XtraFrmSalesQuotation.LoadAndScreenMode.vb:341, ScreenID.GetText(3208602)), which the query's table lacks.
     ' Multiple Items and Multiple Services hand the items picked in the item search to that query's IN list as
     ' the item pick hands one (they handed the search's "ItemCode = 'X' OR ..." text into IN ( ), which no
     ' server runs), and so does the service pick (it handed "Service Code = 'X'"): each line is found.
@@ -1865,12 +1865,12 @@ Public Class SalesTests
     End Sub
 
     ' A confirmed quotation's Convert To (Sales Order) hands the quotation to the open order
-    ' tab (whose load stops at the customer lookup's blank SQL, Common.11.vb:291): the order read its
+    ' tab (whose load stops at the customer lookup's blank SQL, Common.ReportSupplierAndCustomerLookups.vb:291): the order read its
     ' conversion from a field of its own that nothing set, compared the source with a name no screen
     ' sends, and built its key row in a set nothing created. It now asks the quotation's class for the
     ' quotation's header and hands it to the order's header load, which reads the order's own column
     ' names (BillTo, CurrencyID, ...; the quotation's are strBillTo, strCurrency, ...) and stops there
-    ' (XtraFrmNewSalesOrder.10.vb:21-200, about 35 names).
+    ' (XtraFrmNewSalesOrder.MasterDataAndTxnList.vb:21-200, about 35 names).
     <Fact>
     Public Sub QuotationConvertToHandsTheConfirmedQuotationToTheOrderTab()
         Using s As New Session()

@@ -409,8 +409,8 @@ Public Class StartTests
     ' M1: the login window's Load (shown outside the free version, modStartup.vb:335: here in the
     ' trial) asks once (promptMigrate, cleared after; the database has its [Company Profile] table); Yes (XtraFrmLogin.vb:606, g_migrationTools) opens 002's migration
     ' form with the program's connection as the destination (002's tests cover the copy itself); the
-    ' utilities tree's Migrate node makes the same call (XtraFrmMain.11.vb:182). The form shows after ~60 s: its
-    ' constructor logs in to the fixed v2.16 source "(Local)" (XtraFrmMain.11.vb:223, DBsetting.Copy),
+    ' utilities tree's Migrate node makes the same call (XtraFrmMain.UtilityTree.vb:182). The form shows after ~60 s: its
+    ' constructor logs in to the fixed v2.16 source "(Local)" (XtraFrmMain.UtilityTree.vb:223, DBsetting.Copy),
     ' and Mono's SqlClient retries the refused connection for the whole Connection TimeOut=60 (DBsetting.vb:197).
     <Fact>
     Public Sub MigrationPromptOpensTheMigrationOnTheProgramsConnection()
@@ -483,7 +483,7 @@ Public Class StartTests
     ' The main window's background check (bgServerCon) pings the server's host: while the host
     ' doesn't answer, the reconnect window shows; once it answers again, the check clears the flag and
     ' the program goes on. The check pings the host only, so a stopped SQL Server on a host that still
-    ' answers (the stand-in on 127.0.0.1) is not noticed (XtraFrmMain.19.vb:219).
+    ' answers (the stand-in on 127.0.0.1) is not noticed (XtraFrmMain.TabPagesServerCheckAndActivation.vb:219).
     <Fact>
     Public Sub LostServerShowsTheReconnectWindowAndTheProgramGoesOn()
         ' An earlier test's main window still checks the server each second: no connection ends its check.
@@ -522,9 +522,9 @@ Public Class StartTests
     End Sub
 
     ' Closing a document's tab saves its search panel's size under the company ID, which the
-    ' screen's restore reads (XtraFrmPurchasePayment.9.vb:346, as nine other documents' docks do), so
+    ' screen's restore reads (XtraFrmPurchasePayment.ConfirmSearchAndBillDetail.vb:346, as nine other documents' docks do), so
     ' the reopened tab has the width the user left; its header fields (lycMain) are saved under the
-    ' key the screen's Load restores (XtraFrmPurchasePayment.3.vb:101), so a field the user hid stays
+    ' key the screen's Load restores (XtraFrmPurchasePayment.LoadAndConvertFrom.vb:101), so a field the user hid stays
     ' hidden. The tabs' grids are saved under keys their restores do not read (cModulePurchase
     ' against PurchasePaymentDetail and the like).
     <Fact>
@@ -570,7 +570,7 @@ Public Class StartTests
             pane.Width = 300
             pane.NavigationPaneMaxVisibleGroups = 4
             ' The user opens the sales group (its header; shown as the pc and lite editions show it,
-            ' XtraFrmMain.5.vb:64): the pane shows one group at a time.
+            ' XtraFrmMain.UserManagerPrivileges.vb:64): the pane shows one group at a time.
             pane.Groups.Cast(Of DevExpress.XtraNavBar.NavBarGroup).Single(Function(g) g.Name = "NavBarGroupSales").Visible = True
             Application.DoEvents()
             Dim header = pane.Controls.Cast(Of Control).SelectMany(Function(c) c.Controls.Cast(Of Control)).OfType(Of Button).

@@ -80,7 +80,7 @@ Public Class WarehouseTests
     ' The stock found is ticked, given B1 and saved as an open transfer (before and after lines),
     ' then voided. Confirm fills its field rows (Field/Type/Mandatory/Value, the IN field table's
     ' shape) and reads the serial (view vw_SerialNumberComplete); it fails and leaves the transfer
-    ' open where the IN posting reads location rows as table SearchResults (clsIN.3.vb:22) while the
+    ' open where the IN posting reads location rows as table SearchResults (clsIN.InsertBySerialNo.vb:22) while the
     ' transfer hands it table myDefaultNew of serials (ClsStockTransfer.vb:865/938); the OUT half,
     ' which posts before it, is rolled back with it.
     <Fact>
@@ -177,7 +177,7 @@ Public Class WarehouseTests
 
     ' The IN screen opened from the operation menu lists the company's items; the item picked
     ' looks its units up (view item_package) and stops at the hidden names of their columns
-    ' (XtraFrmStorage.7.vb:206); an IN without a quantity is refused before the location search
+    ' (XtraFrmStorage.ResetAndDefaults.vb:206); an IN without a quantity is refused before the location search
     ' (the search itself is hidden SQL, clsINlookup). Add Info's dialog, as the button builds it for
     ' the item, loads with no stock types defined (its own empty type list), reads the item's details
     ' (view vewItemSST) and condition (ItemCondition; none: 100 days) and stops where it reads the
@@ -237,7 +237,7 @@ Public Class WarehouseTests
             frm.GetType.GetMethod("EnableMoveMode", Any).Invoke(frm, {True})
             ' Select Location first inserts the line into a session table (dropped at once, read by
             ' nothing) under seven parameters it never adds, two (StockID, TranTypeID) with no source
-            ' on the screen (XtraFrmStorage.8.vb:420): it says so and the picker does not open.
+            ' on the screen (XtraFrmStorage.ValidateAndInsert.vb:420): it says so and the picker does not open.
             Press(frm, "cmdSelectLoc")
             Assert.Contains("@CompanyID", Told.Single)
             Said.Clear()
@@ -247,7 +247,7 @@ Public Class WarehouseTests
             Dim result As New SearchResult
             result.ReturnDataSet.Tables.Add(picked)
             frm.GetType.GetField("tmpSearchResult", Any).SetValue(frm, result)
-            ' The picked rows' label grid reads the item (view Product, Common.9.vb:385), then each row's
+            ' The picked rows' label grid reads the item (view Product, Common.DocumentNumberAndStatusLookups.vb:385), then each row's
             ' From_User/To_User (named nowhere else in 003), IN_SERIAL_NO, LOCATION_CODE (a posted IN's
             ' result has SerialNo/LocationCode) and the grid's IN_SERIAL_NOS/IN_OLD_QUANTITY (nowhere).
             Dim grid = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() frm.GetType.GetMethod("InitialGridStorageInGridview", Any, Nothing, {GetType(Integer)}, Nothing).Invoke(frm, {1}))
@@ -300,7 +300,7 @@ Public Class WarehouseTests
     End Sub
 
     ' A code typed into the IN screen's item box that the item master holds (here voided) is
-    ' refused as already there; a new one is offered to the item master (view Product, Common.9.vb:386)
+    ' refused as already there; a new one is offered to the item master (view Product, Common.DocumentNumberAndStatusLookups.vb:386)
     ' and, answered Yes, stops in the item save, an UPDATE of columns ITEM_MASTER_INFO lacks
     ' (strmanufacturer, ..., clsItemMaster.vb:743-818; no line of 003 inserts an item row). Enter in
     ' the quantity box adds an active item the box does not list yet (once) and clears the quantity;
@@ -388,7 +388,7 @@ Public Class WarehouseTests
             Assert.Equal(0, CInt(s.Scalar("SELECT COUNT(*) FROM StockReserveHeader")))
             gv.SetRowCellValue(0, "ReservedQtyB", 2)
             Said.Clear()
-            Press(frm, "cmdPrintLbl") ' its label reads RESERVE, cHECKitemcode, ItemSegmentColumn1-11..., which no grid column is (XtraFrmStkReserve.6.vb:217-234): no label, no printer check
+            Press(frm, "cmdPrintLbl") ' its label reads RESERVE, cHECKitemcode, ItemSegmentColumn1-11..., which no grid column is (XtraFrmStkReserve.ReserveAndPrint.vb:217-234): no label, no printer check
             Assert.Empty(Said)
             PickCustomerC1(s, frm) ' the customer filter's pick, shown in the box, is the reservation's customer
             Said.Clear()
@@ -488,7 +488,7 @@ Public Class WarehouseTests
             ' Reserved rows as a Find that found lists them (the grid's fields): releasing more than is
             ' reserved is refused; a release within it draws its number, reads the server's clock for its
             ' header (the query was built on the connection that OpenDB then replaced, and failed) and
-            ' stops at its lines' cells col_ItemStatus, col_ReserveID, ... (XtraFrmStockRelease.4.vb:105),
+            ' stops at its lines' cells col_ItemStatus, col_ReserveID, ... (XtraFrmStockRelease.Release.vb:105),
             ' which no grid column carries.
             Dim reserved As New DataTable
             reserved.Columns.Add("Select", GetType(Boolean)) : reserved.Columns.Add("Reserve_No") : reserved.Columns.Add("ReleaseQty", GetType(Double)) : reserved.Columns.Add("Reserve_Inv_Qty", GetType(Double))
@@ -541,7 +541,7 @@ Public Class WarehouseTests
             box.EditValue = CType(box.Properties.DataSource, DataTable).Rows(0)(box.Properties.ValueMember) ' picked in its list: the item's code (it was its key, productid)
             Assert.Equal("BOLT", criteria.m_strDisplayItemCodeFilter.ToString)
             ' Add Info stops at once: the screen's extra-field set is created by nothing
-            ' (XtraFrmRetrieve.2.vb:33) and is read as filter rows (TYPE_ID/FILTER_CODE) where the
+            ' (XtraFrmRetrieve.ButtonHandlers.vb:33) and is read as filter rows (TYPE_ID/FILTER_CODE) where the
             ' dialog reads field rows (table AIN); after the dialog it is filtered on "FILTER_CODE = "
             ' with its value stripped (:64).
             Dim addInfo = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Press(frm, "cmdAddInfo"))
@@ -552,10 +552,10 @@ Public Class WarehouseTests
     ' The plain search of an item builds its stock-field filter from the search-information
     ' fields the screen loaded (none defined: no filter) and finds the stock at A1; the grid shows
     ' the search's one table (StockTable, keyed by SerialNo). It stops there: the grid's formatting
-    ' names columns no search returns (StockQty, XtraFrmRetrieve.4.vb:34; with QuantityIssued,
+    ' names columns no search returns (StockQty, XtraFrmRetrieve.ResultGridBinding.vb:34; with QuantityIssued,
     ' StockQtyUom, RemainStockQty, ReceiptDate, WarrantyTags, ReceiptQty, named nowhere else: only
     ' StockQty has a counterpart, the balance ItemBalQty, so not one name for another), and Confirm selects
-    ' TOTAL_QTY/AVAILABLE_QTY (.7.vb:28), which no search returns either, and nothing is written.
+    ' TOTAL_QTY/AVAILABLE_QTY (XtraFrmRetrieve.ConfirmAndPrint.vb:28), which no search returns either, and nothing is written.
     ' Without an item or field the search is refused.
     <Fact>
     Public Sub StockOutPlainSearchFindsTheStock()
@@ -607,7 +607,7 @@ Public Class WarehouseTests
 
     ' An advanced search of a serial alone (typed into the dialog's serial box, which hands it
     ' quoted) shows the serial in the screen's serial box (it showed the location filter there,
-    ' XtraFrmRetrieve.2.vb:185) and runs the serial search, which finds that serial (it compared the
+    ' XtraFrmRetrieve.ButtonHandlers.vb:185) and runs the serial search, which finds that serial (it compared the
     ' company with the serial, clsOUT.vb:73) and stops at the grid's formatting, as the plain search does.
     <Fact>
     Public Sub StockOutAdvancedSearchBySerialFindsTheSerial()
@@ -633,7 +633,7 @@ Public Class WarehouseTests
     End Sub
 
     ' Again clears the advanced search's criteria (it renewed a criteria field of its own, which
-    ' no search reads, XtraFrmRetrieve.5.vb:17/129): the next Search without an item is refused.
+    ' no search reads, XtraFrmRetrieve.ScreenReset.vb:17/129): the next Search without an item is refused.
     <Fact>
     Public Sub StockOutAgainDropsTheAdvancedCriteria()
         Using s = ProgramSession.Start()
@@ -691,14 +691,14 @@ Public Class WarehouseTests
 
     ' The stock edit screen opened from the utilities tree reads the currencies (tblCurrency and
     ' tblCurrencyStatus); its set-up then stops at the supplier look-up, whose SQL is blank in the
-    ' first commit (Common.11.vb:198), and shows that error; the screen stays open. Find without a
+    ' first commit (Common.ReportSupplierAndCustomerLookups.vb:198), and shows that error; the screen stays open. Find without a
     ' filter runs the stock search, which reads StockBatchCode joined to items, ItemGroups and
-    ' itemCategory (clsStockEdit.4.vb:185-206), tables of another shape that nothing in 003 writes:
+    ' itemCategory (clsStockEdit.TablesAndQueries.vb:185-206), tables of another shape that nothing in 003 writes:
     ' it shows that error and finds nothing, and Save finds no rows and fails before writing. With nothing found (the search's
     ' tables empty), Print List says there is nothing to print and Clear lists the items again. Find of
-    ' an earlier edit's number reads its audit SCG_Stock_Edit_Audit (clsStockEdit.3.vb:252), a per-stock
-    ' audit of another design (joined to Stock.stock_id, c_product_id, PurcStockTxn, .3.vb:312-349), in no
-    ' schema; Void alone writes it (.3.vb:195) and the save's header is cpEditAudit (clsStockEdit.2.vb:23).
+    ' an earlier edit's number reads its audit SCG_Stock_Edit_Audit (clsStockEdit.VoidAndEditInfo.vb:252), a per-stock
+    ' audit of another design (joined to Stock.stock_id, c_product_id, PurcStockTxn, clsStockEdit.VoidAndEditInfo.vb:312-349), in no
+    ' schema; Void alone writes it (clsStockEdit.VoidAndEditInfo.vb:195) and the save's header is cpEditAudit (clsStockEdit.UpdateMaster.vb:23).
     <Fact>
     Public Sub StockEditFindAndSaveStopAtTablesNothingWrites()
         Using s = ProgramSession.Start()
@@ -785,12 +785,12 @@ Public Class WarehouseTests
     ' nothing created, then one nothing staged into, and Void read its audit rows from a list nothing
     ' filled, al_Sale): with nothing staged, the update says it failed. Save reads the rows the Find
     ' loaded (dsStockEdit and, as found, dsStockEditOriginal; it read sets nothing filled) and, having
-    ' staged the header, stops at their columns: it reads serial_No, batch_no, ... (.7.vb:155-420)
-    ' where the search returns SerialNo, BatchNo, ... (clsStockEdit.4.vb:185), a given SQL. Confirm and
+    ' staged the header, stops at their columns: it reads serial_No, batch_no, ... (XtraFrmStockEdit.SaveStockEdit.vb:155-420)
+    ' where the search returns SerialNo, BatchNo, ... (clsStockEdit.TablesAndQueries.vb:185), a given SQL. Confirm and
     ' Void take a blank date as the save stages it (Nothing; they compared the Date with "" and with
     ' Format(DBNull.Value), and threw) and Void's adapter is created with the class (it was only by the
     ' audit search). Confirm updates the header SaveTxn adds (cpEditAudit, the company's own: it took
-    ' every company's edit of the number, clsStockEdit.2.vb:165; the class's SqlString only
+    ' every company's edit of the number, clsStockEdit.UpdateMaster.vb:165; the class's SqlString only
     ' doubles quotes, its callers quote, as the user's two now do too; Globals' SQLString quoted as
     ' well), then reloads the edits' list from AuditTrail (a view of cpEditAudit; the list read a second
     ' table the one-table result lacks and columns under other names than the search's); Void adds
@@ -925,7 +925,7 @@ Public Class WarehouseTests
 
     ' A row of an unknown location is only logged; a row that passes the checks goes on to
     ' ValidateLoc and stops where the import reads table ItemBalQty (LocationCode, ItemCode,
-    ' BalQuantity) of the location result (clsIN.2.vb:148): no code makes it under any name
+    ' BalQuantity) of the location result (clsIN.InsertINTransaction.vb:148): no code makes it under any name
     ' (ValidateLoc, clsINTran.vb:240, only marks the rows of table dtLocationCode, which the
     ' import's result, table ld, lacks too): nothing is written.
     <Fact>
@@ -947,7 +947,7 @@ Public Class WarehouseTests
     ' A sheet without the four columns is refused before anything is read, and so is what the
     ' workbook read hands on from the Import Inventory node: table Data with Code, Name, OpenStock
     ' and Note (clsIN.vb:104-109, another template: no location, no unit) where the import takes
-    ' table IN (clsIN.2.vb:27), so the node only shows its import error.
+    ' table IN (clsIN.InsertINTransaction.vb:27), so the node only shows its import error.
     <Fact>
     Public Sub ImportRefusesSheetWithoutQuantityColumn()
         Dim msg As String = String.Empty

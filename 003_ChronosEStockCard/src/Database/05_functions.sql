@@ -1,6 +1,6 @@
 -- Table functions that the program's SQL reads (see each function's callers).
 
--- One row per item of a comma-separated list, in column id. The reports of clsReports.28 read
+-- One row per item of a comma-separated list, in column id. The reports of clsReports.TransferPurchaseOrderAndMovingAverage read
 -- the document code ids of one transaction type this way:
 --   select ... from application_settings CROSS APPLY dbo.fCSVToTable(trans_type_sales)
 -- and match them against document_data.document_codes_id. Blank items are left out; a NULL

@@ -288,7 +288,7 @@ CREATE TABLE tbUOM (
     company_id AS (intCompanyID),
     Void AS (CASE WHEN intRecordStatus >= 128 THEN 1 ELSE 0 END),
     active AS (CASE WHEN intRecordStatus >= 128 THEN 0 ELSE 1 END),
-    -- the general editor's Modify, Copy and Reuse read the list's row as Code and Desc (XtraFrmGeneralEditor.5.vb:45), its save the key (.3.vb:310)
+    -- the general editor's Modify, Copy and Reuse read the list's row as Code and Desc (XtraFrmGeneralEditor.FormInitAndLoad.vb:45), its save the key (XtraFrmGeneralEditor.Save.vb:310)
     Code AS (strUOMCode),
     [Desc] AS (strDescription),
     [UOM Id] AS (intUOMID)
@@ -378,7 +378,7 @@ CREATE TABLE tblItemGroup (
     xItmID AS (CAST(intItemGroupID AS int)),
     xCode AS (CAST(strCode AS nvarchar(255))),
     xItmName AS (CAST(strDesc AS nvarchar(255))),
-    -- the general editor's Modify, Copy and Reuse (XtraFrmGeneralEditor.5.vb:45, .3.vb:462)
+    -- the general editor's Modify, Copy and Reuse (XtraFrmGeneralEditor.FormInitAndLoad.vb:45, XtraFrmGeneralEditor.Save.vb:462)
     Code AS (strCode),
     [Desc] AS (strDesc),
     [Item Group ID] AS (intItemGroupID),
@@ -390,7 +390,7 @@ GO
 -- Item categories: the v3 table of 40_migration.sql under the names the category list and look-ups
 -- (Common.LookupItemCategory, GlobalVariable.tbItemCategory), the item screen's category box and the
 -- item search read; the list's Void reads the key under clsItemCategory's name (item_category_id); the general
--- editor's Modify, Copy and Reuse read Desc (the table has no description) and the key (XtraFrmGeneralEditor.5.vb:46, .3.vb:392).
+-- editor's Modify, Copy and Reuse read Desc (the table has no description) and the key (XtraFrmGeneralEditor.FormInitAndLoad.vb:46, XtraFrmGeneralEditor.Save.vb:392).
 CREATE VIEW tblItemCategory AS
 SELECT id, code, company_id, code AS item_category_code, id AS xCatID, code AS xCode, code AS xCatName,
     code AS Name, id AS item_category_id, CAST(NULL AS nvarchar(255)) AS [Desc], id AS [Item Category ID]
@@ -802,7 +802,7 @@ FROM CustomerInfo;
 GO
 
 -- The customers under the name the edition's customer count, the debtor pick list and the packing
--- list's join read them (Common.GetCustomerCount, Common.16, clsNewSalesPack.DebtorTBL).
+-- list's join read them (Common.GetCustomerCount, Common.PaymentDriverAndCountLookups, clsNewSalesPack.DebtorTBL).
 CREATE VIEW Debtor AS
 SELECT strCustCode AS Debtor_Code, strCustName AS Debtor_name, intCompanyID AS Company_Code,
     CAST(NULL AS int) AS Salesman_ID, strCustCode AS CustomerCode, strCustName AS CompanyName

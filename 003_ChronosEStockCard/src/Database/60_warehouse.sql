@@ -606,8 +606,8 @@ GO
 -- The locations under the name the opening-inventory import checks each sheet row against
 -- (Common.IsValidLocationCode): the ones clsLocation.InsertLocation writes; none is the initial
 -- location, an active one has status 1 (as tblLocation reads it). The reports and look-ups read
--- them as LocCode (Common.LookupLocationBasic), location_id/Location_Code (clsReports.4,
--- XtraUserctrlStkTake), Description (the report tab's location box) and LO_* (clsReports.7: an
+-- them as LocCode (Common.LookupLocationBasic), location_id/Location_Code (clsReports.InventoryAgingByCost,
+-- XtraUserctrlStkTake), Description (the report tab's location box) and LO_* (clsReports.StockCardDailyStockAndShelfLife: an
 -- inactive location is disabled).
 CREATE VIEW Location AS
 SELECT strLocationCode AS LocationCode, strLocationDesc AS LocationDesc, strLocationDesc AS Description, 0 AS IsLocationInitial,
@@ -629,7 +629,7 @@ GO
 
 -- The items under the name the OUT screen's picture look-up reads them (Common.LookupItemPictureID):
 -- the item master's rows and their picture (btImag, the tblImage row clsPublic.SavePhotoData writes);
--- the inventory reports read them as ID, CODE, DESCRIPTION, EXTENDED_DESCRIPTION (clsReports.2).
+-- the inventory reports read them as ID, CODE, DESCRIPTION, EXTENDED_DESCRIPTION (clsReports.InventorySummaryAndDetails).
 CREATE VIEW IN_ITEM AS
 SELECT strItemCode AS ItemCode, intCompanyID AS companyid, btImag AS Pictureid,
     intItemId AS ID, strItemCode AS CODE, strItemDesc AS DESCRIPTION, strItemSpec AS EXTENDED_DESCRIPTION

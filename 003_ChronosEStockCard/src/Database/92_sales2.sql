@@ -1969,7 +1969,7 @@ GO
 CREATE VIEW Sales_SalesPacking AS SELECT * FROM DOP;
 GO
 
--- A delivery order's link to the document it was converted from (clsNewSalesDeliveryOrder.7),
+-- A delivery order's link to the document it was converted from (clsNewSalesDeliveryOrder.SaveAndVoid),
 -- written without a column list.
 CREATE TABLE PUR_SDR_RELATION_B (
     FromSONO nvarchar(255) NULL,

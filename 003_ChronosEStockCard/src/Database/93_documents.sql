@@ -56,7 +56,7 @@ GO
 CREATE VIEW SaleRetDetail AS
 SELECT *, intRevTxnNo AS RevTxnNo FROM SalesReturn_SLRRRD;
 GO
--- The sales return's custom labels, which its preview's header read loads (clsNewSalesReturn.3.vb:85,
+-- The sales return's custom labels, which its preview's header read loads (clsNewSalesReturn.TransactionMasterDetailAndSaveMaster.vb:85,
 -- clsCustomInfoOp.LoadCustomLabel).
 CREATE TABLE saleRet (ReserveCol nvarchar(50) NULL, Name nvarchar(255) NULL, userID nvarchar(50) NULL, companyID int NULL);
 GO

@@ -1,4 +1,4 @@
--- Reports part 1: the document tables the report queries of clsReports.28 read (stock transfer
+-- Reports part 1: the document tables the report queries of clsReports.TransferPurchaseOrderAndMovingAverage read (stock transfer
 -- details, purchase order summary and details, goods receiving details, average moving sales).
 -- A document (purchase order, delivery, goods receiving, transfer, sale ...) is a document_data row
 -- with its lines in document_data_child; its kind is its document code, and application_settings
