@@ -104,7 +104,7 @@ Partial Public Class XtraFrmLabelDesigner
 
     ''' <summary>
     ''' The session as the designer's pieces read it under their names (g_User, oMainForm,
-    ''' SessionInfo, gclsLogin, AppSetting, CommonEJ): the program's one connection, company, user,
+    ''' SessionInfo, gclsLogin, AppSetting): the program's one connection, company, user,
     ''' edition and layout padding, and the label designer's blob store.
     ''' </summary>
     Private NotInheritable Class DesignerSession
@@ -114,21 +114,6 @@ Partial Public Class XtraFrmLabelDesigner
             End Get
         End Property
         Public ReadOnly Property SqlCon As DBsetting
-            Get
-                Return g_DbConnection
-            End Get
-        End Property
-        Public ReadOnly Property SMSDB As DBsetting
-            Get
-                Return g_DbConnection
-            End Get
-        End Property
-        Public ReadOnly Property MySql As DBsetting
-            Get
-                Return g_DbConnection
-            End Get
-        End Property
-        Public ReadOnly Property oHH As DBsetting
             Get
                 Return g_DbConnection
             End Get
@@ -255,11 +240,6 @@ Partial Public Class XtraFrmLabelDesigner
             Return New DesignerSession
         End Get
     End Property
-    Private ReadOnly Property CommonEJ As DesignerSession
-        Get
-            Return New DesignerSession
-        End Get
-    End Property
 
     ''' <summary>Table and columns of the label printer settings (tblLabelPrinterConfig) the design rows hold.</summary>
     Private NotInheritable Class xtdbLabelPrinter
@@ -359,7 +339,7 @@ Partial Public Class XtraFrmLabelDesigner
     Private Sub CloseInit()
         bDirtyRecord = False
         bObjectPropertyModified = False
-        Nn44YW1KCq = False
+        bCanvasModified = False
         m_PaperOrientationChange = False
         If Mode <> XMode.EditMode Then
             Dim saved As New DataTable
@@ -437,7 +417,7 @@ Partial Public Class XtraFrmLabelDesigner
     Private Sub LabelDeleted(ByVal sender As Object, ByVal e As EventArgs)
         PCanvasLabel_ControlRemoved(sender, e)
         SetDefPropeties(False, Nothing)
-        Nn44YW1KCq = True
+        bCanvasModified = True
     End Sub
 
 #End Region

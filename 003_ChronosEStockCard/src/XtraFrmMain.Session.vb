@@ -204,17 +204,17 @@ Partial Public Class XtraFrmMain
     End Sub
 
     ''' <summary>The max view button applies to the report tabs (the report panel is shown for them).</summary>
-    Private Sub tfXpInoauW()
+    Private Sub UpdateMaxViewEnabled()
         Me.cmdMaxView.Enabled = Me.pnlReportControl.Visible
     End Sub
 
     ''' <summary>Print detail applies to the report tree's grids (their tab's Tag holds the report control).</summary>
-    Private Sub anVpUg28aG(ByVal tab As DevExpress.XtraTab.XtraTabPage)
+    Private Sub UpdatePrintDetailEnabled(ByVal tab As DevExpress.XtraTab.XtraTabPage)
         Me.chkPrintDetail.Enabled = tab IsNot Nothing AndAlso TypeOf tab.Tag Is XtraUserctrlGC
     End Sub
 
     ''' <summary>After an activation: the skin, trees, edition and privileges are set again for the new licence.</summary>
-    Public Sub NGBg86HxL()
+    Public Sub ReloadAfterActivation()
         ReloadSkinOnMain()
         RebuildNavigation()
         SetupProductEdition()
@@ -238,18 +238,6 @@ Partial Public Class XtraFrmMain
     End Sub
 
     Private Sub UserCtrlPurchaseMenu_ClickMenuGroup(ByRef c As XtraUserCtrlPurchaseMenu, ByRef e As DevExpress.XtraTab.XtraTabPage)
-        CallPurchaseMenu(c, e)
-    End Sub
-
-    Private Sub cIUpBfhoIU(ByRef c As XtraUserCtrlOperationMenu, ByRef e As DevExpress.XtraTab.XtraTabPage)
-        CallOperationMenu(c, e)
-    End Sub
-
-    Private Sub tTqpFd4K7U(ByRef c As XtraUserCtrlSalesMenu, ByRef e As DevExpress.XtraTab.XtraTabPage)
-        CallSalesMenu(c, e)
-    End Sub
-
-    Private Sub vkJpNM6kyU(ByRef c As XtraUserCtrlPurchaseMenu, ByRef e As DevExpress.XtraTab.XtraTabPage)
         CallPurchaseMenu(c, e)
     End Sub
 
@@ -411,15 +399,6 @@ Partial Public Class XtraFrmMain
     End Class
 #End Region
 
-End Class
-
-''' <summary>The main window, reloaded after an activation (NGBg86HxL).</summary>
-Public NotInheritable Class rlbrqPkXqWWA5iqQri
-    Public Shared ReadOnly Property js87htrZFA9oYMFtjY As XtraFrmMain
-        Get
-            Return g_MainForm
-        End Get
-    End Property
 End Class
 
 ''' <summary>

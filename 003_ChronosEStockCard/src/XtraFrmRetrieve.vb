@@ -507,7 +507,7 @@ Partial Public Class XtraFrmRetrieve
         Call Editor_Validated(sender, e)
     End Sub
     ''' <summary>Keeps an entered value for its lookup field (GetInArgs).</summary>
-    Private Sub [me](ByVal strField As String, ByVal oValue As Object, ByVal strTag As Object)
+    Private Sub SetLookupFieldValue(ByVal strField As String, ByVal oValue As Object, ByVal strTag As Object)
         Call GetInArgs(strField, oValue, If(strTag Is Nothing, Nothing, strTag.ToString))
     End Sub
 
@@ -515,11 +515,8 @@ Partial Public Class XtraFrmRetrieve
     Private Shared Function GetPreFixApostrophe(ByVal value As String) As String
         Return FixQuote(value)
     End Function
-    Private Shared Function Encrypt(ByVal value As String) As String
-        Return FixQuote(value)
-    End Function
     ''' <summary>A serial number holds no quote and no spaces.</summary>
-    Private Shared Function VE0TBLdT1(ByVal value As String) As Boolean
+    Private Shared Function IsSerialNoWellFormed(ByVal value As String) As Boolean
         Return value <> String.Empty AndAlso Not value.Contains("'") AndAlso Not value.Contains(" ")
     End Function
     ''' <summary>True when the item is in the item box's list.</summary>

@@ -206,12 +206,6 @@ Partial Public Class XtraFrmStkReserve
             Return g_MainForm
         End Get
     End Property
-    ''' <summary>Decimal places of the total quantity.</summary>
-    Private ReadOnly Property k_x5Txt As Integer
-        Get
-            Return g_DecimalPlace
-        End Get
-    End Property
     ''' <summary>Folder of the report and layout templates.</summary>
     Private ReadOnly Property g_strTemplatePath As String
         Get
@@ -222,7 +216,7 @@ Partial Public Class XtraFrmStkReserve
     ''' <summary>Report and search names of the history report and the customer search.</summary>
     Private NotInheritable Class clsDocSigningHeader
         Public Const SRM001 As String = "SR001"
-        Public Const MSCuM001 As String = "CUSTOMER"
+        Public Const CustomerSearchName As String = "CUSTOMER"
         Public Const Common_Search_Form_Section_CrCD As String = "CustomerCode"
     End Class
     ''' <summary>Sequence and table names of a reservation (master SR, details SRD).</summary>
@@ -357,7 +351,7 @@ Partial Public Class XtraFrmStkReserve
     End Sub
 
     ''' <summary>The session the combo lookups read: its connection and company, and the look every lookup gets.</summary>
-    Private ReadOnly gcn As New LookupSession
+    Private ReadOnly _lookupSession As New LookupSession
 
     ''' <summary>The connection the item boxes are filled from.</summary>
     Private ReadOnly Property _setting As DBsetting

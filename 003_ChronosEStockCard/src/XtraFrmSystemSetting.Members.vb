@@ -19,18 +19,6 @@ Partial Public Class XtraFrmSystemSetting
         End Get
     End Property
 
-    Private Shared ReadOnly Property tOrAdo As DBsetting
-        Get
-            Return g_DbConnection
-        End Get
-    End Property
-
-    Private Shared ReadOnly Property gsDBName As DBsetting
-        Get
-            Return g_DbConnection
-        End Get
-    End Property
-
     Private Shared ReadOnly Property gcnStockCard As DBsetting
         Get
             Return g_DbConnection
@@ -61,27 +49,8 @@ Partial Public Class XtraFrmSystemSetting
         End Get
     End Property
 
-    Private Shared ReadOnly Property connStr As Integer
-        Get
-            Return g_CompanyID
-        End Get
-    End Property
-
-    Private Shared ReadOnly Property gsConnectionString As Integer
-        Get
-            Return g_CompanyID
-        End Get
-    End Property
-
     ''' <summary>The company the layouts on the server are kept for.</summary>
     Private Shared ReadOnly Property gintEditionID As Integer
-        Get
-            Return g_CompanyID
-        End Get
-    End Property
-
-    ''' <summary>The company a custom sequence is created for.</summary>
-    Private Shared ReadOnly Property g_UpdateBy As Integer
         Get
             Return g_CompanyID
         End Get
@@ -133,16 +102,6 @@ Partial Public Class XtraFrmSystemSetting
             If g_USFormatInfo.IsReadOnly Then g_USFormatInfo = CType(g_USFormatInfo.Clone, CultureInfo)
             Return g_USFormatInfo
         End Get
-    End Property
-
-    ''' <summary>Decimal places of quantities and prices.</summary>
-    Private Shared Property ep As Integer
-        Get
-            Return g_DecimalPlace
-        End Get
-        Set(ByVal value As Integer)
-            g_DecimalPlace = value
-        End Set
     End Property
 
     ''' <summary>True for an administrator, who may run database tasks.</summary>

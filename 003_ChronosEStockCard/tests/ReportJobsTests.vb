@@ -6,7 +6,7 @@ Imports Chronos.EStockCard.clsMigrationTools
 Imports DevExpress.XtraTab
 Imports DevExpress.XtraReports.UI
 
-' The report jobs as the main window opens them (J44-J47, J63): a report group of the report tree
+' The report jobs as the main window opens them: a report group of the report tree
 ' opens the report tab (XtraUserctrlGC) in the main window's tab control; a report of the tab's own
 ' tree runs the RunReport routine of its name; the month-end, stock-take and alert-detail reports
 ' open their own tabs.
@@ -109,7 +109,7 @@ Public Class ReportJobsTests
         editor.GetType().GetProperty("EditValue").SetValue(editor, value)
     End Sub
 
-    ' J44: the warehouse group of the report tree opens the report tab; its purchases-by-supplier
+    ' The warehouse group of the report tree opens the report tab; its purchases-by-supplier
     ' report lists each supplier's delivered value of the company.
     <Fact>
     Public Sub ReportTreeRunsTheReportOfItsNode()
@@ -214,7 +214,7 @@ Public Class ReportJobsTests
             Assert.Empty(s.Messages)
             ' The cycle count by transaction node opens in a tab of its own and lists the counted line;
             ' its lines' filter and their relation read a TxnCode column neither query has
-            ' (XtraUserctrlGC.23.vb:37/60): no lines, and the relation fails.
+            ' (XtraUserctrlGC.ReportsST001ST003.vb:37/60): no lines, and the relation fails.
             reports.SelectedNode = reports.Nodes(1)
             Invoke(groupTab, "tvreport_KeyDown", reports, New KeyEventArgs(Keys.Enter))
             Dim counted = CType(dataSet.GetValue(s.Tabs().SelectedTabPage.Tag), DataSet).Tables("InventoryDetails")
@@ -224,7 +224,7 @@ Public Class ReportJobsTests
         End Using
     End Sub
 
-    ' J44: the item shelf-life summary lists the stock on hand per location, item and serial (the
+    ' The item shelf-life summary lists the stock on hand per location, item and serial (the
     ' available stock rows), with the item's description and expiry; the stock card lists it too.
     <Fact>
     Public Sub ShelfLifeReportListsTheStockOnHand()
@@ -252,7 +252,7 @@ Public Class ReportJobsTests
         End Using
     End Sub
 
-    ' J44: the empty-location report lists the active locations that hold no available stock
+    ' The empty-location report lists the active locations that hold no available stock
     ' (locations over nDownLoad_Location, storage bins over StockTable), the location box all
     ' locations with their descriptions (view Location); the purchases-by-item
     ' report sums the company's delivered quantity per item of the item master.
@@ -295,7 +295,7 @@ Public Class ReportJobsTests
         End Using
     End Sub
 
-    ' J44: the audit trail node lists the lines the document saves and confirmations write
+    ' The audit trail node lists the lines the document saves and confirmations write
     ' (Audit.SaveAuditTrail), in the order written; the main window's Preview previews the tab's grid.
     <Fact>
     Public Sub AuditTrailNodeListsTheSavedRevisions()
@@ -315,12 +315,12 @@ Public Class ReportJobsTests
         End Using
     End Sub
 
-    ' J45: the month-end node opens the month-end tab in the main window (CallMonthEndReportToTabPage),
+    ' The month-end node opens the month-end tab in the main window (CallMonthEndReportToTabPage),
     ' its month box offering the last twelve months (dates, read back as dates); Find runs
     ' RunReportIV007, whose month-end query (clsReports.GetMonthEndReport) sums per item, store and lot the goods received in the month (goods-receiving lines) and before it (its
     ' opening balance, OPQty). The tab then relates the lines to their stock card lines, which
     ' stops: the month-end lines have no key (PKey) and the stock on hand (v_stock_balance) no
-    ' sequence, transaction date or key (AutoSeq, TransDate, Ref1Key: XtraUserCtrlMonthEnd.3.vb:102-122).
+    ' sequence, transaction date or key (AutoSeq, TransDate, Ref1Key: XtraUserCtrlMonthEnd.DateFiltersAndReportIV007.vb:102-122).
     <Fact>
     Public Sub MonthEndNodeOpensTheMonthEndTab()
         Using s As New Session()
@@ -339,7 +339,7 @@ Public Class ReportJobsTests
             s.Messages.Clear()
             Press(ctrl, "cmdFind")
 
-            Dim monthEnd = CType(GetType(XtraUserCtrlMonthEnd).GetField("Cjp4rHGS8T", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(ctrl), DataSet).Tables("p_GetMonthEndReport")
+            Dim monthEnd = CType(GetType(XtraUserCtrlMonthEnd).GetField("m_dsReport", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(ctrl), DataSet).Tables("p_GetMonthEndReport")
             Dim row = monthEnd.Rows.Cast(Of DataRow).First(Function(r) CStr(r("BatchNo")) = "L1")
             Assert.Equal({"I1", "S1", "L1"}, {CStr(row("ProductId")), CStr(row("StorageLocationId")), CStr(row("BatchNo"))})
             Assert.Equal(10.0, CDbl(row("GRQty")))
@@ -349,7 +349,7 @@ Public Class ReportJobsTests
         End Using
     End Sub
 
-    ' J46: the cycle count summary node opens the stock-take statistics tab; Find runs the count
+    ' The cycle count summary node opens the stock-take statistics tab; Find runs the count
     ' summary query (clsReports.GetCycleCountSummary) with no filter and lists the company's counted
     ' lines of its count transactions (type 58), in units and loose pieces; its document button
     ' searches the count numbers; Max View shows them.
@@ -411,9 +411,9 @@ Public Class ReportJobsTests
         End Using
     End Sub
 
-    ' J47: the alert details node opens the alert tab, its range box setting its dates, its event box listing the alerts defined;
+    ' The alert details node opens the alert tab, its range box setting its dates, its event box listing the alerts defined;
     ' Find (cmdFind.Click) runs the alert query,
-    ' which the resources hold hidden (Rpt_AlertInventory_SQL1.., clsReports.18.vb:31).
+    ' which the resources hold hidden (Rpt_AlertInventory_SQL1.., clsReports.AlertDetails.vb:31).
     <Fact>
     Public Sub AlertDetailsFindRunsTheReport()
         Using s As New Session()
@@ -441,7 +441,7 @@ Public Class ReportJobsTests
         End Using
     End Sub
 
-    ' J63: the column chooser button opens the chooser of the current report tab's grid, for a
+    ' The column chooser button opens the chooser of the current report tab's grid, for a
     ' report of the tree and for the month-end tab (kept in the main window's month-end fields).
     <Fact>
     Public Sub ColumnChooserOpensForTheCurrentReportTab()
@@ -459,7 +459,7 @@ Public Class ReportJobsTests
         End Using
     End Sub
 
-    ' J63: the navigation layout written at exit (WriteNaviCfg) is the one the next main window
+    ' The navigation layout written at exit (WriteNaviCfg) is the one the next main window
     ' restores (ReadNavCfg): pane width, visible groups and the open group.
     <Fact>
     Public Sub NavigationLayoutIsRestoredAsWritten()
@@ -480,7 +480,7 @@ Public Class ReportJobsTests
         End Using
     End Sub
 
-    ' J42: a supplier payment's print button asks for the template in the document selector, which
+    ' A supplier payment's print button asks for the template in the document selector, which
     ' offers the layouts saved for the document type (table report) after "None"; the chosen layout
     ' is read from the layout store. The preview shows the company heading (the company profile,
     ' Common.LookupCompanyProfile), the chosen layout's title, the payment and its bill lines (joined
@@ -519,7 +519,7 @@ Public Class ReportJobsTests
             ' A sales order's print reads its lines through the order class's DB (GetTransactionDetail),
             ' the connection it was given, and previews the chosen layout under the company heading.
             ' Its header and lines stay empty: the preview's type "SO" is none of the reads' cases
-            ' (SO_INQ/DB_INQ, clsNewSalesOrder.5.vb:330; New/Detail, .7.vb:31).
+            ' (SO_INQ/DB_INQ, clsNewSalesOrder.TransactionMaster.vb:330; New/Detail, clsNewSalesOrder.TransactionDetailAndSaveMaster.vb:31).
             Dim orderLayout As New IO.MemoryStream
             Call New XtraRptSalesOrder().SaveLayout(orderLayout)
             s.Program.Execute("INSERT INTO report (document, type, layout) VALUES ('Voucher', 'SalesOrder', @p0)", orderLayout.ToArray())
@@ -548,7 +548,7 @@ Public Class ReportJobsTests
         End Using
     End Sub
 
-    ' J42: a document type with a default layout (report_setting) offers its own default first as
+    ' A document type with a default layout (report_setting) offers its own default first as
     ' "(Default)" (not another type's), then its other layouts (not the default again); choosing the
     ' default hands the previews 1, the id they read as the default document.
     <Fact>
@@ -567,7 +567,7 @@ Public Class ReportJobsTests
 
             ' The preview given that choice asks for the type's default layout, which stops at the
             ' look-up of the document type's id: Common.GetIDValue has no case for it (frmStockCardNew),
-            ' before LookupDefaultDoc's blank SQL (Common.11.vb:117).
+            ' before LookupDefaultDoc's blank SQL (Common.ReportSupplierAndCustomerLookups.vb:117).
             s.OnDialog = Function(f)
                              If Not TypeOf f Is XtraFrmDocSelector Then Return False
                              Press(f, "Ok")
@@ -578,7 +578,7 @@ Public Class ReportJobsTests
         End Using
     End Sub
 
-    ' J42: a sales return's print (XtraFrmSalesReturn) previews the return with its lines: the lines the
+    ' A sales return's print (XtraFrmSalesReturn) previews the return with its lines: the lines the
     ' save writes (SalesReturn_SLRRRD) are the ones the preview reads (view SaleRetDetail). The first
     ' layout of a new database is the one chosen (its id is not the selector's 1, "the default
     ' document"); Cancel in the selector previews nothing. The preview's Export writes the return to
@@ -636,14 +636,14 @@ Public Class ReportJobsTests
         End Using
     End Sub
 
-    ' J43: a report row opens its document read-only: GetPurchaseViewScreen (what XtraUserctrlGC's
-    ' row double-click calls; the double-click's report types are hidden: XtraUserctrlGC.57.vb:33)
+    ' A report row opens its document read-only: GetPurchaseViewScreen (what XtraUserctrlGC's
+    ' row double-click calls; the double-click's report types are hidden: XtraUserctrlGC.DrillDownDoubleClick.vb:33)
     ' shows the payment form as a dialog in view mode. Its load stops at the supplier lookup, whose SQL
-    ' the first commit leaves empty (Common.11.vb:181), before InitScreenMode loads the payment and
+    ' the first commit leaves empty (Common.ReportSupplierAndCustomerLookups.vb:181), before InitScreenMode loads the payment and
     ' turns Save, Confirm and Void off; the program's start hands that to its handler (modStartup.vb:87).
     ' A sales return's row opens the return form the same way (GetSalesViewScreen); its load stops
     ' sooner, formatting its line grid at a return code column of another design that its grid lacks
-    ' (XtraFrmSalesReturn.9.vb:216).
+    ' (XtraFrmSalesReturn.GridColumnFormat.vb:216).
     <Fact>
     Public Sub ReportRowOpensItsDocumentReadOnly()
         Using s As New Session()
@@ -680,9 +680,9 @@ Public Class ReportJobsTests
         End Using
     End Sub
 
-    ' J48: the utilities tree's document designer node opens the designer centre (CallGeneralFormToTab,
+    ' The utilities tree's document designer node opens the designer centre (CallGeneralFormToTab,
     ' CallRptDesign, XtraFrmRptDesign.InitScreen), which stops at its document list: the SQL and table
-    ' name of Common.LookupReport are hidden (Common.11.vb:62-63). The designer's save SQL is hidden too
+    ' name of Common.LookupReport are hidden (Common.ReportSupplierAndCustomerLookups.vb:62-63). The designer's save SQL is hidden too
     ' (BtnSaveHandler.vb:74-78).
     <Fact>
     Public Sub DesignerCentreStopsAtItsHiddenDocumentList()

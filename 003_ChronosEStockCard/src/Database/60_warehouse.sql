@@ -606,8 +606,8 @@ GO
 -- The locations under the name the opening-inventory import checks each sheet row against
 -- (Common.IsValidLocationCode): the ones clsLocation.InsertLocation writes; none is the initial
 -- location, an active one has status 1 (as tblLocation reads it). The reports and look-ups read
--- them as LocCode (Common.LookupLocationBasic), location_id/Location_Code (clsReports.4,
--- XtraUserctrlStkTake), Description (the report tab's location box) and LO_* (clsReports.7: an
+-- them as LocCode (Common.LookupLocationBasic), location_id/Location_Code (clsReports.InventoryAgingByCost,
+-- XtraUserctrlStkTake), Description (the report tab's location box) and LO_* (clsReports.StockCardDailyStockAndShelfLife: an
 -- inactive location is disabled).
 CREATE VIEW Location AS
 SELECT strLocationCode AS LocationCode, strLocationDesc AS LocationDesc, strLocationDesc AS Description, 0 AS IsLocationInitial,
@@ -629,7 +629,7 @@ GO
 
 -- The items under the name the OUT screen's picture look-up reads them (Common.LookupItemPictureID):
 -- the item master's rows and their picture (btImag, the tblImage row clsPublic.SavePhotoData writes);
--- the inventory reports read them as ID, CODE, DESCRIPTION, EXTENDED_DESCRIPTION (clsReports.2).
+-- the inventory reports read them as ID, CODE, DESCRIPTION, EXTENDED_DESCRIPTION (clsReports.InventorySummaryAndDetails).
 CREATE VIEW IN_ITEM AS
 SELECT strItemCode AS ItemCode, intCompanyID AS companyid, btImag AS Pictureid,
     intItemId AS ID, strItemCode AS CODE, strItemDesc AS DESCRIPTION, strItemSpec AS EXTENDED_DESCRIPTION
@@ -677,7 +677,7 @@ SELECT i.strItemCode AS item_code, i.intCompanyID AS company_id, u.intUOMID AS u
 FROM ITEM_UOM_INFO i LEFT JOIN tbUOM u ON u.strUOMCode = i.strItemUOM AND u.intCompanyID = i.intCompanyID;
 GO
 
--- J25: a stock edit's header (clsStockEdit.SaveTxn adds it; Confirm's UpdateMaster sets the user, date,
+-- A stock edit's header (clsStockEdit.SaveTxn adds it; Confirm's UpdateMaster sets the user, date,
 -- remark and reserve columns the screen's boxes give).
 CREATE TABLE cpEditAudit (
     TxnNo int NOT NULL,
@@ -713,7 +713,7 @@ SELECT TxnNo, TxnDatetime, CreatorUserID, LastModifiedDate AS UpdateDatetime, La
        ReserveCol15
 FROM cpEditAudit;
 GO
--- J25: a voided stock edit's audit line (clsStockEdit.Void adds it; GetEditAudit_Info reads it by TXN_No).
+-- A voided stock edit's audit line (clsStockEdit.Void adds it; GetEditAudit_Info reads it by TXN_No).
 CREATE TABLE SCG_Stock_Edit_Audit (
     CompanyID int NULL,
     Remark nvarchar(max) NULL,
