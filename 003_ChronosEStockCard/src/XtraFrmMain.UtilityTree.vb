@@ -222,8 +222,8 @@ Partial Class XtraFrmMain
         Dim v2db As New clsMigrationTools.DBsetting
         v2db.SQLServerName = "(Local)"
         v2db.DatabaseName = "DATASTOCKCARD"
-        v2db.LoginUser = "sa"
-        v2db.Password = "Password"
+        v2db.LoginUser = My.Settings.v2_db_user_name
+        v2db.Password = My.Settings.v2_db_user_passwd
         Dim v3db As New clsMigrationTools.DBsetting
         v3db.SQLServerName = clsCurrentApplicationSession.CurrentCS.SQLServerName
         v3db.DatabaseName = clsCurrentApplicationSession.CurrentCS.DatabaseName

@@ -1005,5 +1005,23 @@ Namespace My
             End Get
         End Property
 
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("sa")>  _
+        Public ReadOnly Property v2_db_user_name() As String
+            Get
+                Return CType(Me("v2_db_user_name"),String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("Password")>  _
+        Public ReadOnly Property v2_db_user_passwd() As String
+            Get
+                Return CType(Me("v2_db_user_passwd"),String)
+            End Get
+        End Property
+
     End Class
 End Namespace
