@@ -276,7 +276,7 @@ Partial Public Class clsSalesQuotation
 
             strSQL.Append("SELECT mc.defPurchasePrice, ")
             If Not UOM Is Nothing Then
-                strSQL.Append("	ROUND(ISNULL(itemDisc.disc,0) / ISNULL(" & UOM & ",1),4) 'Disc' ,")
+                strSQL.Append("	ROUND(ISNULL(itemDisc.disc,0) / ISNULL(@UOM,1),4) 'Disc' ,")
             Else
                 strSQL.Append("	ROUND(ISNULL(itemDisc.disc,0),4) 'Disc' ,")
             End If
@@ -305,6 +305,7 @@ Partial Public Class clsSalesQuotation
             objDA.SelectCommand = New SqlClient.SqlCommand
             objDA.SelectCommand.Connection = _udtDBSetting.DBConnection
             objDA.SelectCommand.CommandText = strSQL.ToString()
+            If Not UOM Is Nothing Then objDA.SelectCommand.Parameters.AddWithValue("@UOM", UOM)
             objDA.Fill(objDS, "tblItem")
 
             objDA.Dispose()
