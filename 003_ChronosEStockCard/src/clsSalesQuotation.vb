@@ -178,7 +178,7 @@ Partial Public Class clsSalesQuotation
 
             strSQL.Append("SELECT mc.defPurchasePrice,vic.CustomerCode, vic.uom as 'uom',")
             If Not UOM Is Nothing Then
-                strSQL.Append("	ROUND(ISNULL(vic.disc,ISNULL(itemDisc.disc,0)) / ISNULL(" & UOM & ",1),4) 'Disc' ,")
+                strSQL.Append("	ROUND(ISNULL(vic.disc,ISNULL(itemDisc.disc,0)) / ISNULL(@UOM,1),4) 'Disc' ,")
             Else
                 strSQL.Append("	ROUND(ISNULL(vic.disc,ISNULL(itemDisc.disc,0)),4) 'Disc' ,")
             End If
@@ -209,6 +209,7 @@ Partial Public Class clsSalesQuotation
             objDA.SelectCommand = New SqlClient.SqlCommand
             objDA.SelectCommand.Connection = _udtDBSetting.DBConnection
             objDA.SelectCommand.CommandText = strSQL.ToString()
+            If Not UOM Is Nothing Then objDA.SelectCommand.Parameters.AddWithValue("@UOM", UOM)
             objDA.Fill(objDS, "tblItem")
 
             objDA.Dispose()

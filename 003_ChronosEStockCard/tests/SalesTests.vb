@@ -1837,8 +1837,9 @@ Public Class SalesTests
             Assert.Equal({"BOLT BOX", "BOLT PCS"}, units.Cast(Of DataRowView).Select(Function(r) r("ItemCode").ToString() & " " & r("UOM").ToString()).OrderBy(Function(u) u))
             Dim line = New clsSalesQuotation(s.Db).GetSOQuoteItemInfobyItemCodeByCustomer(s.Co, "'BOLT'", "C1").Tables("tblItem").Rows.Cast(Of DataRow).Single()
             Assert.Equal({"BOLT", "Bolt", "0"}, {line("itemCode"), line("Description"), line("Disc")}.Select(Function(v) CStr(v)))
-            ' A unit given to the item lookup goes to its query as a value (it was spliced in as SQL, read as a column).
+            ' A unit given to the item lookups goes to their queries as a value (it was spliced in as SQL, read as a column).
             Call New clsSalesQuotation(s.Db).GetSOQuoteItemInfobyItemCode(s.Co, "'BOLT'", "PCS")
+            Call New clsSalesQuotation(s.Db).GetSOQuoteItemInfobyItemCodeByCustomer(s.Co, "'BOLT'", "C1", "PCS")
             Assert.DoesNotContain("'PCS'", s.Unsupported())
             Assert.Empty(CType(screen.GetType().GetField("dsSOItem", flags).GetValue(screen), DataSet).Tables(0).Rows)
             s.OnDialog = Function(frm)
