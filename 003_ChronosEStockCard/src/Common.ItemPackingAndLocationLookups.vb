@@ -112,7 +112,8 @@ Partial Public Class Common
         If intRowLimit <> -1 Then strSelLimit = "TOP " & intRowLimit
 
         da.SelectCommand.CommandText = "SELECT " & strSelLimit & " C.* FROM tblCompanyItem AS C " _
-                & "WHERE CompanyID = " & CompanyID & " AND RECORDSTATUS = " & StatusID & " ORDER BY C.ITEMDESCRIPTION"
+                & "WHERE CompanyID = " & CompanyID & " AND RECORDSTATUS = @StatusID ORDER BY C.ITEMDESCRIPTION"
+        da.SelectCommand.Parameters.AddWithValue("@StatusID", CStr(StatusID))
         Try
             da.Fill(ds, "ITEM")
         Finally
