@@ -80,7 +80,7 @@ Partial Public Class Common
             da.SelectCommand.CommandText = strSql
             da.Fill(ds, "TSRSRTxnType")
         Else
-            strSql = "SELECT RowNUM,Description,TableName,IsVoidStock,AltDescp AS Code,Description AS [Desc] FROM TSRSRTxnType Where CompanyID = " & CompanyID
+            strSql = "SELECT RowNUM,Description,TableName,IsVoidStock,AltDescp AS Code,Description AS [Desc] FROM TSRSRTxnType Where CompanyID = " & CompanyID & " AND RowNum IN (SELECT intSrTxnTypeID FROM tblSrTxnType WHERE Deleted = 1)"
             strSql += " Order By RowNum ASC"
             da.SelectCommand.CommandText = strSql
             da.Fill(ds, "TSRSRTxnType")

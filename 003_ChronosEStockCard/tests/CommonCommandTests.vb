@@ -37,4 +37,15 @@ Public Class CommonCommandTests
         End Using
     End Sub
 
+    ' The void task list holds only the voided task.
+    <Fact>
+    Public Sub StatusLookupsListOnlyTheRowsOfThatStatus()
+        Using session = ProgramSession.Start()
+            Dim db = session.Db
+            session.Execute("INSERT INTO tblSrTxnType (strCode, strDesc, Deleted, intCompanyID) VALUES ('GR', 'Receiving', 0, 1), ('WO', 'Write-off', 1, 1)")
+            Dim voided = Common.LookupSRTxnTypeByStatus(db, 1, True).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Code")))
+            Assert.Equal({"WO"}, voided.ToArray())
+        End Using
+    End Sub
+
 End Class

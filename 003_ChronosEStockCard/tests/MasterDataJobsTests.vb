@@ -630,9 +630,9 @@ Public Class MasterDataJobsTests
                 If list.Viewer = "frmCtrlTerm" Then list.Open.Invoke()
                 Assert.Equal(list.Left, CType(Member(Of DevExpress.XtraGrid.GridControl)(viewer, "GridCtrlVoidItem").DataSource, DataView).Count)
             Next
-            ' The transaction types' void tab (its given SQL lists every type, Common.UserTxnTypeAndSerialLookups.vb:79) names the code and description
+            ' The transaction types' void tab (it lists the voided types, Common.UserTxnTypeAndSerialLookups.vb:83) names the code and description
             ' Code/Desc, as the active list does: Reuse opens the editor on the type and its save is told as saved.
-            session.Execute("INSERT INTO tblSrTxnType (strCode, strDesc, intStatusID, intCompanyID) VALUES ('ISS', 'Issue', 1, @p0)", Globals.g_CompanyID)
+            session.Execute("INSERT INTO tblSrTxnType (strCode, strDesc, intStatusID, intCompanyID, Deleted) VALUES ('ISS', 'Issue', 1, @p0, 1)", Globals.g_CompanyID)
             Click(main, "nvSrTxnType")
             Dim types = Member(Of XtraUserCtrlGeneralViewer)(main, "ucProduct")
             Member(Of DevExpress.XtraTab.XtraTabControl)(types, "XtraTabCtrlViewer").SelectedTabPage = Member(Of DevExpress.XtraTab.XtraTabPage)(types, "XtraTabPageVoidList")
