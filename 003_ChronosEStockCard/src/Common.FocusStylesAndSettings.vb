@@ -510,7 +510,7 @@ Partial Public Class Common
             dr = Sqlcmd.ExecuteReader
 
             dr.Read()
-            If dr.HasRows Then
+            If dr.HasRows AndAlso GetInteger(dr(0)) > 0 Then
                 dr.Close()
                 Sqlcmd.Dispose()
                 Connection.Close()

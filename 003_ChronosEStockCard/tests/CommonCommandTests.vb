@@ -37,7 +37,8 @@ Public Class CommonCommandTests
         End Using
     End Sub
 
-    ' The void task list holds only the voided task.
+    ' The void task list holds only the voided task, and no defined location is not enough
+    ' locations.
     <Fact>
     Public Sub StatusLookupsListOnlyTheRowsOfThatStatus()
         Using session = ProgramSession.Start()
@@ -45,6 +46,9 @@ Public Class CommonCommandTests
             session.Execute("INSERT INTO tblSrTxnType (strCode, strDesc, Deleted, intCompanyID) VALUES ('GR', 'Receiving', 0, 1), ('WO', 'Write-off', 1, 1)")
             Dim voided = Common.LookupSRTxnTypeByStatus(db, 1, True).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Code")))
             Assert.Equal({"WO"}, voided.ToArray())
+            Assert.False(Common.IsEnoughLocation(db))
+            session.Execute("INSERT INTO setLocation (fbintDeleted, fbstrLocationID) VALUES (0, 'L1')")
+            Assert.True(Common.IsEnoughLocation(db))
         End Using
     End Sub
 

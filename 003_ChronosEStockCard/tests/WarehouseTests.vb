@@ -177,7 +177,7 @@ Public Class WarehouseTests
 
     ' The IN screen opened from the operation menu lists the company's items; the item picked
     ' looks its units up (view item_package) and stops at the hidden names of their columns
-    ' (XtraFrmStorage.ResetAndDefaults.vb:206); an IN without a quantity is refused before the location search
+    ' (XtraFrmStorage.ResetAndDefaults.vb:206); with a location set up, an IN without a quantity is refused before the location search
     ' (the search itself is hidden SQL, clsINlookup). Add Info's dialog, as the button builds it for
     ' the item, loads with no stock types defined (its own empty type list), reads the item's details
     ' (view vewItemSST) and condition (ItemCondition; none: 100 days) and stops where it reads the
@@ -188,6 +188,7 @@ Public Class WarehouseTests
         Using s = ProgramSession.Start()
             SeedItem(s)
             s.Execute("INSERT INTO ITEM_UOM_INFO (strItemCode, strItemUOM, intCompanyID) VALUES ('BOLT', 'PCS', @p0)", Globals.g_CompanyID)
+            s.Execute("INSERT INTO setLocation (fbintDeleted, fbstrLocationID) VALUES (0, 'L1')")
             Press(OperationMenu(), "cmdIN")
             Dim frm = Globals.g_MainForm.frmStorage
             Dim items = CType(Part(Of DevExpress.XtraEditors.LookUpEditBase)(frm, "ItemLookupEdit").Properties.DataSource, DataTable)
