@@ -251,6 +251,10 @@ Public Class AlertsLabelsTests
                                 End Sub)
             Assert.Equal(1, CType(Ctl(Of DevExpress.XtraGrid.GridControl)(frm, "gcItemDetails").DataSource, DataView).Count)
 
+            ' A limit that is not a number is reported and nothing is saved.
+            Ctl(Of DevExpress.XtraEditors.TextEdit)(frm, "txtParameter").Text = "ten"
+            Assert.Equal(1, Answering(Sub() Ctl(Of Button)(frm, "cmdSave").PerformClick()).Count)
+            Assert.Equal(0, Rows(server, "SELECT Parameter1 FROM tbl_AlertParameter").Rows.Count)
             Ctl(Of DevExpress.XtraEditors.TextEdit)(frm, "txtParameter").Text = "10"
             Answering(Sub() Ctl(Of Button)(frm, "cmdAddress").PerformClick(),
                       onScreen:=Sub(book) Ctl(Of Button)(book, "cmdOK").PerformClick())
