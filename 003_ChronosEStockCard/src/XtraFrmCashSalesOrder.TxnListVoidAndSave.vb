@@ -198,8 +198,8 @@ Partial Public Class XtraFrmCashSalesOrder
     End Sub
 
     Private Sub cmdSave_Click(ByVal c As Object, ByVal e As EventArgs) Handles cmdSave.Click
-        ' Both statement entries are written before IsSavedCashSalesOrder runs, so they do not
-        ' depend on its result.
+        ' Both statement entries are written only after IsSavedCashSalesOrder succeeds.
+        If Not IsSavedCashSalesOrder(False) Then Exit Sub
         If txtStatus.Text = CASHSALES_STATUS_COMPLETED Then
             'I Need to add Cash sales to customer statement if complted 
             SalesComm.AddCustomerStatement(gSQLServerConn.DBConnection, Common.GetString(glkCustomer.EditValue), Common.GetDouble(txtNetAmount.EditValue), 0, 0, txtTxnNo.Text, CASHSALES, True, False)
@@ -207,8 +207,6 @@ Partial Public Class XtraFrmCashSalesOrder
             ' passes it as the first amount and the PAYSLIP entry as the second.
             SalesComm.AddCustomerStatement(gSQLServerConn.DBConnection, Common.GetString(glkCustomer.EditValue), 0, Common.GetDouble(txtNetAmount.EditValue), 0, txtTxnNo.Text, PAYSLIP, True, False)
         End If
-
-        If IsSavedCashSalesOrder(False) Then Exit Sub
     End Sub
 
     ''' <summary>

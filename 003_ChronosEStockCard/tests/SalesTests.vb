@@ -1388,7 +1388,8 @@ Public Class SalesTests
     ' The cash sale tab opens from the sales tree; its save writes the header, revision and line,
     ' then stops where each line's last price for the customer is looked up with hidden SQL
     ' (clsNewSalesOrder.SaveAndVoid.vb:154, Decode(2601208), via clsNewCashSalesOrder.vb:1746): the whole save
-    ' rolls back. The tab's Save & Confirm of an open sale posts its customer statement first (each
+    ' rolls back. The tab's Save of a completed sale asks for the currency and posts no customer
+    ' statement (it posted it before the save, whatever its result). Its Save & Confirm of an open sale posts its customer statement first (each
     ' posting now commits the transaction it begins), then its save asks for the currency; given one,
     ' it stops at the header's hidden date separator. The list panel's Search runs for the one search
     ' type its box lists (it compared "Invoice No.", which the box never holds, where the status fill
@@ -1438,6 +1439,14 @@ Public Class SalesTests
                     Catch ex As ArgumentException
                     End Try
                 Next
+                For Each fld In {"Completed:cmdSave"}
+                    screen.Controls.Find("txtStatus", True).Single().Text = fld.Split(":"c)(0)
+                    s.Messages.Clear()
+                    Click(screen.Controls.Find(fld.Split(":"c)(1), True).Single())
+                    Assert.Equal({"Msg_ENTER_CURRENCY"}, s.Messages)
+                    Assert.Empty(s.Rows("SELECT RefNo FROM tblCusterStatement").Rows)
+                Next
+                screen.Controls.Find("txtStatus", True).Single().Text = "Open"
                 s.Messages.Clear()
                 Click(screen.Controls.Find("cmdSaveConfirm", True).Single())
                 Assert.Equal({"Msg_ENTER_CURRENCY"}, s.Messages)
