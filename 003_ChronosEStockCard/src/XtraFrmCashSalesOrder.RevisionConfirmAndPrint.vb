@@ -320,12 +320,12 @@ Partial Public Class XtraFrmCashSalesOrder
         lycMain.ShowCustomizationForm()
     End Sub
     Private Sub cmdSaveConfirm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSaveConfirm.Click
+        If Not IsSavedCashSalesOrder(True) Then Exit Sub
         If txtStatus.Text = TXN_STS_OPEN Then
-            ' Runs only while the status is open, before the save and the confirm below.
+            ' Runs only while the status is open, after a successful save and before the confirm below.
             SalesComm.AddCustomerStatement(DBSetting.DBConnection, Common.GetString(glkCustomer.EditValue), Common.GetDouble(txtNetAmount.EditValue), 0, 0, txtTxnNo.Text, KEY_CA_SO, True, False)
             SalesComm.AddCustomerStatement(DBSetting.DBConnection, Common.GetString(glkCustomer.EditValue), 0, Common.GetDouble(txtNetAmount.EditValue), 0, txtTxnNo.Text, KEY_CA_SALES, True, False)
         End If
-        If Not IsSavedCashSalesOrder(True) Then Exit Sub
         Call ConfirmTxn()
     End Sub
 

@@ -1388,10 +1388,9 @@ Public Class SalesTests
     ' The cash sale tab opens from the sales tree; its save writes the header, revision and line,
     ' then stops where each line's last price for the customer is looked up with hidden SQL
     ' (clsNewSalesOrder.SaveAndVoid.vb:154, Decode(2601208), via clsNewCashSalesOrder.vb:1746): the whole save
-    ' rolls back. The tab's Save of a completed sale asks for the currency and posts no customer
-    ' statement (it posted it before the save, whatever its result). Its Save & Confirm of an open sale posts its customer statement first (each
-    ' posting now commits the transaction it begins), then its save asks for the currency; given one,
-    ' it stops at the header's hidden date separator. The list panel's Search runs for the one search
+    ' rolls back. The tab's Save of a completed sale and Save & Confirm of an open one ask for the
+    ' currency and post no customer statement (they posted it before the save, whatever its result:
+    ' the confirm posts it once it succeeds); given one, the save stops at the header's hidden date separator. The list panel's Search runs for the one search
     ' type its box lists (it compared "Invoice No.", which the box never holds, where the status fill
     ' and the list row compare CASHSALES), run when that type is chosen, and lists the saved sales in the list set (created by nothing)
     ' under the names the list row, Duplicate and the panel read (fld_CashNo/fld_TxnRevNo; the query
@@ -1439,18 +1438,13 @@ Public Class SalesTests
                     Catch ex As ArgumentException
                     End Try
                 Next
-                For Each fld In {"Completed:cmdSave"}
+                For Each fld In {"Completed:cmdSave", "Open:cmdSaveConfirm"}
                     screen.Controls.Find("txtStatus", True).Single().Text = fld.Split(":"c)(0)
                     s.Messages.Clear()
                     Click(screen.Controls.Find(fld.Split(":"c)(1), True).Single())
                     Assert.Equal({"Msg_ENTER_CURRENCY"}, s.Messages)
                     Assert.Empty(s.Rows("SELECT RefNo FROM tblCusterStatement").Rows)
                 Next
-                screen.Controls.Find("txtStatus", True).Single().Text = "Open"
-                s.Messages.Clear()
-                Click(screen.Controls.Find("cmdSaveConfirm", True).Single())
-                Assert.Equal({"Msg_ENTER_CURRENCY"}, s.Messages)
-                Assert.Equal("CS-1", CStr(s.Rows("SELECT RefNo FROM tblCusterStatement").Rows(0)(0)))
                 ' With a currency, a term and a line in the screen's line set, the checks pass (the lines are
                 ' merged by item, location (strLocationCode, as the set names it), batch, serial and unit); the
                 ' save then builds its date with a hidden separator (XtraFrmCashSalesOrder.RevisionValuesPriceAndTax.vb:190, 3034548).
@@ -1465,6 +1459,7 @@ Public Class SalesTests
                 Assert.IsType(Of FormatException)(halt.InnerException)
                 Assert.Contains("ConstructValueForMasterRev", halt.InnerException.StackTrace)
                 Assert.Empty(s.Messages)
+                Assert.Empty(s.Rows("SELECT RefNo FROM tblCusterStatement").Rows)
                 s.Exec("INSERT INTO IN_TXN_MASTER_CASHSALES (intCompanyID, intRevTxnNo, strTxnNo) VALUES (" & s.Co & ", 5, 'CS-9')")
                 s.Exec("INSERT INTO IN_TXN_MASTERREV_CASHSALES (intCompanyID, intRevTxnNo, strTxnNo, strStatus, dtTxnDate, strCusCode, strCusName, strCurrency, bShipToSame) VALUES (" & s.Co & ", 5, 'CS-9', 'Draft', '2026-01-02', 'C1', 'Customer One', 'THB', 0)")
                 Dim searchBy = CType(screen.Controls.Find("cmbSearchBy", True).Single(), DevExpress.XtraEditors.ComboBoxEdit)
