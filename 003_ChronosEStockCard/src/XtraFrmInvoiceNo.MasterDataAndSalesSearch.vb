@@ -162,11 +162,11 @@ Partial Public Class XtraFrmInvoiceNo
                     txtReserveCol7.Text = .Item(clsNewSalesOrder.UDF_CSTM_CHAR7).ToString
                     txtReserveCol8.Text = .Item(clsNewSalesOrder.UDF_CSTM_CHAR8).ToString
                     If .Item(clsNewSalesOrder.UDF_CSTM_DATE1).ToString.Trim <> String.Empty AndAlso IsDate(.Item(clsNewSalesOrder.UDF_CSTM_DATE1)) Then
-                        dtTxnDate.EditValue = Date.Parse(.Item(clsNewSalesOrder.UDF_CSTM_DATE1).ToString)
+                        dtpReserveCol9.EditValue = Date.Parse(.Item(clsNewSalesOrder.UDF_CSTM_DATE1).ToString)
                     End If
 
                     If .Item(clsNewSalesOrder.UDF_CSTM_DATE2).ToString.Trim <> String.Empty AndAlso IsDate(.Item(clsNewSalesOrder.UDF_CSTM_DATE2)) Then
-                        dtTxnDate.EditValue = Date.Parse(.Item(clsNewSalesOrder.UDF_CSTM_DATE2).ToString)
+                        dtpReserveCol10.EditValue = Date.Parse(.Item(clsNewSalesOrder.UDF_CSTM_DATE2).ToString)
                     End If
 
                     ' IsNumeric guards the conversion. A blank or non-numeric value leaves the

@@ -1257,6 +1257,17 @@ Public Class SalesTests
                 Dim repBox = CType(screen.Controls.Find("glkSalesInCharge", True).Single(), DevExpress.XtraEditors.GridLookUpEdit)
                 repBox.Text = "Nok"
                 Assert.Contains("Nok", CType(repBox.Properties.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(x) x("Description").ToString()))
+                ' A header row's custom dates 1 and 2 fill reserve dates 9 and 10 and leave the transaction date its own
+                ' (both were written to the transaction date).
+                Dim header As New DataTable
+                For Each c In GetType(clsNewSalesOrder).GetFields().Where(Function(f) f.IsLiteral AndAlso f.FieldType Is GetType(String)).Select(Function(f) CStr(f.GetValue(Nothing))).Distinct(StringComparer.OrdinalIgnoreCase)
+                    header.Columns.Add(c, GetType(Object))
+                Next
+                Dim headerRow = header.Rows.Add()
+                headerRow(clsNewSalesOrder.Created_UTC) = New Date(2026, 3, 1) : headerRow(clsNewSalesOrder.UDF_CSTM_DATE1) = New Date(2026, 1, 15) : headerRow(clsNewSalesOrder.UDF_CSTM_DATE2) = New Date(2026, 1, 16)
+                Dim headerSet As New DataSet : headerSet.Tables.Add(header)
+                screen.GetType().GetMethod("PopulateTxnMasterData", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {headerSet})
+                Assert.Equal({New Date(2026, 3, 1), New Date(2026, 1, 15), New Date(2026, 1, 16)}, {"dtTxnDate", "dtpReserveCol9", "dtpReserveCol10"}.Select(Function(n) CDate(CType(screen.Controls.Find(n, True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue)))
             Finally
                 Dump(s)
             End Try
