@@ -1257,6 +1257,17 @@ Public Class SalesTests
                 Dim repBox = CType(screen.Controls.Find("glkSalesInCharge", True).Single(), DevExpress.XtraEditors.GridLookUpEdit)
                 repBox.Text = "Nok"
                 Assert.Contains("Nok", CType(repBox.Properties.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(x) x("Description").ToString()))
+                ' A header row's custom dates 1 and 2 fill reserve dates 9 and 10 and leave the transaction date its own
+                ' (both were written to the transaction date).
+                Dim header As New DataTable
+                For Each c In GetType(clsNewSalesOrder).GetFields().Where(Function(f) f.IsLiteral AndAlso f.FieldType Is GetType(String)).Select(Function(f) CStr(f.GetValue(Nothing))).Distinct(StringComparer.OrdinalIgnoreCase)
+                    header.Columns.Add(c, GetType(Object))
+                Next
+                Dim headerRow = header.Rows.Add()
+                headerRow(clsNewSalesOrder.Created_UTC) = New Date(2026, 3, 1) : headerRow(clsNewSalesOrder.UDF_CSTM_DATE1) = New Date(2026, 1, 15) : headerRow(clsNewSalesOrder.UDF_CSTM_DATE2) = New Date(2026, 1, 16)
+                Dim headerSet As New DataSet : headerSet.Tables.Add(header)
+                screen.GetType().GetMethod("PopulateTxnMasterData", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {headerSet})
+                Assert.Equal({New Date(2026, 3, 1), New Date(2026, 1, 15), New Date(2026, 1, 16)}, {"dtTxnDate", "dtpReserveCol9", "dtpReserveCol10"}.Select(Function(n) CDate(CType(screen.Controls.Find(n, True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue)))
             Finally
                 Dump(s)
             End Try
@@ -1388,9 +1399,9 @@ Public Class SalesTests
     ' The cash sale tab opens from the sales tree; its save writes the header, revision and line,
     ' then stops where each line's last price for the customer is looked up with hidden SQL
     ' (clsNewSalesOrder.SaveAndVoid.vb:154, Decode(2601208), via clsNewCashSalesOrder.vb:1746): the whole save
-    ' rolls back. The tab's Save & Confirm of an open sale posts its customer statement first (each
-    ' posting now commits the transaction it begins), then its save asks for the currency; given one,
-    ' it stops at the header's hidden date separator. The list panel's Search runs for the one search
+    ' rolls back. The tab's Save of a completed sale and Save & Confirm of an open one ask for the
+    ' currency and post no customer statement (they posted it before the save, whatever its result:
+    ' the confirm posts it once it succeeds); given one, the save stops at the header's hidden date separator. The list panel's Search runs for the one search
     ' type its box lists (it compared "Invoice No.", which the box never holds, where the status fill
     ' and the list row compare CASHSALES), run when that type is chosen, and lists the saved sales in the list set (created by nothing)
     ' under the names the list row, Duplicate and the panel read (fld_CashNo/fld_TxnRevNo; the query
@@ -1438,10 +1449,13 @@ Public Class SalesTests
                     Catch ex As ArgumentException
                     End Try
                 Next
-                s.Messages.Clear()
-                Click(screen.Controls.Find("cmdSaveConfirm", True).Single())
-                Assert.Equal({"Msg_ENTER_CURRENCY"}, s.Messages)
-                Assert.Equal("CS-1", CStr(s.Rows("SELECT RefNo FROM tblCusterStatement").Rows(0)(0)))
+                For Each fld In {"Completed:cmdSave", "Open:cmdSaveConfirm"}
+                    screen.Controls.Find("txtStatus", True).Single().Text = fld.Split(":"c)(0)
+                    s.Messages.Clear()
+                    Click(screen.Controls.Find(fld.Split(":"c)(1), True).Single())
+                    Assert.Equal({"Msg_ENTER_CURRENCY"}, s.Messages)
+                    Assert.Empty(s.Rows("SELECT RefNo FROM tblCusterStatement").Rows)
+                Next
                 ' With a currency, a term and a line in the screen's line set, the checks pass (the lines are
                 ' merged by item, location (strLocationCode, as the set names it), batch, serial and unit); the
                 ' save then builds its date with a hidden separator (XtraFrmCashSalesOrder.RevisionValuesPriceAndTax.vb:190, 3034548).
@@ -1456,6 +1470,7 @@ Public Class SalesTests
                 Assert.IsType(Of FormatException)(halt.InnerException)
                 Assert.Contains("ConstructValueForMasterRev", halt.InnerException.StackTrace)
                 Assert.Empty(s.Messages)
+                Assert.Empty(s.Rows("SELECT RefNo FROM tblCusterStatement").Rows)
                 s.Exec("INSERT INTO IN_TXN_MASTER_CASHSALES (intCompanyID, intRevTxnNo, strTxnNo) VALUES (" & s.Co & ", 5, 'CS-9')")
                 s.Exec("INSERT INTO IN_TXN_MASTERREV_CASHSALES (intCompanyID, intRevTxnNo, strTxnNo, strStatus, dtTxnDate, strCusCode, strCusName, strCurrency, bShipToSame) VALUES (" & s.Co & ", 5, 'CS-9', 'Draft', '2026-01-02', 'C1', 'Customer One', 'THB', 0)")
                 Dim searchBy = CType(screen.Controls.Find("cmbSearchBy", True).Single(), DevExpress.XtraEditors.ComboBoxEdit)
@@ -1837,6 +1852,10 @@ Public Class SalesTests
             Assert.Equal({"BOLT BOX", "BOLT PCS"}, units.Cast(Of DataRowView).Select(Function(r) r("ItemCode").ToString() & " " & r("UOM").ToString()).OrderBy(Function(u) u))
             Dim line = New clsSalesQuotation(s.Db).GetSOQuoteItemInfobyItemCodeByCustomer(s.Co, "'BOLT'", "C1").Tables("tblItem").Rows.Cast(Of DataRow).Single()
             Assert.Equal({"BOLT", "Bolt", "0"}, {line("itemCode"), line("Description"), line("Disc")}.Select(Function(v) CStr(v)))
+            ' A unit given to the item lookups goes to their queries as a value (it was spliced in as SQL, read as a column).
+            Call New clsSalesQuotation(s.Db).GetSOQuoteItemInfobyItemCode(s.Co, "'BOLT'", "PCS")
+            Call New clsSalesQuotation(s.Db).GetSOQuoteItemInfobyItemCodeByCustomer(s.Co, "'BOLT'", "C1", "PCS")
+            Assert.DoesNotContain("'PCS'", s.Unsupported())
             Assert.Empty(CType(screen.GetType().GetField("dsSOItem", flags).GetValue(screen), DataSet).Tables(0).Rows)
             s.OnDialog = Function(frm)
                              If Not TypeOf frm Is XtraFrmSearchItem Then Return False
