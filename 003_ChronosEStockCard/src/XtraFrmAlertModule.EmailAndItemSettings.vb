@@ -95,14 +95,14 @@ Partial Public Class XtraFrmAlertModule
 
         ' A blank threshold adds no parameter row. Text that is not a number is reported and
         ' nothing is saved.
-        If txtParameter.Text.Trim <> String.Empty AndAlso Not IsNumeric(txtParameter.Text.Trim) Then
-            XtraMessageBox.Show(Me.LookAndFeel, My.Resources.msg_0044, My.Resources.Msg_Title_DATA_VALIDATION, MessageBoxButtons.OK, MessageBoxIcon.Error)
-            txtParameter.SelectAll()
-            txtParameter.Focus()
-            Me.Cursor = Cursors.Default
-            Exit Sub
-        End If
         If txtParameter.Text.Trim <> String.Empty Then
+            If Not IsNumeric(txtParameter.Text.Trim) Then
+                XtraMessageBox.Show(Me.LookAndFeel, My.Resources.msg_0044, My.Resources.Msg_Title_DATA_VALIDATION, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                txtParameter.SelectAll()
+                txtParameter.Focus()
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End If
             Dim udtAlertSel_EventParameter As New clsAlertModule.AlertSelEventParameterTable
 
             With udtAlertSel_EventParameter
