@@ -32,8 +32,12 @@ Public Class ProgramSession
 
     Private Sub New(localInstance As Boolean)
         ' Mono's file dialogs open in the desktop folder when the folder they last used is gone, and
-        ' refuse every name while that folder is missing: for the tests it is the temp folder.
-        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", IO.Path.GetTempPath())
+        ' refuse every name while that folder is missing: for the tests it is a folder of their own in
+        ' the temp folder. It holds no pictures: the dialog makes their thumbnails on a thread that
+        ' waits for the dialog, and the dialog's close waits for that thread (a hang).
+        Dim desktop = IO.Path.Combine(IO.Path.GetTempPath(), "estockcard-tests-desktop")
+        IO.Directory.CreateDirectory(desktop)
+        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", desktop)
         Server = New SqlServerStandIn(browser:=localInstance)
         Db = New DBsetting With {.SQLServerName = If(localInstance, Environment.MachineName & "\" & glb.DBMS_INSTANCE_NAME, Server.ServerName), .DatabaseName = "eStock",
                                  .DataBaseAuthentication = "SQL", .LoginUser = Server.Login, .Password = Server.Password}
