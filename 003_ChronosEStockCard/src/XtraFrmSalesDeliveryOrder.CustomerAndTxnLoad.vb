@@ -5,7 +5,7 @@ Partial Public Class XtraFrmSalesDeliveryOrder
     Inherits DevExpress.XtraEditors.XtraForm
 
 #Region "Declaration"
-    Private m_dsMaster As DataSet
+    Private m_dsMaster As New DataSet
     Private m_dsSIC As DataSet
     Private m_dsCustomerLookup As DataSet
     Private m_RevTxnNo As Integer
