@@ -258,8 +258,8 @@ Partial Public Class XtraFrmSalesDeliveryOrder
         ' The reserve text columns are copied without a check; DBNull becomes an empty string.
         txtReserveCol5.Text = SelectedRow.Item(CN.ReserveCol5).ToString : txtReserveCol6.Text = SelectedRow.Item(CN.ReserveCol6).ToString : txtReserveCol7.Text = SelectedRow.Item(CN.ReserveCol7).ToString : txtReserveCol8.Text = SelectedRow.Item(CN.ReserveCol8).ToString
         '-----------------------------------------------------
-        If Not SelectedRow.Item(CN.ReserveCol7Date).ToString.Trim = String.Empty AndAlso IsDate(SelectedRow.Item(CN.ReserveCol7Date)) Then dtTxnDate.EditValue = Date.Parse(SelectedRow.Item(CN.ReserveCol7Date).ToString)
-        If Not SelectedRow.Item(CN.ReserveCol8Date).ToString.Trim = String.Empty AndAlso IsDate(SelectedRow.Item(CN.ReserveCol8Date)) Then dtTxnDate.EditValue = Date.Parse(SelectedRow.Item(CN.ReserveCol8Date).ToString)
+        If Not SelectedRow.Item(CN.ReserveCol7Date).ToString.Trim = String.Empty AndAlso IsDate(SelectedRow.Item(CN.ReserveCol7Date)) Then dtpReserveCol9.EditValue = Date.Parse(SelectedRow.Item(CN.ReserveCol7Date).ToString)
+        If Not SelectedRow.Item(CN.ReserveCol8Date).ToString.Trim = String.Empty AndAlso IsDate(SelectedRow.Item(CN.ReserveCol8Date)) Then dtpReserveCol10.EditValue = Date.Parse(SelectedRow.Item(CN.ReserveCol8Date).ToString)
         ' Empty or non-numeric values leave these spin edits with whatever value they already had.
         ' They are not reset.
         If Not SelectedRow.Item(CN.ReserveCol11).ToString.Trim = String.Empty AndAlso IsNumeric(SelectedRow.Item(CN.ReserveCol11).ToString) Then spnReserveCol11.EditValue = Double.Parse(SelectedRow.Item(CN.ReserveCol11).ToString)

@@ -867,15 +867,15 @@ Public Class SalesTests
                 Assert.Equal({13.0, 14.0}, ReserveNumbersBuilt(screen)) ' the save wrote boxes 11 and 12 again as 13 and 14
                 Assert.Equal({"", "", ""}, ReserveBoxesCleared(screen)) ' Clear cleared the date and 11 and 12 twice
                 Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
-                ' A header row fills the tab (it stopped at its header copy, which nothing created, and every order's load with it).
+                ' A header row's reserve dates 9 and 10 fill their own boxes and leave the transaction date its own (both were written to the transaction date).
                 Dim dated As New DataTable
                 For Each c In GetType(XtraFrmSalesDeliveryOrder).GetNestedType("CN", Reflection.BindingFlags.NonPublic).GetFields().Select(Function(f) CStr(f.GetValue(Nothing))).Distinct(StringComparer.OrdinalIgnoreCase)
                     dated.Columns.Add(c, GetType(Object))
                 Next
-                dated.Rows.Add()("TxnDate") = New Date(2026, 3, 1)
+                dated.Rows.Add()("TxnDate") = New Date(2026, 3, 1) : dated.Rows(0)("ReserveCol7Date") = New Date(2026, 1, 15) : dated.Rows(0)("ReserveCol8Date") = New Date(2026, 1, 16)
                 Dim datedSet As New DataSet : datedSet.Tables.Add(dated)
                 screen.GetType().GetMethod("PopulateTxnMasterData", flags).Invoke(screen, {datedSet})
-                Assert.Equal(New Date(2026, 3, 1), CDate(CType(screen.Controls.Find("dtTxnDate", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue))
+                Assert.Equal({New Date(2026, 3, 1), New Date(2026, 1, 15), New Date(2026, 1, 16)}, {"dtTxnDate", "dtpReserveCol9", "dtpReserveCol10"}.Select(Function(n) CDate(CType(screen.Controls.Find(n, True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue)))
                 ' The tab's confirm and print take the revision its save keeps (iRevTxnNo; void, confirm,
                 ' convert and print read it under other names): none while new, then the saved one.
                 screen.GetType().GetMethod("InitNewTransactionValue", flags).Invoke(screen, Nothing)
