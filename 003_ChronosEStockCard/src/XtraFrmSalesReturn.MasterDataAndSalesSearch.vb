@@ -218,7 +218,7 @@ Partial Public Class XtraFrmSalesReturn
 
         If dr(clsConstant.BCT_RESERVE_COL_9).ToString().Trim() <> String.Empty Then
             If IsDate(dr(clsConstant.BCT_RESERVE_COL_9)) = True Then
-                dtTxnDate.EditValue = Date.Parse(dr(clsConstant.BCT_RESERVE_COL_9).ToString())
+                dtpReserveCol9.EditValue = Date.Parse(dr(clsConstant.BCT_RESERVE_COL_9).ToString())
             End If
         End If
 
@@ -226,7 +226,7 @@ Partial Public Class XtraFrmSalesReturn
         'Change the type from Date to Date and Price to decimal
         If dr(clsConstant.BCT_RESERVE_COL_10).ToString().Trim() <> String.Empty Then
             If IsDate(dr(clsConstant.BCT_RESERVE_COL_10)) = True Then
-                dtTxnDate.EditValue = Date.Parse(dr(clsConstant.BCT_RESERVE_COL_10).ToString())
+                dtpReserveCol10.EditValue = Date.Parse(dr(clsConstant.BCT_RESERVE_COL_10).ToString())
             End If
         End If
 

@@ -1086,6 +1086,15 @@ Public Class SalesTests
                 LoadStop(screen)
                 Dim open = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("GetTxnMasterRow", flags).Invoke(screen, {listRow.Rows.Add("SR 1", rev, "")}))
                 Assert.Contains("'BCT_SO_NO'", open.InnerException.Message)
+                ' A header row's reserve dates 9 and 10 fill their own boxes and leave the transaction date its own (both were written to the transaction date).
+                Dim dated As New DataTable
+                For Each c In GetType(clsConstant).GetFields().Select(Function(f) CStr(f.GetValue(Nothing))).Distinct(StringComparer.OrdinalIgnoreCase)
+                    dated.Columns.Add(c, GetType(Object))
+                Next
+                dated.Rows.Add()(clsConstant.BCT_DATE) = New Date(2026, 3, 1) : dated.Rows(0)(clsConstant.BCT_RESERVE_COL_9) = New Date(2026, 1, 15) : dated.Rows(0)(clsConstant.BCT_RESERVE_COL_10) = New Date(2026, 1, 16)
+                Dim datedSet As New DataSet : datedSet.Tables.Add(dated)
+                screen.GetType().GetMethod("PopulateTxnMasterData", flags).Invoke(screen, {datedSet})
+                Assert.Equal({New Date(2026, 3, 1), New Date(2026, 1, 15), New Date(2026, 1, 16)}, {"dtTxnDate", "dtpReserveCol9", "dtpReserveCol10"}.Select(Function(n) CDate(CType(screen.Controls.Find(n, True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue)))
                 ' A sales person typed into the box (its list filled as the load fills it, which stops at the customer
                 ' lookup's blank SQL) is added to the list under the column it shows (the add wrote "SalesPerson").
                 Record.Exception(Sub() screen.GetType().GetMethod("BindLookupToGrid", flags).Invoke(screen, Nothing))
