@@ -159,13 +159,13 @@ Partial Public Class XtraFrmShipList
 
             If dr(_strEventSalesConstantTxnType.RESERVE_COL9).ToString().Trim() <> String.Empty Then
                 If IsDate(dr(_strEventSalesConstantTxnType.RESERVE_COL9)) Then
-                    dtTxnDate.EditValue = Date.Parse(dr(_strEventSalesConstantTxnType.RESERVE_COL9).ToString())
+                    dtpReserveCol9.EditValue = Date.Parse(dr(_strEventSalesConstantTxnType.RESERVE_COL9).ToString())
                 End If
             End If
 
             If dr(_strEventSalesConstantTxnType.RESERVE_COL10).ToString().Trim() <> String.Empty Then
                 If IsDate(dr(_strEventSalesConstantTxnType.RESERVE_COL10)) Then
-                    dtTxnDate.EditValue = Date.Parse(dr(_strEventSalesConstantTxnType.RESERVE_COL10).ToString())
+                    dtpReserveCol10.EditValue = Date.Parse(dr(_strEventSalesConstantTxnType.RESERVE_COL10).ToString())
                 End If
             End If
 

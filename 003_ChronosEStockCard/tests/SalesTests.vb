@@ -1391,6 +1391,15 @@ Public Class SalesTests
                 Assert.DoesNotContain("@CustomerName", s.Unsupported())
                 Record.Exception(Sub() screen.GetType().GetMethod("GetSalesDetails", flags).Invoke(screen, {screen}))
                 Assert.Contains("@CustomerName", s.Unsupported())
+                ' A header row's reserve dates 9 and 10 fill their own boxes and leave the transaction date its own (both were written to the transaction date).
+                Dim dated As New DataTable
+                For Each c In GetType(XtraFrmShipList).GetNestedType("_strEventSalesConstantTxnType", Reflection.BindingFlags.NonPublic).GetFields().Select(Function(f) CStr(f.GetValue(Nothing))).Distinct(StringComparer.OrdinalIgnoreCase)
+                    dated.Columns.Add(c, GetType(Object))
+                Next
+                dated.Rows.Add()("dtTxnDate") = New Date(2026, 3, 1) : dated.Rows(0)("dtReserveCol9") = New Date(2026, 1, 15) : dated.Rows(0)("dtReserveCol10") = New Date(2026, 1, 16)
+                Dim datedSet As New DataSet : datedSet.Tables.Add(dated)
+                screen.GetType().GetMethod("PopulateTxnMasterData", flags).Invoke(screen, {datedSet})
+                Assert.Equal({New Date(2026, 3, 1), New Date(2026, 1, 15), New Date(2026, 1, 16)}, {"dtTxnDate", "dtpReserveCol9", "dtpReserveCol10"}.Select(Function(n) CDate(CType(screen.Controls.Find(n, True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue)))
             Finally
                 Dump(s)
             End Try
