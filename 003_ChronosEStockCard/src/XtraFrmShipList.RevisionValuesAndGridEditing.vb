@@ -168,8 +168,8 @@ Partial Public Class XtraFrmShipList
         End If
         _MasterRevInFo.dblReservecol11 = Common.GetDouble(spnReserveCol11.Value.ToString)
         _MasterRevInFo.dblReservecol12 = Common.GetDouble(spnReserveCol12.Value.ToString)
-        _MasterRevInFo.dblReservecol13 = Common.GetDouble(spnReserveCol11.Value.ToString)
-        _MasterRevInFo.dblReservecol14 = Common.GetDouble(spnReserveCol12.Value.ToString)
+        _MasterRevInFo.dblReservecol13 = Common.GetDouble(spnReserveCol13.Value.ToString)
+        _MasterRevInFo.dblReservecol14 = Common.GetDouble(spnReserveCol14.Value.ToString)
         _MasterRevInFo.strReserveCol15 = memoreserveCol15.Text
         _MasterRevInFo.intCompanyID = intCompanyID
     End Sub
