@@ -245,7 +245,7 @@ Partial Public Class XtraFrmNewSalesOrder
 
 
     Private Sub DockManager1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DockManager1.Load
-        SaveXTFPanelLayout(DockPanelLeft, Me.Name, gcllgin.UserID, biz_connstring)
+        mGetLayoutSetting(DockPanelLeft, Me.Name, gcllgin.UserID, biz_connstring)
     End Sub
 
     Private Sub cmdLoadSOExcel_Click(sender As System.Object, e As System.EventArgs) Handles cmdLoadSOExcel.Click

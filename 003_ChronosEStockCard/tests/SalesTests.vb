@@ -1654,6 +1654,10 @@ Public Class SalesTests
                 Assert.Equal({13.0, 14.0}, ReserveNumbersBuilt(screen)) ' the save wrote boxes 11 and 12 again as 13 and 14
                 Assert.Equal({"", "", ""}, ReserveBoxesCleared(screen)) ' Clear cleared 11 and 12 twice
                 Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                ' Its dock load opens the search panel at the width the user's layout keeps (it saved the designer's width over it).
+                UserLayoutFile.Save(New Panel With {.Size = New Drawing.Size(333, 600)}, "XtraFrmNewSalesOrder", ProgramSession.UserID, s.Co)
+                screen.GetType().GetMethod("DockManager1_Load", flags).Invoke(screen, {screen, EventArgs.Empty})
+                Assert.Equal(333, screen.Controls.Find("DockPanelLeft", True).Single().Width)
                 ' Its Save checks and sums a new order's lines under the line set's columns (ItemCode, FromQty,
                 ' BaseUOM, BaseAveUnitPrice, LineTotIncTax; the project-added names, strItemCode, dblQty and the
                 ' like, named none of them: the check threw), then stops building the line where it reads
