@@ -128,7 +128,7 @@ Partial Public Class XtraFrmNewSalesOrder
                     If SelectedItem.Trim.Equals(String.Empty) Then Exit Sub
                     ' The UOM lookup is filtered to the item on the given grid row. A blank item
                     ' code leaves the filter as it was.
-                    RepSender.View.ActiveFilterString = ",itu_itm_code='" + SqlEscape(SelectedItem).Trim + "'"
+                    RepSender.View.ActiveFilterString = "itu_itm_code='" + SqlEscape(SelectedItem).Trim + "'"
                 End If
             End If
         Catch ex As IndexOutOfRangeException

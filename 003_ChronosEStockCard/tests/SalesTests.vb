@@ -1658,6 +1658,20 @@ Public Class SalesTests
                 UserLayoutFile.Save(New Panel With {.Size = New Drawing.Size(333, 600)}, "XtraFrmNewSalesOrder", ProgramSession.UserID, s.Co)
                 screen.GetType().GetMethod("DockManager1_Load", flags).Invoke(screen, {screen, EventArgs.Empty})
                 Assert.Equal(333, screen.Controls.Find("DockPanelLeft", True).Single().Width)
+                ' The unit box lists only the units of the line's item (its filter began with a comma, which no parser reads: it listed every unit).
+                Dim units = MasterDataJobsTests.Member(Of DevExpress.XtraEditors.Repository.RepositoryItemGridLookUpEdit)(screen, "RepUOM")
+                Dim unitRows As New DataTable
+                unitRows.Columns.Add("itu_itm_code") : unitRows.Columns.Add("itu_uom")
+                unitRows.Rows.Add("BOLT", "PCS") : unitRows.Rows.Add("NUT", "BOX")
+                units.DataSource = unitRows
+                Dim lineGrid = CType(screen.Controls.Find("gc", True).Single(), DevExpress.XtraGrid.GridControl)
+                Dim shownLines = lineGrid.DataSource
+                Dim itemLine As New DataTable
+                itemLine.Columns.Add("itm_code") : itemLine.Rows.Add("BOLT")
+                lineGrid.DataSource = itemLine
+                screen.GetType().GetMethod("SetUOMFilterForSelectedRow", flags).Invoke(screen, {units, 0})
+                lineGrid.DataSource = shownLines
+                Assert.Equal(1, units.View.RowCount)
                 ' Its Save checks and sums a new order's lines under the line set's columns (ItemCode, FromQty,
                 ' BaseUOM, BaseAveUnitPrice, LineTotIncTax; the project-added names, strItemCode, dblQty and the
                 ' like, named none of them: the check threw), then stops building the line where it reads
