@@ -44,6 +44,7 @@ Partial Public Class XtraUserCtrlMonthEnd
                 cboItemCode.Properties.NullText = objRet.arrItemCode(0).ToString & Kkux0F3tDXbOjD6TKT.V1VjBBHE9jponQ1mOW.cV8pjxMN6(2162178)
             End If
             m_strItemWhereClause = objRet.strWhereClause
+            CommonFields = String.Join("','", objRet.arrItemCode.Cast(Of Object).Select(Function(c) SafeSqlLiteral(c)))
         End If
     End Sub
 

@@ -188,7 +188,7 @@ Partial Public Class XtraUserCtrlMonthEnd
                     ' A non-empty CommonFields takes precedence over the item combo. Choosing an
                     ' item in the combo clears CommonFields, so the latest combo choice wins.
                     If CommonFields <> String.Empty Then
-                        strSQL = " And INV.I_CODE = '" & SafeSqlLiteral(CommonFields) & "'"
+                        strSQL = " And INV.I_CODE IN ('" & CommonFields & "')"
                     ElseIf Not cboItemCode.EditValue Is Nothing AndAlso CStr(cboItemCode.EditValue).Trim <> String.Empty Then
                         strSQL = " And INV.I_CODE = '" & SafeSqlLiteral(CStr(cboItemCode.EditValue)) & "'"
                     End If
@@ -196,7 +196,7 @@ Partial Public Class XtraUserCtrlMonthEnd
                     ' report cover one item. When no item is set, both stay empty and all items
                     ' are reported.
                     If CommonFields <> String.Empty Then
-                        strSQL1 = " And U.I_CODE = '" & SafeSqlLiteral(CommonFields) & "'"
+                        strSQL1 = " And U.I_CODE IN ('" & CommonFields & "')"
                     ElseIf Not cboItemCode.EditValue Is Nothing AndAlso CStr(cboItemCode.EditValue).Trim <> String.Empty Then
                         strSQL1 = " And U.I_CODE = '" & SafeSqlLiteral(CStr(cboItemCode.EditValue)) & "'"
                     End If

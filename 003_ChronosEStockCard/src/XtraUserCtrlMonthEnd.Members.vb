@@ -59,7 +59,7 @@ Partial Public Class XtraUserCtrlMonthEnd
     Private msMasterWhereClause As String = String.Empty
     Private msDetailWhereClause As String = String.Empty
     Private msReferenceDate As String = String.Empty
-    ''' <summary>Item filter chosen through the item search; the item box clears it.</summary>
+    ''' <summary>Items chosen through the item search, each as SQL text, joined by ','; the item box clears it.</summary>
     Private CommonFields As String = String.Empty
     ''' <summary>Item conditions of the report's two queries and the first day of the chosen month.</summary>
     Private strSQL As String = String.Empty

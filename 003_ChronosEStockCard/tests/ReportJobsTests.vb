@@ -346,6 +346,21 @@ Public Class ReportJobsTests
             Assert.Equal(2.0, CDbl(row("OPQty")))
             Assert.Equal(2, monthEnd.Rows.Count)
             Assert.StartsWith("Msg_Title_ERR: 'column' argument cannot be null", s.Messages.First())
+            ' The item button's search hands the items it returns to the report's item filter.
+            s.Exec("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, StrItemType, intCompanyID, bVoid) VALUES ('I1', 'Bolt', 'MERCHANDISE', @p0, 0)")
+            s.OnDialog = Function(f)
+                             If Not TypeOf f Is XtraFrmSearchItem OrElse f.Tag IsNot Nothing Then Return TypeOf f Is XtraFrmSearchItem
+                             f.Tag = "searched"
+                             f.BeginInvoke(New Action(Sub()
+                                                          Fill(f, "txtKeyword", "I1")
+                                                          Invoke(f, "Search")
+                                                          Press(f, "cmdAccept")
+                                                      End Sub))
+                             Return True
+                         End Function
+            Press(ctrl, "cmdItemFilter")
+            Press(ctrl, "cmdFind")
+            Assert.Equal(" And INV.I_CODE IN ('I1')", GetType(XtraUserCtrlMonthEnd).GetField("strSQL", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(ctrl))
         End Using
     End Sub
 
