@@ -130,7 +130,7 @@ Partial Public Class XtraUserctrlGC
             ' The footer percentage is the TotalProfit footer sum over the AccumCost footer sum
             ' times 100, formatted with UnitCostDefaultValue; a profit of 250 on a cost of 1000
             ' gives 25.
-            If CDbl(maingridview.Columns.Item("AccumProfit").SummaryItem.SummaryValue) <> CDbl(UnitCostDefaultValue) Then
+            If CDbl(maingridview.Columns.Item("AccumCost").SummaryItem.SummaryValue) <> CDbl(UnitCostDefaultValue) Then
                 maingridview.Columns.Item("AccumProfit").SummaryItem.FieldName = "AccumProfit" & gc_strSummaryFooterDelimeter & "AccumCost" & gc_strSummaryFooterDelimeter & "AccumSales"
                 maingridview.Columns.Item("AccumProfit").SummaryItem.SummaryType = SummaryItemType.Custom
                 maingridview.Columns.Item("AccumProfit").SummaryItem.DisplayFormat = Format(CDbl(maingridview.Columns.Item("TotalProfit").SummaryItem.SummaryValue) / CDbl(maingridview.Columns.Item("AccumCost").SummaryItem.SummaryValue) * 100, UnitCostDefaultValue)
