@@ -3,7 +3,7 @@ Imports Chronos.Shared.clsUtilities
 Partial Public Class XtraFrmNewPickingList
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Private m_dsMaster As DataSet
+    Private m_dsMaster As New DataSet
     Private m_dsSalesInCharge As DataSet
     Private m_dsCustomerLookup As DataSet
     Private m_iRevisionAllowed As Integer

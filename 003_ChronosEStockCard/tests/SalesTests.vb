@@ -1771,6 +1771,15 @@ Public Class SalesTests
                 Dim picks = s.Main.CtrlFrmSalesPicking
                 Assert.Equal({13.0, 14.0}, ReserveNumbersBuilt(picks)) ' the save wrote boxes 11 and 12 again as 13 and 14
                 Assert.Equal({"", "", ""}, ReserveBoxesCleared(picks)) ' Clear cleared 11 and 12 twice
+                ' A list's header row fills the tab (it stopped at its header copy, which nothing created: every list's load and order's conversion with it).
+                Dim header As New DataTable
+                For Each c In {"SONO", "CustCode", "CustPO", "CustTelNo", "FaxNo", "AttentionTo", "BillAddr", "CurrencyCode", "PaymentTerms", "PriorityCode", "SalesInCharge", "Status", "TxnDate", "OperationTaskCode"}.Concat(GetType(clsNewSalesPicking).GetFields().Where(Function(f) f.Name.StartsWith("cTYPE_")).Select(Function(f) CStr(f.GetValue(Nothing)))).Distinct(StringComparer.OrdinalIgnoreCase)
+                    header.Columns.Add(c, GetType(Object))
+                Next
+                header.Rows.Add()("TxnDate") = New Date(2026, 3, 1)
+                Dim headerSet As New DataSet : headerSet.Tables.Add(header)
+                picks.GetType().GetMethod("PopulateTxnMasterData", flags).Invoke(picks, {headerSet})
+                Assert.Equal(New Date(2026, 3, 1), CDate(CType(picks.Controls.Find("dtTxnDate", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue))
                 ' Its lines' grid, bound as Clear and Auto Pick bind it, leaves open only the item, unit, batch and
                 ' fifth reserve columns (AddFormatToGridColumn cleared two item lists that nothing created, and stopped).
                 picks.m_dsSalesPickingDetail = New DataSet
