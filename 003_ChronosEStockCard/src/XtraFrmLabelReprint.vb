@@ -100,10 +100,15 @@ Partial Public Class XtraFrmLabelReprint
       daOUTResultsList.SelectCommand = sadaOUTResultList
 
       If strLocationFilter.Trim <> String.Empty Then
-        ' The parameter value comes from strLocationFilter, the one box this mode leaves open: the
-        ' stock at that location. When that is empty, the query matches only rows whose ItemCode is NULL.
-        sadaOUTResultList.CommandText &= " WHERE (Location = @ItemCode)"
-        sadaOUTResultList.Parameters.AddWithValue("@ItemCode", strLocationFilter)
+        ' The parameter values come from strLocationFilter, the one box this mode leaves open: the
+        ' stock at those locations, one parameter per code (the multi-select joins them as A','B).
+        ' When that is empty, the query matches only rows whose ItemCode is NULL.
+        Dim arrLocation() As String = strLocationFilter.Split(New String() {"','"}, StringSplitOptions.None)
+        For i As Integer = 0 To arrLocation.Length - 1
+          sadaOUTResultList.Parameters.AddWithValue("@ItemCode" & i, arrLocation(i).Replace("''", "'"))
+          arrLocation(i) = "@ItemCode" & i
+        Next
+        sadaOUTResultList.CommandText &= " WHERE (Location IN (" & String.Join(", ", arrLocation) & "))"
       Else
         sadaOUTResultList.CommandText &= " WHERE (ItemCode is NULL)"
       End If
@@ -495,9 +500,11 @@ Partial Public Class XtraFrmLabelReprint
       End If
 
       '-------------------------------
-      '--- Set the Location filter
+      '--- Set the Location filter: the codes come quoted ('A','B'); without the outer quotes they
+      '--- read as one typed code does (A','B), inside the searches' IN ('...')
       '-----------------------------------
       strLocationFilter = frmSearchLocation.strLocationCode
+      If strLocationFilter <> String.Empty Then strLocationFilter = strLocationFilter.Substring(1, strLocationFilter.Length - 2)
     End If
 
   End Sub

@@ -403,6 +403,13 @@ Public Class AlertsLabelsTests
                                 End Sub)
             Assert.Equal("SN1 | A100", listed(1))
             Assert.Equal("SN1", Ctl(Of DevExpress.XtraEditors.GridLookUpEdit)(frm, "glkSerial").Properties.NullText)
+            ' By item with two locations, as the multi-select button hands them on (its picker's Load
+            ' stops here at the location map no drawing fills, XtraFrmSearchLocation.vb:340): the stock at both.
+            Exec(server, "INSERT INTO StockTable (CompanyID, ItemCode, ItemUOM, LocationCode, Quantity, SerialNo, Status) VALUES (1, 'A100', 'PCS', 'R2', 3, 'SN2', 0)")
+            Ctl(Of DevExpress.XtraEditors.RadioGroup)(frm, "rdPrint").EditValue = "Item"
+            frm.GetType().GetField("strLocationFilter", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(frm, "R1','R2")
+            Ctl(Of Button)(frm, "cmdSearch").PerformClick()
+            Assert.Equal({"SN1", "SN2"}, Enumerable.Range(0, stock.RowCount).Select(Function(i) CStr(stock.GetRowCellValue(i, "LabelCode"))).OrderBy(Function(c) c).ToArray())
             frm.Close()
         End Using
     End Sub
