@@ -105,7 +105,7 @@ Partial Public Class XtraFrmPDACenter
                     ElseIf String.Compare(clsTools.ProcessorArchitecture.ToUpper, "X64") = 0 Then
                         path = "\EXEs\64bit"
                     End If
-                    If clsTools.Run_EXEFromPath(strAllCommand, strInfo, System.Environment.CurrentDirectory & "\EXEs\32bit" & path) Then
+                    If clsTools.Run_EXEFromPath(strAllCommand, strInfo, System.Environment.CurrentDirectory & path) Then
                         DevExpress.XtraEditors.XtraMessageBox.Show(Me.LookAndFeel, "Complete install " & strAllCommand)
                     Else
                         DevExpress.XtraEditors.XtraMessageBox.Show(Me.LookAndFeel, "Failure install:" & strAllCommand)

@@ -934,6 +934,30 @@ Public Class AdminTests
         End Using
     End Sub
 
+    ' Installing the sync component on Windows 7 or later runs the installer of the program's
+    ' EXEs folder for the machine's processor (a stand-in that leaves a mark and ends with 0).
+    <Fact>
+    Public Sub PdaCentreInstallsTheSyncComponentFromItsProcessorFolder()
+        Using session = ProgramSession.Start()
+            Dim folder = IO.Path.Combine(session.Server.DataFolder, "program")
+            IO.Directory.CreateDirectory(IO.Path.Combine(folder, "EXEs", If(Environment.Is64BitOperatingSystem, "64bit", "32bit")))
+            Dim installer = IO.Path.Combine(folder, "EXEs", If(Environment.Is64BitOperatingSystem, "64bit", "32bit"), "Install")
+            IO.File.WriteAllText(installer, "#!/bin/sh" & vbLf & "touch ran" & vbLf)
+            Process.Start("chmod", "+x """ & installer & """").WaitForExit()
+            Dim before = Environment.CurrentDirectory
+            Using answers As New DialogAnswer(DialogResult.OK), back As New DisposeAction(Sub() Environment.CurrentDirectory = before)
+                Dim frm As New XtraFrmPDACenter With {.TopLevel = False}
+                frm.Show()
+                answers.Shown.Clear()
+                Environment.CurrentDirectory = folder
+                Run(frm, "InstallSoftware", "ms")
+                Assert.True(IO.File.Exists(IO.Path.Combine(IO.Path.GetDirectoryName(installer), "ran")))
+                Assert.Single(answers.Shown)
+                frm.Close()
+            End Using
+        End Using
+    End Sub
+
     ' The about box (main window's About link) shows its localized texts and closes on Close.
     <Fact>
     Public Sub AboutBoxShowsItsTextsAndCloses()
