@@ -182,7 +182,7 @@ Partial Public Class XtraFrmRetrieve
 
                     ' Only a row that already has an applied marker is reversed.
                     If CType(Me.GridViewStockResult, GridView).GetDataRow(e.RowHandle)(ConstFieldName.STOCK_ON_HAND_TEMP, DataRowVersion.Current).ToString <> System.String.Empty Then
-                        Me.ChangeSoH(-CDbl(CType(Me.GridViewStockResult, GridView).GetDataRow(e.RowHandle)(ConstFieldName.XTR_QTY_OUT, DataRowVersion.Current)))
+                        Me.ChangeSoH(-CDbl(CType(Me.GridViewStockResult, GridView).GetDataRow(e.RowHandle)(ConstFieldName.STOCK_ON_HAND_TEMP, DataRowVersion.Current)))
                     End If
 
                     CType(Me.GridViewStockResult, GridView).GetDataRow(e.RowHandle)(ConstFieldName.STOCK_ON_HAND_TEMP) = String.Empty
@@ -215,7 +215,7 @@ Partial Public Class XtraFrmRetrieve
                         If result = DialogResult.No Then
 
                             If CType(Me.GridViewStockResult, GridView).GetDataRow(e.RowHandle)(ConstFieldName.STOCK_ON_HAND_TEMP, DataRowVersion.Current).ToString <> System.String.Empty Then
-                                Me.ChangeSoH(-CDbl(CType(Me.GridViewStockResult, GridView).GetDataRow(e.RowHandle)(ConstFieldName.XTR_QTY_OUT, DataRowVersion.Current)))
+                                Me.ChangeSoH(-CDbl(CType(Me.GridViewStockResult, GridView).GetDataRow(e.RowHandle)(ConstFieldName.STOCK_ON_HAND_TEMP, DataRowVersion.Current)))
                             End If
 
                             CType(Me.GridViewStockResult, GridView).GetDataRow(e.RowHandle)(ConstFieldName.STOCK_ON_HAND_TEMP) = String.Empty
@@ -235,7 +235,7 @@ Partial Public Class XtraFrmRetrieve
                         If result = DialogResult.No Then
 
                             If CType(Me.GridViewStockResult, GridView).GetDataRow(e.RowHandle)(ConstFieldName.STOCK_ON_HAND_TEMP, DataRowVersion.Current).ToString <> System.String.Empty Then
-                                Me.ChangeSoH(-CDbl(CType(Me.GridViewStockResult, GridView).GetDataRow(e.RowHandle)(ConstFieldName.XTR_QTY_OUT, DataRowVersion.Current)))
+                                Me.ChangeSoH(-CDbl(CType(Me.GridViewStockResult, GridView).GetDataRow(e.RowHandle)(ConstFieldName.STOCK_ON_HAND_TEMP, DataRowVersion.Current)))
                             End If
 
                             CType(Me.GridViewStockResult, GridView).GetDataRow(e.RowHandle)(ConstFieldName.STOCK_ON_HAND_TEMP) = String.Empty
