@@ -56,7 +56,7 @@ Partial Public Class XtraFrmLocationMaintenance
 
                         '-- Add new Menu Item --'
                         mnuLocation = New MenuItem(gLocalText.GetLocalizeText("REMOVE_RACK"))
-                        AddHandler mnuLocation.Click, AddressOf NewRackColumnMenu_Click
+                        AddHandler mnuLocation.Click, AddressOf m_mnuDelete_Click
                         obj.AppendContextMenu(mnuLocation)
 
 

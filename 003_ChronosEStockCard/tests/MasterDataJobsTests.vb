@@ -799,6 +799,22 @@ Public Class MasterDataJobsTests
             Assert.Contains("InstantiateParentChildRelation", fault.StackTrace)
             Assert.Equal({"A01"}, Member(Of DataSet)(main.frmLocationMaintenance, "dsLocation").Tables(0).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("locCode"))).ToArray())
             main.frmLocationMaintenance.Dispose() ' its closing would stop at the same unfilled relation
+            ' A rack's context menu on the map (InitLocationMapCtrl; the maps' tables Codes and drawinglocation,
+            ' in no schema, stand empty): Remove Racking asks before it removes the rack, and No keeps it.
+            session.Execute("CREATE TABLE Codes (id int, Code nvarchar(50))")
+            session.Execute("CREATE TABLE drawinglocation (drawingid int, locationid int, companyid int, DrawingIDNew int)")
+            Using maint As New XtraFrmLocationMaintenance
+                Dim drawing = Member(Of XtraUserCtrlLocationMap)(maint, "LocationMap")
+                drawing.AddNewTabPage()
+                Dim rack As New Chronos.CPM.Controls.PTextBox
+                drawing.GetSelectedCanvas().Controls.Add(rack)
+                maint.GetType().GetMethod("InitLocationMapCtrl", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(maint, Nothing)
+                Dim said As New List(Of String)
+                WhileModal(Sub() rack.ContextMenu.MenuItems(2).PerformClick(), Sub(f) f.Close(), said, DialogResult.No)
+                Assert.DoesNotContain("XtraFrmAddLocationCode", said)
+                Assert.Single(said)
+                Assert.Contains(rack, drawing.GetSelectedCanvas().Controls.Cast(Of Control)())
+            End Using
             ' Behind it, the save's map step (clsLocation.InsertLocationMap) stores a tab's drawing.
             Dim map As New clsLocation(session.Db)
             map.AddLocationMap(New clsLocation.LocationMapTable With {.lngdrawingId = 7, .intCompanyID = Globals.g_CompanyID, .intSeq = 1, .StrDrawName = "Hall"})
