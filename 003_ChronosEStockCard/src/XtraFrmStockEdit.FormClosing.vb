@@ -13,15 +13,15 @@ Partial Public Class XtraFrmStockEdit
 
     ''' <summary>
     ''' Runs only once the close has gone through, after FormClosing did not cancel it, so layouts
-    ''' are not saved while the form stays open. Each layout is keyed by user and language, so each
-    ''' user keeps a separate layout per language.
+    ''' are not saved while the form stays open. The layouts and grids are keyed by user and company,
+    ''' as InitScreen restores them; the dock panel by user and language, as its dock manager's Load does.
     ''' </summary>
     Private Sub XtraFrmStockEdit_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        Call LayoutSaver.SaveLayout(Me.lycMain, LayoutNames.sGridName_StockMain, gUser.UserID, gLanguageID)
-        Call LayoutSaver.SaveLayout(Me.lycFilter, LayoutNames.sGridName_StockFilter, gUser.UserID, gLanguageID)
+        Call LayoutSaver.SaveLayout(Me.lycMain, LayoutNames.sGridName_StockMain, gUser.UserID, g_strCurrCode)
+        Call LayoutSaver.SaveLayout(Me.lycFilter, LayoutNames.sGridName_StockFilter, gUser.UserID, g_strCurrCode)
         Call LayoutSaver.SaveDockPanelLayout(Me.dpFilter, Me.Name, gUser.UserID, gLanguageID)
-        Call LayoutSaver.SaveGridLayout(Me.gvStockEdit, sGridName_StockEdit, gUser.UserID, gLanguageID)
-        Call LayoutSaver.SaveGridLayout(Me.gvSETxn, sGridName_StockEditTxn, gUser.UserID, gLanguageID)
+        Call LayoutSaver.SaveGridLayout(Me.gvStockEdit, sGridName_StockEdit, gUser.UserID, g_strCurrCode)
+        Call LayoutSaver.SaveGridLayout(Me.gvSETxn, sGridName_StockEditTxn, gUser.UserID, g_strCurrCode)
     End Sub
 
     ''' <summary>

@@ -385,13 +385,13 @@ Partial Public Class XtraFrmStockEdit
     Private Const mc_strTxnStockEdit_New_Unit_Cost As String = "NewUnitCost"
     Private Const mc_strCustomValueLayoutControl As String = "1"
     Private Const gC_ID_SE_TXN As String = "StockEditTxn"
-    Private Const sGridName_StockEdit As String = "XtraFrmStockEdit_gvStockEdit"
-    Private Const sGridName_StockEditTxn As String = "XtraFrmStockEdit_gvSETxn"
+    Private Shared ReadOnly sGridName_StockEdit As String = StringMessage(3413090)
+    Private Shared ReadOnly sGridName_StockEditTxn As String = StringMessage(3413112)
 
-    ''' <summary>Names the screen's layouts are saved under.</summary>
+    ''' <summary>Names the screen's layouts are saved under: the names InitScreen restores them by.</summary>
     Private NotInheritable Class LayoutNames
-        Public Const sGridName_StockMain As String = "XtraFrmStockEdit_lycMain"
-        Public Const sGridName_StockFilter As String = "XtraFrmStockEdit_lycFilter"
+        Public Shared ReadOnly sGridName_StockMain As String = StringMessage(3413026)
+        Public Shared ReadOnly sGridName_StockFilter As String = StringMessage(3413056)
     End Class
     ''' <summary>Text alignment of the printed list's key column.</summary>
     Private Enum num_style
