@@ -431,6 +431,14 @@ Partial Public Class XtraFrmStorage
 
             tmpCmd.CommandText = "Insert Into #AllInsert(cid ,s,t,q ,u,v,d )" & _
                             " Values(@CompanyID,@StockID,@TranTypeID,@TranQty,@TranUOM,@UserID,@TranDatetime)"
+            ' The line the screen holds; it has no stock or transaction type id for it (both NULL).
+            tmpCmd.Parameters.AddWithValue("@CompanyID", gc_intCompanyID)
+            tmpCmd.Parameters.AddWithValue("@StockID", DBNull.Value)
+            tmpCmd.Parameters.AddWithValue("@TranTypeID", DBNull.Value)
+            tmpCmd.Parameters.AddWithValue("@TranQty", Common.GetDouble(TxtQty.Text))
+            tmpCmd.Parameters.AddWithValue("@TranUOM", itemUOMLookup.Text)
+            tmpCmd.Parameters.AddWithValue("@UserID", gc_AdminUser.intCurUserID)
+            tmpCmd.Parameters.AddWithValue("@TranDatetime", Now)
 
             Dim iRev As Integer
             iRev = tmpCmd.ExecuteNonQuery

@@ -237,10 +237,12 @@ Public Class WarehouseTests
             frm.GetType.GetField("mSearchResult", Any).SetValue(frm, New SearchResult)
             frm.GetType.GetMethod("EnableMoveMode", Any).Invoke(frm, {True})
             ' Select Location first inserts the line into a session table (dropped at once, read by
-            ' nothing) under seven parameters it never adds, two (StockID, TranTypeID) with no source
-            ' on the screen (XtraFrmStorage.ValidateAndInsert.vb:420): it says so and the picker does not open.
-            Press(frm, "cmdSelectLoc")
-            Assert.Contains("@CompanyID", Told.Single)
+            ' nothing) under its seven parameters, two (StockID, TranTypeID) NULL, with no source on the
+            ' screen (XtraFrmStorage.ValidateAndInsert.vb:434): it succeeds without a word, and the button
+            ' goes on to the location picker (whose Load stops here at the location map no drawing
+            ' fills, XtraFrmSearchLocation.vb:340).
+            Assert.Equal(0, frm.GetType.GetMethod("UpdateItems", Any).Invoke(frm, Nothing))
+            Assert.Empty(Told)
             Said.Clear()
             Dim picked As New DataTable("Location")
             picked.Columns.Add("LocationCode")
