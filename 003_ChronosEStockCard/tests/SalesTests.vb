@@ -141,6 +141,20 @@ Public Class SalesTests
         Return boxes.Select(Function(x) x.Text).ToArray()
     End Function
 
+    ''' <summary>Loads a header row into a tab as its load does (PopulateTxnMasterData): a column for each name the
+    ''' given type holds, with the transaction date and reserve dates 9 and 10 under the names given; returns what
+    ''' the tab's transaction date and reserve date 9 and 10 boxes then show.</summary>
+    Private Shared Function HeaderDatesShown(screen As Control, names As Type, txnDate As String, reserve9 As String, reserve10 As String) As Date()
+        Dim dated As New DataTable
+        For Each c In names.GetFields().Select(Function(f) CStr(f.GetValue(Nothing))).Distinct(StringComparer.OrdinalIgnoreCase)
+            dated.Columns.Add(c, GetType(Object))
+        Next
+        dated.Rows.Add()(txnDate) = New Date(2026, 3, 1) : dated.Rows(0)(reserve9) = New Date(2026, 1, 15) : dated.Rows(0)(reserve10) = New Date(2026, 1, 16)
+        Dim datedSet As New DataSet : datedSet.Tables.Add(dated)
+        screen.GetType().GetMethod("PopulateTxnMasterData", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {datedSet})
+        Return {"dtTxnDate", "dtpReserveCol9", "dtpReserveCol10"}.Select(Function(n) CDate(CType(screen.Controls.Find(n, True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue)).ToArray()
+    End Function
+
     Private Shared Sub Dump(s As Session)
         Console.WriteLine(String.Join(vbLf, s.Messages))
         Console.WriteLine(s.Unsupported())
@@ -868,14 +882,7 @@ Public Class SalesTests
                 Assert.Equal({"", "", ""}, ReserveBoxesCleared(screen)) ' Clear cleared the date and 11 and 12 twice
                 Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
                 ' A header row's reserve dates 9 and 10 fill their own boxes and leave the transaction date its own (both were written to the transaction date).
-                Dim dated As New DataTable
-                For Each c In GetType(XtraFrmSalesDeliveryOrder).GetNestedType("CN", Reflection.BindingFlags.NonPublic).GetFields().Select(Function(f) CStr(f.GetValue(Nothing))).Distinct(StringComparer.OrdinalIgnoreCase)
-                    dated.Columns.Add(c, GetType(Object))
-                Next
-                dated.Rows.Add()("TxnDate") = New Date(2026, 3, 1) : dated.Rows(0)("ReserveCol7Date") = New Date(2026, 1, 15) : dated.Rows(0)("ReserveCol8Date") = New Date(2026, 1, 16)
-                Dim datedSet As New DataSet : datedSet.Tables.Add(dated)
-                screen.GetType().GetMethod("PopulateTxnMasterData", flags).Invoke(screen, {datedSet})
-                Assert.Equal({New Date(2026, 3, 1), New Date(2026, 1, 15), New Date(2026, 1, 16)}, {"dtTxnDate", "dtpReserveCol9", "dtpReserveCol10"}.Select(Function(n) CDate(CType(screen.Controls.Find(n, True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue)))
+                Assert.Equal({New Date(2026, 3, 1), New Date(2026, 1, 15), New Date(2026, 1, 16)}, HeaderDatesShown(screen, GetType(XtraFrmSalesDeliveryOrder).GetNestedType("CN", Reflection.BindingFlags.NonPublic), "TxnDate", "ReserveCol7Date", "ReserveCol8Date"))
                 ' The tab's confirm and print take the revision its save keeps (iRevTxnNo; void, confirm,
                 ' convert and print read it under other names): none while new, then the saved one.
                 screen.GetType().GetMethod("InitNewTransactionValue", flags).Invoke(screen, Nothing)
@@ -1087,14 +1094,7 @@ Public Class SalesTests
                 Dim open = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("GetTxnMasterRow", flags).Invoke(screen, {listRow.Rows.Add("SR 1", rev, "")}))
                 Assert.Contains("'BCT_SO_NO'", open.InnerException.Message)
                 ' A header row's reserve dates 9 and 10 fill their own boxes and leave the transaction date its own (both were written to the transaction date).
-                Dim dated As New DataTable
-                For Each c In GetType(clsConstant).GetFields().Select(Function(f) CStr(f.GetValue(Nothing))).Distinct(StringComparer.OrdinalIgnoreCase)
-                    dated.Columns.Add(c, GetType(Object))
-                Next
-                dated.Rows.Add()(clsConstant.BCT_DATE) = New Date(2026, 3, 1) : dated.Rows(0)(clsConstant.BCT_RESERVE_COL_9) = New Date(2026, 1, 15) : dated.Rows(0)(clsConstant.BCT_RESERVE_COL_10) = New Date(2026, 1, 16)
-                Dim datedSet As New DataSet : datedSet.Tables.Add(dated)
-                screen.GetType().GetMethod("PopulateTxnMasterData", flags).Invoke(screen, {datedSet})
-                Assert.Equal({New Date(2026, 3, 1), New Date(2026, 1, 15), New Date(2026, 1, 16)}, {"dtTxnDate", "dtpReserveCol9", "dtpReserveCol10"}.Select(Function(n) CDate(CType(screen.Controls.Find(n, True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue)))
+                Assert.Equal({New Date(2026, 3, 1), New Date(2026, 1, 15), New Date(2026, 1, 16)}, HeaderDatesShown(screen, GetType(clsConstant), clsConstant.BCT_DATE, clsConstant.BCT_RESERVE_COL_9, clsConstant.BCT_RESERVE_COL_10))
                 ' A sales person typed into the box (its list filled as the load fills it, which stops at the customer
                 ' lookup's blank SQL) is added to the list under the column it shows (the add wrote "SalesPerson").
                 Record.Exception(Sub() screen.GetType().GetMethod("BindLookupToGrid", flags).Invoke(screen, Nothing))
@@ -1392,14 +1392,7 @@ Public Class SalesTests
                 Record.Exception(Sub() screen.GetType().GetMethod("GetSalesDetails", flags).Invoke(screen, {screen}))
                 Assert.Contains("@CustomerName", s.Unsupported())
                 ' A header row's reserve dates 9 and 10 fill their own boxes and leave the transaction date its own (both were written to the transaction date).
-                Dim dated As New DataTable
-                For Each c In GetType(XtraFrmShipList).GetNestedType("_strEventSalesConstantTxnType", Reflection.BindingFlags.NonPublic).GetFields().Select(Function(f) CStr(f.GetValue(Nothing))).Distinct(StringComparer.OrdinalIgnoreCase)
-                    dated.Columns.Add(c, GetType(Object))
-                Next
-                dated.Rows.Add()("dtTxnDate") = New Date(2026, 3, 1) : dated.Rows(0)("dtReserveCol9") = New Date(2026, 1, 15) : dated.Rows(0)("dtReserveCol10") = New Date(2026, 1, 16)
-                Dim datedSet As New DataSet : datedSet.Tables.Add(dated)
-                screen.GetType().GetMethod("PopulateTxnMasterData", flags).Invoke(screen, {datedSet})
-                Assert.Equal({New Date(2026, 3, 1), New Date(2026, 1, 15), New Date(2026, 1, 16)}, {"dtTxnDate", "dtpReserveCol9", "dtpReserveCol10"}.Select(Function(n) CDate(CType(screen.Controls.Find(n, True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue)))
+                Assert.Equal({New Date(2026, 3, 1), New Date(2026, 1, 15), New Date(2026, 1, 16)}, HeaderDatesShown(screen, GetType(XtraFrmShipList).GetNestedType("_strEventSalesConstantTxnType", Reflection.BindingFlags.NonPublic), "dtTxnDate", "dtReserveCol9", "dtReserveCol10"))
             Finally
                 Dump(s)
             End Try
