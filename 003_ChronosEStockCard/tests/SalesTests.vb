@@ -141,6 +141,20 @@ Public Class SalesTests
         Return boxes.Select(Function(x) x.Text).ToArray()
     End Function
 
+    ''' <summary>Loads a header row into a tab as its load does (PopulateTxnMasterData): a column for each name the
+    ''' given type holds, with the transaction date and reserve dates 9 and 10 under the names given; returns what
+    ''' the tab's transaction date and reserve date 9 and 10 boxes then show.</summary>
+    Private Shared Function HeaderDatesShown(screen As Control, names As Type, txnDate As String, reserve9 As String, reserve10 As String) As Date()
+        Dim dated As New DataTable
+        For Each c In names.GetFields().Select(Function(f) CStr(f.GetValue(Nothing))).Distinct(StringComparer.OrdinalIgnoreCase)
+            dated.Columns.Add(c, GetType(Object))
+        Next
+        dated.Rows.Add()(txnDate) = New Date(2026, 3, 1) : dated.Rows(0)(reserve9) = New Date(2026, 1, 15) : dated.Rows(0)(reserve10) = New Date(2026, 1, 16)
+        Dim datedSet As New DataSet : datedSet.Tables.Add(dated)
+        screen.GetType().GetMethod("PopulateTxnMasterData", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {datedSet})
+        Return {"dtTxnDate", "dtpReserveCol9", "dtpReserveCol10"}.Select(Function(n) CDate(CType(screen.Controls.Find(n, True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue)).ToArray()
+    End Function
+
     Private Shared Sub Dump(s As Session)
         Console.WriteLine(String.Join(vbLf, s.Messages))
         Console.WriteLine(s.Unsupported())
@@ -867,6 +881,8 @@ Public Class SalesTests
                 Assert.Equal({13.0, 14.0}, ReserveNumbersBuilt(screen)) ' the save wrote boxes 11 and 12 again as 13 and 14
                 Assert.Equal({"", "", ""}, ReserveBoxesCleared(screen)) ' Clear cleared the date and 11 and 12 twice
                 Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                ' A header row's reserve dates 9 and 10 fill their own boxes and leave the transaction date its own (both were written to the transaction date).
+                Assert.Equal({New Date(2026, 3, 1), New Date(2026, 1, 15), New Date(2026, 1, 16)}, HeaderDatesShown(screen, GetType(XtraFrmSalesDeliveryOrder).GetNestedType("CN", Reflection.BindingFlags.NonPublic), "TxnDate", "ReserveCol7Date", "ReserveCol8Date"))
                 ' The tab's confirm and print take the revision its save keeps (iRevTxnNo; void, confirm,
                 ' convert and print read it under other names): none while new, then the saved one.
                 screen.GetType().GetMethod("InitNewTransactionValue", flags).Invoke(screen, Nothing)
@@ -1077,6 +1093,8 @@ Public Class SalesTests
                 LoadStop(screen)
                 Dim open = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("GetTxnMasterRow", flags).Invoke(screen, {listRow.Rows.Add("SR 1", rev, "")}))
                 Assert.Contains("'BCT_SO_NO'", open.InnerException.Message)
+                ' A header row's reserve dates 9 and 10 fill their own boxes and leave the transaction date its own (both were written to the transaction date).
+                Assert.Equal({New Date(2026, 3, 1), New Date(2026, 1, 15), New Date(2026, 1, 16)}, HeaderDatesShown(screen, GetType(clsConstant), clsConstant.BCT_DATE, clsConstant.BCT_RESERVE_COL_9, clsConstant.BCT_RESERVE_COL_10))
                 ' A sales person typed into the box (its list filled as the load fills it, which stops at the customer
                 ' lookup's blank SQL) is added to the list under the column it shows (the add wrote "SalesPerson").
                 Record.Exception(Sub() screen.GetType().GetMethod("BindLookupToGrid", flags).Invoke(screen, Nothing))
@@ -1373,6 +1391,8 @@ Public Class SalesTests
                 Assert.DoesNotContain("@CustomerName", s.Unsupported())
                 Record.Exception(Sub() screen.GetType().GetMethod("GetSalesDetails", flags).Invoke(screen, {screen}))
                 Assert.Contains("@CustomerName", s.Unsupported())
+                ' A header row's reserve dates 9 and 10 fill their own boxes and leave the transaction date its own (both were written to the transaction date).
+                Assert.Equal({New Date(2026, 3, 1), New Date(2026, 1, 15), New Date(2026, 1, 16)}, HeaderDatesShown(screen, GetType(XtraFrmShipList).GetNestedType("_strEventSalesConstantTxnType", Reflection.BindingFlags.NonPublic), "dtTxnDate", "dtReserveCol9", "dtReserveCol10"))
             Finally
                 Dump(s)
             End Try
@@ -1627,6 +1647,24 @@ Public Class SalesTests
                 Assert.Equal({13.0, 14.0}, ReserveNumbersBuilt(screen)) ' the save wrote boxes 11 and 12 again as 13 and 14
                 Assert.Equal({"", "", ""}, ReserveBoxesCleared(screen)) ' Clear cleared 11 and 12 twice
                 Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                ' Its dock load opens the search panel at the width the user's layout keeps (it saved the designer's width over it).
+                UserLayoutFile.Save(New Panel With {.Size = New Drawing.Size(333, 600)}, "XtraFrmNewSalesOrder", ProgramSession.UserID, s.Co)
+                screen.GetType().GetMethod("DockManager1_Load", flags).Invoke(screen, {screen, EventArgs.Empty})
+                Assert.Equal(333, screen.Controls.Find("DockPanelLeft", True).Single().Width)
+                ' The unit box lists only the units of the line's item (its filter began with a comma, which no parser reads: it listed every unit).
+                Dim units = MasterDataJobsTests.Member(Of DevExpress.XtraEditors.Repository.RepositoryItemGridLookUpEdit)(screen, "RepUOM")
+                Dim unitRows As New DataTable
+                unitRows.Columns.Add("itu_itm_code") : unitRows.Columns.Add("itu_uom")
+                unitRows.Rows.Add("BOLT", "PCS") : unitRows.Rows.Add("NUT", "BOX")
+                units.DataSource = unitRows
+                Dim lineGrid = CType(screen.Controls.Find("gc", True).Single(), DevExpress.XtraGrid.GridControl)
+                Dim shownLines = lineGrid.DataSource
+                Dim itemLine As New DataTable
+                itemLine.Columns.Add("itm_code") : itemLine.Rows.Add("BOLT")
+                lineGrid.DataSource = itemLine
+                screen.GetType().GetMethod("SetUOMFilterForSelectedRow", flags).Invoke(screen, {units, 0})
+                lineGrid.DataSource = shownLines
+                Assert.Equal(1, units.View.RowCount)
                 ' Its Save checks and sums a new order's lines under the line set's columns (ItemCode, FromQty,
                 ' BaseUOM, BaseAveUnitPrice, LineTotIncTax; the project-added names, strItemCode, dblQty and the
                 ' like, named none of them: the check threw), then stops building the line where it reads
@@ -1726,6 +1764,15 @@ Public Class SalesTests
                 Dim picks = s.Main.CtrlFrmSalesPicking
                 Assert.Equal({13.0, 14.0}, ReserveNumbersBuilt(picks)) ' the save wrote boxes 11 and 12 again as 13 and 14
                 Assert.Equal({"", "", ""}, ReserveBoxesCleared(picks)) ' Clear cleared 11 and 12 twice
+                ' A list's header row fills the tab (it stopped at its header copy, which nothing created: every list's load and order's conversion with it).
+                Dim header As New DataTable
+                For Each c In {"SONO", "CustCode", "CustPO", "CustTelNo", "FaxNo", "AttentionTo", "BillAddr", "CurrencyCode", "PaymentTerms", "PriorityCode", "SalesInCharge", "Status", "TxnDate", "OperationTaskCode"}.Concat(GetType(clsNewSalesPicking).GetFields().Where(Function(f) f.Name.StartsWith("cTYPE_")).Select(Function(f) CStr(f.GetValue(Nothing)))).Distinct(StringComparer.OrdinalIgnoreCase)
+                    header.Columns.Add(c, GetType(Object))
+                Next
+                header.Rows.Add()("TxnDate") = New Date(2026, 3, 1)
+                Dim headerSet As New DataSet : headerSet.Tables.Add(header)
+                picks.GetType().GetMethod("PopulateTxnMasterData", flags).Invoke(picks, {headerSet})
+                Assert.Equal(New Date(2026, 3, 1), CDate(CType(picks.Controls.Find("dtTxnDate", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue))
                 ' Its lines' grid, bound as Clear and Auto Pick bind it, leaves open only the item, unit, batch and
                 ' fifth reserve columns (AddFormatToGridColumn cleared two item lists that nothing created, and stopped).
                 picks.m_dsSalesPickingDetail = New DataSet
