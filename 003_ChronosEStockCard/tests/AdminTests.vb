@@ -940,8 +940,8 @@ Public Class AdminTests
     Public Sub PdaCentreInstallsTheSyncComponentFromItsProcessorFolder()
         Using session = ProgramSession.Start()
             Dim folder = IO.Path.Combine(session.Server.DataFolder, "program")
-            IO.Directory.CreateDirectory(IO.Path.Combine(folder, "EXEs", If(Environment.Is64BitOperatingSystem, "64bit", "32bit")))
             Dim installer = IO.Path.Combine(folder, "EXEs", If(Environment.Is64BitOperatingSystem, "64bit", "32bit"), "Install")
+            IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(installer))
             IO.File.WriteAllText(installer, "#!/bin/sh" & vbLf & "touch ran" & vbLf)
             Process.Start("chmod", "+x """ & installer & """").WaitForExit()
             Dim before = Environment.CurrentDirectory
