@@ -352,10 +352,10 @@ Partial Public Class XtraFrmMigration
 
         ' Every SET expression reads the row as it was before this update, so line_total is the
         ' unconverted item_price times qty, and local_line_total takes the old line_total.
-        ' item_price is divided by the ratio, so 50 with ratio 4 becomes 12.5. A ratio of 0 counts
-        ' as 1, and a NULL ratio leaves item_price NULL. Only rows with convert_done NULL are
-        ' touched, which means only the rows inserted in this run.
-        _sqlcommand.CommandText = " Update sales_order_rev_rel_detail set item_price = item_price / (case when ratio = 0 then 1 else ratio end) , line_total = item_price * qty, local_line_total = line_total where convert_done IS NULL; "
+        ' item_price is divided by the ratio, so 50 with ratio 4 becomes 12.5. A ratio of 0, or a
+        ' NULL one (no rate matched), counts as 1 and keeps item_price. Only rows with convert_done
+        ' NULL are touched, which means only the rows inserted in this run.
+        _sqlcommand.CommandText = " Update sales_order_rev_rel_detail set item_price = item_price / (case when isnull(ratio, 0) = 0 then 1 else ratio end) , line_total = item_price * qty, local_line_total = line_total where convert_done IS NULL; "
         _sqlcommand.ExecuteNonQuery()
         If IsColumnExists(_sqlconn, "sales_order_rev_rel_detail", "convert_done", False) Then
             DropColumn(_sqlconn, "sales_order_rev_rel_detail", "convert_done", False)

@@ -133,7 +133,8 @@ Public Class MigrationTests
     End Sub
 
     ' Job M1, full edition: a v2 sales order made during the last day of a rate's period takes
-    ' that rate (the sales step divides its price by it: 50 at 4 gives 12.5).
+    ' that rate (the sales step divides its price by it: 50 at 4 gives 12.5); one made after it
+    ' keeps its price.
     <Fact>
     Public Sub SalesOrderOnTheRatesLastDayTakesThatRate()
         Using v3 As New SqlServerStandIn()
@@ -143,11 +144,14 @@ Public Class MigrationTests
                      "SELECT 4, 1, b.id, c.id, '2010-01-01', '2010-01-31' FROM chronos_currency b, chronos_currency c WHERE b.currency_code = 'USD' AND c.currency_code = 'SGD'")
             Exec(v3, "INSERT INTO sales_order (sales_order_no, company_id, currency, create_datetime) VALUES ('SO1', 1, 'USD', '2010-01-31 10:00')")
             Exec(v3, "INSERT INTO sales_order_detail (sales_order_no, item_code, uom, required_qty, unit_price, line_total) VALUES ('SO1', 'I1', 'PC', 1, 50, 50)")
+            ' An order made after the period finds no rate and keeps its price.
+            Exec(v3, "INSERT INTO sales_order (sales_order_no, company_id, currency, create_datetime) VALUES ('SO2', 1, 'USD', '2010-02-01 10:00')")
+            Exec(v3, "INSERT INTO sales_order_detail (sales_order_no, item_code, uom, required_qty, unit_price, line_total) VALUES ('SO2', 'I1', 'PC', 2, 30, 60)")
 
             Dim boxes = RunSalesStep(v3)
 
             Assert.True(boxes.Count = 0, String.Join(" | ", boxes))
-            Assert.Equal({"12.5"}, Column(v3, "SELECT item_price FROM sales_order_rev_rel_detail"))
+            Assert.Equal({"12.5", "30"}, Column(v3, "SELECT item_price FROM sales_order_rev_rel_detail ORDER BY item_price"))
         End Using
     End Sub
 
