@@ -213,7 +213,7 @@ Partial Public Class XtraFrmMigration
                     End If
                 Else
                     sqlCmd.CommandText = "update sales_picking_rev_rel_detail set txn_no=" & sortNumber _
-                        & " where rev_txn_no=" & revTxnNumber & " and so_no=@so_no and so_rev_txn_no=" & soRevTxnNo & " and item_id=" & itemID & ";"
+                        & " where rev_txn_no=" & revTxnNumber & " and so_no=@so_no and so_rev_txn_no=" & soRevTxnNo & " and item_id" & If(itemID.Trim() = String.Empty, " is null", "=" & itemID) & ";"
                     ' so_no is text and goes in as a parameter; the other keys are put into the
                     ' statement as they were read.
                     sqlCmd.Parameters.AddWithValue("@so_no", soNumber)

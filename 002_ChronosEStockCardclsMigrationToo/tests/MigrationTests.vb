@@ -50,6 +50,8 @@ Public Class MigrationTests
                                 Exec(v2, "INSERT INTO sales_order (sales_order_no, company_id, cust_name) VALUES ('SO1', 1, 'First')")
                                 Exec(v2, "INSERT INTO picking (txn_no, company_id) VALUES (7, 1)")
                                 Exec(v2, "INSERT INTO picking_detail (txn_no, item_code, default_uom, required_qty, sales_order_no) VALUES (7, 'I1', 'PC', 3, 'SO1')")
+                                ' And a line of the same order whose item code is no item.
+                                Exec(v2, "INSERT INTO picking_detail (txn_no, item_code, default_uom, required_qty, sales_order_no) VALUES (7, 'I9', 'PC', 1, 'SO1')")
                             End If
                             Exec(v3, "INSERT INTO um_privileges (privileges_name) VALUES ('a'), ('b'), ('c')")
                             frm.cmdMigrate.PerformClick()
@@ -64,8 +66,9 @@ Public Class MigrationTests
             Assert.Equal({"C1", "C2"}, Column(v3, "SELECT cust_code FROM customer ORDER BY cust_code"))
             Assert.Equal(" Row imports 2", CType(frm.gcMigrateList.DataSource, DataView).ToTable().Select("tbl_name_real='customer'")(0)("failed_message"))
             Assert.Equal({"Bolt", "Nut"}, Column(v3, "SELECT item_desc FROM item_master WHERE company_id = 1 ORDER BY item_code"))
-            ' The full edition converts the picking into one v3 picking line, of company 1's item.
-            Assert.Equal(If(isFree, New String() {}, {"Bolt"}), Column(v3, "SELECT item_desc FROM sales_picking_rev_rel_detail"))
+            ' The full edition converts the picking into v3 picking lines numbered by item: the
+            ' unknown item's line (no item) and company 1's item.
+            Assert.Equal(If(isFree, New String() {}, {"1 ", "2 Bolt"}), Column(v3, "SELECT CAST(txn_no AS nvarchar(10)) + ' ' + ISNULL(item_desc, '') FROM sales_picking_rev_rel_detail ORDER BY txn_no"))
             ' The columns the upgrade step gave the old tables land in their v3 columns.
             Assert.Equal({"INVENTORY", "INVENTORY"}, Column(v3, "SELECT item_type FROM item_master WHERE company_id = 1"))
             Assert.Equal({"L1 0 1 0", "L2 1 999999 999999"}, Column(v3, "SELECT lct_code + ' ' + CAST(lct_mix_serial_no AS nvarchar(10)) + ' ' + CAST(sr_no_limit AS nvarchar(10)) + ' ' + CAST(bal_of_srno AS nvarchar(10)) FROM location_main ORDER BY lct_code"))
