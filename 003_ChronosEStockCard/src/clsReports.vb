@@ -18,7 +18,7 @@ Partial Public Class clsReports
 
     Public Function GetItemReserveSummarybyTxn(ByRef dbconn As DBsetting, ByVal company_id As Integer, ByVal ds As DataSet, Optional ByVal strwhereclause As String = "", Optional ByVal intRowLimit As Integer = -1) As DataSet
 
-        Dim strSQL As String = ""
+        Dim strSQL As String = "SELECT"
 
         If intRowLimit <> -1 Then
             strSQL = "SELECT TOP " & intRowLimit
@@ -38,7 +38,8 @@ Partial Public Class clsReports
                 strSQLCmd.Append(" AND " & strwhereclause)
             End If
 
-            strSQLCmd.Append("group by b.txn_id,b.type_id,b.txn_no ,b.txn_date,losing_party,gaining_party ,b.txn_speedcode, b.txn_remark )")
+            strSQLCmd.Append(" group by b.txn_id,b.type_id,b.txn_no ,b.txn_date,losing_party,gaining_party ,b.txn_speedcode, b.txn_remark )")
+            strSQLCmd.Append("SELECT * from ItemReserveBalByTxn_CTE")
 
 
             dbconn.OpenDB()

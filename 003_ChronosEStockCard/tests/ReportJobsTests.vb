@@ -423,6 +423,17 @@ Public Class ReportJobsTests
             s.Exec("INSERT INTO transaction_balance (company_id, term_id, entry_id, item_id, qty, record_status, created_by, updated_by) VALUES (@p0, 1, 1, 1, 12, 2, 'counter', 'admin')")
             Press(s.Main, "Refresh")
             Assert.Equal(2, Grid(ctrl, "gc").Rows.Count)
+            ' The reserve summary by transaction reads the same tables: each reserve transaction (type 53)
+            ' with its reserved balance; the columns it reads beyond the count's are added here.
+            s.Exec("ALTER TABLE transaction_balance ADD transaction_id int, qty_in float, qty_out float")
+            s.Exec("ALTER TABLE [transaction] ADD txn_date datetime, txn_speedcode nvarchar(50), losing_party nvarchar(50), gaining_party nvarchar(50), txn_remark nvarchar(50)")
+            s.Exec("INSERT INTO [transaction] (company_id, type_id, txn_no) VALUES (@p0, 53, 'SR-0001')")
+            s.Exec("INSERT INTO transaction_balance (company_id, item_id, transaction_id, qty_in, qty_out) VALUES (@p0, 1, 3, 5, 2), (@p0, 1, 3, 4, 0)")
+            s.Messages.Clear()
+            Dim reserve = New clsReports().GetItemReserveSummarybyTxn(Globals.g_DbConnection, Globals.g_CompanyID, New DataSet)
+            Assert.Empty(s.Messages)
+            Dim reserved = reserve.Tables("ItemReserveBalByTxn_CTE").Rows.Cast(Of DataRow).Single()
+            Assert.Equal("SR-0001 7", reserved("txn_no") & " " & CDbl(reserved("Item_Reserved_Balance")))
         End Using
     End Sub
 
