@@ -71,7 +71,7 @@ Partial Public Class clsReports
 
     Public Function GetItemReserveSummarybyItem(ByRef dbconn As DBsetting, ByVal company_id As Integer, ByVal ds As DataSet, Optional ByVal strwhereclause As String = "", Optional ByVal intRowLimit As Integer = -1) As DataSet
 
-        Dim strSQL As String = ""
+        Dim strSQL As String = "SELECT"
 
         If intRowLimit <> -1 Then
             strSQL = "SELECT TOP " & intRowLimit
@@ -183,7 +183,7 @@ Partial Public Class clsReports
 
     Public Function GetItemReserveDetails(ByRef dbconn As DBsetting, ByVal company_id As Integer, ByVal ds As DataSet, Optional ByVal strwhereclause As String = "", Optional ByVal intRowLimit As Integer = -1) As DataSet
 
-        Dim strSQL As String = ""
+        Dim strSQL As String = "SELECT"
 
         If intRowLimit <> -1 Then
             strSQL = "SELECT TOP " & intRowLimit
