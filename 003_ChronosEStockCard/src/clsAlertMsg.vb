@@ -192,7 +192,7 @@ Public Class clsAlertMsg
             dsResult = New DataSet
 
             sbSQL = New StringBuilder
-            sbSQL.Append("SELECT * FROM alert_message_Inventory WHERE alert_message_id IN (" & strMsgID & ")")
+            sbSQL.Append("FROM alert_message_Inventory WHERE alert_message_id IN (" & strMsgID & ")")
 
             dbconn.OpenDB()
             daAlert.DeleteCommand = New SqlClient.SqlCommand
@@ -249,7 +249,7 @@ Public Class clsAlertMsg
             dsResult = New DataSet
 
             sbSQL = New StringBuilder
-            sbSQL.Append("SELECT * FROM alert_message_ShelfLife WHERE alert_message_id IN (" & strMsgID & ")")
+            sbSQL.Append("FROM alert_message_ShelfLife WHERE alert_message_id IN (" & strMsgID & ")")
 
             dbconn.OpenDB()
             daAlert.DeleteCommand = New SqlClient.SqlCommand
@@ -304,7 +304,7 @@ Public Class clsAlertMsg
             dsResult = New DataSet
 
             sbSQL = New StringBuilder
-            sbSQL.Append("SELECT * FROM alert_message_Reserve WHERE alert_message_id IN (" & strMsgID & ")")
+            sbSQL.Append("FROM alert_message_Reserve WHERE alert_message_id IN (" & strMsgID & ")")
 
             dbconn.OpenDB()
             daAlert.DeleteCommand = New SqlClient.SqlCommand

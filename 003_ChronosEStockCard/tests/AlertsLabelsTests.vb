@@ -149,6 +149,10 @@ Public Class AlertsLabelsTests
                 Assert.Equal(page(2), Rows(server, "SELECT ref2 FROM alert_message_archive_" & page(2)).Rows.Cast(Of DataRow).Single()(0))
             Next
             frm.Close()
+            ' Deleted by its id, a message leaves the live table.
+            Dim id = Rows(server, "SELECT alert_message_id FROM alert_message_Inventory WHERE ref2 = 'B200'").Rows(0)(0)
+            Call New clsAlertMsg().DeleteAlertMessageInventory(Globals.g_DbConnection, New ArrayList From {id})
+            Assert.Equal(0, Rows(server, "SELECT COUNT(*) FROM alert_message_Inventory WHERE ref2 = 'B200'").Rows(0)(0))
         End Using
     End Sub
 
