@@ -379,7 +379,7 @@ Public Class clsAlertMsg
             ' live table without an archived copy.
             If intInsert > 0 Then
                 sbSQL = New StringBuilder
-                sbSQL.Append("SELECT * FROM alert_message_Inventory WHERE alert_message_id IN (" & strMsgID & ")")
+                sbSQL.Append("DELETE FROM alert_message_Inventory WHERE alert_message_id IN (" & strMsgID & ")")
 
                 daAlert.DeleteCommand = New SqlClient.SqlCommand
                 daAlert.DeleteCommand.Connection = dbconn.DBConnection
@@ -457,7 +457,7 @@ Public Class clsAlertMsg
             intInsert = daAlert.InsertCommand.ExecuteNonQuery
             If intInsert > 0 Then
                 sbSQL = New StringBuilder
-                sbSQL.Append("SELECT * FROM alert_message_ShelfLife WHERE alert_message_id IN (" & strMsgID & ")")
+                sbSQL.Append("DELETE FROM alert_message_ShelfLife WHERE alert_message_id IN (" & strMsgID & ")")
 
                 daAlert.DeleteCommand = New SqlClient.SqlCommand
                 daAlert.DeleteCommand.Connection = dbconn.DBConnection
@@ -533,7 +533,7 @@ Public Class clsAlertMsg
             intInsert = daAlert.InsertCommand.ExecuteNonQuery
             If intInsert > 0 Then
                 sbSQL = New StringBuilder
-                sbSQL.Append("SELECT * FROM alert_message_Reserve WHERE alert_message_id IN (" & strMsgID & ")")
+                sbSQL.Append("DELETE FROM alert_message_Reserve WHERE alert_message_id IN (" & strMsgID & ")")
 
                 daAlert.DeleteCommand = New SqlClient.SqlCommand
                 daAlert.DeleteCommand.Connection = dbconn.DBConnection

@@ -108,8 +108,8 @@ Public Class AlertsLabelsTests
 
     ' The alert viewer (the operations tree's alert entry) lists the week's messages while
     ' workstation alerts are on (the switch the alert settings save); Delete on the inventory tab copies the
-    ' ticked one to the archive. The live row stays: the given SQL that should clear it is a
-    ' SELECT, then an UPDATE without SET (clsAlertMsg.vb:382-400). The shelf-life tab's Delete finds its tab by the
+    ' ticked one to the archive and deletes the live row, which drops out of the list (the UPDATE
+    ' without SET that follows, clsAlertMsg.vb:392, fails). The shelf-life tab's Delete finds its tab by the
     ' caption the localizer gives it (String_TP_ShelfLife) and archives its ticked message likewise;
     ' so does the reservation tab's.
     <Fact>
@@ -141,7 +141,7 @@ Public Class AlertsLabelsTests
             Assert.Equal("A100", Rows(server, "SELECT ref2 FROM alert_message_archive_Inventory").Rows.Cast(Of DataRow).Single()(0))
             ' The copy went through, so the archive goes on to the live row's UPDATE, stripped.
             Assert.Contains("UPDATE alert_message_Inventory", IO.File.ReadAllText(IO.Path.Combine(server.DataFolder, "unsupported.log")))
-            Assert.Equal(2, CType(grid.DataSource, DataView).Count)
+            Assert.Equal({"B200"}, CType(grid.DataSource, DataView).Cast(Of DataRowView).Select(Function(r) CStr(r("item_code"))).ToArray())
             For Each page In {({"XtraTabPage2", "gcShelfLife", "ShelfLife"}), ({"XtraTabPage3", "gcItemReserve", "Reserve"})}
                 Ctl(Of DevExpress.XtraTab.XtraTabControl)(frm, "tc").SelectedTabPage = Ctl(Of DevExpress.XtraTab.XtraTabPage)(frm, page(0))
                 CType(Ctl(Of DevExpress.XtraGrid.GridControl)(frm, page(1)).DataSource, DataView)(0)("fl_select") = True
