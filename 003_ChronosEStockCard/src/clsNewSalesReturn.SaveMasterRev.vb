@@ -47,7 +47,7 @@ Partial Public Class clsNewSalesReturn
 
             If CInt(introw1) > 0 Then
                 ' Here @intSRID carries _MasterRow.intRevTxnNo and matches on the intRevTxnNo
-                ' column. Every row with that revision number is overwritten.
+                ' column. Only the revision rows (intSRID <> 0, as counted above) are overwritten.
                 sqlInsertCmd.CommandText = "update SalesReturn set strRevisionNo = @strRevisionNo, strStatus = @strStatus, strModUser = @strModUser, dtModDate = @dtModDate, " _
               & "bMultipleCust = @bMultipleCust, strRemark = @strRemark, strCustcode = @strCustcode, strCustname = @strCustname, strBillTo = @strBillTo, " _
              & "strContact = @strContact, strFaxNo = @strFaxno, strTelNo = @strTelNo, strCustPoNo = @strCustPoNo, " _
@@ -56,7 +56,7 @@ Partial Public Class clsNewSalesReturn
              & "strReserveCol4 = @strReserveCol4, strReserveCol5 = @strReserveCol5, strReserveCol6 = @strReserveCol6, strReserveCol7 = @strReserveCol7, " _
              & "strReserveCol8 = @strReserveCol8, dtReserveCol9 = @dtReserveCol9, dtReserveCol10 = @dtReserveCol10, dblReservecol11 = @dblReservecol11," _
              & " dblReservecol12 = @dblReservecol12, dblReservecol13 = @dblReservecol13, dblReservecol14 = @dblReservecol14, strReserveCol15 = @strReserveCol15," _
-             & "OperationTaskCode = @OperationTaskCode, OperationTaskDesc = @OperationTaskDesc,ReturnAmount = @ReturnAmount,cRatio = @cRatio where intRevTxnNo = @intSRID"
+             & "OperationTaskCode = @OperationTaskCode, OperationTaskDesc = @OperationTaskDesc,ReturnAmount = @ReturnAmount,cRatio = @cRatio where intRevTxnNo = @intSRID and intSRID <> 0"
                 sqlInsertCmd.Parameters.Add("@intSRID", SqlDbType.Int).Value = _MasterRow.intRevTxnNo
                 sqlInsertCmd.Parameters.Add("@strRevisionNo", SqlDbType.NVarChar).Value = rev.strRevisionNo
                 sqlInsertCmd.Parameters.Add("@strStatus", SqlDbType.NVarChar).Value = rev.strStatus

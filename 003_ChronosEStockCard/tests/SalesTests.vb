@@ -1063,6 +1063,14 @@ Public Class SalesTests
                 r.ClearRevDetail()
                 Assert.False(r.Save())
                 Assert.Equal(2, CInt(s.Rows("SELECT COUNT(*) FROM SaleRetMaster").Rows(0)(0)))
+                ' A revision saved again overwrites its revision row only, not the return's own row of the same
+                ' revision number (the update overwrote both).
+                s.Exec("INSERT INTO SalesReturn (intTxnID, intSRID, strTxnNo, intRevTxnNo, strCustcode) VALUES (9, 0, 'SR 9', 90, 'C9')")
+                r.MasterRow = New clsNewSalesReturn.SalesReturnMasterTable With {.strTxnNo = "SR 9", .intCompanyID = s.Co, .intRevTxnNo = 90}
+                s.Db.OpenDB()
+                Assert.True(r.SaveMasterRev(s.Db) AndAlso r.SaveMasterRev(s.Db))
+                s.Db.CloseDB()
+                Assert.Equal({"0|C9", "9|C1"}, s.Rows("SELECT intSRID, strCustcode FROM SalesReturn WHERE intRevTxnNo = 90 ORDER BY intSRID").Rows.Cast(Of DataRow).Select(Function(x) x(0) & "|" & x(1)))
                 Assert.Empty(s.Messages)
 
                 ' The tab's print, confirm and void take the open return the save fills (RevTxnNo,
