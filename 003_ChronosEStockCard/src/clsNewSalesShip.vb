@@ -235,7 +235,7 @@ Public Class clsNewSalesShip
             strSQLStr = New StringBuilder
             Dim whereClauseStr As String = String.Empty
 
-            If SearchSalesShipCriteria.strShipListNo.Trim <> String.Empty Then
+            If Trim(SearchSalesShipCriteria.strDONo) <> String.Empty Then
                 whereClauseStr += " And T1.strTxnNo Like N'%" & strFixString(SearchSalesShipCriteria.strDONo) & "%'"
             End If
 

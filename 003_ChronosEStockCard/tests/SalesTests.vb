@@ -1347,6 +1347,14 @@ Public Class SalesTests
                 ' The Print's preview (clsPreviewSetting.vb:1764) reads those lines (it read T0350/intRevTxnNo, written by nothing).
                 Dim printed = sh.GetTransactionDetail(New clsNewSalesShip.GetTxnCriteria With {.strType = EnumDocType.SHP, .intRevTxnNo = rev}).Tables(0)
                 Assert.Equal({"Somchai", "Lek"}, printed.Rows.Cast(Of DataRow).Select(Function(x) CStr(x("strUserCol6"))))
+                ' The delivery order tab's search of open shipping lists filters by the number in its DO box (it did
+                ' so only when a shipping list number was given, and otherwise listed them all).
+                For Each no In {"SL-8", "SL-9"}
+                    s.Exec("INSERT INTO T0300_Job_MASTER_REL (strTxnNo, intRevTxnNo, intRevisionNo, intCompanyID, strStatusCode) VALUES ('" & no & "', 80, " & no.Last() & ", " & s.Co & ", 'OPEN')")
+                    s.Exec("INSERT INTO T0400_Job_DETAIL_REL (strTxnNo, intRevTxnNo, intCompanyID, strStatusCode) VALUES ('" & no & "', 80, " & s.Co & ", 'OPEN')")
+                Next
+                Dim found = sh.GetSalesShipDetailByDeliveryOrder(s.Co, New clsNewSalesShip.SearchSalesShipCriteria With {.strDONo = "SL-9"}).Tables(0)
+                Assert.Equal({"SL-9"}, found.Rows.Cast(Of DataRow).Select(Function(x) CStr(x("strTxnNo"))))
                 Assert.Empty(s.Messages)
 
                 Dim screen = s.Main.CtrlFrmSalesShipping
