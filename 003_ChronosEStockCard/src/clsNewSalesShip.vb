@@ -289,6 +289,7 @@ Public Class clsNewSalesShip
                 strSQLStr.Append(whereClauseStr)
             End If
 
+            strSQLStr.Append(" Group by T1.strTxnNo,T1.intRevTxnNo ")
 
             m_dbset.OpenDB()
             oDA.SelectCommand = New SqlClient.SqlCommand
