@@ -243,8 +243,8 @@ Public Class clsNewSalesShip
                 whereClauseStr += " And T1.strCustomerCode Like N'%" & strFixString(SearchSalesShipCriteria.strCustomer) & "%'"
             End If
 
-            If SearchSalesShipCriteria.strShipListNo.Trim <> String.Empty Then
-                whereClauseStr += " And T2.strSalesOrderNo Like N'%" & strFixString(SearchSalesShipCriteria.strShipListNo) & "%'"
+            If SearchSalesShipCriteria.strSoNo.Trim <> String.Empty Then
+                whereClauseStr += " And T2.strSalesOrderNo Like N'%" & strFixString(SearchSalesShipCriteria.strSoNo) & "%'"
             End If
 
             If SearchSalesShipCriteria.strStatus.Trim <> String.Empty Then

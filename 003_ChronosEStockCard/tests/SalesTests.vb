@@ -1347,13 +1347,16 @@ Public Class SalesTests
                 ' The Print's preview (clsPreviewSetting.vb:1764) reads those lines (it read T0350/intRevTxnNo, written by nothing).
                 Dim printed = sh.GetTransactionDetail(New clsNewSalesShip.GetTxnCriteria With {.strType = EnumDocType.SHP, .intRevTxnNo = rev}).Tables(0)
                 Assert.Equal({"Somchai", "Lek"}, printed.Rows.Cast(Of DataRow).Select(Function(x) CStr(x("strUserCol6"))))
-                ' The delivery order tab's search of open shipping lists filters by the number in its DO box (it did
-                ' so only when a shipping list number was given, and otherwise listed them all).
+                ' The delivery order tab's search of open shipping lists filters by the number in its DO box and by
+                ' the sales order number in its SO box (it took the DO number only when a shipping list number was
+                ' given, and the SO filter from that shipping list number, which the tab never gives).
                 For Each no In {"SL-8", "SL-9"}
                     s.Exec("INSERT INTO T0300_Job_MASTER_REL (strTxnNo, intRevTxnNo, intRevisionNo, intCompanyID, strStatusCode) VALUES ('" & no & "', 80, " & no.Last() & ", " & s.Co & ", 'OPEN')")
-                    s.Exec("INSERT INTO T0400_Job_DETAIL_REL (strTxnNo, intRevTxnNo, intCompanyID, strStatusCode) VALUES ('" & no & "', 80, " & s.Co & ", 'OPEN')")
+                    s.Exec("INSERT INTO T0400_Job_DETAIL_REL (strTxnNo, intRevTxnNo, intCompanyID, strStatusCode, strSalesOrderNo) VALUES ('" & no & "', 80, " & s.Co & ", 'OPEN', 'SO-" & no.Last() & "')")
                 Next
                 Dim found = sh.GetSalesShipDetailByDeliveryOrder(s.Co, New clsNewSalesShip.SearchSalesShipCriteria With {.strDONo = "SL-9"}).Tables(0)
+                Assert.Equal({"SL-9"}, found.Rows.Cast(Of DataRow).Select(Function(x) CStr(x("strTxnNo"))))
+                found = sh.GetSalesShipDetailByDeliveryOrder(s.Co, New clsNewSalesShip.SearchSalesShipCriteria With {.strDONo = "", .strSoNo = "SO-9"}).Tables(0)
                 Assert.Equal({"SL-9"}, found.Rows.Cast(Of DataRow).Select(Function(x) CStr(x("strTxnNo"))))
                 Assert.Empty(s.Messages)
 
