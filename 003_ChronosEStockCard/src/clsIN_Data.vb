@@ -372,7 +372,9 @@ Partial Public Class clsIN
         End If
 
         If MySQLStr.ToString.Trim <> String.Empty Then
-            SQLcmd.CommandText = MySQLStr.ToString
+            ' The text also carries each step's banner, description and break tags and the insert's undo;
+            ' only its statements are sent.
+            SQLcmd.CommandText = RegularExpressions.Regex.Replace(MySQLStr.ToString, "<# Undo Action#>[^<]*<br><<undo_sqlstmt>>[^;]*;|(\*{5}|-{5})[^<]*<br>|[^;<]*<br><# Description#>|<br>[^<]*<# Description#>|<br>", "")
             Dim iretval As Integer = SQLcmd.ExecuteNonQuery()
 
             If iretval = -1 Then
