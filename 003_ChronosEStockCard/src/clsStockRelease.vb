@@ -192,6 +192,7 @@ Public Class clsStockRelease
             If sqlstr.Trim = String.Empty Then Return -1
 
             dbconn.OpenDB()
+            sqlda_ReserveInfo_UPLOAD = New System.Data.SqlClient.SqlDataAdapter
             sqlda_ReserveInfo_UPLOAD.InsertCommand = New SqlCommand
             sqlda_ReserveInfo_UPLOAD.InsertCommand.Connection = dbconn.DBConnection
             sqlda_ReserveInfo_UPLOAD.InsertCommand.CommandType = CommandType.Text

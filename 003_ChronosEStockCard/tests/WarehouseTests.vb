@@ -503,6 +503,12 @@ Public Class WarehouseTests
             Press(Globals.g_MainForm.frmStockRelease, "cmdRelease")
             Assert.Equal("Object reference not set to an instance of an object", Told.Last)
             Assert.Equal(Cursors.Default, Globals.g_MainForm.frmStockRelease.Cursor) ' the failed release gives the cursor back (it kept the wait cursor)
+            ' The release class saves a line without a serial: its header and its line are written.
+            Dim release As New clsStockRelease
+            release.AddMasterRow(New clsStockRelease.StockReleaseTable With {.intTxnNo = 7, .strCreatorUserID = "1", .strCreatorDatetime = "getdate()", .strRemark = "", .intCompanyID = Globals.g_CompanyID, .strTxnStatusID = 3})
+            release.AddDetailsRow(New clsStockRelease.StockReleaseDetailsTable With {.intTxnNo = 7, .intReserveNo = 1, .strItemCode = "BOLT", .strItemDesc = "", .strSerialNo = "", .strLocationCode = "A1", .dblReleaseQty = 2, .dblReserveQty = 5, .strUOM = "PCS", .strItemRemark = "", .strTxnTask = ""})
+            Assert.Equal(1, release.Save(s.Db, Globals.g_CompanyID))
+            Assert.Equal(1, CInt(s.Scalar("SELECT COUNT(*) FROM StockReleaseDetails WHERE Txn_No = '7'")))
             ' Escape closes the screen with its tab, as Close does (its KeyPress handler was joined to nothing).
             Dim frm = Globals.g_MainForm.frmStockRelease
             frm.GetType.GetMethod("OnKeyPress", Any).Invoke(frm, {New KeyPressEventArgs(ChrW(27))})
