@@ -274,7 +274,7 @@ Public Class clsStockRelease
             DataRow = ListOfMasterTable.Item(0)
             With DataRow
                 sqlstr.Append("INSERT INTO StockRelease")
-                sqlstr.Append(vbCrLf & "(Txn_No,Create_UserID,Create_Datetime,Remark,Company_ID,Tnx_status_id,")
+                sqlstr.Append(vbCrLf & "(Txn_No,Create_UserID,Create_Datetime,Remark,Tnx_status_id,Company_ID,")
                 sqlstr.Append(vbCrLf & "Reserve_Col1,Reserve_Col2,Reserve_Col3,Reserve_Col4,Reserve_Col5,Reserve_Col6,Reserve_Col7,Reserve_Col8,Reserve_Col9,")
                 sqlstr.Append(vbCrLf & "Reserve_Col10,Reserve_Col11,Reserve_Col12,Reserve_Col13,Reserve_Col14,Reserve_Col15) values")
                 sqlstr.Append(vbCrLf & "(")

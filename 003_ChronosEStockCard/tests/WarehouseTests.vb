@@ -509,6 +509,7 @@ Public Class WarehouseTests
             release.AddDetailsRow(New clsStockRelease.StockReleaseDetailsTable With {.intTxnNo = 7, .intReserveNo = 1, .strItemCode = "BOLT", .strItemDesc = "", .strSerialNo = "", .strLocationCode = "A1", .dblReleaseQty = 2, .dblReserveQty = 5, .strUOM = "PCS", .strItemRemark = "", .strTxnTask = ""})
             Assert.Equal(1, release.Save(s.Db, Globals.g_CompanyID))
             Assert.Equal(1, CInt(s.Scalar("SELECT COUNT(*) FROM StockReleaseDetails WHERE Txn_No = '7'")))
+            Assert.Equal(3, CInt(s.Scalar("SELECT Tnx_status_id FROM StockRelease WHERE Company_ID = @p0", Globals.g_CompanyID))) ' the status and the company in their own columns
             ' Escape closes the screen with its tab, as Close does (its KeyPress handler was joined to nothing).
             Dim frm = Globals.g_MainForm.frmStockRelease
             frm.GetType.GetMethod("OnKeyPress", Any).Invoke(frm, {New KeyPressEventArgs(ChrW(27))})
