@@ -318,7 +318,7 @@ Partial Public Class clsStockEdit
             sqlStmt.Append("   CASE SCG_Stock_Edit_Audit.status WHEN NULL THEN Stock.status ELSE  SCG_Stock_Edit_Audit.status END AS status,")
             sqlStmt.Append("   CASE SCG_Stock_Edit_Audit.retail_price WHEN NULL THEN Stock.retail_price ELSE SCG_Stock_Edit_Audit.retail_price END AS retail_price,")
             sqlStmt.Append("   CASE SCG_Stock_Edit_Audit.stock_date WHEN NULL THEN Stock.stock_date ELSE  SCG_Stock_Edit_Audit.stock_date END AS stock_date,")
-            sqlStmt.Append("   CASE PurcStockTxn.purchase_price WHEN NULL THEN PurcStockTxn_Edit_Audit.purchase_price ELSE  SCG_Stock_Edit_Audit.purchase_price END AS purchase_price,")
+            sqlStmt.Append("   SCG_Stock_Edit_Audit.purchase_price AS purchase_price,")
             sqlStmt.Append("   CASE SCG_Stock_Edit_Audit.supplier_id WHEN NULL THEN Stock.supplier_id ELSE  SCG_Stock_Edit_Audit.supplier_id END AS supplier_id,")
             sqlStmt.Append("   CASE SCG_Stock_Edit_Audit.IsLock WHEN NULL THEN CAST(Stock.IsLock as int) ELSE  CAST(SCG_Stock_Edit_Audit.IsLock as int) END AS IsLock,")
             sqlStmt.Append("   CASE SCG_Stock_Edit_Audit.users WHEN NULL THEN Stock.users ELSE  SCG_Stock_Edit_Audit.users END AS users,")
@@ -431,7 +431,7 @@ Partial Public Class clsStockEdit
             sqlStmt.Append("CASE SCG_Stock_Edit_Audit.stock_date       WHEN NULL THEN Stock.stock_date ELSE  SCG_Stock_Edit_Audit.stock_date       END as stock_date, ")
 
             'Field:  purchase_price
-            sqlStmt.Append("CASE PurcStockTxn.purchase_price WHEN NULL THEN PurcStockTxn_Edit_Audit.purchase_price ELSE  SCG_Stock_Edit_Audit.purchase_price END AS purchase_price, ")
+            sqlStmt.Append("SCG_Stock_Edit_Audit.purchase_price AS purchase_price, ")
 
             'Field:  supplier_id
             sqlStmt.Append("CASE SCG_Stock_Edit_Audit.supplier_id     WHEN NULL THEN Stock.supplier_id ELSE  SCG_Stock_Edit_Audit.supplier_id     END AS supplier_id,")

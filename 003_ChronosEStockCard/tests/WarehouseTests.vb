@@ -707,7 +707,7 @@ Public Class WarehouseTests
     ' it shows that error and finds nothing, and Save finds no rows and fails before writing. With nothing found (the search's
     ' tables empty), Print List says there is nothing to print and Clear lists the items again. Find of
     ' an earlier edit's number reads its audit SCG_Stock_Edit_Audit (clsStockEdit.VoidAndEditInfo.vb:252), a per-stock
-    ' audit of another design (joined to Stock.stock_id, c_product_id, PurcStockTxn, clsStockEdit.VoidAndEditInfo.vb:312-349), in no
+    ' audit of another design (joined to Stock.stock_id, c_product_id, clsStockEdit.VoidAndEditInfo.vb:312-349), in no
     ' schema; Void alone writes it (clsStockEdit.VoidAndEditInfo.vb:195) and the save's header is cpEditAudit (clsStockEdit.UpdateMaster.vb:23).
     <Fact>
     Public Sub StockEditFindAndSaveStopAtTablesNothingWrites()
