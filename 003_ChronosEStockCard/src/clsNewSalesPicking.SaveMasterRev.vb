@@ -11,8 +11,8 @@ Partial Public Class clsNewSalesPicking
     Private SalesPickingRevMaster As ArrayList
 
     ''' <summary>
-    ''' Saves the first queued revision header. If a la03T row already exists for intRevTxnNo, the
-    ''' first branch runs; otherwise a new la03T row is inserted. A sales rep that is not yet listed
+    ''' Saves the first queued revision header. If a la03T row already exists for intRevTxnNo, that
+    ''' row is updated; otherwise a new la03T row is inserted. A sales rep that is not yet listed
     ''' is then added to lareference. The connection must already be open. Returns False when there
     ''' is no revision number, the list is empty, a lookup fails or a SqlException occurs.
     ''' </summary>
@@ -64,7 +64,7 @@ Partial Public Class clsNewSalesPicking
 
                 End If
 
-                sqlcmd.CommandText = "select * from la03T where ID= @Id"
+                sqlcmd.CommandText = "UPDATE la03T SET strCustCode = @Customer, strContact = @Contact, strTelNo = @Tel, strFaxNo = @Fax, strCurrency = @Currency, strBillTo = @BillTo, strShipTo = @ShipTo, strSalesRep = @SalesRep, strRemark = @Remark, dtTxnDate = @TxnDate, strPayTerm = @PayTerm, strModUser = @ModUser, dtModDate = @ModDate, strRevisionNo = @RevisionNo, strStatus = @Status, IsShipToSameAsBillTo = @IsShipToSameAsBillTo, strCustPONo = @CustomerPONo, CompanyID = @CompanyID, strReserveCol1 = @ReserveCol1, strReserveCol2 = @ReserveCol2, strReserveCol3 = @ReserveCol3, strReserveCol4 = @ReserveCol4, strReserveCol5 = @ReserveCol5, strReserveCol6 = @ReserveCol6, strReserveCol7 = @ReserveCol7, strReserveCol8 = @ReserveCol8, dtReserveCol9 = @ReserveCol9, dtReserveCol10 = @ReserveCol10, dblReserveCol11 = @ReserveCol11, dblReserveCol12 = @ReserveCol12, dblReserveCol13 = @ReserveCol13, dblReserveCol14 = @ReserveCol14, strReserveCol15 = @ReserveCol15, MultipleCust = @MultipleCust WHERE Txnno = @Id"
                 sqlcmd.Parameters.Add("@Id", Data.SqlDbType.Int).Value = SalesPickingMaster.intRevTxnNo
                 sqlcmd.Parameters.Add("@RevisionNo", Data.SqlDbType.NVarChar).Value = orm.strRevisionNo
                 sqlcmd.Parameters.Add("@Status", Data.SqlDbType.NVarChar).Value = orm.strStatus
