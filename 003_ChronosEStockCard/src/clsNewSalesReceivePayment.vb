@@ -1173,7 +1173,7 @@ Public Class clsNewSalesReceivePayment
                 mySqlCmd.Parameters.Add("@txns_srp_no", SqlDbType.Int).Value = CType(runningTxnNo, Integer)
                 mySqlCmd.Parameters.Add("@RevTxnNo", SqlDbType.Int).Value = m_MasterRow.intRevTxnNo
                 mySqlCmd.Parameters.Add("@RevNo", SqlDbType.NVarChar).Value = myReceiveRow.strRevisionNo
-                mySqlCmd.Parameters.Add("@Status", SqlDbType.Int).Value = CType(runningTxnRevNo, Integer)
+                mySqlCmd.Parameters.Add("@Status", SqlDbType.NVarChar).Value = myReceiveRow.strStatus
 
                 If (myReceiveRow.dtTxnDate = CDate("#12:00:00 AM#")) Then
                     mySqlCmd.Parameters.Add("@TxnDate", SqlDbType.DateTime).Value = DBNull.Value

@@ -650,6 +650,7 @@ Public Class SalesTests
                 Assert.Equal(rev, CInt(s.Rows("SELECT txns_srp_rev_no FROM txns_srp_master WHERE txns_srp_no = '" & r.MasterRow.strTxnNo & "'").Rows(0)(0)))
                 Assert.Equal("SI-1", CStr(s.Rows("SELECT txns_srp_rev_rel_dtl_SINo FROM txns_srp_rev_rel_dtl WHERE txns_srp_rev_rel_dtl_rev_txn_no = " & rev).Rows(0)(0)))
                 Assert.Equal(20.0, CDbl(s.Rows("SELECT txns_srp_rev_due_amt FROM txns_srp_rev WHERE txns_srp_rev_rev_txn_no = " & rev).Rows(0)(0))) ' (a new payment's insert left its due amount out)
+                Assert.Equal("Draft", CStr(s.Rows("SELECT txns_srp_rev_status FROM txns_srp_rev WHERE txns_srp_rev_rev_txn_no = " & rev).Rows(0)(0))) ' (it wrote another payment's revision number, or 0, as the status)
                 Assert.Equal(1, CInt(s.Rows("SELECT COUNT(*) FROM AuditTrailMain WHERE TxnNo = '" & r.MasterRow.strTxnNo & "'").Rows(0)(0)))
                 Assert.Empty(s.Messages)
                 ' The tab's Confirm takes the draft as open (its open check said open only once a line was closed) and goes on to
