@@ -6,9 +6,18 @@ Imports DevExpress.XtraPrinting
 
 Partial Public Class clsNewSalesPicking
 
-    Private SalesPickingMaster As SalesPickingMasterTable
+    ' The master row SaveMaster numbers and the revision rows AddMasterRev queues, under this piece's names.
+    Private ReadOnly Property SalesPickingMaster As SalesPickingMasterTable
+        Get
+            Return pSalesPickingTable
+        End Get
+    End Property
 
-    Private SalesPickingRevMaster As ArrayList
+    Private ReadOnly Property SalesPickingRevMaster As ArrayList
+        Get
+            Return pSalesPickingRevRelMasterTable
+        End Get
+    End Property
 
     ''' <summary>
     ''' Saves the first queued revision header. If a la03T row already exists for intRevTxnNo, that

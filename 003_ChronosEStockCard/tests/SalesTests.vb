@@ -1873,14 +1873,15 @@ Public Class SalesTests
                 ' ROLLBACK has no BEGIN (clsNewSalesPicking.ConfirmAndStructures.vb:194, 222).
                 Assert.Throws(Of SqlClient.SqlException)(Function() picking.ConfirmTxn(New ConfirmInfo With {.strType = DocType.Picking, .strTxnNo = "PL-9", .intRevTxnNo = 9, .intCompanyID = s.Co}))
                 Assert.Contains("EXEC Proc_SalesPickingUpload", s.Unsupported())
-                ' A picking revision saved again (the auto pick's save) updates its la03T row (it ran a select: nothing was saved, the save failed).
+                ' A picking revision saved again (the auto pick's save) updates its la03T row (it ran a select: nothing was saved, the save failed);
+                ' the save reads the master row SaveMaster numbers and the revisions queued (it read copies nothing set, and threw).
                 s.Exec("INSERT INTO la03T (ID, Txnno, strRemark) VALUES (4, 9, 'old')")
                 Dim pickRev As ValueType = New clsNewSalesPicking.SalesPickingRevRelTable With {.strRemark = "new", .dtTxnDate = Today, .dtModDate = Today, .intCompanyID = s.Co}
                 For Each fld In pickRev.GetType().GetFields().Where(Function(x) x.FieldType Is GetType(String) AndAlso x.GetValue(pickRev) Is Nothing)
-                    fld.SetValue(pickRev, "") ' (the screen's save sends no field as Nothing)
+                    fld.SetValue(pickRev, "") ' (as a screen fills them)
                 Next
-                picking.GetType().GetField("SalesPickingMaster", flags).SetValue(picking, New clsNewSalesPicking.SalesPickingMasterTable With {.strTxnNo = "PL-9", .intCompanyID = s.Co, .intRevTxnNo = 9})
-                picking.GetType().GetField("SalesPickingRevMaster", flags).SetValue(picking, New ArrayList From {pickRev})
+                picking.GetType().GetField("pSalesPickingTable", flags).SetValue(picking, New clsNewSalesPicking.SalesPickingMasterTable With {.strTxnNo = "PL-9", .intCompanyID = s.Co, .intRevTxnNo = 9})
+                picking.AddMasterRev(CType(pickRev, clsNewSalesPicking.SalesPickingRevRelTable))
                 Using conn As New SqlClient.SqlConnection(s.Program.Server.ConnectionString())
                     conn.Open()
                     Assert.True(picking.SaveMasterRev(conn))
