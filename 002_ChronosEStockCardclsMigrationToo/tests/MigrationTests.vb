@@ -50,6 +50,8 @@ Public Class MigrationTests
                                 Exec(v2, "INSERT INTO sales_order (sales_order_no, company_id, cust_name) VALUES ('SO1', 1, 'First')")
                                 Exec(v2, "INSERT INTO picking (txn_no, company_id) VALUES (7, 1)")
                                 Exec(v2, "INSERT INTO picking_detail (txn_no, item_code, default_uom, required_qty, sales_order_no) VALUES (7, 'I1', 'PC', 3, 'SO1')")
+                                ' And a line of the same order whose item code is no item.
+                                Exec(v2, "INSERT INTO picking_detail (txn_no, item_code, default_uom, required_qty, sales_order_no) VALUES (7, 'I9', 'PC', 1, 'SO1')")
                             End If
                             Exec(v3, "INSERT INTO um_privileges (privileges_name) VALUES ('a'), ('b'), ('c')")
                             frm.cmdMigrate.PerformClick()
@@ -64,8 +66,9 @@ Public Class MigrationTests
             Assert.Equal({"C1", "C2"}, Column(v3, "SELECT cust_code FROM customer ORDER BY cust_code"))
             Assert.Equal(" Row imports 2", CType(frm.gcMigrateList.DataSource, DataView).ToTable().Select("tbl_name_real='customer'")(0)("failed_message"))
             Assert.Equal({"Bolt", "Nut"}, Column(v3, "SELECT item_desc FROM item_master WHERE company_id = 1 ORDER BY item_code"))
-            ' The full edition converts the picking into one v3 picking line, of company 1's item.
-            Assert.Equal(If(isFree, New String() {}, {"Bolt"}), Column(v3, "SELECT item_desc FROM sales_picking_rev_rel_detail"))
+            ' The full edition converts the picking into v3 picking lines numbered by item: the
+            ' unknown item's line (no item) and company 1's item.
+            Assert.Equal(If(isFree, New String() {}, {"1 ", "2 Bolt"}), Column(v3, "SELECT CAST(txn_no AS nvarchar(10)) + ' ' + ISNULL(item_desc, '') FROM sales_picking_rev_rel_detail ORDER BY txn_no"))
             ' The columns the upgrade step gave the old tables land in their v3 columns.
             Assert.Equal({"INVENTORY", "INVENTORY"}, Column(v3, "SELECT item_type FROM item_master WHERE company_id = 1"))
             Assert.Equal({"L1 0 1 0", "L2 1 999999 999999"}, Column(v3, "SELECT lct_code + ' ' + CAST(lct_mix_serial_no AS nvarchar(10)) + ' ' + CAST(sr_no_limit AS nvarchar(10)) + ' ' + CAST(bal_of_srno AS nvarchar(10)) FROM location_main ORDER BY lct_code"))
@@ -133,7 +136,8 @@ Public Class MigrationTests
     End Sub
 
     ' Job M1, full edition: a v2 sales order made during the last day of a rate's period takes
-    ' that rate (the sales step divides its price by it: 50 at 4 gives 12.5).
+    ' that rate (the sales step divides its price by it: 50 at 4 gives 12.5); one made after it
+    ' keeps its price.
     <Fact>
     Public Sub SalesOrderOnTheRatesLastDayTakesThatRate()
         Using v3 As New SqlServerStandIn()
@@ -143,11 +147,14 @@ Public Class MigrationTests
                      "SELECT 4, 1, b.id, c.id, '2010-01-01', '2010-01-31' FROM chronos_currency b, chronos_currency c WHERE b.currency_code = 'USD' AND c.currency_code = 'SGD'")
             Exec(v3, "INSERT INTO sales_order (sales_order_no, company_id, currency, create_datetime) VALUES ('SO1', 1, 'USD', '2010-01-31 10:00')")
             Exec(v3, "INSERT INTO sales_order_detail (sales_order_no, item_code, uom, required_qty, unit_price, line_total) VALUES ('SO1', 'I1', 'PC', 1, 50, 50)")
+            ' An order made after the period finds no rate and keeps its price.
+            Exec(v3, "INSERT INTO sales_order (sales_order_no, company_id, currency, create_datetime) VALUES ('SO2', 1, 'USD', '2010-02-01 10:00')")
+            Exec(v3, "INSERT INTO sales_order_detail (sales_order_no, item_code, uom, required_qty, unit_price, line_total) VALUES ('SO2', 'I1', 'PC', 2, 30, 60)")
 
             Dim boxes = RunSalesStep(v3)
 
             Assert.True(boxes.Count = 0, String.Join(" | ", boxes))
-            Assert.Equal({"12.5"}, Column(v3, "SELECT item_price FROM sales_order_rev_rel_detail"))
+            Assert.Equal({"12.5", "30"}, Column(v3, "SELECT item_price FROM sales_order_rev_rel_detail ORDER BY item_price"))
         End Using
     End Sub
 

@@ -235,7 +235,7 @@ Public Class clsNewSalesShip
             strSQLStr = New StringBuilder
             Dim whereClauseStr As String = String.Empty
 
-            If SearchSalesShipCriteria.strShipListNo.Trim <> String.Empty Then
+            If Trim(SearchSalesShipCriteria.strDONo) <> String.Empty Then
                 whereClauseStr += " And T1.strTxnNo Like N'%" & strFixString(SearchSalesShipCriteria.strDONo) & "%'"
             End If
 
@@ -243,8 +243,8 @@ Public Class clsNewSalesShip
                 whereClauseStr += " And T1.strCustomerCode Like N'%" & strFixString(SearchSalesShipCriteria.strCustomer) & "%'"
             End If
 
-            If SearchSalesShipCriteria.strShipListNo.Trim <> String.Empty Then
-                whereClauseStr += " And T2.strSalesOrderNo Like N'%" & strFixString(SearchSalesShipCriteria.strShipListNo) & "%'"
+            If SearchSalesShipCriteria.strSoNo.Trim <> String.Empty Then
+                whereClauseStr += " And T2.strSalesOrderNo Like N'%" & strFixString(SearchSalesShipCriteria.strSoNo) & "%'"
             End If
 
             If SearchSalesShipCriteria.strStatus.Trim <> String.Empty Then
@@ -289,6 +289,7 @@ Public Class clsNewSalesShip
                 strSQLStr.Append(whereClauseStr)
             End If
 
+            strSQLStr.Append(" Group by T1.strTxnNo,T1.intRevTxnNo ")
 
             m_dbset.OpenDB()
             oDA.SelectCommand = New SqlClient.SqlCommand

@@ -650,6 +650,7 @@ Public Class SalesTests
                 Assert.Equal(rev, CInt(s.Rows("SELECT txns_srp_rev_no FROM txns_srp_master WHERE txns_srp_no = '" & r.MasterRow.strTxnNo & "'").Rows(0)(0)))
                 Assert.Equal("SI-1", CStr(s.Rows("SELECT txns_srp_rev_rel_dtl_SINo FROM txns_srp_rev_rel_dtl WHERE txns_srp_rev_rel_dtl_rev_txn_no = " & rev).Rows(0)(0)))
                 Assert.Equal(20.0, CDbl(s.Rows("SELECT txns_srp_rev_due_amt FROM txns_srp_rev WHERE txns_srp_rev_rev_txn_no = " & rev).Rows(0)(0))) ' (a new payment's insert left its due amount out)
+                Assert.Equal("Draft", CStr(s.Rows("SELECT txns_srp_rev_status FROM txns_srp_rev WHERE txns_srp_rev_rev_txn_no = " & rev).Rows(0)(0))) ' (it wrote another payment's revision number, or 0, as the status)
                 Assert.Equal(1, CInt(s.Rows("SELECT COUNT(*) FROM AuditTrailMain WHERE TxnNo = '" & r.MasterRow.strTxnNo & "'").Rows(0)(0)))
                 Assert.Empty(s.Messages)
                 ' The tab's Confirm takes the draft as open (its open check said open only once a line was closed) and goes on to
@@ -1063,6 +1064,14 @@ Public Class SalesTests
                 r.ClearRevDetail()
                 Assert.False(r.Save())
                 Assert.Equal(2, CInt(s.Rows("SELECT COUNT(*) FROM SaleRetMaster").Rows(0)(0)))
+                ' A revision saved again overwrites its revision row only, not the return's own row of the same
+                ' revision number (the update overwrote both).
+                s.Exec("INSERT INTO SalesReturn (intTxnID, intSRID, strTxnNo, intRevTxnNo, strCustcode) VALUES (9, 0, 'SR 9', 90, 'C9')")
+                r.MasterRow = New clsNewSalesReturn.SalesReturnMasterTable With {.strTxnNo = "SR 9", .intCompanyID = s.Co, .intRevTxnNo = 90}
+                s.Db.OpenDB()
+                Assert.True(r.SaveMasterRev(s.Db) AndAlso r.SaveMasterRev(s.Db))
+                s.Db.CloseDB()
+                Assert.Equal({"0|C9", "9|C1"}, s.Rows("SELECT intSRID, strCustcode FROM SalesReturn WHERE intRevTxnNo = 90 ORDER BY intSRID").Rows.Cast(Of DataRow).Select(Function(x) x(0) & "|" & x(1)))
                 Assert.Empty(s.Messages)
 
                 ' The tab's print, confirm and void take the open return the save fills (RevTxnNo,
@@ -1339,6 +1348,17 @@ Public Class SalesTests
                 ' The Print's preview (clsPreviewSetting.vb:1764) reads those lines (it read T0350/intRevTxnNo, written by nothing).
                 Dim printed = sh.GetTransactionDetail(New clsNewSalesShip.GetTxnCriteria With {.strType = EnumDocType.SHP, .intRevTxnNo = rev}).Tables(0)
                 Assert.Equal({"Somchai", "Lek"}, printed.Rows.Cast(Of DataRow).Select(Function(x) CStr(x("strUserCol6"))))
+                ' The delivery order tab's search of open shipping lists filters by the number in its DO box and by
+                ' the sales order number in its SO box (it took the DO number only when a shipping list number was
+                ' given, and the SO filter from that shipping list number, which the tab never gives).
+                For Each no In {"SL-8", "SL-9"}
+                    s.Exec("INSERT INTO T0300_Job_MASTER_REL (strTxnNo, intRevTxnNo, intRevisionNo, intCompanyID, strStatusCode) VALUES ('" & no & "', 80, " & no.Last() & ", " & s.Co & ", 'OPEN')")
+                    s.Exec("INSERT INTO T0400_Job_DETAIL_REL (strTxnNo, intRevTxnNo, intCompanyID, strStatusCode, strSalesOrderNo) VALUES ('" & no & "', 80, " & s.Co & ", 'OPEN', 'SO-" & no.Last() & "')")
+                Next
+                Dim found = sh.GetSalesShipDetailByDeliveryOrder(s.Co, New clsNewSalesShip.SearchSalesShipCriteria With {.strDONo = "SL-9"}).Tables(0)
+                Assert.Equal({"SL-9"}, found.Rows.Cast(Of DataRow).Select(Function(x) CStr(x("strTxnNo"))))
+                found = sh.GetSalesShipDetailByDeliveryOrder(s.Co, New clsNewSalesShip.SearchSalesShipCriteria With {.strDONo = "", .strSoNo = "SO-9"}).Tables(0)
+                Assert.Equal({"SL-9"}, found.Rows.Cast(Of DataRow).Select(Function(x) CStr(x("strTxnNo"))))
                 Assert.Empty(s.Messages)
 
                 Dim screen = s.Main.CtrlFrmSalesShipping
@@ -1853,6 +1873,20 @@ Public Class SalesTests
                 ' ROLLBACK has no BEGIN (clsNewSalesPicking.ConfirmAndStructures.vb:194, 222).
                 Assert.Throws(Of SqlClient.SqlException)(Function() picking.ConfirmTxn(New ConfirmInfo With {.strType = DocType.Picking, .strTxnNo = "PL-9", .intRevTxnNo = 9, .intCompanyID = s.Co}))
                 Assert.Contains("EXEC Proc_SalesPickingUpload", s.Unsupported())
+                ' A picking revision saved again (the auto pick's save) updates its la03T row (it ran a select: nothing was saved, the save failed);
+                ' the save reads the master row SaveMaster numbers and the revisions queued (it read copies nothing set, and threw).
+                s.Exec("INSERT INTO la03T (ID, Txnno, strRemark) VALUES (4, 9, 'old')")
+                Dim pickRev As ValueType = New clsNewSalesPicking.SalesPickingRevRelTable With {.strRemark = "new", .dtTxnDate = Today, .dtModDate = Today, .intCompanyID = s.Co}
+                For Each fld In pickRev.GetType().GetFields().Where(Function(x) x.FieldType Is GetType(String) AndAlso x.GetValue(pickRev) Is Nothing)
+                    fld.SetValue(pickRev, "") ' (as a screen fills them)
+                Next
+                picking.GetType().GetField("pSalesPickingTable", flags).SetValue(picking, New clsNewSalesPicking.SalesPickingMasterTable With {.strTxnNo = "PL-9", .intCompanyID = s.Co, .intRevTxnNo = 9})
+                picking.AddMasterRev(CType(pickRev, clsNewSalesPicking.SalesPickingRevRelTable))
+                Using conn As New SqlClient.SqlConnection(s.Program.Server.ConnectionString())
+                    conn.Open()
+                    Assert.True(picking.SaveMasterRev(conn))
+                End Using
+                Assert.Equal("new", CStr(s.Rows("SELECT strRemark FROM la03T WHERE Txnno = 9").Rows(0)(0)))
                 Dim invoice As New clsNewSalesInvoice(s.Db)
                 invoice.MasterRow = New clsNewSalesInvoice.SalesInvoiceMasterTable With {.strTxnNo = "", .intCompanyID = s.Co, .intRevTxnNo = -1}
                 Assert.Throws(Of SqlClient.SqlException)(Function() invoice.Save())

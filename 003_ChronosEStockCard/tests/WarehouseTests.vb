@@ -503,6 +503,13 @@ Public Class WarehouseTests
             Press(Globals.g_MainForm.frmStockRelease, "cmdRelease")
             Assert.Equal("Object reference not set to an instance of an object", Told.Last)
             Assert.Equal(Cursors.Default, Globals.g_MainForm.frmStockRelease.Cursor) ' the failed release gives the cursor back (it kept the wait cursor)
+            ' The release class saves a line without a serial: its header and its line are written.
+            Dim release As New clsStockRelease
+            release.AddMasterRow(New clsStockRelease.StockReleaseTable With {.intTxnNo = 7, .strCreatorUserID = "1", .strCreatorDatetime = "getdate()", .strRemark = "", .intCompanyID = Globals.g_CompanyID, .strTxnStatusID = 3})
+            release.AddDetailsRow(New clsStockRelease.StockReleaseDetailsTable With {.intTxnNo = 7, .intReserveNo = 1, .strItemCode = "BOLT", .strItemDesc = "", .strSerialNo = "", .strLocationCode = "A1", .dblReleaseQty = 2, .dblReserveQty = 5, .strUOM = "PCS", .strItemRemark = "", .strTxnTask = ""})
+            Assert.Equal(1, release.Save(s.Db, Globals.g_CompanyID))
+            Assert.Equal(1, CInt(s.Scalar("SELECT COUNT(*) FROM StockReleaseDetails WHERE Txn_No = '7'")))
+            Assert.Equal(3, CInt(s.Scalar("SELECT Tnx_status_id FROM StockRelease WHERE Company_ID = @p0", Globals.g_CompanyID))) ' the status and the company in their own columns
             ' Escape closes the screen with its tab, as Close does (its KeyPress handler was joined to nothing).
             Dim frm = Globals.g_MainForm.frmStockRelease
             frm.GetType.GetMethod("OnKeyPress", Any).Invoke(frm, {New KeyPressEventArgs(ChrW(27))})
@@ -700,7 +707,7 @@ Public Class WarehouseTests
     ' it shows that error and finds nothing, and Save finds no rows and fails before writing. With nothing found (the search's
     ' tables empty), Print List says there is nothing to print and Clear lists the items again. Find of
     ' an earlier edit's number reads its audit SCG_Stock_Edit_Audit (clsStockEdit.VoidAndEditInfo.vb:252), a per-stock
-    ' audit of another design (joined to Stock.stock_id, c_product_id, PurcStockTxn, clsStockEdit.VoidAndEditInfo.vb:312-349), in no
+    ' audit of another design (joined to Stock.stock_id, c_product_id, clsStockEdit.VoidAndEditInfo.vb:312-349), in no
     ' schema; Void alone writes it (clsStockEdit.VoidAndEditInfo.vb:195) and the save's header is cpEditAudit (clsStockEdit.UpdateMaster.vb:23).
     <Fact>
     Public Sub StockEditFindAndSaveStopAtTablesNothingWrites()
