@@ -138,6 +138,7 @@ Partial Public Class XtraFrmPackList
             dsCommLHS.Tables.Add("StockUOM")
             dsCommLHS.Tables("StockUOM").Columns.Add("STOCK_UOM")
             dsCommLHS.Tables.Add("STOCK_UOM_LIST")
+            dsCommLHS.Tables("STOCK_UOM_LIST").Columns.Add("StockUOM")
             dsCommLHS.Tables("STOCK_UOM_LIST").Columns.Add("STOCK_UOM")
         End If
         If dsCommLHS.Tables.Contains("STOCK_UOM_LIST") Then
@@ -147,14 +148,14 @@ Partial Public Class XtraFrmPackList
 
         Dim col(2) As DataColumn
         col(0) = dsCommLHS.Tables("STOCK_UOM_LIST").Columns("STOCK_UOM")
-        col(1) = dsCommLHS.Tables("StockUOM").Columns("STOCK_UOM")
+        col(1) = dsCommLHS.Tables("STOCK_UOM_LIST").Columns("StockUOM")
 
         dsCommLHS.Tables("STOCK_UOM_LIST").PrimaryKey = Nothing
-        dsCommLHS.Tables("UnitOfMeasure").PrimaryKey = col
+        dsCommLHS.Tables("STOCK_UOM_LIST").PrimaryKey = col
 
 
         Dim dvManager As DataViewManager = New DataViewManager(dsCommLHS)
-        Dim dv As DataView = dvManager.CreateDataView(dsCommLHS.Tables("UnitOfMeasure"))
+        Dim dv As DataView = dvManager.CreateDataView(dsCommLHS.Tables("STOCK_UOM_LIST"))
 
         RepUOM.DataSource = Nothing
 

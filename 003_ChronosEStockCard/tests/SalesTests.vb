@@ -753,6 +753,10 @@ Public Class SalesTests
                 Assert.Equal({13.0, 14.0}, ReserveNumbersBuilt(screen)) ' the save wrote boxes 11 and 12 again as 13 and 14
                 Assert.Equal({"", "", ""}, ReserveBoxesCleared(screen)) ' Clear cleared 11 and 12 twice
                 Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                ' The unit box's list (built first by the tab's load) is keyed and shown on its own columns (its key
+                ' took a column of another table and it set and showed a table it never built: it threw, stopping the load there).
+                screen.GetType().GetMethod("CreateItemUOMTableStyle", flags).Invoke(screen, Nothing)
+                Assert.Equal("STOCK_UOM_LIST", CType(MasterDataJobsTests.Member(Of DevExpress.XtraEditors.Repository.RepositoryItemGridLookUpEdit)(screen, "RepUOM").DataSource, DataView).Table.TableName)
                 ' An item typed into the item box is taken (its item list named no value column: the box took nothing)
                 ' and looked up as a line; its units go to a unit cache nothing creates.
                 s.Exec("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, strItemUOM, StrItemType, intCompanyID, bVoid, intStatus) VALUES ('NUT', 'Nut', 'PCS', 'MERCHANDISE', " & s.Co & ", 0, 1), ('TAG', 'Tag fee', 'JOB', 'SERVICE', " & s.Co & ", 0, 1)")
