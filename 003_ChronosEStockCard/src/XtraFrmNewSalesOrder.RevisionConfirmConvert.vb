@@ -22,7 +22,7 @@ Partial Public Class XtraFrmNewSalesOrder
             If dsSO IsNot Nothing Then
                 If (dsSO.Tables.Count > 0) Then
                     If Not dsSO.Tables(0).Rows.Count <= 0 Then
-                        dsSO.Tables(0).Rows(0).Item("ShipTo") = Me.MemoBilLTo.Text      'set bill and ship same
+                        dsSO.Tables(0).Rows(0).Item("ShipToAddress") = Me.MemoBilLTo.Text      'set bill and ship same
                         dsSO.Tables(0).Rows(0).Item("IsShipToSameAsBillTo") = True
                     End If
                 End If
