@@ -362,15 +362,15 @@ Partial Public Class XtraFrmSalesReturn
 
     Private Sub gv_CellValueChanged(ByVal sender As Object, ByVal e As CellValueChangedEventArgs) Handles gv.CellValueChanged
         If (e.Column.FieldName = SalesReturnDetail_ReturnQty Or e.Column.FieldName = SalesReturnDetail_CreditQty _
-            Or e.Column.FieldName = SalesReturnDetail_ReturnValue Or e.Column.FieldName = SalesReturnDetail_ScrappedQty) _
-            AndAlso e.Column.FieldName = SalesReturnDetail_ApprovedQty _
+            Or e.Column.FieldName = SalesReturnDetail_ReturnValue Or e.Column.FieldName = SalesReturnDetail_ScrappedQty _
+            Or e.Column.FieldName = SalesReturnDetail_ApprovedQty) _
             AndAlso IsNumeric(e.Value) _
             AndAlso e.Value.ToString.Trim <> String.Empty _
             AndAlso Common.GetDouble(e.Value) <= 0 Then
-            ' After the message, the row's Qty cell is set to DBNull and the row is redrawn so the
+            ' After the message, the edited cell is set to DBNull and the row is redrawn so the
             ' cleared value shows.
             DevExpress.XtraEditors.XtraMessageBox.Show(LookAndFeel, My.Resources.Msg_COM_MUST_POSITIVE_NUMERIC, My.Resources.Msg_Title_ERR, MessageBoxButtons.OK, MessageBoxIcon.Error)
-            gv.GetDataRow(e.RowHandle)(SalesReturnDetail_Qty) = DBNull.Value
+            gv.GetDataRow(e.RowHandle)(e.Column.FieldName) = DBNull.Value
             gv.RefreshRow(e.RowHandle)
         End If
 

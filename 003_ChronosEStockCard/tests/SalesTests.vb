@@ -1144,6 +1144,13 @@ Public Class SalesTests
                 Dim saved = Record.Exception(Sub() screen.GetType().GetMethod("IsSavedSalesReturnOK", flags).Invoke(screen, Nothing))
                 Assert.IsType(Of NullReferenceException)(saved.InnerException)
                 Assert.Equal(4.2, CDbl(s.Rows("SELECT cRatio FROM SalesReturn WHERE strCurrency = 'USD'").Rows(0)(0)))
+                ' A return quantity of 0 typed into a line is refused and its cell cleared (the check asked for two columns at once and let it stand).
+                Dim typed As New DataTable : typed.Columns.Add("ItemCode") : typed.Columns.Add("ReturnQty") : typed.Rows.Add("BOLT", "2")
+                CType(screen.Controls.Find("gc", True).Single(), DevExpress.XtraGrid.GridControl).DataSource = typed
+                s.Messages.Clear()
+                CType(CType(screen.Controls.Find("gc", True).Single(), DevExpress.XtraGrid.GridControl).MainView, DevExpress.XtraGrid.Views.Grid.GridView).SetRowCellValue(0, "ReturnQty", "0")
+                Assert.Equal({"Msg_COM_MUST_POSITIVE_NUMERIC"}, s.Messages)
+                Assert.True(IsDBNull(typed.Rows(0)("ReturnQty")))
             Finally
                 Dump(s)
             End Try
