@@ -250,13 +250,13 @@ Partial Public Class XtraFrmSalesReceivePayment
 
             If MasterRow("ReserveCol9").ToString.Trim <> String.Empty Then
                 If IsDate(MasterRow("ReserveCol9")) Then
-                    Me.dtTxnDate.EditValue = Date.Parse(MasterRow("ReserveCol9").ToString)
+                    Me.dtpReserveCol9.EditValue = Date.Parse(MasterRow("ReserveCol9").ToString)
                 End If
             End If
 
             If MasterRow("ReserveCol10").ToString.Trim <> String.Empty Then
                 If IsDate(MasterRow("ReserveCol10")) Then
-                    Me.dtTxnDate.EditValue = Date.Parse(MasterRow("ReserveCol10").ToString)
+                    Me.dtpReserveCol10.EditValue = Date.Parse(MasterRow("ReserveCol10").ToString)
                 End If
             End If
 

@@ -680,6 +680,16 @@ Public Class SalesTests
 
                 Assert.True(r.VoidTxn(New VoidInfo With {.strType = "SARP", .strTxnNo = r.MasterRow.strTxnNo, .intRevTxnNo = rev}))
                 Assert.Equal("void", CStr(s.Rows("SELECT txns_srp_rev_status FROM txns_srp_rev WHERE txns_srp_rev_rev_txn_no = " & rev).Rows(0)(0)))
+                ' A header row's reserve dates 9 and 10 fill their own boxes and leave the transaction date its own (both were written to the transaction date).
+                Dim dated As New DataTable
+                For Each c In {"CustomerFK", "AttentionToFK", "FaxNo", "TelNo", "BillTo", "PayTypeFK", "BankFK", "TxnDate", "ChqRefNo", "Status", "Revision", "LessCreditSB", "NetAmount", "DueAmount", "Remark"}.Concat(Enumerable.Range(1, 15).Select(Function(n) "ReserveCol" & n))
+                    dated.Columns.Add(c, GetType(Object))
+                Next
+                dated.Rows.Add()("CustomerFK") = "C1" : dated.Rows(0)("TxnDate") = New Date(2026, 3, 1) : dated.Rows(0)("ReserveCol9") = New Date(2026, 1, 15) : dated.Rows(0)("ReserveCol10") = New Date(2026, 1, 16)
+                Dim datedSet As New DataSet : datedSet.Tables.Add(dated)
+                ' (once all is filled, its closing EnableControl stops at the payment grid's columns, which the stopped load never made)
+                Record.Exception(Sub() screen.GetType().GetMethod("PopulateTxnMasterData", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {datedSet}))
+                Assert.Equal({New Date(2026, 3, 1), New Date(2026, 1, 15), New Date(2026, 1, 16)}, {"dtTxnDate", "dtpReserveCol9", "dtpReserveCol10"}.Select(Function(n) CDate(CType(screen.Controls.Find(n, True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue)))
             Finally
                 Dump(s)
             End Try
