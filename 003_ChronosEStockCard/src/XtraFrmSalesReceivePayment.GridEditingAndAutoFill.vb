@@ -76,7 +76,7 @@ Partial Public Class XtraFrmSalesReceivePayment
         Else
             _MasterRevInFo.strStatus = txtStatus.Text.Trim
         End If
-        If dtTxnDate.EditValue.ToString <> "" Then
+        If Common.GetString(dtTxnDate.EditValue).Trim <> String.Empty Then
             ' Keeps the picked day but takes the time of day from the clock. The round trip
             ' through short strings relies on the current culture parsing its own short formats.
             _MasterRevInFo.dtTxnDate = Date.Parse(dtTxnDate.DateTime.ToShortDateString & " " & Now.ToShortTimeString)

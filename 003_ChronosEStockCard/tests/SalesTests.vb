@@ -610,6 +610,8 @@ Public Class SalesTests
                 s.Exec("INSERT INTO tblPaymentType (PaymentTypeID, Code, Desc_1) VALUES (1, 'CASH', 'Cash')")
                 Dim load = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("OnLoad", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {EventArgs.Empty}))
                 Assert.Contains("LookupCustomerBasic", load.InnerException.StackTrace)
+                CType(screen.Controls.Find("dtTxnDate", True).Single(), DevExpress.XtraEditors.DateEdit).EditValue = Nothing ' a date cleared from its box
+                Assert.Equal({13.0, 14.0}, ReserveNumbersBuilt(screen)) ' the revision is built all the same (reading the empty box threw)
                 CType(screen.Controls.Find("dtTxnDate", True).Single(), DevExpress.XtraEditors.DateEdit).EditValue = Today ' the load stops before it fills the date
                 Assert.Equal({13.0, 14.0}, ReserveNumbersBuilt(screen)) ' the save wrote boxes 11 and 12 again as 13 and 14
                 Assert.Equal({"", "", ""}, ReserveBoxesCleared(screen)) ' Clear cleared the date and 11 and 12 twice
