@@ -271,19 +271,19 @@ Partial Public Class XtraUserctrlGC
         If Not maingridview.Columns("OtherCost") Is Nothing Then
             maingridview.Columns("OtherCost").SummaryItem.FieldName = "OtherCost"
             maingridview.Columns("OtherCost").SummaryItem.SummaryType = DevExpress.Data.SummaryItemType.Sum
-            maingridview.Columns("OtherCost").SummaryItem.DisplayFormat = "Total: {0:" & gintDecimalPlaces & "}"
+            maingridview.Columns("OtherCost").SummaryItem.DisplayFormat = "Total: {0:n" & gintDecimalPlaces & "}"
         End If
 
         If Not maingridview.Columns("AccumulatedDepreciation") Is Nothing Then
             maingridview.Columns("AccumulatedDepreciation").SummaryItem.FieldName = "AccumulatedDepreciation"
             maingridview.Columns("AccumulatedDepreciation").SummaryItem.SummaryType = DevExpress.Data.SummaryItemType.Sum
-            maingridview.Columns("AccumulatedDepreciation").SummaryItem.DisplayFormat = "Total: {0:" & gintDecimalPlaces & "}"
+            maingridview.Columns("AccumulatedDepreciation").SummaryItem.DisplayFormat = "Total: {0:n" & gintDecimalPlaces & "}"
         End If
 
         If Not maingridview.Columns("Amount") Is Nothing Then
             maingridview.Columns("Amount").SummaryItem.FieldName = "Amount"
             maingridview.Columns("Amount").SummaryItem.SummaryType = DevExpress.Data.SummaryItemType.Sum
-            maingridview.Columns("Amount").SummaryItem.DisplayFormat = "Total: {0:" & gintDecimalPlaces & "}"
+            maingridview.Columns("Amount").SummaryItem.DisplayFormat = "Total: {0:n" & gintDecimalPlaces & "}"
         End If
 
         ' The master column formats below are set after the saved layout is applied, so they are

@@ -149,6 +149,11 @@ Public Class ReportJobsTests
             tab.FormatReportgridViewRS023(invoiceView) : tab.FormatReportgridViewRS023(invoiceView)
             Assert.Contains("1,234.50", invoiceView.Columns("PV_ObligatedAmt").DisplayFormat.GetDisplayText(1234.5D))
             Assert.Equal(4, invoiceView.GroupSummary.Count)
+            ' The inventory balance summary's footer shows its summed amount in the report's decimals.
+            Dim balances As New DataTable : balances.Columns.Add("Amount", GetType(Decimal))
+            Dim balanceView As New DevExpress.XtraGrid.Views.Grid.GridView : balanceView.PopulateColumns(balances)
+            tab.FormatReportGridViewIV001(balanceView, New DevExpress.XtraGrid.Views.Grid.GridView)
+            Assert.Equal("Total: " & 1234.5D.ToString("n" & Globals.g_DecimalPlace), String.Format(balanceView.Columns("Amount").SummaryItem.DisplayFormat, 1234.5D))
 
             ' The stock transfer summary, as GEN_SQL runs it for its report code, stops at its movement
             ' table, which nothing writes.
