@@ -148,6 +148,9 @@ Partial Public Class XtraUserctrlGC
             maingridview.Columns(StringTable.GetString(2049252)).GroupIndex = 0
         End If
         ''Gridgroup Summary
+        ' Clearing first keeps group summaries from being added again each time the report is
+        ' rerun on the same view.
+        maingridview.GroupSummary.Clear()
         If Not maingridview.Columns(StringTable.GetString(2049264)) Is Nothing Then
             Dim m_gridgroupsummaryitem As New GridGroupSummaryItem
             m_gridgroupsummaryitem.FieldName = StringTable.GetString(2049274)
@@ -174,9 +177,6 @@ Partial Public Class XtraUserctrlGC
         End If
 
         Call InitGridColumns(maingridview, StringTable.GetString(2049448), g_objCurrentUser.UserID, g_strCurrLocation)
-        ' This removes every group summary added above, so after this point only the group total
-        ' added below remains.
-        maingridview.GroupSummary.Clear()
 
         ''Gridview Appearance
         If Not maingridview.Columns(StringTable.GetString(2049478)) Is Nothing Then

@@ -154,6 +154,13 @@ Public Class ReportJobsTests
             Dim balanceView As New DevExpress.XtraGrid.Views.Grid.GridView : balanceView.PopulateColumns(balances)
             tab.FormatReportGridViewIV001(balanceView, New DevExpress.XtraGrid.Views.Grid.GridView)
             Assert.Equal("Total: " & 1234.5D.ToString("n" & Globals.g_DecimalPlace), String.Format(balanceView.Columns("Amount").SummaryItem.DisplayFormat, 1234.5D))
+            ' The customised daily report keeps the group totals it builds for its group footers (its
+            ' hidden column names are their numbers here).
+            Dim daily As New DataTable
+            For Each n In {"2049264", "2049294", "2049348"} : daily.Columns.Add(n, GetType(Decimal)) : Next
+            Dim dailyView As New DevExpress.XtraGrid.Views.Grid.GridView : dailyView.PopulateColumns(daily)
+            tab.FormatReportgridViewIV008(dailyView) : tab.FormatReportgridViewIV008(dailyView)
+            Assert.Equal(4, dailyView.GroupSummary.Count)
 
             ' The stock transfer summary, as GEN_SQL runs it for its report code, stops at its movement
             ' table, which nothing writes.
