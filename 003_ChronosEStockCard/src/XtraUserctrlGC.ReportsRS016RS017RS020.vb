@@ -86,7 +86,7 @@ Partial Public Class XtraUserctrlGC
         If maingridview.Columns(strcolumnitem0) IsNot Nothing Then
             maingridview.Columns(strcolumnitem0).SummaryItem.FieldName = "QTY_ONHAND"
             maingridview.Columns(strcolumnitem0).SummaryItem.SummaryType = DevExpress.Data.SummaryItemType.Sum
-            maingridview.Columns(strcolumnitem0).SummaryItem.DisplayFormat = "TOTAL={0:" & g_CurrencyDecimalPoint & "}"
+            maingridview.Columns(strcolumnitem0).SummaryItem.DisplayFormat = "TOTAL={0:n" & g_CurrencyDecimalPoint & "}"
         End If
 
         ' This runs last so that it applies after all column formatting is in place.
@@ -191,7 +191,7 @@ Partial Public Class XtraUserctrlGC
         If maingridview.Columns(strcolumnitem0) IsNot Nothing Then
             maingridview.Columns(strcolumnitem0).SummaryItem.FieldName = "AMOUNT"
             maingridview.Columns(strcolumnitem0).SummaryItem.SummaryType = DevExpress.Data.SummaryItemType.Sum
-            maingridview.Columns(strcolumnitem0).SummaryItem.DisplayFormat = "TOTAL={0:" & g_CurrencyDecimalPoint & "}"
+            maingridview.Columns(strcolumnitem0).SummaryItem.DisplayFormat = "TOTAL={0:n" & g_CurrencyDecimalPoint & "}"
         End If
 
         ' This runs last so that it applies after all column formatting is in place.

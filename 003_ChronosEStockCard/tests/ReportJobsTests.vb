@@ -154,6 +154,13 @@ Public Class ReportJobsTests
             Dim balanceView As New DevExpress.XtraGrid.Views.Grid.GridView : balanceView.PopulateColumns(balances)
             tab.FormatReportGridViewIV001(balanceView, New DevExpress.XtraGrid.Views.Grid.GridView)
             Assert.Equal("Total: " & 1234.5D.ToString("n" & Globals.g_DecimalPlace), String.Format(balanceView.Columns("Amount").SummaryItem.DisplayFormat, 1234.5D))
+            ' So do the item sales details' and the quotation summary's footers, in the currency's decimals.
+            Dim sales As New DataTable : sales.Columns.Add("QTY_ONHAND", GetType(Decimal)) : sales.Columns.Add("AMOUNT", GetType(Decimal))
+            Dim salesView As New DevExpress.XtraGrid.Views.Grid.GridView : salesView.PopulateColumns(sales)
+            tab.FormatReportgridViewRS016Details(salesView) : tab.FormatReportgridViewRS017(salesView)
+            For Each c In {"QTY_ONHAND", "AMOUNT"}
+                Assert.Equal("TOTAL=" & 1234.5D.ToString("n" & Globals.g_CurrencyPlace), String.Format(salesView.Columns(c).SummaryItem.DisplayFormat, 1234.5D))
+            Next
             ' The customised daily report keeps the group totals it builds for its group footers (its
             ' hidden column names are their numbers here).
             Dim daily As New DataTable
