@@ -82,8 +82,8 @@ Partial Public Class XtraFrmCostCenter
 
     ''' <summary>
     ''' Checks run in this order: empty code, duplicate code, empty description, duplicate
-    ''' description. The first failure shows a hint on the offending editor and returns -1. 0 means
-    ''' all checks passed.
+    ''' description, non-numeric cost. The first failure shows a hint on the offending editor and
+    ''' returns -1. 0 means all checks passed.
     ''' </summary>
     Private Function InputValidation() As Integer
         If txtCode.Text.Trim = String.Empty Then
@@ -136,6 +136,13 @@ Partial Public Class XtraFrmCostCenter
             End If
         End If
 
+        For Each txtCost As TextEdit In {txtCostIN, txtCostOUT}
+            If txtCost.Text.Trim <> String.Empty AndAlso Not IsNumeric(txtCost.Text.Trim) Then
+                ToolTipGeneral.ShowHint(My.Resources.Msg_COM_MUST_POSITIVE_NUMERIC, My.Resources.Msg_Title_ERR, txtCost, DevExpress.Utils.ToolTipLocation.Default)
+                Return -1
+            End If
+        Next
+
         Return 0
     End Function
 
@@ -167,8 +174,8 @@ Partial Public Class XtraFrmCostCenter
             objC3.strDepartment = txtDesc.Text.Trim
             objC3.intCompanyID = gn_CompanyID
             If txtCostIN.Text.Trim <> String.Empty Then
-                ' CType throws an InvalidCastException on text that is not numeric. An empty field
-                ' is skipped, so decCostIN keeps its default.
+                ' InputValidation has refused text that is not numeric. An empty field is skipped,
+                ' so decCostIN keeps its default.
                 objC3.decCostIN = CType(txtCostIN.Text.Trim, Double)
             End If
             If txtCostOUT.Text.Trim <> String.Empty Then

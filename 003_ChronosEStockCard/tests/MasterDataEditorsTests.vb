@@ -198,11 +198,21 @@ Public Class MasterDataEditorsTests
             Dim messages As New List(Of String)
             Dim viewer As New XtraUserCtrlGeneralViewer With {.TableName = "COSTCENTER"}
             LoadList(AddressOf viewer.InitScreen, messages)
+            Dim refused As String = Nothing
             AddInEditor(Of XtraFrmCostCenter)(viewer, Sub(editor)
                                                           Member(Of Control)(editor, "txtCode").Text = "100"
                                                           Member(Of Control)(editor, "txtDesc").Text = "Stores"
+                                                          ' A pasted cost that is not a number is refused with a hint (the save threw InvalidCastException).
+                                                          Member(Of Control)(editor, "txtCostIN").Text = "12a"
+                                                          Try
+                                                              Member(Of DevExpress.XtraEditors.SimpleButton)(editor, "cmdSave").PerformClick()
+                                                              refused = Member(Of Control)(Member(Of ToolTip)(Member(Of Object)(editor, "ToolTipGeneral"), "_tip"), "tooltip_window").Text & "|" & CStr(session.Scalar("SELECT COUNT(*) FROM CostCenter"))
+                                                          Catch ex As InvalidCastException
+                                                              refused = ex.GetType().Name
+                                                          End Try
                                                           Member(Of Control)(editor, "txtCostIN").Text = "12"
                                                       End Sub, messages)
+            Assert.EndsWith("Msg_COM_MUST_POSITIVE_NUMERIC|0", refused)
             Assert.True("Stores" = CStr(session.Scalar("SELECT Department FROM CostCenter WHERE CostCenterCode = 100 AND CostIN = 12 AND sCompanyId = @p0", Globals.g_CompanyID)), String.Join(" | ", messages))
             Assert.Contains("Msg_COM_SAVE_OK", messages)
         End Using
