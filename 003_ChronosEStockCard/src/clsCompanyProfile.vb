@@ -103,11 +103,11 @@ Public Class clsCompanyProfile
 
                 sb.Append("" & vbCrLf)
 
-                sb.Append("DECLARE @intBranchID int" & vbCrLf)
+                If i = 0 Then sb.Append("DECLARE @intBranchID int" & vbCrLf)
                 sb.Append("SELECT @intBranchID = intBranchID FROM tblBranch WHERE StrBranchDesc ='Main'" & vbCrLf)
                 sb.Append("" & vbCrLf)
 
-                sb.Append("DECLARE @intUserID int" & vbCrLf)
+                If i = 0 Then sb.Append("DECLARE @intUserID int" & vbCrLf)
                 sb.Append("SELECT @intUserID = intUserID FROM tblUser WHERE StrUserName = 'admin'" & vbCrLf)
                 sb.Append("" & vbCrLf)
 
