@@ -60,8 +60,8 @@ Partial Public Class XtraFrmPDACenter
             For j = 0 To gvStkInfoSetting.RowCount - 1
                 If gvStkInfoSetting.GetRowCellValue(j, "field_group").ToString = "Default" Then
                     gvStkInfoSetting.SetRowCellValue(j, "in_pda", True)
-                    ' ShowEditor raises ShowingEditor, which the handler above cancels while any
-                    ' Default row exists.
+                    ' ShowEditor raises ShowingEditor, which the handler below cancels on a
+                    ' focused Default row.
                     gvStkInfoSetting.ShowEditor()
                 Else
                     gvStkInfoSetting.SetRowCellValue(j, "in_pda", False)
@@ -92,15 +92,14 @@ Partial Public Class XtraFrmPDACenter
     End Sub
 
     ''' <summary>
-    ''' Editing is cancelled for every cell of this grid as soon as any row has field_group
-    ''' "Default". The loop checks all rows, not only the focused one, so the result does not depend
-    ''' on which row is being edited.
+    ''' Editing is cancelled on a row whose field_group is "Default" (its tick is always set); the
+    ''' other rows stay editable.
     ''' </summary>
     Private Sub gvStkInfoSettings_ShowingEditor(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles gvStkInfoSetting.ShowingEditor
         Dim i As Integer
         If gvStkInfoSetting.RowCount > 0 Then
             For i = 0 To gvStkInfoSetting.RowCount - 1
-                If gvStkInfoSetting.GetRowCellValue(i, "field_group").ToString = "Default" Then
+                If i = gvStkInfoSetting.FocusedRowHandle AndAlso gvStkInfoSetting.GetRowCellValue(i, "field_group").ToString = "Default" Then
                     e.Cancel = True
                 End If
             Next

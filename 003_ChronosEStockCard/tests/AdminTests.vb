@@ -853,6 +853,16 @@ Public Class AdminTests
                 frm.QueryMarkedSettings()
                 Dim marked = CType(M(frm, "dsStkQty"), DataSet).Tables("StkInfo")
                 Assert.Equal({"Balance"}, marked.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("label_name"))).ToArray())
+                ' In the stock-info grid a default field's tick stays locked; the others open for editing.
+                session.Execute("INSERT INTO sett_info (label_name, in_pda, field_name, field_group, type) VALUES ('Balance', 1, 'balance_qty', 'Standard', 'Text'), ('Code', 1, 'item_code', 'Default', 'Text')")
+                M(frm, "btnRefresh").PerformClick()
+                Dim info = CType(M(frm, "gvStkInfoSetting"), GridView)
+                Assert.Equal({"Balance|False", "Code|True"}, Enumerable.Range(0, info.RowCount).Select(Function(i)
+                    info.FocusedRowHandle = i
+                    Dim editing As New System.ComponentModel.CancelEventArgs
+                    Run(frm, "gvStkInfoSettings_ShowingEditor", info, editing)
+                    Return info.GetRowCellValue(i, "label_name") & "|" & editing.Cancel
+                End Function).ToArray())
                 frm.Close()
             End Using
         End Using
