@@ -159,13 +159,14 @@ Partial Public Class XtraFrmGoodsReceiving
                 Dim Drs() As DataRow
                 RowIndex = CInt(gv.GetRowCellValue(e.RowHandle, FldRowIndex).ToString)
                 ' The duplicate check runs only for a real row index and a DataView source. It
-                ' matches every row with the same row index and a non-null warehouse.
+                ' matches the other rows with the edited row's item code, warehouse and UOM.
                 If RowIndex <> -1 AndAlso TypeOf gc.DataSource Is DataView Then
-                    Drs = DirectCast(gc.DataSource, DataView).Table.Select(FldRowIndex & "=" & RowIndex & " AND " & Warehouse & " IS NOT NULL")
+                    Dim EditedRow As DataRow = gv.GetDataRow(e.RowHandle)
+                    Drs = DirectCast(gc.DataSource, DataView).Table.Select(FldRowIndex & "<>" & RowIndex & " AND " & ItemCode & "=" & ConvertToSingleQuotedParameter(Common.GetString(EditedRow(ItemCode))) & " AND " & Warehouse & "=" & ConvertToSingleQuotedParameter(Common.GetString(EditedRow(Warehouse))) & " AND " & ColItemUOM & "=" & ConvertToSingleQuotedParameter(Common.GetString(EditedRow(ColItemUOM))) & " AND " & Warehouse & " IS NOT NULL")
 
                     If Drs.Length > 0 Then
                         Dim ConfirmOK As DialogResult = XtraMessageBox.Show(Me.LookAndFeel, Msg_IN_DUPLICATE_ITEM_CODE_WAREHOUSE_AND_UOM, My.Resources.Resources.Msg_Title_QUES, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
-                        ' Yes removes every matched row from the underlying table, not just one.
+                        ' Yes removes every matched duplicate from the underlying table; the edited row stays.
                         If ConfirmOK = Windows.Forms.DialogResult.Yes Then
                             For Each ChkToDeleteRowAfter As DataRow In Drs
                                 DirectCast(gc.DataSource, DataView).Table.Rows.Remove(ChkToDeleteRowAfter)

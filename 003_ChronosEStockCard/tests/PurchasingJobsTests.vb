@@ -360,6 +360,19 @@ Public Class PurchasingJobsTests
                              End Sub
             GetType(XtraFrmGoodsReceiving).GetMethod("InventorySplitQty", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {gv, 0})
             Assert.Equal({"3|2.5", "3|2.5", "3|2.5", "1|2.5"}, received.Rows.Cast(Of DataRow).Select(Function(r) r("Com_Item_ItemQty") & "|" & r("Com_Flex_UnitRate")))
+            ' a good quantity typed on a line asks only when another line holds its item, warehouse and unit,
+            ' and Yes drops that other line (the line matched itself: asked every time, and Yes dropped the edited line)
+            Dim stored As New DataTable : stored.Columns.Add("RowIndex", GetType(Integer)) : stored.Columns.Add("ItemCode") : stored.Columns.Add("Location") : stored.Columns.Add("UOM") : stored.Columns.Add("GoodQty", GetType(Double))
+            stored.Rows.Add(0, "BOLT", "WH1", "PCS", 5.0) : stored.Rows.Add(1, "BOLT", "WH2", "PCS", 1.0)
+            MasterDataJobsTests.Member(Of DevExpress.XtraGrid.GridControl)(screen, "gc").DataSource = stored.DefaultView
+            Dim typed As New DevExpress.XtraGrid.Views.Base.CellValueChangedEventArgs(0, New DevExpress.XtraGrid.Columns.GridColumn With {.FieldName = "GoodQty"}, 5.0)
+            boxes.Texts.Clear()
+            GetType(XtraFrmGoodsReceiving).GetMethod("gv_CellValueChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {gv, typed})
+            Assert.Empty(boxes.Texts)
+            stored.Rows.Add(2, "BOLT", "WH1", "PCS", 2.0)
+            GetType(XtraFrmGoodsReceiving).GetMethod("gv_CellValueChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {gv, typed})
+            Assert.StartsWith("Msg_IN_DUPLICATE_ITEM_CODE_WAREHOUSE_AND_UOM|", boxes.Texts.Single())
+            Assert.Equal({"0|WH1", "1|WH2"}, stored.Rows.Cast(Of DataRow).Select(Function(r) r("RowIndex") & "|" & r("Location")))
             screen.FindForm().Dispose() ' no half-loaded screen is left to paint after the handler goes
         End Using
         RemoveHandler Application.ThreadException, recordFailure
