@@ -173,7 +173,7 @@ Partial Public Class XtraFrmGoodsReceiving
                             Next
                         ElseIf ConfirmOK = Windows.Forms.DialogResult.No Then
                             '~~~> Reset GoodQty
-                            If Not gv.GetDataRow(e.RowHandle)(GoodQty, DataRowVersion.Original) Is Nothing Then
+                            If gv.GetDataRow(e.RowHandle).HasVersion(DataRowVersion.Original) Then
                                 gv.GetDataRow(e.RowHandle)(GoodQty) = gv.GetDataRow(e.RowHandle)(GoodQty, DataRowVersion.Original)
                             End If
                         End If

@@ -373,6 +373,14 @@ Public Class PurchasingJobsTests
             GetType(XtraFrmGoodsReceiving).GetMethod("gv_CellValueChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {gv, typed})
             Assert.StartsWith("Msg_IN_DUPLICATE_ITEM_CODE_WAREHOUSE_AND_UOM|", boxes.Texts.Single())
             Assert.Equal({"0|WH1", "1|WH2"}, stored.Rows.Cast(Of DataRow).Select(Function(r) r("RowIndex") & "|" & r("Location")))
+            ' No keeps both lines and puts back the edited line's stored quantity; a line added since the load has
+            ' none to put back and keeps the typed one (reading the stored one threw)
+            stored.Rows.Add(3, "BOLT", "WH1", "PCS", 2.0)
+            boxes.Answer = DialogResult.No
+            GetType(XtraFrmGoodsReceiving).GetMethod("gv_CellValueChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {gv, typed})
+            stored.AcceptChanges() : stored.Rows(0)("GoodQty") = 7.0
+            GetType(XtraFrmGoodsReceiving).GetMethod("gv_CellValueChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {gv, typed})
+            Assert.Equal({"0|5", "1|1", "3|2"}, stored.Rows.Cast(Of DataRow).Select(Function(r) r("RowIndex") & "|" & r("GoodQty")))
             screen.FindForm().Dispose() ' no half-loaded screen is left to paint after the handler goes
         End Using
         RemoveHandler Application.ThreadException, recordFailure
