@@ -51,7 +51,7 @@ Partial Public Class XtraFrmLocationMaintenance
 
                         '-- Add new Menu Item --'
                         mnuLocation = New MenuItem(gLocalText.GetLocalizeText("ADD_RACK_COLUMN"))
-                        AddHandler mnuLocation.Click, AddressOf NewRackRowMenu_Click
+                        AddHandler mnuLocation.Click, AddressOf NewRackColumnMenu_Click
                         obj.AppendContextMenu(mnuLocation)
 
                         '-- Add new Menu Item --'

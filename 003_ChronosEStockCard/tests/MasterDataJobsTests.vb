@@ -814,6 +814,16 @@ Public Class MasterDataJobsTests
                 Assert.DoesNotContain("XtraFrmAddLocationCode", said)
                 Assert.Single(said)
                 Assert.Contains(rack, drawing.GetSelectedCanvas().Controls.Cast(Of Control)())
+                ' Add Rack Column opens the add dialog for a column (its code list as the dialog reads it).
+                Dim codes As New DataSet
+                codes.Tables.Add().Columns.Add("taGNameCodeLabel")
+                maint.GetType().GetField("dsLocation", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(maint, codes)
+                Dim part As String = Nothing
+                WhileModal(Sub() rack.ContextMenu.MenuItems(1).PerformClick(), Sub(f)
+                                                                                    part = CType(f, XtraFrmAddLocationCode).AddToWhichPart
+                                                                                    f.DialogResult = DialogResult.Cancel
+                                                                                End Sub, said, DialogResult.No)
+                Assert.Equal("AddRackColumn", part)
             End Using
             ' Behind it, the save's map step (clsLocation.InsertLocationMap) stores a tab's drawing.
             Dim map As New clsLocation(session.Db)
