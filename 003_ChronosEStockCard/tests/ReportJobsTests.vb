@@ -149,6 +149,25 @@ Public Class ReportJobsTests
             tab.FormatReportgridViewRS023(invoiceView) : tab.FormatReportgridViewRS023(invoiceView)
             Assert.Contains("1,234.50", invoiceView.Columns("PV_ObligatedAmt").DisplayFormat.GetDisplayText(1234.5D))
             Assert.Equal(4, invoiceView.GroupSummary.Count)
+            ' The inventory balance summary's footer shows its summed amount in the report's decimals.
+            Dim balances As New DataTable : balances.Columns.Add("Amount", GetType(Decimal))
+            Dim balanceView As New DevExpress.XtraGrid.Views.Grid.GridView : balanceView.PopulateColumns(balances)
+            tab.FormatReportGridViewIV001(balanceView, New DevExpress.XtraGrid.Views.Grid.GridView)
+            Assert.Equal("Total: " & 1234.5D.ToString("n" & Globals.g_DecimalPlace), String.Format(balanceView.Columns("Amount").SummaryItem.DisplayFormat, 1234.5D))
+            ' So do the item sales details' and the quotation summary's footers, in the currency's decimals.
+            Dim sales As New DataTable : sales.Columns.Add("QTY_ONHAND", GetType(Decimal)) : sales.Columns.Add("AMOUNT", GetType(Decimal))
+            Dim salesView As New DevExpress.XtraGrid.Views.Grid.GridView : salesView.PopulateColumns(sales)
+            tab.FormatReportgridViewRS016Details(salesView) : tab.FormatReportgridViewRS017(salesView)
+            For Each c In {"QTY_ONHAND", "AMOUNT"}
+                Assert.Equal("TOTAL=" & 1234.5D.ToString("n" & Globals.g_CurrencyPlace), String.Format(salesView.Columns(c).SummaryItem.DisplayFormat, 1234.5D))
+            Next
+            ' The customised daily report keeps the group totals it builds for its group footers (its
+            ' hidden column names are their numbers here).
+            Dim daily As New DataTable
+            For Each n In {"2049264", "2049294", "2049348"} : daily.Columns.Add(n, GetType(Decimal)) : Next
+            Dim dailyView As New DevExpress.XtraGrid.Views.Grid.GridView : dailyView.PopulateColumns(daily)
+            tab.FormatReportgridViewIV008(dailyView) : tab.FormatReportgridViewIV008(dailyView)
+            Assert.Equal(4, dailyView.GroupSummary.Count)
 
             ' The stock transfer summary, as GEN_SQL runs it for its report code, stops at its movement
             ' table, which nothing writes.

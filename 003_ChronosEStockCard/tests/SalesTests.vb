@@ -610,6 +610,8 @@ Public Class SalesTests
                 s.Exec("INSERT INTO tblPaymentType (PaymentTypeID, Code, Desc_1) VALUES (1, 'CASH', 'Cash')")
                 Dim load = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() screen.GetType().GetMethod("OnLoad", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {EventArgs.Empty}))
                 Assert.Contains("LookupCustomerBasic", load.InnerException.StackTrace)
+                CType(screen.Controls.Find("dtTxnDate", True).Single(), DevExpress.XtraEditors.DateEdit).EditValue = Nothing ' a date cleared from its box
+                Assert.Equal({13.0, 14.0}, ReserveNumbersBuilt(screen)) ' the revision is built all the same (reading the empty box threw)
                 CType(screen.Controls.Find("dtTxnDate", True).Single(), DevExpress.XtraEditors.DateEdit).EditValue = Today ' the load stops before it fills the date
                 Assert.Equal({13.0, 14.0}, ReserveNumbersBuilt(screen)) ' the save wrote boxes 11 and 12 again as 13 and 14
                 Assert.Equal({"", "", ""}, ReserveBoxesCleared(screen)) ' Clear cleared the date and 11 and 12 twice
@@ -680,6 +682,16 @@ Public Class SalesTests
 
                 Assert.True(r.VoidTxn(New VoidInfo With {.strType = "SARP", .strTxnNo = r.MasterRow.strTxnNo, .intRevTxnNo = rev}))
                 Assert.Equal("void", CStr(s.Rows("SELECT txns_srp_rev_status FROM txns_srp_rev WHERE txns_srp_rev_rev_txn_no = " & rev).Rows(0)(0)))
+                ' A header row's reserve dates 9 and 10 fill their own boxes and leave the transaction date its own (both were written to the transaction date).
+                Dim dated As New DataTable
+                For Each c In {"CustomerFK", "AttentionToFK", "FaxNo", "TelNo", "BillTo", "PayTypeFK", "BankFK", "TxnDate", "ChqRefNo", "Status", "Revision", "LessCreditSB", "NetAmount", "DueAmount", "Remark"}.Concat(Enumerable.Range(1, 15).Select(Function(n) "ReserveCol" & n))
+                    dated.Columns.Add(c, GetType(Object))
+                Next
+                dated.Rows.Add()("CustomerFK") = "C1" : dated.Rows(0)("TxnDate") = New Date(2026, 3, 1) : dated.Rows(0)("ReserveCol9") = New Date(2026, 1, 15) : dated.Rows(0)("ReserveCol10") = New Date(2026, 1, 16)
+                Dim datedSet As New DataSet : datedSet.Tables.Add(dated)
+                ' (once all is filled, its closing EnableControl stops at the payment grid's columns, which the stopped load never made)
+                Record.Exception(Sub() screen.GetType().GetMethod("PopulateTxnMasterData", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(screen, {datedSet}))
+                Assert.Equal({New Date(2026, 3, 1), New Date(2026, 1, 15), New Date(2026, 1, 16)}, {"dtTxnDate", "dtpReserveCol9", "dtpReserveCol10"}.Select(Function(n) CDate(CType(screen.Controls.Find(n, True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue)))
             Finally
                 Dump(s)
             End Try
@@ -753,6 +765,10 @@ Public Class SalesTests
                 Assert.Equal({13.0, 14.0}, ReserveNumbersBuilt(screen)) ' the save wrote boxes 11 and 12 again as 13 and 14
                 Assert.Equal({"", "", ""}, ReserveBoxesCleared(screen)) ' Clear cleared 11 and 12 twice
                 Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                ' The unit box's list (built first by the tab's load) is keyed and shown on its own columns (its key
+                ' took a column of another table and it set and showed a table it never built: it threw, stopping the load there).
+                screen.GetType().GetMethod("CreateItemUOMTableStyle", flags).Invoke(screen, Nothing)
+                Assert.Equal("STOCK_UOM_LIST", CType(MasterDataJobsTests.Member(Of DevExpress.XtraEditors.Repository.RepositoryItemGridLookUpEdit)(screen, "RepUOM").DataSource, DataView).Table.TableName)
                 ' An item typed into the item box is taken (its item list named no value column: the box took nothing)
                 ' and looked up as a line; its units go to a unit cache nothing creates.
                 s.Exec("INSERT INTO ITEM_MASTER_INFO (strItemCode, strItemDesc, strItemUOM, StrItemType, intCompanyID, bVoid, intStatus) VALUES ('NUT', 'Nut', 'PCS', 'MERCHANDISE', " & s.Co & ", 0, 1), ('TAG', 'Tag fee', 'JOB', 'SERVICE', " & s.Co & ", 0, 1)")
@@ -1140,6 +1156,13 @@ Public Class SalesTests
                 Dim saved = Record.Exception(Sub() screen.GetType().GetMethod("IsSavedSalesReturnOK", flags).Invoke(screen, Nothing))
                 Assert.IsType(Of NullReferenceException)(saved.InnerException)
                 Assert.Equal(4.2, CDbl(s.Rows("SELECT cRatio FROM SalesReturn WHERE strCurrency = 'USD'").Rows(0)(0)))
+                ' A return quantity of 0 typed into a line is refused and its cell cleared (the check asked for two columns at once and let it stand).
+                Dim typed As New DataTable : typed.Columns.Add("ItemCode") : typed.Columns.Add("ReturnQty") : typed.Rows.Add("BOLT", "2")
+                CType(screen.Controls.Find("gc", True).Single(), DevExpress.XtraGrid.GridControl).DataSource = typed
+                s.Messages.Clear()
+                CType(CType(screen.Controls.Find("gc", True).Single(), DevExpress.XtraGrid.GridControl).MainView, DevExpress.XtraGrid.Views.Grid.GridView).SetRowCellValue(0, "ReturnQty", "0")
+                Assert.Equal({"Msg_COM_MUST_POSITIVE_NUMERIC"}, s.Messages)
+                Assert.True(IsDBNull(typed.Rows(0)("ReturnQty")))
             Finally
                 Dump(s)
             End Try
